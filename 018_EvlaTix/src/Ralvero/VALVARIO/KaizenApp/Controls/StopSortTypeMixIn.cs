@@ -1,0 +1,77 @@
+using Forms = System.Windows.Forms;
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+
+using Ralvero.Common.Data;
+using Ralvero.FW;
+using Ralvero.FW.CmnCtrl;
+using Ralvero.VALVARIO.KMVL.KaizenApp.Controls;
+using Ralvero.VALVARIO.KMVL.KaizenApp.Data;
+using Ralvero.VALVARIO.KMVL.KaizenApp.DataModel;
+using Ralvero.VALVARIO.KMVL.KaizenApps;
+using Ralvero.VALVARIO.KPA.KaizenApp.Controls;
+using Ralvero.VALVARIO.KPA.KaizenApp.Data;
+using Ralvero.VALVARIO.KPA.KaizenApp.DataModel;
+using Ralvero.VALVARIO.KPA.KaizenApp.Properties;
+using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.Client.Data;
+using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.Client.Exchange;
+using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.Client.Graph;
+using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.ViewerLib;
+using ViewerPlugin.Ctrl;
+using ViewerPlugin.Viewer;
+
+#if THREETIER
+using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.ServerModelClient.TypedMessage;
+using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.ClientServerTypes;
+using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.KOM_MICS_ViewerLib.GraphObjectExchange;
+using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.KOM_MICS_ViewerLib.Viewer.ModelGroupInfo;
+#endif
+
+namespace Ralvero.VALVARIO.KaizenApp.Controls
+{
+    public static class StopSortTypeMixIn
+    {
+        public static List<StopSortType> GetAll()
+        {
+            return EnumMixIn.GetAll<StopSortType>();
+        }
+
+        public static Color GraphColor(this StopSortType type)
+        {
+            switch (type)
+            {
+                case StopSortType.SumMonth:
+                    return GraphDataTypeMixin.StopWorkTimeColor;
+                case StopSortType.Changeover:
+                    return Color.RoyalBlue.Blend(Color.Black, 0.25);
+                case StopSortType.WorkChange:
+                    return Color.SteelBlue;
+                default:
+                    throw new ArgumentOutOfRangeException("type", type, null);
+            }
+        }
+
+        public static string Name(this StopSortType type)
+        {
+            switch (type)
+            {
+                case StopSortType.SumMonth:
+                    return ResStr(6);
+                case StopSortType.Changeover:
+                    return ResStr(7);
+                case StopSortType.WorkChange:
+                    return ResStr(8);
+                default:
+                    throw new ArgumentOutOfRangeException("type", type, null);
+            }
+        }
+
+        static string ResStr(int no)
+        {
+            return ViewerPlugin.ResStr.Get("StopWorkTimeCtrl", no);
+        }
+
+
+    }
+}

@@ -1,0 +1,7 @@
+namespace Ralvero.Common.Wpf
+{
+    class WpfStyleInfo
+    {
+        public bool ComboBoxIsClassicMode { get; } = true;
+    }
+}

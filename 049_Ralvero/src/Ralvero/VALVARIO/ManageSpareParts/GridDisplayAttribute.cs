@@ -1,0 +1,13 @@
+using Ralvero.VALVARIO.ManageSpareParts.Properties;
+
+namespace Ralvero.VALVARIO.ManageSpareParts
+{
+    /// <summary>
+    /// Binds the shared grid attribute to this plugin's resource strings, so the Resource numbers
+    /// above resolve against its own header texts.
+    /// </summary>
+    public sealed class GridDisplayAttribute : KMV.DataSources.GridDisplayAttributeBase
+    {
+        protected override Common.ResString ResString => ViewerPlugin.ResStr;
+    }
+}

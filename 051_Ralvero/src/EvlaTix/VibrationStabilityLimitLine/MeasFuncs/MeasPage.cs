@@ -1,0 +1,8 @@
+namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
+{
+    using EvlaTix.KMLib.Controls;
+
+    public partial class MeasPage : KmNavigationPage
+    {
+    }
+}

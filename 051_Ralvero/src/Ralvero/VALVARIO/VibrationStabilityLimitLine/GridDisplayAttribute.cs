@@ -1,0 +1,16 @@
+using Ralvero.Common;
+using Ralvero.VALVARIO.KMV.DataSources;
+
+namespace Ralvero.VALVARIO.VibrationStabilityLimitLine
+{
+    /// <summary>
+    /// グリッド表示属性
+    /// </summary>
+    public sealed class GridDisplayAttribute : GridDisplayAttributeBase
+    {
+        /// <summary>
+        /// リソース文字列
+        /// </summary>
+        protected override ResString ResString => ViewerPlugin.ResStr;
+    }
+}

@@ -1,0 +1,29 @@
+using Ralvero.Common.Data;
+using Ralvero.Common.Reflection;
+
+namespace Ralvero.VALVARIO.ObjectAiLearnPlugin
+{
+    /// <summary>
+    /// Plugin settings; reading and writing go through IniFlow for this type.
+    /// </summary>
+    internal class Config : ConfigBase
+    {
+        /// <summary>
+        /// A new IniFlow bound to this instance is built on each access.
+        /// </summary>
+        IniFlow<Config> Flow => new IniFlow<Config>(this);
+
+        /// <summary>
+        /// 設定ファイルを読んで必要なら、必要な処理を実行する。
+        /// </summary>
+        protected override bool ReadInner(IniBase ini)
+        {
+            return Flow.Read(ini);
+        }
+
+        protected override bool WriteInner(IniBase ini, bool all) { return Flow.Write(ini, all); }
+        public override void Validate()
+        {
+        }
+    }
+}

@@ -1,0 +1,18 @@
+using System;
+
+using GalleVio.ExcelLinkages;
+
+namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+{
+	/// <summary>
+	/// データを更新する際に使用する引数
+	/// </summary>
+	[Serializable]
+	public class RefreshDataArgs
+	{
+        /// <summary>
+        /// データの取得条件
+        /// </summary>
+        public string ConfigStr { get; set; } = "";
+    }
+}

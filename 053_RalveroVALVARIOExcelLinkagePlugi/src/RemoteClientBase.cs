@@ -1,0 +1,40 @@
+using System;
+
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using Ralvero.VALVARIO.EnOceanSensorInfoPlugin;
+using Ralvero.VALVARIO.ViewerPluginBase;
+
+namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+{
+	/// <summary>
+	/// アドイン(KomMicsExcelAddIn)とKOM-MICSメイン間のリモートプロシージャコールの処理を受け持つ基底クラス
+	/// </summary>
+	public abstract class RemoteClientBase : IpcClientBase<RemoteServerBase, RemoteClientBase>, IDisposable
+	{
+        public void Connect()
+		{
+			// The names must match the RemoteServerBase constructor. Connect and disconnect
+			// failures are both reported with the same connect error message.
+			Skin.ChangeException(ConnectErrorMessage, () => Connect("ExcelLinkage", "ExcelLinkagePlugin"));
+		}
+
+		public void Dispose()
+		{
+			Skin.ChangeException(ConnectErrorMessage, Disconnect);
+		}
+
+		protected string ConnectErrorMessage
+		{
+			get
+			{
+				return ResStr(1);
+			}
+		}
+
+		static string ResStr(int no)
+		{
+			return ViewerPlugin.ResStr.Get("Remote", no);
+		}
+	}
+}

@@ -1,0 +1,18 @@
+using System;
+
+using GalleVio.ExcelLinkages;
+
+namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+{
+	/// <summary>
+	/// アドインのバージョンチェックする際に使用する引数
+	/// </summary>
+	[Serializable]
+	public class VerifyVersionArgs
+	{
+        /// <summary>
+        /// アドインのバージョン
+        /// </summary>
+		public Version Version { get; set; } = new Version();
+	}
+}

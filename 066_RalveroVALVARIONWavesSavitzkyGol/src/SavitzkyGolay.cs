@@ -1,0 +1,36 @@
+using NWaves.Filters;
+using System.Collections.Generic;
+using System.Linq;
+
+namespace Ralvero.VALVARIO.NWavesSavitzkyGolayLib
+{
+    public static class SavitzkyGolay
+    {
+        public static List<float> CalcRange(List<float> values, int filterCount)
+        {
+            var filterValues = new SavitzkyGolayFilter(filterCount).ProcessAllSamples(values.ToArray());
+            var fixCount = filterCount / 2;
+            if (fixCount > 0)
+            {
+                // Drops 2*(filterCount/2) samples from each end, e.g. filterCount 5 trims 4 per
+                // side, so 20 values yield 12; too short input gives an empty list.
+                filterValues =
+                    filterValues
+                        .Skip(fixCount * 2)
+                        .Reverse()
+                        .Skip(fixCount * 2)
+                        .Reverse()
+                        .ToArray();
+            }
+            return filterValues.ToList();
+        }
+
+        /// <summary>
+        /// Returns the first trimmed value, or 0 when trimming leaves nothing.
+        /// </summary>
+        public static float Calc(List<float> values, int filterCount)
+        {
+            return CalcRange(values, filterCount).FirstOrDefault();
+        }
+    }
+}

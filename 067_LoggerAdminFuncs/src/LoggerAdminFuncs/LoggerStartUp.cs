@@ -1,0 +1,7 @@
+namespace LoggerAdminFuncs
+{
+    class LoggerStartUp : StartUp
+    {
+        protected override string TaskName => "KOM-MICS Logger";
+    }
+}

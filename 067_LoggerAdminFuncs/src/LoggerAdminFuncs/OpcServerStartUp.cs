@@ -1,0 +1,7 @@
+namespace LoggerAdminFuncs
+{
+    class OpcServerStartUp : StartUp
+    {
+        protected override string TaskName => "KOM-MICS OpcServer";
+    }
+}

@@ -1,0 +1,70 @@
+using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Forms;
+using Ralvero.Common;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+
+namespace System.Drawing
+{
+    /// <summary>
+    /// Extensions that convert colours to the Win32 BGR integer form and keep one process-wide
+    /// custom colour list for the colour dialog.
+    /// </summary>
+    public static class ColorMixIn
+    {
+        static int[] CustomColors { get; set; } = new int[0];
+
+        public static void AddToCustomColor(this Color color)
+        {
+            var list = CustomColors.ToList();
+            // Duplicates are skipped, so adding the same colour twice leaves the list unchanged.
+            if (list.Contains(color.ToBgr())) return;
+            // A white entry counts as a free slot and the first one is overwritten; only when none
+            // exists does the list grow.
+            var i = list.FindIndex((c) => { return c == 0x00FFFFFF; });
+            if (i >= 0)
+            {
+                list[i] = color.ToBgr();
+            }
+            else
+            {
+                list.Add(color.ToBgr());
+            }
+            CustomColors = list.ToArray();
+        }
+        public static List<Color> GetCustomColors()
+        {
+            // Unpacks BGR: 0x00336699 gives R=0x99, G=0x66, B=0x33.
+            return CustomColors?.ToList((x) => { return Color.FromArgb(x & 0x000000FF, (x & 0x0000FF00) >> 8, (x & 0x00FF0000) >> 16); }) 
+                ?? new List<Color>();
+        }
+        public static void SetCustomColors(List<Color> colors)
+        {
+            CustomColors = colors?.ToArray((x) => { return x.ToBgr(); }) ?? new int[0];
+        }
+        public static SuccessAnd<Color> Select(this Color color, IWin32Window owner)
+        {
+            ColorDialog dlg = new ColorDialog();
+            dlg.Color = color;
+            dlg.FullOpen = true;
+            dlg.CustomColors = CustomColors;
+            // On cancel the custom colours are kept as they were and the original colour is
+            // returned with a false flag.
+            if (dlg.ShowDialog(owner).IsNotOk()) return SuccessAnd.New(false, color);
+            // Stores any custom colours the user edited in the dialog, even if the selected colour
+            // did not change.
+            CustomColors = dlg.CustomColors;
+            return SuccessAnd.New(true, dlg.Color);
+        }
+        public static int ToBgr(this Color color)
+        {
+            // Alpha is dropped; R=0x99, G=0x66, B=0x33 gives 0x00336699.
+            return (color.B << 16) + (color.G << 8) + (color.R);
+        }
+        public static Brush ToBrush(this Color color)
+        {
+            return new SolidBrush(color);
+        }
+    }
+}

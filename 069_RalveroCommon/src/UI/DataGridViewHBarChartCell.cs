@@ -1,0 +1,92 @@
+using System.Drawing;
+using System.Windows.Forms;
+using Ralvero.Common.Data;
+using Steema.TeeChart.Styles;
+
+namespace Ralvero.Common.UI
+{
+    /// <summary>
+    /// Draws a single horizontal bar of ChartValue, red by default.
+    /// </summary>
+    public class DataGridViewHBarChartCell : DataGridViewHBarChartCellBase
+    {
+        private double _ChartValue { get; set; }
+
+        public override object Clone()
+        {
+            var cell = (DataGridViewHBarChartCell)base.Clone();
+            cell.CopyFrom(this);
+            return cell;
+        }
+
+        protected void CopyFrom(DataGridViewHBarChartCell cell)
+        {
+            base.CopyFrom(cell);
+            ChartColor = cell.ChartColor;
+            ChartValue = cell.ChartValue;
+        }
+
+        private Color _ChartColor { get; set; } = Color.Red;
+
+        protected override void RefreshChart()
+        {
+            Chart.XAxis.Minimum = XAxisMin;
+            Chart.XAxis.Maximum = XAxisMax;
+
+            // A fixed -1..1 y range centres the single bar, which sits at y = 0.
+            Chart.YAxis.Minimum = -1;
+            Chart.YAxis.Maximum = 1;
+
+            Chart.Series.Clear();
+            // A value near zero draws no bar, but the caption is still painted.
+            if (ChartValue.Nearly0())
+            {
+                return;
+            }
+
+            var bar = Chart.AddHorizBarSeries(new[] { ChartValue }, new[] { 0 }, new[] { "" }, ChartColor);
+            bar.SideMargins = false;
+
+            bar.BarHeightPercent = BarHeightPercent;
+            // Runs after the series is created, so bar.Color already holds ChartColor.
+            bar.Pen.Color = ChartBorderVisible ? Color.Black : bar.Color;
+            bar.BarStyle = BarStyle;
+        }
+
+        public Color ChartColor
+        {
+            get
+            {
+                return _ChartColor;
+            }
+            set
+            {
+                if (_ChartColor.Equals(value))
+                {
+                    return;
+                }
+                _ChartColor = value;
+
+                DataGridView?.InvalidateCell(this);
+            }
+        }
+
+        public double ChartValue
+        {
+            get
+            {
+                return _ChartValue;
+            }
+            set
+            {
+                if (_ChartValue.Equals(value))
+                {
+                    return;
+                }
+                _ChartValue = value;
+
+                DataGridView?.InvalidateCell(this);
+            }
+        }
+    }
+}

@@ -1,0 +1,65 @@
+using System;
+using System.Collections.Generic;
+using System.Net;
+using System.Net.NetworkInformation;
+using EvlaTix.KML;
+using GalleVio;
+using Ralvero.Common.Data;
+using Ralvero.Valvario.KMC;
+using EvlaTix.KMLib;
+using EvlaTix.NcLib;
+
+namespace EvlaTix.KMLL
+{
+    /// <summary>
+    /// A logger that does nothing: it returns null, empty lists, -1 or Unknown, and its methods
+    /// perform no action.
+    /// </summary>
+    class NullLogger : ILogger
+    {
+        #region Implementation of ILogger
+
+        public WebService Service => null;
+        /// <summary>
+        /// Returns a new empty list on each call, so anything added to it is lost.
+        /// </summary>
+        public IList<NcLibBase> NcPlugins => new List<NcLibBase>();
+        public NcLibBase GetNcPlugin(string guid)
+        {
+            return null;
+        }
+
+        public bool NcPluginInitialized => false;
+
+        public void JoinIni(IniBase ini)
+        {
+        }
+
+        public void PreValidateLoggerConfig(Config config)
+        {
+        }
+
+        public NetworkInterface GetWiredNic()
+        {
+            return null;
+        }
+
+        public List<IPAddress> GetLocalIpv4Address()
+        {
+            return new List<IPAddress>();
+        }
+
+        public int GetLoggerMngNo()
+        {
+            return -1;
+        }
+
+        public MachineMajorType LoggerMajorType => MachineMajorType.Unknown;
+
+        public void IgnoreFormClose(Action act)
+        {
+        }
+
+        #endregion
+    }
+}

@@ -1,0 +1,21 @@
+using Ralvero.Common.Data;
+using EvlaTix.KMLib;
+
+namespace EvlaTix.KMV.AlarmHistory3Ds
+{
+    /// <summary>
+    /// 3Dアラーム履歴画面内のページ
+    /// </summary>
+    public enum Alarm3DPageType
+    {
+        /// <summary>
+        /// 工作機械選択画面
+        /// </summary>
+        McSelect,
+
+        /// <summary>
+        /// 3Dモデルのアラーム履歴表示画面
+        /// </summary>
+        View3D
+    }
+}

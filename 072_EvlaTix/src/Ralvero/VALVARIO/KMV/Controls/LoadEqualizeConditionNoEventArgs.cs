@@ -1,0 +1,15 @@
+using System;
+
+namespace Ralvero.VALVARIO.KMV.Controls
+{
+    /// <summary>
+    /// Carries only the chosen setting number; set ConfigNo after construction.
+    /// </summary>
+    public class LoadEqualizeConditionNoEventArgs : EventArgs
+    {
+        public int ConfigNo { get; set; }
+
+        public LoadEqualizeConditionNoEventArgs()
+        { }
+    }
+}

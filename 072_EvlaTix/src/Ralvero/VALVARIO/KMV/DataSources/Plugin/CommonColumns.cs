@@ -1,0 +1,50 @@
+using Ralvero.Common.Data;
+using GalleVio.AzureDb;
+using GalleVio.AzureDb.Settings;
+using GalleVio.AzureDb.Visualization;
+using GalleVio.Lib;
+using System;
+
+namespace Ralvero.VALVARIO.KMV.DataSources.Plugin
+{
+	/// <summary>
+	/// Maps plugin interfaces onto the viewer's column types. Each source must be the matching
+	/// concrete record, or the cast throws InvalidCastException.
+	/// </summary>
+	public static class CommonColumns
+	{
+		public static AlarmColumns ToColumns(this GalleVio.AzureDb.Plugin.IAlarm source)
+		{
+			return Ralvero.VALVARIO.KMV.DataSources.CommonColumns.ToColumns((Alarm)source);
+		}
+
+		public static AggregateColumns ToColumns(this GalleVio.AzureDb.Plugin.IAggregate source)
+		{
+			return Ralvero.VALVARIO.KMV.DataSources.CommonColumns.ToColumns((Aggregate)source);
+		}
+
+		public static ProcessPauseColumns ToColumns(this GalleVio.AzureDb.Plugin.IProcessPause source)
+		{
+			return Ralvero.VALVARIO.KMV.DataSources.CommonColumns.ToColumns((ProcessPause)source);
+		}
+
+		public static ProcessEndColumns ToColumns(this GalleVio.AzureDb.Plugin.IProcessEnd source)
+		{
+			return Ralvero.VALVARIO.KMV.DataSources.CommonColumns.ToColumns((ProcessEnd)source);
+		}
+
+		public static MeasStartEndColumns ToColumns(this GalleVio.AzureDb.Plugin.IMeasStartEnd source)
+		{
+			return Ralvero.VALVARIO.KMV.DataSources.CommonColumns.ToColumns((MeasStartEnd)source);
+		}
+
+		/// <summary>
+		/// Drops the first character of the type name, so the interface "IAlarm" looks up resources
+		/// under "Alarm".
+		/// </summary>
+		private static string ResStr(Type type, int no)
+		{
+			return Ralvero.VALVARIO.KMV.Program.ResStr.Get(type.Name.Substring(1), no);
+		}
+	}
+}

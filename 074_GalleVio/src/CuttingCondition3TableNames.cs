@@ -1,0 +1,151 @@
+using System.Data.Linq;
+using GalleVio.AzureDb;
+
+using AlchemySharp;
+
+/// <summary>
+/// Column and table names as plain strings, for places that need raw names rather than Column
+/// objects. Each value must equal the key used by the property of the same name in
+/// CuttingCondition3Table.
+/// </summary>
+public  class CuttingCondition3TableNames
+{
+	readonly CuttingCondition3 DataModel = new CuttingCondition3();
+
+	/// <summary>
+	/// Holds no state besides the unused data model instance, so any instance returns the same
+	/// strings.
+	/// </summary>
+	public CuttingCondition3TableNames() { }
+        
+	/// <summary>
+	/// Always the default table name. It does not follow a custom name given to the
+	/// CuttingCondition3Table(string) constructor.
+	/// </summary>
+	public string Table { get { return "CuttingCondition3"; } }
+	/// <summary>
+	/// Each property returns its own name as a literal. Renaming a property without changing its
+	/// string, or the reverse, makes the two diverge without a compile error.
+	/// </summary>
+	public string McId { get { return "McId"; } }
+	public string Country { get { return "Country"; } }
+	public string Company { get { return "Company"; } }
+	public string Factory { get { return "Factory"; } }
+	public string Building { get { return "Building"; } }
+	public string LineName { get { return "LineName"; } }
+	public string EquipmentName { get { return "EquipmentName"; } }
+	public string EquipmentType { get { return "EquipmentType"; } }
+	public string MaxAxisRev { get { return "MaxAxisRev"; } }
+	public string MaxFeedRate { get { return "MaxFeedRate"; } }
+	public string NCUnit { get { return "NCUnit"; } }
+	public string ToolAxisRev { get { return "ToolAxisRev"; } }
+	public string WorkAxisRev { get { return "WorkAxisRev"; } }
+	public string CutRate { get { return "CutRate"; } }
+	public string FeedRate { get { return "FeedRate"; } }
+	public string RoundFeedRate { get { return "RoundFeedRate"; } }
+	public string CutterFeedRate { get { return "CutterFeedRate"; } }
+	public string LubricationPresence { get { return "LubricationPresence"; } }
+	public string AverageResistance { get { return "AverageResistance"; } }
+	public string MainPrgName { get { return "MainPrgName"; } }
+	public string SubPrgName { get { return "SubPrgName"; } }
+	public string ProcessName { get { return "ProcessName"; } }
+	public string PrgRow { get { return "PrgRow"; } }
+	public string ProcessingDiameterMax { get { return "ProcessingDiameterMax"; } }
+	public string ProcessingDiameterMin { get { return "ProcessingDiameterMin"; } }
+	public string CuttingLength { get { return "CuttingLength"; } }
+	public string FeedOverride { get { return "FeedOverride"; } }
+	public string MainAxisOverride { get { return "MainAxisOverride"; } }
+	public string CutTime { get { return "CutTime"; } }
+	public string CutLength { get { return "CutLength"; } }
+	public string Material { get { return "Material"; } }
+	public string HeatTreatmentSymbol { get { return "HeatTreatmentSymbol"; } }
+	public string WorkPartsName { get { return "WorkPartsName"; } }
+	public string WorkPartsNo { get { return "WorkPartsNo"; } }
+	public string ToolNo { get { return "ToolNo"; } }
+	public string ToolName { get { return "ToolName"; } }
+	public string ToolCategory { get { return "ToolCategory"; } }
+	public string ToolSubcategory { get { return "ToolSubcategory"; } }
+	public string CutterCount { get { return "CutterCount"; } }
+	public string ToolDiameter { get { return "ToolDiameter"; } }
+	public string SetLength { get { return "SetLength"; } }
+	public string ToolChipMaker { get { return "ToolChipMaker"; } }
+	public string ToolModelNo { get { return "ToolModelNo"; } }
+	public string ToolSubstrate { get { return "ToolSubstrate"; } }
+	public string CuttingRoughness { get { return "CuttingRoughness"; } }
+	public string NoseR { get { return "NoseR"; } }
+	public string CutterHeadType { get { return "CutterHeadType"; } }
+	public string AngleHeadEnabled { get { return "AngleHeadEnabled"; } }
+	public string SetLengthPerDia { get { return "SetLengthPerDia"; } }
+	public string LifeTime { get { return "LifeTime"; } }
+	public string LifeCount { get { return "LifeCount"; } }
+	public string CutterHeadMaker { get { return "CutterHeadMaker"; } }
+	public string CutterHeadModelNo { get { return "CutterHeadModelNo"; } }
+	public string HolderModelNo { get { return "HolderModelNo"; } }
+	public string ArborModelNo { get { return "ArborModelNo"; } }
+	public string ConnectionArborDia { get { return "ConnectionArborDia"; } }
+	public string UpdateDate { get { return "UpdateDate"; } }
+	public string ProcessBeginDate { get { return "ProcessBeginDate"; } }
+	public string WorkId { get { return "WorkId"; } }
+	public string ToolId { get { return "ToolId"; } }
+	public string MeasWorkRev { get { return "MeasWorkRev"; } }
+	public string MeasToolRev { get { return "MeasToolRev"; } }
+	public string MeasCutRate { get { return "MeasCutRate"; } }
+	public string MeasFeedRate { get { return "MeasFeedRate"; } }
+	public string MeasRoundFeedRate { get { return "MeasRoundFeedRate"; } }
+	public string MeasCutterFeedRate { get { return "MeasCutterFeedRate"; } }
+	/// <summary>
+	/// Digits and casing are part of the stored name and are matched exactly.
+	/// </summary>
+	public string G9697 { get { return "G9697"; } }
+	public string ModalS { get { return "ModalS"; } }
+	public string SRpm { get { return "SRpm"; } }
+	public string SMPerMin { get { return "SMPerMin"; } }
+	public string G9495 { get { return "G9495"; } }
+	public string ModalF { get { return "ModalF"; } }
+	public string FMmMin { get { return "FMmMin"; } }
+	public string FMmRev { get { return "FMmRev"; } }
+	public string DataAttributeStr { get { return "DataAttributeStr"; } }
+	public string GuId { get { return "GuId"; } }
+	public string ImpPotential { get { return "ImpPotential"; } }
+	public string StandardCutSpeed { get { return "StandardCutSpeed"; } }
+	public string StandardFeedPerRev { get { return "StandardFeedPerRev"; } }
+	public string StandardFeedPerCutter { get { return "StandardFeedPerCutter"; } }
+	public string StandardFeedRate { get { return "StandardFeedRate"; } }
+	public string StandardRpm { get { return "StandardRpm"; } }
+	public string StandardCCCreator { get { return "StandardCCCreator"; } }
+	public string CalcToolLength { get { return "CalcToolLength"; } }
+	public string StToolCategory { get { return "StToolCategory"; } }
+	public string StToolSubcategory { get { return "StToolSubcategory"; } }
+	public string StWorkMaterial { get { return "StWorkMaterial"; } }
+	public string StToolDiaMin { get { return "StToolDiaMin"; } }
+	public string StToolDiaMax { get { return "StToolDiaMax"; } }
+	/// <summary>
+	/// The underscore belongs to the column name and must be kept as is.
+	/// </summary>
+	public string StLength_DiaMax { get { return "StLength_DiaMax"; } }
+	public string StCuttingRoughness { get { return "StCuttingRoughness"; } }
+	public string StandardCCCreateDate { get { return "StandardCCCreateDate"; } }
+	public string StToolChipMaker { get { return "StToolChipMaker"; } }
+	public string StToolModelNo { get { return "StToolModelNo"; } }
+	public string StToolName { get { return "StToolName"; } }
+	public string StCutterHeadMaker { get { return "StCutterHeadMaker"; } }
+	public string StCutterHeadModelNo { get { return "StCutterHeadModelNo"; } }
+	public string StToolSubstrate { get { return "StToolSubstrate"; } }
+	public string StCutterHeadType { get { return "StCutterHeadType"; } }
+	public string PotentialAirCut { get { return "PotentialAirCut"; } }
+	public string ToolCutForceWhenEnd { get { return "ToolCutForceWhenEnd"; } }
+	public string ToolCutForceDistWhenEnd { get { return "ToolCutForceDistWhenEnd"; } }
+	public string RealCutTime { get { return "RealCutTime"; } }
+	public string ModalGCodeStr { get { return "ModalGCodeStr"; } }
+	public string ToolIsHNo { get { return "ToolIsHNo"; } }
+	public string SumCutForceDist { get { return "SumCutForceDist"; } }
+	public string CutMarginEstValueAve { get { return "CutMarginEstValueAve"; } }
+	public string ChipDischargeEstValueSum { get { return "ChipDischargeEstValueSum"; } }
+	public string MainAxisOverrideChangeCount { get { return "MainAxisOverrideChangeCount"; } }
+	public string EstProcessingMethod { get { return "EstProcessingMethod"; } }
+	/// <summary>
+	/// This list mirrors CuttingCondition3Table in order and spelling. A column added to one class
+	/// needs the same string added to the other.
+	/// </summary>
+	public string ProcessingDirection { get { return "ProcessingDirection"; } }
+}

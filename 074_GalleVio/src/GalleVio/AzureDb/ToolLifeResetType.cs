@@ -1,0 +1,20 @@
+using Ralvero.Common.Data;
+
+namespace GalleVio.AzureDb {
+    /// <summary>
+    /// Numbered explicitly so stored integers keep their meaning if members are reordered.
+    /// </summary>
+    public enum ToolLifeResetType {
+        /// <summary>
+        /// None takes an empty Name, so it shows as blank.
+        /// </summary>
+        [KeyValue("Name", "")]
+        None = 0,
+        [KeyValue("Name", 1)]
+        Auto = 1,
+        [KeyValue("Name", 2)]
+        LoggerManual = 2,
+        [KeyValue("Name", 3)]
+        ViewerManual = 3,
+    }
+}

@@ -1,0 +1,14 @@
+namespace GalleVio.ChipFragmentationPrgs
+{
+    /// <summary>
+    /// Rpm is 0 and MPerMin is 1; the numbers are fixed by explicit assignment.
+    /// </summary>
+    public enum RotationType
+    {
+        [Ralvero.Common.Data.KeyValue("Name", 1)]
+        Rpm = 0,
+
+        [Ralvero.Common.Data.KeyValue("Name", 2)]
+        MPerMin = 1,
+    }
+}

@@ -1,0 +1,12 @@
+namespace GalleVio.Enums
+{
+    /// <summary>
+    /// Mill is 0, so it is the default length unit.
+    /// </summary>
+    public enum LengthUnitType
+    {
+        Mill = 0,
+
+        Inch = 1,
+    }
+}

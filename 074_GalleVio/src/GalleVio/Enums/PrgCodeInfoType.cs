@@ -1,0 +1,14 @@
+namespace GalleVio.Enums
+{
+    /// <summary>
+    /// Kinds of information taken from program code.
+    /// </summary>
+    public enum PrgCodeInfoType
+    {
+        PartsName = 0,
+        PartsNumber = 1,
+        ProcessName = 2,
+        Material = 3,
+        HeatTreatmentSymbol = 4,
+    }
+}

@@ -1,0 +1,23 @@
+using Ralvero.Common.Data;
+
+namespace GalleVio.KaizenApps
+{
+    /// <summary>
+    /// IsConsidered is false only for NotConsidered; both Applied and NotApplicable count as
+    /// considered.
+    /// </summary>
+    public enum ConsiderResultType
+    {
+        [KeyValue("Name", 1)]
+        [KeyValue("IsConsidered", false)]
+        NotConsidered = 0,
+
+        [KeyValue("Name", 2)]
+        [KeyValue("IsConsidered", true)]
+        Applied = 1,
+
+        [KeyValue("Name", 3)]
+        [KeyValue("IsConsidered", true)]
+        NotApplicable = 2,
+    }
+}

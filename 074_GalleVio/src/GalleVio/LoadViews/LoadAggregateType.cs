@@ -1,0 +1,32 @@
+namespace GalleVio.LoadViews
+{
+    /// <summary>
+    /// Values are explicit and dense from 0 to 19; groups added later take the next numbers.
+    /// </summary>
+    public enum LoadAggregateType
+    {
+        Week = 0,
+        Day = 1,
+        Hour = 2,
+        Tool = 3,
+        Prg = 4,
+        ToolAndPrg = 5,
+        Err = 6,
+        Pause = 7,
+        PausePrg = 8,
+        Month = 9,
+
+        OperationAggregateDay = 10,
+        DayNightShift = 11,
+
+        CutTimePrgMonth = 12,
+        CutTimePrgWeek = 13,
+
+        ToolProcess = 14,
+        ToolProgramName = 15,
+        PauseReasonProcess = 16,
+        PauseReasonProgramName = 17,
+        SubProcessPrgName = 18,
+        SubProcessProcessName = 19,
+    }
+}

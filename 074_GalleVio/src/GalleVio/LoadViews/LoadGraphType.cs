@@ -1,0 +1,14 @@
+namespace GalleVio.LoadViews
+{
+    /// <summary>
+    /// Load view graph kinds, with the member name spelled as it stands.
+    /// </summary>
+    public enum LoadGraphType
+    {
+        OperationAggeregate = 0,
+        Operation = 1,
+        TimeChart = 2,
+        Load = 3,
+        Volume = 4,
+    }
+}

@@ -1,0 +1,28 @@
+using Ralvero.Common.Data;
+
+namespace GalleVio.McAccidentStatus2
+{
+    /// <summary>
+    /// Requested is 0, so a new record defaults to requested; Rejected is last, at 5.
+    /// </summary>
+    public enum McAccident2StateType
+    {
+        [KeyValue("Name", 1)]
+        Requested = 0,
+
+        [KeyValue("Name", 2)]
+        Repairing = 1,
+
+        [KeyValue("Name", 3)]
+        Paused = 2,
+
+        [KeyValue("Name", 4)]
+        Repaired = 3,
+
+        [KeyValue("Name", 5)]
+        Completed = 4,
+
+        [KeyValue("Name", 6)]
+        Rejected = 5,
+    }
+}

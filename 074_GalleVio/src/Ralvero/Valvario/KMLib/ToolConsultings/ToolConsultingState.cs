@@ -1,0 +1,52 @@
+using Ralvero.Common.Data;
+
+namespace Ralvero.VALVARIO.KMLib.ToolConsultings
+{
+    /// <summary>
+    /// 切削相談の状態を内部ステート番号コードを基に表す列挙体
+    /// </summary>
+    public enum ToolConsultingState
+    {
+        /// <summary>
+        /// 設定中
+        /// </summary>
+        [KeyValue("Name", 1)]
+        Setting,
+
+        /// <summary>
+        /// 配信待ち
+        /// </summary>
+        [KeyValue("Name", 2)]
+        ShareWait,
+
+        /// <summary>
+        /// 相談中
+        /// </summary>
+        [KeyValue("Name", 3)]
+        Consulting,
+
+        /// <summary>
+        /// 相談回答済
+        /// </summary>
+        [KeyValue("Name", 4)]
+        Proposed,
+
+        /// <summary>
+        /// トライ実施中
+        /// </summary>
+        [KeyValue("Name", 5)]
+        Trial,
+
+        /// <summary>
+        /// トライ実施済
+        /// </summary>
+        [KeyValue("Name", 6)]
+        Tried,
+
+        /// <summary>
+        /// 完了
+        /// </summary>
+        [KeyValue("Name", 7)]
+        Completed,
+    }
+}

@@ -1,0 +1,58 @@
+using Ralvero.Common.Data;
+
+namespace Ralvero.VALVARIO.KMLib.ToolConsultings
+{
+    /// <summary>
+    /// 切削相談トライ状態を表す列挙体。
+    /// </summary>
+    public enum ToolConsultingTrialState
+    {
+        /// <summary>
+        /// 未定義
+        /// </summary>
+        [KeyValue("Name", "")]
+        [KeyValue("IsTrial", false)]
+        [KeyValue("IsTried", false)]
+        None = 0,
+
+        /// <summary>
+        /// 進行中
+        /// </summary>
+        [KeyValue("Name", 1)]
+        [KeyValue("IsTrial", true)]
+        [KeyValue("IsTried", false)]
+        Doing = 1,
+
+        /// <summary>
+        /// サンプル追加
+        /// </summary>
+        [KeyValue("Name", 2)]
+        [KeyValue("IsTrial", true)]
+        [KeyValue("IsTried", false)]
+        AddSample = 2,
+
+        /// <summary>
+        /// 次回追加提案
+        /// </summary>
+        [KeyValue("Name", 3)]
+        [KeyValue("IsTrial", true)]
+        [KeyValue("IsTried", false)]
+        NextProposal = 3,
+
+        /// <summary>
+        /// 不採用
+        /// </summary>
+        [KeyValue("Name", 4)]
+        [KeyValue("IsTrial", false)]
+        [KeyValue("IsTried", true)]
+        NotAdopted = 4,
+
+        /// <summary>
+        /// 採用
+        /// </summary>
+        [KeyValue("Name", 5)]
+        [KeyValue("IsTrial", false)]
+        [KeyValue("IsTried", true)]
+        Adopted = 5
+    }
+}

@@ -1,0 +1,34 @@
+namespace Ralvero.VALVARIO.ToolLifeMonitor
+{
+    /// <summary>
+    /// 消耗工具の並び順、状態項目を表す列挙体
+    /// </summary>
+    public enum ToolSortItem
+    {
+        /// <summary>
+        /// 消耗工具寿命
+        /// </summary>
+        ToolLife = 0,
+
+        /// <summary>
+        /// 消耗工具番号
+        /// </summary>
+        ToolNo = 1
+    }
+
+    /// <summary>
+    /// 消耗工具の並び順、状態順番を表す列挙体
+    /// </summary>
+    public enum ToolSortOrderItem
+    {
+        /// <summary>
+        /// 昇順
+        /// </summary>
+        Ascending = 0,
+
+        /// <summary>
+        /// 降順
+        /// </summary>
+        Descending = 1
+    }
+}

@@ -1,0 +1,12 @@
+using Ralvero.VALVARIO.KMV.DataSources;
+
+namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.ViewModels
+{
+    /// <summary>
+    /// Column headers on this plugin's rows are looked up in this plugin's own resources.
+    /// </summary>
+    public sealed class GridDisplayAttribute : GridDisplayAttributeBase
+    {
+        protected override Ralvero.Common.ResString ResString { get { return ViewerPlugin.ResStr; } }
+    }
+}

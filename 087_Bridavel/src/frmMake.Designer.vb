@@ -1,0 +1,52 @@
+Partial Class frmMake
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents _tlbMake_Button1 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button2 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button3 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button4 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button5 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button6 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _tlbMake_Button7 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button8 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button9 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _tlbMake_Button10 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button11 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button12 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button13 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _tlbMake_Button14 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button15 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button16 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button17 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button18 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _tlbMake_Button19 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button20 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button21 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button22 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button23 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button24 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button25 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button26 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button27 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _tlbMake_Button28 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button29 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button30 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _tlbMake_Button31 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button32 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button33 As System.Windows.Forms.ToolStripButton
+    Public WithEvents _tlbMake_Button34 As System.Windows.Forms.ToolStripButton
+    Public WithEvents tlbMake As System.Windows.Forms.ToolStrip
+    Public WithEvents _stbLayout_Panel1 As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents _stbLayout_Panel2 As System.Windows.Forms.ToolStripStatusLabel
+    Public WithEvents stbLayout As System.Windows.Forms.StatusStrip
+    Public WithEvents txtName As System.Windows.Forms.TextBox
+    Public WithEvents sysInfo As AxSysInfoLib.AxSysInfo
+    Public WithEvents imgMake As System.Windows.Forms.ImageList
+    Public WithEvents lblName As System.Windows.Forms.Label
+    Public WithEvents mnSubAlign As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+    Public WithEvents mnSubDisp As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+    Public WithEvents mnSubEdit As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+    Public WithEvents mnSubFile As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+    Public WithEvents mnSubHelp As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+    Public WithEvents mnSubTool As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+End Class
