@@ -1,11 +1,11 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.Ctrls;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.Seqs;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
+using EvlaTix.KMVL.ChipFragmentationPrgs.Ctrls;
+using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
+using EvlaTix.ViewerPluginBase;
 
 
-namespace Ralvero.VALVARIO.ChipFragmentationPrgPlugin
+namespace EvlaTix.ChipFragmentationPrgPlugin
 {
     /// <summary>
     /// チップ断片化プログラム用のシーケンスを表します。

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ChipFragmentationPrgPlugin
+namespace EvlaTix.ChipFragmentationPrgPlugin
 {
 	partial class ChipFragmentationForm
 	{
@@ -314,7 +314,7 @@ namespace Ralvero.VALVARIO.ChipFragmentationPrgPlugin
 			// 
 			this.kmPictureBox1.DarkModeImageInvert = true;
 			this.linerPanel5.SetHorizontalDock( this.kmPictureBox1, Common.UI.LinerPanelHorizontalDock.Left );
-			this.kmPictureBox1.Image = global::Ralvero.VALVARIO.ChipFragmentationPrgPlugin.Properties.Resources.ArrowBottom14B;
+			this.kmPictureBox1.Image = global::EvlaTix.ChipFragmentationPrgPlugin.Properties.Resources.ArrowBottom14B;
 			this.kmPictureBox1.Location = new System.Drawing.Point( 84, 3 );
 			this.kmPictureBox1.Name = "kmPictureBox1";
 			this.kmPictureBox1.Size = new System.Drawing.Size( 14, 14 );

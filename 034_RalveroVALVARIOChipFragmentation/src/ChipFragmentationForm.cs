@@ -1,12 +1,12 @@
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
 using System;
 using System.Collections.Generic;
-using static Ralvero.VALVARIO.ViewerPluginBase.Program;
+using static EvlaTix.ViewerPluginBase.Program;
 using Ralvero.Common.UI;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.ChipFragmentationPrgPlugin
+namespace EvlaTix.ChipFragmentationPrgPlugin
 {
 	public partial class ChipFragmentationForm :
 			KMLib.Forms.MdiChildFormBase

@@ -2,12 +2,12 @@ using System;
 using System.Collections.Generic;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.Seqs;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
+using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.ChipFragmentationPrgPlugin
+namespace EvlaTix.ChipFragmentationPrgPlugin
 {
 	public class ViewerPlugin : ViewerPluginBase.ViewerPluginBase
 	{

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
     partial class AbnormalDetectPage
     {
@@ -59,7 +59,7 @@ namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
             this.caption2 = new Ralvero.Common.UI.Caption();
             this.panel4 = new System.Windows.Forms.Panel();
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
-            this.btnEnd = new Ralvero.VALVARIO.KMLib.Controls.PrimaryButton();
+            this.btnEnd = new EvlaTix.KMLib.Controls.PrimaryButton();
             this.pnlMain.SuspendLayout();
             this.linerPanel1.SuspendLayout();
             this.panel2.SuspendLayout();
@@ -734,7 +734,7 @@ namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
         private System.Windows.Forms.Panel panel3;
         private System.Windows.Forms.Panel panel4;
         private Ralvero.Common.UI.LinerPanel linerPanel3;
-        private Ralvero.VALVARIO.KMLib.Controls.PrimaryButton btnEnd;
+        private EvlaTix.KMLib.Controls.PrimaryButton btnEnd;
         private System.Windows.Forms.Label lblDetail;
         private Ralvero.Common.UI.LinerPanel linerPanel7;
         private System.Windows.Forms.Panel panel6;

@@ -2,10 +2,10 @@ using Ralvero.Common.Data;
 using Ralvero.Common.Linq;
 using Ralvero.Common.Reflection;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Edit;
-using Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Menu;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.AbnormalChipFragPrgPlugin.Edit;
+using EvlaTix.AbnormalChipFragPrgPlugin.Menu;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.SqlServerModel;
 using System;
@@ -13,7 +13,7 @@ using System.Linq;
 using System.Windows.Forms;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
     internal partial class AbnormalDetectPage : KmNavigationPage
     {

@@ -1,13 +1,13 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KML;
-using Ralvero.VALVARIO.KML.KmService;
-using Ralvero.VALVARIO.KM_Model;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.Seqs;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KML;
+using EvlaTix.KML.KmService;
+using EvlaTix.KM_Model;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.ChipFragmentationPrgs;
 using System;
 using System.Collections.Generic;
@@ -15,7 +15,7 @@ using System.Linq;
 using System.Windows.Forms;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
   internal partial class ChipFlagPrgPage : SetConditionCtrl
   {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
   partial class ChipFlagPrgResultPage
   {

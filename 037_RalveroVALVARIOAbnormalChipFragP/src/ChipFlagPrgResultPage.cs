@@ -1,16 +1,16 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KML.KmService;
-using Ralvero.VALVARIO.KM_Model;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.Seqs;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KML.KmService;
+using EvlaTix.KM_Model;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
+using EvlaTix.ViewerPluginBase;
 using System;
 using System.Windows.Forms;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
   internal partial class ChipFlagPrgResultPage : ResultCtrl
   {

@@ -1,17 +1,17 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KML;
-using Ralvero.VALVARIO.KML.KmService;
-using Ralvero.VALVARIO.KM_Model;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.Seqs;
+using EvlaTix.KML;
+using EvlaTix.KML.KmService;
+using EvlaTix.KM_Model;
+using EvlaTix.KMLib;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
+using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
 using GalleVio.ChipFragmentationPrgs;
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using Service = Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Services.Service;
+using Service = EvlaTix.AbnormalChipFragPrgPlugin.Services.Service;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
   /// <summary>
   /// Chip-fragmentation macro sequence with output fixed to the custom format, and with

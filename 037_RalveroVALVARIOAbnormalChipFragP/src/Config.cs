@@ -1,6 +1,6 @@
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin {
+namespace EvlaTix.AbnormalChipFragPrgPlugin {
 	public class Config : Ralvero.Common.Data.ConfigBase {
 		/// <summary>
 		/// A new flow is built on every access, so read and write always bind to this instance's

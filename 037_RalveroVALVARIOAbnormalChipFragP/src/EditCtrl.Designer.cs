@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
   partial class EditCtrl
   {
@@ -25,7 +25,7 @@ namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
     {
       this.navigationFrame = new Ralvero.Common.UI.NavigationFrame();
       this.elementHost1 = new System.Windows.Forms.Integration.ElementHost();
-      this.hStepLabels2 = new Ralvero.VALVARIO.KMLib.Controls.HStepLabels2();
+      this.hStepLabels2 = new EvlaTix.KMLib.Controls.HStepLabels2();
       this.SuspendLayout();
       //
       // navigationFrame
@@ -62,6 +62,6 @@ namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
 
     private Ralvero.Common.UI.NavigationFrame navigationFrame;
     private System.Windows.Forms.Integration.ElementHost elementHost1;
-    private Ralvero.VALVARIO.KMLib.Controls.HStepLabels2 hStepLabels2;
+    private EvlaTix.KMLib.Controls.HStepLabels2 hStepLabels2;
   }
 }

@@ -1,15 +1,15 @@
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.Seqs;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
+using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
+using EvlaTix.ViewerPluginBase;
 using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
   /// <summary>
   /// 補正マクロ作成用コントロール

@@ -1,7 +1,7 @@
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 using System;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
   /// <summary>
   /// <see cref="EditType"/>の拡張メソッド

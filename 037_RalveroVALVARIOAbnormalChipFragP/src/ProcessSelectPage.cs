@@ -1,19 +1,19 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KML;
-using Ralvero.VALVARIO.KML.KmService;
-using Ralvero.VALVARIO.KM_Model;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMVL.Ctrls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KML;
+using EvlaTix.KML.KmService;
+using EvlaTix.KM_Model;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.Ctrls;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;
 using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
-using Service = Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Services.Service;
+using Service = EvlaTix.AbnormalChipFragPrgPlugin.Services.Service;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
   internal partial class ProcessSelectPage : McSelectCtrl
   {

@@ -1,19 +1,19 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Properties;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerExternalFormLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.AbnormalChipFragPrgPlugin.Properties;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerExternalFormLib;
+using EvlaTix.ViewerPluginBase;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin
+namespace EvlaTix.AbnormalChipFragPrgPlugin
 {
 	// 製品内で呼び込まれる
 	public class ViewerPlugin: ViewerPluginBase.ViewerPluginBase
 	{
 		#region field
 
-		public static ResString ResStr { get; } = new ResString(Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Resources.CommonResString.ResourceManager);
+		public static ResString ResStr { get; } = new ResString(EvlaTix.AbnormalChipFragPrgPlugin.Resources.CommonResString.ResourceManager);
 
 		/// <summary>
 		/// Returned as-is by GetConfig, so the host and this plugin share one instance.

@@ -4,14 +4,14 @@ using System.Text.RegularExpressions;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.EnOceanSensorInfoPlugin;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.DataSearchs;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.Owg.Dtos;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.EnOceanSensorInfoPlugin;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.DataSearchs;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Owg.Dtos;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+namespace EvlaTix.ExcelLinkagePlugin
 {
 	/// <summary>
 	/// 検索条件の保持クラス、出力先保持クラス

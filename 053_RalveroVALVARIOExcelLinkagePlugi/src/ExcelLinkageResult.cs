@@ -3,11 +3,11 @@ using System.Collections.Generic;
 using System.Linq;
 
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.DataSearchs;
-using Ralvero.VALVARIO.KMLib.Owg.Dtos;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.DataSearchs;
+using EvlaTix.KMLib.Owg.Dtos;
 
-namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+namespace EvlaTix.ExcelLinkagePlugin
 {
 	/// <summary>
 	/// 計測データの保持クラス

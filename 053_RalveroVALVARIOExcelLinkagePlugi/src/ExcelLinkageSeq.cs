@@ -5,11 +5,11 @@ using System.Text.RegularExpressions;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.EnOceanSensorInfoPlugin;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.EnOceanSensorInfoPlugin;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.ExcelLinkages;
 
-namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+namespace EvlaTix.ExcelLinkagePlugin
 {
 	/// <summary>
 	/// 処理群

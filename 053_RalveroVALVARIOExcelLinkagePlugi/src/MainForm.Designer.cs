@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+namespace EvlaTix.ExcelLinkagePlugin
 {
 	partial class MainForm
 	{
@@ -17,14 +17,14 @@ namespace Ralvero.VALVARIO.ExcelLinkagePlugin
 		{
 			System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(MainForm));
 			this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-			this.btnTest = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnTest = new EvlaTix.KMLib.Controls.KmButton();
 			this.panel1 = new System.Windows.Forms.Panel();
 			this.label1 = new System.Windows.Forms.Label();
 			this.caption1 = new Ralvero.Common.UI.Caption();
 			this.caption2 = new Ralvero.Common.UI.Caption();
 			this.pictureBox1 = new System.Windows.Forms.PictureBox();
 			this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
-			this.btnInstall = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnInstall = new EvlaTix.KMLib.Controls.KmButton();
 			this.panel2 = new System.Windows.Forms.Panel();
 			this.label2 = new System.Windows.Forms.Label();
 			this.pnlMain.SuspendLayout();
@@ -138,7 +138,7 @@ namespace Ralvero.VALVARIO.ExcelLinkagePlugin
 			// pictureBox1
 			// 
 			this.pictureBox1.Dock = System.Windows.Forms.DockStyle.Top;
-			this.pictureBox1.Image = global::Ralvero.VALVARIO.ExcelLinkagePlugin.Properties.Resources.Hint;
+			this.pictureBox1.Image = global::EvlaTix.ExcelLinkagePlugin.Properties.Resources.Hint;
 			this.pictureBox1.Location = new System.Drawing.Point(10, 320);
 			this.pictureBox1.Name = "pictureBox1";
 			this.pictureBox1.Size = new System.Drawing.Size(1046, 336);
@@ -226,14 +226,14 @@ namespace Ralvero.VALVARIO.ExcelLinkagePlugin
 		}
 
 		private Ralvero.Common.UI.LinerPanel linerPanel1;
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnTest;
+		private EvlaTix.KMLib.Controls.KmButton btnTest;
 		private Ralvero.Common.UI.Caption caption2;
 		private Ralvero.Common.UI.Caption caption1;
 		private System.Windows.Forms.Panel panel1;
 		private System.Windows.Forms.Label label1;
 		private System.Windows.Forms.PictureBox pictureBox1;
 		private Ralvero.Common.UI.LinerPanel linerPanel2;
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnInstall;
+		private EvlaTix.KMLib.Controls.KmButton btnInstall;
 		private System.Windows.Forms.Panel panel2;
 		private System.Windows.Forms.Label label2;
 	}

@@ -3,13 +3,13 @@ using System.Windows.Forms;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.EnOceanSensorInfoPlugin;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.EnOceanSensorInfoPlugin;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+namespace EvlaTix.ExcelLinkagePlugin
 {
 	public partial class MainForm : MdiChildFormBase
 	{

@@ -2,7 +2,7 @@ using System;
 
 using GalleVio.ExcelLinkages;
 
-namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+namespace EvlaTix.ExcelLinkagePlugin
 {
 	/// <summary>
 	/// データを更新する際に使用する引数

@@ -2,10 +2,10 @@ using System;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.EnOceanSensorInfoPlugin;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.EnOceanSensorInfoPlugin;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+namespace EvlaTix.ExcelLinkagePlugin
 {
 	/// <summary>
 	/// アドイン(KomMicsExcelAddIn)とKOM-MICSメイン間のリモートプロシージャコールの処理を受け持つ基底クラス

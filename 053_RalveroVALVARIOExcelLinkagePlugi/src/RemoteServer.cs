@@ -3,12 +3,12 @@ using System.Threading;
 using System.Windows.Forms;
 
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.EnOceanSensorInfoPlugin;
-using Ralvero.VALVARIO.ExcelLinkagePlugin;
-using Ralvero.VALVARIO.KMLib.DataSearchs;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.EnOceanSensorInfoPlugin;
+using EvlaTix.ExcelLinkagePlugin;
+using EvlaTix.KMLib.DataSearchs;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.ExcelLinkagePlugin
+namespace EvlaTix.ExcelLinkagePlugin
 {
 	/// <summary>
 	/// アドインからのリモートプロシージャコールの処理クラス

@@ -2,7 +2,7 @@ using NWaves.Filters;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.NWavesSavitzkyGolayLib
+namespace EvlaTix.NWavesSavitzkyGolayLib
 {
     public static class SavitzkyGolay
     {

@@ -1,9 +1,9 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Eq.Devices;
-using Ralvero.VALVARIO.KMLib.Eq.Devices.DeviceInfos;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.KMTool;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Eq.Devices;
+using EvlaTix.KMLib.Eq.Devices.DeviceInfos;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMTool;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.MainService;

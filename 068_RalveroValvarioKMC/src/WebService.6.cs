@@ -21,7 +21,7 @@ using GalleVio.Ai;
 using ErrorCode = GalleVio.ErrorCode;
 using GalleVio.SqlServerModel;
 using GalleVio.DataAttributes;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib.Work;
 
 namespace Ralvero.Valvario.KMC
 {

@@ -17,7 +17,7 @@ using GalleVio.Mobile;
 using GalleVio.ServerFileParsers;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using Application = System.Windows.Forms.Application;
 using Res = Ralvero.Valvario.KMC.Properties.Resources;
 

@@ -8,7 +8,7 @@ using GalleVio.ServiceArgses;
 using GalleVio.ServiceArgses.ChipFragmentations;
 using GalleVio.SqlServerModel;
 using GalleVio.WorkingTimes;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
+using EvlaTix.KMLib.ToolConsultings;
 using System.Collections.Generic;
 using System.Linq;
 using System.ServiceModel;

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ChipFragmentationPrgPlugin.Resources {
+namespace EvlaTix.ChipFragmentationPrgPlugin.Resources {
     /// <summary>
     ///   A strongly-typed resource class, for looking up localized strings, etc.
     /// </summary>
@@ -25,7 +25,7 @@ namespace Ralvero.VALVARIO.ChipFragmentationPrgPlugin.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if ((resourceMan == null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.ChipFragmentationPrgPlugin.Resources.CommonResString" +
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.ChipFragmentationPrgPlugin.Resources.CommonResString" +
                             "", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }

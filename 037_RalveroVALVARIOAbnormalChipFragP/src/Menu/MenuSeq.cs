@@ -2,17 +2,17 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Edit;
-using Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Properties;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.AbnormalChipFragPrgPlugin.Edit;
+using EvlaTix.AbnormalChipFragPrgPlugin.Properties;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.ChipFragmentationPrgs;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
-using static Ralvero.VALVARIO.ViewerPluginBase.Program;
+using static EvlaTix.ViewerPluginBase.Program;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Menu
+namespace EvlaTix.AbnormalChipFragPrgPlugin.Menu
 {
     internal class MenuSeq
     {

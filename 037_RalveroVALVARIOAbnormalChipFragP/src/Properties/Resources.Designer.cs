@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Properties {
+namespace EvlaTix.AbnormalChipFragPrgPlugin.Properties {
     using System;
     
     
@@ -29,7 +29,7 @@ namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Properties {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Properties.Resources", typeof(Resources).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.AbnormalChipFragPrgPlugin.Properties.Resources", typeof(Resources).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

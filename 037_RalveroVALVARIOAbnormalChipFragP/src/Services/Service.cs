@@ -1,10 +1,10 @@
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.AbnormalChipFragPrgPlugin.Services
+namespace EvlaTix.AbnormalChipFragPrgPlugin.Services
 {
 	static class Service
 	{

@@ -1,10 +1,10 @@
 using System;
 using System.Collections.Generic;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Data;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Data;
+using EvlaTix.KMLib.Work;
 using Ralvero.Common.Mvc;
-using Ralvero.VALVARIO.KMLib.Enums;
+using EvlaTix.KMLib.Enums;
 using Ralvero.Common.Data;
 
 namespace GalleVio {

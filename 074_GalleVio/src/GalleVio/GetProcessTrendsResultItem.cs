@@ -1,6 +1,6 @@
 using System.Collections.Generic;
 using System.Linq;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib.Work;
 using GalleVio.ServiceArgses;
 
 namespace GalleVio {

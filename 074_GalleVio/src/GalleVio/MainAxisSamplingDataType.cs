@@ -1,7 +1,7 @@
 using Ralvero;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Work;
 using Ralvero.Data;
 using Ralvero.Text;
 using Ralvero.Win.Forms;

@@ -1,7 +1,7 @@
 using System;
 using System.IO.Pipes;
 using Ralvero.Valvario.KMS.Mobile;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using System.IO.Compression;
 using System.Windows.Forms;
 

@@ -2,8 +2,8 @@ using System;
 using System.Collections.Generic;
 using System.Linq.Expressions;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Control;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Control;
 using System.Linq;
 
 namespace GalleVio {

@@ -1,6 +1,6 @@
 using System;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 
 namespace GalleVio {
     /// <summary>

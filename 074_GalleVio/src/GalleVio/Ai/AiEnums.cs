@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using System.IO;
 using Ralvero;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib.Work;
 using Ralvero.Data;
 using Ralvero.Text;
 using Ralvero.Win.Forms;

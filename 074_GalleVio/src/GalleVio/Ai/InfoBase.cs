@@ -3,7 +3,7 @@ using GalleVio.AzureDb;
 using System;
 using System.Runtime.Serialization;
 using System.Xml.Serialization;
-using static Ralvero.VALVARIO.AbnormalDetectionAiPlugin;
+using static EvlaTix.AbnormalDetectionAiPlugin;
 
 namespace GalleVio.Ai
 {

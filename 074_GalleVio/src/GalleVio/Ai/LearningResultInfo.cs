@@ -4,7 +4,7 @@ using GalleVio.ServerConfigs;
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using static Ralvero.VALVARIO.AbnormalDetectionAiPlugin;
+using static EvlaTix.AbnormalDetectionAiPlugin;
 
 namespace GalleVio.Ai
 {

@@ -1,6 +1,6 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.AbnormalDetectionAiPlugin;
+using EvlaTix.AbnormalDetectionAiPlugin;
 using System.Collections.Generic;
 using System.Linq;
 

@@ -1,7 +1,7 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.Xml;
-using Ralvero.VALVARIO.KMLL.Configs;
+using EvlaTix.KMLL.Configs;
 using System;
 using System.Data.Linq.Mapping;
 

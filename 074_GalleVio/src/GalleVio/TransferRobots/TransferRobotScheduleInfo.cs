@@ -1,5 +1,5 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using GalleVio.Mobile;
 using System;
 using System.Collections.Generic;

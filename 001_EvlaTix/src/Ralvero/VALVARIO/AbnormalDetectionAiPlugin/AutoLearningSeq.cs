@@ -1,10 +1,10 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMLib.Work;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.Ai;
 using GalleVio.AzureDb;
@@ -16,7 +16,7 @@ using System.Linq;
 using System.Windows.Forms;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin
+namespace EvlaTix.AbnormalDetectionAiPlugin
 {
     internal class AutoLearningSeq : ICommonLearningSeq, INameAndValuesGetMethod
     {

@@ -1,14 +1,14 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.FileReaders;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Ais;
-using Ralvero.VALVARIO.KMLib.CutResults;
-using Ralvero.VALVARIO.KMLib.Entity.Skin;
-using Ralvero.VALVARIO.KMLib.Enums;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Ais;
+using EvlaTix.KMLib.CutResults;
+using EvlaTix.KMLib.Entity.Skin;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Work;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.Ai;
 using GalleVio.Ai.GenericRuleAi;
@@ -18,7 +18,7 @@ using System.Collections.Generic;
 using System.Linq;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin
+namespace EvlaTix.AbnormalDetectionAiPlugin
 {
     /// <summary>
     /// LearningConfigの静的機能拡張を提供するクラス

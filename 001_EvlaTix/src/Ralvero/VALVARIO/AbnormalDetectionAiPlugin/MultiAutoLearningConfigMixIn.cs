@@ -1,13 +1,13 @@
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin {
+namespace EvlaTix.AbnormalDetectionAiPlugin {
     using System;
     using System.Collections.Generic;
     using System.Linq;
     using System.Windows.Forms;
     using Ralvero.Common.Data;
     using Ralvero.Common.UI;
-    using Ralvero.VALVARIO.KMLib;
-    using Ralvero.VALVARIO.KMLib.Work;
-    using Ralvero.VALVARIO.ViewerPluginBase;
+    using EvlaTix.KMLib;
+    using EvlaTix.KMLib.Work;
+    using EvlaTix.ViewerPluginBase;
     using GalleVio;
     using GalleVio.Ai;
 

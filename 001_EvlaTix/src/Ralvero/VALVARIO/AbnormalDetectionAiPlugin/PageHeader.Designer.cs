@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin
+namespace EvlaTix.AbnormalDetectionAiPlugin
 {
     partial class PageHeader
     {
@@ -30,10 +30,10 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(PageHeader));
             this.pnlSubStep = new System.Windows.Forms.Panel();
             this.linerPanel4 = new Ralvero.Common.UI.LinerPanel();
-            this.subStepLabels = new Ralvero.VALVARIO.KMLib.Controls.HStepLabels();
+            this.subStepLabels = new EvlaTix.KMLib.Controls.HStepLabels();
             this.panel1 = new System.Windows.Forms.Panel();
             this.stepLabelsHost = new Ralvero.Common.UI.ElementHostEx();
-            this.stepLabels = new Ralvero.VALVARIO.KMLib.Controls.HStepLabels2();
+            this.stepLabels = new EvlaTix.KMLib.Controls.HStepLabels2();
             this.pnlSubStep.SuspendLayout();
             this.linerPanel4.SuspendLayout();
             this.SuspendLayout();
@@ -123,10 +123,10 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin
         #endregion
 
         private Ralvero.Common.UI.ElementHostEx stepLabelsHost;
-        private Ralvero.VALVARIO.KMLib.Controls.HStepLabels2 stepLabels;
+        private EvlaTix.KMLib.Controls.HStepLabels2 stepLabels;
         private System.Windows.Forms.Panel pnlSubStep;
         private Ralvero.Common.UI.LinerPanel linerPanel4;
-        private Ralvero.VALVARIO.KMLib.Controls.HStepLabels subStepLabels;
+        private EvlaTix.KMLib.Controls.HStepLabels subStepLabels;
         private System.Windows.Forms.Panel panel1;
     }
 }

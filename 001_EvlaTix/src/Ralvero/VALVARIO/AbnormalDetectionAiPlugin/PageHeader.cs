@@ -1,12 +1,12 @@
 using System.Collections.Generic;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin
+namespace EvlaTix.AbnormalDetectionAiPlugin
 {
     using Ralvero.Common.Data;
     using Ralvero.Common.UI;
-    using Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages;
-    using Ralvero.VALVARIO.KMLib.Controls;
+    using EvlaTix.AbnormalDetectionAiPlugin.Pages;
+    using EvlaTix.KMLib.Controls;
 
     /// <summary>
     /// ページのヘッダー。

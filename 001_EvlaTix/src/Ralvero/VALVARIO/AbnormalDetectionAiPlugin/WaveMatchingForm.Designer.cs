@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin
+namespace EvlaTix.AbnormalDetectionAiPlugin
 {
     partial class WaveMatchingForm
     {
@@ -28,8 +28,8 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin
         private void InitializeComponent()
         {
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(WaveMatchingForm));
-            this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnOk = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnOk = new EvlaTix.KMLib.Controls.KmButton();
             this.navigationFrame = new Ralvero.Common.UI.NavigationFrame();
             this.pnlMenu.SuspendLayout();
             this.pnlMain.SuspendLayout();
@@ -117,8 +117,8 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin
 
         #endregion
 
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnOk;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnCancel;
+        private EvlaTix.KMLib.Controls.KmButton btnOk;
+        private EvlaTix.KMLib.Controls.KmButton btnCancel;
         private Ralvero.Common.UI.NavigationFrame navigationFrame;
     }
 }

@@ -2,16 +2,16 @@ using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin
+namespace EvlaTix.AbnormalDetectionAiPlugin
 {
     using Ralvero.Common.Data;
     using Ralvero.Common.Diagnostics;
     using Ralvero.Common.UI;
-    using Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages;
-    using Ralvero.VALVARIO.KMLib.Controls;
-    using Ralvero.VALVARIO.KMLib.Forms;
-    using Ralvero.VALVARIO.ViewerPlugin;
-    using Ralvero.VALVARIO.ViewerPluginBase;
+    using EvlaTix.AbnormalDetectionAiPlugin.Pages;
+    using EvlaTix.KMLib.Controls;
+    using EvlaTix.KMLib.Forms;
+    using EvlaTix.ViewerPlugin;
+    using EvlaTix.ViewerPluginBase;
     using GalleVio.Ai;
 
     /// <summary>

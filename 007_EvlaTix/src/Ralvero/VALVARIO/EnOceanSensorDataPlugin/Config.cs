@@ -2,13 +2,13 @@ using System.ComponentModel;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Enums;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.ViewerPluginBase;
 
 using GalleVio;
 
-namespace Ralvero.VALVARIO.EnOceanSensorDataPlugin
+namespace EvlaTix.EnOceanSensorDataPlugin
 {
     /// <summary>
     /// 設定ファイル内容

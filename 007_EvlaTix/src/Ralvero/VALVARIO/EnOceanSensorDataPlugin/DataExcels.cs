@@ -7,15 +7,15 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Enums;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.ViewerPluginBase;
 
 using GalleVio;
 
 using OfficeOpenXml;
 
-namespace Ralvero.VALVARIO.EnOceanSensorDataPlugin
+namespace EvlaTix.EnOceanSensorDataPlugin
 {
     /// <summary>
     /// データExcel出力

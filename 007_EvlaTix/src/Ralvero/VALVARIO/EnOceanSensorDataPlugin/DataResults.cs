@@ -3,9 +3,9 @@ using System.Collections.Generic;
 using System.Linq;
 
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib.Enums;
+using EvlaTix.KMLib.Enums;
 
-namespace Ralvero.VALVARIO.EnOceanSensorDataPlugin
+namespace EvlaTix.EnOceanSensorDataPlugin
 {
     /// <summary>
     /// データ集計結果

@@ -1,7 +1,7 @@
 using System;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.EnOceanSensorDataPlugin
+namespace EvlaTix.EnOceanSensorDataPlugin
 {
     /// <summary>
     /// GraphTypeの拡張クラス

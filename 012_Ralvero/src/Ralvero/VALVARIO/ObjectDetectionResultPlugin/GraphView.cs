@@ -5,12 +5,12 @@ using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.ObjectDetections;
+using EvlaTix.KMLib.ObjectDetections;
 using Steema.TeeChart;
 using Steema.TeeChart.Styles;
 using static Ralvero.Common.Data.IntMixIn;
 
-namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin {
+namespace EvlaTix.ObjectDetectionResultPlugin {
 internal class GraphView: UserControl {
 	private System.ComponentModel.IContainer components;
 	private System.Windows.Forms.Label lblObject;

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin
+namespace EvlaTix.ObjectDetectionResultPlugin
 {
 	internal partial class MainForm
 	{
@@ -30,35 +30,35 @@ namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin
 		{
 			this.components = new System.ComponentModel.Container();
 			System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(MainForm));
-			this.mcSelectCtrl = new Ralvero.VALVARIO.KMV.Controls.CheckableMcSelectCtrl();
-			this.checkablePanel1 = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
+			this.mcSelectCtrl = new EvlaTix.KMV.Controls.CheckableMcSelectCtrl();
+			this.checkablePanel1 = new EvlaTix.KMV.Controls.CheckablePanel();
 			this.dateTimePicker = new System.Windows.Forms.DateTimePicker();
-			this.checkablePanel2 = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
+			this.checkablePanel2 = new EvlaTix.KMV.Controls.CheckablePanel();
 			this.cboGraphType = new System.Windows.Forms.ComboBox();
 			this.linerPanel7 = new Ralvero.Common.UI.LinerPanel();
-			this.chkAutoUpdate = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+			this.chkAutoUpdate = new EvlaTix.KMLib.Controls.KmCheckBox();
 			this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-			this.btnUpdate = new Ralvero.VALVARIO.KMLib.Controls.PrimaryButton();
+			this.btnUpdate = new EvlaTix.KMLib.Controls.PrimaryButton();
 			this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
-			this.btnNextDay = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.btnPrevDay = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnNextDay = new EvlaTix.KMLib.Controls.KmButton();
+			this.btnPrevDay = new EvlaTix.KMLib.Controls.KmButton();
 			this.linerPanel4 = new Ralvero.Common.UI.LinerPanel();
 			this.editor = new Ralvero.Common.UI.Editor(this.components);
-			this.btnExcelSave = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.outputShortcutFileCtrl = new Ralvero.VALVARIO.KMLib.Controls.OutputShortcutFileCtrl();
+			this.btnExcelSave = new EvlaTix.KMLib.Controls.KmButton();
+			this.outputShortcutFileCtrl = new EvlaTix.KMLib.Controls.OutputShortcutFileCtrl();
 			this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
 			this.panel3 = new System.Windows.Forms.Panel();
 			this.countLegend = new Ralvero.Common.UI.LegendView();
 			this.panel2 = new System.Windows.Forms.Panel();
-			this.btnGraphZoomOut = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.btnGraphZoomIn = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnGraphZoomOut = new EvlaTix.KMLib.Controls.KmButton();
+			this.btnGraphZoomIn = new EvlaTix.KMLib.Controls.KmButton();
 			this.pnlAreas = new System.Windows.Forms.Panel();
 			this.timeScrollBar = new Ralvero.Common.UI.DoubleScrollBar();
-			this.bigGraph = new Ralvero.VALVARIO.ObjectDetectionResultPlugin.GraphView();
+			this.bigGraph = new EvlaTix.ObjectDetectionResultPlugin.GraphView();
 			this.pnlBigGraph = new System.Windows.Forms.Panel();
 			this.linerPanel8 = new Ralvero.Common.UI.LinerPanel();
 			this.linerPanel5 = new Ralvero.Common.UI.LinerPanel();
-			this.btnBigGraphExit = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnBigGraphExit = new EvlaTix.KMLib.Controls.KmButton();
 			this.linerPanel6 = new Ralvero.Common.UI.LinerPanel();
 			this.tmrAutoUpdate = new System.Windows.Forms.Timer(this.components);
 			this.pnlConfig.SuspendLayout();
@@ -655,9 +655,9 @@ namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin
 		}
 
 		#endregion
-		private Ralvero.VALVARIO.KMV.Controls.CheckablePanel checkablePanel1;
-		private Ralvero.VALVARIO.KMV.Controls.CheckableMcSelectCtrl mcSelectCtrl;
-		private Ralvero.VALVARIO.KMV.Controls.CheckablePanel checkablePanel2;
+		private EvlaTix.KMV.Controls.CheckablePanel checkablePanel1;
+		private EvlaTix.KMV.Controls.CheckableMcSelectCtrl mcSelectCtrl;
+		private EvlaTix.KMV.Controls.CheckablePanel checkablePanel2;
 		private System.Windows.Forms.DateTimePicker dateTimePicker;
 		private System.Windows.Forms.ComboBox cboGraphType;
 		private Ralvero.Common.UI.LinerPanel linerPanel7;

@@ -2,11 +2,11 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using Ralvero.Common.UI.Text;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV.Controls;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using System;
 using System.Collections.Generic;
@@ -14,9 +14,9 @@ using System.Diagnostics;
 using System.Linq;
 using System.Linq.Expressions;
 using System.Windows.Forms;
-using static Ralvero.VALVARIO.ObjectDetectionResultPlugin.ViewerPlugin;
+using static EvlaTix.ObjectDetectionResultPlugin.ViewerPlugin;
 
-namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin
+namespace EvlaTix.ObjectDetectionResultPlugin
 {
 	partial class MainForm : MdiChildFormBase
 	{

@@ -5,14 +5,14 @@ using System.Linq;
 using System.Windows.Forms;
 
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.ObjectDetections;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.ObjectDetections;
+using EvlaTix.KMLib.ShareConfigs;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 
-namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin
+namespace EvlaTix.ObjectDetectionResultPlugin
 {
 	class MainSeq
 	{

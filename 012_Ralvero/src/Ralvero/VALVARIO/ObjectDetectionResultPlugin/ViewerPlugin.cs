@@ -2,11 +2,11 @@ using System.Collections.Generic;
 
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.ShareConfigs;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin
+namespace EvlaTix.ObjectDetectionResultPlugin
 {
 	public class ViewerPlugin : ViewerPluginBase.ViewerPluginBase
 	{

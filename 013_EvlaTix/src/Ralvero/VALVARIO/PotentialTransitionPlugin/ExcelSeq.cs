@@ -8,7 +8,7 @@ using System.Drawing;
 using System.IO;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.PotentialTransitionPlugin
+namespace EvlaTix.PotentialTransitionPlugin
 {
     static class ExcelSeq
     {

@@ -2,7 +2,7 @@ using System;
 using System.Drawing;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.PotentialTransitionPlugin
+namespace EvlaTix.PotentialTransitionPlugin
 {
     class GraphData
     {

@@ -1,10 +1,10 @@
 using System;
 using System.Collections.Generic;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
-using Ralvero.VALVARIO.KMVL;
+using EvlaTix.KMLib.ShareConfigs;
+using EvlaTix.KMVL;
 
-namespace Ralvero.VALVARIO.PotentialTransitionPlugin
+namespace EvlaTix.PotentialTransitionPlugin
 {
     /// <summary>
     /// Saved settings of the potential transition view: date span, grouping, machine ids, value

@@ -1,7 +1,7 @@
-namespace Ralvero.VALVARIO.InHouseAppEditorPlugin
+namespace EvlaTix.InHouseAppEditorPlugin
 {
     using UIC = Ralvero.Common.UI.VsProjectRes;
-    using KMC = Ralvero.VALVARIO.KMLib.Controls;
+    using KMC = EvlaTix.KMLib.Controls;
     partial class EditForm
     {
         ///<summary>
@@ -19,9 +19,9 @@ namespace Ralvero.VALVARIO.InHouseAppEditorPlugin
             this.components = new System.ComponentModel.Container();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(EditForm));
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
-            this.btnOk = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnOk = new EvlaTix.KMLib.Controls.KmButton();
             this.panel1 = new System.Windows.Forms.Panel();
-            this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
             this.caption1 = new Ralvero.Common.UI.Caption();
             this.caption2 = new Ralvero.Common.UI.Caption();
             this.AppNamePanel = new Ralvero.Common.UI.LinerPanel();
@@ -49,11 +49,11 @@ namespace Ralvero.VALVARIO.InHouseAppEditorPlugin
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
             this.label7 = new System.Windows.Forms.Label();
             this.panel10 = new System.Windows.Forms.Panel();
-            this.btmDeleteImage = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btmDeleteImage = new EvlaTix.KMLib.Controls.KmButton();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.label8 = new System.Windows.Forms.Label();
             this.panel11 = new System.Windows.Forms.Panel();
-            this.btmSetImage = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btmSetImage = new EvlaTix.KMLib.Controls.KmButton();
             this.panel8 = new System.Windows.Forms.Panel();
             this.picImage = new KMC.KmPictureBox();
             this.label5 = new System.Windows.Forms.Label();

@@ -5,13 +5,13 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.CmnFuncs;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.CmnFuncs;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.InHouseAppEditorPlugin
+namespace EvlaTix.InHouseAppEditorPlugin
 {
     using UIC = Ralvero.Common.UI.VsProjectRes;
 

@@ -1,16 +1,16 @@
-namespace Ralvero.VALVARIO.KaizenApp
+namespace EvlaTix.KaizenApp
 {
     using System;
     using System.Collections.Generic;
     using System.Linq;
     using Ralvero.Common;
-    using Ralvero.VALVARIO.KaizenApp.CalcSeqs;
-    using Ralvero.VALVARIO.KaizenApp.WorkerLink;
-    using Ralvero.VALVARIO.KMLib;
-    using Ralvero.VALVARIO.KMLib.KaizenApps;
-    using Ralvero.VALVARIO.KMLib.ToolRelated;
-    using Ralvero.VALVARIO.KMVL.KaizenApps;
-    using Ralvero.VALVARIO.ViewerPluginBase;
+    using EvlaTix.KaizenApp.CalcSeqs;
+    using EvlaTix.KaizenApp.WorkerLink;
+    using EvlaTix.KMLib;
+    using EvlaTix.KMLib.KaizenApps;
+    using EvlaTix.KMLib.ToolRelated;
+    using EvlaTix.KMVL.KaizenApps;
+    using EvlaTix.ViewerPluginBase;
 
     using GalleVio;
     using GalleVio.AzureDb;
@@ -726,7 +726,7 @@ namespace Ralvero.VALVARIO.KaizenApp
                 case GraphDataType.StopTime:
                 case GraphDataType.StopWorkerOperationLoss:
                 case GraphDataType.StopWorkerWorkingTime:
-                    return Ralvero.VALVARIO.KaizenApp.CalcSeqs.CalcProcessStop.GetStep2CData(config).ToDictionary(
+                    return EvlaTix.KaizenApp.CalcSeqs.CalcProcessStop.GetStep2CData(config).ToDictionary(
                         x => x.Key, x => new List<double> {x.Value});
                 case GraphDataType.ChatterPotential:
                 {

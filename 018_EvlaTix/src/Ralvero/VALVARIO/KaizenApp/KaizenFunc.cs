@@ -4,13 +4,13 @@ using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KaizenApp.Enums;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMV;
-using Ralvero.VALVARIO.KMVL;
-using Ralvero.VALVARIO.KMVL.KaizenApps;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KaizenApp.Enums;
+using EvlaTix.KMLib;
+using EvlaTix.KMV;
+using EvlaTix.KMVL;
+using EvlaTix.KMVL.KaizenApps;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AutomaticProductionLoads;
 using GalleVio.AzureDb;
@@ -19,9 +19,9 @@ using GalleVio.AzureDb.SearchConditions;
 using GalleVio.AzureDb.SearchConditions.Plugin;
 using GalleVio.SqlServerModel;
 using ViewerPlugin;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
+using EvlaTix.KMLib.ToolRelated;
 
-namespace Ralvero.VALVARIO.KaizenApp
+namespace EvlaTix.KaizenApp
 {
     internal class KaizenFunc
     {

@@ -1,8 +1,8 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.TransferRobotArmLinkPlugin.Ctrls;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.Mobile;
 using GalleVio.ServiceArgses;
@@ -13,7 +13,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin
+namespace EvlaTix.TransferRobotArmLinkPlugin
 {
 	internal class EditSeq
 	{

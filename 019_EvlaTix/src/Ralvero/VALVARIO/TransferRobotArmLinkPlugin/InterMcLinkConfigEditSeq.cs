@@ -1,8 +1,8 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.Mobile;
 using GalleVio.ServiceArgses;
@@ -14,7 +14,7 @@ using System.Diagnostics;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin
+namespace EvlaTix.TransferRobotArmLinkPlugin
 {
 	/// <summary>
 	/// Edits go to InterMcLinkEdit, a copy. The shared EditSeq config changes only in ApplyConfig.

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin
+namespace EvlaTix.TransferRobotArmLinkPlugin
 {
 	partial class MainForm
 	{
@@ -16,8 +16,8 @@ namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin
 		private void InitializeComponent()
 		{
 			System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(MainForm));
-			this.ctrlConfigList = new Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls.ConfigListCtrl();
-			this.ctrlEdit = new Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls.EditCtrlParent();
+			this.ctrlConfigList = new EvlaTix.TransferRobotArmLinkPlugin.Ctrls.ConfigListCtrl();
+			this.ctrlEdit = new EvlaTix.TransferRobotArmLinkPlugin.Ctrls.EditCtrlParent();
 			this.pnlMain.SuspendLayout();
 			this.SuspendLayout();
 			// 
@@ -71,7 +71,7 @@ namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin
 			this.ResumeLayout(false);
 		}
 
-		private Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls.ConfigListCtrl ctrlConfigList;
-		private Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls.EditCtrlParent ctrlEdit;
+		private EvlaTix.TransferRobotArmLinkPlugin.Ctrls.ConfigListCtrl ctrlConfigList;
+		private EvlaTix.TransferRobotArmLinkPlugin.Ctrls.EditCtrlParent ctrlEdit;
 	}
 }

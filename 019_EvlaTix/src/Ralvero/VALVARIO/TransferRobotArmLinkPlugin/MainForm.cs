@@ -1,13 +1,13 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.TransferRobotArmLinkPlugin.Ctrls;
+using EvlaTix.ViewerPluginBase;
 using System;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin
+namespace EvlaTix.TransferRobotArmLinkPlugin
 {
 	public partial class MainForm : MdiChildFormBase
 	{

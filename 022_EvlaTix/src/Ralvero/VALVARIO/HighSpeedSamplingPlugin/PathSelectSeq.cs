@@ -5,19 +5,19 @@ using System.Windows.Forms;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.HighSpeedSamplingPlugin;
+using EvlaTix;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Work;
+using EvlaTix.HighSpeedSamplingPlugin;
 
 using GalleVio.SqlServerModel;
 
 using ViewerPlugin;
 
-using Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit;
+using EvlaTix.HighSpeedSamplingPlugin.Edit;
 
-namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin
+namespace EvlaTix.HighSpeedSamplingPlugin
 {
     class PathSelectSeq
     {

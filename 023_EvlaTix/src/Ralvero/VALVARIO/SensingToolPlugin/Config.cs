@@ -3,7 +3,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.SensingToolPlugin
+namespace EvlaTix.SensingToolPlugin
 {
     /// <summary>
     /// Flow registers McIds with an empty-list default and AppValues as the "AppValues" child

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.SensingToolPlugin
+namespace EvlaTix.SensingToolPlugin
 {
     partial class EditCtrl
     {
@@ -17,7 +17,7 @@ namespace Ralvero.VALVARIO.SensingToolPlugin
         {
             this.navigationFrame = new Ralvero.Common.UI.NavigationFrame();
             this.elementHost1 = new System.Windows.Forms.Integration.ElementHost();
-            this.hStepLabels2 = new Ralvero.VALVARIO.KMLib.Controls.HStepLabels2();
+            this.hStepLabels2 = new EvlaTix.KMLib.Controls.HStepLabels2();
             this.SuspendLayout();
             // 
             // navigationFrame
@@ -52,6 +52,6 @@ namespace Ralvero.VALVARIO.SensingToolPlugin
 
         private Ralvero.Common.UI.NavigationFrame navigationFrame;
         private System.Windows.Forms.Integration.ElementHost elementHost1;
-        private Ralvero.VALVARIO.KMLib.Controls.HStepLabels2 hStepLabels2;
+        private EvlaTix.KMLib.Controls.HStepLabels2 hStepLabels2;
     }
 }

@@ -1,10 +1,10 @@
 using System.Collections.Generic;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.SensingToolPlugin
+namespace EvlaTix.SensingToolPlugin
 {
     sealed partial class EditCtrl : UserControl
     {

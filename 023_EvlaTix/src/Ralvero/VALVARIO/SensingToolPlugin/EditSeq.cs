@@ -1,6 +1,6 @@
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Work;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.ServiceArgses;
@@ -11,12 +11,12 @@ using System.Data.SqlClient;
 using System.Linq;
 using Ralvero.Common.UI;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMVL.Ctrls;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
-using Ralvero.VALVARIO.KMLib.Operation;
-using Ralvero.VALVARIO.KMLib.Mc;
+using EvlaTix.KMVL.Ctrls;
+using EvlaTix.KMLib.ShareConfigs;
+using EvlaTix.KMLib.Operation;
+using EvlaTix.KMLib.Mc;
 
-namespace Ralvero.VALVARIO.SensingToolPlugin
+namespace EvlaTix.SensingToolPlugin
 {
     class EditSeq
     {

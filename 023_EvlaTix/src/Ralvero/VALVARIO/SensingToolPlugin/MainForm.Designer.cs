@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.SensingToolPlugin
+namespace EvlaTix.SensingToolPlugin
 {
     partial class MainForm
     {
@@ -12,11 +12,11 @@ namespace Ralvero.VALVARIO.SensingToolPlugin
             Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption1 = new Ralvero.Common.UI.DataGridViewSortOption();
             System.Windows.Forms.DataGridViewCellStyle dataGridViewCellStyle1 = new System.Windows.Forms.DataGridViewCellStyle();
             this.topMenu = new Ralvero.Common.UI.LinerPanel();
-            this.btnDelete = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnCopy = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnEdit = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnCreate = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.kmSplitter1 = new Ralvero.VALVARIO.KMLib.Controls.KmSplitter();
+            this.btnDelete = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnCopy = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnEdit = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnCreate = new EvlaTix.KMLib.Controls.KmButton();
+            this.kmSplitter1 = new EvlaTix.KMLib.Controls.KmSplitter();
             this.pnlDetail = new System.Windows.Forms.Panel();
             this.markDown = new Ralvero.Common.UI.MarkdownView();
             this.panel13 = new System.Windows.Forms.Panel();
@@ -42,12 +42,12 @@ namespace Ralvero.VALVARIO.SensingToolPlugin
             this.panel21 = new System.Windows.Forms.Panel();
             this.label12 = new System.Windows.Forms.Label();
             this.caption1 = new Ralvero.Common.UI.Caption();
-            this.mcSelectCtrl = new Ralvero.VALVARIO.KMV.Controls.CheckableMcSelectCtrl();
+            this.mcSelectCtrl = new EvlaTix.KMV.Controls.CheckableMcSelectCtrl();
             this.editor = new Ralvero.Common.UI.Editor(this.components);
             this.topEdit = new Ralvero.Common.UI.LinerPanel();
-            this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlMenu = new System.Windows.Forms.Panel();
-            this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmMcName = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmSettingName = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmUpdateTime = new System.Windows.Forms.DataGridViewTextBoxColumn();
@@ -79,7 +79,7 @@ namespace Ralvero.VALVARIO.SensingToolPlugin
             this.lblEndDate = new System.Windows.Forms.Label();
             this.panel2 = new System.Windows.Forms.Panel();
             this.linerPanel5 = new Ralvero.Common.UI.LinerPanel();
-            this.kmPictureBox1 = new Ralvero.VALVARIO.KMLib.Controls.KmPictureBox();
+            this.kmPictureBox1 = new EvlaTix.KMLib.Controls.KmPictureBox();
             this.panel4 = new System.Windows.Forms.Panel();
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
             this.lblStartDate = new System.Windows.Forms.Label();
@@ -713,7 +713,7 @@ namespace Ralvero.VALVARIO.SensingToolPlugin
             this.dgv.SortOption = dataGridViewSortOption1;
             this.dgv.TabIndex = 13;
             this.dgv.UseEditMenu = false;
-            this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.List;
+            this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.List;
             this.dgv.CellMouseClick += new System.Windows.Forms.DataGridViewCellMouseEventHandler(this.dgv_CellMouseClick);
             this.dgv.CellMouseDoubleClick += new System.Windows.Forms.DataGridViewCellMouseEventHandler(this.dgv_CellMouseDoubleClick);
             this.dgv.SelectionChanged += new System.EventHandler(this.dgv_SelectionChanged);
@@ -1255,20 +1255,20 @@ namespace Ralvero.VALVARIO.SensingToolPlugin
         }
 
         private Ralvero.Common.UI.LinerPanel topMenu;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnCreate;
-        private Ralvero.VALVARIO.KMLib.Controls.KmSplitter kmSplitter1;
+        private EvlaTix.KMLib.Controls.KmButton btnCreate;
+        private EvlaTix.KMLib.Controls.KmSplitter kmSplitter1;
         private System.Windows.Forms.Panel pnlDetail;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnEdit;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnDelete;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnCopy;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableMcSelectCtrl mcSelectCtrl;
+        private EvlaTix.KMLib.Controls.KmButton btnEdit;
+        private EvlaTix.KMLib.Controls.KmButton btnDelete;
+        private EvlaTix.KMLib.Controls.KmButton btnCopy;
+        private EvlaTix.KMV.Controls.CheckableMcSelectCtrl mcSelectCtrl;
         private Ralvero.Common.UI.Editor editor;
         private Ralvero.Common.UI.LinerPanel topEdit;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnCancel;
+        private EvlaTix.KMLib.Controls.KmButton btnCancel;
         private System.Windows.Forms.Panel pnlMenu;
         private System.Windows.Forms.Panel pnlEdit;
         private System.Windows.Forms.Panel leftMenu;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgv;
         private Ralvero.Common.UI.Caption caption1;
         private System.Windows.Forms.Panel pnlProcessInfo;
         private System.Windows.Forms.Panel panel9;
@@ -1290,7 +1290,7 @@ namespace Ralvero.VALVARIO.SensingToolPlugin
         private System.Windows.Forms.Label lblEndDate;
         private System.Windows.Forms.Panel panel2;
         private Ralvero.Common.UI.LinerPanel linerPanel5;
-        private Ralvero.VALVARIO.KMLib.Controls.KmPictureBox kmPictureBox1;
+        private EvlaTix.KMLib.Controls.KmPictureBox kmPictureBox1;
         private System.Windows.Forms.Panel panel4;
         private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.Label lblStartDate;

@@ -6,15 +6,15 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.Views;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.ViewerPluginBase.Util;
-using Ralvero.VALVARIO.ViewerPluginBase.Util.ExtProgram;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Views;
+using EvlaTix.KMV.Controls;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.ViewerPluginBase.Util;
+using EvlaTix.ViewerPluginBase.Util.ExtProgram;
 using KomMics;
 using KomMics.Util;
 using KomMics.Util.Download;
@@ -22,11 +22,11 @@ using KomMics.Util.Load;
 using GalleVio.SqlServerModel;
 using Action = Ralvero.Common.Action;
 using ProgressBarStyle = System.Windows.Forms.ProgressBarStyle;
-using Res = Ralvero.VALVARIO.KMV.Res;
+using Res = EvlaTix.KMV.Res;
 
-namespace Ralvero.VALVARIO.SensingToolPlugin
+namespace EvlaTix.SensingToolPlugin
 {
-    internal partial class MainForm : Ralvero.VALVARIO.KMLib.Forms.MdiChildFormBase,INameAndValuesGetMethod
+    internal partial class MainForm : EvlaTix.KMLib.Forms.MdiChildFormBase,INameAndValuesGetMethod
     {
         /// <summary>
         /// The setting on the selected grid row, or null when no row is selected. Draw disables

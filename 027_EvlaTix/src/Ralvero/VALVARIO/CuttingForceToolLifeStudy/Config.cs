@@ -1,7 +1,7 @@
 using Ralvero.Common.Data;
 
 
-namespace Ralvero.VALVARIO.CuttingForceToolLifeStudy
+namespace EvlaTix.CuttingForceToolLifeStudy
 {
     class Config : ConfigBase
     {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.PowerTransitionPlugin
+namespace EvlaTix.PowerTransitionPlugin
 {
     partial class PowerTransitionForm
     {
@@ -18,29 +18,29 @@ namespace Ralvero.VALVARIO.PowerTransitionPlugin
             this.components = new System.ComponentModel.Container();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(PowerTransitionForm));
             this.editor = new Ralvero.Common.UI.Editor(this.components);
-            this.btnExcelOutput = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.mcSelectCtrl = new Ralvero.VALVARIO.KMV.Controls.CheckableMcSelectCtrl();
-            this.checkablePanel1 = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
+            this.btnExcelOutput = new EvlaTix.KMLib.Controls.KmButton();
+            this.mcSelectCtrl = new EvlaTix.KMV.Controls.CheckableMcSelectCtrl();
+            this.checkablePanel1 = new EvlaTix.KMV.Controls.CheckablePanel();
             this.cboAggregateType = new System.Windows.Forms.ComboBox();
-            this.checkablePanel2 = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
+            this.checkablePanel2 = new EvlaTix.KMV.Controls.CheckablePanel();
             this.cboGroupType = new System.Windows.Forms.ComboBox();
-            this.dateRangeCtrl = new Ralvero.VALVARIO.KMV.Controls.CheckableDateRangeCtrl();
+            this.dateRangeCtrl = new EvlaTix.KMV.Controls.CheckableDateRangeCtrl();
             this.linerPanel5 = new Ralvero.Common.UI.LinerPanel();
-            this.btnRefresh = new Ralvero.VALVARIO.KMLib.Controls.PrimaryButton();
+            this.btnRefresh = new EvlaTix.KMLib.Controls.PrimaryButton();
             this.linerPanel10 = new Ralvero.Common.UI.LinerPanel();
-            this.btnUndoConfig = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.outputShortcutFileCtrl = new Ralvero.VALVARIO.KMLib.Controls.OutputShortcutFileCtrl();
+            this.btnUndoConfig = new EvlaTix.KMLib.Controls.KmButton();
+            this.outputShortcutFileCtrl = new EvlaTix.KMLib.Controls.OutputShortcutFileCtrl();
             this.Graph = new Ralvero.Common.UI.TChartEx();
             this.legend = new Ralvero.Common.UI.LegendView();
             this.panel1 = new System.Windows.Forms.Panel();
             this.lblDrillDownPath = new System.Windows.Forms.Label();
             this.bolPercentage = new Ralvero.Common.UI.BoolBox();
-            this.pnlCo2Emission = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
+            this.pnlCo2Emission = new EvlaTix.KMV.Controls.CheckablePanel();
             this.linerPanel6 = new Ralvero.Common.UI.LinerPanel();
             this.label1 = new System.Windows.Forms.Label();
             this.numCo2EmissionCoefficient = new Ralvero.Common.UI.NumericBox();
             this.lblCo2EmissionCoefficient = new System.Windows.Forms.Label();
-            this.pnlElectricityPrice = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
+            this.pnlElectricityPrice = new EvlaTix.KMV.Controls.CheckablePanel();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.pnlSpace = new System.Windows.Forms.Panel();
             this.cboCurrencyType = new System.Windows.Forms.ComboBox();
@@ -114,7 +114,7 @@ namespace Ralvero.VALVARIO.PowerTransitionPlugin
             this.btnExcelOutput.EnabledImage = null;
             this.btnExcelOutput.FillColor = System.Drawing.Color.Transparent;
             this.btnExcelOutput.FillColor2 = System.Drawing.Color.Transparent;
-            this.btnExcelOutput.Image = global::Ralvero.VALVARIO.PowerTransitionPlugin.Properties.Resources.Excel20;
+            this.btnExcelOutput.Image = global::EvlaTix.PowerTransitionPlugin.Properties.Resources.Excel20;
             this.btnExcelOutput.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
             this.btnExcelOutput.Location = new System.Drawing.Point(2, 2);
             this.btnExcelOutput.Name = "btnExcelOutput";
@@ -248,7 +248,7 @@ namespace Ralvero.VALVARIO.PowerTransitionPlugin
             this.btnRefresh.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch;
             this.btnRefresh.Font = new System.Drawing.Font("Meiryo UI", 12F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.linerPanel5.SetHorizontalDock(this.btnRefresh, Ralvero.Common.UI.LinerPanelHorizontalDock.Center);
-            this.btnRefresh.Image = global::Ralvero.VALVARIO.PowerTransitionPlugin.Properties.Resources.Refresh24;
+            this.btnRefresh.Image = global::EvlaTix.PowerTransitionPlugin.Properties.Resources.Refresh24;
             this.btnRefresh.Location = new System.Drawing.Point(50, 5);
             this.btnRefresh.Margin = new System.Windows.Forms.Padding(4);
             this.btnRefresh.Name = "btnRefresh";
@@ -849,26 +849,26 @@ namespace Ralvero.VALVARIO.PowerTransitionPlugin
         }
 
         private Ralvero.Common.UI.Editor editor;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnExcelOutput;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableMcSelectCtrl mcSelectCtrl;
-        private Ralvero.VALVARIO.KMV.Controls.CheckablePanel checkablePanel2;
+        private EvlaTix.KMLib.Controls.KmButton btnExcelOutput;
+        private EvlaTix.KMV.Controls.CheckableMcSelectCtrl mcSelectCtrl;
+        private EvlaTix.KMV.Controls.CheckablePanel checkablePanel2;
         private System.Windows.Forms.ComboBox cboGroupType;
-        private Ralvero.VALVARIO.KMV.Controls.CheckablePanel checkablePanel1;
+        private EvlaTix.KMV.Controls.CheckablePanel checkablePanel1;
         private System.Windows.Forms.ComboBox cboAggregateType;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableDateRangeCtrl dateRangeCtrl;
+        private EvlaTix.KMV.Controls.CheckableDateRangeCtrl dateRangeCtrl;
         private Ralvero.Common.UI.LinerPanel linerPanel5;
-        private Ralvero.VALVARIO.KMLib.Controls.PrimaryButton btnRefresh;
+        private EvlaTix.KMLib.Controls.PrimaryButton btnRefresh;
         private Ralvero.Common.UI.LinerPanel linerPanel10;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnUndoConfig;
-        private Ralvero.VALVARIO.KMLib.Controls.OutputShortcutFileCtrl outputShortcutFileCtrl;
+        private EvlaTix.KMLib.Controls.KmButton btnUndoConfig;
+        private EvlaTix.KMLib.Controls.OutputShortcutFileCtrl outputShortcutFileCtrl;
         public Ralvero.Common.UI.TChartEx Graph;
         private Ralvero.Common.UI.LegendView legend;
         private System.Windows.Forms.Panel panel1;
         private Ralvero.Common.UI.BoolBox bolPercentage;
         private System.Windows.Forms.Label lblDrillDownPath;
-        private Ralvero.VALVARIO.KMV.Controls.CheckablePanel pnlCo2Emission;
+        private EvlaTix.KMV.Controls.CheckablePanel pnlCo2Emission;
         private System.Windows.Forms.Label lblCo2EmissionCoefficient;
-        private Ralvero.VALVARIO.KMV.Controls.CheckablePanel pnlElectricityPrice;
+        private EvlaTix.KMV.Controls.CheckablePanel pnlElectricityPrice;
         private System.Windows.Forms.Label labelElectricityPrice;
         private Ralvero.Common.UI.LinerPanel linerPanel6;
         private Ralvero.Common.UI.NumericBox numCo2EmissionCoefficient;

@@ -7,17 +7,17 @@ using Steema.TeeChart;
 using Steema.TeeChart.Styles;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMVL;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.ShareConfigs;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMVL;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
 
-namespace Ralvero.VALVARIO.PowerTransitionPlugin
+namespace EvlaTix.PowerTransitionPlugin
 {
     internal partial class PowerTransitionForm : MdiChildFormBase
     {

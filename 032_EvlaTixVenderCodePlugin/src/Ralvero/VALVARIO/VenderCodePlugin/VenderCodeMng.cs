@@ -4,11 +4,11 @@ using System.ComponentModel;
 using System.Linq;
 using System.Threading.Tasks;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using GalleVio;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.VenderCodePlugin
+namespace EvlaTix.VenderCodePlugin
 {
     internal class VenderCodeMng : BindingList<VenderCodeInfoSetting>
     {

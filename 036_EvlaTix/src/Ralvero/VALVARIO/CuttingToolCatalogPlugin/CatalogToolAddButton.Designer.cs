@@ -1,11 +1,11 @@
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 using System;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.CuttingToolCatalogPlugin
+namespace EvlaTix.CuttingToolCatalogPlugin
 {
 
     public partial class CatalogToolAddButton : UserControl
@@ -72,7 +72,7 @@ namespace Ralvero.VALVARIO.CuttingToolCatalogPlugin
             this.components = new System.ComponentModel.Container();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(CatalogToolAddButton));
             this.timerCheckButtonEnabled = new System.Windows.Forms.Timer(this.components);
-            this.btnAddTool = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnAddTool = new EvlaTix.KMLib.Controls.KmButton();
             this.SuspendLayout();
             // 
             // timerCheckButtonEnabled

@@ -1,9 +1,9 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.KMLib.ToolsUnited;
-using Ralvero.VALVARIO.KomMicsWebView2;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMLib.ToolsUnited;
+using EvlaTix.KomMicsWebView2;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.SqlServerModel;
 using Microsoft.Web.WebView2.Core;
@@ -16,7 +16,7 @@ using System.Threading.Tasks;
 using System.Windows.Forms;
 using static Ralvero.Common.Data.Skin;
 
-namespace Ralvero.VALVARIO.CuttingToolCatalogPlugin
+namespace EvlaTix.CuttingToolCatalogPlugin
 {
     /// <summary>
     /// カスタムツールマネージャの機能群とフォームを呼び出す機能群を持つ

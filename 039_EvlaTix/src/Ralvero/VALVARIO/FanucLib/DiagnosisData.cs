@@ -1,7 +1,7 @@
-namespace Ralvero.VALVARIO.FanucLib {
+namespace EvlaTix.FanucLib {
 	using System.Collections.Generic;
 
-	using Ralvero.VALVARIO.KMLib;
+	using EvlaTix.KMLib;
 	using static Ralvero.Common.MessageSend;
     using Ralvero.Common.Data;
     using Ralvero.Common;

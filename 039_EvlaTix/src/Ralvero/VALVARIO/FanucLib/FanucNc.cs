@@ -10,14 +10,14 @@ using Ralvero.Common.Data;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.Enums;
-using Ralvero.VALVARIO.KML.Configs;
-using Ralvero.VALVARIO.KML.Machine.Focas;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.NcLib;
+using EvlaTix.KML.Configs;
+using EvlaTix.KML.Machine.Focas;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Work;
+using EvlaTix.NcLib;
 
-namespace Ralvero.VALVARIO.FanucLib
+namespace EvlaTix.FanucLib
 {
     /// <summary>
     /// Adapter between the monitoring framework and a Focas connection for one NC path. Several
@@ -464,7 +464,7 @@ namespace Ralvero.VALVARIO.FanucLib
         }
 
         public static FanucConfig Config => Program.Logger?.Config?.Fanuc as FanucConfig;
-        private static Ralvero.VALVARIO.NcLib.IMcConfig McConfig => Program.Logger?.Config?.Mc;
+        private static EvlaTix.NcLib.IMcConfig McConfig => Program.Logger?.Config?.Mc;
 
         public override bool ToolManageFunctionEnabled => Config.ToolManageEnabled;
         public override List<AddAxisInfo> GetAddAxisInfos()

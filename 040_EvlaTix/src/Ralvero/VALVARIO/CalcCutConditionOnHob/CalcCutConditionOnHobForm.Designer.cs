@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.CalcCutConditionOnHob
+namespace EvlaTix.CalcCutConditionOnHob
 {
 	partial class CalcCutConditionOnHobForm
 	{
@@ -34,7 +34,7 @@ namespace Ralvero.VALVARIO.CalcCutConditionOnHob
             this.pnlStepBase = new System.Windows.Forms.Panel();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.elementHost1 = new System.Windows.Forms.Integration.ElementHost();
-            this.hStepLabels21 = new Ralvero.VALVARIO.KMLib.Controls.HStepLabels2();
+            this.hStepLabels21 = new EvlaTix.KMLib.Controls.HStepLabels2();
             this.pnlProcessInfo = new System.Windows.Forms.Panel();
             this.panel11 = new System.Windows.Forms.Panel();
             this.linerPanel8 = new Ralvero.Common.UI.LinerPanel();
@@ -60,7 +60,7 @@ namespace Ralvero.VALVARIO.CalcCutConditionOnHob
             this.lblEndDate = new System.Windows.Forms.Label();
             this.panel2 = new System.Windows.Forms.Panel();
             this.linerPanel5 = new Ralvero.Common.UI.LinerPanel();
-            this.kmPictureBox1 = new Ralvero.VALVARIO.KMLib.Controls.KmPictureBox();
+            this.kmPictureBox1 = new EvlaTix.KMLib.Controls.KmPictureBox();
             this.panel4 = new System.Windows.Forms.Panel();
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
             this.lblStartDate = new System.Windows.Forms.Label();
@@ -482,7 +482,7 @@ namespace Ralvero.VALVARIO.CalcCutConditionOnHob
             // 
             this.kmPictureBox1.DarkModeImageInvert = true;
             this.linerPanel5.SetHorizontalDock(this.kmPictureBox1, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
-            this.kmPictureBox1.Image = global::Ralvero.VALVARIO.CalcCutConditionOnHob.Properties.Resources.ArrowBottom14B;
+            this.kmPictureBox1.Image = global::EvlaTix.CalcCutConditionOnHob.Properties.Resources.ArrowBottom14B;
             this.kmPictureBox1.Location = new System.Drawing.Point(84, 1);
             this.kmPictureBox1.Name = "kmPictureBox1";
             this.kmPictureBox1.Size = new System.Drawing.Size(14, 14);

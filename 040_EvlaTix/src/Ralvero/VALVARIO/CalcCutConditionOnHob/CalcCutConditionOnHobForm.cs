@@ -3,10 +3,10 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
 
-namespace Ralvero.VALVARIO.CalcCutConditionOnHob
+namespace EvlaTix.CalcCutConditionOnHob
 {
 	public partial class CalcCutConditionOnHobForm : MdiChildFormBase
 	{

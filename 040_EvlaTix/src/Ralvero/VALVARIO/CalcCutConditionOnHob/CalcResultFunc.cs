@@ -1,13 +1,13 @@
 using System;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Enums;
-using Ralvero.VALVARIO.KMLib.HobExpressions;
-using Ralvero.VALVARIO.KMLib.Mc;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.HobExpressions;
+using EvlaTix.KMLib.Mc;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.CalcCutConditionOnHob {
+namespace EvlaTix.CalcCutConditionOnHob {
     /// <summary> 計算結果を求めるクラス。 </summary>
     class CalcResultFunc {
         public CalcResultFunc(CalcHobConditionSeq seq, CalcHobConditionConfig cond, HobExpressionInfo hobInfo) {

@@ -3,7 +3,7 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.CalcCutConditionOnHob {
+namespace EvlaTix.CalcCutConditionOnHob {
     /// <summary> 入力値の種類。 </summary>
     internal static class ConfigValueTypeMixin {
         /// <summary> 入力が必須になるタイプの一覧。 </summary>

@@ -4,7 +4,7 @@ using System.Linq;
 using Ralvero.Common.Data;
 using GalleVio.AzureDb.SearchConditions;
 
-namespace Ralvero.VALVARIO.MachineToolsGroupingPlugin
+namespace EvlaTix.MachineToolsGroupingPlugin
 {
     public class Config : ConfigBase
     {

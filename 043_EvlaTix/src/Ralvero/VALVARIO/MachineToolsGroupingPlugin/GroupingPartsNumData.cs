@@ -5,7 +5,7 @@ using System.Linq;
 using Ralvero.Common.Data;
 using GalleVio.AzureDb;
 
-namespace Ralvero.VALVARIO.MachineToolsGroupingPlugin
+namespace EvlaTix.MachineToolsGroupingPlugin
 {
     /// <summary>品番ごとのデータを保管するクラス</summary>
     public class GroupingPartsNumData

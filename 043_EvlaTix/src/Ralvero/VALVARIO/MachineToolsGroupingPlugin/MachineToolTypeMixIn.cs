@@ -3,14 +3,14 @@ using System;
 
 using Ralvero.Common.Data;
 using GalleVio;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using GalleVio.SqlServerModel;
-using Ralvero.VALVARIO.KMLib.Mc;
+using EvlaTix.KMLib.Mc;
 using System.Linq;
 using System.Drawing;
-using Res = Ralvero.VALVARIO.MachineToolsGroupingPlugin.Properties.Resources;
+using Res = EvlaTix.MachineToolsGroupingPlugin.Properties.Resources;
 
-namespace Ralvero.VALVARIO.MachineToolsGroupingPlugin
+namespace EvlaTix.MachineToolsGroupingPlugin
 {
 	public static class MachineToolTypeMixIn
 	{

@@ -1,6 +1,6 @@
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.MachineToolsGroupingPlugin
+namespace EvlaTix.MachineToolsGroupingPlugin
 {
 	public class SearchPartsNums : PartsNums
 	{

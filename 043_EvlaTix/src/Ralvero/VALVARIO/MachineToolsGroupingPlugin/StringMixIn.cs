@@ -1,6 +1,6 @@
-using Ralvero.VALVARIO.KMLib.Mc;
+using EvlaTix.KMLib.Mc;
 
-namespace Ralvero.VALVARIO.MachineToolsGroupingPlugin
+namespace EvlaTix.MachineToolsGroupingPlugin
 {
 	public static class StringMixIn
 	{

@@ -1,11 +1,11 @@
 using System.Collections.Generic;
 using Ralvero.Common.Data;
 using Ralvero.Common;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMLib;
-using Res = Ralvero.VALVARIO.MachineToolsGroupingPlugin.Resources.CommonResString;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMLib;
+using Res = EvlaTix.MachineToolsGroupingPlugin.Resources.CommonResString;
 
-namespace Ralvero.VALVARIO.MachineToolsGroupingPlugin
+namespace EvlaTix.MachineToolsGroupingPlugin
 {
     public class ViewerPlugin: ViewerPluginBase.ViewerPluginBase
     {

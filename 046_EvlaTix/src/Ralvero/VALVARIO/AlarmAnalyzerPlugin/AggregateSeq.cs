@@ -5,7 +5,7 @@ using Ralvero.Common.Data;
 using GalleVio.AzureDb.Plugin;
 using GalleVio.AzureDb.SearchConditions;
 
-namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin
+namespace EvlaTix.AlarmAnalyzerPlugin
 {
     public class AggregateSeq
     {

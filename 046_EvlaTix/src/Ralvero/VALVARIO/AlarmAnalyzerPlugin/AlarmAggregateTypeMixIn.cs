@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using Ralvero.Common.Data;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin
+namespace EvlaTix.AlarmAnalyzerPlugin
 {
     public static class AlarmAggregateTypeMixIn
     {

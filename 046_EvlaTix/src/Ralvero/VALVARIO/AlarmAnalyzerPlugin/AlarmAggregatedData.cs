@@ -3,7 +3,7 @@ using Ralvero.Common.Data;
 using GalleVio.AzureDb.Plugin;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin
+namespace EvlaTix.AlarmAnalyzerPlugin
 {
     public class AlarmAggregateData
     {

@@ -1,7 +1,7 @@
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin
+namespace EvlaTix.AlarmAnalyzerPlugin
 {
     /// <summary>
     /// Per-machine result: one summary per alarm key, top lists per measure, and totals across all

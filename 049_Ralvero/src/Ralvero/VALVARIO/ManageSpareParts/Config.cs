@@ -1,9 +1,9 @@
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMV.DataSources;
+using EvlaTix.KMV.DataSources;
 
-namespace Ralvero.VALVARIO.ManageSpareParts
+namespace EvlaTix.ManageSpareParts
 {
     public class Config : ConfigBase
     {

@@ -5,11 +5,11 @@ using System.IO;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.ServiceArgses;
 using GalleVio.AzureDb;
 
-namespace Ralvero.VALVARIO.ManageSpareParts
+namespace EvlaTix.ManageSpareParts
 {
     public class EditablePartsSpecPdfSeq
     {

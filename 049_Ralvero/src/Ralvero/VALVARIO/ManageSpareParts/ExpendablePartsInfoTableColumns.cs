@@ -1,11 +1,11 @@
-using Ralvero.VALVARIO.KMV.DataSources;
+using EvlaTix.KMV.DataSources;
 using Ralvero.Common.Data;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
-using Prog = Ralvero.VALVARIO.ViewerPluginBase.Program;
+using Prog = EvlaTix.ViewerPluginBase.Program;
 
-namespace Ralvero.VALVARIO.ManageSpareParts
+namespace EvlaTix.ManageSpareParts
 {
 #pragma warning disable IDE1006
     /// <summary>

@@ -1,6 +1,6 @@
-using Ralvero.VALVARIO.ManageSpareParts.Properties;
+using EvlaTix.ManageSpareParts.Properties;
 
-namespace Ralvero.VALVARIO.ManageSpareParts
+namespace EvlaTix.ManageSpareParts
 {
     /// <summary>
     /// Binds the shared grid attribute to this plugin's resource strings, so the Resource numbers

@@ -7,19 +7,19 @@ using System.IO;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMLib.Columns;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.ManageSpareParts.Properties;
-using Ralvero.VALVARIO.ManageSpareParts.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMLib.Columns;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.ManageSpareParts.Properties;
+using EvlaTix.ManageSpareParts.Forms;
 using GalleVio;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.AzureDb;
 using GalleVio.ServiceArgses;
 
-namespace Ralvero.VALVARIO.ManageSpareParts
+namespace EvlaTix.ManageSpareParts
 {
     public class ManageSparePartsSeq
     {

@@ -1,13 +1,13 @@
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ManageSpareParts.Properties;
+using EvlaTix.KMLib;
+using EvlaTix.ManageSpareParts.Properties;
 using System.Collections.Generic;
-using ViewerPluginBase = Ralvero.VALVARIO.ViewerPluginBase.ViewerPluginBase;
-using Prog = Ralvero.VALVARIO.ViewerPluginBase.Program;
+using ViewerPluginBase = EvlaTix.ViewerPluginBase.ViewerPluginBase;
+using Prog = EvlaTix.ViewerPluginBase.Program;
 using System.Runtime.CompilerServices;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.ManageSpareParts
+namespace EvlaTix.ManageSpareParts
 {
     public class ViewerPlugin : ViewerPluginBase
     {

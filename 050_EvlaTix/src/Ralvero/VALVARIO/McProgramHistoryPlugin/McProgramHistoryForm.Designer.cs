@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.McProgramHistoryPlugin
+namespace EvlaTix.McProgramHistoryPlugin
 {
     partial class McProgramHistoryForm
     {
@@ -32,32 +32,32 @@ namespace Ralvero.VALVARIO.McProgramHistoryPlugin
             Ralvero.Common.UI.DataGridViewMouseOverCellStyle dataGridViewMouseOverCellStyle1 = new Ralvero.Common.UI.DataGridViewMouseOverCellStyle();
             Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption1 = new Ralvero.Common.UI.DataGridViewSortOption();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(McProgramHistoryForm));
-            this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.pnlPrgCtrl = new System.Windows.Forms.Panel();
-            this.ctrlMcSelect = new Ralvero.VALVARIO.KMV.Controls.CheckableMcSelectCtrl();
+            this.ctrlMcSelect = new EvlaTix.KMV.Controls.CheckableMcSelectCtrl();
             this.editor = new Ralvero.Common.UI.Editor(this.components);
-            this.btnUpdate = new Ralvero.VALVARIO.KMLib.Controls.PrimaryButton();
+            this.btnUpdate = new EvlaTix.KMLib.Controls.PrimaryButton();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-            this.dateRangeCtrl = new Ralvero.VALVARIO.KMV.Controls.CheckableDateRangeCtrl();
+            this.dateRangeCtrl = new EvlaTix.KMV.Controls.CheckableDateRangeCtrl();
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
-            this.btnClmVisibleSw = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.splitter = new Ralvero.VALVARIO.KMLib.Controls.KmSplitContainer();
-            this.workPartsNoSelectCtrl = new Ralvero.VALVARIO.KMV.Controls.CheckableStringsSelectCtrl();
+            this.btnClmVisibleSw = new EvlaTix.KMLib.Controls.KmButton();
+            this.splitter = new EvlaTix.KMLib.Controls.KmSplitContainer();
+            this.workPartsNoSelectCtrl = new EvlaTix.KMV.Controls.CheckableStringsSelectCtrl();
             this.pnlWorkPartsName = new System.Windows.Forms.Panel();
             this.pnlWorkPartsNameSearch = new System.Windows.Forms.Panel();
-            this.btnWorkPartsName = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnWorkPartsName = new EvlaTix.KMLib.Controls.KmButton();
             this.lblSelectedWorkPartsName = new System.Windows.Forms.Label();
             this.panel38 = new System.Windows.Forms.Panel();
             this.panelEx18 = new Ralvero.Common.UI.PanelEx();
-            this.chkWorkPartsName = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
-            this.processNameSelectCtrl = new Ralvero.VALVARIO.KMV.Controls.CheckableStringsSelectCtrl();
+            this.chkWorkPartsName = new EvlaTix.KMLib.Controls.KmCheckBox();
+            this.processNameSelectCtrl = new EvlaTix.KMV.Controls.CheckableStringsSelectCtrl();
             this.pnlMainProgram = new System.Windows.Forms.Panel();
             this.pnlMainProgramSearch = new System.Windows.Forms.Panel();
-            this.btnMainProgram = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnMainProgram = new EvlaTix.KMLib.Controls.KmButton();
             this.lblSelectedMainProgram = new System.Windows.Forms.Label();
             this.panel42 = new System.Windows.Forms.Panel();
             this.panelEx22 = new Ralvero.Common.UI.PanelEx();
-            this.chkMainProgram = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkMainProgram = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.pnlConfig.SuspendLayout();
             this.pnlTool.SuspendLayout();
             this.pnlMain.SuspendLayout();
@@ -140,7 +140,7 @@ namespace Ralvero.VALVARIO.McProgramHistoryPlugin
             this.dgv.SortOption = dataGridViewSortOption1;
             this.dgv.TabIndex = 1;
             this.dgv.UseEditMenu = false;
-            this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Standard;
+            this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Standard;
             this.dgv.CellMouseDoubleClick += new System.Windows.Forms.DataGridViewCellMouseEventHandler(this.dgv_CellMouseDoubleClick);
             this.dgv.SelectionChanged += new System.EventHandler(this.dgv_SelectionChanged);
             // 
@@ -616,31 +616,31 @@ namespace Ralvero.VALVARIO.McProgramHistoryPlugin
 
         #endregion
 
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgv;
         private System.Windows.Forms.Panel pnlPrgCtrl;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableMcSelectCtrl ctrlMcSelect;
+        private EvlaTix.KMV.Controls.CheckableMcSelectCtrl ctrlMcSelect;
         private Ralvero.Common.UI.LinerPanel linerPanel1;
-        private Ralvero.VALVARIO.KMLib.Controls.PrimaryButton btnUpdate;
+        private EvlaTix.KMLib.Controls.PrimaryButton btnUpdate;
         private Ralvero.Common.UI.Editor editor;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableDateRangeCtrl dateRangeCtrl;
+        private EvlaTix.KMV.Controls.CheckableDateRangeCtrl dateRangeCtrl;
         private Ralvero.Common.UI.LinerPanel linerPanel2;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnClmVisibleSw;
-        private Ralvero.VALVARIO.KMLib.Controls.KmSplitContainer splitter;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableStringsSelectCtrl workPartsNoSelectCtrl;
+        private EvlaTix.KMLib.Controls.KmButton btnClmVisibleSw;
+        private EvlaTix.KMLib.Controls.KmSplitContainer splitter;
+        private EvlaTix.KMV.Controls.CheckableStringsSelectCtrl workPartsNoSelectCtrl;
         private System.Windows.Forms.Panel pnlWorkPartsName;
         private System.Windows.Forms.Panel pnlWorkPartsNameSearch;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnWorkPartsName;
+        private EvlaTix.KMLib.Controls.KmButton btnWorkPartsName;
         private System.Windows.Forms.Label lblSelectedWorkPartsName;
         private System.Windows.Forms.Panel panel38;
         private Ralvero.Common.UI.PanelEx panelEx18;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkWorkPartsName;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableStringsSelectCtrl processNameSelectCtrl;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkWorkPartsName;
+        private EvlaTix.KMV.Controls.CheckableStringsSelectCtrl processNameSelectCtrl;
         private System.Windows.Forms.Panel pnlMainProgram;
         private System.Windows.Forms.Panel pnlMainProgramSearch;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnMainProgram;
+        private EvlaTix.KMLib.Controls.KmButton btnMainProgram;
         private System.Windows.Forms.Label lblSelectedMainProgram;
         private System.Windows.Forms.Panel panel42;
         private Ralvero.Common.UI.PanelEx panelEx22;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkMainProgram;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkMainProgram;
     }
 }

@@ -1,19 +1,19 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.McProgramHistoryPlugin
+namespace EvlaTix.McProgramHistoryPlugin
 {
     /// <summary>
     /// NC,JOBプログラム変更履歴のメインフォーム

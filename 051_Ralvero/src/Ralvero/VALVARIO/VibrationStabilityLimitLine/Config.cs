@@ -1,9 +1,9 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.VibrationStabilityLimitLine.LimitLines;
+using EvlaTix.VibrationStabilityLimitLine.LimitLines;
 using JetBrains.Annotations;
 using GalleVio.ServiceArgses;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine
+namespace EvlaTix.VibrationStabilityLimitLine
 {
     /// <summary>
     /// 設定

@@ -1,7 +1,7 @@
 using Ralvero.Common;
-using Ralvero.VALVARIO.KMV.DataSources;
+using EvlaTix.KMV.DataSources;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine
+namespace EvlaTix.VibrationStabilityLimitLine
 {
     /// <summary>
     /// グリッド表示属性

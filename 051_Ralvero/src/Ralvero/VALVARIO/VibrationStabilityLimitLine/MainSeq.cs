@@ -2,15 +2,15 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.VibrationStabilityLimitLine.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.VibrationStabilityLimitLine.Forms;
+using EvlaTix.ViewerPluginBase;
 using JetBrains.Annotations;
 using GalleVio;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine
+namespace EvlaTix.VibrationStabilityLimitLine
 {
     /// <summary>
     /// シーケンス制御

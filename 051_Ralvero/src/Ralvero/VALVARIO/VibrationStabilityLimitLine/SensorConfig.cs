@@ -2,7 +2,7 @@ using System.Linq.Expressions;
 using Ralvero.Common.Data;
 using JetBrains.Annotations;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine
+namespace EvlaTix.VibrationStabilityLimitLine
 {
     /// <summary>
     /// Sensor sensitivities and the logger debug flag, stored under the SensorConfig section of

@@ -1,7 +1,7 @@
 using System;
 using JetBrains.Annotations;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine
+namespace EvlaTix.VibrationStabilityLimitLine
 {
     /// <summary>
     /// 状態が変化したときのイベント引数

@@ -3,15 +3,15 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.ViewerPluginBase;
 using JetBrains.Annotations;
 using GalleVio;
 using GalleVio.SqlServerModel;
 
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine
+namespace EvlaTix.VibrationStabilityLimitLine
 {
     /// <summary>
     /// 振動解析データ

@@ -1,13 +1,13 @@
 using System.Collections.Generic;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 using JetBrains.Annotations;
 using GalleVio.ServiceArgses;
-using static Ralvero.VALVARIO.KMLib.MenuCategory;
+using static EvlaTix.KMLib.MenuCategory;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine
+namespace EvlaTix.VibrationStabilityLimitLine
 {
     /// <summary>
     /// 振動安定限界線のビューアプラグイン

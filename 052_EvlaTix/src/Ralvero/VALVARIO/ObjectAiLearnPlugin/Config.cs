@@ -1,7 +1,7 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.Reflection;
 
-namespace Ralvero.VALVARIO.ObjectAiLearnPlugin
+namespace EvlaTix.ObjectAiLearnPlugin
 {
     /// <summary>
     /// Plugin settings; reading and writing go through IniFlow for this type.

@@ -1,13 +1,13 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using Ralvero.Valvario.KMC.Plugin;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.SqlServerModel;
 using System;
 using System.Collections.Generic;
 
 
-namespace Ralvero.VALVARIO.ObjectAiLearnPlugin
+namespace EvlaTix.ObjectAiLearnPlugin
 {
     /// <summary>
     /// Builds label and value lists for the info panel; labels come from the "InfoStrings"

@@ -2,13 +2,13 @@ using System;
 using System.Linq;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.ObjectAiLearnPlugin.Pages;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV.Controls;
+using EvlaTix.ObjectAiLearnPlugin.Pages;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.ObjectAiLearnPlugin
+namespace EvlaTix.ObjectAiLearnPlugin
 {
     /// <summary>
     /// Wizard window that hosts the pages of a CommonSeq and shows project info in the side panel.
@@ -25,7 +25,7 @@ namespace Ralvero.VALVARIO.ObjectAiLearnPlugin
             // In design mode nothing below runs and Seq stays unset.
             if (Program.IsDesignMode) return;
 
-            Ralvero.VALVARIO.KMLib.Controls.Gui.Init(this);
+            EvlaTix.KMLib.Controls.Gui.Init(this);
             ControlMixIn.ChangeFont(this);
             ControlMixIn.RefreshTabIndex(this);
 

@@ -4,12 +4,12 @@ using System.Linq;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using Ralvero.Valvario.KMC.Plugin;
-using Ralvero.VALVARIO.ObjectAiLearnPlugin.Pages;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.ObjectAiLearnPlugin.Pages;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.ObjectAiLearnPlugin
+namespace EvlaTix.ObjectAiLearnPlugin
 {
     /// <summary>
     /// Wizard sequence for listing, searching and deleting training projects.

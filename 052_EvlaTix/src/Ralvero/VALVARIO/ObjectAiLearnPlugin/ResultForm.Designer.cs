@@ -1,9 +1,9 @@
-namespace Ralvero.VALVARIO.ObjectAiLearnPlugin {
+namespace EvlaTix.ObjectAiLearnPlugin {
     using System.ComponentModel;
     using System.Drawing;
     using System.Windows.Forms;
-    using Ralvero.VALVARIO.KMLib.Controls;
-    using Ralvero.VALVARIO.KMV.Controls;
+    using EvlaTix.KMLib.Controls;
+    using EvlaTix.KMV.Controls;
     using Ralvero.Common.UI;
 
     partial class ResultForm {
@@ -77,7 +77,7 @@ namespace Ralvero.VALVARIO.ObjectAiLearnPlugin {
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ResultForm));
             this.navigationFrame = new Ralvero.Common.UI.NavigationFrame();
             this.tmrRefresh = new System.Windows.Forms.Timer(this.components);
-            this.checkablePanel1 = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
+            this.checkablePanel1 = new EvlaTix.KMV.Controls.CheckablePanel();
             this.lblInfo = new System.Windows.Forms.Label();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.panel1 = new System.Windows.Forms.Panel();
@@ -87,13 +87,13 @@ namespace Ralvero.VALVARIO.ObjectAiLearnPlugin {
             this.linerPanel4 = new Ralvero.Common.UI.LinerPanel();
             this.panel6 = new System.Windows.Forms.Panel();
             this.linerPanel9 = new Ralvero.Common.UI.LinerPanel();
-            this.dgvDetail = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgvDetail = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.panel2 = new System.Windows.Forms.Panel();
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
-            this.btnDlOnnx = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnDlOnnx = new EvlaTix.KMLib.Controls.KmButton();
             this.panel8 = new System.Windows.Forms.Panel();
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
-            this.btnDlPth = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnDlPth = new EvlaTix.KMLib.Controls.KmButton();
             this.panel13 = new System.Windows.Forms.Panel();
             this.linerPanel11 = new Ralvero.Common.UI.LinerPanel();
             this.lblCompleteDate = new System.Windows.Forms.Label();
@@ -107,7 +107,7 @@ namespace Ralvero.VALVARIO.ObjectAiLearnPlugin {
             this.pnlLearningMsg = new Ralvero.Common.UI.LinerPanel();
             this.lblMsg = new System.Windows.Forms.Label();
             this.linerPanel5 = new Ralvero.Common.UI.LinerPanel();
-            this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
             this.linerPanel8 = new Ralvero.Common.UI.LinerPanel();
             this.lblEpochProgress = new System.Windows.Forms.Label();
             this.linerPanel7 = new Ralvero.Common.UI.LinerPanel();
@@ -366,7 +366,7 @@ namespace Ralvero.VALVARIO.ObjectAiLearnPlugin {
             this.dgvDetail.TabIndex = 32;
             this.dgvDetail.UseEditMenu = false;
             this.linerPanel9.SetVerticalDock(this.dgvDetail, Ralvero.Common.UI.LinerPanelVerticalDock.Top);
-            this.dgvDetail.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Kmc;
+            this.dgvDetail.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Kmc;
             // 
             // panel2
             // 

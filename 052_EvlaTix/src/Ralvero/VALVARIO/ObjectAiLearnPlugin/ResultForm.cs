@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ObjectAiLearnPlugin {
+namespace EvlaTix.ObjectAiLearnPlugin {
     using System;
     using System.Data;
     using System.Diagnostics;
@@ -7,11 +7,11 @@ namespace Ralvero.VALVARIO.ObjectAiLearnPlugin {
     using Ralvero.Common;
     using Ralvero.Common.Data;
     using Ralvero.Common.UI;
-    using Ralvero.VALVARIO.KMLib;
-    using Ralvero.VALVARIO.KMLib.Controls;
-    using Ralvero.VALVARIO.KMLib.Forms;
-    using Ralvero.VALVARIO.KMV.Controls;
-    using Ralvero.VALVARIO.ViewerPluginBase;
+    using EvlaTix.KMLib;
+    using EvlaTix.KMLib.Controls;
+    using EvlaTix.KMLib.Forms;
+    using EvlaTix.KMV.Controls;
+    using EvlaTix.ViewerPluginBase;
     using Ralvero.Valvario.KMC.Plugin;
     using GalleVio.ServiceArgses;
     using GalleVio.SqlServerModel;

@@ -2,12 +2,12 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Enums;
-using Ralvero.VALVARIO.KMLib.Work;
-using Mc = Ralvero.VALVARIO.KMLib.Mc;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Work;
+using Mc = EvlaTix.KMLib.Mc;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin;
+namespace EvlaTix.ChatterSuppressionPrgPlugin;
 
 /// <summary>
 /// プログラム生成条件クラス.

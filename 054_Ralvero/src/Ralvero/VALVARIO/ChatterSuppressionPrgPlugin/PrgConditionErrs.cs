@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin;
+namespace EvlaTix.ChatterSuppressionPrgPlugin;
 /// <summary>
 /// 時間条件入力画面内部で補正・条件不備により、ユーザー操作が必要な場合の状態
 /// 確認画面表示時は検証・補正を行う前にユーザー操作の確認を行ってほしい

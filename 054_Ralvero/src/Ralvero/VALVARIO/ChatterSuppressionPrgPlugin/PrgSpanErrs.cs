@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin;
+namespace EvlaTix.ChatterSuppressionPrgPlugin;
 
 /// <summary>
 /// プログラム生成時検出軸情報・加工対象エラー情報クラス.

@@ -2,14 +2,14 @@ using System;
 using System.Collections.Generic;
 using Ralvero.Common;  
 using Ralvero.Common.Data;  
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMVL;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using VPB = Ralvero.VALVARIO.ViewerPluginBase.Program;
-using Properties = Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Properties;
-using Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMVL;
+using EvlaTix.ViewerPluginBase;
+using VPB = EvlaTix.ViewerPluginBase.Program;
+using Properties = EvlaTix.ChatterSuppressionPrgPlugin.Properties;
+using EvlaTix.ChatterSuppressionPrgPlugin.Forms;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin;
+namespace EvlaTix.ChatterSuppressionPrgPlugin;
 
 /// <summary>  
 /// ビューアが実装する一部機能をプラグイン側へ公開するためのI/Fクラス  

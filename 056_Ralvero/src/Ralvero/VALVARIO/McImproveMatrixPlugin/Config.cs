@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using GalleVio.ServiceArgses;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.McImproveMatrixPlugin
+namespace EvlaTix.McImproveMatrixPlugin
 {
     public class Config : ConfigBase
     {

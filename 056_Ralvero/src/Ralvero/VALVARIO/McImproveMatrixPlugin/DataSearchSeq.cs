@@ -1,15 +1,15 @@
-using Ralvero.VALVARIO.KMLib.DataSearchs;
+using EvlaTix.KMLib.DataSearchs;
 using OfficeOpenXml;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.McImproveMatrixPlugin.Forms;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.McImproveMatrixPlugin.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.McImproveMatrixPlugin
+namespace EvlaTix.McImproveMatrixPlugin
 {
     /// <summary>
     /// IDataSearchSeq.

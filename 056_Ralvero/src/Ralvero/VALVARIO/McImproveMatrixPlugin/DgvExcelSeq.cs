@@ -2,12 +2,12 @@ using System;
 using System.IO;
 using System.Linq;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
-namespace Ralvero.VALVARIO.McImproveMatrixPlugin
+namespace EvlaTix.McImproveMatrixPlugin
 {
     public static class DgvExcelSeq
     {

@@ -3,7 +3,7 @@ using System;
 using System.Collections.Generic;
 using System.Drawing;
 
-namespace Ralvero.VALVARIO.McImproveMatrixPlugin
+namespace EvlaTix.McImproveMatrixPlugin
 {
     /// <summary>
     /// グラフ

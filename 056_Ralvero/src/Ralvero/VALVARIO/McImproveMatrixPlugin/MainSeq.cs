@@ -1,16 +1,16 @@
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.McImproveMatrixPlugin.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.McImproveMatrixPlugin.Forms;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.ServiceArgses;
 using System;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.McImproveMatrixPlugin
+namespace EvlaTix.McImproveMatrixPlugin
 {
     class MainSeq
     {

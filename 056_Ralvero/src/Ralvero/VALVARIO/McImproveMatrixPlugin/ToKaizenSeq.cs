@@ -1,10 +1,10 @@
 using System;
-using Ralvero.VALVARIO.KMVL.KaizenApps;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMVL.KaizenApps;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
 
-namespace Ralvero.VALVARIO.McImproveMatrixPlugin
+namespace EvlaTix.McImproveMatrixPlugin
 {
     static class ToKaizenSeq
     {

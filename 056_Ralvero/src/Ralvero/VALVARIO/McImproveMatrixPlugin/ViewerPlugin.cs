@@ -1,14 +1,14 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.DataSearchs;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.McImproveMatrixPlugin.Properties;
-using Ralvero.VALVARIO.McImproveMatrixPlugin.Resources;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.DataSearchs;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.McImproveMatrixPlugin.Properties;
+using EvlaTix.McImproveMatrixPlugin.Resources;
 using GalleVio.ServiceArgses;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.McImproveMatrixPlugin
+namespace EvlaTix.McImproveMatrixPlugin
 {
     public class ViewerPlugin : ViewerPluginBase.ViewerPluginBase
     {

@@ -1,7 +1,7 @@
 using Ralvero.Common.Data;
 using Ralvero.Common;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.McAccidentStatus2;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
@@ -11,7 +11,7 @@ using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.McAccidentStatusPlugin
+namespace EvlaTix.McAccidentStatusPlugin
 {
     /// <summary>
     /// Holds pending document edits (added and deleted files) on top of the loaded record's

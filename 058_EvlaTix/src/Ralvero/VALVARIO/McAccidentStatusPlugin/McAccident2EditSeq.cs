@@ -1,16 +1,16 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.McAccidentStatusPlugin.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.McAccidentStatusPlugin.Forms;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.McAccidentStatus2;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.McAccidentStatusPlugin
+namespace EvlaTix.McAccidentStatusPlugin
 {
     /// <summary>
     /// Edits a copy of one record; InfoOrg keeps the values as loaded so changes can be detected

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 {
 	/// <summary>
 	/// Holds fixed values shared across the plugin; the display strings are read once from the

@@ -1,10 +1,10 @@
 using System.ComponentModel;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.CsvAutoUploadFunc;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.CsvAutoUploadFunc;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 {
 	/// <summary>
 	/// アプリケーションコンフィグで参照するプロパティ値を一元管理するコンフィグ

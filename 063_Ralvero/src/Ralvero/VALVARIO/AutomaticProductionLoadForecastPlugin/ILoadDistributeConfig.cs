@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 {
 	/// <summary>
 	/// LoadDistributeConfig を参照するIF.

@@ -2,9 +2,9 @@ using System;
 using System.Collections.Generic;
 using System.Linq.Expressions;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 {
 	/// <summary>
 	/// アプリケーションコンフィグで参照するプロパティ値を一元管理するコンフィグ

@@ -2,7 +2,7 @@ using System;
 using System.Collections.Generic;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 {
 	/// <summary>
 	/// 稼働シフトの列挙.

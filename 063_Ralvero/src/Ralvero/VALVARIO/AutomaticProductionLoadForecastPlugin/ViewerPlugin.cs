@@ -1,17 +1,17 @@
 using System.Collections.Generic;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.CsvAutoUploadFunc;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.Properties;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.Resources;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.ViewerPluginBase.Program;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.CsvAutoUploadFunc;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.Properties;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.Resources;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.ViewerPluginBase.Program;
 using ResString = Ralvero.Common.ResString;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 {
 	/// <summary>
 	/// KOM-MICS Viewerのプラグイン.

@@ -1,6 +1,6 @@
 using System;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 {
 	/// <summary>
 	/// 月表示専用のDataTimeです。日付情報は1日を入れたうえで扱います。Dictionaryキーにするときも便利です。

@@ -3,10 +3,10 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.WorkerDataLinkages;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.WorkerDataLinkages;
 
-namespace Ralvero.VALVARIO.WorkerLinkagePlugin {
+namespace EvlaTix.WorkerLinkagePlugin {
     public static class ManMachineGraphSeq {
         public static List<ManMachineGraphData> CreateGraphData(this ManMachineAllResult result, bool isSimple) {
             // Machines are ordered by shortest median duration first; that order sets McIndex and

@@ -3,9 +3,9 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.Linq;
-using Operation = Ralvero.VALVARIO.KMLib.Operation;
+using Operation = EvlaTix.KMLib.Operation;
 
-namespace Ralvero.VALVARIO.WorkerLinkagePlugin {
+namespace EvlaTix.WorkerLinkagePlugin {
     /// <summary>
     /// 可動・稼動・作業時間の内訳がどうであるかの可動区間の内部のビューからなる。
     /// </summary>

@@ -2,10 +2,10 @@ using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.Linq;
-using Operation = Ralvero.VALVARIO.KMLib.Operation;
+using Operation = EvlaTix.KMLib.Operation;
 
 
-namespace Ralvero.VALVARIO.WorkerLinkagePlugin {
+namespace EvlaTix.WorkerLinkagePlugin {
     /// <summary>
     /// 1つの機械の稼動時間、作業時間の内訳のビュー
     /// </summary>

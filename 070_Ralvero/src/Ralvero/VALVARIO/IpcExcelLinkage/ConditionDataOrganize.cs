@@ -1,7 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
-namespace Ralvero.VALVARIO.IpcExcelLinkage
+namespace EvlaTix.IpcExcelLinkage
 {
     //加工条件データ整形用クラス
     class ConditionDataOrganize

@@ -1,11 +1,11 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMV;
+using EvlaTix.KMLib;
+using EvlaTix.KMV;
 using GalleVio;
 using System;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.IpcExcelLinkage
+namespace EvlaTix.IpcExcelLinkage
 {
     /// <summary>
     /// Extension that turns any IMachineInfoCreatable into a MachineInfo, filling EditUser from a

@@ -3,7 +3,7 @@ using System.Linq;
 using Ralvero.Common.Data;
 using GalleVio.EnOcenas;
 
-namespace Ralvero.VALVARIO.IpcExcelLinkage
+namespace EvlaTix.IpcExcelLinkage
 {
     static class IWattMeterInfoMixIn
     {

@@ -10,16 +10,16 @@ using GalleVio.Ai;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Ai;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.CommonSearchConditionCtrls;
-using Ralvero.VALVARIO.KMV;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMVL.DataColumns;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Ai;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.CommonSearchConditionCtrls;
+using EvlaTix.KMV;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMVL.DataColumns;
 
-namespace Ralvero.VALVARIO.IpcExcelLinkage
+namespace EvlaTix.IpcExcelLinkage
 {
     public partial class IpcExcelLinkageForm : MdiChildFormBase,
         IIpcExcelLinkageForm<AiAlarmSearchCondition>,

@@ -4,15 +4,15 @@ using InfLib45.Tracing;
 using Ralvero.Common.Data;
 using Ralvero.Export.Excel;
 using Ralvero.Export.Excel.Enums;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Extensions;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV;
-using Ralvero.VALVARIO.KMV.Component;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMV.Entities;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Extensions;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV;
+using EvlaTix.KMV.Component;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Entities;
 using KomMics.Common;
 using KomMics.Common.Configs;
 using KomMics.Common.Extensions;
@@ -36,7 +36,7 @@ using System.Linq;
 using System.Windows.Forms;
 using ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.IpcExcelLinkage
+namespace EvlaTix.IpcExcelLinkage
 {
     public partial class IpcExcelLinkageForm : MdiChildFormBase,
                                        IIpcExcelLinkageForm<AiAlarmSearchCondition>,

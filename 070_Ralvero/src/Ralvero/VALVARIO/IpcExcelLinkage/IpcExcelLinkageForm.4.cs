@@ -1,13 +1,13 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.IpcExcelLinkage.Resources;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMV.Forms;
+using EvlaTix.IpcExcelLinkage.Resources;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Forms;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using System;
@@ -17,7 +17,7 @@ using System.Drawing;
 using System.Linq;
 using WinForms = System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.IpcExcelLinkage
+namespace EvlaTix.IpcExcelLinkage
 {
     public partial class IpcExcelLinkageForm : MdiChildFormBase
         , IIpcExcelLinkageForm<AiAlarmSearchCondition>

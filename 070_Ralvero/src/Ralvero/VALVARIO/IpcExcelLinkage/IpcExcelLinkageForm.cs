@@ -10,26 +10,26 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.SqlLocalDb;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Common;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV.Common;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMV.Forms.Parts;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMV.Configs.PluginFormConfigs;
-using static Ralvero.VALVARIO.KomMicsLib.Program;
-using pr = Ralvero.VALVARIO.KomMicsLib.Properties.Resources;
-using Ralvero.VALVARIO.KMV.Controls.DataSourceSelectors;
+using EvlaTix.KMLib.Common;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV.Common;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Forms.Parts;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.Configs.PluginFormConfigs;
+using static EvlaTix.KomMicsLib.Program;
+using pr = EvlaTix.KomMicsLib.Properties.Resources;
+using EvlaTix.KMV.Controls.DataSourceSelectors;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
-using Ralvero.VALVARIO.KMV.Program;
+using EvlaTix.KMV.Program;
 using GalleVio.Ai;
 
 using Microsoft.Win32;
 using OfficeOpenXml;
 
-namespace Ralvero.VALVARIO.IpcExcelLinkage
+namespace EvlaTix.IpcExcelLinkage
 {
 	public partial class IpcExcelLinkageForm : 
 		MdiChildFormBase, 

@@ -3,9 +3,9 @@ using System.IO;
 using System.IO.Pipes;
 using System.Text;
 using Ralvero.Common.UI;
-using static Ralvero.VALVARIO.KMV.Program;
+using static EvlaTix.KMV.Program;
 
-namespace Ralvero.VALVARIO.IpcExcelLinkage
+namespace EvlaTix.IpcExcelLinkage
 {
     class ReceiveDataFromExcel
     {

@@ -6,12 +6,12 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Work;
 using Ralvero.Valvario.KMC;
 using GalleVio;
 
-namespace Ralvero.VALVARIO.KMV
+namespace EvlaTix.KMV
 {
 	/*==========================================================================*/
 	/// <summary>WebService に対する便利メソッド拡張クラス</summary>

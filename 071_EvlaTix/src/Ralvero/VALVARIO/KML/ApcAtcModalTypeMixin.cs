@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KML {
+namespace EvlaTix.KML {
 	using Ralvero.Common.Data;
 	using System.Collections.Generic;
 

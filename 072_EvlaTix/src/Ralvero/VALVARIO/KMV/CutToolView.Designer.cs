@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV
+namespace EvlaTix.KMV
 {
     partial class CutToolView
     {
@@ -30,7 +30,7 @@ namespace Ralvero.VALVARIO.KMV
         {
             Ralvero.Common.UI.DataGridViewMouseOverCellStyle dataGridViewMouseOverCellStyle9 = new Ralvero.Common.UI.DataGridViewMouseOverCellStyle();
             Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption9 = new Ralvero.Common.UI.DataGridViewSortOption();
-            this.dgvSpan = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgvSpan = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmToolNum = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmToolName = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmCategory = new System.Windows.Forms.DataGridViewTextBoxColumn();
@@ -120,7 +120,7 @@ namespace Ralvero.VALVARIO.KMV
             this.dgvSpan.SortOption = dataGridViewSortOption9;
             this.dgvSpan.TabIndex = 1;
             this.dgvSpan.UseEditMenu = false;
-            this.dgvSpan.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Office2010Blue;
+            this.dgvSpan.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Office2010Blue;
             this.dgvSpan.SelectionChanged += new System.EventHandler(this.dgvSpan_SelectionChanged);
             // 
             // clmToolNum
@@ -387,7 +387,7 @@ namespace Ralvero.VALVARIO.KMV
 
         #endregion
 
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgvSpan;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgvSpan;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmToolNum;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmToolName;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmCategory;

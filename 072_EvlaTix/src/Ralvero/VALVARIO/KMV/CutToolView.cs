@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.KMV
+namespace EvlaTix.KMV
 {
     using KMLib;
     using KMLib.CutResults;

@@ -1,6 +1,6 @@
 using Ralvero.Common.Wpf;
 
-namespace Ralvero.VALVARIO.KMV
+namespace EvlaTix.KMV
 {
     public class ResStrExtension : ResStrExtensionBase
     {

@@ -1,7 +1,7 @@
 using System;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 
-namespace Ralvero.VALVARIO.KMVL
+namespace EvlaTix.KMVL
 {
     /// <summary>
     /// 加工条件密　Open時に指定する条件

@@ -1,9 +1,9 @@
 using Ralvero.Common.Data;
 using System;
 using System.Collections.Generic;
-using Ralvero.VALVARIO.KMLib.Mc;
+using EvlaTix.KMLib.Mc;
 
-namespace Ralvero.VALVARIO.KMVL
+namespace EvlaTix.KMVL
 {
     /// <summary>
     /// びびり振動抑制　コンフィグ

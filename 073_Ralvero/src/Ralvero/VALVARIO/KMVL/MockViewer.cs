@@ -1,15 +1,15 @@
 using Ralvero.Common.Ini;
 using Ralvero.Common.UI;
 using Ralvero.Valvario.KMC.Plugin;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Configs;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.CutResults;
-using Ralvero.VALVARIO.KMLib.DataSearchs;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.Operation;
-using Ralvero.VALVARIO.KMLib.Plugin;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Configs;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.CutResults;
+using EvlaTix.KMLib.DataSearchs;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Operation;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.KMLib.ShareConfigs;
 using GalleVio;
 using GalleVio.AzureDb.Plugin;
 using GalleVio.AzureDb.SearchConditions;
@@ -22,9 +22,9 @@ using System;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
+using EvlaTix.KMLib.ToolRelated;
 
-namespace Ralvero.VALVARIO.KMVL
+namespace EvlaTix.KMVL
 {
     /// <summary>
     /// IViewer implementation for tests with no behaviour behind it. Get-only properties are never

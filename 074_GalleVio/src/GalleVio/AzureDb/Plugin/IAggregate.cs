@@ -1,4 +1,4 @@
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using GalleVio.EnOcenas;
 using System;
 using System.Collections.Generic;

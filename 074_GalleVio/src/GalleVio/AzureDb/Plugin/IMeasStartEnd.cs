@@ -1,4 +1,4 @@
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using System;
 using GalleVio.AzureDb;
 

@@ -16,7 +16,7 @@ namespace GalleVio.AzureDb.SearchConditions
         public List<string> ConfigNames { set; get; } = new List<string>();
         public bool ConfigNameEnabled { set; get; }
         public bool JudgeTypeEnabled { set; get; }
-        public List<Ralvero.VALVARIO.KMLL.Configs.ImageJudgeType> JudgeTypes { set; get; } = new List<Ralvero.VALVARIO.KMLL.Configs.ImageJudgeType>();
+        public List<EvlaTix.KMLL.Configs.ImageJudgeType> JudgeTypes { set; get; } = new List<EvlaTix.KMLL.Configs.ImageJudgeType>();
 
         private IniFlow<ImageJudgeSearchCondition> GetFlow()
         {
@@ -27,7 +27,7 @@ namespace GalleVio.AzureDb.SearchConditions
             flow.Add(x => x.ConfigNameEnabled, false);
             flow.Add(x => x.ConfigNames, new List<string>());
             flow.Add(x => x.JudgeTypeEnabled, false);
-            flow.Add(x => x.JudgeTypes, new List<Ralvero.VALVARIO.KMLL.Configs.ImageJudgeType>());
+            flow.Add(x => x.JudgeTypes, new List<EvlaTix.KMLL.Configs.ImageJudgeType>());
             return flow;
         }
 

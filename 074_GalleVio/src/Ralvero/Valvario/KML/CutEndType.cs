@@ -1,7 +1,7 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KML
+namespace EvlaTix.KML
 {
     /// <summary>
     /// Reasons a part's cutting is judged to have ended: NC end commands, sequence or block

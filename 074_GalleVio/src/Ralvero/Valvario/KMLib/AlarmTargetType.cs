@@ -1,6 +1,6 @@
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMLib
+namespace EvlaTix.KMLib
 {
     /// <summary>
     /// Each member's Name and Description hold the same text. That text can differ from the member

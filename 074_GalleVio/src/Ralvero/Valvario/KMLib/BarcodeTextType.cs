@@ -1,6 +1,6 @@
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMLib
+namespace EvlaTix.KMLib
 {
     /// <summary>
     /// バーコード文字列種別を表す列挙体

@@ -1,6 +1,6 @@
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMLib
+namespace EvlaTix.KMLib
 {
     /// <summary>
     /// 稼働状況種別(H:Status)を表す列挙体。

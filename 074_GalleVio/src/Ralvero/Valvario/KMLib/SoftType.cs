@@ -1,6 +1,6 @@
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMLib
+namespace EvlaTix.KMLib
 {
     /// <summary>
     /// Process-launching and lookup code reads ExeName, Key and Name from these attributes. Logger

@@ -1,6 +1,6 @@
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMLib
+namespace EvlaTix.KMLib
 {
     /// <summary>
     /// ワーク溶接作業：溶接機状態を表す列挙体。

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ToolLifeMonitor
+namespace EvlaTix.ToolLifeMonitor
 {
     /// <summary>
     /// 消耗工具の並び順、状態項目を表す列挙体

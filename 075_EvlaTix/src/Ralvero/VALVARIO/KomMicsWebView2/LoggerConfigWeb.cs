@@ -8,13 +8,13 @@ using System.Collections.Generic;
 using System.ComponentModel.Design;
 using System.Drawing;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KomMicsWebView2.Properties;
+using EvlaTix.KomMicsWebView2.Properties;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using GalleVio.Dto;
 using Microsoft.Web.WebView2.Core;
 
-namespace Ralvero.VALVARIO.KomMicsWebView2
+namespace EvlaTix.KomMicsWebView2
 {
 	/// <summary>
 	/// Shows the device setup web page for one machine, trying a second address when the first

@@ -1,13 +1,13 @@
 using Ralvero.Common.Data;
 using Ralvero.Valvario.KMC.Plugin;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using System;
 using System.ComponentModel.Design;
 using System.IO;
 using System.Runtime.CompilerServices;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.KomMicsWebView2
+namespace EvlaTix.KomMicsWebView2
 {
 	/// <summary>
 	/// Imports and exports a machine's industrial-server settings file through a shared temp folder

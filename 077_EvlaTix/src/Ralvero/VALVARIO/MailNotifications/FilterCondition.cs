@@ -1,7 +1,7 @@
 using System.Collections.Generic;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.MailNotifications
+namespace EvlaTix.MailNotifications
 {
     public class FilterCondition : ConfigBase
     {

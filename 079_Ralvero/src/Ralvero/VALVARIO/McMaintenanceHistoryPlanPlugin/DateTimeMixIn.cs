@@ -3,7 +3,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin
 {
     /// <summary>
     /// Date helpers for this plugin. They extend the common DateTimeMixIn month-boundary methods.

@@ -1,11 +1,11 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Columns;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.ViewModels;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Columns;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.McMaintenanceHistoryPlanPlugin.ViewModels;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
@@ -14,7 +14,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin
 {
     /// <summary>
     /// Opens one plugin window: copies the plugin-wide config into a per-window Config and working

@@ -3,7 +3,7 @@ using GalleVio.AzureDb.SearchConditions;
 using System;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin
 {
     /// <summary>
     /// Search criteria persisted as INI settings through Flow. The values given in Flow are the

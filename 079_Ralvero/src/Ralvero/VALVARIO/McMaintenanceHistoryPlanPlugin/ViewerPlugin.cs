@@ -1,10 +1,10 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin
 {
     /// <summary>
     /// Plugin entry point. Config and ResStr are static and shared by every window the plugin

@@ -1,14 +1,14 @@
-namespace Ralvero.VALVARIO.NcLib {
+namespace EvlaTix.NcLib {
   using Ralvero.Common.Data;
-  using Ralvero.VALVARIO.KMLib;
-  using Ralvero.VALVARIO.KMLib.CutResults;
-  using Ralvero.VALVARIO.KMLib.Logger;
-  using Ralvero.VALVARIO.KMLib.Mc;
-  using Ralvero.VALVARIO.KMLib.Mc.MachineryDatas;
-  using Ralvero.VALVARIO.KMLib.ToolRelated;
-  using Ralvero.VALVARIO.KMLib.Work;
-  using Ralvero.VALVARIO.KMLL.FanucRobot;
-  using Ralvero.VALVARIO.NcLib.Uis;
+  using EvlaTix.KMLib;
+  using EvlaTix.KMLib.CutResults;
+  using EvlaTix.KMLib.Logger;
+  using EvlaTix.KMLib.Mc;
+  using EvlaTix.KMLib.Mc.MachineryDatas;
+  using EvlaTix.KMLib.ToolRelated;
+  using EvlaTix.KMLib.Work;
+  using EvlaTix.KMLL.FanucRobot;
+  using EvlaTix.NcLib.Uis;
   using GalleVio;
   using GalleVio.AzureDb;
   using GalleVio.Enums;

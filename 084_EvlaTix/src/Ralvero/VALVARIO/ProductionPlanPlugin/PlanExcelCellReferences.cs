@@ -2,7 +2,7 @@ using Ralvero.Common.Data.EPPlus;
 using OfficeOpenXml;
 using System;
 
-namespace Ralvero.VALVARIO.ProductionPlanPlugin
+namespace EvlaTix.ProductionPlanPlugin
 {
     /// <summary>
     /// Excelシートセル参照の保持

@@ -7,16 +7,16 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMLib.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMLib.Forms;
 
 using GalleVio;
 using GalleVio.ProductionPlans;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.AzureDb;
 
-namespace Ralvero.VALVARIO.ProductionPlanPlugin
+namespace EvlaTix.ProductionPlanPlugin
 {
 	using ProductionPlanNoIndex = Int32;
 

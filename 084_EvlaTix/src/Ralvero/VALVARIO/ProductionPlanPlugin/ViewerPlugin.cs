@@ -4,15 +4,15 @@ using System.Linq;
 using System.Windows.Forms;
 
 using Ralvero.Common;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.ViewerPluginBase;
 
 using GalleVio;
 
 
-namespace Ralvero.VALVARIO.ProductionPlanPlugin
+namespace EvlaTix.ProductionPlanPlugin
 {
 	/// <summary>
 	/// KOM-MICS-ViewerのUIから本プラグイン用の機能を呼び出すエントリーポイントを持つクラス
@@ -90,7 +90,7 @@ namespace Ralvero.VALVARIO.ProductionPlanPlugin
 			}
 		}
 
-		public static ResString ResStr { get; } = new ResString(Ralvero.VALVARIO.ProductionPlanPlugin.Resources.CommonResString.ResourceManager);
+		public static ResString ResStr { get; } = new ResString(EvlaTix.ProductionPlanPlugin.Resources.CommonResString.ResourceManager);
 
 		#endregion
 

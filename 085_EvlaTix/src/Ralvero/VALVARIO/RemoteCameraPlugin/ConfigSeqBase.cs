@@ -1,9 +1,9 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLL.Configs;
-using Ralvero.VALVARIO.RemoteCameraPlugin.Commons;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLL.Configs;
+using EvlaTix.RemoteCameraPlugin.Commons;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.ServiceArgses;
@@ -13,7 +13,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.RemoteCameraPlugin
+namespace EvlaTix.RemoteCameraPlugin
 {
     abstract class ConfigSeqBase
     {

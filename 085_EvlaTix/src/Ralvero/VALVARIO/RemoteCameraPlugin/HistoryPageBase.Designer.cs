@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.RemoteCameraPlugin {
+namespace EvlaTix.RemoteCameraPlugin {
     partial class HistoryPageBase {
         /// <summary> 
         /// 必要なデザイナー変数です。
@@ -9,9 +9,9 @@ namespace Ralvero.VALVARIO.RemoteCameraPlugin {
         private Ralvero.Common.UI.LinerPanel linerPanel1;
         private System.Windows.Forms.DateTimePicker dtSearchEndDate;
         private System.Windows.Forms.DateTimePicker dtSearchBeginDate;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnUpdate;
+        private EvlaTix.KMLib.Controls.KmButton btnUpdate;
         private System.Windows.Forms.Label label1;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView grid;
+        private EvlaTix.KMLib.Controls.KmDataGridView grid;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmDate;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmToolCutDist;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmSumProcessTime;
@@ -56,11 +56,11 @@ namespace Ralvero.VALVARIO.RemoteCameraPlugin {
             this.editor = new Ralvero.Common.UI.Editor( this.components );
             this.lblDetail = new System.Windows.Forms.Label();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-            this.btnUpdate = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnUpdate = new EvlaTix.KMLib.Controls.KmButton();
             this.dtSearchEndDate = new System.Windows.Forms.DateTimePicker();
             this.label1 = new System.Windows.Forms.Label();
             this.dtSearchBeginDate = new System.Windows.Forms.DateTimePicker();
-            this.grid = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.grid = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmDate = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmToolCutDist = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmSumProcessTime = new System.Windows.Forms.DataGridViewTextBoxColumn();
@@ -236,7 +236,7 @@ namespace Ralvero.VALVARIO.RemoteCameraPlugin {
             this.grid.SortOption = dataGridViewSortOption1;
             this.grid.TabIndex = 6;
             this.grid.UseEditMenu = false;
-            this.grid.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.ReadOnly1;
+            this.grid.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.ReadOnly1;
             this.grid.CellMouseDoubleClick += new System.Windows.Forms.DataGridViewCellMouseEventHandler( this.grid_CellMouseDoubleClick );
             this.grid.SelectionChanged += new System.EventHandler( this.grid_SelectionChanged );
             // 

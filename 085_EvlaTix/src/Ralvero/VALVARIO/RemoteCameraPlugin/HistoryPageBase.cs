@@ -6,18 +6,18 @@ using System.Windows.Forms;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLL.Configs;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLL.Configs;
+using EvlaTix.KMLib;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.SqlServerModel;
-using KmLib = Ralvero.VALVARIO.KMLib;
+using KmLib = EvlaTix.KMLib;
 
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.RemoteCameraPlugin
+namespace EvlaTix.RemoteCameraPlugin
 {
-    internal partial class HistoryPageBase : Ralvero.VALVARIO.KMLib.Controls.KmNavigationPage
+    internal partial class HistoryPageBase : EvlaTix.KMLib.Controls.KmNavigationPage
     {
         #region 定数
 

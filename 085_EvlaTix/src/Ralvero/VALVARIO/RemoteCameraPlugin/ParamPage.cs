@@ -5,16 +5,16 @@ using System.Linq.Expressions;
 using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.SqlServerModel;
 using ViewerPlugin;
 
 // 警告対策(Sonar)
 #pragma warning disable CS1591
 
-namespace Ralvero.VALVARIO.RemoteCameraPlugin
+namespace EvlaTix.RemoteCameraPlugin
 {
     //------------------------------------------------------------------------------------
     // ユーザ定義クラス
@@ -50,7 +50,7 @@ namespace Ralvero.VALVARIO.RemoteCameraPlugin
             this.editor = new Ralvero.Common.UI.Editor(this.components);
             this.lblDetail = new System.Windows.Forms.Label();
             this.linerPanel8 = new Ralvero.Common.UI.LinerPanel();
-            this.btnSave = new Ralvero.VALVARIO.KMLib.Controls.PrimaryButton();
+            this.btnSave = new EvlaTix.KMLib.Controls.PrimaryButton();
             this.linerPanel7 = new Ralvero.Common.UI.LinerPanel();
             this.panel1 = new System.Windows.Forms.Panel();
             this.panelEx4 = new Ralvero.Common.UI.PanelEx();

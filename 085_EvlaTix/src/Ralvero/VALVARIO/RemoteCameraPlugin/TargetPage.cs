@@ -4,13 +4,13 @@ using System.Windows.Forms;
 using GalleVio;
 using GalleVio.Remotes;
 using GalleVio.SqlServerModel;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLL.Configs;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLL.Configs;
 using Ralvero.Common.UI;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.RemoteCameraPlugin
+namespace EvlaTix.RemoteCameraPlugin
 {
 	internal partial class TargetPage : KMLib.Controls.KmNavigationPage
 	{

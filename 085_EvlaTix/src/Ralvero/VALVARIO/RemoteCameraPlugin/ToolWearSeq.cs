@@ -1,11 +1,11 @@
-using Ralvero.VALVARIO.KMLL.Configs;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLL.Configs;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.RemoteCameraPlugin
+namespace EvlaTix.RemoteCameraPlugin
 {
     class ToolWearSeq : ConfigSeqBase
     {

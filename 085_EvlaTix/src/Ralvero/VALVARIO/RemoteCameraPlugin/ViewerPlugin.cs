@@ -1,11 +1,11 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.RemoteCameraPlugin.Properties;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.RemoteCameraPlugin.Properties;
+using EvlaTix.ViewerPluginBase;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.RemoteCameraPlugin
+namespace EvlaTix.RemoteCameraPlugin
 {
     public class ViewerPlugin : ViewerPluginBase.ViewerPluginBase
     {

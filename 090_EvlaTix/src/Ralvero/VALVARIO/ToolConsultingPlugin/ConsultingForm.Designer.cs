@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ToolConsultingPlugin {
+namespace EvlaTix.ToolConsultingPlugin {
   partial class ConsultingForm {
     private System.ComponentModel.IContainer components = null;
 
@@ -13,12 +13,12 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin {
       this.components = new System.ComponentModel.Container();
       System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ConsultingForm));
       this.linerPanel4 = new Ralvero.Common.UI.LinerPanel();
-      this.subStepLabels = new Ralvero.VALVARIO.KMLib.Controls.HStepLabels();
+      this.subStepLabels = new EvlaTix.KMLib.Controls.HStepLabels();
       this.panel1 = new System.Windows.Forms.Panel();
       this.stepLabelsHost = new Ralvero.Common.UI.ElementHostEx();
-      this.stepLabels = new Ralvero.VALVARIO.KMLib.Controls.HStepLabels2();
+      this.stepLabels = new EvlaTix.KMLib.Controls.HStepLabels2();
       this.navigationFrame = new Ralvero.Common.UI.NavigationFrame();
-      this.btnStartPage = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+      this.btnStartPage = new EvlaTix.KMLib.Controls.KmButton();
       this.pnlInfo = new System.Windows.Forms.Panel();
       this.lblInfo = new System.Windows.Forms.Label();
       this.caption1 = new Ralvero.Common.UI.Caption();
@@ -26,7 +26,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin {
       this.pnlSubStepLabels = new System.Windows.Forms.Panel();
       this.panel2 = new System.Windows.Forms.Panel();
       this.pnlChat = new System.Windows.Forms.Panel();
-      this.chatView = new Ralvero.VALVARIO.ToolConsultingPlugin.Guis.ChatView();
+      this.chatView = new EvlaTix.ToolConsultingPlugin.Guis.ChatView();
       this.caption2 = new Ralvero.Common.UI.Caption();
       this.pnlButtonMargin = new System.Windows.Forms.Panel();
       this.pnlConfig.SuspendLayout();
@@ -272,12 +272,12 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin {
     }
 
     private Ralvero.Common.UI.LinerPanel linerPanel4;
-    private Ralvero.VALVARIO.KMLib.Controls.HStepLabels subStepLabels;
+    private EvlaTix.KMLib.Controls.HStepLabels subStepLabels;
     private System.Windows.Forms.Panel panel1;
     private Ralvero.Common.UI.ElementHostEx stepLabelsHost;
-    private Ralvero.VALVARIO.KMLib.Controls.HStepLabels2 stepLabels;
+    private EvlaTix.KMLib.Controls.HStepLabels2 stepLabels;
     private Ralvero.Common.UI.NavigationFrame navigationFrame;
-    private Ralvero.VALVARIO.KMLib.Controls.KmButton btnStartPage;
+    private EvlaTix.KMLib.Controls.KmButton btnStartPage;
     private System.Windows.Forms.Panel pnlInfo;
     private Ralvero.Common.UI.Caption caption1;
     private System.Windows.Forms.Label lblInfo;
@@ -286,7 +286,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin {
     private System.Windows.Forms.Panel panel2;
     private System.Windows.Forms.Panel pnlChat;
     private Ralvero.Common.UI.Caption caption2;
-    private Ralvero.VALVARIO.ToolConsultingPlugin.Guis.ChatView chatView;
+    private EvlaTix.ToolConsultingPlugin.Guis.ChatView chatView;
     private System.Windows.Forms.Panel pnlButtonMargin;
   }
 }

@@ -2,14 +2,14 @@ using System;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
-using Ralvero.VALVARIO.ToolConsultingPlugin.Pages;
-using Ralvero.VALVARIO.ToolConsultingPlugin.Guis;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.ToolConsultings;
+using EvlaTix.ToolConsultingPlugin.Pages;
+using EvlaTix.ToolConsultingPlugin.Guis;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin {
+namespace EvlaTix.ToolConsultingPlugin {
   partial class ConsultingForm : MdiChildFormBase, INameAndValuesGetMethod {
 
     ConsultingSeq Seq { get; }

@@ -1,10 +1,10 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.ToolConsultings;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin
+namespace EvlaTix.ToolConsultingPlugin
 {
     class PageBase : KmNavigationPage
     {

@@ -1,16 +1,16 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.ToolConsultings;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.Enums;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin
+namespace EvlaTix.ToolConsultingPlugin
 {
     class ConsultingSearchSeq
     {

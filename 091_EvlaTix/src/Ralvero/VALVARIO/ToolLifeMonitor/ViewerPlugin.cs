@@ -1,16 +1,16 @@
 using System;
 using System.Collections.Generic;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
-using Ralvero.VALVARIO.KMLib.UI;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.ShareConfigs;
+using EvlaTix.KMLib.UI;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib.Ref;
+using EvlaTix.KMLib.Ref;
 using Ralvero.Common;
-using Ralvero.VALVARIO.ToolLifeMonitor.Properties;
-using Ralvero.VALVARIO.ToolLifeMonitor.Resources;
+using EvlaTix.ToolLifeMonitor.Properties;
+using EvlaTix.ToolLifeMonitor.Resources;
 
-namespace Ralvero.VALVARIO.ToolLifeMonitor
+namespace EvlaTix.ToolLifeMonitor
 {
     /// <summary>
     /// Viewer plugin that contributes the tool-life monitoring menu entry and opens the monitoring

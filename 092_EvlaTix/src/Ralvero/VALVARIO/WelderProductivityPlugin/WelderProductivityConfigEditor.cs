@@ -5,11 +5,11 @@ using ViewerPlugin;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.WelderProductivityPlugin
+namespace EvlaTix.WelderProductivityPlugin
 {
     internal class WelderProductivityConfigEditor : ConfigCtlBase
     {

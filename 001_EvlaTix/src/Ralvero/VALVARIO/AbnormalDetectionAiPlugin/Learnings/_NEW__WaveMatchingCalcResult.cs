@@ -1,8 +1,8 @@
 using System.Collections.Generic;
-using Ralvero.VALVARIO.AbnormalDetectionAiPlugin.ViewerPlugin;
-using Ralvero.VALVARIO.KMLib.Ais;
+using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
+using EvlaTix.KMLib.Ais;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Learnings
+namespace EvlaTix.AbnormalDetectionAiPlugin.Learnings
 {
     /// <summary>
     /// Plain list with no key, so the same learning item may appear more than once.

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
+namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {
 	partial class EmptyPage
 	{

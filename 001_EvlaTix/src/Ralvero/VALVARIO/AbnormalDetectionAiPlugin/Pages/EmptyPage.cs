@@ -1,8 +1,8 @@
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Work;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
+namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {
 	/// <summary>
 	/// ステップ0

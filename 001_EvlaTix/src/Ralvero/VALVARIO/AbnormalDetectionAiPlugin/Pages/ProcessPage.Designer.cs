@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages {
+namespace EvlaTix.AbnormalDetectionAiPlugin.Pages {
     partial class ProcessPage {
         /// <summary> 
         /// 必要なデザイナー変数です。
@@ -28,7 +28,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages {
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ProcessPage));
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.panel1 = new System.Windows.Forms.Panel();
-            this.dgvProcess = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgvProcess = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.colUse = new Ralvero.Common.UI.DataGridViewCheckBoxExColumn();
             this.colBegin = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.colEnd = new System.Windows.Forms.DataGridViewTextBoxColumn();
@@ -44,7 +44,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages {
             this.panelEx1 = new Ralvero.Common.UI.PanelEx();
             this.linerPanel4 = new Ralvero.Common.UI.LinerPanel();
             this.lblProcess = new System.Windows.Forms.Label();
-            this.btnProcess = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnProcess = new EvlaTix.KMLib.Controls.KmButton();
             this.label1 = new System.Windows.Forms.Label();
             this.panel4 = new System.Windows.Forms.Panel();
             this.panel3 = new System.Windows.Forms.Panel();
@@ -150,7 +150,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages {
             this.dgvProcess.SortOption = dataGridViewSortOption1;
             this.dgvProcess.TabIndex = 11;
             this.dgvProcess.UseEditMenu = false;
-            this.dgvProcess.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Special;
+            this.dgvProcess.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Special;
             this.dgvProcess.CellValueChanged += new System.Windows.Forms.DataGridViewCellEventHandler(this.dgvProcess_CellValueChanged);
             this.dgvProcess.Validated += new System.EventHandler(this.ctl_CtlChange);
             // 

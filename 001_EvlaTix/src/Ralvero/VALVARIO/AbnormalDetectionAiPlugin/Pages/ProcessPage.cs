@@ -1,17 +1,17 @@
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.AbnormalDetectionAiPlugin.ViewerPlugin;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Linq.Expressions;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.AbnormalDetectionAiPlugin;
+using EvlaTix.AbnormalDetectionAiPlugin;
 using GalleVio;
 using GalleVio.AzureDb;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
+namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {
   internal partial class ProcessPage : LearningPageBase
   {

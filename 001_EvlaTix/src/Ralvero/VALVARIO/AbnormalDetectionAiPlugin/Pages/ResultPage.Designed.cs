@@ -1,6 +1,6 @@
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
+namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {
     partial class ResultPage
     {
@@ -36,24 +36,24 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
             this.panel8 = new System.Windows.Forms.Panel();
             this.panel10 = new System.Windows.Forms.Panel();
             this.pnlJudgeResultView = new Ralvero.Common.UI.LinerPanel();
-            this.matrixView = new Ralvero.VALVARIO.AbnormalDetectionAiPlugin.ConfusionMatrixView();
+            this.matrixView = new EvlaTix.AbnormalDetectionAiPlugin.ConfusionMatrixView();
             this.panelEx1 = new Ralvero.Common.UI.PanelEx();
             this.linerPanel4 = new Ralvero.Common.UI.LinerPanel();
-            this.btnWaveMatching = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnEvaluationValueShow = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnAbnormalThresholdReset = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnAbnormalThresholdSave = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnWaveMatching = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnEvaluationValueShow = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnAbnormalThresholdReset = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnAbnormalThresholdSave = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlInferenceEnabled = new Ralvero.Common.UI.LinerPanel();
             this.lblInstall = new System.Windows.Forms.Label();
             this.panel1 = new System.Windows.Forms.Panel();
-            this.chkInferenceEnabled = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkInferenceEnabled = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-            this.btnThresholdCalc = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnThresholdCalc = new EvlaTix.KMLib.Controls.KmButton();
             this.numAbnormalThreshold = new Ralvero.Common.UI.NumericBox();
             this.lbAbnormalThreshold = new System.Windows.Forms.Label();
-            this.kmSplitter1 = new Ralvero.VALVARIO.KMLib.Controls.KmSplitter();
+            this.kmSplitter1 = new EvlaTix.KMLib.Controls.KmSplitter();
             this.panel9 = new System.Windows.Forms.Panel();
-            this.itemGrid = new Ralvero.VALVARIO.AbnormalDetectionAiPlugin.LearningResultItemGrid();
+            this.itemGrid = new EvlaTix.AbnormalDetectionAiPlugin.LearningResultItemGrid();
             this.editor = new Ralvero.Common.UI.Editor(this.components);
             this.pnlErrorMsg = new System.Windows.Forms.Panel();
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
@@ -257,7 +257,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
             this.btnAbnormalThresholdReset.FillColor2 = System.Drawing.Color.Transparent;
             this.btnAbnormalThresholdReset.FlatAppearance.BorderSize = 0;
             this.linerPanel4.SetHorizontalDock(this.btnAbnormalThresholdReset, Ralvero.Common.UI.LinerPanelHorizontalDock.Right);
-            this.btnAbnormalThresholdReset.Image = global::Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Properties.Resources.Reset15;
+            this.btnAbnormalThresholdReset.Image = global::EvlaTix.AbnormalDetectionAiPlugin.Properties.Resources.Reset15;
             this.btnAbnormalThresholdReset.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
             this.btnAbnormalThresholdReset.Location = new System.Drawing.Point(290, 0);
             this.btnAbnormalThresholdReset.MinimumSize = new System.Drawing.Size(100, 0);
@@ -560,7 +560,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
         #endregion
         private System.Windows.Forms.Panel panel8;
         private Ralvero.Common.UI.LinerPanel pnlInferenceEnabled;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkInferenceEnabled;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkInferenceEnabled;
         private Ralvero.Common.UI.LinerPanel linerPanel1;
         /// <summary>
         /// Its Validated event calls editor.Update, so edits apply when focus leaves the box, not
@@ -568,8 +568,8 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
         /// </summary>
         private Ralvero.Common.UI.NumericBox numAbnormalThreshold;
         private System.Windows.Forms.Label lbAbnormalThreshold;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnAbnormalThresholdReset;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnAbnormalThresholdSave;
+        private EvlaTix.KMLib.Controls.KmButton btnAbnormalThresholdReset;
+        private EvlaTix.KMLib.Controls.KmButton btnAbnormalThresholdSave;
         private Ralvero.Common.UI.LinerPanel linerPanel4;
         private KmSplitter kmSplitter1;
         private System.Windows.Forms.Panel panel9;

@@ -5,14 +5,14 @@ using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.AbnormalDetectionAiPlugin.Results;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.Ai;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages {
+namespace EvlaTix.AbnormalDetectionAiPlugin.Pages {
 internal partial class ResultPage : ResultPageBase, IConfusionMatrixResult, IConfusionHistogramResult {
 	public override bool CanUseStep {
 		get { return true; }

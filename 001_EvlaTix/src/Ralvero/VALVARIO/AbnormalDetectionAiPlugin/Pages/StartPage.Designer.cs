@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
+namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {
     partial class StartPage
     {
@@ -31,17 +31,17 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.panel1 = new System.Windows.Forms.Panel();
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
-            this.btnTestOnly = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnOldResult = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnHighSamplingCsv = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnHighSampling = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnTestOnly = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnOldResult = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnHighSamplingCsv = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnHighSampling = new EvlaTix.KMLib.Controls.KmButton();
             this.panel8 = new System.Windows.Forms.Panel();
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
-            this.btnCsv = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnCsv = new EvlaTix.KMLib.Controls.KmButton();
             this.panel3 = new System.Windows.Forms.Panel();
-            this.btnMachineDiagnosis = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnMachineDiagnosis = new EvlaTix.KMLib.Controls.KmButton();
             this.panel6 = new System.Windows.Forms.Panel();
-            this.btnProcess = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnProcess = new EvlaTix.KMLib.Controls.KmButton();
             this.panel4 = new System.Windows.Forms.Panel();
             this.label2 = new System.Windows.Forms.Label();
             this.panel2 = new System.Windows.Forms.Panel();
@@ -482,18 +482,18 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
         private System.Windows.Forms.Panel panel4;
         private System.Windows.Forms.Panel panel5;
         private Ralvero.Common.UI.LinerPanel linerPanel2;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnOldResult;
+        private EvlaTix.KMLib.Controls.KmButton btnOldResult;
         private System.Windows.Forms.Panel panel3;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnCsv;
+        private EvlaTix.KMLib.Controls.KmButton btnCsv;
         private System.Windows.Forms.Panel panel6;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnProcess;
+        private EvlaTix.KMLib.Controls.KmButton btnProcess;
         private System.Windows.Forms.Label label2;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnTestOnly;
+        private EvlaTix.KMLib.Controls.KmButton btnTestOnly;
         private Ralvero.Common.UI.LinerPanel linerPanel3;
         private System.Windows.Forms.Panel panel8;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnMachineDiagnosis;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnHighSampling;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnHighSamplingCsv;
+        private EvlaTix.KMLib.Controls.KmButton btnMachineDiagnosis;
+        private EvlaTix.KMLib.Controls.KmButton btnHighSampling;
+        private EvlaTix.KMLib.Controls.KmButton btnHighSamplingCsv;
         private System.Windows.Forms.Panel panel9;
         private Ralvero.Common.UI.LinerPanel linerPanel4;
         private System.Windows.Forms.Panel panel14;

@@ -1,10 +1,10 @@
 using System;
-using Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Properties;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.AbnormalDetectionAiPlugin.Properties;
+using EvlaTix.KMLib.Controls;
 using GalleVio.Ai;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
+namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {
     /// <summary>
     /// 開始用のページです。
@@ -107,7 +107,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
 
         private static string ResStr(int no)
         {
-            return Ralvero.VALVARIO.AbnormalDetectionAiPlugin.ViewerPlugin.ResStr.Get("StartPage", no);
+            return EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin.ResStr.Get("StartPage", no);
         }
 
         private void btnMachineDiagnosis_Click(object sender, EventArgs e)

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
+namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {
 	partial class TrendTypesPage
 	{
@@ -35,7 +35,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
 			this.panel1 = new System.Windows.Forms.Panel();
 			this.label2 = new System.Windows.Forms.Label();
 			this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-			this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+			this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
 			this.colCheck = new Ralvero.Common.UI.DataGridViewCheckBoxExColumn();
 			this.lblName = new System.Windows.Forms.Label();
 			this.pnlMain.SuspendLayout();
@@ -139,7 +139,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
 			this.dgv.SortOption = dataGridViewSortOption1;
 			this.dgv.TabIndex = 11;
 			this.dgv.UseEditMenu = false;
-			this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.IXBERIA_Analysis;
+			this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.IXBERIA_Analysis;
 			this.dgv.CellClick += new System.Windows.Forms.DataGridViewCellEventHandler( this.dgv_CellClick );
 			// 
 			// colCheck
@@ -182,7 +182,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
 		private System.Windows.Forms.Panel panel1;
 		private System.Windows.Forms.Label label2;
 		private Common.UI.LinerPanel linerPanel1;
-		private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
+		private EvlaTix.KMLib.Controls.KmDataGridView dgv;
 		private Common.UI.DataGridViewCheckBoxExColumn colCheck;
 		private System.Windows.Forms.Label lblName;
 	}

@@ -1,16 +1,16 @@
-using Ralvero.VALVARIO.AbnormalDetectionAiPlugin.ViewerPlugin;
+using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using Ralvero.Common.Data;
 using GalleVio.Ai;
 using System;
 using System.Linq;
 using System.Windows.Forms;
 using System.Drawing;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Work;
 using Ralvero.Common.UI;
 
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Pages
+namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {
 	/// <summary>
 	/// ステップ1対象データ(処理ファイル)

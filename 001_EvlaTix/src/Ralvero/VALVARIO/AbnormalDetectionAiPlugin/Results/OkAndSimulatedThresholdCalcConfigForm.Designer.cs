@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results
+namespace EvlaTix.AbnormalDetectionAiPlugin.Results
 {
     partial class OkAndSimulatedThresholdCalcConfigForm
     {
@@ -17,8 +17,8 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results
         {
             this.components = new System.ComponentModel.Container();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(OkAndSimulatedThresholdCalcConfigForm));
-            this.btnOk = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnOk = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
             this.editor = new Ralvero.Common.UI.Editor(this.components);
             this.pnlItems = new System.Windows.Forms.Panel();
             this.pnlMenu.SuspendLayout();
@@ -109,8 +109,8 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results
             this.ResumeLayout(false);
         }
 
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnOk;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnCancel;
+        private EvlaTix.KMLib.Controls.KmButton btnOk;
+        private EvlaTix.KMLib.Controls.KmButton btnCancel;
         private Ralvero.Common.UI.Editor editor;
         private System.Windows.Forms.Panel pnlItems;
     }

@@ -3,13 +3,13 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.Ai;
 using GalleVio.AiAlarms;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results
+namespace EvlaTix.AbnormalDetectionAiPlugin.Results
 {
     public partial class OkAndSimulatedThresholdCalcConfigForm : KmDialogBase
     {
@@ -90,7 +90,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results
 
         static string ResStr(int no)
         {
-            return Ralvero.VALVARIO.AbnormalDetectionAiPlugin.ViewerPlugin.ResStr.Get("OkAndSimulatedThresholdCalcConfigForm", no);
+            return EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin.ResStr.Get("OkAndSimulatedThresholdCalcConfigForm", no);
         }
     }
 }

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results
+namespace EvlaTix.AbnormalDetectionAiPlugin.Results
 {
     partial class OkAndSimulatedThresholdCalcItemConfigEditor
     {
@@ -21,7 +21,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results
             this.lblChangeLevel = new System.Windows.Forms.Label();
             this.panel2 = new System.Windows.Forms.Panel();
             this.trackChangeLevel = new Ralvero.Common.UI.MultiTrackBar();
-            this.chkUse = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkUse = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.panel1 = new System.Windows.Forms.Panel();
             this.linerPanel1.SuspendLayout();
             this.SuspendLayout();
@@ -139,7 +139,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results
         private Ralvero.Common.UI.LinerPanel linerPanel1;
         private System.Windows.Forms.Panel panel1;
         private Ralvero.Common.UI.MultiTrackBar trackChangeLevel;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkUse;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkUse;
         private System.Windows.Forms.Label lblChangeLevel;
         private System.Windows.Forms.Panel panel2;
     }

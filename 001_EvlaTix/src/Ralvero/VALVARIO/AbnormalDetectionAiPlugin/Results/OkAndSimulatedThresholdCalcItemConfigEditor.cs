@@ -2,8 +2,8 @@ using System;
 using System.Linq;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.Ai;
 using GalleVio.AiAlarms;
 using DockStyle = System.Windows.Forms.DockStyle;
@@ -11,7 +11,7 @@ using Label = System.Windows.Forms.Label;
 using Panel = System.Windows.Forms.Panel;
 using UserControl = System.Windows.Forms.UserControl;
 
-namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results
+namespace EvlaTix.AbnormalDetectionAiPlugin.Results
 {
     public partial class OkAndSimulatedThresholdCalcItemConfigEditor : UserControl
     {
@@ -92,7 +92,7 @@ namespace Ralvero.VALVARIO.AbnormalDetectionAiPlugin.Results
 
         static string ResStr(int no)
         {
-            return Ralvero.VALVARIO.AbnormalDetectionAiPlugin.ViewerPlugin.ResStr.Get("OkAndSimulatedThresholdCalcItemConfigEditor", no);
+            return EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin.ResStr.Get("OkAndSimulatedThresholdCalcItemConfigEditor", no);
         }
     }
 }

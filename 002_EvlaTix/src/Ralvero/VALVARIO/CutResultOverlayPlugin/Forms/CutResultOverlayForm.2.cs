@@ -3,23 +3,23 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib.Management;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Entity;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMCutV.Controls.CutViewControlCommon;
+using EvlaTix.KMLib.Management;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Entity;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMCutV.Controls.CutViewControlCommon;
 using Steema.TeeChart;
 using Steema.TeeChart.Drawing;
 using Ralvero.Common.UI;
 
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMME;
+using EvlaTix.KMME;
 using System.Collections.Concurrent;
 
 
-namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
+namespace EvlaTix.CutResultOverlayPlugin.Forms
 {
     /// <summary>
     /// 工程データ重ね合わせ画面
@@ -35,13 +35,13 @@ namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
             Ralvero.Common.UI.DataGridViewMouseOverCellStyle dataGridViewMouseOverCellStyle3 = new Ralvero.Common.UI.DataGridViewMouseOverCellStyle();
             Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption2 = new Ralvero.Common.UI.DataGridViewSortOption();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(CutResultOverlayForm));
-            this.splitMain = new Ralvero.VALVARIO.KMLib.Controls.KmSplitContainer();
+            this.splitMain = new EvlaTix.KMLib.Controls.KmSplitContainer();
             this.panel3 = new System.Windows.Forms.Panel();
             this.panelEx1 = new Ralvero.Common.UI.PanelEx();
             this.graph = new Ralvero.Common.UI.TChartEx();
             this.legendView = new Ralvero.Common.UI.LegendView();
             this.panelEx2 = new Ralvero.Common.UI.LinerPanel();
-            this.btnGraphConfig = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnGraphConfig = new EvlaTix.KMLib.Controls.KmButton();
             this.linerPanelSeparator3 = new Ralvero.Common.UI.LinerPanelSeparator();
             this.cboLogNo = new System.Windows.Forms.ComboBox();
             this.lblLogNo = new System.Windows.Forms.Label();
@@ -52,34 +52,34 @@ namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
             this.cboValue = new System.Windows.Forms.ComboBox();
             this.label1 = new System.Windows.Forms.Label();
             this.pnlPrgView = new System.Windows.Forms.Panel();
-            this.ctrlPrgView = new Ralvero.VALVARIO.KMV.Controls.PrgCodeViewCtrl();
-            this.kmSplitter1 = new Ralvero.VALVARIO.KMLib.Controls.KmSplitter();
+            this.ctrlPrgView = new EvlaTix.KMV.Controls.PrgCodeViewCtrl();
+            this.kmSplitter1 = new EvlaTix.KMLib.Controls.KmSplitter();
             this.panel1 = new System.Windows.Forms.Panel();
             this.graphTimeValue = new Ralvero.Common.UI.TChartEx();
             this.caption1 = new Ralvero.Common.UI.Caption();
-            this.btnExcelOut = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnRefreshGraph = new Ralvero.VALVARIO.KMLib.Controls.PrimaryButton();
+            this.btnExcelOut = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnRefreshGraph = new EvlaTix.KMLib.Controls.PrimaryButton();
             this.panel5 = new System.Windows.Forms.Panel();
             this.pnlSelectProcess = new System.Windows.Forms.Panel();
             this.linerPanel7 = new Ralvero.Common.UI.LinerPanel();
-            this.btnProcessList = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnProcessList = new EvlaTix.KMLib.Controls.KmButton();
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
             this.lblProcess = new System.Windows.Forms.Label();
             this.caption3 = new Ralvero.Common.UI.Caption();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.dtpEnd = new System.Windows.Forms.DateTimePicker();
             this.linerPanel8 = new Ralvero.Common.UI.LinerPanel();
-            this.picDate = new Ralvero.VALVARIO.KMLib.Controls.KmPictureBox();
+            this.picDate = new EvlaTix.KMLib.Controls.KmPictureBox();
             this.linerPanel6 = new Ralvero.Common.UI.LinerPanel();
             this.dtpStart = new System.Windows.Forms.DateTimePicker();
             this.caption4 = new Ralvero.Common.UI.Caption();
             this.pnlHighSamplingConfig = new System.Windows.Forms.Panel();
             this.linerPanel10 = new Ralvero.Common.UI.LinerPanel();
-            this.btnHighSamplingSelect = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnHighSamplingSelect = new EvlaTix.KMLib.Controls.KmButton();
             this.lblHighSamplingName = new System.Windows.Forms.Label();
             this.caption6 = new Ralvero.Common.UI.Caption();
             this.linerPanel5 = new Ralvero.Common.UI.LinerPanel();
-            this.btnSelectMcs = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnSelectMcs = new EvlaTix.KMLib.Controls.KmButton();
             this.lblMc = new System.Windows.Forms.Label();
             this.caption2 = new Ralvero.Common.UI.Caption();
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
@@ -89,10 +89,10 @@ namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
             this.linerPanel4 = new Ralvero.Common.UI.LinerPanel();
             this.dataGridViewTextBoxColumn1 = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.dataGridViewTextBoxColumn2 = new System.Windows.Forms.DataGridViewTextBoxColumn();
-            this.outputShortcutFileCtrl1 = new Ralvero.VALVARIO.KMLib.Controls.OutputShortcutFileCtrl();
-            this.btnShowCutPathGraph = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.outputShortcutFileCtrl1 = new EvlaTix.KMLib.Controls.OutputShortcutFileCtrl();
+            this.btnShowCutPathGraph = new EvlaTix.KMLib.Controls.KmButton();
             this.panel2 = new System.Windows.Forms.Panel();
-            this.dgvProcessEnd = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgvProcessEnd = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmProcessCheck = new Ralvero.Common.UI.DataGridViewCheckBoxExColumn();
             this.clmProcessStart = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmProcessEnd = new System.Windows.Forms.DataGridViewTextBoxColumn();
@@ -103,7 +103,7 @@ namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
             this.linerPanel12 = new Ralvero.Common.UI.LinerPanel();
             this.panelEx4 = new Ralvero.Common.UI.PanelEx();
             this.linerPanel11 = new Ralvero.Common.UI.LinerPanel();
-            this.btnGetProcessEnd = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnGetProcessEnd = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlConfig.SuspendLayout();
             this.pnlTool.SuspendLayout();
             this.pnlMain.SuspendLayout();
@@ -1018,7 +1018,7 @@ namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
             this.btnExcelOut.EnabledImage = null;
             this.btnExcelOut.FillColor = System.Drawing.Color.Transparent;
             this.btnExcelOut.FillColor2 = System.Drawing.Color.Transparent;
-            this.btnExcelOut.Image = global::Ralvero.VALVARIO.CutResultOverlayPlugin.Properties.Resources.Excel20;
+            this.btnExcelOut.Image = global::EvlaTix.CutResultOverlayPlugin.Properties.Resources.Excel20;
             this.btnExcelOut.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
             this.btnExcelOut.Location = new System.Drawing.Point(2, 2);
             this.btnExcelOut.Name = "btnExcelOut";
@@ -1038,7 +1038,7 @@ namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
             this.btnRefreshGraph.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch;
             this.btnRefreshGraph.Font = new System.Drawing.Font("Meiryo UI", 12F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.linerPanel4.SetHorizontalDock(this.btnRefreshGraph, Ralvero.Common.UI.LinerPanelHorizontalDock.Center);
-            this.btnRefreshGraph.Image = global::Ralvero.VALVARIO.CutResultOverlayPlugin.Properties.Resources.Graph24;
+            this.btnRefreshGraph.Image = global::EvlaTix.CutResultOverlayPlugin.Properties.Resources.Graph24;
             this.btnRefreshGraph.Location = new System.Drawing.Point(90, 5);
             this.btnRefreshGraph.Name = "btnRefreshGraph";
             this.btnRefreshGraph.Size = new System.Drawing.Size(170, 50);
@@ -1224,7 +1224,7 @@ namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
             // 
             this.picDate.DarkModeImageInvert = true;
             this.linerPanel8.SetHorizontalDock(this.picDate, Ralvero.Common.UI.LinerPanelHorizontalDock.Center);
-            this.picDate.Image = global::Ralvero.VALVARIO.CutResultOverlayPlugin.Properties.Resources.ArrowBottom14B;
+            this.picDate.Image = global::EvlaTix.CutResultOverlayPlugin.Properties.Resources.ArrowBottom14B;
             this.picDate.Location = new System.Drawing.Point(156, 0);
             this.picDate.Margin = new System.Windows.Forms.Padding(0);
             this.picDate.Name = "picDate";
@@ -1594,7 +1594,7 @@ namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
             this.dgvProcessEnd.SortOption = dataGridViewSortOption2;
             this.dgvProcessEnd.TabIndex = 19;
             this.dgvProcessEnd.UseEditMenu = false;
-            this.dgvProcessEnd.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.ExcelLike;
+            this.dgvProcessEnd.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.ExcelLike;
             this.dgvProcessEnd.MouseDoubleClick += new System.Windows.Forms.MouseEventHandler(this.dgvProcessEnd_MouseDoubleClick);
             // 
             // clmProcessCheck

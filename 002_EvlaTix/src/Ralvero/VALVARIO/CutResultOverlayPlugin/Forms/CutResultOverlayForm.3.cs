@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using System.Drawing.Printing;
 
-using KM = Ralvero.VALVARIO.KMV;
+using KM = EvlaTix.KMV;
 using Steema.TeeChart;
 using Steema.TeeChart.Styles;
 using Steema.TeeChart.Tools;
@@ -12,16 +12,16 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using DateTimeMixIn = Ralvero.Common.Data.DateTimeMixIn;
 
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Enums;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Tools = Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Mc;
+using Tools = EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMLib.Work;
 
 using GalleVio;
 
-namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
+namespace EvlaTix.CutResultOverlayPlugin.Forms
 {
     public sealed partial class CutResultOverlayForm : MdiChildFormBase
     {

@@ -17,19 +17,19 @@ using System.Windows.Forms;
 
 using Ralvero.Common.UI;
 
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 
-using Ralvero.VALVARIO.KMLib.Forms;
+using EvlaTix.KMLib.Forms;
 
-using Ralvero.VALVARIO.KMV;
+using EvlaTix.KMV;
 
 using Ralvero.Common.Data;
 
 using Ralvero.Common.Data.EPPlus;
 
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib.Work;
 
 using GalleVio;
 
@@ -67,7 +67,7 @@ using Excel = OfficeOpenXml.ExcelPackage;
 
 
 
-namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Forms
+namespace EvlaTix.CutResultOverlayPlugin.Forms
 
 {
     public sealed partial class CutResultOverlayForm : MdiChildFormBase

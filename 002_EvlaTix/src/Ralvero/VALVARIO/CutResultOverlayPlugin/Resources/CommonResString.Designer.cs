@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Resources {
+namespace EvlaTix.CutResultOverlayPlugin.Resources {
     /// <summary>
     ///   検索対象の文字列を、厳密に型指定されたリソース クラスなどを使用して検索します。
     /// </summary>
@@ -26,7 +26,7 @@ namespace Ralvero.VALVARIO.CutResultOverlayPlugin.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.CutResultOverlayPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.CutResultOverlayPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

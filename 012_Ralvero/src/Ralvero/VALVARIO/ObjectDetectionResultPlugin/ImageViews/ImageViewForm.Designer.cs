@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin.ImageViews
+namespace EvlaTix.ObjectDetectionResultPlugin.ImageViews
 {
     partial class ImageViewForm
     {
@@ -30,17 +30,17 @@ namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin.ImageViews
         {
             this.components = new System.ComponentModel.Container();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ImageViewForm));
-            this.mcSelectCtrl = new Ralvero.VALVARIO.KMV.Controls.CheckableMcSelectCtrl();
-            this.checkablePanel1 = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
-            this.kmImageFileWrite = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.mcSelectCtrl = new EvlaTix.KMV.Controls.CheckableMcSelectCtrl();
+            this.checkablePanel1 = new EvlaTix.KMV.Controls.CheckablePanel();
+            this.kmImageFileWrite = new EvlaTix.KMLib.Controls.KmButton();
             this.panel1 = new System.Windows.Forms.Panel();
-            this.rdoResultImage = new Ralvero.VALVARIO.KMLib.Controls.KmRadioButton();
-            this.rdoRawImage = new Ralvero.VALVARIO.KMLib.Controls.KmRadioButton();
-            this.checkablePanel2 = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
+            this.rdoResultImage = new EvlaTix.KMLib.Controls.KmRadioButton();
+            this.rdoRawImage = new EvlaTix.KMLib.Controls.KmRadioButton();
+            this.checkablePanel2 = new EvlaTix.KMV.Controls.CheckablePanel();
             this.lblInfo = new System.Windows.Forms.Label();
             this.imageView = new Ralvero.Common.UI.ImageView();
             this.editor = new Ralvero.Common.UI.Editor(this.components);
-            this.checkablePanel3 = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
+            this.checkablePanel3 = new EvlaTix.KMV.Controls.CheckablePanel();
             this.lblDate = new System.Windows.Forms.Label();
             this.pnlConfig.SuspendLayout();
             this.pnlMain.SuspendLayout();

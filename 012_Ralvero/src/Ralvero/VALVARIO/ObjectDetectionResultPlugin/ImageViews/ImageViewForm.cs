@@ -1,22 +1,22 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMCommon.Objects;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Controls.DgvCustom;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.Objects;
-using Ralvero.VALVARIO.KMLib.ObjectDetections;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMCommon.Objects;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Controls.DgvCustom;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Objects;
+using EvlaTix.KMLib.ObjectDetections;
+using EvlaTix.KMV.Controls;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMLib;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using System.Drawing;
 
-namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin.ImageViews
+namespace EvlaTix.ObjectDetectionResultPlugin.ImageViews
 {
     internal partial class ImageViewForm : MdiChildFormBase
     {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin.Properties
+namespace EvlaTix.ObjectDetectionResultPlugin.Properties
 {
     /// <summary>
     ///   A strongly-typed resource class, for looking up localized strings, etc.
@@ -32,7 +32,7 @@ namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin.Properties
             {
                 if ((resourceMan == null))
                 {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.ObjectDetectionResultPlugin.Properties.Resources", typeof(Resources).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.ObjectDetectionResultPlugin.Properties.Resources", typeof(Resources).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin.Resources {
+namespace EvlaTix.ObjectDetectionResultPlugin.Resources {
     /// <summary>
     ///   指定したカルチャなどに対してローカライズされた文字列などを検索する、厳密に型指定されたリソース クラス。
     /// </summary>
@@ -26,7 +26,7 @@ namespace Ralvero.VALVARIO.ObjectDetectionResultPlugin.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.ObjectDetectionResultPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.ObjectDetectionResultPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ProgramEvaluationPlugin.Resources {
+namespace EvlaTix.ProgramEvaluationPlugin.Resources {
     /// <summary>
     ///   A strongly-typed resource class, for looking up localized strings, etc.
     /// </summary>
@@ -26,7 +26,7 @@ namespace Ralvero.VALVARIO.ProgramEvaluationPlugin.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.ProgramEvaluationPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.ProgramEvaluationPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

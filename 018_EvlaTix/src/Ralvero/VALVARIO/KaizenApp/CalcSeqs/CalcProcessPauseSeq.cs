@@ -1,9 +1,9 @@
-using Ralvero.VALVARIO.KaizenApp.Dialogs;
-using Ralvero.VALVARIO.KaizenApp.Graph2;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.KaizenApps;
-using Ralvero.VALVARIO.KMVL.KaizenApps;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KaizenApp.Dialogs;
+using EvlaTix.KaizenApp.Graph2;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.KaizenApps;
+using EvlaTix.KMVL.KaizenApps;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb.Plugin;
 using GalleVio.AzureDb.SearchConditions;
@@ -15,7 +15,7 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KaizenApp.CalcSeqs
+namespace EvlaTix.KaizenApp.CalcSeqs
 {
     public static class CalcProcessPauseSeq
     {

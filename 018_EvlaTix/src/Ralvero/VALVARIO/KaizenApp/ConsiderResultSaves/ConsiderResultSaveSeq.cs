@@ -2,21 +2,21 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KaizenApp.Dialogs;
-using Ralvero.VALVARIO.KaizenApp.Graph2;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.KaizenApps;
-using Ralvero.VALVARIO.KMVL.MachineInfos;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KaizenApp.Dialogs;
+using EvlaTix.KaizenApp.Graph2;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.KaizenApps;
+using EvlaTix.KMVL.MachineInfos;
+using EvlaTix.ViewerPluginBase;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.KaizenApps;
-using Ralvero.VALVARIO.KMLib.MachineInfos;
-using Ralvero.VALVARIO.KMVL;
+using EvlaTix.KMLib.MachineInfos;
+using EvlaTix.KMVL;
 
-namespace Ralvero.VALVARIO.KaizenApp.ConsiderResultSaves
+namespace EvlaTix.KaizenApp.ConsiderResultSaves
 {
     class ConsiderResultSaveSeq
     {

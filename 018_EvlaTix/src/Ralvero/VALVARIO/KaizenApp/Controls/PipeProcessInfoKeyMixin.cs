@@ -1,8 +1,8 @@
 using GalleVio;
 using System;
-using Ralvero.VALVARIO.KMVL.KaizenApps;
+using EvlaTix.KMVL.KaizenApps;
 
-namespace Ralvero.VALVARIO.KaizenApp.Controls
+namespace EvlaTix.KaizenApp.Controls
 {
     internal static class PipeProcessInfoKeyMixin
     {

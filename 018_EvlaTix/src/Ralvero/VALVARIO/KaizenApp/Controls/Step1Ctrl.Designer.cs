@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KaizenApp.Controls
+namespace EvlaTix.KaizenApp.Controls
 {
     partial class Step1Ctrl
     {
@@ -29,7 +29,7 @@ namespace Ralvero.VALVARIO.KaizenApp.Controls
         private void InitializeComponent()
         {
             this.panel1 = new System.Windows.Forms.Panel();
-            this.mcView = new Ralvero.VALVARIO.KMLib.Controls.SelectMcView();
+            this.mcView = new EvlaTix.KMLib.Controls.SelectMcView();
             this.caption1 = new Ralvero.Common.UI.Caption();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.dtpEnd = new System.Windows.Forms.DateTimePicker();
@@ -169,7 +169,7 @@ namespace Ralvero.VALVARIO.KaizenApp.Controls
         private System.Windows.Forms.DateTimePicker dtpMonth;
         private System.Windows.Forms.Label label1;
         private Ralvero.Common.UI.Caption caption1;
-        private Ralvero.VALVARIO.KMLib.Controls.SelectMcView mcView;
+        private EvlaTix.KMLib.Controls.SelectMcView mcView;
         private System.Windows.Forms.DateTimePicker dtpEnd;
         private System.Windows.Forms.Label label2;
     }

@@ -4,13 +4,13 @@ using System.Windows.Forms;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KaizenApp.ShareConfig;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMVL.KaizenApps;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KaizenApp.ShareConfig;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.KaizenApps;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.KaizenApp.Controls
+namespace EvlaTix.KaizenApp.Controls
 {
     internal partial class Step1Ctrl : StepCtrlBase
     {

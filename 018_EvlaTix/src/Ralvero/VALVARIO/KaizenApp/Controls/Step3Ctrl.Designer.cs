@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KaizenApp.Controls
+namespace EvlaTix.KaizenApp.Controls
 {
   partial class Step3Ctrl
   {
@@ -21,11 +21,11 @@ namespace Ralvero.VALVARIO.KaizenApp.Controls
       Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption1 = new Ralvero.Common.UI.DataGridViewSortOption();
       this.tableLayoutPanel2 = new System.Windows.Forms.TableLayoutPanel();
       this.pnlDataMain = new System.Windows.Forms.Panel();
-      this.splitter = new Ralvero.VALVARIO.KMLib.Controls.KmSplitter();
+      this.splitter = new EvlaTix.KMLib.Controls.KmSplitter();
       this.pnlGraph = new System.Windows.Forms.Panel();
       this.Graph = new Ralvero.Common.UI.TChartEx();
       this.legendView = new Ralvero.Common.UI.LegendView();
-      this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+      this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
       this.clmItem = new System.Windows.Forms.DataGridViewTextBoxColumn();
       this.clmValue = new Ralvero.Common.UI.DataGridViewHBarChartColumn();
       this.clmValue2 = new Ralvero.Common.UI.DataGridViewHBarChartColumn();
@@ -40,10 +40,10 @@ namespace Ralvero.VALVARIO.KaizenApp.Controls
       this.tblMenu = new System.Windows.Forms.TableLayoutPanel();
       this.panel2 = new System.Windows.Forms.Panel();
       this.elementHost2 = new Ralvero.Common.UI.ElementHostEx();
-      this.menuButtonsImproveStopTime = new Ralvero.VALVARIO.KMLib.MenuButtonsPanel();
+      this.menuButtonsImproveStopTime = new EvlaTix.KMLib.MenuButtonsPanel();
       this.panel1 = new System.Windows.Forms.Panel();
       this.elementHost1 = new Ralvero.Common.UI.ElementHostEx();
-      this.menuButtonsImproveLoad = new Ralvero.VALVARIO.KMLib.MenuButtonsPanel();
+      this.menuButtonsImproveLoad = new EvlaTix.KMLib.MenuButtonsPanel();
       this.tableLayoutPanel2.SuspendLayout();
       this.pnlDataMain.SuspendLayout();
       this.pnlGraph.SuspendLayout();
@@ -451,7 +451,7 @@ namespace Ralvero.VALVARIO.KaizenApp.Controls
       this.dgv.SortOption = dataGridViewSortOption1;
       this.dgv.TabIndex = 0;
       this.dgv.UseEditMenu = false;
-      this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Flat;
+      this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Flat;
       // 
       // clmItem
       // 
@@ -650,7 +650,7 @@ namespace Ralvero.VALVARIO.KaizenApp.Controls
     }
 
     private System.Windows.Forms.TableLayoutPanel tblMenu;
-    private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
+    private EvlaTix.KMLib.Controls.KmDataGridView dgv;
     private System.Windows.Forms.Panel panel2;
     private System.Windows.Forms.Panel panel1;
     private System.Windows.Forms.Label lblLeftHeader2;
@@ -658,9 +658,9 @@ namespace Ralvero.VALVARIO.KaizenApp.Controls
     private System.Windows.Forms.Panel pnlLeftTop;
     private System.Windows.Forms.Panel pnlRightTop;
     private Ralvero.Common.UI.ElementHostEx elementHost1;
-    private Ralvero.VALVARIO.KMLib.MenuButtonsPanel menuButtonsImproveLoad;
+    private EvlaTix.KMLib.MenuButtonsPanel menuButtonsImproveLoad;
     private Ralvero.Common.UI.ElementHostEx elementHost2;
-    private Ralvero.VALVARIO.KMLib.MenuButtonsPanel menuButtonsImproveStopTime;
+    private EvlaTix.KMLib.MenuButtonsPanel menuButtonsImproveStopTime;
     private Ralvero.Common.UI.LinerPanel linerPanel2;
     private System.Windows.Forms.Label label1;
     private Ralvero.Common.UI.LinerPanel linerPanel1;
@@ -672,7 +672,7 @@ namespace Ralvero.VALVARIO.KaizenApp.Controls
     private System.Windows.Forms.Panel pnlDataMain;
     private System.Windows.Forms.Panel pnlGraph;
     private Ralvero.Common.UI.TChartEx Graph;
-    private Ralvero.VALVARIO.KMLib.Controls.KmSplitter splitter;
+    private EvlaTix.KMLib.Controls.KmSplitter splitter;
     private Ralvero.Common.UI.LegendView legendView;
   }
 }

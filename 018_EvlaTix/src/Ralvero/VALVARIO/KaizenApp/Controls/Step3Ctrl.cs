@@ -7,19 +7,19 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMVL.API;
-using Ralvero.VALVARIO.KMVL.KaizenApps;
-using Ralvero.VALVARIO.KaizenApp;
-using Ralvero.VALVARIO.KaizenApp.Controls;
-using Ralvero.VALVARIO.KaizenApp.FilterController;
-using Ralvero.VALVARIO.KaizenApp.Model;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.API;
+using EvlaTix.KMVL.KaizenApps;
+using EvlaTix.KaizenApp;
+using EvlaTix.KaizenApp.Controls;
+using EvlaTix.KaizenApp.FilterController;
+using EvlaTix.KaizenApp.Model;
 using GalleVio;
 using GalleVio.KaizenApps;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.KaizenApp.Controls
+namespace EvlaTix.KaizenApp.Controls
 {
   internal partial class Step3Ctrl : StepCtrlBase
   {

@@ -17,16 +17,16 @@ using static Ralvero.Common.Data.ColorMixIn;
 using static Ralvero.Common.UI.ComboBoxMixIn;
 using static Ralvero.Common.UI.DataGridViewMixIn;
 using static Ralvero.Common.UI.DataGridViewCellMixIn;
-using static Ralvero.VALVARIO.KaizenApp.Controls.Step3Funcs;
-using static Ralvero.VALVARIO.KaizenApp.Controls.StepCtrlBase;
-using static Ralvero.VALVARIO.KaizenApp.Enums.KaizenFuncType;
-using static Ralvero.VALVARIO.KMLib.Controls.Gui;
-using static Ralvero.VALVARIO.KMVL.KaizenApps.GraphDataTypeMixin;
+using static EvlaTix.KaizenApp.Controls.Step3Funcs;
+using static EvlaTix.KaizenApp.Controls.StepCtrlBase;
+using static EvlaTix.KaizenApp.Enums.KaizenFuncType;
+using static EvlaTix.KMLib.Controls.Gui;
+using static EvlaTix.KMVL.KaizenApps.GraphDataTypeMixin;
 using static GalleVio.Enums.AccountAttributeTypeMixin;
 using static ViewerPlugin.ResStr;
-using static Ralvero.VALVARIO.ViewerPluginBase.Program;
+using static EvlaTix.ViewerPluginBase.Program;
 
-namespace Ralvero.VALVARIO.KaizenApp.Controls
+namespace EvlaTix.KaizenApp.Controls
 {
     internal partial class Step3WelderAlarmCtrl : StepCtrlBase
     {

@@ -6,14 +6,14 @@ using System.Drawing;
 using Ralvero.Common.Data;
 using Ralvero.FW;
 using Ralvero.FW.CmnCtrl;
-using Ralvero.VALVARIO.KMVL.KaizenApp.Controls;
-using Ralvero.VALVARIO.KMVL.KaizenApp.Data;
-using Ralvero.VALVARIO.KMVL.KaizenApp.DataModel;
-using Ralvero.VALVARIO.KMVL.KaizenApps;
-using Ralvero.VALVARIO.KPA.KaizenApp.Controls;
-using Ralvero.VALVARIO.KPA.KaizenApp.Data;
-using Ralvero.VALVARIO.KPA.KaizenApp.DataModel;
-using Ralvero.VALVARIO.KPA.KaizenApp.Properties;
+using EvlaTix.KMVL.KaizenApp.Controls;
+using EvlaTix.KMVL.KaizenApp.Data;
+using EvlaTix.KMVL.KaizenApp.DataModel;
+using EvlaTix.KMVL.KaizenApps;
+using EvlaTix.KPA.KaizenApp.Controls;
+using EvlaTix.KPA.KaizenApp.Data;
+using EvlaTix.KPA.KaizenApp.DataModel;
+using EvlaTix.KPA.KaizenApp.Properties;
 using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.Client.Data;
 using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.Client.Exchange;
 using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.Client.Graph;
@@ -28,7 +28,7 @@ using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.KOM_MICS_ViewerLib.GraphObjectExc
 using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.KOM_MICS_ViewerLib.Viewer.ModelGroupInfo;
 #endif
 
-namespace Ralvero.VALVARIO.KaizenApp.Controls
+namespace EvlaTix.KaizenApp.Controls
 {
     public static class StopSortTypeMixIn
     {

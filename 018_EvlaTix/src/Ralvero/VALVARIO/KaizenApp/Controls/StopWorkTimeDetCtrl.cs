@@ -5,8 +5,8 @@ using System.Windows.Forms;
 using Steema.TeeChart.Tools;
 using Steema.TeeChart.Styles;
 using GalleVio.AzureDb;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
@@ -17,13 +17,13 @@ using OfficeOpenXml.FormulaParsing.Excel.Functions;
 using OfficeOpenXml.Style;
 using OfficeOpenXml.Table;
 using ViewerPlugin;
-using static Ralvero.VALVARIO.KaizenApp.Seq;
-using static Ralvero.VALVARIO.KaizenApp.Enums;
-using static Ralvero.VALVARIO.KaizenApp.LogicOut;
-using static Ralvero.VALVARIO.KaizenApp.WorkerLink;
-using static Ralvero.VALVARIO.KaizenApp.CalcSeqs.CalcProcessStop;
+using static EvlaTix.KaizenApp.Seq;
+using static EvlaTix.KaizenApp.Enums;
+using static EvlaTix.KaizenApp.LogicOut;
+using static EvlaTix.KaizenApp.WorkerLink;
+using static EvlaTix.KaizenApp.CalcSeqs.CalcProcessStop;
 
-namespace Ralvero.VALVARIO.KaizenApp.Controls
+namespace EvlaTix.KaizenApp.Controls
 {
     internal class StopWorkTimeDetCtrl : StepCtrlBase
     {

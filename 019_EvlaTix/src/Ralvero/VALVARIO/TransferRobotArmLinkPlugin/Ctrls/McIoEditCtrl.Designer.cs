@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls
+namespace EvlaTix.TransferRobotArmLinkPlugin.Ctrls
 {
     partial class McIoEditCtrl
     {

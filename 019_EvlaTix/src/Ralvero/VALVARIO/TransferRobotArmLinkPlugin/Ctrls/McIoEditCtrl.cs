@@ -1,9 +1,9 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.SqlServerModel;
 using System;
@@ -13,7 +13,7 @@ using System.Linq;
 using System.Windows.Forms;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls
+namespace EvlaTix.TransferRobotArmLinkPlugin.Ctrls
 {
     /// <summary>
     ///  シグナルIO編集コントロール

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls
+namespace EvlaTix.TransferRobotArmLinkPlugin.Ctrls
 {
     partial class McIoListCtrl
     {
@@ -35,11 +35,11 @@ namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls
             System.Windows.Forms.DataGridViewCellStyle dataGridViewCellStyle1 = new System.Windows.Forms.DataGridViewCellStyle();
             System.Windows.Forms.DataGridViewCellStyle dataGridViewCellStyle2 = new System.Windows.Forms.DataGridViewCellStyle();
             this.pnlEdit = new Ralvero.Common.UI.LinerPanel();
-            this.btnDel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnDel = new EvlaTix.KMLib.Controls.KmButton();
             this.panel1 = new System.Windows.Forms.Panel();
-            this.btnAdd = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnAdd = new EvlaTix.KMLib.Controls.KmButton();
             this.editor = new Ralvero.Common.UI.Editor(this.components);
-            this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmName = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmDir = new System.Windows.Forms.DataGridViewComboBoxColumn();
             this.clmRobotIoType = new System.Windows.Forms.DataGridViewComboBoxColumn();
@@ -179,7 +179,7 @@ namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls
             this.dgv.SortOption = dataGridViewSortOption2;
             this.dgv.TabIndex = 0;
             this.dgv.UseEditMenu = false;
-            this.dgv.VisualStyle = global::Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Area;
+            this.dgv.VisualStyle = global::EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Area;
             this.dgv.CellContentClick += new global::System.Windows.Forms.DataGridViewCellEventHandler(this.dgv_CellContentClick);
             this.dgv.CellPainting += new global::System.Windows.Forms.DataGridViewCellPaintingEventHandler(this.dgv_CellPainting);
             this.dgv.CellValidated += new global::System.Windows.Forms.DataGridViewCellEventHandler(this.dgv_CellValidated);
@@ -294,11 +294,11 @@ namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls
 
         #endregion
 
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgv;
         private Ralvero.Common.UI.LinerPanel pnlEdit;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnDel;
+        private EvlaTix.KMLib.Controls.KmButton btnDel;
         private System.Windows.Forms.Panel panel1;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnAdd;
+        private EvlaTix.KMLib.Controls.KmButton btnAdd;
         private Ralvero.Common.UI.Editor editor;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmName;
         private System.Windows.Forms.DataGridViewComboBoxColumn clmDir;

@@ -7,12 +7,12 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.TransferRobotArmLinkPlugin.Ctrls;
+namespace EvlaTix.TransferRobotArmLinkPlugin.Ctrls;
 
 
 /// <summary>I/O一覧のコントロール</summary>

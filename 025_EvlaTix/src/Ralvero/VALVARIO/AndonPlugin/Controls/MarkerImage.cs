@@ -6,10 +6,10 @@ using GalleVio;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.AndonPlugin.Controls
+namespace EvlaTix.AndonPlugin.Controls
 {
     /// <summary>
     /// Renders one map marker PNG for a machine into the temp folder at construction and reuses it

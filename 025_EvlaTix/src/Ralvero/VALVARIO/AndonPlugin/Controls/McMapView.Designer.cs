@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AndonPlugin.Controls {
+namespace EvlaTix.AndonPlugin.Controls {
     partial class McMapView {
         /// <summary>
         /// 必要なデザイナー変数です。
@@ -24,8 +24,8 @@ namespace Ralvero.VALVARIO.AndonPlugin.Controls {
         /// </summary>
         private void InitializeComponent() {
             this.components = new System.ComponentModel.Container();
-            this.map = new Ralvero.VALVARIO.KMLib.Controls.McMapView();
-            this.legend = new Ralvero.VALVARIO.KMLib.Controls.OperationTypeLegend();
+            this.map = new EvlaTix.KMLib.Controls.McMapView();
+            this.legend = new EvlaTix.KMLib.Controls.OperationTypeLegend();
             this.timrMapRecreate = new System.Windows.Forms.Timer(this.components);
             this.pnlMap = new System.Windows.Forms.Panel();
             this.pnlMap.SuspendLayout();
@@ -35,7 +35,7 @@ namespace Ralvero.VALVARIO.AndonPlugin.Controls {
             // 
             this.map.Dock = System.Windows.Forms.DockStyle.Fill;
             this.map.Location = new System.Drawing.Point(0, 0);
-            this.map.MapType = Ralvero.VALVARIO.KMLib.Controls.MapType.StandardMap;
+            this.map.MapType = EvlaTix.KMLib.Controls.MapType.StandardMap;
             this.map.Name = "map";
             this.map.Size = new System.Drawing.Size(766, 517);
             this.map.TabIndex = 0;

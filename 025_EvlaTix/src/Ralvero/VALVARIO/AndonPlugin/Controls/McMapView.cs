@@ -7,9 +7,9 @@ using GalleVio;
 using GalleVio.SqlServerModel;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 
-namespace Ralvero.VALVARIO.AndonPlugin.Controls {
+namespace EvlaTix.AndonPlugin.Controls {
     partial class McMapView : AndonViewBase {
         public bool Initialized { get; private set; }
         private string SelectedMcStr { get; set; } = "";

@@ -13,10 +13,10 @@ using GalleVio.Mobile;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.AndonPlugin.Controls
+namespace EvlaTix.AndonPlugin.Controls
 {
     /// <summary>
     /// McView.xaml の相互作用ロジック

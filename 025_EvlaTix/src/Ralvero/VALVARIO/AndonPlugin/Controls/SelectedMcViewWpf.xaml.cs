@@ -6,7 +6,7 @@ using System.Windows.Controls;
 using System.Windows.Media.Animation;
 using Ralvero.Common.Wpf;
 
-namespace Ralvero.VALVARIO.AndonPlugin.Controls {
+namespace EvlaTix.AndonPlugin.Controls {
     /// <summary>
     /// SelectedMcViewWpf.xaml の相互作用ロジック
     /// </summary>

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AndonPlugin.Resources {
+namespace EvlaTix.AndonPlugin.Resources {
     /// <summary>
     ///   ローカライズされた文字列などを検索するための、型指定されたリソース クラスです。
     /// </summary>
@@ -26,7 +26,7 @@ namespace Ralvero.VALVARIO.AndonPlugin.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.AndonPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.AndonPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

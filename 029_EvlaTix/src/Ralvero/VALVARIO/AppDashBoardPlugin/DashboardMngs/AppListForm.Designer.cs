@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs
+namespace EvlaTix.AppDashBoardPlugin.DashboardMngs
 {
     partial class AppListForm
     {
@@ -62,7 +62,7 @@ namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs
             this.lblAppName = new System.Windows.Forms.Label();
             this.kmSplitter1 = new KMLib.Controls.KmSplitter();
             this.panel2 = new System.Windows.Forms.Panel();
-            this.btnShareFile = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnShareFile = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlTool.SuspendLayout();
             this.pnlMain.SuspendLayout();
             this.pnlAppInfo.SuspendLayout();

@@ -3,9 +3,9 @@ using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Forms;
+using EvlaTix.KMLib.Forms;
 
-namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs
+namespace EvlaTix.AppDashBoardPlugin.DashboardMngs
 {
     public partial class AppListForm : MdiChildFormBase
     {

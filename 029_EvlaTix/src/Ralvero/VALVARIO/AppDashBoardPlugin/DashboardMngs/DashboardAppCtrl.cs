@@ -3,10 +3,10 @@ using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs;
+namespace EvlaTix.AppDashBoardPlugin.DashboardMngs;
 
 /// <summary>
 /// ダッシュボードの構成設定に登録済のアプリの表示部品

@@ -4,13 +4,13 @@ using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMVL.AppDashboards;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs.AppEdits;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
+using EvlaTix.KMLib;
+using EvlaTix.KMVL.AppDashboards;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits;
+using EvlaTix.KMLib.ShareConfigs;
 
-namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs;
+namespace EvlaTix.AppDashBoardPlugin.DashboardMngs;
 
 /// <summary>
 /// ダッシュボード管理のシーケンスを担当します。

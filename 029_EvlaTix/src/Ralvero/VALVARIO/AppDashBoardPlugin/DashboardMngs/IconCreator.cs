@@ -2,10 +2,10 @@ using System.Drawing;
 using System.Drawing.Drawing2D;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs;
+namespace EvlaTix.AppDashBoardPlugin.DashboardMngs;
 
 /// <summary>
 /// Builds dashboard tiles from up to four app icons. The caller owns each returned bitmap and must

@@ -3,12 +3,12 @@ using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs.AppEdits;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs;
+namespace EvlaTix.AppDashBoardPlugin.DashboardMngs;
 
 /// <summary>
 /// ダッシュボード管理フォーム

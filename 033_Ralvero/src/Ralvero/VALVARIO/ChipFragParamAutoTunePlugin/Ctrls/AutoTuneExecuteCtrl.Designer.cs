@@ -8,12 +8,12 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.IO;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMVL.Entity;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.Entity;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
 
-namespace Ralvero.VALVARIO.ChipFragParamAutoTunePlugin.Ctrls
+namespace EvlaTix.ChipFragParamAutoTunePlugin.Ctrls
 {
     partial class AutoTuneExecuteCtrl
     {
@@ -49,9 +49,9 @@ namespace Ralvero.VALVARIO.ChipFragParamAutoTunePlugin.Ctrls
             this.panel11 = new System.Windows.Forms.Panel();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
-            this.btnCreatePrg = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnCreatePrg = new EvlaTix.KMLib.Controls.KmButton();
             this.panel12 = new System.Windows.Forms.Panel();
-            this.btnClose = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnClose = new EvlaTix.KMLib.Controls.KmButton();
             this.panel4 = new System.Windows.Forms.Panel();
             this.tableLayoutPanel1 = new System.Windows.Forms.TableLayoutPanel();
             this.panel7 = new System.Windows.Forms.Panel();
@@ -71,11 +71,11 @@ namespace Ralvero.VALVARIO.ChipFragParamAutoTunePlugin.Ctrls
             this.caption4 = new Ralvero.Common.UI.Caption();
             this.panel10 = new System.Windows.Forms.Panel();
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
-            this.btnRetry = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnRetry = new EvlaTix.KMLib.Controls.KmButton();
             this.panel9 = new System.Windows.Forms.Panel();
-            this.btnAbort = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnAbort = new EvlaTix.KMLib.Controls.KmButton();
             this.panel8 = new System.Windows.Forms.Panel();
-            this.btnStart = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnStart = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlMain.SuspendLayout();
             this.panel1.SuspendLayout();
             this.panel5.SuspendLayout();

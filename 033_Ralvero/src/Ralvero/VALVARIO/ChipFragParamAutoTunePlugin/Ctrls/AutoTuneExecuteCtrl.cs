@@ -8,12 +8,12 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.IO;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMVL.Entity;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.Entity;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
 
-namespace Ralvero.VALVARIO.ChipFragParamAutoTunePlugin.Ctrls
+namespace EvlaTix.ChipFragParamAutoTunePlugin.Ctrls
 {
     public partial class AutoTuneExecuteCtrl : StepCtrlBase
     {

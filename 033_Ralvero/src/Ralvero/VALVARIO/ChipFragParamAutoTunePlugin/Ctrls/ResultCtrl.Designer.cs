@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ChipFragParamAutoTunePlugin.Ctrls
+namespace EvlaTix.ChipFragParamAutoTunePlugin.Ctrls
 {
     partial class ResultCtrl
     {
@@ -21,11 +21,11 @@ namespace Ralvero.VALVARIO.ChipFragParamAutoTunePlugin.Ctrls
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
             this.panel5 = new System.Windows.Forms.Panel();
             this.panel4 = new System.Windows.Forms.Panel();
-            this.kmPictureBox1 = new Ralvero.VALVARIO.KMLib.Controls.KmPictureBox();
+            this.kmPictureBox1 = new EvlaTix.KMLib.Controls.KmPictureBox();
             this.label1 = new System.Windows.Forms.Label();
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
             this.panel2 = new System.Windows.Forms.Panel();
-            this.dgvBasePrg = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgvBasePrg = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmBasePrg = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.pnlPrgNo = new Ralvero.Common.UI.LinerPanel();
             this.lblPrgNo = new System.Windows.Forms.Label();
@@ -33,7 +33,7 @@ namespace Ralvero.VALVARIO.ChipFragParamAutoTunePlugin.Ctrls
             this.panel6 = new System.Windows.Forms.Panel();
             this.panel3 = new System.Windows.Forms.Panel();
             this.linerPanel5 = new Ralvero.Common.UI.LinerPanel();
-            this.btnOutNc = new Ralvero.VALVARIO.KMLib.Controls.PrimaryButton();
+            this.btnOutNc = new EvlaTix.KMLib.Controls.PrimaryButton();
             this.pnlMain.SuspendLayout();
             this.panel1.SuspendLayout();
             this.linerPanel2.SuspendLayout();
@@ -193,7 +193,7 @@ namespace Ralvero.VALVARIO.ChipFragParamAutoTunePlugin.Ctrls
             this.dgvBasePrg.SortOption = dataGridViewSortOption1;
             this.dgvBasePrg.TabIndex = 0;
             this.dgvBasePrg.UseEditMenu = false;
-            this.dgvBasePrg.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Simple;
+            this.dgvBasePrg.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Simple;
             // 
             // clmBasePrg
             // 
@@ -324,17 +324,17 @@ namespace Ralvero.VALVARIO.ChipFragParamAutoTunePlugin.Ctrls
         private Ralvero.Common.UI.LinerPanel linerPanel3;
         private System.Windows.Forms.Panel panel2;
         private System.Windows.Forms.Panel panel5;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgvBasePrg;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgvBasePrg;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmBasePrg;
         private Ralvero.Common.UI.Caption caption2;
         private Ralvero.Common.UI.LinerPanel linerPanel5;
-        private Ralvero.VALVARIO.KMLib.Controls.PrimaryButton btnOutNc;
+        private EvlaTix.KMLib.Controls.PrimaryButton btnOutNc;
         private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.Panel panel3;
         private System.Windows.Forms.Label label1;
         private System.Windows.Forms.Panel panel4;
         private System.Windows.Forms.Panel panel6;
-        private Ralvero.VALVARIO.KMLib.Controls.KmPictureBox kmPictureBox1;
+        private EvlaTix.KMLib.Controls.KmPictureBox kmPictureBox1;
         private Ralvero.Common.UI.LinerPanel pnlPrgNo;
         private System.Windows.Forms.Label lblPrgNo;
     }

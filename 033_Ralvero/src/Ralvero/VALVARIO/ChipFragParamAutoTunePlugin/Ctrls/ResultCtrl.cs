@@ -1,10 +1,10 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
+using EvlaTix.KMVL.ChipFragmentationPrgs.Forms;
+using EvlaTix.ViewerPluginBase;
 using System;
 using System.Drawing;
 using System.Linq;
@@ -12,7 +12,7 @@ using System.Threading;
 using System.Windows.Forms;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.ChipFragParamAutoTunePlugin.Ctrls
+namespace EvlaTix.ChipFragParamAutoTunePlugin.Ctrls
 {
     public partial class ResultCtrl : StepCtrlBase
     {

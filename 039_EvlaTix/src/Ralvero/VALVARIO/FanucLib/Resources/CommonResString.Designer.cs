@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.FanucLib.Resources {
+namespace EvlaTix.FanucLib.Resources {
     /// <summary>
     ///   説明のために厳密に型指定されたリソース クラスです。
     /// </summary>
@@ -26,7 +26,7 @@ namespace Ralvero.VALVARIO.FanucLib.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.FanucLib.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.FanucLib.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

@@ -1,14 +1,14 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UserData;
-using Ralvero.VALVARIO.KML.Configs;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KML.Configs;
+using EvlaTix.KMLib;
 using Ralvero.Utility;
 using GalleVio.SqlServerModel;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.KML.Machine
+namespace EvlaTix.KML.Machine
 {
 	public class McStrokeValues : Dictionary<McAxisType, Range<double>>
 	{
@@ -112,7 +112,7 @@ namespace Ralvero.VALVARIO.KML.Machine
 
 		private static string ResStr( int no )
 		{
-			return ( Ralvero.VALVARIO.FanucLib.FanucApp.ResStr.Get( "McStrokeValue", no ) );
+			return ( EvlaTix.FanucLib.FanucApp.ResStr.Get( "McStrokeValue", no ) );
 		}
 
 		#endregion

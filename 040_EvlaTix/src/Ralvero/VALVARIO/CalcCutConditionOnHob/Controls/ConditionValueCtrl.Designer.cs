@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.CalcCutConditionOnHob.Controls
+namespace EvlaTix.CalcCutConditionOnHob.Controls
 {
 	partial class ConditionValueCtrl
 	{

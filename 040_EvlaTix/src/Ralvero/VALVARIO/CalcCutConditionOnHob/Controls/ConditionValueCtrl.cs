@@ -6,10 +6,10 @@ using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.CalcCutConditionOnHob.Controls
+namespace EvlaTix.CalcCutConditionOnHob.Controls
 {
 	public partial class ConditionValueCtrl : ConfigCtlBase
 	{

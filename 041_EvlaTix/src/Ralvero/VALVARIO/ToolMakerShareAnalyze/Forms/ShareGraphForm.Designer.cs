@@ -1,17 +1,17 @@
-namespace Ralvero.VALVARIO.ToolMakerShareAnalyze.Forms
+namespace EvlaTix.ToolMakerShareAnalyze.Forms
 {
 	partial class ShareGraphForm
 	{
 		private System.ComponentModel.IContainer components;
 		private Ralvero.Common.UI.LinerPanel linerPanel1;
-		private Ralvero.VALVARIO.KMLib.Controls.PrimaryButton btnUpdate;
+		private EvlaTix.KMLib.Controls.PrimaryButton btnUpdate;
 		private Ralvero.Common.UI.LinerPanel linerPanel2;
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnExcelOut;
+		private EvlaTix.KMLib.Controls.KmButton btnExcelOut;
 		private Ralvero.Common.UI.LinerPanel linerPanel3;
 		private System.Windows.Forms.ComboBox cboTargetUser;
 		private System.Windows.Forms.Panel panel1;
 		private Ralvero.Common.UI.Caption caption1;
-		private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
+		private EvlaTix.KMLib.Controls.KmDataGridView dgv;
 		private System.Windows.Forms.DataGridViewTextBoxColumn clmHeader1;
 		private System.Windows.Forms.DataGridViewTextBoxColumn clmHeader2;
 		private Ralvero.Common.UI.DataGridViewMultiHBarChartColumn clmValue;
@@ -52,14 +52,14 @@ namespace Ralvero.VALVARIO.ToolMakerShareAnalyze.Forms
 			Ralvero.Common.UI.DataGridViewMouseOverCellStyle dataGridViewMouseOverCellStyle1 = new Ralvero.Common.UI.DataGridViewMouseOverCellStyle();
 			Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption1 = new Ralvero.Common.UI.DataGridViewSortOption();
 			this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-			this.btnUpdate = new Ralvero.VALVARIO.KMLib.Controls.PrimaryButton();
+			this.btnUpdate = new EvlaTix.KMLib.Controls.PrimaryButton();
 			this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
-			this.btnExcelOut = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnExcelOut = new EvlaTix.KMLib.Controls.KmButton();
 			this.caption1 = new Ralvero.Common.UI.Caption();
 			this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
 			this.cboTargetUser = new System.Windows.Forms.ComboBox();
 			this.panel1 = new System.Windows.Forms.Panel();
-			this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+			this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
 			this.clmHeader1 = new System.Windows.Forms.DataGridViewTextBoxColumn();
 			this.clmHeader2 = new System.Windows.Forms.DataGridViewTextBoxColumn();
 			this.clmValue = new Ralvero.Common.UI.DataGridViewMultiHBarChartColumn();
@@ -282,7 +282,7 @@ namespace Ralvero.VALVARIO.ToolMakerShareAnalyze.Forms
 			this.dgv.SortOption = dataGridViewSortOption1;
 			this.dgv.TabIndex = 0;
 			this.dgv.UseEditMenu = false;
-			this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.FilledRoundRect;
+			this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.FilledRoundRect;
 			this.dgv.CellToolTipTextNeeded += new System.Windows.Forms.DataGridViewCellToolTipTextNeededEventHandler(this.dgv_CellToolTipTextNeeded);
 			// 
 			// clmHeader1

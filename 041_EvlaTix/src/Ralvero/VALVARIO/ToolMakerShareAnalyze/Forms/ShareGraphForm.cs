@@ -6,13 +6,13 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 
-namespace Ralvero.VALVARIO.ToolMakerShareAnalyze.Forms
+namespace EvlaTix.ToolMakerShareAnalyze.Forms
 {
 	public partial class ShareGraphForm : MdiChildFormBase
 	{

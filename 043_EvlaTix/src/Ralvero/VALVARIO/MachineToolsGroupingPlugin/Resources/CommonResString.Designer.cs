@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.MachineToolsGroupingPlugin.Resources {
+namespace EvlaTix.MachineToolsGroupingPlugin.Resources {
     /// <summary>
     ///   文字列などをローカライズするための、厳密に型指定されたリソース クラスです。
     /// </summary>
@@ -25,7 +25,7 @@ namespace Ralvero.VALVARIO.MachineToolsGroupingPlugin.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.MachineToolsGroupingPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.MachineToolsGroupingPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin.Forms
+namespace EvlaTix.AlarmAnalyzerPlugin.Forms
 {
     partial class SearchForm
     {
@@ -28,8 +28,8 @@ namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin.Forms
             Ralvero.Common.UI.DataGridViewMouseOverCellStyle dataGridViewMouseOverCellStyle1 = new Ralvero.Common.UI.DataGridViewMouseOverCellStyle();
             Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption1 = new Ralvero.Common.UI.DataGridViewSortOption();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(SearchForm));
-            this.btnClmVisibleSw = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnUpdate = new Ralvero.VALVARIO.KMLib.Controls.PrimaryButton();
+            this.btnClmVisibleSw = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnUpdate = new EvlaTix.KMLib.Controls.PrimaryButton();
             this.pnlGrid = new System.Windows.Forms.Panel();
             this.pnlGraph = new System.Windows.Forms.Panel();
             this.graph = new Ralvero.Common.UI.TChartEx();
@@ -44,8 +44,8 @@ namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin.Forms
             this.cboGraphAggType = new System.Windows.Forms.ComboBox();
             this.panel1 = new System.Windows.Forms.Panel();
             this.label1 = new System.Windows.Forms.Label();
-            this.splitter = new Ralvero.VALVARIO.KMLib.Controls.KmSplitter();
-            this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.splitter = new EvlaTix.KMLib.Controls.KmSplitter();
+            this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmCountry = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmCompany = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmFactory = new System.Windows.Forms.DataGridViewTextBoxColumn();
@@ -61,27 +61,27 @@ namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin.Forms
             this.panel11 = new System.Windows.Forms.Panel();
             this.panel31 = new System.Windows.Forms.Panel();
             this.panel4 = new System.Windows.Forms.Panel();
-            this.btnOutToExcel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.pnlMcSearch = new Ralvero.VALVARIO.KMV.Controls.CheckablePanel();
+            this.btnOutToExcel = new EvlaTix.KMLib.Controls.KmButton();
+            this.pnlMcSearch = new EvlaTix.KMV.Controls.CheckablePanel();
             this.pnlMcSelect = new System.Windows.Forms.Panel();
-            this.btnMcSelect = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnMcSelect = new EvlaTix.KMLib.Controls.KmButton();
             this.labelSelectedMc = new System.Windows.Forms.Label();
-            this.dateRangeCtrl = new Ralvero.VALVARIO.KMV.Controls.CheckableDateRangeCtrl();
+            this.dateRangeCtrl = new EvlaTix.KMV.Controls.CheckableDateRangeCtrl();
             this.pnlMainProgram = new System.Windows.Forms.Panel();
             this.pnlAlarmNo = new System.Windows.Forms.Panel();
             this.pnlAlarmNoSearch = new System.Windows.Forms.Panel();
-            this.btnAlarmNo = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnAlarmNo = new EvlaTix.KMLib.Controls.KmButton();
             this.lblSelectedAlarmNo = new System.Windows.Forms.Label();
             this.panel16 = new System.Windows.Forms.Panel();
             this.panelEx6 = new Ralvero.Common.UI.PanelEx();
-            this.chkAlarmNo = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkAlarmNo = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.pnlAlarmContent = new System.Windows.Forms.Panel();
             this.pnlAlarmContentSearch = new System.Windows.Forms.Panel();
-            this.btnAlarmContent = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnAlarmContent = new EvlaTix.KMLib.Controls.KmButton();
             this.lblSelectedAlarmContent = new System.Windows.Forms.Label();
             this.panel20 = new System.Windows.Forms.Panel();
             this.panelEx9 = new Ralvero.Common.UI.PanelEx();
-            this.chkAlarmContent = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkAlarmContent = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.pnlConfig.SuspendLayout();
             this.pnlTool.SuspendLayout();
             this.pnlMain.SuspendLayout();
@@ -699,7 +699,7 @@ namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin.Forms
             this.dgv.TabIndex = 0;
             this.dgv.TabStop = false;
             this.dgv.UseEditMenu = false;
-            this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Analysis;
+            this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Analysis;
             this.dgv.CellClick += new System.Windows.Forms.DataGridViewCellEventHandler(this.dgv_CellClick);
             this.dgv.CellFormatting += new System.Windows.Forms.DataGridViewCellFormattingEventHandler(this.dgv_CellFormatting);
             this.dgv.SelectionChanged += new System.EventHandler(this.dgv_SelectionChanged);
@@ -1251,23 +1251,23 @@ namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin.Forms
 
         #endregion
 
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnClmVisibleSw;
-        private Ralvero.VALVARIO.KMLib.Controls.PrimaryButton btnUpdate;
+        private EvlaTix.KMLib.Controls.KmButton btnClmVisibleSw;
+        private EvlaTix.KMLib.Controls.PrimaryButton btnUpdate;
         private System.Windows.Forms.Panel pnlGrid;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgv;
         private Ralvero.Common.UI.Editor editor;
         private System.Windows.Forms.Panel pnlMcSelect;
         private System.Windows.Forms.Label labelSelectedMc;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnMcSelect;
-        private Ralvero.VALVARIO.KMLib.Controls.KmSplitter splitter;
+        private EvlaTix.KMLib.Controls.KmButton btnMcSelect;
+        private EvlaTix.KMLib.Controls.KmSplitter splitter;
         private Ralvero.Common.UI.LinerPanel linerPanel1;
         private Ralvero.Common.UI.LinerPanel linerPanel5;
         private System.Windows.Forms.Panel panel11;
         private System.Windows.Forms.Panel panel31;
         private System.Windows.Forms.Panel panel4;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnOutToExcel;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableDateRangeCtrl dateRangeCtrl;
-        private Ralvero.VALVARIO.KMV.Controls.CheckablePanel pnlMcSearch;
+        private EvlaTix.KMLib.Controls.KmButton btnOutToExcel;
+        private EvlaTix.KMV.Controls.CheckableDateRangeCtrl dateRangeCtrl;
+        private EvlaTix.KMV.Controls.CheckablePanel pnlMcSearch;
         private System.Windows.Forms.Panel pnlMainProgram;
         private System.Windows.Forms.Panel pnlGraph;
         private Ralvero.Common.UI.TChartEx graph;
@@ -1293,17 +1293,17 @@ namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin.Forms
         private System.Windows.Forms.Label label2;
         private System.Windows.Forms.Panel pnlAlarmNo;
         private System.Windows.Forms.Panel pnlAlarmNoSearch;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnAlarmNo;
+        private EvlaTix.KMLib.Controls.KmButton btnAlarmNo;
         private System.Windows.Forms.Label lblSelectedAlarmNo;
         private System.Windows.Forms.Panel panel16;
         private Ralvero.Common.UI.PanelEx panelEx6;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkAlarmNo;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkAlarmNo;
         private System.Windows.Forms.Panel pnlAlarmContent;
         private System.Windows.Forms.Panel pnlAlarmContentSearch;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnAlarmContent;
+        private EvlaTix.KMLib.Controls.KmButton btnAlarmContent;
         private System.Windows.Forms.Label lblSelectedAlarmContent;
         private System.Windows.Forms.Panel panel20;
         private Ralvero.Common.UI.PanelEx panelEx9;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkAlarmContent;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkAlarmContent;
     }
 }

@@ -8,15 +8,15 @@ using GalleVio;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV.Controls;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV.Controls;
 using GalleVio.AzureDb.SearchConditions;
-using static Ralvero.VALVARIO.ViewerPluginBase.Program;
-using AggregateInterval = Ralvero.VALVARIO.ViewerPluginBase.AggregateInterval;
+using static EvlaTix.ViewerPluginBase.Program;
+using AggregateInterval = EvlaTix.ViewerPluginBase.AggregateInterval;
 
-namespace Ralvero.VALVARIO.AlarmAnalyzerPlugin.Forms
+namespace EvlaTix.AlarmAnalyzerPlugin.Forms
 {
     /// <summary>
     /// アラーム分析検索画面

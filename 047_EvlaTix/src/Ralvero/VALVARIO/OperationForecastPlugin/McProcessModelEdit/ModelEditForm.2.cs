@@ -1,11 +1,11 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib.Forms;
+using EvlaTix.KMLib.Forms;
 using GalleVio.SqlServerModel;
 using Steema.TeeChart.Styles;
 using System.Drawing;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.OperationForecastPlugin.McProcessModelEdit
+namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
 {
     public partial class ModelEditForm : MdiChildFormBase
     {

@@ -1,10 +1,10 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.OperationForecasts;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase.LkmV3;
+using EvlaTix.KMLib.OperationForecasts;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV.Controls;
+using EvlaTix.ViewerPluginBase.LkmV3;
 using GalleVio.SqlServerModel;
 using Steema.TeeChart;
 using Steema.TeeChart.Styles;
@@ -12,9 +12,9 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.OperationForecastPlugin.McProcessModelEdit {
+namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit {
 	public partial class ModelEditForm : MdiChildFormBase {
 		#region モデルグラフ
 

@@ -1,14 +1,14 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.OperationForecasts;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.OperationForecasts;
 using GalleVio.AzureDb.Plugin;
 using GalleVio.SqlServerModel;
 using ViewerPlugin;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.OperationForecastPlugin.McProcessModelEdit
+namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
 {
     public class ModelEditFormVM
     {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.OperationForecastPlugin.OperationForecast
+namespace EvlaTix.OperationForecastPlugin.OperationForecast
 {
     partial class McStateCtl
     {
@@ -69,7 +69,7 @@ namespace Ralvero.VALVARIO.OperationForecastPlugin.OperationForecast
             this.lblProcessInfo2 = new Ralvero.Common.UI.LabelEx();
             this.lblProcessInfoHeader2 = new Ralvero.Common.UI.LabelEx();
             this.pnlProcessInfo2Margin = new Ralvero.Common.UI.PanelEx();
-            this.picImg = new Ralvero.VALVARIO.KMLib.Controls.KmPictureBox();
+            this.picImg = new EvlaTix.KMLib.Controls.KmPictureBox();
             this.pnlMcStateColor = new Ralvero.Common.UI.PanelEx();
             this.lblOrderNo = new Ralvero.Common.UI.LabelEx();
             this.p1 = new System.Windows.Forms.Panel();
@@ -212,7 +212,7 @@ namespace Ralvero.VALVARIO.OperationForecastPlugin.OperationForecast
             this.btnManual.FlatAppearance.MouseOverBackColor = System.Drawing.SystemColors.MenuHighlight;
             this.btnManual.FlatStyle = System.Windows.Forms.FlatStyle.Flat;
             this.lm1.SetHorizontalDock(this.btnManual, Ralvero.Common.UI.LinerPanelHorizontalDock.Fill);
-            this.btnManual.Image = global::Ralvero.VALVARIO.OperationForecastPlugin.Properties.Resources.OperationManualImg40;
+            this.btnManual.Image = global::EvlaTix.OperationForecastPlugin.Properties.Resources.OperationManualImg40;
             this.btnManual.Location = new System.Drawing.Point(0, 0);
             this.btnManual.Name = "btnManual";
             this.btnManual.Size = new System.Drawing.Size(70, 76);
@@ -991,8 +991,8 @@ namespace Ralvero.VALVARIO.OperationForecastPlugin.OperationForecast
             this.picImg.BackColor = System.Drawing.Color.White;
             this.picImg.DarkModeImageInvert = true;
             this.pnlRow.SetHorizontalDock(this.picImg, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
-            this.picImg.Image = global::Ralvero.VALVARIO.OperationForecastPlugin.Properties.Resources.Mc;
-            this.picImg.InitialImage = global::Ralvero.VALVARIO.OperationForecastPlugin.Properties.Resources.Mc;
+            this.picImg.Image = global::EvlaTix.OperationForecastPlugin.Properties.Resources.Mc;
+            this.picImg.InitialImage = global::EvlaTix.OperationForecastPlugin.Properties.Resources.Mc;
             this.picImg.Location = new System.Drawing.Point(40, 0);
             this.picImg.Name = "picImg";
             this.picImg.Size = new System.Drawing.Size(85, 100);
@@ -1124,7 +1124,7 @@ namespace Ralvero.VALVARIO.OperationForecastPlugin.OperationForecast
 
         private Ralvero.Common.UI.LinerPanel pnlRow;
         private Ralvero.Common.UI.PanelEx pnlMcStateColor;
-        private Ralvero.VALVARIO.KMLib.Controls.KmPictureBox picImg;
+        private EvlaTix.KMLib.Controls.KmPictureBox picImg;
         private System.Windows.Forms.Panel p1;
         private Ralvero.Common.UI.PanelEx pnlMain;
         private Ralvero.Common.UI.PanelEx pnlRed;

@@ -3,17 +3,17 @@ using Ralvero.Common.ComponentModel;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using Ralvero.Common.Win32;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.OperationForecasts;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.OperationForecasts;
 using GalleVio;
 using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.OperationForecastPlugin.Schedules;
+using EvlaTix.OperationForecastPlugin.Schedules;
 
-namespace Ralvero.VALVARIO.OperationForecastPlugin.OperationForecast
+namespace EvlaTix.OperationForecastPlugin.OperationForecast
 {
     /// <summary>
     /// マシンの稼働状況を出力するコントロール

@@ -2,7 +2,7 @@ using Ralvero.Common.Data;
 using System;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.OperationForecastPlugin.OperationForecast
+namespace EvlaTix.OperationForecastPlugin.OperationForecast
 {
     /// <summary>
     /// 機械の状態情報表示項目に対する静的拡張メソッド定義クラス

@@ -5,12 +5,12 @@ using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using GalleVio;
 using GalleVio.AzureDb;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.ManageSpareParts.Ctrls {
+namespace EvlaTix.ManageSpareParts.Ctrls {
 	public partial class ExpendablePartsInfoCtrl : UserControl {
 
 		private void btnSelectMcs_Click(object sender, EventArgs e) {

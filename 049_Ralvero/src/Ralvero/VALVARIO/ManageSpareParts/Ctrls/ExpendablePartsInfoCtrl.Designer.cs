@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ManageSpareParts.Ctrls {
+namespace EvlaTix.ManageSpareParts.Ctrls {
 	partial class ExpendablePartsInfoCtrl {
 		/// <summary> 
 		/// 必要なデザイナー変数です。
@@ -16,7 +16,7 @@ namespace Ralvero.VALVARIO.ManageSpareParts.Ctrls {
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ExpendablePartsInfoCtrl));
             this.pnlBtnSelectMcs = new System.Windows.Forms.Panel();
             this.linerPanel16 = new Ralvero.Common.UI.LinerPanel();
-            this.btnSelectMcs = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnSelectMcs = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlParts = new Ralvero.Common.UI.PanelEx();
             this.linerPanel10 = new Ralvero.Common.UI.LinerPanel();
             this.pnlPartsNo = new System.Windows.Forms.Panel();
@@ -36,7 +36,7 @@ namespace Ralvero.VALVARIO.ManageSpareParts.Ctrls {
             this.pnlStocks = new Ralvero.Common.UI.LinerPanel();
             this.panel23 = new System.Windows.Forms.Panel();
             this.linerPanel7 = new Ralvero.Common.UI.LinerPanel();
-            this.pbxHintStockThreshold = new Ralvero.VALVARIO.KMLib.Controls.KmPictureBox();
+            this.pbxHintStockThreshold = new EvlaTix.KMLib.Controls.KmPictureBox();
             this.pnlThreshold = new Ralvero.Common.UI.LinerPanel();
             this.panel21 = new System.Windows.Forms.Panel();
             this.nbxStockShotageThreshold = new Ralvero.Common.UI.NumericBox();
@@ -75,8 +75,8 @@ namespace Ralvero.VALVARIO.ManageSpareParts.Ctrls {
             this.panel2 = new System.Windows.Forms.Panel();
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
             this.pnlBtnsSpecPdf = new Ralvero.Common.UI.LinerPanel();
-            this.btnDeleteSpecPdf = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnAddSpecPdf = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnDeleteSpecPdf = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnAddSpecPdf = new EvlaTix.KMLib.Controls.KmButton();
             this.linerPanel9 = new Ralvero.Common.UI.LinerPanel();
             this.lblNoSpecPdf = new System.Windows.Forms.Label();
             this.lblSpecPdf = new System.Windows.Forms.LinkLabel();
@@ -538,7 +538,7 @@ namespace Ralvero.VALVARIO.ManageSpareParts.Ctrls {
             // 
             this.pbxHintStockThreshold.DarkModeImageInvert = true;
             this.linerPanel7.SetHorizontalDock(this.pbxHintStockThreshold, Ralvero.Common.UI.LinerPanelHorizontalDock.Center);
-            this.pbxHintStockThreshold.Image = global::Ralvero.VALVARIO.ManageSpareParts.Properties.Resources.Help20Bk;
+            this.pbxHintStockThreshold.Image = global::EvlaTix.ManageSpareParts.Properties.Resources.Help20Bk;
             this.pbxHintStockThreshold.Location = new System.Drawing.Point(5, 5);
             this.pbxHintStockThreshold.Name = "pbxHintStockThreshold";
             this.pbxHintStockThreshold.Size = new System.Drawing.Size(20, 20);
@@ -1252,7 +1252,7 @@ namespace Ralvero.VALVARIO.ManageSpareParts.Ctrls {
             this.btnDeleteSpecPdf.FillColor2 = System.Drawing.Color.Transparent;
             this.btnDeleteSpecPdf.Font = new System.Drawing.Font("MS UI Gothic", 6.75F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.pnlBtnsSpecPdf.SetHorizontalDock(this.btnDeleteSpecPdf, Ralvero.Common.UI.LinerPanelHorizontalDock.Right);
-            this.btnDeleteSpecPdf.Image = global::Ralvero.VALVARIO.ManageSpareParts.Properties.Resources.Cancel15;
+            this.btnDeleteSpecPdf.Image = global::EvlaTix.ManageSpareParts.Properties.Resources.Cancel15;
             this.btnDeleteSpecPdf.Location = new System.Drawing.Point(5, 0);
             this.btnDeleteSpecPdf.Name = "btnDeleteSpecPdf";
             this.btnDeleteSpecPdf.Size = new System.Drawing.Size(30, 30);
@@ -1273,7 +1273,7 @@ namespace Ralvero.VALVARIO.ManageSpareParts.Ctrls {
             this.btnAddSpecPdf.FillColor2 = System.Drawing.Color.Transparent;
             this.btnAddSpecPdf.Font = new System.Drawing.Font("MS UI Gothic", 6.75F, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.pnlBtnsSpecPdf.SetHorizontalDock(this.btnAddSpecPdf, Ralvero.Common.UI.LinerPanelHorizontalDock.Right);
-            this.btnAddSpecPdf.Image = global::Ralvero.VALVARIO.ManageSpareParts.Properties.Resources.Folder;
+            this.btnAddSpecPdf.Image = global::EvlaTix.ManageSpareParts.Properties.Resources.Folder;
             this.btnAddSpecPdf.Location = new System.Drawing.Point(35, 0);
             this.btnAddSpecPdf.Name = "btnAddSpecPdf";
             this.btnAddSpecPdf.Size = new System.Drawing.Size(30, 30);

@@ -8,14 +8,14 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.Diagnostics;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.TimeBasedMaintenances;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.TimeBasedMaintenances;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
 
-namespace Ralvero.VALVARIO.ManageSpareParts.Ctrls;
+namespace EvlaTix.ManageSpareParts.Ctrls;
 
 public enum ExpendablePartsInfoCtrlMode
 {

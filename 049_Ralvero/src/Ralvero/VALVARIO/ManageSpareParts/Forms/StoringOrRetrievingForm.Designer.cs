@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ManageSpareParts.Forms
+namespace EvlaTix.ManageSpareParts.Forms
 {
     partial class StoringOrRetrievingForm
     {
@@ -19,8 +19,8 @@ namespace Ralvero.VALVARIO.ManageSpareParts.Forms
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(StoringOrRetrievingForm));
             this.panel15 = new System.Windows.Forms.Panel();
             this.lblDescription = new System.Windows.Forms.Label();
-            this.btnOk = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnOk = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.nbxCount = new Ralvero.Common.UI.NumericBox();
             this.editor = new Ralvero.Common.UI.Editor(this.components);
@@ -154,9 +154,9 @@ namespace Ralvero.VALVARIO.ManageSpareParts.Forms
             this.ResumeLayout(false);
         }
 
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnOk;
+        private EvlaTix.KMLib.Controls.KmButton btnOk;
         private System.Windows.Forms.Panel panel15;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnCancel;
+        private EvlaTix.KMLib.Controls.KmButton btnCancel;
         private System.Windows.Forms.Label lblDescription;
         private Ralvero.Common.UI.LinerPanel linerPanel1;
         private Ralvero.Common.UI.NumericBox nbxCount;

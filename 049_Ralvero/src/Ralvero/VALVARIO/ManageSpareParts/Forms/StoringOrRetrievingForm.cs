@@ -2,13 +2,13 @@ using System;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.General;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.General;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;
 
-namespace Ralvero.VALVARIO.ManageSpareParts.Forms
+namespace EvlaTix.ManageSpareParts.Forms
 {
     public partial class StoringOrRetrievingForm : KmDialogBase
     {

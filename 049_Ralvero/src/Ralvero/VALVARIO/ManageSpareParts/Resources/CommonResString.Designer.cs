@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ManageSpareParts.Resources {
+namespace EvlaTix.ManageSpareParts.Resources {
     /// <summary>
     ///   厳密に型指定されたリソース クラスです。文字列を検索したりするメソッドを提供します。
     /// </summary>
@@ -26,7 +26,7 @@ namespace Ralvero.VALVARIO.ManageSpareParts.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.ManageSpareParts.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.ManageSpareParts.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

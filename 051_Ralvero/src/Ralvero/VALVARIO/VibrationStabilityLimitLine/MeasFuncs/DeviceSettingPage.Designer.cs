@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs
+namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
 {
     partial class DeviceSettingPage
     {
@@ -120,7 +120,7 @@ namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs
             // pictureBox1
             // 
             this.pictureBox1.Dock = System.Windows.Forms.DockStyle.Top;
-            this.pictureBox1.Image = global::Ralvero.VALVARIO.VibrationStabilityLimitLine.Properties.Resources.VtSetting;
+            this.pictureBox1.Image = global::EvlaTix.VibrationStabilityLimitLine.Properties.Resources.VtSetting;
             this.pictureBox1.Location = new System.Drawing.Point(3, 3);
             this.pictureBox1.Name = "pictureBox1";
             this.pictureBox1.Size = new System.Drawing.Size(852, 900);

@@ -1,8 +1,8 @@
 using System;
-using KM = Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.VibrationStabilityLimitLine.Seq;
+using KM = EvlaTix.KMLib.Controls;
+using EvlaTix.VibrationStabilityLimitLine.Seq;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs
+namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
 {
     /// <summary>
     /// デバイスとセンサの設定を行うページです。

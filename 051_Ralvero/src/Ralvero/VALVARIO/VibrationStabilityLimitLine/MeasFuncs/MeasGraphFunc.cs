@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs
+namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
 {
     /// <summary>
     /// Each method replaces the graph's series with a single line of value over freq.

@@ -6,17 +6,17 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 
 using Steema.TeeChart;
 using Steema.TeeChart.Drawing;
 using Steema.TeeChart.Styles;
 
-using ViewerPlugin = Ralvero.VALVARIO.VibrationStabilityLimitLine.Plugin;
+using ViewerPlugin = EvlaTix.VibrationStabilityLimitLine.Plugin;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs
+namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
 {
-    public partial class MeasPage : Ralvero.VALVARIO.KMLib.Controls.KmNavigationPage
+    public partial class MeasPage : EvlaTix.KMLib.Controls.KmNavigationPage
     {
         private System.ComponentModel.IContainer components;
         private System.Windows.Forms.Label lblMessage;
@@ -64,7 +64,7 @@ namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs
 
             label1.Text = ResStr(26);
 
-            pnlMain.BackColor = Ralvero.VALVARIO.KMLib.Controls.Gui.BackColor;
+            pnlMain.BackColor = EvlaTix.KMLib.Controls.Gui.BackColor;
 
             MeasSeq = measSeq;
         }
@@ -161,8 +161,8 @@ namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs
                 graph.Y2Axis.Visible = false;
 
                 graph.XAxis.Automatic = false;
-                graph.XAxis.Minimum = Ralvero.VALVARIO.VibrationStabilityLimitLine.Seq.DataLoggingSeq.FreqRange.Min;
-                graph.XAxis.Maximum = Ralvero.VALVARIO.VibrationStabilityLimitLine.Seq.DataLoggingSeq.FreqRange.Max;
+                graph.XAxis.Minimum = EvlaTix.VibrationStabilityLimitLine.Seq.DataLoggingSeq.FreqRange.Min;
+                graph.XAxis.Maximum = EvlaTix.VibrationStabilityLimitLine.Seq.DataLoggingSeq.FreqRange.Max;
 
                 graph.Panel.MarginRight = 30;
             }

@@ -2,7 +2,7 @@ using System.Drawing;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs
+namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
 {
     partial class ResultCtrl
     {

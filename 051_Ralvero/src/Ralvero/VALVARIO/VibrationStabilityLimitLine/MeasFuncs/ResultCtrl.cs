@@ -4,14 +4,14 @@ using System.IO;
 using System.Linq;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using static Ralvero.VALVARIO.ViewerPluginBase.Program;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
+using static EvlaTix.ViewerPluginBase.Program;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs
+namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
 {
-    using MeasSeq       = Ralvero.VALVARIO.VibrationStabilityLimitLine.Seq.MeasSeq;
+    using MeasSeq       = EvlaTix.VibrationStabilityLimitLine.Seq.MeasSeq;
 
     /// <summary>
     /// ResultCtrl 클래스

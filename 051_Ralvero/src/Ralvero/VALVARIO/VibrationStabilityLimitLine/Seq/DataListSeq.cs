@@ -1,11 +1,11 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.VibrationStabilityLimitLine.Forms;
+using EvlaTix.VibrationStabilityLimitLine.Forms;
 using JetBrains.Annotations;
 using GalleVio;
 using GalleVio.ServiceArgses.HistorySearch;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.Seq
+namespace EvlaTix.VibrationStabilityLimitLine.Seq
 {
     /// <summary>
     /// Passes data list actions on to MainSeq, which must be set before any method is called.

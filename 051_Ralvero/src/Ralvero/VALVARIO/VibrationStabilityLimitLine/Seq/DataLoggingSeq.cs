@@ -4,11 +4,11 @@ using System.Linq;
 
 using ViewerPlugin;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs;
-using Ralvero.VALVARIO.VtLogger;
+using EvlaTix.VibrationStabilityLimitLine.MeasFuncs;
+using EvlaTix.VtLogger;
 using System.Numerics;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.Seq
+namespace EvlaTix.VibrationStabilityLimitLine.Seq
 {
     class DataLoggingSeq
     {

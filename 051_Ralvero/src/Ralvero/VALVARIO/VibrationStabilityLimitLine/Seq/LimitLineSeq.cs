@@ -12,11 +12,11 @@ using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using Ralvero.Common.Data.WPF;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.VibrationStabilityLimitLine.LimitLines;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.VibrationStabilityLimitLine.LimitLines;
 using static Ralvero.Common.Data.IDictionaryMixIn;
 using static Ralvero.Common.Data.BoolMixIn;
 using ViewerPlugin;
@@ -30,7 +30,7 @@ using GalleVio.AzureDb.SearchConditions;
 
 using OfficeOpenXml.Drawing;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.Seq {
+namespace EvlaTix.VibrationStabilityLimitLine.Seq {
     /// <summary>
     /// Holds the state for one limit-line session: the measurement record, the machine, the tool,
     /// its cutting conditions, the calculation parameters and the computed graph. Init clears it,

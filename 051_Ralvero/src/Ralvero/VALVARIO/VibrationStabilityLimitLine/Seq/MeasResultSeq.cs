@@ -11,13 +11,13 @@ using ViewerPlugin;
 using OfficeOpenXml;
 using OfficeOpenXml.Drawing;
 
-using Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs;
+using EvlaTix.VibrationStabilityLimitLine.MeasFuncs;
 using Ralvero.Common.Data.EPPlus;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.Seq {
+namespace EvlaTix.VibrationStabilityLimitLine.Seq {
     /// <summary>
     /// Merges several measurement runs into one averaged result, and carries the raw acceleration
     /// and power traces of each run for export or storage.

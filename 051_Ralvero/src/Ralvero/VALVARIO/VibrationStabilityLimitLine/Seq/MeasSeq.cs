@@ -1,11 +1,11 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.VibrationStabilityLimitLine.MeasFuncs;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.VibrationStabilityLimitLine.MeasFuncs;
 using GalleVio;
 using GalleVio.ReqArgses;
 using GalleVio.ResArgses;
@@ -15,7 +15,7 @@ using System;
 using System.Linq;
 using System.Text;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.Seq
+namespace EvlaTix.VibrationStabilityLimitLine.Seq
 {
     public class MeasSeq
     {

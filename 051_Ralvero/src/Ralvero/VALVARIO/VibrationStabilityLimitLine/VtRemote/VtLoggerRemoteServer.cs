@@ -2,11 +2,11 @@ using System;
 using System.Diagnostics;
 using System.IO;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMVL;
-using Ralvero.VALVARIO.VtLogger;
+using EvlaTix.KMVL;
+using EvlaTix.VtLogger;
 using JetBrains.Annotations;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.VtRemote
+namespace EvlaTix.VibrationStabilityLimitLine.VtRemote
 {
     /// <summary>
     /// Server side of the link to the VtLogger process, which Init starts and which connects back

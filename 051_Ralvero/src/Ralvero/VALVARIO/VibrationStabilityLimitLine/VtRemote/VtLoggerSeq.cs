@@ -1,11 +1,11 @@
 using System;
 using System.Collections.Generic;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMVL;
-using Ralvero.VALVARIO.VtLogger;
+using EvlaTix.KMVL;
+using EvlaTix.VtLogger;
 using JetBrains.Annotations;
 
-namespace Ralvero.VALVARIO.VibrationStabilityLimitLine.VtRemote
+namespace EvlaTix.VibrationStabilityLimitLine.VtRemote
 {
     /// <summary>
     /// Owns one remote server and its logger process for measuring and FFT; the fixed key keeps it

@@ -3,13 +3,13 @@ using System.ComponentModel;
 using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ObjectAiLearnPlugin.Pages;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ObjectAiLearnPlugin.Pages;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.SqlServerModel;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.ObjectAiLearnPlugin.Pages;
+namespace EvlaTix.ObjectAiLearnPlugin.Pages;
 
 internal partial class LearnPage : PageBase
 {

@@ -1,15 +1,15 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.Common.Ctrls;
+using EvlaTix.Common.Ctrls;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Ctrls
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Ctrls
 {
     public class OmRpmChangeEventArgs : EventArgs
     {

@@ -5,14 +5,14 @@ using System.Drawing;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.Common.Ctrls;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMVL.Ctrls;
+using EvlaTix.Common.Ctrls;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.Ctrls;
 using GalleVio.AzureDb;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Ctrls
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Ctrls
 {
     class McProcessSelectPage : McSelectCtrl, IStepPage
     {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Forms
 {
     partial class ErrInfoFrm
     {
@@ -17,13 +17,13 @@ namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms
         {
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ErrInfoFrm));
             this.lpErrorButtons = new Ralvero.Common.UI.LinerPanel();
-            this.btnClose = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnClose = new EvlaTix.KMLib.Controls.KmButton();
             this.lblErrorTitle = new System.Windows.Forms.Label();
             this.txtMsg = new System.Windows.Forms.RichTextBox();
             this.lblConfirmTitle = new System.Windows.Forms.Label();
             this.lpConfirmButtons = new Ralvero.Common.UI.LinerPanel();
-            this.btnBack = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.kmNext = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnBack = new EvlaTix.KMLib.Controls.KmButton();
+            this.kmNext = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlMenu.SuspendLayout();
             this.pnlMain.SuspendLayout();
             this.lpErrorButtons.SuspendLayout();
@@ -194,12 +194,12 @@ namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms
         }
 
         private Ralvero.Common.UI.LinerPanel lpErrorButtons;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnClose;
+        private EvlaTix.KMLib.Controls.KmButton btnClose;
         private System.Windows.Forms.RichTextBox txtMsg;
         private System.Windows.Forms.Label lblErrorTitle;
         private System.Windows.Forms.Label lblConfirmTitle;
         private Ralvero.Common.UI.LinerPanel lpConfirmButtons;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton kmNext;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnBack;
+        private EvlaTix.KMLib.Controls.KmButton kmNext;
+        private EvlaTix.KMLib.Controls.KmButton btnBack;
     }
 }

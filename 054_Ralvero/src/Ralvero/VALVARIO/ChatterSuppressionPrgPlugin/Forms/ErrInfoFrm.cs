@@ -1,12 +1,12 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Forms
 {
     public partial class ErrInfoFrm : KMLib.Forms.KmDialogBase
     {
@@ -25,7 +25,7 @@ namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms
             if (ViewerPluginBase.Program.IsDesignMode)
                 return;
 
-            Ralvero.VALVARIO.KMLib.Controls.Gui.Init(this);
+            EvlaTix.KMLib.Controls.Gui.Init(this);
             Ralvero.Common.UI.ControlMixIn.ChangeFont(this);
             Ralvero.Common.UI.ControlMixIn.RefreshTabIndex(this);
 

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Forms
 {
     partial class MainForm
     {
@@ -18,8 +18,8 @@ namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(MainForm));
             this.navigationFrame = new Ralvero.Common.UI.NavigationFrame();
             this.elementHost1 = new System.Windows.Forms.Integration.ElementHost();
-            this.hStepLabels2 = new Ralvero.VALVARIO.KMLib.Controls.HStepLabels2();
-            this.ctrlConditionView = new Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Ctrls.ConditionViewCtrl();
+            this.hStepLabels2 = new EvlaTix.KMLib.Controls.HStepLabels2();
+            this.ctrlConditionView = new EvlaTix.ChatterSuppressionPrgPlugin.Ctrls.ConditionViewCtrl();
             this.pnlConfig.SuspendLayout();
             this.pnlMain.SuspendLayout();
             this.SuspendLayout();
@@ -92,7 +92,7 @@ namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms
 
         private Ralvero.Common.UI.NavigationFrame navigationFrame;
         private System.Windows.Forms.Integration.ElementHost elementHost1;
-        private Ralvero.VALVARIO.KMLib.Controls.HStepLabels2 hStepLabels2;
-        private Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Ctrls.ConditionViewCtrl ctrlConditionView;
+        private EvlaTix.KMLib.Controls.HStepLabels2 hStepLabels2;
+        private EvlaTix.ChatterSuppressionPrgPlugin.Ctrls.ConditionViewCtrl ctrlConditionView;
     }
 }

@@ -1,11 +1,11 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Ctrls;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.ChatterSuppressionPrgPlugin.Ctrls;
+using EvlaTix.KMLib.Controls;
 
 using System.Collections.Generic;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Forms
 {
     internal partial class MainForm : KMLib.Forms.MdiChildFormBase
     {
@@ -18,7 +18,7 @@ namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Forms
             if (ViewerPluginBase.Program.IsDesignMode)
                 return;
 
-            Ralvero.VALVARIO.KMLib.Controls.Gui.Init(this);
+            EvlaTix.KMLib.Controls.Gui.Init(this);
             Ralvero.Common.UI.ControlMixIn.ChangeFont(this);
             Ralvero.Common.UI.ControlMixIn.RefreshTabIndex(this);
 

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Resources {
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Resources {
     /// <summary>
     ///   厳密に型指定されたリソース クラスです。文字列を検索したり、ローカライズされたリソースを取得したりします。
     /// </summary>
@@ -26,7 +26,7 @@ namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.ChatterSuppressionPrgPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

@@ -1,13 +1,13 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMVL;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.CreateChipFrags;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMVL;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
+using EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Results {
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Results {
   /// <summary>プログラム計算に必要な項目を集約したクラス。</summary>
   internal class CalcPrgConfig {
 

@@ -1,10 +1,10 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMVL;
+using EvlaTix.KMLib;
+using EvlaTix.KMVL;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Results {
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Results {
 
   /// <summary>ラッチシュート用、プログラム作成処理をするクラス。</summary>
   internal class CalcPrgFuncForLatch : ICalcPrgFunc {

@@ -1,9 +1,9 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMVL;
+using EvlaTix.KMVL;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Results {
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Results {
 
   /// <summary>常工送り用、プログラム作成処理をするクラス。</summary>
   internal class CalcPrgFuncForMachining : ICalcPrgFunc {

@@ -2,16 +2,16 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Enums;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.KMVL;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.CreateChipFrags;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMVL;
+using EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
+using EvlaTix.ViewerPluginBase;
 using static Ralvero.Common.Data.BoolMixIn;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Results {
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Results {
     public static class CalcPrgSeq {
 
         public static Dictionary<int, PrgResult> CalcResult(MainSeq seq, List<PrgCondition> condList, ICutResult cutResult) {
@@ -193,7 +193,7 @@ namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Results {
             // The fixed-cycle macro is used only when fixed-cycle output is enabled. Reaching this
             // point without it is treated as an error.
             if(Not(baseCond.FixedCycleEnable)) {
-                Ralvero.VALVARIO.ViewerPluginBase.Program.ThrowException("Unexpect case FixedCycleEnable");
+                EvlaTix.ViewerPluginBase.Program.ThrowException("Unexpect case FixedCycleEnable");
             }
 
             var blockPoints = config.BlockVarInfos;

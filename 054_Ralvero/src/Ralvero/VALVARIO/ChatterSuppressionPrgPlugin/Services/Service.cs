@@ -2,11 +2,11 @@ using System.Collections.Generic;
 using System.Linq;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMVL.Ctrls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMVL.Ctrls;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.ChatterSuppressionPrgPlugin.Services;
+namespace EvlaTix.ChatterSuppressionPrgPlugin.Services;
 
 /// <summary>
 /// Thin wrappers over the viewer services used by the plugin.

@@ -1,10 +1,10 @@
 using System;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 
 using Ralvero.Common;
 using Ralvero.Common.UI;
-namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Ctrls
+namespace EvlaTix.McAccidentStatusPlugin.Ctrls
 {
   partial class McAccident2TableCtrl
   {
@@ -38,10 +38,10 @@ namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Ctrls
 			Ralvero.Common.UI.DataGridViewMouseOverCellStyle dataGridViewMouseOverCellStyle2 = new Ralvero.Common.UI.DataGridViewMouseOverCellStyle();
 			Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption2 = new Ralvero.Common.UI.DataGridViewSortOption();
 			this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-			this.btnEdit = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.btnAddAccident = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.btnColumnVisibleConfig = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.dgv = new Ralvero.VALVARIO.McAccidentStatusPlugin.Ctrls.KmDataGridViewForIgnoreSelectionChanged();
+			this.btnEdit = new EvlaTix.KMLib.Controls.KmButton();
+			this.btnAddAccident = new EvlaTix.KMLib.Controls.KmButton();
+			this.btnColumnVisibleConfig = new EvlaTix.KMLib.Controls.KmButton();
+			this.dgv = new EvlaTix.McAccidentStatusPlugin.Ctrls.KmDataGridViewForIgnoreSelectionChanged();
 			this.linerPanel1.SuspendLayout();
 			((System.ComponentModel.ISupportInitialize)(this.dgv)).BeginInit();
 			this.SuspendLayout();
@@ -170,7 +170,7 @@ namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Ctrls
 			this.dgv.SortOption = dataGridViewSortOption2;
 			this.dgv.TabIndex = 1;
 			this.dgv.UseEditMenu = false;
-			this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.BothSystem;
+			this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.BothSystem;
 			this.dgv.CellDoubleClick += new System.Windows.Forms.DataGridViewCellEventHandler(this.dgv_CellDoubleClick);
 			this.dgv.CellFormatting += new System.Windows.Forms.DataGridViewCellFormattingEventHandler(this.dgv_CellFormatting);
 			this.dgv.SelectionChanged += new System.EventHandler(this.dgv_SelectionChanged);
@@ -202,7 +202,7 @@ namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Ctrls
 
 	#region Designer用Class
 
-	class KmDataGridViewForIgnoreSelectionChanged : Ralvero.VALVARIO.KMLib.Controls.KmDataGridView
+	class KmDataGridViewForIgnoreSelectionChanged : EvlaTix.KMLib.Controls.KmDataGridView
 	{
 		public bool IsIgnoreSelectionChanged => IgnoreSelectionChangedCount != 0;
 

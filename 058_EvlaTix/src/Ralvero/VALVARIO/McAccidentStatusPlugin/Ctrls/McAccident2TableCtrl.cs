@@ -6,12 +6,12 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.ViewerPlugin;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.ViewerPlugin;
 using GalleVio.McAccidentStatus2;
 
-namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Ctrls
+namespace EvlaTix.McAccidentStatusPlugin.Ctrls
 {
 	/// <summary>
 	/// McAccidentStatusの一覧
@@ -59,7 +59,7 @@ namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Ctrls
 			if (ViewerPluginBase.Program.IsDesignMode) return;
 
 			this.ChangeFont();
-			Ralvero.VALVARIO.KMLib.Controls.Gui.Init(this);
+			EvlaTix.KMLib.Controls.Gui.Init(this);
 
 			btnEdit.Text = ResStr(1);
 			btnAddAccident.Text = ResStr(2);

@@ -8,10 +8,10 @@ using Ralvero.Common.Data;
 using Ralvero.Common.IO;
 using Ralvero.Common.IO.Xml;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
 
-namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Forms
+namespace EvlaTix.McAccidentStatusPlugin.Forms
 {
     // 日付+時刻選択クラス
     public class DateTimeSelectForm : DialogBase
@@ -277,8 +277,8 @@ namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Forms
             this.pnlTime = new Ralvero.Common.UI.LinerPanel();
             this.label1 = new System.Windows.Forms.Label();
             this.pnlButtons = new Ralvero.Common.UI.LinerPanel();
-            this.btnOk = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnNow = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnOk = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnNow = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlTimeArea.SuspendLayout();
             this.pnlTime.SuspendLayout();
             this.pnlButtons.SuspendLayout();

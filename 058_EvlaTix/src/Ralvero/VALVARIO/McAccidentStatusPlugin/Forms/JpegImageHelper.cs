@@ -4,7 +4,7 @@ using System.IO;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Forms
+namespace EvlaTix.McAccidentStatusPlugin.Forms
 {
 	internal static class JpegImageHelper
 	{

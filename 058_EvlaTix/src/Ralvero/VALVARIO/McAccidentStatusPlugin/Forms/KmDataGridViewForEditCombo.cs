@@ -1,7 +1,7 @@
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Forms
+namespace EvlaTix.McAccidentStatusPlugin.Forms
 {
     /// <summary>
     /// Grid where combo box cells skip base begin-edit processing.

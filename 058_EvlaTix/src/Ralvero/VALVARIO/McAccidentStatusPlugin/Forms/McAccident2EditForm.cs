@@ -7,15 +7,15 @@ using GalleVio.SqlServerModel;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.McAccidentStatusPlugin.Ctrls;
-using Ralvero.VALVARIO.McAccidentStatusPlugin.Forms;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.McAccidentStatusPlugin.Ctrls;
+using EvlaTix.McAccidentStatusPlugin.Forms;
 using GalleVio.McAccidentStatus2;
 
-namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Forms
+namespace EvlaTix.McAccidentStatusPlugin.Forms
 {
 	public partial class McAccident2EditForm : KmDialogBase
 	{

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Properties
+namespace EvlaTix.McAccidentStatusPlugin.Properties
 {
 	/// <summary>
 	///   指定された型の、ローカライズされた文字列などを検索するための、厳密に型指定されたリソース クラスです。
@@ -26,7 +26,7 @@ namespace Ralvero.VALVARIO.McAccidentStatusPlugin.Properties
 			{
 				if (object.ReferenceEquals(resourceMan, null))
 				{
-					global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.McAccidentStatusPlugin.Properties.Resources", typeof(Resources).Assembly);
+					global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.McAccidentStatusPlugin.Properties.Resources", typeof(Resources).Assembly);
 					resourceMan = temp;
 				}
 				return resourceMan;

@@ -1,4 +1,4 @@
-using Ralvero.VALVARIO.KMLib.AutomaticProductions;
+using EvlaTix.KMLib.AutomaticProductions;
 using GalleVio.AutomaticProductionLoads;
 using System;
 using System.Collections.Generic;
@@ -7,7 +7,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common;
 using System.Runtime.CompilerServices;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 {
     /// <summary>
     /// 見通し表のデータソース

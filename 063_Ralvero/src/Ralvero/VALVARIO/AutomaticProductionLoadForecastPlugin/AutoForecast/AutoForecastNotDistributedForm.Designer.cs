@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 {
     partial class AutoForecastNotDistributedForm
     {

@@ -2,7 +2,7 @@ using System;
 using System.Windows.Forms;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 {
     internal partial class AutoForecastNotDistributedForm : KMLib.Forms.KmDialogBase
     {

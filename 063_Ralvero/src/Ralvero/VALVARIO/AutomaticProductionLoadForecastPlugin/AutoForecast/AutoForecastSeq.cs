@@ -1,12 +1,12 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast.Entities;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.ProductionSchedules;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast.Entities;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.ProductionSchedules;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AutomaticProductionLoads;
 using GalleVio.SqlServerModel;
@@ -17,7 +17,7 @@ using System.Linq;
 using System.Threading;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 {
   internal class AutoForecastSeq
   {

@@ -1,8 +1,8 @@
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.AutomaticProductions;
-using Ralvero.VALVARIO.KMLib.MachineTools;
-using Ralvero.VALVARIO.KMLib.ProductionSchedules;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.AutomaticProductions;
+using EvlaTix.KMLib.MachineTools;
+using EvlaTix.KMLib.ProductionSchedules;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AutomaticProductionLoads;
 using GalleVio.AzureDb;
@@ -23,11 +23,11 @@ using Ralvero.Common.Data.Err;
 using Ralvero.Common.Mcj;
 using System.IO;
 using Ralvero.Common.Graph;
-using Ralvero.VALVARIO.KMLib.FactoryComparisonFuncs;
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast.Entities;
+using EvlaTix.KMLib.FactoryComparisonFuncs;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast.Entities;
 using Ralvero.Common.Mcj.Abstraction.Service.Helpers;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 {
     /// <summary>
     /// サーバー通信

@@ -1,7 +1,7 @@
 using GalleVio;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 {
     internal static class Extensions
     {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.AutoForecast
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 {
     /// <summary>
     /// Drill levels run None (whole) → Factory → Building → LineName; up and down move one step

@@ -1,11 +1,11 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.Plugin;
-using Ralvero.VALVARIO.KMLib.ProductionSchedules;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.KMLib.ProductionSchedules;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AutomaticProductionLoads;
 using GalleVio.AzureDb;
@@ -17,9 +17,9 @@ using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
-using static Ralvero.VALVARIO.ViewerPluginBase.Program;
+using static EvlaTix.ViewerPluginBase.Program;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
 {
     public class LoadDistributeSeq
     {

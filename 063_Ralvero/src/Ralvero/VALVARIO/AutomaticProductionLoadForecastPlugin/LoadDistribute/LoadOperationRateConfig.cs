@@ -4,7 +4,7 @@ using System.Linq.Expressions;
 
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
 {
     /// <summary>
     /// Per-month working days and per-machine operating rates, persisted through an IniFlow; each

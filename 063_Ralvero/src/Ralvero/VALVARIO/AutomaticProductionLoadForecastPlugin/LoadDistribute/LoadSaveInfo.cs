@@ -4,7 +4,7 @@ using System.Linq;
 
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
 {
     /// <summary>
     /// Snapshot of a load configuration plus its edits, used to tell whether the current state

@@ -2,7 +2,7 @@ using System;
 
 using GalleVio.AutomaticProductionLoads;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
 {
     /// <summary>
     /// Dictionary key for one schedule row, identified by machine plus process info.

@@ -2,7 +2,7 @@ using System;
 using System.Collections.Generic;
 
 using GalleVio.AutomaticProductionLoads;
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
 {
     /// <summary>
     /// Operation rate data grouped by shift type.

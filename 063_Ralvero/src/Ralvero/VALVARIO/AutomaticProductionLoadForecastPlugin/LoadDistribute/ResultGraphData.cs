@@ -4,7 +4,7 @@ using System.Linq;
 
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
 {
     internal class ResultGraphData
     {

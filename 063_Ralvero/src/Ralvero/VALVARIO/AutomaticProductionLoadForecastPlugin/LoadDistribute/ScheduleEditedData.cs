@@ -7,7 +7,7 @@ using Ralvero.Common.Data;
 
 using GalleVio.AutomaticProductionLoads;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
 {
     /// <summary>
     /// The Table and Column attributes map rows for System.Data.Linq; since SQLite here cannot take

@@ -6,7 +6,7 @@ using GalleVio.AutomaticProductionLoads;
 using Ralvero.Common.Data;
 using System.IO;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
 {
     /// <summary>
     /// One saved schedule file: general settings and the list of edited rows, stored in SQLite

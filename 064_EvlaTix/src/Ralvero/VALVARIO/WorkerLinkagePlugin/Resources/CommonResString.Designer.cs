@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.WorkerLinkagePlugin.Resources {
+namespace EvlaTix.WorkerLinkagePlugin.Resources {
     /// <summary>
     ///   強く型付けされたリソース クラスなどを検索するためのメソッドを備えています。
     /// </summary>
@@ -25,7 +25,7 @@ namespace Ralvero.VALVARIO.WorkerLinkagePlugin.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.WorkerLinkagePlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.WorkerLinkagePlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.McMaintenanceDashboardPlugin.Forms
+namespace EvlaTix.McMaintenanceDashboardPlugin.Forms
 {
 	partial class McMaintenanceDashboardForm
 	{
@@ -19,14 +19,14 @@ namespace Ralvero.VALVARIO.McMaintenanceDashboardPlugin.Forms
 		{
 			this.components = new System.ComponentModel.Container();
 			System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(McMaintenanceDashboardForm));
-			this.ctvMc = new Ralvero.VALVARIO.KMLib.Controls.SelectMcView();
+			this.ctvMc = new EvlaTix.KMLib.Controls.SelectMcView();
 			this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-			this.btnUpdate = new Ralvero.VALVARIO.KMLib.Controls.PrimaryButton();
+			this.btnUpdate = new EvlaTix.KMLib.Controls.PrimaryButton();
 			this.pnlContent = new System.Windows.Forms.Panel();
-			this.ctrlGraphTableView = new Ralvero.VALVARIO.McMaintenanceDashboardPlugin.Ctrls.DashBoardGraphTableViewCtrl();
+			this.ctrlGraphTableView = new EvlaTix.McMaintenanceDashboardPlugin.Ctrls.DashBoardGraphTableViewCtrl();
 			this.pnlHeader = new Ralvero.Common.UI.LinerPanel();
 			this.panel3 = new System.Windows.Forms.Panel();
-			this.btnGraphVisible = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnGraphVisible = new EvlaTix.KMLib.Controls.KmButton();
 			this.panel1 = new System.Windows.Forms.Panel();
 			this.caption1 = new Ralvero.Common.UI.Caption();
 			this.editor = new Ralvero.Common.UI.Editor(this.components);
@@ -38,7 +38,7 @@ namespace Ralvero.VALVARIO.McMaintenanceDashboardPlugin.Forms
 			this.linerPanel4 = new Ralvero.Common.UI.LinerPanel();
 			this.lblToYear = new System.Windows.Forms.Label();
 			this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
-			this.kmPictureBox1 = new Ralvero.VALVARIO.KMLib.Controls.KmPictureBox();
+			this.kmPictureBox1 = new EvlaTix.KMLib.Controls.KmPictureBox();
 			this.pnlConfig.SuspendLayout();
 			this.pnlMain.SuspendLayout();
 			this.pnlConfigTool.SuspendLayout();
@@ -352,7 +352,7 @@ namespace Ralvero.VALVARIO.McMaintenanceDashboardPlugin.Forms
 			// 
 			this.kmPictureBox1.DarkModeImageInvert = true;
 			this.linerPanel3.SetHorizontalDock(this.kmPictureBox1, Ralvero.Common.UI.LinerPanelHorizontalDock.Center);
-			this.kmPictureBox1.Image = global::Ralvero.VALVARIO.McMaintenanceDashboardPlugin.Properties.Resources.ArrowBottom14B;
+			this.kmPictureBox1.Image = global::EvlaTix.McMaintenanceDashboardPlugin.Properties.Resources.ArrowBottom14B;
 			this.kmPictureBox1.Location = new System.Drawing.Point(126, 0);
 			this.kmPictureBox1.Name = "kmPictureBox1";
 			this.kmPictureBox1.Size = new System.Drawing.Size(14, 14);
@@ -390,24 +390,24 @@ namespace Ralvero.VALVARIO.McMaintenanceDashboardPlugin.Forms
 
 		#endregion
 
-		private Ralvero.VALVARIO.KMLib.Controls.SelectMcView ctvMc;
+		private EvlaTix.KMLib.Controls.SelectMcView ctvMc;
 		private Ralvero.Common.UI.LinerPanel linerPanel1;
-		private Ralvero.VALVARIO.KMLib.Controls.PrimaryButton btnUpdate;
+		private EvlaTix.KMLib.Controls.PrimaryButton btnUpdate;
 		private System.Windows.Forms.Panel pnlContent;
 		private Ralvero.Common.UI.LinerPanel pnlHeader;
 		private System.Windows.Forms.Panel panel1;
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnGraphVisible;
+		private EvlaTix.KMLib.Controls.KmButton btnGraphVisible;
 		private System.Windows.Forms.Panel panel3;
 		private Ralvero.Common.UI.Caption caption1;
 		private Ralvero.Common.UI.Editor editor;
 		private System.Windows.Forms.Panel panel4;
-		private Ralvero.VALVARIO.McMaintenanceDashboardPlugin.Ctrls.DashBoardGraphTableViewCtrl ctrlGraphTableView;
+		private EvlaTix.McMaintenanceDashboardPlugin.Ctrls.DashBoardGraphTableViewCtrl ctrlGraphTableView;
 		private Ralvero.Common.UI.Caption caption2;
 		private Ralvero.Common.UI.LinerPanel linerPanel2;
 		private System.Windows.Forms.Panel panel2;
 		private Ralvero.Common.UI.LinerPanel linerPanel4;
 		private Ralvero.Common.UI.LinerPanel linerPanel3;
-		private Ralvero.VALVARIO.KMLib.Controls.KmPictureBox kmPictureBox1;
+		private EvlaTix.KMLib.Controls.KmPictureBox kmPictureBox1;
 		private System.Windows.Forms.Label lblToYear;
 		private System.Windows.Forms.ComboBox cboFromYears;
 	}

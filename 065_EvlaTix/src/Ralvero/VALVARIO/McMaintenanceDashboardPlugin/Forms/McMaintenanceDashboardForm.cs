@@ -1,10 +1,10 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.McMaintenanceDashboardPlugin.Ctrls;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.McMaintenanceDashboardPlugin.Ctrls;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb.SearchConditions;
 using System;
@@ -12,7 +12,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.McMaintenanceDashboardPlugin.Forms
+namespace EvlaTix.McMaintenanceDashboardPlugin.Forms
 {
 	public partial class McMaintenanceDashboardForm : MdiChildFormBase
 	{

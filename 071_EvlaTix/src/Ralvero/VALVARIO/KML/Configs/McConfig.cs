@@ -4,19 +4,19 @@ using System.ComponentModel;
 using System.Linq;
 using System.Text.RegularExpressions;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KML;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Configs;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.KMLL;
-using Ralvero.VALVARIO.KMLL.Configs;
-using Ralvero.VALVARIO.NcLib;
+using EvlaTix.KML;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Configs;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMLL;
+using EvlaTix.KMLL.Configs;
+using EvlaTix.NcLib;
 using GalleVio;
 using GalleVio.Enums;
 using GalleVio.SqlServerModel;
 using Microsoft.VisualBasic;
 
-namespace Ralvero.VALVARIO.KML.Configs
+namespace EvlaTix.KML.Configs
 {
     [TypeConverter(typeof(ExpandableObjectConverter))]
     public class McConfig : ConfigBase, IMcConfig

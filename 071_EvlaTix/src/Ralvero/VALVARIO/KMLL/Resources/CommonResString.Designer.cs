@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMLL.Resources {
+namespace EvlaTix.KMLL.Resources {
     /// <summary>
     ///   強く型付けされたリソース クラスです。国際化対応およびローカライズの作業に使用します。
     /// </summary>
@@ -23,7 +23,7 @@ namespace Ralvero.VALVARIO.KMLL.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.KMLL.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.KMLL.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

@@ -1,7 +1,7 @@
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.KMLL.TransferRobots
+namespace EvlaTix.KMLL.TransferRobots
 {
     public class LinkageAlarmInfo
     {

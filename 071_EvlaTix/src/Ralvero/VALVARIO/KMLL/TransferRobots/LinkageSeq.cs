@@ -1,7 +1,7 @@
 using Ralvero.Common;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.NcLib;
+using EvlaTix.KMLib;
+using EvlaTix.NcLib;
 using GalleVio;
 using GalleVio.Callbacks;
 using GalleVio.ServiceArgses;
@@ -11,7 +11,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.KMLL.TransferRobots
+namespace EvlaTix.KMLL.TransferRobots
 {
     using Common.Data;
 

@@ -1,8 +1,8 @@
 using System;
-using Ralvero.VALVARIO.IXNEVEL.Columns;
-using Ralvero.VALVARIO.IXNEVEL.Program;
+using EvlaTix.IXNEVEL.Columns;
+using EvlaTix.IXNEVEL.Program;
 
-namespace Ralvero.VALVARIO.IXNEVEL.DataSources
+namespace EvlaTix.IXNEVEL.DataSources
 {
     /// <summary>
     /// Each public property is one column of a welding-condition row. Its GridDisplay attribute
@@ -23,7 +23,7 @@ namespace Ralvero.VALVARIO.IXNEVEL.DataSources
             // The section key is the literal "WeldingConditionColumns", not the type name.
             // Renaming the class leaves the lookup unchanged, and the text comes from that key
             // paired with the given code.
-            return Ralvero.VALVARIO.IXNEVEL.Program.ResStr.Get("WeldingConditionColumns", no);
+            return EvlaTix.IXNEVEL.Program.ResStr.Get("WeldingConditionColumns", no);
         }
 
         #endregion

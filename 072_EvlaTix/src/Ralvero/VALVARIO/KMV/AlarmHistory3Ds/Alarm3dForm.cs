@@ -1,11 +1,11 @@
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Controls;
 using System;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.KMV.AlarmHistory3Ds
+namespace EvlaTix.KMV.AlarmHistory3Ds
 {
     /// <summary>
     /// 建機一覧・３Ｄ表示

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.AlarmHistory3Ds
+namespace EvlaTix.KMV.AlarmHistory3Ds
 {
     partial class Alarm3dForm
     {

@@ -6,14 +6,14 @@ using System.Resources;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
 using GalleVio;
-using Ralvero.VALVARIO.KMLib.Data;
-using Ralvero.VALVARIO.KMLib.Mc;
+using EvlaTix.KMLib.Data;
+using EvlaTix.KMLib.Mc;
 
 
-namespace Ralvero.VALVARIO.KMV.AlarmHistory3Ds {
+namespace EvlaTix.KMV.AlarmHistory3Ds {
 public class Alarm3dMcSelect : KmNavigationPage {
 
     private IContainer components;
@@ -188,11 +188,11 @@ public class Alarm3dMcSelect : KmNavigationPage {
         this.panel1 = new System.Windows.Forms.Panel();
         this.linerPanel5 = new Ralvero.Common.UI.LinerPanel();
         this.panel3 = new System.Windows.Forms.Panel();
-        this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+        this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
         this.clmProcessInfo = new System.Windows.Forms.DataGridViewTextBoxColumn();
         this.caption2 = new Ralvero.Common.UI.Caption();
         this.lpMcSelect = new Ralvero.Common.UI.LinerPanel();
-        this.btnSelectMc = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+        this.btnSelectMc = new EvlaTix.KMLib.Controls.KmButton();
         this.lblMcInfo = new System.Windows.Forms.Label();
         this.caption1 = new Ralvero.Common.UI.Caption();
         this.editor = new Ralvero.Common.UI.Editor(this.components);
@@ -324,7 +324,7 @@ public class Alarm3dMcSelect : KmNavigationPage {
         this.dgv.SortOption = dataGridViewSortOption2;
         this.dgv.TabIndex = 2;
         this.dgv.UseEditMenu = false;
-        this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Office2016White;
+        this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Office2016White;
         // 
         // clmProcessInfo
         // 

@@ -1,7 +1,7 @@
 using Ralvero.Common.Data;
 using System;
 
-namespace Ralvero.VALVARIO.KMV.BackendWebLoadings
+namespace EvlaTix.KMV.BackendWebLoadings
 {
 	public class BackendWebLoadingUrlConfig : ConfigBase
 	{

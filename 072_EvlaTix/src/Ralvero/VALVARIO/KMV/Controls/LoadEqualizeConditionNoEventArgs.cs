@@ -1,6 +1,6 @@
 using System;
 
-namespace Ralvero.VALVARIO.KMV.Controls
+namespace EvlaTix.KMV.Controls
 {
     /// <summary>
     /// Carries only the chosen setting number; set ConfigNo after construction.

@@ -1,9 +1,9 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.KMV.LoadResultForms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMV.LoadResultForms;
 using OfficeOpenXml;
 using System;
 using System.Collections.Generic;
@@ -11,7 +11,7 @@ using System.ComponentModel;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.KMV.Controls
+namespace EvlaTix.KMV.Controls
 {
     public class LoadViewBase : UserControl
     {

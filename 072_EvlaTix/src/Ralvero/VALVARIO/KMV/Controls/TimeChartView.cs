@@ -1,15 +1,15 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.FanucOpeHistoryFuncs;
-using Ralvero.VALVARIO.KMLib.Operation;
-using Ralvero.VALVARIO.KMLib.TimeChartFuncs;
-using Ralvero.VALVARIO.KMLib.WorkerDataLinkages;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.KMV;
-using Ralvero.VALVARIO.KMV.Forms;
-using Ralvero.VALVARIO.KMV.LoadResultForms.TimeCharts;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.FanucOpeHistoryFuncs;
+using EvlaTix.KMLib.Operation;
+using EvlaTix.KMLib.TimeChartFuncs;
+using EvlaTix.KMLib.WorkerDataLinkages;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMV;
+using EvlaTix.KMV.Forms;
+using EvlaTix.KMV.LoadResultForms.TimeCharts;
 using KomMicsClient;
 using Steema.TeeChart.Styles;
 using System;
@@ -17,10 +17,10 @@ using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
-using ToolRelated = Ralvero.VALVARIO.KMLib.ToolRelated;
+using ToolRelated = EvlaTix.KMLib.ToolRelated;
 using GalleVio;
 
-namespace Ralvero.VALVARIO.KMV.Controls
+namespace EvlaTix.KMV.Controls
 {
     /// <summary>時系列グラフビュー</summary>
     public partial class TimeChartView : LoadViewBase

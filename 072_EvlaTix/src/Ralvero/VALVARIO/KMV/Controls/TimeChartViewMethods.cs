@@ -5,14 +5,14 @@ using Ralvero.Common.Data;
 using Ralvero.Common.Data.Xsl;
 using Ralvero.Common.Log;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.Operation;
-using Ralvero.VALVARIO.KMLib.TimeChartFuncs;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.KMV.Configs;
-using Ralvero.VALVARIO.KMV.Controls.TimeCharts;
-using Ralvero.VALVARIO.KMV.Client;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Operation;
+using EvlaTix.KMLib.TimeChartFuncs;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMV.Configs;
+using EvlaTix.KMV.Controls.TimeCharts;
+using EvlaTix.KMV.Client;
 using SelsarenMicsClient;
 using System;
 using System.Collections.Generic;
@@ -26,7 +26,7 @@ using GalleVio;
 
 #endregion
 
-namespace Ralvero.VALVARIO.KMV.Controls
+namespace EvlaTix.KMV.Controls
 {
     public partial class TimeChartView
     {

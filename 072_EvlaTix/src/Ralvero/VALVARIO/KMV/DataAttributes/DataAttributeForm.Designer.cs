@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.DataAttributes
+namespace EvlaTix.KMV.DataAttributes
 {
 	partial class DataAttributeForm
 	{
@@ -9,27 +9,27 @@ namespace Ralvero.VALVARIO.KMV.DataAttributes
 
 		private Ralvero.Common.UI.LinerPanel linerPanel1;
 
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnClose;
+		private EvlaTix.KMLib.Controls.KmButton btnClose;
 
 		private Ralvero.Common.UI.LinerPanel linerPanel2;
 
 		private System.Windows.Forms.Panel panel3;
 
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnDelete;
+		private EvlaTix.KMLib.Controls.KmButton btnDelete;
 
 		private System.Windows.Forms.Panel panel2;
 
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnEdit;
+		private EvlaTix.KMLib.Controls.KmButton btnEdit;
 
 		private System.Windows.Forms.Panel panel1;
 
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnAdd;
+		private EvlaTix.KMLib.Controls.KmButton btnAdd;
 
-		private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
+		private EvlaTix.KMLib.Controls.KmDataGridView dgv;
 
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnShareConfig;
+		private EvlaTix.KMLib.Controls.KmButton btnShareConfig;
 
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnListOut;
+		private EvlaTix.KMLib.Controls.KmButton btnListOut;
 
 		private System.Windows.Forms.Panel panel4;
 		
@@ -69,18 +69,18 @@ namespace Ralvero.VALVARIO.KMV.DataAttributes
 			Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption1 = new Ralvero.Common.UI.DataGridViewSortOption();
 			System.Windows.Forms.DataGridViewCellStyle dataGridViewCellStyle1 = new System.Windows.Forms.DataGridViewCellStyle();
 			this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-			this.btnClose = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnClose = new EvlaTix.KMLib.Controls.KmButton();
 			this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
-			this.btnListOut = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnListOut = new EvlaTix.KMLib.Controls.KmButton();
 			this.panel4 = new System.Windows.Forms.Panel();
-			this.btnShareConfig = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnShareConfig = new EvlaTix.KMLib.Controls.KmButton();
 			this.panel3 = new System.Windows.Forms.Panel();
-			this.btnDelete = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnDelete = new EvlaTix.KMLib.Controls.KmButton();
 			this.panel2 = new System.Windows.Forms.Panel();
-			this.btnEdit = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnEdit = new EvlaTix.KMLib.Controls.KmButton();
 			this.panel1 = new System.Windows.Forms.Panel();
-			this.btnAdd = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+			this.btnAdd = new EvlaTix.KMLib.Controls.KmButton();
+			this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
 			this.clmAttributeName = new System.Windows.Forms.DataGridViewTextBoxColumn();
 			this.clmCreateUser = new System.Windows.Forms.DataGridViewTextBoxColumn();
 			this.clmComment = new System.Windows.Forms.DataGridViewTextBoxColumn();
@@ -351,7 +351,7 @@ namespace Ralvero.VALVARIO.KMV.DataAttributes
 			this.dgv.SortOption = dataGridViewSortOption1;
 			this.dgv.TabIndex = 0;
 			this.dgv.UseEditMenu = false;
-			this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Custom;
+			this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Custom;
 			this.dgv.SelectionChanged += new System.EventHandler(this.dgv_SelectionChanged);
 			// 
 			// clmAttributeName

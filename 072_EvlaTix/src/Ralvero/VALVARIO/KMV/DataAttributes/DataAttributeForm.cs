@@ -1,16 +1,16 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.DataAttributes;
-using Ralvero.VALVARIO.KMLib.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.DataAttributes;
+using EvlaTix.KMLib.Forms;
 using GalleVio;
 using GalleVio.SqlServerModel;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
-namespace Ralvero.VALVARIO.KMV.DataAttributes
+namespace EvlaTix.KMV.DataAttributes
 {
 	public partial class DataAttributeForm : KmDialogBase
 	{

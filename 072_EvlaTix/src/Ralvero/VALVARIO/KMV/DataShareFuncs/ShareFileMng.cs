@@ -4,13 +4,13 @@ using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.KMV.DataShareFuncs.ShareConfigs;
-using Ralvero.VALVARIO.KMV.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.ShareConfigs;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMV.DataShareFuncs.ShareConfigs;
+using EvlaTix.KMV.Forms;
 
-namespace Ralvero.VALVARIO.KMV.DataShareFuncs
+namespace EvlaTix.KMV.DataShareFuncs
 {
     /// <summary>
     /// Entry point for opening shared view files; every failure inside is caught here and shown as

@@ -3,7 +3,7 @@ using System;
 using System.IO;
 using System.Text.RegularExpressions;
 
-namespace Ralvero.VALVARIO.KMV.DataShareFuncs
+namespace EvlaTix.KMV.DataShareFuncs
 {
     public class ShareKomsFile
     {

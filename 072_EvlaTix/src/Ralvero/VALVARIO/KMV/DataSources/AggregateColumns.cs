@@ -1,12 +1,12 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMV.Columns;
+using EvlaTix.KMV.Columns;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.EnOcenas;
 using System;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.KMV.DataSources
+namespace EvlaTix.KMV.DataSources
 {
     /// <summary>
     /// One row of aggregated figures per machine and period. The GridDisplay attributes set the

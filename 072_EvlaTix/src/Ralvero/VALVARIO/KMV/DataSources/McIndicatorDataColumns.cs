@@ -3,7 +3,7 @@ using System.Windows.Controls;
 
 using GalleVio.McIndicators;
 
-namespace Ralvero.VALVARIO.KMV.DataSources
+namespace EvlaTix.KMV.DataSources
 {
 	/// <summary>
 	/// 稼働指標ビュワー：グリッドの列クラス

@@ -1,5 +1,5 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using GalleVio.AzureDb;
 using GalleVio.KaizenApps;
 using GalleVio.Lib;
@@ -7,7 +7,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.KMV.DataSources
+namespace EvlaTix.KMV.DataSources
 {
 	/// <summary>
 	/// One grid and graph row per machine pause record. Each coded value has a hidden sortable raw

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.Forms {
+namespace EvlaTix.KMV.Forms {
 	partial class ConfigForm {
 		/// <summary>
 		/// 必要なデザイナー変数です。
@@ -25,10 +25,10 @@ namespace Ralvero.VALVARIO.KMV.Forms {
 		private void InitializeComponent() {
 			this.components = new System.ComponentModel.Container();
 			System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ConfigForm));
-			this.btnOk = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnOk = new EvlaTix.KMLib.Controls.KmButton();
+			this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
 			this.editor = new Ralvero.Common.UI.Editor(this.components);
-			this.ctrlConfig = new Ralvero.VALVARIO.KMV.Controls.Configs.ConfigCtrl();
+			this.ctrlConfig = new EvlaTix.KMV.Controls.Configs.ConfigCtrl();
 			this.pnlMenu.SuspendLayout();
 			this.pnlMain.SuspendLayout();
 			this.SuspendLayout();
@@ -55,7 +55,7 @@ namespace Ralvero.VALVARIO.KMV.Forms {
 			this.btnOk.EnabledImage = null;
 			this.btnOk.FillColor = System.Drawing.Color.Transparent;
 			this.btnOk.FillColor2 = System.Drawing.Color.Transparent;
-			this.btnOk.Image = global::Ralvero.VALVARIO.KMV.Properties.Resources.Ok15;
+			this.btnOk.Image = global::EvlaTix.KMV.Properties.Resources.Ok15;
 			this.btnOk.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
 			this.btnOk.Location = new System.Drawing.Point(755, 2);
 			this.btnOk.Name = "btnOk";
@@ -77,7 +77,7 @@ namespace Ralvero.VALVARIO.KMV.Forms {
 			this.btnCancel.EnabledImage = null;
 			this.btnCancel.FillColor = System.Drawing.Color.Transparent;
 			this.btnCancel.FillColor2 = System.Drawing.Color.Transparent;
-			this.btnCancel.Image = global::Ralvero.VALVARIO.KMV.Properties.Resources.Cancel15;
+			this.btnCancel.Image = global::EvlaTix.KMV.Properties.Resources.Cancel15;
 			this.btnCancel.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
 			this.btnCancel.Location = new System.Drawing.Point(905, 2);
 			this.btnCancel.Name = "btnCancel";

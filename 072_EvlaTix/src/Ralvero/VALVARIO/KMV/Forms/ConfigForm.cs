@@ -4,9 +4,9 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 
-namespace Ralvero.VALVARIO.KMV.Forms {
+namespace EvlaTix.KMV.Forms {
 	public partial class ConfigForm : KMLib.Forms.KmDialogBase {
 
 		public ConfigForm() {

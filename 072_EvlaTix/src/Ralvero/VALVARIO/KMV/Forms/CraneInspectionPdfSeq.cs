@@ -5,13 +5,13 @@ using System.IO;
 using System.Windows.Forms;
 using PdfSharp.Drawing;
 using PdfSharp.Pdf;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using Ralvero.Common.UI;
 using Ralvero.Common.Data;
 using GalleVio;
 using GalleVio.AzureDb;
 
-namespace Ralvero.VALVARIO.KMV.Forms {
+namespace EvlaTix.KMV.Forms {
   class CraneInspectionPdfSeq {
 
     public CraneInspection Insp { get; set; }

@@ -1,13 +1,13 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLL.Configs;
-using Ralvero.VALVARIO.KMV.Columns;
-using Ralvero.VALVARIO.KMV.DataSources;
+using EvlaTix.KMLL.Configs;
+using EvlaTix.KMV.Columns;
+using EvlaTix.KMV.DataSources;
 using GalleVio.AzureDb;
 using GalleVio.ServiceArgses;
 using System.Collections.Generic;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     internal static class DataRefreshWorkFactory
     {

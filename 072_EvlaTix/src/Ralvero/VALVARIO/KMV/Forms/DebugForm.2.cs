@@ -10,7 +10,7 @@ using System.Linq;
 using System.Windows.Forms;
 
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     internal partial class DebugForm : DebugFormBase
     {

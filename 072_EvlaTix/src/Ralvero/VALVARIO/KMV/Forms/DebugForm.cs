@@ -12,10 +12,10 @@ using Ralvero.Common.UI;
 
 using Ralvero.Valvario.KMC;
 
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Operation;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Operation;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     partial class DebugForm : DebugFormBase
     {

@@ -6,9 +6,9 @@ using System.Windows.Forms;
 using System.Diagnostics;
 using System.IO;
 
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Work;
 
 using GalleVio;
 using GalleVio.AzureDb;
@@ -20,26 +20,26 @@ using GalleVio.LogDb;
 using GalleVio.Log;
 using GalleVio.ViewerReport;
 
-using Ralvero.VALVARIO.KMV.Columns;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMV.DataTables;
-using Ralvero.VALVARIO.KMV.Forms;
-using Ralvero.VALVARIO.KMV.ProgramEvaluations;
-using Ralvero.VALVARIO.KMV.ProgramManagers;
-using Ralvero.VALVARIO.KMV.LoadResults;
-using Ralvero.VALVARIO.KMV.LoadResultForms;
-using Ralvero.VALVARIO.KMV.PlantProduceds;
-using Ralvero.VALVARIO.KMV.PlantProduces;
-using Ralvero.VALVARIO.KMV.ProcessSupplements;
-using Ralvero.VALVARIO.KMV.HistoryDataSearches;
-using Ralvero.VALVARIO.KMVL;
-using Ralvero.VALVARIO.KMVL.DataColumns;
-using Ralvero.VALVARIO.KMLib.AppDashBoards;
+using EvlaTix.KMV.Columns;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.DataTables;
+using EvlaTix.KMV.Forms;
+using EvlaTix.KMV.ProgramEvaluations;
+using EvlaTix.KMV.ProgramManagers;
+using EvlaTix.KMV.LoadResults;
+using EvlaTix.KMV.LoadResultForms;
+using EvlaTix.KMV.PlantProduceds;
+using EvlaTix.KMV.PlantProduces;
+using EvlaTix.KMV.ProcessSupplements;
+using EvlaTix.KMV.HistoryDataSearches;
+using EvlaTix.KMVL;
+using EvlaTix.KMVL.DataColumns;
+using EvlaTix.KMLib.AppDashBoards;
 using GalleVio.ServiceArgses;
 using Ralvero.Common.Data;
 using Ralvero.Common;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     using static Ralvero.Common.ObjectMixIn;
 

@@ -1,8 +1,8 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMV.Resources;
-using Ralvero.VALVARIO.KMV.Subscribers;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Resources;
+using EvlaTix.KMV.Subscribers;
 using Ralvero.IXBERIA_KMV.Model;
 using Ralvero.Utility;
 using GalleVio;
@@ -17,12 +17,12 @@ using System.Collections.Generic;
 using System.Data;
 using System.Linq;
 using System.Windows.Forms;
-using static Ralvero.VALVARIO.KMV.Forms.OpenedItemDetailDialog;
-using static Ralvero.VALVARIO.KMV.Forms.Utility;
+using static EvlaTix.KMV.Forms.OpenedItemDetailDialog;
+using static EvlaTix.KMV.Forms.Utility;
 using static Ralvero.IXBERIA_KMV.Model.CraneServiceClient;
 using static Ralvero.Win.Base.UtilityMixIn;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     /// <summary>
     /// 履歴データ検索条件用ダイアログのクラスです。

@@ -2,12 +2,12 @@ using Ralvero;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KL;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMV.Dialogs;
-using Ralvero.VALVARIO.KMV.WindowMsg;
+using EvlaTix.KL;
+using EvlaTix.KMLib;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Dialogs;
+using EvlaTix.KMV.WindowMsg;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
@@ -20,13 +20,13 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
-using static Ralvero.VALVARIO.KMV.Res;
-using static Ralvero.VALVARIO.KMV.Util;
+using static EvlaTix.KMV.Res;
+using static EvlaTix.KMV.Util;
 using static GalleVio.CommonMaster.CommonMasters;
 using static GalleVio.Dev;
 using static Program;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     public partial class HistoryDataSearchConditionEditor : ConfigCtlBase, IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>,
         IHistoryDataSearchConditionEditor<AggregateSearchCondition>, IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>,

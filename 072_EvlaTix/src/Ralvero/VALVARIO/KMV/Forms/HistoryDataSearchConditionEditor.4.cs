@@ -1,11 +1,11 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMConfig;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMVL.DataColumns;
+using EvlaTix.KMConfig;
+using EvlaTix.KMLib;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMVL.DataColumns;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
@@ -17,9 +17,9 @@ using System.Collections.Generic;
 using System.Diagnostics;
 using System.Linq;
 using System.Windows.Forms;
-using static Ralvero.VALVARIO.KMConfig.GlobalConfig;
+using static EvlaTix.KMConfig.GlobalConfig;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     public partial class HistoryDataSearchConditionEditor
         : ConfigCtlBase

@@ -5,18 +5,18 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
 using GalleVio;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.SqlServerModel;
 using GalleVio.KaizenApps;
 using System.Windows.Controls;
-using Ralvero.VALVARIO.KMV.Forms.Subscreens;
-using Ralvero.VALVARIO.KMV.Const;
+using EvlaTix.KMV.Forms.Subscreens;
+using EvlaTix.KMV.Const;
 using Ralvero.Common;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
+using EvlaTix.KMLib.ToolRelated;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     public partial class HistoryDataSearchConditionEditor : ConfigCtlBase
         , IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>

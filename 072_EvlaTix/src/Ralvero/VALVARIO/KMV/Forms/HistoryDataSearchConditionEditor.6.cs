@@ -6,15 +6,15 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMV.Controls;
-using Ralvero.VALVARIO.KMV.Controls.Messages;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMV.Properties;
+using EvlaTix.KMLib;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.Controls.Messages;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Properties;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     #region メッセージ種別対応編集クラス
 

@@ -1,13 +1,13 @@
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMV.Controls;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMV.Controls;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using System.ComponentModel;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     public partial class HistoryDataSearchConditionEditor :
         ConfigCtlBase,
@@ -53,19 +53,19 @@ namespace Ralvero.VALVARIO.KMV.Forms
         // removing a filter, because the check box and the label only make sense as a pair.
         private System.Windows.Forms.Panel pnlMcSelect;
         private System.Windows.Forms.Label labelSelectedMc;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnMcSelect;
+        private EvlaTix.KMLib.Controls.KmButton btnMcSelect;
         private System.Windows.Forms.Panel pnlLubrication;
         private System.Windows.Forms.Panel pnlLubricationLabel;
         private Ralvero.Common.UI.PanelEx pnlPaddingLubrication2;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox checkLubricationSelect;
+        private EvlaTix.KMLib.Controls.KmCheckBox checkLubricationSelect;
         private System.Windows.Forms.Panel pnlLubricationSelect;
         private System.Windows.Forms.Panel pnlMaterial;
         private System.Windows.Forms.Panel pnlMaterialLabel;
         private Ralvero.Common.UI.PanelEx pnlMaterialPadding2;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox checkMaterialSelect;
+        private EvlaTix.KMLib.Controls.KmCheckBox checkMaterialSelect;
         private System.Windows.Forms.Panel pnlMaterialSelect;
         private System.Windows.Forms.Label labelSelectedMaterial;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnSelectMaterial;
+        private EvlaTix.KMLib.Controls.KmButton btnSelectMaterial;
         private System.Windows.Forms.Panel pnlHeatTreatment;
         private System.Windows.Forms.Panel pnlHeatTreatmentLabel;
         private PanelEx pnlHeatTreatmentPadding1;
@@ -74,28 +74,28 @@ namespace Ralvero.VALVARIO.KMV.Forms
         private System.Windows.Forms.Panel pnlAlarmNo;
         private System.Windows.Forms.Panel pnlAlarmNoSearch;
         private System.Windows.Forms.Label lblSelectedAlarmNo;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnAlarmNo;
+        private EvlaTix.KMLib.Controls.KmButton btnAlarmNo;
         private System.Windows.Forms.Panel panel16;
         private PanelEx panelEx6;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkAlarmNo;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkAlarmNo;
         private System.Windows.Forms.Panel pnlAlarmContent;
         private System.Windows.Forms.Panel pnlAlarmContentSearch;
         private System.Windows.Forms.Label lblSelectedAlarmContent;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnAlarmContent;
+        private EvlaTix.KMLib.Controls.KmButton btnAlarmContent;
         private System.Windows.Forms.Panel panel20;
         private PanelEx panelEx9;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkAlarmContent;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkAlarmContent;
         private System.Windows.Forms.Panel pnlPcName;
         private System.Windows.Forms.Panel pnlPcNameSearch;
         private System.Windows.Forms.Label lblSelectedPcName;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnPcName;
+        private EvlaTix.KMLib.Controls.KmButton btnPcName;
         private System.Windows.Forms.Panel panel24;
         private PanelEx panelEx13;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkPcName;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkPcName;
         private System.Windows.Forms.Panel pnlPauseFactor;
         private System.Windows.Forms.Panel panel27;
         private PanelEx panelEx14;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkPauseFactor;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkPauseFactor;
         // rb15Min, rbDaily, rbWeekly and rbMonthly pick the aggregation unit, and they sit inside
         // pnlAggregateUnit. As radio buttons that share a container, only one of them can be
         // checked at a time.
@@ -105,17 +105,17 @@ namespace Ralvero.VALVARIO.KMV.Forms
         private System.Windows.Forms.Panel pnlWorkId;
         private System.Windows.Forms.Panel pnlWorkIdSearch;
         private System.Windows.Forms.Label lblSelectedWorkId;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnWorkId;
+        private EvlaTix.KMLib.Controls.KmButton btnWorkId;
         private System.Windows.Forms.Panel panel22;
         private PanelEx panelEx11;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkWorkId;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkWorkId;
         private System.Windows.Forms.Panel pnlMainProgram;
         private System.Windows.Forms.Panel pnlMainProgramSearch;
         private System.Windows.Forms.Label lblSelectedMainProgram;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnMainProgram;
+        private EvlaTix.KMLib.Controls.KmButton btnMainProgram;
         private System.Windows.Forms.Panel panel42;
         private PanelEx panelEx22;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkMainProgram;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkMainProgram;
         private System.Windows.Forms.Panel pnlWorkPartsName;
         private System.Windows.Forms.Panel pnlWorkPartsNameSearch;
         private System.Windows.Forms.Label lblSelectedWorkPartsName;
@@ -191,15 +191,15 @@ namespace Ralvero.VALVARIO.KMV.Forms
         // These checked-list boxes let several values be picked at once for one filter. Each one
         // sits beside its own enabling check box, for example cuttingRoughnessChecks beside
         // chkCuttingRoughness and wireDiameteres beside chkWireDiameter.
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckedListBox cuttingRoughnessChecks;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckedListBox heatTreatmentChecks;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckedListBox lubricationChecks;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckedListBox wireDiameteres;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckedListBox gases;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckedListBox protrudingLengths;
+        private EvlaTix.KMLib.Controls.KmCheckedListBox cuttingRoughnessChecks;
+        private EvlaTix.KMLib.Controls.KmCheckedListBox heatTreatmentChecks;
+        private EvlaTix.KMLib.Controls.KmCheckedListBox lubricationChecks;
+        private EvlaTix.KMLib.Controls.KmCheckedListBox wireDiameteres;
+        private EvlaTix.KMLib.Controls.KmCheckedListBox gases;
+        private EvlaTix.KMLib.Controls.KmCheckedListBox protrudingLengths;
         private System.Windows.Forms.Panel pnlWireType;
         private System.Windows.Forms.Panel pnlWireTypeSearch;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckedListBox wireTypes;
+        private EvlaTix.KMLib.Controls.KmCheckedListBox wireTypes;
         private System.Windows.Forms.Panel panel19;
         private PanelEx pnlWireType2;
         private KmCheckBox chkWireType;
@@ -236,11 +236,11 @@ namespace Ralvero.VALVARIO.KMV.Forms
         private ProcessForProcessStopSearchCtrl nextProcessCtrl;
         private ProcessForProcessStopSearchCtrl twoPrevProcessCtrl;
         private ProcessForProcessStopSearchCtrl prevProcessCtrl;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableItemSelectCtrl selectToolMakerCtrl;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableItemSelectCtrl selectHeadTypeCtrl;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableItemSelectCtrl selectToolMaterialCtrl;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableItemSelectCtrl selectToolMinorTypeCtrl;
-        private Ralvero.VALVARIO.KMV.Controls.CheckableItemSelectCtrl selectToolMajorTypeCtrl;
+        private EvlaTix.KMV.Controls.CheckableItemSelectCtrl selectToolMakerCtrl;
+        private EvlaTix.KMV.Controls.CheckableItemSelectCtrl selectHeadTypeCtrl;
+        private EvlaTix.KMV.Controls.CheckableItemSelectCtrl selectToolMaterialCtrl;
+        private EvlaTix.KMV.Controls.CheckableItemSelectCtrl selectToolMinorTypeCtrl;
+        private EvlaTix.KMV.Controls.CheckableItemSelectCtrl selectToolMajorTypeCtrl;
         private KmRadioButton rb15Min;
         private CheckableCheckedListBox EqTypeCtrl;
         private CheckableCheckedListBox usedToolSelectCtrl;

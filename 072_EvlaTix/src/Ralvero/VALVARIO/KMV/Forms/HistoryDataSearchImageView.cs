@@ -7,15 +7,15 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLL.Configs;
-using Ralvero.VALVARIO.KMV.Columns;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMV.Enums;
+using EvlaTix.KMLL.Configs;
+using EvlaTix.KMV.Columns;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Enums;
 using GalleVio.AzureDb;
 using GalleVio.ServiceArgses;
 using Action = Ralvero.Common.Action;
 
-namespace Ralvero.VALVARIO.KMV.Forms {
+namespace EvlaTix.KMV.Forms {
 	[DesignerCategory("UserControl")]
 	public class HistoryDataSearchImageView : UserControl {
 		IContainer components;

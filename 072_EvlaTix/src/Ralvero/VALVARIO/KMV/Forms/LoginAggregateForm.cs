@@ -6,16 +6,16 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
 using GalleVio;
 using OfficeOpenXml;
 using Steema.TeeChart;
 using Steema.TeeChart.Styles;
 using Steema.TeeChart.Tools;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     public partial class LoginAggregateForm : MdiChildFormBase
     {
@@ -590,26 +590,26 @@ namespace Ralvero.VALVARIO.KMV.Forms
         private System.Windows.Forms.DateTimePicker dtpBeginDate;
         private System.Windows.Forms.DateTimePicker dtpEndDate;
         private Steema.TeeChart.Styles.Pie pie1;
-        private Ralvero.VALVARIO.KMLib.Controls.KmSplitContainer splitContainer1;
+        private EvlaTix.KMLib.Controls.KmSplitContainer splitContainer1;
         private System.Windows.Forms.Panel panel4;
         private System.Windows.Forms.Panel panel7;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgvDisplayData;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgvDisplayData;
         private System.Windows.Forms.Panel pnlPie;
         private System.Windows.Forms.ComboBox cboUnit;
         private System.Windows.Forms.ComboBox cboItem;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnExcel;
-        private Ralvero.VALVARIO.KMLib.Controls.PrimaryButton btnUpdate;
+        private EvlaTix.KMLib.Controls.KmButton btnExcel;
+        private EvlaTix.KMLib.Controls.PrimaryButton btnUpdate;
         private Ralvero.Common.UI.Editor editor;
         private Steema.TeeChart.Tools.DragMarks dragMarks1;
         private Ralvero.Common.UI.TChartEx graph;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgvExcelData;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgvExcelData;
         private Ralvero.Common.UI.TChartEx tChartEx1;
         private Ralvero.Common.UI.LinerPanel linerPanel2;
         private Ralvero.Common.UI.Caption caption1;
         private Ralvero.Common.UI.LinerPanel linerPanel5;
         private Ralvero.Common.UI.LinerPanel linerPanel1;
         private Ralvero.Common.UI.LinerPanel linerPanel8;
-        private Ralvero.VALVARIO.KMLib.Controls.KmPictureBox picDate;
+        private EvlaTix.KMLib.Controls.KmPictureBox picDate;
         private System.Windows.Forms.Panel pnlDate;
         private System.Windows.Forms.Panel pnlAggregate;
         private Ralvero.Common.UI.Caption capItem;

@@ -1,7 +1,7 @@
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     partial class PcAuthenticationsEditForm
     {

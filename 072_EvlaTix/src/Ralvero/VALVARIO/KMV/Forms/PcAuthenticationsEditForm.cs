@@ -1,13 +1,13 @@
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
 using GalleVio;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     public partial class PcAuthenticationsEditForm : KmDialogBase
     {

@@ -9,11 +9,11 @@ using Ralvero.Common.UI;
 using GalleVio;
 using GalleVio.Enums;
 using GalleVio.Loggers;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.Miscellaneous;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Miscellaneous;
 
-namespace Ralvero.VALVARIO.KMV.Forms
+namespace EvlaTix.KMV.Forms
 {
     public class UsingMacroListForm : KmDialogBase
     {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
+namespace EvlaTix.KMV.HistoryDataSearches
 {
     partial class EnergyForm
     {
@@ -18,8 +18,8 @@ namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(EnergyForm));
             Ralvero.Common.UI.DataGridViewMouseOverCellStyle dataGridViewMouseOverCellStyle1 = new Ralvero.Common.UI.DataGridViewMouseOverCellStyle();
             Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption1 = new Ralvero.Common.UI.DataGridViewSortOption();
-            this.btnClose = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.btnClose = new EvlaTix.KMLib.Controls.KmButton();
+            this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmName = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmSumEnergy = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmNetWorkEnergy = new System.Windows.Forms.DataGridViewTextBoxColumn();
@@ -51,7 +51,7 @@ namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
             this.btnClose.EnabledImage = null;
             this.btnClose.FillColor = System.Drawing.Color.Transparent;
             this.btnClose.FillColor2 = System.Drawing.Color.Transparent;
-            this.btnClose.Image = global::Ralvero.VALVARIO.KMV.Properties.Resources.Cancel15;
+            this.btnClose.Image = global::EvlaTix.KMV.Properties.Resources.Cancel15;
             this.btnClose.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
             this.btnClose.Location = new System.Drawing.Point(932, 2);
             this.btnClose.Name = "btnClose";
@@ -103,7 +103,7 @@ namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
             this.dgv.SortOption = dataGridViewSortOption1;
             this.dgv.TabIndex = 0;
             this.dgv.UseEditMenu = false;
-            this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Standard;
+            this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Standard;
             // 
             // clmName
             // 
@@ -165,8 +165,8 @@ namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
             this.ResumeLayout(false);
         }
 
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnClose;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
+        private EvlaTix.KMLib.Controls.KmButton btnClose;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgv;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmName;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmSumEnergy;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmNetWorkEnergy;

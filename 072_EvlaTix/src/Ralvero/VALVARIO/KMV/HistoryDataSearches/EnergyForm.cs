@@ -1,18 +1,18 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV.Columns;
-using Ralvero.VALVARIO.KMV.DataSources;
-using Ralvero.VALVARIO.KMV.FormsKM;
-using Ralvero.VALVARIO.KMV.Properties;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV.Columns;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.FormsKM;
+using EvlaTix.KMV.Properties;
 using GalleVio.EnOcenas;
 using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
+namespace EvlaTix.KMV.HistoryDataSearches
 {
     /// <summary>
     /// 電力量
@@ -24,7 +24,7 @@ namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
         public EnergyForm()
         {
             InitializeComponent();
-            Ralvero.VALVARIO.KMLib.Controls.Gui.Init(this);
+            EvlaTix.KMLib.Controls.Gui.Init(this);
 
             this.RefreshTabIndex();
             this.ChangeFont();

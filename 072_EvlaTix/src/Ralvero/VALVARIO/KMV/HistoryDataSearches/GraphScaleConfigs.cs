@@ -5,7 +5,7 @@ using GalleVio.AzureDb.SearchConditions;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
+namespace EvlaTix.KMV.HistoryDataSearches
 {
     /// <summary>
     /// Stores fixed graph axis ranges per machine and learning result; autoscale is the default and

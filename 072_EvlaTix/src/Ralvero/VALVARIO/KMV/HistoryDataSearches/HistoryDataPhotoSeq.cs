@@ -5,13 +5,13 @@ using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMV.Columns;
-using Ralvero.VALVARIO.KMV.DataSources;
+using EvlaTix.KMLib;
+using EvlaTix.KMV.Columns;
+using EvlaTix.KMV.DataSources;
 using GalleVio.ServiceArgses;
 using Ionic.Zip;
 
-namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
+namespace EvlaTix.KMV.HistoryDataSearches
 {
     /// <summary>
     /// Static helpers behind the photo and AI-judgement actions of the history screens; every file

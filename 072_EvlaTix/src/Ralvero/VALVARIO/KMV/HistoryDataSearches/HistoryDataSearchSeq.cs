@@ -2,13 +2,13 @@ using System;
 using System.Collections.Generic;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.DataSearchs;
-using Ralvero.VALVARIO.KMV.Forms;
+using EvlaTix.KMLib.DataSearchs;
+using EvlaTix.KMV.Forms;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using OfficeOpenXml;
 
-namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
+namespace EvlaTix.KMV.HistoryDataSearches
 {
     /// <summary>
     /// Runs one history search for a single message type and returns the result as sheet cells.

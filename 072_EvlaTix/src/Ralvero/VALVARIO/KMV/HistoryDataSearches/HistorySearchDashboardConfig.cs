@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
+namespace EvlaTix.KMV.HistoryDataSearches
 {
 	/// <summary>
 	/// 履歴データ検索ダッシュボードの設定

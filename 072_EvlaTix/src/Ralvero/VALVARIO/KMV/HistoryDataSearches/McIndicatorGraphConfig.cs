@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using Ralvero.Common.Data;
 using GalleVio.McIndicators;
 
-namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
+namespace EvlaTix.KMV.HistoryDataSearches
 {
 	/// <summary>
 	/// 閾値グラフをプロットする前提条件

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
+namespace EvlaTix.KMV.HistoryDataSearches
 {
 	partial class McIndicatorGraphConfigForm
 	{
@@ -32,12 +32,12 @@ namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
 			System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(McIndicatorGraphConfigForm));
 			Ralvero.Common.UI.DataGridViewMouseOverCellStyle dataGridViewMouseOverCellStyle1 = new Ralvero.Common.UI.DataGridViewMouseOverCellStyle();
 			Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption1 = new Ralvero.Common.UI.DataGridViewSortOption();
-			this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.btnOk = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
+			this.btnOk = new EvlaTix.KMLib.Controls.KmButton();
 			this.panel1 = new System.Windows.Forms.Panel();
 			this.caption1 = new Ralvero.Common.UI.Caption();
 			this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-			this.dgvDispValue = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+			this.dgvDispValue = new EvlaTix.KMLib.Controls.KmDataGridView();
 			this.clmVisible = new Ralvero.Common.UI.DataGridViewCheckBoxExColumn();
 			this.clmName = new System.Windows.Forms.DataGridViewTextBoxColumn();
 			this.panel4 = new System.Windows.Forms.Panel();
@@ -196,7 +196,7 @@ namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
 			this.dgvDispValue.TabIndex = 0;
 			this.dgvDispValue.UseEditMenu = false;
 			this.linerPanel1.SetVerticalDock(this.dgvDispValue, Ralvero.Common.UI.LinerPanelVerticalDock.Fill);
-			this.dgvDispValue.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.AAA;
+			this.dgvDispValue.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.AAA;
 			//
 			// clmVisible
 			//
@@ -423,12 +423,12 @@ namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
 
 		#endregion
 
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnCancel;
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnOk;
+		private EvlaTix.KMLib.Controls.KmButton btnCancel;
+		private EvlaTix.KMLib.Controls.KmButton btnOk;
 		private System.Windows.Forms.Panel panel1;
 		private Ralvero.Common.UI.Caption caption1;
 		private Ralvero.Common.UI.LinerPanel linerPanel1;
-		private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgvDispValue;
+		private EvlaTix.KMLib.Controls.KmDataGridView dgvDispValue;
 		private Ralvero.Common.UI.LinerPanel linerPanel2;
 		private Ralvero.Common.UI.BoolBox bolYIsAuto;
 		private System.Windows.Forms.Label label1;

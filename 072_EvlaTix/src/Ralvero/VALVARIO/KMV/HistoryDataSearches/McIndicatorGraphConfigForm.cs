@@ -4,13 +4,13 @@ using System.Linq;
 using Ralvero.Common.Data;
 using Ralvero.Common.IO;
 using Ralvero.Common.Log;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMV.DataSearches;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV.DataSearches;
 using Ralvero.Common.UI;
 
-namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
+namespace EvlaTix.KMV.HistoryDataSearches
 {
 	public partial class McIndicatorGraphConfigForm : KmDialogBase
 	{

@@ -1,7 +1,7 @@
 using System.Collections.Generic;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMV.HistoryDataSearches
+namespace EvlaTix.KMV.HistoryDataSearches
 {
     /// <summary>
     /// 閾値のグラフ項目

@@ -1,9 +1,9 @@
-namespace Ralvero.VALVARIO.KMV.LoadEqualizeFuncs
+namespace EvlaTix.KMV.LoadEqualizeFuncs
 {
     using Ralvero.Common.Data;
-    using Ralvero.VALVARIO.KMLib;
-    using Ralvero.VALVARIO.KMLib.ToolRelated;
-    using Ralvero.VALVARIO.KMLib.Work;
+    using EvlaTix.KMLib;
+    using EvlaTix.KMLib.ToolRelated;
+    using EvlaTix.KMLib.Work;
     using System;
     using System.Collections.Generic;
     using System.Linq;

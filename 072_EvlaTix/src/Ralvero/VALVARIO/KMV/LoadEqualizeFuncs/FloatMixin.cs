@@ -1,9 +1,9 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMVL;
+using EvlaTix.KMVL;
 using System;
 
-namespace Ralvero.VALVARIO.KMV.LoadEqualizeFuncs
+namespace EvlaTix.KMV.LoadEqualizeFuncs
 {
     public static class FloatMixin
     {

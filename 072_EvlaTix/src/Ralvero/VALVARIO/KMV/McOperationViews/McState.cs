@@ -7,17 +7,17 @@ using System.Windows;
 using System.Windows.Media.Imaging;
 
 using GalleVio.Mobile;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMV.Remotes;
-using Ralvero.VALVARIO.KMV.LoadResultForms;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib;
+using EvlaTix.KMV.Remotes;
+using EvlaTix.KMV.LoadResultForms;
+using EvlaTix.KMLib.Work;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.Winform;
-using Ralvero.VALVARIO.KMLib.Communication;
+using EvlaTix.KMLib.Communication;
 using Ralvero.Common.Wpf;
 
-namespace Ralvero.VALVARIO.KMV.McOperationViews
+namespace EvlaTix.KMV.McOperationViews
 {
 	// 稼働状態
 	public class McState : IDisposable, INotifyPropertyChanged

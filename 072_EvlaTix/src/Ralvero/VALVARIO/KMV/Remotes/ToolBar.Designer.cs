@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.Remotes {
+namespace EvlaTix.KMV.Remotes {
 	partial class ToolBar {
 		/// <summary>
 		/// 必要なデザイナー変数です。
@@ -24,8 +24,8 @@ namespace Ralvero.VALVARIO.KMV.Remotes {
 		/// </summary>
 		private void InitializeComponent() {
 			System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ToolBar));
-			this.btnMcSelect = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.btnRefresh = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+			this.btnMcSelect = new EvlaTix.KMLib.Controls.KmButton();
+			this.btnRefresh = new EvlaTix.KMLib.Controls.KmButton();
 			this.SuspendLayout();
 			// 
 			// btnMcSelect
@@ -82,7 +82,7 @@ namespace Ralvero.VALVARIO.KMV.Remotes {
 
 		#endregion
 
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnMcSelect;
-		private Ralvero.VALVARIO.KMLib.Controls.KmButton btnRefresh;
+		private EvlaTix.KMLib.Controls.KmButton btnMcSelect;
+		private EvlaTix.KMLib.Controls.KmButton btnRefresh;
 	}
 }

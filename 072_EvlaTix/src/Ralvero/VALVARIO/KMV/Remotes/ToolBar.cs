@@ -2,11 +2,11 @@ using System;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
 
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.KMV.Remotes {
+namespace EvlaTix.KMV.Remotes {
 	public partial class ToolBar : UserControl {
 
 		/// <summary>

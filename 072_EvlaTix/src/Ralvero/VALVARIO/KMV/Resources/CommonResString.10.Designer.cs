@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.Resources {
+namespace EvlaTix.KMV.Resources {
     internal partial class CommonResString {
         
         internal static string McOperationViewForm_16_JP {

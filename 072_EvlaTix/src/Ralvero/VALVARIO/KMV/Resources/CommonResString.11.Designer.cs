@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.Resources {
+namespace EvlaTix.KMV.Resources {
     internal partial class CommonResString {
         internal static string PhotoColumns_37_JP {
             get {

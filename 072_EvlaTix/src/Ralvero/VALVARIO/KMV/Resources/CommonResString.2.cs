@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.Resources {
+namespace EvlaTix.KMV.Resources {
     /// <summary>
     ///   指定された型の、ローカライズされた文字列などを検索するための、厳密に型指定されたリソース クラス。
     /// </summary>

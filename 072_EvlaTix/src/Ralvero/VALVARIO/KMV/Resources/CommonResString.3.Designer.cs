@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.Resources {
+namespace EvlaTix.KMV.Resources {
     /// <summary>
     ///   厳密に型指定されたリソース クラスです。文字列を検索する等のリソースを処理します。
     /// </summary>

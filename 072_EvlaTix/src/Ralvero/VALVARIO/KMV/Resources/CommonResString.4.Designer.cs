@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.Resources {
+namespace EvlaTix.KMV.Resources {
     /// <summary>
     ///   各言語リソースを取得する型
     /// </summary>

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMV.Resources {
+namespace EvlaTix.KMV.Resources {
     /// <summary>
     ///   A strongly-typed resource class, for looking up localized strings, etc.
     /// </summary>

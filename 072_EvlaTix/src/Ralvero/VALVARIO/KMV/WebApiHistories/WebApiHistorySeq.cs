@@ -2,7 +2,7 @@ using GalleVio;
 using GalleVio.AzureDb;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.KMV.WebApiHistories
+namespace EvlaTix.KMV.WebApiHistories
 {
     /// <summary>
     /// Adds viewer-specific details to each recorded web API call.

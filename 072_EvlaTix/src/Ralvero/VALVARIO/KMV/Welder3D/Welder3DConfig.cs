@@ -1,7 +1,7 @@
 using System;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMV.Welder3D
+namespace EvlaTix.KMV.Welder3D
 {
     /// <summary>
     /// Config for Welder3D

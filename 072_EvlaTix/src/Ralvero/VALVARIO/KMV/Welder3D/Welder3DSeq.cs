@@ -4,18 +4,18 @@ using System.IO;
 using System.Linq;
 using System.Threading.Tasks;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib.CutResults;
-using Ralvero.VALVARIO.KMLib.Enums;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.Bridavels;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib.CutResults;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Bridavels;
+using EvlaTix.KMLib.Work;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using Ralvero.Valvario.KMC;
 using GalleVio.SqlServerModel;
-using Bridavel = Ralvero.VALVARIO.KMLib.Bridavels.Bridavel;
+using Bridavel = EvlaTix.KMLib.Bridavels.Bridavel;
 
-namespace Ralvero.VALVARIO.KMV.Welder3D {
+namespace EvlaTix.KMV.Welder3D {
 	/// <summary>
 	/// Plays one path of a recorded run as a timeline from zero to MaxTime, pushing the position at
 	/// Time to the 3D server while playing or seeking.

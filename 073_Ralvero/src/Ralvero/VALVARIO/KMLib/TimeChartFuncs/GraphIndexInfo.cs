@@ -4,7 +4,7 @@ using GalleVio;
 using Ralvero.Common.Data;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.KMLib.TimeChartFuncs
+namespace EvlaTix.KMLib.TimeChartFuncs
 {
     /// <summary>
     /// Key for one graph in the time chart: day, machine, path and process names.

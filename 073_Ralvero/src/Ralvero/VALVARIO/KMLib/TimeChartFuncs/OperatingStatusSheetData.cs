@@ -1,9 +1,9 @@
-using Ralvero.VALVARIO.KMLib.Mc;
+using EvlaTix.KMLib.Mc;
 using System;
 using System.Collections.Generic;
 using GalleVio;
 
-namespace Ralvero.VALVARIO.KMLib.TimeChartFuncs
+namespace EvlaTix.KMLib.TimeChartFuncs
 {
     /// <summary>
     /// 機械稼働状態データ

@@ -1,11 +1,11 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib.Mc;
+using EvlaTix.KMLib.Mc;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using GalleVio;
 
-namespace Ralvero.VALVARIO.KMLib.TimeChartFuncs
+namespace EvlaTix.KMLib.TimeChartFuncs
 {
     /// <summary>
     /// 工程解析データ

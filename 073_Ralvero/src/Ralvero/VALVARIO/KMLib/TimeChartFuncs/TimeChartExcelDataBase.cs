@@ -2,9 +2,9 @@ using Ralvero.Common.Data;
 using OfficeOpenXml;
 using System;
 using System.Collections.Generic;
-using Ralvero.VALVARIO.KMLib.WorkerDataLinkages;
+using EvlaTix.KMLib.WorkerDataLinkages;
 
-namespace Ralvero.VALVARIO.KMLib.TimeChartFuncs
+namespace EvlaTix.KMLib.TimeChartFuncs
 {
     /// <summary>
     /// タイムチャートのExcel出力データ

@@ -4,10 +4,10 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
-using Ralvero.VALVARIO.KMLib.WorkerDataLinkages;
+using EvlaTix.KMLib.WorkerDataLinkages;
 using GalleVio;
 
-namespace Ralvero.VALVARIO.KMLib.TimeChartFuncs
+namespace EvlaTix.KMLib.TimeChartFuncs
 {
     public class WorkerLinkageSheetData : TimeChartExcelDataBase
     {

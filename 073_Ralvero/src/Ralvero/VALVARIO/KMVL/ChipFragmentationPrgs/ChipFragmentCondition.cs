@@ -1,11 +1,11 @@
 using System;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using GalleVio;
 using GalleVio.ChipFragmentationPrgs;
 using static Ralvero.Common.Data.BoolMixIn;
-using static Ralvero.VALVARIO.KMLib.MtTypeMixin;
+using static EvlaTix.KMLib.MtTypeMixin;
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs
+namespace EvlaTix.KMVL.ChipFragmentationPrgs
 {
     /// <summary>
     /// Search and program settings carried into the chip fragmentation screens, including where the

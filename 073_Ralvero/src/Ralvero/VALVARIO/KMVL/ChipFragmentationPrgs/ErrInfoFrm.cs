@@ -5,26 +5,26 @@ using System.Data;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 using GalleVio.SqlServerModel;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Forms;
+using EvlaTix.KMLib.Forms;
 
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs
+namespace EvlaTix.KMVL.ChipFragmentationPrgs
 {
   public partial class ErrInfoFrm : KmDialogBase
   {
     private System.ComponentModel.IContainer components = null;
     private Ralvero.Common.UI.LinerPanel lpErrorButtons;
-    private Ralvero.VALVARIO.KMLib.Controls.KmButton btnClose;
+    private EvlaTix.KMLib.Controls.KmButton btnClose;
     private System.Windows.Forms.RichTextBox txtMsg;
     private System.Windows.Forms.Label lblErrorTitle;
     private System.Windows.Forms.Label lblConfirmTitle;
     private Ralvero.Common.UI.LinerPanel lpConfirmButtons;
-    private Ralvero.VALVARIO.KMLib.Controls.KmButton kmNext;
-    private Ralvero.VALVARIO.KMLib.Controls.KmButton btnBack;
+    private EvlaTix.KMLib.Controls.KmButton kmNext;
+    private EvlaTix.KMLib.Controls.KmButton btnBack;
 
     public ErrInfoFrm()
     {
@@ -228,13 +228,13 @@ namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs
     {
       System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ErrInfoFrm));
       this.lpErrorButtons = new Ralvero.Common.UI.LinerPanel();
-      this.btnClose = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+      this.btnClose = new EvlaTix.KMLib.Controls.KmButton();
       this.lblErrorTitle = new System.Windows.Forms.Label();
       this.txtMsg = new System.Windows.Forms.RichTextBox();
       this.lblConfirmTitle = new System.Windows.Forms.Label();
       this.lpConfirmButtons = new Ralvero.Common.UI.LinerPanel();
-      this.btnBack = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-      this.kmNext = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+      this.btnBack = new EvlaTix.KMLib.Controls.KmButton();
+      this.kmNext = new EvlaTix.KMLib.Controls.KmButton();
       this.pnlMenu.SuspendLayout();
       this.pnlMain.SuspendLayout();
       this.lpErrorButtons.SuspendLayout();

@@ -1,18 +1,18 @@
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.Work;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Work;
 using GalleVio.ChipFragmentationPrgs;
 using GalleVio.SqlServerModel;
-using static Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.ChipFragmentSeqBase;
-using static Ralvero.VALVARIO.KMLib.Mc.McPrgFuncs;
-using static Ralvero.VALVARIO.KMLib.MtTypeMixin;
-using Ralvero.VALVARIO.KMLib.Enums;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.CreateChipFrags;
+using static EvlaTix.KMVL.ChipFragmentationPrgs.ChipFragmentSeqBase;
+using static EvlaTix.KMLib.Mc.McPrgFuncs;
+using static EvlaTix.KMLib.MtTypeMixin;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs
+namespace EvlaTix.KMVL.ChipFragmentationPrgs
 {
     /// <summary>
     /// Wraps one PrgCondition and derives from it the validation messages, confirm info and chart

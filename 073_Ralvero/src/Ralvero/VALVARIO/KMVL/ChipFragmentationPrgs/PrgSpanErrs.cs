@@ -1,7 +1,7 @@
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs
+namespace EvlaTix.KMVL.ChipFragmentationPrgs
 {
     /// <summary>
     /// Error flags for one program span. NoValidSpan, FIsZero and SIsZero are left out of HasErr,

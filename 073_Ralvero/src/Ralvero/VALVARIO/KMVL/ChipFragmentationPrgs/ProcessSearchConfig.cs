@@ -1,8 +1,8 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using System;
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs
+namespace EvlaTix.KMVL.ChipFragmentationPrgs
 {
     public class ProcessSearchConfig
     {

@@ -1,9 +1,9 @@
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 using GalleVio.ChipFragmentationPrgs;
 using System.Collections.Generic;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs
+namespace EvlaTix.KMVL.ChipFragmentationPrgs
 {
   /// <summary>
   /// 操作説明用UserControlクラス

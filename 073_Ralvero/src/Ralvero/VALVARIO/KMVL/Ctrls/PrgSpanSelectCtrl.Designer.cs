@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMVL.Ctrls
+namespace EvlaTix.KMVL.Ctrls
 {
     partial class PrgSpanSelectCtrl
     {
@@ -20,10 +20,10 @@ namespace Ralvero.VALVARIO.KMVL.Ctrls
             this.panel1 = new System.Windows.Forms.Panel();
             this.panel3 = new System.Windows.Forms.Panel();
             this.panel4 = new System.Windows.Forms.Panel();
-            this.graph = new Ralvero.VALVARIO.KMLib.CutResults.CutGraph();
-            this.kmSplitter2 = new Ralvero.VALVARIO.KMLib.Controls.KmSplitter();
+            this.graph = new EvlaTix.KMLib.CutResults.CutGraph();
+            this.kmSplitter2 = new EvlaTix.KMLib.Controls.KmSplitter();
             this.panel5 = new System.Windows.Forms.Panel();
-            this.ctrlPrg = new Ralvero.VALVARIO.KMLib.Controls.PrgCodeViewCtrl();
+            this.ctrlPrg = new EvlaTix.KMLib.Controls.PrgCodeViewCtrl();
             this.panel1.SuspendLayout();
             this.panel3.SuspendLayout();
             this.panel4.SuspendLayout();
@@ -76,7 +76,7 @@ namespace Ralvero.VALVARIO.KMVL.Ctrls
             this.graph.Size = new System.Drawing.Size(1065, 357);
             this.graph.TabIndex = 0;
             this.graph.ToolNo = -1;
-            this.graph.GraphClick += new System.EventHandler<Ralvero.VALVARIO.KMLib.CutResults.DateTimeEventArg>(this.graph_GraphClick);
+            this.graph.GraphClick += new System.EventHandler<EvlaTix.KMLib.CutResults.DateTimeEventArg>(this.graph_GraphClick);
             // 
             // kmSplitter2
             // 
@@ -141,9 +141,9 @@ namespace Ralvero.VALVARIO.KMVL.Ctrls
         private System.Windows.Forms.Panel panel1;
         private System.Windows.Forms.Panel panel3;
         private System.Windows.Forms.Panel panel4;
-        private Ralvero.VALVARIO.KMLib.Controls.KmSplitter kmSplitter2;
+        private EvlaTix.KMLib.Controls.KmSplitter kmSplitter2;
         private System.Windows.Forms.Panel panel5;
-        private Ralvero.VALVARIO.KMLib.Controls.PrgCodeViewCtrl ctrlPrg;
-        private Ralvero.VALVARIO.KMLib.CutResults.CutGraph graph;
+        private EvlaTix.KMLib.Controls.PrgCodeViewCtrl ctrlPrg;
+        private EvlaTix.KMLib.CutResults.CutGraph graph;
     }
 }

@@ -7,15 +7,15 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.CutResults;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.CutResults;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.ShareConfigs;
 
-namespace Ralvero.VALVARIO.KMVL.Ctrls
+namespace EvlaTix.KMVL.Ctrls
 {
     public partial class PrgSpanSelectCtrl : UserControl
     {

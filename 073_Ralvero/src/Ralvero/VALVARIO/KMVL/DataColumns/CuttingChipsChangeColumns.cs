@@ -1,10 +1,10 @@
 using System;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.KMV.DataSources;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMV.DataSources;
 using GalleVio.AzureDb;
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.KMVL.DataColumns
+namespace EvlaTix.KMVL.DataColumns
 {
     /// <summary>
     /// Grid columns for cutting-chip change records. Resource selects the header text and

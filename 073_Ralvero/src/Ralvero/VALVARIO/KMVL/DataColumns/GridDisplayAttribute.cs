@@ -1,6 +1,6 @@
-using Ralvero.VALVARIO.KMV.DataSources;
+using EvlaTix.KMV.DataSources;
 
-namespace Ralvero.VALVARIO.KMVL.DataColumns
+namespace EvlaTix.KMVL.DataColumns
 {
     public class GridDisplayAttribute : GridDisplayAttributeBase
     {

@@ -1,10 +1,10 @@
 using System.Collections.Generic;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using static Ralvero.Common.ExceptionMixIn;
 
-namespace Ralvero.VALVARIO.KMVL.GoogleSearch
+namespace EvlaTix.KMVL.GoogleSearch
 {
 	public class GoogleSearchHelper
 	{

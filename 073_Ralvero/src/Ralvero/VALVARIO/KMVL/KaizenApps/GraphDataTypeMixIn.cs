@@ -1,12 +1,12 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using System;
 using System.Collections.Generic;
 using System.Drawing;
-using static Ralvero.VALVARIO.KMVL.KaizenApps.GraphDataType;
+using static EvlaTix.KMVL.KaizenApps.GraphDataType;
 
-namespace Ralvero.VALVARIO.KMVL.KaizenApps
+namespace EvlaTix.KMVL.KaizenApps
 {
 	/// <summary>
 	/// Helpers for GraphDataType: which types each analysis step uses, plus their scale factors,

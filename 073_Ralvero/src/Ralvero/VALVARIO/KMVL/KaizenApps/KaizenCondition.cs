@@ -3,7 +3,7 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using GalleVio;
 
-namespace Ralvero.VALVARIO.KMVL.KaizenApps
+namespace EvlaTix.KMVL.KaizenApps
 {
 	public class KaizenCondition
 	{

@@ -4,7 +4,7 @@ using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMVL.KaizenApps
+namespace EvlaTix.KMVL.KaizenApps
 {
 	public static class KaizenStepTypeMixIn
 	{

@@ -1,7 +1,7 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMLL.Configs
+namespace EvlaTix.KMLL.Configs
 {
     /// <summary>
     /// High-sampling CSV source devices. Each carries a display Name and a SettingId GUID, both

@@ -1,6 +1,6 @@
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMLL.Configs
+namespace EvlaTix.KMLL.Configs
 {
     /// <summary>
     /// ToolSupport is true only for ToolWear, and FilterSupport is true for the other two.

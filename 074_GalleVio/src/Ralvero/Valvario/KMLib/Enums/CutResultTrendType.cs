@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMLib.Enums
+namespace EvlaTix.KMLib.Enums
 {
     /// <summary>
     /// 加工結果トレンドデータ種別を表す列挙体

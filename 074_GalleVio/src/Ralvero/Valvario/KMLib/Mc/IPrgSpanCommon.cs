@@ -1,8 +1,8 @@
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib.Enums;
+using EvlaTix.KMLib.Enums;
 using System;
 
-namespace Ralvero.VALVARIO.KMLib.Mc
+namespace EvlaTix.KMLib.Mc
 {
     /// <summary>
     /// 工作機稼働状況記録部を表すインターフェイス

@@ -1,6 +1,6 @@
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMLib.ToolConsultings
+namespace EvlaTix.KMLib.ToolConsultings
 {
     /// <summary>
     /// 切削相談の状態を内部ステート番号コードを基に表す列挙体

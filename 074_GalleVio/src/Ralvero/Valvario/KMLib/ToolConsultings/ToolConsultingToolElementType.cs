@@ -1,6 +1,6 @@
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMLib.ToolConsultings
+namespace EvlaTix.KMLib.ToolConsultings
 {
     /// <summary>
     /// 切削相談消耗品要素種別を表す列挙体。

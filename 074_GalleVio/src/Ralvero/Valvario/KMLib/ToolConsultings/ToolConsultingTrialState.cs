@@ -1,6 +1,6 @@
 using Ralvero.Common.Data;
 
-namespace Ralvero.VALVARIO.KMLib.ToolConsultings
+namespace EvlaTix.KMLib.ToolConsultings
 {
     /// <summary>
     /// 切削相談トライ状態を表す列挙体。

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMLib.ToolRelated
+namespace EvlaTix.KMLib.ToolRelated
 {
     /// <summary>
     /// 消耗工具寿命管理データを表す列挙体。

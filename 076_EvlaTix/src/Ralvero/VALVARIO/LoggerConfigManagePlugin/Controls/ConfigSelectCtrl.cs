@@ -5,9 +5,9 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using ViewerPlugin;
-using KmButton = Ralvero.VALVARIO.KMLib.Controls.KmButton;
+using KmButton = EvlaTix.KMLib.Controls.KmButton;
 
-namespace Ralvero.VALVARIO.LoggerConfigManagePlugin.Controls
+namespace EvlaTix.LoggerConfigManagePlugin.Controls
 {
     /// <summary>
     /// Wizard step offering three ways to set up a machine; each button stores its choice and asks

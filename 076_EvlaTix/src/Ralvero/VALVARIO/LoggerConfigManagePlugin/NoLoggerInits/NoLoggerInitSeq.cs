@@ -2,9 +2,9 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KML;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KML;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.EdgeDevices;
 using GalleVio.MachineInfos;
@@ -17,7 +17,7 @@ using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.LoggerConfigManagePlugin.NoLoggerInits
+namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
 {
 	/// <summary>
 	/// Drives the no-logger registration flow: writes the template with valid choices, then imports

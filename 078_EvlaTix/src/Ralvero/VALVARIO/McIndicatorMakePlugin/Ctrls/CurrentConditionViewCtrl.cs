@@ -1,11 +1,11 @@
-namespace Ralvero.VALVARIO.McIndicatorMakePlugin.Ctrls {
+namespace EvlaTix.McIndicatorMakePlugin.Ctrls {
   using System.ComponentModel;
   using System.Drawing;
   using System.Windows.Forms;
   using Ralvero.Common.Data;
   using Ralvero.Common.UI;
-  using Ralvero.VALVARIO.KMLib.Controls;
-  using Ralvero.VALVARIO.KMLib.McIndicators;
+  using EvlaTix.KMLib.Controls;
+  using EvlaTix.KMLib.McIndicators;
   using GalleVio;
   using GalleVio.McIndicators;
   using ViewerPlugin;
@@ -82,12 +82,12 @@ namespace Ralvero.VALVARIO.McIndicatorMakePlugin.Ctrls {
 
       // In the designer this returns before fonts and resource strings are applied, so the
       // placeholder captions stay visible there.
-      if (Ralvero.VALVARIO.ViewerPluginBase.Program.IsDesignMode) {
+      if (EvlaTix.ViewerPluginBase.Program.IsDesignMode) {
         return;
       }
 
       ControlMixIn.ChangeFont(this);
-      Ralvero.VALVARIO.KMLib.Controls.Gui.Init(this);
+      EvlaTix.KMLib.Controls.Gui.Init(this);
 
       // Resource numbers 1 to 9 map to these particular captions. Renumbering the resource table
       // relabels the wrong control.

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.McIndicatorMakePlugin.Ctrls {
+namespace EvlaTix.McIndicatorMakePlugin.Ctrls {
     partial class DetailConfigViewCtrl {
         private System.ComponentModel.IContainer components = null;
 

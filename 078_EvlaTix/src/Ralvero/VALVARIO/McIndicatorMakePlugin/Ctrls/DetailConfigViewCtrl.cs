@@ -1,13 +1,13 @@
-namespace Ralvero.VALVARIO.McIndicatorMakePlugin.Ctrls {
+namespace EvlaTix.McIndicatorMakePlugin.Ctrls {
     using ViewerPlugin;
 
-    using Ralvero.VALVARIO.ViewerPluginBase;
+    using EvlaTix.ViewerPluginBase;
 
     using Ralvero.Common.UI;
     using Ralvero.Common.Data;
-    using Ralvero.VALVARIO.KMLib;
-    using Ralvero.VALVARIO.KMLib.McIndicators;
-    using Ralvero.VALVARIO.KMLib.Controls;
+    using EvlaTix.KMLib;
+    using EvlaTix.KMLib.McIndicators;
+    using EvlaTix.KMLib.Controls;
     using GalleVio;
 
     using System;

@@ -1,7 +1,7 @@
 using System;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.Ctrls
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin.Ctrls
 {
     /// <summary>
     /// <see cref="HistoryPlanControlType"/> 列挙型クラスのMixIn

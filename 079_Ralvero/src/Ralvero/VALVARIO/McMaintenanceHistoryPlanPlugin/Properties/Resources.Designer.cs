@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.Properties {
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin.Properties {
     /// <summary>
     ///   کلاس ریسورس ساخته شده به گونه‌ای که به مدیریت ریسورس دسترسی داشته باشد، و غیره.
     /// این کلاس مستقیما از طریق ابزاری مانند ResGen یا Visual Studio به دست می‌آید.
@@ -25,7 +25,7 @@ namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.Properties {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.Properties.Resour" +
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.McMaintenanceHistoryPlanPlugin.Properties.Resour" +
                             "ces", typeof(Resources).Assembly);
                     resourceMan = temp;
                 }

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.Resources {
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin.Resources {
     /// <summary>
     ///   کلاس ریسورس ساخته شده به گونه‌ای که به مدیریت ریسورس دسترسی داشته باشد، و غیره.
     /// این کلاس مستقیما از طریق ابزاری مانند ResGen یا Visual Studio به دست می‌آید.
@@ -25,7 +25,7 @@ namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.Resources.CommonRe" +
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.McMaintenanceHistoryPlanPlugin.Resources.CommonRe" +
                             "sString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }

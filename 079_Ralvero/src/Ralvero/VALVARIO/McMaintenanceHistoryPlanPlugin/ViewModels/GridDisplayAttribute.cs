@@ -1,6 +1,6 @@
-using Ralvero.VALVARIO.KMV.DataSources;
+using EvlaTix.KMV.DataSources;
 
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.ViewModels
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin.ViewModels
 {
     /// <summary>
     /// Column headers on this plugin's rows are looked up in this plugin's own resources.

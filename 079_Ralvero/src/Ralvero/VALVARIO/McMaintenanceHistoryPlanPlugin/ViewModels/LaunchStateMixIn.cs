@@ -3,7 +3,7 @@ using System.Collections.Generic;
 using Ralvero.Common.Data;
 using GalleVio.TimeBasedMaintenance;
 
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.ViewModels
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin.ViewModels
 {
     /// <summary>
     /// Maps inspection and accident states onto the single LaunchState shown in the history grid,

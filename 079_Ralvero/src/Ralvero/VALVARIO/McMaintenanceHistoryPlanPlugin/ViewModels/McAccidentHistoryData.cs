@@ -2,14 +2,14 @@ using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.TimeBasedMaintenances;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.TimeBasedMaintenances;
 using GalleVio.AzureDb;
 using GalleVio.McAccidentStatus;
 using GalleVio.SqlServerModel;
 using GalleVio.TimeBasedMaintenance;
 
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.ViewModels
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin.ViewModels
 {
     /// <summary>
     /// One grid row for a recorded breakdown; clicking it opens nothing.

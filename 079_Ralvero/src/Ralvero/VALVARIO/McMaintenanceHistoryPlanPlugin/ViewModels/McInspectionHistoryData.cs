@@ -2,13 +2,13 @@ using System;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.TimeBasedMaintenances;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.TimeBasedMaintenances;
 using GalleVio.AzureDb;
 using GalleVio.SqlServerModel;
 using GalleVio.TimeBasedMaintenance;
 
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.ViewModels
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin.ViewModels
 {
     /// <summary>
     /// One grid row for a planned inspection; part and maintenance columns come from the

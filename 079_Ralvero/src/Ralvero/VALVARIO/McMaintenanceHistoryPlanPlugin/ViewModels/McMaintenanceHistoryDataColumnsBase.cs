@@ -2,14 +2,14 @@ using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.TimeBasedMaintenances;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.TimeBasedMaintenances;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;
 using GalleVio.SqlServerModel;
 using GalleVio.TimeBasedMaintenance;
 
-namespace Ralvero.VALVARIO.McMaintenanceHistoryPlanPlugin.ViewModels
+namespace EvlaTix.McMaintenanceHistoryPlanPlugin.ViewModels
 {
     /// <summary>
     /// Holds every grid column shared by inspection and accident rows; the GridDisplay attributes

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
+namespace EvlaTix.Parts3DDatabase.Forms
 {
     partial class PartsDatabaseForm
     {
@@ -63,20 +63,20 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             System.Windows.Forms.DataGridViewCellStyle dataGridViewCellStyle4 = new System.Windows.Forms.DataGridViewCellStyle();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(PartsDatabaseForm));
             this.pnlPartsDataList = new System.Windows.Forms.Panel();
-            this.dgvDataList = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgvDataList = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmTag = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmName = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmMcTags = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmProcess = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.linerPanel6 = new Ralvero.Common.UI.LinerPanel();
-            this.btnProcessEnd = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnProcessStart = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnProcessEnd = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnProcessStart = new EvlaTix.KMLib.Controls.KmButton();
             this.panel2 = new System.Windows.Forms.Panel();
-            this.btnEdit = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnDelete = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnEdit = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnDelete = new EvlaTix.KMLib.Controls.KmButton();
             this.panel1 = new System.Windows.Forms.Panel();
-            this.btnUp = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnDownload = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnUp = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnDownload = new EvlaTix.KMLib.Controls.KmButton();
             this.panel3 = new System.Windows.Forms.Panel();
             this.pnlPartsInfo = new System.Windows.Forms.Panel();
             this.linerPanel4 = new Ralvero.Common.UI.LinerPanel();
@@ -85,30 +85,30 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.lblPartsName = new System.Windows.Forms.Label();
             this.label4 = new System.Windows.Forms.Label();
-            this.btnEditPartsInfo = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnEditPartsInfo = new EvlaTix.KMLib.Controls.KmButton();
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
             this.lblPartsNum = new System.Windows.Forms.Label();
             this.label2 = new System.Windows.Forms.Label();
             this.pnl3DPreview = new System.Windows.Forms.Panel();
-            this.vpl3 = new Ralvero.VALVARIO.KMLib.Controls.Km3DViewpointLayout();
+            this.vpl3 = new EvlaTix.KMLib.Controls.Km3DViewpointLayout();
             this.panel5 = new System.Windows.Forms.Panel();
             this.linerPanel5 = new Ralvero.Common.UI.LinerPanel();
-            this.chkClipEnabled = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkClipEnabled = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.label1 = new System.Windows.Forms.Label();
-            this.kmSplitter2 = new Ralvero.VALVARIO.KMLib.Controls.KmSplitter();
+            this.kmSplitter2 = new EvlaTix.KMLib.Controls.KmSplitter();
             this.pnlPartsList = new System.Windows.Forms.Panel();
-            this.dgvPartsNames = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgvPartsNames = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmPartsName = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
             this.txtFilter = new System.Windows.Forms.TextBox();
             this.toolTip = new System.Windows.Forms.ToolTip(this.components);
             this.lblNoData = new System.Windows.Forms.Label();
-            this.btnExcel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnExcel = new EvlaTix.KMLib.Controls.KmButton();
             this.cmsCell = new System.Windows.Forms.ContextMenuStrip(this.components);
             this.tsmiProcessStart = new System.Windows.Forms.ToolStripMenuItem();
             this.tsmiProcessEnd = new System.Windows.Forms.ToolStripMenuItem();
-            this.btnBulkRegistration = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnPartsInfoImport = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnBulkRegistration = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnPartsInfoImport = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlConfig.SuspendLayout();
             this.pnlTool.SuspendLayout();
             this.pnlMain.SuspendLayout();
@@ -208,7 +208,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.dgvDataList.SortOption = dataGridViewSortOption1;
             this.dgvDataList.TabIndex = 1;
             this.dgvDataList.UseEditMenu = false;
-            this.dgvDataList.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Flat;
+            this.dgvDataList.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Flat;
             this.dgvDataList.SelectionChanged += new System.EventHandler(this.dgvDataList_SelectionChanged);
             // 
             // clmTag
@@ -290,7 +290,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnProcessEnd.FillColor2 = System.Drawing.Color.Transparent;
             this.btnProcessEnd.Font = new System.Drawing.Font("MS UI Gothic", 9F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.linerPanel6.SetHorizontalDock(this.btnProcessEnd, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
-            this.btnProcessEnd.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.ProcessEnd2;
+            this.btnProcessEnd.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.ProcessEnd2;
             this.btnProcessEnd.Location = new System.Drawing.Point(433, 3);
             this.btnProcessEnd.Name = "btnProcessEnd";
             this.btnProcessEnd.Size = new System.Drawing.Size(100, 63);
@@ -315,7 +315,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnProcessStart.FillColor2 = System.Drawing.Color.Transparent;
             this.btnProcessStart.Font = new System.Drawing.Font("MS UI Gothic", 9F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.linerPanel6.SetHorizontalDock(this.btnProcessStart, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
-            this.btnProcessStart.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.ProcessStart2;
+            this.btnProcessStart.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.ProcessStart2;
             this.btnProcessStart.Location = new System.Drawing.Point(333, 3);
             this.btnProcessStart.Name = "btnProcessStart";
             this.btnProcessStart.Size = new System.Drawing.Size(100, 63);
@@ -349,7 +349,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnEdit.FillColor2 = System.Drawing.Color.Transparent;
             this.btnEdit.Font = new System.Drawing.Font("MS UI Gothic", 9F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.linerPanel6.SetHorizontalDock(this.btnEdit, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
-            this.btnEdit.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.pencil_edit_button_24;
+            this.btnEdit.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.pencil_edit_button_24;
             this.btnEdit.Location = new System.Drawing.Point(249, 3);
             this.btnEdit.Name = "btnEdit";
             this.btnEdit.Size = new System.Drawing.Size(81, 63);
@@ -374,7 +374,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnDelete.FillColor2 = System.Drawing.Color.Transparent;
             this.btnDelete.Font = new System.Drawing.Font("MS UI Gothic", 9F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.linerPanel6.SetHorizontalDock(this.btnDelete, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
-            this.btnDelete.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.delete_24;
+            this.btnDelete.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.delete_24;
             this.btnDelete.Location = new System.Drawing.Point(168, 3);
             this.btnDelete.Name = "btnDelete";
             this.btnDelete.Size = new System.Drawing.Size(81, 63);
@@ -408,7 +408,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnUp.FillColor2 = System.Drawing.Color.Transparent;
             this.btnUp.Font = new System.Drawing.Font("MS UI Gothic", 9F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.linerPanel6.SetHorizontalDock(this.btnUp, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
-            this.btnUp.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.cloud_computing_up_24;
+            this.btnUp.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.cloud_computing_up_24;
             this.btnUp.Location = new System.Drawing.Point(84, 3);
             this.btnUp.Name = "btnUp";
             this.btnUp.Size = new System.Drawing.Size(81, 63);
@@ -433,7 +433,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnDownload.FillColor2 = System.Drawing.Color.Transparent;
             this.btnDownload.Font = new System.Drawing.Font("MS UI Gothic", 9F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.linerPanel6.SetHorizontalDock(this.btnDownload, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
-            this.btnDownload.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.cloud_computing_24;
+            this.btnDownload.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.cloud_computing_24;
             this.btnDownload.Location = new System.Drawing.Point(3, 3);
             this.btnDownload.Name = "btnDownload";
             this.btnDownload.Size = new System.Drawing.Size(81, 63);
@@ -574,7 +574,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnEditPartsInfo.FillColor = System.Drawing.Color.Transparent;
             this.btnEditPartsInfo.FillColor2 = System.Drawing.Color.Transparent;
             this.btnEditPartsInfo.Font = new System.Drawing.Font("MS UI Gothic", 9.75F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
-            this.btnEditPartsInfo.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.Edit20;
+            this.btnEditPartsInfo.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.Edit20;
             this.btnEditPartsInfo.Location = new System.Drawing.Point(450, 3);
             this.btnEditPartsInfo.Name = "btnEditPartsInfo";
             this.btnEditPartsInfo.Size = new System.Drawing.Size(97, 60);
@@ -790,7 +790,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.dgvPartsNames.SortOption = dataGridViewSortOption2;
             this.dgvPartsNames.TabIndex = 0;
             this.dgvPartsNames.UseEditMenu = false;
-            this.dgvPartsNames.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Flat;
+            this.dgvPartsNames.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Flat;
             this.dgvPartsNames.SelectionChanged += new System.EventHandler(this.dgvPartsNames_SelectionChanged);
             // 
             // clmPartsName
@@ -857,7 +857,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnExcel.FillColor = System.Drawing.Color.Transparent;
             this.btnExcel.FillColor2 = System.Drawing.Color.Transparent;
             this.btnExcel.FlatAppearance.BorderSize = 0;
-            this.btnExcel.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.Excel20;
+            this.btnExcel.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.Excel20;
             this.btnExcel.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
             this.btnExcel.Location = new System.Drawing.Point(2, 2);
             this.btnExcel.Margin = new System.Windows.Forms.Padding(5, 6, 5, 6);
@@ -907,7 +907,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnBulkRegistration.FillColor = System.Drawing.Color.Transparent;
             this.btnBulkRegistration.FillColor2 = System.Drawing.Color.Transparent;
             this.btnBulkRegistration.FlatAppearance.BorderSize = 0;
-            this.btnBulkRegistration.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.Folder;
+            this.btnBulkRegistration.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.Folder;
             this.btnBulkRegistration.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
             this.btnBulkRegistration.Location = new System.Drawing.Point(143, 2);
             this.btnBulkRegistration.Margin = new System.Windows.Forms.Padding(5, 6, 5, 6);
@@ -934,7 +934,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnPartsInfoImport.FillColor = System.Drawing.Color.Transparent;
             this.btnPartsInfoImport.FillColor2 = System.Drawing.Color.Transparent;
             this.btnPartsInfoImport.FlatAppearance.BorderSize = 0;
-            this.btnPartsInfoImport.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.Excel20;
+            this.btnPartsInfoImport.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.Excel20;
             this.btnPartsInfoImport.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
             this.btnPartsInfoImport.Location = new System.Drawing.Point(341, 2);
             this.btnPartsInfoImport.Margin = new System.Windows.Forms.Padding(5, 6, 5, 6);
@@ -990,39 +990,39 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
 
         private System.Windows.Forms.Panel pnl3DPreview;
         private System.Windows.Forms.Panel pnlPartsDataList;
-        private Ralvero.VALVARIO.KMLib.Controls.KmSplitter kmSplitter2;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgvPartsNames;
+        private EvlaTix.KMLib.Controls.KmSplitter kmSplitter2;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgvPartsNames;
         private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.Label lblPartsNum;
         private System.Windows.Forms.Label label2;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgvDataList;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgvDataList;
         private Ralvero.Common.UI.LinerPanel linerPanel3;
         private System.Windows.Forms.TextBox txtFilter;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmPartsName;
         private System.Windows.Forms.Label label1;
         private System.Windows.Forms.Panel pnlPartsList;
-        private Ralvero.VALVARIO.KMLib.Controls.Km3DViewpointLayout vpl3;
+        private EvlaTix.KMLib.Controls.Km3DViewpointLayout vpl3;
         private System.Windows.Forms.ToolTip toolTip;
         private System.Windows.Forms.Label lblNoData;
         private System.Windows.Forms.Panel panel5;
         private Ralvero.Common.UI.LinerPanel linerPanel5;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkClipEnabled;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnExcel;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkClipEnabled;
+        private EvlaTix.KMLib.Controls.KmButton btnExcel;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmTag;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmName;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmMcTags;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmProcess;
         private Ralvero.Common.UI.LinerPanel linerPanel6;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnProcessEnd;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnProcessStart;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnEdit;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnDelete;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnUp;
+        private EvlaTix.KMLib.Controls.KmButton btnProcessEnd;
+        private EvlaTix.KMLib.Controls.KmButton btnProcessStart;
+        private EvlaTix.KMLib.Controls.KmButton btnEdit;
+        private EvlaTix.KMLib.Controls.KmButton btnDelete;
+        private EvlaTix.KMLib.Controls.KmButton btnUp;
         private System.Windows.Forms.ContextMenuStrip cmsCell;
         private System.Windows.Forms.ToolStripMenuItem tsmiProcessStart;
         private System.Windows.Forms.ToolStripMenuItem tsmiProcessEnd;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnBulkRegistration;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnDownload;
+        private EvlaTix.KMLib.Controls.KmButton btnBulkRegistration;
+        private EvlaTix.KMLib.Controls.KmButton btnDownload;
         private System.Windows.Forms.Panel panel2;
         private System.Windows.Forms.Panel panel1;
         private System.Windows.Forms.Panel panel3;
@@ -1032,8 +1032,8 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
         private System.Windows.Forms.Label label6;
         private System.Windows.Forms.Label lblPartsName;
         private System.Windows.Forms.Label label4;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnEditPartsInfo;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnPartsInfoImport;
+        private EvlaTix.KMLib.Controls.KmButton btnEditPartsInfo;
+        private EvlaTix.KMLib.Controls.KmButton btnPartsInfoImport;
         private System.Windows.Forms.Panel pnlPartsInfo;
     }
 }

@@ -21,18 +21,18 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.Km3D;
-using Ralvero.VALVARIO.KMLib.Plugin;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Km3D;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.ViewerPluginBase;
 
-using Ralvero.VALVARIO.Parts3DDatabase.Forms;
+using EvlaTix.Parts3DDatabase.Forms;
 
 #pragma warning disable IDE0011
 
-namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
+namespace EvlaTix.Parts3DDatabase.Forms
 {
     public partial class PartsDatabaseForm : MdiChildFormBase
     {

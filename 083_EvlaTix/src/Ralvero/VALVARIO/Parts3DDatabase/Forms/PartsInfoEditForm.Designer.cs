@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
+namespace EvlaTix.Parts3DDatabase.Forms
 {
     partial class PartsInfoEditForm
     {
@@ -32,9 +32,9 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.components = new System.ComponentModel.Container();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(PartsInfoEditForm));
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-            this.btnOk = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnOk = new EvlaTix.KMLib.Controls.KmButton();
             this.panel1 = new System.Windows.Forms.Panel();
-            this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
             this.txtPartsNum = new System.Windows.Forms.TextBox();
             this.label1 = new System.Windows.Forms.Label();
@@ -42,7 +42,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.txtPartsName = new System.Windows.Forms.TextBox();
             this.label2 = new System.Windows.Forms.Label();
             this.linerPanel4 = new Ralvero.Common.UI.LinerPanel();
-            this.btnMatMenu = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnMatMenu = new EvlaTix.KMLib.Controls.KmButton();
             this.txtMaterial = new System.Windows.Forms.TextBox();
             this.label3 = new System.Windows.Forms.Label();
             this.editor = new Ralvero.Common.UI.Editor(this.components);
@@ -248,7 +248,7 @@ namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
             this.btnMatMenu.FillColor = System.Drawing.Color.Transparent;
             this.btnMatMenu.FillColor2 = System.Drawing.Color.Transparent;
             this.linerPanel4.SetHorizontalDock(this.btnMatMenu, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
-            this.btnMatMenu.Image = global::Ralvero.VALVARIO.Parts3DDatabase.Properties.Resources.Menu20;
+            this.btnMatMenu.Image = global::EvlaTix.Parts3DDatabase.Properties.Resources.Menu20;
             this.btnMatMenu.Location = new System.Drawing.Point(489, 2);
             this.btnMatMenu.Name = "btnMatMenu";
             this.btnMatMenu.Size = new System.Drawing.Size(30, 30);

@@ -4,18 +4,18 @@ using System.Linq;
 using System.Windows.Forms;
 using System.Text.RegularExpressions;
 
-using Ralvero.VALVARIO.ViewerPlugin;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
+using EvlaTix.ViewerPlugin;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using GalleVio.SqlServerModel;
-using Ralvero.VALVARIO.KMLib.WorkMaterials;
+using EvlaTix.KMLib.WorkMaterials;
 
 
-namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
+namespace EvlaTix.Parts3DDatabase.Forms
 {
     /// <summary>
     /// 部品情報編集フォーム

@@ -1,6 +1,6 @@
 using GalleVio.SqlServerModel;
 
-namespace Ralvero.VALVARIO.Parts3DDatabase.Forms
+namespace EvlaTix.Parts3DDatabase.Forms
 {
     /// <summary>
     /// 品番情報とか工程の情報以外、部品名と部品材料

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.RemoteCameraPlugin.ChipDetections {
+namespace EvlaTix.RemoteCameraPlugin.ChipDetections {
 
 	partial class ChipDetectionPage {
 

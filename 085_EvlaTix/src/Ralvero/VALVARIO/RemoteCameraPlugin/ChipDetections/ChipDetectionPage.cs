@@ -5,9 +5,9 @@ using System.Windows.Forms.Integration;
 using GalleVio.SqlServerModel;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 
-namespace Ralvero.VALVARIO.RemoteCameraPlugin.ChipDetections {
+namespace EvlaTix.RemoteCameraPlugin.ChipDetections {
 	internal partial class ChipDetectionPage : KmNavigationPage {
 
 		private Throttle AnalyzeThrottle { get; } = new Throttle();

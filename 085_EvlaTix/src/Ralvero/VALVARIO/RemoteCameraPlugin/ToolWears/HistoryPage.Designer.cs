@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.RemoteCameraPlugin.ToolWears
+namespace EvlaTix.RemoteCameraPlugin.ToolWears
 {
     partial class HistoryPage
     {

@@ -1,17 +1,17 @@
 using System.Collections.Generic;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
 using OpenCvSharp.Extensions;
-using Ralvero.VALVARIO.KMLL.Configs;
+using EvlaTix.KMLL.Configs;
 using GalleVio.Converters;
 
-namespace Ralvero.VALVARIO.RemoteCameraPlugin.ToolWears
+namespace EvlaTix.RemoteCameraPlugin.ToolWears
 {
     partial class HistoryPage : HistoryPageBase
     {

@@ -3,7 +3,7 @@ using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
+namespace EvlaTix.ToolConsultingPlugin.Guis
 {
     partial class CostDetailForm
     {
@@ -16,7 +16,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
         {
             this.components = new System.ComponentModel.Container();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(CostDetailForm));
-            this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlScroll = new Ralvero.Common.UI.PanelEx();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.panel1 = new System.Windows.Forms.Panel();
@@ -75,7 +75,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
             this.panel10 = new System.Windows.Forms.Panel();
             this.lblPowerCost = new System.Windows.Forms.Label();
             this.linerPanel16 = new Ralvero.Common.UI.LinerPanel();
-            this.btnSetPower = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnSetPower = new EvlaTix.KMLib.Controls.KmButton();
             this.label24 = new System.Windows.Forms.Label();
             this.panel9 = new System.Windows.Forms.Panel();
             this.numPowerConsumption = new Ralvero.Common.UI.NumericBox();
@@ -90,7 +90,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
             this.panel18 = new System.Windows.Forms.Panel();
             this.lblMachineCost = new System.Windows.Forms.Label();
             this.linerPanel14 = new Ralvero.Common.UI.LinerPanel();
-            this.btnSetProcessTime = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnSetProcessTime = new EvlaTix.KMLib.Controls.KmButton();
             this.label18 = new System.Windows.Forms.Label();
             this.panel20 = new System.Windows.Forms.Panel();
             this.numMachineProcessTime = new Ralvero.Common.UI.NumericBox();
@@ -121,8 +121,8 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
             this.panel44 = new System.Windows.Forms.Panel();
             this.selIToolViews = new Ralvero.Common.UI.Selector();
             this.pnlToolElemEdit = new Ralvero.Common.UI.LinerPanel();
-            this.btnAdd = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-            this.btnRemove = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnAdd = new EvlaTix.KMLib.Controls.KmButton();
+            this.btnRemove = new EvlaTix.KMLib.Controls.KmButton();
             this.panel47 = new System.Windows.Forms.Panel();
             this.caption4 = new Ralvero.Common.UI.Caption();
             this.pnlBaseArea = new System.Windows.Forms.Panel();
@@ -138,27 +138,27 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
             this.panel54 = new System.Windows.Forms.Panel();
             this.numCo2UnitPrice = new Ralvero.Common.UI.NumericBox();
             this.linerPanel34 = new Ralvero.Common.UI.LinerPanel();
-            this.chkCo2CostEnable = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkCo2CostEnable = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.pnlPowerUnitPrice = new Ralvero.Common.UI.LinerPanel();
             this.label33 = new System.Windows.Forms.Label();
             this.panel50 = new System.Windows.Forms.Panel();
             this.numPowerUnitPrice = new Ralvero.Common.UI.NumericBox();
             this.linerPanel30 = new Ralvero.Common.UI.LinerPanel();
-            this.chkPowerCostEnable = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkPowerCostEnable = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.pnlMachineUnitPrice = new Ralvero.Common.UI.LinerPanel();
             this.label32 = new System.Windows.Forms.Label();
             this.panel45 = new System.Windows.Forms.Panel();
             this.numMachineUnitPrice = new Ralvero.Common.UI.NumericBox();
             this.linerPanel28 = new Ralvero.Common.UI.LinerPanel();
-            this.chkMachineCostEnable = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkMachineCostEnable = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.pnlHumanWorkUnitPrice = new Ralvero.Common.UI.LinerPanel();
             this.label34 = new System.Windows.Forms.Label();
             this.panel53 = new System.Windows.Forms.Panel();
             this.numHumanWorkUnitPrice = new Ralvero.Common.UI.NumericBox();
             this.linerPanel32 = new Ralvero.Common.UI.LinerPanel();
-            this.chkHumanCostEnable = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkHumanCostEnable = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.linerPanel27 = new Ralvero.Common.UI.LinerPanel();
-            this.chkToolCostEnable = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkToolCostEnable = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.panel52 = new System.Windows.Forms.Panel();
             this.caption2 = new Ralvero.Common.UI.Caption();
             this.pnlShowPriceToMaker = new System.Windows.Forms.Panel();
@@ -168,7 +168,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
             this.bolShowPriceToMaker = new Ralvero.Common.UI.BoolBox();
             this.lblTitleMsg = new System.Windows.Forms.Label();
             this.panel5 = new System.Windows.Forms.Panel();
-            this.btnOk = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnOk = new EvlaTix.KMLib.Controls.KmButton();
             this.editor = new Ralvero.Common.UI.Editor(this.components);
             this.pnlMenu.SuspendLayout();
             this.pnlMain.SuspendLayout();
@@ -251,7 +251,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
             this.btnCancel.EnabledImage = null;
             this.btnCancel.FillColor = System.Drawing.Color.Transparent;
             this.btnCancel.FillColor2 = System.Drawing.Color.Transparent;
-            this.btnCancel.Image = global::Ralvero.VALVARIO.ToolConsultingPlugin.Properties.Resources.Cancel20;
+            this.btnCancel.Image = global::EvlaTix.ToolConsultingPlugin.Properties.Resources.Cancel20;
             this.btnCancel.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
             this.btnCancel.Location = new System.Drawing.Point(722, 2);
             this.btnCancel.Name = "btnCancel";
@@ -1702,7 +1702,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
             this.btnAdd.FlatAppearance.BorderSize = 0;
             this.btnAdd.FlatStyle = System.Windows.Forms.FlatStyle.Flat;
             this.pnlToolElemEdit.SetHorizontalDock(this.btnAdd, Ralvero.Common.UI.LinerPanelHorizontalDock.Right);
-            this.btnAdd.Image = global::Ralvero.VALVARIO.ToolConsultingPlugin.Properties.Resources.Add20;
+            this.btnAdd.Image = global::EvlaTix.ToolConsultingPlugin.Properties.Resources.Add20;
             this.btnAdd.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft;
             this.btnAdd.Location = new System.Drawing.Point(610, 0);
             this.btnAdd.Name = "btnAdd";
@@ -1730,7 +1730,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
             this.btnRemove.FlatAppearance.BorderSize = 0;
             this.btnRemove.FlatStyle = System.Windows.Forms.FlatStyle.Flat;
             this.pnlToolElemEdit.SetHorizontalDock(this.btnRemove, Ralvero.Common.UI.LinerPanelHorizontalDock.Right);
-            this.btnRemove.Image = global::Ralvero.VALVARIO.ToolConsultingPlugin.Properties.Resources.Remove20;
+            this.btnRemove.Image = global::EvlaTix.ToolConsultingPlugin.Properties.Resources.Remove20;
             this.btnRemove.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft;
             this.btnRemove.Location = new System.Drawing.Point(695, 0);
             this.btnRemove.Name = "btnRemove";
@@ -2442,7 +2442,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
             this.btnOk.EnabledImage = null;
             this.btnOk.FillColor = System.Drawing.Color.Transparent;
             this.btnOk.FillColor2 = System.Drawing.Color.Transparent;
-            this.btnOk.Image = global::Ralvero.VALVARIO.ToolConsultingPlugin.Properties.Resources.Ok20;
+            this.btnOk.Image = global::EvlaTix.ToolConsultingPlugin.Properties.Resources.Ok20;
             this.btnOk.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
             this.btnOk.Location = new System.Drawing.Point(562, 2);
             this.btnOk.Name = "btnOk";

@@ -1,16 +1,16 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
-using Ralvero.VALVARIO.ToolConsultingPlugin.Pages;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.ToolConsultings;
+using EvlaTix.ToolConsultingPlugin.Pages;
 using System;
 using System.Linq;
 using ViewerPlugin;
 
 #nullable enable
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
+namespace EvlaTix.ToolConsultingPlugin.Guis
 {
     internal partial class CostDetailForm : KmDialogBase
     {

@@ -7,15 +7,15 @@ using Ralvero.Common.Data;
 using Ralvero.Common.Result;
 using Ralvero.Common.UI;
 
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.Reports;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
-using Ralvero.VALVARIO.ToolConsultingPlugin.Pages;
-using Ralvero.VALVARIO.ToolConsultingPlugin.Properties;
-using Ralvero.VALVARIO.KMLib.Corps;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Reports;
+using EvlaTix.KMLib.ToolConsultings;
+using EvlaTix.ToolConsultingPlugin.Pages;
+using EvlaTix.ToolConsultingPlugin.Properties;
+using EvlaTix.KMLib.Corps;
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
+namespace EvlaTix.ToolConsultingPlugin.Guis
 {
     internal partial class HistoryForCurrentForm : KmDialogBase
     {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
+namespace EvlaTix.ToolConsultingPlugin.Guis
 {
     partial class HistoryForm
     {
@@ -29,7 +29,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
         private void InitializeComponent()
         {
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(HistoryForm));
-            this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlItems = new System.Windows.Forms.Panel();
             this.pnlScroll = new Ralvero.Common.UI.PanelEx();
             this.pnlMenu.SuspendLayout();
@@ -58,7 +58,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Guis
             this.btnCancel.EnabledImage = null;
             this.btnCancel.FillColor = System.Drawing.Color.Transparent;
             this.btnCancel.FillColor2 = System.Drawing.Color.Transparent;
-            this.btnCancel.Image = Ralvero.VALVARIO.ToolConsultingPlugin.Properties.Resources.Cancel20;
+            this.btnCancel.Image = EvlaTix.ToolConsultingPlugin.Properties.Resources.Cancel20;
             this.btnCancel.ImageAlign = System.Drawing.ContentAlignment.MiddleRight;
             this.btnCancel.Location = new System.Drawing.Point(922, 2);
             this.btnCancel.Name = "btnCancel";

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
+namespace EvlaTix.ToolConsultingPlugin.Pages
 {
     partial class CostDetailToolView
     {
@@ -90,10 +90,10 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
             this.panel14 = new System.Windows.Forms.Panel();
             this.panel13 = new System.Windows.Forms.Panel();
             this.panel12 = new System.Windows.Forms.Panel();
-            this.chkSaleOrDisposeCostEnable = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
-            this.chkRecoatingEnable = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
-            this.chkRegrindingEnable = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
-            this.btnItemType = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.chkSaleOrDisposeCostEnable = new EvlaTix.KMLib.Controls.KmCheckBox();
+            this.chkRecoatingEnable = new EvlaTix.KMLib.Controls.KmCheckBox();
+            this.chkRegrindingEnable = new EvlaTix.KMLib.Controls.KmCheckBox();
+            this.btnItemType = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlBaseArea.SuspendLayout();
             this.panel46.SuspendLayout();
             this.panel51.SuspendLayout();
@@ -1246,13 +1246,13 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
         private System.Windows.Forms.Label label35;
         private System.Windows.Forms.Panel panel54;
         private Ralvero.Common.UI.LinerPanel linerPanel34;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkSaleOrDisposeCostEnable;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkSaleOrDisposeCostEnable;
         private Ralvero.Common.UI.LinerPanel linerPanel31;
         private Ralvero.Common.UI.LinerPanel linerPanel30;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkRecoatingEnable;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkRecoatingEnable;
         private Ralvero.Common.UI.LinerPanel linerPanel29;
         private Ralvero.Common.UI.LinerPanel linerPanel28;
-        private Ralvero.VALVARIO.KMLib.Controls.KmCheckBox chkRegrindingEnable;
+        private EvlaTix.KMLib.Controls.KmCheckBox chkRegrindingEnable;
         private Ralvero.Common.UI.LinerPanel pnlInsertTime;
         private System.Windows.Forms.Label label34;
         private System.Windows.Forms.Panel panel53;
@@ -1265,7 +1265,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
         private System.Windows.Forms.TextBox txtModel;
         private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.TextBox txtMaker;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnItemType;
+        private EvlaTix.KMLib.Controls.KmButton btnItemType;
         private Ralvero.Common.UI.LinerPanel pnlRecoatingUnitPrice;
         private System.Windows.Forms.Label label5;
         private System.Windows.Forms.Panel panel6;

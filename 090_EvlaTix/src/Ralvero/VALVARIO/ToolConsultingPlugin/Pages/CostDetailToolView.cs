@@ -1,12 +1,12 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.ToolConsultings;
 using System;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
+namespace EvlaTix.ToolConsultingPlugin.Pages
 {
     /// <summary>詳細工具用のビュー</summary>
     internal partial class CostDetailToolView : UserControl

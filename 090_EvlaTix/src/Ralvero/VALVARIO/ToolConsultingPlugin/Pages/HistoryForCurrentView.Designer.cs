@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
+namespace EvlaTix.ToolConsultingPlugin.Pages
 {
 	partial class HistoryForCurrentView
 	{
@@ -19,7 +19,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
 		{
 			this.pnlInner = new System.Windows.Forms.Panel();
 			this.capDate = new Ralvero.Common.UI.Caption();
-			this.curretInfoView = new Ralvero.VALVARIO.ToolConsultingPlugin.Pages.CurretInfoView();
+			this.curretInfoView = new EvlaTix.ToolConsultingPlugin.Pages.CurretInfoView();
 			this.pnlInner.SuspendLayout();
 			this.SuspendLayout();
 			// 

@@ -1,10 +1,10 @@
 using System.Windows.Forms;
 
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib.ToolConsultings;
+using EvlaTix.KMLib;
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
+namespace EvlaTix.ToolConsultingPlugin.Pages
 {
 	internal partial class HistoryForCurrentView : UserControl
 	{

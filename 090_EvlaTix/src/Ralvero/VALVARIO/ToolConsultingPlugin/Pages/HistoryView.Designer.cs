@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
+namespace EvlaTix.ToolConsultingPlugin.Pages
 {
 	partial class HistoryView
 	{
@@ -17,9 +17,9 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
 
 		private void InitializeComponent()
 		{
-			this.proposalInfoView = new Ralvero.VALVARIO.ToolConsultingPlugin.Pages.ProposalInfoView();
+			this.proposalInfoView = new EvlaTix.ToolConsultingPlugin.Pages.ProposalInfoView();
 			this.pnlArrow2 = new System.Windows.Forms.Panel();
-			this.trialInfoView = new Ralvero.VALVARIO.ToolConsultingPlugin.Pages.TrialInfoView();
+			this.trialInfoView = new EvlaTix.ToolConsultingPlugin.Pages.TrialInfoView();
 			this.pnlInner = new System.Windows.Forms.Panel();
 			this.capDate = new Ralvero.Common.UI.Caption();
 			this.pnlInner.SuspendLayout();
@@ -39,7 +39,7 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
 			// 
 			// pnlArrow2
 			// 
-			this.pnlArrow2.BackgroundImage = global::Ralvero.VALVARIO.ToolConsultingPlugin.Properties.Resources.ArrowRight24Blue;
+			this.pnlArrow2.BackgroundImage = global::EvlaTix.ToolConsultingPlugin.Properties.Resources.ArrowRight24Blue;
 			this.pnlArrow2.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center;
 			this.pnlArrow2.Dock = System.Windows.Forms.DockStyle.Left;
 			this.pnlArrow2.Location = new System.Drawing.Point(1002, 30);

@@ -1,8 +1,8 @@
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.ToolConsultings;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
+namespace EvlaTix.ToolConsultingPlugin.Pages
 {
 	internal partial class HistoryView : UserControl
 	{

@@ -1,13 +1,13 @@
 using System.ComponentModel;
-using Ralvero.VALVARIO.ToolConsultingPlugin.Seqs;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
+using EvlaTix.ToolConsultingPlugin.Seqs;
+using EvlaTix.ViewerPluginBase;
+using EvlaTix.KMLib.ToolConsultings;
 using Ralvero.Common.UI;
 using Ralvero.Common.Data;
 using GalleVio;
 using System;
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
+namespace EvlaTix.ToolConsultingPlugin.Pages
 {
     internal partial class McProcessPage : PageBase
     {
@@ -174,15 +174,15 @@ namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
             this.pnlMainPrgNo = new Ralvero.Common.UI.LinerPanel();
             this.txtMainPrgNo = new System.Windows.Forms.TextBox();
             this.pnlProcess = new Ralvero.Common.UI.LinerPanel();
-            this.btnProcess = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnProcess = new EvlaTix.KMLib.Controls.KmButton();
             this.linerPanel5 = new Ralvero.Common.UI.LinerPanel();
-            this.btnTorqueChara = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnTorqueChara = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlShankType = new Ralvero.Common.UI.LinerPanel();
-            this.btnShankType = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnShankType = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlMc = new Ralvero.Common.UI.LinerPanel();
-            this.btnMc = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnMc = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlToolMaker = new Ralvero.Common.UI.LinerPanel();
-            this.btnToolMaker = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnToolMaker = new EvlaTix.KMLib.Controls.KmButton();
             this.label2 = new System.Windows.Forms.Label();
             this.panel5 = new System.Windows.Forms.Panel();
             this.pnlMain.SuspendLayout();

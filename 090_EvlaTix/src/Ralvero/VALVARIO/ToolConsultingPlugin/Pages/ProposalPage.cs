@@ -1,13 +1,13 @@
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.ToolConsultings;
-using Ralvero.VALVARIO.ToolConsultingPlugin.Guis;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.ToolConsultings;
+using EvlaTix.ToolConsultingPlugin.Guis;
 using System;
 using System.Drawing;
 using System.Windows.Forms;
 using ViewerPlugin;
 
-namespace Ralvero.VALVARIO.ToolConsultingPlugin.Pages
+namespace EvlaTix.ToolConsultingPlugin.Pages
 {
     /// <summary>
     /// 提案ページ

@@ -1,7 +1,7 @@
 using UI = global::Ralvero.Common.UI;
-using KMLib = global::Ralvero.VALVARIO.KMLib;
+using KMLib = global::EvlaTix.KMLib;
 
-namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
+namespace EvlaTix.ToolLifeMonitor.Forms
 {
     partial class ChartViewCtrl
     {
@@ -35,7 +35,7 @@ namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ChartViewCtrl));
             this.panel1 = new System.Windows.Forms.Panel();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-            this.kmButton1 = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.kmButton1 = new EvlaTix.KMLib.Controls.KmButton();
             this.label5 = new System.Windows.Forms.Label();
             this.numChartMax = new Ralvero.Common.UI.NumericBox();
             this.label4 = new System.Windows.Forms.Label();

@@ -1,8 +1,8 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMVL;
-using Ralvero.VALVARIO.ToolLifeMonitor.LifeCharts;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL;
+using EvlaTix.ToolLifeMonitor.LifeCharts;
 using System;
 using System.Linq;
 using System.Windows.Forms;
@@ -10,7 +10,7 @@ using System.Windows.Forms;
 using static Ralvero.Common.Data.DecimalMixIn;
 using static Ralvero.Common.Data.IListMixIn;
 
-namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
+namespace EvlaTix.ToolLifeMonitor.Forms
 {
     public partial class ChartViewCtrl : UserControl
     {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
+namespace EvlaTix.ToolLifeMonitor.Forms
 {
     partial class ToolLifeValueCopyCtrl
     {
@@ -27,7 +27,7 @@ namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
             this.panel1 = new System.Windows.Forms.Panel();
             this.linerPanel7 = new Ralvero.Common.UI.LinerPanel();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-            this.btnSwitch = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnSwitch = new EvlaTix.KMLib.Controls.KmButton();
             this.panel4 = new System.Windows.Forms.Panel();
             this.panel6 = new System.Windows.Forms.Panel();
             this.toolItemViewFrom = new ToolItemView();
@@ -38,9 +38,9 @@ namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
             this.lblTo = new System.Windows.Forms.Label();
             this.panelEx2 = new Ralvero.Common.UI.PanelEx();
             this.pnlButton = new System.Windows.Forms.Panel();
-            this.btnSelectMc = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnSelectMc = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlMiddle = new System.Windows.Forms.Panel();
-            this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmMachinery = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmPathNo = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.panelEx1 = new Ralvero.Common.UI.PanelEx();
@@ -138,7 +138,7 @@ namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
             // 
             // linerPanel1
             // 
-            this.linerPanel1.BackgroundImage = global::Ralvero.VALVARIO.ToolLifeMonitor.Properties.Resources.ArrowLeft48;
+            this.linerPanel1.BackgroundImage = global::EvlaTix.ToolLifeMonitor.Properties.Resources.ArrowLeft48;
             this.linerPanel1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center;
             this.linerPanel1.Header.FontSize = 0F;
             this.linerPanel1.Header.ForeColor = System.Drawing.SystemColors.ControlText;
@@ -367,7 +367,7 @@ namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
             this.dgv.SortOption = dataGridViewSortOption1;
             this.dgv.TabIndex = 1;
             this.dgv.UseEditMenu = false;
-            this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Standard;
+            this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Standard;
             this.dgv.CellDoubleClick += new System.Windows.Forms.DataGridViewCellEventHandler(this.dgv_CellDoubleClick);
             this.dgv.CellPainting += new System.Windows.Forms.DataGridViewCellPaintingEventHandler(this.dgv_CellPainting);
             // 
@@ -462,13 +462,13 @@ namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
         private Ralvero.Common.UI.PanelEx panelEx2;
         private System.Windows.Forms.Panel pnlButton;
         private System.Windows.Forms.Panel pnlMiddle;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnSelectMc;
+        private EvlaTix.KMLib.Controls.KmButton btnSelectMc;
         private Ralvero.Common.UI.PanelEx panelEx1;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgv;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmMachinery;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmPathNo;
         private Ralvero.Common.UI.LinerPanel linerPanel1;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnSwitch;
+        private EvlaTix.KMLib.Controls.KmButton btnSwitch;
         private System.Windows.Forms.Panel panel1;
         private System.Windows.Forms.Panel panel4;
         private System.Windows.Forms.Label lblFrom;

@@ -1,14 +1,14 @@
 using GalleVio.SqlServerModel;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
+namespace EvlaTix.ToolLifeMonitor.Forms
 {
     internal partial class ToolLifeValueCopyCtrl : UserControl
     {

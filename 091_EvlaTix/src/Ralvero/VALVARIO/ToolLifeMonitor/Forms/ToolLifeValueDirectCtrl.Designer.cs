@@ -4,7 +4,7 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
-namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms {
+namespace EvlaTix.ToolLifeMonitor.Forms {
 	partial class ToolLifeValueDirectCtrl : UserControl {
 		private IContainer components = null;
 		private Ralvero.Common.UI.Editor editor;
@@ -93,7 +93,7 @@ namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms {
 			this.panel2.Size = new Size(500, 100);
 			this.panel2.TabIndex = 9;
 			this.linerPanel3.SetVerticalDock(this.panel2, LinerPanelVerticalDock.Middle);
-			this.linerPanel7.BackgroundImage = Ralvero.VALVARIO.ToolLifeMonitor.Properties.Resources.ArrowLeft48;
+			this.linerPanel7.BackgroundImage = EvlaTix.ToolLifeMonitor.Properties.Resources.ArrowLeft48;
 			this.linerPanel7.BackgroundImageLayout = ImageLayout.Center;
 			this.linerPanel7.Dock = DockStyle.Fill;
 			this.linerPanel7.Header.FontSize = 0F;

@@ -2,9 +2,9 @@ using System;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KML.Enums;
+using EvlaTix.KML.Enums;
 
-namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms {	
+namespace EvlaTix.ToolLifeMonitor.Forms {	
 
 	internal partial class ToolLifeValueDirectCtrl : UserControl {
 		internal ToolLifeValueEditSeq Seq {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
+namespace EvlaTix.ToolLifeMonitor.Forms
 {
     partial class ToolLifeValueEditForm
     {
@@ -31,13 +31,13 @@ namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
             this.components = new System.ComponentModel.Container();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ToolLifeValueEditForm));
             this.editor = new Ralvero.Common.UI.Editor(this.components);
-            this.btnWrite = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnWrite = new EvlaTix.KMLib.Controls.KmButton();
             this.panel1 = new System.Windows.Forms.Panel();
-            this.btnCancel = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnCancel = new EvlaTix.KMLib.Controls.KmButton();
             this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
             this.pnlMaterialPadding2 = new Ralvero.Common.UI.PanelEx();
-            this.toolLifeValueDirectCtrl = new Ralvero.VALVARIO.ToolLifeMonitor.Forms.ToolLifeValueDirectCtrl();
-            this.toolLifeValueCopyCtrl = new Ralvero.VALVARIO.ToolLifeMonitor.Forms.ToolLifeValueCopyCtrl();
+            this.toolLifeValueDirectCtrl = new EvlaTix.ToolLifeMonitor.Forms.ToolLifeValueDirectCtrl();
+            this.toolLifeValueCopyCtrl = new EvlaTix.ToolLifeMonitor.Forms.ToolLifeValueCopyCtrl();
             this.bolDirect = new Ralvero.Common.UI.BoolBox();
             this.panel2 = new System.Windows.Forms.Panel();
             this.pnlMenu.SuspendLayout();
@@ -236,9 +236,9 @@ namespace Ralvero.VALVARIO.ToolLifeMonitor.Forms
         #endregion
 
         private Ralvero.Common.UI.Editor editor;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnWrite;
+        private EvlaTix.KMLib.Controls.KmButton btnWrite;
         private System.Windows.Forms.Panel panel1;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnCancel;
+        private EvlaTix.KMLib.Controls.KmButton btnCancel;
         private Ralvero.Common.UI.LinerPanel linerPanel3;
         private Ralvero.Common.UI.PanelEx pnlMaterialPadding2;
         private ToolLifeValueDirectCtrl toolLifeValueDirectCtrl;

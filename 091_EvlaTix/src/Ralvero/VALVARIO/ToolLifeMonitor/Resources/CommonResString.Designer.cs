@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.ToolLifeMonitor.Resources {
+namespace EvlaTix.ToolLifeMonitor.Resources {
     /// <summary>
     ///   ローカライズされた文字列などを検索するための、厳密に型指定されたリソース クラスです。
     /// </summary>
@@ -26,7 +26,7 @@ namespace Ralvero.VALVARIO.ToolLifeMonitor.Resources {
         internal static global::System.Resources.ResourceManager ResourceManager {
             get {
                 if (object.ReferenceEquals(resourceMan, null)) {
-                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("Ralvero.VALVARIO.ToolLifeMonitor.Resources.CommonResString", typeof(CommonResString).Assembly);
+                    global::System.Resources.ResourceManager temp = new global::System.Resources.ResourceManager("EvlaTix.ToolLifeMonitor.Resources.CommonResString", typeof(CommonResString).Assembly);
                     resourceMan = temp;
                 }
                 return resourceMan;

@@ -1,6 +1,6 @@
 using Ralvero.Common.Wpf;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
 using GalleVio.SqlServerModel;
 using System;
 using System.Linq;
@@ -8,7 +8,7 @@ using System.Windows;
 using System.Windows.Controls;
 using System.Windows.Media.Animation;
 
-namespace Ralvero.VALVARIO.WorkEnvironmentAndonPlugin.Forms
+namespace EvlaTix.WorkEnvironmentAndonPlugin.Forms
 {
     /// <summary>
     /// SelectedInfoView.xaml の相互作用ロジック

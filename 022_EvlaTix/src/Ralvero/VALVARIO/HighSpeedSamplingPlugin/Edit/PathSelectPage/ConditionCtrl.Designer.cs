@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.PathSelectPage
+namespace EvlaTix.HighSpeedSamplingPlugin.Edit.PathSelectPage
 {
   partial class ConditionCtrl
   {
@@ -33,11 +33,11 @@ namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.PathSelectPage
             this.panel1 = new System.Windows.Forms.Panel();
             this.panel3 = new System.Windows.Forms.Panel();
             this.panel4 = new System.Windows.Forms.Panel();
-            this.graph = new Ralvero.VALVARIO.KMLib.CutResults.CutGraph();
-            this.kmSplitter = new Ralvero.VALVARIO.KMLib.Controls.KmSplitter();
+            this.graph = new EvlaTix.KMLib.CutResults.CutGraph();
+            this.kmSplitter = new EvlaTix.KMLib.Controls.KmSplitter();
             this.panel5 = new System.Windows.Forms.Panel();
-            this.ctrlPrg = new Ralvero.VALVARIO.KMLib.Controls.PrgCodeViewCtrl();
-            this.kmSplitter1 = new Ralvero.VALVARIO.KMLib.Controls.KmSplitter();
+            this.ctrlPrg = new EvlaTix.KMLib.Controls.PrgCodeViewCtrl();
+            this.kmSplitter1 = new EvlaTix.KMLib.Controls.KmSplitter();
             this.pnlDet = new System.Windows.Forms.Panel();
             this.pnlDetInner = new System.Windows.Forms.Panel();
             this.pnlDetConfigMain = new System.Windows.Forms.Panel();
@@ -52,7 +52,7 @@ namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.PathSelectPage
             this.label5 = new System.Windows.Forms.Label();
             this.panel13 = new System.Windows.Forms.Panel();
             this.lpNonTargetIsEnd = new Ralvero.Common.UI.LinerPanel();
-            this.chkNonTargetIsEnd = new Ralvero.VALVARIO.KMLib.Controls.KmCheckBox();
+            this.chkNonTargetIsEnd = new EvlaTix.KMLib.Controls.KmCheckBox();
             this.panel15 = new System.Windows.Forms.Panel();
             this.panel10 = new System.Windows.Forms.Panel();
             this.linerPanel8 = new Ralvero.Common.UI.LinerPanel();
@@ -80,10 +80,10 @@ namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.PathSelectPage
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
             this.label1 = new System.Windows.Forms.Label();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-            this.btnRefrectCurSetting = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnRefrectCurSetting = new EvlaTix.KMLib.Controls.KmButton();
             this.panel6 = new System.Windows.Forms.Panel();
             this.caption1 = new Ralvero.Common.UI.Caption();
-            this.btnToWindow = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnToWindow = new EvlaTix.KMLib.Controls.KmButton();
             this.editor = new Ralvero.Common.UI.Editor(this.components);
             this.panel1.SuspendLayout();
             this.panel3.SuspendLayout();
@@ -156,7 +156,7 @@ namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.PathSelectPage
             this.graph.Size = new System.Drawing.Size(730, 294);
             this.graph.TabIndex = 0;
             this.graph.ToolNo = -1;
-            this.graph.GraphClick += new System.EventHandler<Ralvero.VALVARIO.KMLib.CutResults.DateTimeEventArg>(this.graph_GraphClick);
+            this.graph.GraphClick += new System.EventHandler<EvlaTix.KMLib.CutResults.DateTimeEventArg>(this.graph_GraphClick);
             // 
             // kmSplitter
             // 
@@ -864,7 +864,7 @@ namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.PathSelectPage
             this.btnToWindow.EnabledImage = null;
             this.btnToWindow.FillColor = System.Drawing.Color.Transparent;
             this.btnToWindow.FillColor2 = System.Drawing.Color.Transparent;
-            this.btnToWindow.Image = global::Ralvero.VALVARIO.HighSpeedSamplingPlugin.Properties.Resources.Window;
+            this.btnToWindow.Image = global::EvlaTix.HighSpeedSamplingPlugin.Properties.Resources.Window;
             this.btnToWindow.Location = new System.Drawing.Point(269, 0);
             this.btnToWindow.Name = "btnToWindow";
             this.btnToWindow.Size = new System.Drawing.Size(30, 30);

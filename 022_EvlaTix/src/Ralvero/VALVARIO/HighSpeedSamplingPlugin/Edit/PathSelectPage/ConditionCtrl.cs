@@ -1,15 +1,15 @@
-namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.PathSelectPage
+namespace EvlaTix.HighSpeedSamplingPlugin.Edit.PathSelectPage
 {
     using Ralvero.Common;
     using Ralvero.Common.Data;
     using Ralvero.Common.UI;
-    using Ralvero.VALVARIO.KMLib.Controls;
-    using Ralvero.VALVARIO.KMLib.CutResults;
-    using Ralvero.VALVARIO.KMLib.Mc;
-    using Ralvero.VALVARIO.KMLib.Work;
-    using Ralvero.VALVARIO.TalvoLinViewerLib;
-    using Ralvero.VALVARIO.ViewerPlugin;
-    using Ralvero.VALVARIO.ViewerPluginBase;
+    using EvlaTix.KMLib.Controls;
+    using EvlaTix.KMLib.CutResults;
+    using EvlaTix.KMLib.Mc;
+    using EvlaTix.KMLib.Work;
+    using EvlaTix.TalvoLinViewerLib;
+    using EvlaTix.ViewerPlugin;
+    using EvlaTix.ViewerPluginBase;
     using GalleVio.Enums;
     using GalleVio.SqlServerModel;
     using System;
@@ -17,8 +17,8 @@ namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.PathSelectPage
     using System.Linq;
     using System.Windows;
     using System.Windows.Forms;
-    using Ralvero.VALVARIO.KMLib.ShareConfigs;
-    using Ralvero.VALVARIO.HighSpeedSamplingPlugin.Properties;
+    using EvlaTix.KMLib.ShareConfigs;
+    using EvlaTix.HighSpeedSamplingPlugin.Properties;
 
     /// <summary>
     /// 計測条件をコントロールで入力するコントロール

@@ -1,5 +1,5 @@
 using System;
-namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.PathSelectPage
+namespace EvlaTix.HighSpeedSamplingPlugin.Edit.PathSelectPage
 {
     public partial class DetMeasPrgInfoCtrl : Ralvero.Common.UI.ConfigCtlBase
     {

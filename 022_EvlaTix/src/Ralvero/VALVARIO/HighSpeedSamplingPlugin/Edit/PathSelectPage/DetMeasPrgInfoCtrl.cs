@@ -1,12 +1,12 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.IO;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.HighSpeedSamplingPlugin;
+using EvlaTix.HighSpeedSamplingPlugin;
 using GalleVio.SqlServerModel;
 using System;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.PathSelectPage
+namespace EvlaTix.HighSpeedSamplingPlugin.Edit.PathSelectPage
 {
     /// <summary>
     /// プログラム情報コントロール

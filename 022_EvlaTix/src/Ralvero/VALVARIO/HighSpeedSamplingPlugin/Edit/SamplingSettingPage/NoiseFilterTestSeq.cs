@@ -3,18 +3,18 @@ using System.Collections.Generic;
 using System.Linq;
 
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.CutResults;
-using Ralvero.VALVARIO.KMLib.HighSamplings;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
-using Ralvero.VALVARIO.KMLib.Work;
-using Ralvero.VALVARIO.NWavesSavitzkyGolayLib;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.CutResults;
+using EvlaTix.KMLib.HighSamplings;
+using EvlaTix.KMLib.ShareConfigs;
+using EvlaTix.KMLib.Work;
+using EvlaTix.NWavesSavitzkyGolayLib;
 
 using GalleVio.SqlServerModel;
 
 
-namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.SamplingSettingPage
+namespace EvlaTix.HighSpeedSamplingPlugin.Edit.SamplingSettingPage
 {
     /// <summary>
     /// Keeps the raw and filtered trend values per graph item so a filter type or length can be

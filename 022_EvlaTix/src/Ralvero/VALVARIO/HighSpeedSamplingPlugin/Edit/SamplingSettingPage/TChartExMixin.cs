@@ -8,7 +8,7 @@ using DateTime = System.DateTime;
 using Panel = System.Windows.Forms.Panel;
 
 
-namespace Ralvero.VALVARIO.HighSpeedSamplingPlugin.Edit.SamplingSettingPage
+namespace EvlaTix.HighSpeedSamplingPlugin.Edit.SamplingSettingPage
 {
     static class TChartExMixin
     {

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs.AppEdits;
+namespace EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits;
 
 partial class AppGridPagesCtrl {
 	/// <summary> 

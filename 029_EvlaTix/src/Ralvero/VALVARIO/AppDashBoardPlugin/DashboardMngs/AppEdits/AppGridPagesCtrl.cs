@@ -5,10 +5,10 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.ViewerPluginBase;
 
-namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs.AppEdits;
+namespace EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits;
 
 /// <summary>
 ///     ダッシュボードグリッドページコントロール

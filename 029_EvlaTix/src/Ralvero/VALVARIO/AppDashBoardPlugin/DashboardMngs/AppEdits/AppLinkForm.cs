@@ -1,10 +1,10 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
-using Ralvero.VALVARIO.KMLib.Forms;
-using Ralvero.VALVARIO.KMVL.AppDashboards;
-using Ralvero.VALVARIO.ViewerPluginBase;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMVL.AppDashboards;
+using EvlaTix.ViewerPluginBase;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -12,7 +12,7 @@ using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs.AppEdits
+namespace EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits
 {
     public class AppLinkForm : KmDialogBase
     {

@@ -7,15 +7,15 @@ using System.Windows.Input;
 using System.Windows.Media;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.AppDashBoardPlugin.WerBrowserFunc;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMVL.AppDashboards;
-using Ralvero.VALVARIO.ViewerPluginBase;
-using MenuItem = Ralvero.VALVARIO.KMLib.MenuItem;
+using EvlaTix.AppDashBoardPlugin.WerBrowserFunc;
+using EvlaTix.KMLib;
+using EvlaTix.KMVL.AppDashboards;
+using EvlaTix.ViewerPluginBase;
+using MenuItem = EvlaTix.KMLib.MenuItem;
 using MouseEventArgs = System.Windows.Input.MouseEventArgs;
 using RoutedEventArgs = System.Windows.RoutedEventArgs;
 
-namespace Ralvero.VALVARIO.AppDashBoardPlugin.DashboardMngs.AppEdits;
+namespace EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits;
 
 /// <summary>
 ///     アプリコントロールラベル

@@ -1,15 +1,15 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.FanucLib.FanucApp;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.NcLib;
+using EvlaTix.FanucLib.FanucApp;
+using EvlaTix.KMLib;
+using EvlaTix.NcLib;
 using GalleVio.SqlServerModel;
 using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 
-namespace Ralvero.VALVARIO.KML.Machine.Focas
+namespace EvlaTix.KML.Machine.Focas
 {
     /// <summary>
     /// デバッグ用に使用するプログラムを提供します
@@ -1375,7 +1375,7 @@ namespace Ralvero.VALVARIO.KML.Machine.Focas
         private static string ResStr(int no)
         {
             // Looks the string up by the fixed group "FocasEx" and the given number.
-            return Ralvero.VALVARIO.FanucLib.FanucApp.ResStr.Get("FocasEx", no);
+            return EvlaTix.FanucLib.FanucApp.ResStr.Get("FocasEx", no);
         }
 
     }

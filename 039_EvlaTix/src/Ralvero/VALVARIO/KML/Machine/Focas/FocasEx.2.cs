@@ -8,14 +8,14 @@ using Ralvero.Common.Data;
 using Ralvero.Common.Sql;
 using Ralvero.Common.Win.Log;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.NcLib;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.NcLib;
+using EvlaTix.KMLib;
 using Ralvero.IXBERIA_1082641;
 using Ralvero.Kmol.Model.Common;
 using Ralvero.Kmol.Model.Makino;
 using Ralvero.Common.File;
 
-namespace Ralvero.VALVARIO.KML.Machine.Focas
+namespace EvlaTix.KML.Machine.Focas
 {
     public partial class FocasEx : IFocasEx
     {

@@ -3,17 +3,17 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.FanucLib.ASFSA;
-using Ralvero.VALVARIO.FanucLib.DiagnosFuncs;
-using Ralvero.VALVARIO.FanucLib.ParamRelated;
-using Ralvero.VALVARIO.KML;
-using Ralvero.VALVARIO.KML.Configs;
-using Ralvero.VALVARIO.KML.Enums;
-using Ralvero.VALVARIO.KML.Machine.Focas;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
-using Ralvero.VALVARIO.NcLib;
+using EvlaTix.FanucLib.ASFSA;
+using EvlaTix.FanucLib.DiagnosFuncs;
+using EvlaTix.FanucLib.ParamRelated;
+using EvlaTix.KML;
+using EvlaTix.KML.Configs;
+using EvlaTix.KML.Enums;
+using EvlaTix.KML.Machine.Focas;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.NcLib;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -22,7 +22,7 @@ using System.Threading;
 
 #endregion
 
-namespace Ralvero.VALVARIO.KML.Machine.Focas
+namespace EvlaTix.KML.Machine.Focas
 {
     /// <summary>
     /// FANUCのFOCAS(Ethernet/HSSBNode2/HSSBHost/Serial)とのインターフェイスです。

@@ -5,12 +5,12 @@ using System.Runtime.InteropServices;
 using Ralvero.Common.Data;
 using Ralvero.Common.Logger;
 using Ralvero.Common;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 using GalleVio.SqlServerModel;
 using System.Collections.Concurrent;
 using Ralvero.Common.UI;
 
-namespace Ralvero.VALVARIO.KML.Machine.Focas {
+namespace EvlaTix.KML.Machine.Focas {
   /// <summary>
   /// CNCデータの取得機能を提供する。
   /// http://www.fanuc.co.jp/product/nc/focas/focas1.htm

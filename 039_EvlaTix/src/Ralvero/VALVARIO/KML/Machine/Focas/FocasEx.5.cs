@@ -1,25 +1,25 @@
   using System;
   using System.Collections.Generic;
   using System.Linq;
-  using Ralvero.VALVARIO.KMLib;
-  using Ralvero.VALVARIO.KML.Configs;
+  using EvlaTix.KMLib;
+  using EvlaTix.KML.Configs;
   using System.Runtime.InteropServices;
   using Ralvero.Common.Data;
-  using Ralvero.VALVARIO.KMLib.Irg;
-  using Ralvero.VALVARIO.KML.Enums;
-  using Ralvero.VALVARIO.NcLib;
-  using Ralvero.VALVARIO.NcLib.Focas;
+  using EvlaTix.KMLib.Irg;
+  using EvlaTix.KML.Enums;
+  using EvlaTix.NcLib;
+  using EvlaTix.NcLib.Focas;
   using Ralvero.Common;
-  using Ralvero.VALVARIO.KML.Collector.EH;
-  using Ralvero.VALVARIO.KML.Machine.Focas;
-  using Ralvero.VALVARIO.KML.Machine.Focas.Mtcontrol;
-  using Ralvero.VALVARIO.KML.Machine.Focas.Teaching;
-  using Ralvero.VALVARIO.KML.Machine.Focas.Update;
-  using Ralvero.VALVARIO.KML.TcpOpe.Waiting;
-  using Ralvero.VALVARIO.KMLib.Mc;
-  using Ralvero.VALVARIO.KMLib.WorkOffset;
+  using EvlaTix.KML.Collector.EH;
+  using EvlaTix.KML.Machine.Focas;
+  using EvlaTix.KML.Machine.Focas.Mtcontrol;
+  using EvlaTix.KML.Machine.Focas.Teaching;
+  using EvlaTix.KML.Machine.Focas.Update;
+  using EvlaTix.KML.TcpOpe.Waiting;
+  using EvlaTix.KMLib.Mc;
+  using EvlaTix.KMLib.WorkOffset;
   using GalleVio.Enums;
-namespace Ralvero.VALVARIO.KML.Machine.Focas
+namespace EvlaTix.KML.Machine.Focas
 {
   public partial class FocasEx : IFocasEx
   {
@@ -284,30 +284,30 @@ namespace Ralvero.VALVARIO.KML.Machine.Focas
     /// <summary>
     /// Key: McAxisType, Value: Enabledステータス
     /// </summary>
-    public Dictionary<Ralvero.VALVARIO.KMLib.McAxisType, bool> AxisEnabled
+    public Dictionary<EvlaTix.KMLib.McAxisType, bool> AxisEnabled
     {
       get;
       internal set;
-    } = new Dictionary<Ralvero.VALVARIO.KMLib.McAxisType, bool>();
+    } = new Dictionary<EvlaTix.KMLib.McAxisType, bool>();
     /// <summary>
     /// Key: McAxisType, Value:AxisResistance仕様リミットの設定形態が有効か
     /// 解除すると「狂いの原因」になるので停止時用の保存条件を取得したい
     /// </summary>
-    public Dictionary<Ralvero.VALVARIO.KMLib.McAxisType, bool> AxisResistanceEnabled
+    public Dictionary<EvlaTix.KMLib.McAxisType, bool> AxisResistanceEnabled
     {
       get;
       set;
-    } = new Dictionary<Ralvero.VALVARIO.KMLib.McAxisType, bool>();
-    public Dictionary<Ralvero.VALVARIO.KMLib.McAxisType, int> AxisIndexes
+    } = new Dictionary<EvlaTix.KMLib.McAxisType, bool>();
+    public Dictionary<EvlaTix.KMLib.McAxisType, int> AxisIndexes
     {
       get;
       set;
-    } = new Dictionary<Ralvero.VALVARIO.KMLib.McAxisType, int>();
-    public Dictionary<Ralvero.VALVARIO.KMLib.McAxisType, NcCommandMultiplyInfo> NcCommandMultiplyInfos
+    } = new Dictionary<EvlaTix.KMLib.McAxisType, int>();
+    public Dictionary<EvlaTix.KMLib.McAxisType, NcCommandMultiplyInfo> NcCommandMultiplyInfos
     {
       get;
       set;
-    } = new Dictionary<Ralvero.VALVARIO.KMLib.McAxisType, NcCommandMultiplyInfo>();
+    } = new Dictionary<EvlaTix.KMLib.McAxisType, NcCommandMultiplyInfo>();
     /// <summary>
     /// Spindle の性能表側LN番地番号（^1384)
     /// 2〜?

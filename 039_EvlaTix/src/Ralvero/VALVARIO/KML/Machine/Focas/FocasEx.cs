@@ -13,25 +13,25 @@ using Ralvero.Common.Extensions;
 using Ralvero.Common.UI;
 using Ralvero.Common.Win32;
 using GalleVio.SqlServerModel;
-using Ralvero.VALVARIO.ExDict;
-using Ralvero.VALVARIO.FanucLib;
-using Ralvero.VALVARIO.FanucLib.DiagnosFuncs;
-using Ralvero.VALVARIO.FanucLib.Participants;
-using Ralvero.VALVARIO.KML;
-using Ralvero.VALVARIO.KML.Message;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.FanucOpeHistoryFuncs;
-using Ralvero.VALVARIO.KMLib.FileMessageLogs;
-using Ralvero.VALVARIO.KMLib.Mc;
-using Ralvero.VALVARIO.KML.Configs;
-using Ralvero.VALVARIO.KML.Enums;
-using Ralvero.VALVARIO.CompVars;
-using Ralvero.VALVARIO.NcLib;
-using Ralvero.VALVARIO.FanucLib.Jtects;
-using Ralvero.VALVARIO.KMLib.Interfaces;
-using Ralvero.VALVARIO.KMLib.MachineConfigs;
+using EvlaTix.ExDict;
+using EvlaTix.FanucLib;
+using EvlaTix.FanucLib.DiagnosFuncs;
+using EvlaTix.FanucLib.Participants;
+using EvlaTix.KML;
+using EvlaTix.KML.Message;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.FanucOpeHistoryFuncs;
+using EvlaTix.KMLib.FileMessageLogs;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KML.Configs;
+using EvlaTix.KML.Enums;
+using EvlaTix.CompVars;
+using EvlaTix.NcLib;
+using EvlaTix.FanucLib.Jtects;
+using EvlaTix.KMLib.Interfaces;
+using EvlaTix.KMLib.MachineConfigs;
 
-namespace Ralvero.VALVARIO.KML.Machine.Focas
+namespace EvlaTix.KML.Machine.Focas
 {
     [TypeConverter(typeof(CommentPropertyConverter))]
     public partial class FocasEx : IFocasEx

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
 {
     partial class LoadCtrl
     {
@@ -29,7 +29,7 @@ namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.
             Ralvero.Common.UI.DataGridViewMouseOverCellStyle dataGridViewMouseOverCellStyle1 = new Ralvero.Common.UI.DataGridViewMouseOverCellStyle();
             Ralvero.Common.UI.DataGridViewSortOption dataGridViewSortOption1 = new Ralvero.Common.UI.DataGridViewSortOption();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(LoadCtrl));
-            this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmCountry = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmCompany = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmFactory = new System.Windows.Forms.DataGridViewTextBoxColumn();
@@ -37,10 +37,10 @@ namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.
             this.clmLineName = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmEqName = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmOpeRate = new Ralvero.Common.UI.DataGridViewNumericColumn();
-            this.btnColumnVisibleConfig = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnColumnVisibleConfig = new EvlaTix.KMLib.Controls.KmButton();
             this.pnlGraph = new System.Windows.Forms.Panel();
             this.graph = new Ralvero.Common.UI.TChartEx();
-            this.kmSplitter1 = new Ralvero.VALVARIO.KMLib.Controls.KmSplitter();
+            this.kmSplitter1 = new EvlaTix.KMLib.Controls.KmSplitter();
             this.dgvPanel = new System.Windows.Forms.Panel();
             this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
             this.lblSelectionMc = new System.Windows.Forms.Label();
@@ -102,7 +102,7 @@ namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.
             this.dgv.SortOption = dataGridViewSortOption1;
             this.dgv.TabIndex = 0;
             this.dgv.UseEditMenu = false;
-            this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Standard;
+            this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Standard;
             this.dgv.CellValidated += new System.Windows.Forms.DataGridViewCellEventHandler(this.dgv_CellValidated);
             this.dgv.SelectionChanged += new System.EventHandler(this.dgv_SelectionChanged);
             // 
@@ -601,10 +601,10 @@ namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.
 
         #endregion
 
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgv;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnColumnVisibleConfig;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgv;
+        private EvlaTix.KMLib.Controls.KmButton btnColumnVisibleConfig;
         private System.Windows.Forms.Panel pnlGraph;
-        private Ralvero.VALVARIO.KMLib.Controls.KmSplitter kmSplitter1;
+        private EvlaTix.KMLib.Controls.KmSplitter kmSplitter1;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmCountry;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmCompany;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmFactory;

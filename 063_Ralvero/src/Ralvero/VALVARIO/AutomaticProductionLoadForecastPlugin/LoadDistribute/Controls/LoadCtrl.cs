@@ -2,8 +2,8 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
 using GalleVio;
 using OfficeOpenXml;
 using OfficeOpenXml.Drawing;
@@ -19,14 +19,14 @@ using static Ralvero.Common.Data.KeyValuePairMixIn;
 using static Ralvero.Common.ObjectMixIn;
 using static Ralvero.Common.UI.DataGridViewColumnMixIn;
 using static Ralvero.Common.UI.DataGridViewRowMixIn;
-using static Ralvero.VALVARIO.KMLib.Controls.TChartExMixIn;
-using static Ralvero.VALVARIO.KMLib.OperationTypeMixIn;
+using static EvlaTix.KMLib.Controls.TChartExMixIn;
+using static EvlaTix.KMLib.OperationTypeMixIn;
 using static System.Windows.Forms.DataGridViewAutoSizeColumnsMode;
 using static System.Windows.Forms.DataGridViewAutoSizeRowsMode;
 using static System.Windows.Forms.MessageBoxButtons;
 using static System.Windows.Forms.MessageBoxIcon;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
 {
     public partial class LoadCtrl : UserControl, ILoadDistributeCtrlBase
     {

@@ -7,7 +7,7 @@ using Ralvero.Common.UI;
 using Ralvero.Common.Data;
 using System.Drawing;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
 {
     static class LoadDistributeCtrlMixin
     {

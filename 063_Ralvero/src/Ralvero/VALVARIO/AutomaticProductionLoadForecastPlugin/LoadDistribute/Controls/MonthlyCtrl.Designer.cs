@@ -1,11 +1,11 @@
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
 {
 	using System.ComponentModel;
 	using global::System.Drawing;
 	using global::System.Windows.Forms;
 
 	using Ralvero.Common.UI;
-	using Ralvero.VALVARIO.KMLib.Controls;
+	using EvlaTix.KMLib.Controls;
 
 	partial class MonthlyCtrl
 	{
@@ -38,8 +38,8 @@ namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.
 			Ralvero.Common.UI.DataGridViewMouseOverCellStyle dataGridViewCellStyle2 = new Ralvero.Common.UI.DataGridViewMouseOverCellStyle();
 			Ralvero.Common.UI.DataGridViewSortOption dataGridViewCellStyle3 = new Ralvero.Common.UI.DataGridViewSortOption();
 			this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
-			this.btnColumnVisibleConfig = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
-			this.dgv = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+			this.btnColumnVisibleConfig = new EvlaTix.KMLib.Controls.KmButton();
+			this.dgv = new EvlaTix.KMLib.Controls.KmDataGridView();
 			this.clmMcId = new System.Windows.Forms.DataGridViewTextBoxColumn();
 			this.clmEqName = new System.Windows.Forms.DataGridViewTextBoxColumn();
 			this.clmMainPrgName = new System.Windows.Forms.DataGridViewTextBoxColumn();
@@ -131,7 +131,7 @@ namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.
 			this.dgv.SortOption = dataGridViewCellStyle3;
 			this.dgv.TabIndex = 0;
 			this.dgv.UseEditMenu = false;
-			this.dgv.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Simple;
+			this.dgv.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Simple;
 			this.dgv.CellValidated += new System.Windows.Forms.DataGridViewCellEventHandler(this.dgv_CellValidated);
 			// 
 			// clmMcId

@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
 {
 	using System;
 	using System.Collections.Generic;
@@ -8,7 +8,7 @@ namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.
 
 	using Ralvero.Common.Data;
 	using Ralvero.Common.UI;
-	using Ralvero.VALVARIO.KMLib.Controls;
+	using EvlaTix.KMLib.Controls;
 
 	using GalleVio;
 	using GalleVio.AutomaticProductionLoads;

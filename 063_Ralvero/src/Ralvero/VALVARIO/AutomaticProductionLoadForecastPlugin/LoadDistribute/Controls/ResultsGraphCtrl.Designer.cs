@@ -1,8 +1,8 @@
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib.Controls;
 using GalleVio;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
 {
     partial class ResultsGraphCtrl
     {
@@ -36,9 +36,9 @@ namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(ResultsGraphCtrl));
             this.lpPnl = new Ralvero.Common.UI.LinerPanel();
             this.pnlTargetMc = new System.Windows.Forms.Panel();
-            this.btnNextMc = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnNextMc = new EvlaTix.KMLib.Controls.KmButton();
             this.lblMcName = new System.Windows.Forms.Label();
-            this.btnPrevMc = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnPrevMc = new EvlaTix.KMLib.Controls.KmButton();
             this.bolTargetMcAll = new Ralvero.Common.UI.BoolBox();
             this.label2 = new System.Windows.Forms.Label();
             this.linerPanelSeparator1 = new Ralvero.Common.UI.LinerPanelSeparator();
@@ -105,7 +105,7 @@ namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.
             this.btnNextMc.FlatAppearance.BorderSize = 0;
             this.btnNextMc.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Transparent;
             this.btnNextMc.FlatStyle = System.Windows.Forms.FlatStyle.Flat;
-            this.btnNextMc.Image = global::Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.Properties.Resources.right;
+            this.btnNextMc.Image = global::EvlaTix.AutomaticProductionLoadForecastPlugin.Properties.Resources.right;
             this.btnNextMc.Location = new System.Drawing.Point(193, 0);
             this.btnNextMc.Margin = new System.Windows.Forms.Padding(0);
             this.btnNextMc.Name = "btnNextMc";
@@ -140,7 +140,7 @@ namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.
             this.btnPrevMc.FlatAppearance.BorderSize = 0;
             this.btnPrevMc.FlatAppearance.MouseOverBackColor = System.Drawing.Color.Transparent;
             this.btnPrevMc.FlatStyle = System.Windows.Forms.FlatStyle.Flat;
-            this.btnPrevMc.Image = global::Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.Properties.Resources.left;
+            this.btnPrevMc.Image = global::EvlaTix.AutomaticProductionLoadForecastPlugin.Properties.Resources.left;
             this.btnPrevMc.Location = new System.Drawing.Point(0, 0);
             this.btnPrevMc.Margin = new System.Windows.Forms.Padding(0);
             this.btnPrevMc.Name = "btnPrevMc";

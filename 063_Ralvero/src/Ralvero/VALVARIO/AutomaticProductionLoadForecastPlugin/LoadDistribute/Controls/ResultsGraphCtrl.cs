@@ -1,4 +1,4 @@
-using Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.ViewerPlugin;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.ViewerPlugin;
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -8,14 +8,14 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
 using GalleVio;
 using Steema.TeeChart.Styles;
 using ViewerPlugin;
 using ExcelLineChartSerie = OfficeOpenXml.Drawing.Chart.ExcelLineChartSerie;
 
-namespace Ralvero.VALVARIO.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
+namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
 {
     public partial class ResultsGraphCtrl : UserControl, ILoadDistributeCtrlBase
     {

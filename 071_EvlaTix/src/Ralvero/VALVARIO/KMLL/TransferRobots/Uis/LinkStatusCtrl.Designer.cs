@@ -1,4 +1,4 @@
-namespace Ralvero.VALVARIO.KMLL.TransferRobots.Uis
+namespace EvlaTix.KMLL.TransferRobots.Uis
 {
     partial class LinkStatusCtrl
     {
@@ -29,12 +29,12 @@ namespace Ralvero.VALVARIO.KMLL.TransferRobots.Uis
             this.pnlLinkInfo = new System.Windows.Forms.Panel();
             this.tableLayoutPanel3 = new System.Windows.Forms.TableLayoutPanel();
             this.panel8 = new System.Windows.Forms.Panel();
-            this.dgvLinkInfo = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgvLinkInfo = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmNo = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmMcName = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmStopMin = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.lpOrderReset = new Ralvero.Common.UI.LinerPanel();
-            this.btnOrderReset = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnOrderReset = new EvlaTix.KMLib.Controls.KmButton();
             this.panel12 = new System.Windows.Forms.Panel();
             this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.lblExecOrder = new System.Windows.Forms.Label();
@@ -47,13 +47,13 @@ namespace Ralvero.VALVARIO.KMLL.TransferRobots.Uis
             this.panel11 = new System.Windows.Forms.Panel();
             this.panel9 = new System.Windows.Forms.Panel();
             this.panel10 = new System.Windows.Forms.Panel();
-            this.dgvTargetInfo = new Ralvero.VALVARIO.KMLib.Controls.KmDataGridView();
+            this.dgvTargetInfo = new EvlaTix.KMLib.Controls.KmDataGridView();
             this.clmKey = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.clmValue = new System.Windows.Forms.DataGridViewTextBoxColumn();
             this.lblTargetNone = new System.Windows.Forms.Label();
             this.caption6 = new Ralvero.Common.UI.Caption();
             this.caption3 = new Ralvero.Common.UI.Caption();
-            this.btnToNextMc = new Ralvero.VALVARIO.KMLib.Controls.KmButton();
+            this.btnToNextMc = new EvlaTix.KMLib.Controls.KmButton();
             this.panel7.SuspendLayout();
             this.pnlNoneConfig.SuspendLayout();
             this.linerPanel8.SuspendLayout();
@@ -194,7 +194,7 @@ namespace Ralvero.VALVARIO.KMLL.TransferRobots.Uis
             this.dgvLinkInfo.SortOption = dataGridViewSortOption1;
             this.dgvLinkInfo.TabIndex = 3;
             this.dgvLinkInfo.UseEditMenu = false;
-            this.dgvLinkInfo.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Simple;
+            this.dgvLinkInfo.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Simple;
             // 
             // clmNo
             // 
@@ -443,7 +443,7 @@ namespace Ralvero.VALVARIO.KMLL.TransferRobots.Uis
             this.dgvTargetInfo.SortOption = dataGridViewSortOption2;
             this.dgvTargetInfo.TabIndex = 1;
             this.dgvTargetInfo.UseEditMenu = false;
-            this.dgvTargetInfo.VisualStyle = Ralvero.VALVARIO.KMLib.Controls.DataGridViewVisualStyle.Simple;
+            this.dgvTargetInfo.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Simple;
             // 
             // clmKey
             // 
@@ -549,7 +549,7 @@ namespace Ralvero.VALVARIO.KMLL.TransferRobots.Uis
         private System.Windows.Forms.Panel pnlLinkInfo;
         private System.Windows.Forms.TableLayoutPanel tableLayoutPanel3;
         private System.Windows.Forms.Panel panel8;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgvLinkInfo;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgvLinkInfo;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmNo;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmMcName;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmStopMin;
@@ -561,7 +561,7 @@ namespace Ralvero.VALVARIO.KMLL.TransferRobots.Uis
         private System.Windows.Forms.Panel panel11;
         private System.Windows.Forms.Panel panel9;
         private System.Windows.Forms.Panel panel10;
-        private Ralvero.VALVARIO.KMLib.Controls.KmDataGridView dgvTargetInfo;
+        private EvlaTix.KMLib.Controls.KmDataGridView dgvTargetInfo;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmKey;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmValue;
         private System.Windows.Forms.Label lblTargetNone;
@@ -572,7 +572,7 @@ namespace Ralvero.VALVARIO.KMLL.TransferRobots.Uis
         private System.Windows.Forms.Panel panel1;
         private System.Windows.Forms.Label label4;
         private Ralvero.Common.UI.LinerPanel lpOrderReset;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnOrderReset;
-        private Ralvero.VALVARIO.KMLib.Controls.KmButton btnToNextMc;
+        private EvlaTix.KMLib.Controls.KmButton btnOrderReset;
+        private EvlaTix.KMLib.Controls.KmButton btnToNextMc;
     }
 }

@@ -1,8 +1,8 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.Controls;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
 using GalleVio.SqlServerModel;
 using GalleVio.TransferRobots;
 using System;
@@ -12,7 +12,7 @@ using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
 
-namespace Ralvero.VALVARIO.KMLL.TransferRobots.Uis
+namespace EvlaTix.KMLL.TransferRobots.Uis
 {
     public partial class LinkStatusCtrl : UserControl
     {

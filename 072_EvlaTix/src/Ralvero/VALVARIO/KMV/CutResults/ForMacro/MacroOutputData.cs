@@ -6,9 +6,9 @@ using Ralvero.Common.Data;
 using Ralvero.Common.Data.Switch;
 using Ralvero.Common.Log;
 using Ralvero.Common.Pattern;
-using Ralvero.VALVARIO.KMLib.ToolRelated;
+using EvlaTix.KMLib.ToolRelated;
 
-namespace Ralvero.VALVARIO.KMV.CutResults.ForMacro
+namespace EvlaTix.KMV.CutResults.ForMacro
 {
     internal class MacroOutputData
     {

@@ -3,10 +3,10 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMLib.ShareConfigs;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.ShareConfigs;
 
-namespace Ralvero.VALVARIO.KMV.DataShareFuncs.ShareConfigs
+namespace EvlaTix.KMV.DataShareFuncs.ShareConfigs
 {
     public class CutResultOverlayShareConfig : DataShareConfigBase
     {

@@ -5,7 +5,7 @@ using GalleVio.AzureDb.Visualization;
 using GalleVio.Lib;
 using System;
 
-namespace Ralvero.VALVARIO.KMV.DataSources.Plugin
+namespace EvlaTix.KMV.DataSources.Plugin
 {
 	/// <summary>
 	/// Maps plugin interfaces onto the viewer's column types. Each source must be the matching
@@ -15,27 +15,27 @@ namespace Ralvero.VALVARIO.KMV.DataSources.Plugin
 	{
 		public static AlarmColumns ToColumns(this GalleVio.AzureDb.Plugin.IAlarm source)
 		{
-			return Ralvero.VALVARIO.KMV.DataSources.CommonColumns.ToColumns((Alarm)source);
+			return EvlaTix.KMV.DataSources.CommonColumns.ToColumns((Alarm)source);
 		}
 
 		public static AggregateColumns ToColumns(this GalleVio.AzureDb.Plugin.IAggregate source)
 		{
-			return Ralvero.VALVARIO.KMV.DataSources.CommonColumns.ToColumns((Aggregate)source);
+			return EvlaTix.KMV.DataSources.CommonColumns.ToColumns((Aggregate)source);
 		}
 
 		public static ProcessPauseColumns ToColumns(this GalleVio.AzureDb.Plugin.IProcessPause source)
 		{
-			return Ralvero.VALVARIO.KMV.DataSources.CommonColumns.ToColumns((ProcessPause)source);
+			return EvlaTix.KMV.DataSources.CommonColumns.ToColumns((ProcessPause)source);
 		}
 
 		public static ProcessEndColumns ToColumns(this GalleVio.AzureDb.Plugin.IProcessEnd source)
 		{
-			return Ralvero.VALVARIO.KMV.DataSources.CommonColumns.ToColumns((ProcessEnd)source);
+			return EvlaTix.KMV.DataSources.CommonColumns.ToColumns((ProcessEnd)source);
 		}
 
 		public static MeasStartEndColumns ToColumns(this GalleVio.AzureDb.Plugin.IMeasStartEnd source)
 		{
-			return Ralvero.VALVARIO.KMV.DataSources.CommonColumns.ToColumns((MeasStartEnd)source);
+			return EvlaTix.KMV.DataSources.CommonColumns.ToColumns((MeasStartEnd)source);
 		}
 
 		/// <summary>
@@ -44,7 +44,7 @@ namespace Ralvero.VALVARIO.KMV.DataSources.Plugin
 		/// </summary>
 		private static string ResStr(Type type, int no)
 		{
-			return Ralvero.VALVARIO.KMV.Program.ResStr.Get(type.Name.Substring(1), no);
+			return EvlaTix.KMV.Program.ResStr.Get(type.Name.Substring(1), no);
 		}
 	}
 }

@@ -5,7 +5,7 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using GalleVio.ChipFragmentationPrgs;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 
 #region 更新履歴
 
@@ -17,7 +17,7 @@ using Ralvero.VALVARIO.KMLib;
 
 #endregion
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.CreateChipFrags
+namespace EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags
 {
     /// <summary>
     /// プログラム作る

@@ -5,9 +5,9 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using GalleVio.ChipFragmentationPrgs;
 using System.Windows.Forms;
-using Ralvero.VALVARIO.KMLib;
+using EvlaTix.KMLib;
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.CreateChipFrags
+namespace EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags
 {
     /// <summary>
     /// 回転毎に位相を180度変えてしまうプログラムを作るクラス

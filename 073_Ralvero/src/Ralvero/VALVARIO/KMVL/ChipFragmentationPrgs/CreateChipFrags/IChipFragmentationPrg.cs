@@ -7,7 +7,7 @@ using Ralvero.Common.Data;
 
 #endregion
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.CreateChipFrags
+namespace EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags
 {
     /// <summary>
     /// Both creators compute the whole path in their constructors, so every member here reads

@@ -1,8 +1,8 @@
-using Ralvero.VALVARIO.KMLib;
-using Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.CreateChipFrags;
-using Ralvero.VALVARIO.KMVL.Properties;
-using Ralvero.VALVARIO.KMVL.UI;
-using Ralvero.VALVARIO.KMVL.UI.Controls;
+using EvlaTix.KMLib;
+using EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
+using EvlaTix.KMVL.Properties;
+using EvlaTix.KMVL.UI;
+using EvlaTix.KMVL.UI.Controls;
 using GalleVio.ChipFragmentationPrgs;
 using System;
 using System.Collections.Generic;
@@ -10,7 +10,7 @@ using System.Linq;
 using static Ralvero.Common.Data.StringMixIn;
 using static Ralvero.Common.Data.BoolMixIn;
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.Seqs
+namespace EvlaTix.KMVL.ChipFragmentationPrgs.Seqs
 {
     /// <summary>
     /// Application-level chip-fragmentation sequence: takes its default condition from the config

@@ -1,7 +1,7 @@
 using Ralvero.Common.Data;
 using GalleVio.ChipFragmentationPrgs;
 
-namespace Ralvero.VALVARIO.KMVL.ChipFragmentationPrgs.Seqs
+namespace EvlaTix.KMVL.ChipFragmentationPrgs.Seqs
 {
     /// <summary>
     /// チップ破砕プログラムの設定を表します。
