@@ -3,9 +3,6 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
-using devDept.Eyeshot.Entities;
-using devDept.Eyeshot.Translators;
-using devDept.Geometry;
 
 namespace devDept.CustomControls
 {

@@ -12,8 +12,9 @@ namespace EvlaTix.NWavesSavitzkyGolayLib
             var fixCount = filterCount / 2;
             if (fixCount > 0)
             {
-                // Drops 2*(filterCount/2) samples from each end, e.g. filterCount 5 trims 4 per
-                // side, so 20 values yield 12; too short input gives an empty list.
+                // Drops 2*(filterCount/2) samples from each end of the filter's output, which is
+                // filterCount - 1 samples longer than the input: filterCount 5 trims 4 per side,
+                // so 20 values yield 16, one per input sample with a full window around it.
                 filterValues =
                     filterValues
                         .Skip(fixCount * 2)

@@ -514,12 +514,12 @@ namespace EltaVex
                         {
                             // Only the kinematics object built for robotSpec.type is used here. A
                             // type with no matching object skips the whole switch.
-                            KinematicG.set_angle(0, (float)ptxt.ax1);
-                            KinematicG.set_angle(1, (float)ptxt.ax2);
-                            KinematicG.set_angle(2, (float)ptxt.ax3);
-                            KinematicG.set_angle(3, (float)ptxt.ax4);
-                            KinematicG.set_angle(4, (float)ptxt.ax5);
-                            KinematicG.set_angle(5, (float)ptxt.ax6);
+                            KinematicG[0] = (float)ptxt.ax1;
+                            KinematicG[1] = (float)ptxt.ax2;
+                            KinematicG[2] = (float)ptxt.ax3;
+                            KinematicG[3] = (float)ptxt.ax4;
+                            KinematicG[4] = (float)ptxt.ax5;
+                            KinematicG[5] = (float)ptxt.ax6;
                             KinematicG.Cptob();
                             ptxt.sp = KinematicG.sp;
                             ptxt.x = KinematicG.x;
@@ -533,12 +533,12 @@ namespace EltaVex
                     case 12:
                         foreach (PTXTData ptxt in PTXT)
                         {
-                            KinematicS.set_angle(0, (float)ptxt.ax1);
-                            KinematicS.set_angle(1, (float)ptxt.ax2);
-                            KinematicS.set_angle(2, (float)ptxt.ax3);
-                            KinematicS.set_angle(3, (float)ptxt.ax4);
-                            KinematicS.set_angle(4, (float)ptxt.ax5);
-                            KinematicS.set_angle(5, (float)ptxt.ax6);
+                            KinematicS[0] = (float)ptxt.ax1;
+                            KinematicS[1] = (float)ptxt.ax2;
+                            KinematicS[2] = (float)ptxt.ax3;
+                            KinematicS[3] = (float)ptxt.ax4;
+                            KinematicS[4] = (float)ptxt.ax5;
+                            KinematicS[5] = (float)ptxt.ax6;
                             KinematicS.Cptob();
                             ptxt.sp = KinematicS.sp;
                             ptxt.x = KinematicS.x;
@@ -552,12 +552,12 @@ namespace EltaVex
                     case 21:
                         foreach (PTXTData ptxt in PTXT)
                         {
-                            KinematicEG.set_angle(0, (float)ptxt.ax1);
-                            KinematicEG.set_angle(1, (float)ptxt.ax2);
-                            KinematicEG.set_angle(2, (float)ptxt.ax3);
-                            KinematicEG.set_angle(3, (float)ptxt.ax4);
-                            KinematicEG.set_angle(4, (float)ptxt.ax5);
-                            KinematicEG.set_angle(5, (float)ptxt.ax6);
+                            KinematicEG[0] = (float)ptxt.ax1;
+                            KinematicEG[1] = (float)ptxt.ax2;
+                            KinematicEG[2] = (float)ptxt.ax3;
+                            KinematicEG[3] = (float)ptxt.ax4;
+                            KinematicEG[4] = (float)ptxt.ax5;
+                            KinematicEG[5] = (float)ptxt.ax6;
                             KinematicEG.Cptob();
                             ptxt.sp = KinematicEG.sp;
                             ptxt.x = KinematicEG.x;
@@ -571,12 +571,12 @@ namespace EltaVex
                     case 22:
                         foreach (PTXTData ptxt in PTXT)
                         {
-                            KinematicES.set_angle(0, (float)ptxt.ax1);
-                            KinematicES.set_angle(1, (float)ptxt.ax2);
-                            KinematicES.set_angle(2, (float)ptxt.ax3);
-                            KinematicES.set_angle(3, (float)ptxt.ax4);
-                            KinematicES.set_angle(4, (float)ptxt.ax5);
-                            KinematicES.set_angle(5, (float)ptxt.ax6);
+                            KinematicES[0] = (float)ptxt.ax1;
+                            KinematicES[1] = (float)ptxt.ax2;
+                            KinematicES[2] = (float)ptxt.ax3;
+                            KinematicES[3] = (float)ptxt.ax4;
+                            KinematicES[4] = (float)ptxt.ax5;
+                            KinematicES[5] = (float)ptxt.ax6;
                             KinematicES.Cptob();
                             ptxt.sp = KinematicES.sp;
                             ptxt.x = KinematicES.x;
