@@ -383,7 +383,8 @@ namespace SysaDex
                 System.Diagnostics.Process.Start("explorer.exe", "\"" + Conv.OutputFullpath + "\"");
                 throw;
             }
-            System.Diagnostics.Process.Start("explorer.exe", "\"" + Conv.OutputFullpath + "\"");
+            // Opening the folder is only a convenience: where there is no explorer.exe the conversion still succeeds.
+            try { System.Diagnostics.Process.Start("explorer.exe", "\"" + Conv.OutputFullpath + "\""); } catch (Exception) { }
         }
 
         private void ConvertHandlerStep2(object sender, DoWorkEventArgs e)
@@ -501,7 +502,8 @@ namespace SysaDex
                 System.Diagnostics.Process.Start("explorer.exe", "\"" + Conv.OutputFullpath + "\"");
                 throw;
             }
-            System.Diagnostics.Process.Start("explorer.exe", "\"" + Conv.OutputFullpath + "\"");
+            // Opening the folder is only a convenience: where there is no explorer.exe the conversion still succeeds.
+            try { System.Diagnostics.Process.Start("explorer.exe", "\"" + Conv.OutputFullpath + "\""); } catch (Exception) { }
         }
 
         /// <summary>
