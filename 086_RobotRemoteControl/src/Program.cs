@@ -54,6 +54,9 @@ namespace RobotRemoteControl
                 // The mutex name includes the machine number, so one copy may run per machine
                 // while copies for different machines run side by side.
                 var c = new Mutex(true, mutexName, out bool createNew);
+                // Mono's named mutexes are per process: a lock on a file does the check between processes.
+                var lockFile = new System.IO.FileStream(System.IO.Path.Combine(System.IO.Path.GetTempPath(), mutexName + ".lock"), System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.ReadWrite, System.IO.FileShare.ReadWrite);
+                try { lockFile.Lock(0, 1); } catch (System.IO.IOException) { createNew = false; }
                 if (!createNew)
                 {
                     MessageBox.Show(RobotRemoteControl.Properties.Resources.msgAlreadyRunning,
@@ -65,6 +68,7 @@ namespace RobotRemoteControl
                     return;
                 }
                 Application.Run(mainform);
+                GC.KeepAlive(lockFile);
                 // Releasing after Run returns frees the name for the next launch on this machine.
                 c.ReleaseMutex();
                 c.Close();

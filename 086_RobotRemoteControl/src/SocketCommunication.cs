@@ -305,6 +305,9 @@ namespace RobotRemoteControl
                     case 48:
                         dirty |= CmdMoveMode();                     /*  動作モード情報更新コマンド   */
                         break;
+                    case 53:
+                        dirty |= CmdOneStepEnd();                   /*  1ステップ終了   */
+                        break;
                     default:
                         /*  2Byte分処理    */
                         pwLen -= 2;
@@ -1064,6 +1067,28 @@ namespace RobotRemoteControl
                 return true;
             }
 
+            return false;
+        }
+
+        /// <summary>
+        /// 1ステップ終了 (0xFF 0x35 and one data byte): the robot reached the route step's target
+        /// </summary>
+        public static bool OneStepEnd;
+
+        private bool CmdOneStepEnd()
+        {
+            if (pwLen >= 3)
+            {
+                OneStepEnd = true;
+                pwLen -= 3;
+                if (pwLen != 0)
+                {
+                    Array.Copy(pbyBuf, 3, pbyBuf, 0, pwLen);
+                    pbyBuf = pbyBuf.Take((int)pwLen).ToArray();
+                    Array.Resize(ref pbyBuf, 4096);
+                }
+                return true;
+            }
             return false;
         }
 

@@ -77,7 +77,14 @@ namespace RobotRemoteControl.MyForm
             SHSTOCKICONINFO psii = default(SHSTOCKICONINFO);
             // cbSize must be set before the call, or the API rejects the structure.
             psii.cbSize = (uint)Marshal.SizeOf(typeof(SHSTOCKICONINFO));
-            SHGetStockIconInfo(SIID_ERROR, SHGSI_ICON | (smallSize ? SHGSI_SMALLICON : SHGSI_LARGEICON), ref psii);
+            try
+            {
+                SHGetStockIconInfo(SIID_ERROR, SHGSI_ICON | (smallSize ? SHGSI_SMALLICON : SHGSI_LARGEICON), ref psii);
+            }
+            catch (DllNotFoundException)
+            {
+                return SystemIcons.Error;   // no shell32 (Mono)
+            }
             return Icon.FromHandle(psii.hIcon);
         }
 

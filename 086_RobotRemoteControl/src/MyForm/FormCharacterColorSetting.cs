@@ -3,7 +3,7 @@ using System.Drawing;
 using System.IO;
 using System.Windows.Forms;
 using System.Configuration;
-using Common;
+using static RobotRemoteControl.Common;
 using System.ComponentModel;
 
 namespace RobotRemoteControl.MyForm

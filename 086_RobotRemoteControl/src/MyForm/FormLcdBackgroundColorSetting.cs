@@ -1,4 +1,4 @@
-using RobotRemoteControl.Common;
+using static RobotRemoteControl.Common;
 using System;
 using System.Configuration;
 using System.Drawing;
