@@ -19,5 +19,22 @@ namespace Ralvero.Common
 
         /// <summary>Exe Folder</summary>
         public static string? ExePath => Path.GetDirectoryName(Application.ExecutablePath);
+
+        /// <summary>The library's own string table (CommonResStringShared)</summary>
+        internal static ResString ResStr { get; } = new ResString(CommonResStringShared.ResourceManager);
+
+        /// <summary>Called first by the library's classes; makes sure the string table is set up</summary>
+        internal static void Init() => _ = ResStr;
+
+#if DEBUG
+        internal static bool IsDebug => true;
+#else
+        internal static bool IsDebug => false;
+#endif
+
+        [DoesNotReturn] internal static void ThrowCancel() => Data.Err.Common.ThrowCancel();
+
+        /// <summary>Full path of the running program</summary>
+        internal static string ExecutablePath => Application.ExecutablePath;
     }
 }

@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Threading;
+using Ralvero.Common.Data;
 
 namespace Ralvero.Common
 {

@@ -2,7 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 
-namespace Ralvero.Common
+namespace Ralvero.Common.Data
 {
   public class CommandLineArgs
   {

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Text.RegularExpressions;
-using Ralvero.Common.Reflection;
 using Ralvero.Common.Data;
 
 

@@ -1,4 +1,3 @@
-using Ralvero.Common.Drawing;
 using System;
 using System.IO;
 using System.Threading;

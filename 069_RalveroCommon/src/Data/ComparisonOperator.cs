@@ -1,6 +1,5 @@
 using System;
 using System.Collections.Generic;
-using Ralvero.Common.Reflection;
 using Ralvero.Common.Data;
 
 

@@ -6,6 +6,7 @@ using System.Drawing;
 using System.Text;
 using System.ComponentModel;
 using System.Linq;
+using Ralvero.Common.Device;
 
 namespace Ralvero.Common.Data {
 	public abstract class IniBase : IDisposable {

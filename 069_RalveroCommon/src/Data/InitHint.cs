@@ -1,3 +1,7 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+
 namespace Ralvero.Common.Data;
 
 internal class PluginInitHint : ConfigBase {
@@ -45,7 +49,7 @@ internal class PluginFileInitHint : ConfigBase {
       // assembly's types.
       flow.Add(x => ClassNames, []);
       flow.Add(x => FileName, "");
-      flow.Add(x => Date, default, false);
+      flow.Add(x => Date, default(DateTime), false);
       flow.Add(x => Length, 0);
       return flow;
     }

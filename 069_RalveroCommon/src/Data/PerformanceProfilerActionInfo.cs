@@ -1,3 +1,8 @@
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.Linq;
+using System.Threading;
+
 namespace Ralvero.Common.Data;
 
 internal class PerformanceProfilerActionInfo {

@@ -1,3 +1,8 @@
+using System;
+using System.Diagnostics;
+using System.Runtime.CompilerServices;
+using System.Threading.Tasks;
+
 namespace Ralvero.Common.Data;
 
 /// <summary>

@@ -25,7 +25,7 @@ namespace Ralvero.Common.Data
       // value.
       if (xs.Count == 0)
       {
-        return new FirstOrderCoe(0, 0);
+        return new FirstOrderCoe(0.0, 0.0);
       }
       if (xs.Count == 1)
       {

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Text;
 using System.Runtime.InteropServices;
 using Ralvero.Common.Data;
-using Ralvero.Common.Windows;
 
 namespace Ralvero.Common.Device {
     /// <summary>
