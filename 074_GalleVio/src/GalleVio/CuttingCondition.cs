@@ -1,10 +1,5 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.LogFile;
-using Ralvero.Common.InStream;
-using Ralvero.Common.Output;
-using Ralvero.Common.Tools;
-using Ralvero.Common.Project;
 using System;
 using System.Collections.Generic;
 using System.Linq;

@@ -1,9 +1,7 @@
 using System;
 using System.Collections.Generic;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Data;
 using EvlaTix.KMLib.Work;
-using Ralvero.Common.Mvc;
 using EvlaTix.KMLib.Enums;
 using Ralvero.Common.Data;
 

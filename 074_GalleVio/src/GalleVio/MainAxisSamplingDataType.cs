@@ -1,10 +1,6 @@
-using Ralvero;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Work;
-using Ralvero.Data;
-using Ralvero.Text;
-using Ralvero.Win.Forms;
 
 namespace GalleVio
 {
@@ -105,6 +101,9 @@ namespace GalleVio
     {
         [KeyValue("Name", 1)]
         POSF,
+        /// <summary>Position feedback: the name the recommendation reads POSF by</summary>
+        [KeyValue("Name", 1)]
+        PosFb = POSF,
         [KeyValue("Name", 2)]
         ERR,
         [KeyValue("Name", 3)]

@@ -4,10 +4,8 @@ using System.Windows.Forms;
 
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.SelsarenUtils;
 
 using GalleVio.McAccidentStatus2;
-using static GalleVio.McAccidentStatus.McAccidentManager;
 
 namespace GalleVio
 {

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq.Expressions;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Control;
 using System.Linq;
 
 namespace GalleVio {

@@ -1,5 +1,3 @@
-using Ralvero;
-using Ralvero.Data;
 
 namespace GalleVio
 {

@@ -1,8 +1,4 @@
-using Ralvero;
 using Ralvero.Common.Data;
-using Ralvero.Data;
-using Ralvero.Text;
-using Ralvero.Win.Forms;
 
 namespace GalleVio
 {

@@ -1,11 +1,7 @@
 using System.Collections.Generic;
 using System.IO;
-using Ralvero;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib.Work;
-using Ralvero.Data;
-using Ralvero.Text;
-using Ralvero.Win.Forms;
 
 namespace GalleVio.Ai
 {
@@ -154,16 +150,4 @@ namespace GalleVio.Ai
         NoLoad,
     }
 
-    /// <summary>
-    /// ゼロ補正
-    /// </summary>
-    public enum ZeroCorrectionType
-    {
-        [KeyValue("Name", 3)]
-        None,
-        [KeyValue("Name", 4)]
-        Min,
-        [KeyValue("Name", 5)]
-        Max,
-    }
 }

@@ -3,7 +3,6 @@ using GalleVio.AzureDb;
 using System;
 using System.Runtime.Serialization;
 using System.Xml.Serialization;
-using static EvlaTix.AbnormalDetectionAiPlugin;
 
 namespace GalleVio.Ai
 {

@@ -4,7 +4,6 @@ using GalleVio.ServerConfigs;
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using static EvlaTix.AbnormalDetectionAiPlugin;
 
 namespace GalleVio.Ai
 {

@@ -43,10 +43,11 @@ namespace GalleVio.Ai
 		/// A new flow is built on every access. The defaults 0 and 100 here match the parameterless
 		/// constructor, so a missing key reads back as the same range a new instance starts with.
 		/// </summary>
-		private IniFlow<NormalizationParam> Flow => new IniFlow<NormalizationParam>(this)
-			.Add(x => x.Min, 0)
-			.Add(x => x.Max, 100)
-		;
+		private IniFlow<NormalizationParam> Flow { get {
+			var flow = new IniFlow<NormalizationParam>(this);
+			flow.Add(x => x.Min, 0);
+			flow.Add(x => x.Max, 100);
+			return flow; } }
 
 		#region 変換
 		/// <summary>

@@ -6,8 +6,8 @@ namespace GalleVio.Ai
     public static class SrcDataTypeMixIn
     {
         private static EnumInfo<SrcDataType> Info { get; } = new EnumInfo<SrcDataType>(
-            res: PipeApp.ResStr,
-            prefix: "SrcDataType"
+            resString: PipeApp.ResStr,
+            resStringSection: "SrcDataType"
         );
 
         public static System.Collections.Generic.List<SrcDataType> GetAll()

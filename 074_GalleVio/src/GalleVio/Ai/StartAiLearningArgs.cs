@@ -1,6 +1,5 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using EvlaTix.AbnormalDetectionAiPlugin;
 using System.Collections.Generic;
 using System.Linq;
 

@@ -28,7 +28,7 @@ namespace GalleVio.Ai
                 IniFlow<StartAiLearningArgsItem> flow = new IniFlow<StartAiLearningArgsItem>(this);
                 flow.Add(x => x.Key, "");
                 flow.AddChildConfig(ProcessEnd, "ProcessEnd");
-                flow.Add(x => x.File, null);
+                flow.Add(x => x.File, (FileInfo)null);
                 flow.Add(x => x.FileColCount, 0);
                 flow.Add(x => x.CsvText, "");
                 flow.Add(x => TargetDateRange.BeginDate, default(DateTime), false);

@@ -12,18 +12,21 @@ namespace GalleVio.Ai
 		/// <summary>
 		/// なし
 		/// </summary>
+		[KeyValue("Name", 3)]
 		[Description("なし")]
 		None = 0,
 
 		/// <summary>
 		/// 最小値
 		/// </summary>
+		[KeyValue("Name", 4)]
 		[Description("最小値")]
 		Min = 1,
 
 		/// <summary>
 		/// 最大値
 		/// </summary>
+		[KeyValue("Name", 5)]
 		[Description("最大値")]
 		Max = 2,
 	}

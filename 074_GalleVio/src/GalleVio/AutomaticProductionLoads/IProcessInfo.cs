@@ -1,7 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Data;
-using Ralvero.Text;
-using Ralvero.Win.Forms;
 
 namespace GalleVio.AutomaticProductionLoads
 {

@@ -1,12 +1,8 @@
 using System;
 using System.Collections.Generic;
-using Ralvero;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Work;
-using Ralvero.Data;
-using Ralvero.Text;
-using Ralvero.Win.Forms;
 
 namespace GalleVio.AzureDb
 {

@@ -1,6 +1,4 @@
-using Alchemy.Tables;
 using Ralvero.Common.Data;
-using Ralvero.DataBase;
 using System;
 using System.Collections.Generic;
 using System.Linq;

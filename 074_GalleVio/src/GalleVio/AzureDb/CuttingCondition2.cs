@@ -4,7 +4,6 @@ using System.ComponentModel;
 using System.Data.Linq.Mapping;
 using System.Linq;
 using Ralvero.Common.Data;
-using RalveroUtil.Data;
 using GalleVio.Enums;
 using System.Runtime.Serialization;
 using System.Xml.Serialization;

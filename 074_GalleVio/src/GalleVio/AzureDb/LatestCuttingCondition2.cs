@@ -9,23 +9,8 @@ using System.Data.Linq;
 using System.Data;
 using System.Runtime.Serialization;
 using Ralvero.Common.Data;
-using GalleVioDbUtil.Extensions;
-using Valtanor.Entity.TalvoLin;
-using Valtanor.Azure.Log;
-using GalleVioDbUtil.Entity;
-using Ralvero.Common.TalvoLin;
-using TalvoLinMergeApp;
-using Valtanor.Log;
-using PredefinedToolLengthUtl;
 using Ralvero.Common;
-using Ralvero.Common.Reflection;
-using ShareData;
-using Valtanor;
-using Valtanor.TalvoLin;
-using InfLib40;
-using InfLib.Extensions;
 using GalleVio.AzureDb;
-using GalleVioDbUtil.AzureDb;
 
 namespace GalleVio.AzureDb {
     [System.Data.Linq.Mapping.TableAttribute(Name="LatestCuttingCondition2")]

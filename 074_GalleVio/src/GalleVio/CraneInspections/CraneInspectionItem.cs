@@ -59,7 +59,7 @@ namespace GalleVio.CraneInspections
 		/// relative order. Inheritance runs after filtering, so a blank category then takes the
 		/// value of the nearest kept item above it.
 		/// </summary>
-		public static List<CraneInspectionItemInfo> CreateItems(bool all)
+		public static List<CraneInspectionItemInfo> CreateItems(bool all = false)
 		{
 			// Each text is passed through RemoveWPipe, and null is kept as null. The null marks a
 			// category to be filled in from the item above by the loop at the end.

@@ -1,4 +1,3 @@
-using ShareLib;
 
 namespace GalleVio.EdgeDevices
 {

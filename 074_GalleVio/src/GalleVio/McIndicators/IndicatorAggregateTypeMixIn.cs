@@ -21,7 +21,7 @@ namespace GalleVio.McIndicators
         /// <summary>
         /// Names come from the resource table under the "IndicatorAggregateType" section.
         /// </summary>
-        static EnumInfo<IndicatorAggregateType> Info { get; } = new EnumInfo<IndicatorAggregateType>(ShareLib.Program.ResStr, "IndicatorAggregateType");
+        static EnumInfo<IndicatorAggregateType> Info { get; } = new EnumInfo<IndicatorAggregateType>(PipeApp.ResStr, "IndicatorAggregateType");
 
         /// <summary>
         /// Returns a new list on each call, so callers may modify it.

@@ -21,7 +21,7 @@ namespace GalleVio.McIndicators
         public static bool IsProcessData(this IndicatorTargetType type)
             => type == IndicatorTargetType.ProcessData || type == IndicatorTargetType.ProcessDataAll;
 
-        static EnumInfo<IndicatorTargetType> Info { get; } = new EnumInfo<IndicatorTargetType>(ShareLib.Program.ResStr, "IndicatorTargetType");
+        static EnumInfo<IndicatorTargetType> Info { get; } = new EnumInfo<IndicatorTargetType>(PipeApp.ResStr, "IndicatorTargetType");
 
         /// <summary>
         /// Returns a new list on each call, so callers may modify it.

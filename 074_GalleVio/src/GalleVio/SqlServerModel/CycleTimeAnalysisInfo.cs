@@ -12,7 +12,7 @@ namespace GalleVio.SqlServerModel
     /// given.
     /// </summary>
     [System.Data.Linq.Mapping.Table(Name = "CycleTimeAnalysisInfo")]
-    public class CycleTimeAnalysisInfo : IProcessInfo, ICycleTimeAnalysisInfo, IMcIdGetter
+    public class CycleTimeAnalysisInfo : AutomaticProductionLoads.IProcessInfo, ICycleTimeAnalysisInfo, IMcIdGetter
     {
         /// <summary>
         /// A new GUID string is assigned on construction, so every new instance has a distinct key

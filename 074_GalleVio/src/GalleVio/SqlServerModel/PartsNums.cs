@@ -1,6 +1,5 @@
 using Ralvero.Common.Data;
 using GalleVio.AzureDb;
-using GalleVio.Utility;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;

@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.Win;
 using GalleVio;
 using Ralvero.Common.UI;
 using System.Xml.Serialization;

@@ -1,5 +1,5 @@
 using EvlaTix.KMLib;
-using GalleVio.EnOcenas;
+using GalleVio.EnOceans;
 using System;
 using System.Collections.Generic;
 

@@ -1,7 +1,7 @@
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using GalleVio.ChipFragmentationPrgs;
-using GalleVio.EnOcenas;
+using GalleVio.EnOceans;
 using System;
 
 namespace GalleVio.AzureDb.Plugin {

@@ -42,5 +42,15 @@ namespace EvlaTix.KML
         /// 部品加工カウント（計測カウント）の増加単独
         /// </summary>
         PartsCountUp,
+        // Members the callers name (declared as their union).
+        CuttingPart = 9,
+        CuttingRoutine = 10,
+        ProgramEnd = 11,
+        MacroVariable = 12,
+        MCode = 13,
+        ChipBreak = 14,
+        KeyOperation = 15,
+        ExternalSignal = 16,
+        Unknown = 17,
     }
 }

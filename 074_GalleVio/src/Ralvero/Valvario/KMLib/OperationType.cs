@@ -228,6 +228,127 @@ namespace EvlaTix.KMLib
         /// ロボット充電中
         /// </summary>
         [KeyValue("Name", 37)]
-        RobotCharge = 36
+        RobotCharge = 36,
+        // Members the callers name (declared as their union).
+        [KeyValue("Name", "Nothing")]
+        Nothing = 37,
+        [KeyValue("Name", "Multiple Operation")]
+        MultipleOperation = 38,
+        [KeyValue("Name", "Alarm Work")]
+        AlarmWork = 39,
+        [KeyValue("Name", "Auto Running")]
+        AutoRunning = 40,
+        [KeyValue("Name", "Stopped")]
+        Stopped = 41,
+        [KeyValue("Name", "Work")]
+        Work = 42,
+        [KeyValue("Name", "All")]
+        All = 43,
+        [KeyValue("Name", "待機")]
+        待機 = 44,
+        [KeyValue("Name", "空港")]
+        空港 = 45,
+        [KeyValue("Name", "起動")]
+        起動 = 46,
+        [KeyValue("Name", "停止")]
+        停止 = 47,
+        [KeyValue("Name", "Potential")]
+        Potential = 48,
+        [KeyValue("Name", "Stable Run")]
+        StableRun = 49,
+        [KeyValue("Name", "ECU Voltage IG OFF 24 V")]
+        ECUVoltage_IG_OFF_24V = 50,
+        [KeyValue("Name", "Cut Speed Zero")]
+        CutSpeedZero = 51,
+        [KeyValue("Name", "No Collect")]
+        NoCollect = 52,
+        [KeyValue("Name", "P1")]
+        P1 = 53,
+        [KeyValue("Name", "P2")]
+        P2 = 54,
+        [KeyValue("Name", "P3")]
+        P3 = 55,
+        [KeyValue("Name", "No Send")]
+        NoSend = 56,
+        [KeyValue("Name", "Edit")]
+        Edit = 57,
+        [KeyValue("Name", "Develop")]
+        Develop = 58,
+        [KeyValue("Name", "Process")]
+        Process = 59,
+        [KeyValue("Name", "Complete Active")]
+        CompleteActive = 60,
+        [KeyValue("Name", "Retrieved")]
+        Retrieved = 61,
+        [KeyValue("Name", "Open")]
+        Open = 62,
+        [KeyValue("Name", "Close")]
+        Close = 63,
+        [KeyValue("Name", "Emergency")]
+        Emergency = 64,
+        [KeyValue("Name", "Reset")]
+        Reset = 65,
+        [KeyValue("Name", "Macro Alarm State")]
+        MacroAlarmState = 66,
+        [KeyValue("Name", "Finishing")]
+        Finishing = 67,
+        [KeyValue("Name", "Non Operation")]
+        NonOperation = 68,
+        [KeyValue("Name", "ATC Change")]
+        ATCChange = 69,
+        [KeyValue("Name", "Operation02 Repeat Process End")]
+        Operation02RepeatProcessEnd = 70,
+        [KeyValue("Name", "Operation03 Repeat Cut End")]
+        Operation03RepeatCutEnd = 71,
+        [KeyValue("Name", "Full Recovery")]
+        FullRecovery = 72,
+        [KeyValue("Name", "Create")]
+        Create = 73,
+        [KeyValue("Name", "Process End")]
+        ProcessEnd = 74,
+        [KeyValue("Name", "Produce")]
+        Produce = 75,
+        [KeyValue("Name", "No Data")]
+        NoData = 76,
+        [KeyValue("Name", "Pause Program")]
+        PauseProgram = 77,
+        [KeyValue("Name", "Alarm")]
+        Alarm = 78,
+        [KeyValue("Name", "Normal")]
+        Normal = 79,
+        [KeyValue("Name", "Prg End")]
+        PrgEnd = 80,
+        [KeyValue("Name", "k1line")]
+        k1line = 81,
+        [KeyValue("Name", 11)]
+        move = Move,
+        [KeyValue("Name", "Cutting")]
+        Cutting = 82,
+        [KeyValue("Name", "Unknown")]
+        Unknown = 83,
+        [KeyValue("Name", "Machine Off")]
+        MachineOff = 84,
+        [KeyValue("Name", "Machine Off Air")]
+        MachineOffAir = 85,
+        [KeyValue("Name", "No Communication")]
+        NoCommunication = 86,
+        [KeyValue("Name", "Warm")]
+        Warm = 87,
+        [KeyValue("Name", "Processing")]
+        Processing = 88,
+        [KeyValue("Name", "Operating")]
+        Operating = 89,
+        [KeyValue("Name", "Applied System Var Operation")]
+        AppliedSystemVarOperation = 90,
+        [KeyValue("Name", "Mc Pc Off")]
+        McPcOff = 91,
+        [KeyValue("Name", "Waiting")]
+        Waiting = 92,
+        [KeyValue("Name", "Not Defined")]
+        NotDefined = 93,
+        [KeyValue("Name", "No Judgment")]
+        NoJudgment = 94,
+        [KeyValue("Name", "Boot")]
+        Boot = 95,
     }
 }

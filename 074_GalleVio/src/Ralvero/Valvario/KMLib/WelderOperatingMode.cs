@@ -48,5 +48,8 @@ namespace EvlaTix.KMLib
         /// </summary>
         [KeyValue("Name", 7)]
         Stop = -1,
+        // Members the callers name (declared as their union).
+        [KeyValue("Name", "JOG")]
+        JOG = 6,
     }
 }

@@ -13,7 +13,10 @@ namespace EvlaTix.ToolLifeMonitor
         /// <summary>
         /// 消耗工具番号
         /// </summary>
-        ToolNo = 1
+        ToolNo = 1,
+        // Members the callers name (declared as their union).
+        Remain = 2,
+        Life = 3,
     }
 
     /// <summary>
@@ -29,6 +32,10 @@ namespace EvlaTix.ToolLifeMonitor
         /// <summary>
         /// 降順
         /// </summary>
-        Descending = 1
+        Descending = 1,
+        // Members the callers name (declared as their union).
+        ASC = 2,
+        Desc = 3,
+        Asc = ASC,
     }
 }

@@ -21,5 +21,9 @@ namespace EvlaTix.KMLL.Configs
         [KeyValue("Name", "センシングツール")]
         [KeyValue("SettingId", "109F92FF-3D7B-4F45-9255-ABE8FDFC4015")]
         SensingTool,
+        // Members the callers name (declared as their union).
+        [KeyValue("Name", "Csv Dir")]
+        [KeyValue("SettingId", "")]
+        CsvDir = 4,
     }
 }

@@ -19,5 +19,22 @@ namespace EvlaTix.KMLL.Configs
         [KeyValue("ToolSupport", false)]
         [KeyValue("FilterSupport", true)]
         ChipDetection,
+        // Members the callers name (declared as their union).
+        [KeyValue("Name", "Pp")]
+        [KeyValue("ToolSupport", false)]
+        [KeyValue("FilterSupport", false)]
+        Pp = 3,
+        [KeyValue("Name", "Ssp")]
+        [KeyValue("ToolSupport", false)]
+        [KeyValue("FilterSupport", false)]
+        Ssp = 4,
+        [KeyValue("Name", "Bsp")]
+        [KeyValue("ToolSupport", false)]
+        [KeyValue("FilterSupport", false)]
+        Bsp = 5,
+        [KeyValue("Name", "Ai Alarm")]
+        [KeyValue("ToolSupport", false)]
+        [KeyValue("FilterSupport", false)]
+        AiAlarm = 6,
     }
 }

@@ -48,5 +48,30 @@ namespace EvlaTix.KMLib.ToolConsultings
         /// </summary>
         [KeyValue("Name", 7)]
         Completed,
+        // Members the callers name (declared as their union).
+        [KeyValue("Name", "Consigned")]
+        Consigned = 7,
+        [KeyValue("Name", "Turnback")]
+        Turnback = 8,
+        [KeyValue("Name", "Evaluated")]
+        Evaluated = 9,
+        [KeyValue("Name", "Processing")]
+        Processing = 10,
+        [KeyValue("Name", "Consulted")]
+        Consulted = 11,
+        [KeyValue("Name", "提案準備中")]
+        提案準備中 = 12,
+        [KeyValue("Name", "Started")]
+        Started = 13,
+        [KeyValue("Name", "Approved")]
+        Approved = 14,
+        [KeyValue("Name", "Responded")]
+        Responded = 15,
+        [KeyValue("Name", "Shared")]
+        Shared = 16,
+        [KeyValue("Name", "Requested")]
+        Requested = 17,
+        [KeyValue("Name", "Unrequested")]
+        Unrequested = 18,
     }
 }

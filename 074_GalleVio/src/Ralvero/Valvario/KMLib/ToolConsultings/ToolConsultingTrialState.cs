@@ -53,6 +53,23 @@ namespace EvlaTix.KMLib.ToolConsultings
         [KeyValue("Name", 5)]
         [KeyValue("IsTrial", false)]
         [KeyValue("IsTried", true)]
-        Adopted = 5
+        Adopted = 5,
+        // Members the callers name (declared as their union).
+        [KeyValue("Name", "試作品")]
+        [KeyValue("IsTrial", false)]
+        [KeyValue("IsTried", false)]
+        試作品 = 6,
+        [KeyValue("Name", "Proposed")]
+        [KeyValue("IsTrial", false)]
+        [KeyValue("IsTried", false)]
+        Proposed = 7,
+        [KeyValue("Name", "Decided")]
+        [KeyValue("IsTrial", false)]
+        [KeyValue("IsTried", false)]
+        Decided = 8,
+        [KeyValue("Name", "Share2 Mc CD Logger S")]
+        [KeyValue("IsTrial", false)]
+        [KeyValue("IsTried", false)]
+        Share2McCDLoggerS = 9,
     }
 }

@@ -1,0 +1,341 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using EvlaTix.KMLib.Work;
+using Ralvero.Common.Data;
+
+// The abnormal-detection AI's settings and results, which the AI records of GalleVio carry as
+// bytes; the AI plug-in, the viewer and the WCF client all name them through GalleVio.Ai.
+namespace GalleVio.Ai
+{
+    /// <summary>
+    /// Which data to search for learning: machine, source kind, period, tool, log and process,
+    /// and the keys of the items taken as OK and as NG.
+    /// </summary>
+    public class SearchConfig : ConfigBase
+    {
+        public string McId { get; set; } = "";
+        public SrcDataType SrcDataType { get; set; } = SrcDataType.Process;
+        public DateTime BeginDate { get; set; }
+        public DateTime EndDate { get; set; }
+        public int ToolNo { get; set; } = -1;
+        public int LogNo { get; set; } = -1;
+        public PipeProcessInfo ProcessInfo { get; set; } = new PipeProcessInfo();
+        public bool IncludeFastFeed { get; set; }
+        public bool IncludeAllOperationType { get; set; }
+        public List<string> OkItemKeys { get; set; } = new List<string>();
+        public List<string> NgItemKeys { get; set; } = new List<string>();
+
+        private IniFlow<SearchConfig> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<SearchConfig>(this);
+                flow.Add(x => x.McId, "");
+                flow.Add(x => x.SrcDataType, SrcDataType.Process);
+                flow.Add(x => x.BeginDate, "BeginDate", default(DateTime));
+                flow.Add(x => x.EndDate, "EndDate", default(DateTime));
+                flow.Add(x => x.ToolNo, -1);
+                flow.Add(x => x.LogNo, -1);
+                flow.AddChildConfig(() => ProcessInfo, "ProcessInfo");
+                flow.Add(x => x.IncludeFastFeed, false);
+                flow.Add(x => x.IncludeAllOperationType, false);
+                flow.AddList(() => OkItemKeys, "OkItemKey");
+                flow.AddList(() => NgItemKeys, "NgItemKey");
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    /// <summary>
+    /// How a model is learned: the trends and data patterns it learns from, normalization, the OK
+    /// and NG items, and the parameter and model evaluations run before the result counts.
+    /// </summary>
+    public class LearningConfig : ConfigBase, ILearningCommonConfig
+    {
+        public SrcDataType SrcDataType { get; set; } = SrcDataType.Process;
+        public List<CutResultTrendInfo> TrendInfos { get; set; } = new List<CutResultTrendInfo>();
+        public bool NormalizationManualMode { get; set; }
+        public List<NormalizationParam> NormalizationParams { get; set; } = new List<NormalizationParam>();
+        public bool IncludeAllOperationType { get; set; }
+        public List<LearningDataPattern> DataPatterns { get; set; } = new List<LearningDataPattern>();
+        public LearningModelEvaluationConfig ModelEvaluation { get; set; } = new LearningModelEvaluationConfig();
+        /// <summary>One column per learned trend</summary>
+        public int ColCount => TrendInfos.Count;
+        public bool DataPatternAuto { get; set; }
+        public bool DivisionAuto { get; set; }
+        public SimulatedNgDataConfig SimulatedNgData { get; set; } = new SimulatedNgDataConfig();
+        public ValueFilterConfig ValueFilter { get; set; } = new ValueFilterConfig();
+        public FileInfo NormalizationParamFile { get; set; }
+        public double LearningRatio { get; set; } = 1;
+        public string ProgramName { get; set; } = "";
+        public bool ShuffleDisable { get; set; }
+        public bool IncludeFastFeed { get; set; }
+        public string DisplayName { get; set; } = "";
+        public int ToolNo { get; set; } = -1;
+        public List<string> OkItemKeys { get; set; } = new List<string>();
+        public List<string> NgItemKeys { get; set; } = new List<string>();
+        /// <summary>Whether the learned-parameter evaluation runs first</summary>
+        public bool ParamEvaluationEnabled { get; set; }
+        /// <summary>Learnings the parameter evaluation takes</summary>
+        public int ParamEvaluationLearnCount { get; set; }
+
+        private IniFlow<LearningConfig> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<LearningConfig>(this);
+                flow.Add(x => x.SrcDataType, SrcDataType.Process);
+                flow.AddChildConfigList(() => TrendInfos, "TrendInfo");
+                flow.Add(x => x.NormalizationManualMode, false);
+                flow.AddChildConfigList(() => NormalizationParams, "NormalizationParam");
+                flow.Add(x => x.IncludeAllOperationType, false);
+                flow.AddList(() => DataPatterns, "DataPattern");
+                flow.AddChildConfig(() => ModelEvaluation, "ModelEvaluation");
+                flow.Add(x => x.DataPatternAuto, false);
+                flow.Add(x => x.DivisionAuto, false);
+                flow.AddChildConfig(() => SimulatedNgData, "SimulatedNgData");
+                flow.AddChildConfig(() => ValueFilter, "ValueFilter");
+                flow.AddSetGet(v => NormalizationParamFile = v == "" ? null : new FileInfo(v), () => NormalizationParamFile?.FullName ?? "", "NormalizationParamFile", () => "");
+                flow.Add(x => x.LearningRatio, 1d);
+                flow.Add(x => x.ProgramName, "");
+                flow.Add(x => x.ShuffleDisable, false);
+                flow.Add(x => x.IncludeFastFeed, false);
+                flow.Add(x => x.DisplayName, "");
+                flow.Add(x => x.ToolNo, -1);
+                flow.AddList(() => OkItemKeys, "OkItemKey");
+                flow.AddList(() => NgItemKeys, "NgItemKey");
+                flow.Add(x => x.ParamEvaluationEnabled, false);
+                flow.Add(x => x.ParamEvaluationLearnCount, 0);
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    /// <summary>
+    /// One learning input: a process end, or for CSV sources a file, with the period it covers and
+    /// the abnormality score the model gave it.
+    /// </summary>
+    public class LearningItem : ConfigBase
+    {
+        public string Key { get; set; } = "";
+        public LearningItemProcessEnd ProcessEnd { get; set; } = new LearningItemProcessEnd();
+        public FileInfo File { get; set; }
+        public string DataCsvText { get; set; } = "";
+        public DateTimeRange TargetDateRange { get; set; } = new DateTimeRange();
+        /// <summary>Largest abnormality value the model gave this item</summary>
+        public double MaxY { get; set; }
+
+        private IniFlow<LearningItem> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<LearningItem>(this);
+                flow.Add(x => x.Key, "");
+                flow.AddChildConfig(() => ProcessEnd, "ProcessEnd");
+                flow.AddSetGet(v => File = v == "" ? null : new FileInfo(v), () => File?.FullName ?? "", "File", () => "");
+                flow.Add(x => x.DataCsvText, "");
+                flow.Add(x => TargetDateRange.BeginDate, default(DateTime), false);
+                flow.Add(x => TargetDateRange.EndDate, default(DateTime), false);
+                flow.Add(x => x.MaxY, 0d);
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    /// <summary>
+    /// The process end a learning item was taken from: its machine and time span.
+    /// </summary>
+    public class LearningItemProcessEnd : ConfigBase
+    {
+        public string McId { get; set; } = "";
+        public DateTime StartDate { get; set; }
+        public DateTime EndDate { get; set; }
+
+        private IniFlow<LearningItemProcessEnd> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<LearningItemProcessEnd>(this);
+                flow.Add(x => x.McId, "");
+                flow.Add(x => x.StartDate, "StartDate", default(DateTime));
+                flow.Add(x => x.EndDate, "EndDate", default(DateTime));
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    /// <summary>
+    /// The outcome of one learning: its record, its settings and every item with its score.
+    /// </summary>
+    public class LearningResult
+    {
+        public LearningResultInfo Info { get; set; } = new LearningResultInfo();
+        public LearningConfig Config { get; set; } = new LearningConfig();
+        public List<LearningItem> Items { get; set; } = new List<LearningItem>();
+        /// <summary>Score from which an item counts as abnormal</summary>
+        public double Threshold { get; set; }
+
+        /// <summary>
+        /// F1 score of the OK/NG split at Threshold: the NG items are the positives, an item at or
+        /// above Threshold is judged NG. 0 when nothing is judged or nothing is NG.
+        /// </summary>
+        public double CalcF1()
+        {
+            var ng = new HashSet<string>(Config.NgItemKeys);
+            int tp = Items.Count(x => ng.Contains(x.Key) && x.MaxY >= Threshold);
+            int fp = Items.Count(x => !ng.Contains(x.Key) && x.MaxY >= Threshold);
+            int fn = Items.Count(x => ng.Contains(x.Key) && x.MaxY < Threshold);
+            return tp == 0 ? 0 : 2.0 * tp / (2 * tp + fp + fn);
+        }
+    }
+
+    /// <summary>
+    /// Settings of an automatic learning run over several machines.
+    /// </summary>
+    public class MultiAutoLearningConfig : ConfigBase
+    {
+        public string Id { get; set; } = "";
+        public List<string> McIds { get; set; } = new List<string>();
+        public List<string> LearningMcIds { get; set; } = new List<string>();
+        public List<CutResultTrendInfo> TrendInfos { get; set; } = new List<CutResultTrendInfo>();
+        public DateTime DateMin { get; set; }
+        public DateTime DateMax { get; set; }
+        public string ProgramName { get; set; } = "";
+        public string DisplayName { get; set; } = "";
+        public MachineMajorType MajorType { get; set; } = MachineMajorType.Unknown;
+        public bool DivisionAuto { get; set; }
+        public FileInfo NormalizationParamFile { get; set; }
+
+        private IniFlow<MultiAutoLearningConfig> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<MultiAutoLearningConfig>(this);
+                flow.Add(x => x.Id, "");
+                flow.AddList(() => McIds, "McId");
+                flow.AddList(() => LearningMcIds, "LearningMcId");
+                flow.AddChildConfigList(() => TrendInfos, "TrendInfo");
+                flow.Add(x => x.DateMin, "DateMin", default(DateTime));
+                flow.Add(x => x.DateMax, "DateMax", default(DateTime));
+                flow.Add(x => x.ProgramName, "");
+                flow.Add(x => x.DisplayName, "");
+                flow.Add(x => x.MajorType, MachineMajorType.Unknown);
+                flow.Add(x => x.DivisionAuto, false);
+                flow.AddSetGet(v => NormalizationParamFile = v == "" ? null : new FileInfo(v), () => NormalizationParamFile?.FullName ?? "", "NormalizationParamFile", () => "");
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    /// <summary>
+    /// Progress of an automatic learning run: when it last ran and the results it made.
+    /// </summary>
+    public class MultiAutoLearningInfo : ConfigBase
+    {
+        public DateTime LastRunDate { get; set; }
+        public List<string> LearningResultIds { get; set; } = new List<string>();
+
+        private IniFlow<MultiAutoLearningInfo> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<MultiAutoLearningInfo>(this);
+                flow.Add(x => x.LastRunDate, "LastRunDate", default(DateTime));
+                flow.AddList(() => LearningResultIds, "LearningResultId");
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    /// <summary>Model evaluation: learn BlockCount times more and compare the models</summary>
+    public class LearningModelEvaluationConfig : ConfigBase
+    {
+        public bool Enabled { get; set; }
+        public int BlockCount { get; set; }
+
+        private IniFlow<LearningModelEvaluationConfig> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<LearningModelEvaluationConfig>(this);
+                flow.Add(x => x.Enabled, false);
+                flow.Add(x => x.BlockCount, 0);
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    /// <summary>Simulated NG data added to the learning: which kind of fault is simulated</summary>
+    public class SimulatedNgDataConfig : ConfigBase
+    {
+        public bool Enabled { get; set; }
+        public AiSimulatedNgType Type { get; set; } = AiSimulatedNgType.None;
+
+        private IniFlow<SimulatedNgDataConfig> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<SimulatedNgDataConfig>(this);
+                flow.Add(x => x.Enabled, false);
+                flow.Add(x => x.Type, AiSimulatedNgType.None);
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    /// <summary>Filter on the learned values, its conditions joined by LogicalOp</summary>
+    public class ValueFilterConfig : ConfigBase
+    {
+        public bool Enabled { get; set; }
+        public LogicalOperator LogicalOp { get; set; }
+
+        private IniFlow<ValueFilterConfig> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<ValueFilterConfig>(this);
+                flow.Add(x => x.Enabled, false);
+                flow.Add(x => x.LogicalOp, default(LogicalOperator));
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+}

@@ -1,0 +1,59 @@
+using System;
+using Ralvero.Common.Data;
+
+namespace GalleVio
+{
+    /// <summary>
+    /// Identifies one machine by its id and full name; the key the viewer, its plug-ins and the
+    /// server pass for "this machine".
+    /// </summary>
+    public class MachineInfoKey : MachineInfoLite
+    {
+        /// <summary>Model or type text of the machine</summary>
+        public string McType { get; set; } = "";
+
+        /// <summary>Kind of machine tool the machine is focused on (its catalogue type text)</summary>
+        public string FocusType { get; set; } = "";
+
+        /// <summary>The user (login id) who registered or last edited the machine</summary>
+        public string EditUser { get; set; } = "";
+
+        /// <summary>When the machine's logger last wrote its operation state (UTC)</summary>
+        public DateTime OperationWriteTimeUtc { get; set; }
+
+        public DateTime GetOperationWriteUtcDate() => OperationWriteTimeUtc;
+
+        /// <summary>
+        /// Orders machines by country, company, factory, building, line and name, then (with
+        /// includeMcId) by id.
+        /// </summary>
+        public static Comparison<MachineInfoKey> GetSortComparison(bool includeMcId = true) => (x, y) =>
+        {
+            foreach (var (a, b) in new[] { (x.Country, y.Country), (x.Company, y.Company), (x.Factory, y.Factory),
+                (x.Building, y.Building), (x.LineName, y.LineName), (x.Name, y.Name), (includeMcId ? x.McId : "", includeMcId ? y.McId : "") })
+            {
+                var c = string.CompareOrdinal(a ?? "", b ?? "");
+                if (c != 0) return c;
+            }
+            return 0;
+        };
+
+        private IniFlow<MachineInfoKey> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<MachineInfoKey>(this);
+                flow.AddAction(() => base.ReadInner(flow.Ini), () => base.WriteInner(flow.Ini, flow.All));
+                flow.Add(x => x.McType, "");
+                flow.Add(x => x.FocusType, "");
+                flow.Add(x => x.EditUser, "");
+                flow.Add(x => x.OperationWriteTimeUtc, "OperationWriteTimeUtc", default(DateTime));
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+}

@@ -1,0 +1,23 @@
+namespace GalleVio
+{
+    /// <summary>
+    /// Kind of a registered machine (the union of the kinds the callers name).
+    /// </summary>
+    public enum MachineMajorType
+    {
+        Unknown = 0,
+        Undefined = 1,
+        NotDefined = 2,
+        MachiningCenter = 3,
+        Machine = 4,
+        Process = 5,
+        GMAW = 6,
+        ARCWELDER = 7,
+        溶接ロボット = 8,
+        搬送ロボット = 9,
+        Exavator = 10,
+        Ore_input = 11,
+        LoggerLess = 12,
+        All = 13,
+    }
+}

@@ -1,0 +1,33 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+
+namespace GalleVio
+{
+    /// <summary>
+    /// Groups of <see cref="MachineMajorType"/> that the data contracts ask about.
+    /// </summary>
+    public static class MachineMajorTypeMixIn
+    {
+        /// <summary>Every kind a machine can have (All, the display filter, is no kind).</summary>
+        public static List<MachineMajorType> GetAll() =>
+            Enum.GetValues(typeof(MachineMajorType)).Cast<MachineMajorType>().Where(x => x != MachineMajorType.All).ToList();
+
+        /// <summary>Arc welders: the gas-shielded (GMAW) and the plain arc welder.</summary>
+        public static bool IsArcWelder(this MachineMajorType type) =>
+            type == MachineMajorType.GMAW || type == MachineMajorType.ARCWELDER;
+
+        /// <summary>No laser welder kind is registered among the kinds.</summary>
+        public static bool IsLaserWelder(this MachineMajorType type) => false;
+
+        public static bool IsWelderRobot(this MachineMajorType type) => type == MachineMajorType.溶接ロボット;
+
+        public static bool IsWelderGroup(this MachineMajorType type) => type.IsArcWelder() || type.IsLaserWelder() || type.IsWelderRobot();
+
+        public static bool IsTransferRobotsArm(this MachineMajorType type) => type == MachineMajorType.搬送ロボット;
+
+        /// <summary>Machine tools: the machining center and the plain machine.</summary>
+        public static bool IsMc(this MachineMajorType type) =>
+            type == MachineMajorType.MachiningCenter || type == MachineMajorType.Machine;
+    }
+}

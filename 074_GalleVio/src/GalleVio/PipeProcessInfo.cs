@@ -1,0 +1,47 @@
+using System;
+using Ralvero.Common.Data;
+
+namespace GalleVio
+{
+    /// <summary>
+    /// A process as stored with the data it produced: the process key fields plus the time span it ran.
+    /// </summary>
+    public class PipeProcessInfo : ConfigBase
+    {
+        public string PartsNum { get; set; } = "";
+        public string PartsName { get; set; } = "";
+        public string ProcessName { get; set; } = "";
+        public string PrgName { get; set; } = "";
+        public string Material { get; set; } = "";
+        public DateTime StartDate { get; set; }
+        public DateTime EndDate { get; set; }
+
+        /// <summary>Sort and selection text: part number, process name and program name</summary>
+        public string ProcessKey => $"{PartsNum}_{ProcessName}_{PrgName}";
+
+        public PipeProcessInfoKey ToKey() => new PipeProcessInfoKey
+        {
+            PartsNum = PartsNum, PartsName = PartsName, ProcessName = ProcessName, PrgName = PrgName, Material = Material,
+        };
+
+        private IniFlow<PipeProcessInfo> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<PipeProcessInfo>(this);
+                flow.Add(x => x.PartsNum, "");
+                flow.Add(x => x.PartsName, "");
+                flow.Add(x => x.ProcessName, "");
+                flow.Add(x => x.PrgName, "");
+                flow.Add(x => x.Material, "");
+                flow.Add(x => x.StartDate, "StartDate", default(DateTime));
+                flow.Add(x => x.EndDate, "EndDate", default(DateTime));
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+}

@@ -1,0 +1,30 @@
+using System.Linq;
+
+namespace GalleVio
+{
+    /// <summary>
+    /// Identifies a process (a part machined by one program): part number and name, process name,
+    /// program name and material. Equal keys group the same process.
+    /// </summary>
+    public class PipeProcessInfoKey
+    {
+        public string PartsNum { get; set; } = "";
+        public string PartsName { get; set; } = "";
+        public string ProcessName { get; set; } = "";
+        public string PrgName { get; set; } = "";
+        public string Material { get; set; } = "";
+
+        public string MainProgramName => PrgName;
+
+        /// <summary>The non-empty fields, part number first, joined by " / "</summary>
+        public string ProcessDisplayStr => string.Join(" / ", new[] { PartsNum, PartsName, ProcessName, PrgName }.Where(x => !string.IsNullOrEmpty(x)));
+
+        public override bool Equals(object obj) => obj is PipeProcessInfoKey k
+            && k.PartsNum == PartsNum && k.PartsName == PartsName && k.ProcessName == ProcessName
+            && k.PrgName == PrgName && k.Material == Material;
+
+        public override int GetHashCode() => (PartsNum, PartsName, ProcessName, PrgName, Material).GetHashCode();
+
+        public override string ToString() => ProcessDisplayStr;
+    }
+}

@@ -1,0 +1,39 @@
+using System;
+using System.Data.Linq.Mapping;
+
+namespace GalleVio.SqlServerModel
+{
+    /// <summary>
+    /// Row of the ShareAttributeInfo table; its columns are the ones its query-builder map (ShareAttributeInfoTableMapping.cs) names.
+    /// </summary>
+    [Table(Name = "ShareAttributeInfo")]
+    public partial class ShareAttributeInfo
+    {
+        [Column(DbType = "Int NOT NULL", IsPrimaryKey = true)]
+        public int ID { get; set; }
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string TargetAttributeId { get; set; } = "";
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string User1 { get; set; } = "";
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string User2 { get; set; } = "";
+        [Column(DbType = "DateTime2 NOT NULL")]
+        public DateTime RequestDate { get; set; }
+        [Column(DbType = "Bit NOT NULL")]
+        public bool User1Accept { get; set; }
+        [Column(DbType = "Bit NOT NULL")]
+        public bool User2Accept { get; set; }
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string User1Address { get; set; } = "";
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string User2Address { get; set; } = "";
+        [Column(DbType = "Bit NOT NULL")]
+        public bool AdminAccept { get; set; }
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string AdminAddress { get; set; } = "";
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string McProgramShareOn { get; set; } = "";
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string ModelShareOn { get; set; } = "";
+    }
+}
