@@ -59,7 +59,12 @@ namespace Ralvero.Common.Data {
 	/// </summary>
 	public enum Way2H {
 		Left = 3,
-		Right
+		Right,
+		// Members the callers name (issue «Ralvero.Common UI builds»)
+		Center,
+		RightOut,
+		TopRight,
+		Relative
 	}
 
 	public enum Way2V {
@@ -86,7 +91,12 @@ namespace Ralvero.Common.Data {
 		Top = 1,
 		Bottom,
 		Left,
-		Right
+		Right,
+		// Members the callers name (issue «Ralvero.Common UI builds»)
+		/// <summary>Another spelling of Top</summary>
+		Up = Top,
+		/// <summary>Another spelling of Bottom</summary>
+		Down = Bottom
 	}
 
 	public enum Way5 {
@@ -129,14 +139,6 @@ namespace Ralvero.Common.Device {
 		ErrInfo
 	}
 
-	internal enum AioDebugInMode {
-		Dc,
-		Square,
-		Sine,
-		Csv,
-		Triangle
-	}
-
 	public enum AioInMethod {
 		SingleEnd,
 		Differential
@@ -161,12 +163,6 @@ namespace Ralvero.Common.Device {
 		GateControl
 	}
 
-	public enum CntSigType {
-		TTL,
-		LineReceiver,
-		Isolate
-	}
-
 	internal enum CodeSet {
 		CodeA,
 		CodeB
@@ -189,7 +185,8 @@ namespace Ralvero.Common.Device {
 		Manual,
 		Blink,
 		OutSync,
-		InSync
+		InSync,
+		Toggle
 	}
 
 	/// <summary>
@@ -199,7 +196,8 @@ namespace Ralvero.Common.Device {
 	public enum DioInterruptMode {
 		None = 0,
 		Rise = 1,
-		Fall = 2
+		Fall = 2,
+		Off = None
 	}
 
 	public delegate void HookKeyEventHandler(object sender, HookKeyEventArg e);
@@ -427,7 +425,40 @@ namespace Ralvero.Common.UI {
 	public enum BoolBoxStyle {
 		Horizon = 0,
 		Vertical,
-		LeftAlign
+		LeftAlign,
+		// Members the callers name (issue «Ralvero.Common UI builds»)
+		None,
+		RadioButton,
+		RadioBox,
+		OnOffSwitch,
+		Radio,
+		Check,
+		Select,
+		Combo,
+		Switch,
+		Normal,
+		X0,
+		Button,
+		Label,
+		Light,
+		Primal,
+		IndicatorSingle,
+		ChoicePanel,
+		Arrow,
+		OneLabel,
+		LargeLabelStyle,
+		Transparent,
+		White,
+		CheckBox,
+		OnOff,
+		Back,
+		ThreeBallsOption,
+		Style2,
+		DressUpRadioButton,
+		SwitchColor,
+		SelectButton,
+		Buttons,
+		Default
 	}
 
 	public enum BoolViewIcon {
@@ -440,13 +471,114 @@ namespace Ralvero.Common.UI {
 
 	public enum ButtonStyle {
 		Reflection,
-		Gradation
+		Gradation,
+		// Members the callers name (issue «Ralvero.Common UI builds»)
+		Normal,
+		Default,
+		RoundedAll,
+		Secondary,
+		ルック1,
+		FillAlways,
+		Button,
+		Plain,
+		Order,
+		SingleButton,
+		OriginalPress,
+		ButtonColor,
+		Style1,
+		Custom,
+		UnderlineOver,
+		BackgroundDrawing,
+		None,
+		StyleA,
+		Standard,
+		RalveroStyle,
+		X0,
+		CustomImage,
+		ControlStyle,
+		HalfBrightness,
+		Logo,
+		Style7,
+		Image,
+		Bitmap,
+		Text,
+		Flat,
+		Red,
+		R1,
+		FlatScaled,
+		Primal,
+		BorderLine,
+		Ellipse,
+		NoShadow,
+		Unset0,
+		Tile,
+		/// <summary>Another spelling of Image</summary>
+		Imege = Image,
+		White,
+		Pattern,
+		Color,
+		ImageButton,
+		ButtonGeneric,
+		_1,
+		Back,
+		Default1,
+		Single,
+		Accented,
+		Fixed,
+		PrimaryImage,
+		Attention,
+		Origin,
+		Primary,
+		BlueDefault,
+		Type0,
+		DisabledImage,
+		Monochromize,
+		PictureButton,
+		Gradient,
+		Blue,
+		StandardBlue,
+		Design
 	}
 
 	public enum CaptionStyle {
 		Line,
 		Bar,
-		UnderLine
+		UnderLine,
+		// Members the callers name (issue «Ralvero.Common UI builds»)
+		Normal,
+		Float,
+		Style2,
+		Small,
+		/// <summary>Another spelling of UnderLine</summary>
+		Underline = UnderLine,
+		Angle,
+		DarkBgWhiteFe,
+		Header,
+		X2,
+		X0,
+		カラー,
+		Sub,
+		Style1,
+		Custom,
+		Label1,
+		HorizLine,
+		Default,
+		Large,
+		Space,
+		Text,
+		Blue,
+		Orange,
+		ColorMainLarge,
+		Back,
+		Default1,
+		First,
+		Horizontal,
+		Center,
+		Box,
+		SemiDark,
+		Resource,
+		Standard,
+		TitleBackColor
 	}
 
 	public enum DataGridViewMouseOverCellStyleTarget {
@@ -454,7 +586,28 @@ namespace Ralvero.Common.UI {
 		Cell,
 		Row,
 		Column,
-		ColumnAndRow
+		ColumnAndRow,
+		// Members the callers name (issue «Ralvero.Common UI builds»)
+		Default,
+		Normal,
+		CellValue,
+		Both,
+		NotSpecified,
+		/// <summary>Another spelling of None</summary>
+		none = None,
+		Auto,
+		Undefined,
+		All,
+		AlternatingRow,
+		RowCell,
+		Current,
+		MouseOverCell,
+		EntireColumn,
+		Unknown,
+		Custom,
+		MouseOver,
+		Selected,
+		ColumnHeader
 	}
 
 	/// <summary>
@@ -536,21 +689,77 @@ namespace Ralvero.Common.UI {
 		HorizonFill = 0,
 		Left,
 		Top,
-		LeftSmall
+		LeftSmall,
+		// Members the callers name (issue «Ralvero.Common UI builds»)
+		Center,
+		Right,
+		Vertical,
+		Horizontal,
+		Default,
+		Middle
 	}
 
 	public enum LinerPanelHorizontalDock {
 		Left = 0,
 		Right,
 		Fill,
-		Center
+		Center,
+		// Members the callers name (issue «Ralvero.Common UI builds»)
+		None,
+		FillWithMargins,
+		Client,
+		Scrollable,
+		left_grow,
+		WrapContents,
+		Negative,
+		Tail,
+		Rest,
+		Middle,
+		Filled,
+		Remained,
+		FillRight,
+		TakeTight,
+		Normal,
+		CenterInCell,
+		Near,
+		Cocrete,
+		LeftContentsRight,
+		Expand,
+		Absolute,
+		Layout,
+		LeftOrTop
 	}
 
 	public enum LinerPanelVerticalDock {
 		Top = 0,
 		Bottom,
 		Fill,
-		Center
+		Center,
+		// Members the callers name (issue «Ralvero.Common UI builds»)
+		Middle,
+		Stretch,
+		Unscrollable,
+		/// <summary>Another spelling of Top</summary>
+		top = Top,
+		Filling,
+		Negative,
+		WrapParent,
+		Rest,
+		StretchMiddle,
+		None,
+		Filled,
+		FillBottom,
+		TakeTightTop,
+		Head,
+		MiddleInCell,
+		Far,
+		Left,
+		Fit,
+		CenterContents,
+		ContentsFill,
+		Layout,
+		Half,
+		Fix
 	}
 
 	[Flags]
@@ -570,7 +779,10 @@ namespace Ralvero.Common.UI {
 		/// and HLine are set.
 		/// </summary>
 		Cross = VLine | HLine,
-		ShortCross = ShortVLine | ShortHLine
+		ShortCross = ShortVLine | ShortHLine,
+		// Members the callers name (issue «Ralvero.Common UI builds»): Help is a button; Question and
+		// Critical pick the icon, CancelDefault gives Cancel the focus; Ok, OkCancel, YesOrNo and 閉じる are other spellings
+		Grip = (1 << 9)
 	}
 
 	public enum MovableItemTextAlign {
@@ -620,7 +832,21 @@ namespace Ralvero.Common.UI {
 		YesNoCancel = Yes | No | Cancel,
 		YesNo = Yes | No,
 		RetryCancel = Retry | Cancel,
-		RebootShutdown = Reboot | Shutdown
+		RebootShutdown = Reboot | Shutdown,
+		// Members the callers name (issue «Ralvero.Common UI builds»): Help is a button; Question and
+		// Critical pick the icon, CancelDefault gives Cancel the focus; Ok, OkCancel, YesOrNo and 閉じる are other spellings
+		Help = (1 << 11),
+		Question = (1 << 12),
+		Critical = (1 << 13),
+		CancelDefault = (1 << 14),
+		Ok = OK,
+		OkCancel = OKCancel,
+		YesOrNo = YesNo,
+		閉じる = Close,
+		OkNg = OK | No,
+		YesNoHelp = Yes | No | Help,
+		LeftRetryRightCancel = Retry | Cancel,
+		QuestionOkCancel = Question | OK | Cancel
 	}
 
 	internal delegate IntPtr OfnHookProc(IntPtr hWnd, ushort msg, int wParam, int lParam);

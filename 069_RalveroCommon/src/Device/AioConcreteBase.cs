@@ -50,7 +50,7 @@ namespace Ralvero.Common.Device
         // 初期化
         public bool Init()
         {
-            return Skin.Log(Name, "Init", delegate
+            return Skin.Log(Name, "Init", () =>
             {
                 try
                 {
@@ -125,7 +125,7 @@ namespace Ralvero.Common.Device
 
         public bool Term()
         {
-            return Skin.Log(Name, "Term", delegate
+            return Skin.Log(Name, "Term", () =>
             {
                 try
                 {

@@ -4,7 +4,6 @@ using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.Common.Util;
 using System.IO;
 using System.Drawing;
 

@@ -1,7 +1,6 @@
 using System;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
-using Ralvero.Common.Draw;
 using Ralvero.Common.Data;
 
 namespace Ralvero.Common.Device

@@ -10,6 +10,9 @@ namespace Ralvero.Common.Device {
 	/// 入出力のアニメーションを行う。
 	/// </remarks>
 	public class AioForDebugForm : AioBase {
+		// BoolMixIn.Not is an extension, which "using static" does not bring in as a plain call.
+		private static bool Not(bool value) => !value;
+
 		/// <summary>入出力に使用するデバイス名を指定してオブジェクトを初期化します。</summary>
 		public AioForDebugForm()
 			: this("") {

@@ -3,7 +3,6 @@ namespace Ralvero.Common.Device {
     using Ralvero.Common.Data;
     using Ralvero.Common.Data.Err;
     using Ralvero.Common.UI;
-    using Program;
     using System.Windows.Forms;
     using System.IO.Ports;
     using System.Management;

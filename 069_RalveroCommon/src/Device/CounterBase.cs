@@ -6,14 +6,6 @@ using Ralvero.Common.Data;
 
 namespace Ralvero.Common.Device
 {
-  public enum CntPhase
-  {
-    NoReaction = 0,
-    A = 1,
-    AB = 2,
-    ABCD = 3,
-  }
-
   public enum CntSigType
   {
     TTL = 0,                         // TTLレベル[短距離仕様はこちら]

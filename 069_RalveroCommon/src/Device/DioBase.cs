@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using Ralvero.Common.Data;
+using Err = Ralvero.Common.Data.Err;
 
 namespace Ralvero.Common.Device
 {

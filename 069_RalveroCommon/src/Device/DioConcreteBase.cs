@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Threading;
 using Ralvero.Common.Data;
+using Err = Ralvero.Common.Data.Err;
 
 namespace Ralvero.Common.Device
 {

@@ -5,6 +5,8 @@ using System.Linq;
 using System.Runtime.CompilerServices;
 using System.Text;
 using Ralvero.Common.Data;
+using FinsPacketCommand = Ralvero.Common.Device.FinsTcpCommand;
+using Value32 = Ralvero.Common.Device.IoMemIo;
 
 namespace Ralvero.Common.Device
 {

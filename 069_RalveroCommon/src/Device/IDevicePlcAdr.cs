@@ -8,4 +8,14 @@ namespace Ralvero.Common.Device
         where TDeviceAdr : IDevicePlcAdr<TDeviceAdr, TDeviceValue>
     {
     }
+
+    /// <summary>A PLC address read and written as bit devices (the bit blocks' member type).</summary>
+    public interface IBitDevicePlcAdr : IPlcAdr<PlcBitAdr, bool>
+    {
+    }
+
+    /// <summary>A PLC address read and written as word devices (the word blocks' member type).</summary>
+    public interface IWordDevicePlcAdr : IPlcAdr<PlcWordAdr, short>
+    {
+    }
 }

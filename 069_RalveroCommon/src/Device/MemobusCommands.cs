@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
+using ByteConv = Ralvero.Common.Device.IoMemIo;
 
 namespace Ralvero.Common.Device
 {

@@ -2,6 +2,8 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
+using cn = Ralvero.Common.Device.FinsReadMemoryAccessCommand;
+using co = Ralvero.Common.Device.FinsWriteMemoryAccessCommand;
 
 namespace Ralvero.Common.Device
 {

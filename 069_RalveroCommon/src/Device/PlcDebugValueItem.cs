@@ -1,6 +1,4 @@
-using Ralvero.Common.Controls;
 using Ralvero.Common.Data;
-using Ralvero.Common.Device.Mitsubishi;
 using System;
 using System.Windows.Forms;
 

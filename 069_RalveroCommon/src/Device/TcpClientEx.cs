@@ -7,6 +7,7 @@ using System.Net.Sockets;
 using System.Text;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
+using Err = Ralvero.Common.Data.Err;
 
 
 namespace Ralvero.Common.Device {

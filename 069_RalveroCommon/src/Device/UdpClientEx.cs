@@ -1,4 +1,5 @@
 using Ralvero.Common.Data;
+using Err = Ralvero.Common.Data.Err;
 using System;
 using System.Collections.Generic;
 using System.Linq;

@@ -7,7 +7,10 @@ using System.Reflection;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
+using Err = Ralvero.Common.Data.Err;
+#if TEECHART
 using Steema.TeeChart;
+#endif
 
 
 namespace Ralvero.Common.UI
@@ -35,25 +38,49 @@ namespace Ralvero.Common.UI
     static ControlMixIn()
     {
       ForcedFontName = "";
-      RawBackColorDelegate = TypeMixIn.CreateGetPropertyDelegate<Func<Control, Color>>(typeof(Control), "RawBackColor", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance);
-      MouseIsDownDelegate = TypeMixIn.CreateGetPropertyDelegate<Func<ButtonBase, bool>>(typeof(ButtonBase), "MouseIsDown", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance);
-      MouseIsOverDelegate = TypeMixIn.CreateGetPropertyDelegate<Func<ButtonBase, bool>>(typeof(ButtonBase), "MouseIsOver", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance);
-      IsFontSetDelegate = TypeMixIn.CreateMethodDelegate<Func<Control, bool>>(typeof(Control), "IsFontSet", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance);
-      HandleInternalDelegate = TypeMixIn.CreateGetPropertyDelegate<Func<Control, IntPtr>>(typeof(Control), "HandleInternal", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance);
+      RawBackColorDelegate = OrElse(() => TypeMixIn.CreateGetPropertyDelegate<Func<Control, Color>>(typeof(Control), "RawBackColor", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance), ctl => ctl.BackColor);
+      MouseIsDownDelegate = OrElse(() => TypeMixIn.CreateGetPropertyDelegate<Func<ButtonBase, bool>>(typeof(ButtonBase), "MouseIsDown", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance), FieldGetter<ButtonBase, bool>("is_pressed", false));
+      MouseIsOverDelegate = OrElse(() => TypeMixIn.CreateGetPropertyDelegate<Func<ButtonBase, bool>>(typeof(ButtonBase), "MouseIsOver", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance), FieldGetter<ButtonBase, bool>("is_entered", false));
+      IsFontSetDelegate = OrElse(() => TypeMixIn.CreateMethodDelegate<Func<Control, bool>>(typeof(Control), "IsFontSet", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance), ctl => FieldGetter<Control, Font>("font", null)(ctl) != null);
+      HandleInternalDelegate = OrElse(() => TypeMixIn.CreateGetPropertyDelegate<Func<Control, IntPtr>>(typeof(Control), "HandleInternal", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance), ctl => ctl.IsHandleCreated ? ctl.Handle : IntPtr.Zero);
       SetDoubleBufferedDelegate = TypeMixIn.CreateSetPropertyDelegate<Action<Control, bool>>(typeof(Control), "DoubleBuffered", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance);
 
+#if TEECHART
       try {
         GetTChartType();
         TChartSupport = true;
       } catch {
         TChartSupport = false;
       }
+#endif
     }
 
+    /// <summary>
+    /// make reads a WinForms internal of Microsoft's .NET Framework; Mono's WinForms has other internals,
+    /// so there the fallback stands in.
+    /// </summary>
+    static T OrElse<T>(Func<T> make, T fallback) where T : class
+    {
+      try {
+        return make() ?? fallback;
+      } catch {
+        return fallback;
+      }
+    }
+
+    /// <summary>Reads a private field (Mono's WinForms internals); def when there is none</summary>
+    static Func<TObj, TValue> FieldGetter<TObj, TValue>(string name, TValue def)
+    {
+      var field = typeof(TObj).GetField(name, BindingFlags.NonPublic | BindingFlags.Instance);
+      return obj => field?.GetValue(obj) is TValue value ? value : def;
+    }
+
+#if TEECHART
     static Type GetTChartType()
     {
       return typeof(TChart);
     }
+#endif
 
     /// <summary>
     /// Strips trailing digits from the target's name, e.g. "txtValue12" becomes "txtValue", then
@@ -266,10 +293,12 @@ namespace Ralvero.Common.UI
 
     static void ChangeFontNameOfTChartEx(Control ctl)
     {
+#if TEECHART
       if (CanChangeTChartFontNameToForced) {
         var tchartEx = ctl as TChartEx;
         tchartEx?.SetAllFontName(ForcedFontName);
       }
+#endif
     }
 
     /// <summary>
@@ -358,8 +387,10 @@ namespace Ralvero.Common.UI
 
     static void ChangeFontSizeRateOfTChartEx(Control ctl)
     {
+#if TEECHART
       var tchartEx = ctl as TChartEx;
       tchartEx?.SetAllFontSizeRate(ForcedFontSizeRate);
+#endif
     }
 
     static void ChangeFontSizeRateOfComponents(Control ctl)
@@ -640,7 +671,11 @@ namespace Ralvero.Common.UI
       // Every descendant, including those inside UserControls, gets the setting; TChart and
       // LegendView are left as they are.
       foreach (var child in ctl.CreateControlList<Control>(false)) {
+#if TEECHART
         if (!(child is TChart) && !(child is LegendView)) {
+#else
+        {
+#endif
           child.SetDoubleBuffered(enabled);
         }
       }

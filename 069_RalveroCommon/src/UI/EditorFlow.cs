@@ -4,6 +4,7 @@ using System.Linq.Expressions;
 using System.Windows.Forms;
 using System.IO;
 using Ralvero.Common.Data;
+using Err = Ralvero.Common.Data.Err;
 using Ralvero.Common.UI;
 using System.Runtime.CompilerServices;
 
@@ -273,6 +274,17 @@ namespace Ralvero.Common.UI
             this.Add(ctlSetAction, ctlGetAction, configGetAction);
         }
 
+        /// <summary>
+        /// Binds a combo box whose items carry the values (Nameable items, as ComboBoxMixIn.Set
+        /// fills them): the config value selects its item, the selected item's value goes back.
+        /// </summary>
+        public void Add<TValue>(ComboBox ctl, Expression<Func<TConfig, TValue>> configGetAction)
+        {
+            Action<TValue> ctlSetAction = ctl.SelectItem;
+            Func<TValue> ctlGetAction = ctl.SelectedItem<TValue>;
+
+            this.Add(ctlSetAction, ctlGetAction, configGetAction);
+        }
 
 
 

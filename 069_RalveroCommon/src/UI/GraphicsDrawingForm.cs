@@ -3,7 +3,6 @@ using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
-using Ralvero.Common.Utility;
 
 namespace Ralvero.Common.UI
 {

@@ -8,47 +8,94 @@ namespace Ralvero.Common.UI
 {
     /// <summary>
     /// The library's message box: the message, an icon and one button for each flag of
-    /// <see cref="Buttons"/>; Show returns the flag of the button pressed (Cancel when closed).
+    /// <see cref="Buttons"/>; Show returns the flag of the button pressed (Cancel when closed,
+    /// or the only button when there is just one).
     /// </summary>
-    public class MsgBox : Form, IMsgBoxForm
+    public class MsgBox
     {
-        private Label MessageLabel { get; } = new Label { AutoSize = true, MaximumSize = new Size(600, 0), Location = new Point(60, 20) };
-        private PictureBox IconBox { get; } = new PictureBox { Location = new Point(16, 20), Size = new Size(32, 32) };
-        private FlowLayoutPanel ButtonPanel { get; } = new FlowLayoutPanel { Dock = DockStyle.Bottom, FlowDirection = FlowDirection.RightToLeft, Height = 40, Padding = new Padding(6) };
-        private MsgBoxButtons _buttons = MsgBoxButtons.OK;
+        public MsgBox() : this("", "") { }
 
-        /// <summary>The button pressed, Cancel until one is</summary>
+        public MsgBox(string text, string caption, MsgBoxButtons buttons = MsgBoxButtons.OK, MessageBoxIcon icon = MessageBoxIcon.None)
+        {
+            Message = text ?? "";
+            Title = caption ?? "";
+            Buttons = buttons;
+            // Question and Critical in the buttons pick the icon when none is given.
+            Icon2 = icon != MessageBoxIcon.None ? icon
+                : (buttons & MsgBoxButtons.Critical) != 0 ? MessageBoxIcon.Error
+                : (buttons & MsgBoxButtons.Question) != 0 ? MessageBoxIcon.Question : icon;
+        }
+
+        public string Message { get; set; }
+        public string Title { get; set; }
+        public MsgBoxButtons Buttons { get; set; }
+        public MessageBoxIcon Icon2 { get; set; }
+        public bool TopMost { get; set; }
+        public Font MessageFont { get; set; }
+        public Color BackColor { get; set; } = Color.Empty;
+        /// <summary>The width of each button; 0 sizes it to its text</summary>
+        public int ButtonWidth { get; set; }
+
+        /// <summary>The button pressed, set when the box closes</summary>
         public MsgBoxButtons Result { get; private set; } = MsgBoxButtons.Cancel;
 
-        public MsgBox(string msg, string title)
-        {
-            Text = title ?? "";
-            FormBorderStyle = FormBorderStyle.FixedDialog;
-            StartPosition = FormStartPosition.CenterScreen;
-            MinimizeBox = MaximizeBox = false;
-            ShowInTaskbar = false;
-            AutoSize = true;
-            AutoSizeMode = AutoSizeMode.GrowAndShrink;
-            MinimumSize = new Size(280, 140);
-            Padding = new Padding(0, 0, 20, 10);
-            MessageLabel.Text = msg ?? "";
-            Controls.Add(MessageLabel);
-            Controls.Add(IconBox);
-            Controls.Add(ButtonPanel);
-            Buttons = MsgBoxButtons.OK;
-        }
+        /// <summary>Raised when the box's window has closed</summary>
+        public event FormClosedEventHandler FormClosed = (s, e) => { };
 
-        public string Message
-        {
-            get => MessageLabel.Text;
-            set => MessageLabel.Text = value;
-        }
+        private System.Collections.Generic.Dictionary<MsgBoxButtons, string> ButtonTexts { get; } = new System.Collections.Generic.Dictionary<MsgBoxButtons, string>();
+        private MsgBoxForm Form { get; set; }
 
-        public MessageBoxIcon Icon2
+        /// <summary>Gives a button another text than the string table's</summary>
+        public void SetButtonText(MsgBoxButtons button, string text) => ButtonTexts[button] = text;
+
+        /// <summary>Shows the box modally and returns the button pressed</summary>
+        public MsgBoxButtons Show()
         {
-            set
+            using (var form = new MsgBoxForm(this))
             {
-                IconBox.Image = value switch
+                Form = form;
+                form.FormClosed += (s, e) => FormClosed(this, e);
+                form.ShowDialog();
+                Form = null;
+                Result = form.ButtonMenu.Result;
+                return Result;
+            }
+        }
+
+        /// <summary>Closes the open box from any thread; Result stays Cancel</summary>
+        public void Close()
+        {
+            var form = Form;
+            if (form == null || form.IsDisposed) return;
+            if (form.InvokeRequired) form.BeginInvoke(new Action(form.Close));
+            else form.Close();
+        }
+
+        public static MsgBoxButtons Show(string text, string caption = "", MsgBoxButtons buttons = MsgBoxButtons.OK, MessageBoxIcon icon = MessageBoxIcon.None) =>
+            new MsgBox(text, caption, buttons, icon).Show();
+
+        public static MsgBoxButtons ShowTopMost(string text, string caption = "", MsgBoxButtons buttons = MsgBoxButtons.OK, MessageBoxIcon icon = MessageBoxIcon.None) =>
+            new MsgBox(text, caption, buttons, icon) { TopMost = true }.Show();
+
+        /// <summary>The window of a message box</summary>
+        internal class MsgBoxForm : Form, IMsgBoxForm
+        {
+            private Label MessageLabel { get; } = new Label { AutoSize = true, MaximumSize = new Size(600, 0), Location = new Point(60, 20) };
+            private PictureBox IconBox { get; } = new PictureBox { Location = new Point(16, 20), Size = new Size(32, 32) };
+            internal MsgBoxButtonMenu ButtonMenu { get; } = new MsgBoxButtonMenu { Dock = DockStyle.Bottom, Height = 44, Padding = new Padding(6) };
+
+            public MsgBoxForm(MsgBox box)
+            {
+                Text = box.Title;
+                FormBorderStyle = FormBorderStyle.FixedDialog;
+                StartPosition = FormStartPosition.CenterScreen;
+                MinimizeBox = MaximizeBox = false;
+                ShowInTaskbar = false;
+                TopMost = box.TopMost;
+                if (!box.BackColor.IsEmpty) BackColor = box.BackColor;
+                MessageLabel.Text = box.Message;
+                if (box.MessageFont != null) MessageLabel.Font = box.MessageFont;
+                IconBox.Image = box.Icon2 switch
                 {
                     MessageBoxIcon.Error => SystemIcons.Error.ToBitmap(),
                     MessageBoxIcon.Warning => SystemIcons.Warning.ToBitmap(),
@@ -56,62 +103,30 @@ namespace Ralvero.Common.UI
                     MessageBoxIcon.Information => SystemIcons.Information.ToBitmap(),
                     _ => null
                 };
+                if (IconBox.Image == null) MessageLabel.Left = 20;
+                Controls.Add(MessageLabel);
+                Controls.Add(IconBox);
+                Controls.Add(ButtonMenu);
+                ButtonMenu.ButtonWidth = box.ButtonWidth;
+                foreach (var pair in box.ButtonTexts) ButtonMenu.SetButtonText(pair.Key, pair.Value);
+                ButtonMenu.Init(box.Buttons);
+                ButtonMenu.Visible = ButtonMenu.Buttons.Any();
+                ButtonMenu.ButtonClick += (s, e) => Close();
             }
-        }
 
-        public MsgBoxButtons Buttons
-        {
-            get => _buttons;
-            set
+            /// <summary>Laid out by hand once the window exists: the message (and icon) above, the button row below</summary>
+            protected override void OnLoad(EventArgs e)
             {
-                _buttons = value;
-                ButtonPanel.Controls.Clear();
-                // Right to left, so the buttons stand in the flags' order from the left.
-                foreach (var flag in Enum.GetValues(typeof(MsgBoxButtons)).Cast<MsgBoxButtons>().Where(IsSingle).Reverse())
-                {
-                    if ((value & flag) == 0) continue;
-                    var button = new Button { Text = ButtonText(flag), AutoSize = true };
-                    button.Click += (s, e) => { Result = flag; DialogResult = DialogResult.OK; Close(); };
-                    ButtonPanel.Controls.Add(button);
-                }
-                ButtonPanel.Visible = value != MsgBoxButtons.None;
+                base.OnLoad(e);
+                var text = MessageLabel.GetPreferredSize(new Size(600, 0));
+                int buttonsWidth = ButtonMenu.Buttons.Sum(b => b.Width + b.Margin.Horizontal) + ButtonMenu.Padding.Horizontal;
+                int width = Math.Max(280, Math.Max(MessageLabel.Left + text.Width + 20, buttonsWidth + 20));
+                int height = Math.Max(MessageLabel.Top + text.Height, IconBox.Image == null ? 0 : IconBox.Bottom) + 16 + (ButtonMenu.Visible ? ButtonMenu.Height : 0);
+                ClientSize = new Size(width, height);
             }
-        }
 
-        /// <summary>The button's text from the string table (OK … Shutdown), else the flag's name</summary>
-        private static string ButtonText(MsgBoxButtons flag)
-        {
-            var no = (int)Math.Round(Math.Log((int)flag, 2)) + 1;
-            var text = no <= 9 ? ResString.GetStr("UI_MsgBoxButtons", no) : "";
-            return string.IsNullOrEmpty(text) ? flag.ToString() : text;
-        }
-
-        private static bool IsSingle(MsgBoxButtons flag) => flag != 0 && (flag & (flag - 1)) == 0;
-
-        /// <summary>Presses the leftmost button</summary>
-        public void ClickFirstButton() => (ButtonPanel.Controls.Cast<Control>().LastOrDefault() as Button)?.PerformClick();
-
-        public static MsgBoxButtons Show(string msg) => Show(msg, "");
-
-        public static MsgBoxButtons Show(string msg, string title) => Show(msg, title, MsgBoxButtons.OK);
-
-        public static MsgBoxButtons Show(string msg, string title, MsgBoxButtons buttons) =>
-            Show(msg, title, buttons, MessageBoxIcon.None);
-
-        public static MsgBoxButtons Show(string msg, string title, MsgBoxButtons buttons, MessageBoxIcon icon) =>
-            Show(msg, title, buttons, icon, false);
-
-        public static MsgBoxButtons ShowTopMost(string msg, string title, MsgBoxButtons buttons) =>
-            Show(msg, title, buttons, MessageBoxIcon.None, true);
-
-        private static MsgBoxButtons Show(string msg, string title, MsgBoxButtons buttons, MessageBoxIcon icon, bool topMost)
-        {
-            using (var box = new MsgBox(msg, title) { Buttons = buttons, TopMost = topMost })
-            {
-                box.Icon2 = icon;
-                box.ShowDialog();
-                return box.Result;
-            }
+            /// <summary>Presses the leftmost button</summary>
+            public void ClickFirstButton() => ButtonMenu.Buttons.FirstOrDefault()?.PerformClick();
         }
     }
 }

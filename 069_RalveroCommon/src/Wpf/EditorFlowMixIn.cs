@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.Gas;
 using Ralvero.Common.UI;
 using System;
 using System.Linq.Expressions;

@@ -1,0 +1,60 @@
+using System;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace Ralvero.Common.UI
+{
+    /// <summary>
+    /// A short notice that shows itself without taking the focus and closes after a while: at the
+    /// bottom of the owner form, else of the main screen.
+    /// </summary>
+    public class Toast : Form
+    {
+        private Label MessageLabel { get; } = new Label { AutoSize = true, ForeColor = Color.White, Padding = new Padding(16, 12, 16, 12) };
+        private Timer CloseTimer { get; } = new Timer();
+
+        protected Toast(string message, int msec, bool topMost)
+        {
+            FormBorderStyle = FormBorderStyle.None;
+            StartPosition = FormStartPosition.Manual;
+            ShowInTaskbar = false;
+            TopMost = topMost;
+            BackColor = Color.FromArgb(64, 64, 64);
+            AutoSize = true;
+            AutoSizeMode = AutoSizeMode.GrowAndShrink;
+            MessageLabel.Text = message ?? "";
+            MessageLabel.Click += (s, e) => Close();
+            Controls.Add(MessageLabel);
+            CloseTimer.Interval = Math.Max(1, msec);
+            CloseTimer.Tick += (s, e) => Close();
+        }
+
+        protected override bool ShowWithoutActivation => true;
+
+        /// <summary>The last toast shown (for tests and callers that close it early)</summary>
+        public static Toast Last { get; private set; }
+
+        public string Message => MessageLabel.Text;
+
+        public static Toast Show(string message) => Show(null, message);
+
+        public static Toast Show(IWin32Window owner, string message) => Show(owner, message, 2000, false);
+
+        /// <summary>Shows the message for msec milliseconds over the owner (null: the main screen)</summary>
+        public static Toast Show(IWin32Window owner, string message, int msec, bool topMost)
+        {
+            var ownerForm = owner as Form ?? (owner as Control)?.FindForm();
+            if (ownerForm != null && ownerForm.InvokeRequired)
+                return (Toast)ownerForm.Invoke(new Func<Toast>(() => Show(owner, message, msec, topMost)));
+            var toast = new Toast(message, msec, topMost);
+            var size = toast.GetPreferredSize(Size.Empty);
+            var area = ownerForm != null && ownerForm.Visible ? ownerForm.Bounds : Screen.PrimaryScreen.WorkingArea;
+            toast.Location = new Point(area.Left + (area.Width - size.Width) / 2, area.Bottom - size.Height - 40);
+            toast.FormClosed += (s, e) => toast.CloseTimer.Dispose();
+            toast.Show();
+            toast.CloseTimer.Start();
+            Last = toast;
+            return toast;
+        }
+    }
+}
