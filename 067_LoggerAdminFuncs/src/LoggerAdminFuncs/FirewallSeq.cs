@@ -84,9 +84,9 @@ namespace LoggerAdminFuncs
 
         }
 
-        static INetFwRule2 CreateRuleObj() => (INetFwRule2)Activator.CreateInstance(Type.GetTypeFromProgID("HNetCfg.FWRule", false));
+        static INetFwRule2 CreateRuleObj() => (INetFwRule2)Activator.CreateInstance(WindowsComStandIns.ProgIdType.Get("HNetCfg.FWRule", false));
 
-        static INetFwPolicy2 CreatePolicyObj() => (INetFwPolicy2)Activator.CreateInstance(Type.GetTypeFromProgID("HNetCfg.FwPolicy2", false));
+        static INetFwPolicy2 CreatePolicyObj() => (INetFwPolicy2)Activator.CreateInstance(WindowsComStandIns.ProgIdType.Get("HNetCfg.FwPolicy2", false));
 
         static void AddHttpsRule(string exePath, bool isTcp)
         {

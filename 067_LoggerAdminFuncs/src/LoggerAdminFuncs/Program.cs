@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using GalleVio.Loggers;
 using Microsoft.Win32;
 using System;
 using System.Diagnostics;

@@ -49,6 +49,8 @@ namespace LoggerAdminFuncs
                     AccessControlType.Allow);
 
                 var reg = GetRegistry(regPath, regKey);
+                // Mono's registry (files under MONO_REGISTRY_PATH) keeps no ACLs: every user that can write it can write the key.
+                if (Environment.OSVersion.Platform == PlatformID.Unix) return true;
                 var reg_ac = reg.GetAccessControl();
                 //設定を適用
                 reg_ac.AddAccessRule(accessRule);

@@ -26,6 +26,7 @@ namespace LoggerAdminFuncs
             // A 32-bit process on 64-bit Windows sees SysWOW64 as system32; sysnative reaches the
             // 64-bit cmd.
             var cmdFileName = (Environment.Is64BitOperatingSystem && Environment.Is64BitProcess.Not()) ? @"C:\Windows\sysnative\cmd.exe" : @"C:\Windows\system32\cmd.exe";
+            if (!File.Exists(cmdFileName)) cmdFileName = "cmd.exe"; // no Windows folder (Mono): cmd.exe from the PATH
             var p = new Process();
             p.StartInfo.FileName = cmdFileName;
             // cmd /c strips the outer quotes, so the inner pair keeps a path with spaces whole.

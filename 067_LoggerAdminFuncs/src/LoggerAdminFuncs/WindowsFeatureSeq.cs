@@ -1,6 +1,7 @@
 using Ralvero.Common.Data;
 using System;
 using System.Diagnostics;
+using System.IO;
 using System.Linq;
 using System.Threading;
 
@@ -28,6 +29,7 @@ namespace LoggerAdminFuncs
             ProcessFinished = false;
             var p = CurrentProcess = new Process();
             var cmdFileName = (Environment.Is64BitOperatingSystem && Environment.Is64BitProcess.Not()) ? @"C:\Windows\sysnative\cmd.exe" : @"C:\Windows\system32\cmd.exe";
+            if (!File.Exists(cmdFileName)) cmdFileName = "cmd.exe"; // no Windows folder (Mono): cmd.exe from the PATH
 
             p.StartInfo.FileName = cmdFileName;
             p.StartInfo.CreateNoWindow = false;

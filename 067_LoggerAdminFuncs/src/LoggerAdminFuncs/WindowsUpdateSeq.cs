@@ -2,6 +2,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using System;
 using System.Diagnostics;
+using System.IO;
 using System.Threading;
 using WindowsUpdateLib;
 
@@ -20,6 +21,7 @@ namespace LoggerAdminFuncs
         {
             var startInfo = new ProcessStartInfo();
             var cmdFileName = (Environment.Is64BitOperatingSystem && !Environment.Is64BitProcess) ? @"C:\Windows\sysnative\cmd.exe" : @"C:\Windows\system32\cmd.exe";
+            if (!File.Exists(cmdFileName)) cmdFileName = "cmd.exe"; // no Windows folder (Mono): cmd.exe from the PATH
             startInfo.FileName = cmdFileName;
             // /t 0 restarts at once with no countdown.
             startInfo.Arguments = "/c shutdown /r /t 0";
@@ -32,6 +34,7 @@ namespace LoggerAdminFuncs
         {
             var startInfo = new ProcessStartInfo();
             var cmdFileName = (Environment.Is64BitOperatingSystem && Environment.Is64BitProcess.Not()) ? @"C:\Windows\sysnative\cmd.exe" : @"C:\Windows\system32\cmd.exe";
+            if (!File.Exists(cmdFileName)) cmdFileName = "cmd.exe"; // no Windows folder (Mono): cmd.exe from the PATH
 
             startInfo.FileName = cmdFileName;
             // RunAs takes effect because UseShellExecute defaults to true here; & runs the filter

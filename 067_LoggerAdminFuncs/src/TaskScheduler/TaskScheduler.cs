@@ -105,4 +105,196 @@ namespace TaskScheduler
         [DispId(21)]
         string UserId { [MethodImpl(MethodImplOptions.InternalCall), DispId(21)] [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] [MethodImpl(MethodImplOptions.InternalCall), DispId(21)] set; }
     }
+
+    // The declarations below carry only the members StartUp calls.
+
+    /// <summary>The Task Scheduler service coclass; Mono has no COM, so <c>new TaskScheduler()</c> makes the stand-in in stubs/WindowsComStandIns.</summary>
+    [ComImport, Guid("2FABA4C7-4DA9-4013-9697-20CC3FD40F85"), CoClass(typeof(WindowsComStandIns.TaskSchedulerStandIn))]
+    public interface TaskScheduler : ITaskService
+    {
+    }
+
+    /// <summary>Provides access to the Task Scheduler service for managing registered tasks.</summary>
+    [ComImport, Guid("2FABA4C7-4DA9-4013-9697-20CC3FD40F85"), TypeIdentifier]
+    public interface ITaskService
+    {
+        /// <summary>Gets the folder of registered tasks at the path ("" or "\" is the root folder).</summary>
+        [return: MarshalAs(UnmanagedType.Interface)]
+        ITaskFolder GetFolder([In, MarshalAs(UnmanagedType.BStr)] string Path);
+
+        /// <summary>Returns an empty task definition to fill in and register.</summary>
+        [return: MarshalAs(UnmanagedType.Interface)]
+        ITaskDefinition NewTask([In] uint flags);
+
+        /// <summary>Connects to the Task Scheduler service of the local computer.</summary>
+        void Connect();
+    }
+
+    /// <summary>A folder of registered tasks.</summary>
+    [ComImport, Guid("8CFAC062-A080-4C15-9A88-AA7C2AF80DFC"), TypeIdentifier]
+    public interface ITaskFolder
+    {
+        [return: MarshalAs(UnmanagedType.Interface)]
+        IRegisteredTaskCollection GetTasks([In] int flags);
+
+        void DeleteTask([In, MarshalAs(UnmanagedType.BStr)] string Name, [In] int flags);
+
+        /// <summary>Registers (creates or updates) the task definition under the name.</summary>
+        [return: MarshalAs(UnmanagedType.Interface)]
+        IRegisteredTask RegisterTaskDefinition([In, MarshalAs(UnmanagedType.BStr)] string Path, [In, MarshalAs(UnmanagedType.Interface)] ITaskDefinition pDefinition, [In] int flags, [In, MarshalAs(UnmanagedType.Struct)] object UserId, [In, MarshalAs(UnmanagedType.Struct)] object password, [In] _TASK_LOGON_TYPE LogonType, [In, Optional, MarshalAs(UnmanagedType.Struct)] object sddl);
+    }
+
+    /// <summary>The registered tasks of a folder.</summary>
+    [ComImport, Guid("86627EB4-42A7-41E4-A4D9-AC33A72F2D52"), TypeIdentifier]
+    public interface IRegisteredTaskCollection : System.Collections.Generic.IEnumerable<IRegisteredTask>
+    {
+    }
+
+    /// <summary>A registered task.</summary>
+    [ComImport, Guid("9C86F320-DEE3-4DD1-B972-A303F26B061E"), TypeIdentifier]
+    public interface IRegisteredTask
+    {
+        string Name { [return: MarshalAs(UnmanagedType.BStr)] get; }
+
+        ITaskDefinition Definition { [return: MarshalAs(UnmanagedType.Interface)] get; }
+    }
+
+    /// <summary>Defines all the components of a task.</summary>
+    [ComImport, Guid("F5BC8FC5-536D-4F77-B852-FBC1356FDEB6"), TypeIdentifier]
+    public interface ITaskDefinition
+    {
+        IRegistrationInfo RegistrationInfo { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        ITriggerCollection Triggers { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        ITaskSettings Settings { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        IActionCollection Actions { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        IPrincipal Principal { [return: MarshalAs(UnmanagedType.Interface)] get; }
+    }
+
+    /// <summary>Administrative information of a task.</summary>
+    [ComImport, Guid("416D8B73-CB41-4EA1-805C-9BE9A5AC4A74"), TypeIdentifier]
+    public interface IRegistrationInfo
+    {
+        string Description { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        string Author { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+    }
+
+    /// <summary>The security credentials the task runs with.</summary>
+    [ComImport, Guid("D98D51E5-C9B4-496A-A9C1-18980261CF0F"), TypeIdentifier]
+    public interface IPrincipal
+    {
+        string UserId { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        _TASK_LOGON_TYPE LogonType { get; [param: In] set; }
+
+        _TASK_RUNLEVEL RunLevel { get; [param: In] set; }
+    }
+
+    /// <summary>An action of a task; IExecAction is the one StartUp makes.</summary>
+    [ComImport, Guid("BAE54997-48B1-4CBE-9965-D6BE263EBEA4"), TypeIdentifier]
+    public interface IAction
+    {
+    }
+
+    /// <summary>The triggers of a task.</summary>
+    [ComImport, Guid("85DF5081-1B24-4F32-878A-D9D14DF4CB77"), TypeIdentifier]
+    public interface ITriggerCollection
+    {
+        [return: MarshalAs(UnmanagedType.Interface)]
+        ITrigger Create([In] _TASK_TRIGGER_TYPE2 Type);
+    }
+
+    /// <summary>A trigger of a task; ILogonTrigger is the one StartUp makes.</summary>
+    [ComImport, Guid("09941815-EA89-4B5B-89E0-2A773801FAC3"), TypeIdentifier]
+    public interface ITrigger
+    {
+        IRepetitionPattern Repetition { [return: MarshalAs(UnmanagedType.Interface)] get; [param: In, MarshalAs(UnmanagedType.Interface)] set; }
+
+        string ExecutionTimeLimit { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        string EndBoundary { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        bool Enabled { get; [param: In] set; }
+    }
+
+    /// <summary>How often a task repeats after its trigger fires.</summary>
+    [ComImport, Guid("7FB9ACF1-26BE-400E-85B5-294B9C75DFD6"), TypeIdentifier]
+    public interface IRepetitionPattern
+    {
+        string Interval { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        string Duration { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        bool StopAtDurationEnd { get; [param: In] set; }
+    }
+
+    /// <summary>How the Task Scheduler runs the task.</summary>
+    [ComImport, Guid("8FD4711D-2D02-4C8C-87E3-EFF699DE127E"), TypeIdentifier]
+    public interface ITaskSettings
+    {
+        bool AllowDemandStart { get; [param: In] set; }
+
+        string RestartInterval { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        int RestartCount { get; [param: In] set; }
+
+        _TASK_INSTANCES_POLICY MultipleInstances { get; [param: In] set; }
+
+        bool StopIfGoingOnBatteries { get; [param: In] set; }
+
+        bool DisallowStartIfOnBatteries { get; [param: In] set; }
+
+        bool AllowHardTerminate { get; [param: In] set; }
+
+        bool StartWhenAvailable { get; [param: In] set; }
+
+        bool RunOnlyIfNetworkAvailable { get; [param: In] set; }
+
+        string ExecutionTimeLimit { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        string DeleteExpiredTaskAfter { [return: MarshalAs(UnmanagedType.BStr)] get; [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        IIdleSettings IdleSettings { [return: MarshalAs(UnmanagedType.Interface)] get; }
+
+        bool RunOnlyIfIdle { get; [param: In] set; }
+
+        bool WakeToRun { get; [param: In] set; }
+
+        bool Hidden { get; [param: In] set; }
+    }
+
+    public enum _TASK_ACTION_TYPE
+    {
+        TASK_ACTION_EXEC = 0,
+    }
+
+    public enum _TASK_LOGON_TYPE
+    {
+        TASK_LOGON_INTERACTIVE_TOKEN = 3,
+        TASK_LOGON_GROUP = 4,
+    }
+
+    public enum _TASK_RUNLEVEL
+    {
+        TASK_RUNLEVEL_LUA = 0,
+    }
+
+    public enum _TASK_TRIGGER_TYPE2
+    {
+        TASK_TRIGGER_LOGON = 9,
+    }
+
+    public enum _TASK_INSTANCES_POLICY
+    {
+        TASK_INSTANCES_IGNORE_NEW = 2,
+    }
+
+    public enum _TASK_CREATION
+    {
+        TASK_CREATE_OR_UPDATE = 6,
+    }
 }
