@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using GalleVio;
 using GalleVio.ServiceArgses;
 using GalleVio.TransferRobots;
-using GalleVio.FileCharacteristics;
 using GalleVio.SqlServerModel;
 using GalleVio.Mobile;
 

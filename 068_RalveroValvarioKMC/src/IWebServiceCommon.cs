@@ -1,15 +1,11 @@
 using System;
 using System.Collections.Generic;
 
-using Ralvero.Valvario.KMC.ClientServiceReference;
-using Ralvero.Valvario.KMC.CustomAPIServiceReference;
 
 using GalleVio;
 using GalleVio.ServiceArgses;
 using GalleVio.TransferRobots;
-using GalleVio.FileCharacteristics;
 using GalleVio.SqlServerModel;
-using GalleVio.Manual;
 
 namespace Ralvero.Valvario.KMC
 {

@@ -1,12 +1,8 @@
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Eq.Devices;
-using EvlaTix.KMLib.Eq.Devices.DeviceInfos;
 using EvlaTix.KMLib.Work;
-using EvlaTix.KMTool;
 using GalleVio;
 using GalleVio.AzureDb;
-using GalleVio.MainService;
 using GalleVio.ServerConfigs;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;

@@ -559,15 +559,6 @@ namespace Ralvero.Valvario.KMC
             });
         }
 
-        private static bool IsInsideDirectory(DirectoryInfo dir, string fullName)
-        {
-            // The separator is added to the root so that a sibling folder such as "C:\root2" does
-            // not match "C:\root". The comparison ignores case because Windows paths are not
-            // case-sensitive.
-            var root = Path.GetFullPath(dir.FullName).TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar) + Path.DirectorySeparatorChar;
-            return Path.GetFullPath(fullName).StartsWith(root, StringComparison.OrdinalIgnoreCase);
-        }
-
         public static void LockForFileAccess(System.Action action)
         {
             //ファイル関連の操作の中でスレッド干渉を避けるメカニズムはクローバル-WindowsのOSミューテックスを使用
@@ -681,9 +672,9 @@ namespace Ralvero.Valvario.KMC
         /// within 2 minutes is retried once after a relogin, if retry is allowed. Any final failure
         /// goes through ThrowException.
         /// </summary>
-        internal TResult Execute<TResult>(WebServiceExecuteArgs args, Ralvero.Common.Func<TResult> func)
+        internal TResult Execute<TResult>(WebServiceExecuteArgs args, System.Func<TResult> func)
         {
-            var _func = new Ralvero.Common.Func<TResult>(() =>
+            var _func = new System.Func<TResult>(() =>
             {
                 try
                 {
@@ -762,7 +753,7 @@ namespace Ralvero.Valvario.KMC
             });
         }
 
-        internal TResult ExecuteWithFallback<TResult>(WebServiceExecuteArgs args, Ralvero.Common.Func<IFallbackMethods, TResult> func)
+        internal TResult ExecuteWithFallback<TResult>(WebServiceExecuteArgs args, System.Func<IFallbackMethods, TResult> func)
         {
             // While disconnected, the fallback server is used directly, without Execute's relogin
             // or retry.
@@ -798,7 +789,7 @@ namespace Ralvero.Valvario.KMC
             });
         }
 
-        internal TResult ExecuteServerAndFallback<TResult>(WebServiceExecuteArgs args, Ralvero.Common.Func<IFallbackMethods, TResult> func)
+        internal TResult ExecuteServerAndFallback<TResult>(WebServiceExecuteArgs args, System.Func<IFallbackMethods, TResult> func)
         {
             try
             {

@@ -1,6 +1,5 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Wcf;
 using Ralvero.Valvario.KMC.MainServiceReference;
 using System;
 using System.Collections.Generic;

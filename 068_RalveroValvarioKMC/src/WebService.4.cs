@@ -10,13 +10,7 @@ using System.ServiceModel;
 using Ralvero;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Log;
-using Ralvero.Common.Msg;
-using Ralvero.Common.Database;
-using Ralvero.Common.WebService;
-using Ralvero.Common.IO;
 using Ralvero.Common.UI;
-using Ralvero.Common.Configuration4Ixberia;
 using Ralvero.Valvario.KMC.Properties;
 using Ralvero.Valvario.KMC.MainServiceReference;
 using GalleVio;
@@ -32,10 +26,6 @@ namespace Ralvero.Valvario.KMC
     /// </summary>
     public partial class WebService : Plugin.IWebService, IWebServiceCommon, IDisposable
     {
-        /// <summary>
-        /// サーバー機能
-        /// </summary>
-        private MainServiceClient MainService { get; set; }
 
         #region API
 

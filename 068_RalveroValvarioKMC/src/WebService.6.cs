@@ -3,24 +3,17 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.Configs;
 using Ralvero.Common.Data.Err;
 using Ralvero.Valvario.KMC.MainServiceReference;
 using GalleVio;
-using GalleVio.AdminMenu2s;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.Enums;
-using GalleVio.FileSaveArgses;
-using GalleVio.HookCheckers;
 using GalleVio.KaizenApps.Graph2Bs;
 using GalleVio.LoadViews;
 using GalleVio.OperationRates;
-using GalleVio.RemoteTasks;
 using GalleVio.Ai;
-using ErrorCode = GalleVio.ErrorCode;
 using GalleVio.SqlServerModel;
-using GalleVio.DataAttributes;
 using EvlaTix.KMLib.Work;
 
 namespace Ralvero.Valvario.KMC
@@ -357,14 +350,14 @@ namespace Ralvero.Valvario.KMC
                 var state = Execute(executeArgs, () => getStateFunc(LoginKey, id));
                 // Faulted is checked before canceled and completed. A task that reports more than
                 // one of these flags ends in the first matching branch.
-                if (state.IsFaulted) Common.ThrowException(state.ExceptionMessage);
+                if (state.IsFaulted) Ralvero.Common.Data.Err.Common.ThrowException(state.ExceptionMessage);
                 if (state.IsCanceled)
                 {
                     // A remote cancellation marks the local state as canceled before throwing. A
                     // cancel started on the service side therefore ends the local operation the
                     // same way a local cancel would.
-                    Common.SetCancel();
-                    Common.ThrowException();
+                    Ralvero.Common.Data.Err.Common.SetCancel();
+                    Ralvero.Common.Data.Err.Common.ThrowException();
                 }
                 if (state.IsCompleted) return state.Result;
                 // The sleep comes after the state check, so the first poll happens right away and

@@ -1,7 +1,5 @@
-using ClientApp;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.ExceptionHandling;
 using Ralvero.Valvario.KMC.Plugin;
 using GalleVio;
 using GalleVio.KmExceptions;
@@ -20,7 +18,6 @@ using System.Windows.Forms;
 using Binding = System.ServiceModel.Channels.Binding;
 using IMachineInfoLite = GalleVio.IMachineInfoLite;
 using Ralvero.Valvario.KMC.MainServiceReference;
-using Ralvero.Common.Collections;
 
 namespace Ralvero.Valvario.KMC {
     public partial class WebService : IWebService, IWebServiceCommon, IDisposable {

@@ -9,7 +9,6 @@ using Ralvero.Valvario.KMS;
 using Ralvero.Valvario.KMC.Plugin;
 using GalleVio;
 using GalleVio.AzureDb;
-using Ralvero.Valvario.KMS.Material;
 using System.Threading.Tasks;
 using GalleVio.BulkNotificationMails;
 using Ralvero.Valvario.KMS.ToolUniteds;
@@ -23,11 +22,6 @@ namespace Ralvero.Valvario.KMC
 {
     public partial class WebService : IWebService
     {
-        /// <summary>
-        /// Every call below goes through this client and sends LoginKey, except the overloads that
-        /// take a loginKey argument.
-        /// </summary>
-        MainServiceClient MainService { get; set; }
 
         public ScheduleDataList GetProducedQuantity(GetProducedQuantityArgs args)
         {
@@ -202,7 +196,7 @@ namespace Ralvero.Valvario.KMC
         /// Wraps an action as a Func&lt;bool&gt; so both overloads share the same polling loop; the
         /// returned true has no meaning beyond that.
         /// </summary>
-        void Cancelable(ICancellationPending cancel, Action action)
+        void Cancelable(ICancellationPending cancel, System.Action action)
         {
             Cancelable<bool>(
                 cancel,
@@ -216,7 +210,7 @@ namespace Ralvero.Valvario.KMC
         /// Runs func on a background task and polls it so the caller can abandon the wait when the
         /// user cancels; the task itself is not stopped and keeps running to its end.
         /// </summary>
-        TResult Cancelable<TResult>(ICancellationPending cancel, Func<TResult> func)
+        TResult Cancelable<TResult>(ICancellationPending cancel, System.Func<TResult> func)
         {
             Task<TResult> task = Skin.Async(
                 () =>
@@ -251,7 +245,7 @@ namespace Ralvero.Valvario.KMC
         /// Shows the cancelable progress dialog with msg and runs action under it; the dialog's
         /// args serve as the cancellation flag polled by Cancelable.
         /// </summary>
-        public void CancelableProgress(string msg, Action action)
+        public void CancelableProgress(string msg, System.Action action)
         {
             Skin.CancelableProgress(
                 msg,
@@ -263,7 +257,7 @@ namespace Ralvero.Valvario.KMC
         /// <summary>
         /// Same as the action overload but hands the function's result back to the caller.
         /// </summary>
-        public TResult CancelableProgress<TResult>(string msg, Func<TResult> func)
+        public TResult CancelableProgress<TResult>(string msg, System.Func<TResult> func)
         {
             return Skin.CancelableProgress(
                 msg,

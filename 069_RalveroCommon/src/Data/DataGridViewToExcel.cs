@@ -392,7 +392,6 @@ namespace Ralvero.Common.Data
         {
             // Both checks run, but a cell matches at most one of the two types. Other cell types
             // get no bar.
-#if TEECHART // the chart cells come with «TeeChart stand-in and TChartEx», which defines TEECHART
             if (cell is DataGridViewVBarChartCell vc)
             {
                 CreateDataBar(sheet, address, vc.YAxisMin, vc.YAxisMax,vc.ChartColor);
@@ -402,7 +401,6 @@ namespace Ralvero.Common.Data
             {
                 CreateDataBar(sheet, address, hc.XAxisMin, hc.XAxisMax, hc.ChartColor);
             }
-#endif
         }
 
         private bool IsCellWrap(DataGridViewEx dgv, int row, int col)

@@ -117,8 +117,9 @@ namespace Ralvero.Common.Data
         public static void Add(string category, string msg, bool err = false) =>
             Add(CreateMessage(category, msg, ref err), err);
 
-        public static void Add(MethodBase method, string msg, bool err = false) =>
-            Add(CreateMessage(method, msg), err);
+        /// <summary>"[Type.Method] msg args"</summary>
+        public static void Add(MethodBase method, string msg = "", bool err = false, string args = "") =>
+            Add(CreateMessage(method, (msg + " " + args).Trim()), err);
 
         public static void Add(MethodInfoLite method, string msg, bool err = false) =>
             Add(CreateMessage(method, msg), err);

@@ -34,6 +34,12 @@ namespace Ralvero.Common.Data
         public static Match Match(this string str, string pattern) => Regex.Match(str ?? "", pattern);
         public static bool IsMatch(this string str, string pattern) => Regex.IsMatch(str ?? "", pattern);
         public static string ReplaceByRegex(this string str, string pattern, string replacement) => Regex.Replace(str ?? "", pattern, replacement);
+        public static bool IsMatch(this string str, string pattern, RegexOptions options) => Regex.IsMatch(str ?? "", pattern, options);
+        public static string ReplaceByRegex(this string str, string pattern, string replacement, RegexOptions options) => Regex.Replace(str ?? "", pattern, replacement, options);
+        /// <summary>The text, or the other one when it is null or empty</summary>
+        public static string ToNotEmpty(this string str, string other) => string.IsNullOrEmpty(str) ? other : str;
+        /// <summary>Runs the action under the lock named by the text (Skin.LockByStr)</summary>
+        public static void LockByStr(this string str, Action act) => Skin.LockByStr(str, act);
         /// <summary>Every line break (CRLF, CR or LF) replaced by the text given</summary>
         public static string ReplaceCRLF(this string str, string replacement) => (str ?? "").Replace("\r\n", "\n").Replace("\r", "\n").Replace("\n", replacement);
         public static bool EqualsIgnoreCase(this string str, string other) => string.Equals(str, other, StringComparison.OrdinalIgnoreCase);
@@ -130,6 +136,8 @@ namespace Ralvero.Common.Data
         public static double ToDbl(this int value) => value;
         public static float ToFloat(this int value) => value;
         public static void Sleep(this int msec) => Thread.Sleep(msec);
+        /// <summary>The value in millions (1.Mega() is 1,000,000, as UnitConverter.FromMega)</summary>
+        public static int Mega(this int value) => value * 1000000;
     }
 
     /// <summary>Extensions of double and float</summary>
@@ -220,7 +228,7 @@ namespace Ralvero.Common.Data
     }
 
     /// <summary>Extensions of TimeSpan</summary>
-    public static class TimeSpanMixIn
+    public static partial class TimeSpanMixIn
     {
         public static TimeSpan Abs(this TimeSpan t) => t.Duration();
         public static TimeSpan Divide(this TimeSpan t, double divisor) => TimeSpan.FromTicks((long)(t.Ticks / divisor));
@@ -233,6 +241,9 @@ namespace Ralvero.Common.Data
         /// <summary>The time this long after now</summary>
         public static DateTime Later(this TimeSpan t) => DateTime.Now + t;
         public static string ToHHMMSSFFF(this TimeSpan t) => $"{(int)t.TotalHours:00}:{t.Minutes:00}:{t.Seconds:00}.{t.Milliseconds:000}";
+        /// <summary>Runs the function and waits for it at most this long (Skin.Wait: a timeout throws)</summary>
+        public static T Wait<T>(this TimeSpan t, Func<T> func) => Skin.Wait(t, func);
+        public static void Wait(this TimeSpan t, Action action) => Skin.Wait(t, action);
     }
 
     /// <summary>Extensions of any object</summary>
@@ -261,10 +272,13 @@ namespace Ralvero.Common.Data
         public static bool IsDefault<T>(this T value) => EqualityComparer<T>.Default.Equals(value, default(T));
         /// <summary>Starts a switch expression on the value (see <see cref="Switcher{T}"/>)</summary>
         public static Switcher<T> Switch<T>(this T value) => new Switcher<T>(value);
+        /// <summary>Runs the action inside a Skin.Log of the object's type and the calling member, with args after the name</summary>
+        public static void Log(this object ob, SkinLogAction action, string args = "", [System.Runtime.CompilerServices.CallerMemberName] string name = "") =>
+            Skin.Log(ob.GetType().Name, (name + " " + args).Trim(), action);
     }
 
     /// <summary>Extensions of lists and sequences</summary>
-    public static class IListMixIn
+    public static partial class IListMixIn
     {
         public static bool IsNullOrEmpty(this IEnumerable items) => items == null || !items.GetEnumerator().MoveNext();
         public static int LastIndex<T>(this IList<T> list) => list.Count - 1;
@@ -280,6 +294,8 @@ namespace Ralvero.Common.Data
         }
         /// <summary>Replaces the list's items by count items made from their indexes</summary>
         public static void Initialize<T>(this IList<T> list, int count, Func<int, T> valueOf) => list.Initialize(Enumerable.Range(0, count).Select(valueOf));
+        public static void Initialize<T>(this IList<T> list, Func<int, T> valueOf, int count) => list.Initialize(count, valueOf);
+        public static void WaitAll<T>(this List<System.Threading.Tasks.Task<T>> tasks) => System.Threading.Tasks.Task.WaitAll(tasks.ToArray());
         public static List<string> RemoveNullOrWhiteSpace(this IEnumerable<string> items) => items.Where(x => !string.IsNullOrWhiteSpace(x)).ToList();
         public static T MaxOrDefault<T>(this IEnumerable<T> items, T defaultValue = default(T)) => items.Any() ? items.Max() : defaultValue;
         public static T MinOrDefault<T>(this IEnumerable<T> items, T defaultValue = default(T)) => items.Any() ? items.Min() : defaultValue;
@@ -468,6 +484,9 @@ namespace Ralvero.Common.Data
     /// <summary>Extensions of files</summary>
     public static class FileInfoMixIn
     {
+        public static void WriteAllBytes(this FileInfo file, byte[] bytes) => File.WriteAllBytes(file.FullName, bytes);
+        public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
+        public static string NameWithoutExtension(this FileInfo file) => Path.GetFileNameWithoutExtension(file.Name);
         /// <summary>The same folder, another name</summary>
         public static FileInfo ChangeName(this FileInfo file, string name) => new FileInfo(Path.Combine(file.DirectoryName ?? "", name));
         /// <summary>The file, or when it exists the first free "name (n).ext" beside it</summary>
@@ -594,6 +613,12 @@ namespace Ralvero.Common.Data
                 return Convert.ToBase64String(enc.TransformFinalBlock(bytes, 0, bytes.Length));
             }
         }
+
+        /// <summary>The library's own key: the real one is not in the tree (a placeholder, as IniOnMemoryEncryption's Key)</summary>
+        private const string OwnKey = "ENCRYPTION_KEY_PLACEHOLDER";
+
+        /// <summary>Encrypts with the library's own key</summary>
+        public static string Encrypto(string str) => Encrypto(str, OwnKey);
 
         public static string Decrypto(string str, string key)
         {

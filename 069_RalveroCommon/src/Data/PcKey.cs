@@ -13,8 +13,9 @@ namespace Ralvero.Common.Data
         public static string Create(string publicKey)
         {
             var systemDir = System.Environment.SystemDirectory;
-            var drive = systemDir.Substring(0, 1);
-            var volumeSerialNumber = new ManagementObject($"Win32_LogicalDisk.DeviceID=\"{drive}:\"").
+            var drive = systemDir.Left(1);
+            // Mono on Linux has no system drive and no WMI: the machine id stands for the volume serial there.
+            var volumeSerialNumber = drive == "" ? MachineId() : new ManagementObject($"Win32_LogicalDisk.DeviceID=\"{drive}:\"").
                 Properties["VolumeSerialNumber"].Value.ToString();
             var boardName = SystemInfo.BoardName;
             var key = volumeSerialNumber + " + " + boardName;
@@ -26,6 +27,9 @@ namespace Ralvero.Common.Data
             return key.EncodeToBytes().ToMd5Str();
         }
 
+
+        private static string MachineId() =>
+            System.IO.File.Exists("/etc/machine-id") ? System.IO.File.ReadAllText("/etc/machine-id").Trim() : System.Environment.MachineName;
 
         public static bool Verify(string pcKey) => Verify(pcKey, "");
         public static bool Verify(string pcKey, string publicKey)

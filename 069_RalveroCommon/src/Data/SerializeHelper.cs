@@ -60,6 +60,9 @@ namespace Ralvero.Common.Data
             return serializer.GetObject<T>(bytes);
         }
 
+        /// <summary>A deep copy of the object by a DataContractSerializer of its type (default(T) if the round trip fails)</summary>
+        public static T CloneByDataContractSerializer<T>(this T source) => new DataContractSerializer(typeof(T)).CloneObject(source);
+
         /// <summary>
         /// Overwrites the existing result instance by member name, so references other code holds
         /// to result stay valid.

@@ -122,7 +122,7 @@ namespace Ralvero.Common.Data
         }
 
         /// <summary>Adds a log line under the job's category</summary>
-        public void Log(string msg, bool err = false) =>
+        public void AddLog(string msg, bool err = false) =>
             Data.Log.Add(Category, $"{Msg} {msg} Time={Stopwatch.ElapsedMilliseconds}msec", err);
     }
 

@@ -8,9 +8,7 @@ using System.Runtime.InteropServices;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Err = Ralvero.Common.Data.Err;
-#if TEECHART
 using Steema.TeeChart;
-#endif
 
 
 namespace Ralvero.Common.UI
@@ -45,14 +43,12 @@ namespace Ralvero.Common.UI
       HandleInternalDelegate = OrElse(() => TypeMixIn.CreateGetPropertyDelegate<Func<Control, IntPtr>>(typeof(Control), "HandleInternal", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance), ctl => ctl.IsHandleCreated ? ctl.Handle : IntPtr.Zero);
       SetDoubleBufferedDelegate = TypeMixIn.CreateSetPropertyDelegate<Action<Control, bool>>(typeof(Control), "DoubleBuffered", BindingFlags.InvokeMethod | BindingFlags.NonPublic | BindingFlags.Instance);
 
-#if TEECHART
       try {
         GetTChartType();
         TChartSupport = true;
       } catch {
         TChartSupport = false;
       }
-#endif
     }
 
     /// <summary>
@@ -75,12 +71,10 @@ namespace Ralvero.Common.UI
       return obj => field?.GetValue(obj) is TValue value ? value : def;
     }
 
-#if TEECHART
     static Type GetTChartType()
     {
       return typeof(TChart);
     }
-#endif
 
     /// <summary>
     /// Strips trailing digits from the target's name, e.g. "txtValue12" becomes "txtValue", then
@@ -293,12 +287,10 @@ namespace Ralvero.Common.UI
 
     static void ChangeFontNameOfTChartEx(Control ctl)
     {
-#if TEECHART
       if (CanChangeTChartFontNameToForced) {
         var tchartEx = ctl as TChartEx;
         tchartEx?.SetAllFontName(ForcedFontName);
       }
-#endif
     }
 
     /// <summary>
@@ -387,10 +379,8 @@ namespace Ralvero.Common.UI
 
     static void ChangeFontSizeRateOfTChartEx(Control ctl)
     {
-#if TEECHART
       var tchartEx = ctl as TChartEx;
       tchartEx?.SetAllFontSizeRate(ForcedFontSizeRate);
-#endif
     }
 
     static void ChangeFontSizeRateOfComponents(Control ctl)
@@ -671,11 +661,7 @@ namespace Ralvero.Common.UI
       // Every descendant, including those inside UserControls, gets the setting; TChart and
       // LegendView are left as they are.
       foreach (var child in ctl.CreateControlList<Control>(false)) {
-#if TEECHART
         if (!(child is TChart) && !(child is LegendView)) {
-#else
-        {
-#endif
           child.SetDoubleBuffered(enabled);
         }
       }

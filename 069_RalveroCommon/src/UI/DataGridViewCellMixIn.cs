@@ -97,7 +97,6 @@ namespace Ralvero.Common.UI
             return cell as DataGridViewButtonExCell;
         }
 
-#if TEECHART // the chart cells come with «TeeChart stand-in and TChartEx», which defines TEECHART
         public static DataGridViewHBarChartCell AsHBarChart(this DataGridViewCell cell)
         {
             return cell as DataGridViewHBarChartCell;
@@ -118,7 +117,6 @@ namespace Ralvero.Common.UI
             return cell as DataGridViewLineChartCell;
         }
 
-#endif
         /// <summary>
         /// cell을 시작점으로 하여 colSpan * rowSpan 크기만큼의 합병 영역을 설정합니다.
         /// </summary>

@@ -19,6 +19,10 @@ namespace Ralvero.Common.UI
         private Point _mouseOverCell = new Point(-1, -1);
         private Color _borderColor = SystemColors.ControlDarkDark;
         private bool _useEditMenu = true;
+        private TChartEx _chart;
+
+        /// <summary>The chart the chart cells draw their series with, one for the whole grid</summary>
+        internal TChartEx Chart => _chart ?? (_chart = new TChartEx());
 
         public DataGridViewEx()
         {
@@ -28,6 +32,13 @@ namespace Ralvero.Common.UI
 
         /// <summary>The cell of the column in the row</summary>
         public DataGridViewCell this[DataGridViewColumn column, int rowIndex] => this[column.Index, rowIndex];
+
+        /// <summary>The cell an event names</summary>
+        public DataGridViewCell this[DataGridViewCellEventArgs e] => this[e.ColumnIndex, e.RowIndex];
+        public DataGridViewCell this[DataGridViewCellMouseEventArgs e] => this[e.ColumnIndex, e.RowIndex];
+
+        /// <summary>Every cell, row by row</summary>
+        public IEnumerator<DataGridViewCell> GetEnumerator() => Rows.Cast<DataGridViewRow>().SelectMany(r => r.Cells.Cast<DataGridViewCell>()).GetEnumerator();
 
         /// <summary>Whether the grid is being designed (its cells host no controls then)</summary>
         public new bool DesignMode => base.DesignMode;

@@ -1,8 +1,6 @@
 namespace Ralvero.Common.UI
 {
     using Ralvero.Common.Data;
-    using Ralvero.Common.Helpers;
-    using Program;
     using System.Windows.Forms;
     using Steema.TeeChart;
 

@@ -7,7 +7,6 @@ using Steema.TeeChart;
 using Steema.TeeChart.Styles;
 using Steema.TeeChart.Tools;
 using Ralvero.Common.Data;
-using Ralvero.Common.UI.ValueListMixIn;
 using Utils = Ralvero.Common.Utils;
 
 namespace Ralvero.Common.UI {

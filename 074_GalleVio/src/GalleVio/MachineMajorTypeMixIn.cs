@@ -29,5 +29,11 @@ namespace GalleVio
         /// <summary>Machine tools: the machining center and the plain machine.</summary>
         public static bool IsMc(this MachineMajorType type) =>
             type == MachineMajorType.MachiningCenter || type == MachineMajorType.Machine;
+
+        /// <summary>No unconnected-machine kind is registered among the kinds (LoggerLess is the no-logger kind).</summary>
+        public static bool IsUnconnect(this MachineMajorType type) => false;
+
+        /// <summary>No remote kind is registered among the kinds.</summary>
+        public static bool IsRemote(this MachineMajorType type) => false;
     }
 }

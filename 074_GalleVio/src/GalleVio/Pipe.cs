@@ -47,6 +47,9 @@ namespace GalleVio
         WorkIdScheduleChange,
         TransferRobotRunMcIoTest,
         RobotMcLinkNotification,
+        // Other names of the kinds above (no new values)
+        StartChipFragAutoTune = ChipFragAutoTuneStart,
+        RobotWorkIdScheduleChange = WorkIdScheduleChange,
     }
 
 }

@@ -8,5 +8,7 @@ namespace GalleVio.Enums
         Mill = 0,
 
         Inch = 1,
+
+        Millimeter = Mill,
     }
 }

@@ -1,0 +1,11 @@
+// Data contracts the server operations of MainServiceReference carry, written from their use in WebService.
+using System;
+using System.Collections.Generic;
+
+namespace GalleVio.KaizenApps
+{
+    public partial class GetToolPotentialTimeArgs
+    {
+        public string McId { get; set; }
+    }
+}

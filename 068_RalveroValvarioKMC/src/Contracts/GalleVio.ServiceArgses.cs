@@ -1,0 +1,789 @@
+// Data contracts the server operations of MainServiceReference carry, written from their use in WebService.
+using System;
+using System.Collections.Generic;
+
+namespace GalleVio.ServiceArgses
+{
+    public partial class AbortChipFragAutoTuneArgs
+    {
+    }
+    public partial class AbortChipFragAutoTuneResult
+    {
+    }
+    public partial class AddChatMessageArgs
+    {
+    }
+    public partial class AddHumanDetectVideoArgs
+    {
+    }
+    public partial class AddMcAccidentDocumentArgs
+    {
+    }
+    public partial class AddMcDocumentArgs
+    {
+        public byte[] Bytes { get; set; }
+        public string CreaterName { get; set; }
+        public string McId { get; set; }
+        public string Title { get; set; }
+        public GalleVio.McDocuments.McDocumentType Type { get; set; }
+    }
+    public partial class AddMcInspectionReportArgs
+    {
+    }
+    public partial class AddMcMaintenanceDocumentArgs
+    {
+    }
+    public partial class AddObjectAiLearnImagesArgs
+    {
+    }
+    public partial class AddObjectAiLearnProjectArgs
+    {
+    }
+    public partial class AddToolConsultingFileArgs
+    {
+    }
+    public partial class AggProcessStopArgs
+    {
+    }
+    public partial class AppRestartSearchCondition
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class BeginEditingProductionPlanResult
+    {
+    }
+    public partial class CheckExpendablePartsInfoEditedDateArgs
+    {
+    }
+    public partial class CheckExpendablePartsInfoEditedDateResult
+    {
+    }
+    public partial class CheckMailGroupEditRequestSrcStatusResult
+    {
+    }
+    public partial class CraneInspectionSearchCondition
+    {
+        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
+    }
+    public partial class DataShareReqInfoArgs
+    {
+    }
+    public partial class DeleteAbnormalChipFragArgs
+    {
+    }
+    public partial class DeleteChipDetectionConfigArgs
+    {
+    }
+    public partial class DeleteCycleTimeAnalysisDataArgs
+    {
+    }
+    public partial class DeleteExpendablePartsInfoArgs
+    {
+    }
+    public partial class DeleteExpendablePartsInfoResult
+    {
+    }
+    public partial class DeleteHighSpeedSamplingSettingArgs
+    {
+    }
+    public partial class DeleteImageAiAlarmConfigArgs
+    {
+    }
+    public partial class DeleteMcAccident2StaffListArgs
+    {
+    }
+    public partial class DeleteMcAccidentDocumentArgs
+    {
+    }
+    public partial class DeleteMcIndicatorInfoArgs
+    {
+    }
+    public partial class DeleteMcIndicatorInfoResult
+    {
+    }
+    public partial class DeleteObjectAiLearnImagesArgs
+    {
+    }
+    public partial class DeleteObjectAiLearnProjectArgs
+    {
+    }
+    public partial class DeleteSensingToolSettingArgs
+    {
+    }
+    public partial class DeleteToolConfigChangeInfoArgs
+    {
+    }
+    public partial class DeleteToolWearConfigArgs
+    {
+    }
+    public partial class DeleteTransferLinkInfoArgs
+    {
+    }
+    public partial class DetailDataAcceptArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class EdgeDeviceDeleteArgs
+    {
+    }
+    public partial class EdgeDeviceMngBeginEditArgs
+    {
+    }
+    public partial class GetAiComputeNameArgs
+    {
+        public string McId { get; set; }
+        public GalleVio.Ai.SrcDataType SrcDataType { get; set; }
+    }
+    public partial class GetAiStatesArgs
+    {
+    }
+    public partial class GetAiStatesResult
+    {
+    }
+    public partial class GetAllWorkTimesArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class GetAutomaticProductionDataArgs
+    {
+        public string TargetMcId { get; set; }
+    }
+    public partial class GetChatAttachmentArgs
+    {
+    }
+    public partial class GetChatMessagesResult
+    {
+    }
+    public partial class GetChipDetectionConfigArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class GetConsumableArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class GetConsumableResetImageArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class GetConsumableResetImageResult
+    {
+    }
+    public partial class GetConsumableResult
+    {
+    }
+    public partial class GetCutResultTrendInfosArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class GetEdgeDeviceFirstImagesArgs
+    {
+    }
+    public partial class GetEdgeDeviceFirstImagesResult
+    {
+    }
+    public partial class GetEdgeDeviceImagesArgs
+    {
+    }
+    public partial class GetEdgeDeviceImagesResult
+    {
+    }
+    public partial class GetEditAppMenusArgs
+    {
+    }
+    public partial class GetExpendablePartsSpecPdfFileArgs
+    {
+    }
+    public partial class GetHighSamplingTrendsArgsItem
+    {
+        public string McId { get; set; } = "";
+    }
+    public partial class GetHighSamplingTrendsArgs
+    {
+        public System.Collections.Generic.List<GalleVio.ServiceArgses.GetHighSamplingTrendsArgsItem> Items { get; set; }
+    }
+    public partial class GetHumanDetectVideoArgs
+    {
+        public string HumanDetectMcId { get; set; }
+    }
+    public partial class GetHumanDetectVideoResult
+    {
+    }
+    public partial class GetIImageJudgeConfigsArgs
+    {
+    }
+    public partial class GetIImageJudgeConfigsResult
+    {
+    }
+    public partial class GetImageAiAlarmConfigArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class GetImageAiAlarmModelsArgs
+    {
+    }
+    public partial class GetImageAiAlarmModelsResult
+    {
+    }
+    public partial class GetImageAiAlarmResultItemDataArgs
+    {
+        public string ConfigId { get; set; }
+    }
+    public partial class GetImageAiAlarmResultsArgs
+    {
+        public System.Collections.Generic.List<string> ConfigIds { get; set; }
+    }
+    public partial class GetImageJudgeFilesArgs
+    {
+    }
+    public partial class GetImageJudgeFilesResult
+    {
+    }
+    public partial class GetInferenceInfoArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class GetInferenceInfoResult
+    {
+    }
+    public partial class GetMcAccident2DocumentArgs
+    {
+    }
+    public partial class GetMcAccidentDocumentArgs
+    {
+    }
+    public partial class GetMcAccidentDocumentResult
+    {
+    }
+    public partial class GetMcForMaintenanceArgs
+    {
+    }
+    public partial class GetObjectAiLearnImageConfigsArgs
+    {
+    }
+    public partial class GetObjectAiLearnProjectsArgs
+    {
+    }
+    public partial class GetObjectAiLearnResultsArgs
+    {
+    }
+    public partial class GetOperationManualInfoArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class GetPhotoFileArgs
+    {
+    }
+    public partial class GetPhotoFileResult
+    {
+    }
+    public partial class GetProcessEndCountArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class GetProcessEndCountResult
+    {
+    }
+    public partial class GetProcessToolInfoArgs
+    {
+    }
+    public partial class GetProducedQuantityArgs
+    {
+        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
+    }
+    public partial class GetProgramEvaluationFeatureConfigArgs
+    {
+        public string McId { get; set; }
+        public GalleVio.PipeProcessInfo ProcessInfo { get; set; }
+    }
+    public partial class GetProgramEvaluationFeatureConfigsArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class GetReasonTimeArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class GetSensorImagesArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class GetSensorImagesResult
+    {
+    }
+    public partial class GetSoftUpdateInfoArgs
+    {
+        public System.Collections.Generic.List<EvlaTix.KMLib.SoftType> Types { get; set; }
+    }
+    public partial class GetSoftUpdateInfoResult
+    {
+    }
+    public partial class GetSoftUpdateNeedArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class GetSoftUpdateNeedResult
+    {
+    }
+    public partial class GetStandardCCUpdateInfoArgs
+    {
+    }
+    public partial class GetSubProcessTimesArgs
+    {
+    }
+    public partial class GetToolConsultingFileArgs
+    {
+        public string FileId { get; set; }
+        public string McId { get; set; }
+    }
+    public partial class GetToolConsultingMakersResult
+    {
+    }
+    public partial class GetToolWearConfigArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class GetTransferRobotMcIoTestResultArgs
+    {
+    }
+    public partial class GetTransferRobotScheduleInfosArgs
+    {
+        public string TransferRobotId { get; set; }
+    }
+    public partial class GetWelderAbnormalPreDetConfigsArgs
+    {
+    }
+    public partial class InferImageAiAlarmArgs
+    {
+        public string ConfigId { get; set; }
+        public byte[] ImageBytes { get; set; }
+    }
+    public partial class InferImageAiAlarmResult
+    {
+    }
+    public partial class LoginErrorSearchCondition
+    {
+    }
+    public partial class McAdditionalFile
+    {
+        public string Name { get; set; }
+        public byte[] Values { get; set; }
+    }
+    public partial class McInitialDateSettingArgs
+    {
+        public System.Collections.Generic.List<string> McIdList { get; set; }
+    }
+    public partial class McMaintenanceItemSearchResult
+    {
+    }
+    public partial class NotifyAppRestartArgs
+    {
+        public string McId { get; set; }
+        public GalleVio.ServiceArgses.AppRestartReason Reason { get; set; }
+        public string RestartAppName { get; set; }
+        public string RestartAppVersion { get; set; }
+        public System.DateTimeOffset RestartDate { get; set; }
+    }
+    public partial class NotifyCompletedOperationFileSentArgs
+    {
+    }
+    public partial class NotifyRemoteCameraCaptureArgs
+    {
+        public int CameraIndex { get; set; }
+        public GalleVio.AzureDb.Photo Photo { get; set; }
+        public string RemoteMcId { get; set; }
+        public string Timing { get; set; }
+    }
+    public partial class NotifyRemoteCameraCompleteArgs
+    {
+    }
+    public partial class NotifyTamperingDetectedArgs
+    {
+    }
+    public partial class ObjectAiLearnResult
+    {
+    }
+    public partial class PotentialAggregateSearchArgs
+    {
+    }
+    public partial class PotentialMonthAggArgs
+    {
+    }
+    public partial class PreResetConsumableArgs
+    {
+    }
+    public partial class ProductionScheduleCsvArgs
+    {
+    }
+    public partial class ReadKelgenSdmFilesArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class ReadMcAdditionalFilesArgs
+    {
+        public System.Collections.Generic.List<GalleVio.FileInfoForReadMcAdditionalFiles> FileInfos { get; set; }
+        public string McId { get; set; }
+    }
+    public partial class ReadObjectAiLearnImageFileResult
+    {
+    }
+    public partial class ReadObjectAiLearnImageFilesArgs
+    {
+    }
+    public partial class ReadObjectAiLearnModelFileArgs
+    {
+    }
+    public partial class ReadObjectAiLearnModelFileResult
+    {
+    }
+    public partial class ReadServoViewerFilesArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class ReCalcDayAggregateArgs
+    {
+    }
+    public partial class ReCalcWeekMonthAggregateArgs
+    {
+    }
+    public partial class RemoveToolConsultingFileArgs
+    {
+    }
+    public partial class ReplicationDbConnectionTestArgs
+    {
+    }
+    public partial class ReplicationDbMngFuncArgs
+    {
+    }
+    public partial class RequestKomMicsOptionArgs
+    {
+        public GalleVio.MachineInfoLite McInfo { get; set; }
+        public Ralvero.Common.Data.ConfigBase RequestInfo { get; set; }
+    }
+    public partial class ResetConsumableArgs
+    {
+        public string McId { get; set; }
+        public GalleVio.ConsumableResetLog ResetLog { get; set; }
+    }
+    public partial class ResetProcessModelFixedTimeArgs
+    {
+    }
+    public partial class RetryChipFragAutoTuneArgs
+    {
+    }
+    public partial class RetryChipFragAutoTuneResult
+    {
+    }
+    public partial class RunTransferRobotMcIoTestArgs
+    {
+    }
+    public partial class Search2BPotentialArgs
+    {
+    }
+    public partial class SearchAbnormalChipFragArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class SearchAggProcessStopArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class SearchChipFragAutoTuneProgressInfoArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class SearchCycleTimeHistoryArgs
+    {
+    }
+    public partial class SearchDeviceInstallAppListArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class SearchDwhMcPrgChangeArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class SearchDwhMcPrgChangeResult
+    {
+    }
+    public partial class SearchHighSpeedSamplingSettingArgs
+    {
+    }
+    public partial class SearchKaizenAlarmInfoArgs
+    {
+    }
+    public partial class SearchLoggerStandardCCArgs
+    {
+    }
+    public partial class SearchMachineryScheduleArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class SearchMcAccident2InfoArgs
+    {
+    }
+    public partial class SearchMcAccidentDocumentInfoArgs
+    {
+    }
+    public partial class SearchMcProcessModelInfoArgs
+    {
+    }
+    public partial class SearchMcToolWearRateArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class SearchPathWork3dInfoArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class SearchSensingToolSettingArgs
+    {
+    }
+    public partial class SearchShareOperationInfosArgs
+    {
+    }
+    public partial class SearchShareOperationInfosResult
+    {
+    }
+    public partial class SearchToolConfigChangeInfoArgs
+    {
+        public string TargetMcId { get; set; }
+    }
+    public partial class SearchTransferLinkInfoArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class SearchTransferStateArgs
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class SearchWelderAbnormalDetDataArgs
+    {
+        public string McId { get; set; }
+    }
+    public partial class SendDetailDataFromLoggerArgs
+    {
+    }
+    public partial class SendMailArgs
+    {
+    }
+    public partial class SendToolChangeConfigArgs
+    {
+    }
+    public partial class SendToOtherMachineryMailArgs
+    {
+        public SendToOtherMachineryMailArgs()
+        {
+        }
+        public SendToOtherMachineryMailArgs(string mcId, System.DateTimeOffset date, string pcName, bool isMachineDisposal, bool isMailDisable)
+        {
+        }
+    }
+    public partial class SendTransferRobotActionArgs
+    {
+    }
+    public partial class SetConsumableArgs
+    {
+        public GalleVio.Consumables Consumables { get; set; }
+        public string McId { get; set; }
+    }
+    public partial class SetDeviceDisposalArgs
+    {
+    }
+    public partial class SetEdgeDeviceImageArgs
+    {
+    }
+    public partial class SetEdgeDeviceLocationArgs
+    {
+    }
+    public partial class SetMacroValueArgs
+    {
+    }
+    public partial class SetPhotoFileArgs
+    {
+    }
+    public partial class SetSensorImageArgs
+    {
+    }
+    public partial class SetSensorLocationArgs
+    {
+    }
+    public partial class SetTransferRobotAlarmInfoArgs
+    {
+    }
+    public partial class SetTransferRobotMcIoTestResultArgs
+    {
+    }
+    public partial class StartChipFragAutoTuneArgs
+    {
+        public GalleVio.ChipFragAutoTuneProgressInfo Info { get; set; }
+    }
+    public partial class StartChipFragAutoTuneResult
+    {
+    }
+    public partial class StartImageAiLearningArgs
+    {
+        public string Id { get; set; }
+    }
+    public partial class StartPerformanceCheckArgs
+    {
+    }
+    public partial class StartPerformanceCheckResult
+    {
+    }
+    public partial class StoreOrRetrieveExpendablePartsArgs
+    {
+    }
+    public partial class StoreOrRetrieveExpendablePartsResult
+    {
+    }
+    public partial class ToolShareSearchArgs
+    {
+        public System.Collections.Generic.List<string> McIdList { get; set; }
+    }
+    public partial class ToolsUnitedApiTestArgs
+    {
+    }
+    public partial class UnusualPcOffSearchCondition
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class UpdateAbnormalChipFragArgs
+    {
+    }
+    public partial class UpdateChipDetectionConfigArgs
+    {
+    }
+    public partial class UpdateDeviceInstallAppListArgs
+    {
+    }
+    public partial class UpdateDwhCycleTimeHistoryArgs
+    {
+    }
+    public partial class UpdateEnOceanSensorArgs
+    {
+    }
+    public partial class UpdateExpendablePartsInfoArgs
+    {
+        public bool HasSpecFileBinary { get; set; }
+        public GalleVio.SqlServerModel.McMaintenanceItem Info { get; set; }
+        public bool IsNewInfo { get; set; }
+    }
+    public partial class UpdateExpendablePartsInfoResult
+    {
+    }
+    public partial class UpdateHighSamplingSettingArgs
+    {
+    }
+    public partial class UpdateHobExpressionInfosArgs
+    {
+    }
+    public partial class UpdateHobExpressionInfosResult
+    {
+    }
+    public partial class UpdateImageAiAlarmConfigArgs
+    {
+    }
+    public partial class UpdateMachineryScheduleArgs
+    {
+    }
+    public partial class UpdateMcAccident2InfoArgs
+    {
+        public GalleVio.SqlServerModel.McAccident2Info Accident { get; set; }
+        public bool ForceOverwrite { get; set; }
+    }
+    public partial class UpdateMcAccident2InfoResult
+    {
+    }
+    public partial class UpdateMcAccident2StaffListArgs
+    {
+    }
+    public partial class UpdateMcAccidentArgs
+    {
+    }
+    public partial class UpdateMcAccidentResult
+    {
+    }
+    public partial class UpdateMcCutPathConfigArgs
+    {
+    }
+    public partial class UpdateMcIndicatorDataArgs
+    {
+    }
+    public partial class UpdateMcIndicatorInfoArgs
+    {
+    }
+    public partial class UpdateMcIndicatorInfoResult
+    {
+    }
+    public partial class UpdateMcToolWearRateArgs
+    {
+    }
+    public partial class UpdateObjectAiLearnImageConfigsArgs
+    {
+    }
+    public partial class UpdateObjectAiLearnProjectArgs
+    {
+    }
+    public partial class UpdatePartsNumInfoArgs
+    {
+    }
+    public partial class UpdatePrgChangeArgs
+    {
+    }
+    public partial class UpdateProgramEvaluationFeatureConfigArgs
+    {
+        public string McId { get; set; }
+        public GalleVio.PipeProcessInfo ProcessInfo { get; set; }
+    }
+    public partial class UpdateRoughCutTargetInfosArgs
+    {
+    }
+    public partial class UpdateRoughCutTargetInfosResult
+    {
+    }
+    public partial class UpdateSensingToolSettingArgs
+    {
+    }
+    public partial class UpdateSpecificCutForceKcInfosArgs
+    {
+    }
+    public partial class UpdateSpecificCutForceKcInfosResult
+    {
+    }
+    public partial class UpdateTargetCutterTempInfosArgs
+    {
+    }
+    public partial class UpdateTargetCutterTempInfosResult
+    {
+    }
+    public partial class UpdateToolConsultingInfoArgs
+    {
+        public GalleVio.ToolConsultingInfo Info { get; set; }
+    }
+    public partial class UpdateToolConsultingInfoResult
+    {
+    }
+    public partial class UpdateToolWearConfigArgs
+    {
+    }
+    public partial class UpdateTransferLinkInfoArgs
+    {
+    }
+    public partial class UpdateTransferStateArgs
+    {
+    }
+    public partial class UpdateVibrationAnalysisDataArgs
+    {
+    }
+    public partial class ViewerUsageHistorySearchCondition
+    {
+    }
+    public partial class WebApiHistorySearchCondition
+    {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+    }
+    public partial class WriteChipFragAutoTuneProgressInfoArgs
+    {
+    }
+}

@@ -1,0 +1,14 @@
+// Data contracts the server operations of MainServiceReference carry, written from their use in WebService.
+using System;
+using System.Collections.Generic;
+
+namespace GalleVio.SqlServerModel
+{
+    public partial class McAccident2Info
+    {
+        public string Id { get; set; } = "";
+    }
+    public partial class McMaintenanceItem
+    {
+    }
+}

@@ -1,0 +1,110 @@
+// Stand-in data of the factory data server: users, approved PCs, machines and process records read from the plain
+// files of a data folder at start; records the client writes are appended to process_records.csv.
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.IO;
+using System.Linq;
+using GalleVio;
+using GalleVio.AzureDb;
+using GalleVio.Enums;
+
+namespace KmcServer
+{
+    public class User
+    {
+        public string Id;
+        public string Password;
+        public string Company;
+        public string Country;
+        public LengthUnitType LengthUnit;
+        public bool IsMaster;
+    }
+
+    public class DataStore
+    {
+        public DataStore(string dir)
+        {
+            Dir = dir;
+            Users = Rows("users.csv").Select(r => new User
+            {
+                Id = r[0],
+                Password = r[1],
+                Company = r[2],
+                Country = r[3],
+                LengthUnit = (LengthUnitType)Enum.Parse(typeof(LengthUnitType), r[4], true),
+                IsMaster = bool.Parse(r[5]),
+            }).ToList();
+            Pcs = Rows("pcs.csv").ToDictionary(r => r[0], r => r[2]);
+            Machines = Rows("machines.csv").Select(r => new MachineInfoKey
+            {
+                McId = r[0],
+                Name = r[1],
+                Country = r[2],
+                Company = r[3],
+                Factory = r[4],
+                Building = r[5],
+                LineName = r[6],
+                MajorType = (MachineMajorType)Enum.Parse(typeof(MachineMajorType), r[7], true),
+                McType = r[8],
+                IsDisable = bool.Parse(r[9]),
+            }).ToList();
+            Records = Rows("process_records.csv").Select(ParseRecord).ToList();
+            Settings = File.ReadAllLines(Path.Combine(dir, "settings.ini"))
+                .Where(x => x.Contains("=") && !x.TrimStart().StartsWith(";"))
+                .ToDictionary(x => x.Substring(0, x.IndexOf('=')).Trim(), x => x.Substring(x.IndexOf('=') + 1).Trim());
+        }
+
+        public string Dir { get; }
+        public List<User> Users { get; }
+        /// <summary>Approved PC key → the user its anonymous login runs as.</summary>
+        public Dictionary<string, string> Pcs { get; }
+        public List<MachineInfoKey> Machines { get; }
+        public List<ProcessRecord> Records { get; }
+        public Dictionary<string, string> Settings { get; }
+
+        public string Setting(string key) => Settings.TryGetValue(key, out var v) ? v : "";
+        public List<string> SettingList(string key) => Setting(key).Split(',').Select(x => x.Trim()).Where(x => x.Length > 0).ToList();
+
+        public void AddRecords(IEnumerable<ProcessRecord> records)
+        {
+            lock (Records)
+            {
+                foreach (var x in records)
+                {
+                    Records.Add(x);
+                    File.AppendAllText(Path.Combine(Dir, "process_records.csv"), string.Join(",", new[]
+                    {
+                        x.McId, x.StartDate.ToString("s"), x.EndDate.ToString("s"), x.ProcessName, x.DataName,
+                        x.DataValue.ToString(CultureInfo.InvariantCulture), x.WorkId, x.WorkPartsNo, x.WorkPartsName, x.MainPrgNo,
+                    }) + Environment.NewLine);
+                }
+            }
+        }
+
+        static ProcessRecord ParseRecord(string[] r) => new ProcessRecord
+        {
+            McId = r[0],
+            StartDate = DateTime.Parse(r[1], CultureInfo.InvariantCulture),
+            EndDate = DateTime.Parse(r[2], CultureInfo.InvariantCulture),
+            ProcessName = r[3],
+            DataName = r[4],
+            DataValue = double.Parse(r[5], CultureInfo.InvariantCulture),
+            WorkId = r[6],
+            WorkPartsNo = r[7],
+            WorkPartsName = r[8],
+            MainPrgNo = r[9],
+        };
+
+        IEnumerable<string[]> Rows(string file)
+        {
+            var path = Path.Combine(Dir, file);
+            if (!File.Exists(path))
+                return Enumerable.Empty<string[]>();
+            return File.ReadAllLines(path)
+                .Where(x => x.Trim().Length > 0 && !x.TrimStart().StartsWith("#"))
+                .Select(x => x.Split(',').Select(c => c.Trim()).ToArray())
+                .ToList();
+        }
+    }
+}
