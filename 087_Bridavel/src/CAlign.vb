@@ -366,7 +366,7 @@ Friend Class CAlign
 
         With frmAlign2.Instance
 
-            If .Item(0) = False Then
+            If .bSetMatrix(0) = False Then
                 frmMsgBox.Instance.Disp(My.Resources.str9406, MsgBoxStyle.Critical, "")
                 Exit Function
             End If
@@ -406,7 +406,7 @@ Friend Class CAlign
 
         With frmAlign2.Instance
 
-            If .Item(0) = False Or .Item(1) = False Then
+            If .bSetMatrix(0) = False Or .bSetMatrix(1) = False Then
                 frmMsgBox.Instance.Disp(My.Resources.str9406, MsgBoxStyle.Critical, "")
                 Exit Function
             End If
@@ -508,7 +508,7 @@ Friend Class CAlign
         Dim Ans As Short
 
         With frmAlign2.Instance
-            If .Item(0) = False Or .Item(1) = False Or .Item(2) = False Then
+            If .bSetMatrix(0) = False Or .bSetMatrix(1) = False Or .bSetMatrix(2) = False Then
                 frmMsgBox.Instance.Disp(My.Resources.str9406, MsgBoxStyle.Critical, "")
                 Exit Function
             End If
@@ -657,7 +657,7 @@ Friend Class CAlign
 
         With frmAlign2.Instance
 
-            If .Item(0) = False Or .Item(1) = False Or .Item(2) = False Then
+            If .bSetMatrix(0) = False Or .bSetMatrix(1) = False Or .bSetMatrix(2) = False Then
                 frmMsgBox.Instance.Disp(My.Resources.str9406, MsgBoxStyle.Critical, "")
                 Exit Function
             End If

@@ -1728,9 +1728,10 @@ ERR_PROC:
         ' Uploads every .jbi file in sFolder, first deleting any job of the same name on the
         ' controller. The first communication failure shows a message and returns False, and jobs
         ' already sent stay on the controller. The log form is enabled again on every exit.
-        Dim objFSO As Scripting.FileSystemObject
-        Dim objFiles As Scripting.Files
-        Dim objFile As Scripting.File
+        ' The folder is listed with System.IO in place of the Scripting.FileSystemObject COM
+        ' object, which only Windows has.
+        Dim objFiles As String()
+        Dim objFile As String
         Dim sFullPath As String
         Dim sExt As String
         Dim sFileName As String
@@ -1749,20 +1750,19 @@ ERR_PROC:
         End If
 
         '   フォルダーのファイルリストを取り出し
-        objFSO = New Scripting.FileSystemObject
-        If Not objFSO.FolderExists(sFolder) Then GoTo EXIT_PROC
-        objFiles = objFSO.GetFolder(sFolder).Files
+        If Not System.IO.Directory.Exists(sFolder) Then GoTo EXIT_PROC
+        objFiles = System.IO.Directory.GetFiles(sFolder)
 
         '   フォルダにあるファイルがコントローラ側にある？
         For Each objFile In objFiles
             'ジョブか確認
-            sExt = objFSO.GetExtensionName(objFile.Path)
+            sExt = System.IO.Path.GetExtension(objFile).TrimStart("."c)
             ' vbTextCompare means "JBI" matches as well.
             If StrComp(sExt, "jbi", vbTextCompare) = 0 Then
 
                 'コントローラ上に既にあったら消す
-                sFileName = objFSO.GetBaseName(objFile.Path)
-                sExt = objFSO.GetFileName(objFile.Path)
+                sFileName = System.IO.Path.GetFileNameWithoutExtension(objFile)
+                sExt = System.IO.Path.GetFileName(objFile)
                 If Not IsNothing(uValue) Then
                     ' Exit For leaves uIdx at the match. With no match, it ends at UBound + 1, so
                     ' the test below means "found". The name comparison is binary and
@@ -1782,7 +1782,7 @@ ERR_PROC:
 
                 'ジョブを送る
                 frmAutoComLog.AddLog(My.Resources.CA_AutoJob_06 & " : " & sFileName)
-                If Not g_CommRemote(g_CommRobot).LoadJob(sFileName, objFile.Path) Then
+                If Not g_CommRemote(g_CommRobot).LoadJob(sFileName, objFile) Then
                     MsgBox(My.Resources.CA_AutoJob_03, MsgBoxStyle.Exclamation)
                     GoTo EXIT_PROC
                 End If
@@ -1793,9 +1793,6 @@ ERR_PROC:
 
 EXIT_PROC:
         frmAutoComLog.SetEnabled()
-        objFSO = Nothing
-        objFiles = Nothing
-        objFile = Nothing
     End Function
 
     '------------------------------------------------------------------------------------------

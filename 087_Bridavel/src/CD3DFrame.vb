@@ -81,6 +81,16 @@ Partial Class CD3DFrame
         UpdateMatrix()
     End Sub
 
+    ''' <summary>
+    ''' Rebuilds the frame's matrix: the rotation correction first, then scaling and the
+    ''' rotation m_quat about m_rotcenter, then the move to m_Pos (row vectors).
+    ''' </summary>
+    Private Sub UpdateMatrix()
+        Dim matTransform As Matrix
+        matTransform.AffineTransformation(m_scale, m_rotcenter, m_quat, m_Pos)
+        m_Matrix = Matrix.Multiply(m_CorrectMatrix, matTransform)
+    End Sub
+
     Public Sub SetOrientationCenter(ByRef vec As Vector3)
         m_rotcenter = vec
         UpdateMatrix()

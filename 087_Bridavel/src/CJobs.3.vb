@@ -3,12 +3,8 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Friend Class CJobs
 	
-	Const BITTCH As Integer = &H8000 ' bit15
 	Private Const PAI As Double = 3.1415926535897
-	Private Const MAI As Double = 8.73E-05
 	
-	Const CBITS As Integer = &H80 ' bit7
-	Const CBITT As Integer = &H40 ' bit6
 
 	''' <summary>
 	''' Computes out = M·v with xx, yy, zz as columns. The result passes through wk, so p3_o may be

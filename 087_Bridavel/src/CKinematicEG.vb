@@ -44,6 +44,9 @@ Friend Class CKinematicEG
     '関節位置(JOINT, JOINTI)構造体
     Private Structure Jointi
         <VBFixedArray(14)> Dim ijoi() As Single               'ロボット各関節位置 °
+        Public Sub Initialize()
+            ReDim ijoi(14)
+        End Sub
     End Structure
     '姿勢ワールド座標(POSITWST)構造体
     Private Structure PositWst
@@ -84,6 +87,9 @@ Friend Class CKinematicEG
     Private Structure Linf
         <VBFixedArray(12)> Dim jiku() As Single                '軸方向パラメーター
         Dim toolpr As tool              'ツール長さ(基準姿勢)
+        Public Sub Initialize()
+            ReDim jiku(12)
+        End Sub
     End Structure
     'Cartesian<-->Euler 座標変換用 データ(CW_STRUCT)構造体
     Private Structure cw_struct

@@ -819,6 +819,24 @@ GetWorldNumByIndex_err:
 
     End Function
 
+    ''' <summary>World, tool and area-check numbers of the job with number JobNumber (1, 1 and 0 when missing).</summary>
+    Public Function GetJobWorldNum(ByVal JobNumber As Integer) As Integer
+        Return GetWorldNumByIndex(GetJobIndexByNumber(JobNumber))
+    End Function
+
+    Public Function GetJobToolNum(ByVal JobNumber As Integer) As Integer
+        Return GetToolNumByIndex(GetJobIndexByNumber(JobNumber))
+    End Function
+
+    Public Function GetJobAreaNum(ByVal JobNumber As Integer) As Integer
+        Dim iNode As MSXML2.IXMLDOMNode
+        Dim lJobIndex As Integer = GetJobIndexByNumber(JobNumber)
+        If lJobIndex < 0 Then Return 0
+        iNode = m_domJob.selectSingleNode(mc_ElRoot).childNodes.Item(lJobIndex).attributes.getNamedItem(mc_AtAreaCheck)
+        If iNode Is Nothing OrElse Not IsNumeric(iNode.text) Then Return 0
+        Return CInt(iNode.text)
+    End Function
+
     Public Function GetToolNumByIndex(ByVal lJobIndex As Integer) As Integer
         Dim iNode As MSXML2.IXMLDOMNode
 

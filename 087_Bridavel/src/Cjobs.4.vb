@@ -3,6 +3,11 @@ Option Explicit On
 Partial Friend Class CJobs
     Private Partial Structure Stat
         ''' <summary>
+        ''' Station flag, 0 when the entry is unused (readStat clears it when there is no second
+        ''' robot).
+        ''' </summary>
+        Dim stflg As Short
+        ''' <summary>
         ''' VBFixedArray(2) sets the upper bound to 2, so there are three entries (0 to 2). The
         ''' attribute fixes the record layout for VB file I/O but allocates nothing.
         ''' </summary>

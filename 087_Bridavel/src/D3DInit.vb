@@ -23,8 +23,21 @@ Module D3DInit
 
     Public g_isReset As Boolean
 
-    Private Declare Function GetWindowRect Lib "user32.dll" (ByVal hWnd As Integer, ByRef RECT As RECT) As Integer
-    Private Declare Function GetClientRect Lib "user32.dll" (ByVal hWnd As Integer, ByRef RECT As RECT) As Integer
+    ' GetWindowRect and GetClientRect of user32, answered from the Windows Forms control that
+    ' owns the handle, so that they run on any system.
+    Private Function GetWindowRect(ByVal hWnd As Integer, ByRef RECT As RECT) As Integer
+        Dim c As System.Windows.Forms.Control = System.Windows.Forms.Control.FromHandle(New IntPtr(hWnd))
+        If c Is Nothing Then Return 0
+        Dim r As System.Drawing.Rectangle = If(c.Parent Is Nothing, c.Bounds, c.Parent.RectangleToScreen(c.Bounds))
+        RECT.Left = r.Left : RECT.Top = r.Top : RECT.Right = r.Right : RECT.Bottom = r.Bottom
+        Return 1
+    End Function
+    Private Function GetClientRect(ByVal hWnd As Integer, ByRef RECT As RECT) As Integer
+        Dim c As System.Windows.Forms.Control = System.Windows.Forms.Control.FromHandle(New IntPtr(hWnd))
+        If c Is Nothing Then Return 0
+        RECT.Left = 0 : RECT.Top = 0 : RECT.Right = c.ClientSize.Width : RECT.Bottom = c.ClientSize.Height
+        Return 1
+    End Function
 
     Structure RECT
         Dim Left As Integer
@@ -32,6 +45,31 @@ Module D3DInit
         Dim Right As Integer
         Dim Bottom As Integer
     End Structure
+
+    ''' <summary>
+    ''' Creates the rendering device for the control in windowed mode with a depth buffer.
+    ''' Returns False when no device can be made.
+    ''' </summary>
+    Function D3DUtil_Init(ByVal target As System.Windows.Forms.Control, ByVal devType As Direct3D.DeviceType) As Boolean
+        Try
+            g_hWndFocus = target.Handle
+            g_d3dDevType = devType
+            g_lWindowWidth = target.ClientSize.Width
+            g_lWindowHeight = target.ClientSize.Height
+            g_d3dpp = New Direct3D.PresentParameters
+            g_d3dpp.Windowed = True
+            g_d3dpp.SwapEffect = SwapEffect.Discard
+            g_d3dpp.EnableAutoDepthStencil = True
+            g_d3dpp.AutoDepthStencilFormat = DepthFormat.D16
+            g_d3dpp.DeviceWindowHandle = target.Handle
+            g_d3dDev = New Direct3D.Device(0, devType, target, CreateFlags.SoftwareVertexProcessing, g_d3dpp)
+            g_bDevLost = False
+            Return True
+        Catch ex As Exception
+            g_d3dDev = Nothing
+            Return False
+        End Try
+    End Function
 
     ' 释放Device
     Sub D3DUtil_Destory()

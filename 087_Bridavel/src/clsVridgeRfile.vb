@@ -1,5 +1,4 @@
 Imports System.Xml
-Imports EltaVex.clsXMLframe
 ''' <summary>
 ''' Imports welding-line XML into the shared clsVridgeRdata instance, which clsVridgeRxml later
 ''' reads to build the job.

@@ -1,5 +1,4 @@
 Imports System.Text
-Imports EltaVex.clsXMLframe
 ''' <summary>
 ''' Writes the stored seams into a job as one label step per seam followed by one EXMOVL step per
 ''' point.

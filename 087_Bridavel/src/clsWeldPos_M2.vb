@@ -96,7 +96,7 @@ Public Class clsWeldPos_M2
         End Sub
     '打点データの教示
 
-    Public Sub SetWeld2RbtPos(ByVal index As Integer)
+    Public Function SetWeld2RbtPos(ByVal index As Integer) As Boolean
             Dim i As Integer
 
             Dim r As Weld2Pos
@@ -106,11 +106,11 @@ Public Class clsWeldPos_M2
             listCnt = m_List.Count
 
             If index >= listCnt Then
-                Exit Sub
+                Return False
             End If
 
             If g_RobotKinematic(g_RobotGroup, 0) Is Nothing Then
-                Exit Sub
+                Return False
             End If
 
             With g_RobotKinematic(g_RobotGroup, 0)
@@ -148,7 +148,8 @@ Public Class clsWeldPos_M2
             If index + 1 > m_setCnt Then
                 m_setCnt = index + 1
             End If
-        End Sub
+            Return True
+        End Function
     ''' <summary>
     ''' インデックスの位置のデータを返す
     ''' </summary>
@@ -340,7 +341,7 @@ Public Class clsWeldPos_M2
     ''' </summary>
     ''' <param name="index">インデックス</param>
     ''' <remarks></remarks>
-    Public Sub SetPosData(ByVal index As Integer)
+    Public Function SetPosData(ByVal index As Integer) As Boolean
             Dim listCnt As Integer
 
             Dim i, j As Short
@@ -349,12 +350,12 @@ Public Class clsWeldPos_M2
             listCnt = m_List.Count
 
             If index >= listCnt Then
-                Exit Sub
+                Return False
             End If
 
             i = 0
             If g_RobotKinematic(i, 0) Is Nothing Then
-                Exit Sub
+                Return False
             End If
 
             r = m_List(index)
@@ -386,7 +387,7 @@ Public Class clsWeldPos_M2
 
                     msg = My.Resources.str9450 + ":R" + CStr(i + 1)
                     MessageBox.Show(msg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    Exit Sub
+                    Return False
                 End If
             End With
 
@@ -399,7 +400,8 @@ Public Class clsWeldPos_M2
 
             r = Nothing
 
-        End Sub
+            Return True
+        End Function
     ''' <summary>
     ''' PAT wizard用の選択マーキング
     ''' </summary>

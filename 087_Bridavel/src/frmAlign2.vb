@@ -415,7 +415,7 @@ Friend Class frmAlign2
 
         With ca
             ' If the matrix cannot be built, no row is touched.
-            If .MakeMatrix2() = False Then Exit Function
+            If .MakeMatrix2(True) = False Then Exit Function
 
             For Each iRow In fm.dg.SelectedRows
                 Index = iRow.Index

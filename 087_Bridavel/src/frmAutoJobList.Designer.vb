@@ -267,7 +267,7 @@
         '
         'ImageList1
         '
-        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        FillBlankImages(Me.ImageList1, 2) ' the comctl image-list stream cannot travel in a resource here: blank images
         Me.ImageList1.TransparentColor = System.Drawing.Color.FromArgb(192, 192, 192)
         Me.ImageList1.Images.SetKeyName(0, "")
         Me.ImageList1.Images.SetKeyName(1, "")

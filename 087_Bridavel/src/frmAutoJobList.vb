@@ -2081,7 +2081,7 @@ menuAddOtherFile_Err:
 
         ' This list must stay in step with the numbers printed in menuMakeJob's warning.
         closedCheckList = {11, 12, 13, 14, 21, 22, 23, 24, 25, 31, 32, 33, 34, 35, 101, 102}
-        For Each val In closedCheckList
+        For Each val As Integer In closedCheckList
             If regList.Contains(val) Then
                 Return False
             End If

@@ -136,7 +136,7 @@ Partial Friend Class frmAutoJobWindow
             For i = 0 To 2
                 If g_RobotAttribute(g_RobotGroup, i + 6).existAxis Then
                     If Not g_RobotAttribute(g_RobotGroup, i + 6).limitCheck Then
-                        Dim strMess As String = LoadResString(FA_AutoJobWindow_27)
+                        Dim strMess As String = My.Resources.FA_AutoJobWindow_27
                         MessageBox.Show(strMess, gMsgTitleWarning, MessageBoxButtons.OK, MessageBoxIcon.Error, _
                                         MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                         checkSoftLimit = False
@@ -146,7 +146,7 @@ Partial Friend Class frmAutoJobWindow
             Next i
 
             If g_RobotPosition(0, 6) > g_RegData.SoftlimitMax(0) Then
-                Dim strMess As String = LoadResString(FA_AutoJobWindow_28)
+                Dim strMess As String = My.Resources.FA_AutoJobWindow_28
                 MessageBox.Show(strMess, gMsgTitleWarning, MessageBoxButtons.OK, MessageBoxIcon.Error, _
                                 MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                 checkSoftLimit = False
@@ -154,7 +154,7 @@ Partial Friend Class frmAutoJobWindow
             End If
 
             If g_RobotPosition(0, 6) < g_RegData.SoftlimitMin(0) Then
-                Dim strMess As String = LoadResString(FA_AutoJobWindow_29)
+                Dim strMess As String = My.Resources.FA_AutoJobWindow_29
                 MessageBox.Show(strMess, gMsgTitleWarning, MessageBoxButtons.OK, MessageBoxIcon.Error, _
                                 MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                 checkSoftLimit = False
@@ -162,7 +162,7 @@ Partial Friend Class frmAutoJobWindow
             End If
 
             If g_RobotPosition(0, 7) > g_RegData.SoftlimitMax(1) Then
-                Dim strMess As String = LoadResString(FA_AutoJobWindow_30)
+                Dim strMess As String = My.Resources.FA_AutoJobWindow_30
                 MessageBox.Show(strMess, gMsgTitleWarning, MessageBoxButtons.OK, MessageBoxIcon.Error, _
                                 MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                 checkSoftLimit = False
@@ -170,7 +170,7 @@ Partial Friend Class frmAutoJobWindow
             End If
 
             If g_RobotPosition(0, 7) < g_RegData.SoftlimitMin(1) Then
-                Dim strMess As String = LoadResString(FA_AutoJobWindow_31)
+                Dim strMess As String = My.Resources.FA_AutoJobWindow_31
                 MessageBox.Show(strMess, gMsgTitleWarning, MessageBoxButtons.OK, MessageBoxIcon.Error, _
                                 MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                 checkSoftLimit = False
@@ -178,7 +178,7 @@ Partial Friend Class frmAutoJobWindow
             End If
 
             If g_RobotPosition(0, 8) > g_RegData.SoftlimitMax(2) Then
-                Dim strMess As String = LoadResString(FA_AutoJobWindow_32)
+                Dim strMess As String = My.Resources.FA_AutoJobWindow_32
                 MessageBox.Show(strMess, gMsgTitleWarning, MessageBoxButtons.OK, MessageBoxIcon.Error, _
                                 MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                 checkSoftLimit = False
@@ -186,7 +186,7 @@ Partial Friend Class frmAutoJobWindow
             End If
 
             If g_RobotPosition(0, 8) < g_RegData.SoftlimitMin(2) Then
-                Dim strMess As String = LoadResString(FA_AutoJobWindow_33)
+                Dim strMess As String = My.Resources.FA_AutoJobWindow_33
                 MessageBox.Show(strMess, gMsgTitleWarning, MessageBoxButtons.OK, MessageBoxIcon.Error, _
                                 MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                 checkSoftLimit = False

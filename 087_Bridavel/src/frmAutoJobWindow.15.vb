@@ -6,7 +6,6 @@ Imports Microsoft.DirectX
 Imports Newtonsoft.Json
 Imports NPOI.HSSF.UserModel
 Imports NPOI.XSSF.UserModel
-Imports EltaVex.Lanmevel
 
 Partial Friend Class frmAutoJobWindow
     Inherits System.Windows.Forms.Form

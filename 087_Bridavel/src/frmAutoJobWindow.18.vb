@@ -1,11 +1,6 @@
 Option Strict Off
 Option Explicit On
-Imports MathClass
-Imports MotionCtrlClass
-Imports RobotGeomSet
-Imports RobotEnvironment
 Imports Microsoft.DirectX
-Imports Tulip
 Imports EltaVex
 Imports System.IO
 Partial Friend Class frmAutoJobWindow
@@ -466,7 +461,7 @@ Partial Friend Class frmAutoJobWindow
         Else
             bRet = getStringPXPosition(flw.regNo, first)
             If bRet = False Then Return bRet
-            If get_p_Ireg(flw.regNo) Then Return False
+            If p_Ireg(flw.regNo) Then Return False
         End If
 
         clsSeq.GetFlowInd(1, bArc, flw)
@@ -481,7 +476,7 @@ Partial Friend Class frmAutoJobWindow
         Else
             bRet = getStringPXPosition(flw.regNo, secnd)
             If bRet = False Then Return bRet
-            If get_p_Ireg(flw.regNo) Then Return False
+            If p_Ireg(flw.regNo) Then Return False
         End If
 
         Return bRet

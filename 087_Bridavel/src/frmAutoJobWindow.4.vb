@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports tClassLibrary
 Imports Microsoft.DirectX
 
 Partial Friend Class frmAutoJobWindow

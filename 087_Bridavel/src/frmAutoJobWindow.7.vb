@@ -1,9 +1,5 @@
 Imports Microsoft.DirectX
 Imports System.Math
-Imports Bridavel.clsModel
-Imports Bridavel.clsSerialPort
-Imports Bridavel.clsRegister
-Imports Bridavel.clsWindowAPI
 
 Partial Friend Class frmAutoJobWindow
 

@@ -1,6 +1,5 @@
 Imports Microsoft.DirectX
 Imports Bridavel.clsCommFunc
-Imports Bridavel.clsM_Def
 Imports Bridavel.clsReplay_M2
 
 Partial Friend Class frmAutoJobWindow

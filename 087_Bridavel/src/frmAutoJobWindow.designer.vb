@@ -334,7 +334,7 @@ Partial Class frmAutoJobWindow
 		'
 		'ImageList1
 		'
-		Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+		FillBlankImages(Me.ImageList1, 6) ' the comctl image-list stream cannot travel in a resource here: blank images
 		Me.ImageList1.TransparentColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
 		Me.ImageList1.Images.SetKeyName(0, "")
 		Me.ImageList1.Images.SetKeyName(1, "")

@@ -3,9 +3,7 @@ Option Explicit On
 
 Imports Microsoft.DirectX
 Imports Microsoft.VisualBasic.Compatibility
-Imports Bridavel.frmManualSpotControl
 Imports Bridavel.mdlGlobal
-Imports Bridavel.frmManualDispControlJob2_Vision
 
 Partial Friend Class frmAutoJobWindow
 	Inherits System.Windows.Forms.Form

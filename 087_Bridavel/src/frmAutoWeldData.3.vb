@@ -1,3 +1,4 @@
+Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 Partial Class frmAutoWeldData
     Inherits System.Windows.Forms.Form
 
@@ -17,7 +18,7 @@ Partial Class frmAutoWeldData
         JOB_NO = g_XmlIO.GetJobIndexByNumber(m_JobNo)
         ' Set the template before any Rows.Add, because added rows are built from it. Its height
         ' of 16 also feeds the grid height below.
-        Grid1.RowTemplate.HeaderCell = New DGV_DataGridViewRowHeaderCell()
+        Grid1.RowTemplate.HeaderCell = New myGridViewRowHeaderM2()
         Grid1.RowTemplate.Height = 16
 
         Grid1.Font = VB6.FontChangeGdiCharSet(Grid1.Font, 128)

@@ -1,4 +1,3 @@
-Imports Bridavel.Module1
 Imports System.Windows.Forms.DataGridViewAutoSizeColumnMode
 Imports System.Windows.Forms.DataGridViewContentAlignment
 Imports System.Windows.Forms.DataGridViewTriState

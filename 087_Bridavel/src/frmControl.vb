@@ -121,7 +121,7 @@ Friend Class frmControl
 
 	        ' Check states are kept as the strings "True" and "False", which saveConfig writes
 	        ' back.
-	        If g_RegData.CheckButton(i) = "True" Then
+	        If g_RegData.DisplayModel(i) = "True" Then
 				chkData.CheckState = CheckState.Checked
 			Else
 				chkData.CheckState = CheckState.Unchecked
@@ -272,22 +272,21 @@ Friend Class frmControl
 					DeskTop = System.IO.Path.Combine(System.Environment.GetFolderPath(System.Environment.SpecialFolder.DesktopDirectory), frmName.InpName & ".lnk")
 					Title = Application.ExecutablePath
 					
-					Dim wsh As New IWshRuntimeLibrary.WshShell
-					Dim lnk As IWshRuntimeLibrary.IWshShortcut = CType(wsh.CreateShortcut(DeskTop), IWshRuntimeLibrary.IWshShortcut)
-					lnk.TargetPath = Title
-                    ' Passes -k and both model paths, each quoted so paths with spaces stay single
-                    ' arguments.
-                    lnk.Arguments = """-k"" """ & g_RegData.ModelPath(0) & """ """ & g_RegData.ModelPath(1) & """"
-                    lnk.WorkingDirectory = Application.StartupPath
-					lnk.Hotkey = "Ctrl+Alt+Shift+F12"
-					lnk.WindowStyle = 1	'ウィンドウの標準スタイルで開く
-					lnk.Description = "テストのアプリケーション"
-                    lnk.IconLocation = Application.ExecutablePath & ",0"
-
-                    lnk.Save()
-					' Releases the COM objects now instead of waiting for garbage collection.
-					System.Runtime.InteropServices.Marshal.FinalReleaseComObject(lnk)
-					System.Runtime.InteropServices.Marshal.FinalReleaseComObject(wsh)
+					' Desktop shortcuts (.lnk through the WshShell COM object) exist only on Windows. On this
+					' system the same launcher is written as a freedesktop .desktop entry: it starts this
+					' program under mono with -k and both model paths, from the program folder.
+					DeskTop = System.IO.Path.ChangeExtension(DeskTop, ".desktop")
+					Dim args As String = """-k"" """ & g_RegData.ModelPath(0) & """ """ & g_RegData.ModelPath(1) & """"
+					Dim entry As New System.Text.StringBuilder
+					entry.AppendLine("[Desktop Entry]")
+					entry.AppendLine("Type=Application")
+					entry.AppendLine("Name=" & frmName.InpName)
+					entry.AppendLine("Comment=テストのアプリケーション")
+					entry.AppendLine("Exec=mono """ & Title & """ " & args)
+					entry.AppendLine("Path=" & Application.StartupPath)
+					entry.AppendLine("Terminal=false")
+					System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(DeskTop))
+					System.IO.File.WriteAllText(DeskTop, entry.ToString())
 				End If
 				frmName = Nothing
 				WShortcut = Nothing
@@ -595,7 +594,7 @@ errCommonOpen:
 				Buff = "False"
 			End If
 			
-			g_RegData.CheckButton(Index) = Buff 
+			g_RegData.DisplayModel(Index) = Buff 
             g_RegData.ModelPath(Index) = txtData.Text
 
         Next Index

@@ -12,7 +12,7 @@ Partial Friend Class frmInfo
 		Me._txtDevBtnR_14.TabIndex = 357
 		Me._txtDevBtnR_14.TabStop = False
 		Me._txtDevBtnR_14.UseVisualStyleBackColor = True
-		Me.ImageList.ImageStream = CType(resources.GetObject("ImageList.ImageStream"), System.Windows.Forms.ImageListStreamer)
+		FillBlankImages(Me.ImageList, 2) ' the comctl image-list stream cannot travel in a resource here: blank images
 		Me.ImageList.TransparentColor = System.Drawing.Color.Transparent
 		Me.ImageList.Images.SetKeyName(0, "TriangleLeft.png")
 		Me.ImageList.Images.SetKeyName(1, "TriangleRight.png")

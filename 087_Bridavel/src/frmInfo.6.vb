@@ -322,7 +322,7 @@ Partial Friend Class frmInfo
 
     Private Sub cmdAngle_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAngle.Click
         For i As Short = 0 To 2
-            frmLeg.Instance.JointVec(i) = m_JointVec(i)
+            frmLeg.Instance.JointNormal(i) = m_JointVec(i)
         Next
 
         frmLeg.Instance.ShowDialog()

@@ -6,7 +6,6 @@ Partial Friend Class frmInfo
 #Region "Windows フォーム デザイナで生成されたコード "
 #End Region
 
-    Private Const mc_BackColorEdit As Integer = &HFFFF80
 
     Private Enum EventKind
         None

@@ -5,6 +5,7 @@ Public Class frmInpSetReg
     Private Const ANGL_MIN As Double = -180
     Private Const ANGL_MAX As Double = 180
     Dim m_jobIndex As Integer
+    Private m_StepInp As frmStepInp = frmStepInp.Instance
     Dim m_stepNo As Integer
     Dim m_CmdId As Integer
     Dim m_newStep As Boolean

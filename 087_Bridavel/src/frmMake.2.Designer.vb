@@ -656,7 +656,7 @@ Partial Class frmMake
 		'
 		'imgMake
 		'
-		Me.imgMake.ImageStream = CType(resources.GetObject("imgMake.ImageStream"), System.Windows.Forms.ImageListStreamer)
+		FillBlankImages(Me.imgMake, 28) ' the comctl image-list stream cannot travel in a resource here: blank images
 		Me.imgMake.TransparentColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
 		Me.imgMake.Images.SetKeyName(0, "")
 		Me.imgMake.Images.SetKeyName(1, "")

@@ -312,7 +312,7 @@
         '
         'imgPos
         '
-        Me.imgPos.ImageStream = CType(resources.GetObject("imgPos.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        FillBlankImages(Me.imgPos, 6) ' the comctl image-list stream cannot travel in a resource here: blank images
         Me.imgPos.TransparentColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
         Me.imgPos.Images.SetKeyName(0, "")
         Me.imgPos.Images.SetKeyName(1, "")

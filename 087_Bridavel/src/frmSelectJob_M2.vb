@@ -71,7 +71,7 @@ Partial Public Class frmSelectJob_M2
 		DgvSize()
 
 		'	Set Textbox
-		txtFolder.Text = g_RegData.get_JobsPath(9)
+		txtFolder.Text = g_RegData.JobsPath(9)
 		If Not String.IsNullOrEmpty(txtFolder.Text) Then
 			' Puts the caret at the end so the tail of a long path is visible.
 			txtFolder.Select(txtFolder.Text.Length, 0)
@@ -176,7 +176,7 @@ Partial Public Class frmSelectJob_M2
 		m_JobNo = CInt(GridView.Rows(row).Cells(0).Value) ' result_no= cell(0)
 
 		' The folder is saved only on OK, so Cancel keeps the previously remembered folder.
-		g_RegData.set_JobsPath(9, txtFolder.Text)
+		g_RegData.JobsPath(9) = txtFolder.Text
 		' Save: Folder
 		DialogResult = System.Windows.Forms.DialogResult.OK
 		Me.Close()

@@ -81,7 +81,7 @@ Partial Class frmStatus
     '
     'imlStatus
     '
-    Me.imlStatus.ImageStream = CType(resources.GetObject("imlStatus.ImageStream"), System.Windows.Forms.ImageListStreamer)
+    FillBlankImages(Me.imlStatus, 7) ' the comctl image-list stream cannot travel in a resource here: blank images
     Me.imlStatus.TransparentColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
     Me.imlStatus.Images.SetKeyName(0, "gray_square.jpg")
     Me.imlStatus.Images.SetKeyName(1, "yellow_square.jpg")

@@ -11,7 +11,6 @@ Partial Friend Class frmView
 
 #Region "定数及び変数"
 
-    Private Const TURNGREEN_FONT_HEIGHT As Integer = &H14
 
 #End Region
 #Region "Sphere(CreateTurnGreen)"

@@ -3,7 +3,6 @@ Option Compare Text
 Imports Microsoft.DirectX.DirectInput
 Imports Microsoft.DirectX
 Imports Microsoft.DirectX.Direct3D
-Imports CsvTools
 Imports System.Runtime.InteropServices
 
 Imports System.Drawing.Imaging.ImageAttributes
@@ -13,7 +12,6 @@ Imports System.Runtime.Serialization.Formatters.Binary
 Partial Friend Class frmView
     Inherits System.Windows.Forms.Form
 
-    Private Const VK_MENU As Integer = &H12S
 
     '0:frames.cnt 1:ﾊﾟｰﾂ 2:workno
 

@@ -8,7 +8,6 @@ Imports Microsoft.DirectX.Direct3D
 Partial Friend Class frmView
     Inherits System.Windows.Forms.Form
 
-    Private Const VK_CONTROL As Integer = 17
 
     '↓↓2014.05.20
     '↑↑2014.05.20 end

@@ -4,7 +4,6 @@ Option Explicit On
 
 Imports Microsoft.DirectX
 Imports Microsoft.DirectX.Direct3D
-Imports Sstool
 
 Partial Friend Class frmView
     Inherits System.Windows.Forms.Form

@@ -8,7 +8,6 @@ Imports Microsoft.DirectX
 Imports Microsoft.DirectX.Direct3D
 Imports Microsoft.DirectX.DirectInput
 Imports System.Math
-Imports McdNmc
 Imports System.Windows.Forms
 
 Imports System.Threading

@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports Bridavel.Tp1Win32
 
 Imports System.Drawing
 Imports Microsoft.DirectX
@@ -8,8 +7,6 @@ Imports Microsoft.DirectX.DirectInput
 Imports Microsoft.DirectX.Direct3D
 Imports System.Math
 Imports System.Drawing.Imaging
-Imports Bridavel.ClsCmMan
-Imports Bridavel.clsFileManagerTp1
 
 Partial Class frmView
     Inherits System.Windows.Forms.Form

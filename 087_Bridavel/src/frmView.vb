@@ -41,46 +41,38 @@ Imports System.Threading
     Private Shared _instance As frmView
 #End Region
 #Region "APIの宣言"
+    ' The user32, imm32, winmm and kernel32 calls of this form are managed functions in
+    ' frmView.WinCalls.vb, so that they run on any system.
     ''' <summary>
     ''' Fills the point with screen coordinates, not coordinates relative to pctView.
     ''' </summary>
-    Private Declare Function GetCursorPos Lib "USER32" (ByRef lpPoint As POINTAPI) As Integer
     ''' <summary>
     ''' Takes screen coordinates, so client coordinates must be converted before they are passed
     ''' here.
     ''' </summary>
-    Private Declare Function SetCursorPos Lib "USER32" (ByVal X As Integer, ByVal Y As Integer) As Integer
     ''' <summary>
     ''' Converts the point in place, because lpPoint is passed ByRef.
     ''' </summary>
-    Private Declare Function ScreenToClient Lib "USER32" (ByVal hWnd As Integer, ByRef lpPoint As POINTAPI) As Integer
     ''' <summary>
     ''' Every context from ImmGetContext must be returned through ImmReleaseContext with the same
     ''' window handle.
     ''' </summary>
-    Private Declare Function ImmGetContext Lib "imm32.dll" (ByVal hWnd As Integer) As Integer
-    Private Declare Function ImmReleaseContext Lib "imm32.dll" (ByVal hWnd As Integer, ByVal hIMC As Integer) As Integer
     ''' <summary>
     ''' A nonzero fOpen opens the IME and zero closes it.
     ''' </summary>
-    Private Declare Function ImmSetOpenStatus Lib "imm32.dll" (ByVal hIMC As Integer, ByVal fOpen As Integer) As Integer
     ''' <summary>
     ''' Each timeBeginPeriod call must be matched by a timeEndPeriod call with the same period
     ''' value.
     ''' </summary>
-    Private Declare Function timeBeginPeriod Lib "winmm.dll" (ByVal uPeriod As Integer) As Integer
     ''' <summary>
     ''' Returns milliseconds since Windows started, read here into a signed Integer. It turns
     ''' negative after 2^31 ms, about 24.8 days of uptime, and wraps back to zero after about 49.7
     ''' days.
     ''' </summary>
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Integer
-    Private Declare Function timeEndPeriod Lib "winmm.dll" (ByVal uPeriod As Integer) As Integer
     ''' <summary>
     ''' A set high bit, which reads as a negative Short, means the key is down. The low bit holds
     ''' the toggle state.
     ''' </summary>
-    Private Declare Function GetKeyState Lib "USER32" (ByVal nVirtKey As Integer) As Short
     Private Const VK_UP As Integer = &H26 '↑キー
     Private Const VK_DOWN As Integer = &H28 '↓キー
     Private Const VK_SHIFT As Integer = &H10    ' Shift Key
@@ -102,7 +94,6 @@ Imports System.Threading
     ''' The flags go in as UInteger because ES_CONTINUOUS is &amp;H80000000, which does not fit in a
     ''' signed Integer.
     ''' </summary>
-    Private Declare Function SetThreadExecutionState Lib "kernel32.dll" (ByVal stat As UInteger) As UInteger
 #End Region
 #Region "定数定義"
     Private m_FrameRate As Single
@@ -222,12 +213,5 @@ Imports System.Threading
     Private m_bDisconnectWeld As Boolean
     Private m_LanmevelAndRecorderFlg As Boolean
     Private m_clsJob2 As clsJobs2
-    ''' <summary>
-    ''' These auto-properties start as 0, 0 and Nothing, and keep those values until they are
-    ''' assigned.
-    ''' </summary>
-    Private Property TeachPointDispMode As Integer
-    Private Property curPartsIndex As Integer
-    Private Property TeachLineframeNoList As List(Of Integer)
 
 End Class

@@ -14,9 +14,32 @@ Module mdlFunc
 
     'Ｗｉｎ32API
     Private Declare Function GetPrivateProfileInt Lib "kernel32" Alias "GetPrivateProfileIntA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal nDefault As Integer, ByVal lpFileName As String) As Integer
-    Private Declare Function timeGetTime Lib "winmm.dll" () As Integer
-    Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
-    Declare Function SetWindowPos Lib "USER32" (ByVal hWnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
+    ' timeGetTime (winmm), Sleep (kernel32) and SetWindowPos (user32) as managed functions, so
+    ' that the main loop and the windows that place themselves run on any system.
+    Private Function timeGetTime() As Integer
+        Return Environment.TickCount
+    End Function
+    Sub Sleep(ByVal dwMilliseconds As Integer)
+        System.Threading.Thread.Sleep(dwMilliseconds)
+    End Sub
+    ''' <summary>
+    ''' Places the form that owns hWnd: -1 (HWND_TOPMOST) makes it topmost and -2 (HWND_NOTOPMOST)
+    ''' ends that; flag 1 (SWP_NOSIZE) keeps the size, 2 (SWP_NOMOVE) the place, &amp;H40
+    ''' (SWP_SHOWWINDOW) shows it.
+    ''' </summary>
+    Function SetWindowPos(ByVal hWnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
+        Dim c As System.Windows.Forms.Control = System.Windows.Forms.Control.FromHandle(New IntPtr(hWnd))
+        If c Is Nothing Then Return 0
+        Dim f As System.Windows.Forms.Form = TryCast(c, System.Windows.Forms.Form)
+        If f IsNot Nothing Then
+            If hWndInsertAfter = -1 Then f.TopMost = True
+            If hWndInsertAfter = -2 Then f.TopMost = False
+        End If
+        If (wFlags And 2) = 0 Then c.Location = New System.Drawing.Point(x, y)
+        If (wFlags And 1) = 0 Then c.Size = New System.Drawing.Size(cx, cy)
+        If (wFlags And &H40) <> 0 Then c.Show()
+        Return 1
+    End Function
     Declare Function GetDesktopWindow Lib "USER32" () As Integer
     Declare Function HtmlHelp Lib "hhctrl.ocx" Alias "HtmlHelpA" (ByVal hwndCaller As Integer, ByVal pszFile As String, ByVal uCommand As Integer, ByVal dwData As Integer) As Integer
     Public Const HWND_TOP As Short = 0

@@ -3,18 +3,12 @@ Option Explicit On
 
 Imports System.Runtime.InteropServices.Marshal
 Imports System.IO
-Imports Microsoft.VisualBasic.Compatibility.VB6
 
 ''' <summary>
-''' Wraps the native folder dialog in TSSP.dll. Declare without Ansi or Unicode passes strings as
-''' ANSI.
+''' Folder selection, once through the native dialog of TSSP.dll, now through the Windows Forms
+''' folder dialog.
 ''' </summary>
 Module mdlSelDir
-    '■API
-    Private Declare Function TSSP_SelectPath Lib "TSSP.dll" (ByVal hPrntWnd As Integer, ByVal strTitl As String, _
-                                                             ByVal strMsg As String, ByVal strInitPath As String, _
-                                                             ByVal strSelPath As String, ByVal lngSelPathLen As Integer) As Integer
-    Private Declare Function TSSP_GetErrorNo Lib "TSSP.dll" () As Integer
 
     '  フォルダ選択ダイアログを開く関数
     '  strCaption   : タイトルに表示するキャプション
@@ -23,12 +17,6 @@ Module mdlSelDir
     Public Function SelectFolder(ByRef strCaption As String, ByRef lngOwnerHwnd As Integer, ByRef strDefFolder As String) As String
         Try
 
-            Dim lngRet As Integer
-            Dim strSelectedFolder As FixedLengthString
-            ' 1000-character buffer; its length is passed as the size limit.
-            strSelectedFolder = New FixedLengthString(1000)
-
-            Dim iPos As Short
             Dim strTemp As String
             Dim fInf As System.IO.FileInfo
 
@@ -43,30 +31,27 @@ Module mdlSelDir
                 strTemp = CurDir()
             End If
 
-            ' Zero is taken as a confirmed selection. Any other value keeps strTemp as the
-            ' starting folder.
-            lngRet = TSSP_SelectPath(lngOwnerHwnd, _
-                                     strCaption, _
-                                     "", _
-                                     strTemp, _
-                                     strSelectedFolder.Value, _
-                                     Len(strSelectedFolder.Value))
-            If lngRet = 0 Then
-                ' The result is NUL-terminated inside the fixed buffer. Everything from the first
-                ' Chr(0) on is dropped.
-                iPos = InStr(strSelectedFolder.Value, Chr(0))
-                If iPos > 0 Then
-                    strTemp = Left(strSelectedFolder.Value, iPos - 1)
+            ' The folder dialog of TSSP.dll exists only on Windows; the Windows Forms folder
+            ' dialog asks the same question. A cancelled dialog keeps strTemp as the starting
+            ' folder, as a nonzero TSSP_SelectPath result did.
+            Using dlg As New System.Windows.Forms.FolderBrowserDialog
+                dlg.Description = strCaption
+                dlg.SelectedPath = strTemp
+                Dim owner As System.Windows.Forms.Control = Nothing
+                If lngOwnerHwnd <> 0 Then owner = System.Windows.Forms.Control.FromHandle(New IntPtr(lngOwnerHwnd))
+                Dim res As System.Windows.Forms.DialogResult
+                If owner IsNot Nothing Then
+                    res = dlg.ShowDialog(owner)
                 Else
-                    strTemp = strSelectedFolder.Value
+                    res = dlg.ShowDialog()
                 End If
-
-                ' "=" with Nothing is also true for "", so an empty result is returned as-is,
-                ' skipping the trim below.
-                If strTemp = Nothing Then
-                    Return strTemp
+                If res = System.Windows.Forms.DialogResult.OK Then
+                    strTemp = dlg.SelectedPath
+                    If strTemp = Nothing Then
+                        Return strTemp
+                    End If
                 End If
-            End If
+            End Using
 
             ' "C:\Data\" becomes "C:\Data". A root such as "C:\" becomes "C:".
             If Right(strTemp, 1) = "\" Then strTemp = Left(strTemp, Len(strTemp) - 1)

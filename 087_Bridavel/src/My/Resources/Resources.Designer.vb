@@ -5667,5 +5667,821 @@ Namespace My.Resources
                 Return ResourceManager.GetString("str9600", resourceCulture)
             End Get
         End Property
+        
+        Friend ReadOnly Property CA_AutoJob_01() As String
+            Get
+                Return ResourceManager.GetString("CA_AutoJob_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_AutoJob_02() As String
+            Get
+                Return ResourceManager.GetString("CA_AutoJob_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_AutoJob_03() As String
+            Get
+                Return ResourceManager.GetString("CA_AutoJob_03", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_AutoJob_04() As String
+            Get
+                Return ResourceManager.GetString("CA_AutoJob_04", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_AutoJob_05() As String
+            Get
+                Return ResourceManager.GetString("CA_AutoJob_05", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_AutoJob_06() As String
+            Get
+                Return ResourceManager.GetString("CA_AutoJob_06", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_AutoJob_07() As String
+            Get
+                Return ResourceManager.GetString("CA_AutoJob_07", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_AutoJob_08() As String
+            Get
+                Return ResourceManager.GetString("CA_AutoJob_08", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_AutoJob_09() As String
+            Get
+                Return ResourceManager.GetString("CA_AutoJob_09", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_01() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_02() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_03() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_03", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_04() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_04", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_05() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_05", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_06() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_06", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_07() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_07", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_08() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_08", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_09() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_09", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_10() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_10", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_11() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_11", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_12() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_12", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_13() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_13", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_InstTable_14() As String
+            Get
+                Return ResourceManager.GetString("CA_InstTable_14", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_VridgeRfile_01() As String
+            Get
+                Return ResourceManager.GetString("CA_VridgeRfile_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CA_VridgeRxml_01() As String
+            Get
+                Return ResourceManager.GetString("CA_VridgeRxml_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CC_WallRbtModel_01() As String
+            Get
+                Return ResourceManager.GetString("CC_WallRbtModel_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property CC_WallRbtModel_02() As String
+            Get
+                Return ResourceManager.GetString("CC_WallRbtModel_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSetCounter_01() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSetCounter_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSetCounter_02() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSetCounter_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSetCounter_03() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSetCounter_03", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSetCounter_04() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSetCounter_04", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSetReg_01() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSetReg_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSetReg_02() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSetReg_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSetReg_03() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSetReg_03", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSetReg_04() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSetReg_04", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSetReg_05() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSetReg_05", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_01() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_02() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_03() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_03", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_04() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_04", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_05() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_05", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_06() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_06", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_07() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_07", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_08() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_08", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_09() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_09", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_10() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_10", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_11() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_11", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_12() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_12", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpWeld_13() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpWeld_13", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoComLog_01() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoComLog_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoComLog_02() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoComLog_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoFitting_01() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoFitting_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoFitting_02() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoFitting_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoFitting_03() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoFitting_03", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoFitting_04() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoFitting_04", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoFitting_05() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoFitting_05", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoFitting_06() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoFitting_06", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoFitting_07() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoFitting_07", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_01() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_02() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_03() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_03", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_04() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_04", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_05() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_05", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_06() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_06", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_14() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_14", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_15() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_15", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_16() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_16", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_17() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_17", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_19() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_19", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_20() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_20", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_21() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_21", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_22() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_22", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_23() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_23", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_24() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_24", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_50() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_50", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_51() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_51", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoWeldData_01() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoWeldData_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoWeldData_13() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoWeldData_13", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoWeldData_20() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoWeldData_20", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoWeldData_36() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoWeldData_36", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoWeldData_37() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoWeldData_37", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoWeldData_38() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoWeldData_38", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoWeldData_43() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoWeldData_43", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoWeldData_44() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoWeldData_44", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_SelectJob_M2_01() As String
+            Get
+                Return ResourceManager.GetString("FA_SelectJob_M2_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_SelectJob_M2_02() As String
+            Get
+                Return ResourceManager.GetString("FA_SelectJob_M2_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_SelectJob_M2_03() As String
+            Get
+                Return ResourceManager.GetString("FA_SelectJob_M2_03", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_SelectJob_M2_04() As String
+            Get
+                Return ResourceManager.GetString("FA_SelectJob_M2_04", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_SelectJob_M2_05() As String
+            Get
+                Return ResourceManager.GetString("FA_SelectJob_M2_05", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_SelectJob_M2_06() As String
+            Get
+                Return ResourceManager.GetString("FA_SelectJob_M2_06", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_SelectJob_M2_07() As String
+            Get
+                Return ResourceManager.GetString("FA_SelectJob_M2_07", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_SelectJob_M2_08() As String
+            Get
+                Return ResourceManager.GetString("FA_SelectJob_M2_08", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_01() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_02() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_03() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_03", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_04() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_04", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_05() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_05", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_06() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_06", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_07() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_07", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_08() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_08", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_09() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_09", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_10() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_10", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_11() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_11", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_12() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_12", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_13() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_13", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_14() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_14", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_15() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_15", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_16() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_16", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_17() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_17", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_18() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_18", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_19() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_19", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_20() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_20", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_21() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_21", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_22() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_22", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_Select_23() As String
+            Get
+                Return ResourceManager.GetString("FA_Select_23", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_StepInp_13() As String
+            Get
+                Return ResourceManager.GetString("FA_StepInp_13", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_StepInp_27() As String
+            Get
+                Return ResourceManager.GetString("FA_StepInp_27", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_StepInp_29() As String
+            Get
+                Return ResourceManager.GetString("FA_StepInp_29", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_27() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_27", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_28() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_28", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_29() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_29", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_30() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_30", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_31() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_31", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_32() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_32", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_33() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_33", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSearch_01() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSearch_01", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSearch_02() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSearch_02", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSearch_03() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSearch_03", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSearch_04() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSearch_04", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSearch_05() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSearch_05", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSearch_06() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSearch_06", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSearch_07() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSearch_07", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FAS_InpSearch_08() As String
+            Get
+                Return ResourceManager.GetString("FAS_InpSearch_08", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_12() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_12", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_AutoJobWindow_13() As String
+            Get
+                Return ResourceManager.GetString("FA_AutoJobWindow_13", resourceCulture)
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FA_StepInp_08() As String
+            Get
+                Return ResourceManager.GetString("FA_StepInp_08", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace

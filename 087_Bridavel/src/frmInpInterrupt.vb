@@ -1,0 +1,22 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>Instruction dialog. Interrupt setting (pattern).</summary>
+Friend Class frmInpInterrupt
+    Inherits frmInpBase
+
+    Private Shared Function Def() As InpDef
+        Dim d As New InpDef(g_ITbl.mc_InstInter)
+        d.AddType("ONOFF", "ON/OFF")
+        d.AddField(Nothing, "*", "Pattern", "Pattern", "1", 0, 255)
+        Return d
+    End Function
+
+    Public Sub New()
+        MyBase.New(Def())
+    End Sub
+
+    Public Shared Sub GetName(ByVal jobIndex As Integer, ByVal stepNo As Integer, ByRef name() As String)
+        Def().GetName(jobIndex, stepNo, name)
+    End Sub
+End Class
