@@ -23,7 +23,7 @@ namespace Ralvero.Common.Data.Err
         internal static event EventHandler<ErrMsgBoxShowEventArgs> ErrMsgBoxShow;
 
         public static void SetErr(string msg) => SetErr("", msg, null);
-        public static void SetErr(Exception ex) => SetErr("", "", ex);
+        public static void SetErr(this Exception ex) => SetErr("", "", ex);
         public static void SetErr(string category, string msg) => SetErr(category, msg, null);
         public static void SetErr(string category, Exception ex) => SetErr(category, "", ex);
 

@@ -15,6 +15,12 @@ namespace Ralvero.Common.Data
     {
         public static string FormatStr(this string format, params object[] args) => string.Format(format, args);
         public static bool IsNullOrEmpty(this string str) => string.IsNullOrEmpty(str);
+        /// <summary>Splits at the first separator: ("a", "b,c") for "a,b,c"; the whole text and "" without one</summary>
+        public static (string, string) SplitTwo(this string text, char separator)
+        {
+            var i = text.IndexOf(separator);
+            return i < 0 ? (text, "") : (text.Substring(0, i), text.Substring(i + 1));
+        }
         public static bool IsNullOrWhiteSpace(this string str) => string.IsNullOrWhiteSpace(str);
         public static bool IsNotEmpty(this string str) => !string.IsNullOrEmpty(str);
         public static FileInfo ToFile(this string path) => string.IsNullOrEmpty(path) ? null : new FileInfo(path);
