@@ -32,7 +32,10 @@ namespace Ralvero.Common.UI
 			var flags = BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.InvokeMethod;
 			// Binds the base Splitter's non-public FindTarget once, so every instance can find the
 			// panel it resizes.
-			FindTargetDelegate = typeof(Splitter).CreateMethodDelegate<Func<Splitter, Control>>("FindTarget", flags);
+			FindTargetDelegate = typeof(Splitter).GetMethod("FindTarget", flags) != null
+				? typeof(Splitter).CreateMethodDelegate<Func<Splitter, Control>>("FindTarget", flags)
+				// Mono's Splitter has no FindTarget: the target is the next visible control of the parent docked the same way.
+				: s => s.Parent?.Controls.Cast<Control>().SkipWhile(c => c != s).Skip(1).FirstOrDefault(c => c.Visible && c.Dock == s.Dock);
 		}
 		public SplitterEx()
 			: base()
