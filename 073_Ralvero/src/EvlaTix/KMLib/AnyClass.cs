@@ -1,0 +1,72 @@
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.IO;
+using System.Linq;
+using OfficeOpenXml;
+using Ralvero.Common;
+using Ralvero.Common.Data;
+
+namespace EvlaTix.KMLib
+{
+    /// <summary>
+    /// Small helpers shared by the viewer and its plug-ins. (The picker dialogs SelectItems and the
+    /// grid helper DgvResize belong to the UI kit, issue 16, in the other half of this partial class.)
+    /// </summary>
+    public static partial class AnyClass
+    {
+        /// <summary>Language of a new installation</summary>
+        public const string DefaultLanguage = "ja-JP";
+
+        public const double MmPerInch = 25.4;
+
+        public static double InchToMm(double inch) => inch * MmPerInch;
+
+        /// <summary>True on a PC set to a Chinese culture</summary>
+        public static bool IsChinaPc() => CultureInfo.CurrentCulture.Name.StartsWith("zh", StringComparison.OrdinalIgnoreCase);
+
+        public static List<string> ListToStringList<T>(IEnumerable<T> items) => items.Select(x => x?.ToString() ?? "").ToList();
+
+        /// <summary>
+        /// Joins into ini the settings file of the same name found in each folder, earlier ones first;
+        /// values already in ini stay.
+        /// </summary>
+        public static void JoinIni(IniBase ini, params string[] dirs)
+        {
+            foreach (var dir in dirs)
+            {
+                var path = Path.Combine(dir, Path.GetFileName(ini.FilePath));
+                if (path != ini.FilePath && File.Exists(path))
+                {
+                    using (var other = IniBase.NewStdIni(path))
+                    {
+                        IniBase.Join(ini, other, true);
+                    }
+                }
+            }
+        }
+
+        /// <summary>
+        /// Lets write fill a new workbook in a temporary file, which is deleted afterwards.
+        /// </summary>
+        public static void WriteTempExcel(Action<ExcelWorkbook> write)
+        {
+            var path = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".xlsx");
+            try
+            {
+                using (var pack = new ExcelPackage(new FileInfo(path)))
+                {
+                    pack.Workbook.Worksheets.Add("Sheet1");
+                    write(pack.Workbook);
+                }
+            }
+            finally
+            {
+                if (File.Exists(path))
+                {
+                    File.Delete(path);
+                }
+            }
+        }
+    }
+}

@@ -1,0 +1,29 @@
+using System;
+using System.ComponentModel;
+using System.Resources;
+using Ralvero.Common;
+using Ralvero.Common.Data;
+
+namespace EvlaTix.KMLib
+{
+    /// <summary>The library's own front: its string table, detailed log, and design-time check</summary>
+    public static class App
+    {
+        /// <summary>The library's string table (Resources/KMLibResString.resx)</summary>
+        public static ResString ResStr { get; } = new ResString(new ResourceManager("EvlaTix.KMLib.Resources.KMLibResString", typeof(App).Assembly));
+
+        /// <summary>Writes the detailed log when DetailLogEnabled</summary>
+        public static bool DetailLogEnabled { get; set; }
+
+        public static void AddDetailLog(string msg)
+        {
+            if (DetailLogEnabled)
+            {
+                Log.Add(msg);
+            }
+        }
+
+        /// <summary>True while a form is opened by the Windows Forms designer</summary>
+        public static bool IsDesignMode => LicenseManager.UsageMode == LicenseUsageMode.Designtime;
+    }
+}

@@ -1,0 +1,154 @@
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using EvlaTix.KMLib.Forms;
+
+namespace EvlaTix.KMLib.Controls
+{
+    /// <summary>
+    /// The looks of a KmDataGridView. Standard: header and lines in the theme's colours; Simple:
+    /// rows without vertical lines; Flat: no lines and no header border; Dark: the dark theme's
+    /// colours whatever the theme. The other members (the union of those the callers name) draw
+    /// as Standard.
+    /// </summary>
+    public enum DataGridViewVisualStyle
+    {
+        Standard,
+        Simple,
+        Flat,
+        Dark,
+        A01, AAA, Aero, AlternatingColumns, AlternatingRowColor, Analysis, Area, Blue, Border, BothSystem, 
+        CaptionBar, Cell, CheckList, Classic, Clean, Control, ControlColor, Custom, Default, Edit, 
+        Editable, Excel, ExcelLike, Exchange, FillGauge, FilledRoundRect, Gray, IXBERIA_Analysis, Info, 
+        Input, Ixberia, Ixberia2015, JalnelorEWS, KeepColorNotSelected, KmLight, Kmc, KomTsu, Koma825, 
+        Label, Lavender, Linear, List, Monitor, Multiple, NavigationPane, Normal, Office, Office2007, 
+        Office2010Blue, Office2013_Blue, Office2016White, OfficeXP, Plain, ReadOnly1, Report, Resource, 
+        RoundWhite, SelectList, SelectionRow, SelsarenVis2021, Showa, Special, StaticText, Step, Style1, 
+        Themes, Type2, TypeB, White, WindowsXp, ライン, 
+    }
+
+    /// <summary>
+    /// The viewer's grid: Ralvero.Common's DataGridViewEx (SortOption, MouseOverCellStyle,
+    /// RefreshRows, ScrollAt, SelectRow, cell spans…) with the viewer's VisualStyle and a column
+    /// chooser (SelectColumnVisible).
+    /// </summary>
+    public class KmDataGridView : DataGridViewEx
+    {
+        private DataGridViewVisualStyle _visualStyle = DataGridViewVisualStyle.Standard;
+
+        public KmDataGridView()
+        {
+            ApplyVisualStyle();
+        }
+
+        public DataGridViewVisualStyle VisualStyle
+        {
+            get => _visualStyle;
+            set
+            {
+                _visualStyle = value;
+                ApplyVisualStyle();
+            }
+        }
+
+        /// <summary>Gives the grid the colours and lines of its VisualStyle in the current theme (Gui.Init calls it)</summary>
+        public void ApplyVisualStyle()
+        {
+            bool dark = Gui.DarkMode || _visualStyle == DataGridViewVisualStyle.Dark;
+            var back = dark ? Color.FromArgb(41, 46, 52) : SystemColors.Window;
+            var fore = dark ? Color.White : SystemColors.ControlText;
+            var header = dark ? Color.FromArgb(29, 32, 37) : SystemColors.Control;
+            var line = dark ? Color.FromArgb(70, 75, 82) : Color.FromArgb(210, 210, 210);
+
+            EnableHeadersVisualStyles = false;
+            BackgroundColor = back;
+            GridColor = line;
+            DefaultCellStyle.BackColor = back;
+            DefaultCellStyle.ForeColor = fore;
+            DefaultCellStyle.SelectionBackColor = dark ? Color.FromArgb(0, 151, 251) : SystemColors.Highlight;
+            DefaultCellStyle.SelectionForeColor = dark ? Color.White : SystemColors.HighlightText;
+            ColumnHeadersDefaultCellStyle.BackColor = header;
+            ColumnHeadersDefaultCellStyle.ForeColor = fore;
+            ColumnHeadersDefaultCellStyle.SelectionBackColor = header;
+            ColumnHeadersDefaultCellStyle.SelectionForeColor = fore;
+            RowHeadersDefaultCellStyle.BackColor = header;
+            RowHeadersDefaultCellStyle.ForeColor = fore;
+
+            switch (_visualStyle)
+            {
+                case DataGridViewVisualStyle.Simple:
+                    CellBorderStyle = DataGridViewCellBorderStyle.SingleHorizontal;
+                    ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Single;
+                    break;
+                case DataGridViewVisualStyle.Flat:
+                    CellBorderStyle = DataGridViewCellBorderStyle.None;
+                    ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.None;
+                    break;
+                default:
+                    CellBorderStyle = DataGridViewCellBorderStyle.Single;
+                    ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Single;
+                    break;
+            }
+        }
+
+        /// <summary>
+        /// Sorts by the column. Mono's grid sorts without raising SortCompare, so there the rows
+        /// are put in the order that SortCompare (and with it SortOption) gives, the tied rows
+        /// keeping their order.
+        /// </summary>
+        public override void Sort(DataGridViewColumn dataGridViewColumn, ListSortDirection direction)
+        {
+            base.Sort(dataGridViewColumn, direction);
+            if (Type.GetType("Mono.Runtime") == null || DataSource != null || VirtualMode) return;
+            int sign = direction == ListSortDirection.Ascending ? 1 : -1;
+            var rows = Rows.Cast<DataGridViewRow>().Where(x => !x.IsNewRow).ToList();
+            var sorted = rows.OrderBy(x => x, Comparer<DataGridViewRow>.Create((r1, r2) => sign * CompareRows(dataGridViewColumn, r1, r2))).ToList();
+            if (sorted.SequenceEqual(rows)) return;
+            Rows.Clear();
+            Rows.AddRange(sorted.ToArray());
+        }
+
+        private int CompareRows(DataGridViewColumn column, DataGridViewRow row1, DataGridViewRow row2)
+        {
+            var cell1 = row1.Cells[column.Index];
+            var cell2 = row2.Cells[column.Index];
+            var e = new DataGridViewSortCompareEventArgs(column, cell1.Value, cell2.Value, row1.Index, row2.Index);
+            OnSortCompare(e);
+            return e.Handled ? e.SortResult : (SortOption ?? new DataGridViewSortOption()).CompareNormally(cell1, cell2);
+        }
+
+        /// <summary>Lets the user pick the visible columns (a list of the column headers)</summary>
+        public bool SelectColumnVisible() => SelectColumnVisible((Action)null);
+
+        /// <summary>Lets the user pick the visible columns; afterwards the column autoResizeColIndex fills the rest of the width</summary>
+        public bool SelectColumnVisible(int autoResizeColIndex) => SelectColumnVisible(() =>
+        {
+            if (autoResizeColIndex >= 0 && autoResizeColIndex < Columns.Count)
+                Columns[autoResizeColIndex].AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill;
+        });
+
+        /// <summary>Lets the user pick the visible columns; afterChanged runs when the choice is taken</summary>
+        public bool SelectColumnVisible(Action afterChanged)
+        {
+            var columns = Columns.Cast<DataGridViewColumn>().ToList();
+            List<DataGridViewColumn> selected;
+            using (var form = new KmListSelectForm<DataGridViewColumn>())
+            {
+                form.Values = columns;
+                form.ValueNameSelector = x => x.HeaderText;
+                form.MultiSelect = true;
+                form.SetSelectedValues(columns.Where(x => x.Visible));
+                if (form.ShowDialog(FindForm()) != DialogResult.OK) return false;
+                selected = form.GetSelectedValues();
+            }
+            foreach (var column in columns) column.Visible = selected.Contains(column);
+            afterChanged?.Invoke();
+            return true;
+        }
+    }
+}

@@ -1,0 +1,14 @@
+namespace EvlaTix.KMLib
+{
+    /// <summary>Kind of an app on the app dashboard</summary>
+    public enum DashboardAppType
+    {
+        Default = 0,
+        OperatingRateHistory,
+        FactoriesComparison,
+        OperationForecast,
+        ToolLifeMonitor,
+        ALARM,
+        WebApp,
+    }
+}

@@ -1,0 +1,69 @@
+using System.Collections.Generic;
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+
+namespace EvlaTix.KMLib.Forms
+{
+    /// <summary>An entry of a KmSelectForm or KmContextMenu: a name, a value, and an icon shown before the name</summary>
+    public class KmSelectFormItem<T> : Nameable<T>
+    {
+        public KmSelectFormItem(string name, T value, Image image = null) : base(name, value)
+        {
+            Image = image;
+        }
+
+        public Image Image { get; set; }
+    }
+
+    /// <summary>
+    /// The viewer's pick-one dialog (Ralvero.Common's SelectForm: OK or a double-click takes the
+    /// selected entry into SelectedValue, Cancel leaves SelectedValue as it was); entries that
+    /// are KmSelectFormItem show their icon.
+    /// </summary>
+    public class KmSelectForm<T> : SelectForm<T>
+    {
+        private readonly ListBox lstItems;
+        private int _itemHeight;
+
+        public KmSelectForm()
+        {
+            lstItems = Controls.OfType<ListBox>().First();
+            lstItems.DrawMode = DrawMode.OwnerDrawFixed;
+            lstItems.DrawItem += LstItems_DrawItem;
+            _itemHeight = lstItems.ItemHeight;
+        }
+
+        public void SetItems(IEnumerable<KmSelectFormItem<T>> items)
+        {
+            var list = items.ToList();
+            // Entries with an icon stand taller, so the icon shows at a readable size.
+            lstItems.ItemHeight = list.Any(x => x.Image != null) ? System.Math.Max(_itemHeight, 36) : _itemHeight;
+            SetItems(list.Cast<Nameable<T>>());
+        }
+
+        private void LstItems_DrawItem(object sender, DrawItemEventArgs e)
+        {
+            e.DrawBackground();
+            if (e.Index < 0) return;
+            var item = lstItems.Items[e.Index];
+            var textRect = e.Bounds;
+            if (item is KmSelectFormItem<T> kmItem && kmItem.Image != null)
+            {
+                var size = e.Bounds.Height - 4;
+                e.Graphics.DrawImage(kmItem.Image, e.Bounds.X + 2, e.Bounds.Y + 2, size, size);
+                textRect = new Rectangle(e.Bounds.X + size + 8, e.Bounds.Y, e.Bounds.Width - size - 8, e.Bounds.Height);
+            }
+            TextRenderer.DrawText(e.Graphics, item.ToString(), e.Font, textRect, e.ForeColor,
+                TextFormatFlags.Left | TextFormatFlags.VerticalCenter);
+            e.DrawFocusRectangle();
+        }
+    }
+
+    /// <summary>The viewer's list dialog that picks one or (MultiSelect) several values (Ralvero.Common's ListSelectForm)</summary>
+    public class KmListSelectForm<TValue> : ListSelectForm<TValue>
+    {
+    }
+}

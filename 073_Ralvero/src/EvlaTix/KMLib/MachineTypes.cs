@@ -1,0 +1,90 @@
+using System;
+using Ralvero.Common;
+using Ralvero.Common.Data;
+
+namespace EvlaTix.KMLib
+{
+    /// <summary>Machine-tool type (a machine's FocusType text names it)</summary>
+    public enum MtType
+    {
+        No = 0,
+        /// <summary>Machining centre</summary>
+        MC,
+        /// <summary>NC lathe</summary>
+        LATHE,
+        /// <summary>Milling (FANUC M series)</summary>
+        M,
+        /// <summary>Turning (FANUC T series)</summary>
+        T,
+        T16I,
+        NC,
+        Machining,
+        Milling,
+        MillingMc,
+        HobbingMc,
+        EndMill,
+        LatheFor3X,
+        Lシリーズ,
+        UAWシリーズ,
+        UAXシリーズ,
+        Lathe = LATHE,
+    }
+
+    public static class MtTypeMixin
+    {
+        /// <summary>The focus type text of a type (its name); No gives ""</summary>
+        public static string MtTypeToStr(MtType type) => type == MtType.No ? "" : type.ToString();
+
+        /// <summary>The type named by a focus type text (case ignored); unknown text gives No</summary>
+        public static MtType StrToMtType(string str)
+            => Enum.TryParse<MtType>((str ?? "").Trim(), true, out var ret) ? ret : MtType.No;
+
+        public static bool IsLathe(this MtType type)
+            => type == MtType.LATHE || type == MtType.T || type == MtType.T16I || type == MtType.LatheFor3X || type == MtType.Lシリーズ;
+
+        public static bool IsMachining(this MtType type)
+            => type != MtType.No && type.IsLathe().Not() && type.IsLaser().Not();
+
+        public static bool IsLaser(this MtType type) => false;
+    }
+
+    /// <summary>Axis of a machine</summary>
+    public enum McAxisType
+    {
+        Undefined = -1,
+        X = 0,
+        Y,
+        Z,
+        A,
+        B,
+        C,
+        A0,
+    }
+
+    /// <summary>FANUC CNC series</summary>
+    public enum CncType
+    {
+        S0,
+        S15,
+        S16,
+        S18,
+        S21,
+        S30,
+        S31,
+        S32,
+        S35,
+        PD,
+        PH,
+        PM,
+    }
+
+    /// <summary>G-code system of an NC program</summary>
+    public enum GCodeType
+    {
+        A,
+        GCode,
+        EIA,
+        Lathe,
+        名称,
+    }
+}

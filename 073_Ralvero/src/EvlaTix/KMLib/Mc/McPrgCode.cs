@@ -1,0 +1,68 @@
+using System.Collections.Generic;
+using System.Linq;
+using Ralvero.Common.Data;
+
+namespace EvlaTix.KMLib.Mc
+{
+    /// <summary>The text of one NC program as the machine ran it, line by line</summary>
+    public class McPrgCode
+    {
+        public List<string> Lines { get; }
+
+        public McPrgCode(List<string> lines)
+        {
+            Lines = lines ?? new List<string>();
+        }
+
+        public int Count => Lines.Count;
+        public string this[int index] => Lines[index];
+        public string Text => string.Join("\n", Lines);
+
+        public override string ToString() => Text;
+    }
+
+    /// <summary>The program and part a cut ran (the cut result's main program)</summary>
+    public class McPrgInfo
+    {
+        /// <summary>The processes a new part gets</summary>
+        public static readonly List<string> DefaultProcessList = new List<string> { "OP10", "OP20", "OP30" };
+
+        public static bool IsDefaultProcess(string processName) => DefaultProcessList.Contains(processName);
+
+        public MachineInfo McInfo { get; set; } = new MachineInfo();
+        public string McId => McInfo?.McId ?? "";
+        public int PathIndex { get; set; }
+        public System.DateTime Date { get; set; }
+        /// <summary>Program name, e.g. "O1234"</summary>
+        public string Name { get; set; } = "";
+        public int MainPrgNo { get; set; }
+        public int PrgNo => MainPrgNo;
+        public string ProcessName { get; set; } = "";
+        public string PartCode { get; set; } = "";
+        public string PartName { get; set; } = "";
+        public string PartsNum { get; set; } = "";
+        public string Material { get; set; } = "";
+        public string HeatTreatmentSymbol { get; set; } = "";
+        public bool PrgCodeInfoExists { get; set; }
+    }
+
+    /// <summary>An alarm a machine raised during a cut</summary>
+    public class McAlarm
+    {
+        public System.DateTime BeginDate { get; set; }
+        public System.DateTime EndDate { get; set; }
+        public string PrgName { get; set; } = "";
+        /// <summary>Alarm messages, each "number:message"</summary>
+        public List<string> AlmMsgs { get; set; } = new List<string>();
+        public bool AlmIsAbnormality { get; set; }
+
+        /// <summary>Splits "1010:OVER TRAVEL" into its number and message; no number gives ("", text)</summary>
+        public static (string no, string msg) GetNoAndMsg(string almMsg)
+        {
+            var i = (almMsg ?? "").IndexOf(':');
+            return i < 0 ? ("", almMsg ?? "") : (almMsg.Substring(0, i), almMsg.Substring(i + 1));
+        }
+
+        public string GetFormatedAlarmStr() => AlmMsgs.Select(x => { var (no, msg) = GetNoAndMsg(x); return no == "" ? msg : $"[{no}] {msg}"; }).JoinStr("\n");
+    }
+}

@@ -1,0 +1,76 @@
+using System.Drawing;
+using Ralvero.Common.Data;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Work;
+
+namespace EvlaTix.KMLib.ShareConfigs
+{
+    /// <summary>How one trend of a cut result is drawn: scale, colour, order</summary>
+    public class CutResultGraphDisplayItem
+    {
+        public CutResultTrendInfo TrendInfo { get; set; } = new CutResultTrendInfo();
+        public bool Visible { get; set; } = true;
+        public bool IsAutoScale { get; set; } = true;
+        public double Max { get; set; }
+        public double Min { get; set; }
+        public Color Color { get; set; } = Color.Blue;
+        public int OrderNumber { get; set; } = int.MaxValue;
+
+        /// <summary>Takes the display settings (not the trend) of another item</summary>
+        public void CopyConfigProp(CutResultGraphDisplayItem src)
+        {
+            if (src == null)
+            {
+                return;
+            }
+            Visible = src.Visible;
+            IsAutoScale = src.IsAutoScale;
+            Max = src.Max;
+            Min = src.Min;
+            Color = src.Color;
+            OrderNumber = src.OrderNumber;
+        }
+
+        /// <summary>Takes the display settings of a saved item</summary>
+        public void CopyFromConfigItem(CutResultGraphDisplayItemConfig config)
+        {
+            Visible = config.Visible;
+            IsAutoScale = config.IsAutoScale;
+            Max = config.Max;
+            Min = config.Min;
+            Color = Color.FromArgb(config.ColorArgb);
+            OrderNumber = config.OrderNumber;
+        }
+    }
+
+    /// <summary>The saved display settings of one trend (the viewer's settings list them)</summary>
+    public class CutResultGraphDisplayItemConfig : ConfigBase
+    {
+        public CutResultTrendType TrendType { get; set; } = CutResultTrendType.CutForce;
+        public bool Visible { get; set; } = true;
+        public bool IsAutoScale { get; set; } = true;
+        public double Max { get; set; }
+        public double Min { get; set; }
+        public int ColorArgb { get; set; } = Color.Blue.ToArgb();
+        public int OrderNumber { get; set; } = int.MaxValue;
+
+        IniFlow<CutResultGraphDisplayItemConfig> Flow
+        {
+            get
+            {
+                var f = new IniFlow<CutResultGraphDisplayItemConfig>(this);
+                f.Add(x => x.TrendType, CutResultTrendType.CutForce);
+                f.Add(x => x.Visible, true);
+                f.Add(x => x.IsAutoScale, true);
+                f.Add(x => x.Max, 0d);
+                f.Add(x => x.Min, 0d);
+                f.Add(x => x.ColorArgb, Color.Blue.ToArgb());
+                f.Add(x => x.OrderNumber, int.MaxValue);
+                return f;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+}

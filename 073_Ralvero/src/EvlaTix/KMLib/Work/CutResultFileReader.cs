@@ -1,0 +1,224 @@
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.IO;
+using System.Linq;
+using Ralvero.Common;
+using Ralvero.Common.Data;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.ToolRelated;
+
+namespace EvlaTix.KMLib.Work
+{
+    /// <summary>
+    /// Where the server keeps a cut's recording: one folder per machine and cut start,
+    /// "CutResults/{mcId}/{yyyyMMdd}/{yyyyMMdd_HHmmss}/", holding
+    /// General.ini (the cut, its main program, each path's program blocks as [Path{p}\Span{i}]),
+    /// Path{p}.csv (each path's trends: a header of trend keys, then one line of values per sample),
+    /// Prg/{p}_{program}.txt (program texts), Tools.ini (the machine's tool data), and the quality
+    /// data Quality.xlsx.
+    /// </summary>
+    public static class CutResultFile
+    {
+        public const string GeneralFileName = "General.ini";
+        public const string ToolsFileName = "Tools.ini";
+        public const string QualityDataFileName = "Quality.xlsx";
+
+        public static string GetRootDir(string mcId, DateTime beginDate) => $"CutResults/{mcId}/{beginDate:yyyyMMdd}/{beginDate:yyyyMMdd_HHmmss}";
+
+        public static string GetGeneralPath(string mcId, DateTime beginDate) => GetRootDir(mcId, beginDate) + "/" + GeneralFileName;
+
+        public static string GetTrendPath(string mcId, DateTime beginDate, int pathIndex) => GetRootDir(mcId, beginDate) + $"/Path{pathIndex}.csv";
+
+        public static string GetPrgPath(string mcId, DateTime beginDate, int pathIndex, string prgName) => GetRootDir(mcId, beginDate) + $"/Prg/{pathIndex}_{prgName}.txt";
+
+        /// <summary>The server path of the cut's quality data; "" when the server has none</summary>
+        public static string GetQualityDataPath(string mcId, DateTime beginDate)
+        {
+            var path = GetRootDir(mcId, beginDate) + "/" + QualityDataFileName;
+            return FileCache.Default.GetFile(path) == null ? "" : path;
+        }
+    }
+
+    /// <summary>
+    /// Reads the recording of the cut that began at the given time (see CutResultFile) into a
+    /// CutResult, through the file cache (from the server when not here yet).
+    /// </summary>
+    public class CutResultFileReader : IDisposable
+    {
+        public DateTime ProcessBeginDate { get; }
+        readonly FileCache cache;
+        /// <summary>Why the last read failed</summary>
+        public string LastErrMsg { get; private set; } = "";
+
+        public CutResultFileReader(DateTime processBeginDate) : this(processBeginDate, FileCache.Default)
+        {
+        }
+
+        public CutResultFileReader(DateTime processBeginDate, FileCache cache)
+        {
+            ProcessBeginDate = processBeginDate;
+            this.cache = cache;
+        }
+
+        public void Dispose()
+        {
+        }
+
+        /// <summary>
+        /// Reads the cut's general part only: its times, path count, main program and part.
+        /// checkPath: a target path that the recording does not hold fails the read.
+        /// </summary>
+        public bool ReadGeneralOnly(ICutResult result, string mcId, bool checkPath = false) => Read(result, mcId, checkPath, false);
+
+        /// <summary>Reads all of the cut: the general part, each path's program blocks and trends, the programs and the tools</summary>
+        public bool ReadAll(ICutResult result, string mcId, bool checkPath = false) => Read(result, mcId, checkPath, true);
+
+        bool Read(ICutResult result, string mcId, bool checkPath, bool all)
+        {
+            try
+            {
+                var generalPath = cache.GetFile(CutResultFile.GetGeneralPath(mcId, ProcessBeginDate));
+                if (generalPath == null)
+                {
+                    return Fail($"No cut result of {mcId} at {ProcessBeginDate:yyyy/MM/dd HH:mm:ss}");
+                }
+                int pathCount;
+                using (var ini = new IniOnMemory(generalPath))
+                {
+                    ini.Section = "General";
+                    result.BeginDate = ini.GetValue("BeginDate", ProcessBeginDate);
+                    result.EndDate = ini.GetValue("EndDate", result.BeginDate);
+                    result.TrendInterval = ini.GetValue("TrendInterval", 100d);
+                    pathCount = ini.GetValue("PathCount", 1);
+                    var info = result.MainPgInfo;
+                    info.McInfo = result.Mc;
+                    info.Date = result.BeginDate;
+                    info.Name = ini.GetValue("MainPrgName", "");
+                    info.MainPrgNo = ini.GetValue("MainPrgNo", 0);
+                    info.ProcessName = ini.GetValue("ProcessName", "");
+                    info.PartCode = ini.GetValue("PartCode", "");
+                    info.PartName = ini.GetValue("PartName", "");
+                    info.Material = ini.GetValue("Material", "");
+                    if (checkPath && (result.TargetPathNo < 0 || result.TargetPathNo >= pathCount))
+                    {
+                        return Fail($"The cut result has no path {result.TargetPathNo + 1}");
+                    }
+                    ini.Section = "";
+                    result.PathResults.Clear();
+                    result.PrgCodes.Clear();
+                    for (int p = 0; p < pathCount; p++)
+                    {
+                        var path = new PathResult { PathIndex = p };
+                        result.PathResults.Add(path);
+                        result.PrgCodes.Add(new Dictionary<string, McPrgCode>());
+                        if (all && ReadSpans(ini, path).Not())
+                        {
+                            return Fail($"The program blocks of path {p + 1} cannot be read");
+                        }
+                    }
+                }
+                if (all)
+                {
+                    for (int p = 0; p < pathCount; p++)
+                    {
+                        ReadTrends(mcId, result.PathResults[p]);
+                        ReadPrgCodes(mcId, p, result);
+                    }
+                    var toolsPath = cache.GetFile(CutResultFile.GetRootDir(mcId, ProcessBeginDate) + "/" + CutResultFile.ToolsFileName);
+                    if (toolsPath != null && result is CutResult cut)
+                    {
+                        var tools = new Tools();
+                        if (tools.Read(toolsPath))
+                        {
+                            cut.Tools = tools;
+                        }
+                    }
+                }
+                return true;
+            }
+            catch (Exception ex)
+            {
+                return Fail(ex.Message);
+            }
+        }
+
+        static bool ReadSpans(IniBase ini, PathResult path)
+        {
+            ini.Section = $"Path{path.PathIndex}";
+            var count = ini.GetValue("SpanCount", 0);
+            for (int i = 0; i < count; i++)
+            {
+                var span = new PrgSpan();
+                if (span.ReadChild(ini, $"Span{i}").Not())
+                {
+                    return false;
+                }
+                path.PrgSpans.Add(span);
+            }
+            return true;
+        }
+
+        void ReadTrends(string mcId, PathResult path)
+        {
+            var file = cache.GetFile(CutResultFile.GetTrendPath(mcId, ProcessBeginDate, path.PathIndex));
+            if (file == null)
+            {
+                return;
+            }
+            var lines = File.ReadAllLines(file).Where(x => x.Trim() != "").ToList();
+            if (lines.Any().Not())
+            {
+                return;
+            }
+            var infos = lines[0].Split(',').Select(ParseTrendKey).ToList();
+            var columns = infos.Select(x => new List<double>()).ToList();
+            foreach (var line in lines.Skip(1))
+            {
+                var cells = line.Split(',');
+                for (int c = 0; c < columns.Count; c++)
+                {
+                    columns[c].Add(c < cells.Length && double.TryParse(cells[c], NumberStyles.Float, CultureInfo.InvariantCulture, out var v) ? v : double.NaN);
+                }
+            }
+            for (int c = 0; c < infos.Count; c++)
+            {
+                path.ListTrends[infos[c]] = columns[c];
+            }
+        }
+
+        /// <summary>"CutForce" or "Kind_axis_address" (CutResultTrendInfo.Key)</summary>
+        static CutResultTrendInfo ParseTrendKey(string key)
+        {
+            var parts = key.Trim().Split('_');
+            var info = new CutResultTrendInfo((CutResultTrendType)Enum.Parse(typeof(CutResultTrendType), parts[0], true));
+            if (parts.Length >= 3)
+            {
+                info.AddAxisIndex = int.Parse(parts[1], CultureInfo.InvariantCulture);
+                info.PmcAddressIndex = int.Parse(parts[2], CultureInfo.InvariantCulture);
+            }
+            return info;
+        }
+
+        void ReadPrgCodes(string mcId, int pathIndex, ICutResult result)
+        {
+            var names = result.PathResults[pathIndex].PrgSpans.Select(x => x.PrgName).Append(result.MainPgInfo.Name)
+                .Where(x => x.IsNullOrEmpty().Not()).Distinct();
+            foreach (var name in names)
+            {
+                var file = cache.GetFile(CutResultFile.GetPrgPath(mcId, ProcessBeginDate, pathIndex, name));
+                if (file != null)
+                {
+                    result.PrgCodes[pathIndex][name] = new McPrgCode(File.ReadAllLines(file).ToList());
+                }
+            }
+        }
+
+        bool Fail(string msg)
+        {
+            LastErrMsg = msg;
+            return false;
+        }
+    }
+}

@@ -1,0 +1,85 @@
+using System;
+using System.Collections.Generic;
+using Ralvero.Common.Data;
+using GalleVio.LoadViews;
+using EvlaTix.KMLib.ToolRelated;
+
+namespace EvlaTix.KMLib.Work
+{
+    /// <summary>A load (operating) result view: its settings, and the target machine's tools</summary>
+    public class LoadResult
+    {
+        public LoadResultConfig Config { get; } = new LoadResultConfig();
+        public Tools Tools { get; private set; } = new Tools();
+
+        /// <summary>Reads the target machine's tool data through the viewer; false when it cannot be had</summary>
+        public bool GetTools()
+        {
+            var (success, tools) = Plugin.PluginHost.Viewer?.ReadToolData(Config.TargetMc.McId) ?? (false, null);
+            if (success)
+            {
+                Tools = tools;
+            }
+            return success;
+        }
+    }
+}
+
+namespace EvlaTix.KMLib
+{
+    using System.Linq;
+
+    /// <summary>The settings of a load result view: machine, period, graph and aggregation</summary>
+    public class LoadResultConfig : ConfigBase
+    {
+        public MachineInfo TargetMc { get; set; } = new MachineInfo();
+        /// <summary>Other machines drawn with the target (time chart)</summary>
+        public List<MachineInfo> AddMcList { get; set; } = new List<MachineInfo>();
+        public DateTime BeginDate { get; set; } = DateTime.Today.AddDays(-6);
+        public DateTime EndDate { get; set; } = DateTime.Today;
+        public LoadGraphType GraphType { get; set; }
+        public LoadAggregateType AggregateType { get; set; }
+        /// <summary>The tool the view is about, -1 for all</summary>
+        public int ToolNo { get; set; } = -1;
+
+        protected override bool ReadInner(IniBase ini)
+        {
+            if (TargetMc.ReadChild(ini, nameof(TargetMc)) == false)
+            {
+                return false;
+            }
+            BeginDate = ini.GetValue(nameof(BeginDate), BeginDate);
+            EndDate = ini.GetValue(nameof(EndDate), EndDate);
+            GraphType = ini.GetValue(nameof(GraphType), GraphType);
+            AggregateType = ini.GetValue(nameof(AggregateType), AggregateType);
+            ToolNo = ini.GetValue(nameof(ToolNo), -1);
+            var count = ini.GetValue("AddMcCount", 0);
+            AddMcList = new List<MachineInfo>();
+            for (int i = 0; i < count; i++)
+            {
+                var mc = new MachineInfo();
+                if (mc.ReadChild(ini, $"AddMc{i}") == false)
+                {
+                    return false;
+                }
+                AddMcList.Add(mc);
+            }
+            return true;
+        }
+
+        protected override bool WriteInner(IniBase ini, bool all)
+        {
+            if (TargetMc.WriteChild(ini, all, nameof(TargetMc)) == false)
+            {
+                return false;
+            }
+            ini.SetValue(nameof(BeginDate), BeginDate);
+            ini.SetValue(nameof(EndDate), EndDate);
+            ini.SetValue(nameof(GraphType), GraphType);
+            ini.SetValue(nameof(AggregateType), AggregateType);
+            ini.SetValue(nameof(ToolNo), ToolNo);
+            ini.SetValue("AddMcCount", AddMcList.Count);
+            return AddMcList.Select((mc, i) => mc.WriteChild(ini, all, $"AddMc{i}")).All(x => x);
+        }
+    }
+}
