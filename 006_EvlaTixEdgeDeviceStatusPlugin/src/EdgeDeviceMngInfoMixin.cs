@@ -3,10 +3,7 @@ using System.Collections.Generic;
 using System.Diagnostics.Contracts;
 using GalleVio.SqlServerModel;
 using Ralvero.Common.Data;
-using KomMicsClient;
 using GalleVio;
-using GalleVio.Utils;
-using GalleVio.CarMng;
 using System.Windows;
 using EvlaTix.KMLib;
 
@@ -17,7 +14,7 @@ namespace EvlaTix.EdgeDeviceStatusPlugin
 		/// <summary>
 		/// 表示情報を返す
 		/// </summary>
-		public static EdgeDeviceMngDisplayInfo DisplayInfo( this GalleVio.SqlServerModel.EdgeDeviceMngInfo info )
+		public static EdgeDeviceMngDisplayInfo DisplayInfo( this GalleVio.EdgeDeviceMngInfo info )
 		{
 			// Last data time comes from the operation write time, converted through ToDateTime;
 			// the span is then compared against thresholds in minutes, hours and days.
@@ -28,7 +25,7 @@ namespace EvlaTix.EdgeDeviceStatusPlugin
 
 			// A removal date later than the database default marks the device as removed; detailed
 			// text is always requested here.
-			return DisplayInfo( info.PcRemovalDate.Ticks > GalleVio.SqlServerModel.EdgeDeviceMngInfo.DbDefaultDate.Ticks, span, true );
+			return DisplayInfo( info.PcRemovalDate.Ticks > GalleVio.EdgeDeviceMngInfo.DbDefaultDate.Ticks, span, true );
 		}
 
 		/// <summary>

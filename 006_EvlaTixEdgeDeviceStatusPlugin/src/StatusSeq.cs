@@ -2,7 +2,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.EdgeDeviceStatusPlugin.Andons;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.EdgeDevices;
 using EvlaTix.KMLib.Forms;
 using GalleVio;
 using GalleVio.SqlServerModel;

@@ -1,7 +1,6 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.EdgeDevices;
 using GalleVio.SqlServerModel;
 using System.Collections.Generic;
 using EvlaTix.ViewerPluginBase;

@@ -18,88 +18,14 @@ End Module
 
 ' ---- Binary job file reading and writing (robot job .rbt format) -------------------------------
 Partial Class CJobs
-    Private Function readInstPos(ByRef ex As Boolean, ByVal sensor As Boolean, ByVal bJob As Boolean, ByVal slot As Integer) As Boolean
-        Throw PendingGap("CJobs.readInstPos")
-    End Function
-    Private Function readPoint(ByVal pointNo As Short, ByRef ex As Boolean, ByVal bJob As Boolean, ByVal slot As Integer) As Boolean
-        Throw PendingGap("CJobs.readPoint")
-    End Function
-    Private Function readAReg(ByVal regNo As Byte, ByRef ex As Boolean, ByVal bJob As Boolean, ByVal slot As Integer) As Boolean
-        Throw PendingGap("CJobs.readAReg")
-    End Function
-    Private Sub setAReg(ByVal regNo As Byte, ByVal slot As Integer)
-        Throw PendingGap("CJobs.setAReg")
-    End Sub
-    Private Function readPstPos(ByVal bJob As Boolean, ByVal slot As Integer) As Boolean
-        Throw PendingGap("CJobs.readPstPos")
-    End Function
-    Private Function readDevPos() As Boolean
-        Throw PendingGap("CJobs.readDevPos")
-    End Function
-    Private Function readJob(ByVal jobPath As String, ByVal robot As Short) As Boolean
-        Throw PendingGap("CJobs.readJob")
-    End Function
     Private Function readMData() As Boolean
         Throw PendingGap("CJobs.readMData")
     End Function
     Private Function writeJob(ByVal path As String) As Boolean
         Throw PendingGap("CJobs.writeJob")
     End Function
-    Private Function writeJob2(ByVal path As String) As Boolean
-        Throw PendingGap("CJobs.writeJob2")
-    End Function
     Private Function writeJobCnv(ByVal path As String) As Boolean
         Throw PendingGap("CJobs.writeJobCnv")
-    End Function
-    Private Sub renewChecksum()
-        Throw PendingGap("CJobs.renewChecksum")
-    End Sub
-    Private Function setRobotPosition(ByRef spos As Positi, ByRef euler() As Single, ByRef bpos As Positi, ByVal bWrite As Boolean) As Boolean
-        Throw PendingGap("CJobs.setRobotPosition")
-    End Function
-    Private Function getRobotWorld2(ByRef basePos As Positi, ByVal inc() As Boolean, ByVal exc() As Boolean, ByRef outPos As Positi) As Boolean
-        Throw PendingGap("CJobs.getRobotWorld2")
-    End Function
-    Public Sub VridgeRDirAbc(ByVal frameNo As Integer, ByVal vecX As Microsoft.DirectX.Vector3, ByVal vecY As Microsoft.DirectX.Vector3, ByVal rotZ As Microsoft.DirectX.Vector3, ByRef abc() As Double)
-        Throw PendingGap("CJobs.VridgeRDirAbc")
-    End Sub
-End Class
-
-' ---- Robot controller link (text/BSC and binary frames) ----------------------------------------
-Partial Class CCommRemote
-    ' Every request helper refuses while the link is closed; these members do the same, so an
-    ' unconnected robot simply reports failure as the callers expect.
-    Public Function GetSoftLimit() As Boolean
-        If Not m_bOpen Then Return False
-        Throw PendingGap("CCommRemote.GetSoftLimit")
-    End Function
-    Public Function SendMyPosition() As Boolean
-        If Not m_bOpen Then Return False
-        Throw PendingGap("CCommRemote.SendMyPosition")
-    End Function
-    Public Function GetMode(ByRef mode As Short) As Boolean
-        If Not m_bOpen Then Return False
-        Throw PendingGap("CCommRemote.GetMode")
-    End Function
-    Public Function SendMode(ByRef iType As Short) As Boolean
-        If Not m_bOpen Then Return False
-        Throw PendingGap("CCommRemote.SendMode")
-    End Function
-    Public Function ListJob(ByRef vJobs As Object) As Boolean
-        If Not m_bOpen Then Return False
-        Throw PendingGap("CCommRemote.ListJob")
-    End Function
-    Public Function DeleteJob(ByRef sJob As String, ByRef nResult As Boolean) As Boolean
-        If Not m_bOpen Then Return False
-        Throw PendingGap("CCommRemote.DeleteJob")
-    End Function
-    Public Function LoadJob(ByRef sJob As String, ByRef sPath As String) As Boolean
-        If Not m_bOpen Then Return False
-        Throw PendingGap("CCommRemote.LoadJob")
-    End Function
-    Public Function GetRobotBase(ByRef robotNo As Short, ByRef spindleNo As Byte, ByRef pos() As Single, ByRef axis() As Single) As Boolean
-        If Not m_bOpen Then Return False
-        Throw PendingGap("CCommRemote.GetRobotBase")
     End Function
 End Class
 
@@ -120,48 +46,6 @@ Partial Class CCommPosition
 End Class
 
 ' ---- Forms and files not written yet -----------------------------------------------------------
-Partial Class frmTorch
-    Private Sub setTorchInfo(ByVal sData As String)
-        Throw PendingGap("frmTorch.setTorchInfo")
-    End Sub
-    Private Sub setTorchEnabled(ByVal bFlag As Boolean)
-        Throw PendingGap("frmTorch.setTorchEnabled")
-    End Sub
-    Private Function getData() As Boolean
-        Throw PendingGap("frmTorch.getData")
-    End Function
-    Private Function createTorchFile(ByVal sPath As String) As Boolean
-        Throw PendingGap("frmTorch.createTorchFile")
-    End Function
-End Class
-
-Partial Class frmAutoWeldData
-    Private Sub Weldcond_M2_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Throw PendingGap("frmAutoWeldData.Weldcond_M2_Click")
-    End Sub
-    Private Sub loadFromWeld_M2()
-        Throw PendingGap("frmAutoWeldData.loadFromWeld_M2")
-    End Sub
-    Private Sub saveToWeld_M2()
-        Throw PendingGap("frmAutoWeldData.saveToWeld_M2")
-    End Sub
-    Private Sub saveToWeldFile()
-        Throw PendingGap("frmAutoWeldData.saveToWeldFile")
-    End Sub
-    Private Function selectLoadFile(ByVal initPath As String, ByRef loadPath As String) As Boolean
-        Throw PendingGap("frmAutoWeldData.selectLoadFile")
-    End Function
-End Class
-
-Partial Class frmAutoJobWindow
-    Private Sub setSearchToolSift()
-        Throw PendingGap("frmAutoJobWindow.setSearchToolSift")
-    End Sub
-    Private Sub CutToolShif(ByRef strPosition() As String)
-        Throw PendingGap("frmAutoJobWindow.CutToolShif")
-    End Sub
-End Class
-
 Partial Class CD3DMesh
     Public Function Simplify(ByVal rate As Single) As Boolean
         Throw PendingGap("CD3DMesh.Simplify")

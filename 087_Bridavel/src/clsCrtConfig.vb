@@ -111,7 +111,11 @@ Public Class clsCrtConfig
         ' WriteConfig relies on.
         cCnf.MachineDataFile = LanmevelPathEncd(My.Application.Info.DirectoryPath & _
                                              "\BRIDAVELtoLANMEVEL\Job50000.txt")
-        cCnf.OutputFolder = ""
+        cCnf.OutputFolder = LanmevelPathEncd(My.Application.Info.DirectoryPath & "\BRIDAVELtoLANMEVEL")
+        ' SysaDex's batch start takes the robot type from the robot model's RobotInfo line and the
+        ' work part from the first part line ("0,ID,...") of the work model.
+        cCnf.RobotType = (From l In File.ReadLines(g_ModelPath.defRobotPath) Where l.StartsWith("'###RobotInfo###") Select l.Substring(16).Split(","c)(0).Trim()).FirstOrDefault()
+        cCnf.WorkPartName = (From l In File.ReadLines(g_ModelPath.defWorkPath) Where l.StartsWith("0,") Select l.Split(","c)(1).Trim()).FirstOrDefault()
 
         fname = System.IO.Path.GetFileName(pathTch)
 

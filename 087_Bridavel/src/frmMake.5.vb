@@ -40,20 +40,18 @@ Partial Friend Class frmMake
         Return True
     End Function
 
-    ''' <summary>The edit, align and tool menus act on selected parts: they are enabled only with a selection.</summary>
+    ''' <summary>
+    ''' The edit items that act on selected parts (delete, cut, copy, move, mount, layer, join,
+    ''' split, box) and the align menu are enabled only with a selection; adding, pasting, undo,
+    ''' the torch and select-all need none.
+    ''' </summary>
     Private Sub setMenu()
         Dim sel As Boolean = dg.SelectedRows.Count > 0
-        For Each arr As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray In New Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray() {mnSubEdit, mnSubAlign, mnSubTool}
-            ' The menu's items are the first item's siblings.
-            Dim first As ToolStripMenuItem = Nothing
-            Try
-                first = arr(0)
-            Catch ex As Exception
-            End Try
-            If first Is Nothing OrElse first.Owner Is Nothing Then Continue For
-            For Each it As ToolStripItem In first.Owner.Items
-                If TypeOf it Is ToolStripMenuItem Then it.Enabled = sel
-            Next
+        For Each i As Short In New Short() {2, 5, 6, 10, 11, 13, 14, 15, 17, 19, 20, 21, 23}
+            mnSubEdit(i).Enabled = sel
+        Next
+        For Each i As Short In New Short() {0, 1, 2, 4, 6}
+            mnSubAlign(i).Enabled = sel
         Next
     End Sub
 End Class

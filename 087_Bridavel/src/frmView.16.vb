@@ -709,17 +709,15 @@ Partial Friend Class frmView
 				
 				g = Graphics.FromImage(bmp)
 				
-				hdcGraph = g2.GetHdc
-				hdcWG = g.GetHdc
-				
-				' Mode 4 is COLORONCOLOR, which drops removed rows and columns when shrinking
-				' instead of blending them.
-				SetStretchBltMode(hdcWG, 4) 'COLORONCOLOR
-				StretchBlt(hdcWG, 0, 0, newWidth, newHitght, hdcGraph, 0, _MainMenu.Height, Me.ClientRectangle.Width, Me.ClientRectangle.Height - _MainMenu.Height, SRCCOPY)
-				' Both HDCs are released before the Graphics objects are disposed and the bitmap
-				' is saved.
-				g2.ReleaseHdc(hdcGraph)
-				g.ReleaseHdc(hdcWG)
+				' The window's pixels below the menu, scaled as COLORONCOLOR does (rows and columns
+				' dropped when shrinking, not blended).
+				g.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.NearestNeighbor
+				Using shot As New System.Drawing.Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height - _MainMenu.Height)
+					Using gs As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(shot)
+						gs.CopyFromScreen(PointToScreen(New System.Drawing.Point(0, _MainMenu.Height)), System.Drawing.Point.Empty, shot.Size)
+					End Using
+					g.DrawImage(shot, 0, 0, newWidth, newHitght)
+				End Using
 				g.Dispose()
 				g2.Dispose()
 				bmp.Save(m_ImagePath, System.Drawing.Imaging.ImageFormat.Bmp)

@@ -49,6 +49,7 @@ namespace KmcServer
                 McType = r[8],
                 IsDisable = bool.Parse(r[9]),
             }).ToList();
+            DisabledMenus = Rows("disabled_menus.csv").Select(r => new KeyValuePair<string, string>(r[0], r[1])).ToList();
             Records = Rows("process_records.csv").Select(ParseRecord).ToList();
             Settings = File.ReadAllLines(Path.Combine(dir, "settings.ini"))
                 .Where(x => x.Contains("=") && !x.TrimStart().StartsWith(";"))
@@ -61,6 +62,8 @@ namespace KmcServer
         public Dictionary<string, string> Pcs { get; }
         public List<MachineInfoKey> Machines { get; }
         public List<ProcessRecord> Records { get; }
+        /// <summary>Company → a viewer menu id disabled for its users</summary>
+        public List<KeyValuePair<string, string>> DisabledMenus { get; }
         public Dictionary<string, string> Settings { get; }
 
         public string Setting(string key) => Settings.TryGetValue(key, out var v) ? v : "";

@@ -21,7 +21,7 @@ namespace KmcServer
     }
 
     [ServiceBehavior(InstanceContextMode = InstanceContextMode.Single, ConcurrencyMode = ConcurrencyMode.Multiple)]
-    public class MainService : IMainServiceContract
+    public partial class MainService : IMainServiceContract
     {
         public const string WrongPasswordMessage = "The user name or password is incorrect.";
 
@@ -179,6 +179,14 @@ namespace KmcServer
         {
             var mcIds = Visible(Get(loginKey).User, false).Select(x => x.McId).ToList();
             Store.AddRecords(items.Where(x => mcIds.Contains(x.McId)));
+        }
+
+        /// <summary>The asked menu ids that disabled_menus.csv disables for the session user's company</summary>
+        public List<string> GetDisableAppMenuIds2(string loginKey, List<string> menuIds)
+        {
+            var company = Get(loginKey).User.Company;
+            var disabled = Store.DisabledMenus.Where(x => x.Key == company).Select(x => x.Value).ToList();
+            return (menuIds ?? new List<string>()).Where(disabled.Contains).ToList();
         }
     }
 }

@@ -15,7 +15,7 @@ namespace KmcServer
     }
 
     [ServiceContract(Name = "IMainService", Namespace = MainServiceNs.Ns)]
-    public interface IMainServiceContract
+    public partial interface IMainServiceContract
     {
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/TestCommunication", ReplyAction = MainServiceNs.Ns + "/IMainService/TestCommunicationResponse")]
@@ -56,5 +56,8 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/UpdateDwhProcessRecords", ReplyAction = MainServiceNs.Ns + "/IMainService/UpdateDwhProcessRecordsResponse")]
         void UpdateDwhProcessRecords(string loginKey, List<ProcessRecord> items);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetDisableAppMenuIds2", ReplyAction = MainServiceNs.Ns + "/IMainService/GetDisableAppMenuIds2Response")]
+        List<string> GetDisableAppMenuIds2(string loginKey, List<string> menuIds);
     }
 }

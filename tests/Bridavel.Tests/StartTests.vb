@@ -109,6 +109,7 @@ Public Class StartTests
         File.WriteAllText(workFile, ModelFile("TestWork", "PLATE", "FFC08030", 600, -300, 0, 600))
 
         Dim viewShown As Boolean
+        Dim modelPixels, backPixels, viewPixels As Integer
         Dim names As New List(Of String)
         Dim done As Boolean
         RunSta(Sub()
@@ -122,6 +123,24 @@ Public Class StartTests
                    AddHandler look.Tick, Sub()
                                              look.Stop()
                                              viewShown = frmView.Instance.Visible
+                                             ' The view's area between its menu and status bar: pixels in its background colour
+                                             ' (the scene is drawn there) and others (the models).
+                                             Dim back As Integer = GetSysColorValue(CLng(g_RegData.BackColor)).ToArgb()
+                                             Dim client As System.Drawing.Rectangle = frmView.Instance.ClientRectangle
+                                             client.Y += frmView.Instance._MainMenu.Height
+                                             client.Height -= frmView.Instance._MainMenu.Height + frmView.Instance.stbInfo.Height
+                                             Dim area As System.Drawing.Rectangle = frmView.Instance.RectangleToScreen(client)
+                                             Using view As New System.Drawing.Bitmap(area.Width, area.Height)
+                                                 Using g = System.Drawing.Graphics.FromImage(view)
+                                                     g.CopyFromScreen(area.Location, System.Drawing.Point.Empty, area.Size)
+                                                 End Using
+                                                 For y As Integer = 0 To area.Height - 1 Step 4
+                                                     For x As Integer = 0 To area.Width - 1 Step 4
+                                                         If view.GetPixel(x, y).ToArgb() <> back Then modelPixels += 1 Else backPixels += 1
+                                                     Next
+                                                 Next
+                                                 viewPixels = (area.Width \ 4) * (area.Height \ 4)
+                                             End Using
                                              If g_PartsInfo IsNot Nothing Then
                                                  For Each p In g_PartsInfo
                                                      names.Add(p.objname)
@@ -161,6 +180,9 @@ Public Class StartTests
 
         Assert.True(done, "the view came up and was looked at")
         Assert.True(viewShown, "frmView is shown")
+        ' The two boxes fill much of the view; the grid alone leaves nearly all of it background.
+        Assert.True(backPixels > viewPixels \ 10, "the scene is drawn in frmView (" & backPixels & " of " & viewPixels & " pixels)")
+        Assert.True(modelPixels > viewPixels \ 10, "the models are drawn in frmView (" & modelPixels & " of " & viewPixels & " pixels)")
         Assert.Contains("ROBOT#1:BASE", names)
         Assert.Contains("WORK#1:PLATE", names)
     End Sub

@@ -17,6 +17,7 @@ namespace GalleVio
 
         /// <summary>The user (login id) who registered or last edited the machine</summary>
         public string EditUser { get; set; } = "";
+        public string RunningPcName { get; set; } = "";
 
         /// <summary>When the machine's logger last wrote its operation state (UTC)</summary>
         public DateTime OperationWriteTimeUtc { get; set; }

@@ -14,7 +14,7 @@ namespace Microsoft.DirectX.Direct3D
 {
     public class Device : IDisposable
     {
-        readonly Control target;
+        Control target;
         Bitmap backBuffer;
         Matrix world = Matrix.Identity, view = Matrix.Identity, projection = Matrix.Identity;
         readonly Dictionary<RenderStates, int> states = new Dictionary<RenderStates, int>();
@@ -296,10 +296,16 @@ namespace Microsoft.DirectX.Direct3D
                 g.DrawImageUnscaled(backBuffer, 0, 0);
         }
 
-        /// <summary>Sizes the back buffer to the parameters, or to the window's client area where they give 0.</summary>
+        /// <summary>
+        /// Sizes the back buffer to the parameters, or to the window's client area where they give 0; the
+        /// window is the parameters' DeviceWindowHandle where set, else the one the device was made for.
+        /// </summary>
         public void Reset(params PresentParameters[] presentationParameters)
         {
             PresentParameters pp = presentationParameters != null && presentationParameters.Length > 0 ? presentationParameters[0] : null;
+            // The device window, where the parameters name one, is the window the device renders into from now on.
+            Control window = pp != null && pp.DeviceWindowHandle != IntPtr.Zero ? Control.FromHandle(pp.DeviceWindowHandle) : null;
+            if (window != null) target = window;
             int w = pp != null && pp.BackBufferWidth > 0 ? pp.BackBufferWidth : target != null ? target.ClientSize.Width : 0;
             int h = pp != null && pp.BackBufferHeight > 0 ? pp.BackBufferHeight : target != null ? target.ClientSize.Height : 0;
             Bitmap old = backBuffer;

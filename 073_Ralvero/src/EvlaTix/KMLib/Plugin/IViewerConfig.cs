@@ -9,8 +9,7 @@ namespace EvlaTix.KMLib.Plugin
         bool DeveloperDebug { get; }
         /// <summary>The load result settings the user last used</summary>
         LoadResultConfig LoadResultConfig { get; }
-        // CutPathGraphConfig (EvlaTix.KMLib.CutResults.CutPaths) is declared nowhere yet:
-        // CutPathGraphConfig CutPathGraphConfig { get; }
+        CutResults.CutPaths.CutPathGraphConfig CutPathGraphConfig { get; }
     }
 
     /// <summary>The login user's registration, as the viewer keeps it</summary>

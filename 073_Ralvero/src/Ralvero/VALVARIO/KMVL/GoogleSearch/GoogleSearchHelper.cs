@@ -2,7 +2,7 @@ using System.Collections.Generic;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using static Ralvero.Common.ExceptionMixIn;
+using static Ralvero.Common.Data.ExceptionMixIn;
 
 namespace EvlaTix.KMVL.GoogleSearch
 {

@@ -1,0 +1,66 @@
+using System;
+using System.Reflection;
+using System.Windows.Forms;
+using Ralvero.Common;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using EvlaTix.KMLib.Plugin;
+
+namespace EvlaTix.ViewerPluginBase
+{
+    /// <summary>
+    /// What the plug-ins use of the viewer (mostly through <c>using static</c>): the viewer itself,
+    /// set by the viewer's plug-in manager before the plug-ins load, and the shared error, message
+    /// and log functions.
+    /// </summary>
+    public static class Program
+    {
+        /// <summary>The viewer the plug-ins run in (EvlaTix.KMVL.Program.Viewer)</summary>
+        public static IViewer Viewer => KMVL.Program.Viewer;
+
+        /// <summary>The viewer's server client</summary>
+        public static Ralvero.Valvario.KMC.WebService Service => Viewer?.Service as Ralvero.Valvario.KMC.WebService;
+
+        /// <summary>True while a form is opened by the Windows Forms designer</summary>
+        public static bool IsDesignMode => KMVL.Program.IsDesignMode;
+
+        /// <summary>The program's name, the caption of the plug-ins' message boxes</summary>
+        public static string Name => Application.ProductName;
+
+        /// <summary>The message of the last error set</summary>
+        public static string LastErrMsg => Ralvero.Common.Data.Err.Common.FullMsg;
+
+        public static void ThrowException() => Ralvero.Common.Data.Err.Common.ThrowException();
+        public static void ThrowException(string msg) => Ralvero.Common.Data.Err.Common.ThrowException(msg);
+        public static void ThrowException(Exception ex, string msg = "") => Ralvero.Common.Data.Err.Common.ThrowException(ex, msg);
+        public static void ThrowException(string category, string msg) => Ralvero.Common.Data.Err.Common.ThrowException(category, msg);
+        public static void ThrowCancel() => Ralvero.Common.Data.Err.Common.ThrowCancel();
+
+        public static void SetErr(Exception ex) => Ralvero.Common.Data.Err.Common.SetErr(ex);
+        public static void SetErr(string msg) => Ralvero.Common.Data.Err.Common.SetErr(msg);
+        public static void SetErr(string category, string msg) => Ralvero.Common.Data.Err.Common.SetErr(category, msg);
+
+        public static MsgBoxButtons ShowErrMsgBox() => Ralvero.Common.Data.Err.Common.ShowErrMsgBox();
+        public static MsgBoxButtons ShowErrMsgBox(Exception ex, MsgBoxButtons buttons = MsgBoxButtons.OK) => Ralvero.Common.Data.Err.Common.ShowErrMsgBox(ex, buttons);
+        public static MsgBoxButtons ShowErrMsgBox(string msg, MsgBoxButtons buttons = MsgBoxButtons.OK) => Ralvero.Common.Data.Err.Common.ShowErrMsgBox(msg, buttons);
+
+        /// <summary>Shows the error box later on the main window's thread; the caller goes on at once</summary>
+        public static void ShowErrMsgBoxAsync(string msg)
+        {
+            var form = Viewer?.MainForm;
+            if (form == null || form.IsDisposed || !form.IsHandleCreated)
+            {
+                ShowErrMsgBox(msg);
+                return;
+            }
+            form.BeginInvoke((System.Action)(() => ShowErrMsgBox(msg)));
+        }
+
+        public static void AddLog(string msg) => Log.Add(msg);
+        public static void AddLog(MethodBase method, string msg = "") => Log.Add(method, msg);
+        public static void AddLog(MethodInfoLite method, string msg = "") => Log.Add(method, msg);
+
+        /// <summary>Writes the detailed log when the viewer has it on (EvlaTix.KMLib.App)</summary>
+        public static void AddDetailLog(string msg) => KMLib.App.AddDetailLog(msg);
+    }
+}

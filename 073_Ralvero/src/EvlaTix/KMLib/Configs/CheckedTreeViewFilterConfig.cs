@@ -1,0 +1,23 @@
+using Ralvero.Common.Data;
+
+namespace EvlaTix.KMLib
+{
+    /// <summary>The filter of a checked tree of machines or devices: whether it is used</summary>
+    public class CheckedTreeViewFilterConfig : ConfigBase
+    {
+        public bool Use { get; set; }
+
+        private IniFlow<CheckedTreeViewFilterConfig> Flow
+        {
+            get
+            {
+                var ret = new IniFlow<CheckedTreeViewFilterConfig>(this);
+                ret.Add(x => x.Use, false);
+                return ret;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+}

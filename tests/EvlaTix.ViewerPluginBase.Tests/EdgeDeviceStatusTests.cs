@@ -1,0 +1,70 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Net;
+using System.Net.Sockets;
+using System.Threading;
+using EvlaTix.EdgeDeviceStatusPlugin;
+using EvlaTix.KMLib.Plugin;
+using KmcServer;
+using Moq;
+using Ralvero.Valvario.KMC;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>The device status plug-in's list, read from the stand-in server started here on 127.0.0.1</summary>
+    [Collection("Viewer")]
+    public class EdgeDeviceStatusTests : IDisposable
+    {
+        readonly string DataDir = Path.Combine(Path.GetTempPath(), "vpb-" + Guid.NewGuid().ToString("N"));
+        readonly System.ServiceModel.ServiceHost Host;
+        readonly WebService Service = new WebService();
+
+        public EdgeDeviceStatusTests()
+        {
+            Directory.CreateDirectory(DataDir);
+            foreach (var f in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData")))
+                File.Copy(f, Path.Combine(DataDir, Path.GetFileName(f)));
+            var listener = new TcpListener(IPAddress.Loopback, 0);
+            listener.Start();
+            var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;
+            listener.Stop();
+            Host = KmcServer.Program.Open(address, new DataStore(DataDir));
+            Service.Init("admin", "admin123", address);
+            var viewer = new Mock<IViewer>();
+            viewer.Setup(x => x.Service).Returns(Service);
+            KMVL.Program.Viewer = viewer.Object;
+        }
+
+        public void Dispose()
+        {
+            KMVL.Program.Viewer = null;
+            Service.Dispose();
+            Host.Close();
+            Directory.Delete(DataDir, true);
+        }
+
+        [Fact]
+        public void The_list_drops_disused_devices_then_the_excluded_ones_then_filters_by_pc_name()
+        {
+            using (var form = new StatusForm())
+            {
+                var seq = new StatusSeq(form);
+                var until = DateTime.Now.AddSeconds(20);
+                while ((seq.DeviceInfos.Count == 0 || seq.IsLoading) && DateTime.Now < until) Thread.Sleep(50);
+
+                // dev-005 is disused
+                Assert.Equal(new[] { "dev-001", "dev-002", "dev-003", "dev-004" }, seq.DeviceInfos.Select(x => x.Id));
+                Assert.Equal("mc-001", seq.Mcs["mc-001"].McId);
+
+                seq.Config.ExcludedDeviceIds = new List<string> { "dev-002" };
+                seq.Config.FilterText = "ngy-00";
+                Assert.Equal(new[] { "dev-001", "dev-003", "dev-004" }, seq.FilteredDeviceInfos.Select(x => x.Id));
+                seq.Config.FilterText = "NGY-004";
+                Assert.Equal("dev-004", seq.FilteredDeviceInfos.Single().Id);
+            }
+        }
+    }
+}
