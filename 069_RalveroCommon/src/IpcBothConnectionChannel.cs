@@ -37,7 +37,7 @@ namespace Ralvero.Common
                     System.Threading.Thread.Sleep(100);
                 channel = new IpcBothConnectionChannel(portName);
             });
-            ChannelServices.RegisterChannel(channel, true);
+            ChannelServices.RegisterChannel(channel, Type.GetType("Mono.Runtime") == null);
             return channel;
         }
     }

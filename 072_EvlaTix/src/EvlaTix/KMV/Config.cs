@@ -8,6 +8,7 @@ using Ralvero.Common.Data;
 
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Configs;
+using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMVL;
 using EvlaTix.KMV.Configs;
 using EvlaTix.KMV.LoadEqualizeFuncs;

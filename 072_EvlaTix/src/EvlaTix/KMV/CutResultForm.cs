@@ -7,7 +7,6 @@ using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.CutResultForms;
 using EvlaTix.KMV.Forms;
-using EvlaTix.KMV.Forms.Dialogs;
 using EvlaTix.KMV.ProcessSupplements;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
@@ -26,7 +25,6 @@ using EvlaTix.KMLib.Work;
 using EvlaTix.AbnormalDetectionAiPlugin;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.ToolRelated;
-using EvlaTix.KMLib.Forms.ShareBox;
 
 namespace EvlaTix.KMV
 {

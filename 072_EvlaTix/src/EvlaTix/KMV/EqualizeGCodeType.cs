@@ -1,5 +1,4 @@
 using System.Windows.Forms;
-using Ralvero.KDA.Common;
 using EvlaTix.KMLib;
 using EvlaTix.KMV.LoadEqualizeFuncs;
 

@@ -5,9 +5,7 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV.Controls;
-using GalleVio.EnOcenas;
 using TeeChart;
-using TeeChart.Styles;
 
 namespace EvlaTix.KMV
 {

@@ -1,5 +1,4 @@
 using GalleVio;
-using Ralvero.Common.Commons;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Enums;
@@ -7,9 +6,6 @@ using EvlaTix.KMLib.Work;
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using EvlaTix.KMV.GeoUtils;
-using Ralvero.Common.KnowledgeParts;
-using Ralvero.Common.Helpers;
 
 namespace EvlaTix.KMV
 {

@@ -4,7 +4,6 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using EvlaTix.KMLib.Mc;
-using EvlaTix.KMLib.Mc.PrgCommentInfos;
 using EvlaTix.KMLib.Work;
 using GalleVio;
 using OfficeOpenXml;

@@ -7,14 +7,12 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.AppPackages.Configs;
 using EvlaTix.KMLib.Configs;
 using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
-using EvlaTix.KMVL.CutResultOverlays;
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.ViewerPluginBase.FuncArgses;
 using GalleVio;
@@ -215,7 +213,7 @@ namespace EvlaTix.KMV
         public virtual void ShowWeb(string url, string title)
         {
             Program.MainForm?.BeginInvoke(
-                (Action)(
+                (System.Action)(
                     () =>
                     {
                         foreach (var plugin in Plugins)
@@ -233,7 +231,7 @@ namespace EvlaTix.KMV
         /// request.
         /// </summary>
         public virtual IWebBrowserFormSeq ShowWeb(ShowWebArgs args) =>
-            Program.MainForm?.Invoke(() =>
+            Program.MainForm?.Invoke<IWebBrowserFormSeq>(() =>
             {
                 foreach (var plugin in Plugins)
                 {
@@ -537,7 +535,7 @@ namespace EvlaTix.KMV
             }
         }
 
-        public virtual void AddDashboardApp(KMVL.AppDashboards.DashboardAppType type)
+        public virtual void AddDashboardApp(DashboardAppType type)
         {
             foreach (var plugin in Plugins)
             {
@@ -586,7 +584,7 @@ namespace EvlaTix.KMV
             }
         }
 
-        public void ShowAbnormalDetectionAiLearningForm(AbnormalDetectionAiPlugin.SearchConfig searchConfig)
+        public void ShowAbnormalDetectionAiLearningForm(SearchConfig searchConfig)
         {
             if (AbnormalDetectionAiSupport.Not()) ThrowNotSupport();
             foreach (var plugin in Plugins)

@@ -4,7 +4,6 @@ using System.Windows.Forms;
 
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.EdgeDevices;
 
 using Ralvero.Common;
 using Ralvero.Common.Data;

@@ -26,7 +26,6 @@ using EvlaTix.KMV.McInfoViews;
 using EvlaTix.KMV.OperationRates;
 using EvlaTix.KMV.Remotes;
 using EvlaTix.KMVL;
-using EvlaTix.KMVL.AppDashboards;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
 using EvlaTix.KMVL.KaizenApps;
 using GalleVio;

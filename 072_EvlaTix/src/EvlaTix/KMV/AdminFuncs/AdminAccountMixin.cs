@@ -1,7 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.Drawing;
-using Ralvero.Common.ObjectDefault;
-using Ralvero.Common.Serialization;
 using EvlaTix.KMV.Properties;
 using System;
 using System.Collections.Generic;

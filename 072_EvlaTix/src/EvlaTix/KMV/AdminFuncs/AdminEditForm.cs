@@ -1,10 +1,7 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Extensions;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Helpers;
-using EvlaTix.KMV.Res;
 using GalleVio;
 using GalleVio.Enums;
 using GalleVio.ServiceArgses;

@@ -1,11 +1,7 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.ObjectDefault;
-using Ralvero.Common.Serialization;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.DbReplication;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.MachineryShares;
 using EvlaTix.KMV.DataAttributes;
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.Properties;
@@ -15,9 +11,7 @@ using System.Collections.Generic;
 using System.Diagnostics;
 using System.Linq;
 using System.Windows.Forms;
-using EvlaTix.KMClient;
 using static Ralvero.Common.Ex.ExceptionMixIn;
-using Ralvero.Common.Mathmatics;
 using MachineInfo = EvlaTix.KMLib.MachineInfo;
 using MenuItem = EvlaTix.KMLib.MenuItem;
 

@@ -8,7 +8,6 @@ using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.CutResults.CutPaths;
-using EvlaTix.KMLib.Km3D;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMV.DataSources;
 using GalleVio;

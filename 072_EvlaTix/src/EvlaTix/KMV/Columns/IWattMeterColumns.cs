@@ -1,5 +1,4 @@
 using EvlaTix.KMLib;
-using GalleVio.EnOcenas;
 using Ralvero.Common.Data;
 
 namespace EvlaTix.KMV.Columns

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
 using EvlaTix.KMV.DataSources;
-using GalleVio.EnOcenas;
 
 namespace EvlaTix.KMV.Columns
 {

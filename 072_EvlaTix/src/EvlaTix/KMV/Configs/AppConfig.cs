@@ -7,6 +7,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Configs;
+using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMVL;
 using GalleVio;
 

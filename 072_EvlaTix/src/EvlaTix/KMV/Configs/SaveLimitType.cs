@@ -1,6 +1,5 @@
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Logs;
 
 namespace EvlaTix.KMV.Configs
 {

@@ -11,7 +11,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Welders;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Forms;
 using GalleVio.AzureDb;
@@ -20,7 +19,6 @@ using Steema.TeeChart.Drawing;
 using Steema.TeeChart.Styles;
 using Steema.TeeChart.Tools;
 using Series = Steema.TeeChart.Styles.Series;
-using PrgResStr = EvlaTix.KMV.Program.ResStr;
 
 namespace EvlaTix.KMV.Controls
 {
@@ -120,7 +118,7 @@ namespace EvlaTix.KMV.Controls
 
         HistoryDataSearchForm Form => ParentForm as HistoryDataSearchForm;
         static string ResStr(int no) =>
-            PrgResStr.Get(nameof(CuttingCondGraphCtrl), no);
+            Program.ResStr.Get(nameof(CuttingCondGraphCtrl), no);
 
         public void OnSelectionChanged(int index)
         {

@@ -1,12 +1,8 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.Common.UI.Cursors;
-using Ralvero.Common.UI.Forms;
-using EvlaTix.KMV.Controls.Data;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Enums;
-using EvlaTix.KMV.Estimations.Data;
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.HistoryDataSearches;
 using GalleVio.AzureDb;

@@ -11,7 +11,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Operation;
-using EvlaTix.KMLib.Sql;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV;
 using EvlaTix.KMV.LoadResultOutputFuncs;

@@ -2,7 +2,6 @@ using System;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
-using EvlaTix.KMViewerLib;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using GalleVio.AzureDb.SearchConditions;

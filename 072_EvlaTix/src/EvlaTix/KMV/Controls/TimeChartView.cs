@@ -17,7 +17,6 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.TimeChartFuncs;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Operation;
-using EvlaTix.KMLib.Utils;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.LoadResultForms;

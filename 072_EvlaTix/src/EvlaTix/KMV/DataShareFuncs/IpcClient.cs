@@ -7,7 +7,7 @@ namespace EvlaTix.KMV.DataShareFuncs
     /// Used by a second start of the program to hand its request to the instance that is already
     /// running.
     /// </summary>
-    internal class IpcClient : IpcClientBase<IpcServer, IpcClient>
+    internal class IpcClient : Ralvero.Common.IpcClientBase<IpcServer, IpcClient>
     {
         /// <summary>
         /// IpcServerに接続を行う

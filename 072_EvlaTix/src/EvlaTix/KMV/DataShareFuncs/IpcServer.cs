@@ -3,7 +3,7 @@ using Ralvero.Common.Data;
 
 namespace EvlaTix.KMV.DataShareFuncs
 {
-    internal class IpcServer : IpcServerBase<IpcServer, IpcClient>
+    internal class IpcServer : Ralvero.Common.IpcServerBase<IpcServer, IpcClient>
     {
         /// <summary>
         /// Same names as IpcClient.Connect, so clients can find this server.

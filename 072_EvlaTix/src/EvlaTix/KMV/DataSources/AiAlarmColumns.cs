@@ -2,16 +2,8 @@ using System;
 using System.Data.Common;
 using System.Windows.Forms;
 using EvlaTix.KMV.Columns;
-using KomMicsKernel;
 using VALVARIO;
-using KomMicsEachCommonIrfLib;
-using KomMicsEachCommonIrfMachineConfig;
-using KomMicsEachCommonIrfProcessConfig;
-using KomMicsClient.Event;
-using KomMicsDAO;
-using VALVARIO.KMV.Interfaces;
 using GalleVio;
-using KomMicsClient.Irf;
 using GalleVio.Ai;
 
 namespace EvlaTix.KMV.DataSources

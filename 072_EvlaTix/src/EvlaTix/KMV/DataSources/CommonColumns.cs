@@ -1,11 +1,9 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Logging;
 using EvlaTix.KML;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.Enums;
 using EvlaTix.KMVL.DataColumns;
-using EvlaTix.UcKMV.Windows.ControlParamUc;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;

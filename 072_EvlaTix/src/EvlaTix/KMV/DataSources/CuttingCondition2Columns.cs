@@ -1,12 +1,10 @@
 using System;
 using System.Collections.Generic;
 using GalleVio;
-using GalleVio.DataModel;
 using GalleVio.SqlServerModel;
 using EvlaTix.KMLib.ToolRelated;
 using Ralvero.Common.Data;
 using EvlaTix.KMV.Columns;
-using EvlaTix.KMV.DataLists;
 using System.Windows;
 using EvlaTix.KMV.Program;
 using GalleVio.Enums;

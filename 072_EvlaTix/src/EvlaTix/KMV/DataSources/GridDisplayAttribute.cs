@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.Logging;
 using EvlaTix.KMV.Enums;
 using GalleVio.AzureDb.SearchConditions;
 

@@ -2,12 +2,9 @@ using System;
 using System.Data.Linq.Mapping;
 using GalleVio.SqlServerModel;
 using Ralvero.Common.Data;
-using LemCollections;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Resources;
-using Ralvero.Common.ExtensionMethod;
-using Ralvero.Common.LINQ;
 using GalleVio;
 using EvlaTix.KMLib.ToolRelated;
 

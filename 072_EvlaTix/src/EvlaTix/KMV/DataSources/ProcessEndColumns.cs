@@ -5,20 +5,8 @@ using System.Windows;
 using InfLib;
 using Ralvero.Common.Data;
 using EvlaTix.KMV.Columns;
-using EvlaTix.KMV.GCs;
-using EvlaTix.KMV.SqlUtils;
 using GalleVio;
-using GalleVio.AccessTableVersions;
 using GalleVio.ChipFragmentationPrgs;
-using GalleVio.EnOcenas;
-using GalleVio.GcEnums;
-using GalleVio.MacroVariables;
-using SelsarenMicsViewer.P.AccTables;
-using SelsarenMicsViewer.P.Log;
-using SelsarenMicsViewer.P.LogFiles;
-using SelsarenMicsViewer.P.ProcessEnds;
-using SelsarenMicsViewer.P.SqlUtils;
-using InfIxberiaLib40;
 namespace EvlaTix.KMV.DataSources
 {
   public class ProcessEndColumns : ColumnsBase, IProcessColumns, IMcColumns, IWattMeterColumns

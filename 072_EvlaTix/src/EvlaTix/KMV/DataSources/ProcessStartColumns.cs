@@ -4,8 +4,6 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMV.Columns;
 using GalleVio;
-using GalleVio.PPQContainers;
-using GalleVio.SensorDatas;
 
 namespace EvlaTix.KMV.DataSources
 {

@@ -4,10 +4,7 @@ using System.Linq;
 using Ralvero.Common.Data;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.DataSources;
-using EvlaTix.KMV.Extensions;
-using EvlaTix.KMV.GraphForms;
 using EvlaTix.KML;
-using GalleVio.EnOcenas;
 
 namespace EvlaTix.KMV.DataSources
 {

@@ -7,7 +7,6 @@ using EvlaTix.KMLib;
 using EvlaTix.KML;
 using GalleVio.ProductionPlans;
 using EvlaTix.KMV.DataSources;
-using EvlaTix.KMV.GraphForms;
 
 namespace EvlaTix.KMV.DataSources
 {

@@ -3,7 +3,6 @@ using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.Program;
 using GalleVio;
-using GalleVio.Interop;
 using GalleVio.SqlServerModel;
 
 namespace EvlaTix.KMV.DataSources

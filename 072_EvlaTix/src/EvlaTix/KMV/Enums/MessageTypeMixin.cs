@@ -1,7 +1,6 @@
 using System;
 using System.Linq;
 using Ralvero.Common;
-using EvlaTix.KMGL.Culture;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMVL.DataColumns;

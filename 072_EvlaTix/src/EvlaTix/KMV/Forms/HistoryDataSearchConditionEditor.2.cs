@@ -14,15 +14,11 @@ using EvlaTix.KMV.Controls;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.DataColumns;
-using EvlaTix.KMVL.DataSources;
-using SelsarenMicsClient.Models;
 using GalleVio;
 using GalleVio.AzureDb;
-using GalleVio.AzureDb.Dware;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.SqlServerModel;
 using ViewerPluginBase.KMLib;
-using ViewerPluginBase.KMLib.UI;
 
 namespace EvlaTix.KMV.Forms;
 

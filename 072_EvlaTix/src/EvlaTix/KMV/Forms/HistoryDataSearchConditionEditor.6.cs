@@ -6,7 +6,6 @@ using System.Drawing;
 using System.Windows.Forms;
 
 using Ralvero.Common.Data;
-using Ralvero.Common.Db.SqlV2;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
@@ -15,14 +14,12 @@ using GalleVio.KaizenApps;
 using Ralvero.Common.UI;
 using EvlaTix.KMV.Controls;
 using EvlaTix.KMV.DataSources;
-using EvlaTix.KMV.CondColumns;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMVL.DataColumns;
 using EvlaTix.KMLib;
 using EvlaTix.KMLL.Configs;
 using EvlaTix.KMVL;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Ai;
 using Ralvero.Common;
 
 namespace EvlaTix.KMV.Forms

@@ -5,13 +5,10 @@ using System.Windows.Forms;
 using System.ComponentModel;
 using System.Drawing;
 
-using Ralvero.Common.Util;
 using Ralvero.Common.UI;
 using EvlaTix.KMV.Controls;
-using EvlaTix.KMV.Language;
 
 using GalleVio.AzureDb;
-using GalleVio.AzureDb.Constants;
 using GalleVio.AzureDb.SearchConditions;
 
 #endregion

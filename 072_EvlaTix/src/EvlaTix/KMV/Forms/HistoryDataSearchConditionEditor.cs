@@ -1,7 +1,5 @@
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Ai;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Security;
 using EvlaTix.KMV.Controls;
 using GalleVio.Ai;
 using System;

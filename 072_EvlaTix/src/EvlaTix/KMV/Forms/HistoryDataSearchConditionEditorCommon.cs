@@ -4,9 +4,7 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Cs;
 using GalleVio.AzureDb;
-using EvlaTix.KMLib.UserInfos;
 
 namespace EvlaTix.KMV.Forms
 {

@@ -4,7 +4,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
-using Ralvero.Common.Threading;
 using Ralvero.Common.UI;
 using Ralvero.Common.Utils;
 using EvlaTix.KMLib;

@@ -1,6 +1,5 @@
 using System;
 using System.Windows.Forms;
-using Ralvero.Common.Threading;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMV.Controls;

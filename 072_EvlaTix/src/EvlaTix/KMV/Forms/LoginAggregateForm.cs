@@ -10,7 +10,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMV.Lib;
 using GalleVio;
 using OfficeOpenXml;
 using Steema.TeeChart;

@@ -1,6 +1,5 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.Workbook;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;

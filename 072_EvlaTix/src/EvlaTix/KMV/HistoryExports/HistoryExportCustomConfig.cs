@@ -1,7 +1,6 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using Ralvero.Ixberia.Model.Report;
-using Ralvero.Ixberia.Model.Report.Extensions;
 using EvlaTix.KMV.Controls;
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.Properties;

@@ -1,6 +1,5 @@
 using Ralvero.Common.Data;
 using EvlaTix.KMLib.Work;
-using EvlaTix.KMLib.Logging;
 using EvlaTix.KMV.LoadEqualizeFuncs;
 
 namespace EvlaTix.KMV.LoadEqualizeFuncs

@@ -1,10 +1,7 @@
 using Ralvero.Common;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Trends;
 using EvlaTix.KMLib.Work;
-using EvlaTix.KMV.Mc;
 using EvlaTix.KMV.Properties;
-using EvlaTix.KMV.TeeChartUtil;
 
 namespace EvlaTix.KMV.LoadEqualizeFuncs
 {

@@ -8,19 +8,13 @@ using Ralvero.Common.Data;
 using Ralvero.Common.Ex;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.CsvFmt;
 using EvlaTix.KMLib.DataSearchs;
-using EvlaTix.KMLib.OpeInfos;
-using EvlaTix.KMLib.Utls;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMPipe;
-using EvlaTix.KMPipe.Models;
 using EvlaTix.KMV.Forms;
-using EvlaTix.KMV.Models.DataSearchs;
 
 using GalleVio.LoadViews;
 
-using EvlaTix.KMV.Models.Utls;
 
 
 namespace EvlaTix.KMV.LoadResultForms;

@@ -8,10 +8,8 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.AppDashBoards;
 using EvlaTix.KMLib.DataSearchs;
 using EvlaTix.KMLib.Work;
-using EvlaTix.KMPipe.Models;
 using EvlaTix.KMV.Forms;
 
-using SelsarenMicsClient.Models;
 using GalleVio.LoadViews;
 
 using OfficeOpenXml;

@@ -1,9 +1,7 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Comm.Service;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Manuals;
 using GalleVio;
 using GalleVio.SqlServerModel;
 using System.Collections.Generic;

@@ -1,7 +1,6 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.MachineInfoViewerConfigs;
 using EvlaTix.KMV.Controls;
 using System.Linq;
 using System.Windows.Forms;

@@ -1,6 +1,5 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Numerics;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.OperationRates;

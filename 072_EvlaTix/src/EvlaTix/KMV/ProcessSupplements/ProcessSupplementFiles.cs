@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.Numerics;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;

@@ -2,7 +2,6 @@ using System.Linq;
 using System.Windows.Forms;
 using GalleVio;
 using EvlaTix.KMLib;
-using EvlaTix.KMVTool;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.ViewerPluginBase;

@@ -1,7 +1,6 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMV.Controls.Configs.Parts;
-using EvlaTix.KMV.Controls.Configs.Parts.SubTabPages;
 using EvlaTix.KMLib.Controls;
 using System.Collections.Generic;
 using System.Windows.Forms;

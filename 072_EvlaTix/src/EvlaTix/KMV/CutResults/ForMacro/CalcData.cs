@@ -1,7 +1,4 @@
-using EvlaTix.KMLib.Machines.Axies;
 using EvlaTix.KMLib.Machines.Inspections;
-using EvlaTix.KMLib.Machines.Inspections.Processings;
-using EvlaTix.KMLib.Machines.Inspections.RapidFeed;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib;
 using System;
@@ -12,9 +9,7 @@ using System.Windows;
 using System.Xaml.Schema;
 using Microsoft.VisualBasic;
 using System.Drawing.Text;
-using EvlaTix.KMLib.ToolRelated.Indexables;
 using System.Dynamic;
-using EvlaTix.KMLib.ToolRelated.Turnings;
 using EvlaTix.KMLib.Machines;
 using ViewerPluginBase;
 using Ralvero.Common.Data;

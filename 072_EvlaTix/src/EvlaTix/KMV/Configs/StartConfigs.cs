@@ -1,0 +1,49 @@
+using System.Collections.Generic;
+using Ralvero.Common.Data;
+
+namespace EvlaTix.KMV.Configs
+{
+    /// <summary>The menu's favourite apps (settings section FavoriteAppConfig)</summary>
+    public class FavoriteAppConfig : ConfigBase
+    {
+        /// <summary>The menu ids of the favourite apps, in order</summary>
+        public List<string> MenuIds { get; set; } = new List<string>();
+        /// <summary>The plug-ins' default favourites have been taken in once</summary>
+        public bool Initialized { get; set; }
+
+        private IniFlow<FavoriteAppConfig> Flow
+        {
+            get
+            {
+                var ret = new IniFlow<FavoriteAppConfig>(this);
+                ret.Add(x => x.MenuIds, new List<string>());
+                ret.Add(x => x.Initialized, false);
+                return ret;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    // The settings of screens that are not in the build yet (cutting conditions, time study, cut
+    // result graphs, high-sampling graph, operation rate, running-time report, time chart bands): the
+    // settings file keeps their sections; their values come with those screens.
+
+    /// <summary>Settings of a screen not in the build yet, read and written as an empty section</summary>
+    public abstract class ScreenConfigBase : ConfigBase
+    {
+        protected override bool ReadInner(IniBase ini) => true;
+        protected override bool WriteInner(IniBase ini, bool all) => true;
+    }
+
+    public class TimeStudyConfig : ScreenConfigBase { }
+    public class SearchConfig : ScreenConfigBase { }
+    public class CuttingConditionColumnConfig : ScreenConfigBase { }
+    public class CutResultGraphLoadConfig : ScreenConfigBase { }
+    public class CutResultGraphFftConfig : ScreenConfigBase { }
+    public class HighSamplingGraphConfig : ScreenConfigBase { }
+    public class RunningTimeRateReportSearchConfig : ScreenConfigBase { }
+    public class OperationRateConfig : ScreenConfigBase { }
+    public class TimeChartBandConfig : ScreenConfigBase { }
+}
