@@ -4,32 +4,8 @@ using System.Collections.Generic;
 
 namespace GalleVio.AzureDb.SearchConditions
 {
-    public partial class AggregateSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
-    public partial class AiAlarmSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
     public partial class AiChatHistorySearchCondition
     {
-    }
-    public partial class AlarmSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
-    public partial class AnonymousCuttingConditionSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
-    public partial class CuttingChipsChangeSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
-    public partial class CuttingConditionSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
     }
     public partial class CycleTimeAnalysisSearchCondition
     {
@@ -37,10 +13,6 @@ namespace GalleVio.AzureDb.SearchConditions
     }
     public partial class ExpendablePartsInfoSearchCondition
     {
-    }
-    public partial class HobSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
     }
     public partial class KaizenConsiderResultSearchCondition
     {
@@ -56,29 +28,6 @@ namespace GalleVio.AzureDb.SearchConditions
     {
         public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
     }
-    public partial class MeasStartEndSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
-    public partial class ProcessEndSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
-    public partial class ProcessPauseSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
-    public partial class ProcessStartSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
-    public partial class ProcessStopSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
-    public partial class ProductionVolumeSearchCondition
-    {
-    }
     public partial class RemoteDesktopHistorySearchCondition
     {
         public System.Collections.Generic.List<string> McIds { get; set; }
@@ -86,15 +35,7 @@ namespace GalleVio.AzureDb.SearchConditions
     public partial class StandardCuttingConditionSearchArgs
     {
     }
-    public partial class ToolingListSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
     public partial class VibrationAnalysisDataSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
-    public partial class WeldingConditionSearchCondition
     {
         public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
     }

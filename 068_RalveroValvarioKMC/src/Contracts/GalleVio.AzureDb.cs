@@ -13,10 +13,6 @@ namespace GalleVio.AzureDb
     public partial class ConsumableChange
     {
     }
-    public partial class ConsumableChangeSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
     public partial class LatestWeldingCondition
     {
     }

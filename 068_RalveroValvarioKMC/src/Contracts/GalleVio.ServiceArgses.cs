@@ -61,10 +61,6 @@ namespace GalleVio.ServiceArgses
     public partial class CheckMailGroupEditRequestSrcStatusResult
     {
     }
-    public partial class CraneInspectionSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
     public partial class DataShareReqInfoArgs
     {
     }

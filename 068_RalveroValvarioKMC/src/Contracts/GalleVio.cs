@@ -522,6 +522,7 @@ namespace GalleVio
     }
     public partial class WorkMaterial
     {
+        public string Name { get; set; }
     }
     public partial class WorkMaterialCategory
     {

@@ -21,6 +21,9 @@ namespace Ralvero.Common.Data
 
         private bool Modified { get; set; }
 
+        /// <summary>The text encoding of the file (UTF-8 unless set)</summary>
+        public System.Text.Encoding Encoding { get; set; } = System.Text.Encoding.UTF8;
+
         public IniOnMemory() : this("") { }
 
         public IniOnMemory(string path) : base(path)
@@ -32,7 +35,7 @@ namespace Ralvero.Common.Data
         /// <summary>Reads the file at FilePath (text lines)</summary>
         protected virtual void ReadAllInner()
         {
-            FromStrings(File.ReadAllLines(FilePath, Encoding.UTF8));
+            FromStrings(File.ReadAllLines(FilePath, Encoding));
             RestoreValueCRLF();
         }
 
@@ -43,7 +46,7 @@ namespace Ralvero.Common.Data
             try
             {
                 System.IO.Directory.CreateDirectory(Path.GetDirectoryName(FilePath));
-                File.WriteAllLines(FilePath, ToStrings(), Encoding.UTF8);
+                File.WriteAllLines(FilePath, ToStrings(), Encoding);
             }
             finally
             {

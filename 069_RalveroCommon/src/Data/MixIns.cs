@@ -58,6 +58,8 @@ namespace Ralvero.Common.Data
         public static string Escape(string str) => (str ?? "").Replace("\\", "\\\\").Replace("'", "\\'").Replace("\"", "\\\"");
         public static string Encrypto(this string str, string key) => CryptoString.Encrypto(str, key);
         public static string Decrypto(this string str, string key) => CryptoString.Decrypto(str, key);
+        public static string Encrypto(this string str) => CryptoString.Encrypto(str);
+        public static string Decrypto(this string str) => CryptoString.Decrypto(str);
         public static bool IsDbl(this string str) => double.TryParse(str, NumberStyles.Float, CultureInfo.InvariantCulture, out _);
         public static double ToDbl(this string str) => double.Parse(str, NumberStyles.Float, CultureInfo.InvariantCulture);
         public static bool IsInt(this string str) => int.TryParse(str, out _);
@@ -442,6 +444,12 @@ namespace Ralvero.Common.Data
     public static class ICollectionMixIn
     {
         public static bool IsNullOrEmpty<T>(this ICollection<T> items) => items == null || items.Count == 0;
+        /// <summary>Cuts the list to count items, or pads it with default values up to count</summary>
+        public static void Resize<T>(this List<T> list, int count)
+        {
+            if (list.Count > count) list.RemoveRange(count, list.Count - count);
+            while (list.Count < count) list.Add(default);
+        }
     }
 
     /// <summary>Extensions of dictionaries</summary>
@@ -625,6 +633,9 @@ namespace Ralvero.Common.Data
 
         /// <summary>Encrypts with the library's own key</summary>
         public static string Encrypto(string str) => Encrypto(str, OwnKey);
+
+        /// <summary>Decrypts with the library's own key</summary>
+        public static string Decrypto(string str) => Decrypto(str, OwnKey);
 
         public static string Decrypto(string str, string key)
         {

@@ -727,7 +727,7 @@ namespace Ralvero.Common.Data
                 return 0;
             });
         }
-        public static TResult Lock<TResult>(object lockObj, Func<TResult> func)
+        public static TResult Lock<TResult>(this object lockObj, Func<TResult> func)
         {
             if (lockObj is string str) lockObj = GetLockObj(str);
             lock (lockObj)

@@ -867,7 +867,8 @@ namespace Ralvero.Common.UI {
 		IE7 = 7000,
 		// IE 11
 		IE11 = 11000,
-		IE11Edge = 11001
+		IE11Edge = 11001,
+		IE11Force = IE11Edge
 	}
 }
 

@@ -3,14 +3,12 @@ using Ralvero.Common.Text;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.Work;
-using EvlaTix.IXNEVEL.Properties;
 using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.KMLib;
-using EvlaTix.IXNEVEL.LoadEqualizeFuncs;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Enums;
 

@@ -11,7 +11,7 @@ using EvlaTix.KMLib.Configs;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMVL;
 using EvlaTix.KMV.Configs;
-using EvlaTix.KMV.LoadEqualizeFuncs;
+// using EvlaTix.KMV.LoadEqualizeFuncs;
 using EvlaTix.KMV.HistoryDataSearches;
 using Ralvero.Common.UI;
 using CutPathGraphConfig = EvlaTix.KMLib.CutResults.CutPaths.CutPathGraphConfig;
@@ -43,7 +43,8 @@ namespace EvlaTix.KMV
 
         public CutPathGraphConfig CutPathGraphConfig => CutPathGraph;
 
-        public LoadEqualizeConfig LoadEqualize { get; set; }
+        // LoadEqualize: out with the load equalizing screens (its conditions read CutResultTrendInfo's fields as nullable, GalleVio's are not yet): 
+        // public LoadEqualizeConfig LoadEqualize { get; set; }
 
         public CacheConfig Cache { get; set; }
 
@@ -91,7 +92,8 @@ namespace EvlaTix.KMV
         /// <summary>AIアラーム</summary>
         public AiAlarmSearchCondition AiAlarmSearch { get; } = new AiAlarmSearchCondition();
 
-        public ColumnVisibilityConfig ColumnVisibilityConfig { get; set; }
+        // Out until the history search screens come in (ColumnVisibilityConfig's defaults read their column sets): 
+        // public ColumnVisibilityConfig ColumnVisibilityConfig { get; set; }
 
         public List<string> McListClmVisibleList { get; set; } = new List<string>();
 
@@ -192,7 +194,7 @@ namespace EvlaTix.KMV
         public Config() : base()
         {
             this.App = new();
-            this.LoadEqualize = new();
+            // this.LoadEqualize = new();
             this.Cache = new();
             this.PrevMcList = new();
             this.CutPathGraph = new();
@@ -209,7 +211,7 @@ namespace EvlaTix.KMV
             this.MeasStartEndSearch = new(MessageType.MeasStartEnd);
             this.ProcessEndSearch = new();
             this.ProcessPauseSearch = new();
-            this.ColumnVisibilityConfig = new();
+            // this.ColumnVisibilityConfig = new();
             this.CutResultGraphLoadConfig = new();
             this.CutResultGraphFftConfig = new();
             this.LoadResultConfig = new();
@@ -318,8 +320,8 @@ namespace EvlaTix.KMV
                     // leaving later sections at their Clear() values.
                     if (!App.Read(ini)) { return false; }
 
-                    ini.Section = "LoadEqualize";
-                    if (!LoadEqualize.Read(ini)) { return false; }
+                    // ini.Section = "LoadEqualize";
+                    // if (!LoadEqualize.Read(ini)) { return false; }
 
                     ini.Section = "Cache";
                     if (!Cache.Read(ini)) return false;
@@ -357,8 +359,8 @@ namespace EvlaTix.KMV
                     ini.Section = "App";
                     if (!App.Write(ini, all)) { return false; }
 
-                    ini.Section = "LoadEqualize";
-                    if (!LoadEqualize.Write(ini, all)) { return false; }
+                    // ini.Section = "LoadEqualize";
+                    // if (!LoadEqualize.Write(ini, all)) { return false; }
 
                     ini.Section = "Cache";
                     if (!Cache.Write(ini, all)) return false;
@@ -445,7 +447,7 @@ namespace EvlaTix.KMV
             ("MeasStartEndSearchConfig", "Search", MeasStartEndSearch ),
             ("ProcessEndSearchConfig", "Search", ProcessEndSearch ),
             ("ProcessPauseSearchConfig", "Search", ProcessPauseSearch ),
-            ("ColumnVisibilityConfig", "Column", ColumnVisibilityConfig ),
+            // ("ColumnVisibilityConfig", "Column", ColumnVisibilityConfig ),
             ("CutResultGraph", "Load", CutResultGraphLoadConfig ),
             ("CutResultGraph", "FFT", CutResultGraphFftConfig ),
             ("CutResultGraph", "HighSampling", HighSamplingGraph ),
@@ -515,7 +517,7 @@ namespace EvlaTix.KMV
             }
             App.WebApi.ValidateTarget(DeveloperDebug);
             App.Validate();
-            LoadEqualize.Validate();
+            // LoadEqualize.Validate();
             Cache.Validate();
             AppValues.Validate();
             CutPathGraph.Validate();
@@ -528,14 +530,16 @@ namespace EvlaTix.KMV
             EdgeDeviceSelectFilter.Validate();
             // Only conditions that implement ISortableCondition get their sort column checked,
             // against the column set of their message type; the rest are skipped.
-            foreach ((var type, var config) in Searchs)
-            {
-                if (config is not ISortableCondition c)
-                {
-                    continue;
-                }
-                CommonColumns.ValidateSortColumn(c, type.ColumnsType());
-            } 
+            // The sort-column check comes with the history search screens (CommonColumns, MessageTypeMixin.ColumnsType
+            // and the column sets are theirs):
+            // foreach ((var type, var config) in Searchs)
+            // {
+            //     if (config is not ISortableCondition c)
+            //     {
+            //         continue;
+            //     }
+            //     CommonColumns.ValidateSortColumn(c, type.ColumnsType());
+            // } 
         }
         /// <summary>
         /// Built fresh on each access, mapping message types to the search condition that holds
@@ -579,19 +583,21 @@ namespace EvlaTix.KMV
 
             Skin.ExceptionMsg(() =>
             {
-                var dlg = new Forms.ConfigForm
-                {
-                    Config = this
-                };
-                if (dlg.ShowDialogAndDispose() == System.Windows.Forms.DialogResult.OK)
-                {
-                    MsgBox.Show(ResStr(1));
-
-                    configIsUpdated = true;
-                    // The menu form is redrawn only if it is open, so changed settings show right
-                    // away.
-                    Program.MainForm.GetMdiChild<Forms.MenuForm>()?.Draw();
-                }
+                // Next issue: the settings dialog (Forms/ConfigForm with Controls/Configs' ConfigCtrl, whose AppConfigCtrl and
+                // Configs.Parts controls are declared nowhere yet) is out of the build:
+                // var dlg = new Forms.ConfigForm
+                // {
+                //     Config = this
+                // };
+                // if (dlg.ShowDialogAndDispose() == System.Windows.Forms.DialogResult.OK)
+                // {
+                //     MsgBox.Show(ResStr(1));
+                //
+                //     configIsUpdated = true;
+                //     // The menu form is redrawn only if it is open, so changed settings show right
+                //     // away.
+                //     Program.MainForm.GetMdiChild<Forms.MenuForm>()?.Draw();
+                // }
             });
             return configIsUpdated;
         }

@@ -12,7 +12,7 @@ using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMVL;
-using EvlaTix.KMVL.ChipFragmentationPrgs;
+// using EvlaTix.KMVL.ChipFragmentationPrgs; (with the chip fragmentation programs, out of KMVL's build yet)
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.ViewerPluginBase.FuncArgses;
 using GalleVio;
@@ -395,13 +395,14 @@ namespace EvlaTix.KMV
             }
         }
 
-        public void ShowChipFragmentFormWithConfig(ChipFragmentCondition config)
-        {
-            foreach (var plugin in Plugins)
-            {
-                plugin.ShowChipFragmentFormWithConfig(config);
-            }
-        }
+        // KMVL's ChipFragmentCondition (the chip fragmentation programs) is out of the build yet, and with it the plug-ins' member:
+        // public void ShowChipFragmentFormWithConfig(ChipFragmentCondition config)
+        // {
+        //     foreach (var plugin in Plugins)
+        //     {
+        //         plugin.ShowChipFragmentFormWithConfig(config);
+        //     }
+        // }
 
         public bool ChipFragmentMenuEnabled() => Plugins.Any(x => x.ChipFragmentMenuEnabled);
 
@@ -499,13 +500,14 @@ namespace EvlaTix.KMV
 
         #region チップ断片化解析
 
-        public void ShowChipFragAutoTuneFormWithConfig(ChipFragmentCondition config)
-        {
-            foreach (var plugin in Plugins)
-            {
-                plugin.ShowChipFragAutoTuneFormWithConfig(config);
-            }
-        }
+        // As ShowChipFragmentFormWithConfig: out with KMVL's ChipFragmentCondition
+        // public void ShowChipFragAutoTuneFormWithConfig(ChipFragmentCondition config)
+        // {
+        //     foreach (var plugin in Plugins)
+        //     {
+        //         plugin.ShowChipFragAutoTuneFormWithConfig(config);
+        //     }
+        // }
 
         public bool ChipFragAutoTuneMenuEnabled() => Plugins.Any(x => x.ChipFragAutoTuneMenuEnabled);
         #endregion

@@ -39,6 +39,10 @@ namespace EvlaTix.KMV
         /// <summary>The copy of the settings the screens edit; copied into Config before it is written</summary>
         public static Config EditedConfig { get; private set; }
         public static DbManager DbManager { get; private set; }
+        /// <summary>The local copies of the server's files (in TempDir)</summary>
+        public static EvlaTix.KMLib.FileCache Cache { get; private set; }
+        /// <summary>Loads the settings' backend pages once an hour</summary>
+        internal static BackendWebLoadings.BackendWebLoading BackendWebLoading { get; } = new BackendWebLoadings.BackendWebLoading();
         public static bool IsDesignMode => System.ComponentModel.LicenseManager.UsageMode == System.ComponentModel.LicenseUsageMode.Designtime;
 
         /// <summary>The menu ids the server disables for this user</summary>
@@ -103,6 +107,7 @@ namespace EvlaTix.KMV
             EditedConfig = Config.CloneAndCast();
             if (login().Not()) return false;
             DbManager = new DbManager(Service);
+            Cache = new EvlaTix.KMLib.FileCache(Path.Combine(TempDir, "Cache"), Service);
             PluginMng.Init();
             var menuIds = MenuForm.GetBuiltInItems().Concat(PluginMng.GetMenuItems()).Concat(PluginMng.GetExperimentalMenuItems())
                 .Select(x => x.MenuId).Where(x => x.IsNullOrEmpty().Not()).Distinct().ToList();
@@ -113,6 +118,7 @@ namespace EvlaTix.KMV
                 return false;
             }
             PluginMng.InitDevice();
+            BackendWebLoading.Init();
             FileAssocinationSeq.Start();
             return true;
         }
@@ -136,7 +142,10 @@ namespace EvlaTix.KMV
         internal static void Term()
         {
             if (DbManager != null)
+            {
+                BackendWebLoading.Term();
                 PluginMng.Term();
+            }
             if (Config != null && EditedConfig != null)
             {
                 Config.CopyFrom(EditedConfig);

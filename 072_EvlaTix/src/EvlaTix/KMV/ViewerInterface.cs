@@ -16,17 +16,17 @@ using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Work;
-using EvlaTix.KMV.CutResultForms;
+// using EvlaTix.KMV.CutResultForms; (its screens come with a later issue)
 using EvlaTix.KMV.DataSources;
-using EvlaTix.KMV.DataSources.Plugin;
+// using EvlaTix.KMV.DataSources.Plugin; (its screens come with a later issue)
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.HistoryDataSearches;
-using EvlaTix.KMV.LoadResultForms;
-using EvlaTix.KMV.McInfoViews;
-using EvlaTix.KMV.OperationRates;
-using EvlaTix.KMV.Remotes;
+// using EvlaTix.KMV.LoadResultForms; (its screens come with a later issue)
+// using EvlaTix.KMV.McInfoViews; (its screens come with a later issue)
+// using EvlaTix.KMV.OperationRates; (its screens come with a later issue)
+// using EvlaTix.KMV.Remotes; (its screens come with a later issue)
 using EvlaTix.KMVL;
-using EvlaTix.KMVL.ChipFragmentationPrgs;
+// using EvlaTix.KMVL.ChipFragmentationPrgs; (its screens come with a later issue)
 using EvlaTix.KMVL.KaizenApps;
 using GalleVio;
 using GalleVio.Ai;
@@ -38,6 +38,7 @@ using GalleVio.LoadViews;
 using GalleVio.OperationRates;
 using GalleVio.SqlServerModel;
 using OfficeOpenXml;
+using Action = System.Action;
 
 namespace EvlaTix.KMV
 {
@@ -153,12 +154,14 @@ namespace EvlaTix.KMV
             result.Config.GraphType = graphType;
             result.Config.AggregateType = loadAggregateType;
 
-            LoadResultFormSeq.ShowAndDraw(result, true);
+            // Next issue: the load result screens (LoadResultForms) are out of the build yet
+            // LoadResultFormSeq.ShowAndDraw(result, true);
         }
 
         public void ShowMcPositionEditForm(IWin32Window owner, MachineInfo mc, double zoom, MapType mapType)
         {
-            new McPositionEditSeq(mc, zoom, mapType).Show(owner);
+            // Next issue: the position editors (PositionEditSeqBase and its seqs) are out of the build yet
+            // new McPositionEditSeq(mc, zoom, mapType).Show(owner);
         }
 
         /// <summary>
@@ -173,7 +176,8 @@ namespace EvlaTix.KMV
             config.Config.CopyFrom(Program.Config.LoadResultConfig);
             config.Config.TargetMc.CopyFrom(mc);
 
-            CutResultMixin.Show(new CutResult(config), beginDate, toolNo, mc.McId);
+            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
+            // CutResultMixin.Show(new CutResult(config), beginDate, toolNo, mc.McId);
         }
         
         public FileCache Cache { get { return Program.Cache; } }
@@ -189,19 +193,22 @@ namespace EvlaTix.KMV
 
         public void ShowAlarmHistoryForm(AlarmSearchCondition condition)
         {
-            HistoryDataSearchForm.Show(condition);
+            // Next issue: the history search screen (Forms/HistoryDataSearchForm) is out of the build yet
+            // HistoryDataSearchForm.Show(condition);
         }
 
 
         public void ShowMcIndicatorDataHistoryForm(McIndicatorDataSearchCondition condition)
         {
-            HistoryDataSearchForm.Show(condition, true);
+            // Next issue: the history search screen (Forms/HistoryDataSearchForm) is out of the build yet
+            // HistoryDataSearchForm.Show(condition, true);
         }
 
-        public void ShowCuttingConditionDbForm(LatestCuttingConditionSearchCondition condition, bool doSearch)
-        {
-            HistoryDataSearchForm.Show(condition, doSearch);
-        }
+        // As IViewer: LatestCuttingConditionSearchCondition is declared nowhere yet (the history search screens):
+        // public void ShowCuttingConditionDbForm(LatestCuttingConditionSearchCondition condition, bool doSearch)
+        // {
+        //     HistoryDataSearchForm.Show(condition, doSearch);
+        // }
 
         /// <summary>
         /// Writes an Excel alarm report to savePath from a template, the alarm rows and the
@@ -209,47 +216,49 @@ namespace EvlaTix.KMV
         /// </summary>
         public void OutputDwhAlarmData(List<MachineInfo> mcs, List<IAlarm> alarms, List<IAggregate> aggregates, string savePath, KaizenAlarmInfos alarmInfos, AlarmSearchCondition cond)
         {
-            // The alarm rows are first written to a side file next to the target, so the final
-            // report can be assembled from a template without touching savePath until the very
-            // end.
-            string resPath = savePath + ".tmp";
-
-            List<ColumnsBase> data = alarms.Select(x => x.ToColumns()).Cast<ColumnsBase>().ToList();
-            HistoryDataSearchForm.WriteExcel(resPath, data);
-
-            //CSV → Excel 化
-            using (var templete = new ExcelPackage(ExePath.ToDir().GetFile("Resources\\AlarmReportTemplate.xlsx")))
-            {
-                var wb = templete.Workbook;
-                using(var pack = new ExcelPackage(new FileInfo(resPath)))
-                {
-                    // Worksheets[1] is the first sheet of the temporary workbook, since EPPlus
-                    // numbers worksheets from 1 by default. Add copies that sheet into the
-                    // template, so the temporary package can be disposed right after.
-                    wb.Worksheets.Add("AlarmHistory", pack.Workbook.Worksheets[1]);
-                }
-
-                // The report writer receives the same column data that went into the copied sheet,
-                // so any summary it builds matches the AlarmHistory rows.
-                ViewerPlugins.KaizenAppExcel.WriteAlarmReport(mcs, data, alarmInfos, aggregates, wb, cond);
-
-                // Selecting the first sheet makes the saved report open on the template's leading
-                // sheet, not on the newly appended AlarmHistory sheet.
-                wb.Worksheets[1].Select();
-                // The template is only read from the Resources folder; the result goes to
-                // savePath, so the template file itself is never changed.
-                templete.SaveAs(new FileInfo(savePath));
-            }
-
-            // If any earlier step throws, this line is not reached and the .tmp file is left
-            // beside savePath.
-            File.Delete(resPath);
+            // Next issue: the alarm rows' columns (ColumnsBase, ToColumns), HistoryDataSearchForm.WriteExcel and the Kaizen app's Excel (ViewerPlugins) are out of the build yet:
+            // // The alarm rows are first written to a side file next to the target, so the final
+            // // report can be assembled from a template without touching savePath until the very
+            // // end.
+            // string resPath = savePath + ".tmp";
+            //
+            // List<ColumnsBase> data = alarms.Select(x => x.ToColumns()).Cast<ColumnsBase>().ToList();
+            // HistoryDataSearchForm.WriteExcel(resPath, data);
+            //
+            // //CSV → Excel 化
+            // using (var templete = new ExcelPackage(ExePath.ToDir().GetFile("Resources\\AlarmReportTemplate.xlsx")))
+            // {
+            //     var wb = templete.Workbook;
+            //     using(var pack = new ExcelPackage(new FileInfo(resPath)))
+            //     {
+            //         // Worksheets[1] is the first sheet of the temporary workbook, since EPPlus
+            //         // numbers worksheets from 1 by default. Add copies that sheet into the
+            //         // template, so the temporary package can be disposed right after.
+            //         wb.Worksheets.Add("AlarmHistory", pack.Workbook.Worksheets[1]);
+            //     }
+            //
+            //     // The report writer receives the same column data that went into the copied sheet,
+            //     // so any summary it builds matches the AlarmHistory rows.
+            //     ViewerPlugins.KaizenAppExcel.WriteAlarmReport(mcs, data, alarmInfos, aggregates, wb, cond);
+            //
+            //     // Selecting the first sheet makes the saved report open on the template's leading
+            //     // sheet, not on the newly appended AlarmHistory sheet.
+            //     wb.Worksheets[1].Select();
+            //     // The template is only read from the Resources folder; the result goes to
+            //     // savePath, so the template file itself is never changed.
+            //     templete.SaveAs(new FileInfo(savePath));
+            // }
+            //
+            // // If any earlier step throws, this line is not reached and the .tmp file is left
+            // // beside savePath.
+            // File.Delete(resPath);
         }
         
 
         public void OpenLoadEqualizeForm(int pathIndex, MachineInfo mcInfo, DateTime cutBeginDate, int toolNo)
         {
-            LoadEqualizeForm.OpenLoadEqualizeForm(pathIndex, mcInfo, cutBeginDate, toolNo);
+            // Next issue: the load equalizing screen (LoadEqualizeFuncs) is out of the build yet
+            // LoadEqualizeForm.OpenLoadEqualizeForm(pathIndex, mcInfo, cutBeginDate, toolNo);
         }
 
         /// <summary>
@@ -265,7 +274,8 @@ namespace EvlaTix.KMV
                 config.Config.CopyFrom(Program.Config.LoadResultConfig);
                 config.Config.TargetMc = mcInfo;
 
-                CutResultMixin.Show(new CutResult(config), cutBeginDate, toolNo, mcInfo.McId);
+                // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
+                // CutResultMixin.Show(new CutResult(config), cutBeginDate, toolNo, mcInfo.McId);
             }));
         }
 
@@ -286,7 +296,8 @@ namespace EvlaTix.KMV
                 obj.Config.AddMcList = addMc;
                 obj.Config.GraphType = LoadGraphType.TimeChart;
 
-                LoadResultFormSeq.ShowAndDraw(obj, true);
+                // Next issue: the load result screens (LoadResultForms) are out of the build yet
+                // LoadResultFormSeq.ShowAndDraw(obj, true);
             }));
         }
 
@@ -339,12 +350,14 @@ namespace EvlaTix.KMV
 
         public void ShowProcessEndHistoryForm(ProcessEndSearchCondition condition)
         {
-            HistoryDataSearchForm.Show(condition);
+            // Next issue: the history search screen (Forms/HistoryDataSearchForm) is out of the build yet
+            // HistoryDataSearchForm.Show(condition);
         }
 
         public void ShowProcessStartHistoryForm(ProcessStartSearchCondition condition)
         {
-            HistoryDataSearchForm.Show(condition);
+            // Next issue: the history search screen (Forms/HistoryDataSearchForm) is out of the build yet
+            // HistoryDataSearchForm.Show(condition);
         }
 
         /// <summary>
@@ -404,22 +417,24 @@ namespace EvlaTix.KMV
         {
             var list = new List<KMLib.ShareConfigs.CutResultGraphDisplayItem>();
 
-            foreach (CutResultGraphDisplayItemConfig config in Program.EditedConfig.CutResultGraphLoadConfig.ConfigItems)
-            {
-                KMLib.ShareConfigs.CutResultGraphDisplayItem item = new KMLib.ShareConfigs.CutResultGraphDisplayItem();
-                item.TrendInfo = new CutResultTrendInfo(config.TrendType);
-                item.CopyFromConfigItem(config);
-                list.Add(item);
-            }
+            // Next issue: the cut result graph settings (CutResultGraphLoadConfig.ConfigItems) come with the cut result screen; no items until then
+            // foreach (CutResultGraphDisplayItemConfig config in Program.EditedConfig.CutResultGraphLoadConfig.ConfigItems)
+            // {
+            //     KMLib.ShareConfigs.CutResultGraphDisplayItem item = new KMLib.ShareConfigs.CutResultGraphDisplayItem();
+            //     item.TrendInfo = new CutResultTrendInfo(config.TrendType);
+            //     item.CopyFromConfigItem(config);
+            //     list.Add(item);
+            // }
 
             return list;
         }
         
 
-        public void ShowChipFragmentForm(ChipFragmentCondition config)
-        {
-            Program.PluginMng.ShowChipFragmentFormWithConfig(config);
-        }
+        // As IViewer: KMVL's ChipFragmentCondition (the chip fragmentation programs) is out of the build yet:
+        // public void ShowChipFragmentForm(ChipFragmentCondition config)
+        // {
+        //     Program.PluginMng.ShowChipFragmentFormWithConfig(config);
+        // }
 
         public bool ChipFragmentPrgMenuEnabled => Program.PluginMng.ChipFragmentMenuEnabled();
 
@@ -438,33 +453,39 @@ namespace EvlaTix.KMV
 
         public OperationRateThreshold GetOperationRateThreshold(OperationRateValueType type)
         {
-            return OperationRateThresholdMixIn.GetThreshold(type);
+            // Next issue: the operation rate thresholds (OperationRates, with Config.OperationRate's values) are out of the build yet
+            // return OperationRateThresholdMixIn.GetThreshold(type);
+            return null;
         }
 
         public bool EditOperationRateThreshold()
         {
-            return OperationRateThresholdForm.ShowDialog();
+            // Next issue: the operation rate threshold screen (OperationRates) is out of the build yet
+            // return OperationRateThresholdForm.ShowDialog();
+            return false;
         }
 
-        public(bool success, KML.Config config) ReadLoggerConfig(string mcid)
-        {
-            return Program.DbManager.ReadLoggerConfig(mcid);
-        }
+        // As IViewer: KML.Config is in EvlaTix.KML, which references KMLib:
+        // public(bool success, KML.Config config) ReadLoggerConfig(string mcid)
+        // {
+        //     return Program.DbManager.ReadLoggerConfig(mcid);
+        // }
 
         /// <summary>
         /// Shows a modal dialog owned by the main form and disposes the form when it closes. The
         /// dialog result is returned to the caller.
         /// </summary>
-        public DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled=true)
-        {
-            var form = new AxisTorqueCharaForm(axisCharas, isEditMode, saveImageFuncEnabled);
-            return form.ShowDialogAndDispose(Program.MainForm);
-        }
+        // As IViewer: AxisTorqueChara and its form are declared nowhere yet, CutGraph and CutGraphViewer come with the cut result screens:
+        // public DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled=true)
+        // {
+        //     var form = new AxisTorqueCharaForm(axisCharas, isEditMode, saveImageFuncEnabled);
+        //     return form.ShowDialogAndDispose(Program.MainForm);
+        // }
 
-        public void InitCutGraph(CutGraph graph)
-        {
-            CutGraphViewer.Init(graph);
-        }
+        // public void InitCutGraph(CutGraph graph)
+        // {
+        //     CutGraphViewer.Init(graph);
+        // }
         public void ShowManageEdgeDeviceForm()
         {
             Program.PluginMng.ShowManageEdgeDeviceForm();
@@ -475,10 +496,11 @@ namespace EvlaTix.KMV
             Program.PluginMng.ShowManageEdgeDeviceForm(filterStr);
         }
 
-        public void ShowChipFragAutoTuneForm(ChipFragmentCondition config)
-        {
-            Program.PluginMng.ShowChipFragAutoTuneFormWithConfig(config);
-        }
+        // As IViewer: KMVL's ChipFragmentCondition is out of the build yet:
+        // public void ShowChipFragAutoTuneForm(ChipFragmentCondition config)
+        // {
+        //     Program.PluginMng.ShowChipFragAutoTuneFormWithConfig(config);
+        // }
 
         public bool ChipFragAutoTuneMenuEnabled => Program.PluginMng.ChipFragAutoTuneMenuEnabled();
         /// <summary>
@@ -486,7 +508,8 @@ namespace EvlaTix.KMV
         /// </summary>
         public bool MenuFormIsActive => Program.MainForm?.ActiveMdiChild is MenuForm;
 
-        public string GetManualUrlByForm(Form form) => Program.Manual.GetUrlByForm(form);
+        // Next issue: the manuals (Manuals/Manual.cs: its ManualBase is declared nowhere yet); no url until then
+        public string GetManualUrlByForm(Form form) => ""; // => Program.Manual.GetUrlByForm(form);
 
         public void ShowWeb(string url, string title) => Program.PluginMng.ShowWeb(url, title);
 
@@ -509,17 +532,18 @@ namespace EvlaTix.KMV
         /// Built-in search types are created here. Any other type is handed to the plugin manager,
         /// so a plugin may define its own search types.
         /// </summary>
-        public IDataSearchSeq NewDataSearchSeq(DataSearchType type) => type.Switch()
-            .Case<IDataSearchSeq>(DataSearchType.McAssignNotInvolvedRate, () => new McInfoDataSearchSeq())
-            .Case(DataSearchType.EquipmentOperationRateDay,         () => LoadResultDataSearchSeq.New(type))
-            .Case(DataSearchType.EquipmentOperationRateWeek,        () => LoadResultDataSearchSeq.New(type))
-            .Case(DataSearchType.AlarmHistory,                      () => HistoryDataSearchSeq.New(type))
-            .Case(DataSearchType.McIndicatorDataHistory, () => HistoryDataSearchSeq.New(type))
-            .Case(DataSearchType.CuttingConditionDb, () => HistoryDataSearchSeq.New(type))
-            .Case(DataSearchType.ProcessEnd, () => HistoryDataSearchSeq.New(type))
-            .Case(DataSearchType.ProcessStart, () => HistoryDataSearchSeq.New(type))
-            .Default(() => Program.PluginMng.NewDataSearchSeq(type))
-            ;
+        // Next issue: the built-in searches come with their screens; until then every type goes to the plug-ins, as Default does:
+        public IDataSearchSeq NewDataSearchSeq(DataSearchType type) => Program.PluginMng.NewDataSearchSeq(type); // type.Switch()
+            // .Case<IDataSearchSeq>(DataSearchType.McAssignNotInvolvedRate, () => new McInfoDataSearchSeq())
+            // .Case(DataSearchType.EquipmentOperationRateDay,         () => LoadResultDataSearchSeq.New(type))
+            // .Case(DataSearchType.EquipmentOperationRateWeek,        () => LoadResultDataSearchSeq.New(type))
+            // .Case(DataSearchType.AlarmHistory,                      () => HistoryDataSearchSeq.New(type))
+            // .Case(DataSearchType.McIndicatorDataHistory, () => HistoryDataSearchSeq.New(type))
+            // .Case(DataSearchType.CuttingConditionDb, () => HistoryDataSearchSeq.New(type))
+            // .Case(DataSearchType.ProcessEnd, () => HistoryDataSearchSeq.New(type))
+            // .Case(DataSearchType.ProcessStart, () => HistoryDataSearchSeq.New(type))
+            // .Default(() => Program.PluginMng.NewDataSearchSeq(type))
+            // ;
 
         public void AddDashboardApp(DashboardAppType appType) => Program.PluginMng.AddDashboardApp(appType);
 
@@ -544,37 +568,41 @@ namespace EvlaTix.KMV
         public void ShowMcInfoForm(string mcId)
         {
             List<string> mcIdList = new List<string> { mcId };
-            Program.MainForm.Invoke(new Action(() =>
-            {
-                if (Program.MainForm.ActivateMdiChild<McInfoViewForm>())
-                {
-                    Program.MainForm.GetMdiChild<McInfoViewForm>().Draw(mcIdList);
-                }
-                else
-                {
-                    var result = new McInfoViewForm();
-
-                    result.SetMcIdList(mcIdList);
-
-                    Program.AddChildForm(result);
-                }
-            }));
+            // Next issue: the machine info screen (McInfoViews) is out of the build yet
+            // Program.MainForm.Invoke(new Action(() =>
+            // {
+            //     if (Program.MainForm.ActivateMdiChild<McInfoViewForm>())
+            //     {
+            //         Program.MainForm.GetMdiChild<McInfoViewForm>().Draw(mcIdList);
+            //     }
+            //     else
+            //     {
+            //         var result = new McInfoViewForm();
+            //
+            //         result.SetMcIdList(mcIdList);
+            //
+            //         Program.AddChildForm(result);
+            //     }
+            // }));
         }
 
-        public void ShowRemoteView(string mcId = null) => RemoteView.Show(mcId);
+        // Next issue: the remote view screen (Remotes) is out of the build yet
+        public void ShowRemoteView(string mcId = null) { } // => RemoteView.Show(mcId);
         
 
         public void EditFloorPlan(IWin32Window owner, LatLng pos, double zoom)
             => Program.PluginMng.EditFloorPlan(owner, pos, zoom);
 
         public void EditEdgeDevicePosition(Form owner, EdgeDeviceMngInfo info, double zoom, MapType mapType)
-            => new EdgeDevicePositionEditSeq(info, zoom, mapType).Show(owner);
+            { } // Next issue: the position editors (PositionEditSeqBase and its seqs) are out of the build yet
+            // => new EdgeDevicePositionEditSeq(info, zoom, mapType).Show(owner);
 
         public void ShowEdgeDeviceAndonForm(List<string> edgeDeviceIds)
             => Program.PluginMng.ShowEdgeDeviceAndonForm(edgeDeviceIds);
 
         public void EditEnOceanSensorPosition(Form owner, EnOceanSensorInfo info, double zoom, MapType mapType)
-            => new EnOceanSensorPositionEditSeq(info, zoom, mapType).Show(owner);
+            { } // Next issue: the position editors (PositionEditSeqBase and its seqs) are out of the build yet
+            // => new EnOceanSensorPositionEditSeq(info, zoom, mapType).Show(owner);
 
 
         #endregion

@@ -408,6 +408,8 @@ namespace GalleVio.AzureDb
         CraneInspection,
         [KeyValue("Name", 27)]
         ImageJudge,
+        CuttingConditionLatest = LatestCuttingCondition,
+        WeldingConditionLatest = LatestWeldingCondition,
 
     }
 

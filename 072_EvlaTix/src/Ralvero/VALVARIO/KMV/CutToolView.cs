@@ -7,13 +7,10 @@ namespace EvlaTix.KMV
 {
     using KMLib;
     using KMLib.CutResults;
-    using KMLib.OpLog;
     using KMLib.ToolRelated;
     using KMLib.Work;
 
     using Ralvero.Common.Data;
-    using Ralvero.Common.File;
-    using Ralvero.Common.Forms;
     using Ralvero.Common.UI;
 
     using GalleVio.Enums;

@@ -1,6 +1,4 @@
 using System;
-using EvlaTix.IXNEVEL.Columns;
-using EvlaTix.IXNEVEL.Program;
 
 namespace EvlaTix.IXNEVEL.DataSources
 {
@@ -23,7 +21,7 @@ namespace EvlaTix.IXNEVEL.DataSources
             // The section key is the literal "WeldingConditionColumns", not the type name.
             // Renaming the class leaves the lookup unchanged, and the text comes from that key
             // paired with the given code.
-            return EvlaTix.IXNEVEL.Program.ResStr.Get("WeldingConditionColumns", no);
+            return EvlaTix.KMV.Program.ResStr.Get("WeldingConditionColumns", no);
         }
 
         #endregion

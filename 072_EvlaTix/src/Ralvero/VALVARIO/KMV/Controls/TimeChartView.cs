@@ -9,7 +9,6 @@ using EvlaTix.KMLib.WorkerDataLinkages;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV;
 using EvlaTix.KMV.Forms;
-using EvlaTix.KMV.LoadResultForms.TimeCharts;
 using KomMicsClient;
 using Steema.TeeChart.Styles;
 using System;

@@ -2,7 +2,6 @@
 
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.Xsl;
 using Ralvero.Common.Log;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
@@ -12,7 +11,6 @@ using EvlaTix.KMLib.TimeChartFuncs;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV.Configs;
 using EvlaTix.KMV.Controls.TimeCharts;
-using EvlaTix.KMV.Client;
 using SelsarenMicsClient;
 using System;
 using System.Collections.Generic;

@@ -2,7 +2,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.DataAttributes;
 using EvlaTix.KMLib.Forms;
 using GalleVio;
 using GalleVio.SqlServerModel;

@@ -2,7 +2,6 @@ using Ralvero.Common.Data;
 using EvlaTix.KMV.Columns;
 using GalleVio;
 using GalleVio.AzureDb;
-using GalleVio.EnOcenas;
 using System;
 using System.Collections.Generic;
 

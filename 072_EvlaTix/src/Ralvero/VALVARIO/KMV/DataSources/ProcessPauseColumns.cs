@@ -2,7 +2,6 @@ using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using GalleVio.AzureDb;
 using GalleVio.KaizenApps;
-using GalleVio.Lib;
 using System;
 using System.Collections.Generic;
 using System.Linq;

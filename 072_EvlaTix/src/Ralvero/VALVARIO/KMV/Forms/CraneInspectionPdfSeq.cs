@@ -3,8 +3,6 @@ using System.Drawing;
 using System.Drawing.Imaging;
 using System.IO;
 using System.Windows.Forms;
-using PdfSharp.Drawing;
-using PdfSharp.Pdf;
 using EvlaTix.KMLib;
 using Ralvero.Common.UI;
 using Ralvero.Common.Data;

@@ -11,8 +11,6 @@ using GalleVio.AzureDb.SearchConditions;
 using GalleVio.SqlServerModel;
 using GalleVio.KaizenApps;
 using System.Windows.Controls;
-using EvlaTix.KMV.Forms.Subscreens;
-using EvlaTix.KMV.Const;
 using Ralvero.Common;
 using EvlaTix.KMLib.ToolRelated;
 

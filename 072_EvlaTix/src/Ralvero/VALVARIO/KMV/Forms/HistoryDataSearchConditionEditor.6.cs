@@ -8,7 +8,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMV.Controls;
-using EvlaTix.KMV.Controls.Messages;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Properties;
 using GalleVio.AzureDb;

@@ -7,18 +7,11 @@ using System.ComponentModel;
 using System.Windows.Controls;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Actwin;
-using EvlaTix.KMLib.Classes;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMV.Classes.Server;
-using EvlaTix.KMLib.Entities;
-using EvlaTix.KMV.Common;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using EvlaTix.KMV.Classes;
 using EvlaTix.KMV.Controls;
-using EvlaTix.KMLib.ICs;
-using EvlaTix.KMV.Facade;
 namespace EvlaTix.KMV.Forms
 {
 	public partial class HistoryDataSearchConditionEditor : ConfigCtlBase, IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>, IHistoryDataSearchConditionEditor<AggregateSearchCondition>, IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>, IHistoryDataSearchConditionEditor<HobSearchCondition>, IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>, IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>, IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>, IHistoryDataSearchConditionEditor<PhotoSearchCondition>, IHistoryDataSearchConditionEditor<AiAlarmSearchCondition>, IHistoryDataSearchConditionEditor<AlarmSearchCondition>, IHistoryDataSearchConditionEditor<AnonymousCuttingConditionSearchCondition>, IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition>, IHistoryDataSearchConditionEditor<CuttingConditionSearchCondition>, IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>, IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>, IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>, IHistoryDataSearchConditionEditor<MeasStartEndSearchCondition>, IHistoryDataSearchConditionEditor<ProcessEndSearchCondition>, IHistoryDataSearchConditionEditor<ProcessPauseSearchCondition>, IHistoryDataSearchConditionEditor<ProcessStartSearchCondition>, IHistoryDataSearchConditionEditor<ProcessStopSearchCondition>, IHistoryDataSearchConditionEditor<ProductionVolumeSearchCondition>, IHistoryDataSearchConditionEditor<ToolingListSearchCondition>, IHistoryDataSearchConditionEditor<WeldingConditionSearchCondition>

@@ -11,7 +11,6 @@ using GalleVio.Enums;
 using GalleVio.Loggers;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Miscellaneous;
 
 namespace EvlaTix.KMV.Forms
 {

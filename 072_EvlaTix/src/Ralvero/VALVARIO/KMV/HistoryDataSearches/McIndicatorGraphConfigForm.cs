@@ -7,7 +7,6 @@ using Ralvero.Common.Log;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMV.DataSearches;
 using Ralvero.Common.UI;
 
 namespace EvlaTix.KMV.HistoryDataSearches

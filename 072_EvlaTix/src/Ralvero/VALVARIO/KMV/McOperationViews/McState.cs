@@ -13,8 +13,6 @@ using EvlaTix.KMV.LoadResultForms;
 using EvlaTix.KMLib.Work;
 
 using Ralvero.Common.Data;
-using Ralvero.Common.Winform;
-using EvlaTix.KMLib.Communication;
 using Ralvero.Common.Wpf;
 
 namespace EvlaTix.KMV.McOperationViews

@@ -3,9 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.Switch;
 using Ralvero.Common.Log;
-using Ralvero.Common.Pattern;
 using EvlaTix.KMLib.ToolRelated;
 
 namespace EvlaTix.KMV.CutResults.ForMacro
@@ -445,7 +443,7 @@ namespace EvlaTix.KMV.CutResults.ForMacro
 
         public double CutterNum { get; set; }
 
-        private ToolInfos Infos => KMViewer.Program.DbManager.ToolInfos;
+        private ToolInfos Infos => Program.DbManager.ToolInfos;
 
         public ToolInfo(Tool tool) 
         {

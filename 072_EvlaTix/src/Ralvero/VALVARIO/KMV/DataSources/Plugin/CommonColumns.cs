@@ -1,8 +1,5 @@
 using Ralvero.Common.Data;
 using GalleVio.AzureDb;
-using GalleVio.AzureDb.Settings;
-using GalleVio.AzureDb.Visualization;
-using GalleVio.Lib;
 using System;
 
 namespace EvlaTix.KMV.DataSources.Plugin
