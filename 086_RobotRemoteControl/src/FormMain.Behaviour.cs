@@ -61,6 +61,9 @@ namespace RobotRemoteControl
 
         /// <summary>送信スレッドを起こすセマフォ (named "semaphore{ExecuteNum}", opened by SocketCommunication)</summary>
         public static Semaphore SemaphoreSendData;
+        /// <summary>The form's own handle of the send semaphore: the sending thread re-opens
+        /// SemaphoreSendData by name on each turn, which leaves that field null for a moment.</summary>
+        private static Semaphore ownSendSemaphore;
         #endregion
 
         #region 定数
@@ -197,7 +200,7 @@ namespace RobotRemoteControl
             Text = $"{Text} No.{ExecuteNum}";
 
             // The sending thread opens this semaphore by name and waits on it; a key change releases it.
-            SemaphoreSendData = new Semaphore(0, int.MaxValue, $"semaphore{ExecuteNum}");
+            SemaphoreSendData = ownSendSemaphore = new Semaphore(0, int.MaxValue, $"semaphore{ExecuteNum}");
 
             displayTimer.Tick += DisplayTimer_Tick;
             blinkTimer.Tick += (s, e) => tableLayoutPanel1.Visible = !anyBlink || !tableLayoutPanel1.Visible;
@@ -326,7 +329,7 @@ namespace RobotRemoteControl
         {
             try
             {
-                SemaphoreSendData?.Release();
+                ownSendSemaphore?.Release();
             }
             catch (SemaphoreFullException)
             {
