@@ -1986,16 +1986,16 @@ ERR_PROC:
 
         Select Case g_RobotAttribute(g_RobotGroup, ind).m_RobotType
             Case 11 'XR05I
-                linestr = linestr + Utility.GetResStr("APStr20005")
+                linestr = linestr + Utility.GetResStr("APstr20005")
 
             Case 12 'XR05II
-                linestr = linestr + Utility.GetResStr("APStr20006")
+                linestr = linestr + Utility.GetResStr("APstr20006")
 
             Case 21 'XR10I
-                linestr = linestr + Utility.GetResStr("APStr20007")
+                linestr = linestr + Utility.GetResStr("APstr20007")
 
             Case 22 'XR10II
-                linestr = linestr + Utility.GetResStr("APStr20008")
+                linestr = linestr + Utility.GetResStr("APstr20008")
 
             Case 31 'XL05I
                 linestr = linestr + Utility.GetResStr("APstr20060")

@@ -116,6 +116,9 @@ Public Class clsCrtConfig
         ' work part from the first part line ("0,ID,...") of the work model.
         cCnf.RobotType = (From l In File.ReadLines(g_ModelPath.defRobotPath) Where l.StartsWith("'###RobotInfo###") Select l.Substring(16).Split(","c)(0).Trim()).FirstOrDefault()
         cCnf.WorkPartName = (From l In File.ReadLines(g_ModelPath.defWorkPath) Where l.StartsWith("0,") Select l.Split(","c)(1).Trim()).FirstOrDefault()
+        ' The layers converted are those the models' part lines use (the eighth field, the layer).
+        cCnf.RobotLayers = (From l In File.ReadLines(g_ModelPath.defRobotPath) Where l.StartsWith("0,") Select l.Split(","c)(7).Trim()).Distinct().ToList()
+        cCnf.WorkLayers = (From l In File.ReadLines(g_ModelPath.defWorkPath) Where l.StartsWith("0,") Select l.Split(","c)(7).Trim()).Distinct().ToList()
 
         fname = System.IO.Path.GetFileName(pathTch)
 

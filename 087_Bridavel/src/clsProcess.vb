@@ -24,8 +24,11 @@ Public Class clsProcess
             Exit Function
         End If
 
-        myProcess.StartInfo.FileName = strFile
-        myProcess.StartInfo.Arguments = strParam
+        ' The program's paths join folders with "\"; where the separator is another (Mono on Linux),
+        ' the runtime looks for the started exe's .config under the path as given and reads "\" in
+        ' the arguments as an escape, so the file and its path argument get the platform's separator.
+        myProcess.StartInfo.FileName = strFile.Replace("\"c, IO.Path.DirectorySeparatorChar)
+        myProcess.StartInfo.Arguments = strParam.Replace("\"c, IO.Path.DirectorySeparatorChar)
         ' Without the shell, strFile must be an executable, and CreateNoWindow takes effect.
         myProcess.StartInfo.UseShellExecute = False
         myProcess.StartInfo.CreateNoWindow = True

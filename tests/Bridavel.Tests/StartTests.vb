@@ -13,7 +13,7 @@ Imports Xunit
 Public Class StartTests
 
     ''' <summary>Runs body on an STA thread and rethrows what it threw.</summary>
-    Private Shared Sub RunSta(ByVal body As Action)
+    Friend Shared Sub RunSta(ByVal body As Action)
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
                                 Try
