@@ -213,7 +213,7 @@ Friend Class CXMLIO
 
         'File save
         Try
-            Dim strg As Object = CreateObject("ADODB.Stream")
+            Dim strg As Object = New ADODB.Stream
             With strg
                 .Charset = Utility.GetResStr("APstr09000")
                 .Open()

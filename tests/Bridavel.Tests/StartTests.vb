@@ -84,7 +84,7 @@ Public Class StartTests
     ''' alpha,face,collision,shade,simplify,div,control group,pos xyz,vec xyz,weld) and one box
     ''' row (1, then eight corners in millimetres: the bottom face 0-3, the top face 4-7 above it).
     ''' </summary>
-    Private Shared Function ModelFile(ByVal name As String, ByVal id As String, ByVal colour As String, ByVal x0 As Integer, ByVal y0 As Integer, ByVal z0 As Integer, ByVal size As Integer) As String
+    Friend Shared Function ModelFile(ByVal name As String, ByVal id As String, ByVal colour As String, ByVal x0 As Integer, ByVal y0 As Integer, ByVal z0 As Integer, ByVal size As Integer) As String
         Dim c As New List(Of String)
         For Each dz In {0, size}
             For Each xy In {New Integer() {0, 0}, New Integer() {size, 0}, New Integer() {size, size}, New Integer() {0, size}}

@@ -1,0 +1,88 @@
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Bridavel
+Imports Xunit
+
+''' <summary>
+''' Auto teaching: a new job made in the job list (its number and name typed into the job name
+''' dialog) is saved as an XML job file in the working folder, listed in the grid and read back.
+''' </summary>
+Public Class AutoTeachingTests
+
+    <Fact>
+    Public Sub ANewJobOfTheJobListIsSavedListedAndReadBack()
+        Dim exeDir As String = Path.GetDirectoryName(GetType(CFile).Assembly.Location)
+        File.WriteAllText(Path.Combine(exeDir, "robot.csv"), "NAME,TYPE" & vbLf & "TESTROBOT,13" & vbLf)
+        Dim work As String = Path.Combine(Path.GetTempPath(), "bridavel-autojob")
+        If Directory.Exists(work) Then Directory.Delete(work, True)
+        Directory.CreateDirectory(work)
+        Environment.SetEnvironmentVariable("TEMP", work)
+        Dim robotFile As String = Path.Combine(work, "Test.ROBO")
+        Dim workFile As String = Path.Combine(work, "Test.WORK")
+        File.WriteAllText(robotFile, StartTests.ModelFile("TestRobot", "BASE", "FF3060C0", -200, -200, 0, 400))
+        File.WriteAllText(workFile, StartTests.ModelFile("TestWork", "PLATE", "FFC08030", 600, -300, 0, 600))
+        Dim jobs As String = Path.Combine(work, "jobs")
+        Directory.CreateDirectory(jobs)
+
+        Dim gridRows As New List(Of String)
+        Dim done As Boolean
+        StartTests.RunSta(Sub()
+                              StartTests.StartBehindLicenceCheck(exeDir)
+                              Dim act As New System.Windows.Forms.Timer With {.Interval = 3000}
+                              AddHandler act.Tick, Sub()
+                                                       act.Stop()
+                                                       ' The job name dialog is modal: it is filled in and confirmed from a timer of its own loop.
+                                                       Dim answer As New System.Windows.Forms.Timer With {.Interval = 500}
+                                                       AddHandler answer.Tick, Sub()
+                                                                                   Dim dlg As frmAutoInputJobName = Bridavel.My.MyProject.Forms.frmAutoInputJobName
+                                                                                   If Not dlg.Visible Then Exit Sub
+                                                                                   answer.Stop()
+                                                                                   dlg.Text1.Text = "12"
+                                                                                   dlg.Text2.Text = "TESTJOB"
+                                                                                   dlg.OKButton.PerformClick()
+                                                                               End Sub
+                                                       answer.Start()
+                                                       With frmAutoJobList.Instance
+                                                           .Show()
+                                                           .txtFolder.Text = jobs
+                                                           .AddUnder.PerformClick()
+                                                           For Each row As DataGridViewRow In .VSFlexGrid1.Rows
+                                                               gridRows.Add(row.Cells(1).Value & " " & row.Cells(2).Value)
+                                                           Next
+                                                           ' Mono leaves the windows that a modal loop disabled disabled when the dialog ends by
+                                                           ' hiding itself (as this VB6-style dialog does), and a disabled form does not close.
+                                                           For Each f As Form In Application.OpenForms
+                                                               f.Enabled = True
+                                                           Next
+                                                           .Close()
+                                                       End With
+                                                       frmView.Instance.Close()
+                                                       frmControl.Instance.Close()
+                                                       done = True
+                                                   End Sub
+                              act.Start()
+                              With frmControl.Instance
+                                  ._txtData_0.Text = robotFile
+                                  ._chkData_0.Checked = True
+                                  ._txtData_1.Text = workFile
+                                  ._chkData_1.Checked = True
+                                  .cmdDisplay.PerformClick()
+                              End With
+                              Dim until As DateTime = DateTime.Now.AddSeconds(60)
+                              While Not done AndAlso DateTime.Now < until
+                                  Application.DoEvents()
+                                  Thread.Sleep(20)
+                              End While
+                          End Sub)
+
+        Assert.True(done, "the job list was used")
+        Dim jobFile As String = Path.Combine(jobs, "job00012.xml")
+        Assert.True(File.Exists(jobFile), "the job file is saved")
+        Assert.Contains("12 TESTJOB", gridRows)
+        Dim xml As New CXMLIO
+        Assert.Equal(0, CInt(xml.LoadXML(jobFile)))
+        Assert.Equal("TESTJOB", xml.GetJobNameByIndex(0))
+        Assert.Equal(12, xml.GetJobNumberByIndex(0))
+    End Sub
+End Class
