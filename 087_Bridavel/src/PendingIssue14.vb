@@ -46,18 +46,6 @@ Partial Class CCommPosition
 End Class
 
 ' ---- Forms and files not written yet -----------------------------------------------------------
-Partial Class CD3DMesh
-    Public Function Simplify(ByVal rate As Single) As Boolean
-        Throw PendingGap("CD3DMesh.Simplify")
-    End Function
-End Class
-
-Partial Class frmSimplify
-    Private Function makeSimplifyedFile(ByVal fName As String, ByVal figKind As Integer, ByRef newFile As String, ByVal L As Long, ByVal A As Short, ByRef newFigureKind As Integer) As Boolean
-        Throw PendingGap("frmSimplify.makeSimplifyedFile")
-    End Function
-End Class
-
 Partial Class frmAutoJobList
     Private Sub ConvertAllTextFile1(ByVal srcFolder As String, ByVal dstFolder As String)
         Throw PendingGap("frmAutoJobList.ConvertAllTextFile1")
