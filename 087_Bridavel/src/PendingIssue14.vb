@@ -82,14 +82,3 @@ Friend Class frmTrajectXml
         Throw PendingGap("frmTrajectXml")
     End Function
 End Class
-
-''' <summary>KOMMICS cut-result import (not written yet).</summary>
-Friend Class CKOMMICSFile
-    Public Property Mount As String
-    Public Property selRowIndex As Integer
-    Public Property partsId As String
-    Public Property pitch As String
-    Public Sub ImportKOMMICSCutResult(ByVal folder As String)
-        Throw PendingGap("CKOMMICSFile.ImportKOMMICSCutResult")
-    End Sub
-End Class

@@ -141,4 +141,123 @@ Public Class Issue14PartsTests
         Assert.InRange(rows.First(Function(l) l.StartsWith("20,")).Split(","c).Length - 1, 3, 288 * 3 \ 2)
         Assert.Equal({"WORK#1:PLATE"}, parts)
     End Sub
+
+    ''' <summary>A model file of one box part (name line, head, box row of eight corners in millimetres).</summary>
+    Private Shared Function BoxModel(ByVal file As String, ByVal id As String, ByVal x0 As Integer, ByVal y0 As Integer, ByVal size As Integer, ByVal height As Integer) As String
+        Dim c As New List(Of String)
+        For Each dz In {0, height}
+            For Each xy In {New Integer() {0, 0}, New Integer() {size, 0}, New Integer() {size, size}, New Integer() {0, size}}
+                c.Add(String.Format("{0},{1},{2}", x0 + xy(0), y0 + xy(1), dz))
+            Next
+        Next
+        System.IO.File.WriteAllText(file, id & "Model" & vbCrLf & "0," & id & ",0,0,0,FFC08030,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf & "1," & String.Join(",", c) & vbCrLf)
+        Return file
+    End Function
+
+    ''' <summary>The control window shows the robot and work models in the view (its drawing loop is not started).</summary>
+    Private Shared Sub ShowModels(ByVal robotFile As String, ByVal workFile As String)
+        With frmControl.Instance
+            ._txtData_0.Text = robotFile
+            ._chkData_0.Checked = True
+            ._txtData_1.Text = workFile
+            ._chkData_1.Checked = True
+            .cmdDisplay.PerformClick()
+        End With
+        frmView.Instance.timStart.Enabled = False
+    End Sub
+
+    ''' <summary>A six-axis arm's kinematics (link lengths in metres), as robot 1 of the view has them.</summary>
+    Private Shared Function Arm() As CKinematicW
+        Dim kin As New CKinematicW()
+        Dim jiku As Double() = {0.5, 0.6, 0.7, 0.1, 0.1, 0, 0, 0.15, 0, 0, 0}
+        For i As Short = 0 To 10
+            kin.jiku(i) = jiku(i)
+        Next
+        For i As Short = 0 To 5
+            kin.min(i) = -360 : kin.max(i) = 360
+        Next
+        kin.slfchk(1) = 100
+        Return kin
+    End Function
+
+    <Fact>
+    Public Sub AKomMicsCutResultBecomesAWeldLineUnderTheSelectedPart()
+        Directory.CreateDirectory(Work)
+        Dim robotFile As String = BoxModel(Path.Combine(Work, "Km.ROBO"), "BASE", -200, -200, 400, 400)
+        Dim workFile As String = BoxModel(Path.Combine(Work, "Km.WORK"), "PLATE", 600, -300, 600, 50)
+        ' The cut result: a title row, then five samples of the six joint angles (degrees).
+        Dim xlsx As String = Path.Combine(Work, "CutResult.xlsx")
+        Dim angles As New List(Of Single())
+        Using wb As New NPOI.XSSF.UserModel.XSSFWorkbook()
+            Dim sh = wb.CreateSheet("CutResult")
+            Dim head = sh.CreateRow(0)
+            head.CreateCell(0).SetCellValue("日付")
+            For a As Integer = 0 To 5
+                head.CreateCell(a + 1).SetCellValue("第" & (a + 1) & "軸角度[deg]")
+            Next
+            For r As Integer = 0 To 4
+                Dim ang As Single() = {5 + r * 4, 10 + r, -5, 0, -60, r}
+                angles.Add(ang)
+                Dim row = sh.CreateRow(r + 1)
+                row.CreateCell(0).SetCellValue("2026/12/14")
+                For a As Integer = 0 To 5
+                    row.CreateCell(a + 1).SetCellValue(ang(a))
+                Next
+            Next
+            Using fs As New FileStream(xlsx, FileMode.Create)
+                wb.Write(fs)
+            End Using
+        End Using
+        Dim ids As New List(Of String), mounts As New List(Of String)
+        Dim clip As String = Nothing
+        Started(Sub()
+                    ShowModels(robotFile, workFile)
+                    g_CommRobot = 0
+                    g_RobotKinematic(0, 0) = Arm()
+                    Dim make As frmMake = frmMake.Instance
+                    make.ShowParts(4, workFile)
+                    make.dg.Rows(0).Selected = True
+                    ' The dialog comes up modal: the file, a pitch of 2 samples, OK.
+                    Dim answer As New System.Windows.Forms.Timer With {.Interval = 300}
+                    AddHandler answer.Tick, Sub()
+                                                For Each f As Form In Application.OpenForms
+                                                    Dim k As frmSelectKOMMICS = TryCast(f, frmSelectKOMMICS)
+                                                    If k Is Nothing OrElse Not k.Visible Then Continue For
+                                                    answer.Stop()
+                                                    k.txtFolder.Text = xlsx
+                                                    k.RadioPitch.Checked = True
+                                                    k.TextPitch.Text = "2"
+                                                    k.ButOk.PerformClick()
+                                                    Exit For
+                                                Next
+                                            End Sub
+                    answer.Start()
+                    make._mnSubFile_12_1.PerformClick()
+                    answer.Stop()
+                    For r As Integer = 0 To make.dg.Rows.Count - 1
+                        ids.Add(CStr(make.dg.Item(6, r).Value))
+                        mounts.Add(CStr(make.dg.Item(7, r).Value))
+                    Next
+                    clip = Path.Combine(g_TempFolder, "KOMMICSFile.tmp")
+                End Sub)
+        Assert.Equal({"PLATE", "Weld-KM1"}, ids)
+        Assert.Equal({"0", "1"}, mounts)
+        ' Samples 1, 3 and 5: first, middle and last point, in the part's coordinates; their
+        ' distances are those of the tool positions.
+        Dim rows = File.ReadAllLines(clip.Replace("\", "/")).Where(Function(l) l.StartsWith("8")).Select(Function(l) l.Split(","c)).ToList()
+        Assert.Equal({"80", "81", "82"}, rows.Select(Function(f) f(0)))
+        Dim tool = Function(ang As Single()) As Vector3
+                       Dim k As CKinematicW = Arm()
+                       For a As Short = 0 To 5
+                           k.angle(a) = ang(a)
+                       Next
+                       Assert.True(k.Cptob())
+                       Return New Vector3(CSng(k.x * 1000), CSng(k.y * 1000), CSng(k.z * 1000))
+                   End Function
+        Dim pt = Function(f As String()) New Vector3(Single.Parse(f(1)), Single.Parse(f(2)), Single.Parse(f(3)))
+        For Each n In {1, 2}
+            Dim expected As Single = Vector3.Subtract(tool(angles(2 * n)), tool(angles(0))).Length()
+            Assert.InRange(Vector3.Subtract(pt(rows(n)), pt(rows(0))).Length(), expected - 0.5F, expected + 0.5F)
+        Next
+    End Sub
 End Class
