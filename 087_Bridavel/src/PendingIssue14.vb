@@ -51,34 +51,3 @@ Partial Class frmAutoJobList
         Throw PendingGap("frmAutoJobList.ConvertAllTextFile1")
     End Sub
 End Class
-
-''' <summary>Weld-line import from the selected parts (not written yet).</summary>
-Friend Class frmSelectParts
-    Inherits System.Windows.Forms.Form
-    Private Shared m_Instance As frmSelectParts
-    Public Shared ReadOnly Property Instance As frmSelectParts
-        Get
-            If m_Instance Is Nothing OrElse m_Instance.IsDisposed Then m_Instance = New frmSelectParts
-            Return m_Instance
-        End Get
-    End Property
-    Public Property SetJobNo As Integer
-    Public Property SetJobName As String
-    Public Property SetParts As String
-    Public ReadOnly Property GetResult As Boolean
-        Get
-            Return False
-        End Get
-    End Property
-    Public Shadows Sub Show()
-        Throw PendingGap("frmSelectParts")
-    End Sub
-End Class
-
-''' <summary>Trajectory XML import dialog (not written yet).</summary>
-Friend Class frmTrajectXml
-    Inherits System.Windows.Forms.Form
-    Public Shadows Function ShowDialog() As System.Windows.Forms.DialogResult
-        Throw PendingGap("frmTrajectXml")
-    End Function
-End Class

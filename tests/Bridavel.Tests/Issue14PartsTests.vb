@@ -260,4 +260,123 @@ Public Class Issue14PartsTests
             Assert.InRange(Vector3.Subtract(pt(rows(n)), pt(rows(0))).Length(), expected - 0.5F, expected + 0.5F)
         Next
     End Sub
+
+    ''' <summary>
+    ''' An empty job 1 in a job file and a trajectory XML of one weld line (two points on the
+    ''' plate, millimetres, with the torch's axes), as the weld-line imports read them.
+    ''' </summary>
+    Private Shared Sub WeldLineFiles(ByRef jobFile As String, ByRef xmlFile As String)
+        Directory.CreateDirectory(Work)
+        jobFile = Path.Combine(Work, "Jobs.xml")
+        File.WriteAllText(jobFile, "<?xml version=""1.0"" encoding=""UTF-8""?><Root Version=""1""><Job JobName=""JOB1"" JobNumber=""1"" World=""0"" Tool=""0"" AreaCheck=""0"" CycleTime="""" ArcTime="""" Update="""" Axis="""" RbtType=""""/></Root>")
+        xmlFile = Path.Combine(Work, "Traject.xml")
+        File.WriteAllText(xmlFile, "<Root><Define><WeldLine WELD_ID=""W1"" WELD_MARK=""FIL"" WELD_MARK_S=""6"" WELD_MARK_S_2=""6"" WELD_MARK_R=""0"" WELD_MARK_A=""45"" WELD_WEIGHT=""10"">" &
+                          "<Point Name=""P1"" Start=""True"" X=""700"" Y=""0"" Z=""50"" RotX=""1,0,0"" RotY=""0,1,0"" RotZ=""0,0,-1""/>" &
+                          "<Point Name=""P2"" Start=""False"" X=""900"" Y=""0"" Z=""50"" RotX=""1,0,0"" RotY=""0,1,0"" RotZ=""0,0,-1""/>" &
+                          "</WeldLine></Define></Root>")
+        g_XmlIO = New CXMLIO
+        g_ITbl = New CInstTable
+    End Sub
+
+    ''' <summary>
+    ''' Job 1's steps in the job document the job windows share (g_XmlIO): each one's instruction
+    ''' and label comment. (CXMLIO.SaveXML writes through an ADODB.Stream, which Mono lacks.)
+    ''' </summary>
+    Private Shared Function JobSteps() As List(Of String)
+        Dim io As CXMLIO = g_XmlIO
+        Dim job As Integer = io.GetJobIndexByNumber(1)
+        Dim steps As New List(Of String)
+        For s As Integer = 0 To io.GetTotalNumStepByIndex(job) - 1
+            steps.Add(io.GetInstID(job, s) & ":" & io.GetInstAttribute(job, s, "LabelComment"))
+        Next
+        Return steps
+    End Function
+
+    ''' <summary>Clicks OK of the conversion's result window whenever it comes up.</summary>
+    Private Shared Function ResultCloser() As System.Windows.Forms.Timer
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   Dim r As frmVridgeRresult = TryCast(f, frmVridgeRresult)
+                                   If r IsNot Nothing AndAlso r.Visible Then r.ButOk.PerformClick() : Exit For
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    ''' <summary>Each weld line is written as its label (id_mark_legs) and one EXMOVL step a point.</summary>
+    Private Shared Sub AssertWeldLineSteps(ByVal steps As List(Of String))
+        Dim label As String = CStr(New CInstTable().mc_InstLabel)
+        Dim move As String = CStr(New CInstTable().mc_InstEXMOVL)
+        Assert.True(steps.Count >= 3 AndAlso steps.Count Mod 3 = 0, "steps: " & String.Join(" ", steps))
+        For s As Integer = 0 To steps.Count - 1 Step 3
+            Assert.StartsWith(label & ":", steps(s))
+            Assert.EndsWith("W1_FIL_6X6", steps(s))
+            Assert.Equal({move, move}, {steps(s + 1).Split(":"c)(0), steps(s + 2).Split(":"c)(0)})
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ThePartPickedInTheViewTakesTheWeldLinesIntoTheJob()
+        Dim jobFile As String = Nothing, xmlFile As String = Nothing
+        WeldLineFiles(jobFile, xmlFile)
+        Dim robotFile As String = BoxModel(Path.Combine(Work, "Wl.ROBO"), "BASE", -200, -200, 400, 400)
+        Dim workFile As String = BoxModel(Path.Combine(Work, "Wl.WORK"), "PLATE", 600, -300, 600, 50)
+        Dim result As Boolean
+        Started(Sub()
+                    ShowModels(robotFile, workFile)
+                    g_RobotKinematic(0, 0) = Arm()
+                    ' As the job list's "WeldLineImport" opens it for job 1; the view hands on the picked part.
+                    With frmSelectParts.Instance
+                        .SetJobNo = 1
+                        .SetJobName = jobFile
+                        .Show()
+                        .SetParts = "WORK#1:PLATE"
+                        .txtFile.Text = xmlFile
+                        Dim closer = ResultCloser()
+                        .cmdOK.PerformClick()
+                        closer.Stop()
+                        result = .GetResult
+                    End With
+                End Sub)
+        Assert.True(result, "the job list is told the job was written")
+        AssertWeldLineSteps(JobSteps())
+    End Sub
+
+    <Fact>
+    Public Sub TheJobWindowImportsATrajectoryFileIntoItsJob()
+        Dim jobFile As String = Nothing, xmlFile As String = Nothing
+        WeldLineFiles(jobFile, xmlFile)
+        Dim robotFile As String = BoxModel(Path.Combine(Work, "Tx.ROBO"), "BASE", -200, -200, 400, 400)
+        Dim workFile As String = BoxModel(Path.Combine(Work, "Tx.WORK"), "PLATE", 600, -300, 600, 50)
+        Dim answered As DialogResult
+        Started(Sub()
+                    ShowModels(robotFile, workFile)
+                    g_RobotKinematic(0, 0) = Arm()
+                    ' The job the job list opened in the job window.
+                    frmAutoJobList.Instance.g_JobNumber = 1
+                    Assert.Equal(0S, g_XmlIO.LoadXML(jobFile))
+                    Dim closer = ResultCloser()
+                    Dim answer As New System.Windows.Forms.Timer With {.Interval = 300}
+                    AddHandler answer.Tick, Sub()
+                                                For Each f As Form In Application.OpenForms
+                                                    Dim d As frmTrajectXml = TryCast(f, frmTrajectXml)
+                                                    If d Is Nothing OrElse Not d.Visible Then Continue For
+                                                    answer.Stop()
+                                                    d.txtFolder.Text = xmlFile
+                                                    Assert.Equal("WORK#1:PLATE", CStr(d.cboParts.SelectedItem))
+                                                    d.ButOk.PerformClick()
+                                                    Exit For
+                                                Next
+                                            End Sub
+                    answer.Start()
+                    ' The job window's "Import Trajectory File" shows the default instance.
+                    answered = Bridavel.My.MyProject.Forms.frmTrajectXml.ShowDialog()
+                    answer.Stop()
+                    closer.Stop()
+                End Sub)
+        Assert.Equal(DialogResult.OK, answered)
+        AssertWeldLineSteps(JobSteps())
+    End Sub
 End Class
