@@ -4,9 +4,9 @@ Option Explicit On
 ''' <summary>
 ''' The job window's "Import Trajectory File": the weld lines of a trajectory XML
 ''' (Root/Define/WeldLine/Point, read by clsVridgeRfile), lying on a part of the model shown in
-''' the view, go into the job being edited (the job list's g_JobNumber, in the job file g_XmlIO holds) as its
-''' first steps, through the same conversion as the weld-line import of the job list
-''' (frmSelectParts.ImportWeldLines); the job window then shows them.
+''' the view, go into the job being edited (the job list's g_JobNumber, in the job file g_XmlIO
+''' holds) as its first steps, through the same conversion as the weld-line import of the job
+''' list (frmSelectParts.ImportWeldLines); the job window then shows them.
 ''' </summary>
 Friend Class frmTrajectXml
     Inherits System.Windows.Forms.Form
@@ -39,8 +39,9 @@ Friend Class frmTrajectXml
         Me.CancelButton = ButCancel
     End Sub
 
-    ''' <summary>The parts of the view's model, the first work part chosen.</summary>
-    Private Sub frmTrajectXml_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    ''' <summary>Each time the dialog comes up: the parts of the view's model, the first work part chosen.</summary>
+    Private Sub frmTrajectXml_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Visible Then Exit Sub
         cboParts.Items.Clear()
         If g_PartsInfo Is Nothing Then Exit Sub
         For k As Integer = 0 To UBound(g_PartsInfo)

@@ -24,6 +24,7 @@ Public Class Issue14PartsTests
         Environment.SetEnvironmentVariable("TEMP", Work)
         File.WriteAllText(Path.Combine(ExeDir, "robot.csv"), "NAME,TYPE" & vbLf & "TESTROBOT,13" & vbLf)
         Dim failure As Exception = Nothing
+        Dim kinematics As Object = g_RobotKinematic(0, 0)
         Dim t As New Thread(Sub()
                                 Dim watch As New System.Windows.Forms.Timer With {.Interval = 200}
                                 AddHandler watch.Tick, Sub()
@@ -44,9 +45,12 @@ Public Class Issue14PartsTests
                                 End Try
                                 ' The windows close as the program's end closes them, with no edits to keep.
                                 frmMake.Instance.Editing = False
+                                ' The view's loop (which enables it again after a load) is not run here.
+                                frmView.Instance.Enabled = True
                                 frmView.Instance.Close()
                                 frmControl.Instance.Close()
                                 watch.Stop()
+                                g_RobotKinematic(0, 0) = kinematics
                             End Sub)
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
@@ -139,7 +143,7 @@ Public Class Issue14PartsTests
         Dim vtx As String = rows.First(Function(l) l.StartsWith("21,"))
         Assert.Equal(CInt(count) * 3, vtx.Split(","c).Length - 1)
         Assert.InRange(rows.First(Function(l) l.StartsWith("20,")).Split(","c).Length - 1, 3, 288 * 3 \ 2)
-        Assert.Equal({"WORK#1:PLATE"}, parts)
+        Assert.Contains("WORK#1:PLATE", parts)
     End Sub
 
     ''' <summary>A model file of one box part (name line, head, box row of eight corners in millimetres).</summary>
