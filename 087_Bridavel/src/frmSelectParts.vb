@@ -121,7 +121,11 @@ Friend Class frmSelectParts
     ''' </summary>
     Friend Shared Function ImportWeldLines(ByVal owner As Form, ByVal xmlFile As String, ByVal frameNo As Integer, ByVal jobNo As Integer, ByVal jobFile As String) As Boolean
         If Not String.IsNullOrEmpty(xmlFile) AndAlso Not New clsVridgeRfile().VridgeRfile(xmlFile) Then Return False
-        If clsVridgeRdata.Instance.GetWeldCnt = 0 Then Return False
+        If clsVridgeRdata.Instance.GetWeldCnt = 0 Then
+            ' No file and none read before: the same message as a file that cannot be read.
+            MessageBox.Show(My.Resources.CA_VridgeRfile_01, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End If
         Dim posi() As Integer = {-1, -1}
         For k As Integer = 0 To UBound(g_PartsInfo)
             With g_PartsInfo(k)
