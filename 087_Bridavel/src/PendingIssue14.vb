@@ -46,62 +46,8 @@ Partial Class CCommPosition
 End Class
 
 ' ---- Forms and files not written yet -----------------------------------------------------------
-Partial Class CD3DMesh
-    Public Function Simplify(ByVal rate As Single) As Boolean
-        Throw PendingGap("CD3DMesh.Simplify")
-    End Function
-End Class
-
-Partial Class frmSimplify
-    Private Function makeSimplifyedFile(ByVal fName As String, ByVal figKind As Integer, ByRef newFile As String, ByVal L As Long, ByVal A As Short, ByRef newFigureKind As Integer) As Boolean
-        Throw PendingGap("frmSimplify.makeSimplifyedFile")
-    End Function
-End Class
-
 Partial Class frmAutoJobList
     Private Sub ConvertAllTextFile1(ByVal srcFolder As String, ByVal dstFolder As String)
         Throw PendingGap("frmAutoJobList.ConvertAllTextFile1")
-    End Sub
-End Class
-
-''' <summary>Weld-line import from the selected parts (not written yet).</summary>
-Friend Class frmSelectParts
-    Inherits System.Windows.Forms.Form
-    Private Shared m_Instance As frmSelectParts
-    Public Shared ReadOnly Property Instance As frmSelectParts
-        Get
-            If m_Instance Is Nothing OrElse m_Instance.IsDisposed Then m_Instance = New frmSelectParts
-            Return m_Instance
-        End Get
-    End Property
-    Public Property SetJobNo As Integer
-    Public Property SetJobName As String
-    Public Property SetParts As String
-    Public ReadOnly Property GetResult As Boolean
-        Get
-            Return False
-        End Get
-    End Property
-    Public Shadows Sub Show()
-        Throw PendingGap("frmSelectParts")
-    End Sub
-End Class
-
-''' <summary>Trajectory XML import dialog (not written yet).</summary>
-Friend Class frmTrajectXml
-    Inherits System.Windows.Forms.Form
-    Public Shadows Function ShowDialog() As System.Windows.Forms.DialogResult
-        Throw PendingGap("frmTrajectXml")
-    End Function
-End Class
-
-''' <summary>KOMMICS cut-result import (not written yet).</summary>
-Friend Class CKOMMICSFile
-    Public Property Mount As String
-    Public Property selRowIndex As Integer
-    Public Property partsId As String
-    Public Property pitch As String
-    Public Sub ImportKOMMICSCutResult(ByVal folder As String)
-        Throw PendingGap("CKOMMICSFile.ImportKOMMICSCutResult")
     End Sub
 End Class
