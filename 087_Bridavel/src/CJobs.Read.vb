@@ -86,15 +86,18 @@ Partial Friend Class CJobs
         Return readInstPos(False, False, False, 0)
     End Function
 
-    ''' <summary>Opens a job file and walks its instructions; each is handed to onStep.</summary>
-    Private Function walkJob(ByVal jobPath As String, ByVal onStep As Func(Of Short, Boolean)) As Boolean
+    ''' <summary>
+    ''' Opens a job file and walks its instructions; each is handed to onStep. With rewrite the
+    ''' file is open for writing too, and its checksum is renewed at the end.
+    ''' </summary>
+    Private Function walkJob(ByVal jobPath As String, ByVal onStep As Func(Of Short, Boolean), Optional ByVal rewrite As Boolean = False) As Boolean
         Dim cmsz, cpe As Integer
         Dim recEnd As Integer
         Dim inf As InstHead
         Dim typ As Short
         Dim ex As Boolean
         m_JobFileNo = FreeFile()
-        FileOpen(m_JobFileNo, jobPath, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared)
+        FileOpen(m_JobFileNo, jobPath, OpenMode.Binary, If(rewrite, OpenAccess.ReadWrite, OpenAccess.Read), OpenShare.Shared)
         Try
             FileGet(m_JobFileNo, cmsz, &H3C + 1)
             FileGet(m_JobFileNo, cpe, &H40 + 1)
@@ -111,6 +114,7 @@ Partial Friend Class CJobs
                 If Not onStep(typ) Then Exit Do
                 If typ = 99 Then Exit Do
             Loop
+            If rewrite Then renewChecksum()
         Finally
             FileClose(m_JobFileNo)
         End Try
@@ -120,11 +124,13 @@ Partial Friend Class CJobs
     ''' <summary>
     ''' Reads one job: every step with a target (an inline position, a point variable, a register
     ''' or a sensor target) goes into m_JobList (step, X/Y/Z in millimetres, A/B/C in degrees,
-    ''' external axes) and is listed as "job,step,instruction,x,y,z,a,b,c" in the position file
-    ''' ReadJobPosition opened and in the recorder when it is set.
+    ''' external axes) and is listed as "job,step,instruction,x,y,z,a,b,c" in the recorder when it
+    ''' is set. The position file ReadJobPosition opened gets the job as a part (ID m_JobId) mounted
+    ''' on part robot, with a "40," row (arc, attribute, step, X, Y, Z in the part's frame) per step.
     ''' </summary>
     Private Function readJob(ByVal jobPath As String, ByVal robot As Short) As Boolean
         Try
+            If m_ModelFileNo <> 0 Then PrintLine(m_ModelFileNo, "0," & m_JobId & "," & (g_PartsInfo(robot).mount + 1) & ",0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0,0")
             Return walkJob(jobPath, Function(typ As Short)
                                         Select Case typ
                                             Case 1, 2, 3, 10
@@ -141,7 +147,13 @@ Partial Friend Class CJobs
                                                     .j = p.ij / 100 : .k = p.ik / 100 : .l = p.il / 100
                                                     Dim line As String = String.Join(",", m_JobId, m_StepNo, m_InstName,
                                                         .xyz.xd, .xyz.yd, .xyz.zd, .abc.xd, .abc.yd, .abc.zd)
-                                                    If m_ModelFileNo <> 0 Then PrintLine(m_ModelFileNo, line)
+                                                    If m_ModelFileNo <> 0 Then
+                                                        Dim xyz() As Single = {CSng(.xyz.xd), CSng(.xyz.yd), CSng(.xyz.zd)}
+                                                        Dim loc(2) As Single
+                                                        frmView.Instance.GetLocalPosition(robot, xyz, loc)
+                                                        ' The model files have Y up, as ConvertRobotToWorkPosition gives it.
+                                                        PrintLine(m_ModelFileNo, String.Join(",", "40", .arc, If(typ = 2, 10, typ), m_StepNo, loc(0), loc(2), loc(1)))
+                                                    End If
                                                     If m_bSetRecorder Then frmRecorder.Instance.AppendList(line)
                                                 End With
                                                 m_JobList.Add(m_JobElm2)

@@ -16,19 +16,6 @@ Friend Module mdlPendingIssue14
     End Function
 End Module
 
-' ---- Binary job file reading and writing (robot job .rbt format) -------------------------------
-Partial Class CJobs
-    Private Function readMData() As Boolean
-        Throw PendingGap("CJobs.readMData")
-    End Function
-    Private Function writeJob(ByVal path As String) As Boolean
-        Throw PendingGap("CJobs.writeJob")
-    End Function
-    Private Function writeJobCnv(ByVal path As String) As Boolean
-        Throw PendingGap("CJobs.writeJobCnv")
-    End Function
-End Class
-
 Partial Class CCommPosition
     ' The position stream runs only on an open serial port.
     Public Sub StartComm()

@@ -53,5 +53,8 @@ Partial Friend Class frmMake
         For Each i As Short In New Short() {0, 1, 2, 4, 6}
             mnSubAlign(i).Enabled = sel
         Next
+        For Each kv As KeyValuePair(Of System.Windows.Forms.ToolStripItem, System.Windows.Forms.ToolStripMenuItem) In toolMenu()
+            kv.Key.Enabled = kv.Value.Enabled
+        Next
     End Sub
 End Class

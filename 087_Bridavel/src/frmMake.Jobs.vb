@@ -105,6 +105,15 @@ Partial Friend Class frmMake
                 saveFile(False)
             Case 7 ' ﾌｧｲﾙを保存
                 saveFile(True)
+            Case 9, 10 ' ｼﾞｮﾌﾞ位置のｲﾝﾎﾟｰﾄ / ｴｸｽﾎﾟｰﾄ
+                jobPositions(Index = 9, False)
+            Case 11 ' Creoﾃﾞｰﾀのｲﾝﾎﾟｰﾄ
+                importCreo()
+            Case 14 ' 位置調整を保存: the selected parts, as they are placed, into a model file of their own
+                path = selectFile(cdgLayoutSave, g_ModelPath.edtType)
+                If path <> "" Then g_File.CreateDataFile(True, 0, True, path)
+            Case 18 ' 印刷
+                printParts()
             Case 20 ' 終了
                 Close()
         End Select
@@ -235,6 +244,12 @@ Partial Friend Class frmMake
                     dg.Rows(r + If(Index = 10, -1, 1)).Selected = True
                 Next
                 m_Editing = True
+            Case 13, 17, 20, 21 ' 取り付け設定 / Layer / ﾊﾟｰﾂ分割 / Reset Devide
+                setPartValue(Index, rows)
+            Case 19 ' ﾊﾟｰﾂ結合
+                joinParts(rows)
+            Case 23 ' ﾎﾞｯｸｽ編集
+                editBox(rows)
             Case 14, 15 ' 取り付け +1 / 取り付け -1
                 For Each r As Integer In rows
                     Dim m As Integer = CInt(Val(dg.Item(7, r).Value)) + If(Index = 14, 1, -1)
@@ -288,6 +303,7 @@ Partial Friend Class frmMake
             Case 0 : frmAlign.Instance.Show(Me)     ' ﾚｲｱｳﾄ
             Case 1 : frmAlign2.Instance.Show(Me)    ' 位置合わせ
             Case 2 : frmAlignPos.Instance.Show(Me)  ' ﾎﾟｼﾞｼｮﾅ機差補正
+            Case 4 : cancelAlign(selectedRows())    ' 調整解除
             Case 6 : frmSimplify.Instance.Show(Me)  ' 形状単純化
         End Select
     End Sub
@@ -306,6 +322,8 @@ Partial Friend Class frmMake
     Private Sub mnSubHelp_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles mnSubHelp.Click
         If mnSubHelp.GetIndex(eventSender) = 2 Then ' ﾊﾞｰｼﾞｮﾝ情報
             frmMsgBox.Instance.Disp(My.Application.Info.Title & " " & My.Application.Info.Version.ToString(), MsgBoxStyle.Information, "")
+        Else ' ﾍﾙﾌﾟ: the help file the main window names
+            Help.ShowHelp(Me, frmControl.Instance._HelpProvider.HelpNamespace)
         End If
     End Sub
 
