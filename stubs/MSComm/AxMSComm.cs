@@ -1,6 +1,10 @@
 // Stand-in for the MSComm serial-port ActiveX control (AxMSCommLib.AxMSComm and the MSCommLib constants),
-// handing on to System.IO.Ports.SerialPort. CommPort n is COMn on Windows and /dev/ttyS(n-1) elsewhere.
+// handing on to System.IO.Ports.SerialPort. CommPort n is COMn on Windows and /dev/ttyS(n-1) elsewhere;
+// the environment setting MSCOMM_PORT<n> names another device for it instead (a pseudo-terminal, as
+// the controller stand-in's serial mode makes), which is read and written as a plain stream.
 using System;
+using System.Collections.Generic;
+using System.IO;
 using System.ComponentModel;
 using System.Globalization;
 using System.IO.Ports;
@@ -18,6 +22,8 @@ namespace AxMSCommLib
     public class AxMSComm : Control, ISupportInitialize
     {
         readonly SerialPort port = new SerialPort();
+        Stream rawIn, rawOut;
+        readonly List<byte> received = new List<byte>();
 
         public AxMSComm()
         {
@@ -102,21 +108,87 @@ namespace AxMSCommLib
         /// <summary>Bytes waiting to be read; setting 0 empties the receive buffer.</summary>
         public short InBufferCount
         {
-            get { return port.IsOpen ? (short)Math.Min(port.BytesToRead, short.MaxValue) : (short)0; }
-            set { if (value == 0 && port.IsOpen) port.DiscardInBuffer(); }
+            get
+            {
+                if (rawIn != null) lock (received) return (short)Math.Min(received.Count, short.MaxValue);
+                return port.IsOpen ? (short)Math.Min(port.BytesToRead, short.MaxValue) : (short)0;
+            }
+            set
+            {
+                if (value != 0) return;
+                if (rawIn != null) lock (received) received.Clear();
+                else if (port.IsOpen) port.DiscardInBuffer();
+            }
+        }
+
+        /// <summary>
+        /// Takes InputLen waiting bytes (all with InputLen 0): a byte array in binary mode, else text.
+        /// </summary>
+        public object Input
+        {
+            get
+            {
+                byte[] b;
+                if (rawIn != null)
+                    lock (received)
+                    {
+                        b = received.GetRange(0, InputLen > 0 ? Math.Min(InputLen, received.Count) : received.Count).ToArray();
+                        received.RemoveRange(0, b.Length);
+                    }
+                else
+                {
+                    b = new byte[port.IsOpen ? (InputLen > 0 ? Math.Min(InputLen, port.BytesToRead) : port.BytesToRead) : 0];
+                    if (b.Length > 0) port.Read(b, 0, b.Length);
+                }
+                if (InputMode == MSCommLib.InputModeConstants.comInputModeBinary) return b;
+                return System.Text.Encoding.Default.GetString(b);
+            }
         }
 
         /// <summary>Bytes still to be sent; setting 0 empties the send buffer.</summary>
         public short OutBufferCount
         {
-            get { return port.IsOpen ? (short)Math.Min(port.BytesToWrite, short.MaxValue) : (short)0; }
+            get { return rawOut == null && port.IsOpen ? (short)Math.Min(port.BytesToWrite, short.MaxValue) : (short)0; }
             set { if (value == 0 && port.IsOpen) port.DiscardOutBuffer(); }
         }
 
         public bool PortOpen
         {
-            get { return port.IsOpen; }
-            set { if (value && !port.IsOpen) port.Open(); else if (!value && port.IsOpen) port.Close(); }
+            get { return rawIn != null || port.IsOpen; }
+            set
+            {
+                string device = Environment.GetEnvironmentVariable("MSCOMM_PORT" + commPort);
+                if (value && !PortOpen && !string.IsNullOrEmpty(device)) OpenRaw(device);
+                else if (value && !port.IsOpen) port.Open();
+                else if (!value && rawIn != null) CloseRaw();
+                else if (!value && port.IsOpen) port.Close();
+            }
+        }
+
+        void OpenRaw(string device)
+        {
+            rawIn = new FileStream(device, FileMode.Open, FileAccess.Read, FileShare.ReadWrite, 1);
+            rawOut = new FileStream(device, FileMode.Open, FileAccess.Write, FileShare.ReadWrite, 1);
+            Stream from = rawIn;
+            new Thread(() =>
+            {
+                var b = new byte[512];
+                try
+                {
+                    int n;
+                    while ((n = from.Read(b, 0, b.Length)) > 0)
+                        lock (received) for (int i = 0; i < n; i++) received.Add(b[i]);
+                }
+                catch (IOException) { }
+                catch (ObjectDisposedException) { }
+            }) { IsBackground = true }.Start();
+        }
+
+        void CloseRaw()
+        {
+            rawIn.Dispose(); rawOut.Dispose();
+            rawIn = rawOut = null;
+            lock (received) received.Clear();
         }
 
         /// <summary>Sends a byte array as it is, or a string as text.</summary>
@@ -125,14 +197,20 @@ namespace AxMSCommLib
             set
             {
                 var bytes = value as byte[];
-                if (bytes != null) port.Write(bytes, 0, bytes.Length);
+                if (rawOut != null)
+                {
+                    if (bytes == null) bytes = System.Text.Encoding.Default.GetBytes(Convert.ToString(value, CultureInfo.InvariantCulture));
+                    rawOut.Write(bytes, 0, bytes.Length);
+                    rawOut.Flush();
+                }
+                else if (bytes != null) port.Write(bytes, 0, bytes.Length);
                 else port.Write(Convert.ToString(value, CultureInfo.InvariantCulture));
             }
         }
 
         protected override void Dispose(bool disposing)
         {
-            if (disposing) port.Dispose();
+            if (disposing) { if (rawIn != null) CloseRaw(); port.Dispose(); }
             base.Dispose(disposing);
         }
     }
