@@ -16,22 +16,6 @@ Friend Module mdlPendingIssue14
     End Function
 End Module
 
-Partial Class CCommPosition
-    ' The position stream runs only on an open serial port.
-    Public Sub StartComm()
-        If Not m_bOpen Then Exit Sub
-        Throw PendingGap("CCommPosition.StartComm")
-    End Sub
-    Public Sub ExitComm()
-        If Not m_bOpen Then Exit Sub
-        Throw PendingGap("CCommPosition.ExitComm")
-    End Sub
-    Public Sub RecieveComm(ByVal frameRate As Single)
-        If Not m_bOpen Then Exit Sub
-        Throw PendingGap("CCommPosition.RecieveComm")
-    End Sub
-End Class
-
 ' ---- Forms and files not written yet -----------------------------------------------------------
 Partial Class CD3DMesh
     Public Function Simplify(ByVal rate As Single) As Boolean

@@ -6,12 +6,18 @@
 // "kommics [port] [x y z a b c]" instead runs the KOM-MICS position sender: it connects to the
 // CKOMMICSrecieve listener (127.0.0.1, port 50000) and sends a type-A position frame every 100 ms,
 // the tool point (mm, degrees) swinging 50 mm along X around the given pose.
+// "serial [j1 .. j6]" instead runs the serial position stream that CCommPosition reads through the
+// MSComm control: it opens a pseudo-terminal, names its device on the first output line (Bridavel's
+// MSComm stand-in is pointed at it by MSCOMM_PORT<n>) and, from ENQ 's' CR (142-byte frames) or
+// ENQ 'u' CR (262-byte frames, collision checking) to ENQ 'q' CR, sends a frame every 100 ms: the
+// robot's joints (degrees) swinging around the given ones until a stop request (ENQ 'e' CR).
 using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using System.Net;
 using System.Net.Sockets;
+using System.Runtime.InteropServices;
 using System.Text;
 using System.Threading;
 
@@ -32,6 +38,7 @@ namespace BridavelControllerSim
         static int Main(string[] args)
         {
             if (args.Length > 0 && args[0] == "kommics") return Kommics(args.Skip(1).ToArray());
+            if (args.Length > 0 && args[0] == "serial") return Serial(args.Skip(1).ToArray());
             int port = args.Length > 0 ? int.Parse(args[0]) : 1025;
             jobDir = Path.GetFullPath(args.Length > 1 ? args[1] : "jobs");
             Directory.CreateDirectory(jobDir);
@@ -200,6 +207,82 @@ namespace BridavelControllerSim
                     s.Write(f, 0, f.Length);
                     Thread.Sleep(100);
                 }
+            }
+        }
+
+        [DllImport("libc")] static extern int posix_openpt(int flags);
+        [DllImport("libc")] static extern int grantpt(int fd);
+        [DllImport("libc")] static extern int unlockpt(int fd);
+        [DllImport("libc")] static extern IntPtr ptsname(int fd);
+        [DllImport("libc")] static extern IntPtr read(int fd, byte[] buf, IntPtr count);
+        [DllImport("libc")] static extern IntPtr write(int fd, byte[] buf, IntPtr count);
+
+        // Frame: STX, 'd', operating mode ('k' teach), state (1 moving), job and step (Int16), 15 axes
+        // (Int32, 1/100: six joints, three travel axes, six positioner axes) at 8, general inputs
+        // (15 bytes) at 68 and outputs at 83, specific inputs (20) at 98 and outputs at 118, padding,
+        // the sum of the bytes from 1 (Int16) before the last byte, ETB. The general inputs are what
+        // the bit frames (STX, 15 bytes, 15 masks, ETB) set; output bit 1 tells that the robot moves.
+        static int Serial(string[] args)
+        {
+            double[] joints = { 0, 0, 0, 0, -90, 0 };
+            for (int i = 0; i < 6 && i < args.Length; i++) joints[i] = double.Parse(args[i], System.Globalization.CultureInfo.InvariantCulture);
+            int fd = posix_openpt(0x102);   // O_RDWR | O_NOCTTY
+            if (fd < 0 || grantpt(fd) != 0 || unlockpt(fd) != 0) throw new IOException("no pseudo-terminal");
+            string dev = Marshal.PtrToStringAnsi(ptsname(fd));
+            // Bytes pass the line as they are: no echo, no line editing.
+            System.Diagnostics.Process.Start(new System.Diagnostics.ProcessStartInfo("stty", "-F " + dev + " raw -echo") { UseShellExecute = false }).WaitForExit();
+            Console.WriteLine(dev);
+            int size = 0;
+            bool moving = true;
+            var inputs = new byte[15];
+            new Thread(() =>
+            {
+                var got = new List<byte>();
+                var b = new byte[256];
+                while (true)
+                {
+                    int n = (int)read(fd, b, (IntPtr)b.Length);
+                    if (n <= 0) { Thread.Sleep(50); continue; }   // no one has the line open yet
+                    got.AddRange(b.Take(n));
+                    while (got.Count >= 3)
+                    {
+                        if (got[0] == ENQ && got[2] == CR)
+                        {
+                            char c = (char)got[1];
+                            if (c == 's') { size = 142; moving = true; }
+                            else if (c == 'u') { size = 262; moving = true; }
+                            else if (c == 'q') size = 0;
+                            else if (c == 'e') moving = false;
+                            if (c != ACK) Console.WriteLine("request " + c);
+                            got.RemoveRange(0, 3);
+                        }
+                        else if (got[0] == STX && got.Count >= 32)
+                        {
+                            lock (inputs) for (int i = 0; i < 15; i++) inputs[i] = (byte)(inputs[i] & ~got[16 + i] | got[1 + i] & got[16 + i]);
+                            got.RemoveRange(0, 32);
+                        }
+                        else if (got[0] == STX) break;
+                        else got.RemoveAt(0);
+                    }
+                }
+            }) { IsBackground = true }.Start();
+            for (int n = 0, phase = 0; ; n++)
+            {
+                Thread.Sleep(100);
+                int len = size;
+                if (len == 0) continue;
+                if (moving) phase++;
+                var f = new byte[len];
+                f[0] = STX; f[1] = (byte)'d'; f[2] = (byte)'k'; f[3] = (byte)(moving ? 1 : 0);
+                f[4] = 1; f[6] = (byte)(n % 100);
+                for (int i = 0; i < 6; i++)
+                    Put(f, 8 + 4 * i, (int)Math.Round((joints[i] + (i == 0 ? 20 * Math.Sin(phase / 10.0) : 0)) * 100));
+                lock (inputs) Array.Copy(inputs, 0, f, 68, 15);
+                f[83] = (byte)(moving ? 1 : 0);
+                int sum = 0;
+                for (int i = 1; i < len - 3; i++) sum += f[i];
+                f[len - 3] = (byte)sum; f[len - 2] = (byte)(sum >> 8); f[len - 1] = ETB;
+                write(fd, f, (IntPtr)len);
             }
         }
 

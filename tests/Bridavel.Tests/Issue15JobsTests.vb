@@ -1,3 +1,4 @@
+Imports System.Diagnostics
 Imports System.IO
 Imports System.Reflection
 Imports System.Threading
@@ -7,7 +8,8 @@ Imports Xunit
 
 ''' <summary>
 ''' Issue 15's jobs: the export of job positions (CJobs.readMData and writeJob on a job written by
-''' CJobs) and the model editor's toolbar.
+''' CJobs), the model editor's toolbar, and the serial position stream of the controller stand-in
+''' (stubs/BridavelControllerSim, "serial") read by CCommPosition through the MSComm control.
 ''' </summary>
 Public Class Issue15JobsTests
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -139,5 +141,68 @@ Public Class Issue15JobsTests
         Dim lines() As String = File.ReadAllLines(robo)
         Assert.Equal({"0,BASE"}, lines.Where(Function(l) l.StartsWith("0,")).Select(Function(l) String.Join(",", l.Split(","c).Take(2))))
         Assert.Equal(2, lines.Count(Function(l) l.StartsWith("1,")))
+    End Sub
+    <Fact>
+    Public Sub TheSerialPositionStreamMovesTheRobotUntilItIsStopped()
+        Globals()
+        Dim exe As String = Path.Combine(ControllerTests.RepoRoot(), "bin", "BridavelControllerSim", "BridavelControllerSim.exe")
+        Dim mono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+        Dim sim As Process = Process.Start(New ProcessStartInfo(If(mono, "mono", exe), If(mono, """" & exe & """ ", "") & "serial 10 20 30 0 -90 0") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim oldConnect As String = g_RegData.RobotConnect(0), oldPort As String = g_RegData.RobotComPort(0)
+        Dim failure As Exception = Nothing
+        Dim joints(5) As Single, moved, stopped As Boolean
+        Dim outBit As Boolean
+        Try
+            ' The stand-in names its line; the MSComm control's port 7 is pointed at it.
+            Environment.SetEnvironmentVariable("MSCOMM_PORT7", sim.StandardOutput.ReadLine())
+            g_RegData.RobotConnect(0) = "True"
+            g_RegData.RobotComPort(0) = "COM7"
+            g_CheckCollision = False
+            Dim t As New Thread(Sub()
+                                    Try
+                                        Dim comm As New CCommPosition()
+                                        comm.OpenComm(0)
+                                        comm.StartComm()
+                                        Dim until As DateTime = DateTime.Now.AddSeconds(10)
+                                        While Not g_RobotMove(0) AndAlso DateTime.Now < until
+                                            comm.RecieveComm(50)
+                                            Thread.Sleep(20)
+                                        End While
+                                        moved = g_RobotMove(0)
+                                        outBit = comm.CheckBitData(1, 2)
+                                        For i As Integer = 0 To 5
+                                            joints(i) = g_RobotPosition(0, i)
+                                        Next
+                                        ' A stop request (as on a collision) stops the robot.
+                                        comm.StopReqComm()
+                                        until = DateTime.Now.AddSeconds(10)
+                                        While g_RobotMove(0) AndAlso DateTime.Now < until
+                                            comm.RecieveComm(50)
+                                            Thread.Sleep(20)
+                                        End While
+                                        stopped = Not g_RobotMove(0)
+                                        comm.ExitComm()
+                                        comm.CloseComm()
+                                    Catch ex As Exception
+                                        failure = ex
+                                    End Try
+                                End Sub)
+            t.SetApartmentState(ApartmentState.STA)
+            t.Start()
+            Assert.True(t.Join(TimeSpan.FromSeconds(40)), "the stream did not finish")
+        Finally
+            If Not sim.HasExited Then sim.Kill()
+            g_RegData.RobotConnect(0) = oldConnect
+            g_RegData.RobotComPort(0) = oldPort
+            Environment.SetEnvironmentVariable("MSCOMM_PORT7", Nothing)
+        End Try
+        If failure IsNot Nothing Then Throw New Exception("the stream failed", failure)
+        Assert.True(moved, "a frame with the robot moving came")
+        Assert.True(outBit, "the first general output tells that the robot moves")
+        ' The first joint swings by 20 degrees around 10; the others are as sent.
+        Assert.InRange(joints(0), -10.01F, 30.01F)
+        Assert.Equal(New Single() {20, 30, 0, -90, 0}, joints.Skip(1).ToArray())
+        Assert.Equal(AscW("k"c), CInt(g_OperateMode))
+        Assert.True(stopped, "the robot stopped after the stop request")
     End Sub
 End Class
