@@ -31,6 +31,40 @@ Public Class Issue15JobsTests
         g_TempFolder = Work
     End Sub
 
+    ''' <summary>
+    ''' A job written by CJobs (RbtRead/RbtWrite, as InsStep does): EXMOVL moves at X 1000 mm, the
+    ''' first positioner axis at each of u (hundredths), and END; its record in the index file idx.
+    ''' </summary>
+    Private Shared Function WriteJob(ByVal rbt As String, ByVal idx As String, ByVal jobNo As Short, ByVal u() As Integer) As CJobs
+        Dim head(255) As Byte
+        BitConverter.GetBytes(jobNo).CopyTo(head, 8)
+        BitConverter.GetBytes(5).CopyTo(head, &H3C)
+        BitConverter.GetBytes(4).CopyTo(head, &H40)
+        Directory.CreateDirectory(Path.GetDirectoryName(rbt))
+        Using f As New FileStream(rbt, FileMode.Create)
+            f.Write(head, 0, 256)
+            f.Write(New Byte() {0, 5, 57, 0, 0}, 0, 5)
+        End Using
+        Dim index(128 * 5 - 1) As Byte
+        BitConverter.GetBytes(jobNo).CopyTo(index, 512 + 8)
+        File.WriteAllBytes(idx, index)
+
+        Dim job As New CJobs()
+        job.jobID = "JOB" & jobNo
+        Dim ptType As Type = GetType(CJobs).GetNestedType("Positi", BindingFlags.NonPublic)
+        Dim list As Object = Activator.CreateInstance(GetType(List(Of )).MakeGenericType(ptType))
+        For Each v As Integer In u
+            Dim p As ValueType = CType(Activator.CreateInstance(ptType), ValueType)
+            ptType.GetField("ix").SetValue(p, 100000)
+            ptType.GetField("iu").SetValue(p, v)
+            list.Add(p)
+        Next
+        GetType(CJobs).GetField("m_AxExist", Flags).SetValue(job, CShort(&H20))
+        Assert.True(CBool(Invoke(job, "RbtRead", rbt)))
+        Assert.True(CBool(Invoke(job, "RbtWrite", rbt, Enumerable.Repeat(0, u.Length).ToList(), list, Enumerable.Repeat("EXMOVL", u.Length).ToList())))
+        Return job
+    End Function
+
     <Fact>
     Public Sub AnExportedJobTakesThePositionerOffsetWithinTheCellsLimits()
         Globals()
@@ -56,33 +90,8 @@ Public Class Issue15JobsTests
 
         ' A job of two moves with the positioner's first axis (bit &H20), at 10.00 and 99.00.
         Dim rbt As String = Path.Combine(Work, "J-2.rbt")
-        Dim head(255) As Byte
-        BitConverter.GetBytes(CShort(2)).CopyTo(head, 8)
-        BitConverter.GetBytes(5).CopyTo(head, &H3C)
-        BitConverter.GetBytes(4).CopyTo(head, &H40)
-        Using f As New FileStream(rbt, FileMode.Create)
-            f.Write(head, 0, 256)
-            f.Write(New Byte() {0, 5, 57, 0, 0}, 0, 5)
-        End Using
         Dim idx As String = Path.Combine(Work, "rc30.idx")
-        Dim index(128 * 5 - 1) As Byte
-        BitConverter.GetBytes(CShort(2)).CopyTo(index, 512 + 8)
-        File.WriteAllBytes(idx, index)
-
-        Dim job As New CJobs()
-        job.jobID = "JOB2"
-        Dim ptType As Type = GetType(CJobs).GetNestedType("Positi", BindingFlags.NonPublic)
-        Dim list As Object = Activator.CreateInstance(GetType(List(Of )).MakeGenericType(ptType))
-        For Each u As Integer In {1000, 9900}
-            Dim p As ValueType = CType(Activator.CreateInstance(ptType), ValueType)
-            ptType.GetField("ix").SetValue(p, 100000)
-            ptType.GetField("iu").SetValue(p, u)
-            list.Add(p)
-        Next
-        GetType(CJobs).GetField("m_AxExist", Flags).SetValue(job, CShort(&H20))
-        Assert.True(CBool(Invoke(job, "RbtRead", rbt)))
-        Assert.True(CBool(Invoke(job, "RbtWrite", rbt, New List(Of Integer) From {0, 0}, list, New List(Of String) From {"EXMOVL", "EXMOVL"})))
-
+        Dim job As CJobs = WriteJob(rbt, idx, 2, {1000, 9900})
         ' The robot's reach is not checked without a robot model.
         Dim kin As Object = g_RobotKinematic(g_CommRobot, 0)
         g_RobotKinematic(g_CommRobot, 0) = Nothing
@@ -204,5 +213,87 @@ Public Class Issue15JobsTests
         Assert.Equal(New Single() {20, 30, 0, -90, 0}, joints.Skip(1).ToArray())
         Assert.Equal(AscW("k"c), CInt(g_OperateMode))
         Assert.True(stopped, "the robot stopped after the stop request")
+    End Sub
+
+    <Fact>
+    Public Sub AnImportedJobBecomesAPartOnTheWorkInTheModelEditor()
+        Dim exeDir As String = Path.GetDirectoryName(GetType(CFile).Assembly.Location)
+        File.WriteAllText(Path.Combine(exeDir, "robot.csv"), "NAME,TYPE" & vbLf & "TESTROBOT,13" & vbLf)
+        Dim view As String = Path.Combine(Path.GetTempPath(), "bridavel-import")
+        Directory.CreateDirectory(view)
+        Environment.SetEnvironmentVariable("TEMP", view)
+        Dim robotFile As String = Path.Combine(view, "Import.ROBO"), workFile As String = Path.Combine(view, "Import.WORK")
+        File.WriteAllText(robotFile, "Robot" & vbCrLf & "0,BASE,0,0,0,FF3060C0,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
+                          "1,-200,-200,0,200,-200,0,200,200,0,-200,200,0,-200,-200,400,200,-200,400,200,200,400,-200,200,400" & vbCrLf)
+        File.WriteAllText(workFile, "Work" & vbCrLf & "0,PLATE,0,0,0,FFC08030,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
+                          "1,600,-300,0,1200,-300,0,1200,300,0,600,300,0,600,-300,50,1200,-300,50,1200,300,50,600,300,50" & vbCrLf)
+        ' Job 1 in the jobs folder, where the job dialog would name it.
+        Dim jobs As String = Path.Combine(view, "jobs")
+        WriteJob(Path.Combine(jobs, "BD000", "J-01.RBT"), Path.Combine(jobs, "rc30.idx"), 1, {0, 0})
+
+        Dim failure As Exception = Nothing
+        Dim lines() As String = Nothing
+        Dim ids As New List(Of String), steps As New List(Of String)
+        Dim done As Boolean
+        ' The view renders from a loop of its own once shown, so the job runs from a timer in it.
+        Dim body As Action = Sub()
+                                 ' The work opened in the editor, its plate chosen as the job's parent.
+                                 Dim make As frmMake = frmMake.Instance
+                                 make.ShowParts(4, workFile)
+                                 g_RegData.JobsPath(0) = jobs
+                                 g_RegData.JobsPath(2) = ""
+                                 Dim job As New CJobs With {.SelectJobs = New Object() {1S}, .ParentPartNo = 0, .ParentPartID = "PLATE"}
+                                 Assert.True(job.ReadJobPosition())
+                                 lines = File.ReadAllLines(job.ModelPath)
+                                 Assert.True(g_File.ReadDataFile(2, job.ModelPath))
+                                 For r As Integer = 0 To make.dg.Rows.Count - 1
+                                     ids.Add(CStr(make.dg.Item(6, r).Value) & "@" & CStr(make.dg.Item(7, r).Value))
+                                     steps.Add(CStr(make.dg.Item(5, r).Value))
+                                 Next
+                                 make.Close()
+                             End Sub
+        Dim t As New Thread(Sub()
+                                Try
+                                    StartTests.StartBehindLicenceCheck(exeDir)
+                                    Dim tick As New System.Windows.Forms.Timer With {.Interval = 500}
+                                    Dim started As DateTime = DateTime.Now
+                                    AddHandler tick.Tick, Sub()
+                                                              If Not g_DispCtrl.m_View AndAlso DateTime.Now < started.AddSeconds(30) Then Exit Sub
+                                                              tick.Stop()
+                                                              Try
+                                                                  body()
+                                                              Catch ex As Exception
+                                                                  failure = ex
+                                                              End Try
+                                                              frmView.Instance.Close()
+                                                              frmControl.Instance.Close()
+                                                              done = True
+                                                          End Sub
+                                    tick.Start()
+                                    With frmControl.Instance
+                                        ._txtData_0.Text = robotFile
+                                        ._chkData_0.Checked = True
+                                        ._txtData_1.Text = workFile
+                                        ._chkData_1.Checked = True
+                                        .cmdDisplay.PerformClick()
+                                    End With
+                                    Dim until As DateTime = DateTime.Now.AddSeconds(60)
+                                    While Not done AndAlso DateTime.Now < until
+                                        Application.DoEvents()
+                                        Thread.Sleep(20)
+                                    End While
+                                Catch ex As Exception
+                                    If failure Is Nothing Then failure = ex
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(TimeSpan.FromSeconds(90)), "the view did not finish")
+        If failure IsNot Nothing Then Throw New Exception("the import failed", failure)
+        ' The job is a part mounted on the plate, one "40," row per step (in the plate's frame, Y up).
+        Assert.Equal("0,JOB1,1", String.Join(",", lines(1).Split(","c).Take(3)))
+        Assert.Equal({"40,0,1,1", "40,0,1,2"}, lines.Skip(2).Select(Function(l) String.Join(",", l.Split(","c).Take(4))))
+        Assert.Equal({"PLATE@0", "JOB1@1"}, ids)
+        Assert.Equal("2", steps(1))
     End Sub
 End Class
