@@ -29,7 +29,10 @@ Partial Friend Class frmMake
                 mnSubDisp(3), mnSubAlign(0), mnSubAlign(1), mnSubAlign(2)}
             m_ToolMenu = New Dictionary(Of ToolStripItem, ToolStripMenuItem)
             For Each b As ToolStripItem In tlbMake.Items
-                If TypeOf b Is ToolStripButton Then m_ToolMenu.Add(b, items(m_ToolMenu.Count))
+                If Not TypeOf b Is ToolStripButton Then Continue For
+                ' The buttons' tips are the resource strings 1201 to 1228, in the same order.
+                b.ToolTipText = My.Resources.ResourceManager.GetString("str" & CStr(1201 + m_ToolMenu.Count))
+                m_ToolMenu.Add(b, items(m_ToolMenu.Count))
             Next
         End If
         Return m_ToolMenu

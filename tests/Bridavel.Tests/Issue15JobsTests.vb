@@ -215,43 +215,24 @@ Public Class Issue15JobsTests
         Assert.True(stopped, "the robot stopped after the stop request")
     End Sub
 
-    <Fact>
-    Public Sub AnImportedJobBecomesAPartOnTheWorkInTheModelEditor()
+    Private Shared ReadOnly View As String = Path.Combine(Path.GetTempPath(), "bridavel-import")
+
+    ''' <summary>
+    ''' Starts behind the licence check with a robot and the work (a plate) in the view and the
+    ''' editor, and runs body from a timer inside the view's own loop.
+    ''' </summary>
+    Private Shared Sub InView(ByVal body As Action)
         Dim exeDir As String = Path.GetDirectoryName(GetType(CFile).Assembly.Location)
         File.WriteAllText(Path.Combine(exeDir, "robot.csv"), "NAME,TYPE" & vbLf & "TESTROBOT,13" & vbLf)
-        Dim view As String = Path.Combine(Path.GetTempPath(), "bridavel-import")
-        Directory.CreateDirectory(view)
-        Environment.SetEnvironmentVariable("TEMP", view)
-        Dim robotFile As String = Path.Combine(view, "Import.ROBO"), workFile As String = Path.Combine(view, "Import.WORK")
+        Directory.CreateDirectory(View)
+        Environment.SetEnvironmentVariable("TEMP", View)
+        Dim robotFile As String = Path.Combine(View, "Import.ROBO"), workFile As String = Path.Combine(View, "Import.WORK")
         File.WriteAllText(robotFile, "Robot" & vbCrLf & "0,BASE,0,0,0,FF3060C0,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
                           "1,-200,-200,0,200,-200,0,200,200,0,-200,200,0,-200,-200,400,200,-200,400,200,200,400,-200,200,400" & vbCrLf)
         File.WriteAllText(workFile, "Work" & vbCrLf & "0,PLATE,0,0,0,FFC08030,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
                           "1,600,-300,0,1200,-300,0,1200,300,0,600,300,0,600,-300,50,1200,-300,50,1200,300,50,600,300,50" & vbCrLf)
-        ' Job 1 in the jobs folder, where the job dialog would name it.
-        Dim jobs As String = Path.Combine(view, "jobs")
-        WriteJob(Path.Combine(jobs, "BD000", "J-01.RBT"), Path.Combine(jobs, "rc30.idx"), 1, {0, 0})
-
         Dim failure As Exception = Nothing
-        Dim lines() As String = Nothing
-        Dim ids As New List(Of String), steps As New List(Of String)
         Dim done As Boolean
-        ' The view renders from a loop of its own once shown, so the job runs from a timer in it.
-        Dim body As Action = Sub()
-                                 ' The work opened in the editor, its plate chosen as the job's parent.
-                                 Dim make As frmMake = frmMake.Instance
-                                 make.ShowParts(4, workFile)
-                                 g_RegData.JobsPath(0) = jobs
-                                 g_RegData.JobsPath(2) = ""
-                                 Dim job As New CJobs With {.SelectJobs = New Object() {1S}, .ParentPartNo = 0, .ParentPartID = "PLATE"}
-                                 Assert.True(job.ReadJobPosition())
-                                 lines = File.ReadAllLines(job.ModelPath)
-                                 Assert.True(g_File.ReadDataFile(2, job.ModelPath))
-                                 For r As Integer = 0 To make.dg.Rows.Count - 1
-                                     ids.Add(CStr(make.dg.Item(6, r).Value) & "@" & CStr(make.dg.Item(7, r).Value))
-                                     steps.Add(CStr(make.dg.Item(5, r).Value))
-                                 Next
-                                 make.Close()
-                             End Sub
         Dim t As New Thread(Sub()
                                 Try
                                     StartTests.StartBehindLicenceCheck(exeDir)
@@ -261,15 +242,30 @@ Public Class Issue15JobsTests
                                                               If Not g_DispCtrl.m_View AndAlso DateTime.Now < started.AddSeconds(30) Then Exit Sub
                                                               tick.Stop()
                                                               Try
+                                                                  ' The work opened in the editor, as the job's parts refer to it.
+                                                                  frmMake.Instance.ShowParts(4, workFile)
                                                                   body()
                                                               Catch ex As Exception
-                                                                  failure = ex
+                                                                  If failure Is Nothing Then failure = ex
                                                               End Try
+                                                              frmMake.Instance.Close()
                                                               frmView.Instance.Close()
                                                               frmControl.Instance.Close()
                                                               done = True
                                                           End Sub
                                     tick.Start()
+                                    ' A message box that comes up fails the job with its text.
+                                    Dim watch As New System.Windows.Forms.Timer With {.Interval = 300}
+                                    AddHandler watch.Tick, Sub()
+                                                               For Each f As Form In Application.OpenForms
+                                                                   If TypeOf f Is frmMsgBox AndAlso f.Visible Then
+                                                                       If failure Is Nothing Then failure = New Exception("message: " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                                                                       f.Close()
+                                                                       Exit For
+                                                                   End If
+                                                               Next
+                                                           End Sub
+                                    watch.Start()
                                     With frmControl.Instance
                                         ._txtData_0.Text = robotFile
                                         ._chkData_0.Checked = True
@@ -289,11 +285,78 @@ Public Class Issue15JobsTests
         t.SetApartmentState(ApartmentState.STA)
         t.Start()
         Assert.True(t.Join(TimeSpan.FromSeconds(90)), "the view did not finish")
-        If failure IsNot Nothing Then Throw New Exception("the import failed", failure)
+        If failure IsNot Nothing Then Throw New Exception("the job failed", failure)
+        Assert.True(done, "the view came up")
+    End Sub
+
+    <Fact>
+    Public Sub AnImportedJobBecomesAPartOnTheWorkInTheModelEditor()
+        ' Job 1 in the jobs folder, where the job dialog would name it.
+        Dim jobs As String = Path.Combine(View, "jobs")
+        WriteJob(Path.Combine(jobs, "BD000", "J-01.RBT"), Path.Combine(jobs, "rc30.idx"), 1, {0, 0})
+        Dim lines() As String = Nothing
+        Dim ids As New List(Of String), steps As New List(Of String)
+        InView(Sub()
+                   ' The plate is the job's parent.
+                   Dim make As frmMake = frmMake.Instance
+                   g_RegData.JobsPath(0) = jobs
+                   g_RegData.JobsPath(2) = ""
+                   Dim job As New CJobs With {.SelectJobs = New Object() {1S}, .ParentPartNo = 0, .ParentPartID = "PLATE"}
+                   Assert.True(job.ReadJobPosition())
+                   lines = File.ReadAllLines(job.ModelPath)
+                   Assert.True(g_File.ReadDataFile(2, job.ModelPath))
+                   For r As Integer = 0 To make.dg.Rows.Count - 1
+                       ids.Add(CStr(make.dg.Item(6, r).Value) & "@" & CStr(make.dg.Item(7, r).Value))
+                       steps.Add(CStr(make.dg.Item(5, r).Value))
+                   Next
+               End Sub)
         ' The job is a part mounted on the plate, one "40," row per step (in the plate's frame, Y up).
         Assert.Equal("0,JOB1,1", String.Join(",", lines(1).Split(","c).Take(3)))
         Assert.Equal({"40,0,1,1", "40,0,1,2"}, lines.Skip(2).Select(Function(l) String.Join(",", l.Split(","c).Take(4))))
         Assert.Equal({"PLATE@0", "JOB1@1"}, ids)
         Assert.Equal("2", steps(1))
+    End Sub
+
+    <Fact>
+    Public Sub AGtJobsRelativeMoveIsTurnedFromThePartsFrameIntoTheRobots()
+        ' A GT job: an inline move (axis word &H8200), a relative move (MOVL type 6: 10 mm along
+        ' the part's X, the tool square to the part) and END. Record sizes 29, 29 and 5; no
+        ' position data block.
+        Dim rbt As String = Path.Combine(View, "J-3.rbt"), idx As String = Path.Combine(View, "rc30.idx")
+        Dim head(255) As Byte
+        BitConverter.GetBytes(3S).CopyTo(head, 8)
+        BitConverter.GetBytes(63).CopyTo(head, &H3C)
+        BitConverter.GetBytes(62).CopyTo(head, &H40)
+        Dim move(28) As Byte
+        move(1) = 29 : move(2) = 10 : move(3) = 1
+        BitConverter.GetBytes(CShort(-32256)).CopyTo(move, 8)
+        BitConverter.GetBytes(100000).CopyTo(move, 11)
+        Dim rel(28) As Byte
+        rel(0) = 29 : rel(1) = 29 : rel(2) = 2 : rel(3) = 6
+        BitConverter.GetBytes(1000).CopyTo(rel, 11)
+        Directory.CreateDirectory(View)
+        File.WriteAllBytes(rbt, head.Concat(move).Concat(rel).Concat(New Byte() {29, 5, 57, 0, 0}).ToArray())
+        Dim index(128 * 5 - 1) As Byte
+        BitConverter.GetBytes(3S).CopyTo(index, 512 + 8)
+        File.WriteAllBytes(idx, index)
+        Dim job As New CJobs With {.jobID = "imp2JOB3", .GtCnvFlg = True, .ParentPartNo = 0, .ParentPartID = "PLATE"}
+        InView(Sub()
+                   ' The robot's model, whose posture conversions turn the angles.
+                   If g_RobotKinematic(g_CommRobot, 0) Is Nothing Then g_RobotKinematic(g_CommRobot, 0) = New CKinematicW()
+                   ' The plate turned a quarter round the vertical axis, as a positioner would turn it.
+                   Dim frames() As CD3DFrame = CType(GetType(frmView).GetField("m_MyFrame", Flags).GetValue(frmView.Instance), CD3DFrame())
+                   frames(Array.FindIndex(g_PartsInfo, Function(pi) pi.ID = "PLATE")).SetOrientation(Microsoft.DirectX.Quaternion.RotationAxis(New Microsoft.DirectX.Vector3(0, 1, 0), CSng(Math.PI / 2)))
+                   CType(GetType(frmView).GetField("m_Scene", Flags).GetValue(frmView.Instance), CD3DFrame).UpdateFrames()
+                   Assert.True(CBool(Invoke(job, "openIdxFile", idx)))
+                   Assert.True(CBool(Invoke(job, "writeJobCnv", rbt)))
+                   Assert.True(CBool(Invoke(job, "closeIdxFile")))
+               End Sub)
+        ' X, Y, Z (Int32) and A, B, C (Int16) from byte 11 of the relative record.
+        Dim b() As Byte = File.ReadAllBytes(rbt)
+        Dim at As Integer = 256 + 29 + 11
+        Dim got() As Integer = {BitConverter.ToInt32(b, at), BitConverter.ToInt32(b, at + 4), BitConverter.ToInt32(b, at + 8),
+                                BitConverter.ToInt16(b, at + 12), BitConverter.ToInt16(b, at + 14), BitConverter.ToInt16(b, at + 16)}
+        ' The part's X is the robot's -Y now, and the tool, square to the part, is turned by -90 degrees.
+        Assert.Equal({0, -1000, 0, -9000, 0, 0}, got)
     End Sub
 End Class
