@@ -215,6 +215,48 @@ Public Class Issue15JobsTests
         Assert.True(stopped, "the robot stopped after the stop request")
     End Sub
 
+    <Fact>
+    Public Sub CancellingTheAlignmentPutsThePartBack()
+        Globals()
+        g_MeshList = New List(Of Microsoft.DirectX.Direct3D.Mesh)
+        Dim robo As String = Path.Combine(Work, "Aligned.ROBO")
+        File.WriteAllText(robo, "Aligned" & vbCrLf & "0,BASE,0,0,0,FF3060C0,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
+                          "1,0,0,0,10,0,0,10,10,0,0,10,0,0,0,10,10,0,10,10,10,10,0,10,10" & vbCrLf)
+        Dim failure As Exception = Nothing
+        Dim pos, mark, m41 As String
+        Dim t As New Thread(Sub()
+                                Try
+                                    Dim make As frmMake = frmMake.Instance
+                                    make.ShowParts(3, robo)
+                                    ' The part as an alignment left it: moved 50 mm along X.
+                                    make.dg.Item(22, 0).Value = "*"
+                                    For c As Integer = 23 To 38
+                                        make.dg.Item(c, 0).Value = If(c = 23 Or c = 28 Or c = 33 Or c = 38, "1", If(c = 35, "50", "0"))
+                                    Next
+                                    make.dg.Item(11, 0).Value = "150"
+                                    make.dg.Item(12, 0).Value = "0"
+                                    make.dg.Item(13, 0).Value = "0"
+                                    make.dg.Rows(0).Selected = True
+                                    make.mnAlign.PerformClick()
+                                    make._mnSubAlign_4.PerformClick()   ' 調整解除
+                                    pos = CStr(make.dg.Item(11, 0).Value)
+                                    mark = CStr(make.dg.Item(22, 0).Value)
+                                    m41 = CStr(make.dg.Item(35, 0).Value)
+                                    make.Editing = False
+                                    make.Close()
+                                Catch ex As Exception
+                                    failure = ex
+                                End Try
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Assert.True(t.Join(TimeSpan.FromSeconds(60)), "the editor did not finish")
+        If failure IsNot Nothing Then Throw New Exception("the cancel failed", failure)
+        Assert.Equal("100", pos)
+        Assert.Equal("", mark)
+        Assert.Equal("0", m41)
+    End Sub
+
     Private Shared ReadOnly View As String = Path.Combine(Path.GetTempPath(), "bridavel-import")
 
     ''' <summary>
