@@ -152,70 +152,6 @@ Public Class Issue15JobsTests
         Assert.Equal(2, lines.Count(Function(l) l.StartsWith("1,")))
     End Sub
     <Fact>
-    Public Sub TheSerialPositionStreamMovesTheRobotUntilItIsStopped()
-        Globals()
-        Dim exe As String = Path.Combine(ControllerTests.RepoRoot(), "bin", "BridavelControllerSim", "BridavelControllerSim.exe")
-        Dim mono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
-        Dim sim As Process = Process.Start(New ProcessStartInfo(If(mono, "mono", exe), If(mono, """" & exe & """ ", "") & "serial 10 20 30 0 -90 0") With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        Dim oldConnect As String = g_RegData.RobotConnect(0), oldPort As String = g_RegData.RobotComPort(0)
-        Dim failure As Exception = Nothing
-        Dim joints(5) As Single, moved, stopped As Boolean
-        Dim outBit As Boolean
-        Try
-            ' The stand-in names its line; the MSComm control's port 7 is pointed at it.
-            Environment.SetEnvironmentVariable("MSCOMM_PORT7", sim.StandardOutput.ReadLine())
-            g_RegData.RobotConnect(0) = "True"
-            g_RegData.RobotComPort(0) = "COM7"
-            g_CheckCollision = False
-            Dim t As New Thread(Sub()
-                                    Try
-                                        Dim comm As New CCommPosition()
-                                        comm.OpenComm(0)
-                                        comm.StartComm()
-                                        Dim until As DateTime = DateTime.Now.AddSeconds(10)
-                                        While Not g_RobotMove(0) AndAlso DateTime.Now < until
-                                            comm.RecieveComm(50)
-                                            Thread.Sleep(20)
-                                        End While
-                                        moved = g_RobotMove(0)
-                                        outBit = comm.CheckBitData(1, 2)
-                                        For i As Integer = 0 To 5
-                                            joints(i) = g_RobotPosition(0, i)
-                                        Next
-                                        ' A stop request (as on a collision) stops the robot.
-                                        comm.StopReqComm()
-                                        until = DateTime.Now.AddSeconds(10)
-                                        While g_RobotMove(0) AndAlso DateTime.Now < until
-                                            comm.RecieveComm(50)
-                                            Thread.Sleep(20)
-                                        End While
-                                        stopped = Not g_RobotMove(0)
-                                        comm.ExitComm()
-                                        comm.CloseComm()
-                                    Catch ex As Exception
-                                        failure = ex
-                                    End Try
-                                End Sub)
-            t.SetApartmentState(ApartmentState.STA)
-            t.Start()
-            Assert.True(t.Join(TimeSpan.FromSeconds(40)), "the stream did not finish")
-        Finally
-            If Not sim.HasExited Then sim.Kill()
-            g_RegData.RobotConnect(0) = oldConnect
-            g_RegData.RobotComPort(0) = oldPort
-            Environment.SetEnvironmentVariable("MSCOMM_PORT7", Nothing)
-        End Try
-        If failure IsNot Nothing Then Throw New Exception("the stream failed", failure)
-        Assert.True(moved, "a frame with the robot moving came")
-        Assert.True(outBit, "the first general output tells that the robot moves")
-        ' The first joint swings by 20 degrees around 10; the others are as sent.
-        Assert.InRange(joints(0), -10.01F, 30.01F)
-        Assert.Equal(New Single() {20, 30, 0, -90, 0}, joints.Skip(1).ToArray())
-        Assert.Equal(AscW("k"c), CInt(g_OperateMode))
-        Assert.True(stopped, "the robot stopped after the stop request")
-    End Sub
-
-    <Fact>
     Public Sub CancellingTheAlignmentPutsThePartBack()
         Globals()
         g_MeshList = New List(Of Microsoft.DirectX.Direct3D.Mesh)
@@ -260,17 +196,18 @@ Public Class Issue15JobsTests
     Private Shared ReadOnly View As String = Path.Combine(Path.GetTempPath(), "bridavel-import")
 
     ''' <summary>
-    ''' Starts behind the licence check with a robot and the work (a plate) in the view and the
-    ''' editor, and runs body from a timer inside the view's own loop.
+    ''' Starts behind the licence check with a robot (a base, and robotRows) and the work (a plate)
+    ''' in the view and the editor, and runs body from a timer inside the view's own loop until it
+    ''' returns True.
     ''' </summary>
-    Private Shared Sub InView(ByVal body As Action)
+    Private Shared Sub InView(ByVal body As Func(Of Boolean), Optional ByVal robotRows As String = "")
         Dim exeDir As String = Path.GetDirectoryName(GetType(CFile).Assembly.Location)
         File.WriteAllText(Path.Combine(exeDir, "robot.csv"), "NAME,TYPE" & vbLf & "TESTROBOT,13" & vbLf)
         Directory.CreateDirectory(View)
         Environment.SetEnvironmentVariable("TEMP", View)
         Dim robotFile As String = Path.Combine(View, "Import.ROBO"), workFile As String = Path.Combine(View, "Import.WORK")
         File.WriteAllText(robotFile, "Robot" & vbCrLf & "0,BASE,0,0,0,FF3060C0,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
-                          "1,-200,-200,0,200,-200,0,200,200,0,-200,200,0,-200,-200,400,200,-200,400,200,200,400,-200,200,400" & vbCrLf)
+                          "1,-200,-200,0,200,-200,0,200,200,0,-200,200,0,-200,-200,400,200,-200,400,200,200,400,-200,200,400" & vbCrLf & robotRows)
         File.WriteAllText(workFile, "Work" & vbCrLf & "0,PLATE,0,0,0,FFC08030,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
                           "1,600,-300,0,1200,-300,0,1200,300,0,600,300,0,600,-300,50,1200,-300,50,1200,300,50,600,300,50" & vbCrLf)
         Dim failure As Exception = Nothing
@@ -285,8 +222,11 @@ Public Class Issue15JobsTests
                                                               tick.Stop()
                                                               Try
                                                                   ' The work opened in the editor, as the job's parts refer to it.
-                                                                  frmMake.Instance.ShowParts(4, workFile)
-                                                                  body()
+                                                                  If Not frmMake.Instance.Visible Then frmMake.Instance.ShowParts(4, workFile)
+                                                                  If Not body() AndAlso failure Is Nothing AndAlso DateTime.Now < started.AddSeconds(45) Then
+                                                                      tick.Start()
+                                                                      Exit Sub
+                                                                  End If
                                                               Catch ex As Exception
                                                                   If failure Is Nothing Then failure = ex
                                                               End Try
@@ -338,7 +278,7 @@ Public Class Issue15JobsTests
         WriteJob(Path.Combine(jobs, "BD000", "J-01.RBT"), Path.Combine(jobs, "rc30.idx"), 1, {0, 0})
         Dim lines() As String = Nothing
         Dim ids As New List(Of String), steps As New List(Of String)
-        InView(Sub()
+        InView(Function()
                    ' The plate is the job's parent.
                    Dim make As frmMake = frmMake.Instance
                    g_RegData.JobsPath(0) = jobs
@@ -351,7 +291,8 @@ Public Class Issue15JobsTests
                        ids.Add(CStr(make.dg.Item(6, r).Value) & "@" & CStr(make.dg.Item(7, r).Value))
                        steps.Add(CStr(make.dg.Item(5, r).Value))
                    Next
-               End Sub)
+                   Return True
+               End Function)
         ' The job is a part mounted on the plate, one "40," row per step (in the plate's frame, Y up).
         Assert.Equal("0,JOB1,1", String.Join(",", lines(1).Split(","c).Take(3)))
         Assert.Equal({"40,0,1,1", "40,0,1,2"}, lines.Skip(2).Select(Function(l) String.Join(",", l.Split(","c).Take(4))))
@@ -382,7 +323,7 @@ Public Class Issue15JobsTests
         BitConverter.GetBytes(3S).CopyTo(index, 512 + 8)
         File.WriteAllBytes(idx, index)
         Dim job As New CJobs With {.jobID = "imp2JOB3", .GtCnvFlg = True, .ParentPartNo = 0, .ParentPartID = "PLATE"}
-        InView(Sub()
+        InView(Function()
                    ' The robot's model, whose posture conversions turn the angles.
                    If g_RobotKinematic(g_CommRobot, 0) Is Nothing Then g_RobotKinematic(g_CommRobot, 0) = New CKinematicW()
                    ' The plate turned a quarter round the vertical axis, as a positioner would turn it.
@@ -392,7 +333,8 @@ Public Class Issue15JobsTests
                    Assert.True(CBool(Invoke(job, "openIdxFile", idx)))
                    Assert.True(CBool(Invoke(job, "writeJobCnv", rbt)))
                    Assert.True(CBool(Invoke(job, "closeIdxFile")))
-               End Sub)
+                   Return True
+               End Function)
         ' X, Y, Z (Int32) and A, B, C (Int16) from byte 11 of the relative record.
         Dim b() As Byte = File.ReadAllBytes(rbt)
         Dim at As Integer = 256 + 29 + 11
@@ -400,5 +342,56 @@ Public Class Issue15JobsTests
                                 BitConverter.ToInt16(b, at + 12), BitConverter.ToInt16(b, at + 14), BitConverter.ToInt16(b, at + 16)}
         ' The part's X is the robot's -Y now, and the tool, square to the part, is turned by -90 degrees.
         Assert.Equal({0, -1000, 0, -9000, 0, 0}, got)
+    End Sub
+    <Fact>
+    Public Sub TheSerialPositionStreamMovesTheRobotInTheViewUntilItIsStopped()
+        Dim exe As String = Path.Combine(ControllerTests.RepoRoot(), "bin", "BridavelControllerSim", "BridavelControllerSim.exe")
+        Dim mono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+        Dim sim As Process = Process.Start(New ProcessStartInfo(If(mono, "mono", exe), If(mono, """" & exe & """ ", "") & "serial 10 20 30 0 -90 0") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim joints(5) As Single, moved, stopped, outBit As Boolean
+        Dim arm As New List(Of Microsoft.DirectX.Matrix)
+        Try
+            ' The stand-in names its line; the MSComm control's port 7 is pointed at it, and the
+            ' settings have the view read robot 1's positions from port 7.
+            Environment.SetEnvironmentVariable("MSCOMM_PORT7", sim.StandardOutput.ReadLine())
+            InView(Function()
+                       If arm.Count = 0 Then
+                           g_RegData.RobotConnect(0) = "True"
+                           g_RegData.RobotComPort(0) = "COM7"
+                       End If
+                       Dim frames() As CD3DFrame = CType(GetType(frmView).GetField("m_MyFrame", Flags).GetValue(frmView.Instance), CD3DFrame())
+                       arm.Add(frames(Array.FindIndex(g_PartsInfo, Function(pi) pi.ID = "ARM")).GetMatrix())
+                       If Not moved Then
+                           ' The stream starts as the view (re)starts its communication.
+                           If arm.Count = 1 Then frmView.Instance.StartStopComm(False) : frmView.Instance.StartStopComm(True)
+                           If Not g_RobotMove(0) OrElse arm.Count < 4 Then Return False
+                           moved = True
+                           outBit = g_CommPosition(0).CheckBitData(1, 2)
+                           For i As Integer = 0 To 5
+                               joints(i) = g_RobotPosition(0, i)
+                           Next
+                           ' A stop request, as the view sends on a collision.
+                           g_CommPosition(0).StopReqComm()
+                           Return False
+                       End If
+                       stopped = Not g_RobotMove(0)
+                       Return stopped
+                   End Function, "0,ARM,1,1,1,FFC03060,1,0,0,0,0,0,1,0,0,0,0,1,0,0" & vbCrLf &
+                                 "1,0,-50,400,900,-50,400,900,50,400,0,50,400,0,-50,500,900,-50,500,900,50,500,0,50,500" & vbCrLf)
+        Finally
+            If Not sim.HasExited Then sim.Kill()
+            Globals()   ' the settings, which the main window drops when it closes
+            g_RegData.RobotConnect(0) = "False"
+            g_RegData.RobotComPort(0) = "COM1"
+            Environment.SetEnvironmentVariable("MSCOMM_PORT7", Nothing)
+        End Try
+        Assert.True(moved, "frames with the robot moving came")
+        Assert.True(outBit, "the first general output tells that the robot moves")
+        ' The first joint swings by 20 degrees around 10 and turns the arm in the view; the others are as sent.
+        Assert.InRange(joints(0), -10.01F, 30.01F)
+        Assert.Equal(New Single() {20, 30, 0, -90, 0}, joints.Skip(1).ToArray())
+        Assert.True(arm.Distinct().Count() > 1, "the arm turned in the view")
+        Assert.Equal(AscW("k"c), CInt(g_OperateMode))
+        Assert.True(stopped, "the robot stopped after the stop request")
     End Sub
 End Class
