@@ -40,6 +40,46 @@ namespace EvlaTix.KMLib
         /// <summary>The transfer robot that serves the machine</summary>
         public string TransferRobotId { get; set; } = "";
         public bool ToolLifeMacroLinkEnable { get; set; }
+        /// <summary>Maker of the machine's CNC</summary>
+        public string MachineMaker { get; set; } = "";
+        /// <summary>FANUC CNC series (for NcIsFanuc machines) and model ("MODEL D")</summary>
+        public CncType CncTypeForFanuc { get; set; }
+        public string CncModel { get; set; } = "";
+        /// <summary>Version of the logger that records the machine ("1.2.3.4")</summary>
+        public string LoggerVersion { get; set; } = "0.0";
+        /// <summary>The machine repeats the same work process, so its schedule comes from its recorded data</summary>
+        public bool SameWorkProcessMc { get; set; }
+        /// <summary>Program the abnormal-detection AI runs for its machine diagnosis</summary>
+        public string MachineDiagnosisPrgNo { get; set; } = "";
+        /// <summary>The AI learning leaves out the delay of the machine's data</summary>
+        public bool ExcludeDelayForAi { get; set; } = true;
+        /// <summary>PCs whose worker detection watches the machine</summary>
+        public List<string> WorkerDetPcNameList { get; set; } = new List<string>();
+        /// <summary>Axis strokes of the machine, one per path (filled when the list is refreshed with strokes)</summary>
+        public List<GalleVio.SqlServerModel.McStrokes> Strokes { get; set; } = new List<GalleVio.SqlServerModel.McStrokes>();
+        /// <summary>1 when the chatter suppression runs in SAR mode</summary>
+        public int SAR_Enabled { get; set; }
+        /// <summary>Spindle speed [min-1] and feed rate [mm/min] limits of NC programs made for the machine</summary>
+        public bool MaxMainAxisRevEnabled { get; set; }
+        public double MaxMainAxisRev { get; set; }
+        public bool MaxFeedRateEnabled { get; set; }
+        public double MaxFeedRate { get; set; }
+        /// <summary>Asset data of the machine</summary>
+        public string CostCenter { get; set; } = "";
+        public string InventoryNo { get; set; } = "";
+        /// <summary>The tool data of every path is kept under path DataPathNo</summary>
+        public bool DataPathNoEnabled { get; set; }
+        public int DataPathNo { get; set; }
+
+        /// <summary>Machine types (McType) of machines registered for tests</summary>
+        public static readonly List<string> TestMcTypes = new List<string> { "Test" };
+        public bool IsTest() => TestMcTypes.Contains(McType);
+
+        /// <summary>A machine with an id that is in use (not disabled, removed or disposed)</summary>
+        public bool IsValidMc => ValidMcId && IsDisable.Not() && PcRemovalDate == MachineInfoLiteMixin.DefaultDate && MachineDisposalDate == MachineInfoLiteMixin.DefaultDate;
+
+        /// <summary>The machine's place without its name: country, company, factory, building, line</summary>
+        public string McLocationStr(string separator) => new[] { Country, Company, Factory, Building, LineName }.JoinStr(separator);
 
         /// <summary>Spindle shank types a machine may have</summary>
         public static readonly List<string> ShankTypeList = new List<string> { "BT30", "BT40", "BT50", "HSK-A63", "HSK-A100", "CAPTO C6", "VDI" };
@@ -114,6 +154,23 @@ namespace EvlaTix.KMLib
                 flow.Add(x => x.McPower, 0d);
                 flow.Add(x => x.TransferRobotId, "");
                 flow.Add(x => x.ToolLifeMacroLinkEnable, false);
+                flow.Add(x => x.MachineMaker, "");
+                flow.Add(x => x.CncTypeForFanuc, CncType.S0);
+                flow.Add(x => x.CncModel, "");
+                flow.Add(x => x.LoggerVersion, "0.0");
+                flow.Add(x => x.SameWorkProcessMc, false);
+                flow.Add(x => x.MachineDiagnosisPrgNo, "");
+                flow.Add(x => x.ExcludeDelayForAi, true);
+                flow.AddList(() => WorkerDetPcNameList, nameof(WorkerDetPcNameList));
+                flow.Add(x => x.SAR_Enabled, 0);
+                flow.Add(x => x.MaxMainAxisRevEnabled, false);
+                flow.Add(x => x.MaxMainAxisRev, 0d);
+                flow.Add(x => x.MaxFeedRateEnabled, false);
+                flow.Add(x => x.MaxFeedRate, 0d);
+                flow.Add(x => x.CostCenter, "");
+                flow.Add(x => x.InventoryNo, "");
+                flow.Add(x => x.DataPathNoEnabled, false);
+                flow.Add(x => x.DataPathNo, 0);
                 return flow;
             }
         }

@@ -78,6 +78,17 @@ namespace EvlaTix.KMLib
         PM,
     }
 
+    public static class CncTypeMixIn
+    {
+        extension(CncType type)
+        {
+            /// <summary>Series 30i/31i/32i/35i</summary>
+            public bool Is3x => type == CncType.S30 || type == CncType.S31 || type == CncType.S32 || type == CncType.S35;
+            /// <summary>Series 0i</summary>
+            public bool Is0i => type == CncType.S0;
+        }
+    }
+
     /// <summary>G-code system of an NC program</summary>
     public enum GCodeType
     {

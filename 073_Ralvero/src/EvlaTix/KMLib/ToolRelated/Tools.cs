@@ -3,12 +3,84 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
+using GalleVio;
 
 namespace EvlaTix.KMLib.ToolRelated
 {
     /// <summary>A tool of a machine's tool data (the tool data file's entries)</summary>
     public class Tool : ToolBase
     {
+        public ProcessType ProcessType { get; set; } = ProcessType.None;
+        public ToolHeadType ToolHeadType { get; set; } = ToolHeadType.None;
+        public bool AngleHeadEnabled { get; set; }
+        /// <summary>The tool maker's name as registered with the tool</summary>
+        public string Maker { get; set; } = "";
+        /// <summary>The wear record of the tool since its last change</summary>
+        public double CutForceIntegralValue { get; set; }
+        public double CutForceDistanceIntegralValue { get; set; }
+        public double SumProcessTime { get; set; }
+        public double WearDist { get; set; }
+        public int WorkNum { get; set; }
+
+        /// <summary>"T12 name", with "(φdia)" after the number when withDia</summary>
+        public string ToName(bool withDia, bool isH)
+            => $"{NoToStr(No, isH)}{(withDia && Dia != DiaDefault ? $"(φ{Dia})" : "")} {Name}".Trim();
+
+        /// <summary>Takes every value of src but keeps this tool's number</summary>
+        public void CopyPropertiesFrom(Tool src)
+        {
+            var no = No;
+            var isH = IsH;
+            CopyFrom(src);
+            if (no != InvalidNo)
+            {
+                No = no;
+                IsH = isH;
+            }
+        }
+
+        /// <summary>Characters a tool's texts may not hold (they separate the values of the tool files)</summary>
+        public static readonly char[] NotValidChars = { ',', '=', '\t', '\r', '\n', '[', ']' };
+
+        /// <summary>Success is true when str holds one of NotValidChars; Chars lists them</summary>
+        public static (bool Success, string Chars) ContainsNotValidStr(string str)
+        {
+            var found = (str ?? "").Where(x => NotValidChars.Contains(x)).Distinct().ToArray();
+            return (found.Any(), new string(found));
+        }
+
+        /// <summary>The required items that are not filled for a tool of a machine of mtType: (item name, property name)</summary>
+        public List<(string, string)> RequiredItemCheck2(MtType mtType)
+        {
+            var ret = new List<(string, string)>();
+            if (Name.IsNullOrWhiteSpace()) ret.Add((App.ResStr.Get(nameof(Tool), 1), nameof(Name)));
+            if (ToolCategory == DbItemDefault) ret.Add((App.ResStr.Get(nameof(Tool), 3), nameof(ToolCategory)));
+            // A turning tool has no diameter and no cutter count
+            if (mtType.IsLathe().Not() && Dia <= DiaDefault) ret.Add((App.ResStr.Get(nameof(Tool), 2), nameof(Dia)));
+            if (mtType.IsLathe().Not() && CutterCount < CutterCountRange.Min) ret.Add((App.ResStr.Get(nameof(Tool), 4), nameof(CutterCount)));
+            return ret;
+        }
+
+        IniFlow<Tool> Flow
+        {
+            get
+            {
+                var f = new IniFlow<Tool>(this);
+                f.Add(x => x.ProcessType, ProcessType.None);
+                f.Add(x => x.ToolHeadType, ToolHeadType.None);
+                f.Add(x => x.AngleHeadEnabled, false);
+                f.Add(x => x.Maker, "");
+                f.Add(x => x.CutForceIntegralValue, 0d);
+                f.Add(x => x.CutForceDistanceIntegralValue, 0d);
+                f.Add(x => x.SumProcessTime, 0d);
+                f.Add(x => x.WearDist, 0d);
+                f.Add(x => x.WorkNum, 0);
+                return f;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => base.ReadInner(ini) && Flow.Read(ini);
+        protected override bool WriteInner(IniBase ini, bool all) => base.WriteInner(ini, all) && Flow.Write(ini, all);
     }
 
     /// <summary>The tools of one path (NC channel) of a machine, by number</summary>
