@@ -79,7 +79,7 @@ namespace EvlaTix.KMLib
         public bool IsValidMc => ValidMcId && IsDisable.Not() && PcRemovalDate == MachineInfoLiteMixin.DefaultDate && MachineDisposalDate == MachineInfoLiteMixin.DefaultDate;
 
         /// <summary>The machine's place without its name: country, company, factory, building, line</summary>
-        public string McLocationStr(string separator) => new[] { Country, Company, Factory, Building, LineName }.JoinStr(separator);
+        public string McLocationStr(string separator) => MachineInfoLiteMixin.McLocationStr(this, separator);
 
         /// <summary>Spindle shank types a machine may have</summary>
         public static readonly List<string> ShankTypeList = new List<string> { "BT30", "BT40", "BT50", "HSK-A63", "HSK-A100", "CAPTO C6", "VDI" };

@@ -78,6 +78,9 @@ namespace EvlaTix.KMLib
     {
         public static MachineInfo ToMachineInfo(this MachineInfoKey key) => MachineInfo.FromInfoKey(key);
 
+        /// <summary>The machine's display string (company to name, separated by separator), as MachineInfo's</summary>
+        public static string ToDisplayString(this MachineInfoKey key, string separator = " ") => key == null ? "" : key.ToMachineInfo().McStr(separator);
+
         public static List<MachineInfo> ToMachineInfos(this IEnumerable<MachineInfoKey> keys)
             => (keys ?? Enumerable.Empty<MachineInfoKey>()).Select(MachineInfo.FromInfoKey).ToList();
     }

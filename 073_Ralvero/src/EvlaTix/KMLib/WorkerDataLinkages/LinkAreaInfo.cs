@@ -38,4 +38,24 @@ namespace EvlaTix.KMLib.WorkerDataLinkages
         public string Name { get; set; } = "";
         public AreaWorkType WorkType { get; set; }
     }
+
+    public static class AreaWorkTypeMixIn
+    {
+        /// <summary>The area's kind of work as the worker-linkage graphs and sheets name it</summary>
+        public static string GetGraphName(this AreaWorkType type) => App.ResStr.Get(nameof(AreaWorkType), type.GetGraphOrderNo() + 1);
+
+        /// <summary>Order of the kinds in the graphs' legends and the sheets' columns: in-area work first, no work last</summary>
+        public static int GetGraphOrderNo(this AreaWorkType type)
+        {
+            switch (type)
+            {
+                case AreaWorkType.Inside: return 0;
+                case AreaWorkType.Outside: return 1;
+                case AreaWorkType.Other: return 2;
+                case AreaWorkType.WorkingWork: return 3;
+                case AreaWorkType.Waiting: return 4;
+                default: return 5;
+            }
+        }
+    }
 }
