@@ -35,6 +35,15 @@ namespace EvlaTix.KMLib.Tests
             Assert.True(copy.CncTypeForFanuc.Is3x && !copy.CncTypeForFanuc.Is0i);
             Assert.Equal(("MODEL B", "2.1.0"), (copy.CncModel, copy.LoggerVersion));
             Assert.False(new MachineInfo { McId = "mc-2", McType = "MC" }.IsTest());
+
+            // a machine registered without a logger: crane data stays only on cranes; the server gets its key
+            var lathe = new MachineInfo { McId = "mc-3", Name = "L-1", McType = "Lathe", McTypeId = 4, CraneSpanLength = "12", CraneHoistType = GalleVio.MachineInfos.CraneHoistType.Wire };
+            var crane = MachineInfo.FromInfoKey(new MachineInfo { McId = "mc-4", McType = "Crane", CraneSpanLength = "20" });
+            lathe.ValidateForNoLogger();
+            crane.ValidateForNoLogger();
+            Assert.Equal(("", default(GalleVio.MachineInfos.CraneHoistType), "20"), (lathe.CraneSpanLength, lathe.CraneHoistType, crane.CraneSpanLength));
+            Assert.Equal((4, (int?)null), (MachineInfo.FromInfoKey(lathe).McTypeId, crane.McTypeId));
+            Assert.Equal(("mc-3", "L-1", "Lathe"), (lathe.ToInfoKey().McId, lathe.ToInfoKey().Name, lathe.ToInfoKey().McType));
         }
     }
 }

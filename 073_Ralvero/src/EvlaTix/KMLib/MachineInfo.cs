@@ -71,6 +71,56 @@ namespace EvlaTix.KMLib
         public bool DataPathNoEnabled { get; set; }
         public int DataPathNo { get; set; }
 
+        /// <summary>The machine's master record: maker contact, asset, plant and (for cranes) crane data</summary>
+        public int? McTypeId { get; set; }
+        public string MachineMakerStaffName { get; set; } = "";
+        public string MachineMakerTell { get; set; } = "";
+        public string MachineMakerMail { get; set; } = "";
+        public string Division { get; set; } = "";
+        public string ManagementCode { get; set; } = "";
+        public DateTime ManufactureDate { get; set; }
+        public string Model { get; set; } = "";
+        public string AcquisitionPrice { get; set; } = "";
+        public string PlcManufacturer { get; set; } = "";
+        public string PlcModel { get; set; } = "";
+        public string Weight { get; set; } = "";
+        public string RatedLoad { get; set; } = "";
+        public string ElectricCapacity { get; set; } = "";
+        public string MaxMainAxisRevStr { get; set; } = "";
+        public string MaxMainAxisTorque { get; set; } = "";
+        public string RatedMainAxisTorque { get; set; } = "";
+        public GalleVio.MachineInfos.MachineImportance Importance { get; set; }
+        public GalleVio.MachineInfos.CraneHoistModelType CraneHoistModelType { get; set; }
+        public GalleVio.MachineInfos.CraneHoistType CraneHoistType { get; set; }
+        public string CraneWireChainDia { get; set; } = "";
+        public string CraneSpanLength { get; set; } = "";
+        public string CraneActualLiftingHeight { get; set; } = "";
+        public string CranePendantMaker { get; set; } = "";
+        public GalleVio.MachineInfos.CranePendantType CranePendantType { get; set; }
+
+        /// <summary>Machine types (McType) of cranes</summary>
+        public static readonly List<string> CraneMcTypes = new List<string> { "Crane" };
+        public bool McTypeIsCrane() => CraneMcTypes.Contains(McType);
+
+        /// <summary>A machine without a logger keeps crane data only when it is a crane</summary>
+        public void ValidateForNoLogger()
+        {
+            if (McTypeIsCrane())
+                return;
+            CraneHoistModelType = default;
+            CraneHoistType = default;
+            CranePendantType = default;
+            CraneWireChainDia = CraneSpanLength = CraneActualLiftingHeight = CranePendantMaker = "";
+        }
+
+        /// <summary>The server's record of the machine (the values MachineInfoKey carries)</summary>
+        public MachineInfoKey ToInfoKey()
+        {
+            var key = new MachineInfoKey();
+            key.CopyFrom(this);
+            return key;
+        }
+
         /// <summary>Machine types (McType) of machines registered for tests</summary>
         public static readonly List<string> TestMcTypes = new List<string> { "Test" };
         public bool IsTest() => TestMcTypes.Contains(McType);
@@ -171,6 +221,31 @@ namespace EvlaTix.KMLib
                 flow.Add(x => x.InventoryNo, "");
                 flow.Add(x => x.DataPathNoEnabled, false);
                 flow.Add(x => x.DataPathNo, 0);
+                flow.AddSetGet(v => McTypeId = v < 0 ? (int?)null : v, () => McTypeId ?? -1, nameof(McTypeId), () => -1);
+                flow.Add(x => x.MachineMakerStaffName, "");
+                flow.Add(x => x.MachineMakerTell, "");
+                flow.Add(x => x.MachineMakerMail, "");
+                flow.Add(x => x.Division, "");
+                flow.Add(x => x.ManagementCode, "");
+                flow.Add(x => x.ManufactureDate, nameof(ManufactureDate), default(DateTime));
+                flow.Add(x => x.Model, "");
+                flow.Add(x => x.AcquisitionPrice, "");
+                flow.Add(x => x.PlcManufacturer, "");
+                flow.Add(x => x.PlcModel, "");
+                flow.Add(x => x.Weight, "");
+                flow.Add(x => x.RatedLoad, "");
+                flow.Add(x => x.ElectricCapacity, "");
+                flow.Add(x => x.MaxMainAxisRevStr, "");
+                flow.Add(x => x.MaxMainAxisTorque, "");
+                flow.Add(x => x.RatedMainAxisTorque, "");
+                flow.Add(x => x.Importance, default(GalleVio.MachineInfos.MachineImportance));
+                flow.Add(x => x.CraneHoistModelType, default(GalleVio.MachineInfos.CraneHoistModelType));
+                flow.Add(x => x.CraneHoistType, default(GalleVio.MachineInfos.CraneHoistType));
+                flow.Add(x => x.CraneWireChainDia, "");
+                flow.Add(x => x.CraneSpanLength, "");
+                flow.Add(x => x.CraneActualLiftingHeight, "");
+                flow.Add(x => x.CranePendantMaker, "");
+                flow.Add(x => x.CranePendantType, default(GalleVio.MachineInfos.CranePendantType));
                 return flow;
             }
         }
