@@ -40,6 +40,96 @@ namespace EvlaTix.KMLib
         /// <summary>The transfer robot that serves the machine</summary>
         public string TransferRobotId { get; set; } = "";
         public bool ToolLifeMacroLinkEnable { get; set; }
+        /// <summary>Maker of the machine's CNC</summary>
+        public string MachineMaker { get; set; } = "";
+        /// <summary>FANUC CNC series (for NcIsFanuc machines) and model ("MODEL D")</summary>
+        public CncType CncTypeForFanuc { get; set; }
+        public string CncModel { get; set; } = "";
+        /// <summary>Version of the logger that records the machine ("1.2.3.4")</summary>
+        public string LoggerVersion { get; set; } = "0.0";
+        /// <summary>The machine repeats the same work process, so its schedule comes from its recorded data</summary>
+        public bool SameWorkProcessMc { get; set; }
+        /// <summary>Program the abnormal-detection AI runs for its machine diagnosis</summary>
+        public string MachineDiagnosisPrgNo { get; set; } = "";
+        /// <summary>The AI learning leaves out the delay of the machine's data</summary>
+        public bool ExcludeDelayForAi { get; set; } = true;
+        /// <summary>PCs whose worker detection watches the machine</summary>
+        public List<string> WorkerDetPcNameList { get; set; } = new List<string>();
+        /// <summary>Axis strokes of the machine, one per path (filled when the list is refreshed with strokes)</summary>
+        public List<GalleVio.SqlServerModel.McStrokes> Strokes { get; set; } = new List<GalleVio.SqlServerModel.McStrokes>();
+        /// <summary>1 when the chatter suppression runs in SAR mode</summary>
+        public int SAR_Enabled { get; set; }
+        /// <summary>Spindle speed [min-1] and feed rate [mm/min] limits of NC programs made for the machine</summary>
+        public bool MaxMainAxisRevEnabled { get; set; }
+        public double MaxMainAxisRev { get; set; }
+        public bool MaxFeedRateEnabled { get; set; }
+        public double MaxFeedRate { get; set; }
+        /// <summary>Asset data of the machine</summary>
+        public string CostCenter { get; set; } = "";
+        public string InventoryNo { get; set; } = "";
+        /// <summary>The tool data of every path is kept under path DataPathNo</summary>
+        public bool DataPathNoEnabled { get; set; }
+        public int DataPathNo { get; set; }
+
+        /// <summary>The machine's master record: maker contact, asset, plant and (for cranes) crane data</summary>
+        public int? McTypeId { get; set; }
+        public string MachineMakerStaffName { get; set; } = "";
+        public string MachineMakerTell { get; set; } = "";
+        public string MachineMakerMail { get; set; } = "";
+        public string Division { get; set; } = "";
+        public string ManagementCode { get; set; } = "";
+        public DateTime ManufactureDate { get; set; }
+        public string Model { get; set; } = "";
+        public string AcquisitionPrice { get; set; } = "";
+        public string PlcManufacturer { get; set; } = "";
+        public string PlcModel { get; set; } = "";
+        public string Weight { get; set; } = "";
+        public string RatedLoad { get; set; } = "";
+        public string ElectricCapacity { get; set; } = "";
+        public string MaxMainAxisRevStr { get; set; } = "";
+        public string MaxMainAxisTorque { get; set; } = "";
+        public string RatedMainAxisTorque { get; set; } = "";
+        public GalleVio.MachineInfos.MachineImportance Importance { get; set; }
+        public GalleVio.MachineInfos.CraneHoistModelType CraneHoistModelType { get; set; }
+        public GalleVio.MachineInfos.CraneHoistType CraneHoistType { get; set; }
+        public string CraneWireChainDia { get; set; } = "";
+        public string CraneSpanLength { get; set; } = "";
+        public string CraneActualLiftingHeight { get; set; } = "";
+        public string CranePendantMaker { get; set; } = "";
+        public GalleVio.MachineInfos.CranePendantType CranePendantType { get; set; }
+
+        /// <summary>Machine types (McType) of cranes</summary>
+        public static readonly List<string> CraneMcTypes = new List<string> { "Crane" };
+        public bool McTypeIsCrane() => CraneMcTypes.Contains(McType);
+
+        /// <summary>A machine without a logger keeps crane data only when it is a crane</summary>
+        public void ValidateForNoLogger()
+        {
+            if (McTypeIsCrane())
+                return;
+            CraneHoistModelType = default;
+            CraneHoistType = default;
+            CranePendantType = default;
+            CraneWireChainDia = CraneSpanLength = CraneActualLiftingHeight = CranePendantMaker = "";
+        }
+
+        /// <summary>The server's record of the machine (the values MachineInfoKey carries)</summary>
+        public MachineInfoKey ToInfoKey()
+        {
+            var key = new MachineInfoKey();
+            key.CopyFrom(this);
+            return key;
+        }
+
+        /// <summary>Machine types (McType) of machines registered for tests</summary>
+        public static readonly List<string> TestMcTypes = new List<string> { "Test" };
+        public bool IsTest() => TestMcTypes.Contains(McType);
+
+        /// <summary>A machine with an id that is in use (not disabled, removed or disposed)</summary>
+        public bool IsValidMc => ValidMcId && IsDisable.Not() && PcRemovalDate == MachineInfoLiteMixin.DefaultDate && MachineDisposalDate == MachineInfoLiteMixin.DefaultDate;
+
+        /// <summary>The machine's place without its name: country, company, factory, building, line</summary>
+        public string McLocationStr(string separator) => MachineInfoLiteMixin.McLocationStr(this, separator);
 
         /// <summary>Spindle shank types a machine may have</summary>
         public static readonly List<string> ShankTypeList = new List<string> { "BT30", "BT40", "BT50", "HSK-A63", "HSK-A100", "CAPTO C6", "VDI" };
@@ -114,6 +204,48 @@ namespace EvlaTix.KMLib
                 flow.Add(x => x.McPower, 0d);
                 flow.Add(x => x.TransferRobotId, "");
                 flow.Add(x => x.ToolLifeMacroLinkEnable, false);
+                flow.Add(x => x.MachineMaker, "");
+                flow.Add(x => x.CncTypeForFanuc, CncType.S0);
+                flow.Add(x => x.CncModel, "");
+                flow.Add(x => x.LoggerVersion, "0.0");
+                flow.Add(x => x.SameWorkProcessMc, false);
+                flow.Add(x => x.MachineDiagnosisPrgNo, "");
+                flow.Add(x => x.ExcludeDelayForAi, true);
+                flow.AddList(() => WorkerDetPcNameList, nameof(WorkerDetPcNameList));
+                flow.Add(x => x.SAR_Enabled, 0);
+                flow.Add(x => x.MaxMainAxisRevEnabled, false);
+                flow.Add(x => x.MaxMainAxisRev, 0d);
+                flow.Add(x => x.MaxFeedRateEnabled, false);
+                flow.Add(x => x.MaxFeedRate, 0d);
+                flow.Add(x => x.CostCenter, "");
+                flow.Add(x => x.InventoryNo, "");
+                flow.Add(x => x.DataPathNoEnabled, false);
+                flow.Add(x => x.DataPathNo, 0);
+                flow.AddSetGet(v => McTypeId = v < 0 ? (int?)null : v, () => McTypeId ?? -1, nameof(McTypeId), () => -1);
+                flow.Add(x => x.MachineMakerStaffName, "");
+                flow.Add(x => x.MachineMakerTell, "");
+                flow.Add(x => x.MachineMakerMail, "");
+                flow.Add(x => x.Division, "");
+                flow.Add(x => x.ManagementCode, "");
+                flow.Add(x => x.ManufactureDate, nameof(ManufactureDate), default(DateTime));
+                flow.Add(x => x.Model, "");
+                flow.Add(x => x.AcquisitionPrice, "");
+                flow.Add(x => x.PlcManufacturer, "");
+                flow.Add(x => x.PlcModel, "");
+                flow.Add(x => x.Weight, "");
+                flow.Add(x => x.RatedLoad, "");
+                flow.Add(x => x.ElectricCapacity, "");
+                flow.Add(x => x.MaxMainAxisRevStr, "");
+                flow.Add(x => x.MaxMainAxisTorque, "");
+                flow.Add(x => x.RatedMainAxisTorque, "");
+                flow.Add(x => x.Importance, default(GalleVio.MachineInfos.MachineImportance));
+                flow.Add(x => x.CraneHoistModelType, default(GalleVio.MachineInfos.CraneHoistModelType));
+                flow.Add(x => x.CraneHoistType, default(GalleVio.MachineInfos.CraneHoistType));
+                flow.Add(x => x.CraneWireChainDia, "");
+                flow.Add(x => x.CraneSpanLength, "");
+                flow.Add(x => x.CraneActualLiftingHeight, "");
+                flow.Add(x => x.CranePendantMaker, "");
+                flow.Add(x => x.CranePendantType, default(GalleVio.MachineInfos.CranePendantType));
                 return flow;
             }
         }

@@ -74,9 +74,12 @@ namespace EvlaTix.KMLib
             => (mcIds ?? Enumerable.Empty<string>()).Select(id => this.FirstOrDefault(x => x.McId == id)).Where(x => x != null).ToList();
     }
 
-    public static class MachineInfoMixIn
+    public static partial class MachineInfoMixIn
     {
         public static MachineInfo ToMachineInfo(this MachineInfoKey key) => MachineInfo.FromInfoKey(key);
+
+        /// <summary>The machine's display string (company to name, separated by separator), as MachineInfo's</summary>
+        public static string ToDisplayString(this MachineInfoKey key, string separator = " ") => key == null ? "" : key.ToMachineInfo().McStr(separator);
 
         public static List<MachineInfo> ToMachineInfos(this IEnumerable<MachineInfoKey> keys)
             => (keys ?? Enumerable.Empty<MachineInfoKey>()).Select(MachineInfo.FromInfoKey).ToList();
