@@ -11,7 +11,7 @@ namespace EvlaTix.KMLib
     /// One machine as the viewer and its plug-ins see it: the server's MachineInfoKey with the
     /// viewer-side helpers (display strings, sort order, machine-tool type).
     /// </summary>
-    public class MachineInfo : MachineInfoKey
+    public partial class MachineInfo : MachineInfoKey
     {
         /// <summary>Machine types (McType) of transfer robots</summary>
         public static readonly List<string> TransferRobotMcTypes = new List<string> { "TransferRobot", "Robot" };

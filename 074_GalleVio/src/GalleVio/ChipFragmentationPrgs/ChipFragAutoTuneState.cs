@@ -12,6 +12,7 @@ namespace GalleVio.ChipFragmentationPrgs
         MeasWaiting = 3,
         Measuring = 4,
         TuneEnd = 5,
+        FinOrStop = TuneEnd,
         Abort = 6,
         Error = 7,
     }

@@ -9,6 +9,7 @@ namespace GalleVio.ChipFragmentationPrgs
         V0_25 = 0,
         V0_33 = 1,
         V0_5 = 2,
+        Ten_kHz = V0_5,
         V1_5 = 3,
         V2_5 = 4,
         V0_125 = 5,

@@ -7,8 +7,16 @@ namespace GalleVio.ChipFragmentationPrgs
     {
         [Ralvero.Common.Data.KeyValue("Name", 1)]
         Rpm = 0,
+        G05 = Rpm,
+        Machine = Rpm,
+        S200 = Rpm,
 
         [Ralvero.Common.Data.KeyValue("Name", 2)]
         MPerMin = 1,
+        G07 = MPerMin,
+        Mot = MPerMin,
+        M_Per_Min = MPerMin,
+        Tool = MPerMin,
+        CS = MPerMin,
     }
 }

@@ -5,7 +5,7 @@ using Ralvero.Common.Data;
 namespace EvlaTix.KMLib.Mc
 {
     /// <summary>The text of one NC program as the machine ran it, line by line</summary>
-    public class McPrgCode
+    public partial class McPrgCode
     {
         public List<string> Lines { get; }
 

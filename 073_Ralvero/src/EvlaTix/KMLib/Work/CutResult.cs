@@ -11,7 +11,7 @@ using EvlaTix.KMLib.ToolRelated;
 namespace EvlaTix.KMLib.Work
 {
     /// <summary>The recorded data of one cut (one run of a machining program)</summary>
-    public interface ICutResult
+    public partial interface ICutResult
     {
         MachineInfo Mc { get; }
         DateTime BeginDate { get; set; }
@@ -33,7 +33,7 @@ namespace EvlaTix.KMLib.Work
     /// The recorded data of one cut: the trends and program blocks of each path, the programs, the
     /// main program's part, and the tools. A CutResultFileReader fills it.
     /// </summary>
-    public class CutResult : ICutResult
+    public partial class CutResult : ICutResult
     {
         public LoadResult LoadResult { get; }
         public LoadResultConfig Config => LoadResult.Config;
@@ -111,7 +111,7 @@ namespace EvlaTix.KMLib.Work
     }
 
     /// <summary>The data of one path (NC channel) of a cut: its trends and its program blocks</summary>
-    public class PathResult
+    public partial class PathResult
     {
         public int PathIndex { get; set; }
         /// <summary>The sampled values of each trend</summary>

@@ -110,7 +110,7 @@ namespace EvlaTix.KMLib.Work
                     result.PrgCodes.Clear();
                     for (int p = 0; p < pathCount; p++)
                     {
-                        var path = new PathResult { PathIndex = p };
+                        var path = new PathResult { PathIndex = p, Cut = result };
                         result.PathResults.Add(path);
                         result.PrgCodes.Add(new Dictionary<string, McPrgCode>());
                         if (all && ReadSpans(ini, path).Not())

@@ -1,15 +1,14 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Drawing;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Data;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
-using EvlaTix.KMVL.ChipFragmentationPrgs.Forms;
+// using EvlaTix.KMVL.ChipFragmentationPrgs.Forms; (the auto-tune history form is out of the build yet: see the csproj)
+using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.ChipFragmentationPrgs;
@@ -314,7 +313,7 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
                 return errLst;
             }
             var mcInfo = CurrentResult.Mc;
-            var prgCodes = CurrentResult.PrgCodes[CurrentResult.TargetPathNo];
+            PathPrgCodes prgCodes = CurrentResult.PrgCodes[CurrentResult.TargetPathNo];
             var tr = CurrentResult.TargetPathResult;
             var targetSpans = false;
             foreach (var item in cond.CodePrgSpans)
@@ -727,7 +726,9 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
         }
         public void ShowAutoTuneHistoryForm(bool setCurrentProcess = true)
         {
-            FormMixIn.ShowDialogAndDispose(new AutoTuneHistoryForm(this, setCurrentProcess));
+            // The auto-tune history form is out of the build yet (it needs the viewer's machine picker, see the csproj):
+            // FormMixIn.ShowDialogAndDispose(new AutoTuneHistoryForm(this, setCurrentProcess));
+            Program.ThrowException(nameof(ShowAutoTuneHistoryForm) + ": the auto-tune history form is not in this build");
         }
         public List<ChipFragAutoTuneProgressInfo> SearchAutoTuneHistories(MachineInfo mc, ProcessStart process)
         {

@@ -6,6 +6,6 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs {
     /// </summary>
     public sealed class GridDisplayAttribute
         : GridDisplayAttributeBase {
-        protected override Common.ResString ResString => Program.ResStr;
+        protected override Ralvero.Common.ResString ResString => Program.ResStr;
     }
 }

@@ -8,9 +8,9 @@ using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
+using GalleVio;
 using GalleVio.ChipFragmentationPrgs;
 using GalleVio.SqlServerModel;
-using Program;
 
 namespace EvlaTix.KMVL.ChipFragmentationPrgs
 {
@@ -273,6 +273,9 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
             AirSwingWidth = AirSwingWidthRange.ValidateValue(AirSwingWidth);
             MeasTriggerNNo = MeasTriggerNNoRange.ValidateValue(MeasTriggerNNo);
         }
+
+        /// <summary>Brings the values into their ranges before a program is made of them</summary>
+        public void ResultValidate() => Validate();
 
         protected override bool ReadInner(IniBase ini)
             => Flow.Read(ini);

@@ -1,3 +1,11 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using Ralvero.Common.Data;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Work;
+using GalleVio.ChipFragmentationPrgs;
 namespace EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
 using Rtn = ValueTuple<string, string>;
 using PointValueList = XyList<double>;

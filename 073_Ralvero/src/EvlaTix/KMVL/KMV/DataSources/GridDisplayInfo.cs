@@ -1,7 +1,7 @@
 namespace EvlaTix.KMV.DataSources
 {
     /// <summary>One column of a data grid and of its Excel output: the property it shows, its header and width</summary>
-    public class GridDisplayInfo
+    public partial class GridDisplayInfo
     {
         /// <summary>Name of the property the column shows</summary>
         public string DisplayProperty { get; set; } = "";

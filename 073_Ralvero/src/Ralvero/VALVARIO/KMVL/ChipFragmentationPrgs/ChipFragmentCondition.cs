@@ -53,7 +53,7 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
         /// </summary>
         public static bool McIsOSP_T(MachineInfo info)
         {
-            var b1 = ((MachineInfoKey)info).NcLibGuid == "5906F7F0-581C-4218-830D-9A1ABE8C5CDA";
+            var b1 = info.NcLibGuid == "5906F7F0-581C-4218-830D-9A1ABE8C5CDA";
             var b2 = info.GetMtType().IsLathe();
 
             return b1 && b2;

@@ -6,6 +6,7 @@ using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.KMLib.Controls;
+using GalleVio;
 using GalleVio.SqlServerModel;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;

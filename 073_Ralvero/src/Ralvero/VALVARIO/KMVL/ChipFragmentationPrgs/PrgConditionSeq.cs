@@ -4,6 +4,7 @@ using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Work;
+using GalleVio;
 using GalleVio.ChipFragmentationPrgs;
 using GalleVio.SqlServerModel;
 using static EvlaTix.KMVL.ChipFragmentationPrgs.ChipFragmentSeqBase;

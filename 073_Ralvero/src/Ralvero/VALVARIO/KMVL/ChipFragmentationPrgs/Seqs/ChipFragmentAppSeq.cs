@@ -1,8 +1,6 @@
 using EvlaTix.KMLib;
 using EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
 using EvlaTix.KMVL.Properties;
-using EvlaTix.KMVL.UI;
-using EvlaTix.KMVL.UI.Controls;
 using GalleVio.ChipFragmentationPrgs;
 using System;
 using System.Collections.Generic;
@@ -12,6 +10,7 @@ using static Ralvero.Common.Data.BoolMixIn;
 
 namespace EvlaTix.KMVL.ChipFragmentationPrgs.Seqs
 {
+    using Resources = EvlaTix.KMVL.Properties.Resources;
     /// <summary>
     /// Application-level chip-fragmentation sequence: takes its default condition from the config
     /// and writes output into the viewer's document folder.
@@ -152,7 +151,7 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs.Seqs
             else
             {
                 // マクロ
-                if ( IsNullOrEmpty( result.MacroNo ).Not() )
+                if ( string.IsNullOrEmpty( result.MacroNo ).Not() )
                 {
                     // A null or empty macro number writes no macro, and neither does the
                     // fixed-cycle number below.
@@ -163,7 +162,7 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs.Seqs
                 }
 
                 // 定サイクルマクロ
-                if ( IsNullOrEmpty( result.FixedCycleMacroNo ).Not() )
+                if ( string.IsNullOrEmpty( result.FixedCycleMacroNo ).Not() )
                 {
                     var code = GetFixedCycleMacro( result.FixedCycleMacroNo );
                     outputData[result.FixedCycleMacroNo] = code;

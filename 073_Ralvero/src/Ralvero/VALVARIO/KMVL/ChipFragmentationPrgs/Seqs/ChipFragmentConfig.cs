@@ -12,7 +12,7 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs.Seqs
         /// <summary>
         /// プログラムの実行条件を設定する。
         /// </summary>
-        public GalleVio.ChipFragmentationPrgs.PrgCondition PrgCondition{get; set;} = new GalleVio.ChipFragmentationPrgs.PrgCondition();
+        public PrgCondition PrgCondition{get; set;} = new PrgCondition();
 
         /// <summary>
         /// 自動チューニング履歴の設定。

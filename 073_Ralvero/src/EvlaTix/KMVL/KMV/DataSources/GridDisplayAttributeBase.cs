@@ -1,0 +1,69 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Reflection;
+using Ralvero.Common;
+
+namespace EvlaTix.KMV.DataSources
+{
+    /// <summary>
+    /// Marks a property of a grid row class as a column: its header (Resource: a number in the row class's
+    /// section of the string table, or a plain text), order, visibility and format. Each library derives it
+    /// with its own string table.
+    /// </summary>
+    [AttributeUsage(AttributeTargets.Property)]
+    public abstract class GridDisplayAttributeBase : Attribute
+    {
+        protected abstract ResString ResString { get; }
+
+        public object Resource { get; set; } = "";
+        public int ColumnOrder { get; set; }
+        public bool IsDisplay { get; set; } = true;
+        public bool IsDetail { get; set; }
+        public bool IsSortEnable { get; set; } = true;
+        public bool IsRight { get; set; }
+        public bool IsCenter { get; set; }
+        public string Format { get; set; } = "";
+
+        /// <summary>The header text of a column of rowType</summary>
+        public string GetHeader(Type rowType) => Resource is int no ? ResString.Get(rowType.Name, no) : Resource?.ToString() ?? "";
+    }
+
+    /// <summary>A grid row class: its public properties marked with a GridDisplay attribute are its columns</summary>
+    public abstract class ColumnsBase
+    {
+        /// <summary>The value a graph of the rows draws for graphItemInfo (null: the column's own value)</summary>
+        public virtual object BeforeGetGraphValue(GraphItemInfo graphItemInfo) => null;
+    }
+
+    /// <summary>A column a graph of grid rows draws</summary>
+    public class GraphItemInfo
+    {
+        public string ColumnName { get; set; } = "";
+        public string Text { get; set; } = "";
+    }
+
+    public partial class GridDisplayInfo
+    {
+        public int ColumnOrder { get; set; }
+        public bool IsDisplay { get; set; }
+        public string Format { get; set; } = "";
+
+        /// <summary>The columns of a row class, in their order</summary>
+        public static List<GridDisplayInfo> GetDisplayColumns(Type rowType, object lengthUnit = null)
+            => rowType.GetProperties()
+                .Select(p => (p, a: p.GetCustomAttributes(typeof(GridDisplayAttributeBase), true).Cast<GridDisplayAttributeBase>().FirstOrDefault()))
+                .Where(x => x.a != null)
+                .OrderBy(x => x.a.ColumnOrder)
+                .Select(x => new GridDisplayInfo
+                {
+                    DisplayProperty = x.p.Name,
+                    Header = x.a.GetHeader(rowType),
+                    IsDetail = x.a.IsDetail,
+                    IsDisplay = x.a.IsDisplay,
+                    ColumnOrder = x.a.ColumnOrder,
+                    Format = x.a.Format,
+                })
+                .ToList();
+    }
+}

@@ -1,0 +1,57 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
+
+namespace EvlaTix.KMVL
+{
+    /// <summary>The helpers the library's files call that Ralvero.Common and EvlaTix.KMLib do not hold</summary>
+    internal static class MixIns
+    {
+        /// <summary>The items with their indexes, for Where/Select as well as for "foreach (var (item, index) in …)"</summary>
+        public static IEnumerable<(T Item, int Index)> AndIndex<T>(this IEnumerable<T> items) => items.Select((x, i) => (x, i));
+
+        /// <summary>The enum's name as written</summary>
+        public static string Name(this Enum value) => value.ToString();
+
+        public static string GetName(this Enum value) => value.ToString();
+
+        public static bool ContainsAny<T>(this IEnumerable<T> items, IEnumerable<T> values) => values.Any(items.Contains);
+
+        public static bool IsBetween(this float value, float min, float max) => min <= value && value <= max;
+
+        public static void AddMany<T>(this List<T> list, params T[] items) => list.AddRange(items);
+
+        /// <summary>The text on one line</summary>
+        public static string ReplaceCRLF(this string text) => (text ?? "").Replace("\r", "").Replace("\n", "");
+
+        public static MtType StrToMtType(this string focusType) => MtTypeMixin.StrToMtType(focusType);
+
+        /// <summary>True when func is true for any entry</summary>
+        public static bool ForEach<TKey, TValue>(this Dictionary<TKey, TValue> dic, Func<TKey, TValue, bool> func) => dic.Any(x => func(x.Key, x.Value));
+
+        extension(McPrgInfo info)
+        {
+            /// <summary>The process the program machines</summary>
+            public string ProcessStr => info.ProcessName;
+        }
+
+        /// <summary>Opens the chip fragmentation program screen of the plug-in that has it (the viewer implements IChipFragmentViewer)</summary>
+        public static void ShowChipFragmentForm(this IViewer viewer, ChipFragmentCondition config) => ((IChipFragmentViewer)viewer).ShowChipFragmentForm(config);
+
+        public static void ShowChipFragAutoTuneForm(this IViewer viewer, ChipFragmentCondition config) => ((IChipFragmentViewer)viewer).ShowChipFragAutoTuneForm(config);
+    }
+
+    /// <summary>
+    /// The viewer's openers of the chip fragmentation screens: IViewer (EvlaTix.KMLib) cannot name KMVL's
+    /// ChipFragmentCondition, so the viewer implements this beside it.
+    /// </summary>
+    public interface IChipFragmentViewer
+    {
+        void ShowChipFragmentForm(ChipFragmentCondition config);
+        void ShowChipFragAutoTuneForm(ChipFragmentCondition config);
+    }
+}
