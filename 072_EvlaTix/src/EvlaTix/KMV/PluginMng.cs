@@ -12,7 +12,7 @@ using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMVL;
-// using EvlaTix.KMVL.ChipFragmentationPrgs; (with the chip fragmentation programs, out of KMVL's build yet)
+using EvlaTix.KMVL.ChipFragmentationPrgs;
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.ViewerPluginBase.FuncArgses;
 using GalleVio;
@@ -395,14 +395,13 @@ namespace EvlaTix.KMV
             }
         }
 
-        // KMVL's ChipFragmentCondition (the chip fragmentation programs) is out of the build yet, and with it the plug-ins' member:
-        // public void ShowChipFragmentFormWithConfig(ChipFragmentCondition config)
-        // {
-        //     foreach (var plugin in Plugins)
-        //     {
-        //         plugin.ShowChipFragmentFormWithConfig(config);
-        //     }
-        // }
+        public void ShowChipFragmentFormWithConfig(ChipFragmentCondition config)
+        {
+            foreach (var plugin in Plugins)
+            {
+                plugin.ShowChipFragmentFormWithConfig(config);
+            }
+        }
 
         public bool ChipFragmentMenuEnabled() => Plugins.Any(x => x.ChipFragmentMenuEnabled);
 
@@ -500,14 +499,13 @@ namespace EvlaTix.KMV
 
         #region チップ断片化解析
 
-        // As ShowChipFragmentFormWithConfig: out with KMVL's ChipFragmentCondition
-        // public void ShowChipFragAutoTuneFormWithConfig(ChipFragmentCondition config)
-        // {
-        //     foreach (var plugin in Plugins)
-        //     {
-        //         plugin.ShowChipFragAutoTuneFormWithConfig(config);
-        //     }
-        // }
+        public void ShowChipFragAutoTuneFormWithConfig(ChipFragmentCondition config)
+        {
+            foreach (var plugin in Plugins)
+            {
+                plugin.ShowChipFragAutoTuneFormWithConfig(config);
+            }
+        }
 
         public bool ChipFragAutoTuneMenuEnabled() => Plugins.Any(x => x.ChipFragAutoTuneMenuEnabled);
         #endregion

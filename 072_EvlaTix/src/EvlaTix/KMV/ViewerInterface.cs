@@ -26,7 +26,7 @@ using EvlaTix.KMV.HistoryDataSearches;
 // using EvlaTix.KMV.OperationRates; (its screens come with a later issue)
 // using EvlaTix.KMV.Remotes; (its screens come with a later issue)
 using EvlaTix.KMVL;
-// using EvlaTix.KMVL.ChipFragmentationPrgs; (its screens come with a later issue)
+using EvlaTix.KMVL.ChipFragmentationPrgs;
 using EvlaTix.KMVL.KaizenApps;
 using GalleVio;
 using GalleVio.Ai;
@@ -66,7 +66,7 @@ namespace EvlaTix.KMV
     /// <summary>
     /// プラグイン呼出用オブジェクト
     /// </summary>
-    internal class ViewerForPlugin : IViewer
+    internal class ViewerForPlugin : IViewer, EvlaTix.KMVL.IChipFragmentViewer
     {
         #region IViewer メンバ
 
@@ -430,11 +430,10 @@ namespace EvlaTix.KMV
         }
         
 
-        // As IViewer: KMVL's ChipFragmentCondition (the chip fragmentation programs) is out of the build yet:
-        // public void ShowChipFragmentForm(ChipFragmentCondition config)
-        // {
-        //     Program.PluginMng.ShowChipFragmentFormWithConfig(config);
-        // }
+        public void ShowChipFragmentForm(ChipFragmentCondition config)
+        {
+            Program.PluginMng.ShowChipFragmentFormWithConfig(config);
+        }
 
         public bool ChipFragmentPrgMenuEnabled => Program.PluginMng.ChipFragmentMenuEnabled();
 
@@ -496,11 +495,10 @@ namespace EvlaTix.KMV
             Program.PluginMng.ShowManageEdgeDeviceForm(filterStr);
         }
 
-        // As IViewer: KMVL's ChipFragmentCondition is out of the build yet:
-        // public void ShowChipFragAutoTuneForm(ChipFragmentCondition config)
-        // {
-        //     Program.PluginMng.ShowChipFragAutoTuneFormWithConfig(config);
-        // }
+        public void ShowChipFragAutoTuneForm(ChipFragmentCondition config)
+        {
+            Program.PluginMng.ShowChipFragAutoTuneFormWithConfig(config);
+        }
 
         public bool ChipFragAutoTuneMenuEnabled => Program.PluginMng.ChipFragAutoTuneMenuEnabled();
         /// <summary>

@@ -12,6 +12,7 @@ using EvlaTix.KMLib.Work;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMVL;
 using EvlaTix.KMV;
+using EvlaTix.KMVL.ChipFragmentationPrgs;
 using EvlaTix.KMVL.KaizenApps;
 using EvlaTix.ViewerPluginBase.FuncArgses;
 using GalleVio;
@@ -110,9 +111,8 @@ namespace EvlaTix.ViewerPluginBase
 
         public virtual bool ChipFragmentMenuEnabled => false;
         public virtual bool ChipFragAutoTuneMenuEnabled => false;
-        // ChipFragmentCondition (EvlaTix.KMVL) waits for KMVL's chip fragmentation files (PrgCondition…), out of its build yet:
-        // public virtual void ShowChipFragmentFormWithConfig(ChipFragmentCondition config) { }
-        // public virtual void ShowChipFragAutoTuneFormWithConfig(ChipFragmentCondition config) { }
+        public virtual void ShowChipFragmentFormWithConfig(ChipFragmentCondition config) { }
+        public virtual void ShowChipFragAutoTuneFormWithConfig(ChipFragmentCondition config) { }
 
         public virtual bool ChatterSuppressionMenuEnabled => false;
         public virtual void ShowChatterSuppressionForm(ChatterSuppressionOpenConfig openConfig) { }
