@@ -60,7 +60,7 @@ namespace EvlaTix.KMLib.Mc
         public static List<McPrgBlockVariableInfo> Parse(string block)
         {
             var text = Regex.Replace(block ?? "", @"\([^)]*\)", "");
-            return Regex.Matches(text, @"([A-Z])\s*(#\d+|\[[^\]]*\]|[-+]?\d*\.?\d+)", RegexOptions.IgnoreCase).Cast<Match>()
+            return Regex.Matches(text, @"([A-Z])\s*(#\d+|\[[^\]]*\]|[-+]?(?:\d+\.?\d*|\.\d+))", RegexOptions.IgnoreCase).Cast<Match>()
                 .Select(m => new McPrgBlockVariableInfo { VariableChar = char.ToUpperInvariant(m.Groups[1].Value[0]), ValueStr = m.Groups[2].Value })
                 .ToList();
         }
