@@ -7,6 +7,7 @@ using GalleVio.AzureDb.SearchConditions;
 using Ralvero.Common.Data;
 using GalleVio.AzureDb.Plugin;
 using GalleVio.AutomaticProductionLoads;
+using IProcessInfo = GalleVio.AutomaticProductionLoads.IProcessInfo;
 using System;
 using System.Collections.Generic;
 using System.Linq;
