@@ -74,7 +74,7 @@ namespace EvlaTix.KMLib
             => (mcIds ?? Enumerable.Empty<string>()).Select(id => this.FirstOrDefault(x => x.McId == id)).Where(x => x != null).ToList();
     }
 
-    public static class MachineInfoMixIn
+    public static partial class MachineInfoMixIn
     {
         public static MachineInfo ToMachineInfo(this MachineInfoKey key) => MachineInfo.FromInfoKey(key);
 

@@ -19,6 +19,17 @@ namespace EvlaTix.KMVL
 
         public static string GetName(this Enum value) => value.ToString();
 
+        public static IOrderedEnumerable<T> OrderBy<T>(this IEnumerable<T> items) => items.OrderBy(x => x);
+
+        public static T FirstOrDefault<T>(this IEnumerable<T> items, Func<T, bool> predicate, T defaultValue)
+        {
+            foreach (var item in items.Where(predicate))
+            {
+                return item;
+            }
+            return defaultValue;
+        }
+
         public static bool ContainsAny<T>(this IEnumerable<T> items, IEnumerable<T> values) => values.Any(items.Contains);
 
         public static bool IsBetween(this float value, float min, float max) => min <= value && value <= max;
@@ -27,6 +38,16 @@ namespace EvlaTix.KMVL
 
         /// <summary>The text on one line</summary>
         public static string ReplaceCRLF(this string text) => (text ?? "").Replace("\r", "").Replace("\n", "");
+
+        /// <summary>Sorts the rows again by the column and order the user last chose (nothing without one)</summary>
+        public static void Sort(this System.Windows.Forms.DataGridView dgv)
+        {
+            if (dgv.SortedColumn != null)
+            {
+                dgv.Sort(dgv.SortedColumn, dgv.SortOrder == System.Windows.Forms.SortOrder.Descending
+                    ? System.ComponentModel.ListSortDirection.Descending : System.ComponentModel.ListSortDirection.Ascending);
+            }
+        }
 
         public static MtType StrToMtType(this string focusType) => MtTypeMixin.StrToMtType(focusType);
 

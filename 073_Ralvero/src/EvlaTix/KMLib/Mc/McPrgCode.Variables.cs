@@ -21,6 +21,9 @@ namespace EvlaTix.KMLib.Mc
 
         public string ValueOrDefault(int index, string defaultValue = null) => index >= 0 && index < Lines.Count ? Lines[index] : defaultValue;
 
+        /// <summary>The size of the program as the NC stores it (Shift-JIS, CR LF line ends), in KB</summary>
+        public double GetPrgSize() => System.Math.Round(Ralvero.Common.Data.SJis.Encoding.GetByteCount(string.Join("\r\n", Lines)) / 1024d, 1);
+
         public IEnumerable<int> Indexes() => Enumerable.Range(0, Lines.Count);
 
         /// <summary>Reads the addresses (X10.5, F#101, S[#1+2]) of every block; a comment in brackets is skipped</summary>

@@ -45,6 +45,7 @@ namespace EvlaTix.KMLib.Work
         /// <summary>X positions of the path are radii (not diameters)</summary>
         bool XPtIsRadius { get; }
         string MainPrgNoStr { get; }
+        void CheckPrgNonShare();
     }
 
     public partial class CutResult

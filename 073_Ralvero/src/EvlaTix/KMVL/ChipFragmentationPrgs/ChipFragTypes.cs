@@ -42,5 +42,8 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
             var name = (set.Contains(McAxisType.X) ? "X" : "") + (set.Contains(McAxisType.Y) ? "Y" : "") + (set.Contains(McAxisType.Z) ? "Z" : "");
             return name == "" ? ChipFragAxisType.X : (ChipFragAxisType)System.Enum.Parse(typeof(ChipFragAxisType), name);
         }
+
+        /// <summary>The title of a graph axis showing the position along the axes</summary>
+        public static string GraphAxisLabel(ChipFragAxisType type) => type + " [mm]";
     }
 }

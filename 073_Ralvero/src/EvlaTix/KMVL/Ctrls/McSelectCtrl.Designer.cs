@@ -425,8 +425,8 @@ namespace EvlaTix.KMVL.Ctrls
 		private LinerPanel linerPanel1;
 		protected LinerPanel lpMcSelect;
 		private Label lblMcInfo;
-		private Common.UI.Caption caption1;
-		private Common.UI.Editor editor;
+		private Ralvero.Common.UI.Caption caption1;
+		private Ralvero.Common.UI.Editor editor;
 		private KmButton btnSelectMc;
 		private Panel panel1;
 		private LinerPanel linerPanel5;

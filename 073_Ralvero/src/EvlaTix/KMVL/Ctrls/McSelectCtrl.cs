@@ -2,7 +2,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.WalLib;
 using GalleVio.AzureDb;
 using System;
 using System.Collections.Generic;

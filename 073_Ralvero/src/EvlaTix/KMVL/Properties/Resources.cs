@@ -36,6 +36,12 @@ namespace EvlaTix.KMVL.Properties
             "N99M99",
             "%");
 
+        static System.Drawing.Bitmap Blank() => new System.Drawing.Bitmap(16, 16);
+
+        /// <summary>The folder and path images of the result page and output form: blank placeholders (the pictures are not in the tree)</summary>
+        public static System.Drawing.Bitmap Folder => Blank();
+        public static System.Drawing.Bitmap PathImage => Blank();
+
         public static string M_PerMin_Rpm_3Axis => Macro("CHIP FRAG MM/MIN RPM", "#9/#19", "#9");
         public static string M_PerRev_Rpm_3Axis_Fanuc => Macro("CHIP FRAG MM/REV RPM", "#9", "#9");
         public static string M_PerRev_Rpm_3Axis_Mitsubishi => Macro("CHIP FRAG MM/REV RPM M", "#9", "#9");

@@ -2,7 +2,6 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Columns;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.DataSources;

@@ -1,7 +1,5 @@
 using System;
-using EvlaTix.KMVL.Lib40.Measurs;
 using System.Windows.Forms;
-using EvlaTix.KMVL.ChipFragmentationPrgs.Executes;
 
 namespace EvlaTix.KMVL.ChipFragmentationPrgs.Ctrls
 {

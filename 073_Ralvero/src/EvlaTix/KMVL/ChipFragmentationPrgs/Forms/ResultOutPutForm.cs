@@ -7,8 +7,6 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMVL.Properties;
-using EvlaTix.KMVL.ViewerData;
-using EvlaTix.PPLib;
 
 namespace EvlaTix.KMVL.ChipFragmentationPrgs.Forms
 {

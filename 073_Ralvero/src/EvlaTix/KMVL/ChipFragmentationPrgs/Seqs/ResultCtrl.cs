@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
-using EvlaTix.KMLib.Opts;
 using EvlaTix.KMVL.Properties;
 using KDS = EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
 using Ralvero.Common.Data;
@@ -12,7 +11,6 @@ using EvlaTix.KMLib.Controls;
 using System.Diagnostics;
 using System.Threading;
 using EvlaTix.KMLib.Mc;
-using static EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags.Keywords;
 using EvlaTix.KMVL.ChipFragmentationPrgs.Forms;
 using ResString = Ralvero.Common.ResString;
 
