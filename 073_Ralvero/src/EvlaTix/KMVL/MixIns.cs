@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Plugin;
@@ -28,6 +29,17 @@ namespace EvlaTix.KMVL
                 return item;
             }
             return defaultValue;
+        }
+
+        /// <summary>The items without repeats, equals telling two items the same</summary>
+        public static IEnumerable<T> Distinct<T>(this IEnumerable<T> items, Func<T, T, bool> equals)
+        {
+            var ret = new List<T>();
+            foreach (var item in items.Where(x => ret.Any(y => equals(x, y)).Not()))
+            {
+                ret.Add(item);
+            }
+            return ret;
         }
 
         public static bool ContainsAny<T>(this IEnumerable<T> items, IEnumerable<T> values) => values.Any(items.Contains);

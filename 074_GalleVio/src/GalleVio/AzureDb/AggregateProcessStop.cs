@@ -17,8 +17,8 @@ namespace GalleVio.AzureDb
         public string AggMonth { get; set; } = "";
         [Column(DbType = "Float NOT NULL")]
         public double StopTimeAve { get; set; }
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string StopTimeMedian { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double StopTimeMedian { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string NextMainPrgNo { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]

@@ -50,7 +50,7 @@ namespace GalleVio.AzureDb.SearchConditions
     public class CuttingConditionSearchCondition : HistorySearchConditionBase<CuttingConditionSearchCondition> { public CuttingConditionSearchCondition() : base("StartDate") { } }
     public class WeldingConditionSearchCondition : HistorySearchConditionBase<WeldingConditionSearchCondition> { public WeldingConditionSearchCondition() : base("StartDate") { } }
     public class CuttingChipsChangeSearchCondition : HistorySearchConditionBase<CuttingChipsChangeSearchCondition> { public CuttingChipsChangeSearchCondition() : base("StartDate") { } }
-    public class ProcessEndSearchCondition : HistorySearchConditionBase<ProcessEndSearchCondition> { public ProcessEndSearchCondition() : base("StartDate") { } }
+    public partial class ProcessEndSearchCondition : HistorySearchConditionBase<ProcessEndSearchCondition> { public ProcessEndSearchCondition() : base("StartDate") { } }
     public class ProcessPauseSearchCondition : HistorySearchConditionBase<ProcessPauseSearchCondition> { public ProcessPauseSearchCondition() : base("StartDate") { } }
     public class ProductionVolumeSearchCondition : HistorySearchConditionBase<ProductionVolumeSearchCondition> { public ProductionVolumeSearchCondition() : base("StartDate") { } }
     public class ProcessStartSearchCondition : HistorySearchConditionBase<ProcessStartSearchCondition> { public ProcessStartSearchCondition() : base("StartDate") { } }

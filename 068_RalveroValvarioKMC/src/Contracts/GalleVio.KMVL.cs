@@ -1,4 +1,4 @@
-// The auto-tune run the server keeps (its members as the chip fragmentation programs of EvlaTix.KMVL read them).
+// Members of the data contracts that EvlaTix.KMVL reads (the chip fragmentation auto-tune runs and their search, the aggregated stops search).
 using System;
 using GalleVio.ChipFragmentationPrgs;
 
@@ -60,5 +60,15 @@ namespace GalleVio.ServiceArgses
     {
         /// <summary>The process whose auto-tune runs are searched (default: all)</summary>
         public DateTime ProcessBeginDate { get; set; }
+    }
+}
+
+namespace GalleVio.ServiceArgses
+{
+    public partial class SearchAggProcessStopArgs
+    {
+        /// <summary>The span of the aggregated stops searched</summary>
+        public DateTime SearchStart { get; set; }
+        public DateTime SearchEnd { get; set; }
     }
 }
