@@ -95,5 +95,35 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Contains(output, x => x.Key != "O0001" && x.Value.SequenceEqual(new[] { "O0001", "G90 G54 G00 X0. Y0.", "G01 X50. F200 S600", "M30" }));
             Assert.Equal("O9000(SEIKAISE CHIP FRAG MACRO)", output["O9000"][1]);
         }
+
+        [Fact]
+        public void A_sub_program_condition_calls_a_generated_program_that_oscillates_to_the_blocks_end_point()
+        {
+            var mc = new MachineInfo { McId = "mc-1", FocusType = nameof(MtType.Machining) };
+            var span = new PrgSpan { PrgName = "O0001", BlockNo = 2, BeginDate = T0.AddSeconds(1), EndDate = T0.AddSeconds(5) };
+            var cond = new PrgCondition
+            {
+                SubProgramNo = "9000", SubCallFormat = "M98P", SubEndFormat = "M99",
+                AmpMultiplier = 0.8, FreqRate = FreqRateType.V1_5, PointsPerCycle = 7,
+                TargetSpans = { span }, CodePrgSpans = { span },
+            };
+            var seq = new Seq { OutFormat = OutFormatType.PointPrg };
+            seq.SetCutResult(mc, RecordedCut(mc));
+            var conds = new List<PrgCondition> { cond };
+
+            Assert.True(seq.CheckCondition(conds));
+            seq.CalcResult(conds);
+            var output = seq.GetOutputData();
+
+            Assert.Equal("M98P9000(SELSAREN-MICS.BEFORE.G01 X50. F200 S600)", output["O0001"][2]);
+            var sub = output["O9000"];
+            Assert.Equal(new[] { "%", "O9000" }, sub.Take(2));
+            Assert.Equal(new[] { "M99", "%" }, sub.Skip(sub.Count - 2));
+            // The moves go forward and back along X (the oscillation) and end at the block's end point
+            var xs = sub.Where(x => x.StartsWith("G01X")).Select(x => double.Parse(x.Substring(4, x.IndexOf('F') - 4), System.Globalization.CultureInfo.InvariantCulture)).ToList();
+            Assert.True(xs.Count > 7);
+            Assert.Contains(xs.Skip(1).Zip(xs, (b, a) => b - a), d => d < 0);
+            Assert.Equal(50, xs.Last(), 3);
+        }
     }
 }

@@ -66,7 +66,7 @@ namespace EvlaTix.KMV
     /// <summary>
     /// プラグイン呼出用オブジェクト
     /// </summary>
-    internal class ViewerForPlugin : IViewer, EvlaTix.KMVL.IChipFragmentViewer
+    internal class ViewerForPlugin : IViewer, IChipFragmentViewer
     {
         #region IViewer メンバ
 

@@ -4,7 +4,6 @@ using System.Linq;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Mc;
-using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
 
 namespace EvlaTix.KMVL
@@ -71,20 +70,5 @@ namespace EvlaTix.KMVL
             /// <summary>The process the program machines</summary>
             public string ProcessStr => info.ProcessName;
         }
-
-        /// <summary>Opens the chip fragmentation program screen of the plug-in that has it (the viewer implements IChipFragmentViewer)</summary>
-        public static void ShowChipFragmentForm(this IViewer viewer, ChipFragmentCondition config) => ((IChipFragmentViewer)viewer).ShowChipFragmentForm(config);
-
-        public static void ShowChipFragAutoTuneForm(this IViewer viewer, ChipFragmentCondition config) => ((IChipFragmentViewer)viewer).ShowChipFragAutoTuneForm(config);
-    }
-
-    /// <summary>
-    /// The viewer's openers of the chip fragmentation screens: IViewer (EvlaTix.KMLib) cannot name KMVL's
-    /// ChipFragmentCondition, so the viewer implements this beside it.
-    /// </summary>
-    public interface IChipFragmentViewer
-    {
-        void ShowChipFragmentForm(ChipFragmentCondition config);
-        void ShowChipFragAutoTuneForm(ChipFragmentCondition config);
     }
 }
