@@ -14,10 +14,21 @@ namespace EvlaTix.KMVL
         /// <summary>The items with their indexes, for Where/Select as well as for "foreach (var (item, index) in …)"</summary>
         public static IEnumerable<(T Item, int Index)> AndIndex<T>(this IEnumerable<T> items) => items.Select((x, i) => (x, i));
 
-        /// <summary>The enum's name as written</summary>
-        public static string Name(this Enum value) => value.ToString();
+        /// <summary>The axis letter (as the NC writes it)</summary>
+        public static string Name(this McAxisType type) => type.ToString();
+        public static string Name(this ChipFragAxisType type) => type.ToString();
 
-        public static string GetName(this Enum value) => value.ToString();
+        /// <summary>The names GalleVio's enums give in their Name attribute (a number: GalleVio's string table)</summary>
+        public static string Name(this GalleVio.ChipFragmentationPrgs.FeedUnitType type) => NameOf(type);
+        public static string Name(this GalleVio.ChipFragmentationPrgs.RotationType type) => NameOf(type);
+        public static string Name(this GalleVio.ChipFragmentationPrgs.TuneAxisType type) => NameOf(type);
+        public static string GetName(this GalleVio.ChipFragmentationPrgs.ChipFragAutoTuneState type) => NameOf(type);
+
+        static string NameOf(Enum value)
+        {
+            var name = KeyValueAttribute.GetDictionary(value).ValueOrDefault("Name");
+            return name is int no ? GalleVio.PipeApp.ResStr.Get(value.GetType().Name, no) : name?.ToString() ?? value.ToString();
+        }
 
         public static IOrderedEnumerable<T> OrderBy<T>(this IEnumerable<T> items) => items.OrderBy(x => x);
 

@@ -7,16 +7,24 @@ namespace GalleVio.ChipFragmentationPrgs
     {
         [Ralvero.Common.Data.KeyValue("Name", 1)]
         Rpm = 0,
+        [Ralvero.Common.Data.KeyValue("Name", 1)]
         G05 = Rpm,
+        [Ralvero.Common.Data.KeyValue("Name", 1)]
         Machine = Rpm,
+        [Ralvero.Common.Data.KeyValue("Name", 1)]
         S200 = Rpm,
 
         [Ralvero.Common.Data.KeyValue("Name", 2)]
         MPerMin = 1,
+        [Ralvero.Common.Data.KeyValue("Name", 2)]
         G07 = MPerMin,
+        [Ralvero.Common.Data.KeyValue("Name", 2)]
         Mot = MPerMin,
+        [Ralvero.Common.Data.KeyValue("Name", 2)]
         M_Per_Min = MPerMin,
+        [Ralvero.Common.Data.KeyValue("Name", 2)]
         Tool = MPerMin,
+        [Ralvero.Common.Data.KeyValue("Name", 2)]
         CS = MPerMin,
     }
 }

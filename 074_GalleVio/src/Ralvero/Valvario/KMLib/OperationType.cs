@@ -294,6 +294,7 @@ namespace EvlaTix.KMLib
         Finishing = 67,
         [KeyValue("Name", "Non Operation")]
         NonOperation = 68,
+        [KeyValue("Name", "Non Operation")]
         Idle = NonOperation,
         [KeyValue("Name", "ATC Change")]
         ATCChange = 69,
