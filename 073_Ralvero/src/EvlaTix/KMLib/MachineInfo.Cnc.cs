@@ -7,12 +7,14 @@ namespace EvlaTix.KMLib
         {
         }
 
-        /// <summary>A copy of src (its settings as ConfigBase copies them)</summary>
+        /// <summary>A copy of src (its settings as ConfigBase copies them, and its NC)</summary>
         public MachineInfo(MachineInfo src)
         {
             if (src != null)
             {
                 CopyFrom(src);
+                CncTypeForFanuc = src.CncTypeForFanuc;
+                MitsubishiProductType = src.MitsubishiProductType;
             }
         }
 
