@@ -92,7 +92,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("G65P9000X50.F200.S600.I1.5K0.8Q7.(SELSAREN-MICS BEFORE G01 X50. F200 S600)", changed[2]);
             Assert.Equal(new[] { "O0001", "G90 G54 G00 X0. Y0.", "M30" }, new[] { changed[0], changed[1], changed[3] });
             // The untouched program is kept beside it, and the macro the call names is written from its template
-            Assert.Contains(output, x => x.Key != "O0001" && x.Value.SequenceEqual(new[] { "O0001", "G90 G54 G00 X0. Y0.", "G01 X50. F200 S600", "M30" }));
+            Assert.Equal(new[] { "O0001", "G90 G54 G00 X0. Y0.", "G01 X50. F200 S600", "M30" }, output["O0001_ORG"]);
             Assert.Equal("O9000(SEIKAISE CHIP FRAG MACRO)", output["O9000"][1]);
         }
 
