@@ -294,6 +294,8 @@ namespace EvlaTix.KMLib
         Finishing = 67,
         [KeyValue("Name", "Non Operation")]
         NonOperation = 68,
+        [KeyValue("Name", "Non Operation")]
+        Idle = NonOperation,
         [KeyValue("Name", "ATC Change")]
         ATCChange = 69,
         [KeyValue("Name", "Operation02 Repeat Process End")]
