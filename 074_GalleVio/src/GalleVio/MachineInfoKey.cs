@@ -9,6 +9,10 @@ namespace GalleVio
     /// </summary>
     public class MachineInfoKey : MachineInfoLite
     {
+        /// <summary>NC library GUID and maker text of a machine registered without a logger</summary>
+        public const string NoLoggerGuid = "4C1E0B0A-6F2D-4E55-9A57-2D1B7F0C3E21";
+        public const string NoLoggerName = "NoLogger";
+
         /// <summary>Model or type text of the machine</summary>
         public string McType { get; set; } = "";
 

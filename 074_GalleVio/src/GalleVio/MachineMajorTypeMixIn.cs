@@ -33,6 +33,9 @@ namespace GalleVio
         /// <summary>No unconnected-machine kind is registered among the kinds (LoggerLess is the no-logger kind).</summary>
         public static bool IsUnconnect(this MachineMajorType type) => false;
 
+        /// <summary>A kind that stands for no machine of its own: All, the display filter (see GetAll).</summary>
+        public static bool IsVirtual(this MachineMajorType type) => type == MachineMajorType.All;
+
         /// <summary>No remote kind is registered among the kinds.</summary>
         public static bool IsRemote(this MachineMajorType type) => false;
     }

@@ -14,5 +14,7 @@ namespace GalleVio
         Finishing = 0,
         SemiFinishing,
         Roughing,
+        /// <summary>The tool catalogue's name for None</summary>
+        Unknown = None,
     }
 }

@@ -15,6 +15,8 @@ namespace GalleVio
         Solid = 1,
         Tip = 2,
         Head = 3,
+        /// <summary>The tool catalogue's name for None</summary>
+        Undefined = None,
     }
 
     /// <summary>

@@ -204,11 +204,11 @@ namespace EvlaTix.KMV
             // HistoryDataSearchForm.Show(condition, true);
         }
 
-        // As IViewer: LatestCuttingConditionSearchCondition is declared nowhere yet (the history search screens):
-        // public void ShowCuttingConditionDbForm(LatestCuttingConditionSearchCondition condition, bool doSearch)
-        // {
-        //     HistoryDataSearchForm.Show(condition, doSearch);
-        // }
+        public void ShowCuttingConditionDbForm(LatestCuttingConditionSearchCondition condition, bool doSearch)
+        {
+            // Next issue: the history search screen (Forms/HistoryDataSearchForm) is out of the build yet
+            // HistoryDataSearchForm.Show(condition, doSearch);
+        }
 
         /// <summary>
         /// Writes an Excel alarm report to savePath from a template, the alarm rows and the
@@ -474,7 +474,7 @@ namespace EvlaTix.KMV
         /// Shows a modal dialog owned by the main form and disposes the form when it closes. The
         /// dialog result is returned to the caller.
         /// </summary>
-        // As IViewer: AxisTorqueChara and its form are declared nowhere yet, CutGraph and CutGraphViewer come with the cut result screens:
+        // As IViewer: AxisTorqueChara and its form are declared nowhere yet, CutGraph (EvlaTix.KMLib.CutResults) and CutGraphViewer come with the cut result screens:
         // public DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled=true)
         // {
         //     var form = new AxisTorqueCharaForm(axisCharas, isEditMode, saveImageFuncEnabled);

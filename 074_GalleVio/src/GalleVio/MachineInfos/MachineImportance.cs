@@ -21,5 +21,9 @@ namespace GalleVio.MachineInfos
 
         [KeyValue("Name", "C")]
         C = 4,
+
+        /// <summary>The no-logger sheet's name for an ordinary machine, one with no rank</summary>
+        [KeyValue("Name", "")]
+        Usually = None,
     }
 }

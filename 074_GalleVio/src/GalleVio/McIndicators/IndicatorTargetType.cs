@@ -15,5 +15,21 @@ namespace GalleVio.McIndicators
 
         [KeyValue("Name", 3)]
         ProcessDataAll = 2,
+
+        // The names the indicator editor's screens use for the three.
+        [KeyValue("Name", 1)]
+        Process = ProcessData,
+        [KeyValue("Name", 1)]
+        PROCESS = ProcessData,
+        [KeyValue("Name", 2)]
+        Sensor = SensorData,
+        [KeyValue("Name", 2)]
+        SENSOR = SensorData,
+        [KeyValue("Name", 3)]
+        ProcessAll = ProcessDataAll,
+        [KeyValue("Name", 3)]
+        AllCut = ProcessDataAll,
+        [KeyValue("Name", 3)]
+        SINDRILLING = ProcessDataAll,
     }
 }

@@ -56,8 +56,7 @@ namespace EvlaTix.KMLib.Plugin
         bool AppDataAllDeleteFlag { get; set; }
         void ShowAlarmHistoryForm(AlarmSearchCondition condition);
         void ShowMcIndicatorDataHistoryForm(McIndicatorDataSearchCondition condition);
-        // LatestCuttingConditionSearchCondition is declared nowhere yet (GalleVio.AzureDb.SearchConditions):
-        // void ShowCuttingConditionDbForm(LatestCuttingConditionSearchCondition condition, bool doSearch);
+        void ShowCuttingConditionDbForm(LatestCuttingConditionSearchCondition condition, bool doSearch);
         void OutputDwhAlarmData(List<MachineInfo> mcs, List<IAlarm> alarms, List<IAggregate> aggregates, string savePath, KaizenAlarmInfos alarmInfos, AlarmSearchCondition cond);
         void OpenLoadEqualizeForm(int pathIndex, MachineInfo mcInfo, DateTime cutBeginDate, int toolNo);
         void OpenCutResultForm(int pathIndex, MachineInfo mcInfo, DateTime cutBeginDate, int toolNo = -1);
@@ -66,7 +65,7 @@ namespace EvlaTix.KMLib.Plugin
         void ShowExampleUrl();
         void ShowBbs(string url);
         void ShowWebWithFindFirstUrlByGoogleSearch(List<List<string>> keywords, string title);
-        // CutResultOverlayConfig is declared nowhere yet:
+        // CutResultOverlayConfig is in EvlaTix.KMVL, which references this assembly:
         // void ShowCutResultOverlay(CutResultOverlayConfig config);
         bool CutResultOverlaySupport { get; }
         void ShowEnOceanSensorData(MachineInfo mcInfo, DateTime dateOnly);
@@ -94,7 +93,9 @@ namespace EvlaTix.KMLib.Plugin
         bool EditOperationRateThreshold();
         // KML.Config is in EvlaTix.KML, which references this assembly:
         // (bool success, KML.Config config) ReadLoggerConfig(string mcid);
-        // AxisTorqueChara is declared nowhere yet; CutGraph comes with the UI kit (issue 16):
+        // AxisTorqueChara is declared nowhere yet; CutGraph (EvlaTix.KMLib.CutResults) is the cut-result
+        // graph control of the cut result screens (Draw, HighLights, GraphLengthUnit, series settings,
+        // time-chart and error graphs…), declared nowhere yet: it comes with those screens:
         // DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled = true);
         // void InitCutGraph(CutGraph graph);
         void ShowManageEdgeDeviceForm();

@@ -1,7 +1,6 @@
 using Ralvero.Common.Data;
 using EvlaTix.KMLib.Mc;
 using GalleVio;
-using static GalleVio.FocusTypeUtil;
 using System;
 using System.Collections.Generic;
 

@@ -47,7 +47,7 @@ namespace GalleVio.AzureDb.SearchConditions
 
     public class AggregateSearchCondition : HistorySearchConditionBase<AggregateSearchCondition> { public AggregateSearchCondition() : base("StartDate") { } }
     public class AlarmSearchCondition : HistorySearchConditionBase<AlarmSearchCondition> { public AlarmSearchCondition() : base("StartDate") { } }
-    public class CuttingConditionSearchCondition : HistorySearchConditionBase<CuttingConditionSearchCondition> { public CuttingConditionSearchCondition() : base("StartDate") { } }
+    public partial class CuttingConditionSearchCondition : HistorySearchConditionBase<CuttingConditionSearchCondition> { public CuttingConditionSearchCondition() : base("StartDate") { } }
     public class WeldingConditionSearchCondition : HistorySearchConditionBase<WeldingConditionSearchCondition> { public WeldingConditionSearchCondition() : base("StartDate") { } }
     public class CuttingChipsChangeSearchCondition : HistorySearchConditionBase<CuttingChipsChangeSearchCondition> { public CuttingChipsChangeSearchCondition() : base("StartDate") { } }
     public partial class ProcessEndSearchCondition : HistorySearchConditionBase<ProcessEndSearchCondition> { public ProcessEndSearchCondition() : base("StartDate") { } }

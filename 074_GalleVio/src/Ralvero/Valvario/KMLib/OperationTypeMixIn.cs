@@ -1,3 +1,7 @@
+using System.Collections.Generic;
+using GalleVio;
+using Ralvero.Common.Data;
+
 namespace EvlaTix.KMLib
 {
     /// <summary>
@@ -10,5 +14,26 @@ namespace EvlaTix.KMLib
 
         /// <summary>The machine pauses within a process</summary>
         public static bool IsPause(this OperationType type) => type == OperationType.Pause;
+
+        /// <summary>
+        /// The states in which the machine runs its program (cutting, feeding, pausing in it, the robots'
+        /// program work, warming up), in the order of the enum: the time chart's process sheet writes one
+        /// column per state in this order (without Warm).
+        /// </summary>
+        public static IReadOnlyList<OperationType> PrgExecTypes { get; } = new List<OperationType>
+        {
+            OperationType.Cut, OperationType.FastFeed, OperationType.Other, OperationType.Pause,
+            OperationType.ExternalCut, OperationType.Weld, OperationType.Move, OperationType.Wait,
+            OperationType.Cleaner, OperationType.WireCut, OperationType.Search, OperationType.ChipChange,
+            OperationType.Retry, OperationType.WarmUp, OperationType.Gouging, OperationType.Grinder,
+            OperationType.Chisel, OperationType.Air, OperationType.Positioning, OperationType.MoveAndWait,
+            OperationType.RingSensor, OperationType.CutSpeedZero, OperationType.Warm,
+            OperationType.AppliedSystemVarOperation,
+        };
+
+        /// <summary>The state's display name (the "OperationType" section of the string table)</summary>
+        public static string Name(this OperationType type) => Info[type].GetName();
+
+        static EnumInfo<OperationType> Info { get; } = new EnumInfo<OperationType>(PipeApp.ResStr, nameof(OperationType));
     }
 }
