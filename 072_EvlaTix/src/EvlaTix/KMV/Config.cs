@@ -583,21 +583,19 @@ namespace EvlaTix.KMV
 
             Skin.ExceptionMsg(() =>
             {
-                // Next issue: the settings dialog (Forms/ConfigForm with Controls/Configs' ConfigCtrl, whose AppConfigCtrl and
-                // Configs.Parts controls are declared nowhere yet) is out of the build:
-                // var dlg = new Forms.ConfigForm
-                // {
-                //     Config = this
-                // };
-                // if (dlg.ShowDialogAndDispose() == System.Windows.Forms.DialogResult.OK)
-                // {
-                //     MsgBox.Show(ResStr(1));
-                //
-                //     configIsUpdated = true;
-                //     // The menu form is redrawn only if it is open, so changed settings show right
-                //     // away.
-                //     Program.MainForm.GetMdiChild<Forms.MenuForm>()?.Draw();
-                // }
+                var dlg = new Forms.ConfigForm
+                {
+                    Config = this
+                };
+                if (dlg.ShowDialogAndDispose() == System.Windows.Forms.DialogResult.OK)
+                {
+                    MsgBox.Show(ResStr(1));
+
+                    configIsUpdated = true;
+                    // The menu form is redrawn only if it is open, so changed settings show right
+                    // away.
+                    Program.MainForm.GetMdiChild<Forms.MenuForm>()?.Draw();
+                }
             });
             return configIsUpdated;
         }

@@ -16,7 +16,7 @@ namespace EvlaTix.KMV.Configs
             {
                 mail = new MailAddress(address ?? "");
             }
-            catch (FormatException)
+            catch (Exception ex) when (ex is FormatException || ex is ArgumentException)
             {
                 return false;
             }

@@ -26,7 +26,33 @@ namespace EvlaTix.KMV.Configs
         protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
     }
 
-    // The settings of screens that are not in the build yet (cutting conditions, time study, cut
+    /// <summary>The cutting condition DB search (settings section CuttingCondition, key Serch): rows shown at most</summary>
+    public class SearchConfig : ConfigBase
+    {
+        public int MaxDisplayRowNum { get; set; } = 1000;
+
+        public Range<int> MaxDisplayRowNumRange => new Range<int>(1, 10000);
+
+        private IniFlow<SearchConfig> Flow
+        {
+            get
+            {
+                var ret = new IniFlow<SearchConfig>(this);
+                ret.Add(x => x.MaxDisplayRowNum, 1000);
+                return ret;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+
+        public override void Validate()
+        {
+            MaxDisplayRowNum = MaxDisplayRowNumRange.ValidateValue(MaxDisplayRowNum);
+        }
+    }
+
+    // The settings of screens that are not in the build yet (cutting condition columns, time study, cut
     // result graphs, high-sampling graph, operation rate, running-time report, time chart bands): the
     // settings file keeps their sections; their values come with those screens.
 
@@ -38,7 +64,6 @@ namespace EvlaTix.KMV.Configs
     }
 
     public class TimeStudyConfig : ScreenConfigBase { }
-    public class SearchConfig : ScreenConfigBase { }
     public class CuttingConditionColumnConfig : ScreenConfigBase { }
     public class CutResultGraphLoadConfig : ScreenConfigBase { }
     public class CutResultGraphFftConfig : ScreenConfigBase { }

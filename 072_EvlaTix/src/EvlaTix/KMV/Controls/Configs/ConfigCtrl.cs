@@ -1,6 +1,5 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.KMV.Controls.Configs.Parts;
 using EvlaTix.KMLib.Controls;
 using System.Collections.Generic;
 using System.Windows.Forms;

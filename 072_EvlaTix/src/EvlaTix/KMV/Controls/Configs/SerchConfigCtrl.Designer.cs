@@ -141,10 +141,10 @@ namespace EvlaTix.KMV.Controls.Configs
         }
 
         #endregion
-        private Common.UI.PanelEx panelEx1;
-        private Common.UI.LinerPanel linerPanel2;
+        private Ralvero.Common.UI.PanelEx panelEx1;
+        private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.Label lblSpace2;
         private System.Windows.Forms.Label lblMaxDisplayRowNum;
-        private Common.UI.NumericBox numMaxDisplayRowNum;
+        private Ralvero.Common.UI.NumericBox numMaxDisplayRowNum;
     }
 }

@@ -121,6 +121,6 @@ namespace EvlaTix.KMV.Forms {
 		private KMLib.Controls.KmButton btnOk;
 		private KMLib.Controls.KmButton btnCancel;
 		private KMV.Controls.Configs.ConfigCtrl ctrlConfig;
-		private Common.UI.Editor editor;
+		private Ralvero.Common.UI.Editor editor;
 	}
 }

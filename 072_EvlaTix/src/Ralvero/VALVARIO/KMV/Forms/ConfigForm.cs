@@ -18,10 +18,10 @@ namespace EvlaTix.KMV.Forms {
 
 			KMLib.Controls.Gui.Init( this );
 			// 共通フォント処理追加
-			Common.UI.ControlMixIn.ChangeFont( this );
+			Ralvero.Common.UI.ControlMixIn.ChangeFont( this );
 
 			// 画面項目個別のtabIndexを設定する
-			Common.UI.ControlMixIn.RefreshTabIndex( this );
+			Ralvero.Common.UI.ControlMixIn.RefreshTabIndex( this );
 			// 操作履歴サポートを巻く。
 			this.ExInfo.UsageHistorySupport = true;
 			this.Config = new Config();
