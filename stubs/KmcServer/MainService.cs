@@ -118,8 +118,8 @@ namespace KmcServer
         public void SetAccessLevel(string loginKey, AccessLevelSetInfo accessLevelSetInfo)
         {
             var s = Get(loginKey);
-            // A level above 1 needs the master user's password.
-            if (accessLevelSetInfo.Level > 1 && Store.Users.FirstOrDefault(x => x.IsMaster)?.Password != accessLevelSetInfo.AdminPassword)
+            // A level above 2 (the administrator's) needs the master user's password; the viewer drops back to 2 without it.
+            if (accessLevelSetInfo.Level > 2 && Store.Users.FirstOrDefault(x => x.IsMaster)?.Password != accessLevelSetInfo.AdminPassword)
                 throw new LoginException("The administrator password is incorrect.");
             s.AccessLevel = accessLevelSetInfo.Level;
         }

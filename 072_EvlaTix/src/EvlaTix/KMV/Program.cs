@@ -43,6 +43,8 @@ namespace EvlaTix.KMV
         public static EvlaTix.KMLib.FileCache Cache { get; private set; }
         /// <summary>Loads the settings' backend pages once an hour</summary>
         internal static BackendWebLoadings.BackendWebLoading BackendWebLoading { get; } = new BackendWebLoadings.BackendWebLoading();
+        /// <summary>The administrator functions: their menu items and the administrator password they ask for</summary>
+        internal static AdminFuncs.AdminFunctionsSeq AdminFunctions { get; } = new AdminFuncs.AdminFunctionsSeq();
         public static bool IsDesignMode => System.ComponentModel.LicenseManager.UsageMode == System.ComponentModel.LicenseUsageMode.Designtime;
 
         /// <summary>The menu ids the server disables for this user</summary>
@@ -54,7 +56,7 @@ namespace EvlaTix.KMV
         /// <summary>Set when the user asks that the viewer's data be deleted at the end</summary>
         public static bool AppDataAllDelete { get; set; }
         /// <summary>The mail domains the user registration allows (empty: any)</summary>
-        public static List<string> AuthorizedDomainList { get; } = new List<string>();
+        public static List<string> AuthorizedDomainList { get; set; } = new List<string>();
 
         #region paths
         public static string ExePath => Path.GetDirectoryName(new Uri(Assembly.GetExecutingAssembly().CodeBase).LocalPath);
@@ -119,6 +121,7 @@ namespace EvlaTix.KMV
             }
             PluginMng.InitDevice();
             BackendWebLoading.Init();
+            AdminFunctions.Init();
             FileAssocinationSeq.Start();
             return true;
         }
@@ -144,6 +147,7 @@ namespace EvlaTix.KMV
             if (DbManager != null)
             {
                 BackendWebLoading.Term();
+                AdminFunctions.Term();
                 PluginMng.Term();
             }
             if (Config != null && EditedConfig != null)

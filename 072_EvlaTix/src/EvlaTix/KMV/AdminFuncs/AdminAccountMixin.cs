@@ -1,10 +1,10 @@
+using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KMV.Properties;
 using System;
 using System.Collections.Generic;
 using System.Diagnostics;
 using System.Drawing;
-using static Ralvero.Common.Ex.ExceptionMixIn;
 
 namespace EvlaTix.KMV.AdminFuncs
 {

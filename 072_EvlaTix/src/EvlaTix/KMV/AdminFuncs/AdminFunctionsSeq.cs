@@ -2,7 +2,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMV.DataAttributes;
+// using EvlaTix.KMV.DataAttributes; (Next issue: the data attribute screens are out of the build)
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.Properties;
 using GalleVio;
@@ -11,7 +11,6 @@ using System.Collections.Generic;
 using System.Diagnostics;
 using System.Linq;
 using System.Windows.Forms;
-using static Ralvero.Common.Ex.ExceptionMixIn;
 using MachineInfo = EvlaTix.KMLib.MachineInfo;
 using MenuItem = EvlaTix.KMLib.MenuItem;
 
@@ -207,7 +206,9 @@ namespace EvlaTix.KMV.AdminFuncs
     /// <summary>設定編集</summary>
     private void EditAdmin(Form owner, AdminConfigType type)
     {
-      new AdminEditForm() { ConfigType = type }.ShowDialogAndDispose(owner);
+      // Next issue: AdminEditForm is out of the build until GalleVio's AdminInfo and the 068 contracts carry what it edits
+      // (see the csproj):
+      // new AdminEditForm() { ConfigType = type }.ShowDialogAndDispose(owner);
     }
 
     /// <summary>PC認証設定</summary>
@@ -225,7 +226,8 @@ namespace EvlaTix.KMV.AdminFuncs
     /// <summary>データ帰属</summary>
     private void ShowDataAttributeForm(Form owner)
     {
-      new DataAttributeForm().ShowDialogAndDispose(owner);
+      // Next issue: the data attribute screens (DataAttributes) are out of the build:
+      // new DataAttributeForm().ShowDialogAndDispose(owner);
     }
 
     /// <summary>建機データ共有</summary>

@@ -28,11 +28,19 @@ namespace EvlaTix.KMV.Forms
             Load += (s, e) => Draw();
         }
 
-        /// <summary>The built-in items: the settings</summary>
+        /// <summary>The built-in items: the settings and the administrator functions (each asks for the administrator password)</summary>
         internal static List<MenuItem> GetBuiltInItems() => new List<MenuItem>
         {
             new MenuItem(ResStr(2), () => Program.EditedConfig.Show(), null, 1000, MenuCategory.User, ResStr(3), "Config"),
-        };
+        }.Concat(Program.AdminFunctions.CreateMenuItems(Program.MainForm).Select(AsAdminFunction)).ToList();
+
+        /// <summary>The item's job run through the administrator functions' password and access level</summary>
+        private static MenuItem AsAdminFunction(MenuItem item)
+        {
+            var action = item.Action;
+            item.Action = () => Program.AdminFunctions.Execute(Program.MainForm, action);
+            return item;
+        }
 
         /// <summary>
         /// Every item the menu shows: built-in, plug-ins' (and their experimental ones in a developer's

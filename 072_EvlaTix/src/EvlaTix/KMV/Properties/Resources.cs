@@ -12,5 +12,15 @@ namespace EvlaTix.KMV.Properties
 
         public static Bitmap Ok15 => Blank();
         public static Bitmap Cancel15 => Blank();
+        public static Bitmap Administrator => Blank();
+        public static Bitmap AccountRestriction => Blank();
+        public static Bitmap AtcEvent => Blank();
+        public static Bitmap ToolCatalogSetting => Blank();
+        public static Bitmap PcAuthentication => Blank();
+        public static Bitmap MachineryInfo => Blank();
+        public static Bitmap DataAttribution => Blank();
+        public static Bitmap MachineDataSharing => Blank();
+        public static Bitmap MesLinkMenu => Blank();
+        public static Bitmap DbReplication => Blank();
     }
 }

@@ -69,7 +69,7 @@ namespace EvlaTix.KMV.Controls.Configs
             this.selector1.SetListVisible(this.serchConfigCtrl, true);
             this.serchConfigCtrl.Location = new System.Drawing.Point(-5000, -5000);
             this.serchConfigCtrl.Name = "cuttingConfigSerchConfigCtrl1";
-            this.serchConfigCtrl.Size = new System.Drawing.Size(0, 0);
+            this.serchConfigCtrl.Size = new System.Drawing.Size(845, 620);
             this.serchConfigCtrl.TabIndex = 27;
             // 
             // ConfigCtrl
