@@ -12,8 +12,8 @@ namespace EvlaTix.KMV.AdminFuncs
     /// <summary>
     /// The machinery data sharing of the administrator functions: a share of the company's machines is
     /// requested for a partner's mail address, and a request, looked up by its number, is shown and
-    /// accepted as the party the login user is in it (the requester, the partner by the mail address of
-    /// the settings, else the administrator).
+    /// accepted as the party the login user is in it whose acceptance is missing (the requester, the
+    /// partner by the mail address of the settings, else the administrator).
     /// </summary>
     public class MachineryShareForm : KmDialogBase
     {
@@ -97,12 +97,15 @@ namespace EvlaTix.KMV.AdminFuncs
             LookUp();
         }
 
-        /// <summary>The login user's party in the request: 1 the requester, 2 the partner, 0 the administrator</summary>
+        /// <summary>
+        /// The login user's party in the request whose acceptance is still missing: 1 the requester, 2 the partner
+        /// (by the mail address of the settings), else 0 the administrator (these functions run as the administrator)
+        /// </summary>
         private static int UserNo(MachineryShareRequest request)
         {
-            if (request.User1 == Program.Service.OperationUserName) return 1;
+            if (request.User1 == Program.Service.OperationUserName && request.User1Accept.Not()) return 1;
             var mail = Program.EditedConfig.App.UserMailAddress;
-            if (mail.IsNullOrEmpty().Not() && string.Equals(request.User2Address, mail, StringComparison.OrdinalIgnoreCase)) return 2;
+            if (mail.IsNullOrEmpty().Not() && string.Equals(request.User2Address, mail, StringComparison.OrdinalIgnoreCase) && request.User2Accept.Not()) return 2;
             return 0;
         }
 
