@@ -86,7 +86,7 @@ namespace KmcServer
 
         string PcsPath => Path.Combine(Store.Dir, "pcs.csv");
 
-        /// <summary>The approved PCs whose login runs as a user of the session user's company</summary>
+        /// <summary>The approved PCs whose login runs as a user of the session user's company (none while the contract class carries no members)</summary>
         public List<PcAuthenticationInfo> GetEditPcAuthenticationList(string loginKey)
         {
             var company = Admin(loginKey).User.Company;
@@ -97,17 +97,16 @@ namespace KmcServer
                     .Where(x => x.user?.Company == company)
                     .Select(x =>
                     {
-                        var info = new PcAuthenticationInfo();
-                        if ((object)info is IPcAuthenticationInfo p)
-                        {
-                            p.AuthenticationKey = x.r[0];
-                            p.PcName = x.r[1];
-                            p.OperationUser = x.r[2];
-                            p.UserCompanyName = company;
-                            p.Country = x.user.Country;
-                        }
-                        return info;
+                        // The contract carries a PC's members through IPcAuthenticationInfo; an entry without them says nothing
+                        if (!((object)new PcAuthenticationInfo() is IPcAuthenticationInfo p)) return null;
+                        p.AuthenticationKey = x.r[0];
+                        p.PcName = x.r[1];
+                        p.OperationUser = x.r[2];
+                        p.UserCompanyName = company;
+                        p.Country = x.user.Country;
+                        return (PcAuthenticationInfo)p;
                     })
+                    .Where(x => x != null)
                     .ToList();
             }
         }

@@ -28,7 +28,7 @@ namespace EvlaTix.KMV.AdminFuncs
         {
             ClientSize = new System.Drawing.Size(800, 480);
             StartPosition = FormStartPosition.CenterParent;
-            var table = new TableLayoutPanel { Dock = DockStyle.Fill, ColumnCount = 2, Padding = new Padding(8) };
+            var table = new TableLayoutPanel { Dock = DockStyle.Top, AutoSize = true, ColumnCount = 2, Padding = new Padding(8) };
             foreach (var (no, ctl) in new (int, Control)[] { (1, chkEnabled), (2, txtConnectionString), (3, txtName), (4, lstMcs) })
             {
                 table.Controls.Add(new Label { Text = ResStr(no), AutoSize = true, Anchor = AnchorStyles.Right | AnchorStyles.Top, Margin = new Padding(4, 8, 12, 4) });

@@ -32,7 +32,7 @@ namespace EvlaTix.KMV.AdminFuncs
             Text = ResStr(1);
             ClientSize = new System.Drawing.Size(820, 330);
             StartPosition = FormStartPosition.CenterParent;
-            var table = new TableLayoutPanel { Dock = DockStyle.Fill, ColumnCount = 2, Padding = new Padding(8) };
+            var table = new TableLayoutPanel { Dock = DockStyle.Top, AutoSize = true, ColumnCount = 2, Padding = new Padding(8) };
             foreach (var (no, ctl) in new (int, Control)[]
                 { (2, chkRepEnabled), (3, txtConStr), (4, chkRepIsSnowflake), (5, chkRep2Enabled), (6, txtConStr2), (7, chkRep2IsSnowflake) })
             {

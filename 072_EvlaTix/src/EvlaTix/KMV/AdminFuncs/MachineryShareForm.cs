@@ -32,7 +32,7 @@ namespace EvlaTix.KMV.AdminFuncs
             Text = ResStr(1);
             ClientSize = new System.Drawing.Size(760, 560);
             StartPosition = FormStartPosition.CenterParent;
-            var table = new TableLayoutPanel { Dock = DockStyle.Fill, ColumnCount = 2, Padding = new Padding(8) };
+            var table = new TableLayoutPanel { Dock = DockStyle.Top, AutoSize = true, ColumnCount = 2, Padding = new Padding(8) };
             foreach (var (no, ctl) in new (int, Control)[] { (2, txtAddress), (3, lstMcs), (0, btnRequest), (4, numRequestId), (-1, btnLookUp), (-2, lblRequest), (-3, btnAccept) })
             {
                 table.Controls.Add(new Label { Text = no > 0 ? ResStr(no) : "", AutoSize = true, Anchor = AnchorStyles.Right | AnchorStyles.Top, Margin = new Padding(4, 8, 12, 4) });
