@@ -46,5 +46,48 @@ namespace EvlaTix.KMV.Tests
             Assert.True(next.Read());
             Assert.Equal("Taro Test", next.App.PersonalName);
         }
+
+        [Fact]
+        public void Cancel_with_changes_asks_and_yes_closes_the_dialog()
+        {
+            Fx.Start();
+            Program.EditedConfig.App.PersonalName = "Before";
+            bool asked = false, answered = false;
+            int ticks = 0;
+            // Plays the user: a changed name, Cancel, then Yes to the question whether to drop the changes
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                // Still open 10 s on: closed, so the test fails instead of hanging
+                if (++ticks > 50) foreach (var f in Application.OpenForms.OfType<ConfigForm>().ToList()) f.Dispose();
+                var box = Application.OpenForms.OfType<Form>().FirstOrDefault(x => x is Ralvero.Common.UI.IMsgBoxForm && x.Visible);
+                if (box != null)
+                {
+                    answered = true;
+                    AllControls(box).OfType<Button>().First(b => b.Tag is Ralvero.Common.UI.MsgBoxButtons t && t == Ralvero.Common.UI.MsgBoxButtons.Yes).PerformClick();
+                    return;
+                }
+                var form = Application.OpenForms.OfType<ConfigForm>().FirstOrDefault(x => x.Visible);
+                if (form != null && !asked)
+                {
+                    form.Controls.Find("ctl7", true).Single().Text = "After";
+                    form.ValidateChildren();
+                    // Clicked after this tick returns: the question's modal loop must not run inside the tick
+                    var cancel = (Button)form.Controls.Find("btnCancel", true).Single();
+                    form.BeginInvoke(new System.Action(cancel.PerformClick));
+                    asked = true;
+                }
+            };
+            timer.Start();
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == "Config").Action();
+            timer.Stop();
+
+            Assert.True(answered);
+            // The dialog closed on Yes, not on the guard
+            Assert.True(ticks <= 50, "the dialog stayed open after Yes");
+        }
+
+        static System.Collections.Generic.IEnumerable<Control> AllControls(Control c) =>
+            c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(AllControls(x)));
     }
 }

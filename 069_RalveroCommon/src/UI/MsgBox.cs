@@ -138,12 +138,13 @@ namespace Ralvero.Common.Data
     /// <summary>Tests of the button a message box returned</summary>
     public static class MsgBoxButtonsMixIn
     {
-        public static bool IsOk(this MsgBoxButtons result) => result == MsgBoxButtons.OK;
+        /// <summary>OK, or Yes of a Yes/No box (the callers ask YesNo boxes with IsOk)</summary>
+        public static bool IsOk(this MsgBoxButtons result) => result == MsgBoxButtons.OK || result == MsgBoxButtons.Yes;
         public static bool IsCancel(this MsgBoxButtons result) => result == MsgBoxButtons.Cancel;
-        public static bool IsOk(this DialogResult result) => result == DialogResult.OK;
-        public static bool IsNotOk(this DialogResult result) => result != DialogResult.OK;
+        public static bool IsOk(this DialogResult result) => result == DialogResult.OK || result == DialogResult.Yes;
+        public static bool IsNotOk(this DialogResult result) => !result.IsOk();
         public static bool IsCancel(this DialogResult result) => result == DialogResult.Cancel;
-        public static bool IsNotOk(this MsgBoxButtons result) => result != MsgBoxButtons.OK;
+        public static bool IsNotOk(this MsgBoxButtons result) => !result.IsOk();
         /// <summary>Ends the current job as cancelled unless OK was pressed</summary>
         public static void IfNotOkThenCancel(this MsgBoxButtons result)
         {
