@@ -1866,6 +1866,15 @@ Partial Friend Class frmSetting
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmSetting"
+        ' The value boxes take every value the settings hold (lengths up to the grid's 500 mm and
+        ' more, negative angles), not only the 0 to 100 a new NumericUpDown allows.
+        Dim boxes As New List(Of System.Windows.Forms.Control) From {Me}
+        Dim b As Integer = 0
+        While b < boxes.Count
+            boxes.AddRange(boxes(b).Controls.Cast(Of System.Windows.Forms.Control)())
+            If TypeOf boxes(b) Is System.Windows.Forms.NumericUpDown Then CType(boxes(b), System.Windows.Forms.NumericUpDown).Minimum = -100000 : CType(boxes(b), System.Windows.Forms.NumericUpDown).Maximum = 100000
+            b += 1
+        End While
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

@@ -81,7 +81,7 @@ Partial Class frmStatus
     '
     'imlStatus
     '
-    FillBlankImages(Me.imlStatus, 7) ' the comctl image-list stream cannot travel in a resource here: blank images
+    FillBlankImages(Me.imlStatus, 7, System.Drawing.Color.Gray, System.Drawing.Color.Yellow, System.Drawing.Color.Purple, System.Drawing.Color.Orange, System.Drawing.Color.Green, System.Drawing.Color.Blue, System.Drawing.Color.Red) ' the comctl image-list stream cannot travel in a resource here: the squares its keys name
     Me.imlStatus.TransparentColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
     Me.imlStatus.Images.SetKeyName(0, "gray_square.jpg")
     Me.imlStatus.Images.SetKeyName(1, "yellow_square.jpg")

@@ -346,7 +346,7 @@ Continue_i:
 
             For i = 0 To UBound(m_TeachMrkFrm.m_TeachMrkInfo)
                 With m_TeachMrkFrm.m_TeachMrkInfo(i)
-                    If .IsSelPos Is Nothing Then
+                    If .IsSelPos Is Nothing OrElse .IsSelPos.Length = 0 Then
                         GoTo Continue_i
                     End If
                     ' 2n-1 slots for n positions is the most cntline can reach, when every

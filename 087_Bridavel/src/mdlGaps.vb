@@ -84,11 +84,14 @@ Friend Module mdlImageListGaps
     ''' Fills an image list with count blank images of its ImageSize. The designer's image lists
     ''' came as a Windows image-list stream (ImageListStreamer), which cannot be written into a
     ''' resource on this system, so the toolbar and list images are blank placeholders; their
-    ''' SetKeyName calls then find an image at every index.
+    ''' SetKeyName calls then find an image at every index. Where the images are plain colour
+    ''' squares (a status lamp's "green_square.jpg"), colors gives them their colours.
     ''' </summary>
-    Public Sub FillBlankImages(ByVal list As System.Windows.Forms.ImageList, ByVal count As Integer)
+    Public Sub FillBlankImages(ByVal list As System.Windows.Forms.ImageList, ByVal count As Integer, ParamArray colors() As System.Drawing.Color)
         For i As Integer = 0 To count - 1
-            list.Images.Add(New System.Drawing.Bitmap(list.ImageSize.Width, list.ImageSize.Height))
+            Dim img As New System.Drawing.Bitmap(list.ImageSize.Width, list.ImageSize.Height)
+            If i < colors.Length Then System.Drawing.Graphics.FromImage(img).Clear(colors(i))
+            list.Images.Add(img)
         Next
     End Sub
 End Module

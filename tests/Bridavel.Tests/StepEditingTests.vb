@@ -1,0 +1,156 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Windows.Forms
+Imports Bridavel
+Imports Xunit
+
+''' <summary>
+''' Auto teaching step editing: a job of the job list opened in the job window, steps added through
+''' its edit menu and the step input window (a linear move, then an output), the move's speed
+''' changed through its own dialog, the job saved and read back.
+''' </summary>
+Public Class StepEditingTests
+    Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+
+    Private Shared Function Field(Of T)(ByVal f As Object, ByVal name As String) As T
+        Return CType(f.GetType().GetField(name, Flags).GetValue(f), T)
+    End Function
+
+    <Fact>
+    Public Sub StepsAddedAndEditedInTheJobWindowAreSavedInTheJob()
+        Dim exeDir As String = Path.GetDirectoryName(GetType(CFile).Assembly.Location)
+        ' A welding robot (type 13): ten unused fields, the joints' limits, its link lengths (mm) and self-check values.
+        File.WriteAllText(Path.Combine(exeDir, "robot.csv"), "NAME,TYPE" & vbLf & "TESTROBOT,13,0,0,0,0,0,0,0,0,0,0,-170,170,-90,150,-80,190,-180,180,-130,130,-360,360," &
+                          "500,600,700,100,100,0,0,150,0,0,0,0,0,100,0,0,0,0" & vbLf)
+        Dim work As String = Path.Combine(Path.GetTempPath(), "bridavel-steps")
+        If Directory.Exists(work) Then Directory.Delete(work, True)
+        Directory.CreateDirectory(work)
+        Environment.SetEnvironmentVariable("TEMP", work)
+        Dim robotFile As String = Path.Combine(work, "Test.ROBO")
+        Dim workFile As String = Path.Combine(work, "Test.WORK")
+        File.WriteAllText(robotFile, StartTests.ModelFile("TestRobot", "BASE", "FF3060C0", -200, -200, 0, 400) & "'###RobotInfo###TESTROBOT,0,0,150,0,0,0,0" & vbCrLf)
+        File.WriteAllText(workFile, StartTests.ModelFile("TestWork", "PLATE", "FFC08030", 600, -300, 0, 600))
+        Dim jobs As String = Path.Combine(work, "jobs")
+        Directory.CreateDirectory(jobs)
+
+        Dim rows As New List(Of String)
+        Dim failure As Exception = Nothing
+        Dim done As Boolean
+        StartTests.RunSta(Sub()
+                              StartTests.StartBehindLicenceCheck(exeDir)
+                              ' A message box that comes up fails the job with its text.
+                              Dim watch As New System.Windows.Forms.Timer With {.Interval = 300}
+                              AddHandler watch.Tick, Sub()
+                                                         For Each f As Form In Application.OpenForms
+                                                             If f.Visible AndAlso (TypeOf f Is frmMsgBox OrElse f.GetType().Name.Contains("MessageBox")) Then
+                                                                 If failure Is Nothing Then failure = New Exception("message: " & f.Text & " " & CStr(If(f.GetType().GetField("msgbox_text", Flags), f.GetType().GetField("message", Flags))?.GetValue(f)) & " " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                                                                 f.Close()
+                                                                 Exit For
+                                                             End If
+                                                         Next
+                                                     End Sub
+                              watch.Start()
+                              Dim act As New System.Windows.Forms.Timer With {.Interval = 3000}
+                              AddHandler act.Tick, Sub()
+                                                       act.Stop()
+                                                       Try
+                                                           Dim answer As New System.Windows.Forms.Timer With {.Interval = 500}
+                                                           AddHandler answer.Tick, Sub()
+                                                                                       Dim dlg As frmAutoInputJobName = Bridavel.My.MyProject.Forms.frmAutoInputJobName
+                                                                                       If Not dlg.Visible Then Exit Sub
+                                                                                       answer.Stop()
+                                                                                       dlg.Text1.Text = "7"
+                                                                                       dlg.Text2.Text = "STEPJOB"
+                                                                                       dlg.OKButton.PerformClick()
+                                                                                   End Sub
+                                                           answer.Start()
+                                                           Dim list As frmAutoJobList = frmAutoJobList.Instance
+                                                           list.Show()
+                                                           list.txtFolder.Text = jobs
+                                                           list.AddUnder.PerformClick()
+                                                           For Each f As Form In Application.OpenForms
+                                                               f.Enabled = True
+                                                           Next
+                                                           ' The job opened in the job window by a double click on its row.
+                                                           list.VSFlexGrid1.ClearSelection()
+                                                           list.VSFlexGrid1.Rows(0).Selected = True
+                                                           GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(list.VSFlexGrid1, {EventArgs.Empty})
+                                                           Dim win As frmAutoJobWindow = frmAutoJobWindow.Instance
+                                                           Assert.True(win.Visible, "the job window is shown")
+
+                                                           ' Edit > add a step: a linear move, then an output below it.
+                                                           win._mnSubEdit_3.PerformClick()
+                                                           Dim inp As frmStepInp = frmStepInp.Instance
+                                                           Assert.True(inp.Visible, "the step input window is shown")
+                                                           Dim cmds As ListBox = Field(Of ListBox)(inp, "lstCmd")
+                                                           Dim ok As Button = Field(Of Button)(inp, "_cmdOK")
+                                                           ok.PerformClick()
+                                                           cmds.SelectedIndex = cmds.Items.IndexOf(g_ITbl.GetInstName(g_ITbl.mc_WeldCond))
+                                                           Dim weld As frmInpWeld = Field(Of frmInpWeld)(inp, "m_Dlg")
+                                                           weld.TextBox1.Text = "180"
+                                                           weld.TextBox2.Text = "21.5"
+                                                           weld.TextBox3.Text = "60"
+                                                           ok.PerformClick()
+                                                           cmds.SelectedIndex = cmds.Items.Cast(Of String)().ToList().FindIndex(Function(s) s.Contains("出力") OrElse s.ToUpper().Contains("OUT"))
+                                                           Dim di As frmInpDi = Field(Of frmInpDi)(inp, "m_Dlg")
+                                                           di.TextBox1.Text = "5"
+                                                           di.OptionBtn2.Checked = True
+                                                           ok.PerformClick()
+                                                           inp.Close()
+
+                                                           ' Edit > change the move: its speed becomes 25.
+                                                           win.VSFlexGrid1.ClearSelection()
+                                                           win.VSFlexGrid1.Rows(0).Selected = True
+                                                           win._mnSubEdit_0.PerformClick()
+                                                           Dim speed As TextBox = CType(GetType(frmInpBase).GetField("m_Boxes", Flags).GetValue(Field(Of Form)(frmStepInp.Instance, "m_Dlg")), List(Of TextBox))(0)
+                                                           speed.Text = "25"
+                                                           Field(Of Button)(frmStepInp.Instance, "_cmdOK").PerformClick()
+                                                           For Each r As DataGridViewRow In win.VSFlexGrid1.Rows
+                                                               rows.Add(String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value))))
+                                                           Next
+                                                           win._Btn6.PerformClick()    ' save
+                                                           win.Close()
+                                                           list.Close()
+                                                       Catch ex As Exception
+                                                           If failure Is Nothing Then failure = ex
+                                                       End Try
+                                                       For Each f As Form In Application.OpenForms
+                                                           f.Enabled = True
+                                                       Next
+                                                       frmView.Instance.Close()
+                                                       frmControl.Instance.Close()
+                                                       done = True
+                                                   End Sub
+                              act.Start()
+                              With frmControl.Instance
+                                  ._txtData_0.Text = robotFile
+                                  ._chkData_0.Checked = True
+                                  ._txtData_1.Text = workFile
+                                  ._chkData_1.Checked = True
+                                  .cmdDisplay.PerformClick()
+                              End With
+                              Dim until As DateTime = DateTime.Now.AddSeconds(60)
+                              While Not done AndAlso DateTime.Now < until
+                                  Application.DoEvents()
+                                  Thread.Sleep(20)
+                              End While
+                          End Sub)
+
+        If failure IsNot Nothing Then Throw New Exception("the step editing failed", failure)
+        Assert.True(done, "the job window was used")
+        Assert.Equal(3, rows.Count)
+        Assert.Contains("Speed 25", rows(0))
+        Dim xml As New CXMLIO
+        Assert.Equal(0, CInt(xml.LoadXML(Path.Combine(jobs, "job00007.xml"))))
+        Assert.Equal(3, xml.GetTotalNumStepByIndex(0))
+        Assert.Equal(g_ITbl.mc_InstMOVL, xml.GetInstID(0, 0))
+        Assert.Equal("25", xml.GetInstAttribute(0, 0, "Speed"))
+        Assert.Equal(g_ITbl.mc_WeldCond, xml.GetInstID(0, 1))
+        Assert.Equal("180", xml.GetTypeAttribute(0, 1, g_ITbl.m_WELD.mc_TypeSet, "A"))
+        Assert.Equal("21.5", xml.GetTypeAttribute(0, 1, g_ITbl.m_WELD.mc_TypeSet, "V"))
+        Assert.Equal(g_ITbl.mc_InstOut, xml.GetInstID(0, 2))
+        Assert.Equal("5", xml.GetTypeAttribute(0, 2, "IO", "Number"))
+        Assert.Equal("OFF", xml.GetTypeAttribute(0, 2, "IO", "OnOff"))
+    End Sub
+End Class
