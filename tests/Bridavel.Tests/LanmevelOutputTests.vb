@@ -104,18 +104,7 @@ Public Class LanmevelOutputTests
                                                            done = True
                                                        End Sub
                                   act.Start()
-                                  With frmControl.Instance
-                                      ._txtData_0.Text = robotFile
-                                      ._chkData_0.Checked = True
-                                      ._txtData_1.Text = workFile
-                                      ._chkData_1.Checked = True
-                                      .cmdDisplay.PerformClick()
-                                  End With
-                                  Dim until As DateTime = DateTime.Now.AddSeconds(150)
-                                  While Not done AndAlso DateTime.Now < until
-                                      Application.DoEvents()
-                                      Thread.Sleep(20)
-                                  End While
+                                  StartTests.DisplayModels(robotFile, workFile, Function() done, 150)
                               End Sub)
         Finally
             dav.Kill()

@@ -37,6 +37,25 @@ Public Class StartTests
         End While
     End Sub
 
+    ''' <summary>
+    ''' The control window's model boxes and its display button (the view then renders from a loop of its
+    ''' own, as under Main's loop), then the messages pumped until finished() or the seconds have passed.
+    ''' </summary>
+    Friend Shared Sub DisplayModels(ByVal robotFile As String, ByVal workFile As String, ByVal finished As Func(Of Boolean), ByVal seconds As Integer)
+        With frmControl.Instance
+            ._txtData_0.Text = robotFile
+            ._chkData_0.Checked = True
+            ._txtData_1.Text = workFile
+            ._chkData_1.Checked = True
+            .cmdDisplay.PerformClick()
+        End With
+        Dim until As DateTime = DateTime.Now.AddSeconds(seconds)
+        While Not finished() AndAlso DateTime.Now < until
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+
     ''' <summary>What Main does after the licence check, up to the main window.</summary>
     Friend Shared Sub StartBehindLicenceCheck(ByVal exeDir As String)
         ' Main's first lines, before the licence check.
@@ -164,18 +183,7 @@ Public Class StartTests
                    look.Start()
 
                    ' The model boxes of the control window, then its display button.
-                   With frmControl.Instance
-                       ._txtData_0.Text = robotFile
-                       ._chkData_0.Checked = True
-                       ._txtData_1.Text = workFile
-                       ._chkData_1.Checked = True
-                       .cmdDisplay.PerformClick()
-                   End With
-                   Dim until As DateTime = DateTime.Now.AddSeconds(60)
-                   While Not done AndAlso DateTime.Now < until
-                       Application.DoEvents()
-                       Thread.Sleep(20)
-                   End While
+                   DisplayModels(robotFile, workFile, Function() done, 60)
                End Sub)
 
         Assert.True(done, "the view came up and was looked at")

@@ -123,18 +123,7 @@ Public Class StepEditingTests
                                                        done = True
                                                    End Sub
                               act.Start()
-                              With frmControl.Instance
-                                  ._txtData_0.Text = robotFile
-                                  ._chkData_0.Checked = True
-                                  ._txtData_1.Text = workFile
-                                  ._chkData_1.Checked = True
-                                  .cmdDisplay.PerformClick()
-                              End With
-                              Dim until As DateTime = DateTime.Now.AddSeconds(60)
-                              While Not done AndAlso DateTime.Now < until
-                                  Application.DoEvents()
-                                  Thread.Sleep(20)
-                              End While
+                              StartTests.DisplayModels(robotFile, workFile, Function() done, 60)
                           End Sub)
 
         If failure IsNot Nothing Then Throw New Exception("the step editing failed", failure)

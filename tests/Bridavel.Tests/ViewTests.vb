@@ -65,18 +65,7 @@ Public Class ViewTests
                                                               End If
                                                           End Sub
                                     tick.Start()
-                                    With frmControl.Instance
-                                        ._txtData_0.Text = robotFile
-                                        ._chkData_0.Checked = True
-                                        ._txtData_1.Text = workFile
-                                        ._chkData_1.Checked = True
-                                        .cmdDisplay.PerformClick()
-                                    End With
-                                    Dim until As DateTime = DateTime.Now.AddSeconds(60)
-                                    While Not done AndAlso DateTime.Now < until
-                                        Application.DoEvents()
-                                        Thread.Sleep(20)
-                                    End While
+                                    StartTests.DisplayModels(robotFile, workFile, Function() done, 60)
                                 Catch ex As Exception
                                     If failure Is Nothing Then failure = ex
                                 End Try
