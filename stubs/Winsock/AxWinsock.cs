@@ -47,13 +47,12 @@ namespace AxMSWinsockLib
         EndPoint lastSender;
         volatile StateConstants state = StateConstants.sckClosed;
 
-        // Events are raised on the thread that made the control (the UI thread), through its context.
-        readonly SynchronizationContext ui;
-
+        // Events are raised on the thread that made the control (the UI thread), through its own window
+        // handle, made with the control.
         public AxWinsock()
         {
             Visible = false;
-            ui = SynchronizationContext.Current;
+            CreateHandle();
         }
 
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
@@ -155,7 +154,7 @@ namespace AxMSWinsockLib
 
         void Post(Action a)
         {
-            if (ui != null) ui.Post(_ => { if (!IsDisposed) a(); }, null); else a();
+            if (IsHandleCreated && !IsDisposed) BeginInvoke((Action)(() => { if (!IsDisposed) a(); })); else a();
         }
 
         /// <summary>Sends a byte array as it is, or text in the system's ANSI code page.</summary>

@@ -38,11 +38,6 @@ Public Class DisplayWindowTests
         Dim done As Boolean
         StartTests.RunSta(Sub()
                               StartTests.StartBehindLicenceCheck(exeDir)
-                              For r As Short = 0 To 1
-                                  For Each w As Control In {frmView.Instance.Winsock(r)}
-                                      w.GetType().GetField("ui", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(w, New ThreadContext())
-                                  Next
-                              Next
                               Dim watch As New System.Windows.Forms.Timer With {.Interval = 300}
                               AddHandler watch.Tick, Sub()
                                                          For Each f As Form In Application.OpenForms
@@ -98,24 +93,6 @@ Public Class DisplayWindowTests
         If failure IsNot Nothing Then Throw New Exception("the window's job failed", failure)
         Assert.True(done, "the view came up")
     End Sub
-
-    ''' <summary>
-    ''' Mono's WindowsFormsSynchronizationContext posts to the process's first UI thread, which an
-    ''' earlier test has ended; the socket stand-in's events (which it raises through the context
-    ''' it was made under) are posted to this test's thread instead.
-    ''' </summary>
-    Private NotInheritable Class ThreadContext
-        Inherits SynchronizationContext
-        Private ReadOnly target As New Control()
-
-        Public Sub New()
-            target.CreateControl()
-        End Sub
-
-        Public Overrides Sub Post(ByVal d As SendOrPostCallback, ByVal state As Object)
-            target.BeginInvoke(d, state)
-        End Sub
-    End Class
 
     <Fact>
     Public Sub TheInformationWindowShowsTheRobotsToolPoint()
