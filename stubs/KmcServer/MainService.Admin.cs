@@ -1,8 +1,10 @@
 // Stand-in for the server's administrator operations that the viewer's administrator functions call: the company's
 // administration record (GetEditAdmin/SetEditAdmin, kept in admins.xml, one AdminInfo per company; a company without
 // one gets a fresh record), the approved PCs of pcs.csv (GetEditPcAuthenticationList, DeapprovePcAuthentication
-// removes them from the file) and the machinery share requests of machinery_shares.csv (RequestMachineryShare,
-// GetMachineryRequestInfo, AcceptMachineryShare). Reading or changing the administration record and the PCs needs
+// removes them from the file), the machinery share requests of machinery_shares.csv (RequestMachineryShare,
+// GetMachineryRequestInfo, AcceptMachineryShare), the company's authorized mail domains (GetAuthorizedDomainList), the
+// address a session's requests come from (GetLoginInfo) and the tool catalog's login test (ToolsUnitedApiTest: there
+// is no tool catalog service here, the logins of settings.ini's ToolsUnitedAccounts stand for its accounts). Reading or changing the administration record and the PCs needs
 // the administrator's access level (3, set by SetAccessLevel with the master user's password), as does accepting a
 // share as the administrator.
 using System;
@@ -12,7 +14,9 @@ using System.IO;
 using System.Linq;
 using System.Runtime.Serialization;
 using System.ServiceModel;
+using System.ServiceModel.Channels;
 using GalleVio;
+using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
 
 namespace KmcServer
@@ -39,6 +43,15 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/AcceptMachineryShare", ReplyAction = MainServiceNs.Ns + "/IMainService/AcceptMachineryShareResponse")]
         void AcceptMachineryShare(string loginKey, int id, int userNo);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetAuthorizedDomainList", ReplyAction = MainServiceNs.Ns + "/IMainService/GetAuthorizedDomainListResponse")]
+        List<string> GetAuthorizedDomainList(string loginKey);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetLoginInfo", ReplyAction = MainServiceNs.Ns + "/IMainService/GetLoginInfoResponse")]
+        PublicLoginInfo GetLoginInfo(string loginKey);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/ToolsUnitedApiTest", ReplyAction = MainServiceNs.Ns + "/IMainService/ToolsUnitedApiTestResponse")]
+        void ToolsUnitedApiTest(string loginKey, ToolsUnitedApiTestArgs args);
     }
 
     public partial class MainService
@@ -86,7 +99,7 @@ namespace KmcServer
 
         string PcsPath => Path.Combine(Store.Dir, "pcs.csv");
 
-        /// <summary>The approved PCs whose login runs as a user of the session user's company (none while the contract class carries no members)</summary>
+        /// <summary>The approved PCs whose login runs as a user of the session user's company</summary>
         public List<PcAuthenticationInfo> GetEditPcAuthenticationList(string loginKey)
         {
             var company = Admin(loginKey).User.Company;
@@ -95,18 +108,14 @@ namespace KmcServer
                 return CsvRows(PcsPath)
                     .Select(r => (r, user: Store.Users.FirstOrDefault(x => x.Id == r[2])))
                     .Where(x => x.user?.Company == company)
-                    .Select(x =>
+                    .Select(x => new PcAuthenticationInfo
                     {
-                        // The contract carries a PC's members through IPcAuthenticationInfo; an entry without them says nothing
-                        if (!((object)new PcAuthenticationInfo() is IPcAuthenticationInfo p)) return null;
-                        p.AuthenticationKey = x.r[0];
-                        p.PcName = x.r[1];
-                        p.OperationUser = x.r[2];
-                        p.UserCompanyName = company;
-                        p.Country = x.user.Country;
-                        return (PcAuthenticationInfo)p;
+                        AuthenticationKey = x.r[0],
+                        PcName = x.r[1],
+                        OperationUser = x.r[2],
+                        UserCompanyName = company,
+                        Country = x.user.Country,
                     })
-                    .Where(x => x != null)
                     .ToList();
             }
         }
@@ -209,6 +218,31 @@ namespace KmcServer
                     throw new FaultException("The user cannot accept the request as this party.");
                 WriteShares(shares);
             }
+        }
+
+        /// <summary>The mail domains of the session user's company's administration record</summary>
+        public List<string> GetAuthorizedDomainList(string loginKey)
+        {
+            var company = Get(loginKey).User.Company;
+            lock (AdminLock)
+                return ReadAdmins().FirstOrDefault(x => x.CompanyName == company)?.AuthorizedDomainList ?? new List<string>();
+        }
+
+        /// <summary>The address the session's requests come from (the one its login reported when the channel does not tell)</summary>
+        public PublicLoginInfo GetLoginInfo(string loginKey)
+        {
+            var s = Get(loginKey);
+            var remote = OperationContext.Current != null && OperationContext.Current.IncomingMessageProperties.TryGetValue(RemoteEndpointMessageProperty.Name, out var p)
+                ? (p as RemoteEndpointMessageProperty)?.Address : null;
+            return new PublicLoginInfo { ClientIpAddress = remote ?? s.Args?.IpAddress ?? "" };
+        }
+
+        /// <summary>Refuses a tool catalog login that is not among settings.ini's ToolsUnitedAccounts (id:password)</summary>
+        public void ToolsUnitedApiTest(string loginKey, ToolsUnitedApiTestArgs args)
+        {
+            Admin(loginKey);
+            if (args == null || !Store.SettingList("ToolsUnitedAccounts").Contains(args.LoginId + ":" + args.LoginPass))
+                throw new FaultException("The tool catalog refused the login.");
         }
 
         static IEnumerable<string[]> CsvRows(string path) => !File.Exists(path) ? Enumerable.Empty<string[]>() :

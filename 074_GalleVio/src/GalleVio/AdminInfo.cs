@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.Runtime.Serialization;
 using GalleVio.Enums;
 
 namespace GalleVio
@@ -8,7 +9,7 @@ namespace GalleVio
     /// <summary>
     /// A company's administration record (its settings and rights at the server).
     /// </summary>
-    public class AdminInfo : IAdmin
+    public partial class AdminInfo : IAdmin
     {
         public string OperationUser { get; set; } = "";
         public string Password { get; set; } = "";
@@ -51,8 +52,12 @@ namespace GalleVio
         public string EventHubTargetMcIdStr { get; set; } = "";
         public string AtcTargetMcIdStr { get; set; } = "";
 
-        /// <summary>The authorized mail domains, AuthorizedDomain split at commas, semicolons and blanks</summary>
-        public List<string> AuthorizedDomainList =>
-            (AuthorizedDomain ?? "").Split(new[] { ',', ';', ' ', '\t', '\r', '\n' }, StringSplitOptions.RemoveEmptyEntries).ToList();
+        /// <summary>The authorized mail domains, AuthorizedDomain split at commas, semicolons and blanks (set: joined by commas)</summary>
+        [IgnoreDataMember]
+        public List<string> AuthorizedDomainList
+        {
+            get => (AuthorizedDomain ?? "").Split(new[] { ',', ';', ' ', '\t', '\r', '\n' }, StringSplitOptions.RemoveEmptyEntries).ToList();
+            set => AuthorizedDomain = string.Join(",", value ?? new List<string>());
+        }
     }
 }

@@ -69,7 +69,7 @@ namespace EvlaTix.KMV.AdminFuncs
                 Program.ThrowException(ResStr(1));
             }
 
-            Skin.Progress(ResStr(21), delegate
+            Skin.Progress(ResStr(21), delegate ()
             {
                 Program.Service.SetEditAdmin(Config);
                 // Reload the app-wide domain list after saving so it matches what the server now

@@ -206,9 +206,7 @@ namespace EvlaTix.KMV.AdminFuncs
     /// <summary>設定編集</summary>
     private void EditAdmin(Form owner, AdminConfigType type)
     {
-      // Next issue: AdminEditForm is out of the build until GalleVio's AdminInfo and the 068 contracts carry what it edits
-      // (see the csproj):
-      // new AdminEditForm() { ConfigType = type }.ShowDialogAndDispose(owner);
+      new AdminEditForm() { ConfigType = type }.ShowDialogAndDispose(owner);
     }
 
     /// <summary>PC認証設定</summary>
