@@ -14,18 +14,13 @@ namespace EvlaTix.KMLib.Forms
     public class ExcludeSelectForm : KmDialogBase
     {
         readonly KmCheckedListBox list = new KmCheckedListBox { Dock = DockStyle.Fill };
-        readonly KmButton btnOk = new KmButton { Text = "OK", Dock = DockStyle.Right, Width = 100 };
-        readonly KmButton btnCancel = new KmButton { Text = "Cancel", Dock = DockStyle.Right, Width = 100 };
 
         public ExcludeSelectForm()
         {
             Width = 420;
             Height = 520;
             pnlMain.Controls.Add(list);
-            pnlTool.Controls.Add(btnOk);
-            pnlTool.Controls.Add(btnCancel);
-            btnOk.Click += (s, e) => { DialogResult = DialogResult.OK; Close(); };
-            btnCancel.Click += (s, e) => { DialogResult = DialogResult.Cancel; Close(); };
+            AddOkCancel(pnlTool);
         }
 
         internal KmCheckedListBox List => list;

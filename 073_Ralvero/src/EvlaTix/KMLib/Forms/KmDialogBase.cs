@@ -48,5 +48,16 @@ namespace EvlaTix.KMLib.Forms
             get => _menuPanelVisible;
             set => pnlMenu.Visible = _menuPanelVisible = value;
         }
+
+        /// <summary>OK and Cancel buttons on the given row: OK closes with OK when check (if any) passes, Cancel with Cancel</summary>
+        protected void AddOkCancel(Panel row, System.Func<bool> check = null)
+        {
+            var btnOk = new Controls.KmButton { Text = "OK", Dock = DockStyle.Right, Width = 100 };
+            var btnCancel = new Controls.KmButton { Text = "Cancel", Dock = DockStyle.Right, Width = 100 };
+            row.Controls.Add(btnOk);
+            row.Controls.Add(btnCancel);
+            btnOk.Click += (s, e) => { if (check?.Invoke() ?? true) { DialogResult = DialogResult.OK; Close(); } };
+            btnCancel.Click += (s, e) => { DialogResult = DialogResult.Cancel; Close(); };
+        }
     }
 }

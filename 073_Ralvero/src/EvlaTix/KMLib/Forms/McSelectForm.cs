@@ -14,18 +14,12 @@ namespace EvlaTix.KMLib.Forms
     /// </summary>
     public class McSelectForm : KmDialogBase
     {
-        readonly KmButton btnOk = new KmButton { Text = "OK", Dock = DockStyle.Right, Width = 100 };
-        readonly KmButton btnCancel = new KmButton { Text = "Cancel", Dock = DockStyle.Right, Width = 100 };
-
         public McSelectForm()
         {
             Width = 480;
             Height = 640;
             pnlMain.Controls.Add(View);
-            pnlMenu.Controls.Add(btnOk);
-            pnlMenu.Controls.Add(btnCancel);
-            btnOk.Click += (s, e) => { DialogResult = DialogResult.OK; Close(); };
-            btnCancel.Click += (s, e) => { DialogResult = DialogResult.Cancel; Close(); };
+            AddOkCancel(pnlMenu);
         }
 
         public SelectMcView View { get; } = new SelectMcView { Dock = DockStyle.Fill };
@@ -34,18 +28,12 @@ namespace EvlaTix.KMLib.Forms
     /// <summary>A list of values the user edits, one a line</summary>
     public class ItemsInputForm : KmDialogBase
     {
-        readonly KmButton btnOk = new KmButton { Text = "OK", Dock = DockStyle.Right, Width = 100 };
-        readonly KmButton btnCancel = new KmButton { Text = "Cancel", Dock = DockStyle.Right, Width = 100 };
-
         public ItemsInputForm()
         {
             Width = 360;
             Height = 480;
             pnlMain.Controls.Add(TextBox);
-            pnlMenu.Controls.Add(btnOk);
-            pnlMenu.Controls.Add(btnCancel);
-            btnOk.Click += (s, e) => { if (CheckFunc?.Invoke() ?? true) { DialogResult = DialogResult.OK; Close(); } };
-            btnCancel.Click += (s, e) => { DialogResult = DialogResult.Cancel; Close(); };
+            AddOkCancel(pnlMenu, () => CheckFunc?.Invoke() ?? true);
         }
 
         public TextBox TextBox { get; } = new TextBox { Dock = DockStyle.Fill, Multiline = true, ScrollBars = ScrollBars.Vertical, AcceptsReturn = true };
