@@ -13,7 +13,7 @@ namespace Ralvero.Valvario.KMC.Tests
     /// <summary>
     /// The client against the stand-in server, started here on 127.0.0.1 with a copy of its sample data.
     /// </summary>
-    public class WebServiceTests : IDisposable
+    public partial class WebServiceTests : IDisposable
     {
         readonly string DataDir;
         readonly ServiceHost Host;

@@ -20,6 +20,11 @@ namespace GalleVio.AzureDb.SearchConditions
         public bool McIdFilterEnabled { get; set; }
         public List<string> SelectedMcIdList { get; set; } = new List<string>();
 
+        /// <summary>The public parameterless constructor the service's serializer asks of a condition's types</summary>
+        public HistorySearchConditionBase() : this("StartDate")
+        {
+        }
+
         protected HistorySearchConditionBase(string sortColumn)
         {
             Flow = new IniFlow<T>((T)this);

@@ -1,0 +1,191 @@
+// Stand-in for the server's history searches (the viewer's history data search: alarms, process start/end/pause/stop,
+// cutting and welding conditions, machine indicators, photos, production volume, crane inspections, tooling, …).
+// Each kind of record is one plain file of the data folder (alarms.csv, process_ends.csv, …) whose first line, a
+// comment, names the record type's properties, one a column. A search answers the rows of the session user's
+// machines whose date lies within the condition's range, narrowed by the filters the condition turns on
+// (XxxFilterEnabled with SelectedXxxList or XxxFrom/XxxTo, matched against the record's Xxx), sorted by its sort
+// column, then paged by limit and offset; the result's Count is the number of rows before paging.
+// Machine fields a row leaves out (Country, Company, Factory, Building, LineName, EquipmentName, EquipmentType) come
+// from machines.csv.
+using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Globalization;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.ServiceModel;
+using GalleVio;
+using GalleVio.AzureDb;
+using GalleVio.AzureDb.SearchConditions;
+using GalleVio.SqlServerModel;
+
+namespace KmcServer
+{
+    public partial interface IMainServiceContract
+    {
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhAlarm2", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhAlarm2Response")]
+        SearchResult<Alarm> SearchDwhAlarm2(string loginKey, AlarmSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhProcessStart", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhProcessStartResponse")]
+        SearchResult<ProcessStart> SearchDwhProcessStart(string loginKey, ProcessStartSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhProcessEnd2", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhProcessEnd2Response")]
+        SearchResult<ProcessEnd> SearchDwhProcessEnd2(string loginKey, ProcessEndSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhProcessPause2", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhProcessPause2Response")]
+        SearchResult<ProcessPause> SearchDwhProcessPause2(string loginKey, ProcessPauseSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhProcessStop", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhProcessStopResponse")]
+        SearchResult<ProcessStop> SearchDwhProcessStop(string loginKey, ProcessStopSearchCondition condition, int limit, int offset);
+    }
+
+    public partial class MainService
+    {
+        public SearchResult<Alarm> SearchDwhAlarm2(string loginKey, AlarmSearchCondition condition, int limit, int offset) =>
+            SearchHistory<Alarm>(loginKey, "alarms.csv", nameof(Alarm.AlarmStartDate), condition, limit, offset);
+
+        public SearchResult<ProcessStart> SearchDwhProcessStart(string loginKey, ProcessStartSearchCondition condition, int limit, int offset) =>
+            SearchHistory<ProcessStart>(loginKey, "process_starts.csv", "StartDate", condition, limit, offset);
+
+        public SearchResult<ProcessEnd> SearchDwhProcessEnd2(string loginKey, ProcessEndSearchCondition condition, int limit, int offset) =>
+            SearchHistory<ProcessEnd>(loginKey, "process_ends.csv", "StartDate", condition, limit, offset);
+
+        public SearchResult<ProcessPause> SearchDwhProcessPause2(string loginKey, ProcessPauseSearchCondition condition, int limit, int offset) =>
+            SearchHistory<ProcessPause>(loginKey, "process_pauses.csv", "StartDate", condition, limit, offset);
+
+        public SearchResult<ProcessStop> SearchDwhProcessStop(string loginKey, ProcessStopSearchCondition condition, int limit, int offset) =>
+            SearchHistory<ProcessStop>(loginKey, "process_stops.csv", "StartDate", condition, limit, offset);
+
+        /// <summary>Condition members whose names differ from the record property they filter.</summary>
+        static readonly Dictionary<string, string[]> FilterAliases = new Dictionary<string, string[]>
+        {
+            ["MainProgram"] = new[] { "MainPrgNo", "MainPrgName" },
+            ["WorkPartsNo"] = new[] { "WorkPartsNo", "PartsNum", "PartsNo" },
+            ["WorkPartsName"] = new[] { "WorkPartsName", "PartsName" },
+            ["Result"] = new[] { "ResultType" },
+        };
+
+        /// <summary>
+        /// The rows of file (records of T) within the condition's date range on dateProperty (none: every date) whose
+        /// machine the session's user sees (every machine when allMachines), filtered, sorted and paged as the type
+        /// comment says.
+        /// </summary>
+        SearchResult<T> SearchHistory<T>(string loginKey, string file, string dateProperty, object condition, int limit, int offset, bool allMachines = false)
+            where T : new()
+        {
+            var user = Get(loginKey).User;
+            var machines = (allMachines ? Store.Machines : Visible(user, false)).ToDictionary(x => x.McId);
+            var mcIdProp = Property(typeof(T), "McId", file);
+            var q = ReadRecords<T>(file).Where(x => machines.ContainsKey((string)mcIdProp.GetValue(x) ?? ""));
+            if (dateProperty != null)
+            {
+                var from = (DateTime)Member(condition, "FromDate");
+                var to = (DateTime)Member(condition, "ToDate");
+                var dateProp = Property(typeof(T), dateProperty, file);
+                q = q.Where(x => DateOf(dateProp.GetValue(x)) is DateTime d && d >= from && d <= to);
+            }
+            q = q.Where(x => Passes(condition, x));
+            var sortProp = typeof(T).GetProperty((string)Member(condition, "SortColumn") ?? "") ?? (dateProperty == null ? null : typeof(T).GetProperty(dateProperty));
+            if (sortProp != null)
+                q = (bool)Member(condition, "Acending") ? q.OrderBy(x => sortProp.GetValue(x)) : q.OrderByDescending(x => sortProp.GetValue(x));
+            var rows = q.ToList();
+            foreach (var x in rows)
+                FillMachine(x, machines[(string)mcIdProp.GetValue(x)]);
+            var result = new SearchResult<T>(rows.Skip(Math.Max(0, offset)).Take(Math.Max(0, limit)));
+            typeof(SearchResult<T>).GetProperty("Count")?.SetValue(result, rows.Count);
+            return result;
+        }
+
+        static object Member(object condition, string name) => condition.GetType().GetProperty(name)?.GetValue(condition);
+
+        static PropertyInfo Property(Type type, string name, string file) =>
+            type.GetProperty(name) ?? throw new InvalidDataException(file + ": " + type.Name + " has no property " + name);
+
+        static DateTime? DateOf(object value) => value is DateTimeOffset o ? o.DateTime : value as DateTime?;
+
+        /// <summary>
+        /// False when a filter the condition turns on (XxxFilterEnabled, or XxxEnabled, true) leaves the record out:
+        /// its Xxx (or the alias's) is not in SelectedXxxList (or XxxList), or lies outside XxxFrom…XxxTo. A filter
+        /// on a value the record does not hold, or with no list, passes.
+        /// </summary>
+        static bool Passes(object condition, object record)
+        {
+            var type = condition.GetType();
+            foreach (var enabled in type.GetProperties().Where(p => p.PropertyType == typeof(bool) && p.Name.EndsWith("Enabled")))
+            {
+                if (!(bool)enabled.GetValue(condition))
+                    continue;
+                var name = new[] { "FilterEnabled", "FileterEnabled", "Enabled" }.Where(enabled.Name.EndsWith)
+                    .Select(s => enabled.Name.Substring(0, enabled.Name.Length - s.Length)).First();
+                var value = (FilterAliases.TryGetValue(name, out var aliases) ? aliases : new[] { name })
+                    .Select(n => record.GetType().GetProperty(n)).FirstOrDefault(p => p != null)?.GetValue(record);
+                if (value == null)
+                    continue;
+                if ((type.GetProperty("Selected" + name + "List") ?? type.GetProperty(name + "List"))?.GetValue(condition) is IEnumerable list
+                    && !(list is string))
+                {
+                    if (!list.Cast<object>().Select(Key).Contains(Key(value)))
+                        return false;
+                }
+                else if (type.GetProperty(name + "From")?.GetValue(condition) is double from && type.GetProperty(name + "To")?.GetValue(condition) is double to)
+                {
+                    var v = Convert.ToDouble(value, CultureInfo.InvariantCulture);
+                    if (v < from || v > to)
+                        return false;
+                }
+            }
+            return true;
+        }
+
+        /// <summary>A value as a filter compares it: an enum by its number, others as invariant text.</summary>
+        static string Key(object value) =>
+            value is Enum e ? Convert.ToInt64(e).ToString(CultureInfo.InvariantCulture) : Convert.ToString(value, CultureInfo.InvariantCulture);
+
+        void FillMachine(object record, MachineInfoKey mc)
+        {
+            foreach (var (name, value) in new[]
+            {
+                ("Country", mc.Country), ("Company", mc.Company), ("Factory", mc.Factory), ("Building", mc.Building),
+                ("LineName", mc.LineName), ("EquipmentName", mc.Name), ("EquipmentType", mc.McType),
+            })
+            {
+                var p = record.GetType().GetProperty(name);
+                if (p != null && p.PropertyType == typeof(string) && p.CanWrite && string.IsNullOrEmpty((string)p.GetValue(record)))
+                    p.SetValue(record, value);
+            }
+        }
+
+        /// <summary>The records of a data file: the first line, a comment, names the properties the columns set.</summary>
+        List<T> ReadRecords<T>(string file) where T : new()
+        {
+            var path = Path.Combine(Store.Dir, file);
+            if (!File.Exists(path))
+                return new List<T>();
+            var lines = File.ReadAllLines(path);
+            var header = lines.FirstOrDefault(x => x.TrimStart().StartsWith("#"))?.TrimStart().TrimStart('#')
+                ?? throw new InvalidDataException(file + ": no comment line naming the columns");
+            var props = header.Split(',').Select(x => Property(typeof(T), x.Trim(), file)).ToArray();
+            return lines.Where(x => x.Trim().Length > 0 && !x.TrimStart().StartsWith("#")).Select(line =>
+            {
+                var cells = line.Split(',');
+                var record = new T();
+                for (var i = 0; i < props.Length && i < cells.Length; i++)
+                    props[i].SetValue(record, Parse(cells[i].Trim(), props[i].PropertyType));
+                return record;
+            }).ToList();
+        }
+
+        static object Parse(string text, Type type)
+        {
+            var inner = Nullable.GetUnderlyingType(type) ?? type;
+            if (text == "")
+                return type == typeof(string) ? "" : inner != type || !type.IsValueType ? null : Activator.CreateInstance(type);
+            if (inner.IsEnum)
+                return Enum.Parse(inner, text, true);
+            if (inner == typeof(DateTimeOffset))
+                return DateTimeOffset.Parse(text, CultureInfo.InvariantCulture);
+            return Convert.ChangeType(text, inner, CultureInfo.InvariantCulture);
+        }
+    }
+}

@@ -1,0 +1,98 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using GalleVio.AzureDb.SearchConditions;
+using Xunit;
+
+namespace Ralvero.Valvario.KMC.Tests
+{
+    /// <summary>The history searches against the stand-in server's sample rows (SampleData's alarms.csv, process_ends.csv, …).</summary>
+    public partial class WebServiceTests
+    {
+        WebService LoginAsAdmin()
+        {
+            var ws = new WebService();
+            ws.Init("admin", "admin123", Address);
+            return ws;
+        }
+
+        [Fact]
+        public void SearchDwhAlarm_returns_the_alarms_of_the_picked_machines_within_the_range()
+        {
+            using (var ws = LoginAsAdmin())
+            {
+                var cond = new AlarmSearchCondition
+                {
+                    FromDate = new DateTime(2026, 11, 1),
+                    ToDate = new DateTime(2026, 11, 12),
+                    McIdFilterEnabled = true,
+                    SelectedMcIdList = new List<string> { "mc-001", "mc-003" },
+                    Acending = true,
+                };
+                var found = ws.SearchDwhAlarm(cond).ResultList;
+                // mc-002's alarm is of a machine not picked, mc-001's of December outside the range.
+                Assert.Equal(new[] { "1001", "E662", "2005" }, found.Select(x => x.AlarmNo));
+                Assert.Equal(new DateTime(2026, 11, 8, 13, 1, 0), found[1].AlarmEndDate);
+                // The machine's own fields come from machines.csv.
+                Assert.Equal("Welder 1", found[1].EquipmentName);
+                Assert.Equal("Line W", found[1].LineName);
+            }
+        }
+
+        [Fact]
+        public void SearchDwhProcessEnd_without_a_machine_filter_returns_the_users_machines_only()
+        {
+            using (var ws = LoginAsAdmin())
+            {
+                var cond = new ProcessEndSearchCondition
+                {
+                    FromDate = new DateTime(2026, 11, 1),
+                    ToDate = new DateTime(2026, 11, 30),
+                    SortColumn = "EndDate",
+                    Acending = true,
+                };
+                var found = ws.SearchDwhProcessEnd(cond).ResultList;
+                // mc-101's process end is another company's; mc-001's of December is outside the range.
+                Assert.Equal(new[] { "W-1001", "W-3001", "W-1002", "W-2001" }, found.Select(x => x.WorkId));
+                Assert.Equal(720, found[3].CycleTime);
+            }
+        }
+
+        [Fact]
+        public void A_filter_the_condition_turns_on_narrows_the_rows_also_under_the_records_own_name()
+        {
+            using (var ws = LoginAsAdmin())
+            {
+                var cond = new ProcessEndSearchCondition
+                {
+                    FromDate = new DateTime(2026, 11, 1),
+                    ToDate = new DateTime(2026, 12, 31),
+                    Acending = true,
+                    // MainProgram filters the records' MainPrgNo.
+                    MainProgramFilterEnabled = true,
+                    SelectedMainProgramList = new List<string> { "O1000", "J100" },
+                    // A list whose filter is off is not applied.
+                    SelectedWorkIdList = new List<string> { "W-1001" },
+                };
+                Assert.Equal(new[] { "W-1001", "W-3001", "W-1003" }, ws.SearchDwhProcessEnd(cond).ResultList.Select(x => x.WorkId));
+            }
+        }
+
+        [Fact]
+        public void Limit_and_offset_page_the_sorted_rows()
+        {
+            using (var ws = LoginAsAdmin())
+            {
+                var cond = new ProcessStartSearchCondition
+                {
+                    FromDate = new DateTime(2026, 11, 1),
+                    ToDate = new DateTime(2026, 12, 31),
+                    SortColumn = "StartDate",
+                    Acending = false,
+                };
+                // Newest first: W-1003, W-2001, W-1002, W-3001, W-1001; the second page of two.
+                Assert.Equal(new[] { "W-1002", "W-3001" }, ws.SearchDwhProcessStart(cond, 2, 2).ResultList.Select(x => x.WorkId));
+            }
+        }
+    }
+}
