@@ -38,6 +38,54 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhProcessStop", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhProcessStopResponse")]
         SearchResult<ProcessStop> SearchDwhProcessStop(string loginKey, ProcessStopSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhAggregate2", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhAggregate2Response")]
+        SearchResult<Aggregate> SearchDwhAggregate2(string loginKey, AggregateSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhAiAlarm", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhAiAlarmResponse")]
+        SearchResult<AiAlarm> SearchDwhAiAlarm(string loginKey, AiAlarmSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhMeasStartEnd2", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhMeasStartEnd2Response")]
+        SearchResult<MeasStartEnd> SearchDwhMeasStartEnd2(string loginKey, MeasStartEndSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhCuttingCondition3", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhCuttingCondition3Response")]
+        SearchResult<CuttingCondition2> SearchDwhCuttingCondition3(string loginKey, CuttingConditionSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhLatestCuttingCondition3", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhLatestCuttingCondition3Response")]
+        SearchResult<LatestCuttingCondition2> SearchDwhLatestCuttingCondition3(string loginKey, CuttingConditionSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhCuttingChipsChange", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhCuttingChipsChangeResponse")]
+        SearchResult<CuttingChipsChange> SearchDwhCuttingChipsChange(string loginKey, CuttingChipsChangeSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhWeldingCondition", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhWeldingConditionResponse")]
+        SearchResult<WeldingCondition> SearchDwhWeldingCondition(string loginKey, WeldingConditionSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhLatestWeldingCondition", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhLatestWeldingConditionResponse")]
+        SearchResult<LatestWeldingCondition> SearchDwhLatestWeldingCondition(string loginKey, WeldingConditionSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhProductionVolume", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhProductionVolumeResponse")]
+        SearchResult<ProductionVolume> SearchDwhProductionVolume(string loginKey, ProductionVolumeSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhToolingList", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhToolingListResponse")]
+        SearchResult<ToolingList> SearchDwhToolingList(string loginKey, ToolingListSearchCondition cond, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhPhoto", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhPhotoResponse")]
+        SearchResult<Photo> SearchDwhPhoto(string loginKey, PhotoSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhMcIndicatorData", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhMcIndicatorDataResponse")]
+        SearchResult<McIndicatorData> SearchDwhMcIndicatorData(string loginKey, McIndicatorDataSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchCraneInspection", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchCraneInspectionResponse")]
+        SearchResult<CraneInspection> SearchCraneInspection(string loginKey, CraneInspectionSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhConsumableChange", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhConsumableChangeResponse")]
+        SearchResult<ConsumableChange> SearchDwhConsumableChange(string loginKey, ConsumableChangeSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchLatestHobCuttingConditions", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchLatestHobCuttingConditionsResponse")]
+        SearchResult<LatestHobCuttingCondition> SearchLatestHobCuttingConditions(string loginKey, HobSearchCondition condition, int limit, int offset);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhAnonymousCuttingCondition", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhAnonymousCuttingConditionResponse")]
+        SearchResult<LatestCuttingCondition2> SearchDwhAnonymousCuttingCondition(string loginKey, AnonymousCuttingConditionSearchCondition condition, int limit, int offset);
     }
 
     public partial class MainService
@@ -56,6 +104,64 @@ namespace KmcServer
 
         public SearchResult<ProcessStop> SearchDwhProcessStop(string loginKey, ProcessStopSearchCondition condition, int limit, int offset) =>
             SearchHistory<ProcessStop>(loginKey, "process_stops.csv", "StartDate", condition, limit, offset);
+
+        public SearchResult<Aggregate> SearchDwhAggregate2(string loginKey, AggregateSearchCondition condition, int limit, int offset) =>
+            SearchHistory<Aggregate>(loginKey, "aggregates.csv", "AggregateFrom", condition, limit, offset);
+
+        public SearchResult<AiAlarm> SearchDwhAiAlarm(string loginKey, AiAlarmSearchCondition condition, int limit, int offset) =>
+            SearchHistory<AiAlarm>(loginKey, "ai_alarms.csv", "StartDate", condition, limit, offset);
+
+        public SearchResult<MeasStartEnd> SearchDwhMeasStartEnd2(string loginKey, MeasStartEndSearchCondition condition, int limit, int offset) =>
+            SearchHistory<MeasStartEnd>(loginKey, "meas_start_ends.csv", "StartDate", condition, limit, offset);
+
+        public SearchResult<CuttingCondition2> SearchDwhCuttingCondition3(string loginKey, CuttingConditionSearchCondition condition, int limit, int offset) =>
+            SearchHistory<CuttingCondition2>(loginKey, "cutting_conditions.csv", "ProcessBeginDate", condition, limit, offset);
+
+        public SearchResult<LatestCuttingCondition2> SearchDwhLatestCuttingCondition3(string loginKey, CuttingConditionSearchCondition condition, int limit, int offset) =>
+            SearchHistory<LatestCuttingCondition2>(loginKey, "latest_cutting_conditions.csv", "ProcessBeginDate", condition, limit, offset);
+
+        public SearchResult<CuttingChipsChange> SearchDwhCuttingChipsChange(string loginKey, CuttingChipsChangeSearchCondition condition, int limit, int offset) =>
+            SearchHistory<CuttingChipsChange>(loginKey, "cutting_chips_changes.csv", "Date", condition, limit, offset);
+
+        public SearchResult<WeldingCondition> SearchDwhWeldingCondition(string loginKey, WeldingConditionSearchCondition condition, int limit, int offset) =>
+            SearchHistory<WeldingCondition>(loginKey, "welding_conditions.csv", "ProcessBeginDate", condition, limit, offset);
+
+        public SearchResult<LatestWeldingCondition> SearchDwhLatestWeldingCondition(string loginKey, WeldingConditionSearchCondition condition, int limit, int offset) =>
+            SearchHistory<LatestWeldingCondition>(loginKey, "latest_welding_conditions.csv", "ProcessBeginDate", condition, limit, offset);
+
+        public SearchResult<ProductionVolume> SearchDwhProductionVolume(string loginKey, ProductionVolumeSearchCondition condition, int limit, int offset) =>
+            SearchHistory<ProductionVolume>(loginKey, "production_volumes.csv", "StartDate", condition, limit, offset);
+
+        /// <summary>The tools of the machines' process lists: no date to filter by.</summary>
+        public SearchResult<ToolingList> SearchDwhToolingList(string loginKey, ToolingListSearchCondition cond, int limit, int offset) =>
+            SearchHistory<ToolingList>(loginKey, "tooling_lists.csv", null, cond, limit, offset);
+
+        public SearchResult<Photo> SearchDwhPhoto(string loginKey, PhotoSearchCondition condition, int limit, int offset) =>
+            SearchHistory<Photo>(loginKey, "photos.csv", "Date", condition, limit, offset);
+
+        public SearchResult<McIndicatorData> SearchDwhMcIndicatorData(string loginKey, McIndicatorDataSearchCondition condition, int limit, int offset) =>
+            SearchHistory<McIndicatorData>(loginKey, "mc_indicator_data.csv", "StartDate", condition, limit, offset);
+
+        public SearchResult<CraneInspection> SearchCraneInspection(string loginKey, CraneInspectionSearchCondition condition, int limit, int offset) =>
+            SearchHistory<CraneInspection>(loginKey, "crane_inspections.csv", "InspectionDate", condition, limit, offset);
+
+        public SearchResult<ConsumableChange> SearchDwhConsumableChange(string loginKey, ConsumableChangeSearchCondition condition, int limit, int offset) =>
+            SearchHistory<ConsumableChange>(loginKey, "consumable_changes.csv", "Date", condition, limit, offset);
+
+        public SearchResult<LatestHobCuttingCondition> SearchLatestHobCuttingConditions(string loginKey, HobSearchCondition condition, int limit, int offset) =>
+            SearchHistory<LatestHobCuttingCondition>(loginKey, "hob_cutting_conditions.csv", "ProcessBeginDate", condition, limit, offset);
+
+        /// <summary>The latest cutting conditions of every company's machines, without the machine and the part's name.</summary>
+        public SearchResult<LatestCuttingCondition2> SearchDwhAnonymousCuttingCondition(string loginKey, AnonymousCuttingConditionSearchCondition condition, int limit, int offset)
+        {
+            var result = SearchHistory<LatestCuttingCondition2>(loginKey, "latest_cutting_conditions.csv", "ProcessBeginDate", condition, limit, offset, true);
+            foreach (var x in result.ResultList)
+            {
+                x.McId = x.Country = x.Company = x.Factory = x.Building = x.LineName = x.EquipmentName = x.EquipmentType = "";
+                x.WorkPartsName = "";
+            }
+            return result;
+        }
 
         /// <summary>Condition members whose names differ from the record property they filter.</summary>
         static readonly Dictionary<string, string[]> FilterAliases = new Dictionary<string, string[]>

@@ -94,5 +94,54 @@ namespace Ralvero.Valvario.KMC.Tests
                 Assert.Equal(new[] { "W-1002", "W-3001" }, ws.SearchDwhProcessStart(cond, 2, 2).ResultList.Select(x => x.WorkId));
             }
         }
+
+        [Fact]
+        public void A_range_filter_keeps_the_rows_whose_value_lies_within_it()
+        {
+            using (var ws = LoginAsAdmin())
+            {
+                var cond = new CuttingConditionSearchCondition
+                {
+                    FromDate = new DateTime(2026, 11, 1),
+                    ToDate = new DateTime(2026, 11, 30),
+                    SortColumn = "ToolDiameter",
+                    Acending = true,
+                    ToolDiameterFilterEnabled = true,
+                    ToolDiameterFrom = 5,
+                    ToolDiameterTo = 20,
+                };
+                // mc-002's face mill (50 mm) is outside the diameter range.
+                Assert.Equal(new[] { "T-5", "T-3" }, ws.SearchDwhCuttingCondition3(cond).ResultList.Select(x => x.ToolId));
+            }
+        }
+
+        [Fact]
+        public void The_anonymous_cutting_condition_search_shows_every_companys_rows_without_the_machine()
+        {
+            using (var ws = LoginAsAdmin())
+            {
+                var cond = new AnonymousCuttingConditionSearchCondition
+                {
+                    FromDate = new DateTime(2026, 11, 1),
+                    ToDate = new DateTime(2026, 11, 30),
+                    SortColumn = "ProcessBeginDate",
+                    Acending = true,
+                };
+                var found = ws.SearchDwhAnonymousCuttingCondition(cond, 100, 0).ResultList;
+                // T-91 is Other Tools' press.
+                Assert.Equal(new[] { "T-3", "T-91", "T-25" }, found.Select(x => x.ToolId));
+                Assert.All(found, x => Assert.Equal("", x.McId + x.Company + x.EquipmentName + x.WorkPartsName));
+            }
+        }
+
+        [Fact]
+        public void SearchDwhPhoto_filters_by_the_photos_date_with_its_offset()
+        {
+            using (var ws = LoginAsAdmin())
+            {
+                var cond = new PhotoSearchCondition { FromDate = new DateTime(2026, 11, 1), ToDate = new DateTime(2026, 11, 30), Acending = true };
+                Assert.Equal(new[] { "PH-1", "PH-2" }, ws.SearchDwhPhoto(cond).ResultList.Select(x => x.Id));
+            }
+        }
     }
 }
