@@ -143,5 +143,16 @@ namespace Ralvero.Valvario.KMC.Tests
                 Assert.Equal(new[] { "PH-1", "PH-2" }, ws.SearchDwhPhoto(cond).ResultList.Select(x => x.Id));
             }
         }
+
+        [Fact]
+        public void The_3D_data_lookups_match_part_numbers_ignoring_case_and_give_the_users_machines_only()
+        {
+            using (var ws = LoginAsAdmin())
+            {
+                Assert.Equal(new[] { "P-10" }, ws.Get3DPartsDataListByPartsNums(new List<string> { "p-10", "P-20" }).Select(x => x.PartsNum));
+                // mc-101 is another company's machine; mc-002 has no 3D data.
+                Assert.Equal(new[] { "MC-1.stl" }, ws.ReadMachine3DDatas(new List<string> { "mc-001", "mc-002", "mc-101" }).Select(x => x.FileName));
+            }
+        }
     }
 }
