@@ -1,7 +1,8 @@
 // Stand-in for the server's files and lists beside the history searches: a photo's file and its image-judgement
 // files (photos.csv rows name them; the files lie in the data folder's photos/ folder), the machines' indicators
 // (mc_indicator_infos.csv) and the parts' and machines' 3D data (parts_3d_data.csv, machine_3d_data.csv), for the
-// machines the session's user sees. The photo requests' members are read by name (dynamic), as the client's
+// machines the session's user sees; a consumable change's photo (photos/<Id>.jpg) and the crane inspections' edited
+// results (crane_inspections.csv). The photo requests' members are read by name (dynamic), as the client's
 // argument types declare them.
 using System;
 using System.Collections;
@@ -23,6 +24,12 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetImageJudgeFiles", ReplyAction = MainServiceNs.Ns + "/IMainService/GetImageJudgeFilesResponse")]
         GetImageJudgeFilesResult GetImageJudgeFiles(string loginKey, GetImageJudgeFilesArgs args);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetConsumableResetImage", ReplyAction = MainServiceNs.Ns + "/IMainService/GetConsumableResetImageResponse")]
+        GetConsumableResetImageResult GetConsumableResetImage(string loginKey, GetConsumableResetImageArgs args);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/UpdateCraneInspection", ReplyAction = MainServiceNs.Ns + "/IMainService/UpdateCraneInspectionResponse")]
+        void UpdateCraneInspection(string loginKey, CraneInspection item);
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchMcIndicatorInfos", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchMcIndicatorInfosResponse")]
         List<McIndicatorInfo> SearchMcIndicatorInfos(string loginKey, McIndicatorInfoSearchCondition condition);
@@ -78,6 +85,28 @@ namespace KmcServer
             }
             itemsProp.SetValue(result, items);
             return result;
+        }
+
+        /// <summary>The photo of a consumable's change (consumable_changes.csv's row with HasPhoto): photos/&lt;its Id&gt;.jpg.</summary>
+        public GetConsumableResetImageResult GetConsumableResetImage(string loginKey, GetConsumableResetImageArgs args)
+        {
+            dynamic a = args;
+            dynamic result = new GetConsumableResetImageResult();
+            var mcIds = Visible(Get(loginKey).User, false).Select(x => x.McId).ToList();
+            string mcId = a.McId, id = a.ResetLogId;
+            var path = PhotoPath(id + ".jpg");
+            result.Exist = mcIds.Contains(mcId) && File.Exists(path)
+                && ReadRecords<ConsumableChange>("consumable_changes.csv").Any(x => x.McId == mcId && x.Id == id && x.HasPhoto);
+            if (result.Exist)
+                result.Bytes = File.ReadAllBytes(path);
+            return result;
+        }
+
+        /// <summary>Keeps an inspection's edited result in crane_inspections.csv, in place of its row; one of a machine the user does not see is left out.</summary>
+        public void UpdateCraneInspection(string loginKey, CraneInspection item)
+        {
+            if (Visible(Get(loginKey).User, false).Any(x => x.McId == item.McId))
+                WriteRecord("crane_inspections.csv", item, x => x.Id);
         }
 
         /// <summary>The indicators of the condition's machines (every machine the user sees when none is given and McIdEmptyIsAllMc).</summary>

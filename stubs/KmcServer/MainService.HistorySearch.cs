@@ -15,6 +15,7 @@ using System.IO;
 using System.Linq;
 using System.Reflection;
 using System.ServiceModel;
+using System.Text;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
@@ -274,17 +275,66 @@ namespace KmcServer
             var props = header.Split(',').Select(x => Property(typeof(T), x.Trim(), file)).ToArray();
             return lines.Where(x => x.Trim().Length > 0 && !x.TrimStart().StartsWith("#")).Select(line =>
             {
-                var cells = line.Split(',');
+                var cells = Cells(line);
                 var record = new T();
-                for (var i = 0; i < props.Length && i < cells.Length; i++)
+                for (var i = 0; i < props.Length && i < cells.Count; i++)
                     props[i].SetValue(record, Parse(cells[i].Trim(), props[i].PropertyType));
                 return record;
             }).ToList();
         }
 
+        /// <summary>Writes record into a data file in place of the row with the same key (or after the rows), in the file's columns.</summary>
+        void WriteRecord<T>(string file, T record, Func<T, string> key) where T : new()
+        {
+            lock (Store)
+            {
+                var path = Path.Combine(Store.Dir, file);
+                var header = File.ReadAllLines(path).First(x => x.TrimStart().StartsWith("#"));
+                var props = header.TrimStart().TrimStart('#').Split(',').Select(x => Property(typeof(T), x.Trim(), file)).ToArray();
+                var records = ReadRecords<T>(file).Where(x => key(x) != key(record)).Concat(new[] { record });
+                File.WriteAllLines(path, new[] { header }.Concat(records.Select(x => string.Join(",", props.Select(p => Cell(p.GetValue(x)))))));
+            }
+        }
+
+        /// <summary>The cells of a line, split at commas; a cell in double quotes may hold commas and doubled quotes.</summary>
+        static List<string> Cells(string line)
+        {
+            var cells = new List<string>();
+            var cell = new StringBuilder();
+            var quoted = false;
+            for (var i = 0; i < line.Length; i++)
+            {
+                var c = line[i];
+                if (quoted && c == '"' && i + 1 < line.Length && line[i + 1] == '"')
+                    cell.Append(line[++i]);
+                else if (c == '"')
+                    quoted = !quoted;
+                else if (c == ',' && !quoted)
+                {
+                    cells.Add(cell.ToString());
+                    cell.Clear();
+                }
+                else
+                    cell.Append(c);
+            }
+            cells.Add(cell.ToString());
+            return cells;
+        }
+
+        static string Cell(object value)
+        {
+            var text = value is DateTime d ? d.ToString("s", CultureInfo.InvariantCulture)
+                : value is DateTimeOffset o ? o.ToString("o", CultureInfo.InvariantCulture)
+                : value is byte[] b ? Convert.ToBase64String(b)
+                : Convert.ToString(value, CultureInfo.InvariantCulture);
+            return text.IndexOfAny(new[] { ',', '"' }) < 0 ? text : "\"" + text.Replace("\"", "\"\"") + "\"";
+        }
+
         static object Parse(string text, Type type)
         {
             var inner = Nullable.GetUnderlyingType(type) ?? type;
+            if (type == typeof(byte[]))
+                return Convert.FromBase64String(text);
             if (text == "")
                 return type == typeof(string) ? "" : inner != type || !type.IsValueType ? null : Activator.CreateInstance(type);
             if (inner.IsEnum)

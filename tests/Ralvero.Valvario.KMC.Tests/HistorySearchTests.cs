@@ -154,5 +154,23 @@ namespace Ralvero.Valvario.KMC.Tests
                 Assert.Equal(new[] { "MC-1.stl" }, ws.ReadMachine3DDatas(new List<string> { "mc-001", "mc-002", "mc-101" }).Select(x => x.FileName));
             }
         }
+
+        [Fact]
+        public void UpdateCraneInspection_keeps_the_edited_inspection_for_the_next_search()
+        {
+            using (var ws = LoginAsAdmin())
+            {
+                var cond = new GalleVio.AzureDb.CraneInspectionSearchCondition { FromDate = new DateTime(2026, 11, 1), ToDate = new DateTime(2026, 11, 30), SortColumn = "InspectionDate", Acending = true };
+                var inspection = ws.SearchCraneInspection(cond, 100, 0).ResultList.Single(x => x.Id == "CI-2");
+                inspection.Inspector = "Tanaka, K. \"lead\"";
+                inspection.DetailsByte = new byte[] { 1, 2, 3 };
+                ws.UpdateCraneInspection(inspection);
+
+                var found = ws.SearchCraneInspection(cond, 100, 0).ResultList;
+                Assert.Equal(new[] { "CI-1", "CI-2" }, found.Select(x => x.Id));
+                Assert.Equal("Tanaka, K. \"lead\"", found[1].Inspector);
+                Assert.Equal(new byte[] { 1, 2, 3 }, found[1].DetailsByte);
+            }
+        }
     }
 }
