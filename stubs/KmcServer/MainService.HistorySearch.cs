@@ -112,8 +112,9 @@ namespace KmcServer
         public SearchResult<AiAlarm> SearchDwhAiAlarm(string loginKey, AiAlarmSearchCondition condition, int limit, int offset) =>
             SearchHistory<AiAlarm>(loginKey, "ai_alarms.csv", "StartDate", condition, limit, offset);
 
+        /// <summary>The rows of the condition's message type: the measuring starts and ends, or the machines' power on and off.</summary>
         public SearchResult<MeasStartEnd> SearchDwhMeasStartEnd2(string loginKey, MeasStartEndSearchCondition condition, int limit, int offset) =>
-            SearchHistory<MeasStartEnd>(loginKey, "meas_start_ends.csv", "StartDate", condition, limit, offset);
+            SearchHistory<MeasStartEnd>(loginKey, "meas_start_ends.csv", "StartDate", condition, limit, offset, where: x => x.MessageType == condition.MessageType);
 
         public SearchResult<CuttingCondition2> SearchDwhCuttingCondition3(string loginKey, CuttingConditionSearchCondition condition, int limit, int offset) =>
             SearchHistory<CuttingCondition2>(loginKey, "cutting_conditions.csv", "ProcessBeginDate", condition, limit, offset);
@@ -175,10 +176,10 @@ namespace KmcServer
 
         /// <summary>
         /// The rows of file (records of T) within the condition's date range on dateProperty (none: every date) whose
-        /// machine the session's user sees (every machine when allMachines), filtered, sorted and paged as the type
-        /// comment says.
+        /// machine the session's user sees (every machine when allMachines), filtered (also by where), sorted and paged
+        /// as the type comment says.
         /// </summary>
-        SearchResult<T> SearchHistory<T>(string loginKey, string file, string dateProperty, object condition, int limit, int offset, bool allMachines = false)
+        SearchResult<T> SearchHistory<T>(string loginKey, string file, string dateProperty, object condition, int limit, int offset, bool allMachines = false, Func<T, bool> where = null)
             where T : new()
         {
             var user = Get(loginKey).User;
@@ -192,7 +193,7 @@ namespace KmcServer
                 var dateProp = Property(typeof(T), dateProperty, file);
                 q = q.Where(x => DateOf(dateProp.GetValue(x)) is DateTime d && d >= from && d <= to);
             }
-            q = q.Where(x => Passes(condition, x));
+            q = q.Where(x => Passes(condition, x) && (where == null || where(x)));
             var sortProp = typeof(T).GetProperty((string)Member(condition, "SortColumn") ?? "") ?? (dateProperty == null ? null : typeof(T).GetProperty(dateProperty));
             if (sortProp != null)
                 q = (bool)Member(condition, "Acending") ? q.OrderBy(x => sortProp.GetValue(x)) : q.OrderByDescending(x => sortProp.GetValue(x));

@@ -1,7 +1,8 @@
 // Stand-in for the viewer's factory data server: hosts MainService (the operations of
 // Ralvero.Valvario.KMC.MainServiceReference.IMainService that MainServiceContract lists) over basic HTTP at
 // <address>/Ralvero.Valvario.KMS.MainService.svc, answering from the plain files of a data folder
-// (users.csv, pcs.csv, machines.csv, process_records.csv, disabled_menus.csv, settings.ini; SampleData ships beside it).
+// (users.csv, pcs.csv, machines.csv, process_records.csv, disabled_menus.csv, settings.ini, one file per kind of
+// history record; SampleData ships beside it).
 // Usage: KmcServer.exe <address, e.g. http://127.0.0.1:8731> [<data folder>]
 using System;
 using System.IO;

@@ -172,5 +172,16 @@ namespace Ralvero.Valvario.KMC.Tests
                 Assert.Equal(new byte[] { 1, 2, 3 }, found[1].DetailsByte);
             }
         }
+
+        [Fact]
+        public void SearchDwhMeasStartEnd_returns_the_rows_of_the_conditions_message_type()
+        {
+            using (var ws = LoginAsAdmin())
+            {
+                var cond = new MeasStartEndSearchCondition(GalleVio.AzureDb.MessageType.McPowerOnOff) { FromDate = new DateTime(2026, 11, 1), ToDate = new DateTime(2026, 11, 30) };
+                // The measuring starts and ends of the same days are left out.
+                Assert.Equal(new[] { new DateTime(2026, 11, 2, 7, 45, 0) }, ws.SearchDwhMeasStartEnd(cond).ResultList.Select(x => x.StartDate));
+            }
+        }
     }
 }

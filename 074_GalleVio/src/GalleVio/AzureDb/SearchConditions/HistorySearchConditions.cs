@@ -67,8 +67,9 @@ namespace GalleVio.AzureDb.SearchConditions
     /// <summary>One class for the on/off and the measuring start/end searches: the message type tells them apart</summary>
     public class MeasStartEndSearchCondition : HistorySearchConditionBase<MeasStartEndSearchCondition>
     {
-        public MessageType MessageType { get; }
+        public MessageType MessageType { get; set; }
         public MeasStartEndSearchCondition(MessageType messageType) : base("StartDate") => MessageType = messageType;
+        public MeasStartEndSearchCondition() : this(MessageType.MeasStartEnd) { }
     }
 
     public class AiAlarmSearchCondition : HistorySearchConditionBase<AiAlarmSearchCondition>
