@@ -4,7 +4,8 @@
 // comment, names the record type's properties, one a column. A search answers the rows of the session user's
 // machines whose date lies within the condition's range, narrowed by the filters the condition turns on
 // (XxxFilterEnabled with SelectedXxxList or XxxFrom/XxxTo, matched against the record's Xxx), sorted by its sort
-// column, then paged by limit and offset; the result's Count is the number of rows before paging.
+// column, then paged by limit and offset; the result's Count, where SearchResult carries one, is the number of rows
+// before paging.
 // Machine fields a row leaves out (Country, Company, Factory, Building, LineName, EquipmentName, EquipmentType) come
 // from machines.csv.
 using System;
@@ -201,7 +202,9 @@ namespace KmcServer
             foreach (var x in rows)
                 FillMachine(x, machines[(string)mcIdProp.GetValue(x)]);
             var result = new SearchResult<T>(rows.Skip(Math.Max(0, offset)).Take(Math.Max(0, limit)));
-            typeof(SearchResult<T>).GetProperty("Count")?.SetValue(result, rows.Count);
+            var count = typeof(SearchResult<T>).GetProperty("Count");
+            if (count?.CanWrite == true)
+                count.SetValue(result, rows.Count);
             return result;
         }
 
