@@ -125,5 +125,18 @@ namespace Ralvero.Common.Tests
                 Assert.Same(first, frame.CurrentPage);
             }
         }
+
+        [Fact]
+        public void ToastWithoutAMessageLoopStaysForItsTime()
+        {
+            // A console program (FileAssociation) runs no message loop: the toast shows for its time, then closes.
+            var watch = System.Diagnostics.Stopwatch.StartNew();
+            var thread = new System.Threading.Thread(() => Toast.Show(null, "Extension registration complete.", 800, false));
+            thread.SetApartmentState(System.Threading.ApartmentState.STA);
+            thread.Start();
+            Assert.True(thread.Join(10000), "the toast closes");
+            Assert.True(watch.ElapsedMilliseconds >= 800, "shown for " + watch.ElapsedMilliseconds + " ms");
+            Assert.True(Toast.Last.IsDisposed);
+        }
     }
 }

@@ -51,9 +51,10 @@ namespace Ralvero.Common.UI
             var area = ownerForm != null && ownerForm.Visible ? ownerForm.Bounds : Screen.PrimaryScreen.WorkingArea;
             toast.Location = new Point(area.Left + (area.Width - size.Width) / 2, area.Bottom - size.Height - 40);
             toast.FormClosed += (s, e) => toast.CloseTimer.Dispose();
-            toast.Show();
-            toast.CloseTimer.Start();
             Last = toast;
+            toast.CloseTimer.Start();
+            // With no message loop on this thread (a console program), the toast runs one of its own for its time.
+            if (Application.MessageLoop) toast.Show(); else Application.Run(toast);
             return toast;
         }
     }
