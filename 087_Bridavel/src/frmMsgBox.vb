@@ -36,8 +36,6 @@ Friend Class frmMsgBox
         picIcon.Location = New Point(12, 12)
         picIcon.Size = New Size(32, 32)
         lblText.Location = New Point(56, 12)
-        lblText.AutoSize = True
-        lblText.MaximumSize = New Size(480, 0)
         pnlButtons.AutoSize = True
         pnlButtons.FlowDirection = FlowDirection.LeftToRight
         Me.Controls.Add(picIcon)
@@ -48,6 +46,8 @@ Friend Class frmMsgBox
     ''' <summary>Shows text modally; an empty title shows the program's name.</summary>
     Public Function Disp(ByVal text As String, ByVal style As MsgBoxStyle, ByVal title As String) As Short
         lblText.Text = text
+        ' Mono's AutoSize label does not wrap at a MaximumSize: the label takes the size of the text wrapped at 480.
+        lblText.Size = TextRenderer.MeasureText(text, lblText.Font, New Size(480, 0), TextFormatFlags.WordBreak)
         Me.Text = If(String.IsNullOrEmpty(title), My.Application.Info.Title, title)
         Select Case style And &H70
             Case MsgBoxStyle.Critical : picIcon.Image = SystemIcons.Error.ToBitmap()

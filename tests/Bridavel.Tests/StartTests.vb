@@ -194,4 +194,29 @@ Public Class StartTests
         Assert.Contains("ROBOT#1:BASE", names)
         Assert.Contains("WORK#1:PLATE", names)
     End Sub
+
+    ''' <summary>
+    ''' The message the licence check shows when no key answers: the box shows all of it, wrapped
+    ''' (under Mono an AutoSize label with a MaximumSize cut it after one line).
+    ''' </summary>
+    <Fact>
+    Public Sub TheLicenceMessageIsShownWhole()
+        Dim bounds As Drawing.Rectangle, needed As Drawing.Size, client As Drawing.Size
+        RunSta(Sub()
+                   Dim look As New System.Windows.Forms.Timer With {.Interval = 300}
+                   AddHandler look.Tick, Sub()
+                                             look.Stop()
+                                             Dim box As frmMsgBox = frmMsgBox.Instance
+                                             Dim lbl As Label = CType(GetType(frmMsgBox).GetField("lblText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box), Label)
+                                             bounds = lbl.Bounds
+                                             needed = TextRenderer.MeasureText(lbl.Text, lbl.Font, New Drawing.Size(lbl.Width, 0), TextFormatFlags.WordBreak)
+                                             client = box.ClientSize
+                                             box.Close()
+                                         End Sub
+                   look.Start()
+                   frmMsgBox.Instance.Disp(Global.Bridavel.My.Resources.str9500, MsgBoxStyle.Critical, "")
+               End Sub)
+        Assert.True(bounds.Width <= 480 AndAlso bounds.Height >= needed.Height, "label " & bounds.ToString() & ", text " & needed.ToString())
+        Assert.True(bounds.Right <= client.Width AndAlso bounds.Bottom <= client.Height, "label " & bounds.ToString() & " in " & client.ToString())
+    End Sub
 End Class
