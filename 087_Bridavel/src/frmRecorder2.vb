@@ -110,7 +110,7 @@ Partial Friend Class frmRecorder2
     ''' </summary>
     Const mc_CapUnit As Short = 1000
     Dim m_bEdit As Boolean
-    Dim m_PosData() As PosData
+    Dim m_PosData() As frmRecorder.PosData
     Dim m_MoveAxis As MoveAxis
     Dim m_FilePath As String
     Dim m_WinWidth As Integer
@@ -601,7 +601,7 @@ Partial Friend Class frmRecorder2
     End Function
     Private Sub MoveUpDown(ByRef bUp As Boolean)
         Dim nIdx As Short
-        Dim positmp As PosData = New PosData()
+        Dim positmp As frmRecorder.PosData = New frmRecorder.PosData()
         ' m_bEdit makes enableMenu return early, so SelectedIndexChanged events raised while rows
         ' swap do not update the menus part-way. enableMenu runs once at the end.
         m_bEdit = True
