@@ -47,8 +47,10 @@ Friend Class frmAutoJobList
     Public m_JobInformation As New Dictionary(Of Integer, clsJobInformation)
     '----------------------------
 
+    ' argv goes as a pointer to its ANSI characters (ByVal): Mono does not marshal a ByRef String of a
+    ' Declare (VBByRefStr, "string marshalling conversion 35 not implemented"); the converter only reads it.
     Private Declare Function krotsdll Lib "krotsdll" (ByVal hParent As Integer, ByVal argc As Integer, _
-             ByRef argv As String, _
+             ByVal argv As String, _
              ByRef cnt As Integer) As Integer
     ''' <summary>
     ''' Field sizes fix the layout written to krots.ini: a 100-char FddName, a 2-char ProcCmd, a
@@ -1709,6 +1711,55 @@ menuAddOtherFile_Err:
         End Try
 
     End Function
+
+    ''' <summary>
+    ''' VB's ChDrive where the path has a drive letter; Mono's paths have none (ChDir alone moves there),
+    ''' and VB's ChDrive refuses them ("Argument 'Drive' is not a valid value").
+    ''' </summary>
+    Private Shared Sub ChDrive(ByVal drive As String)
+        If drive Like "[A-Za-z]:*" Then FileSystem.ChDrive(drive)
+    End Sub
+
+    '-----------------------------------------
+    'Description：クロトスファイル作成（srcFolder のジョブテキスト job*.txt を dstFolder のジョブフォルダへ変換）
+    'Parameters：srcFolder(ジョブテキストのフォルダ)(string), dstFolder(出力フォルダ)(string)
+    'Returns：なし
+    '-----------------------------------------
+    Private Sub ConvertAllTextFile1(ByVal srcFolder As String, ByVal dstFolder As String)
+        ' As exeMacro does, krots.ini is written into srcFolder and krotsdll runs there; here one
+        ' krots.ini lists every job text ("WJ"), with its job number from its name (job00012.txt: 12)
+        ' and the job folders under FddName made first (GetJobFolder).
+        Dim int1 As Short
+        Dim jNo As Integer
+        Dim iCnt As Integer = 0
+
+        ClearKrotsIni()
+        KrotsConvParam.ProcCmd = "WJ"
+        KrotsConvParam.FddName = dstFolder
+        For Each afile As IO.FileInfo In New IO.DirectoryInfo(srcFolder).GetFiles("job*.txt")
+            jNo = CInt(Mid(afile.Name, 4, 5))
+            IO.Directory.CreateDirectory(GetJobFolder(dstFolder, jNo))
+            KrotsConvParam.DataJob(KrotsConvParam.DataCnt) = CShort(jNo)
+            KrotsConvParam.DataTxt(KrotsConvParam.DataCnt) = LeftB(afile.Name + Space(50), 50)
+            KrotsConvParam.DataCnt = CShort(KrotsConvParam.DataCnt + 1)
+        Next
+
+        int1 = FreeFile()
+        FileOpen(int1, srcFolder & "\krots.ini", OpenMode.Binary, OpenAccess.Write)
+        FilePut(int1, KrotsConvParam)
+        FileClose(int1)
+
+        ChDrive(Application.StartupPath)
+        ChDir(srcFolder)
+        Dim argv As String = "krotsdll /REMOTE"
+        Dim lRtn As Integer = krotsdll(0, 2, argv, iCnt)
+        ChDir(Application.StartupPath)
+
+        ' A negative return is reported as exeMacro reports it.
+        If lRtn < 0 Then
+            MessageBox.Show(GetResStr("APstr00013"), "", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
+        End If
+    End Sub
 
     ''' <summary>
     ''' Counts characters, not bytes, and pads with spaces. The result is cnt + 1 characters long
