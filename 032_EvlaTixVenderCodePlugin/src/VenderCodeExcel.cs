@@ -7,6 +7,7 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.SqlServerModel;
@@ -56,7 +57,7 @@ namespace EvlaTix.VenderCodePlugin
 
 		public static FileInfo SelectReadFile(IWin32Window owner)
 		{
-			var ret = StringMixIn.ToFile(Common.Utils.SelectReadFile(owner, Extension, "", true));
+			var ret = StringMixIn.ToFile(Ralvero.Common.Utils.SelectReadFile(owner, Extension, "", true));
 			return ret;
 		}
 

@@ -1,5 +1,7 @@
+using GalleVio;
 using GalleVio.SqlServerModel;
 using System;
+using Ralvero.Common.Data;
 
 namespace EvlaTix.VenderCodePlugin
 {
