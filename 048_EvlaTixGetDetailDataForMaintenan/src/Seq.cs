@@ -4,8 +4,8 @@ using System.Linq;
 
 namespace EvlaTix.GetDetailDataForMaintenancePlugin
 {
-    using Common.Data;
-    using Common.UI;
+    using Ralvero.Common.Data;
+    using Ralvero.Common.UI;
     using KMLib;
     using GalleVio.Enums;
 
@@ -68,14 +68,14 @@ namespace EvlaTix.GetDetailDataForMaintenancePlugin
                 // unchanged.
                 if (targetMcs.Count <= 0)
                 {
-                    ViewerPluginBase.Program.ShowErrMsgBox(ResStr(1), Common.UI.MsgBoxButtons.OK);
+                    ViewerPluginBase.Program.ShowErrMsgBox(ResStr(1), Ralvero.Common.UI.MsgBoxButtons.OK);
                     return false;
                 }
 
                 // Preselects the stored machine in the list; it stays null when that machine is
                 // gone.
                 KMLib.MachineInfo initIndex = null;
-                if (!Common.Data.StringMixIn.IsNullOrEmpty(RequestData.TargetMcId))
+                if (!Ralvero.Common.Data.StringMixIn.IsNullOrEmpty(RequestData.TargetMcId))
                 {
                     initIndex = AllMcs.FirstOrDefault(x => x.McId.Equals(RequestData.TargetMcId));
                 }
@@ -103,7 +103,7 @@ namespace EvlaTix.GetDetailDataForMaintenancePlugin
         public void ValidateRequestData()
         {
             string mcId = RequestData.TargetMcId;
-            if (Common.Data.StringMixIn.IsNullOrEmpty(mcId))
+            if (Ralvero.Common.Data.StringMixIn.IsNullOrEmpty(mcId))
             {
                 //機械指定が無い場合は、最終詳細データを削除して、抜ける
                 RequestData.TargetDataList.Clear();
@@ -129,17 +129,17 @@ namespace EvlaTix.GetDetailDataForMaintenancePlugin
             var requestData = RequestData;
             if (GetTargetMc() == null)
             {
-                Common.UI.MsgBox.Show(ResStr(2));
+                Ralvero.Common.UI.MsgBox.Show(ResStr(2));
                 return false;
             }
             if (requestData.TargetDataList.IsNullOrEmpty())
             {
-                Common.UI.MsgBox.Show(ResStr(3));
+                Ralvero.Common.UI.MsgBox.Show(ResStr(3));
                 return false;
             }
             if (requestData.SendAddressList.IsNullOrEmpty())
             {
-                Common.UI.MsgBox.Show(ResStr(4));
+                Ralvero.Common.UI.MsgBox.Show(ResStr(4));
                 return false;
             }
             return true;
@@ -152,11 +152,11 @@ namespace EvlaTix.GetDetailDataForMaintenancePlugin
         public bool CheckMcOperation()
         {
             var mc = GetTargetMc();
-            var mcStateDetail = Common.Data.Skin.Progress(
+            var mcStateDetail = Ralvero.Common.Data.Skin.Progress(
                 ResStr(5), () => ViewerPluginBase.Program.Viewer.Service.GetMcStateDetails(mc.McId, true));
             if (!mcStateDetail.OperationType().IsMachinePowerOn())
             {
-                Common.UI.MsgBox.Show(ResStr(6));
+                Ralvero.Common.UI.MsgBox.Show(ResStr(6));
                 return false;
             }
 

@@ -2,8 +2,8 @@ using System.Collections.Generic;
 
 namespace EvlaTix.GetDetailDataForMaintenancePlugin
 {
-    using Common;
-    using Common.Data;
+    using Ralvero.Common;
+    using Ralvero.Common.Data;
     using KMLib;
 
     /// <summary>

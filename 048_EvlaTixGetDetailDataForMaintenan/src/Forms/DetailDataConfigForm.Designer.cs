@@ -666,36 +666,36 @@ namespace EvlaTix.GetDetailDataForMaintenancePlugin.Forms
 
         #endregion
 
-        private Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
         private KMLib.Controls.KmButton btnClose;
         private System.Windows.Forms.TableLayoutPanel tableLayoutPanel1;
-        private Common.UI.PanelEx pnlStep1;
-        private Common.UI.PanelEx pnlStep2;
-        private Common.UI.PanelEx pnlStep3;
-        private Common.UI.LinerPanel linerPanel2;
+        private Ralvero.Common.UI.PanelEx pnlStep1;
+        private Ralvero.Common.UI.PanelEx pnlStep2;
+        private Ralvero.Common.UI.PanelEx pnlStep3;
+        private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.PictureBox pictureBox1;
-        private Common.UI.LinerPanel linerPanel3;
+        private Ralvero.Common.UI.LinerPanel linerPanel3;
         private System.Windows.Forms.PictureBox pictureBox2;
-        private Common.UI.Caption caption1;
-        private Common.UI.Caption caption2;
-        private Common.UI.Caption caption3;
+        private Ralvero.Common.UI.Caption caption1;
+        private Ralvero.Common.UI.Caption caption2;
+        private Ralvero.Common.UI.Caption caption3;
         private System.Windows.Forms.Label lblSelectedMc;
-        private Common.UI.PanelEx panelEx4;
-        private Common.UI.LinerPanel linerPanel4;
+        private Ralvero.Common.UI.PanelEx panelEx4;
+        private Ralvero.Common.UI.LinerPanel linerPanel4;
         private KMLib.Controls.KmButton btnMcSelect;
         private System.Windows.Forms.Panel pnlDataConfig;
-        private Common.UI.LinerPanel linerPanel6;
+        private Ralvero.Common.UI.LinerPanel linerPanel6;
         private System.Windows.Forms.Label label4;
-        private Common.UI.LinerPanel linerPanel5;
+        private Ralvero.Common.UI.LinerPanel linerPanel5;
         private System.Windows.Forms.Label label2;
-        private Common.UI.NumericBox numDataGetSpan;
+        private Ralvero.Common.UI.NumericBox numDataGetSpan;
         private System.Windows.Forms.Label label1;
-        private Common.UI.LinerPanel linerPanel7;
+        private Ralvero.Common.UI.LinerPanel linerPanel7;
         private System.Windows.Forms.Label label3;
         private KMLib.Controls.PrimaryButton btnSendRequest;
-        private Common.UI.Editor editor;
+        private Ralvero.Common.UI.Editor editor;
         private KMLib.Controls.KmCheckedListBox checkListAddress;
         private KMLib.Controls.KmCheckedListBox checkListData;
-        private Common.UI.LinerPanel linerPanel8;
+        private Ralvero.Common.UI.LinerPanel linerPanel8;
     }
 }

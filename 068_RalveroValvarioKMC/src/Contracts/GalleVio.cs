@@ -83,9 +83,6 @@ namespace GalleVio
     public partial class DbResult
     {
     }
-    public partial class DetailDataForMaintenanceRequestData
-    {
-    }
     public partial class DuplicateDeleteCondition
     {
     }

@@ -17,7 +17,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/AcceptAllDataShare", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/AcceptAllDataShareResponse")]
         void AcceptAllDataShare(string loginKey, int id, int userNo);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/AcceptAndGetDetailDataForMainte", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/AcceptAndGetDetailDataForMainteResponse")]
-        System.Collections.Generic.List<GalleVio.DetailDataForMaintenanceRequestData> AcceptAndGetDetailDataForMainte(string loginKey, GalleVio.ServiceArgses.DetailDataAcceptArgs data);
+        System.Collections.Generic.List<GalleVio.SqlServerModel.DetailDataForMaintenanceRequestData> AcceptAndGetDetailDataForMainte(string loginKey, GalleVio.ServiceArgses.DetailDataAcceptArgs data);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/AcceptDataAttribute", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/AcceptDataAttributeResponse")]
         void AcceptDataAttribute(string loginKey, int id, int userNo);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/AcceptMachineryShare", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/AcceptMachineryShareResponse")]
@@ -859,7 +859,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/RequestDataShare2", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/RequestDataShare2Response")]
         void RequestDataShare2(string loginKey, GalleVio.SqlServerModel.ShareAttributeInfo attInfo, GalleVio.ServiceArgses.DataShareReqInfoArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/RequestDetailDataForMainte", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/RequestDetailDataForMainteResponse")]
-        void RequestDetailDataForMainte(string loginKey, GalleVio.DetailDataForMaintenanceRequestData data);
+        void RequestDetailDataForMainte(string loginKey, GalleVio.SqlServerModel.DetailDataForMaintenanceRequestData data);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/RequestKomMicsOption", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/RequestKomMicsOptionResponse")]
         void RequestKomMicsOption(string loginKey, GalleVio.ServiceArgses.RequestKomMicsOptionArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/RequestMachineryShare", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/RequestMachineryShareResponse")]
@@ -1410,7 +1410,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public void AcceptAdminAllDataShare(string loginKey, int id, string adminKey) => base.Channel.AcceptAdminAllDataShare(loginKey, id, adminKey);
         public void AcceptAdminDataAttribute(string loginKey, int id, string adminKey) => base.Channel.AcceptAdminDataAttribute(loginKey, id, adminKey);
         public void AcceptAllDataShare(string loginKey, int id, int userNo) => base.Channel.AcceptAllDataShare(loginKey, id, userNo);
-        public System.Collections.Generic.List<GalleVio.DetailDataForMaintenanceRequestData> AcceptAndGetDetailDataForMainte(string loginKey, GalleVio.ServiceArgses.DetailDataAcceptArgs data) => base.Channel.AcceptAndGetDetailDataForMainte(loginKey, data);
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.DetailDataForMaintenanceRequestData> AcceptAndGetDetailDataForMainte(string loginKey, GalleVio.ServiceArgses.DetailDataAcceptArgs data) => base.Channel.AcceptAndGetDetailDataForMainte(loginKey, data);
         public void AcceptDataAttribute(string loginKey, int id, int userNo) => base.Channel.AcceptDataAttribute(loginKey, id, userNo);
         public void AcceptMachineryShare(string loginKey, int id, int userNo) => base.Channel.AcceptMachineryShare(loginKey, id, userNo);
         public void AddAlarm(string loginKey, System.Collections.Generic.List<string> alarm) => base.Channel.AddAlarm(loginKey, alarm);
@@ -1831,7 +1831,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public GalleVio.RemoteTaskId ReplicationMngAction(string loginKey, GalleVio.ServiceArgses.ReplicationDbMngFuncArgs cond) => base.Channel.ReplicationMngAction(loginKey, cond);
         public void RequestDataShare(string loginKey, GalleVio.SqlServerModel.ShareAttributeInfo attInfo) => base.Channel.RequestDataShare(loginKey, attInfo);
         public void RequestDataShare2(string loginKey, GalleVio.SqlServerModel.ShareAttributeInfo attInfo, GalleVio.ServiceArgses.DataShareReqInfoArgs args) => base.Channel.RequestDataShare2(loginKey, attInfo, args);
-        public void RequestDetailDataForMainte(string loginKey, GalleVio.DetailDataForMaintenanceRequestData data) => base.Channel.RequestDetailDataForMainte(loginKey, data);
+        public void RequestDetailDataForMainte(string loginKey, GalleVio.SqlServerModel.DetailDataForMaintenanceRequestData data) => base.Channel.RequestDetailDataForMainte(loginKey, data);
         public void RequestKomMicsOption(string loginKey, GalleVio.ServiceArgses.RequestKomMicsOptionArgs args) => base.Channel.RequestKomMicsOption(loginKey, args);
         public void RequestMachineryShare(string loginKey, string address, System.Collections.Generic.List<string> mcIds) => base.Channel.RequestMachineryShare(loginKey, address, mcIds);
         public void RequestPcToken(string loginKey, GalleVio.PcAuthenticationRequestInfo info) => base.Channel.RequestPcToken(loginKey, info);

@@ -1,3 +1,5 @@
+using Ralvero.Common.Data;
+
 namespace GalleVio.Enums
 {
     /// <summary>
@@ -5,8 +7,11 @@ namespace GalleVio.Enums
     /// </summary>
     public enum DetailDataForMaintenanceAddressType
     {
+        [KeyValue("Name", 1)]
         Client = 0,
+        [KeyValue("Name", 2)]
         MachineryAdmin = 1,
+        [KeyValue("Name", 3)]
         KomMicsAdmin = 2,
     }
 }

@@ -50,6 +50,12 @@ namespace EvlaTix.KMLib.Forms
         }
 
         /// <summary>OK and Cancel buttons on the given row: OK closes with OK when check (if any) passes, Cancel with Cancel</summary>
+        /// <summary>Enables or disables everything on the dialog (e.g. while it works)</summary>
+        public void SetChildControlsEnabled(bool enabled)
+        {
+            foreach (Control ctl in Controls) ctl.Enabled = enabled;
+        }
+
         protected void AddOkCancel(Panel row, System.Func<bool> check = null)
         {
             var btnOk = new Controls.KmButton { Text = "OK", Dock = DockStyle.Right, Width = 100 };

@@ -10,6 +10,8 @@ namespace EvlaTix.KMLib.Plugin
         /// <summary>The load result settings the user last used</summary>
         LoadResultConfig LoadResultConfig { get; }
         CutResults.CutPaths.CutPathGraphConfig CutPathGraphConfig { get; }
+        /// <summary>The login user's mail address</summary>
+        string UserMailAddress { get; }
     }
 
     /// <summary>The login user's registration, as the viewer keeps it</summary>
@@ -18,6 +20,10 @@ namespace EvlaTix.KMLib.Plugin
         string PersonalName { get; }
         string UserMailAddress { get; }
         string UserCompanyName { get; }
+        string Department { get; }
+        string Division { get; }
+        string Place { get; }
+        string Group { get; }
         /// <summary>Machines that were disposed of may be listed</summary>
         bool CanShowDisposalMachine { get; }
         /// <summary>Corrects the registration input; throws when the mail address is not allowed</summary>

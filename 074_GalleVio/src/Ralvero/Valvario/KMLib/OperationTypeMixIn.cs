@@ -12,6 +12,11 @@ namespace EvlaTix.KMLib
         /// <summary>The machine stands stopped (a stop, planned or not)</summary>
         public static bool IsStop(this OperationType type) => type == OperationType.Stop || type == OperationType.PlanStop;
 
+        /// <summary>The machine is on and reports (not off, nor its PC, nor out of communication)</summary>
+        public static bool IsMachinePowerOn(this OperationType type) =>
+            !type.EqualsAny(OperationType.None, OperationType.McPowerOff, OperationType.PcPowerOff, OperationType.MachineOff,
+                OperationType.MachineOffAir, OperationType.McPcOff, OperationType.NoCommunication, OperationType.NoData);
+
         /// <summary>The machine pauses within a process</summary>
         public static bool IsPause(this OperationType type) => type == OperationType.Pause;
 
