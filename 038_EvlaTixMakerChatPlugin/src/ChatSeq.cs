@@ -20,7 +20,7 @@ namespace EvlaTix.MakerChatPlugin
 		public ChatThreadState State { get; set; }
 		private ChatSeq Seq { get; }
 		public string Text { get; set; } = "";
-		public List<(string name, byte[] bytes)> Attachments { get; } = new();
+		public List<(string fileName, byte[] bytes)> Attachments { get; } = new();
 		public MessageSendInfo(ChatSeq seq)
 		{
 			this.Seq = seq;

@@ -1,6 +1,5 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.UI.Design;
 using Ralvero.Common.UI;
 using EvlaTix.ViewerPluginBase;
 using System.ComponentModel;

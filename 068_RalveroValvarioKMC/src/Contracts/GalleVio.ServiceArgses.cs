@@ -12,6 +12,12 @@ namespace GalleVio.ServiceArgses
     }
     public partial class AddChatMessageArgs
     {
+        public string ThreadId { get; set; }
+        public string Text { get; set; }
+        /// <summary>The thread's new state; null leaves it</summary>
+        public GalleVio.Chats.ChatThreadState? State { get; set; }
+        public string CreaterName { get; set; }
+        public List<(string Name, byte[] Bytes)> Attachments { get; set; } = new List<(string Name, byte[] Bytes)>();
     }
     public partial class AddHumanDetectVideoArgs
     {
@@ -149,6 +155,9 @@ namespace GalleVio.ServiceArgses
     }
     public partial class GetChatMessagesResult
     {
+        public List<GalleVio.SqlServerModel.ChatMessage> Messageses { get; set; } = new List<GalleVio.SqlServerModel.ChatMessage>();
+        /// <summary>The user may add messages to the thread</summary>
+        public bool IsAddable { get; set; }
     }
     public partial class GetChipDetectionConfigArgs
     {

@@ -22,6 +22,9 @@ namespace GalleVio
         /// <summary>The user (login id) who registered or last edited the machine</summary>
         public string EditUser { get; set; } = "";
         public string RunningPcName { get; set; } = "";
+        /// <summary>The machine's serial number and its controller's software version (as the maker chat shows them)</summary>
+        public string SerialNo { get; set; } = "";
+        public string ControllerVersion { get; set; } = "";
 
         /// <summary>When the machine's logger last wrote its operation state (UTC)</summary>
         public DateTime OperationWriteTimeUtc { get; set; }

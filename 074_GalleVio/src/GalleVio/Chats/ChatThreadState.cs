@@ -35,5 +35,12 @@ namespace GalleVio.Chats
         [KeyValue("NameEn", "Approval")]
         [KeyValue("StepNo", 4)]
         Approval,
+
+        // The maker chat form's names of the same steps: its radio button rdoStateN carries the state of step N
+        RESPONDED = EstimationWait,
+        CHECKING = Estimated,
+        TAKING_CARE = Ordered,
+        CLOSED = Approval,
+        DEPLOY = Cancel,
     }
 }

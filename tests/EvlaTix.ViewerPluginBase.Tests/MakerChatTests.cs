@@ -1,0 +1,104 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Net;
+using System.Net.Sockets;
+using System.Windows.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.MakerChatPlugin;
+using GalleVio;
+using GalleVio.Chats;
+using GalleVio.ServiceArgses;
+using KmcServer;
+using Moq;
+using Ralvero.Common;
+using Ralvero.Valvario.KMC;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>The maker chat (part 038) against the stand-in server started here on 127.0.0.1</summary>
+    [Collection("Viewer")]
+    public class MakerChatTests : IDisposable
+    {
+        readonly string DataDir = Path.Combine(Path.GetTempPath(), "vpb-" + Guid.NewGuid().ToString("N"));
+        readonly System.ServiceModel.ServiceHost Host;
+        readonly WebService Service = new WebService();
+
+        public MakerChatTests()
+        {
+            Directory.CreateDirectory(DataDir);
+            foreach (var f in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData")))
+                File.Copy(f, Path.Combine(DataDir, Path.GetFileName(f)));
+            var listener = new TcpListener(IPAddress.Loopback, 0);
+            listener.Start();
+            var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;
+            listener.Stop();
+            Host = KmcServer.Program.Open(address, new DataStore(DataDir));
+            Service.Init("admin", "admin123", address);
+            var viewer = new Mock<IViewer>();
+            viewer.Setup(x => x.Service).Returns(Service);
+            viewer.Setup(x => x.ServerInfo).Returns(() => Service.ServerInfo);
+            viewer.Setup(x => x.LoginId).Returns("admin");
+            viewer.Setup(x => x.GetMachineInfos(false)).Returns(() =>
+            {
+                var mcs = new MachineInfos { Service = Service };
+                mcs.Refresh(false);
+                return mcs;
+            });
+            KMVL.Program.Viewer = viewer.Object;
+            ResString.Language = "EN";
+        }
+
+        public void Dispose()
+        {
+            KMVL.Program.Viewer = null;
+            Service.Dispose();
+            Host.Close();
+            Directory.Delete(DataDir, true);
+        }
+
+        [Fact]
+        public void The_menu_item_is_named_for_the_users_side_of_the_chat()
+        {
+            var item = Assert.Single(new ViewerPlugin().GetMenuItems());
+            Assert.Equal(ViewerPlugin.MenuId, item.MenuId);
+            // admin's company is no machine maker (settings.ini's MachineMakers)
+            Assert.Equal("Chat with makers", item.Text);
+        }
+
+        /// <summary>
+        /// The chat form holds the message list in an ElementHost, which Mono cannot load, so ChatSeq (which makes the
+        /// form) does not run here: its calls to the server are made as ChatSeq.AddMessage and RefreshMessages make them.
+        /// </summary>
+        [Fact]
+        public void A_message_moving_its_thread_on_with_an_attachment_is_stored_and_a_change_the_rules_refuse_is_refused()
+        {
+            var threads = Service.GetChatThreads();
+            // thread-3 is between visitor and operator
+            Assert.Equal(new[] { "thread-1", "thread-2" }, threads.Select(x => x.Id));
+            var thread = threads[0];
+            Assert.Equal("MC-1 Vertical center", thread.McInfo.Name);
+            // admin is the partner: they may send the quotation or approve or cancel, not order
+            Assert.Equal(new[] { (int)ChatThreadState.Estimated, (int)ChatThreadState.Cancel, (int)ChatThreadState.Approval },
+                Enum.GetValues(typeof(ChatThreadState)).Cast<ChatThreadState>().Distinct().Where(x => thread.CanChangeState(x, Service.OperationUserName)).Select(x => (int)x).ToArray());
+
+            var args = new AddChatMessageArgs { ThreadId = thread.Id, Text = "Quotation attached", State = ChatThreadState.Estimated, CreaterName = "Admin" };
+            args.Attachments.Add(("quote.txt", new byte[] { 1, 2, 3 }));
+            Service.AddChatMessage(args);
+
+            Assert.Equal(ChatThreadState.Estimated, Service.GetChatThreads().Single(x => x.Id == thread.Id).State);
+            var result = Service.GetChatMessages(thread.Id);
+            Assert.True(result.IsAddable);
+            var message = result.Messageses.Last();
+            Assert.Equal(("Quotation attached", "admin", "quote.txt"), (message.Text, message.CreaterId, message.GetAttachments().Single().Name));
+            Assert.Equal(new byte[] { 1, 2, 3 }, File.ReadAllBytes(Path.Combine(DataDir, "chat_attachments", message.GetAttachments().Single().Id)));
+            Assert.Equal("The spindle of MC-1 makes a noise.\nPlease send a quotation for its repair.", result.Messageses.First().Text);
+
+            // ordering is the creator's
+            Assert.ThrowsAny<Exception>(() => Service.AddChatMessage(new AddChatMessageArgs { ThreadId = thread.Id, Text = "Order", State = ChatThreadState.Ordered }));
+        }
+    }
+}
