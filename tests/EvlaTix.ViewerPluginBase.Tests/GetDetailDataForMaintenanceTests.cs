@@ -2,13 +2,10 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
-using System.Net;
-using System.Net.Sockets;
 using EvlaTix.GetDetailDataForMaintenancePlugin;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Plugin;
 using GalleVio.Enums;
-using KmcServer;
 using Moq;
 using Ralvero.Common;
 using Ralvero.Valvario.KMC;
@@ -24,21 +21,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
     public class GetDetailDataForMaintenanceTests : IDisposable
     {
         const string Guid = "36557080-A439-4237-8CE1-A50BE0B360FE";
-        readonly string DataDir = Path.Combine(Path.GetTempPath(), "vpb-" + System.Guid.NewGuid().ToString("N"));
-        readonly System.ServiceModel.ServiceHost Host;
-        readonly WebService Service = new WebService();
+        readonly KmcServerSession Server = new KmcServerSession();
+        WebService Service => Server.Service;
+        string DataDir => Server.DataDir;
 
         public GetDetailDataForMaintenanceTests()
         {
-            Directory.CreateDirectory(DataDir);
-            foreach (var f in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData")))
-                File.Copy(f, Path.Combine(DataDir, Path.GetFileName(f)));
-            var listener = new TcpListener(IPAddress.Loopback, 0);
-            listener.Start();
-            var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;
-            listener.Stop();
-            Host = KmcServer.Program.Open(address, new DataStore(DataDir));
-            Service.Init("admin", "admin123", address);
             // The machines as the viewer refreshes them, with the NC plug-in and logger version each machine's settings give
             var nc = new Dictionary<string, (string Guid, string Version)> { ["mc-001"] = (Guid, "2022.07000"), ["mc-002"] = (Guid, "2021.12000"), ["mc-003"] = ("", "2023.01000") };
             var viewer = new Mock<IViewer>();
@@ -52,9 +40,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void Dispose()
         {
             KMVL.Program.Viewer = null;
-            Service.Dispose();
-            Host.Close();
-            Directory.Delete(DataDir, true);
+            Server.Dispose();
         }
 
         [Fact]
@@ -105,6 +91,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
             seq.RequestData.TargetMcId = "mc-999";
             Assert.False(seq.Request());
+            Assert.Contains("Unknown machine: mc-999", Program.LastErrMsg);
         }
     }
 }

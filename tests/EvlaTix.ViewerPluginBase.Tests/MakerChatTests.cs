@@ -1,17 +1,12 @@
 using System;
-using System.Collections.Generic;
 using System.IO;
 using System.Linq;
-using System.Net;
-using System.Net.Sockets;
-using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.MakerChatPlugin;
 using GalleVio;
 using GalleVio.Chats;
 using GalleVio.ServiceArgses;
-using KmcServer;
 using Moq;
 using Ralvero.Common;
 using Ralvero.Valvario.KMC;
@@ -23,31 +18,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
     [Collection("Viewer")]
     public class MakerChatTests : IDisposable
     {
-        readonly string DataDir = Path.Combine(Path.GetTempPath(), "vpb-" + Guid.NewGuid().ToString("N"));
-        readonly System.ServiceModel.ServiceHost Host;
-        readonly WebService Service = new WebService();
+        readonly KmcServerSession Server = new KmcServerSession();
+        WebService Service => Server.Service;
+        string DataDir => Server.DataDir;
 
         public MakerChatTests()
         {
-            Directory.CreateDirectory(DataDir);
-            foreach (var f in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData")))
-                File.Copy(f, Path.Combine(DataDir, Path.GetFileName(f)));
-            var listener = new TcpListener(IPAddress.Loopback, 0);
-            listener.Start();
-            var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;
-            listener.Stop();
-            Host = KmcServer.Program.Open(address, new DataStore(DataDir));
-            Service.Init("admin", "admin123", address);
             var viewer = new Mock<IViewer>();
             viewer.Setup(x => x.Service).Returns(Service);
             viewer.Setup(x => x.ServerInfo).Returns(() => Service.ServerInfo);
-            viewer.Setup(x => x.LoginId).Returns("admin");
-            viewer.Setup(x => x.GetMachineInfos(false)).Returns(() =>
-            {
-                var mcs = new MachineInfos { Service = Service };
-                mcs.Refresh(false);
-                return mcs;
-            });
             KMVL.Program.Viewer = viewer.Object;
             ResString.Language = "EN";
         }
@@ -55,9 +34,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void Dispose()
         {
             KMVL.Program.Viewer = null;
-            Service.Dispose();
-            Host.Close();
-            Directory.Delete(DataDir, true);
+            Server.Dispose();
         }
 
         [Fact]

@@ -2,8 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
-using System.Net;
-using System.Net.Sockets;
 using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Plugin;
@@ -11,7 +9,6 @@ using EvlaTix.VenderCodePlugin;
 using EvlaTix.VenderCodePlugin.Forms;
 using EvlaTix.VenderCodePlugin.ViewModels;
 using GalleVio;
-using KmcServer;
 using Moq;
 using Ralvero.Common;
 using Ralvero.Valvario.KMC;
@@ -23,21 +20,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
     [Collection("Viewer")]
     public class VenderCodeTests : IDisposable
     {
-        readonly string DataDir = Path.Combine(Path.GetTempPath(), "vpb-" + Guid.NewGuid().ToString("N"));
-        readonly System.ServiceModel.ServiceHost Host;
-        readonly WebService Service = new WebService();
+        readonly KmcServerSession Server = new KmcServerSession();
+        WebService Service => Server.Service;
+        string DataDir => Server.DataDir;
 
         public VenderCodeTests()
         {
-            Directory.CreateDirectory(DataDir);
-            foreach (var f in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData")))
-                File.Copy(f, Path.Combine(DataDir, Path.GetFileName(f)));
-            var listener = new TcpListener(IPAddress.Loopback, 0);
-            listener.Start();
-            var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;
-            listener.Stop();
-            Host = KmcServer.Program.Open(address, new DataStore(DataDir));
-            Service.Init("admin", "admin123", address);
             var viewer = new Mock<IViewer>();
             viewer.Setup(x => x.Service).Returns(Service);
             viewer.Setup(x => x.ServerInfo).Returns(() => Service.ServerInfo);
@@ -55,9 +43,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void Dispose()
         {
             KMVL.Program.Viewer = null;
-            Service.Dispose();
-            Host.Close();
-            Directory.Delete(DataDir, true);
+            Server.Dispose();
         }
 
         VenderCodeViewModel Loaded()
