@@ -1,4 +1,3 @@
-using GalleVio;
 using GalleVio.SqlServerModel;
 using System;
 using Ralvero.Common.Data;

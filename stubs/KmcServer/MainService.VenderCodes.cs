@@ -6,6 +6,7 @@ using System.IO;
 using System.Linq;
 using System.ServiceModel;
 using GalleVio;
+using GalleVio.SqlServerModel;
 
 namespace KmcServer
 {

@@ -9,6 +9,7 @@ using EvlaTix.VenderCodePlugin;
 using EvlaTix.VenderCodePlugin.Forms;
 using EvlaTix.VenderCodePlugin.ViewModels;
 using GalleVio;
+using GalleVio.SqlServerModel;
 using Moq;
 using Ralvero.Common;
 using Ralvero.Valvario.KMC;

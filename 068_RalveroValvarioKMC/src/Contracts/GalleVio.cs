@@ -490,9 +490,6 @@ namespace GalleVio
     public partial class UserUsageMaterial
     {
     }
-    public partial class VenderCodeInfo
-    {
-    }
     public partial class ViewerLoginSummary
     {
     }

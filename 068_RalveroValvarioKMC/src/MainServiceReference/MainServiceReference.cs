@@ -727,7 +727,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetValidRemoteSupportInfo", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetValidRemoteSupportInfoResponse")]
         System.Collections.Generic.List<GalleVio.RemoteSupportInfo> GetValidRemoteSupportInfo(string loginKey, GalleVio.RemoteSupportFunc.GetValidRemoteSupportInfoArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetVenderCodeInfos", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetVenderCodeInfosResponse")]
-        System.Collections.Generic.List<GalleVio.VenderCodeInfo> GetVenderCodeInfos(string loginKey);
+        System.Collections.Generic.List<GalleVio.SqlServerModel.VenderCodeInfo> GetVenderCodeInfos(string loginKey);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetViewerLoginHistory", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetViewerLoginHistoryResponse")]
         GalleVio.SearchResult<GalleVio.ViewerLoginSummary> GetViewerLoginHistory(string loginKey, System.DateTime fromDate, System.DateTime toDate);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetViewerLoginHistoryDaily", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetViewerLoginHistoryDailyResponse")]
@@ -1323,7 +1323,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/UpdateTransferState", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/UpdateTransferStateResponse")]
         void UpdateTransferState(string loginKey, GalleVio.ServiceArgses.UpdateTransferStateArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/UpdateVenderCodeInfos", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/UpdateVenderCodeInfosResponse")]
-        void UpdateVenderCodeInfos(string loginKey, System.Collections.Generic.List<GalleVio.VenderCodeInfo> newItemsList);
+        void UpdateVenderCodeInfos(string loginKey, System.Collections.Generic.List<GalleVio.SqlServerModel.VenderCodeInfo> newItemsList);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/UpdateVibrationAnalysisData", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/UpdateVibrationAnalysisDataResponse")]
         void UpdateVibrationAnalysisData(string loginKey, GalleVio.ServiceArgses.UpdateVibrationAnalysisDataArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/UpdateViewerUsageHistory", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/UpdateViewerUsageHistoryResponse")]
@@ -1765,7 +1765,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public GalleVio.AdminInfo GetUserLocation(string loginKey) => base.Channel.GetUserLocation(loginKey);
         public System.Collections.Generic.List<GalleVio.MachineInfoKey> GetUserMcForMaintenance(string loginKey, GalleVio.ServiceArgses.GetMcForMaintenanceArgs args) => base.Channel.GetUserMcForMaintenance(loginKey, args);
         public System.Collections.Generic.List<GalleVio.RemoteSupportInfo> GetValidRemoteSupportInfo(string loginKey, GalleVio.RemoteSupportFunc.GetValidRemoteSupportInfoArgs args) => base.Channel.GetValidRemoteSupportInfo(loginKey, args);
-        public System.Collections.Generic.List<GalleVio.VenderCodeInfo> GetVenderCodeInfos(string loginKey) => base.Channel.GetVenderCodeInfos(loginKey);
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.VenderCodeInfo> GetVenderCodeInfos(string loginKey) => base.Channel.GetVenderCodeInfos(loginKey);
         public GalleVio.SearchResult<GalleVio.ViewerLoginSummary> GetViewerLoginHistory(string loginKey, System.DateTime fromDate, System.DateTime toDate) => base.Channel.GetViewerLoginHistory(loginKey, fromDate, toDate);
         public GalleVio.SearchResult<GalleVio.ViewerLoginSummaryDaily> GetViewerLoginHistoryDaily(string loginKey, System.DateTime fromDate, System.DateTime toDate) => base.Channel.GetViewerLoginHistoryDaily(loginKey, fromDate, toDate);
         public GalleVio.SearchResult<GalleVio.ViewerLoginSummaryDaily> GetViewerLoginHistoryDailyUtc(string loginKey, System.DateTime fromDate, System.DateTime toDate, System.TimeZoneInfo timeZone) => base.Channel.GetViewerLoginHistoryDailyUtc(loginKey, fromDate, toDate, timeZone);
@@ -2063,7 +2063,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public void UpdateTools(string loginKey, string mcId, System.Collections.Generic.List<GalleVio.AzureDb.LoggerTool> tools) => base.Channel.UpdateTools(loginKey, mcId, tools);
         public void UpdateTransferLinkInfo(string loginKey, GalleVio.ServiceArgses.UpdateTransferLinkInfoArgs args) => base.Channel.UpdateTransferLinkInfo(loginKey, args);
         public void UpdateTransferState(string loginKey, GalleVio.ServiceArgses.UpdateTransferStateArgs args) => base.Channel.UpdateTransferState(loginKey, args);
-        public void UpdateVenderCodeInfos(string loginKey, System.Collections.Generic.List<GalleVio.VenderCodeInfo> newItemsList) => base.Channel.UpdateVenderCodeInfos(loginKey, newItemsList);
+        public void UpdateVenderCodeInfos(string loginKey, System.Collections.Generic.List<GalleVio.SqlServerModel.VenderCodeInfo> newItemsList) => base.Channel.UpdateVenderCodeInfos(loginKey, newItemsList);
         public void UpdateVibrationAnalysisData(string loginKey, GalleVio.ServiceArgses.UpdateVibrationAnalysisDataArgs args) => base.Channel.UpdateVibrationAnalysisData(loginKey, args);
         public void UpdateViewerUsageHistory(string loginKey, System.Collections.Generic.List<GalleVio.AzureDb.ViewerUsageHistoryItem> items) => base.Channel.UpdateViewerUsageHistory(loginKey, items);
         public void UpdateWebApiHistory(string loginKey, System.Collections.Generic.List<GalleVio.AzureDb.WebApiHistoryItem> items) => base.Channel.UpdateWebApiHistory(loginKey, items);

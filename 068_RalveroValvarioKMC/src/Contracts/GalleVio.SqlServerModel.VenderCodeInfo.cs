@@ -4,7 +4,7 @@
 using System.Collections.Generic;
 using System.Linq;
 
-namespace GalleVio
+namespace GalleVio.SqlServerModel
 {
     public partial class VenderCodeInfo
     {
