@@ -3,6 +3,7 @@ using System.Resources;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
+using EvlaTix.ViewerPluginBase;
 
 namespace EvlaTix.MakerChatPlugin
 {
@@ -19,9 +20,15 @@ namespace EvlaTix.MakerChatPlugin
         {
             return new List<MenuItem>
             {
-                new MenuItem(ChatSeq.GetName(), ShowForm, Properties.Resources.MakerChat, 5200d, MenuCategory.Normal, ResStr.Get(nameof(ViewerPlugin), 1), MenuId),
+                new MenuItem(MenuName, ShowForm, Properties.Resources.MakerChat, 5200d, MenuCategory.Normal, ResStr.Get(nameof(ViewerPlugin), 1), MenuId),
             };
         }
+
+        /// <summary>
+        /// ChatSeq.GetName's text, read without touching ChatSeq: its form (WPF in an ElementHost) cannot load under
+        /// Mono, and the menu is built for every plug-in at the viewer's start
+        /// </summary>
+        static string MenuName => ResStr.Get(nameof(ChatSeq), Program.Viewer.ServerInfo.IsMachineMaker ? 3 : 4);
 
         public override bool Init() => true;
         public override bool Term() => true;

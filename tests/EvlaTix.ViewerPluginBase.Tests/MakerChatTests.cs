@@ -38,12 +38,18 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void The_menu_item_is_named_for_the_users_side_of_the_chat()
+        public void The_plugin_loads_though_its_message_list_is_wpf_and_its_menu_item_is_named_for_the_users_side()
         {
-            var item = Assert.Single(new ViewerPlugin().GetMenuItems());
+            var dir = Directory.CreateDirectory(Path.Combine(DataDir, "plugins")).FullName;
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EvlaTix.MakerChatPlugin.dll"), Path.Combine(dir, "EvlaTix.MakerChatPlugin.dll"));
+            var mng = new Ralvero.Common.Data.PluginMng();
+            mng.Init(dir, "Viewer");
+
+            var item = Assert.Single(Assert.IsAssignableFrom<ViewerPluginBase>(Assert.Single(mng.Plugins)).GetMenuItems());
             Assert.Equal(ViewerPlugin.MenuId, item.MenuId);
             // admin's company is no machine maker (settings.ini's MachineMakers)
             Assert.Equal("Chat with makers", item.Text);
+            mng.Term();
         }
 
         /// <summary>

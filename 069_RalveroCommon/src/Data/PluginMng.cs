@@ -70,7 +70,7 @@ public class PluginMng {
         // On a cache miss the hint is rebuilt from the file, so class names cached from an older
         // build are discarded.
         newHint = new(file);
-        foreach (var type in asm.GetTypes()) {
+        foreach (var type in LoadableTypes(asm)) {
           if (type.IsClass && type.IsPublic && !type.IsAbstract && type.IsSubclassOf(typeof(PluginBase))) {
             var className1 = type.FullName ?? "";
             newHint.ClassNames.Add(className1);
@@ -80,6 +80,17 @@ public class PluginMng {
       }
     });
     return newHint;
+  }
+
+  /// <summary>
+  /// The assembly's types; under Mono a plug-in that also holds WPF views (no WPF there) gives the types that load.
+  /// </summary>
+  private static IEnumerable<Type> LoadableTypes(Assembly asm) {
+    try {
+      return asm.GetTypes();
+    } catch (ReflectionTypeLoadException ex) {
+      return ex.Types.Where(x => x != null);
+    }
   }
 
   private void Add(string className, Assembly asm, string authenticationKey) {
