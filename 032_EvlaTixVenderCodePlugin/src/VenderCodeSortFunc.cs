@@ -1,5 +1,6 @@
 using GalleVio.SqlServerModel;
 using System;
+using Ralvero.Common.Data;
 
 namespace EvlaTix.VenderCodePlugin
 {

@@ -83,9 +83,6 @@ namespace GalleVio
     public partial class DbResult
     {
     }
-    public partial class DetailDataForMaintenanceRequestData
-    {
-    }
     public partial class DuplicateDeleteCondition
     {
     }
@@ -491,9 +488,6 @@ namespace GalleVio
     {
     }
     public partial class UserUsageMaterial
-    {
-    }
-    public partial class VenderCodeInfo
     {
     }
     public partial class ViewerLoginSummary

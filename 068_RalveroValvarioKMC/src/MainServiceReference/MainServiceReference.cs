@@ -17,7 +17,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/AcceptAllDataShare", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/AcceptAllDataShareResponse")]
         void AcceptAllDataShare(string loginKey, int id, int userNo);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/AcceptAndGetDetailDataForMainte", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/AcceptAndGetDetailDataForMainteResponse")]
-        System.Collections.Generic.List<GalleVio.DetailDataForMaintenanceRequestData> AcceptAndGetDetailDataForMainte(string loginKey, GalleVio.ServiceArgses.DetailDataAcceptArgs data);
+        System.Collections.Generic.List<GalleVio.SqlServerModel.DetailDataForMaintenanceRequestData> AcceptAndGetDetailDataForMainte(string loginKey, GalleVio.ServiceArgses.DetailDataAcceptArgs data);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/AcceptDataAttribute", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/AcceptDataAttributeResponse")]
         void AcceptDataAttribute(string loginKey, int id, int userNo);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/AcceptMachineryShare", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/AcceptMachineryShareResponse")]
@@ -727,7 +727,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetValidRemoteSupportInfo", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetValidRemoteSupportInfoResponse")]
         System.Collections.Generic.List<GalleVio.RemoteSupportInfo> GetValidRemoteSupportInfo(string loginKey, GalleVio.RemoteSupportFunc.GetValidRemoteSupportInfoArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetVenderCodeInfos", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetVenderCodeInfosResponse")]
-        System.Collections.Generic.List<GalleVio.VenderCodeInfo> GetVenderCodeInfos(string loginKey);
+        System.Collections.Generic.List<GalleVio.SqlServerModel.VenderCodeInfo> GetVenderCodeInfos(string loginKey);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetViewerLoginHistory", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetViewerLoginHistoryResponse")]
         GalleVio.SearchResult<GalleVio.ViewerLoginSummary> GetViewerLoginHistory(string loginKey, System.DateTime fromDate, System.DateTime toDate);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetViewerLoginHistoryDaily", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetViewerLoginHistoryDailyResponse")]
@@ -859,7 +859,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/RequestDataShare2", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/RequestDataShare2Response")]
         void RequestDataShare2(string loginKey, GalleVio.SqlServerModel.ShareAttributeInfo attInfo, GalleVio.ServiceArgses.DataShareReqInfoArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/RequestDetailDataForMainte", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/RequestDetailDataForMainteResponse")]
-        void RequestDetailDataForMainte(string loginKey, GalleVio.DetailDataForMaintenanceRequestData data);
+        void RequestDetailDataForMainte(string loginKey, GalleVio.SqlServerModel.DetailDataForMaintenanceRequestData data);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/RequestKomMicsOption", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/RequestKomMicsOptionResponse")]
         void RequestKomMicsOption(string loginKey, GalleVio.ServiceArgses.RequestKomMicsOptionArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/RequestMachineryShare", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/RequestMachineryShareResponse")]
@@ -1323,7 +1323,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/UpdateTransferState", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/UpdateTransferStateResponse")]
         void UpdateTransferState(string loginKey, GalleVio.ServiceArgses.UpdateTransferStateArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/UpdateVenderCodeInfos", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/UpdateVenderCodeInfosResponse")]
-        void UpdateVenderCodeInfos(string loginKey, System.Collections.Generic.List<GalleVio.VenderCodeInfo> newItemsList);
+        void UpdateVenderCodeInfos(string loginKey, System.Collections.Generic.List<GalleVio.SqlServerModel.VenderCodeInfo> newItemsList);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/UpdateVibrationAnalysisData", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/UpdateVibrationAnalysisDataResponse")]
         void UpdateVibrationAnalysisData(string loginKey, GalleVio.ServiceArgses.UpdateVibrationAnalysisDataArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/UpdateViewerUsageHistory", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/UpdateViewerUsageHistoryResponse")]
@@ -1410,7 +1410,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public void AcceptAdminAllDataShare(string loginKey, int id, string adminKey) => base.Channel.AcceptAdminAllDataShare(loginKey, id, adminKey);
         public void AcceptAdminDataAttribute(string loginKey, int id, string adminKey) => base.Channel.AcceptAdminDataAttribute(loginKey, id, adminKey);
         public void AcceptAllDataShare(string loginKey, int id, int userNo) => base.Channel.AcceptAllDataShare(loginKey, id, userNo);
-        public System.Collections.Generic.List<GalleVio.DetailDataForMaintenanceRequestData> AcceptAndGetDetailDataForMainte(string loginKey, GalleVio.ServiceArgses.DetailDataAcceptArgs data) => base.Channel.AcceptAndGetDetailDataForMainte(loginKey, data);
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.DetailDataForMaintenanceRequestData> AcceptAndGetDetailDataForMainte(string loginKey, GalleVio.ServiceArgses.DetailDataAcceptArgs data) => base.Channel.AcceptAndGetDetailDataForMainte(loginKey, data);
         public void AcceptDataAttribute(string loginKey, int id, int userNo) => base.Channel.AcceptDataAttribute(loginKey, id, userNo);
         public void AcceptMachineryShare(string loginKey, int id, int userNo) => base.Channel.AcceptMachineryShare(loginKey, id, userNo);
         public void AddAlarm(string loginKey, System.Collections.Generic.List<string> alarm) => base.Channel.AddAlarm(loginKey, alarm);
@@ -1765,7 +1765,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public GalleVio.AdminInfo GetUserLocation(string loginKey) => base.Channel.GetUserLocation(loginKey);
         public System.Collections.Generic.List<GalleVio.MachineInfoKey> GetUserMcForMaintenance(string loginKey, GalleVio.ServiceArgses.GetMcForMaintenanceArgs args) => base.Channel.GetUserMcForMaintenance(loginKey, args);
         public System.Collections.Generic.List<GalleVio.RemoteSupportInfo> GetValidRemoteSupportInfo(string loginKey, GalleVio.RemoteSupportFunc.GetValidRemoteSupportInfoArgs args) => base.Channel.GetValidRemoteSupportInfo(loginKey, args);
-        public System.Collections.Generic.List<GalleVio.VenderCodeInfo> GetVenderCodeInfos(string loginKey) => base.Channel.GetVenderCodeInfos(loginKey);
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.VenderCodeInfo> GetVenderCodeInfos(string loginKey) => base.Channel.GetVenderCodeInfos(loginKey);
         public GalleVio.SearchResult<GalleVio.ViewerLoginSummary> GetViewerLoginHistory(string loginKey, System.DateTime fromDate, System.DateTime toDate) => base.Channel.GetViewerLoginHistory(loginKey, fromDate, toDate);
         public GalleVio.SearchResult<GalleVio.ViewerLoginSummaryDaily> GetViewerLoginHistoryDaily(string loginKey, System.DateTime fromDate, System.DateTime toDate) => base.Channel.GetViewerLoginHistoryDaily(loginKey, fromDate, toDate);
         public GalleVio.SearchResult<GalleVio.ViewerLoginSummaryDaily> GetViewerLoginHistoryDailyUtc(string loginKey, System.DateTime fromDate, System.DateTime toDate, System.TimeZoneInfo timeZone) => base.Channel.GetViewerLoginHistoryDailyUtc(loginKey, fromDate, toDate, timeZone);
@@ -1831,7 +1831,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public GalleVio.RemoteTaskId ReplicationMngAction(string loginKey, GalleVio.ServiceArgses.ReplicationDbMngFuncArgs cond) => base.Channel.ReplicationMngAction(loginKey, cond);
         public void RequestDataShare(string loginKey, GalleVio.SqlServerModel.ShareAttributeInfo attInfo) => base.Channel.RequestDataShare(loginKey, attInfo);
         public void RequestDataShare2(string loginKey, GalleVio.SqlServerModel.ShareAttributeInfo attInfo, GalleVio.ServiceArgses.DataShareReqInfoArgs args) => base.Channel.RequestDataShare2(loginKey, attInfo, args);
-        public void RequestDetailDataForMainte(string loginKey, GalleVio.DetailDataForMaintenanceRequestData data) => base.Channel.RequestDetailDataForMainte(loginKey, data);
+        public void RequestDetailDataForMainte(string loginKey, GalleVio.SqlServerModel.DetailDataForMaintenanceRequestData data) => base.Channel.RequestDetailDataForMainte(loginKey, data);
         public void RequestKomMicsOption(string loginKey, GalleVio.ServiceArgses.RequestKomMicsOptionArgs args) => base.Channel.RequestKomMicsOption(loginKey, args);
         public void RequestMachineryShare(string loginKey, string address, System.Collections.Generic.List<string> mcIds) => base.Channel.RequestMachineryShare(loginKey, address, mcIds);
         public void RequestPcToken(string loginKey, GalleVio.PcAuthenticationRequestInfo info) => base.Channel.RequestPcToken(loginKey, info);
@@ -2063,7 +2063,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public void UpdateTools(string loginKey, string mcId, System.Collections.Generic.List<GalleVio.AzureDb.LoggerTool> tools) => base.Channel.UpdateTools(loginKey, mcId, tools);
         public void UpdateTransferLinkInfo(string loginKey, GalleVio.ServiceArgses.UpdateTransferLinkInfoArgs args) => base.Channel.UpdateTransferLinkInfo(loginKey, args);
         public void UpdateTransferState(string loginKey, GalleVio.ServiceArgses.UpdateTransferStateArgs args) => base.Channel.UpdateTransferState(loginKey, args);
-        public void UpdateVenderCodeInfos(string loginKey, System.Collections.Generic.List<GalleVio.VenderCodeInfo> newItemsList) => base.Channel.UpdateVenderCodeInfos(loginKey, newItemsList);
+        public void UpdateVenderCodeInfos(string loginKey, System.Collections.Generic.List<GalleVio.SqlServerModel.VenderCodeInfo> newItemsList) => base.Channel.UpdateVenderCodeInfos(loginKey, newItemsList);
         public void UpdateVibrationAnalysisData(string loginKey, GalleVio.ServiceArgses.UpdateVibrationAnalysisDataArgs args) => base.Channel.UpdateVibrationAnalysisData(loginKey, args);
         public void UpdateViewerUsageHistory(string loginKey, System.Collections.Generic.List<GalleVio.AzureDb.ViewerUsageHistoryItem> items) => base.Channel.UpdateViewerUsageHistory(loginKey, items);
         public void UpdateWebApiHistory(string loginKey, System.Collections.Generic.List<GalleVio.AzureDb.WebApiHistoryItem> items) => base.Channel.UpdateWebApiHistory(loginKey, items);
