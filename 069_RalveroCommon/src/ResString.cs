@@ -51,6 +51,13 @@ namespace Ralvero.Common
 
         public string Get(string cls, int no) => Get(cls, no, Language);
 
+        /// <summary>The text of a named key of cls ("&lt;cls&gt;_&lt;name&gt;_EN"/"_JP"); the name itself where neither exists</summary>
+        public string Get(string cls, string name)
+        {
+            var lang = Language == "JP" ? "JP" : "EN";
+            return Find($"{cls}_{name}_{lang}") ?? Find($"{cls}_{name}_{(lang == "JP" ? "EN" : "JP")}") ?? name;
+        }
+
         /// <summary>The text in the given language, falling back to the other one; "" if neither exists</summary>
         public string Get(string cls, int no, string language)
         {

@@ -289,6 +289,9 @@ namespace Ralvero.Common.Data
             return memIni1.Equals(memIni2, writeLog);
         }
 
+        /// <summary>Whether the settings can be used as they are (a search condition: whether it can be searched)</summary>
+        public virtual bool Valid => true;
+
         /// <summary>
         /// 設定の値における矛盾点等を修正します。
         /// また、動作に必要な場合、プログラム内の他の部分に設定を反映します。

@@ -101,6 +101,16 @@ namespace Ralvero.Common.Data
     }
 
     /// <summary>Extensions of bool</summary>
+    public static class ListValidateMixIn
+    {
+        /// <summary>value where the list holds it, else the list's first item (default for an empty list)</summary>
+        public static T ValidateValue<T>(this List<T> list, T value) => list.Contains(value) ? value : list.FirstOrDefault();
+
+        /// <summary>The items ordered by key, descending when descending</summary>
+        public static IOrderedEnumerable<T> OrderBy<T, TKey>(this IEnumerable<T> source, bool descending, Func<T, TKey> key)
+            => descending ? source.OrderByDescending(key) : source.OrderBy(key);
+    }
+
     public static class BoolMixIn
     {
         public static bool Not(this bool value) => !value;
@@ -159,6 +169,12 @@ namespace Ralvero.Common.Data
         public static bool NearlyEquals(this double value, double other) => (value - other).Nearly0();
         /// <summary>value / divisor, or the default when the divisor is 0</summary>
         public static double Div(this double value, double divisor, double defaultValue) => divisor == 0 ? defaultValue : value / divisor;
+
+        /// <summary>value / divisor, 0 where the divisor is 0</summary>
+        public static double Div(this double value, double divisor) => value.Div(divisor, 0);
+
+        /// <summary>The value, NaN where it has none</summary>
+        public static double ToDbl(this double? value) => value ?? double.NaN;
         public static double Abs(this double value) => Math.Abs(value);
         public static bool IsNaN(this double value) => double.IsNaN(value);
         public static bool IsMinus(this double value) => value < 0;

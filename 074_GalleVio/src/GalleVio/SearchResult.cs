@@ -11,6 +11,12 @@ namespace GalleVio
     {
         public List<T> ResultList { get; set; } = new List<T>();
 
+        /// <summary>The count of rows the search matched (all pages)</summary>
+        public int Count { get; set; }
+
+        /// <summary>The server's message (empty when the search went well)</summary>
+        public string Message { get; set; } = "";
+
         public SearchResult()
         {
         }
@@ -21,6 +27,6 @@ namespace GalleVio
         }
 
         /// <summary>The same rows, each converted, e.g. to the interface a plug-in reads them by.</summary>
-        public SearchResult<TOut> Cast<TOut>(Func<T, TOut> convert) => new SearchResult<TOut>(ResultList.Select(convert));
+        public SearchResult<TOut> Cast<TOut>(Func<T, TOut> convert) => new SearchResult<TOut>(ResultList.Select(convert)) { Count = Count, Message = Message };
     }
 }

@@ -15,6 +15,8 @@ namespace GalleVio.Ai
         Abnormal,
         [KeyValue("Name", 2)]
         Normal,
+        /// <summary>The viewer's name for Normal</summary>
+        Ok = Normal,
     }
 
     /// <summary>

@@ -411,6 +411,48 @@ namespace GalleVio.AzureDb
         CuttingConditionLatest = LatestCuttingCondition,
         WeldingConditionLatest = LatestWeldingCondition,
 
+        // The names the viewer's history search files use for the kinds above
+        Welding = WeldingCondition,
+        LatestWelding = LatestWeldingCondition,
+        CuttingConditionDb = LatestCuttingCondition,
+        WeldingConditionDb = LatestWeldingCondition,
+        MachineIndicatorData = McIndicatorData,
+        MCPowerOnOff = McPowerOnOff,
+        HobbingCondition = Hob,
+        MfgInfo = ProductionVolume,
+        ToolingCondition = ToolingList,
+        PhotoMessage = Photo,
+        MeasStart = MeasStartEnd,
+        PROCESS_END = ProcessEnd,
+        PROCESS_PAUSE = ProcessPause,
+        PROCESS_START = ProcessStart,
+        MEAS_START_END = MeasStartEnd,
+        MeasEnd = MeasStartEnd,
+
+        // The logger's other messages (no history search of their own)
+        [KeyValue("Name", 28)] WattMeter = 28,
+        [KeyValue("Name", 29)] XBarChart,
+        [KeyValue("Name", 30)] WeldingStartEnd,
+        [KeyValue("Name", 31)] TakeImageRes,
+        [KeyValue("Name", 32)] SeekSensorManualSelect,
+        [KeyValue("Name", 33)] PhotoUploadDone,
+        [KeyValue("Name", 34)] FftData,
+        [KeyValue("Name", 35)] ToolLength,
+        [KeyValue("Name", 36)] SparkPlugWeldTest,
+        [KeyValue("Name", 37)] SentencedData,
+        [KeyValue("Name", 38)] RunningTimeRate,
+        [KeyValue("Name", 39)] KmosAbnormal,
+        [KeyValue("Name", 40)] CycleTime,
+        [KeyValue("Name", 41)] CuttingConditions,
+        [KeyValue("Name", 42)] CondMonitoringIndTransition,
+        [KeyValue("Name", 43)] CondMonitoringData,
+        [KeyValue("Name", 44)] AlarmPredict,
+        [KeyValue("Name", 45)] MeasDataOfSheetForComment,
+        [KeyValue("Name", 46)] Maintenance,
+        [KeyValue("Name", 47)] Instrument,
+        [KeyValue("Name", 48)] BreakDown,
+        [KeyValue("Name", 49)] DIOData,
+
     }
 
     /// <summary>

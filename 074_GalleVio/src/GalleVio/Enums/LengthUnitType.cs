@@ -10,5 +10,6 @@ namespace GalleVio.Enums
         Inch = 1,
 
         Millimeter = Mill,
+        Metric = Mill,
     }
 }

@@ -22,5 +22,6 @@ namespace GalleVio.Enums
         McProgramChange = 14,
         RemoteCameraCaptureLimit = 15,
         Photo = 16,
+        UnusualPcOff,
     }
 }

@@ -32,5 +32,7 @@ namespace GalleVio.KaizenApps
         PlanStop,
         Teaching,
         WorkInterruption,
+        Other,
+        Unknown,
     }
 }

@@ -36,8 +36,8 @@ namespace EvlaTix.KMV.AdminFuncs
     public static Bitmap Image(this AdminConfigType type)
     {
       return type.Switch()
-        .Case<Bitmap>(AdminConfigType.AdminAccount, () => Resources.Administrator)
-        .Case(AdminConfigType.GlobalIpConfig, () => Resources.AccountRestriction)
+        .Case<Bitmap>(AdminConfigType.AdminAccount, () => Properties.Resources.Administrator)
+        .Case(AdminConfigType.GlobalIpConfig, () => Properties.Resources.AccountRestriction)
         .Case(AdminConfigType.EventHub, () => Resources.AtcEvent)
         .Case(AdminConfigType.ToolsUnited, () => Resources.ToolCatalogSetting)
         .Exception();
@@ -60,8 +60,8 @@ namespace EvlaTix.KMV.AdminFuncs
       // Returns the resource property name rather than the bitmap, so the menu identifier stays
       // stable across languages.
       return type.Switch()
-        .Case<string>(AdminConfigType.AdminAccount, () => nameof(Resources.Administrator))
-        .Case(AdminConfigType.GlobalIpConfig, () => nameof(Resources.AccountRestriction))
+        .Case<string>(AdminConfigType.AdminAccount, () => nameof(Properties.Resources.Administrator))
+        .Case(AdminConfigType.GlobalIpConfig, () => nameof(Properties.Resources.AccountRestriction))
         .Case(AdminConfigType.EventHub, () => nameof(Resources.AtcEvent))
         .Case(AdminConfigType.ToolsUnited, () => nameof(Resources.ToolCatalogSetting))
         .Exception();

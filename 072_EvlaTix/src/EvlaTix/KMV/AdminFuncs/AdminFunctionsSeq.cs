@@ -137,11 +137,11 @@ namespace EvlaTix.KMV.AdminFuncs
       result.Add(new MenuItem(
         ResStr(4),
         () => EditPcAuthentication(owner),
-        Resources.PcAuthentication,
+        Properties.Resources.PcAuthentication,
         20,
         MenuCategory.User,
         ResStr(14),
-        CreateIdentifier(nameof(Resources.PcAuthentication))));
+        CreateIdentifier(nameof(Properties.Resources.PcAuthentication))));
 
       // Every entry from machine info through database replication needs at least one accessible
       // machine.
@@ -151,50 +151,50 @@ namespace EvlaTix.KMV.AdminFuncs
         result.Add(new MenuItem(
           ResStr(8),
           () => ShowMcInfo(owner),
-          Resources.MachineryInfo,
+          Properties.Resources.MachineryInfo,
           30,
           MenuCategory.User,
           ResStr(15),
-          CreateIdentifier(nameof(Resources.MachineryInfo))));
+          CreateIdentifier(nameof(Properties.Resources.MachineryInfo))));
 
         // データ帰属
         result.Add(new MenuItem(
           ResStr(9),
           () => ShowDataAttributeForm(owner),
-          Resources.DataAttribution,
+          Properties.Resources.DataAttribution,
           40,
           MenuCategory.User,
           ResStr(16),
-          CreateIdentifier(nameof(Resources.DataAttribution))));
+          CreateIdentifier(nameof(Properties.Resources.DataAttribution))));
 
         // 建機データ共有
         result.Add(new MenuItem(
           ResStr(10),
           () => ShowMachineryShareForm(owner),
-          Resources.MachineDataSharing,
+          Properties.Resources.MachineDataSharing,
           50,
           MenuCategory.User,
           ResStr(17),
-          CreateIdentifier(nameof(Resources.MachineDataSharing))));
+          CreateIdentifier(nameof(Properties.Resources.MachineDataSharing))));
         // MESリンク設定
         result.Add(new MenuItem(
           ResStr(18),
           () => ShowMesLinkConfigForm(owner),
-          Resources.MesLinkMenu,
+          Properties.Resources.MesLinkMenu,
           60,
           MenuCategory.Close,
           ResStr(19),
-          CreateIdentifier(nameof(Resources.MesLinkMenu))));
+          CreateIdentifier(nameof(Properties.Resources.MesLinkMenu))));
         
         // DBレプリケーション
         result.Add(new MenuItem(
           ResStr(25),
           () => ShowDbReplicationConfigForm(owner),
-          Resources.DbReplication,
+          Properties.Resources.DbReplication,
           70,
           MenuCategory.Close,
           ResStr(26),
-          CreateIdentifier(nameof(Resources.DbReplication))));
+          CreateIdentifier(nameof(Properties.Resources.DbReplication))));
       }
 
       // Each identifier is the resource name with an "AdminFunction" prefix, e.g.

@@ -1,3 +1,4 @@
+using GalleVio.EnOceans;
 using EvlaTix.KMLib;
 using Ralvero.Common.Data;
 

@@ -5,7 +5,8 @@ using Ralvero.Common.Data;
 using EvlaTix.KMV.DataSources;
 using GalleVio;
 using GalleVio.AzureDb;
-using static EvlaTix.KMV.Enums.MessageTypeMixin;
+using EvlaTix.KMV.Enums;
+using EvlaTix.IXNEVEL.DataSources;
 
 namespace EvlaTix.KMV.Configs
 {

@@ -22,7 +22,7 @@ namespace EvlaTix.KMV.Controls
         /// Built once per type from Program.ResStr with the "CuttingCondGraphCtrl" prefix; GetAll
         /// and Name both read this shared instance.
         /// </summary>
-        static Common.Data.EnumInfo<GraphType> Info { get; } = 
-            new Common.Data.EnumInfo<GraphType>(Program.ResStr, "CuttingCondGraphCtrl");
+        static Ralvero.Common.Data.EnumInfo<GraphType> Info { get; } = 
+            new Ralvero.Common.Data.EnumInfo<GraphType>(Program.ResStr, "CuttingCondGraphCtrl");
     }
 }

@@ -143,7 +143,7 @@ namespace EvlaTix.KMV.Controls
             return (xs, ls);
         }
 
-        public List<(string, int, double)> GetAlarmInfos(ConfigBase searchConfig)
+        public List<(string code, int count, double ratio)> GetAlarmInfos(ConfigBase searchConfig)
         {
             // Every row must be an AlarmColumns or null, or the cast throws; null rows are
             // skipped.
@@ -153,7 +153,7 @@ namespace EvlaTix.KMV.Controls
             // give a ratio of 0.02.
             double totalRunTime = this.AggregateForAlarm.Sum(x => x.RunningTime);
 
-            var alarmInfos = new List<(string, int, double)>();
+            var alarmInfos = new List<(string code, int count, double ratio)>();
             foreach (var no in nos.Distinct())
             {
                 var count = nos.Count(noX => noX == no);
@@ -165,7 +165,7 @@ namespace EvlaTix.KMV.Controls
             return alarmInfos;
         }
 
-        public List<(string, List<DateTime>, List<double>)> GetAlarmTrends(ConfigBase searchConfig)
+        public List<(string Code, List<DateTime> Date, List<double> Value)> GetAlarmTrends(ConfigBase searchConfig)
         {
             // Trends are built only for the first five alarm numbers in the order GetAlarmInfos
             // returns.
@@ -204,7 +204,7 @@ namespace EvlaTix.KMV.Controls
             return (alarmNo, dates, vals);
         }
 
-        public List<(string, List<(double, double, double)>)> GetBubbleValue(HistoryDataSearchGraphConfig config, ConfigBase searchConfig)
+        public List<(string Title, List<(double, double, double)> Value)> GetBubbleValue(HistoryDataSearchGraphConfig config, ConfigBase searchConfig)
         {
             return this.GetBubbleKeys(config)
                 .Select(key => (key, this.GetBubbleValue(key, config)))

@@ -2,7 +2,6 @@ using System;
 using System.Data.Common;
 using System.Windows.Forms;
 using EvlaTix.KMV.Columns;
-using VALVARIO;
 using GalleVio;
 using GalleVio.Ai;
 

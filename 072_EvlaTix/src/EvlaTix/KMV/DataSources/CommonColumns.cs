@@ -10,6 +10,7 @@ using GalleVio.AzureDb.SearchConditions;
 using GalleVio.Enums;
 using GalleVio.SqlServerModel;
 using System;
+using EvlaTix.IXNEVEL.DataSources;
 using System.Collections.Generic;
 using System.Linq;
 using System.Reflection;

@@ -6,7 +6,7 @@ using EvlaTix.KMLib.ToolRelated;
 using Ralvero.Common.Data;
 using EvlaTix.KMV.Columns;
 using System.Windows;
-using EvlaTix.KMV.Program;
+using static EvlaTix.KMV.Program;
 using GalleVio.Enums;
 
 

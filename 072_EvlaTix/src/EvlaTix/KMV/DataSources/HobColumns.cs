@@ -1,5 +1,4 @@
 using System;
-using System.Data.Linq.Mapping;
 using GalleVio.SqlServerModel;
 using Ralvero.Common.Data;
 using EvlaTix.KMV.Columns;

@@ -1,3 +1,4 @@
+using EvlaTix.KMV.Enums;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.ToolRelated;

@@ -5,7 +5,7 @@ namespace EvlaTix.KMV.DataSources
     using EvlaTix.KMLib;
     using EvlaTix.KMLib.ToolRelated;
     using EvlaTix.KMV.Columns;
-    using EvlaTix.KMV.Program;
+    using static EvlaTix.KMV.Program;
     using GalleVio;
     using GalleVio.Remotes;
     using GalleVio.SqlServerModel;

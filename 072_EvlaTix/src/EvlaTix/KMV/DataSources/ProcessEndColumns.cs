@@ -1,8 +1,8 @@
+using GalleVio.EnOceans;
 using System;
 using System.Collections.Generic;
 using System.Data.OleDb;
 using System.Windows;
-using InfLib;
 using Ralvero.Common.Data;
 using EvlaTix.KMV.Columns;
 using GalleVio;

@@ -1,3 +1,4 @@
+using GalleVio.EnOceans;
 using System;
 using System.Collections.Generic;
 using System.Linq;

@@ -1,7 +1,7 @@
 using System.Collections.Concurrent;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMV.Columns;
-using EvlaTix.KMV.Program;
+using static EvlaTix.KMV.Program;
 using GalleVio;
 using GalleVio.SqlServerModel;
 

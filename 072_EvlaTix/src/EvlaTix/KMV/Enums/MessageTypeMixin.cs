@@ -1,10 +1,12 @@
 using System;
 using System.Linq;
 using Ralvero.Common;
+using Ralvero.Common.Data;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMVL.DataColumns;
 using GalleVio.AzureDb;
+using EvlaTix.IXNEVEL.DataSources;
 
 namespace EvlaTix.KMV.Enums {
     public static class MessageTypeMixin {
@@ -19,6 +21,11 @@ namespace EvlaTix.KMV.Enums {
         /// Cases are evaluated in order, so the cutting-condition group is matched before any
         /// single type. Any type not listed throws.
         /// </summary>
+        /// <summary>Every kind of history that has its grid columns (the column visibility setting holds one entry each)</summary>
+        public static System.Collections.Generic.List<MessageType> GetAllWithoutNone() =>
+            Enum.GetValues(typeof(MessageType)).Cast<MessageType>().Where(x => x != MessageType.None).Distinct()
+                .Where(x => { try { x.ColumnsType(); return true; } catch (Exception) { return false; } }).ToList();
+
         public static Type ColumnsType(this MessageType message) {
             return message.Switch()
                 .Case<Type>(x => x.IsCuttingCondition(), typeof(CuttingCondition2Columns))

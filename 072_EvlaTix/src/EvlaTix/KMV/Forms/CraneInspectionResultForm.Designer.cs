@@ -324,7 +324,7 @@ namespace EvlaTix.KMV.Forms
         private EvlaTix.KMLib.Controls.KmButton btnOk;
         private System.Windows.Forms.Panel panel1;
         private EvlaTix.KMLib.Controls.KmButton btnCancel;
-        private Common.UI.PanelEx panelEx1;
+        private Ralvero.Common.UI.PanelEx panelEx1;
         private KMLib.Controls.KmDataGridView dgv;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmClass1;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmClass2;

@@ -15,7 +15,6 @@ using EvlaTix.KMLib.Forms;
 using MsgBox = Ralvero.Common.UI.MsgBox;
 using MsgBoxButtons = Ralvero.Common.UI.MsgBoxButtons;
 
-using IniFile = EvlaTix.KMLib.IniFile;
 
 namespace EvlaTix.KMV.Forms
 {

@@ -9,7 +9,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Resources;
 using EvlaTix.KMV.Controls;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMVL;
@@ -18,7 +17,6 @@ using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.SqlServerModel;
-using ViewerPluginBase.KMLib;
 
 namespace EvlaTix.KMV.Forms;
 

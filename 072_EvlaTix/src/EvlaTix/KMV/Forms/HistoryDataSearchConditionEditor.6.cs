@@ -165,7 +165,7 @@ namespace EvlaTix.KMV.Forms
             return AnyClass.SelectItems(this, ctrlToolArborNoSelect.Text, ctrlToolArborNoSelect.GetItems());
         }
 
-        private List<string> ConsumableChange()
+        private List<string> ConsumableChangeSelect()
         {
             return AnyClass.SelectItems(this, consumableNameSelectCtrl.Text, consumableNameSelectCtrl.GetItems());
 

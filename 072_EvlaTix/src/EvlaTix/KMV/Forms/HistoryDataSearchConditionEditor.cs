@@ -7,10 +7,8 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.Common.Log;
 using EvlaTix.KMV.DataSources;
 using Ralvero.Common.UI;
-using Ralvero.Common.Utility;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.SqlServerModel;
@@ -96,7 +94,7 @@ namespace EvlaTix.KMV.Forms {
             // list is always filled, and ResultEnabled alone decides whether it is applied.
             config.SelectedResultList = aiAlarmResultBool.Value ? AiAlarmResultTypeMixIn.GetAll() : List.New(AiAlarmResultType.Ok);
         }
-        (IList, int totalCount, string message) IHistoryDataSearchConditionEditor<AiAlarmSearchCondition>.GetData(int offset, int limit, bool forGrid) {
+        (IList, int, string) IHistoryDataSearchConditionEditor<AiAlarmSearchCondition>.GetData(int offset, int limit, bool forGrid) {
             var res = Program.Service.SearchDwhAiAlarm(AiAlarm.Config, limit, offset);
             var list = res.ResultList.Select(s => s.ToColumns()).ToList();
             return (list, res.Count, res.Message);
@@ -203,7 +201,7 @@ namespace EvlaTix.KMV.Forms {
             // alarm filters do, so code reading it should not test for null.
             config.SelectedAbnormalityList = config.AbnormalityFilterEnabled ? chkAlmAbnormality.GetSelectedItems<bool>() : new List<bool>();
         }
-        (IList, int totalCount, string message) IHistoryDataSearchConditionEditor<AlarmSearchCondition>.GetData(int offset, int limit, bool forGrid) {
+        (IList, int, string) IHistoryDataSearchConditionEditor<AlarmSearchCondition>.GetData(int offset, int limit, bool forGrid) {
             var res = Program.Service.SearchDwhAlarm(Alarm.Config, limit, offset);
             // This runs after every page fetch, so the aggregates always follow the date range and
             // machine of the current config, not only on the first page.

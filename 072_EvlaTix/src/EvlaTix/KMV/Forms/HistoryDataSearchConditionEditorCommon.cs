@@ -27,7 +27,7 @@ namespace EvlaTix.KMV.Forms
         void ConfigToCtl();
         void CtlToConfig();
         void Validate();
-        (IList Films, int TotalCount, string Message) GetData(int offset, int limit, bool forGrid);
+        (IList, int, string) GetData(int offset, int limit, bool forGrid);
         void SetConditionVisibility();
         void Reset();
     }

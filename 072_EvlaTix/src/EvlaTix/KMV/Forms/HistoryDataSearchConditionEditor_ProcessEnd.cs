@@ -5,7 +5,7 @@ using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.Common.Utils;
+using static Ralvero.Common.Utils;
 using EvlaTix.KMLib;
 using EvlaTix.KMV.Controls;
 using EvlaTix.KMV.DataSources;

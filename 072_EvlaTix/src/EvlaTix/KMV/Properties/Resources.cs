@@ -22,5 +22,52 @@ namespace EvlaTix.KMV.Properties
         public static Bitmap MachineDataSharing => Blank();
         public static Bitmap MesLinkMenu => Blank();
         public static Bitmap DbReplication => Blank();
+
+        // The history search's context menu images
+        public static Bitmap AiAlarm => Blank();
+        public static Bitmap BottleneckSearch => Blank();
+        public static Bitmap CraneInspection => Blank();
+        public static Bitmap CuttingForceStabilized => Blank();
+        public static Bitmap DriveRecorder => Blank();
+        public static Bitmap DriveRecorderWin => Blank();
+        public static Bitmap Excel => Blank();
+        public static Bitmap ImageJudge => Blank();
+        public static Bitmap Machine3d => Blank();
+        public static Bitmap PdfFile => Blank();
+        public static Bitmap Photo => Blank();
+        public static Bitmap PhotoWin => Blank();
+        public static Bitmap ProcessData => Blank();
+        public static Bitmap ProcessSupplement => Blank();
+        public static Bitmap ProgramEvaluation => Blank();
+        public static Bitmap SuperimposeData => Blank();
+        public static Bitmap TimeChart => Blank();
+        public static Bitmap WattMeter => Blank();
+        public static Bitmap WeldingAmountCalc => Blank();
+
+        // The history kinds' window icons
+        static Icon BlankIcon() => Icon.FromHandle(Blank().GetHicon());
+        public static Icon AiAlarmIcon => BlankIcon();
+        public static Icon AlermIcon => BlankIcon();
+        public static Icon AnonymousCuttingConditionIcon => BlankIcon();
+        public static Icon ConsumableChangeMenuIcon => BlankIcon();
+        public static Icon CraneInspectionHistoryMenuIcon => BlankIcon();
+        public static Icon CuttingConditionDbIcon => BlankIcon();
+        public static Icon CuttingConditionIcon => BlankIcon();
+        public static Icon GearHobbingConditionDbIcon => BlankIcon();
+        public static Icon ImageJudgeIcon => BlankIcon();
+        public static Icon IndicatorHistoryForm => BlankIcon();
+        public static Icon OnOffIcon => BlankIcon();
+        public static Icon OperatingStatusIcon => BlankIcon();
+        public static Icon PhotoIcon => BlankIcon();
+        public static Icon ProcessEndIcon => BlankIcon();
+        public static Icon ProcessRecordIcon => BlankIcon();
+        public static Icon ProcessStartIcon => BlankIcon();
+        public static Icon ProcessStopIcon => BlankIcon();
+        public static Icon ProductionVolumeHistoryIcon => BlankIcon();
+        public static Icon SearchToolingList1 => BlankIcon();
+        public static Icon StopInPrgIcon => BlankIcon();
+        public static Icon WeldingConditionDbIcon => BlankIcon();
+        public static Icon WeldingConditionIcon => BlankIcon();
+        public static Icon chipChangeForn => BlankIcon();
     }
 }

@@ -32,7 +32,7 @@ namespace GalleVio.AzureDb.SearchConditions
         }
 
         /// <summary>False when the machine filter is on with no machine selected</summary>
-        public virtual bool Valid => !(McIdFilterEnabled && SelectedMcIdList.IsNullOrEmpty());
+        public override bool Valid => !(McIdFilterEnabled && SelectedMcIdList.IsNullOrEmpty());
 
         protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
 
@@ -46,21 +46,21 @@ namespace GalleVio.AzureDb.SearchConditions
     }
 
     public class AggregateSearchCondition : HistorySearchConditionBase<AggregateSearchCondition> { public AggregateSearchCondition() : base("StartDate") { } }
-    public class AlarmSearchCondition : HistorySearchConditionBase<AlarmSearchCondition> { public AlarmSearchCondition() : base("StartDate") { } }
+    public partial class AlarmSearchCondition : HistorySearchConditionBase<AlarmSearchCondition> { public AlarmSearchCondition() : base("StartDate") { } }
     public partial class CuttingConditionSearchCondition : HistorySearchConditionBase<CuttingConditionSearchCondition> { public CuttingConditionSearchCondition() : base("StartDate") { } }
     public class WeldingConditionSearchCondition : HistorySearchConditionBase<WeldingConditionSearchCondition> { public WeldingConditionSearchCondition() : base("StartDate") { } }
-    public class CuttingChipsChangeSearchCondition : HistorySearchConditionBase<CuttingChipsChangeSearchCondition> { public CuttingChipsChangeSearchCondition() : base("StartDate") { } }
+    public partial class CuttingChipsChangeSearchCondition : HistorySearchConditionBase<CuttingChipsChangeSearchCondition> { public CuttingChipsChangeSearchCondition() : base("StartDate") { } }
     public partial class ProcessEndSearchCondition : HistorySearchConditionBase<ProcessEndSearchCondition> { public ProcessEndSearchCondition() : base("StartDate") { } }
-    public class ProcessPauseSearchCondition : HistorySearchConditionBase<ProcessPauseSearchCondition> { public ProcessPauseSearchCondition() : base("StartDate") { } }
-    public class ProductionVolumeSearchCondition : HistorySearchConditionBase<ProductionVolumeSearchCondition> { public ProductionVolumeSearchCondition() : base("StartDate") { } }
-    public class ProcessStartSearchCondition : HistorySearchConditionBase<ProcessStartSearchCondition> { public ProcessStartSearchCondition() : base("StartDate") { } }
-    public class ProcessStopSearchCondition : HistorySearchConditionBase<ProcessStopSearchCondition> { public ProcessStopSearchCondition() : base("StartDate") { } }
-    public class ToolingListSearchCondition : HistorySearchConditionBase<ToolingListSearchCondition> { public ToolingListSearchCondition() : base("StartDate") { } }
-    public class AnonymousCuttingConditionSearchCondition : HistorySearchConditionBase<AnonymousCuttingConditionSearchCondition> { public AnonymousCuttingConditionSearchCondition() : base("StartDate") { } }
+    public partial class ProcessPauseSearchCondition : HistorySearchConditionBase<ProcessPauseSearchCondition> { public ProcessPauseSearchCondition() : base("StartDate") { } }
+    public partial class ProductionVolumeSearchCondition : HistorySearchConditionBase<ProductionVolumeSearchCondition> { public ProductionVolumeSearchCondition() : base("StartDate") { } }
+    public partial class ProcessStartSearchCondition : HistorySearchConditionBase<ProcessStartSearchCondition> { public ProcessStartSearchCondition() : base("StartDate") { } }
+    public partial class ProcessStopSearchCondition : HistorySearchConditionBase<ProcessStopSearchCondition> { public ProcessStopSearchCondition() : base("StartDate") { } }
+    public partial class ToolingListSearchCondition : HistorySearchConditionBase<ToolingListSearchCondition> { public ToolingListSearchCondition() : base("StartDate") { } }
+    public partial class AnonymousCuttingConditionSearchCondition : HistorySearchConditionBase<AnonymousCuttingConditionSearchCondition> { public AnonymousCuttingConditionSearchCondition() : base("StartDate") { } }
     public class HobSearchCondition : HistorySearchConditionBase<HobSearchCondition> { public HobSearchCondition() : base("StartDate") { } }
 
     /// <summary>One class for the on/off and the measuring start/end searches: the message type tells them apart</summary>
-    public class MeasStartEndSearchCondition : HistorySearchConditionBase<MeasStartEndSearchCondition>
+    public partial class MeasStartEndSearchCondition : HistorySearchConditionBase<MeasStartEndSearchCondition>
     {
         public MessageType MessageType { get; }
         public MeasStartEndSearchCondition(MessageType messageType) : base("StartDate") => MessageType = messageType;
@@ -85,4 +85,27 @@ namespace GalleVio.AzureDb
 
     public class ConsumableChangeSearchCondition : HistorySearchConditionBase<ConsumableChangeSearchCondition> { public ConsumableChangeSearchCondition() : base("StartDate") { } }
     public class CraneInspectionSearchCondition : HistorySearchConditionBase<CraneInspectionSearchCondition> { public CraneInspectionSearchCondition() : base("StartDate") { } }
+}
+
+namespace GalleVio.AzureDb.SearchConditions
+{
+    /// <summary>The last welding conditions of each machine (the welding condition search's filters)</summary>
+    public class LatestWeldingConditionSearchCondition : WeldingConditionSearchCondition { }
+
+    public class McPowerOnOffSearchCondition : HistorySearchConditionBase<McPowerOnOffSearchCondition> { public McPowerOnOffSearchCondition() : base("StartDate") { } }
+
+    /// <summary>The process before or after a stop that the process stop search matches (each list used when enabled)</summary>
+    public class ProcessForProcessStopSearchCondition
+    {
+        public bool MainPrgNoEnabled { get; set; }
+        public List<string> MainPrgNos { get; set; }
+        public bool WorkPartsNameEnabled { get; set; }
+        public List<string> WorkPartsNames { get; set; }
+        public bool WorkPartsNoEnabled { get; set; }
+        public List<string> WorkPartsNos { get; set; }
+        public bool ProcessNameEnabled { get; set; }
+        public List<string> ProcessNames { get; set; }
+        public bool WorkIdEnabled { get; set; }
+        public List<string> WorkIds { get; set; }
+    }
 }

@@ -1,4 +1,6 @@
 using System;
+using EvlaTix.KMV.Columns;
+using EvlaTix.KMV.DataSources;
 
 namespace EvlaTix.IXNEVEL.DataSources
 {

@@ -1,3 +1,4 @@
+using GalleVio.EnOceans;
 using Ralvero.Common.Data;
 using EvlaTix.KMV.Columns;
 using GalleVio;
@@ -565,7 +566,7 @@ namespace EvlaTix.KMV.DataSources
         /// Always returns null, whatever graph item is passed in.
         /// </summary>
         public override object BeforeGetGraphValue(
-            ColumnsBase.GraphItemInfo graphItemInfo)
+            GraphItemInfo graphItemInfo)
         {
             return null;
         }

@@ -14,13 +14,10 @@ using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.Ai;
-using GalleVio.LogDb;
 
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Forms;
-using EvlaTix.KMV.LoadResultForms;
-using EvlaTix.KMV.ProcessSupplements;
 using EvlaTix.KMV.HistoryDataSearches;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.DataColumns;
@@ -29,9 +26,10 @@ using GalleVio.ServiceArgses;
 using Ralvero.Common.Data;
 using Ralvero.Common;
 
+using Action = System.Action;
+
 namespace EvlaTix.KMV.Forms
 {
-    using static Ralvero.Common.ObjectMixIn;
 
     public class HistoryDataMenu
     {
@@ -85,13 +83,13 @@ namespace EvlaTix.KMV.Forms
             target.Switch()
                 .Case(x => x.IsCuttingCondition(), () =>
                 {
-                    ret.Add(ResStr(1), DisplayCutResultForCuttingCondition, Properties.Resources.ProcessData);
+                    // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(1), DisplayCutResultForCuttingCondition, Properties.Resources.ProcessData);
                 })
                 .Case(x => x.IsWeldingCondition(), () =>
                 {
                     if (McInfo?.MajorType.ResultSupport() ?? false)
                     {
-                        ret.Add(ResStr(1), DisplayCutResultForProcess, Properties.Resources.ProcessData);
+                        // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(1), DisplayCutResultForProcess, Properties.Resources.ProcessData);
                     }
 
                     if (Program.PluginMng.WeldingAmountCalcSupport)
@@ -103,12 +101,12 @@ namespace EvlaTix.KMV.Forms
                 {
                     if (McInfo?.MajorType.ResultSupport() ?? false)
                     {
-                        ret.Add(ResStr(2), DisplayCutResultForProcessPause, Properties.Resources.ProcessData);
+                        // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(2), DisplayCutResultForProcessPause, Properties.Resources.ProcessData);
                     }
                 })
                 .Case(MessageType.Alarm, () =>
                 {
-                    ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    // Next issue: the time chart is out of the build yet: ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
                 })
                 .Case(MessageType.ProcessEnd, () =>
                 {
@@ -132,15 +130,15 @@ namespace EvlaTix.KMV.Forms
                 {
                     if(McInfo?.MajorType.ResultSupport() ?? false)
                     {
-                        ret.Add(ResStr(1), DisplayCutResultForProcess, Properties.Resources.ProcessData);
+                        // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(1), DisplayCutResultForProcess, Properties.Resources.ProcessData);
                     }
 
                     ret.Add(ResStr(35), DisplayAiAbnormalDetectionResult, Properties.Resources.AiAlarm);
-                    ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    // Next issue: the time chart is out of the build yet: ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
                 })
                 .Case(MessageType.CuttingChipsChange, () =>
                 {
-                    ret.Add(ResStr(1), DisplayCutResultForCuttingChipsChange, Properties.Resources.ProcessData);
+                    // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(1), DisplayCutResultForCuttingChipsChange, Properties.Resources.ProcessData);
                 })
                 .Case(MessageType.WattMeter, () =>
                 {
@@ -151,11 +149,11 @@ namespace EvlaTix.KMV.Forms
                         ret.Add(ResStr(37), DisplayEnergyForm, Properties.Resources.WattMeter);
                     }
 
-                    ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    // Next issue: the time chart is out of the build yet: ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
                 })
                 .Case(x => x.EqualsAny(MessageType.ConsumableChange, MessageType.TimeCheck), () =>
                 {
-                    ret.Add(ResStr(40), DisplayCutResultForPhoto, Properties.Resources.ProcessData);
+                    // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(40), DisplayCutResultForPhoto, Properties.Resources.ProcessData);
                     ret.Add(ResStr(46), () => ShowPhoto(false), Properties.Resources.PhotoWin);
                     ret.Add(ResStr(41), () => DownloadPhotoFile(false), Properties.Resources.Photo);
 
@@ -180,7 +178,7 @@ namespace EvlaTix.KMV.Forms
                 {
                     if(McInfo?.MajorType.ResultSupport() ?? false)
                     {
-                        ret.Add(ResStr(5), DisplayCutResultForProcess, Properties.Resources.ProcessData);
+                        // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(5), DisplayCutResultForProcess, Properties.Resources.ProcessData);
                     }
                     ret.Add(ResStr(24), OutputProcessDataExcel, Properties.Resources.Excel);
                 })
@@ -191,11 +189,11 @@ namespace EvlaTix.KMV.Forms
                         ret.Add(ResStr(37), DisplayEnergyForm, Properties.Resources.WattMeter);
                     }
 
-                    ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    // Next issue: the time chart is out of the build yet: ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
                 })
                 .Case(MessageType.XBarChart, () =>
                 {
-                    ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    // Next issue: the time chart is out of the build yet: ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
 
                     if (TargetValue is ConsumableChangeColumns consumableChange && consumableChange.HasPhoto)
                     {
@@ -226,37 +224,40 @@ namespace EvlaTix.KMV.Forms
                 }
                 if (McInfo?.MajorType.ResultSupport() ?? false)
                 {
-                    ret.Add(ResStr(5), DisplayCutResultForProcess, Properties.Resources.ProcessData);
+                    // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(5), DisplayCutResultForProcess, Properties.Resources.ProcessData);
                 }
-                if (McInfo?.MajorType.IsMc() ?? false)
-                {
-                    ret.Add(ResStr(6), CutResultMultiLoadEqualizeFormForProcessEnd, Properties.Resources.CuttingForceStabilized);
-                }
+                // Next issue: the load equalizing screen (LoadEqualizeFuncs) is out of the build yet
+                // if (McInfo?.MajorType.IsMc() ?? false)
+                // {
+                //     ret.Add(ResStr(6), CutResultMultiLoadEqualizeFormForProcessEnd, Properties.Resources.CuttingForceStabilized);
+                // }
 
                 var qualityKey = new QualityDataKey(clm.McId, clm.StartDate);
 
                 // && binds tighter than ||, so developer debug mode shows the item whatever the
                 // quality data dictionary holds, and otherwise only when this row's key is present
                 // and true.
-                if (Program.Config.DeveloperDebug || IsExistQualityDatas.ContainsKey(qualityKey) && IsExistQualityDatas[qualityKey])
-                {
-                    ret.Add(ResStr(7), GetQualityData, Properties.Resources.Excel);
-                }
-                                
-                // 検索結果の中で一件でもある
-                if (Program.Config.DeveloperDebug || IsExistQualityDatas.Values.FirstOrDefault(x => x))
-                {
-                    ret.Add(ResStr(8), GetAllQualityData, Properties.Resources.Excel);
-                }
-
-                if (McInfo?.MajorType.IsMc() ?? false)
-                {
-                    ret.Add(ResStr(9), DisplayNeckProcessForm, Properties.Resources.BottleneckSearch);
-                }
-
-
-
-                ret.Add(ResStr(24), OutputProcessDataExcel, Properties.Resources.Excel);
+                // Next issue: the quality data downloads (070's WebServiceMixin, QualityExcelDlForm), the neck process search
+                // and the process data Excel (the cut result screens) are out of the build yet
+                // if (Program.Config.DeveloperDebug || IsExistQualityDatas.ContainsKey(qualityKey) && IsExistQualityDatas[qualityKey])
+                // {
+                //     ret.Add(ResStr(7), GetQualityData, Properties.Resources.Excel);
+                // }
+                //                 
+                // // 検索結果の中で一件でもある
+                // if (Program.Config.DeveloperDebug || IsExistQualityDatas.Values.FirstOrDefault(x => x))
+                // {
+                //     ret.Add(ResStr(8), GetAllQualityData, Properties.Resources.Excel);
+                // }
+                //
+                // if (McInfo?.MajorType.IsMc() ?? false)
+                // {
+                //     ret.Add(ResStr(9), DisplayNeckProcessForm, Properties.Resources.BottleneckSearch);
+                // }
+                //
+                //
+                //
+                // ret.Add(ResStr(24), OutputProcessDataExcel, Properties.Resources.Excel);
 
                 // The energy item is added only for a real ProcessEnd row, not for a ProcessStart
                 // row converted above.
@@ -270,15 +271,16 @@ namespace EvlaTix.KMV.Forms
 
                 ret.AddRange(Get3DActions());
 
-                if (McInfo?.MajorType.ProcessSupplementSupport() ?? false)
-                {
-                    // Support for supplements depends on the machine type, and the item appears
-                    // only when a supplement exists for this machine and start time.
-                    if (ProcessSupplement.GetExist(clm.McId, clm.StartDate))
-                    {
-                        ret.Add(ResStr(34), DownloadProcessSupplement, Properties.Resources.ProcessSupplement);
-                    }
-                }
+                // Next issue: the process supplements (ProcessSupplements) are out of the build yet
+                // if (McInfo?.MajorType.ProcessSupplementSupport() ?? false)
+                // {
+                //     // Support for supplements depends on the machine type, and the item appears
+                //     // only when a supplement exists for this machine and start time.
+                //     if (ProcessSupplement.GetExist(clm.McId, clm.StartDate))
+                //     {
+                //         ret.Add(ResStr(34), DownloadProcessSupplement, Properties.Resources.ProcessSupplement);
+                //     }
+                // }
                 if (McInfo?.MajorType.ProgramEvaluationSupport() ?? false)
                 {
                     ret.Add(ResStr(39), DisplayProgramEvaluation, Properties.Resources.ProgramEvaluation);
@@ -290,24 +292,25 @@ namespace EvlaTix.KMV.Forms
 
         private void CutResultMultiLoadEqualizeFormForProcessEnd()
         {
-            if (TargetValue is ProcessEndColumns clm)
-            {
-                var config = new CutResultMultiLoadEqualizeConfig();
-                var target = new OneDayProcessInfo
-                {
-                    Material = clm.Material,
-                    PrgName = clm.MainPrgNo,
-                    PartsName = clm.WorkPartsName,
-                    PartsNum = clm.WorkPartsNo,
-                    ProcessName = clm.ProcessName
-                };
-                config.TargetMc = McInfo;
-                config.TargetProcess = target;
-                config.BeginDate = SearchCondition.BeginDate;
-                config.EndDate = SearchCondition.EndDate;
-                config.SelectedBeginDate = clm.StartDate;
-                config.Show();
-            }
+            // Next issue: the load equalizing screen (LoadEqualizeFuncs) is out of the build yet
+            // if (TargetValue is ProcessEndColumns clm)
+            // {
+            //     var config = new CutResultMultiLoadEqualizeConfig();
+            //     var target = new OneDayProcessInfo
+            //     {
+            //         Material = clm.Material,
+            //         PrgName = clm.MainPrgNo,
+            //         PartsName = clm.WorkPartsName,
+            //         PartsNum = clm.WorkPartsNo,
+            //         ProcessName = clm.ProcessName
+            //     };
+            //     config.TargetMc = McInfo;
+            //     config.TargetProcess = target;
+            //     config.BeginDate = SearchCondition.BeginDate;
+            //     config.EndDate = SearchCondition.EndDate;
+            //     config.SelectedBeginDate = clm.StartDate;
+            //     config.Show();
+            // }
         }
 
         private void DisplayCutResult(DateTime beginDate, int toolNo = -1)
@@ -317,13 +320,14 @@ namespace EvlaTix.KMV.Forms
 
         private void DisplayCutResult(MachineInfo info, DateTime beginDate, int toolNo = -1)
         {
-            var config = new LoadResult();
-            config.Config.CopyFrom(Program.Config.LoadResultConfig);
-            config.Config.TargetMc = info;
-
-            // The cut result opens at the given start time; a tool number of -1 is passed when no
-            // tool is chosen.
-            CutResultMixin.Show(new CutResult(config), beginDate, toolNo, info.McId);
+            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
+            // var config = new LoadResult();
+            // config.Config.CopyFrom(Program.Config.LoadResultConfig);
+            // config.Config.TargetMc = info;
+            //
+            // // The cut result opens at the given start time; a tool number of -1 is passed when no
+            // // tool is chosen.
+            // CutResultMixin.Show(new CutResult(config), beginDate, toolNo, info.McId);
         }
 
         private void DisplayCutResultForProcess()
@@ -500,23 +504,24 @@ namespace EvlaTix.KMV.Forms
 
         private void DisplayNeckProcessForm()
         {
-            if (TargetValue is ProcessEndColumns clm)
-            {
-                var config = new NeckProcessSearchConfig();
-
-                config.McSearchEnabled = McInfoSearchEnabled;
-                config.TargetMc = new List<MachineInfo>();
-                if (SelectedMcInfos != null)
-                {
-                    config.TargetMc.AddRange(SelectedMcInfos);
-                }
-
-                config.TargetPartsNo = clm.WorkPartsNo;
-                config.BeginDate = SearchCondition.BeginDate;
-                config.EndDate = SearchCondition.EndDate;
-                config.SelectedBeginDate = clm.StartDate;
-                config.Show(false);
-            }
+            // Next issue: the neck process search (Forms/NeckProcessSearchForm) is out of the build yet
+            // if (TargetValue is ProcessEndColumns clm)
+            // {
+            //     var config = new NeckProcessSearchConfig();
+            //
+            //     config.McSearchEnabled = McInfoSearchEnabled;
+            //     config.TargetMc = new List<MachineInfo>();
+            //     if (SelectedMcInfos != null)
+            //     {
+            //         config.TargetMc.AddRange(SelectedMcInfos);
+            //     }
+            //
+            //     config.TargetPartsNo = clm.WorkPartsNo;
+            //     config.BeginDate = SearchCondition.BeginDate;
+            //     config.EndDate = SearchCondition.EndDate;
+            //     config.SelectedBeginDate = clm.StartDate;
+            //     config.Show(false);
+            // }
         }
 
         private void DisplayOverlayForm()
@@ -544,58 +549,59 @@ namespace EvlaTix.KMV.Forms
 
         private void DisplayTimeChart()
         {
-            DateTime fromDate, toDate;
-
-            if (TargetValue is AlarmColumns alarmClm)
-            {
-                // Alarm, aggregate, AI alarm and stop ranges are cut to the date part so the chart
-                // covers whole days; for a range ending on the same day both dates are equal.
-                fromDate = alarmClm.AlarmStartDate.Date;
-                toDate = alarmClm.AlarmEndDate.Date;
-            }
-            else if (TargetValue is AggregateColumns aggregateClm)
-            {
-                fromDate = aggregateClm.AggregateFrom.Date;
-                toDate = aggregateClm.AggregateTo.Date;
-            }
-            else if (TargetValue is AiAlarmColumns aiAlarmColumns)
-            {
-                fromDate = aiAlarmColumns.StartDate.Date;
-                toDate = aiAlarmColumns.EndDate.Date;
-            }
-            else if (TargetValue is ProcessStopColumns processStopClm)
-            {
-                fromDate = processStopClm.StartDate.Date;
-                toDate = processStopClm.EndDate.Date;
-            }
-            else if (TargetValue is ConsumableChangeColumns consumableChangeClm)
-            {
-                // Consumable change dates keep their time of day, unlike the other types.
-                fromDate = consumableChangeClm.Date;
-                toDate = consumableChangeClm.Date;
-            }
-            else
-            {
-                return;
-            }
-
-            // McInfo.McId is read with no null check, so a null McInfo throws here.
-            var args = new OpenTimeChartActionArgs(McInfo.McId, fromDate, toDate, DashboardSeq);
-            // When a dashboard handles the request and returns true, the standalone time chart
-            // form is not opened.
-            if (DashboardSeq?.OpenTimeChartAction.Invoke(args) ?? false)
-            {
-                return;
-            }
-
-            var config = new LoadResult();
-            config.Config.CopyFrom(Program.Config.LoadResultConfig);
-            config.Config.TargetMc = McInfo;
-            config.Config.BeginDate = fromDate;
-            config.Config.EndDate = toDate;
-            config.Config.GraphType = GalleVio.LoadViews.LoadGraphType.TimeChart;
-
-            LoadResultFormSeq.ShowAndDraw(config);
+            // Next issue: the time chart (LoadResultForms, the dashboard's OpenTimeChartAction) is out of the build yet
+            // DateTime fromDate, toDate;
+            //
+            // if (TargetValue is AlarmColumns alarmClm)
+            // {
+            //     // Alarm, aggregate, AI alarm and stop ranges are cut to the date part so the chart
+            //     // covers whole days; for a range ending on the same day both dates are equal.
+            //     fromDate = alarmClm.AlarmStartDate.Date;
+            //     toDate = alarmClm.AlarmEndDate.Date;
+            // }
+            // else if (TargetValue is AggregateColumns aggregateClm)
+            // {
+            //     fromDate = aggregateClm.AggregateFrom.Date;
+            //     toDate = aggregateClm.AggregateTo.Date;
+            // }
+            // else if (TargetValue is AiAlarmColumns aiAlarmColumns)
+            // {
+            //     fromDate = aiAlarmColumns.StartDate.Date;
+            //     toDate = aiAlarmColumns.EndDate.Date;
+            // }
+            // else if (TargetValue is ProcessStopColumns processStopClm)
+            // {
+            //     fromDate = processStopClm.StartDate.Date;
+            //     toDate = processStopClm.EndDate.Date;
+            // }
+            // else if (TargetValue is ConsumableChangeColumns consumableChangeClm)
+            // {
+            //     // Consumable change dates keep their time of day, unlike the other types.
+            //     fromDate = consumableChangeClm.Date;
+            //     toDate = consumableChangeClm.Date;
+            // }
+            // else
+            // {
+            //     return;
+            // }
+            //
+            // // McInfo.McId is read with no null check, so a null McInfo throws here.
+            // var args = new OpenTimeChartActionArgs(McInfo.McId, fromDate, toDate, DashboardSeq);
+            // // When a dashboard handles the request and returns true, the standalone time chart
+            // // form is not opened.
+            // if (DashboardSeq?.OpenTimeChartAction.Invoke(args) ?? false)
+            // {
+            //     return;
+            // }
+            //
+            // var config = new LoadResult();
+            // config.Config.CopyFrom(Program.Config.LoadResultConfig);
+            // config.Config.TargetMc = McInfo;
+            // config.Config.BeginDate = fromDate;
+            // config.Config.EndDate = toDate;
+            // config.Config.GraphType = GalleVio.LoadViews.LoadGraphType.TimeChart;
+            //
+            // LoadResultFormSeq.ShowAndDraw(config);
         }
 
         private void DisplayAiAbnormalDetectionResult()
@@ -635,68 +641,71 @@ namespace EvlaTix.KMV.Forms
 
         private void GetAllQualityData()
         {
-            var form = new QualityExcelDlForm();
-
-            // The list type is taken from the first row only; an empty TargetValues matches no
-            // case and the form opens with no values set.
-            switch (TargetValues.FirstOrDefault())
-            {
-                case ProcessEndColumns _:
-                    if (Program.Config.DeveloperDebug)
-                    {
-                        form.Values = TargetValues.Cast<ProcessEndColumns>().ToList();
-                    }
-                    else
-                    {
-                        // In normal mode every row is looked up with the indexer, so a row whose
-                        // key is missing from IsExistQualityDatas throws KeyNotFoundException.
-                        form.Values = TargetValues.Cast<ProcessEndColumns>().ToList()
-                            .Where(x => IsExistQualityDatas[new QualityDataKey(x.McId, x.StartDate)]).ToList();
-                    }
-                    break;
-                case ProcessStartColumns _:
-                    // Rows converted from process starts have no real end time, so the end date
-                    // column is hidden.
-                    form.WillDisplayEndDateClm = false;
-                    if (Program.Config.DeveloperDebug)
-                    {
-                        form.Values = TargetValues.Cast<ProcessStartColumns>()
-                            .Select(x => x.ToEndColmuns()).ToList();
-                    }
-                    else
-                    {
-                        form.Values = TargetValues.Cast<ProcessStartColumns>()
-                            .Select(x => x.ToEndColmuns()).ToList()
-                            // 削りなおしで終了ない工程を弾く
-                            .Where(x => IsExistQualityDatas[new QualityDataKey(x.McId, x.StartDate)]).ToList();
-                    }
-
-                    break;
-            }
-
-            form.ShowDialogAndDispose();
+            // Next issue: the quality data download (QualityExcelDlForm) is out of the build yet
+            // var form = new QualityExcelDlForm();
+            //
+            // // The list type is taken from the first row only; an empty TargetValues matches no
+            // // case and the form opens with no values set.
+            // switch (TargetValues.FirstOrDefault())
+            // {
+            //     case ProcessEndColumns _:
+            //         if (Program.Config.DeveloperDebug)
+            //         {
+            //             form.Values = TargetValues.Cast<ProcessEndColumns>().ToList();
+            //         }
+            //         else
+            //         {
+            //             // In normal mode every row is looked up with the indexer, so a row whose
+            //             // key is missing from IsExistQualityDatas throws KeyNotFoundException.
+            //             form.Values = TargetValues.Cast<ProcessEndColumns>().ToList()
+            //                 .Where(x => IsExistQualityDatas[new QualityDataKey(x.McId, x.StartDate)]).ToList();
+            //         }
+            //         break;
+            //     case ProcessStartColumns _:
+            //         // Rows converted from process starts have no real end time, so the end date
+            //         // column is hidden.
+            //         form.WillDisplayEndDateClm = false;
+            //         if (Program.Config.DeveloperDebug)
+            //         {
+            //             form.Values = TargetValues.Cast<ProcessStartColumns>()
+            //                 .Select(x => x.ToEndColmuns()).ToList();
+            //         }
+            //         else
+            //         {
+            //             form.Values = TargetValues.Cast<ProcessStartColumns>()
+            //                 .Select(x => x.ToEndColmuns()).ToList()
+            //                 // 削りなおしで終了ない工程を弾く
+            //                 .Where(x => IsExistQualityDatas[new QualityDataKey(x.McId, x.StartDate)]).ToList();
+            //         }
+            //
+            //         break;
+            // }
+            //
+            // form.ShowDialogAndDispose();
         }
 
         private void GetQualityData()
         {
-            if (TargetValue is ProcessEndColumns clm)
-            {
-                var mcId = clm.McId;
-                var date = clm.StartDate;
-                WebServiceMixin.DownloadQualityExcel(Program.MainForm, mcId, date);
-            }
+            // Next issue: the quality data download (070's WebServiceMixin) is out of the build yet
+            // if (TargetValue is ProcessEndColumns clm)
+            // {
+            //     var mcId = clm.McId;
+            //     var date = clm.StartDate;
+            //     WebServiceMixin.DownloadQualityExcel(Program.MainForm, mcId, date);
+            // }
         }
 
         private void DownloadProcessSupplement()
         {
-            if (TargetValue is ProcessEndColumns processEnd)
-            {
-                // An unknown machine falls back to a default MachineInfo so the download still
-                // gets a major type.
-                var mcInfo = AllMcs.FirstOrDefault(x => x.McId == processEnd.McId) ?? new MachineInfo();
-
-                ProcessSupplement.Download(processEnd.McId, mcInfo.MajorType, processEnd.StartDate, processEnd.EquipmentName);
-            }
+            // Next issue: the process supplements (ProcessSupplements) are out of the build yet
+            // if (TargetValue is ProcessEndColumns processEnd)
+            // {
+            //     // An unknown machine falls back to a default MachineInfo so the download still
+            //     // gets a major type.
+            //     var mcInfo = AllMcs.FirstOrDefault(x => x.McId == processEnd.McId) ?? new MachineInfo();
+            //
+            //     ProcessSupplement.Download(processEnd.McId, mcInfo.MajorType, processEnd.StartDate, processEnd.EquipmentName);
+            // }
         }
 
         /// <summary>
@@ -718,19 +727,20 @@ namespace EvlaTix.KMV.Forms
 
         private void OutputProcessDataExcel()
         {
-            if (!(TargetValue is IProcessColumns clm))
-            {
-                return;
-            }
-            var cutResult = new CutResult(McInfo);
-            using (var reader = new CutResultFileReader(clm.ProcessBeginDate))
-            {
-                // A failed read is turned into an exception, so the Excel output form only opens
-                // with a complete result.
-                reader.ReadAll(cutResult, clm.McId, true).IfFalseThenException();
-            }
-            new OutputCutResultForm(cutResult).ShowDialogAndDispose();
-
+            // Next issue: the process data Excel (the cut result screens) is out of the build yet
+            // if (!(TargetValue is IProcessColumns clm))
+            // {
+            //     return;
+            // }
+            // var cutResult = new CutResult(McInfo);
+            // using (var reader = new CutResultFileReader(clm.ProcessBeginDate))
+            // {
+            //     // A failed read is turned into an exception, so the Excel output form only opens
+            //     // with a complete result.
+            //     reader.ReadAll(cutResult, clm.McId, true).IfFalseThenException();
+            // }
+            // new OutputCutResultForm(cutResult).ShowDialogAndDispose();
+            //
         }
 
         private void DisplayEnergyForm()

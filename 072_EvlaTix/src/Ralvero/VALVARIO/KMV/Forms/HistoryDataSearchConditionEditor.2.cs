@@ -2,7 +2,6 @@ using Ralvero.Common.Data;
 using EvlaTix.KMV.Controls;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Resources;
-using Ralvero.IXBERIA_KMV.Model;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
@@ -12,10 +11,6 @@ using System.Collections.Generic;
 using System.Data;
 using System.Linq;
 using System.Windows.Forms;
-using static EvlaTix.KMV.Forms.OpenedItemDetailDialog;
-using static EvlaTix.KMV.Forms.Utility;
-using static Ralvero.IXBERIA_KMV.Model.CraneServiceClient;
-using static Ralvero.Win.Base.UtilityMixIn;
 
 namespace EvlaTix.KMV.Forms
 {
@@ -134,7 +129,7 @@ namespace EvlaTix.KMV.Forms
         /// <param name="limit">最大取得数。</param>
         /// <param name="forGrid">グリッド表示用のデータを取得する場合true。</param>
         /// <returns>DataGridView用のデータ、取得件数、エラーメッセージ。error時にはnull</returns>
-        (IList v, int count, string errorMessage) IHistoryDataSearchConditionEditor<ProcessStartSearchCondition>.GetData(int offset, int limit, bool forGrid)
+        (IList, int, string) IHistoryDataSearchConditionEditor<ProcessStartSearchCondition>.GetData(int offset, int limit, bool forGrid)
         {
             ProcessStartSearchCondition c = new ProcessStartSearchCondition();
             // The search runs against a copy, so the service never sees a condition object that
@@ -238,7 +233,7 @@ namespace EvlaTix.KMV.Forms
         /// <param name="limit">最大取得数。</param>
         /// <param name="forGrid">グリッド表示用のデータを取得する場合true。</param>
         /// <returns>DataGridView用のデータ、取得件数、エラーメッセージ。error時にはnull</returns>
-        (IList v, int count, string errorMessage) IHistoryDataSearchConditionEditor<ProcessStopSearchCondition>.GetData(int offset, int limit, bool forGrid)
+        (IList, int, string) IHistoryDataSearchConditionEditor<ProcessStopSearchCondition>.GetData(int offset, int limit, bool forGrid)
         {
             // Unlike the process-start search, the live Config is passed without a copy, so a
             // change to it during the call is seen by the service.
@@ -357,7 +352,7 @@ namespace EvlaTix.KMV.Forms
         /// <param name="limit">最大取得数。</param>
         /// <param name="forGrid">グリッド表示用のデータを取得する場合true。</param>
         /// <returns>DataGridView用のデータ、取得件数、エラーメッセージ。error時にはnull</returns>
-        (IList v, int count, string errorMessage) IHistoryDataSearchConditionEditor<ProductionVolumeSearchCondition>.GetData(int offset, int limit, bool forGrid)
+        (IList, int, string) IHistoryDataSearchConditionEditor<ProductionVolumeSearchCondition>.GetData(int offset, int limit, bool forGrid)
         {
             var result = Program.Service.SearchDwhProductionVolume(ProductionVolume.Config, limit, offset);
             return (result.ResultList.Select(s => s.ToColumns()).ToList(), result.Count, result.Message);
@@ -499,7 +494,7 @@ namespace EvlaTix.KMV.Forms
         /// <param name="limit">最大取得数。</param>
         /// <param name="forGrid">グリッド表示用のデータを取得する場合true。</param>
         /// <returns>DataGridView用のデータ、取得件数、エラーメッセージ。error時にはnull</returns>
-        (IList v, int count, string errorMessage) IHistoryDataSearchConditionEditor<ToolingListSearchCondition>.GetData(int offset, int limit, bool forGrid)
+        (IList, int, string) IHistoryDataSearchConditionEditor<ToolingListSearchCondition>.GetData(int offset, int limit, bool forGrid)
         {
             var result = Program.Service.SearchDwhToolingList(ToolingList.Config, limit, offset);
             return (result.ResultList.Select(s => s.ToColumns()).ToList(), result.Count, result.Message);

@@ -17,11 +17,8 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
-using static EvlaTix.KMV.Res;
-using static EvlaTix.KMV.Util;
-using static GalleVio.CommonMaster.CommonMasters;
-using static GalleVio.Dev;
-using static Program;
+
+using static EvlaTix.KMV.Program;
 
 namespace EvlaTix.KMV.Forms
 {
@@ -44,7 +41,7 @@ namespace EvlaTix.KMV.Forms
         MessageType IHistoryDataSearchConditionEditor<WeldingConditionSearchCondition>.Type => MessageType.WeldingCondition;
         void IHistoryDataSearchConditionEditor<WeldingConditionSearchCondition>.ConfigToCtl() => LatestWelding.ConfigToCtl();
         void IHistoryDataSearchConditionEditor<WeldingConditionSearchCondition>.CtlToConfig() => LatestWelding.CtlToConfig();
-        (IList, int total, string) IHistoryDataSearchConditionEditor<WeldingConditionSearchCondition>.GetData(int offset, int limit, bool forGrid)
+        (IList, int, string) IHistoryDataSearchConditionEditor<WeldingConditionSearchCondition>.GetData(int offset, int limit, bool forGrid)
         {
             // The search is run on a fresh copy of the Welding config, so the editor's own
             // instance is not passed to the service.

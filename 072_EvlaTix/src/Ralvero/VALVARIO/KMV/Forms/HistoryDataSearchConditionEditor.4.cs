@@ -1,7 +1,6 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.KMConfig;
 using EvlaTix.KMLib;
 using EvlaTix.KMV.Controls;
 using EvlaTix.KMV.DataSources;
@@ -17,7 +16,6 @@ using System.Collections.Generic;
 using System.Diagnostics;
 using System.Linq;
 using System.Windows.Forms;
-using static EvlaTix.KMConfig.GlobalConfig;
 
 namespace EvlaTix.KMV.Forms
 {

@@ -10,7 +10,6 @@ using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.SqlServerModel;
 using GalleVio.KaizenApps;
-using System.Windows.Controls;
 using Ralvero.Common;
 using EvlaTix.KMLib.ToolRelated;
 

@@ -4,13 +4,11 @@ using System.Windows;
 using System.Windows.Forms;
 using System.Windows.Media;
 using System.ComponentModel;
-using System.Windows.Controls;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
-using EvlaTix.KMV.Classes;
 using EvlaTix.KMV.Controls;
 namespace EvlaTix.KMV.Forms
 {

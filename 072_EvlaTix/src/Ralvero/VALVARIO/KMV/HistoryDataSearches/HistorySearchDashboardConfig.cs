@@ -7,11 +7,11 @@ namespace EvlaTix.KMV.HistoryDataSearches
 	/// <summary>
 	/// 履歴データ検索ダッシュボードの設定
 	/// </summary>
-	public class HistorySearchDashboardConfig : Common.Data.ConfigBase
+	public class HistorySearchDashboardConfig : Ralvero.Common.Data.ConfigBase
 	{
 		/// <summary>条件</summary>
-        public Dictionary<GalleVio.AzureDb.MessageType, Common.Data.ConfigBase> Conditions { get; } =
-            new Dictionary<GalleVio.AzureDb.MessageType, Common.Data.ConfigBase>();
+        public Dictionary<GalleVio.AzureDb.MessageType, Ralvero.Common.Data.ConfigBase> Conditions { get; } =
+            new Dictionary<GalleVio.AzureDb.MessageType, Ralvero.Common.Data.ConfigBase>();
 
         /// <summary>表示項目設定</summary>
         public Configs.ColumnVisibilityConfig ColumnVisibilityConfig { get; } =
@@ -20,8 +20,8 @@ namespace EvlaTix.KMV.HistoryDataSearches
         /// <summary>
 		/// アプリケーション値設定
 		/// </summary>
-		public Common.Data.AppValuesConfig AppValues { get; } =
-			new Common.Data.AppValuesConfig();
+		public Ralvero.Common.Data.AppValuesConfig AppValues { get; } =
+			new Ralvero.Common.Data.AppValuesConfig();
 
 		/// <summary>グラフ設定</summary>
 		public Controls.HistoryDataSearchGraphConfig GraphConfig { get; } =
@@ -43,13 +43,13 @@ namespace EvlaTix.KMV.HistoryDataSearches
         }
 
 		/// <summary>INIファイル制御</summary>
-		private Common.Data.IniFlow<HistorySearchDashboardConfig> Flow
+		private Ralvero.Common.Data.IniFlow<HistorySearchDashboardConfig> Flow
         {
             get
             {
                 // A new flow is built on every access, so the actions below always see the current
                 // Conditions dictionary.
-                var ret = new Common.Data.IniFlow<HistorySearchDashboardConfig>(this);
+                var ret = new Ralvero.Common.Data.IniFlow<HistorySearchDashboardConfig>(this);
                 //------------------------------------------------------
                 //Write
                 ret.AddWrite(() =>
@@ -100,9 +100,9 @@ namespace EvlaTix.KMV.HistoryDataSearches
         }
 
         /// <inheritdoc />
-        protected override bool ReadInner(Common.Data.IniBase ini) => Flow.Read(ini);
+        protected override bool ReadInner(Ralvero.Common.Data.IniBase ini) => Flow.Read(ini);
 
         /// <inheritdoc />
-        protected override bool WriteInner(Common.Data.IniBase ini, bool all) => Flow.Write(ini, all);
+        protected override bool WriteInner(Ralvero.Common.Data.IniBase ini, bool all) => Flow.Write(ini, all);
     }
 }

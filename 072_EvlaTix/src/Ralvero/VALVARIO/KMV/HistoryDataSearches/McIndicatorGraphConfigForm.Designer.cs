@@ -442,7 +442,7 @@ namespace EvlaTix.KMV.HistoryDataSearches
 		private System.Windows.Forms.Label label2;
 		private Ralvero.Common.UI.DataGridViewCheckBoxExColumn clmVisible;
 		private System.Windows.Forms.DataGridViewTextBoxColumn clmName;
-		private Common.UI.Editor editor;
+		private Ralvero.Common.UI.Editor editor;
 		private System.Windows.Forms.Panel panel2;
 		private System.Windows.Forms.Panel panel4;
 	}

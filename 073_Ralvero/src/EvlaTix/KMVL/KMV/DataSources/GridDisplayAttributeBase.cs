@@ -25,8 +25,22 @@ namespace EvlaTix.KMV.DataSources
         public bool IsCenter { get; set; }
         public string Format { get; set; } = "";
 
+        /// <summary>The header's English text where Resource is a plain (Japanese) text</summary>
+        public string ResourceEn { get; set; }
+        /// <summary>A column of an older version: kept for reading, offered for no sorting</summary>
+        public bool IsObsolate { get; set; }
+        /// <summary>The grid column's type (null: a text box column) and width (0: automatic)</summary>
+        public Type ColType { get; set; }
+        public int Width { get; set; }
+        /// <summary>The Excel output writes the value with a leading single quote (kept as text)</summary>
+        public bool EnableSingleCotInEXCEL { get; set; }
+
         /// <summary>The header text of a column of rowType</summary>
-        public string GetHeader(Type rowType) => Resource is int no ? ResString.Get(rowType.Name, no) : Resource?.ToString() ?? "";
+        public string GetHeader(Type rowType) => Resource is int no ? ResString.Get(rowType.Name, no)
+            : ResourceEn != null && Ralvero.Common.ResString.Language == "EN" ? ResourceEn : Resource?.ToString()?.Trim('|') ?? "";
+
+        /// <summary>The header text; the length unit and the base row type are not used by the headers of this kit</summary>
+        public string GetHeader(Type rowType, object lengthUnit, Type baseType) => GetHeader(baseType ?? rowType);
     }
 
     /// <summary>A grid row class: its public properties marked with a GridDisplay attribute are its columns</summary>
@@ -34,6 +48,13 @@ namespace EvlaTix.KMV.DataSources
     {
         /// <summary>The value a graph of the rows draws for graphItemInfo (null: the column's own value)</summary>
         public virtual object BeforeGetGraphValue(GraphItemInfo graphItemInfo) => null;
+
+        /// <summary>The value a graph draws for graphItemInfo: BeforeGetGraphValue's, else the column's own</summary>
+        public object GetGraphValue(GraphItemInfo graphItemInfo)
+            => BeforeGetGraphValue(graphItemInfo) ?? GetType().GetProperty(graphItemInfo.ColumnName)?.GetValue(this);
+
+        /// <summary>Called when the rows are let go (the image columns free their bitmaps)</summary>
+        public virtual void Dispose() { }
     }
 
     /// <summary>A column a graph of grid rows draws</summary>
@@ -41,6 +62,12 @@ namespace EvlaTix.KMV.DataSources
     {
         public string ColumnName { get; set; } = "";
         public string Text { get; set; } = "";
+        public Type Type { get; set; }
+        public string Unit { get; set; } = "";
+        public int Order { get; set; }
+        public bool IsMinusIgnore { get; set; }
+        public bool IsSupportedMinusScale { get; set; }
+        public override string ToString() => Text;
     }
 
     public partial class GridDisplayInfo

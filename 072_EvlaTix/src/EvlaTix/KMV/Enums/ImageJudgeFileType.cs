@@ -1,0 +1,27 @@
+using System;
+using System.Linq;
+
+namespace EvlaTix.KMV.Enums
+{
+    /// <summary>The result images of an image judgement: quality, difference and temperature</summary>
+    public enum ImageJudgeFileType
+    {
+        Hinshitsu,
+        Delta,
+        Ondo,
+    }
+
+    public static class ImageJudgeFileTypeMixIn
+    {
+        /// <summary>The image type a judgement file's name tells (its name holds the type's name)</summary>
+        public static (bool, ImageJudgeFileType) FromFileName(string fileName)
+        {
+            var types = Enum.GetValues(typeof(ImageJudgeFileType)).Cast<ImageJudgeFileType>();
+            foreach (var t in types)
+            {
+                if ((fileName ?? "").IndexOf(t.ToString(), StringComparison.OrdinalIgnoreCase) >= 0) return (true, t);
+            }
+            return (false, default);
+        }
+    }
+}

@@ -1,0 +1,100 @@
+using System.Collections;
+using System.Linq;
+using EvlaTix.KMV.DataSources;
+using GalleVio;
+using GalleVio.AzureDb;
+using GalleVio.AzureDb.SearchConditions;
+
+namespace EvlaTix.KMV.Forms
+{
+    /// <summary>
+    /// The condition editor's searches that its other parts leave out: each kind's condition, its check
+    /// (none beyond the date range and machines the shared controls take) and the server's search of it,
+    /// a page of rows as their columns.
+    /// </summary>
+    public partial class HistoryDataSearchConditionEditor
+    {
+        private IHistoryDataSearchConditionEditor<AggregateSearchCondition> Aggregate => this;
+        private IHistoryDataSearchConditionEditor<AiAlarmSearchCondition> AiAlarm => this;
+        private IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition> ConsumableChange => this;
+        private IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition> CraneInspection => this;
+        private IHistoryDataSearchConditionEditor<HobSearchCondition> Hob => this;
+        private IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition> LatestWelding => this;
+        private IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition> McIndicatorData => this;
+        private IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition> McPowerOnOff => this;
+        private IHistoryDataSearchConditionEditor<PhotoSearchCondition> Photo => this;
+        private IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition> ProcessRecord => this;
+
+        MessageType IHistoryDataSearchConditionEditor<AggregateSearchCondition>.Type => MessageType.Aggregate;
+        MessageType IHistoryDataSearchConditionEditor<AiAlarmSearchCondition>.Type => MessageType.AiAlarm;
+        MessageType IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>.Type => MessageType.ConsumableChange;
+        MessageType IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.Type => MessageType.CraneInspection;
+        MessageType IHistoryDataSearchConditionEditor<HobSearchCondition>.Type => MessageType.Hob;
+        MessageType IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.Type => MessageType.LatestWeldingCondition;
+        MessageType IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.Type => MessageType.McIndicatorData;
+        MessageType IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.Type => MessageType.McPowerOnOff;
+        MessageType IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Type => MessageType.Photo;
+        MessageType IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.Type => MessageType.ProcessRecord;
+
+        /// <summary>The editor's texts named by key (section "HistoryDataSearchView")</summary>
+        private static string ResStr(string name) => Program.ResStr.Get("HistoryDataSearchView", name);
+
+        private static (IList, int, string) ToPage<TRow, TColumns>(SearchResult<TRow> res, System.Func<TRow, TColumns> toColumns)
+            => (res.ResultList.Select(toColumns).ToList(), res.Count, res.Message);
+
+        AggregateSearchCondition IHistoryDataSearchConditionEditor<AggregateSearchCondition>.Config { get; } = new AggregateSearchCondition();
+        void IHistoryDataSearchConditionEditor<AggregateSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<AggregateSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => ToPage(Program.Service.SearchDwhAggregate(Aggregate.Config, limit, offset), x => x.ToColumns());
+
+        AiAlarmSearchCondition IHistoryDataSearchConditionEditor<AiAlarmSearchCondition>.Config { get; } = new AiAlarmSearchCondition();
+
+        ConsumableChangeSearchCondition IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>.Config { get; } = new ConsumableChangeSearchCondition();
+        void IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => ToPage(Program.Service.SearchDwhConsumableChange(ConsumableChange.Config, limit, offset), x => x.ToColumns());
+
+        CraneInspectionSearchCondition IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.Config { get; } = new CraneInspectionSearchCondition();
+        void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => ToPage(Program.Service.SearchCraneInspection(CraneInspection.Config, limit, offset), x => x.ToColumns());
+
+        HobSearchCondition IHistoryDataSearchConditionEditor<HobSearchCondition>.Config { get; } = new HobSearchCondition();
+        void IHistoryDataSearchConditionEditor<HobSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<HobSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => (new ArrayList(), 0, "");
+
+        McIndicatorDataSearchCondition IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.Config { get; } = new McIndicatorDataSearchCondition();
+        void IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => ToPage(Program.Service.SearchDwhMcIndicatorData(McIndicatorData.Config, limit, offset), x => x.ToColumns());
+
+        McPowerOnOffSearchCondition IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.Config { get; } = new McPowerOnOffSearchCondition();
+        void IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => (new ArrayList(), 0, "");
+
+        PhotoSearchCondition IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Config { get; } = new PhotoSearchCondition();
+        void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<PhotoSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => ToPage(Program.Service.SearchDwhPhoto(Photo.Config, limit, offset), x => x.ToColumns());
+
+        void IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => (new ArrayList(), 0, "");
+
+        void IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => (new ArrayList(), 0, "");
+
+        LatestWeldingConditionSearchCondition IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.Config { get; } = new LatestWeldingConditionSearchCondition();
+        void IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => ToPage(Program.Service.SearchDwhLatestWeldingCondition(LatestWelding.Config, limit, offset), x => x.ToColumns());
+
+        ProcessRecordSearchCondition IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.Config { get; } = new ProcessRecordSearchCondition();
+        void IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.Validate() { }
+        (IList, int, string) IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.GetData(int offset, int limit, bool forGrid)
+            => ToPage(Program.Service.SearchDwhProcessRecord(ProcessRecord.Config, limit, offset), x => x.ToColumns());
+    }
+}

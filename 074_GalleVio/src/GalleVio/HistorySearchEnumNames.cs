@@ -1,0 +1,124 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using Ralvero.Common.Data;
+
+// The names and lists of the kinds the viewer's history search shows (its columns' texts and its
+// condition editor's choices). Kinds with a string table entry ([KeyValue("Name", n)]) take its text,
+// the others their member's name.
+
+namespace GalleVio
+{
+    internal static class EnumValues
+    {
+        public static List<T> All<T>() where T : struct => Enum.GetValues(typeof(T)).Cast<T>().Distinct().ToList();
+    }
+
+    public static class ProcessTypeMixin
+    {
+        public static string Name(this ProcessType type) => type.ToString();
+        /// <summary>Every process type (withoutNone: the unset one left out)</summary>
+        public static List<ProcessType> GetAll(bool withoutNone) => EnumValues.All<ProcessType>().Where(x => !withoutNone || x != ProcessType.None).ToList();
+    }
+
+    public static class ToolHeadTypeMixin
+    {
+        public static string Name(this ToolHeadType type) => type.ToString();
+        public static List<ToolHeadType> GetAll(bool withoutNone) => EnumValues.All<ToolHeadType>().Where(x => !withoutNone || x != ToolHeadType.None).ToList();
+    }
+
+    public static class WireTypeMixIn
+    {
+        public static List<string> GetNames() => EnumValues.All<WireType>().Where(x => x != WireType.None).Select(x => x.ToString()).ToList();
+    }
+}
+
+namespace GalleVio.Enums
+{
+    public static class ProcessingMethodTypeMixin
+    {
+        public static string Name(this ProcessingMethodType type) => type.ToString();
+    }
+
+    public static class ProcessingDirectionTypeMixin
+    {
+        public static string Name(this ProcessingDirectionType type) => type.ToString();
+    }
+
+    public static class MailNotificationTypeMixin
+    {
+        public static string Name(this MailNotificationType type) => type.ToString();
+    }
+
+    public static class ServerConnectionTypeMixin
+    {
+        public static string Name(this ServerConnectionType type) => type.ToString();
+    }
+}
+
+namespace GalleVio.Ai
+{
+    public static class AiAlarmResultTypeMixIn
+    {
+        private static EnumInfo<AiAlarmResultType> Info { get; } = new EnumInfo<AiAlarmResultType>(PipeApp.ResStr, nameof(AiAlarmResultType));
+        public static string Name(this AiAlarmResultType type) => Info[type].GetValue<string>("Name");
+        public static List<AiAlarmResultType> GetAll() => Info.GetAll();
+    }
+}
+
+namespace GalleVio.ChipFragmentationPrgs
+{
+    public static class ChipFragPrgTypeMixIn
+    {
+        public static string Name(this ChipFragPrgType type) => type.ToString();
+    }
+}
+
+namespace GalleVio.Remotes
+{
+    public static class RemoteCameraTimingMixIn
+    {
+        public static string Name(this RemoteCameraTiming timing) => timing.ToString();
+    }
+}
+
+namespace GalleVio.KaizenApps
+{
+    /// <summary>The stop reasons a pause's comment names (a comment holding the reason's name)</summary>
+    public static class PauseReasonsMixin
+    {
+        public static List<PauseReasons> GetAllwithoutNone() => EnumValues.All<PauseReasons>().Where(x => x != PauseReasons.None && x != PauseReasons.Empty).ToList();
+        public static List<string> Comments(PauseReasons reason) => new List<string> { reason.ToString() };
+        public static PauseReasons FromComment(string comment) => GetAllwithoutNone().Where(x => Comments(x).Contains(comment)).FirstOrDefault(PauseReasons.Other);
+    }
+
+    public static class PauseReasonTypeMixin
+    {
+        public static string Name(this PauseReasons reason) => reason.ToString();
+    }
+}
+
+namespace EvlaTix.KML
+{
+    public static class CutEndTypeMixIn
+    {
+        public static List<CutEndType> GetAllNonSort() => Enum.GetValues(typeof(CutEndType)).Cast<CutEndType>().Distinct().ToList();
+        public static string DetailName(this CutEndType type) => type.ToString();
+    }
+}
+
+namespace EvlaTix.KMLL.Configs
+{
+    public static class ImageJudgeTypeMixIn
+    {
+        public static string Name(this ImageJudgeType type) => type.ToString();
+    }
+}
+
+namespace EvlaTix.KMLib
+{
+    public static class WelderOperatingModeMixIn
+    {
+        public static string Name(this WelderOperatingMode? mode) => mode?.ToString() ?? "";
+    }
+}
