@@ -76,6 +76,14 @@ namespace Steema.TeeChart.Drawing
         public Color Color { get { return Brush.Color; } set { Brush.Color = value; } }
         public Shadow Shadow { get; } = new Shadow();
 
+        /// <summary>A copy of the font (name, size, style, colour)</summary>
+        public object Clone()
+        {
+            var f = new ChartFont { Name = Name, SizeFloat = SizeFloat, Bold = Bold };
+            f.Color = Color;
+            return f;
+        }
+
         /// <summary>The GDI+ font this describes; an unknown family name gives the generic sans-serif one.</summary>
         public Font DrawingFont
         {
@@ -150,7 +158,7 @@ namespace Steema.TeeChart.Drawing
     {
         string[] lines = new string[0];
         public TextShape() { Brush.Color = Color.White; }
-        public ChartFont Font { get; } = new ChartFont();
+        public ChartFont Font { get; set; } = new ChartFont();
         public StringAlignment TextAlign { get; set; } = StringAlignment.Center;
         public string[] Lines { get { return lines; } set { lines = value ?? new string[0]; } }
         public string Text { get { return string.Join(Environment.NewLine, lines); } set { lines = string.IsNullOrEmpty(value) ? new string[0] : value.Replace("\r\n", "\n").Split('\n'); } }

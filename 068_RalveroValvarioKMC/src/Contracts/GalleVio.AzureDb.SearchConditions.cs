@@ -23,6 +23,9 @@ namespace GalleVio.AzureDb.SearchConditions
     }
     public partial class McIndicatorInfoSearchCondition
     {
+        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
+        /// <summary>An empty machine list stands for every machine</summary>
+        public bool McIdEmptyIsAllMc { get; set; }
     }
     public partial class McMaintenanceItemSearchCondition
     {

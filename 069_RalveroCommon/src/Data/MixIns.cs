@@ -103,6 +103,29 @@ namespace Ralvero.Common.Data
     /// <summary>Extensions of bool</summary>
     public static class ListValidateMixIn
     {
+        /// <summary>Makes the list hold the items of source</summary>
+        public static void CopyFrom<T>(this List<T> list, IEnumerable<T> source)
+        {
+            var items = source?.ToList() ?? new List<T>();
+            list.Clear();
+            list.AddRange(items);
+        }
+
+        /// <summary>The items, each kept once by the given equality</summary>
+        public static IEnumerable<T> Distinct<T>(this IEnumerable<T> source, Func<T, T, bool> equals)
+        {
+            var kept = new List<T>();
+            foreach (var item in source)
+                if (!kept.Any(x => equals(x, item))) kept.Add(item);
+            return kept;
+        }
+
+        /// <summary>Runs action on each key and value</summary>
+        public static void ForEach<TKey, TValue>(this IDictionary<TKey, TValue> dictionary, Action<TKey, TValue> action)
+        {
+            foreach (var pair in dictionary.ToList()) action(pair.Key, pair.Value);
+        }
+
         /// <summary>value where the list holds it, else the list's first item (default for an empty list)</summary>
         public static T ValidateValue<T>(this List<T> list, T value) => list.Contains(value) ? value : list.FirstOrDefault();
 

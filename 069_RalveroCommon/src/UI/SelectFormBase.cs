@@ -60,6 +60,9 @@ namespace Ralvero.Common.UI
         /// <summary>Whether OK may close the form with nothing picked</summary>
         public bool CanEmptySelection { get; set; } = true;
 
+        /// <summary>The most values a multiple selection may pick</summary>
+        public int SelectedUpperLimit { get; set; } = int.MaxValue;
+
         /// <summary>The order of the values by name (None: as given)</summary>
         public SortOrder SortOrder { get; set; } = SortOrder.None;
 
@@ -118,6 +121,11 @@ namespace Ralvero.Common.UI
                 if (picked.Count == 0 && !CanEmptySelection)
                 {
                     MsgBox.Show(ResString.GetStr("TreeSelectForm", 3), Text);
+                    return;
+                }
+                if (picked.Count > SelectedUpperLimit)
+                {
+                    MsgBox.Show(ResString.GetStr("TreeSelectForm", 4).FormatStr(SelectedUpperLimit), Text);
                     return;
                 }
                 _selected = picked;

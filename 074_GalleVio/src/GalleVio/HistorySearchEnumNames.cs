@@ -88,7 +88,7 @@ namespace GalleVio.KaizenApps
     public static class PauseReasonsMixin
     {
         public static List<PauseReasons> GetAllwithoutNone() => EnumValues.All<PauseReasons>().Where(x => x != PauseReasons.None && x != PauseReasons.Empty).ToList();
-        public static List<string> Comments(PauseReasons reason) => new List<string> { reason.ToString() };
+        public static List<string> Comments(this PauseReasons reason) => new List<string> { reason.ToString() };
         public static PauseReasons FromComment(string comment) => GetAllwithoutNone().Where(x => Comments(x).Contains(comment)).FirstOrDefault(PauseReasons.Other);
     }
 
@@ -120,5 +120,74 @@ namespace EvlaTix.KMLib
     public static class WelderOperatingModeMixIn
     {
         public static string Name(this WelderOperatingMode? mode) => mode?.ToString() ?? "";
+    }
+}
+
+namespace GalleVio.SqlServerModel
+{
+    public partial class ToolSubstrate
+    {
+        /// <summary>The substrate's name in the display language</summary>
+        public string GetName() => Ralvero.Common.ResString.Language == "JP" ? JapaneseStr : EnglishStr;
+    }
+
+    public partial class LatestHobCuttingCondition
+    {
+        /// <summary>Whether a stored number is a value (not the "no value" marker: NaN, or a negative number)</summary>
+        public static bool IsValidValue(object value) => value switch
+        {
+            null => false,
+            double d => !double.IsNaN(d) && d >= 0,
+            int i => i >= 0,
+            _ => true,
+        };
+    }
+}
+
+namespace GalleVio
+{
+    /// <summary>The heat treatments a work material may have had (the cutting condition search's choices)</summary>
+    public enum HeatTreatmentType
+    {
+        Annealing,
+        Normalizing,
+        Quenching,
+        Tempering,
+        Carburizing,
+    }
+
+    public static class HeatTreatmentTypeMixIn
+    {
+        /// <summary>The treatment's symbol (the search conditions keep treatments by it)</summary>
+        public static string Symbol(this HeatTreatmentType type) => type switch
+        {
+            HeatTreatmentType.Annealing => "A",
+            HeatTreatmentType.Normalizing => "N",
+            HeatTreatmentType.Quenching => "Q",
+            HeatTreatmentType.Tempering => "T",
+            _ => "C",
+        };
+
+        public static string Name(this HeatTreatmentType type) => type.ToString();
+    }
+
+    /// <summary>Cutting with or without lubrication (key: with it)</summary>
+    public static class Lubrication
+    {
+        public static KeyValueList<bool, string> Infos => KeyValueList.New(new[]
+        {
+            new KeyValuePair<bool, string>(false, "DRY"),
+            new KeyValuePair<bool, string>(true, "WET"),
+        });
+    }
+}
+
+namespace GalleVio.Ai
+{
+    public partial class LearningConfig
+    {
+        /// <summary>The name of a learning mode: its source data (machine diagnosis marked)</summary>
+        public static string GetModeName(SrcDataType src, bool isMachineDiagnosis, string language)
+            => src.ToString() + (isMachineDiagnosis ? " (diagnosis)" : "");
     }
 }

@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using Ralvero.Common.Data;
 
 namespace GalleVio
@@ -11,6 +12,12 @@ namespace GalleVio
     {
         /// <summary>NC library GUID and maker text of a machine registered without a logger</summary>
         public const string NoLoggerGuid = "4C1E0B0A-6F2D-4E55-9A57-2D1B7F0C3E21";
+
+        /// <summary>The welding wire diameters a welder may be set to (mm)</summary>
+        public static List<double> AllWireDiameters => new List<double> { 0.8, 0.9, 1.0, 1.2, 1.4, 1.6 };
+
+        /// <summary>The wire protruding lengths a welder may be set to (mm)</summary>
+        public static List<double> AllProtrudingLengths => new List<double> { 10, 15, 20, 25 };
         public const string NoLoggerName = "NoLogger";
 
         /// <summary>Model or type text of the machine</summary>

@@ -36,6 +36,21 @@ namespace GalleVio
         /// <summary>A kind that stands for no machine of its own: All, the display filter (see GetAll).</summary>
         public static bool IsVirtual(this MachineMajorType type) => type == MachineMajorType.All;
 
+        /// <summary>The machines without a logger of their own</summary>
+        public static bool IsNoLogger(this MachineMajorType type) => type == MachineMajorType.LoggerLess;
+
+        /// <summary>The kinds whose cut results the viewer shows (machine tools and welders)</summary>
+        public static bool ResultSupport(this MachineMajorType type) => type.IsMc() || type.IsWelderGroup();
+
+        /// <summary>The kinds whose cut results can be laid over each other (machine tools)</summary>
+        public static bool CutResultOverlaySupport(this MachineMajorType type) => type.IsMc();
+
+        /// <summary>The kinds whose processes have supplement files (machine tools)</summary>
+        public static bool ProcessSupplementSupport(this MachineMajorType type) => type.IsMc();
+
+        /// <summary>The kinds whose NC programs can be evaluated (machine tools)</summary>
+        public static bool ProgramEvaluationSupport(this MachineMajorType type) => type.IsMc();
+
         /// <summary>No remote kind is registered among the kinds.</summary>
         public static bool IsRemote(this MachineMajorType type) => false;
     }

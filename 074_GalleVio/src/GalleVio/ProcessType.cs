@@ -16,5 +16,6 @@ namespace GalleVio
         Roughing,
         /// <summary>The tool catalogue's name for None</summary>
         Unknown = None,
+        Undefined = None,
     }
 }

@@ -92,8 +92,8 @@ namespace EvlaTix.KMV
         /// <summary>AIアラーム</summary>
         public AiAlarmSearchCondition AiAlarmSearch { get; } = new AiAlarmSearchCondition();
 
-        // Out until the history search screens come in (ColumnVisibilityConfig's defaults read their column sets): 
-        // public ColumnVisibilityConfig ColumnVisibilityConfig { get; set; }
+
+        public ColumnVisibilityConfig ColumnVisibilityConfig { get; set; }
 
         public List<string> McListClmVisibleList { get; set; } = new List<string>();
 
@@ -211,7 +211,7 @@ namespace EvlaTix.KMV
             this.MeasStartEndSearch = new(MessageType.MeasStartEnd);
             this.ProcessEndSearch = new();
             this.ProcessPauseSearch = new();
-            // this.ColumnVisibilityConfig = new();
+            this.ColumnVisibilityConfig = new();
             this.CutResultGraphLoadConfig = new();
             this.CutResultGraphFftConfig = new();
             this.LoadResultConfig = new();
@@ -447,7 +447,7 @@ namespace EvlaTix.KMV
             ("MeasStartEndSearchConfig", "Search", MeasStartEndSearch ),
             ("ProcessEndSearchConfig", "Search", ProcessEndSearch ),
             ("ProcessPauseSearchConfig", "Search", ProcessPauseSearch ),
-            // ("ColumnVisibilityConfig", "Column", ColumnVisibilityConfig ),
+            ("ColumnVisibilityConfig", "Column", ColumnVisibilityConfig ),
             ("CutResultGraph", "Load", CutResultGraphLoadConfig ),
             ("CutResultGraph", "FFT", CutResultGraphFftConfig ),
             ("CutResultGraph", "HighSampling", HighSamplingGraph ),

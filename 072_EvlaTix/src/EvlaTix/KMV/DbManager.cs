@@ -49,11 +49,11 @@ namespace EvlaTix.KMV
         public List<WorkMaterial> WorkMaterials => _WorkMaterials ??= Service.GetAllWorkMaterial() ?? new List<WorkMaterial>();
         public List<WorkMaterialCategory> WorkMaterialCategorys => _WorkMaterialCategorys ??= Service.GetAllWorkCategory() ?? new List<WorkMaterialCategory>();
 
-        public List<string> GetWorkMaterialList(bool withEmpty)
+        public List<WorkMaterial> GetWorkMaterialList(bool withEmpty)
         {
-            var names = WorkMaterials.Select(x => x.Name).ToList();
-            if (withEmpty) names.Insert(0, "");
-            return names;
+            var materials = WorkMaterials.ToList();
+            if (withEmpty) materials.Insert(0, new WorkMaterial { Name = "" });
+            return materials;
         }
 
         public bool GetToolTypeList(out List<string> typeList)

@@ -223,6 +223,13 @@ namespace EvlaTix.KMV
         public static MsgBoxButtons ShowErrMsgBox(string msg, MsgBoxButtons buttons = MsgBoxButtons.OK) => Ralvero.Common.Data.Err.Common.ShowErrMsgBox(msg, buttons);
 
         /// <summary>Shows the error box later on the main window's thread; the caller goes on at once</summary>
+        /// <summary>Shows the error's message without waiting (the error is logged)</summary>
+        public static void ShowErrMsgBoxAsync(Exception ex)
+        {
+            SetErr(ex);
+            ShowErrMsgBoxAsync(ex.Message);
+        }
+
         public static void ShowErrMsgBoxAsync(string msg)
         {
             if (MainForm == null || MainForm.IsDisposed || !MainForm.IsHandleCreated)

@@ -15,6 +15,9 @@ namespace EvlaTix.KMLib
         /// <summary>Writes the detailed log when DetailLogEnabled</summary>
         public static bool DetailLogEnabled { get; set; }
 
+        /// <summary>The viewer's folder of temporary files (pictures opened from the screens)</summary>
+        public static string TempDir => System.IO.Path.Combine(System.IO.Path.GetTempPath(), "KMV");
+
         public static void AddDetailLog(string msg)
         {
             if (DetailLogEnabled)

@@ -56,7 +56,7 @@ namespace GalleVio.Ai
     /// How a model is learned: the trends and data patterns it learns from, normalization, the OK
     /// and NG items, and the parameter and model evaluations run before the result counts.
     /// </summary>
-    public class LearningConfig : ConfigBase, ILearningCommonConfig
+    public partial class LearningConfig : ConfigBase, ILearningCommonConfig
     {
         public SrcDataType SrcDataType { get; set; } = SrcDataType.Process;
         public List<CutResultTrendInfo> TrendInfos { get; set; } = new List<CutResultTrendInfo>();

@@ -452,6 +452,7 @@ namespace GalleVio.AzureDb
         [KeyValue("Name", 47)] Instrument,
         [KeyValue("Name", 48)] BreakDown,
         [KeyValue("Name", 49)] DIOData,
+        [KeyValue("Name", 50)] TimeCheck,
 
     }
 

@@ -15,5 +15,9 @@ namespace GalleVio.McIndicators
 
         [KeyValue("Name", 3)]
         Min = 2,
+
+        /// <summary>Every value (no aggregation)</summary>
+        [KeyValue("Name", 9)]
+        All = 99,
     }
 }

@@ -38,8 +38,8 @@ namespace EvlaTix.KMV.AdminFuncs
       return type.Switch()
         .Case<Bitmap>(AdminConfigType.AdminAccount, () => Properties.Resources.Administrator)
         .Case(AdminConfigType.GlobalIpConfig, () => Properties.Resources.AccountRestriction)
-        .Case(AdminConfigType.EventHub, () => Resources.AtcEvent)
-        .Case(AdminConfigType.ToolsUnited, () => Resources.ToolCatalogSetting)
+        .Case(AdminConfigType.EventHub, () => Properties.Resources.AtcEvent)
+        .Case(AdminConfigType.ToolsUnited, () => Properties.Resources.ToolCatalogSetting)
         .Exception();
     }
 
@@ -62,8 +62,8 @@ namespace EvlaTix.KMV.AdminFuncs
       return type.Switch()
         .Case<string>(AdminConfigType.AdminAccount, () => nameof(Properties.Resources.Administrator))
         .Case(AdminConfigType.GlobalIpConfig, () => nameof(Properties.Resources.AccountRestriction))
-        .Case(AdminConfigType.EventHub, () => nameof(Resources.AtcEvent))
-        .Case(AdminConfigType.ToolsUnited, () => nameof(Resources.ToolCatalogSetting))
+        .Case(AdminConfigType.EventHub, () => nameof(Properties.Resources.AtcEvent))
+        .Case(AdminConfigType.ToolsUnited, () => nameof(Properties.Resources.ToolCatalogSetting))
         .Exception();
     }
 

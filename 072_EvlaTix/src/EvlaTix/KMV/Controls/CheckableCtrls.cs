@@ -4,7 +4,9 @@ using System.ComponentModel;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
+using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
@@ -191,6 +193,19 @@ namespace EvlaTix.KMV.Controls
 
         public List<TKey> GetSelectedItems<TKey>() => list.SelectedItems<object>()
             .Select(x => x.GetType().GetProperty("Key")?.GetValue(x)).OfType<TKey>().ToList();
+
+        /// <summary>The numbers (keys) of the picked items</summary>
+        public List<int> GetSelectedNos() => GetSelectedItems<int>();
+
+        public void SetSelectedNos(List<int> nos) => SelectItems(nos);
+    }
+
+    /// <summary>The parts number condition's picker: the numbers typed, or picked from a list of them</summary>
+    public static class PartsNumAddForm
+    {
+        /// <summary>Lets ctrl's "..." button pick the parts numbers (from: the search's start; onNonMainForm: placed on a dialog)</summary>
+        public static void SetSelectFunc(CheckableStringsSelectCtrl ctrl, Func<DateTime> from, Func<bool> onNonMainForm)
+            => ctrl.SelectFunc = () => AnyClass.SelectItems<string>(ctrl.FindForm(), ctrl.Text, ctrl.GetItems(), null);
     }
 
     /// <summary>The column the search sorts by, and its direction</summary>

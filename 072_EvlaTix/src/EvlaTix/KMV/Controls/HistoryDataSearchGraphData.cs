@@ -204,7 +204,7 @@ namespace EvlaTix.KMV.Controls
             return (alarmNo, dates, vals);
         }
 
-        public List<(string Title, List<(double, double, double)> Value)> GetBubbleValue(HistoryDataSearchGraphConfig config, ConfigBase searchConfig)
+        public List<(string Title, List<(double x, double y, double size)> Value)> GetBubbleValue(HistoryDataSearchGraphConfig config, ConfigBase searchConfig)
         {
             return this.GetBubbleKeys(config)
                 .Select(key => (key, this.GetBubbleValue(key, config)))

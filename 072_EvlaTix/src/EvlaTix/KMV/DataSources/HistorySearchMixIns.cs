@@ -24,6 +24,13 @@ namespace EvlaTix.KMV.DataSources
         public static void Add(this List<KmSelectFormItem<System.Action>> items, string name, System.Action action, Image image)
             => items.Add(new KmSelectFormItem<System.Action>(name, action, image));
 
+        /// <summary>Frees the bitmaps and empties the dictionary</summary>
+        public static void ClearAndDispose<TKey>(this Dictionary<TKey, Bitmap> images)
+        {
+            foreach (var image in images.Values) image?.Dispose();
+            images.Clear();
+        }
+
         /// <summary>Runs action value times</summary>
         public static void Times(this int value, Action action)
         {

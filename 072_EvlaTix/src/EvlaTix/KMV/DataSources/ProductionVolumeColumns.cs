@@ -1,3 +1,4 @@
+using Ralvero.Common.Data;
 using System;
 using System.Collections.Generic;
 using System.Linq;

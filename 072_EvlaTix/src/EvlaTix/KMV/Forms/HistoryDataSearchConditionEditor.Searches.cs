@@ -36,6 +36,8 @@ namespace EvlaTix.KMV.Forms
         MessageType IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Type => MessageType.Photo;
         MessageType IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.Type => MessageType.ProcessRecord;
 
+        private readonly ImageJudgeSearchCondition _imageJudgeCondition = new ImageJudgeSearchCondition();
+
         /// <summary>The editor's texts named by key (section "HistoryDataSearchView")</summary>
         private static string ResStr(string name) => Program.ResStr.Get("HistoryDataSearchView", name);
 

@@ -145,7 +145,7 @@ namespace EvlaTix.KMV.Forms
             catch (Exception ex)
             {
                 Program.SetErr(ex);
-                MsgBox.Show(this, ex.Message);
+                MsgBox.Show(ex.Message);
             }
         }
 

@@ -1,3 +1,4 @@
+using Ralvero.Common.Data;
 using Ralvero.Common;
 using System;
 using System.Collections.Generic;

@@ -8,6 +8,8 @@ namespace EvlaTix.KMV.HistoryDataSearches
         public bool IsAutoScale { get; set; } = true;
         public double Min { get; set; }
         public double Max { get; set; }
+        public double Minimum => Min;
+        public double Maximum => Max;
 
         public new GraphScaleConfig Clone() => (GraphScaleConfig)base.Clone();
 

@@ -6,6 +6,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using GalleVio.McIndicators;
+using GalleVio.AzureDb.SearchConditions;
 using GalleVio.SqlServerModel;
 using GalleVio.ServiceArgses;
 
@@ -83,7 +84,7 @@ namespace EvlaTix.KMV.HistoryDataSearches
                 row.Cells[0].Value = this.CurrentCondList.Contains(indi.IndicatorName);
                 row.Cells[1].Value = indi.IndicatorName;
                 row.Cells[2].Value = indi.MachineryName;
-                row.Cells[3].Value = indi.TargetType.Name();
+                row.Cells[3].Value = ((IndicatorTargetType)indi.TargetType).Name();
                 row.Cells[4].Value = indi.PartsNum;
                 row.Cells[5].Value = indi.PartsName;
                 row.Cells[6].Value = indi.ProcessName;

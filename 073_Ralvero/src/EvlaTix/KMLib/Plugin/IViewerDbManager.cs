@@ -17,8 +17,8 @@ namespace EvlaTix.KMLib.Plugin
         void RefreshToolInfos();
         List<WorkMaterial> WorkMaterials { get; }
         List<WorkMaterialCategory> WorkMaterialCategorys { get; }
-        /// <summary>The work material names, with an empty entry first when withEmpty</summary>
-        List<string> GetWorkMaterialList(bool withEmpty);
+        /// <summary>The work materials, with an empty entry first when withEmpty</summary>
+        List<WorkMaterial> GetWorkMaterialList(bool withEmpty);
         bool GetToolTypeList(out List<string> typeList);
 
         /// <summary>

@@ -56,7 +56,8 @@ namespace GalleVio.AzureDb.SearchConditions
     public partial class ProcessStartSearchCondition : HistorySearchConditionBase<ProcessStartSearchCondition> { public ProcessStartSearchCondition() : base("StartDate") { } }
     public partial class ProcessStopSearchCondition : HistorySearchConditionBase<ProcessStopSearchCondition> { public ProcessStopSearchCondition() : base("StartDate") { } }
     public partial class ToolingListSearchCondition : HistorySearchConditionBase<ToolingListSearchCondition> { public ToolingListSearchCondition() : base("StartDate") { } }
-    public partial class AnonymousCuttingConditionSearchCondition : HistorySearchConditionBase<AnonymousCuttingConditionSearchCondition> { public AnonymousCuttingConditionSearchCondition() : base("StartDate") { } }
+    /// <summary>The cutting conditions of other companies' machines, anonymized: the cutting-condition filters</summary>
+    public partial class AnonymousCuttingConditionSearchCondition : CuttingConditionSearchCondition { }
     public class HobSearchCondition : HistorySearchConditionBase<HobSearchCondition> { public HobSearchCondition() : base("StartDate") { } }
 
     /// <summary>One class for the on/off and the measuring start/end searches: the message type tells them apart</summary>
@@ -66,7 +67,7 @@ namespace GalleVio.AzureDb.SearchConditions
         public MeasStartEndSearchCondition(MessageType messageType) : base("StartDate") => MessageType = messageType;
     }
 
-    public class AiAlarmSearchCondition : HistorySearchConditionBase<AiAlarmSearchCondition>
+    public partial class AiAlarmSearchCondition : HistorySearchConditionBase<AiAlarmSearchCondition>
     {
         public bool LearningResultNameFilterEnabled { get; set; }
         public List<string> SelectedLearningResultNameList { get; set; } = new List<string>();

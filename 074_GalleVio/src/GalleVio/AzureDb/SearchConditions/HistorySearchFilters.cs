@@ -16,27 +16,22 @@ namespace GalleVio.AzureDb.SearchConditions
         public List<bool> SelectedAbnormalityList { get; set; } = new List<bool>();
     }
 
-    public partial class AnonymousCuttingConditionSearchCondition
+    public partial class AiAlarmSearchCondition
     {
-        public bool ToolNameFilterEnabled { get; set; }
-        public List<string> SelectedToolNameList { get; set; } = new List<string>();
+        public bool WorkIdFilterEnabled { get; set; }
+        public List<string> SelectedWorkIdList { get; set; } = new List<string>();
+        public bool WorkPartsNoFilterEnabled { get; set; }
+        public List<string> SelectedWorkPartsNoList { get; set; } = new List<string>();
+        public bool WorkPartsNameFilterEnabled { get; set; }
+        public List<string> SelectedWorkPartsNameList { get; set; } = new List<string>();
+        public bool ProcessNameFilterEnabled { get; set; }
+        public List<string> SelectedProcessNameList { get; set; } = new List<string>();
         public bool ToolNoFilterEnabled { get; set; }
         public List<int> SelectedToolNoList { get; set; } = new List<int>();
-        public bool ToolTypeFileterEnabled { get; set; }
-        public List<string> SelectedToolTypeList { get; set; } = new List<string>();
-        public bool LubricationPresenceFilterEnabled { get; set; }
-        public List<bool> SelectedLubricationPresenceList { get; set; } = new List<bool>();
-        public bool MaterialFilterEnabled { get; set; }
-        public List<string> SelectedMaterialRawList { get; set; } = new List<string>();
-        public bool HeatTreatmentSymbolFilterEnabled { get; set; }
-        public List<string> SelectedHeatTreatmentSymbolList { get; set; } = new List<string>();
-        public bool ToolDiameterFilterEnabled { get; set; }
-        public double ToolDiameterFrom { get; set; }
-        public double ToolDiameterTo { get; set; }
-        public bool ToolIdFilterEnabled { get; set; }
-        public List<string> SelectedToolIdList { get; set; } = new List<string>();
-        public bool CuttingRoughnessFilterEnabled { get; set; }
-        public List<int> SelectedCuttingRoughnessList { get; set; } = new List<int>();
+        public bool MainProgramFilterEnabled { get; set; }
+        public List<string> SelectedMainProgramList { get; set; } = new List<string>();
+        public bool ResultEnabled { get; set; }
+        public List<GalleVio.Ai.AiAlarmResultType> SelectedResultList { get; set; } = new List<GalleVio.Ai.AiAlarmResultType>();
     }
 
     public partial class CuttingChipsChangeSearchCondition

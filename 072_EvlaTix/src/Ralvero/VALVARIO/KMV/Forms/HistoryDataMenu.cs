@@ -1,3 +1,5 @@
+using Ralvero.Common.UI;
+using EvlaTix.IXNEVEL.DataSources;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -348,149 +350,152 @@ namespace EvlaTix.KMV.Forms
 
         private void DisplayCutResultForCuttingChipsChange()
         {
-            if (TargetValue is CuttingChipsChangeColumns condition)
-            {
-                if (condition.ProgramName.IsNullOrEmpty())
-                {
-                    MsgBox.Show(string.Format(ResStr(27)), ResStr(28));
-                    return;
-                }
-
-                SearchResult<ProcessStart> processStarts = null;
-                MachineInfo mc = null;
-                Skin.Progress(ResStr(029), () =>
-                {
-                    var c = new ProcessStartSearchCondition
-                    {
-                        SortColumn = "StartDate",
-                        Acending = true,
-                        FromDate = condition.Date.AddDays(-7),
-                        ToDate = condition.Date.AddDays(7),
-                        McIdFilterEnabled = true,
-                        SelectedMcIdList = new List<string> { condition.McId }
-                    };
-                    processStarts = Program.Service.SearchDwhProcessStart(c, int.MaxValue, 0);
-
-                    var mcList = Program.DbManager.GetMcList(includeVisible: false, includeUsing: true, includeLimit: false,
-                        withTitle: false, addDefaultMcInfo: true);
-                    mc = mcList.FirstOrDefault(x => x.McId.Equals(condition.McId));
-                });
-                // A null result, an unknown machine or an empty list all end in the same message.
-                if (null == processStarts || null == mc || processStarts.Count <= 0)
-                {
-                    MsgBox.Show(string.Format(ResStr(30), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(31));
-                    return;
-                }
-                ProcessStart processStart = null;
-                var array = processStarts.ResultList;
-                // The loop relies on the search being sorted ascending by StartDate; if every
-                // start is before the change date nothing is chosen, even though the last start
-                // would contain it.
-                for (int i = 0; i < processStarts.Count; i++)
-                {
-                    if (array[i].StartDate >= condition.Date)
-                    {
-                        // The matching process is the one before the first start at or after the
-                        // chip change time; when that first start is index 0, ValueOrDefault
-                        // yields null and the "not found" message is shown.
-                        processStart = array.ValueOrDefault(i - 1);
-                        break;
-                    }
-                }
-                if (null == processStart)
-                {
-                    MsgBox.Show(string.Format(ResStr(32), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(33));
-                    return;
-                }
-
-                DisplayCutResult(mc, processStart.StartDate);
-
-            }
+            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
+            // if (TargetValue is CuttingChipsChangeColumns condition)
+            // {
+            //     if (condition.ProgramName.IsNullOrEmpty())
+            //     {
+            //         MsgBox.Show(string.Format(ResStr(27)), ResStr(28));
+            //         return;
+            //     }
+            //
+            //     SearchResult<ProcessStart> processStarts = null;
+            //     MachineInfo mc = null;
+            //     Skin.Progress(ResStr(029), () =>
+            //     {
+            //         var c = new ProcessStartSearchCondition
+            //         {
+            //             SortColumn = "StartDate",
+            //             Acending = true,
+            //             FromDate = condition.Date.AddDays(-7),
+            //             ToDate = condition.Date.AddDays(7),
+            //             McIdFilterEnabled = true,
+            //             SelectedMcIdList = new List<string> { condition.McId }
+            //         };
+            //         processStarts = Program.Service.SearchDwhProcessStart(c, int.MaxValue, 0);
+            //
+            //         var mcList = Program.DbManager.GetMcList(includeVisible: false, includeUsing: true, includeLimit: false,
+            //             withTitle: false, addDefaultMcInfo: true);
+            //         mc = mcList.FirstOrDefault(x => x.McId.Equals(condition.McId));
+            //     });
+            //     // A null result, an unknown machine or an empty list all end in the same message.
+            //     if (null == processStarts || null == mc || processStarts.Count <= 0)
+            //     {
+            //         MsgBox.Show(string.Format(ResStr(30), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(31));
+            //         return;
+            //     }
+            //     ProcessStart processStart = null;
+            //     var array = processStarts.ResultList;
+            //     // The loop relies on the search being sorted ascending by StartDate; if every
+            //     // start is before the change date nothing is chosen, even though the last start
+            //     // would contain it.
+            //     for (int i = 0; i < processStarts.Count; i++)
+            //     {
+            //         if (array[i].StartDate >= condition.Date)
+            //         {
+            //             // The matching process is the one before the first start at or after the
+            //             // chip change time; when that first start is index 0, ValueOrDefault
+            //             // yields null and the "not found" message is shown.
+            //             processStart = array.ValueOrDefault(i - 1);
+            //             break;
+            //         }
+            //     }
+            //     if (null == processStart)
+            //     {
+            //         MsgBox.Show(string.Format(ResStr(32), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(33));
+            //         return;
+            //     }
+            //
+            //     DisplayCutResult(mc, processStart.StartDate);
+            //
+            // }
         }
 
         private void DisplayCutResultForProcessPause()
         {
-            if (TargetValue is ProcessPauseColumns clm)
-            {
-                var searchCondition = new ProcessEndSearchCondition();
-                {
-                    searchCondition.SortColumn = "StartDate";
-                    // The search begins one day before the pause so a process that started the day
-                    // before and ran through the pause is still included.
-                    searchCondition.FromDate = clm.StartDate.AddDays(-1);
-                    searchCondition.ToDate = clm.EndDate;
-                    searchCondition.McIdFilterEnabled = true;
-                    searchCondition.SelectedMcIdList = new List<string>(1) { clm.McId };
-                }
-                // At most 1000 process ends are read; a containing process beyond that count is
-                // not found.
-                var processEnds = Program.Service.SearchDwhProcessEnd(searchCondition, 1000, 0);
-                if (processEnds.ResultList.IsNullOrEmpty())
-                {
-                    Program.ShowErrMsgBox(ResStr(10), Ralvero.Common.UI.MsgBoxButtons.OK);
-                    return;
-                }
-                // Only a process end that fully contains the pause, starting at or before its
-                // start and ending at or after its end, is accepted.
-                var processEnd = processEnds
-                    .ResultList
-                    .FirstOrDefault(x => x.StartDate <= clm.StartDate && x.EndDate >= clm.EndDate)
-                    ?.ToColumns();
-                if (processEnd is null)
-                {
-                    Program.ShowErrMsgBox(ResStr(10), Ralvero.Common.UI.MsgBoxButtons.OK);
-                    return;
-                }
-
-                // mc can be null here when the process end's machine is missing from AllMcs.
-                var mc = AllMcs.FirstOrDefault(x => x.McId == processEnd.McId);
-                DisplayCutResult(mc, processEnd.StartDate);
-            }
+            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
+            // if (TargetValue is ProcessPauseColumns clm)
+            // {
+            //     var searchCondition = new ProcessEndSearchCondition();
+            //     {
+            //         searchCondition.SortColumn = "StartDate";
+            //         // The search begins one day before the pause so a process that started the day
+            //         // before and ran through the pause is still included.
+            //         searchCondition.FromDate = clm.StartDate.AddDays(-1);
+            //         searchCondition.ToDate = clm.EndDate;
+            //         searchCondition.McIdFilterEnabled = true;
+            //         searchCondition.SelectedMcIdList = new List<string>(1) { clm.McId };
+            //     }
+            //     // At most 1000 process ends are read; a containing process beyond that count is
+            //     // not found.
+            //     var processEnds = Program.Service.SearchDwhProcessEnd(searchCondition, 1000, 0);
+            //     if (processEnds.ResultList.IsNullOrEmpty())
+            //     {
+            //         Program.ShowErrMsgBox(ResStr(10), Ralvero.Common.UI.MsgBoxButtons.OK);
+            //         return;
+            //     }
+            //     // Only a process end that fully contains the pause, starting at or before its
+            //     // start and ending at or after its end, is accepted.
+            //     var processEnd = processEnds
+            //         .ResultList
+            //         .FirstOrDefault(x => x.StartDate <= clm.StartDate && x.EndDate >= clm.EndDate)
+            //         ?.ToColumns();
+            //     if (processEnd is null)
+            //     {
+            //         Program.ShowErrMsgBox(ResStr(10), Ralvero.Common.UI.MsgBoxButtons.OK);
+            //         return;
+            //     }
+            //
+            //     // mc can be null here when the process end's machine is missing from AllMcs.
+            //     var mc = AllMcs.FirstOrDefault(x => x.McId == processEnd.McId);
+            //     DisplayCutResult(mc, processEnd.StartDate);
+            // }
         }
 
         private void DisplayCutResultForPhoto()
         {
-            if (!(TargetValue is IPhotoColumns condition))
-            {
-                return;
-            }
-
-            // DWHから工程開始を引く
-            // 表示したい時間が含まれるものを引く
-            // 画像の日付が含まれる工程開始の範囲を取る
-            (SearchResult<ProcessStart> processStarts, MachineInfo mc) 
-                = Skin.Progress(ResStr(43), () =>
-            {
-                var searchCondition = new ProcessStartSearchCondition
-                {
-                    SortColumn = "StartDate",
-                    Acending = true,
-                    FromDate = condition.Date.AddDays(-7),
-                    ToDate = condition.Date.AddDays(7),
-                    McIdFilterEnabled = true,
-                    SelectedMcIdList = new List<string> { condition.McId }
-                };
-                var starts = Program.Service.SearchDwhProcessStart(searchCondition, int.MaxValue, 0);
-
-                var machine = Program.DbManager.GetMcList(includeVisible: false, includeUsing: true, includeLimit: false,
-                        withTitle: false, addDefaultMcInfo: true)
-                    .FirstOrDefault(x => x.McId.Equals(condition.McId));
-
-                return (starts, machine);
-            });
-            // Because the list is sorted ascending, LastOrDefault gives the latest start at or
-            // before the photo time, that is, the process running when the photo was taken.
-            var processStart = processStarts?.ResultList
-                .LastOrDefault(x => x.StartDate <= condition.Date);
-            if (processStart is null || mc is null)
-            {
-                MsgBox.Show(ResStr(44).FormatStr(condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(45));
-                return;
-            }
-
-            // The cut result opens for McInfo, the machine looked up from TargetValue, not for the
-            // mc found inside the progress call; mc is only used for the null check.
-            DisplayCutResult(processStart.StartDate);
+            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
+            // if (!(TargetValue is IPhotoColumns condition))
+            // {
+            //     return;
+            // }
+            //
+            // // DWHから工程開始を引く
+            // // 表示したい時間が含まれるものを引く
+            // // 画像の日付が含まれる工程開始の範囲を取る
+            // (SearchResult<ProcessStart> processStarts, MachineInfo mc) 
+            //     = Skin.Progress(ResStr(43), () =>
+            // {
+            //     var searchCondition = new ProcessStartSearchCondition
+            //     {
+            //         SortColumn = "StartDate",
+            //         Acending = true,
+            //         FromDate = condition.Date.AddDays(-7),
+            //         ToDate = condition.Date.AddDays(7),
+            //         McIdFilterEnabled = true,
+            //         SelectedMcIdList = new List<string> { condition.McId }
+            //     };
+            //     var starts = Program.Service.SearchDwhProcessStart(searchCondition, int.MaxValue, 0);
+            //
+            //     var machine = Program.DbManager.GetMcList(includeVisible: false, includeUsing: true, includeLimit: false,
+            //             withTitle: false, addDefaultMcInfo: true)
+            //         .FirstOrDefault(x => x.McId.Equals(condition.McId));
+            //
+            //     return (starts, machine);
+            // });
+            // // Because the list is sorted ascending, LastOrDefault gives the latest start at or
+            // // before the photo time, that is, the process running when the photo was taken.
+            // var processStart = processStarts?.ResultList
+            //     .LastOrDefault(x => x.StartDate <= condition.Date);
+            // if (processStart is null || mc is null)
+            // {
+            //     MsgBox.Show(ResStr(44).FormatStr(condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(45));
+            //     return;
+            // }
+            //
+            // // The cut result opens for McInfo, the machine looked up from TargetValue, not for the
+            // // mc found inside the progress call; mc is only used for the null check.
+            // DisplayCutResult(processStart.StartDate);
         }
 
         private void DisplayWeldingAmountCalc()
@@ -753,17 +758,20 @@ namespace EvlaTix.KMV.Forms
 
         private void DownloadPhotoFile(bool isDriveRecorder)
         {
-            HistoryDataPhotoSeq.DownloadPhotoFile(isDriveRecorder, TargetValue as IPhotoColumns);
+            // Not in the build yet: issue 22's photo and crane inspection screens (HistoryDataPhotoSeq, CraneInspectionResultForm, CraneInspectionPdfSeq) do not build yet
+            // HistoryDataPhotoSeq.DownloadPhotoFile(isDriveRecorder, TargetValue as IPhotoColumns);
         }
 
         private void DownloadImageJudgeFiles()
         {
-            HistoryDataPhotoSeq.DownloadJudgeFiles(TargetValue as IPhotoColumns);
+            // Not in the build yet: issue 22's photo and crane inspection screens (HistoryDataPhotoSeq, CraneInspectionResultForm, CraneInspectionPdfSeq) do not build yet
+            // HistoryDataPhotoSeq.DownloadJudgeFiles(TargetValue as IPhotoColumns);
         }
 
         private void ShowPhoto(bool isDriveRecorder)
         {
-            HistoryDataPhotoSeq.ShowPhoto(isDriveRecorder, TargetValue as IPhotoColumns);
+            // Not in the build yet: issue 22's photo and crane inspection screens (HistoryDataPhotoSeq, CraneInspectionResultForm, CraneInspectionPdfSeq) do not build yet
+            // HistoryDataPhotoSeq.ShowPhoto(isDriveRecorder, TargetValue as IPhotoColumns);
         }
 
         private byte[] GetConsumableResetImage(ConsumableChangeColumns consumableChange)
@@ -814,29 +822,31 @@ namespace EvlaTix.KMV.Forms
 
         private void ShowCraneInspectionResult()
         {
-            var clm = TargetValue as CraneInspectionColumns;
-            if (clm == null)
-            {
-                Program.ThrowCancel();
-            }
-
-            var form = new CraneInspectionResultForm(clm.Soruce);
-            // A non-OK close cancels, so the edited inspection is copied back into the row's
-            // source only when the user confirms.
-            form.ShowDialog().IfNotOkThenCancel();
-            clm.Soruce.CopyFrom(form.Insp);
+            // Not in the build yet: issue 22's photo and crane inspection screens (HistoryDataPhotoSeq, CraneInspectionResultForm, CraneInspectionPdfSeq) do not build yet
+            // var clm = TargetValue as CraneInspectionColumns;
+            // if (clm == null)
+            // {
+            //     Program.ThrowCancel();
+            // }
+            //
+            // var form = new CraneInspectionResultForm(clm.Soruce);
+            // // A non-OK close cancels, so the edited inspection is copied back into the row's
+            // // source only when the user confirms.
+            // form.ShowDialog().IfNotOkThenCancel();
+            // clm.Soruce.CopyFrom(form.Insp);
         }
 
         private void OutputCraneInspectionResultPdfFile()
         {
-            var clm = TargetValue as CraneInspectionColumns;
-            if (clm == null)
-            {
-                Program.ThrowCancel();
-            }
-
-            var r = new CraneInspectionPdfSeq(clm.Soruce);
-            r.OutputPdf(Owner);
+            // Not in the build yet: issue 22's photo and crane inspection screens (HistoryDataPhotoSeq, CraneInspectionResultForm, CraneInspectionPdfSeq) do not build yet
+            // var clm = TargetValue as CraneInspectionColumns;
+            // if (clm == null)
+            // {
+            //     Program.ThrowCancel();
+            // }
+            //
+            // var r = new CraneInspectionPdfSeq(clm.Soruce);
+            // r.OutputPdf(Owner);
         }
     }
 }

@@ -50,7 +50,8 @@ namespace EvlaTix.KMV.Forms
             // The service takes limit before offset, which is the reverse of this method's
             // parameter order.
             var res = Service.SearchDwhWeldingCondition(condition, limit, offset);
-            RefreshWeldingCoefficient();
+            // Next issue: the weld leg length lines' coefficient (with the welding amount calculation, WelderCalc)
+            // RefreshWeldingCoefficient();
 
             // The total comes from res.Count, not from the size of this page.
             return (res.ResultList.Select(s => s.ToColumns()).ToList(), res.Count, res.Message);

@@ -1,4 +1,5 @@
 using Ralvero.Common;
+using GalleVio.EnOceans;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;

@@ -32,7 +32,7 @@ namespace EvlaTix.KMV.HistoryDataSearches
 		public Range<double> YAxisValueRange => new Range<double>(
 			min: -999_999_999.999,
 			max: +999_999_999.999,
-			valueStep: +1E-3);
+			step: +1E-3);
 
 		/// <summary>
 		/// プロット対象の指標値集計種類を取得

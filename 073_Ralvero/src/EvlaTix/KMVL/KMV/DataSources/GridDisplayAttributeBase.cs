@@ -68,6 +68,25 @@ namespace EvlaTix.KMV.DataSources
         public bool IsMinusIgnore { get; set; }
         public bool IsSupportedMinusScale { get; set; }
         public override string ToString() => Text;
+
+        /// <summary>The axis title: the text with its unit</summary>
+        public string NameWithUnit => string.IsNullOrEmpty(Unit) ? Text : $"{Text} [{Unit}]";
+
+        /// <summary>The item as a settings value (column name, text, unit, order, tab-separated)</summary>
+        public string GetSerializedStr() => string.Join("\t", ColumnName ?? "", Text ?? "", Unit ?? "", Order.ToString(), Type?.AssemblyQualifiedName ?? "");
+
+        /// <summary>The item a settings value holds</summary>
+        public static GraphItemInfo Parse(string str)
+        {
+            var v = (str ?? "").Split('\t');
+            string At(int i) => i < v.Length ? v[i] : "";
+            return new GraphItemInfo
+            {
+                ColumnName = At(0), Text = At(1), Unit = At(2),
+                Order = int.TryParse(At(3), out var o) ? o : 0,
+                Type = At(4) == "" ? null : System.Type.GetType(At(4)),
+            };
+        }
     }
 
     public partial class GridDisplayInfo

@@ -1,0 +1,68 @@
+// The members of the data contracts that the viewer's history search reads (its columns, its editor's
+// choices and its alarm graph), written from their use there.
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using GalleVio.SqlServerModel;
+using Ralvero.Common;
+
+namespace GalleVio
+{
+    public partial class ToolManufacture
+    {
+        public int Id { get; set; }
+        public string JapaneseStr { get; set; } = "";
+        public string EnglishStr { get; set; } = "";
+
+        /// <summary>The maker's name in the display language</summary>
+        public string GetName() => ResString.Language == "JP" ? JapaneseStr : EnglishStr;
+    }
+
+    public partial class WorkMaterial
+    {
+        public int No { get; set; }
+        /// <summary>The material's code (the search conditions keep materials by it)</summary>
+        public string MaterialCode { get; set; } = "";
+    }
+
+    public static class WorkMaterialsMixin
+    {
+        /// <summary>The material of the given number (null when the list has none)</summary>
+        public static WorkMaterial FindWorkMaterial(this List<WorkMaterial> materials, int no) => materials?.FirstOrDefault(x => x.No == no);
+    }
+
+    /// <summary>The tool masters' names in the display language (empty for a missing entry)</summary>
+    public static class IToolInfoMixin
+    {
+        public static string GetName(ToolCategory info) => info?.GetName() ?? "";
+        public static string GetName(ToolSubcategory info) => info?.GetName() ?? "";
+        public static string GetName(ToolSubstrate info) => info?.GetName() ?? "";
+        public static string GetName(ToolManufacture info) => info?.GetName() ?? "";
+    }
+}
+
+namespace GalleVio.AzureDb
+{
+    public partial class Aggregate
+    {
+        /// <summary>The first day of the aggregated period</summary>
+        public DateTime AggregateFrom { get; set; }
+        /// <summary>The machine's running time in the period (minutes)</summary>
+        public double RunningTime { get; set; }
+    }
+}
+
+namespace GalleVio.ServiceArgses
+{
+    public partial class GetConsumableResetImageArgs
+    {
+        /// <summary>The reset log whose image is asked for (the consumable change's id)</summary>
+        public string ResetLogId { get; set; }
+    }
+
+    public partial class GetConsumableResetImageResult
+    {
+        public bool Exist { get; set; }
+        public byte[] Bytes { get; set; }
+    }
+}
