@@ -193,21 +193,18 @@ namespace EvlaTix.KMV
 
         public void ShowAlarmHistoryForm(AlarmSearchCondition condition)
         {
-            // Next issue: the history search screen (Forms/HistoryDataSearchForm) is out of the build yet
-            // HistoryDataSearchForm.Show(condition);
+            HistoryDataSearchForm.Show(condition);
         }
 
 
         public void ShowMcIndicatorDataHistoryForm(McIndicatorDataSearchCondition condition)
         {
-            // Next issue: the history search screen (Forms/HistoryDataSearchForm) is out of the build yet
-            // HistoryDataSearchForm.Show(condition, true);
+            HistoryDataSearchForm.Show(condition, true);
         }
 
         public void ShowCuttingConditionDbForm(LatestCuttingConditionSearchCondition condition, bool doSearch)
         {
-            // Next issue: the history search screen (Forms/HistoryDataSearchForm) is out of the build yet
-            // HistoryDataSearchForm.Show(condition, doSearch);
+            HistoryDataSearchForm.Show(condition, doSearch);
         }
 
         /// <summary>
@@ -350,14 +347,12 @@ namespace EvlaTix.KMV
 
         public void ShowProcessEndHistoryForm(ProcessEndSearchCondition condition)
         {
-            // Next issue: the history search screen (Forms/HistoryDataSearchForm) is out of the build yet
-            // HistoryDataSearchForm.Show(condition);
+            HistoryDataSearchForm.Show(condition);
         }
 
         public void ShowProcessStartHistoryForm(ProcessStartSearchCondition condition)
         {
-            // Next issue: the history search screen (Forms/HistoryDataSearchForm) is out of the build yet
-            // HistoryDataSearchForm.Show(condition);
+            HistoryDataSearchForm.Show(condition);
         }
 
         /// <summary>
@@ -530,18 +525,16 @@ namespace EvlaTix.KMV
         /// Built-in search types are created here. Any other type is handed to the plugin manager,
         /// so a plugin may define its own search types.
         /// </summary>
-        // Next issue: the built-in searches come with their screens; until then every type goes to the plug-ins, as Default does:
-        public IDataSearchSeq NewDataSearchSeq(DataSearchType type) => Program.PluginMng.NewDataSearchSeq(type); // type.Switch()
+        // The history searches HistoryDataSearchSeq runs are its message type kinds (its New throws for the others)
+        public IDataSearchSeq NewDataSearchSeq(DataSearchType type) => type.Switch()
+            // Next issue: the machine info and load result searches come with their screens:
             // .Case<IDataSearchSeq>(DataSearchType.McAssignNotInvolvedRate, () => new McInfoDataSearchSeq())
             // .Case(DataSearchType.EquipmentOperationRateDay,         () => LoadResultDataSearchSeq.New(type))
             // .Case(DataSearchType.EquipmentOperationRateWeek,        () => LoadResultDataSearchSeq.New(type))
-            // .Case(DataSearchType.AlarmHistory,                      () => HistoryDataSearchSeq.New(type))
-            // .Case(DataSearchType.McIndicatorDataHistory, () => HistoryDataSearchSeq.New(type))
-            // .Case(DataSearchType.CuttingConditionDb, () => HistoryDataSearchSeq.New(type))
-            // .Case(DataSearchType.ProcessEnd, () => HistoryDataSearchSeq.New(type))
-            // .Case(DataSearchType.ProcessStart, () => HistoryDataSearchSeq.New(type))
-            // .Default(() => Program.PluginMng.NewDataSearchSeq(type))
-            // ;
+            .Case<IDataSearchSeq>(x => x.EqualsAny(DataSearchType.MessageTypeAlarm, DataSearchType.MessageTypeProcessEnd, DataSearchType.MessageTypeProcessPause,
+                DataSearchType.MessageTypeProcessStop, DataSearchType.MessageTypeAggregate), () => HistoryDataSearchSeq.New(type))
+            .Default(() => Program.PluginMng.NewDataSearchSeq(type))
+            ;
 
         public void AddDashboardApp(DashboardAppType appType) => Program.PluginMng.AddDashboardApp(appType);
 

@@ -32,7 +32,16 @@ namespace EvlaTix.KMV.Forms
         /// <summary>Rows a page of the list holds</summary>
         public const int PageSize = 1000;
 
-        public override string MenuId => "HistoryDataSearch";
+        public override string MenuId => MenuIdOf(LastDisplayMsgType == MessageType.None ? editor.CurrentMessageType : LastDisplayMsgType);
+
+        /// <summary>The kinds of history the menu offers (those the server searches)</summary>
+        public static List<MessageType> MessageTypes => new List<MessageType>
+        {
+            MessageType.Alarm, MessageType.ProcessEnd, MessageType.ProcessStart, MessageType.ProcessPause, MessageType.ProcessStop,
+        };
+
+        /// <summary>The menu id of the history search of a kind</summary>
+        public static string MenuIdOf(MessageType type) => "HistoryDataSearch" + (int)type;
 
         internal readonly HistoryDataSearchConditionEditor editor = new HistoryDataSearchConditionEditor { Dock = DockStyle.Fill };
         internal readonly TabControl tab = new TabControl { Dock = DockStyle.Fill };
@@ -125,7 +134,7 @@ namespace EvlaTix.KMV.Forms
         public void InitTypeAndCondition(MessageType type, ConfigBase condition)
         {
             editor.InitTypeAndCondition(type, condition);
-            Text = type.ToString();
+            Text = type.Name();
         }
 
         /// <summary>Lays the editor out (isMain: placed on this form of the main window)</summary>
@@ -233,7 +242,7 @@ namespace EvlaTix.KMV.Forms
 
         private void SelectAndWriteExcel()
         {
-            using var dlg = new SaveFileDialog { Filter = "Excel (*.xlsx)|*.xlsx", FileName = LastDisplayMsgType + ".xlsx" };
+            using var dlg = new SaveFileDialog { Filter = "Excel (*.xlsx)|*.xlsx", FileName = LastDisplayMsgType.Name() + ".xlsx" };
             if (dlg.ShowDialog(this) != DialogResult.OK) return;
             WriteExcel(dlg.FileName);
         }
@@ -242,7 +251,7 @@ namespace EvlaTix.KMV.Forms
         public void WriteExcel(string path)
         {
             using var package = new ExcelPackage();
-            CreateExcelSheet(package.Workbook.Worksheets.Add(LastDisplayMsgType.ToString()));
+            CreateExcelSheet(package.Workbook.Worksheets.Add(LastDisplayMsgType.Name()));
             package.SaveAs(new FileInfo(path));
         }
 
@@ -250,7 +259,7 @@ namespace EvlaTix.KMV.Forms
         public void CreateExcelSheet(Action<ExcelWorksheet> use)
         {
             using var package = new ExcelPackage();
-            var sheet = package.Workbook.Worksheets.Add(LastDisplayMsgType.ToString());
+            var sheet = package.Workbook.Worksheets.Add(LastDisplayMsgType.Name());
             CreateExcelSheet(sheet);
             use(sheet);
         }

@@ -6,6 +6,7 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
+using GalleVio.AzureDb;
 using MenuItem = EvlaTix.KMLib.MenuItem;
 
 namespace EvlaTix.KMV.Forms
@@ -28,11 +29,13 @@ namespace EvlaTix.KMV.Forms
             Load += (s, e) => Draw();
         }
 
-        /// <summary>The built-in items: the settings and the administrator functions (each asks for the administrator password)</summary>
-        internal static List<MenuItem> GetBuiltInItems() => new List<MenuItem>
+        /// <summary>The built-in items: the history data searches, the settings and the administrator functions (each asks for the administrator password)</summary>
+        internal static List<MenuItem> GetBuiltInItems() => HistoryDataSearchForm.MessageTypes
+            .Select((type, i) => new MenuItem(type.Name(), () => HistoryDataSearchForm.Show(type), null, 100 + i, MenuCategory.Normal, type.Name(), HistoryDataSearchForm.MenuIdOf(type)))
+            .Concat(new List<MenuItem>
         {
             new MenuItem(ResStr(2), () => Program.EditedConfig.Show(), null, 1000, MenuCategory.User, ResStr(3), "Config"),
-        }.Concat(Program.AdminFunctions.CreateMenuItems(Program.MainForm).Select(AsAdminFunction)).ToList();
+        }).Concat(Program.AdminFunctions.CreateMenuItems(Program.MainForm).Select(AsAdminFunction)).ToList();
 
         /// <summary>The item's job run through the administrator functions' password and access level</summary>
         private static MenuItem AsAdminFunction(MenuItem item)
