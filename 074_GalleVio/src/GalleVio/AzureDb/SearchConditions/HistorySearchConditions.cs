@@ -20,6 +20,11 @@ namespace GalleVio.AzureDb.SearchConditions
         public bool McIdFilterEnabled { get; set; }
         public List<string> SelectedMcIdList { get; set; } = new List<string>();
 
+        /// <summary>The public parameterless constructor the service's serializer asks of a condition's types</summary>
+        public HistorySearchConditionBase() : this("StartDate")
+        {
+        }
+
         protected HistorySearchConditionBase(string sortColumn)
         {
             Flow = new IniFlow<T>((T)this);
@@ -63,8 +68,9 @@ namespace GalleVio.AzureDb.SearchConditions
     /// <summary>One class for the on/off and the measuring start/end searches: the message type tells them apart</summary>
     public partial class MeasStartEndSearchCondition : HistorySearchConditionBase<MeasStartEndSearchCondition>
     {
-        public MessageType MessageType { get; }
+        public MessageType MessageType { get; set; }
         public MeasStartEndSearchCondition(MessageType messageType) : base("StartDate") => MessageType = messageType;
+        public MeasStartEndSearchCondition() : this(MessageType.MeasStartEnd) { }
     }
 
     public partial class AiAlarmSearchCondition : HistorySearchConditionBase<AiAlarmSearchCondition>
