@@ -114,6 +114,13 @@ namespace Ralvero.Common.Data
             return this;
         }
 
+        /// <summary>A case that names its result type again: the same switch (and its result) when that is TResult</summary>
+        public new Switcher<T, TR> Case<TR>(T value, Func<TR> func) =>
+            this is Switcher<T, TR> same ? same.Case(value, func) : base.Case(value, func);
+
+        public new Switcher<T, TR> Case<TR>(Func<T, bool> condition, Func<TR> func) =>
+            this is Switcher<T, TR> same ? same.Case(condition, func) : base.Case(condition, func);
+
         public TResult Default(Func<TResult> func) => Matched ? Result : func();
 
         public TResult Default(TResult result) => Matched ? Result : result;

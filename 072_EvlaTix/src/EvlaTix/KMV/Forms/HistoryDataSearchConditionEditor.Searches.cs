@@ -1,4 +1,7 @@
+using System;
 using System.Collections;
+using System.Collections.Generic;
+using EvlaTix.KMLib;
 using System.Linq;
 using EvlaTix.KMV.DataSources;
 using GalleVio;
@@ -37,6 +40,46 @@ namespace EvlaTix.KMV.Forms
         MessageType IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.Type => MessageType.ProcessRecord;
 
         private readonly ImageJudgeSearchCondition _imageJudgeCondition = new ImageJudgeSearchCondition();
+
+        public HistoryDataSearchConditionEditor()
+        {
+            MessageTypes = new List<MessageType>();
+            SelectedMcInfos = new List<MachineInfo>();
+            ExistMachine3DData = new Dictionary<string, bool>();
+            ExistParts3DData = new Dictionary<string, bool>();
+            IsExistQualityDatas = new Dictionary<QualityDataKey, bool>();
+            // Next issue: the machines that have AI alarms (the AI plug-ins' learning results) for the breakdown search
+            AiAlarmMcInfosLazy = new Lazy<List<MachineInfoKey>>(() => new List<MachineInfoKey>());
+            _dbToolType = new Lazy<List<string>>(() => Program.DbManager.GetToolTypeList(out var types) ? types : new List<string>());
+            SelectedAlarmContents = new List<string>();
+            SelectedAlarmNos = new List<string>();
+            SelectedJointLabels = new List<string>();
+            SelectedLabels = new List<string>();
+            SelectedMainPrograms = new List<string>();
+            SelectedMaterials = new List<WorkMaterial>();
+            SelectedPauseFactors = new List<GalleVio.KaizenApps.PauseReasons>();
+            SelectedPcNames = new List<string>();
+            SelectedToolIds = new List<string>();
+            SelectedTorchNames = new List<string>();
+            SelectedWeldingPowerSupplys = new List<string>();
+            SelectedWireNames = new List<string>();
+            SelectedWorkIds = new List<string>();
+            SelectedWorkPartsNames = new List<string>();
+            InitializeComponent();
+        }
+
+        private bool loaded;
+
+        /// <summary>
+        /// Runs the editor's load (the machines, the tool masters and a condition copied in) now, when the
+        /// form it stands on is not shown yet; the form's later load does not repeat the condition.
+        /// </summary>
+        internal void EnsureLoaded()
+        {
+            if (loaded) return;
+            loaded = true;
+            HistoryDataSearchConditionEditor_Load(this, EventArgs.Empty);
+        }
 
         /// <summary>The editor's texts named by key (section "HistoryDataSearchView")</summary>
         private static string ResStr(string name) => Program.ResStr.Get("HistoryDataSearchView", name);

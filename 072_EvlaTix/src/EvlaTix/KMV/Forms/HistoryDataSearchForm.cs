@@ -71,6 +71,9 @@ namespace EvlaTix.KMV.Forms
 
         private ConfigBase LastCondition { get; set; }
 
+        /// <summary>Takes the editor's controls to its condition and shows it again when a control changes</summary>
+        private readonly Editor conditionEditor;
+
         public HistoryDataSearchForm()
         {
             Size = new Size(1200, 760);
@@ -97,6 +100,8 @@ namespace EvlaTix.KMV.Forms
             btnColumns.Click += (s, e) => RunGuarded(SelectColumns);
             pageSelector.ChangePage = no => RunGuarded(() => ShowPage(no));
             dgv.CellMouseClick += dgv_CellMouseClick;
+            conditionEditor = new Editor(() => editor.ConfigToCtl(), () => editor.CtlToConfig(), () => editor.ValidateConfig());
+            editor.CtlChange += (s, e) => conditionEditor.Update(e.DoCtlToConfig);
             dgv.SelectionChanged += (s, e) => { if (dgv.CurrentRow != null) graph.OnSelectionChanged(dgv.CurrentRow.Index); };
         }
 
@@ -113,12 +118,22 @@ namespace EvlaTix.KMV.Forms
             return form;
         }
 
+        /// <summary>The settings' condition of a kind the menu offers</summary>
+        public static ConfigBase ConditionOf(MessageType type) => type switch
+        {
+            MessageType.Alarm => Program.EditedConfig.AlarmSearch,
+            MessageType.ProcessEnd => Program.EditedConfig.ProcessEndSearch,
+            MessageType.ProcessStart => Program.EditedConfig.ProcessStartSearch,
+            MessageType.ProcessPause => Program.EditedConfig.ProcessPauseSearch,
+            _ => Program.EditedConfig.ProcessStopSearch,
+        };
+
         /// <summary>Opens the form for a kind of history with the settings' condition of that kind</summary>
         public static HistoryDataSearchForm Show(MessageType type)
         {
             var form = new HistoryDataSearchForm();
             form.ResetConditions();
-            form.InitTypeAndCondition(type, form.editor.GetCondition(type));
+            form.InitTypeAndCondition(type, ConditionOf(type));
             form.Init(true);
             form.MdiParent = Program.MainForm;
             form.Show();
@@ -142,6 +157,7 @@ namespace EvlaTix.KMV.Forms
         {
             editor.IsPlacedOnNonMainForm = !isMain;
             editor.Init();
+            editor.EnsureLoaded();
             graph.Init();
         }
 
@@ -161,8 +177,7 @@ namespace EvlaTix.KMV.Forms
         /// <summary>Takes the editor's condition, checks it and shows the first page of rows</summary>
         public void BeginSearch()
         {
-            editor.CtlToConfig();
-            editor.ValidateConfig();
+            conditionEditor.Update(true);
             var condition = editor.GetCurrentCondition();
             if (condition is GalleVio.AzureDb.SearchConditions.IDateRangeCondition range && range.FromDate > range.ToDate)
                 throw new ApplicationException(ResStr(6));
@@ -193,7 +208,7 @@ namespace EvlaTix.KMV.Forms
             get
             {
                 var all = GridDisplayInfo.GetDisplayColumns(LastDisplayMsgType.ColumnsType(), Program.Service?.AccountLengthUnit);
-                var visible = Program.Config.ColumnVisibilityConfig.DisplayInfo.ValueOrDefault(LastDisplayMsgType);
+                var visible = Program.EditedConfig.ColumnVisibilityConfig.DisplayInfo.ValueOrDefault(LastDisplayMsgType);
                 return all.Where(x => visible != null ? visible.Contains(x.DisplayProperty) : x.IsDisplay && !x.IsDetail)
                     .GroupBy(x => x.DisplayProperty).Select(x => x.First()).ToList();
             }
@@ -234,8 +249,8 @@ namespace EvlaTix.KMV.Forms
         /// <summary>Shows only the given columns of the shown kind of rows, and keeps that in the settings</summary>
         public void SetVisibleColumns(HashSet<string> columns)
         {
-            Program.Config.ColumnVisibilityConfig.DisplayInfo[LastDisplayMsgType] = columns;
-            Program.Config.Write();
+            Program.EditedConfig.ColumnVisibilityConfig.DisplayInfo[LastDisplayMsgType] = columns;
+            Program.EditedConfig.Write();
             RefreshColumns();
             RefreshGrid();
         }

@@ -49,9 +49,9 @@ namespace EvlaTix.KMV.DataSources
         /// <summary>The value a graph of the rows draws for graphItemInfo (null: the column's own value)</summary>
         public virtual object BeforeGetGraphValue(GraphItemInfo graphItemInfo) => null;
 
-        /// <summary>The value a graph draws for graphItemInfo: BeforeGetGraphValue's, else the column's own</summary>
+        /// <summary>The value a graph draws for graphItemInfo: BeforeGetGraphValue's, else the column's own ("" for none)</summary>
         public object GetGraphValue(GraphItemInfo graphItemInfo)
-            => BeforeGetGraphValue(graphItemInfo) ?? GetType().GetProperty(graphItemInfo.ColumnName)?.GetValue(this);
+            => BeforeGetGraphValue(graphItemInfo) ?? GetType().GetProperty(graphItemInfo?.ColumnName ?? "")?.GetValue(this) ?? "";
 
         /// <summary>Called when the rows are let go (the image columns free their bitmaps)</summary>
         public virtual void Dispose() { }
