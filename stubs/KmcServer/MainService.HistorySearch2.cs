@@ -1,6 +1,7 @@
 // Stand-in for the factory data server (KmcServer): the master data the viewer's history search editor
 // reads when it loads (the tool catalogue's categories, subcategories, substrates and makers, the work
-// materials and their categories), from tool_masters.csv and work_materials.csv of the data folder.
+// materials and their categories), from tool_masters.csv and work_materials.csv of the data folder; and
+// whether a process has quality data (a folder QualityData/<result root> in the data folder).
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
@@ -26,6 +27,9 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetAllWorkMaterial", ReplyAction = MainServiceNs.Ns + "/IMainService/GetAllWorkMaterialResponse")]
         List<WorkMaterial> GetAllWorkMaterial(string loginKey);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/ExistsQualityDatas", ReplyAction = MainServiceNs.Ns + "/IMainService/ExistsQualityDatasResponse")]
+        Dictionary<string, bool> ExistsQualityDatas(string loginKey, List<string> roots);
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetAllWorkCategory", ReplyAction = MainServiceNs.Ns + "/IMainService/GetAllWorkCategoryResponse")]
         List<WorkMaterialCategory> GetAllWorkCategory(string loginKey);
@@ -72,6 +76,12 @@ namespace KmcServer
         {
             Get(loginKey);
             return MasterRows("work_materials.csv").Select(r => new WorkMaterial { No = int.Parse(r[0]), MaterialCode = r[1], Name = r[2] }).ToList();
+        }
+
+        public Dictionary<string, bool> ExistsQualityDatas(string loginKey, List<string> roots)
+        {
+            Get(loginKey);
+            return roots.Distinct().ToDictionary(x => x, x => Directory.Exists(Path.Combine(Store.Dir, "QualityData", x ?? "")));
         }
 
         public List<WorkMaterialCategory> GetAllWorkCategory(string loginKey)

@@ -1,6 +1,14 @@
 using System;
 using System.Collections.Generic;
+using System.IO;
 using System.Linq;
+using EvlaTix.KMLib.DataSearchs;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.HistoryDataSearches;
+using GalleVio.EnOceans;
+using OfficeOpenXml;
+using Ralvero.Common.Data;
 using System.Windows.Forms;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Forms;
@@ -61,6 +69,149 @@ namespace EvlaTix.KMV.Tests
             Assert.All(rows, x => Assert.InRange(x.AlarmStartDate, From, To));
             Assert.Equal(3, form.dgv.Rows.Count);
             form.Close();
+        }
+        [Fact]
+        public void The_process_end_history_lists_the_rows_of_the_two_machines_and_the_graph_tab_draws_them()
+        {
+            var form = OpenFromMenu(MessageType.ProcessEnd);
+            form.BeginSearch();
+
+            var rows = form.Rows.Cast<ProcessEndColumns>().ToList();
+            Assert.Equal(new[] { ("mc-001", "W-1001"), ("mc-001", "W-1002"), ("mc-002", "W-2001") },
+                rows.Select(x => (x.McId, x.WorkId)).OrderBy(x => x).ToArray());
+            Assert.All(rows, x => Assert.InRange(x.StartDate, From, To));
+
+            // The graph tab: a line of the rows' values over their start dates
+            form.tab.SelectedIndex = 1;
+            Application.DoEvents();
+            var chart = (Steema.TeeChart.TChart)typeof(HistoryDataSearchGraph).GetField("graph", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).GetValue(form.graph);
+            Assert.Equal(rows.Count, chart.Series.Cast<Steema.TeeChart.Styles.Series>().Max(x => x.Count));
+            form.Close();
+        }
+
+        [Fact]
+        public void The_column_visibility_dialog_hides_a_column_and_the_next_start_keeps_it_hidden()
+        {
+            var form = OpenFromMenu(MessageType.Alarm);
+            form.BeginSearch();
+            Assert.Contains("AlarmContent", form.DisplayColumns.Select(x => x.DisplayProperty));
+
+            // Plays the user: the alarm content's box unticked, then OK
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var dlg = Application.OpenForms.OfType<CommonColumnVisibleSelectForm>().FirstOrDefault(x => x.Visible);
+                if (dlg == null) return;
+                timer.Stop();
+                var list = dlg.Controls.Find("", true).OfType<CheckedListBox>().FirstOrDefault() ?? AllControls(dlg).OfType<CheckedListBox>().First();
+                list.SetItemChecked(list.Items.IndexOf(form.DisplayColumns.Single(x => x.DisplayProperty == "AlarmContent").Header), false);
+                AllControls(dlg).OfType<Button>().First(x => x.DialogResult == DialogResult.OK || x.Name.Contains("Ok")).PerformClick();
+            };
+            timer.Start();
+            form.btnColumns.PerformClick();
+            timer.Stop();
+
+            Assert.DoesNotContain("AlarmContent", form.DisplayColumns.Select(x => x.DisplayProperty));
+            Assert.DoesNotContain("AlarmContent", form.dgv.Columns.Cast<DataGridViewColumn>().Select(x => x.DataPropertyName));
+            form.Close();
+            Program.Term();
+            var next = new Config();
+            Assert.True(next.Read());
+            var shown = next.ColumnVisibilityConfig.DisplayInfo[MessageType.Alarm];
+            Assert.Contains("AlarmNo", shown);
+            Assert.DoesNotContain("AlarmContent", shown);
+        }
+
+        static IEnumerable<Control> AllControls(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(AllControls(x)));
+
+        [Fact]
+        public void Excel_output_writes_the_rows_with_their_headers()
+        {
+            var form = OpenFromMenu(MessageType.ProcessEnd);
+            form.BeginSearch();
+            var path = Path.Combine(Fx.Root, "process_end.xlsx");
+            form.WriteExcel(path);
+            form.Close();
+
+            using var book = new ExcelPackage(new FileInfo(path));
+            var sheet = book.Workbook.Worksheets.First();
+            var headers = Enumerable.Range(1, sheet.Dimension.End.Column).Select(c => sheet.Cells[1, c].Text).ToList();
+            var workIdCol = headers.IndexOf(form.DisplayColumns.Single(x => x.DisplayProperty == "WorkId").Header) + 1;
+            Assert.True(workIdCol > 0);
+            Assert.Equal(new[] { "W-1001", "W-1002", "W-2001" },
+                Enumerable.Range(2, sheet.Dimension.End.Row - 1).Select(r => sheet.Cells[r, workIdCol].Text).OrderBy(x => x).ToArray());
+        }
+
+        [Fact]
+        public void The_context_menu_of_a_process_end_with_energy_opens_the_energy_screen()
+        {
+            var form = OpenFromMenu(MessageType.ProcessEnd);
+            form.BeginSearch();
+            var row = form.Rows.Cast<ProcessEndColumns>().First(x => x.McId == "mc-001");
+            row.Energies = new List<ElectricEnergyCh> { new ElectricEnergyCh { NetWork = 1.5, Stagnation = 0.5 } }.AsFixed();
+
+            string opened = null;
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var energy = Application.OpenForms.OfType<HistoryDataSearches.EnergyForm>().FirstOrDefault(x => x.Visible);
+                if (energy == null) return;
+                opened = energy.GetType().Name;
+                energy.Close();
+            };
+            timer.Start();
+            form.CreateMenu(row).ShowDialogAndDispose(form);
+            var menu = Application.OpenForms.OfType<KmContextMenu>().Last();
+            var item = menu.Buttons.Single();
+            Assert.Equal(Program.ResStr.Get("HistoryDataMenu", 37), item.Text);
+            item.RaiseClick();
+            timer.Stop();
+
+            Assert.Equal("EnergyForm", opened);
+            form.Close();
+        }
+
+        [Fact]
+        public void A_search_with_no_machine_picked_or_a_start_after_the_end_gives_its_message()
+        {
+            Fx.Start();
+            ShowMainForm();
+            // Through the search the viewer hands to a plug-in's data search
+            var seq = (HistoryDataSearchSeq)new ViewerForPlugin().NewDataSearchSeq(DataSearchType.MessageTypeAlarm);
+            var cond = (AlarmSearchCondition)seq.Condition;
+            cond.FromDate = From;
+            cond.ToDate = To;
+            cond.McIdFilterEnabled = true;
+            cond.SelectedMcIdList = new List<string>();
+            var ex = Assert.ThrowsAny<Exception>(() => { seq.CreateData(); });
+            Assert.Contains(Program.ResStr.Get(nameof(HistoryDataSearchSeq), 1).Split(':')[1].Trim(), ex.Message);
+
+            // The form: a range whose start is after its end
+            var form = OpenFromMenu(MessageType.Alarm);
+            var range = (IDateRangeCondition)form.editor.GetCurrentCondition();
+            range.FromDate = To;
+            range.ToDate = From;
+            form.editor.ConfigToCtl();
+            var ex2 = Assert.ThrowsAny<Exception>(() => { form.BeginSearch(); });
+            Assert.Equal(Program.ResStr.Get(nameof(HistoryDataSearchForm), 6), ex2.Message);
+            form.Close();
+        }
+
+        [Fact]
+        public void The_data_search_the_viewer_hands_out_gives_the_rows_as_cells()
+        {
+            Fx.Start();
+            ShowMainForm();
+            var seq = (HistoryDataSearchSeq)new ViewerForPlugin().NewDataSearchSeq(DataSearchType.MessageTypeProcessEnd);
+            var cond = (ProcessEndSearchCondition)seq.Condition;
+            cond.FromDate = From;
+            cond.ToDate = To;
+            cond.McIdFilterEnabled = true;
+            cond.SelectedMcIdList = new List<string> { "mc-001", "mc-002" };
+
+            var cells = seq.CreateData();
+            Assert.Equal(4, cells.Max(x => x.Row));
+            Assert.Contains(cells, x => Equals(x.Value, "W-2001"));
         }
     }
 }

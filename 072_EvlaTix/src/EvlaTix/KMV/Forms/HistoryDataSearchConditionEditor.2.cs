@@ -109,7 +109,7 @@ public partial class HistoryDataSearchConditionEditor : ConfigCtlBase, IHistoryD
     // Casting this to the interface gives access to the explicitly implemented members for chip
     // changes. Those members cannot be called directly on this.
     private IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition> CuttingChipsChange => this;
-    CuttingChipsChangeSearchCondition IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition>.Config { get; }
+    CuttingChipsChangeSearchCondition IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition>.Config { get; } = new CuttingChipsChangeSearchCondition();
     MessageType IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition>.Type => MessageType.CuttingChipsChange;
 
     void IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition>.ConfigToCtl()
@@ -280,6 +280,6 @@ public partial class HistoryDataSearchConditionEditor : ConfigCtlBase, IHistoryD
     // This accessor lets the cutting condition editors delegate to the shared latest cutting
     // condition implementation.
     private IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition> LatestCuttingCondition => this;
-    LatestCuttingConditionSearchCondition IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Config { get; }
+    LatestCuttingConditionSearchCondition IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Config { get; } = new LatestCuttingConditionSearchCondition();
     MessageType IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Type => MessageType.LatestCuttingCondition;
 }

@@ -33,7 +33,7 @@ namespace EvlaTix.KMV.Forms
         /// Get-only auto property with no initializer; it must be assigned in a constructor of this
         /// partial class, or ConfigToCtl, CtlToConfig and Reset will see null.
         /// </summary>
-        MeasStartEndSearchCondition IHistoryDataSearchConditionEditor<MeasStartEndSearchCondition>.Config { get; }
+        MeasStartEndSearchCondition IHistoryDataSearchConditionEditor<MeasStartEndSearchCondition>.Config { get; } = new MeasStartEndSearchCondition(MessageType.MeasStartEnd);
         MessageType IHistoryDataSearchConditionEditor<MeasStartEndSearchCondition>.Type => MessageType.MEAS_START_END;
 
         void IHistoryDataSearchConditionEditor<MeasStartEndSearchCondition>.ConfigToCtl()

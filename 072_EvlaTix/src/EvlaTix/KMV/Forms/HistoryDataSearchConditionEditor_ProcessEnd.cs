@@ -31,7 +31,7 @@ namespace EvlaTix.KMV.Forms
         /// Get-only and never set in this file; it must be assigned in a constructor before any
         /// member below runs.
         /// </summary>
-        ProcessEndSearchCondition IHistoryDataSearchConditionEditor<ProcessEndSearchCondition>.Config { get; }
+        ProcessEndSearchCondition IHistoryDataSearchConditionEditor<ProcessEndSearchCondition>.Config { get; } = new ProcessEndSearchCondition();
         MessageType IHistoryDataSearchConditionEditor<ProcessEndSearchCondition>.Type => MessageType.PROCESS_END;
 
         void IHistoryDataSearchConditionEditor<ProcessEndSearchCondition>.ConfigToCtl()

@@ -27,7 +27,7 @@ namespace EvlaTix.KMV.Forms
         private IHistoryDataSearchConditionEditor<ProcessPauseSearchCondition> ProcessPause => this;
 
         #region IHistoryDataSearchConditionEditor<ProcessPauseSearchCondition> members
-        ProcessPauseSearchCondition IHistoryDataSearchConditionEditor<ProcessPauseSearchCondition>.Config { get; }
+        ProcessPauseSearchCondition IHistoryDataSearchConditionEditor<ProcessPauseSearchCondition>.Config { get; } = new ProcessPauseSearchCondition();
         MessageType IHistoryDataSearchConditionEditor<ProcessPauseSearchCondition>.Type => MessageType.PROCESS_PAUSE;
 
         void IHistoryDataSearchConditionEditor<ProcessPauseSearchCondition>.ConfigToCtl()

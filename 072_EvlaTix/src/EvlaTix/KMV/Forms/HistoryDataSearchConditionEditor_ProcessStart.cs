@@ -20,7 +20,7 @@ namespace EvlaTix.KMV.Forms
         /// Get-only with no setter here; a constructor must assign it. Start records have no editor
         /// members in this file beyond this.
         /// </summary>
-        ProcessStartSearchCondition IHistoryDataSearchConditionEditor<ProcessStartSearchCondition>.Config { get; }
+        ProcessStartSearchCondition IHistoryDataSearchConditionEditor<ProcessStartSearchCondition>.Config { get; } = new ProcessStartSearchCondition();
         /// <summary>
         /// Public, unlike the other record types' Type members, so Type on the class itself always
         /// reports PROCESS_START.

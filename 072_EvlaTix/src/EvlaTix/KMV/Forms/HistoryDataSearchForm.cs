@@ -334,6 +334,8 @@ namespace EvlaTix.KMV.Forms
                 AllMcs = editor.Mcs,
                 McInfoSearchEnabled = editor.McInfoSearchEnabled,
                 SearchCondition = new HistorySearchCondition { BeginDate = range.Item1, EndDate = range.Item2 },
+                ExistMachine3DData = editor.ExistMachine3DData,
+                ExistParts3DData = editor.ExistParts3DData,
             };
         }
     }

@@ -156,24 +156,24 @@ namespace EvlaTix.KMV.Forms
                 .Case(x => x.EqualsAny(MessageType.ConsumableChange, MessageType.TimeCheck), () =>
                 {
                     // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(40), DisplayCutResultForPhoto, Properties.Resources.ProcessData);
-                    ret.Add(ResStr(46), () => ShowPhoto(false), Properties.Resources.PhotoWin);
-                    ret.Add(ResStr(41), () => DownloadPhotoFile(false), Properties.Resources.Photo);
+                    // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(46), () => ShowPhoto(false), Properties.Resources.PhotoWin);
+                    // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(41), () => DownloadPhotoFile(false), Properties.Resources.Photo);
 
                     // The drive recorder view and download appear only for photo rows flagged as
                     // drive recorder; a non-photo row counts as false.
                     var isDriveRecorder = (TargetValue as IPhotoColumns)?.IsDriveRecorder ?? false;
                     if (isDriveRecorder)
                     {
-                        ret.Add(ResStr(47), () => ShowPhoto(true), Properties.Resources.DriveRecorderWin);
+                        // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(47), () => ShowPhoto(true), Properties.Resources.DriveRecorderWin);
                     }
                     if (isDriveRecorder)
                     {
-                        ret.Add(ResStr(42), () => DownloadPhotoFile(true), Properties.Resources.DriveRecorder);
+                        // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(42), () => DownloadPhotoFile(true), Properties.Resources.DriveRecorder);
                     }
 
                     if ((TargetValue as IPhotoColumns)?.HasJudgeFile == true)
                     {
-                        ret.Add(ResStr(53), DownloadImageJudgeFiles, Properties.Resources.ImageJudge);
+                        // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(53), DownloadImageJudgeFiles, Properties.Resources.ImageJudge);
                     }
                 })
                 .Case(MessageType.Maintenance, () =>
@@ -204,8 +204,8 @@ namespace EvlaTix.KMV.Forms
                 })
                 .Case(MessageType.CraneInspection, () =>
                 {
-                    ret.Add(ResStr(51), ShowCraneInspectionResult, Properties.Resources.CraneInspection);
-                    ret.Add(ResStr(52), OutputCraneInspectionResultPdfFile, Properties.Resources.PdfFile);
+                    // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(51), ShowCraneInspectionResult, Properties.Resources.CraneInspection);
+                    // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(52), OutputCraneInspectionResultPdfFile, Properties.Resources.PdfFile);
                 })
                 ;
             return ret;

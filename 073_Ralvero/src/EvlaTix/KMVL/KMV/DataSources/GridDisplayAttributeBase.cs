@@ -49,9 +49,21 @@ namespace EvlaTix.KMV.DataSources
         /// <summary>The value a graph of the rows draws for graphItemInfo (null: the column's own value)</summary>
         public virtual object BeforeGetGraphValue(GraphItemInfo graphItemInfo) => null;
 
-        /// <summary>The value a graph draws for graphItemInfo: BeforeGetGraphValue's, else the column's own ("" for none)</summary>
+        /// <summary>
+        /// The value a graph draws for graphItemInfo: BeforeGetGraphValue's, else the column's own, numbers as
+        /// doubles (NaN for none), texts and dates as they are ("" for none)
+        /// </summary>
         public object GetGraphValue(GraphItemInfo graphItemInfo)
-            => BeforeGetGraphValue(graphItemInfo) ?? GetType().GetProperty(graphItemInfo?.ColumnName ?? "")?.GetValue(this) ?? "";
+        {
+            var value = BeforeGetGraphValue(graphItemInfo);
+            if (value != null) return value;
+            var property = GetType().GetProperty(graphItemInfo?.ColumnName ?? "");
+            value = property?.GetValue(this);
+            var type = Nullable.GetUnderlyingType(property?.PropertyType ?? typeof(object)) ?? property?.PropertyType;
+            if (type != null && type.IsPrimitive && type != typeof(bool) && type != typeof(char) || type == typeof(decimal))
+                return value == null ? double.NaN : System.Convert.ToDouble(value);
+            return value ?? "";
+        }
 
         /// <summary>Called when the rows are let go (the image columns free their bitmaps)</summary>
         public virtual void Dispose() { }
