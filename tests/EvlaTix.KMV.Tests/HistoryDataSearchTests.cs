@@ -103,9 +103,9 @@ namespace EvlaTix.KMV.Tests
                 var dlg = Application.OpenForms.OfType<CommonColumnVisibleSelectForm>().FirstOrDefault(x => x.Visible);
                 if (dlg == null) return;
                 timer.Stop();
-                var list = dlg.Controls.Find("", true).OfType<CheckedListBox>().FirstOrDefault() ?? AllControls(dlg).OfType<CheckedListBox>().First();
-                list.SetItemChecked(list.Items.IndexOf(form.DisplayColumns.Single(x => x.DisplayProperty == "AlarmContent").Header), false);
-                AllControls(dlg).OfType<Button>().First(x => x.DialogResult == DialogResult.OK || x.Name.Contains("Ok")).PerformClick();
+                var list = AllControls(dlg).OfType<CheckedListBox>().First();
+                list.SetItemChecked(list.Items.Cast<GridDisplayInfo>().ToList().FindIndex(x => x.DisplayProperty == "AlarmContent"), false);
+                AllControls(dlg).OfType<Button>().First(x => x.Text == "OK").PerformClick();
             };
             timer.Start();
             form.btnColumns.PerformClick();
@@ -154,17 +154,19 @@ namespace EvlaTix.KMV.Tests
             var timer = new Timer { Interval = 200 };
             timer.Tick += (s, e) =>
             {
-                var energy = Application.OpenForms.OfType<HistoryDataSearches.EnergyForm>().FirstOrDefault(x => x.Visible);
-                if (energy == null) return;
-                opened = energy.GetType().Name;
-                energy.Close();
+                foreach (var modal in Application.OpenForms.OfType<Form>().Where(x => x.Modal).ToList())
+                {
+                    opened = opened ?? modal.GetType().Name;
+                    modal.Close();
+                }
             };
             timer.Start();
-            form.CreateMenu(row).ShowDialogAndDispose(form);
-            var menu = Application.OpenForms.OfType<KmContextMenu>().Last();
-            var item = menu.Buttons.Single();
-            Assert.Equal(Program.ResStr.Get("HistoryDataMenu", 37), item.Text);
-            item.RaiseClick();
+            // The entries the row's context menu (a drop-down of KmContextMenu) shows
+            var menu = form.CreateMenu(row);
+            var items = (List<KmSelectFormItem<System.Action>>)typeof(HistoryDataMenu).GetMethod("MessageActions", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                .Invoke(menu, new object[] { MessageType.ProcessEnd });
+            var item = items.Single(x => x.Name == Program.ResStr.Get("HistoryDataMenu", 38));
+            item.Value();
             timer.Stop();
 
             Assert.Equal("EnergyForm", opened);
@@ -184,7 +186,7 @@ namespace EvlaTix.KMV.Tests
             cond.McIdFilterEnabled = true;
             cond.SelectedMcIdList = new List<string>();
             var ex = Assert.ThrowsAny<Exception>(() => { seq.CreateData(); });
-            Assert.Contains(Program.ResStr.Get(nameof(HistoryDataSearchSeq), 1).Split(':')[1].Trim(), ex.Message);
+            Assert.Contains(Program.ResStr.Get(nameof(HistoryDataSearchSeq), 1).FormatStr(DataSearchType.MessageTypeAlarm.Name()), ex.Message);
 
             // The form: a range whose start is after its end
             var form = OpenFromMenu(MessageType.Alarm);

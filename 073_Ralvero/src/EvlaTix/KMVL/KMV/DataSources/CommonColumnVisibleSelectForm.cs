@@ -47,9 +47,11 @@ namespace EvlaTix.KMV.DataSources
         {
             using var form = new CommonColumnVisibleSelectForm();
             var offered = columns.GroupBy(x => x.DisplayProperty).Select(x => x.First()).ToList();
-            foreach (var column in offered) form.list.Items.Add(column.Header, selected.Contains(column.DisplayProperty));
+            // The columns themselves are the items (shown by their header): equal headers stay apart
+            form.list.DisplayMember = nameof(GridDisplayInfo.Header);
+            foreach (var column in offered) form.list.Items.Add(column, selected.Contains(column.DisplayProperty));
             if (form.ShowDialog(owner) != DialogResult.OK) return null;
-            return new HashSet<string>(form.list.CheckedIndices.Cast<int>().Select(i => offered[i].DisplayProperty));
+            return new HashSet<string>(Enumerable.Range(0, form.list.Items.Count).Where(form.list.GetItemChecked).Select(i => offered[i].DisplayProperty));
         }
     }
 }
