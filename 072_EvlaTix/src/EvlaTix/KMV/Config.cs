@@ -530,16 +530,14 @@ namespace EvlaTix.KMV
             EdgeDeviceSelectFilter.Validate();
             // Only conditions that implement ISortableCondition get their sort column checked,
             // against the column set of their message type; the rest are skipped.
-            // The sort-column check comes with the history search screens (CommonColumns, MessageTypeMixin.ColumnsType
-            // and the column sets are theirs):
-            // foreach ((var type, var config) in Searchs)
-            // {
-            //     if (config is not ISortableCondition c)
-            //     {
-            //         continue;
-            //     }
-            //     CommonColumns.ValidateSortColumn(c, type.ColumnsType());
-            // } 
+            foreach ((var type, var config) in Searchs)
+            {
+                if (config is not ISortableCondition c)
+                {
+                    continue;
+                }
+                CommonColumns.ValidateSortColumn(c, type.ColumnsType());
+            } 
         }
         /// <summary>
         /// Built fresh on each access, mapping message types to the search condition that holds

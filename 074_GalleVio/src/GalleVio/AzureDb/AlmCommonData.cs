@@ -427,7 +427,7 @@ namespace GalleVio.AzureDb
         [KeyValue("Name", 6)] PROCESS_PAUSE = ProcessPause,
         [KeyValue("Name", 17)] PROCESS_START = ProcessStart,
         [KeyValue("Name", 5)] MEAS_START_END = MeasStartEnd,
-        [KeyValue("Name", 5)] MeasEnd = MeasStartEnd,
+        [KeyValue("Name", 7)] MeasEnd = McPowerOnOff,
 
         // The history search files' other names of the kinds above
         [KeyValue("Name", 3)] RunningTimeRate = Aggregate,
