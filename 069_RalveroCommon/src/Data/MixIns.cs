@@ -101,6 +101,39 @@ namespace Ralvero.Common.Data
     }
 
     /// <summary>Extensions of bool</summary>
+    public static class ListValidateMixIn
+    {
+        /// <summary>Makes the list hold the items of source</summary>
+        public static void CopyFrom<T>(this List<T> list, IEnumerable<T> source)
+        {
+            var items = source?.ToList() ?? new List<T>();
+            list.Clear();
+            list.AddRange(items);
+        }
+
+        /// <summary>The items, each kept once by the given equality</summary>
+        public static IEnumerable<T> Distinct<T>(this IEnumerable<T> source, Func<T, T, bool> equals)
+        {
+            var kept = new List<T>();
+            foreach (var item in source)
+                if (!kept.Any(x => equals(x, item))) kept.Add(item);
+            return kept;
+        }
+
+        /// <summary>Runs action on each key and value</summary>
+        public static void ForEach<TKey, TValue>(this IDictionary<TKey, TValue> dictionary, Action<TKey, TValue> action)
+        {
+            foreach (var pair in dictionary.ToList()) action(pair.Key, pair.Value);
+        }
+
+        /// <summary>value where the list holds it, else the list's first item (default for an empty list)</summary>
+        public static T ValidateValue<T>(this List<T> list, T value) => list.Contains(value) ? value : list.FirstOrDefault();
+
+        /// <summary>The items ordered by key, descending when descending</summary>
+        public static IOrderedEnumerable<T> OrderBy<T, TKey>(this IEnumerable<T> source, bool descending, Func<T, TKey> key)
+            => descending ? source.OrderByDescending(key) : source.OrderBy(key);
+    }
+
     public static class BoolMixIn
     {
         public static bool Not(this bool value) => !value;
@@ -159,6 +192,12 @@ namespace Ralvero.Common.Data
         public static bool NearlyEquals(this double value, double other) => (value - other).Nearly0();
         /// <summary>value / divisor, or the default when the divisor is 0</summary>
         public static double Div(this double value, double divisor, double defaultValue) => divisor == 0 ? defaultValue : value / divisor;
+
+        /// <summary>value / divisor, 0 where the divisor is 0</summary>
+        public static double Div(this double value, double divisor) => value.Div(divisor, 0);
+
+        /// <summary>The value, NaN where it has none</summary>
+        public static double ToDbl(this double? value) => value ?? double.NaN;
         public static double Abs(this double value) => Math.Abs(value);
         public static bool IsNaN(this double value) => double.IsNaN(value);
         public static bool IsMinus(this double value) => value < 0;

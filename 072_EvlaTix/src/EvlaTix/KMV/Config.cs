@@ -92,8 +92,8 @@ namespace EvlaTix.KMV
         /// <summary>AIアラーム</summary>
         public AiAlarmSearchCondition AiAlarmSearch { get; } = new AiAlarmSearchCondition();
 
-        // Out until the history search screens come in (ColumnVisibilityConfig's defaults read their column sets): 
-        // public ColumnVisibilityConfig ColumnVisibilityConfig { get; set; }
+
+        public ColumnVisibilityConfig ColumnVisibilityConfig { get; set; }
 
         public List<string> McListClmVisibleList { get; set; } = new List<string>();
 
@@ -211,7 +211,7 @@ namespace EvlaTix.KMV
             this.MeasStartEndSearch = new(MessageType.MeasStartEnd);
             this.ProcessEndSearch = new();
             this.ProcessPauseSearch = new();
-            // this.ColumnVisibilityConfig = new();
+            this.ColumnVisibilityConfig = new();
             this.CutResultGraphLoadConfig = new();
             this.CutResultGraphFftConfig = new();
             this.LoadResultConfig = new();
@@ -447,7 +447,7 @@ namespace EvlaTix.KMV
             ("MeasStartEndSearchConfig", "Search", MeasStartEndSearch ),
             ("ProcessEndSearchConfig", "Search", ProcessEndSearch ),
             ("ProcessPauseSearchConfig", "Search", ProcessPauseSearch ),
-            // ("ColumnVisibilityConfig", "Column", ColumnVisibilityConfig ),
+            ("ColumnVisibilityConfig", "Column", ColumnVisibilityConfig ),
             ("CutResultGraph", "Load", CutResultGraphLoadConfig ),
             ("CutResultGraph", "FFT", CutResultGraphFftConfig ),
             ("CutResultGraph", "HighSampling", HighSamplingGraph ),
@@ -530,16 +530,14 @@ namespace EvlaTix.KMV
             EdgeDeviceSelectFilter.Validate();
             // Only conditions that implement ISortableCondition get their sort column checked,
             // against the column set of their message type; the rest are skipped.
-            // The sort-column check comes with the history search screens (CommonColumns, MessageTypeMixin.ColumnsType
-            // and the column sets are theirs):
-            // foreach ((var type, var config) in Searchs)
-            // {
-            //     if (config is not ISortableCondition c)
-            //     {
-            //         continue;
-            //     }
-            //     CommonColumns.ValidateSortColumn(c, type.ColumnsType());
-            // } 
+            foreach ((var type, var config) in Searchs)
+            {
+                if (config is not ISortableCondition c)
+                {
+                    continue;
+                }
+                CommonColumns.ValidateSortColumn(c, type.ColumnsType());
+            } 
         }
         /// <summary>
         /// Built fresh on each access, mapping message types to the search condition that holds

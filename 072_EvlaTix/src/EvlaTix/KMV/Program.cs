@@ -136,6 +136,9 @@ namespace EvlaTix.KMV
                 UserCompanyName = app.UserCompanyName, Place = app.Place, Department = app.Department, Group = app.Group,
                 Division = app.Division, PersonalName = app.PersonalName, UserMailAddress = app.UserMailAddress,
             };
+            // Mono's HTTP transport holds a server connection per reply still being read; with .NET's default of
+            // two per server, the history search's third call in a row waited for good
+            System.Net.ServicePointManager.DefaultConnectionLimit = Math.Max(System.Net.ServicePointManager.DefaultConnectionLimit, 16);
             Service.Init(user, password, address, "", info, EditedConfig.ViewerId);
             EditedConfig.App.LastLoginId = user;
             EditedConfig.App.SetPasswd(password);
@@ -223,6 +226,13 @@ namespace EvlaTix.KMV
         public static MsgBoxButtons ShowErrMsgBox(string msg, MsgBoxButtons buttons = MsgBoxButtons.OK) => Ralvero.Common.Data.Err.Common.ShowErrMsgBox(msg, buttons);
 
         /// <summary>Shows the error box later on the main window's thread; the caller goes on at once</summary>
+        /// <summary>Shows the error's message without waiting (the error is logged)</summary>
+        public static void ShowErrMsgBoxAsync(Exception ex)
+        {
+            SetErr(ex);
+            ShowErrMsgBoxAsync(ex.Message);
+        }
+
         public static void ShowErrMsgBoxAsync(string msg)
         {
             if (MainForm == null || MainForm.IsDisposed || !MainForm.IsHandleCreated)

@@ -408,9 +408,53 @@ namespace GalleVio.AzureDb
         CraneInspection,
         [KeyValue("Name", 27)]
         ImageJudge,
-        CuttingConditionLatest = LatestCuttingCondition,
-        WeldingConditionLatest = LatestWeldingCondition,
+        [KeyValue("Name", 8)] CuttingConditionLatest = LatestCuttingCondition,
+        [KeyValue("Name", 12)] WeldingConditionLatest = LatestWeldingCondition,
 
+        // The names the viewer's history search files use for the kinds above
+        [KeyValue("Name", 11)] Welding = WeldingCondition,
+        [KeyValue("Name", 12)] LatestWelding = LatestWeldingCondition,
+        [KeyValue("Name", 8)] CuttingConditionDb = LatestCuttingCondition,
+        [KeyValue("Name", 12)] WeldingConditionDb = LatestWeldingCondition,
+        [KeyValue("Name", 24)] MachineIndicatorData = McIndicatorData,
+        [KeyValue("Name", 7)] MCPowerOnOff = McPowerOnOff,
+        [KeyValue("Name", 22)] HobbingCondition = Hob,
+        [KeyValue("Name", 14)] MfgInfo = ProductionVolume,
+        [KeyValue("Name", 18)] ToolingCondition = ToolingList,
+        [KeyValue("Name", 21)] PhotoMessage = Photo,
+        [KeyValue("Name", 5)] MeasStart = MeasStartEnd,
+        [KeyValue("Name", 4)] PROCESS_END = ProcessEnd,
+        [KeyValue("Name", 6)] PROCESS_PAUSE = ProcessPause,
+        [KeyValue("Name", 17)] PROCESS_START = ProcessStart,
+        [KeyValue("Name", 5)] MEAS_START_END = MeasStartEnd,
+        [KeyValue("Name", 7)] MeasEnd = McPowerOnOff,
+
+        // The history search files' other names of the kinds above
+        [KeyValue("Name", 3)] RunningTimeRate = Aggregate,
+        [KeyValue("Name", 4)] CycleTime = ProcessEnd,
+        [KeyValue("Name", 6)] ToolLength = ProcessPause,
+        [KeyValue("Name", 15)] KmosAbnormal = ProcessStop,
+        [KeyValue("Name", 14)] SentencedData = ProductionVolume,
+        [KeyValue("Name", 16)] AlarmPredict = AiAlarm,
+        [KeyValue("Name", 19)] SparkPlugWeldTest = AnonymousCuttingCondition,
+        [KeyValue("Name", 22)] FftData = Hob,
+        [KeyValue("Name", 21)] CondMonitoringData = Photo,
+        [KeyValue("Name", 27)] CondMonitoringIndTransition = ImageJudge,
+        [KeyValue("Name", 24)] DIOData = McIndicatorData,
+        [KeyValue("Name", 1)] Instrument = CuttingCondition,
+        [KeyValue("Name", 1)] CuttingConditions = CuttingCondition,
+        [KeyValue("Name", 3)] WattMeter = Aggregate,
+        [KeyValue("Name", 27)] TakeImageRes = ImageJudge,
+        [KeyValue("Name", 21)] PhotoUploadDone = Photo,
+        [KeyValue("Name", 15)] SeekSensorManualSelect = ProcessStop,
+        [KeyValue("Name", 21)] TimeCheck = Photo,
+
+        // The logger's other messages (no history search of their own)
+        [KeyValue("Name", 28)] XBarChart = 28,
+        [KeyValue("Name", 29)] WeldingStartEnd,
+        [KeyValue("Name", 30)] MeasDataOfSheetForComment,
+        [KeyValue("Name", 31)] Maintenance,
+        [KeyValue("Name", 32)] BreakDown,
     }
 
     /// <summary>

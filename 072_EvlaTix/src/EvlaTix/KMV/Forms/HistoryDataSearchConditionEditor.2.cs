@@ -9,7 +9,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Resources;
 using EvlaTix.KMV.Controls;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMVL;
@@ -18,7 +17,6 @@ using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.SqlServerModel;
-using ViewerPluginBase.KMLib;
 
 namespace EvlaTix.KMV.Forms;
 
@@ -111,7 +109,7 @@ public partial class HistoryDataSearchConditionEditor : ConfigCtlBase, IHistoryD
     // Casting this to the interface gives access to the explicitly implemented members for chip
     // changes. Those members cannot be called directly on this.
     private IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition> CuttingChipsChange => this;
-    CuttingChipsChangeSearchCondition IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition>.Config { get; }
+    CuttingChipsChangeSearchCondition IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition>.Config { get; } = new CuttingChipsChangeSearchCondition();
     MessageType IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition>.Type => MessageType.CuttingChipsChange;
 
     void IHistoryDataSearchConditionEditor<CuttingChipsChangeSearchCondition>.ConfigToCtl()
@@ -282,6 +280,6 @@ public partial class HistoryDataSearchConditionEditor : ConfigCtlBase, IHistoryD
     // This accessor lets the cutting condition editors delegate to the shared latest cutting
     // condition implementation.
     private IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition> LatestCuttingCondition => this;
-    LatestCuttingConditionSearchCondition IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Config { get; }
+    LatestCuttingConditionSearchCondition IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Config { get; } = new LatestCuttingConditionSearchCondition();
     MessageType IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Type => MessageType.LatestCuttingCondition;
 }

@@ -1,3 +1,4 @@
+using GalleVio;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMV.Controls;
@@ -7,10 +8,8 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.Common.Log;
 using EvlaTix.KMV.DataSources;
 using Ralvero.Common.UI;
-using Ralvero.Common.Utility;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.SqlServerModel;
@@ -96,7 +95,7 @@ namespace EvlaTix.KMV.Forms {
             // list is always filled, and ResultEnabled alone decides whether it is applied.
             config.SelectedResultList = aiAlarmResultBool.Value ? AiAlarmResultTypeMixIn.GetAll() : List.New(AiAlarmResultType.Ok);
         }
-        (IList, int totalCount, string message) IHistoryDataSearchConditionEditor<AiAlarmSearchCondition>.GetData(int offset, int limit, bool forGrid) {
+        (IList, int, string) IHistoryDataSearchConditionEditor<AiAlarmSearchCondition>.GetData(int offset, int limit, bool forGrid) {
             var res = Program.Service.SearchDwhAiAlarm(AiAlarm.Config, limit, offset);
             var list = res.ResultList.Select(s => s.ToColumns()).ToList();
             return (list, res.Count, res.Message);
@@ -126,19 +125,20 @@ namespace EvlaTix.KMV.Forms {
             // earlier selection these are null.
             var defaultMc = config.SelectedMcIdList?.FirstOrDefault();
             var defaultLearn = config.SelectedLearningResultNameList?.FirstOrDefault();
-            // A null result means the dialog was cancelled, and the config is left unchanged.
-            var res = LearningResultInfoMixIn.Select(ParentForm, defaultMc, defaultLearn, null, true);
-            if (res == null) {
-                return;
-            }
-            // A learning result belongs to one machine, so choosing it replaces both the
-            // learning-result list and the machine list with single entries.
-            config.SelectedLearningResultNameList = new List<string> { res.DisplayName };
-            config.SelectedMcIdList = new List<string> { res.Mc.McId };
-            RefreshSelectedMcInfos(config);
-            // The config was changed directly, so the controls are refreshed from it and the
-            // change is reported.
-            OnCtlChange(true);
+            // Next issue: the AI learning result picker (LearningResultInfoMixIn, with the AI plug-ins) is out of the build yet
+            // // A null result means the dialog was cancelled, and the config is left unchanged.
+            // var res = LearningResultInfoMixIn.Select(ParentForm, defaultMc, defaultLearn, null, true);
+            // if (res == null) {
+            //     return;
+            // }
+            // // A learning result belongs to one machine, so choosing it replaces both the
+            // // learning-result list and the machine list with single entries.
+            // config.SelectedLearningResultNameList = new List<string> { res.DisplayName };
+            // config.SelectedMcIdList = new List<string> { res.Mc.McId };
+            // RefreshSelectedMcInfos(config);
+            // // The config was changed directly, so the controls are refreshed from it and the
+            // // change is reported.
+            // OnCtlChange(true);
         }
         #endregion
 
@@ -203,7 +203,7 @@ namespace EvlaTix.KMV.Forms {
             // alarm filters do, so code reading it should not test for null.
             config.SelectedAbnormalityList = config.AbnormalityFilterEnabled ? chkAlmAbnormality.GetSelectedItems<bool>() : new List<bool>();
         }
-        (IList, int totalCount, string message) IHistoryDataSearchConditionEditor<AlarmSearchCondition>.GetData(int offset, int limit, bool forGrid) {
+        (IList, int, string) IHistoryDataSearchConditionEditor<AlarmSearchCondition>.GetData(int offset, int limit, bool forGrid) {
             var res = Program.Service.SearchDwhAlarm(Alarm.Config, limit, offset);
             // This runs after every page fetch, so the aggregates always follow the date range and
             // machine of the current config, not only on the first page.
