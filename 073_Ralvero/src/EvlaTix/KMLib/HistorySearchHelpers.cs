@@ -47,25 +47,6 @@ namespace EvlaTix.KMLib
     }
 }
 
-namespace EvlaTix.KMLib
-{
-    /// <summary>The viewer's save dialog</summary>
-    public static class KmSaveFileDialog
-    {
-        /// <summary>Asks where to save a file of the extension (defaultPath: the offered folder and name); "" when cancelled</summary>
-        public static string ShowAndOpen(IWin32Window owner, string extension, string defaultPath)
-        {
-            using var dlg = new SaveFileDialog
-            {
-                Filter = $"*.{extension}|*.{extension}",
-                FileName = Path.GetFileName(defaultPath ?? ""),
-                InitialDirectory = Path.GetDirectoryName(defaultPath ?? "") ?? "",
-            };
-            return dlg.ShowDialog(owner) == DialogResult.OK ? dlg.FileName : "";
-        }
-    }
-}
-
 namespace EvlaTix.KMLib.DataSearchs
 {
     public static class DataSearchTypeMixIn

@@ -7,6 +7,7 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Work;
 using Ralvero.Valvario.KMC;
 using GalleVio;
