@@ -6,7 +6,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Instances;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.Machine3DDatabase.Forms;
 using EvlaTix.ViewerPluginBase;
 using static EvlaTix.ViewerPluginBase.Program;
@@ -96,7 +96,7 @@ namespace EvlaTix.Machine3DDatabase
                 if (str.IsNullOrEmpty()) return;
 
                 File.WriteAllBytes(str, fileData.Values);
-                Common.UI.Toast.Show(Viewer.MainForm, ResStr(1));
+                Ralvero.Common.UI.Toast.Show(Viewer.MainForm, ResStr(1));
             }
             catch (Exception e)
             {

@@ -26,7 +26,7 @@ namespace EvlaTix.Machine3DDatabase
 
         public override string Name => GetType().GetAssemblyName();
 
-        public static Common.ResString ResStr { get; } = new Common.ResString(CommonResString.ResourceManager);
+        public static Ralvero.Common.ResString ResStr { get; } = new Ralvero.Common.ResString(CommonResString.ResourceManager);
 
         public override IList<MenuItem> GetMenuItems()
         {

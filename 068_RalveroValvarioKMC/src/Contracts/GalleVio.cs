@@ -431,6 +431,8 @@ namespace GalleVio
     {
         public string Path { get; set; } = "";
         public string Name => System.IO.Path.GetFileName(Path ?? "");
+        public string FullName => Path ?? "";
+        public string Extension => System.IO.Path.GetExtension(Path ?? "");
         public bool Exists { get; set; }
         public long Length { get; set; }
         public DateTime LastWriteTime { get; set; }
