@@ -125,16 +125,19 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void A_robot_model_converts_to_binary_stl_with_its_parts_moved_by_their_matrices()
+        public void Selecting_a_machine_previews_its_robot_model_as_binary_stl_with_its_parts_moved_by_their_matrices()
         {
-            var data = Service.DownloadMachine3DFile(Service.ReadMachine3DDatas(new List<string> { "mc-003" }).Single());
-            var stl = Machine3D.FileToStream(data).ToArray();
-            // a box (12), a triangle and four indexed triangles; the hidden part has none
-            Assert.Equal(17u, BitConverter.ToUInt32(stl, 80));
-            Assert.Equal(84 + 17 * 50, stl.Length);
-            // the column's first triangle, moved by (150, 100, 200)
-            var corner = 84 + 12 * 50 + 12;
-            Assert.Equal(new[] { 150f, 100f, 200f }, Enumerable.Range(0, 3).Select(i => BitConverter.ToSingle(stl, corner + i * 4)));
+            using (var form = OpenFromMenu())
+            {
+                form.Select("mc-003");
+                var stl = form.PreviewData;
+                // a box (12), a triangle and four indexed triangles; the hidden part has none
+                Assert.Equal(17u, BitConverter.ToUInt32(stl, 80));
+                Assert.Equal(84 + 17 * 50, stl.Length);
+                // the column's first triangle, moved by (150, 100, 200)
+                var corner = 84 + 12 * 50 + 12;
+                Assert.Equal(new[] { 150f, 100f, 200f }, Enumerable.Range(0, 3).Select(i => BitConverter.ToSingle(stl, corner + i * 4)));
+            }
         }
 
         [Fact]

@@ -5,6 +5,7 @@ using devDept.Eyeshot.Labels;
 using devDept.Graphics;
 using Ralvero.Common.Data;
 using System.Windows.Forms;
+using ToolBar = devDept.Eyeshot.ToolBar;
 
 namespace Ralvero.Common.UI
 {

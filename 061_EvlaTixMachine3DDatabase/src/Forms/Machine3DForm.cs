@@ -16,7 +16,7 @@ namespace EvlaTix.Machine3DDatabase.Forms
     /// <summary>
     /// The machines' 3D models, the screen the plug-in's menu item opens: one row per machine the user sees with the
     /// name of its model file (machine_3d data), a filter on the machine's name and place, the download of the
-    /// selected machine's model and the Excel output of the list.
+    /// selected machine's model and the Excel output of the list; the selected machine's model is drawn beside the list.
     /// </summary>
     public class Machine3DForm : MdiChildFormBase
     {
@@ -25,6 +25,7 @@ namespace EvlaTix.Machine3DDatabase.Forms
         readonly TextBox txtFilter = new TextBox { Location = new Point(70, 11), Width = 180 };
         readonly KmButton btnDownload = new KmButton { Location = new Point(260, 8), Size = new Size(120, 30) };
         readonly KmButton btnExcel = new KmButton { Location = new Point(388, 8), Size = new Size(40, 30) };
+        readonly Km3DViewpointLayout vpl3 = new Km3DViewpointLayout { Dock = DockStyle.Right, Width = 400 };
 
         public Machine3DForm()
         {
@@ -40,8 +41,10 @@ namespace EvlaTix.Machine3DDatabase.Forms
             dgv.Columns.Add("File", ResStr(3));
             pnlTool.Controls.AddRange(new Control[] { lblFilter, txtFilter, btnDownload, btnExcel });
             pnlMain.Controls.Add(dgv);
+            pnlMain.Controls.Add(vpl3);
 
             txtFilter.TextChanged += (s, e) => DrawList();
+            dgv.SelectionChanged += (s, e) => Skin.ExceptionMsg(Draw3DPreview);
             btnDownload.Click += (s, e) => Download();
             btnExcel.Click += (s, e) => Skin.ExceptionMsg(() => new Machine3DExcel(Machines, Models).Write(this));
             Reload();
@@ -89,6 +92,22 @@ namespace EvlaTix.Machine3DDatabase.Forms
                 return;
             }
             new ViewerPlugin().DownloadMc3DData(SelectedMachine.McId);
+        }
+
+        /// <summary>The model shown in the preview, as the STL or STEP it reads; null when the selected machine has none</summary>
+        public byte[] PreviewData { get; private set; }
+
+        /// <summary>Draws the selected machine's model: STEP as it is, a robot model converted to STL</summary>
+        public void Draw3DPreview()
+        {
+            vpl3.ClearDrawData();
+            PreviewData = null;
+            var model = Models.FirstOrDefault(x => x.McId == SelectedMachine?.McId);
+            if (model == null || !Machine3D.IsValidFile(model.FileName)) return;
+            var file = Viewer.Service.DownloadMachine3DFile(model);
+            if (!file.Info.Exists) return;
+            PreviewData = Machine3D.FileToStream(file).ToArray();
+            vpl3.Draw3DFile(new System.IO.MemoryStream(PreviewData), Machine3D.FileNameToFileType(model.FileName));
         }
 
         public void Select(string mcId)

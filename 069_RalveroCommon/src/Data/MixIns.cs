@@ -160,6 +160,8 @@ namespace Ralvero.Common.Data
         /// <summary>value / divisor, or the default when the divisor is 0</summary>
         public static double Div(this double value, double divisor, double defaultValue) => divisor == 0 ? defaultValue : value / divisor;
         public static double Abs(this double value) => Math.Abs(value);
+        public static double Ceiling(this double value) => Math.Ceiling(value);
+        public static double Floor(this double value) => Math.Floor(value);
         public static bool IsNaN(this double value) => double.IsNaN(value);
         public static bool IsMinus(this double value) => value < 0;
         public static bool IsNanOrZero(this double value) => double.IsNaN(value) || value == 0;
