@@ -199,6 +199,8 @@ namespace Ralvero.Common.Data
         /// <summary>The value, NaN where it has none</summary>
         public static double ToDbl(this double? value) => value ?? double.NaN;
         public static double Abs(this double value) => Math.Abs(value);
+        public static double Ceiling(this double value) => Math.Ceiling(value);
+        public static double Floor(this double value) => Math.Floor(value);
         public static bool IsNaN(this double value) => double.IsNaN(value);
         public static bool IsMinus(this double value) => value < 0;
         public static bool IsNanOrZero(this double value) => double.IsNaN(value) || value == 0;
