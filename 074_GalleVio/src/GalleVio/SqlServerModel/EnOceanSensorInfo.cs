@@ -42,6 +42,9 @@ namespace GalleVio.SqlServerModel
         public string ChNo { get; set; } = "";
         [System.Data.Linq.Mapping.Column(DbType = "int NOT NULL DEFAULT 0")]
         public int ImageCount { get; set; }
+        /// <summary>Remaining battery in percent; negative when the sensor does not report it</summary>
+        [System.Data.Linq.Mapping.Column(DbType = "int NOT NULL DEFAULT -1")]
+        public int BatteryLevel { get; set; } = -1;
 
         public void SetConfigStr(KeyValueList<string, string> items)
         {
