@@ -212,17 +212,15 @@ namespace EvlaTix.PerformanceCheckPlugin
 		}
 		private GalleVio.Enums.ServerConnectionType GetServerConnectionType()
 		{
-			// Throws through the caller's ExceptionLog when there is no profile or no internet
-			// access.
-			var prf = Windows.Networking.Connectivity.NetworkInformation.GetInternetConnectionProfile();
-
-			var prfType = typeof(Windows.Networking.Connectivity.ConnectionProfile);
-			var nclvl = prf.GetNetworkConnectivityLevel();
-			if (nclvl.Equals(Windows.Networking.Connectivity.NetworkConnectivityLevel.InternetAccess).Not()) Program.ThrowException("GetServerConnectionType : No InternetAccess");
-			// Read by reflection so a missing property falls back to false instead of failing;
+			// Throws through the caller's ExceptionLog when no interface reaches a gateway. (WinRT's
+			// Windows.Networking.Connectivity is not there under Mono: the interface that is up and
+			// has a gateway stands for the internet connection profile.)
+			var prf = System.Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces()
+				.FirstOrDefault(x => x.OperationalStatus == System.Net.NetworkInformation.OperationalStatus.Up && x.GetIPProperties().GatewayAddresses.Any());
+			if (prf == null) Program.ThrowException("GetServerConnectionType : No InternetAccess");
 			// WLAN takes precedence over WWAN.
-			var IsWlanConnectionProfile = (bool)(prfType.GetProperty("IsWlanConnectionProfile")?.GetValue(prf) ?? false);
-			var IsWwanConnectionProfile = (bool)(prfType.GetProperty("IsWwanConnectionProfile")?.GetValue(prf) ?? false);
+			var IsWlanConnectionProfile = prf.NetworkInterfaceType == System.Net.NetworkInformation.NetworkInterfaceType.Wireless80211;
+			var IsWwanConnectionProfile = prf.NetworkInterfaceType == System.Net.NetworkInformation.NetworkInterfaceType.Wwanpp || prf.NetworkInterfaceType == System.Net.NetworkInformation.NetworkInterfaceType.Wwanpp2;
 
 			if (IsWlanConnectionProfile) return GalleVio.Enums.ServerConnectionType.WiFi;
 			if (IsWwanConnectionProfile) return GalleVio.Enums.ServerConnectionType.Cellular;

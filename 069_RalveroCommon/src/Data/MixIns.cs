@@ -115,6 +115,11 @@ namespace Ralvero.Common.Data
         {
             if (!value) throw new Exception(msg);
         }
+        /// <summary>Cancels the work (Err.Common.ThrowCancel) when the value is true</summary>
+        public static void IfTrueThenCancel(this bool value)
+        {
+            if (value) Err.Common.ThrowCancel();
+        }
     }
 
     /// <summary>Extensions of int</summary>
@@ -142,6 +147,7 @@ namespace Ralvero.Common.Data
         /// <summary>The value, lowered to max if higher</summary>
         public static int ToUnder(this int value, int max) => Math.Min(value, max);
         public static double ToDbl(this int value) => value;
+        public static double ToDbl(this long value) => value;
         public static float ToFloat(this int value) => value;
         public static void Sleep(this int msec) => Thread.Sleep(msec);
         /// <summary>The value in millions (1.Mega() is 1,000,000, as UnitConverter.FromMega)</summary>
@@ -238,6 +244,8 @@ namespace Ralvero.Common.Data
     /// <summary>Extensions of TimeSpan</summary>
     public static partial class TimeSpanMixIn
     {
+        /// <summary>The spans added up (zero for none)</summary>
+        public static TimeSpan Sum(this IEnumerable<TimeSpan> spans) => spans.Aggregate(TimeSpan.Zero, (a, b) => a + b);
         public static TimeSpan Abs(this TimeSpan t) => t.Duration();
         public static TimeSpan Divide(this TimeSpan t, double divisor) => TimeSpan.FromTicks((long)(t.Ticks / divisor));
         public static void Sleep(this TimeSpan t) => Thread.Sleep(t);
