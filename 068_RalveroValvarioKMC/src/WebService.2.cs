@@ -1,4 +1,5 @@
 using System;
+using System.Threading;
 using System.Collections.Generic;
 using System.Diagnostics;
 using System.IO;
@@ -686,7 +687,13 @@ namespace Ralvero.Valvario.KMC
                     args.IsSuccess = false;
                     Executing.Invoke(this, args);
 
-                    var result = func();
+                    // (no synchronization context during the call: Mono's WCF client posts its completion
+                    // to it, and a window's thread waiting for the answer would never run it)
+                    var context = SynchronizationContext.Current;
+                    SynchronizationContext.SetSynchronizationContext(null);
+                    TResult result;
+                    try { result = func(); }
+                    finally { SynchronizationContext.SetSynchronizationContext(context); }
                     args.IsSuccess = true;
                     return result;
                 }

@@ -1,15 +1,9 @@
 using System;
 using System.IO;
 using System.Linq;
-using System.Net;
-using System.Net.Sockets;
 using System.Windows.Forms;
 using EvlaTix.DataDisclosureToMakerPlugin;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Plugin;
-using KmcServer;
-using Moq;
-using Ralvero.Common;
 using Ralvero.Valvario.KMC;
 using Xunit;
 
@@ -19,33 +13,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
     [Collection("Viewer")]
     public class DataDisclosureToMakerTests : IDisposable
     {
-        readonly string DataDir = Path.Combine(Path.GetTempPath(), "vpb-" + Guid.NewGuid().ToString("N"));
-        readonly System.ServiceModel.ServiceHost Host;
-        readonly WebService Service = new WebService();
-
-        public DataDisclosureToMakerTests()
-        {
-            Directory.CreateDirectory(DataDir);
-            foreach (var f in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData")))
-                File.Copy(f, Path.Combine(DataDir, Path.GetFileName(f)));
-            var listener = new TcpListener(IPAddress.Loopback, 0);
-            listener.Start();
-            var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;
-            listener.Stop();
-            Host = KmcServer.Program.Open(address, new DataStore(DataDir));
-            Service.Init("admin", "admin123", address);
-            var viewer = new Mock<IViewer>();
-            viewer.Setup(x => x.Service).Returns(Service);
-            KMVL.Program.Viewer = viewer.Object;
-            ResString.Language = "EN";
-        }
+        readonly StandInServer Server = new StandInServer();
+        string DataDir => Server.DataDir;
+        WebService Service => Server.Service;
 
         public void Dispose()
         {
-            KMVL.Program.Viewer = null;
-            Service.Dispose();
-            Host.Close();
-            Directory.Delete(DataDir, true);
+            Server.Dispose();
         }
 
         /// <summary>Runs the menu item; while its dialog is open, hands the dialog's grid to act, then clicks the button named</summary>

@@ -2,19 +2,14 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
-using System.Net;
-using System.Net.Sockets;
 using System.Windows.Forms;
 using EvlaTix.EnOceanSensorInfoPlugin;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMV.DataSources;
-using KmcServer;
 using Moq;
 using OfficeOpenXml;
-using Ralvero.Common;
 using Ralvero.Valvario.KMC;
 using Xunit;
 
@@ -24,39 +19,23 @@ namespace EvlaTix.ViewerPluginBase.Tests
     [Collection("Viewer")]
     public class EnOceanSensorInfoTests : IDisposable
     {
-        readonly string DataDir = Path.Combine(Path.GetTempPath(), "vpb-" + Guid.NewGuid().ToString("N"));
-        readonly System.ServiceModel.ServiceHost Host;
-        readonly WebService Service = new WebService();
+        readonly StandInServer Server = new StandInServer();
+        string DataDir => Server.DataDir;
+        WebService Service => Server.Service;
         readonly List<Form> Opened = new List<Form>();
 
         public EnOceanSensorInfoTests()
         {
-            Directory.CreateDirectory(DataDir);
-            foreach (var f in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData")))
-                File.Copy(f, Path.Combine(DataDir, Path.GetFileName(f)));
-            var listener = new TcpListener(IPAddress.Loopback, 0);
-            listener.Start();
-            var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;
-            listener.Stop();
-            Host = KmcServer.Program.Open(address, new DataStore(DataDir));
-            Service.Init("admin", "admin123", address);
             var mcs = new MachineInfos { Service = Service };
             mcs.Refresh(false);
-            var viewer = new Mock<IViewer>();
-            viewer.Setup(x => x.Service).Returns(Service);
-            viewer.Setup(x => x.MachineInfos).Returns(mcs);
-            viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(Opened.Add);
-            KMVL.Program.Viewer = viewer.Object;
-            ResString.Language = "EN";
+            Server.Viewer.Setup(x => x.MachineInfos).Returns(mcs);
+            Server.Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(Opened.Add);
         }
 
         public void Dispose()
         {
             Opened.ForEach(x => x.Dispose());
-            KMVL.Program.Viewer = null;
-            Service.Dispose();
-            Host.Close();
-            Directory.Delete(DataDir, true);
+            Server.Dispose();
         }
 
         static string[][] Rows(Form form) => ((KmDataGridView)form.Controls.Find("grid", true).Single()).Rows.Cast<DataGridViewRow>()

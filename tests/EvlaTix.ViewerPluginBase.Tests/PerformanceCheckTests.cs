@@ -1,14 +1,8 @@
 using System;
 using System.IO;
 using System.Linq;
-using System.Net;
-using System.Net.Sockets;
 using System.Windows.Forms;
-using EvlaTix.KMLib.Plugin;
 using EvlaTix.PerformanceCheckPlugin;
-using KmcServer;
-using Moq;
-using Ralvero.Common;
 using Ralvero.Valvario.KMC;
 using Xunit;
 
@@ -18,34 +12,18 @@ namespace EvlaTix.ViewerPluginBase.Tests
     [Collection("Viewer")]
     public class PerformanceCheckTests : IDisposable
     {
-        readonly string DataDir = Path.Combine(Path.GetTempPath(), "vpb-" + Guid.NewGuid().ToString("N"));
-        readonly System.ServiceModel.ServiceHost Host;
-        readonly WebService Service = new WebService();
+        readonly StandInServer Server = new StandInServer();
+        string DataDir => Server.DataDir;
+        WebService Service => Server.Service;
 
         public PerformanceCheckTests()
         {
-            Directory.CreateDirectory(DataDir);
-            foreach (var f in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData")))
-                File.Copy(f, Path.Combine(DataDir, Path.GetFileName(f)));
-            var listener = new TcpListener(IPAddress.Loopback, 0);
-            listener.Start();
-            var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;
-            listener.Stop();
-            Host = KmcServer.Program.Open(address, new DataStore(DataDir));
-            Service.Init("admin", "admin123", address);
-            var viewer = new Mock<IViewer>();
-            viewer.Setup(x => x.Service).Returns(Service);
-            viewer.Setup(x => x.ServerInfo).Returns(new GalleVio.ServerInfo());
-            KMVL.Program.Viewer = viewer.Object;
-            ResString.Language = "EN";
+            Server.Viewer.Setup(x => x.ServerInfo).Returns(new GalleVio.ServerInfo());
         }
 
         public void Dispose()
         {
-            KMVL.Program.Viewer = null;
-            Service.Dispose();
-            Host.Close();
-            Directory.Delete(DataDir, true);
+            Server.Dispose();
         }
 
         /// <summary>Runs the menu item; the lines its result window shows (null when none opened)</summary>
@@ -81,7 +59,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var lines = Run();
 
-            Assert.Contains(lines, x => x.StartsWith("Version : Viewer ") && x.EndsWith(", Server " + typeof(MainService).Assembly.GetName().Version));
+            Assert.Contains(lines, x => x.StartsWith("Version : Viewer ") && x.EndsWith(", Server " + typeof(KmcServer.MainService).Assembly.GetName().Version));
             Assert.Contains("User : admin", lines);
             Assert.Contains("Country : Japan", lines);
             Assert.Contains(lines, x => x.StartsWith("IP address : 127.0.0.1"));
