@@ -687,7 +687,7 @@ namespace Ralvero.Valvario.KMC
                     args.IsSuccess = false;
                     Executing.Invoke(this, args);
 
-                    // (no synchronization context during the call: Mono's WCF client posts its completion
+                    // (no synchronization context during the call: Mono's WCF client may post its completion
                     // to it, and a window's thread waiting for the answer would never run it)
                     var context = SynchronizationContext.Current;
                     SynchronizationContext.SetSynchronizationContext(null);
