@@ -49,11 +49,6 @@ namespace GalleVio.Enums
     {
         public static string Name(this MailNotificationType type) => type.ToString();
     }
-
-    public static class ServerConnectionTypeMixin
-    {
-        public static string Name(this ServerConnectionType type) => type.ToString();
-    }
 }
 
 namespace GalleVio.Ai
