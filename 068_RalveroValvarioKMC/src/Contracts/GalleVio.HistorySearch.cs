@@ -41,17 +41,6 @@ namespace GalleVio
     }
 }
 
-namespace GalleVio.AzureDb
-{
-    public partial class Aggregate
-    {
-        /// <summary>The first day of the aggregated period</summary>
-        public DateTime AggregateFrom { get; set; }
-        /// <summary>The machine's running time in the period (minutes)</summary>
-        public double RunningTime { get; set; }
-    }
-}
-
 namespace GalleVio.ServiceArgses
 {
     public partial class GetConsumableResetImageArgs

@@ -344,6 +344,12 @@ public class IniFlow<TTarget>
         Add(getAction, () => default, withMillisecond);
     }
 
+    /// <summary>forceLoad: the value is read even where the file has no key (as the default); every read does so</summary>
+    public void Add(Expression<Func<TTarget, DateTime>> getAction, bool withMillisecond = false, bool forceLoad = true)
+    {
+        Add(getAction, withMillisecond);
+    }
+
     public void Add(Expression<Func<TTarget, DateTime>> getAction, string key, Func<DateTime> GetDef,
         bool withMillisecond)
     {

@@ -211,6 +211,7 @@ namespace Ralvero.Common.Data
         public static double ToOver(this double value, double min) => Math.Max(value, min);
         public static double ToUnder(this double value, double max) => Math.Min(value, max);
         public static bool IsBetween(this double value, double min, double max) => min <= value && value <= max;
+        public static bool IsBetween(this DateTime value, DateTime min, DateTime max) => min <= value && value <= max;
         public static double ToBetween(this double value, double min, double max) => Math.Max(min, Math.Min(max, value));
         public static TimeSpan MSec(this double value) => TimeSpan.FromMilliseconds(value);
         public static TimeSpan Sec(this double value) => TimeSpan.FromSeconds(value);

@@ -14,6 +14,7 @@ using EvlaTix.KMV.DataSources;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.DataColumns;
 using EvlaTix.ViewerPluginBase;
+using Program = EvlaTix.ViewerPluginBase.Program;
 namespace EvlaTix.CuttingForceToolLifeStudy
 {
     /// <summary>
@@ -412,7 +413,7 @@ namespace EvlaTix.CuttingForceToolLifeStudy
         {
             graph.AddDummySeries();
 
-            graph.SetAllFontName(Common.ResString.FontName);
+            graph.SetAllFontName(Ralvero.Common.ResString.FontName);
 
             graph.XAxis.Title.Text = ResStr(8);
             // Both axes start fixed at 0, while the maximum follows the data plus a 10-pixel

@@ -9,8 +9,8 @@ namespace GalleVio.AzureDb
     [Table(Name = "CuttingChipsChange")]
     public partial class CuttingChipsChange
     {
-        [Column(DbType = "DateTimeOffset NOT NULL")]
-        public DateTimeOffset Date { get; set; }
+        [Column(DbType = "DateTime NOT NULL")]
+        public DateTime Date { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string McId { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
@@ -25,8 +25,8 @@ namespace GalleVio.AzureDb
         public string LineName { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string EquipmentName { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string ToolNo { get; set; } = "";
+        [Column(DbType = "Int NOT NULL")]
+        public int ToolNo { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string ToolName { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]

@@ -18,6 +18,9 @@ namespace Ralvero.Common.Data
 
         public void Add(T x, T y) => Add((x, y));
 
+        /// <summary>Adds xs and ys paired in order</summary>
+        public void AddRange(IEnumerable<T> xs, IEnumerable<T> ys) => AddRange(xs.Zip(ys, (x, y) => (x, y)));
+
         public List<T> Xs => this.Select(p => p.X).ToList();
 
         public List<T> Ys => this.Select(p => p.Y).ToList();

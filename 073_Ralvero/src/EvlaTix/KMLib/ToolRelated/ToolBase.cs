@@ -44,7 +44,9 @@ namespace EvlaTix.KMLib.ToolRelated
         public int ToolNo => No;
         public string ToolHeadStr => ToolHeadStrOf(IsH);
         public string ToolNoStr => NoToStr(No, IsH);
-        public string ToolNoStrWithToolDia => Dia == DiaDefault ? ToolNoStr : $"{ToolNoStr}(φ{Dia})";
+        /// <summary>The tool number with its diameter ("T3(φ10)", or "T3" + separator + "φ10" with a separator)</summary>
+        public string ToolNoStrWithToolDia(string separator = "") => Dia == DiaDefault ? ToolNoStr
+            : separator == "" ? $"{ToolNoStr}(φ{Dia})" : $"{ToolNoStr}{separator}φ{Dia}";
 
         public static string ToolHeadStrOf(bool isH) => isH ? "H" : "T";
 

@@ -86,6 +86,9 @@ namespace EvlaTix.KMLib.ToolRelated
     /// <summary>The tools of one path (NC channel) of a machine, by number</summary>
     public class PathTools : SortedDictionary<int, Tool>
     {
+        /// <summary>The tool numbers in order</summary>
+        public List<int> SortedNos => Keys.ToList();
+
         /// <summary>The tool of that number, or null</summary>
         public Tool Find(int no) => TryGetValue(no, out var tool) ? tool : null;
     }
@@ -101,6 +104,9 @@ namespace EvlaTix.KMLib.ToolRelated
 
         /// <summary>The tools of a path; a path not in the data gives an empty list</summary>
         public PathTools GetPathTools(int pathIndex) => Paths.TryGetValue(pathIndex, out var ret) ? ret : new PathTools();
+
+        /// <summary>Whether the machine's tools are numbered as H (turret) tools</summary>
+        public bool ToolIsH => Paths.Values.SelectMany(x => x.Values).Any(x => x.IsH);
 
         /// <summary>Adds path 0 when the data holds no path</summary>
         public void AddDefaultPath()

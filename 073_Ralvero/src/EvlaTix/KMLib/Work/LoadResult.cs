@@ -12,15 +12,15 @@ namespace EvlaTix.KMLib.Work
         public LoadResultConfig Config { get; } = new LoadResultConfig();
         public Tools Tools { get; private set; } = new Tools();
 
-        /// <summary>Reads the target machine's tool data through the viewer; false when it cannot be had</summary>
-        public bool GetTools()
+        /// <summary>Reads the target machine's tool data through the viewer (Tools); empty tools when it cannot be had</summary>
+        public Tools GetTools()
         {
             var (success, tools) = Plugin.PluginHost.Viewer?.ReadToolData(Config.TargetMc.McId) ?? (false, null);
             if (success)
             {
                 Tools = tools;
             }
-            return success;
+            return Tools;
         }
     }
 }

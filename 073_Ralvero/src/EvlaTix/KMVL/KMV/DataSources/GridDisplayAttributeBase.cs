@@ -94,6 +94,11 @@ namespace EvlaTix.KMV.DataSources
         public int ColumnOrder { get; set; }
         public bool IsDisplay { get; set; }
         public string Format { get; set; } = "";
+        /// <summary>The column is no longer shown (its attribute's IsObsolate)</summary>
+        public bool IsObsolate { get; set; }
+
+        /// <summary>The grid column of this column (a text column)</summary>
+        public System.Windows.Forms.DataGridViewColumn ToColumn(System.Windows.Forms.DataGridView dgv) => ToTextBoxColumn(dgv);
 
         /// <summary>The columns of a row class, in their order</summary>
         public static List<GridDisplayInfo> GetDisplayColumns(Type rowType, object lengthUnit = null)
@@ -109,6 +114,7 @@ namespace EvlaTix.KMV.DataSources
                     IsDisplay = x.a.IsDisplay,
                     ColumnOrder = x.a.ColumnOrder,
                     Format = x.a.Format,
+                    IsObsolate = x.a.IsObsolate,
                 })
                 .ToList();
     }

@@ -1,0 +1,111 @@
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+
+namespace EvlaTix.KMV.Controls
+{
+    /// <summary>
+    /// A search condition of the plug-ins' screens (in the library the plug-ins reach): a title with a
+    /// check box above its content; a change raises CtlChange.
+    /// </summary>
+    public class CheckableCondCtrl : ConfigCtlBase
+    {
+        protected readonly CheckBox TitleCheckBox = new CheckBox { AutoSize = true, Dock = DockStyle.Top };
+        protected readonly FlowLayoutPanel Content = new FlowLayoutPanel { AutoSize = true, Dock = DockStyle.Top, WrapContents = false };
+
+        public CheckableCondCtrl()
+        {
+            Controls.Add(Content);
+            Controls.Add(TitleCheckBox);
+            TitleCheckBox.CheckedChanged += (s, e) => OnCtlChange(true);
+        }
+
+        public bool TitleChecked { get => TitleCheckBox.Checked; set => TitleCheckBox.Checked = value; }
+
+        /// <summary>False: the title is shown without its check box's use (the condition always applies)</summary>
+        [DefaultValue(true)]
+        public bool TitleCheckBoxVisible { get => TitleCheckBox.Enabled; set => TitleCheckBox.Enabled = value; }
+
+        [Browsable(true), EditorBrowsable(EditorBrowsableState.Always), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)]
+        public override string Text { get => TitleCheckBox.Text; set => TitleCheckBox.Text = value; }
+    }
+
+    /// <summary>The machine condition: the chosen machine's name and a button that picks it from GetMcInfosFunc's machines</summary>
+    public class CheckableMcSelectCtrl : CheckableCondCtrl
+    {
+        private readonly Label lblMc = new Label { AutoSize = true, Padding = new Padding(0, 6, 0, 0) };
+        private readonly Button btnSelect = new Button { Text = "...", Width = 40 };
+        private MachineInfo mcInfo;
+
+        public CheckableMcSelectCtrl()
+        {
+            Content.Controls.AddRange(new Control[] { btnSelect, lblMc });
+            btnSelect.Click += (s, e) => SelectMc();
+        }
+
+        public bool CanMultiSelect { get; set; }
+
+        public int SelectedUpperLimit { get; set; } = int.MaxValue;
+
+        /// <summary>The machines offered</summary>
+        [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public Func<List<MachineInfo>> GetMcInfosFunc { get; set; }
+
+        /// <summary>The chosen machine</summary>
+        [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public MachineInfo McInfo
+        {
+            get => mcInfo;
+            set { mcInfo = value; lblMc.Text = value?.McId.IsNullOrEmpty() == false ? value.ToString() : ""; }
+        }
+
+        private void SelectMc()
+        {
+            using (var frm = new KmSelectForm<MachineInfo>())
+            {
+                frm.Text = Text;
+                frm.SetItems((GetMcInfosFunc?.Invoke() ?? new List<MachineInfo>()).Select(x => new KmSelectFormItem<MachineInfo>(x.ToString(), x)));
+                if (frm.ShowDialog(this) != DialogResult.OK || frm.SelectedValue == null) return;
+                McInfo = frm.SelectedValue;
+            }
+            OnCtlChange(true);
+        }
+    }
+
+    /// <summary>The period condition: Min (from) and Max (to), the dates chosen</summary>
+    public class CheckableDateRangeCtrl : CheckableCondCtrl
+    {
+        private readonly DateTimePicker dtpFrom = new DateTimePicker { Width = 120, Format = DateTimePickerFormat.Custom, CustomFormat = "yyyy/MM/dd" };
+        private readonly DateTimePicker dtpTo = new DateTimePicker { Width = 120, Format = DateTimePickerFormat.Custom, CustomFormat = "yyyy/MM/dd" };
+
+        public CheckableDateRangeCtrl()
+        {
+            Content.Controls.AddRange(new Control[] { dtpFrom, new Label { Text = "～", AutoSize = true }, dtpTo });
+            dtpFrom.ValueChanged += (s, e) => OnCtlChange(true);
+            dtpTo.ValueChanged += (s, e) => OnCtlChange(true);
+        }
+
+        /// <summary>The pickers' format ("": the default, the date)</summary>
+        public string CustomFormat
+        {
+            get => dtpFrom.CustomFormat;
+            set { if (!string.IsNullOrEmpty(value)) dtpFrom.CustomFormat = dtpTo.CustomFormat = value; }
+        }
+
+        public DateTime Min { get => dtpFrom.Value; set => dtpFrom.Value = value; }
+
+        public DateTime Max { get => dtpTo.Value; set => dtpTo.Value = value; }
+
+        public void SetValue(DateTime from, DateTime to)
+        {
+            Min = from;
+            Max = to;
+        }
+    }
+}
