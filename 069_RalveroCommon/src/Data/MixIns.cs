@@ -137,6 +137,8 @@ namespace Ralvero.Common.Data
     public static class BoolMixIn
     {
         public static bool Not(this bool value) => !value;
+        /// <summary>Not as a plain call (a using static of this class brings no extension method into a plain call)</summary>
+        public static bool Not(bool? value) => value != true;
         /// <summary>"○" for true, "×" for false</summary>
         public static string ToCircleOrCross(this bool value) => value ? "○" : "×";
         /// <summary>Throws the exception given (or a plain one) when the value is false</summary>
@@ -234,6 +236,9 @@ namespace Ralvero.Common.Data
         public static float ToBetween(this float value, float min, float max) => Math.Max(min, Math.Min(max, value));
         /// <summary>Rounded (half away from zero) to the digits after the point</summary>
         public static float Round(this float value, int digits) => (float)Math.Round(value, digits, MidpointRounding.AwayFromZero);
+        /// <summary>Rounded to the digits after the point (1.23456789 to 6 digits: 1.234568)</summary>
+        public static float RoundByDigit(this float value, int digits) => value.Round(digits);
+        public static float ToValue(this float value, float valueIfNaN) => float.IsNaN(value) ? valueIfNaN : value;
         public static float RoundOff(this float value, int digits) => (float)Math.Round(value, digits, MidpointRounding.AwayFromZero);
     }
 
@@ -541,6 +546,18 @@ namespace Ralvero.Common.Data
         public static void WriteAllBytes(this FileInfo file, byte[] bytes) => File.WriteAllBytes(file.FullName, bytes);
         public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
         public static string NameWithoutExtension(this FileInfo file) => Path.GetFileNameWithoutExtension(file.Name);
+        /// <summary>The file the user picks to write (starting at this one's folder and name, filtered by ext); null when cancelled</summary>
+        public static FileInfo SelectWriteFileAndOpen(this FileInfo file, System.Windows.Forms.IWin32Window owner, string ext)
+        {
+            var path = Utils.SelectWriteFile(owner, ext.TrimStart('.'), file.FullName);
+            return string.IsNullOrEmpty(path) ? null : new FileInfo(path);
+        }
+        /// <summary>The folder the user picks (starting at this one); null when cancelled</summary>
+        public static DirectoryInfo SelectDir(this DirectoryInfo dir, System.Windows.Forms.IWin32Window owner)
+        {
+            using (var dlg = new System.Windows.Forms.FolderBrowserDialog { SelectedPath = dir.FullName })
+                return dlg.ShowDialog(owner) == System.Windows.Forms.DialogResult.OK ? new DirectoryInfo(dlg.SelectedPath) : null;
+        }
         /// <summary>The same folder, another name</summary>
         public static FileInfo ChangeName(this FileInfo file, string name) => new FileInfo(Path.Combine(file.DirectoryName ?? "", name));
         /// <summary>The file, or when it exists the first free "name (n).ext" beside it</summary>

@@ -20,6 +20,17 @@ namespace Ralvero.Common.Data
             IsSuccess = isSuccess;
             Value = value;
         }
+
+        /// <summary>A failure without a value</summary>
+        public SuccessAnd() : this(false, default(T))
+        {
+        }
+
+        public void Deconstruct(out bool isSuccess, out T value)
+        {
+            isSuccess = IsSuccess;
+            value = Value;
+        }
     }
 
     public static class SuccessAnd

@@ -428,7 +428,7 @@ namespace Ralvero.Common.UI
         /// cf) AddCtlToConfig
         /// </summary>
         /// <param name="configToCtl">Configの値をViewに入れ込む処理</param>
-        public void AddConfigToCtl(Action configToCtl)
+        public EditorFlow<TConfig> AddConfigToCtl(Action configToCtl)
         {
             // While a config-to-control pass runs, an action added during it runs at once instead
             // of being queued.
@@ -442,6 +442,7 @@ namespace Ralvero.Common.UI
                 // action, so nested Adds don't grow the lists on every pass.
                 if (this.IsCtlToConfig.Not()) ConfigToCtls.Add(configToCtl);
             }
+            return this;
         }
 
         /// <summary>
@@ -450,7 +451,7 @@ namespace Ralvero.Common.UI
         /// cf) AddConfigToCtl
         /// </summary>
         /// <param name="ctlToConfig">Viewの値をConfigに入れ込む処理</param>
-        public void AddCtlToConfig(Action ctlToConfig)
+        public EditorFlow<TConfig> AddCtlToConfig(Action ctlToConfig)
         {
             // Mirror of AddConfigToCtl: during a control-to-config pass, new actions run at once.
             if (this.IsCtlToConfig)
@@ -462,6 +463,7 @@ namespace Ralvero.Common.UI
                 // Dropped while the opposite pass runs, so the lists stay fixed once built.
                 if (this.IsConfigToCtl.Not()) CtlToConfigs.Add(ctlToConfig);
             }
+            return this;
         }
 
 

@@ -4,7 +4,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.ShareConfigs;
-using EvlaTix.KMLib.Text;
 using EvlaTix.KMV.Controls;
 using EvlaTix.ViewerPluginBase;
 using System;
@@ -64,11 +63,11 @@ namespace EvlaTix.EnOceanSensorDataPlugin
 
         private async void btnExcelOutput_Click(object sender, EventArgs e)
         {
-            await BusyAction(new Action(() =>
+            await BusyAction(Skin.Async(new Action(() =>
             {
                 // EnOcean独自用の出力処理を実施
                 DataExcels.WriteExcel(Seq.Results.Items, this);
-            }).Async());
+            })));
         }
 
         private async void btnRefresh_Click(object sender, EventArgs e)
@@ -77,7 +76,7 @@ namespace EvlaTix.EnOceanSensorDataPlugin
             {
                 return;
             }
-            await BusyAction(new Action(() => Seq.Refresh()).Async());
+            await BusyAction(Skin.Async(new Action(() => Seq.Refresh())));
         }
 
         /// <summary>

@@ -18,6 +18,8 @@ namespace EvlaTix.KMLib
         /// <summary>True while Refresh shows progress (set by the caller)</summary>
         bool ProgressEnabled { get; set; }
         void Refresh(bool myCompanyOnly);
+        /// <summary>Refresh(myCompanyOnly) that, when isRefresh, also refreshes the machines' strokes</summary>
+        void Refresh(bool myCompanyOnly = false, bool isRefresh = false);
         void Refresh(bool myCompanyOnly, bool forToolMaker, bool enableOnly, bool strokesRefresh, bool addDataDisclosureToMaker);
         /// <summary>The machines of the login user's own company</summary>
         List<MachineInfo> MyCompanyMcs();
@@ -43,6 +45,7 @@ namespace EvlaTix.KMLib
         }
 
         public void Refresh(bool myCompanyOnly) => Refresh(myCompanyOnly, false, true, false, false);
+        public void Refresh(bool myCompanyOnly = false, bool isRefresh = false) => Refresh(myCompanyOnly, false, true, isRefresh, false);
 
         /// <summary>
         /// Replaces the list with the server's machines, sorted. forToolMaker asks for the tool

@@ -9,7 +9,7 @@ using Ralvero.Common.Data;
 namespace EvlaTix.KMLib.Operation
 {
     /// <summary>One stretch of a machine's operating state (cutting, pause, stop…) and what it was running</summary>
-    public class Operation
+    public class Operation : IDateTimeRange
     {
         public string McId { get; set; } = "";
         public int PathIndex { get; set; }
