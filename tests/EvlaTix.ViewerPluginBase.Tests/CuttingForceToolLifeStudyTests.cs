@@ -21,6 +21,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         readonly string DataDir = Path.Combine(Path.GetTempPath(), "vpb-" + Guid.NewGuid().ToString("N"));
         readonly System.ServiceModel.ServiceHost Host;
         readonly WebService Service = new WebService();
+        readonly System.Collections.Generic.List<System.Windows.Forms.Form> Opened = new System.Collections.Generic.List<System.Windows.Forms.Form>();
 
         public CuttingForceToolLifeStudyTests()
         {
@@ -39,11 +40,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var viewer = new Mock<IViewer>();
             viewer.Setup(x => x.Service).Returns(Service);
             viewer.Setup(x => x.MachineInfos).Returns(mcs);
+            viewer.Setup(x => x.AddChildForm(It.IsAny<System.Windows.Forms.Form>())).Callback((System.Windows.Forms.Form f) => Opened.Add(f));
             KMVL.Program.Viewer = viewer.Object;
         }
 
         public void Dispose()
         {
+            Opened.ForEach(x => x.Dispose());
             KMVL.Program.Viewer = null;
             PluginHost.Service = null;
             Service.Dispose();
@@ -52,10 +55,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void The_menu_lists_the_study()
+        public void The_menu_item_opens_the_study()
         {
             var item = new CuttingForceToolLifeStudy.ViewerPlugin().GetMenuItems().Single();
             Assert.Equal("CuttingForceToolLifeStudy", item.MenuId);
+            item.Action();
+            Assert.IsType<CuttingForceToolLifeForm>(Opened.Single());
         }
 
         [Fact]
