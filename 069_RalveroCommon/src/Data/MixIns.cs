@@ -556,12 +556,6 @@ namespace Ralvero.Common.Data
         public static void WriteAllBytes(this FileInfo file, byte[] bytes) => File.WriteAllBytes(file.FullName, bytes);
         public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
         public static string NameWithoutExtension(this FileInfo file) => Path.GetFileNameWithoutExtension(file.Name);
-        /// <summary>The file the user picks to write (starting at this one's folder and name, filtered by ext); null when cancelled</summary>
-        public static FileInfo SelectWriteFileAndOpen(this FileInfo file, System.Windows.Forms.IWin32Window owner, string ext)
-        {
-            var path = Utils.SelectWriteFile(owner, ext.TrimStart('.'), file.FullName);
-            return string.IsNullOrEmpty(path) ? null : new FileInfo(path);
-        }
         /// <summary>The folder the user picks (starting at this one); null when cancelled</summary>
         public static DirectoryInfo SelectDir(this DirectoryInfo dir, System.Windows.Forms.IWin32Window owner)
         {
