@@ -35,7 +35,8 @@ namespace KmcServer
         public static ServiceHost Open(string address, DataStore store)
         {
             var host = new ServiceHost(new MainService(store));
-            var binding = new BasicHttpBinding { MaxReceivedMessageSize = int.MaxValue, MaxBufferSize = int.MaxValue };
+            // Exact: the listener takes the address's own host (127.0.0.1), not every address of the machine
+            var binding = new BasicHttpBinding { MaxReceivedMessageSize = int.MaxValue, MaxBufferSize = int.MaxValue, HostNameComparisonMode = HostNameComparisonMode.Exact };
             binding.ReaderQuotas = System.Xml.XmlDictionaryReaderQuotas.Max;
             host.AddServiceEndpoint(typeof(IMainServiceContract), binding, new Uri(address + ServicePath));
             var debug = host.Description.Behaviors.Find<ServiceDebugBehavior>();

@@ -62,6 +62,21 @@ namespace Ralvero.Valvario.KMC.Tests
         }
 
         [Fact]
+        public void The_server_refuses_connections_on_the_machines_other_addresses()
+        {
+            var port = new Uri(Address).Port;
+            using (var local = new TcpClient())
+                local.Connect(IPAddress.Loopback, port);
+            var others = Dns.GetHostAddresses(Dns.GetHostName()).Concat(System.Net.NetworkInformation.NetworkInterface.GetAllNetworkInterfaces()
+                .SelectMany(x => x.GetIPProperties().UnicastAddresses).Select(x => x.Address))
+                .Where(x => x.AddressFamily == AddressFamily.InterNetwork && !IPAddress.IsLoopback(x)).Distinct().ToList();
+            Assert.NotEmpty(others);
+            foreach (var ip in others)
+                using (var other = new TcpClient())
+                    Assert.Throws<SocketException>(() => other.Connect(ip, port));
+        }
+
+        [Fact]
         public void Anonymous_login_needs_an_approved_pc_key()
         {
             using (var ws = new WebService())
