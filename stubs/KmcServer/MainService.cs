@@ -24,6 +24,7 @@ namespace KmcServer
     public partial class MainService : IMainServiceContract
     {
         public const string WrongPasswordMessage = "The user name or password is incorrect.";
+        public const string WrongAdminPasswordMessage = "The administrator password is incorrect.";
 
         class Session
         {
@@ -119,8 +120,9 @@ namespace KmcServer
         {
             var s = Get(loginKey);
             // A level above 2 (the administrator's) needs the master user's password; the viewer drops back to 2 without it.
+            // A wrong one is a plain fault: the session stays, as the client keeps it on faults that are not about login.
             if (accessLevelSetInfo.Level > 2 && Store.Users.FirstOrDefault(x => x.IsMaster)?.Password != accessLevelSetInfo.AdminPassword)
-                throw new LoginException("The administrator password is incorrect.");
+                throw new FaultException(WrongAdminPasswordMessage);
             s.AccessLevel = accessLevelSetInfo.Level;
         }
 

@@ -77,6 +77,20 @@ namespace Ralvero.Valvario.KMC.Tests
         }
 
         [Fact]
+        public void A_wrong_administrator_password_is_refused_and_the_session_stays()
+        {
+            using (var ws = new WebService())
+            {
+                ws.Init("admin", "admin123", Address);
+                var ex = Assert.ThrowsAny<Exception>(() => ws.SetAccessLevel(new GalleVio.AccessLevelSetInfo { Level = 3, AdminPassword = "wrong" }));
+                Assert.Contains(MainService.WrongAdminPasswordMessage, ex.Message);
+                Assert.True(ws.IsConnected);
+                ws.SetAccessLevel(new GalleVio.AccessLevelSetInfo { Level = 3, AdminPassword = "admin123" });
+                Assert.NotNull(ws.GetEditAdmin());
+            }
+        }
+
+        [Fact]
         public void Anonymous_login_needs_an_approved_pc_key()
         {
             using (var ws = new WebService())
