@@ -87,6 +87,49 @@ namespace EvlaTix.KMV.Tests
             Assert.True(ticks <= 50, "the dialog stayed open after Yes");
         }
 
+        [Fact]
+        public void Ok_with_a_bad_mail_address_shows_the_error_and_the_dialog_stays_open()
+        {
+            Fx.Start();
+            string shown = null;
+            bool openBehind = false, clicked = false;
+            int ticks = 0;
+            // Plays the user: a bad mail address and OK, then the error box read and closed, then the dialog cancelled
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var form = Application.OpenForms.OfType<ConfigForm>().FirstOrDefault(x => x.Visible);
+                if (++ticks > 50 || (shown != null && form != null)) { if (form != null) form.DialogResult = DialogResult.Cancel; return; }
+                var box = Application.OpenForms.OfType<Form>().FirstOrDefault(x => x is Ralvero.Common.UI.IMsgBoxForm && x.Visible);
+                if (box != null)
+                {
+                    shown = string.Join(" ", AllControls(box).Select(x => x.Text));
+                    openBehind = form != null;
+                    box.Close();
+                    return;
+                }
+                if (form != null && !clicked)
+                {
+                    form.Controls.Find("ctl13", true).Single().Text = "not an address";
+                    form.ValidateChildren();
+                    clicked = true;
+                    // Clicked after this tick returns; its error goes where the window's message handling hands it
+                    var ok = (Button)form.Controls.Find("btnOk", true).Single();
+                    form.BeginInvoke(new System.Action(() =>
+                    {
+                        try { ok.PerformClick(); }
+                        catch (System.Exception ex) { Application.OnThreadException(ex); }
+                    }));
+                }
+            };
+            timer.Start();
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == "Config").Action();
+            timer.Stop();
+
+            Assert.NotNull(shown);
+            Assert.True(openBehind, "the settings dialog closed with the error");
+        }
+
         static System.Collections.Generic.IEnumerable<Control> AllControls(Control c) =>
             c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(AllControls(x)));
     }

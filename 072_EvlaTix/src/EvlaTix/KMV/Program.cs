@@ -103,6 +103,8 @@ namespace EvlaTix.KMV
         /// </summary>
         internal static bool Start(Func<bool> login)
         {
+            Application.ThreadException -= ShowThreadException;
+            Application.ThreadException += ShowThreadException;
             InitPaths();
             Config = new Config();
             Config.Read();
@@ -124,6 +126,13 @@ namespace EvlaTix.KMV
             AdminFunctions.Init();
             FileAssocinationSeq.Start();
             return true;
+        }
+
+        /// <summary>An error that a window's event throws (a setting that fails its check) is shown with the error box; the window stays open</summary>
+        static void ShowThreadException(object sender, System.Threading.ThreadExceptionEventArgs e)
+        {
+            SetErr(e.Exception);
+            ShowErrMsgBox(e.Exception);
         }
 
         /// <summary>Logs in with the user, password and server address; the address and user are kept in the settings</summary>
