@@ -130,6 +130,20 @@ namespace EvlaTix.KMV.Tests
             Assert.True(openBehind, "the settings dialog closed with the error");
         }
 
+        [Fact]
+        public void The_language_setting_is_applied_at_the_next_start()
+        {
+            foreach (var (language, res, text) in new[] { ("ja-JP", "JP", "設定"), ("en-US", "EN", "Settings") })
+            {
+                Fx.Start();
+                Program.EditedConfig.App.Language = language;
+                Program.Term();
+                Fx.Start();
+                Assert.Equal(res, Ralvero.Common.ResString.Language);
+                Assert.Equal(text, new MenuForm().GetMenuItems().Single(x => x.MenuId == "Config").Text);
+            }
+        }
+
         static System.Collections.Generic.IEnumerable<Control> AllControls(Control c) =>
             c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(AllControls(x)));
     }

@@ -108,6 +108,8 @@ namespace EvlaTix.KMV
             InitPaths();
             Config = new Config();
             Config.Read();
+            // The Language setting (ja-JP, en-US) picks the string tables' language
+            if (Config.App.Language.IsNullOrEmpty().Not()) ResString.Language = Config.App.Language.StartsWith("ja") ? "JP" : "EN";
             EditedConfig = Config.CloneAndCast();
             if (login().Not()) return false;
             DbManager = new DbManager(Service);
