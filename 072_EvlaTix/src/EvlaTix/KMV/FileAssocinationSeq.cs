@@ -24,7 +24,9 @@ namespace EvlaTix.KMV
             try
             {
                 var ps = new ProcessStartInfo();
-                ps.FileName = ExePath;
+                // The path joins folders with "\"; where the separator is another (Mono on Linux) the helper would
+                // look for its libraries beside a wrong folder, so the path gets the platform's separator.
+                ps.FileName = ExePath.Replace('\\', System.IO.Path.DirectorySeparatorChar);
                 // Paths and name are quoted so spaces do not split the arguments.
                 ps.Arguments = $"/ExePath=\"{Application.ExecutablePath}\" /ProdName=\"{Program.Name}\"";
                 ps.SetAdministrator(true);
