@@ -18,6 +18,7 @@ namespace EvlaTix.EdgeDeviceStatusPlugin
     public class StatusForm : MdiChildFormBase
     {
         readonly StatusSeq _seq;
+        readonly System.Threading.Thread _uiThread = System.Threading.Thread.CurrentThread;
         readonly DataGridViewEx dgv = new DataGridViewEx { Dock = DockStyle.Fill, AllowUserToAddRows = false, ReadOnly = true, RowHeadersVisible = false, SelectionMode = DataGridViewSelectionMode.FullRowSelect, AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill };
         readonly TextBox txtFilter = new TextBox { Location = new Point(8, 11), Width = 180 };
         readonly KmButton btnExclude = new KmButton { Location = new Point(196, 8), Size = new Size(120, 30) };
@@ -89,7 +90,9 @@ namespace EvlaTix.EdgeDeviceStatusPlugin
         bool OnUiThread(System.Action action)
         {
             if (IsClosed || IsDisposed || !IsHandleCreated) return true;
-            if (!InvokeRequired) return false;
+            // The form's own thread, not InvokeRequired: under Mono that is false while the window is being made,
+            // and the reload thread's RefreshDgv then ran beside the form's own (every row twice)
+            if (System.Threading.Thread.CurrentThread == _uiThread) return false;
             BeginInvoke(action);
             return true;
         }

@@ -47,6 +47,26 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_form_opened_ten_times_lists_each_device_once()
+        {
+            for (var n = 0; n < 10; n++)
+                using (var form = new StatusForm())
+                {
+                    // Shown as the viewer shows it, while its reload thread reads the server
+                    form.Show();
+                    var dgv = form.Controls.Cast<System.Windows.Forms.Control>().SelectMany(Descendants).OfType<System.Windows.Forms.DataGridView>().Single();
+                    var until = DateTime.Now.AddSeconds(20);
+                    while (dgv.Rows.Count == 0 && DateTime.Now < until) { System.Windows.Forms.Application.DoEvents(); Thread.Sleep(20); }
+                    for (var i = 0; i < 25; i++) { System.Windows.Forms.Application.DoEvents(); Thread.Sleep(20); }
+                    // dev-005 is disused
+                    Assert.Equal(new[] { "dev-001", "dev-002", "dev-003", "dev-004" }, dgv.Rows.Cast<System.Windows.Forms.DataGridViewRow>().Select(x => ((GalleVio.EdgeDeviceMngInfo)x.Tag).Id));
+                }
+        }
+
+        static IEnumerable<System.Windows.Forms.Control> Descendants(System.Windows.Forms.Control c) =>
+            new[] { c }.Concat(c.Controls.Cast<System.Windows.Forms.Control>().SelectMany(Descendants));
+
+        [Fact]
         public void The_list_drops_disused_devices_then_the_excluded_ones_then_filters_by_pc_name()
         {
             using (var form = new StatusForm())
