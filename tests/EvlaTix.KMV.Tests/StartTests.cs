@@ -112,19 +112,6 @@ namespace EvlaTix.KMV.Tests
         }
 
         [Fact]
-        public void The_start_registers_the_share_file_extension_through_the_file_association_helper()
-        {
-            var registry = Path.Combine(Fx.Root, "registry");
-            Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", registry);
-            try { Fx.Start(); }
-            finally { Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", null); }
-            // The helper runs on its own; its keys are files of Mono's registry
-            var komv = Path.Combine(registry, "ClassesRoot", ".komv", "values.xml");
-            for (var i = 0; i < 300 && !File.Exists(komv); i++) System.Threading.Thread.Sleep(100);
-            Assert.Contains("KMV.0", File.ReadAllText(komv));
-        }
-
-        [Fact]
         public void ReadAndOpenFromShareConfig_opens_the_file_with_the_plugin_that_reads_it()
         {
             Fx.Start();
@@ -136,6 +123,29 @@ namespace EvlaTix.KMV.Tests
 
             // A file no plug-in reads is not supported
             Assert.ThrowsAny<Exception>(() => Program.PluginMng.ReadAndOpenFromShareConfig("no-such-guid", path));
+        }
+    }
+
+    public class FileAssociationStartTests : IClassFixture<ServerFixture>
+    {
+        readonly ServerFixture Fx;
+
+        public FileAssociationStartTests(ServerFixture fx)
+        {
+            Fx = fx;
+        }
+
+        [Fact]
+        public void The_start_registers_the_share_file_extension_through_the_file_association_helper()
+        {
+            var registry = Path.Combine(Fx.Root, "registry");
+            Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", registry);
+            try { Fx.Start(); }
+            finally { Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", null); }
+            // The helper runs on its own; its keys are files of Mono's registry
+            var komv = Path.Combine(registry, "ClassesRoot", ".komv", "values.xml");
+            for (var i = 0; i < 300 && !File.Exists(komv); i++) System.Threading.Thread.Sleep(100);
+            Assert.Contains("KMV.0", File.ReadAllText(komv));
         }
     }
 }
