@@ -150,8 +150,8 @@ namespace Ralvero.Valvario.KMC.Tests
             using (var ws = LoginAsAdmin())
             {
                 Assert.Equal(new[] { "P-10" }, ws.Get3DPartsDataListByPartsNums(new List<string> { "p-10", "P-20" }).Select(x => x.PartsNum));
-                // mc-101 is another company's machine; mc-002 has no 3D data.
-                Assert.Equal(new[] { "MC-1.stl" }, ws.ReadMachine3DDatas(new List<string> { "mc-001", "mc-002", "mc-101" }).Select(x => x.FileName));
+                // mc-101 is another company's machine; mc-004 has no 3D data.
+                Assert.Equal(new[] { "MC-1.stl" }, ws.ReadMachine3DDatas(new List<string> { "mc-001", "mc-004", "mc-101" }).Select(x => x.FileName));
             }
         }
 
