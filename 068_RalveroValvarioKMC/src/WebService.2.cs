@@ -851,7 +851,6 @@ namespace Ralvero.Valvario.KMC
 
         private void DisconnectByException(Exception ex)
         {
-            CloseConnections();
             var ary = ex.GetAllTypeFullNames();
             // Fault exceptions mean the server answered, so the session is kept unless the fault
             // is about login.

@@ -538,17 +538,6 @@ namespace Ralvero.Valvario.KMC {
             Log.Add(Current.Method);
             MainService!.TestCommunication();
         }
-        /// <summary>
-        /// Drops the pooled connections to the server. The server closes a connection after an error reply
-        /// (Connection: close) or when it was idle; Mono's client kept such a connection and the next call
-        /// waited on it for good.
-        /// </summary>
-        private void CloseConnections() {
-            var point = ServicePointManager.FindServicePoint(MainService!.Endpoint.Address.Uri);
-            // An idle connection is not used again, so a call never starts on one the server has closed
-            point.MaxIdleTime = 0;
-            point.CloseConnectionGroup("");
-        }
         private void OpenMainServiceInner(string userName, string remoteAddress) {
 
             Log.Add(Current.Method);
@@ -556,7 +545,6 @@ namespace Ralvero.Valvario.KMC {
             // Only the user name goes into the WCF client credentials. The password is sent
             // separately as an argument to LoginWithPassword.
             MainService = new MainServiceClient("MainService_EndPoint", remoteAddress + "/Ralvero.Valvario.KMS.MainService.svc");
-            CloseConnections();
             MainService.ClientCredentials.UserName.UserName = userName;
             MainService.ClientCredentials.UserName.Password = "";
 

@@ -21,7 +21,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
     public class GetDetailDataForMaintenanceTests : IDisposable
     {
         const string Guid = "36557080-A439-4237-8CE1-A50BE0B360FE";
-        readonly KmcServerSession Server = new KmcServerSession();
+        readonly StandInServer Server = new StandInServer();
         WebService Service => Server.Service;
         string DataDir => Server.DataDir;
 

@@ -18,7 +18,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
     [Collection("Viewer")]
     public class MakerChatTests : IDisposable
     {
-        readonly KmcServerSession Server = new KmcServerSession();
+        readonly StandInServer Server = new StandInServer();
         WebService Service => Server.Service;
         string DataDir => Server.DataDir;
 

@@ -21,7 +21,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
     [Collection("Viewer")]
     public class VenderCodeTests : IDisposable
     {
-        readonly KmcServerSession Server = new KmcServerSession();
+        readonly StandInServer Server = new StandInServer();
         WebService Service => Server.Service;
         string DataDir => Server.DataDir;
 

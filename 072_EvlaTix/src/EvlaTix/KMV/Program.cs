@@ -236,7 +236,6 @@ namespace EvlaTix.KMV
         public static MsgBoxButtons ShowErrMsgBox(Exception ex, MsgBoxButtons buttons = MsgBoxButtons.OK) => Ralvero.Common.Data.Err.Common.ShowErrMsgBox(ex, buttons);
         public static MsgBoxButtons ShowErrMsgBox(string msg, MsgBoxButtons buttons = MsgBoxButtons.OK) => Ralvero.Common.Data.Err.Common.ShowErrMsgBox(msg, buttons);
 
-        /// <summary>Shows the error box later on the main window's thread; the caller goes on at once</summary>
         /// <summary>Shows the error's message without waiting (the error is logged)</summary>
         public static void ShowErrMsgBoxAsync(Exception ex)
         {
@@ -244,6 +243,7 @@ namespace EvlaTix.KMV
             ShowErrMsgBoxAsync(ex.Message);
         }
 
+        /// <summary>Shows the error box later on the main window's thread; the caller goes on at once</summary>
         public static void ShowErrMsgBoxAsync(string msg)
         {
             if (MainForm == null || MainForm.IsDisposed || !MainForm.IsHandleCreated)
