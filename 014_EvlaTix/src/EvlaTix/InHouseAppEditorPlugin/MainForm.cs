@@ -3,6 +3,7 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
+using GalleVio;
 using GalleVio.SqlServerModel;
 using System;
 using System.Collections.Generic;
@@ -201,7 +202,7 @@ namespace EvlaTix.InHouseAppEditorPlugin
         #region 削除ボタン
         private void btnDelete_Click(object sender, EventArgs e)
         {
-            if (MsgBoxButtonsFunction.IsOk(MsgBox.Show(string.Format(ResStr(1), SelectedAppInfo!.AppNameJp), ResStr(2), MsgBoxButtons.OkCancel)))
+            if (MsgBoxButtonsMixIn.IsOk(MsgBox.Show(string.Format(ResStr(1), SelectedAppInfo!.AppNameJp), ResStr(2), MsgBoxButtons.OkCancel)))
             {
                 _appInfos.Remove(SelectedAppInfo!);
                 UpdateAppInfos();

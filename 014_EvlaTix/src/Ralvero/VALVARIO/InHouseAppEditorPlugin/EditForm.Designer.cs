@@ -1,6 +1,5 @@
 namespace EvlaTix.InHouseAppEditorPlugin
 {
-    using UIC = Ralvero.Common.UI.VsProjectRes;
     using KMC = EvlaTix.KMLib.Controls;
     partial class EditForm
     {
@@ -701,6 +700,6 @@ namespace EvlaTix.InHouseAppEditorPlugin
         private Ralvero.Common.UI.LinerPanel linerPanel1;
         private System.Windows.Forms.Label label8;
         private System.Windows.Forms.Panel panel11;
-        private Common.UI.Editor editor;
+        private Ralvero.Common.UI.Editor editor;
     }
 }

@@ -5,15 +5,14 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.KMLib.CmnFuncs;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
+using GalleVio;
 using GalleVio.SqlServerModel;
 
 namespace EvlaTix.InHouseAppEditorPlugin
 {
-    using UIC = Ralvero.Common.UI.VsProjectRes;
 
     /// <summary>
     /// 社内アプリ編集画面です。

@@ -40,6 +40,12 @@ namespace EvlaTix.KMLib.Forms
             set => pnlTool.Height = value;
         }
 
+        public bool ToolPanelVisible
+        {
+            get => pnlTool.Visible;
+            set => pnlTool.Visible = value;
+        }
+
         private bool _menuPanelVisible = true;
 
         [DefaultValue(true)]
