@@ -85,7 +85,7 @@ namespace EvlaTix.McDocumentPlugin
 
                 // One view per document type; the loop below indexes DocViews by position, so this
                 // count must match the list it walks.
-                DocViews.Resize(McDocumentTypeMixIn.GetAll().Count, null);
+                DocViews.Resize(McDocumentTypeMixIn.GetAll().Count, (McDocumentInfosView)null);
                 // GetAll is walked in reverse because each view is docked Top in CtlInitMathod;
                 // the reversal and that docking together set the on-screen order of types, so
                 // change them together.

@@ -119,9 +119,13 @@ namespace EvlaTix.McDocumentPlugin
                     // overwritten.
                     FileInfo file = DownloadDir.GetFile(info.Title + "." + Ext).ToUniqueName();
                     List<byte> bytes = Program.Viewer.Service.GetMcDocument(info.Id);
-                    // A failed write is ignored, and the file is still passed to Process.Start.
+                    // A failed write is ignored, and the file is still handed to the opener.
                     Skin.ExceptionIgnore(() => file.WriteAllBytes(bytes));
-                    System.Diagnostics.Process.Start(file.FullName);
+                    // Mono cannot shell-execute a document: off Windows it goes to the desktop's opener.
+                    if (Environment.OSVersion.Platform == PlatformID.Unix)
+                        System.Diagnostics.Process.Start("xdg-open", "\"" + file.FullName + "\"");
+                    else
+                        System.Diagnostics.Process.Start(file.FullName);
                 });
             });
         }

@@ -30,8 +30,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
         protected PluginJobTest()
         {
             Directory.CreateDirectory(DataDir);
-            foreach (var f in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData")))
-                File.Copy(f, Path.Combine(DataDir, Path.GetFileName(f)));
+            var sample = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData");
+            foreach (var f in Directory.GetFiles(sample, "*", SearchOption.AllDirectories))
+            {
+                var to = Path.Combine(DataDir, f.Substring(sample.Length + 1));
+                Directory.CreateDirectory(Path.GetDirectoryName(to));
+                File.Copy(f, to);
+            }
             var listener = new TcpListener(IPAddress.Loopback, 0);
             listener.Start();
             var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;

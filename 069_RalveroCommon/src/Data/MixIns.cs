@@ -499,6 +499,10 @@ namespace Ralvero.Common.Data
     public static class FileInfoMixIn
     {
         public static void WriteAllBytes(this FileInfo file, byte[] bytes) => File.WriteAllBytes(file.FullName, bytes);
+        public static void WriteAllBytes(this FileInfo file, IEnumerable<byte> bytes) => File.WriteAllBytes(file.FullName, bytes.ToArray());
+        /// <summary>The files the user picks in the open dialog, starting at this file's folder and name</summary>
+        public static IList<FileInfo> SelectReadFiles(this FileInfo file, System.Windows.Forms.IWin32Window owner, string ext, bool checkFileExists) =>
+            Utils.SelectReadFiles(owner, ext, file.FullName, checkFileExists).Select(x => new FileInfo(x)).ToList();
         public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
         public static string NameWithoutExtension(this FileInfo file) => Path.GetFileNameWithoutExtension(file.Name);
         /// <summary>The same folder, another name</summary>

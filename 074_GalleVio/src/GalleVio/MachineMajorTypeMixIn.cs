@@ -38,5 +38,15 @@ namespace GalleVio
 
         /// <summary>No remote kind is registered among the kinds.</summary>
         public static bool IsRemote(this MachineMajorType type) => false;
+
+        /// <summary>Every kind but the no-logger kind (and All, the display filter) sends its data through a logger.</summary>
+        public static bool LoggingSupport(this MachineMajorType type) => type != MachineMajorType.LoggerLess && type != MachineMajorType.All;
+
+        /// <summary>The kind's picture (a new copy), shown where a machine has no photo of its own.</summary>
+        public static System.Drawing.Bitmap Image(this MachineMajorType type) => new System.Drawing.Bitmap(
+            type.IsWelderGroup() ? Properties.Resources.WelderIcon
+            : type.IsTransferRobotsArm() ? Properties.Resources.TransferRobotsArm
+            : type == MachineMajorType.LoggerLess ? Properties.Resources.NoLogger
+            : Properties.Resources.McIcon);
     }
 }
