@@ -65,12 +65,14 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var left = new Queue<(Func<Form, bool>, Action<Form>)>(steps);
             var until = DateTime.Now.AddSeconds(20);
+            var shown = "";
             var timer = new Timer { Interval = 100 };
             timer.Tick += (s, e) =>
             {
                 if (DateTime.Now > until)
                 {
                     timer.Stop();
+                    shown = string.Join(", ", Application.OpenForms.Cast<Form>().Where(x => x.Visible).Select(x => x.GetType().Name + " " + x.Text));
                     foreach (var f in Application.OpenForms.Cast<Form>().Where(x => x.Modal).Reverse().ToList()) f.Close();
                     return;
                 }
@@ -83,7 +85,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             job();
             Application.DoEvents();
             timer.Stop();
-            Assert.True(left.Count == 0, left.Count + " step(s) not reached");
+            Assert.True(left.Count == 0, left.Count + " step(s) not reached; shown: " + shown);
         }
 
         protected static Func<Form, bool> Is<T>() => x => x is T;

@@ -100,15 +100,17 @@ namespace EvlaTix.ViewerPluginBase.Tests
         [Fact]
         public void An_added_pdf_is_stored_for_the_machine_and_listed_under_its_kind()
         {
+            // The dialog opens in the desktop folder (Mono asks about a missing one first)
+            Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop));
             var pdf = Path.Combine(DataDir, "Wiring diagram.pdf");
             File.WriteAllText(pdf, "%PDF-1.4 wiring");
             string[] listed = null;
             Play(OpenByMenu(),
                 (Is<Form>(), f => { PickMachine(f, "mc-002"); Click(View(f, McDocumentType.ElectricalDrawing), "btnAdd"); }),
-                // the open dialog: the file's path typed, then Open
+                // the open dialog: the file's path typed over the offered name, then Open
                 (f => Find<Button>(f).Any(b => b.Text.Replace("&", "") == "Open"), f =>
                 {
-                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = pdf;
+                    Find<ComboBox>(f).Single(x => x.Text == "document.pdf").Text = pdf;
                     Find<Button>(f).First(b => b.Text.Replace("&", "") == "Open").PerformClick();
                 }),
                 (x => x.Name == "McDocumentForm", f =>

@@ -8,9 +8,7 @@ using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.KMLC;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.VH;
 using EvlaTix.KMLL.Configs;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.Enums;
@@ -79,7 +77,7 @@ namespace EvlaTix.MailNotifications
             chk.Text = Type.Name();
             // Passing false fills the controls from the properties without reading back first.
             // Otherwise the designer default of 99 in numPowerOffDays could overwrite PcOffDays.
-            editor.Update(doCtrlToConfig: false);
+            editor.Update(doCtlToConfig: false);
         }
 
         public void EditorUpdate(bool doCtrlToConfig)
@@ -88,7 +86,7 @@ namespace EvlaTix.MailNotifications
             {
                 return;
             }
-            editor.Update(doCtrlToConfig: doCtrlToConfig);
+            editor.Update(doCtlToConfig: doCtrlToConfig);
         }
 
         private void ctrl_Change(object sender, EventArgs e)

@@ -1,0 +1,15 @@
+using System.Collections.Generic;
+using GalleVio;
+using Ralvero.Common.Data;
+
+namespace EvlaTix.KMLL.Configs
+{
+    /// <summary>Lists and names ImageJudgeType values (their Name key values)</summary>
+    public static class ImageJudgeTypeMixIn
+    {
+        public static List<ImageJudgeType> GetAll() => Info.GetAll();
+        public static string Name(this ImageJudgeType type) => Info[type].GetName();
+
+        private static EnumInfo<ImageJudgeType> Info { get; } = new EnumInfo<ImageJudgeType>(PipeApp.ResStr, nameof(ImageJudgeType));
+    }
+}
