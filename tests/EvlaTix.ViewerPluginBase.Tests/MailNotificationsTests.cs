@@ -16,8 +16,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var (mcs, mcIds) = Service.GetAllMcInfosAndFullAccessMcIds();
             Viewer.Setup(x => x.DbManager.GetAllMcInfosAndFullAccessMcIds(true, false)).Returns((mcs.ToMachineInfos(), mcIds));
-            // The settings window is an MDI child in the viewer; here it is shown modal until the test closes it
-            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => f.ShowDialog());
+            // The settings window is an MDI child in the viewer; here it is shown modal until the test closes it, then disposed as a closed MDI child is
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
         }
 
         static System.Action OpenByMenu()

@@ -23,8 +23,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Viewer.Setup(x => x.DbManager.GetAllMcInfosAndFullAccessMcIds(true, false)).Returns((mcs.ToMachineInfos(), mcIds));
             Viewer.Setup(x => x.Config.App.PersonalName).Returns("Admin Test");
             Viewer.Setup(x => x.DocPath).Returns(DocDir);
-            // The manuals' window is an MDI child in the viewer; here it is shown modal until the test closes it
-            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => f.ShowDialog());
+            // The manuals' window is an MDI child in the viewer; here it is shown modal until the test closes it, then disposed as a closed MDI child is
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
         }
 
         public override void Dispose()
