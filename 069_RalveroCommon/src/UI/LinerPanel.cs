@@ -237,11 +237,7 @@ namespace Ralvero.Common.UI
                             break;
                         case LinerPanelVerticalDock.Fill:
                             ctl.Top = Padding.Top;
-                            // A child that sizes itself (AutoSize) keeps its height, as under Windows;
-                            // so do the children of a panel that sizes itself to them: under Mono
-                            // both answered the height set here with a resize, without end.
-                            if (AutoSize.Not() && ctl.AutoSize.Not())
-                                ctl.Height = (ClientRectangle.Height - Padding.Top - Padding.Bottom).ToOver(0);
+                            ctl.Height = (ClientRectangle.Height - Padding.Top - Padding.Bottom).ToOver(0);
                             break;
                         case LinerPanelVerticalDock.Center:
                             ctl.Top = Padding.Top + (ClientRectangle.Height - Padding.Top - Padding.Bottom) / 2 - ctl.Height / 2;

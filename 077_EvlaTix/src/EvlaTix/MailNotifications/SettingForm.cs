@@ -91,6 +91,14 @@ namespace EvlaTix.MailNotifications
             foreach (var type in MailNotificationTypeMixIn.GetAll())
             {
                 var ctl = new NotiTypeControl { Type = type, AutoSize = true, AutoSizeMode = AutoSizeMode.GrowAndShrink, MinimumSize = new Size(420, 0) };
+                // Under Mono the rows of the kind's control (LinerPanels whose self-sizing children fill
+                // their height) resized without end and left the window no time to paint: they and
+                // their children keep the sizes they were given instead.
+                foreach (var row in LinerPanels(ctl))
+                {
+                    row.AutoSize = false;
+                    foreach (Control child in row.Controls) child.AutoSize = false;
+                }
                 TypeCtls.Add(ctl);
                 pnlTypes.Controls.Add(ctl);
             }
@@ -114,6 +122,9 @@ namespace EvlaTix.MailNotifications
             clbMc.Items.AddRange(Mcs.Select(x => x.Name).ToArray());
             RefreshDatas();
         }
+
+        static IEnumerable<LinerPanel> LinerPanels(Control control) =>
+            control.Controls.Cast<Control>().SelectMany(x => (x is LinerPanel row ? new[] { row } : new LinerPanel[0]).Concat(LinerPanels(x)));
 
         MailNotificationData Selected => dgv.SelectedRows.Count == 0 ? null : dgv.SelectedRows[0].Tag as MailNotificationData;
 
