@@ -44,11 +44,6 @@ namespace GalleVio.Enums
     {
         public static string Name(this ProcessingDirectionType type) => type.ToString();
     }
-
-    public static class MailNotificationTypeMixin
-    {
-        public static string Name(this MailNotificationType type) => type.ToString();
-    }
 }
 
 namespace GalleVio.Ai
@@ -99,14 +94,6 @@ namespace EvlaTix.KML
     {
         public static List<CutEndType> GetAllNonSort() => Enum.GetValues(typeof(CutEndType)).Cast<CutEndType>().Distinct().ToList();
         public static string DetailName(this CutEndType type) => type.ToString();
-    }
-}
-
-namespace EvlaTix.KMLL.Configs
-{
-    public static class ImageJudgeTypeMixIn
-    {
-        public static string Name(this ImageJudgeType type) => type.ToString();
     }
 }
 
