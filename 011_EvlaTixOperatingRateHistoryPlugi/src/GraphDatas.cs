@@ -8,7 +8,7 @@ namespace EvlaTix.OperatingRateHistoryPlugin
 	/// Maps each machine group key to its averaged figures, one entry per period start date, kept
 	/// in date order.
 	/// </summary>
-	public class GraphDatas : Common.Data.KeyValueList<GrpValueKey, SortedList<DateTime, GraphData>>
+	public class GraphDatas : Ralvero.Common.Data.KeyValueList<GrpValueKey, SortedList<DateTime, GraphData>>
 	{
 	}
 }

@@ -7,6 +7,7 @@ using Ralvero.Common.Data.EPPlus;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.FactoryComparisonFuncs;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.FactoryComparison;
 using OfficeOpenXml;
@@ -133,17 +134,17 @@ namespace EvlaTix.OperatingRateHistoryPlugin
 				headerInner.Add(ResStr(7));
 				// Each grouping level adds one more label column; the header count must match the
 				// DisplayStrList count per row.
-				if (groupType.Equals(GroupType.NoGroup))
+				if (groupType.Equals(GroupType.Factory))
 				{
 					return headerInner;
 				}
 				headerInner.Add(ResStr(8));
-				if (groupType.Equals(GroupType.GroupByFactory))
+				if (groupType.Equals(GroupType.Building))
 				{
 					return headerInner;
 				}
 				headerInner.Add(ResStr(9));
-				if (groupType.Equals(GroupType.GroupByMachineType))
+				if (groupType.Equals(GroupType.Line))
 				{
 					return headerInner;
 				}

@@ -21,7 +21,7 @@ namespace Steema.TeeChart
         public TChart()
         {
             Chart = new Chart { Parent = this };
-            SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.UserPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.ResizeRedraw, true);
+            SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.UserPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.ResizeRedraw | ControlStyles.SupportsTransparentBackColor, true);
             Chart.Zoomed += (s, e) => Zoomed?.Invoke(this, e);
             Chart.UndoneZoom += (s, e) => UndoneZoom?.Invoke(this, e);
             Chart.Scrolled += (s, e) => Scroll?.Invoke(this, e);

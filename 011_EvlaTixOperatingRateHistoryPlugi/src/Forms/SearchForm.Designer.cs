@@ -1254,12 +1254,12 @@ namespace EvlaTix.OperatingRateHistoryPlugin.Forms
         private Caption caption1;
         private LinerPanel linerPanel6;
         private PrimaryButton btnRefresh;
-        private Common.UI.DoubleBufferPanel pnlGraph;
-        private Common.UI.TChartEx graph;
+        private Ralvero.Common.UI.DoubleBufferPanel pnlGraph;
+        private Ralvero.Common.UI.TChartEx graph;
         private KmSplitter hSplitter;
         private System.Windows.Forms.Panel pnlLbl;
         private KmDataGridView dgvLabel;
-        private Common.UI.Editor editor;
+        private Ralvero.Common.UI.Editor editor;
         private LinerPanel linerPanel1;
         private BoolBox bolIsPowerOnOnly;
         private System.Windows.Forms.Label label1;

@@ -523,7 +523,7 @@ namespace EvlaTix.OperatingRateHistoryPlugin.Forms
             AsyncWork.StartNow(() =>
             {
                 // マシン情報、検索条件の取得に時間がかかるので、その間に画面の残りの部分が見えるようにしておく。
-                BeginInvoke(new Action(() =>
+                BeginInvoke(new System.Action(() =>
                 {
                     Refresh();
 
@@ -640,7 +640,7 @@ namespace EvlaTix.OperatingRateHistoryPlugin.Forms
             }
 
             clmLineName.Visible = true;
-            if (grpType.Equals(GroupType.LineName))
+            if (grpType.Equals(GroupType.Line))
             {
                 return;
             }

@@ -217,6 +217,7 @@ namespace Ralvero.Common.Data
         public static string ToHHMMSS(this DateTime d, bool withoutSeparator = false) => Format(d, "HH:mm:ss", withoutSeparator);
         public static string ToHHMM(this DateTime d, bool withoutSeparator = false) => Format(d, "HH:mm", withoutSeparator);
         public static string ToYYYY(this DateTime d) => d.ToString("yyyy");
+        public static string ToYYYYMM(this DateTime d) => d.ToString("yyyy/MM");
         public static string ToYY(this DateTime d) => d.ToString("yy");
         public static string ToMM(this DateTime d) => d.ToString("MM");
         public static string ToDD(this DateTime d) => d.ToString("dd");

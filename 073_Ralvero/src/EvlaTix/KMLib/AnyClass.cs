@@ -25,7 +25,13 @@ namespace EvlaTix.KMLib
         /// <summary>True on a PC set to a Chinese culture</summary>
         public static bool IsChinaPc() => CultureInfo.CurrentCulture.Name.StartsWith("zh", StringComparison.OrdinalIgnoreCase);
 
-        public static List<string> ListToStringList<T>(IEnumerable<T> items) => items.Select(x => x?.ToString() ?? "").ToList();
+        /// <summary>The items' texts, as a chart series' labels</summary>
+        public static Steema.TeeChart.Styles.StringList ListToStringList<T>(IEnumerable<T> items)
+        {
+            var list = new Steema.TeeChart.Styles.StringList();
+            list.AddRange(items.Select(x => x?.ToString() ?? ""));
+            return list;
+        }
 
         /// <summary>
         /// Joins into ini the settings file of the same name found in each folder, earlier ones first;

@@ -23,6 +23,11 @@ namespace EvlaTix.KMLib
             }
         }
 
+        /// <summary>The viewer's values of the applications (its config's AppValues)</summary>
+        public static AppValuesConfig AppValues { get; set; } = new AppValuesConfig();
+
+        public static void SetErr(Exception ex) => Ralvero.Common.Data.Err.Common.SetErr(ex);
+
         /// <summary>Shows an error message box (as Err.Common does)</summary>
         public static Ralvero.Common.UI.MsgBoxButtons ShowErrMsgBox(string msg, Ralvero.Common.UI.MsgBoxButtons buttons = Ralvero.Common.UI.MsgBoxButtons.OK) => Ralvero.Common.Data.Err.Common.ShowErrMsgBox(msg, buttons);
 

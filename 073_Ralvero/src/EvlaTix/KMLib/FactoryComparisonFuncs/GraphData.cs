@@ -1,0 +1,39 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using GalleVio.AzureDb;
+
+namespace EvlaTix.KMLib.FactoryComparisonFuncs
+{
+    /// <summary>
+    /// A group's operating-state times summed over its records of one period, and the rates computed from them.
+    /// </summary>
+    public class GraphData
+    {
+        public string Label { get; set; } = "";
+        /// <summary>The machines whose records were summed</summary>
+        public List<string> CalcMcIds { get; } = new List<string>();
+        /// <summary>Seconds covered by the records (their AggregateFrom to AggregateTo)</summary>
+        public double SpanTime { get; set; }
+        public double RunningTime { get; set; }
+        public double PowerOnTime { get; set; }
+
+        /// <summary>Sums the records of the group's machines</summary>
+        public void CalcAverage(List<Aggregate> aggregates, List<MachineInfo> machines)
+        {
+            var mcIds = machines.Select(x => x.McId).ToList();
+            var targets = aggregates.Where(x => mcIds.Contains(x.McId)).ToList();
+            CalcMcIds.AddRange(targets.Select(x => x.McId).Distinct());
+            SpanTime = targets.Sum(x => (x.AggregateTo - x.AggregateFrom).TotalSeconds);
+            RunningTime = targets.Sum(x => x.RunningTime);
+            PowerOnTime = targets.Sum(x => x.PowerOnTime);
+        }
+
+        /// <summary>Running time over the power-on time (powerOnOnly) or over the whole span; NaN without either</summary>
+        public double GetRunningRate(bool powerOnOnly)
+        {
+            var total = powerOnOnly ? PowerOnTime : SpanTime;
+            return total > 0 ? RunningTime / total : double.NaN;
+        }
+    }
+}

@@ -1,0 +1,138 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.AppDashBoards;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.OperatingRateHistoryPlugin;
+using EvlaTix.OperatingRateHistoryPlugin.Forms;
+using GalleVio.FactoryComparison;
+using Moq;
+using OfficeOpenXml;
+using Ralvero.Common;
+using Ralvero.Common.UI;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The operating-rate history (part 011) against the stand-in server started here: its rates are the running time
+    /// over the whole days (or the power-on time) of operating_times.csv's rows, e.g. the Nagoya factory in
+    /// October 2026: (14400 + 21600 + 7200 + 3600) s / (4 * 86400) s = 13.54 %.
+    /// </summary>
+    [Collection("Viewer")]
+    public class OperatingRateHistoryTests : IDisposable
+    {
+        readonly KmcServerSession Server = new KmcServerSession();
+        readonly List<Form> Children = new List<Form>();
+
+        public OperatingRateHistoryTests()
+        {
+            var viewer = new Mock<IViewer>();
+            viewer.Setup(x => x.Service).Returns(Server.Service);
+            viewer.Setup(x => x.ServerInfo).Returns(() => Server.Service.ServerInfo);
+            viewer.Setup(x => x.DocPath).Returns(Server.DataDir);
+            viewer.Setup(x => x.EmptyMachineInfos).Returns(() => new MachineInfos());
+            viewer.Setup(x => x.MachineInfos).Returns(() =>
+            {
+                var mcs = new MachineInfos { Service = Server.Service };
+                mcs.Refresh(false);
+                return mcs;
+            });
+            viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(Children.Add);
+            KMVL.Program.Viewer = viewer.Object;
+            ResString.Language = "EN";
+        }
+
+        public void Dispose()
+        {
+            KMVL.Program.Viewer = null;
+            Server.Dispose();
+        }
+
+        /// <summary>The texts of the dialogs the steps brought up (a save dialog is answered with its offered file)</summary>
+        readonly List<string> Dialogs = new List<string>();
+
+        /// <summary>
+        /// Shows form, then runs each step on its loop once its graph shows a new result (the first step, when
+        /// started is true, as soon as the form has loaded); returns the series' rates of each result.
+        /// </summary>
+        List<List<double[]>> Run(Form form, bool started, params Action<Form>[] steps)
+        {
+            var results = new List<List<double[]>>();
+            var graph = (TChartEx)form.Controls.Find("graph", true).Single();
+            var step = -1;
+            var seen = "";
+            var until = DateTime.Now.AddSeconds(30);
+            var timer = new Timer { Interval = 300 };
+            timer.Tick += (s, e) =>
+            {
+                foreach (var dialog in Application.OpenForms.Cast<Form>().Where(x => x != form && x.Visible).ToList())
+                {
+                    var controls = All(dialog).ToList();
+                    var save = controls.OfType<Button>().FirstOrDefault(x => x.Text.Replace("&", "") == "Save");
+                    Dialogs.Add(string.Join("|", controls.OfType<Label>().Select(x => x.Text).Where(x => x != "")));
+                    if (save != null) save.PerformClick(); else dialog.Close();
+                    return;
+                }
+                var now = string.Join(";", graph.Series.Cast<Steema.TeeChart.Styles.Series>().Select(x => x.Title + string.Join(",", x.YValues)));
+                if (DateTime.Now > until) { timer.Stop(); form.Close(); return; }
+                if (started && step < 0 && form.Visible) { step = 0; steps[0](form); return; }
+                if (graph.Series.Count == 0 || graph.Series[0].Tag == null || now == seen) return;
+                seen = now;
+                results.Add(graph.Series.Cast<Steema.TeeChart.Styles.Series>().Select(x => x.YValues.Select(y => Math.Round(y, 2)).ToArray()).ToList());
+                if (++step < steps.Length) steps[step](form);
+                else { timer.Stop(); form.Close(); }
+            };
+            timer.Start();
+            Application.Run(form);
+            return results;
+        }
+
+        static void Handler(Form form, string name) =>
+            typeof(SearchForm).GetMethod(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(form, new object[] { null, EventArgs.Empty });
+
+        static IEnumerable<Control> All(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));
+
+        [Fact]
+        public void The_menu_item_opens_the_screen_which_shows_each_factorys_monthly_rates()
+        {
+            var item = Assert.Single(new ViewerPlugin().GetMenuItems());
+            item.Action();
+            var form = Assert.IsType<SearchForm>(Assert.Single(Children));
+
+            var shown = Run(form, false).First();
+            // the last 13 months of the company's machines, rates over the whole day: October 2026
+            // (14400 + 21600 + 7200 + 3600) / (4 * 86400), November (18000 + 10800 + 7200) / (3 * 86400)
+            var rates = Assert.Single(shown);
+            Assert.Equal(new[] { 13.54, 13.89 }, rates.Where(x => x > 0));
+        }
+
+        [Fact]
+        public void A_search_by_building_and_year_gives_each_buildings_yearly_rate()
+        {
+            var shown = Run(new SearchForm(), false, form =>
+            {
+                ((ComboBox)form.Controls.Find("cboGrpType", true).Single()).SelectedIndex = GroupTypeMixin.GetAll(true, true).IndexOf(GroupType.Building);
+                ((ComboBox)form.Controls.Find("cboAggType", true).Single()).SelectedIndex = 1;
+                // what leaving the boxes does
+                Handler(form, "ctrl_change");
+                Handler(form, "btnRefresh_Click");
+            });
+            // B1: (14400 + 21600 + 7200 + 18000 + 10800) / (5 * 86400); B2: (3600 + 7200) / (2 * 86400)
+            Assert.Equal(new[] { 16.67, 6.25 }, shown.Last().Select(x => x.Last()));
+        }
+
+        [Fact]
+        public void As_a_dashboard_app_it_shows_the_machines_the_dashboard_hands_it()
+        {
+            var dashboard = new AppDashboardSeq();
+            var form = (SearchForm)SearchForm.GetFormFunc()(dashboard);
+            var shown = Run(form, true, f => ((SearchForm)f).UpdateAction(new UpdateActionArgs(UpdateActionType.SelectMc, new List<string> { "mc-003" }, dashboard)));
+            // a dashboard app starts with no machines and rates over the whole day; then mc-003 alone: October 3600 / 86400, November 7200 / 86400
+            Assert.Equal(new[] { 4.17, 8.33 }, shown.Last().Single().Where(x => x > 0));
+        }
+    }
+}
