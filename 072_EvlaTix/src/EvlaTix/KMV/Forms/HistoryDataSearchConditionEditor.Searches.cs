@@ -107,7 +107,7 @@ namespace EvlaTix.KMV.Forms
         HobSearchCondition IHistoryDataSearchConditionEditor<HobSearchCondition>.Config { get; } = new HobSearchCondition();
         void IHistoryDataSearchConditionEditor<HobSearchCondition>.Validate() { }
         (IList, int, string) IHistoryDataSearchConditionEditor<HobSearchCondition>.GetData(int offset, int limit, bool forGrid)
-            => (new ArrayList(), 0, "");
+            => ToPage(Program.Service.SearchLatestHobCuttingConditions(Hob.Config, limit, offset), x => x.ToColumns());
 
         McIndicatorDataSearchCondition IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.Config { get; } = new McIndicatorDataSearchCondition();
         void IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.Validate() { }
@@ -130,7 +130,7 @@ namespace EvlaTix.KMV.Forms
 
         void IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Validate() { }
         (IList, int, string) IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.GetData(int offset, int limit, bool forGrid)
-            => (new ArrayList(), 0, "");
+            => ToPage(Program.Service.SearchDwhLatestCuttingCondition3(LatestCuttingCondition.Config, limit, offset), x => x.ToColumns());
 
         LatestWeldingConditionSearchCondition IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.Config { get; } = new LatestWeldingConditionSearchCondition();
         void IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.Validate() { }
