@@ -23,8 +23,13 @@ namespace EvlaTix.KMV.Tests
         {
             var data = Path.Combine(Root, "server");
             Directory.CreateDirectory(data);
-            foreach (var f in Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData")))
-                File.Copy(f, Path.Combine(data, Path.GetFileName(f)));
+            var sample = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData");
+            foreach (var f in Directory.GetFiles(sample, "*", SearchOption.AllDirectories))
+            {
+                var to = Path.Combine(data, f.Substring(sample.Length + 1));
+                Directory.CreateDirectory(Path.GetDirectoryName(to));
+                File.Copy(f, to);
+            }
             var listener = new TcpListener(IPAddress.Loopback, 0);
             listener.Start();
             var port = ((IPEndPoint)listener.LocalEndpoint).Port;

@@ -54,4 +54,38 @@ namespace GalleVio.ServiceArgses
         public bool Exist { get; set; }
         public byte[] Bytes { get; set; }
     }
+
+    public partial class GetPhotoFileArgs
+    {
+        public string McId { get; set; }
+        public string PhotoId { get; set; }
+        /// <summary>The drive recorder's movie of the photo instead of the photo</summary>
+        public bool IsDriveRecorder { get; set; }
+    }
+
+    public partial class GetPhotoFileResult
+    {
+        public bool Exist { get; set; }
+        public string FileName { get; set; }
+        public byte[] Bytes { get; set; }
+    }
+
+    public partial class GetImageJudgeFilesArgs
+    {
+        public string McId { get; set; }
+        public string PhotoId { get; set; }
+        public string ImageJudgeId { get; set; }
+    }
+
+    public partial class GetImageJudgeFilesResult
+    {
+        public List<GetImageJudgeFilesResultItem> Items { get; set; }
+    }
+
+    /// <summary>One image-judgement file: its name tells its kind</summary>
+    public class GetImageJudgeFilesResultItem
+    {
+        public string FileName { get; set; }
+        public byte[] Bytes { get; set; }
+    }
 }

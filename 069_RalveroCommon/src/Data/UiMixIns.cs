@@ -93,6 +93,9 @@ namespace Ralvero.Common.Data
         /// <summary>The row's cell of the column</summary>
         public static DataGridViewCell Cell(this DataGridViewRow row, DataGridViewColumn column) => row.Cells[column.Index];
 
+        /// <summary>The row's cell of the column index</summary>
+        public static DataGridViewCell Cell(this DataGridViewRow row, int columnIndex) => row.Cells[columnIndex];
+
         /// <summary>A NumericUpDown takes numbers only</summary>
         public static bool GetCanInputText(this NumericUpDown ctl) => false;
 

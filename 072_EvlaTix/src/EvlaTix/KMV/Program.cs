@@ -185,6 +185,7 @@ namespace EvlaTix.KMV
         {
             AppDataPath = Path.Combine(root, "AppData");
             DocPath = Path.Combine(root, "Doc");
+            EvlaTix.KMLib.App.DocPath = DocPath;
             TempDir = Path.Combine(root, "Temp");
         }
 

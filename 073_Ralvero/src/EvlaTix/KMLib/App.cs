@@ -18,6 +18,9 @@ namespace EvlaTix.KMLib
         /// <summary>The viewer's folder of temporary files (pictures opened from the screens)</summary>
         public static string TempDir => System.IO.Path.Combine(System.IO.Path.GetTempPath(), "KMV");
 
+        /// <summary>The viewer's document folder (set by the viewer at its start)</summary>
+        public static string DocPath { get; set; }
+
         public static void AddDetailLog(string msg)
         {
             if (DetailLogEnabled)

@@ -101,6 +101,9 @@ namespace EvlaTix.KMV.Forms
 
         CraneInspectionSearchCondition IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.Config { get; } = new CraneInspectionSearchCondition();
         void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.Validate() { }
+        // Only the date range and machines, which the shared controls take (else the class's own method would call itself)
+        void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.ConfigToCtl() { }
+        void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.CtlToConfig() { }
         (IList, int, string) IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchCraneInspection(CraneInspection.Config, limit, offset), x => x.ToColumns());
 
@@ -121,6 +124,9 @@ namespace EvlaTix.KMV.Forms
 
         PhotoSearchCondition IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Config { get; } = new PhotoSearchCondition();
         void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Validate() { }
+        // Only the date range and machines, which the shared controls take (else the class's own method would call itself)
+        void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.ConfigToCtl() { }
+        void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.CtlToConfig() { }
         (IList, int, string) IHistoryDataSearchConditionEditor<PhotoSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchDwhPhoto(Photo.Config, limit, offset), x => x.ToColumns());
 

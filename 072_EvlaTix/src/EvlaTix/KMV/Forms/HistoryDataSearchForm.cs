@@ -38,6 +38,7 @@ namespace EvlaTix.KMV.Forms
         public static List<MessageType> MessageTypes => new List<MessageType>
         {
             MessageType.Alarm, MessageType.ProcessEnd, MessageType.ProcessStart, MessageType.ProcessPause, MessageType.ProcessStop,
+            MessageType.Photo, MessageType.CraneInspection,
         };
 
         /// <summary>The menu id of the history search of a kind</summary>
@@ -52,6 +53,10 @@ namespace EvlaTix.KMV.Forms
         };
         internal readonly PageSelector pageSelector = new PageSelector { Dock = DockStyle.Bottom };
         internal readonly HistoryDataSearchGraph graph = new HistoryDataSearchGraph { Dock = DockStyle.Fill };
+        /// <summary>The selected photo's picture and its judgement image (photo and image judgement histories)</summary>
+        internal readonly HistoryDataSearchImageView imageView = new HistoryDataSearchImageView { Dock = DockStyle.Right, Width = 420, Visible = false };
+        /// <summary>Fills the rows' picture columns in the background (DataRefreshWorkFactory)</summary>
+        private AsyncWork imageWork;
         internal readonly Button btnSearch = new Button { Width = 100 };
         internal readonly Button btnExcel = new Button { Width = 100 };
         internal readonly Button btnColumns = new Button { Width = 100 };
@@ -86,6 +91,7 @@ namespace EvlaTix.KMV.Forms
             pnlTool.Controls.Add(tools);
             var tpList = new TabPage(ResStr(4));
             tpList.Controls.Add(dgv);
+            tpList.Controls.Add(imageView);
             tpList.Controls.Add(pageSelector);
             var tpGraph = new TabPage(ResStr(5));
             tpGraph.Controls.Add(graph);
@@ -102,7 +108,8 @@ namespace EvlaTix.KMV.Forms
             dgv.CellMouseClick += dgv_CellMouseClick;
             conditionEditor = new Editor(() => editor.ConfigToCtl(), () => editor.CtlToConfig(), () => editor.ValidateConfig());
             editor.CtlChange += (s, e) => conditionEditor.Update(e.DoCtlToConfig);
-            dgv.SelectionChanged += (s, e) => { if (dgv.CurrentRow != null) graph.OnSelectionChanged(dgv.CurrentRow.Index); };
+            dgv.SelectionChanged += (s, e) => { if (dgv.CurrentRow != null) graph.OnSelectionChanged(dgv.CurrentRow.Index); imageView.OnSelectionChanged(dgv.CurrentRow); };
+            FormClosed += (s, e) => imageWork?.Cancel();
         }
 
         /// <summary>Opens the form for the condition's kind, with the condition (and its search run when doSearch)</summary>
@@ -125,6 +132,8 @@ namespace EvlaTix.KMV.Forms
             MessageType.ProcessEnd => Program.EditedConfig.ProcessEndSearch,
             MessageType.ProcessStart => Program.EditedConfig.ProcessStartSearch,
             MessageType.ProcessPause => Program.EditedConfig.ProcessPauseSearch,
+            MessageType.Photo => Program.EditedConfig.PhotoSearch,
+            MessageType.CraneInspection => Program.EditedConfig.CraneInspectionSearch,
             _ => Program.EditedConfig.ProcessStopSearch,
         };
 
@@ -198,8 +207,14 @@ namespace EvlaTix.KMV.Forms
             LastDisplayMsgType = type;
             RefreshColumns();
             RefreshGrid();
+            imageView.Visible = type.CanImage();
+            imageView.Draw();
+            imageWork?.Cancel();
+            imageWork = DataRefreshWorkFactory.Create(this);
             lblCount.Text = ResStr(8).FormatStr(TotalCount);
-            graph.Draw(Rows, type, LastCondition, type == MessageType.Alarm ? editor.AggregateForAlarm : null);
+            // The graph's settings name no axes for crane inspections: their list has no graph
+            if (type != MessageType.CraneInspection)
+                graph.Draw(Rows, type, LastCondition, type == MessageType.Alarm ? editor.AggregateForAlarm : null);
         }
 
         /// <summary>The columns of the shown kind of rows that the column visibility setting shows</summary>
@@ -221,18 +236,18 @@ namespace EvlaTix.KMV.Forms
         }
 
         /// <summary>Shows the rows again (after their images came)</summary>
-        public void RefreshGrid()
+        public void RefreshGrid() => this.InvokeIfRequired(() =>
         {
             dgv.DataSource = null;
             dgv.DataSource = new BindingSource { DataSource = Rows };
-        }
+        });
 
         public bool IsDisplayedCol(string propertyName) => dgv.Columns.Cast<DataGridViewColumn>().Any(x => x.DataPropertyName == propertyName && x.Visible);
 
         /// <summary>The rows of the list tab in its order (every row; the image columns are shown at the given scale)</summary>
         public IEnumerable<T> GetDisplayedData<T>(double scale) => Rows.OfType<T>();
 
-        public ImageJudgeFileType GetSelectedFileType(ImageJudgeType type) => ImageJudgeFileType.Hinshitsu;
+        public ImageJudgeFileType GetSelectedFileType(ImageJudgeType type) => imageView.GetSelectedFileType(type);
 
         public void OnSelectedFileTypeChanged() => RefreshGrid();
 

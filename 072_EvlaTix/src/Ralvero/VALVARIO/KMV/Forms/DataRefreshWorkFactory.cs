@@ -3,6 +3,7 @@ using Ralvero.Common.Data;
 using EvlaTix.KMLL.Configs;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Enums;
 using GalleVio.AzureDb;
 using GalleVio.ServiceArgses;
 using System.Collections.Generic;

@@ -156,24 +156,24 @@ namespace EvlaTix.KMV.Forms
                 .Case(x => x.EqualsAny(MessageType.ConsumableChange, MessageType.TimeCheck), () =>
                 {
                     // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(40), DisplayCutResultForPhoto, Properties.Resources.ProcessData);
-                    // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(46), () => ShowPhoto(false), Properties.Resources.PhotoWin);
-                    // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(41), () => DownloadPhotoFile(false), Properties.Resources.Photo);
+                    ret.Add(ResStr(46), () => ShowPhoto(false), Properties.Resources.PhotoWin);
+                    ret.Add(ResStr(41), () => DownloadPhotoFile(false), Properties.Resources.Photo);
 
                     // The drive recorder view and download appear only for photo rows flagged as
                     // drive recorder; a non-photo row counts as false.
                     var isDriveRecorder = (TargetValue as IPhotoColumns)?.IsDriveRecorder ?? false;
                     if (isDriveRecorder)
                     {
-                        // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(47), () => ShowPhoto(true), Properties.Resources.DriveRecorderWin);
+                        ret.Add(ResStr(47), () => ShowPhoto(true), Properties.Resources.DriveRecorderWin);
                     }
                     if (isDriveRecorder)
                     {
-                        // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(42), () => DownloadPhotoFile(true), Properties.Resources.DriveRecorder);
+                        ret.Add(ResStr(42), () => DownloadPhotoFile(true), Properties.Resources.DriveRecorder);
                     }
 
                     if ((TargetValue as IPhotoColumns)?.HasJudgeFile == true)
                     {
-                        // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(53), DownloadImageJudgeFiles, Properties.Resources.ImageJudge);
+                        ret.Add(ResStr(53), DownloadImageJudgeFiles, Properties.Resources.ImageJudge);
                     }
                 })
                 .Case(MessageType.Maintenance, () =>
@@ -204,8 +204,8 @@ namespace EvlaTix.KMV.Forms
                 })
                 .Case(MessageType.CraneInspection, () =>
                 {
-                    // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(51), ShowCraneInspectionResult, Properties.Resources.CraneInspection);
-                    // Not in the build yet (issue 22's photo and crane inspection screens): ret.Add(ResStr(52), OutputCraneInspectionResultPdfFile, Properties.Resources.PdfFile);
+                    ret.Add(ResStr(51), ShowCraneInspectionResult, Properties.Resources.CraneInspection);
+                    // Out of the build (CraneInspectionPdfSeq lacks its layout form and PDF library): ret.Add(ResStr(52), OutputCraneInspectionResultPdfFile, Properties.Resources.PdfFile);
                 })
                 ;
             return ret;
@@ -758,20 +758,17 @@ namespace EvlaTix.KMV.Forms
 
         private void DownloadPhotoFile(bool isDriveRecorder)
         {
-            // Not in the build yet: issue 22's photo and crane inspection screens (HistoryDataPhotoSeq, CraneInspectionResultForm, CraneInspectionPdfSeq) do not build yet
-            // HistoryDataPhotoSeq.DownloadPhotoFile(isDriveRecorder, TargetValue as IPhotoColumns);
+            HistoryDataPhotoSeq.DownloadPhotoFile(isDriveRecorder, TargetValue as IPhotoColumns);
         }
 
         private void DownloadImageJudgeFiles()
         {
-            // Not in the build yet: issue 22's photo and crane inspection screens (HistoryDataPhotoSeq, CraneInspectionResultForm, CraneInspectionPdfSeq) do not build yet
-            // HistoryDataPhotoSeq.DownloadJudgeFiles(TargetValue as IPhotoColumns);
+            HistoryDataPhotoSeq.DownloadJudgeFiles(TargetValue as IPhotoColumns);
         }
 
         private void ShowPhoto(bool isDriveRecorder)
         {
-            // Not in the build yet: issue 22's photo and crane inspection screens (HistoryDataPhotoSeq, CraneInspectionResultForm, CraneInspectionPdfSeq) do not build yet
-            // HistoryDataPhotoSeq.ShowPhoto(isDriveRecorder, TargetValue as IPhotoColumns);
+            HistoryDataPhotoSeq.ShowPhoto(isDriveRecorder, TargetValue as IPhotoColumns);
         }
 
         private byte[] GetConsumableResetImage(ConsumableChangeColumns consumableChange)
@@ -822,23 +819,22 @@ namespace EvlaTix.KMV.Forms
 
         private void ShowCraneInspectionResult()
         {
-            // Not in the build yet: issue 22's photo and crane inspection screens (HistoryDataPhotoSeq, CraneInspectionResultForm, CraneInspectionPdfSeq) do not build yet
-            // var clm = TargetValue as CraneInspectionColumns;
-            // if (clm == null)
-            // {
-            //     Program.ThrowCancel();
-            // }
-            //
-            // var form = new CraneInspectionResultForm(clm.Soruce);
-            // // A non-OK close cancels, so the edited inspection is copied back into the row's
-            // // source only when the user confirms.
-            // form.ShowDialog().IfNotOkThenCancel();
-            // clm.Soruce.CopyFrom(form.Insp);
+            var clm = TargetValue as CraneInspectionColumns;
+            if (clm == null)
+            {
+                Program.ThrowCancel();
+            }
+
+            var form = new CraneInspectionResultForm(clm.Soruce);
+            // A non-OK close cancels, so the edited inspection is copied back into the row's
+            // source only when the user confirms.
+            form.ShowDialog().IfNotOkThenCancel();
+            clm.Soruce.CopyFrom(form.Insp);
         }
 
         private void OutputCraneInspectionResultPdfFile()
         {
-            // Not in the build yet: issue 22's photo and crane inspection screens (HistoryDataPhotoSeq, CraneInspectionResultForm, CraneInspectionPdfSeq) do not build yet
+            // Out of the build: CraneInspectionPdfSeq lacks its layout form (CraneInspactionPdfLayoutForm) and its PDF library
             // var clm = TargetValue as CraneInspectionColumns;
             // if (clm == null)
             // {

@@ -6,6 +6,7 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.DataSources;
 using GalleVio.ServiceArgses;
