@@ -215,6 +215,8 @@ Public Class StartTests
                                          End Sub
                    look.Start()
                    frmMsgBox.Instance.Disp(Global.Bridavel.My.Resources.str9500, MsgBoxStyle.Critical, "")
+                   ' The box belongs to this thread: the next test's start makes its own
+                   frmMsgBox.Instance.Dispose()
                End Sub)
         Assert.True(bounds.Width <= 480 AndAlso bounds.Height >= needed.Height, "label " & bounds.ToString() & ", text " & needed.ToString())
         Assert.True(bounds.Right <= client.Width AndAlso bounds.Bottom <= client.Height, "label " & bounds.ToString() & " in " & client.ToString())
