@@ -424,6 +424,10 @@ namespace Ralvero.Valvario.KMC
                 () => MainService.SearchDwhPhoto(LoginKey, condition, limit, offset)
             );
 
+        /// <summary>The image judgements of the photos (the photo filters, with the judgement's settings and kinds)</summary>
+        public GalleVio.SearchResult<GalleVio.AzureDb.ImageJudge> SearchDwhImageJudge(GalleVio.AzureDb.SearchConditions.ImageJudgeSearchCondition condition, int limit = int.MaxValue, int offset = 0)
+            => Execute(new WebServiceExecuteArgs(nameof(SearchDwhImageJudge)), () => MainService.SearchDwhImageJudge(LoginKey, condition, limit, offset));
+
         /// <summary>
         /// 消耗品変更検索
         /// </summary>

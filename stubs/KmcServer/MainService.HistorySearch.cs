@@ -74,6 +74,9 @@ namespace KmcServer
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhPhoto", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhPhotoResponse")]
         SearchResult<Photo> SearchDwhPhoto(string loginKey, PhotoSearchCondition condition, int limit, int offset);
 
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhImageJudge", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhImageJudgeResponse")]
+        SearchResult<ImageJudge> SearchDwhImageJudge(string loginKey, ImageJudgeSearchCondition condition, int limit, int offset);
+
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhMcIndicatorData", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhMcIndicatorDataResponse")]
         SearchResult<McIndicatorData> SearchDwhMcIndicatorData(string loginKey, McIndicatorDataSearchCondition condition, int limit, int offset);
 
@@ -141,6 +144,9 @@ namespace KmcServer
 
         public SearchResult<Photo> SearchDwhPhoto(string loginKey, PhotoSearchCondition condition, int limit, int offset) =>
             SearchHistory<Photo>(loginKey, "photos.csv", "Date", condition, limit, offset);
+
+        public SearchResult<ImageJudge> SearchDwhImageJudge(string loginKey, ImageJudgeSearchCondition condition, int limit, int offset) =>
+            SearchHistory<ImageJudge>(loginKey, "image_judges.csv", "Date", condition, limit, offset);
 
         public SearchResult<McIndicatorData> SearchDwhMcIndicatorData(string loginKey, McIndicatorDataSearchCondition condition, int limit, int offset) =>
             SearchHistory<McIndicatorData>(loginKey, "mc_indicator_data.csv", "StartDate", condition, limit, offset);
@@ -217,7 +223,7 @@ namespace KmcServer
 
         /// <summary>
         /// False when a filter the condition turns on (XxxFilterEnabled, or XxxEnabled, true) leaves the record out:
-        /// its Xxx (or the alias's) is not in SelectedXxxList (or XxxList), or lies outside XxxFrom…XxxTo. A filter
+        /// its Xxx (or the alias's) is not in SelectedXxxList (or XxxList, or Xxxs), or lies outside XxxFrom…XxxTo. A filter
         /// on a value the record does not hold, or with no list, passes.
         /// </summary>
         static bool Passes(object condition, object record)
@@ -233,7 +239,7 @@ namespace KmcServer
                     .Select(n => record.GetType().GetProperty(n)).FirstOrDefault(p => p != null)?.GetValue(record);
                 if (value == null)
                     continue;
-                if ((type.GetProperty("Selected" + name + "List") ?? type.GetProperty(name + "List"))?.GetValue(condition) is IEnumerable list
+                if ((type.GetProperty("Selected" + name + "List") ?? type.GetProperty(name + "List") ?? type.GetProperty(name + "s"))?.GetValue(condition) is IEnumerable list
                     && !(list is string))
                 {
                     if (!list.Cast<object>().Select(Key).Contains(Key(value)))

@@ -106,13 +106,10 @@ namespace GalleVio.AzureDb
         public int WorkCount { get; set; }
         public bool HasPhoto { get; set; }
     }
-}
 
-namespace GalleVio
-{
-    public partial class ToolingList
+    /// <summary>A tool of a machine's process list (the logger's tool) with its machine's names</summary>
+    public partial class ToolingList : LoggerTool
     {
-        public string McId { get; set; } = "";
         public string Country { get; set; } = "";
         public string Company { get; set; } = "";
         public string Factory { get; set; } = "";
@@ -120,12 +117,5 @@ namespace GalleVio
         public string LineName { get; set; } = "";
         public string EquipmentName { get; set; } = "";
         public string EquipmentType { get; set; } = "";
-        public string PartsNo { get; set; } = "";
-        public string ProcessName { get; set; } = "";
-        public string ToolNo { get; set; } = "";
-        public string ToolName { get; set; } = "";
-        public double Dia { get; set; }
-        public double ToolLength { get; set; }
-        public int LifeCount { get; set; }
     }
 }

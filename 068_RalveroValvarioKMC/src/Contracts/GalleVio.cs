@@ -477,9 +477,6 @@ namespace GalleVio
     {
         public GalleVio.MachineInfoLite Mc { get; set; }
     }
-    public partial class ToolingList
-    {
-    }
     public partial class ToolManageLockInfo
     {
     }

@@ -29,6 +29,8 @@ namespace GalleVio
         /// <summary>The user (login id) who registered or last edited the machine</summary>
         public string EditUser { get; set; } = "";
         public string RunningPcName { get; set; } = "";
+        /// <summary>The rated load of a crane (its registered text, e.g. "2.8 t")</summary>
+        public string RatedLoad { get; set; } = "";
         /// <summary>The machine's serial number and its controller's software version (as the maker chat shows them)</summary>
         public string SerialNo { get; set; } = "";
         public string ControllerVersion { get; set; } = "";

@@ -84,7 +84,6 @@ namespace EvlaTix.KMLib
         public string PlcManufacturer { get; set; } = "";
         public string PlcModel { get; set; } = "";
         public string Weight { get; set; } = "";
-        public string RatedLoad { get; set; } = "";
         public string ElectricCapacity { get; set; } = "";
         public string MaxMainAxisRevStr { get; set; } = "";
         public string MaxMainAxisTorque { get; set; } = "";

@@ -13,8 +13,8 @@ namespace GalleVio.AzureDb
         public string Id { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string PhotoId { get; set; } = "";
-        [Column(DbType = "DateTimeOffset NOT NULL")]
-        public DateTimeOffset Date { get; set; }
+        [Column(DbType = "DateTime2 NOT NULL")]
+        public DateTime Date { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string JudgeOk { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]

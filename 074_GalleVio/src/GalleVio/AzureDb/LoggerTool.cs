@@ -24,8 +24,8 @@ namespace GalleVio.AzureDb
         public int ToolCategory { get; set; }
         [Column(DbType = "Int NOT NULL")]
         public int ToolSubCategory { get; set; }
-        [Column(DbType = "Int")]
-        public int? CutterCount { get; set; }
+        [Column(DbType = "Int NOT NULL")]
+        public int CutterCount { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double Dia { get; set; }
         [Column(DbType = "Int NOT NULL")]
@@ -36,16 +36,16 @@ namespace GalleVio.AzureDb
         public int Substrate { get; set; }
         [Column(DbType = "Int NOT NULL")]
         public ProcessType ProcessType { get; set; }
-        [Column(DbType = "Float")]
-        public double? NoseR { get; set; }
+        [Column(DbType = "Float NOT NULL")]
+        public double NoseR { get; set; }
         [Column(DbType = "Int NOT NULL")]
         public int HeadType { get; set; }
         [Column(DbType = "Bit NOT NULL")]
         public bool AngleHeadEnabled { get; set; }
-        [Column(DbType = "Float")]
-        public double? LifeTime { get; set; }
-        [Column(DbType = "Int")]
-        public int? LifeCount { get; set; }
+        [Column(DbType = "Float NOT NULL")]
+        public double LifeTime { get; set; }
+        [Column(DbType = "Int NOT NULL")]
+        public int LifeCount { get; set; }
         [Column(DbType = "Int NOT NULL")]
         public int CutterHeadMaker { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
@@ -64,8 +64,8 @@ namespace GalleVio.AzureDb
         public int ID { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string ToolName { get; set; } = "";
-        [Column(DbType = "Float")]
-        public double? ToolLength { get; set; }
+        [Column(DbType = "Float NOT NULL")]
+        public double ToolLength { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double ProcessTime { get; set; }
         [Column(DbType = "Float NOT NULL")]

@@ -11,8 +11,8 @@ namespace GalleVio.AzureDb
     {
         [Column(DbType = "NVarChar(1024) NOT NULL", IsPrimaryKey = true)]
         public string Id { get; set; } = "";
-        [Column(DbType = "DateTimeOffset NOT NULL")]
-        public DateTimeOffset Date { get; set; }
+        [Column(DbType = "DateTime2 NOT NULL")]
+        public DateTime Date { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string OperationType { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]

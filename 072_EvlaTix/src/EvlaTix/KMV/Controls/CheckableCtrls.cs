@@ -23,44 +23,6 @@ public enum RangeConfigLengthUnitType
 
 namespace EvlaTix.KMV.Controls
 {
-    /// <summary>
-    /// A condition of the history search editor: a title check box (the condition is used when it is
-    /// checked) above its content (the controls put into it). A change raises CtlChange.
-    /// </summary>
-    public class CheckablePanel : ConfigCtlBase
-    {
-        protected CheckBox TitleCheckBox { get; } = new CheckBox { AutoSize = true, Dock = DockStyle.Top };
-
-        public CheckablePanel()
-        {
-            Padding = new Padding(0, 22, 0, 0);
-            Controls.Add(TitleCheckBox);
-            TitleCheckBox.CheckedChanged += (s, e) => OnCtlChange(true);
-        }
-
-        protected override void OnLayout(LayoutEventArgs e)
-        {
-            base.OnLayout(e);
-            TitleCheckBox.SetBounds(0, 0, Width, 22);
-        }
-
-        public bool TitleChecked { get => TitleCheckBox.Checked; set => TitleCheckBox.Checked = value; }
-
-        [DefaultValue(true)]
-        public bool TitleCheckBoxVisible { get => TitleCheckBox.Enabled; set => TitleCheckBox.Enabled = value; }
-
-        [Browsable(true), EditorBrowsable(EditorBrowsableState.Always), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)]
-        public override string Text { get => TitleCheckBox.Text; set => TitleCheckBox.Text = value; }
-
-        /// <summary>Adds a content control below the title</summary>
-        protected void AddContent(Control ctl)
-        {
-            ctl.Dock = DockStyle.Top;
-            Controls.Add(ctl);
-            ctl.BringToFront();
-        }
-    }
-
     /// <summary>A range condition: from and to, with their unit</summary>
     public class CheckableRangeCtrl : CheckablePanel
     {
@@ -71,9 +33,7 @@ namespace EvlaTix.KMV.Controls
 
         public CheckableRangeCtrl()
         {
-            var row = new FlowLayoutPanel { AutoSize = true, WrapContents = false };
-            row.Controls.AddRange(new Control[] { lblPrefix, numFrom, new Label { Text = "～", AutoSize = true }, numTo, lblUnit });
-            AddContent(row);
+            AddRow(lblPrefix, numFrom, new Label { Text = "～", AutoSize = true }, numTo, lblUnit);
             numFrom.ValueChanged += (s, e) => OnCtlChange(true);
             numTo.ValueChanged += (s, e) => OnCtlChange(true);
         }
@@ -217,9 +177,7 @@ namespace EvlaTix.KMV.Controls
 
         public CheckableSortColumnCtrl()
         {
-            var row = new FlowLayoutPanel { AutoSize = true, WrapContents = false };
-            row.Controls.AddRange(new Control[] { cboColumn, chkAscending });
-            AddContent(row);
+            AddRow(cboColumn, chkAscending);
             cboColumn.SelectedIndexChanged += (s, e) => OnCtlChange(true);
             chkAscending.CheckedChanged += (s, e) => OnCtlChange(true);
         }
@@ -243,46 +201,5 @@ namespace EvlaTix.KMV.Controls
         }
 
         public bool Ascending { get => chkAscending.Checked; set => chkAscending.Checked = value; }
-    }
-
-    /// <summary>The search's time range: from and to</summary>
-    public class CheckableDateRangeCtrl : CheckablePanel
-    {
-        private readonly DateTimePicker dtpFrom = new DateTimePicker { Width = 150, Format = DateTimePickerFormat.Custom, CustomFormat = "yyyy/MM/dd HH:mm" };
-        private readonly DateTimePicker dtpTo = new DateTimePicker { Width = 150, Format = DateTimePickerFormat.Custom, CustomFormat = "yyyy/MM/dd HH:mm" };
-
-        public CheckableDateRangeCtrl()
-        {
-            var row = new FlowLayoutPanel { AutoSize = true, WrapContents = false };
-            row.Controls.AddRange(new Control[] { dtpFrom, new Label { Text = "～", AutoSize = true }, dtpTo });
-            AddContent(row);
-            dtpFrom.ValueChanged += (s, e) => OnCtlChange(true);
-            dtpTo.ValueChanged += (s, e) => OnCtlChange(true);
-        }
-
-        /// <summary>The pickers' format ("": the default, date and time)</summary>
-        public string CustomFormat
-        {
-            get => dtpFrom.CustomFormat;
-            set { if (!string.IsNullOrEmpty(value)) dtpFrom.CustomFormat = dtpTo.CustomFormat = value; }
-        }
-
-        public DateTime Min
-        {
-            get => dtpFrom.MinDate;
-            set => dtpFrom.MinDate = dtpTo.MinDate = value;
-        }
-
-        /// <summary>The designer's upper date (kept; the pickers take any later date, as the search's end is today or later)</summary>
-        public DateTime Max { get; set; }
-
-        public (DateTime, DateTime) GetValue() => (dtpFrom.Value, dtpTo.Value);
-
-        /// <summary>Shows from and to; an unset date (MinValue) keeps the picker's value</summary>
-        public void SetValue(DateTime from, DateTime to)
-        {
-            if (from >= dtpFrom.MinDate) dtpFrom.Value = from;
-            if (to >= dtpTo.MinDate) dtpTo.Value = to;
-        }
     }
 }

@@ -101,9 +101,9 @@ namespace EvlaTix.KMV.Forms
 
         CraneInspectionSearchCondition IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.Config { get; } = new CraneInspectionSearchCondition();
         void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.Validate() { }
-        // Only the date range and machines, which the shared controls take (else the class's own method would call itself)
-        void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.ConfigToCtl() { }
-        void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.CtlToConfig() { }
+        // Only the date range and machines (else the class's own method would call itself)
+        void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.ConfigToCtl() => RangeToCtl(CraneInspection.Config);
+        void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.CtlToConfig() => CtlToRange(CraneInspection.Config);
         (IList, int, string) IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchCraneInspection(CraneInspection.Config, limit, offset), x => x.ToColumns());
 
@@ -117,22 +117,48 @@ namespace EvlaTix.KMV.Forms
         (IList, int, string) IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchDwhMcIndicatorData(McIndicatorData.Config, limit, offset), x => x.ToColumns());
 
+        // The power on/off history is the measuring start/end search of its message type, with that search's filters
         McPowerOnOffSearchCondition IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.Config { get; } = new McPowerOnOffSearchCondition();
         void IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.ConfigToCtl() => ConfigToCtl(McPowerOnOff.Config);
+        void IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.CtlToConfig() => CtlToConfig(McPowerOnOff.Config);
+        void IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.SetConditionVisibility() => SetConditionVisibility(McPowerOnOff.Config);
+        void IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.Reset() => Reset(McPowerOnOff.Config);
         (IList, int, string) IHistoryDataSearchConditionEditor<McPowerOnOffSearchCondition>.GetData(int offset, int limit, bool forGrid)
-            => (new ArrayList(), 0, "");
+        {
+            var config = new MeasStartEndSearchCondition(MessageType.McPowerOnOff);
+            config.CopyFrom(McPowerOnOff.Config);
+            return ToPage(Program.Service.SearchDwhMeasStartEnd(config, limit, offset), x => x.ToColumns());
+        }
 
         PhotoSearchCondition IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Config { get; } = new PhotoSearchCondition();
         void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Validate() { }
-        // Only the date range and machines, which the shared controls take (else the class's own method would call itself)
-        void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.ConfigToCtl() { }
-        void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.CtlToConfig() { }
+        // Only the date range and machines (else the class's own method would call itself)
+        void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.ConfigToCtl() => RangeToCtl(Photo.Config);
+        void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.CtlToConfig() => CtlToRange(Photo.Config);
         (IList, int, string) IHistoryDataSearchConditionEditor<PhotoSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchDwhPhoto(Photo.Config, limit, offset), x => x.ToColumns());
 
         void IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.ConfigToCtl() => RangeToCtl(ImageJudge.Config);
+        void IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.CtlToConfig() => CtlToRange(ImageJudge.Config);
         (IList, int, string) IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.GetData(int offset, int limit, bool forGrid)
-            => (new ArrayList(), 0, "");
+            => ToPage(Program.Service.SearchDwhImageJudge(ImageJudge.Config, limit, offset), x => x.ToColumns());
+
+        /// <summary>Shows the date range and machines of a kind whose other filters the editor leaves as the condition holds them</summary>
+        private void RangeToCtl<T>(T c) where T : IDateRangeCondition, IMcIdSelectableCondition
+        {
+            dateRangeCtrl.SetValue(c.FromDate, c.ToDate);
+            pnlMcSearch.TitleChecked = c.McIdFilterEnabled;
+            RefreshSelectedMcInfos(c);
+        }
+
+        private void CtlToRange<T>(T c) where T : IDateRangeCondition, IMcIdSelectableCondition
+        {
+            (c.FromDate, c.ToDate) = dateRangeCtrl.GetValue();
+            c.McIdFilterEnabled = pnlMcSearch.TitleChecked;
+            c.SelectedMcIdList = GetSelectedMcIds();
+        }
 
         void IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Validate() { }
         (IList, int, string) IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.GetData(int offset, int limit, bool forGrid)

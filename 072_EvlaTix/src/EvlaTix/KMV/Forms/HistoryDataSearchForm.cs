@@ -9,6 +9,7 @@ using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.Controls;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Enums;
+using EvlaTix.KMV.HistoryDataSearches;
 using EvlaTix.KMLL.Configs;
 using GalleVio.Ai;
 using GalleVio.AzureDb;
@@ -38,7 +39,7 @@ namespace EvlaTix.KMV.Forms
         public static List<MessageType> MessageTypes => new List<MessageType>
         {
             MessageType.Alarm, MessageType.ProcessEnd, MessageType.ProcessStart, MessageType.ProcessPause, MessageType.ProcessStop,
-            MessageType.Photo, MessageType.CraneInspection,
+            MessageType.Photo, MessageType.CraneInspection, MessageType.ToolingList,
         };
 
         /// <summary>The menu id of the history search of a kind</summary>
@@ -134,6 +135,7 @@ namespace EvlaTix.KMV.Forms
             MessageType.ProcessPause => Program.EditedConfig.ProcessPauseSearch,
             MessageType.Photo => Program.EditedConfig.PhotoSearch,
             MessageType.CraneInspection => Program.EditedConfig.CraneInspectionSearch,
+            MessageType.ToolingList => Program.EditedConfig.ToolingListSearch,
             _ => Program.EditedConfig.ProcessStopSearch,
         };
 
@@ -280,6 +282,12 @@ namespace EvlaTix.KMV.Forms
         /// <summary>Writes every row the last search found (all pages) with the shown columns to an Excel book</summary>
         public void WriteExcel(string path)
         {
+            // The tooling list goes out as the tool workbook (its tools named from the tool masters)
+            if (LastDisplayMsgType == MessageType.ToolingList)
+            {
+                HistoryDataToolingExcel.OutPutExcel(path, AllRows(), new AsyncWork());
+                return;
+            }
             using var package = new ExcelPackage();
             CreateExcelSheet(package.Workbook.Worksheets.Add(LastDisplayMsgType.Name()));
             package.SaveAs(new FileInfo(path));
@@ -294,12 +302,15 @@ namespace EvlaTix.KMV.Forms
             use(sheet);
         }
 
-        private void CreateExcelSheet(ExcelWorksheet sheet)
+        private void CreateExcelSheet(ExcelWorksheet sheet) => WriteSheet(sheet, DisplayColumns, AllRows());
+
+        /// <summary>Every row the last search found (all pages)</summary>
+        private List<ColumnsBase> AllRows()
         {
             var rows = new List<ColumnsBase>();
             for (var offset = 0; offset < TotalCount; offset += PageSize)
                 rows.AddRange(editor.GetData(LastDisplayMsgType, offset, PageSize, false).Item1.Cast<ColumnsBase>());
-            WriteSheet(sheet, DisplayColumns, rows);
+            return rows;
         }
 
         /// <summary>Writes rows with all their shown columns to an Excel book</summary>

@@ -99,7 +99,8 @@ namespace GalleVio.AzureDb.SearchConditions
     /// <summary>The last welding conditions of each machine (the welding condition search's filters)</summary>
     public class LatestWeldingConditionSearchCondition : WeldingConditionSearchCondition { }
 
-    public class McPowerOnOffSearchCondition : HistorySearchConditionBase<McPowerOnOffSearchCondition> { public McPowerOnOffSearchCondition() : base("StartDate") { } }
+    /// <summary>The machines' power on/off history: the measuring start/end search of that message type</summary>
+    public class McPowerOnOffSearchCondition : MeasStartEndSearchCondition { public McPowerOnOffSearchCondition() : base(MessageType.McPowerOnOff) { } }
 
     /// <summary>The process before or after a stop that the process stop search matches (each list used when enabled)</summary>
     public class ProcessForProcessStopSearchCondition

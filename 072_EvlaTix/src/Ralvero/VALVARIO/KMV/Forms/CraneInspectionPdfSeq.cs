@@ -4,10 +4,13 @@ using System.Drawing.Imaging;
 using System.IO;
 using System.Windows.Forms;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using Ralvero.Common.UI;
 using Ralvero.Common.Data;
 using GalleVio;
 using GalleVio.AzureDb;
+using PdfSharp.Drawing;
+using PdfSharp.Pdf;
 
 namespace EvlaTix.KMV.Forms {
   class CraneInspectionPdfSeq {

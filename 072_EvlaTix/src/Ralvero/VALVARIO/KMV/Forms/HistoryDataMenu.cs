@@ -205,7 +205,7 @@ namespace EvlaTix.KMV.Forms
                 .Case(MessageType.CraneInspection, () =>
                 {
                     ret.Add(ResStr(51), ShowCraneInspectionResult, Properties.Resources.CraneInspection);
-                    // Out of the build (CraneInspectionPdfSeq lacks its layout form and PDF library): ret.Add(ResStr(52), OutputCraneInspectionResultPdfFile, Properties.Resources.PdfFile);
+                    ret.Add(ResStr(52), OutputCraneInspectionResultPdfFile, Properties.Resources.PdfFile);
                 })
                 ;
             return ret;
@@ -834,15 +834,14 @@ namespace EvlaTix.KMV.Forms
 
         private void OutputCraneInspectionResultPdfFile()
         {
-            // Out of the build: CraneInspectionPdfSeq lacks its layout form (CraneInspactionPdfLayoutForm) and its PDF library
-            // var clm = TargetValue as CraneInspectionColumns;
-            // if (clm == null)
-            // {
-            //     Program.ThrowCancel();
-            // }
-            //
-            // var r = new CraneInspectionPdfSeq(clm.Soruce);
-            // r.OutputPdf(Owner);
+            var clm = TargetValue as CraneInspectionColumns;
+            if (clm == null)
+            {
+                Program.ThrowCancel();
+            }
+
+            var r = new CraneInspectionPdfSeq(clm.Soruce);
+            r.OutputPdf(Owner);
         }
     }
 }

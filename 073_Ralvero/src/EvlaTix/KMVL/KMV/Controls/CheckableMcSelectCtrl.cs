@@ -11,19 +11,24 @@ using Ralvero.Common.UI;
 namespace EvlaTix.KMV.Controls
 {
     /// <summary>
-    /// A search condition of the plug-ins' screens (in the library the plug-ins reach): a title with a
-    /// check box above its content; a change raises CtlChange.
+    /// A search condition (of the history search editor and the plug-ins' screens): a title check box
+    /// (the condition is used when it is checked) above its content (the controls put into it). A change raises CtlChange.
     /// </summary>
-    public class CheckableCondCtrl : ConfigCtlBase
+    public class CheckablePanel : ConfigCtlBase
     {
-        protected readonly CheckBox TitleCheckBox = new CheckBox { AutoSize = true, Dock = DockStyle.Top };
-        protected readonly FlowLayoutPanel Content = new FlowLayoutPanel { AutoSize = true, Dock = DockStyle.Top, WrapContents = false };
+        protected CheckBox TitleCheckBox { get; } = new CheckBox { AutoSize = true, Dock = DockStyle.Top };
 
-        public CheckableCondCtrl()
+        public CheckablePanel()
         {
-            Controls.Add(Content);
+            Padding = new Padding(0, 22, 0, 0);
             Controls.Add(TitleCheckBox);
             TitleCheckBox.CheckedChanged += (s, e) => OnCtlChange(true);
+        }
+
+        protected override void OnLayout(LayoutEventArgs e)
+        {
+            base.OnLayout(e);
+            TitleCheckBox.SetBounds(0, 0, Width, 22);
         }
 
         public bool TitleChecked { get => TitleCheckBox.Checked; set => TitleCheckBox.Checked = value; }
@@ -34,10 +39,26 @@ namespace EvlaTix.KMV.Controls
 
         [Browsable(true), EditorBrowsable(EditorBrowsableState.Always), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)]
         public override string Text { get => TitleCheckBox.Text; set => TitleCheckBox.Text = value; }
+
+        /// <summary>Adds a content control below the title</summary>
+        protected void AddContent(Control ctl)
+        {
+            ctl.Dock = DockStyle.Top;
+            Controls.Add(ctl);
+            ctl.BringToFront();
+        }
+
+        /// <summary>Adds a row of content controls below the title</summary>
+        protected void AddRow(params Control[] ctls)
+        {
+            var row = new FlowLayoutPanel { AutoSize = true, WrapContents = false };
+            row.Controls.AddRange(ctls);
+            AddContent(row);
+        }
     }
 
     /// <summary>The machine condition: the chosen machine's name and a button that picks it from GetMcInfosFunc's machines</summary>
-    public class CheckableMcSelectCtrl : CheckableCondCtrl
+    public class CheckableMcSelectCtrl : CheckablePanel
     {
         private readonly Label lblMc = new Label { AutoSize = true, Padding = new Padding(0, 6, 0, 0) };
         private readonly Button btnSelect = new Button { Text = "...", Width = 40 };
@@ -45,7 +66,7 @@ namespace EvlaTix.KMV.Controls
 
         public CheckableMcSelectCtrl()
         {
-            Content.Controls.AddRange(new Control[] { btnSelect, lblMc });
+            AddRow(btnSelect, lblMc);
             btnSelect.Click += (s, e) => SelectMc();
         }
 
@@ -78,15 +99,15 @@ namespace EvlaTix.KMV.Controls
         }
     }
 
-    /// <summary>The period condition: Min (from) and Max (to), the dates chosen</summary>
-    public class CheckableDateRangeCtrl : CheckableCondCtrl
+    /// <summary>The period condition: Min (from) and Max (to), the dates chosen (a date before the pickers' least, as an unset MinValue, keeps the picker's value)</summary>
+    public class CheckableDateRangeCtrl : CheckablePanel
     {
         private readonly DateTimePicker dtpFrom = new DateTimePicker { Width = 120, Format = DateTimePickerFormat.Custom, CustomFormat = "yyyy/MM/dd" };
         private readonly DateTimePicker dtpTo = new DateTimePicker { Width = 120, Format = DateTimePickerFormat.Custom, CustomFormat = "yyyy/MM/dd" };
 
         public CheckableDateRangeCtrl()
         {
-            Content.Controls.AddRange(new Control[] { dtpFrom, new Label { Text = "～", AutoSize = true }, dtpTo });
+            AddRow(dtpFrom, new Label { Text = "～", AutoSize = true }, dtpTo);
             dtpFrom.ValueChanged += (s, e) => OnCtlChange(true);
             dtpTo.ValueChanged += (s, e) => OnCtlChange(true);
         }
@@ -98,9 +119,11 @@ namespace EvlaTix.KMV.Controls
             set { if (!string.IsNullOrEmpty(value)) dtpFrom.CustomFormat = dtpTo.CustomFormat = value; }
         }
 
-        public DateTime Min { get => dtpFrom.Value; set => dtpFrom.Value = value; }
+        public DateTime Min { get => dtpFrom.Value; set { if (value >= dtpFrom.MinDate) dtpFrom.Value = value; } }
 
-        public DateTime Max { get => dtpTo.Value; set => dtpTo.Value = value; }
+        public DateTime Max { get => dtpTo.Value; set { if (value >= dtpTo.MinDate) dtpTo.Value = value; } }
+
+        public (DateTime, DateTime) GetValue() => (Min, Max);
 
         public void SetValue(DateTime from, DateTime to)
         {
