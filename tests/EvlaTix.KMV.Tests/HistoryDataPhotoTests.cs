@@ -51,6 +51,7 @@ namespace EvlaTix.KMV.Tests
         {
             var form = SearchFromMenu(MessageType.Photo, "mc-001");
             Assert.Equal(new[] { "PH-1" }, form.Rows.Cast<IPhotoColumns>().Select(x => x.PhotoId).ToArray());
+            Assert.Equal(new DateTime(2026, 11, 2, 8, 5, 0), form.Rows.Cast<PhotoColumns>().Single().Date);
             Assert.True(form.imageView.Visible);
 
             form.dgv.CurrentCell = form.dgv.Rows[0].Cells[0];
@@ -108,5 +109,53 @@ namespace EvlaTix.KMV.Tests
             Assert.Equal("Worn wire rope", defectCell);
             form.Close();
         }
+
+        [Fact]
+        public void The_image_judgement_history_lists_the_judgements_of_the_machines_inside_the_range()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            // As a plug-in opens it: the viewer's history form with the condition
+            var cond = new ImageJudgeSearchCondition { FromDate = new DateTime(2026, 11, 1), ToDate = new DateTime(2026, 11, 30, 23, 59, 0), McIdFilterEnabled = true };
+            cond.SelectedMcIdList = new List<string> { "mc-001", "mc-002" };
+            var form = HistoryDataSearchForm.Show(cond);
+            form.BeginSearch();
+            Assert.Equal(new[] { ("IJ-1", "PH-1"), ("IJ-2", "PH-2") }, form.Rows.Cast<ImageJudgeColumns>().Select(x => (x.Id, ((IPhotoColumns)x).PhotoId)).OrderBy(x => x).ToArray());
+            form.Close();
+        }
+
+        [Fact]
+        public void The_crane_inspection_context_menu_writes_the_inspection_as_a_PDF_page()
+        {
+            var form = SearchFromMenu(MessageType.CraneInspection, "mc-003");
+            var row = form.Rows.Cast<CraneInspectionColumns>().First();
+            var path = Path.Combine(Fx.Root, "crane.pdf");
+            // Plays the user in the save dialog: the file's name, then Save
+            var timer = new Timer { Interval = 300 };
+            timer.Tick += (s, e) =>
+            {
+                var dlg = Application.OpenForms.OfType<Form>().FirstOrDefault(x => x.Modal && x.Visible && AllControls(x).OfType<ComboBox>().Any());
+                if (dlg == null) return;
+                timer.Stop();
+                AllControls(dlg).OfType<ComboBox>().First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = path;
+                AllControls(dlg).OfType<Button>().First(x => x.DialogResult == DialogResult.OK || x.Text.Replace("&", "") == "Save").PerformClick();
+            };
+            timer.Start();
+            var menu = form.CreateMenu(row);
+            var items = (List<KmSelectFormItem<System.Action>>)typeof(HistoryDataMenu).GetMethod("MessageActions", BindingFlags.Instance | BindingFlags.NonPublic)
+                .Invoke(menu, new object[] { MessageType.CraneInspection });
+            items.Single(x => x.Name == Program.ResStr.Get("HistoryDataMenu", 52)).Value();
+            timer.Stop();
+            form.Close();
+
+            // One A4 page holding the drawn page as an image
+            var pdf = System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(path));
+            Assert.StartsWith("%PDF", pdf);
+            Assert.Contains("/Type/Pages/Count 1", pdf);
+            Assert.Contains("/MediaBox[0 0 595 842]", pdf);
+            Assert.Contains("/Subtype/Image", pdf);
+        }
+
+        static IEnumerable<Control> AllControls(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(AllControls(x)));
     }
 }

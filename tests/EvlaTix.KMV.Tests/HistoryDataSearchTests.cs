@@ -143,6 +143,34 @@ namespace EvlaTix.KMV.Tests
         }
 
         [Fact]
+        public void The_tooling_list_Excel_writes_the_machines_tools_with_their_categories()
+        {
+            var form = OpenFromMenu(MessageType.ToolingList);
+            form.BeginSearch();
+            var path = Path.Combine(Fx.Root, "tooling.xlsx");
+            form.WriteExcel(path);
+            form.Close();
+
+            using var book = new ExcelPackage(new FileInfo(path));
+            var sheet = book.Workbook.Worksheets.First();
+            var rows = Enumerable.Range(2, sheet.Dimension.End.Row - 1).Select(r => (sheet.Cells[r, 5].Text, sheet.Cells[r, 6].Text)).OrderBy(x => x).ToArray();
+            // Tool name and its category from the tool masters (language: the viewer's, Japanese)
+            Assert.Equal(new[] { ("Drill D6", "ドリル"), ("End mill D10", "エンドミル"), ("Face mill D50", "") }, rows);
+        }
+
+        [Fact]
+        public void The_power_on_off_history_lists_the_power_on_and_off_of_the_machines_inside_the_range()
+        {
+            Fx.Start();
+            ShowMainForm();
+            var cond = new McPowerOnOffSearchCondition { FromDate = From, ToDate = To, McIdFilterEnabled = true, SelectedMcIdList = new List<string> { "mc-001", "mc-002" } };
+            var form = HistoryDataSearchForm.Show(cond);
+            form.BeginSearch();
+            Assert.Equal(new[] { new DateTime(2026, 11, 2, 7, 45, 0) }, form.Rows.Cast<MeasStartEndColumns>().Select(x => x.StartDate).ToArray());
+            form.Close();
+        }
+
+        [Fact]
         public void The_context_menu_of_a_process_end_with_energy_opens_the_energy_screen()
         {
             var form = OpenFromMenu(MessageType.ProcessEnd);

@@ -214,8 +214,8 @@ namespace EvlaTix.KMV.Forms
             imageWork?.Cancel();
             imageWork = DataRefreshWorkFactory.Create(this);
             lblCount.Text = ResStr(8).FormatStr(TotalCount);
-            // The graph's settings name no axes for crane inspections: their list has no graph
-            if (type != MessageType.CraneInspection)
+            // The graph's settings name no axes for crane inspections, power on/off and tooling lists: their list has no graph
+            if (!new[] { MessageType.CraneInspection, MessageType.McPowerOnOff, MessageType.ToolingList }.Contains(type))
                 graph.Draw(Rows, type, LastCondition, type == MessageType.Alarm ? editor.AggregateForAlarm : null);
         }
 
