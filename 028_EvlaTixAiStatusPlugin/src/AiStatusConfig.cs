@@ -14,7 +14,7 @@ namespace EvlaTix.AiStatusPlugin
 
 		public DateTime EndDate { get; set; }
 
-		public AggregateType AggregateType { get; set; } = AggregateType.Day;
+		public AggregateType AggregateType { get; set; } = AggregateType.Daily;
 
 		public List<string> McLocationStrs { get; set; } = new List<string>();
 		
@@ -36,7 +36,7 @@ namespace EvlaTix.AiStatusPlugin
 				IniFlow<AiStatusConfig> flow = new IniFlow<AiStatusConfig>(this);
 				flow.Add(x => x.BeginDate, 1.Year().Ago().Date, false);
 				flow.Add(x => x.EndDate, DateTime.Now.Date, false);
-				flow.Add(x => x.AggregateType, AggregateType.Day);
+				flow.Add(x => x.AggregateType, AggregateType.Daily);
 				flow.Add(x => x.McLocationStrs, new List<string>());
 				return flow;
 			}

@@ -25,6 +25,7 @@ namespace Steema.TeeChart.Styles
         public PointerStyles Style { get; set; } = PointerStyles.Rectangle;
         public int HorizSize { get; set; } = 4;
         public int VertSize { get; set; } = 4;
+        public void SetSize(int size) { HorizSize = VertSize = size; }
         public ChartBrush Brush { get; } = new ChartBrush { Color = Color.Empty };
         public ChartPen Pen { get; } = new ChartPen();
         public bool Dark3D { get; set; } = true;

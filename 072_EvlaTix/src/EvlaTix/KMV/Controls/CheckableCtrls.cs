@@ -23,44 +23,6 @@ public enum RangeConfigLengthUnitType
 
 namespace EvlaTix.KMV.Controls
 {
-    /// <summary>
-    /// A condition of the history search editor: a title check box (the condition is used when it is
-    /// checked) above its content (the controls put into it). A change raises CtlChange.
-    /// </summary>
-    public class CheckablePanel : ConfigCtlBase
-    {
-        protected CheckBox TitleCheckBox { get; } = new CheckBox { AutoSize = true, Dock = DockStyle.Top };
-
-        public CheckablePanel()
-        {
-            Padding = new Padding(0, 22, 0, 0);
-            Controls.Add(TitleCheckBox);
-            TitleCheckBox.CheckedChanged += (s, e) => OnCtlChange(true);
-        }
-
-        protected override void OnLayout(LayoutEventArgs e)
-        {
-            base.OnLayout(e);
-            TitleCheckBox.SetBounds(0, 0, Width, 22);
-        }
-
-        public bool TitleChecked { get => TitleCheckBox.Checked; set => TitleCheckBox.Checked = value; }
-
-        [DefaultValue(true)]
-        public bool TitleCheckBoxVisible { get => TitleCheckBox.Enabled; set => TitleCheckBox.Enabled = value; }
-
-        [Browsable(true), EditorBrowsable(EditorBrowsableState.Always), DesignerSerializationVisibility(DesignerSerializationVisibility.Visible)]
-        public override string Text { get => TitleCheckBox.Text; set => TitleCheckBox.Text = value; }
-
-        /// <summary>Adds a content control below the title</summary>
-        protected void AddContent(Control ctl)
-        {
-            ctl.Dock = DockStyle.Top;
-            Controls.Add(ctl);
-            ctl.BringToFront();
-        }
-    }
-
     /// <summary>A range condition: from and to, with their unit</summary>
     public class CheckableRangeCtrl : CheckablePanel
     {
@@ -165,39 +127,6 @@ namespace EvlaTix.KMV.Controls
         private List<object> Items => list.Controls.OfType<CheckBox>().Select(x => x.Tag).ToList();
 
         public List<T> GetSelectedItems<T>() => list.SelectedItems<object>().OfType<T>().ToList();
-    }
-
-    /// <summary>Names (key: value, value: shown name) to pick from, as check boxes</summary>
-    public class CheckableItemSelectCtrl : CheckablePanel
-    {
-        private readonly KmCheckedListBox list = new KmCheckedListBox { AutoSize = true, MinimumSize = new Size(0, 20) };
-
-        public CheckableItemSelectCtrl()
-        {
-            AddContent(list);
-            list.SelectionChanged += (s, e) => OnCtlChange(true);
-        }
-
-        public void SetItems<TKey, TValue>(IEnumerable<KeyValuePair<TKey, TValue>> items)
-            => list.SetItems(items.ToList(), x => Convert.ToString(x.Value));
-
-        public void SelectItems<TKey>(IEnumerable<TKey> keys)
-        {
-            var set = (keys ?? new TKey[0]).Cast<object>().ToList();
-            foreach (var box in list.Controls.OfType<CheckBox>())
-            {
-                var key = box.Tag?.GetType().GetProperty("Key")?.GetValue(box.Tag);
-                box.Checked = set.Contains(key);
-            }
-        }
-
-        public List<TKey> GetSelectedItems<TKey>() => list.SelectedItems<object>()
-            .Select(x => x.GetType().GetProperty("Key")?.GetValue(x)).OfType<TKey>().ToList();
-
-        /// <summary>The numbers (keys) of the picked items</summary>
-        public List<int> GetSelectedNos() => GetSelectedItems<int>();
-
-        public void SetSelectedNos(List<int> nos) => SelectItems(nos);
     }
 
     /// <summary>The parts number condition's picker: the numbers typed, or picked from a list of them</summary>
