@@ -329,12 +329,15 @@ namespace Ralvero.Common.UI
         /// <summary>Makes one row for each item and fills it with the action</summary>
         public void RefreshRows<T>(IList<T> items, Action<DataGridViewRow, T> action) => RefreshRows(items, 0, action);
 
-        /// <summary>Keeps headerRowCount rows at the top, then one row for each item, filled with the action</summary>
+        /// <summary>Keeps headerRowCount rows at the top, then one row for each item (its Tag), filled with the action</summary>
         public void RefreshRows<T>(IList<T> items, int headerRowCount, Action<DataGridViewRow, T> action)
         {
             RowCount = headerRowCount + items.Count;
             for (int i = 0; i < items.Count; i++)
+            {
+                Rows[headerRowCount + i].Tag = items[i];
                 action(Rows[headerRowCount + i], items[i]);
+            }
         }
 
         public void ScrollAt(int rowIndex) => ScrollAt(FirstDisplayedScrollingColumnIndex, rowIndex);
