@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using System.Drawing;
 using System.Windows.Forms;
 
@@ -54,7 +55,8 @@ namespace Ralvero.Common.UI
             Last = toast;
             toast.CloseTimer.Start();
             // With no message loop on this thread (a console program), the toast runs one of its own for its time.
-            if (Application.MessageLoop) toast.Show(); else Application.Run(toast);
+            // Mono reports none once a modal dialog has ended: a form of this thread shows that one runs.
+            if (Application.MessageLoop || Application.OpenForms.Cast<Form>().Any(x => x.IsHandleCreated && !x.InvokeRequired)) toast.Show(); else Application.Run(toast);
             return toast;
         }
     }
