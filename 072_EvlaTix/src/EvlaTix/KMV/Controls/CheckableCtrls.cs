@@ -127,39 +127,6 @@ namespace EvlaTix.KMV.Controls
         public List<T> GetSelectedItems<T>() => list.SelectedItems<object>().OfType<T>().ToList();
     }
 
-    /// <summary>Names (key: value, value: shown name) to pick from, as check boxes</summary>
-    public class CheckableItemSelectCtrl : CheckablePanel
-    {
-        private readonly KmCheckedListBox list = new KmCheckedListBox { AutoSize = true, MinimumSize = new Size(0, 20) };
-
-        public CheckableItemSelectCtrl()
-        {
-            AddContent(list);
-            list.SelectionChanged += (s, e) => OnCtlChange(true);
-        }
-
-        public void SetItems<TKey, TValue>(IEnumerable<KeyValuePair<TKey, TValue>> items)
-            => list.SetItems(items.ToList(), x => Convert.ToString(x.Value));
-
-        public void SelectItems<TKey>(IEnumerable<TKey> keys)
-        {
-            var set = (keys ?? new TKey[0]).Cast<object>().ToList();
-            foreach (var box in list.Controls.OfType<CheckBox>())
-            {
-                var key = box.Tag?.GetType().GetProperty("Key")?.GetValue(box.Tag);
-                box.Checked = set.Contains(key);
-            }
-        }
-
-        public List<TKey> GetSelectedItems<TKey>() => list.SelectedItems<object>()
-            .Select(x => x.GetType().GetProperty("Key")?.GetValue(x)).OfType<TKey>().ToList();
-
-        /// <summary>The numbers (keys) of the picked items</summary>
-        public List<int> GetSelectedNos() => GetSelectedItems<int>();
-
-        public void SetSelectedNos(List<int> nos) => SelectItems(nos);
-    }
-
     /// <summary>The parts number condition's picker: the numbers typed, or picked from a list of them</summary>
     public static class PartsNumAddForm
     {
