@@ -1,7 +1,7 @@
 // Stand-in for the server's machine data files that the viewer's file cache reads (CompareAndReadFiles): the
 // files under the data folder's files/ folder, by their server path "<Kind>/<mcId>/<yyyyMMdd>.csv" (the daily
-// operation logs Operations/…, the EnOcean sensor readings SensorDatas/…), for the machines the session's user
-// sees. A file that is not there, or of a machine the user does not see, is answered as not existing.
+// operation logs Operations/…, the EnOcean sensor readings SensorDatas/…) or "<mcId>/<yyyyMMdd>/…" (the object
+// detection's files), for the machines the session's user sees. A file that is not there, or of a machine the user does not see, is answered as not existing.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
@@ -26,7 +26,10 @@ namespace KmcServer
             {
                 var parts = (x.Path ?? "").Replace('\\', '/').Split('/');
                 var file = new FileInfo(Path.GetFullPath(Path.Combine(root, string.Join("/", parts))));
-                var exists = parts.Length > 1 && mcIds.Contains(parts[1]) && file.FullName.StartsWith(root + Path.DirectorySeparatorChar) && file.Exists;
+                // the machine stands second (<Kind>/<mcId>/…) or first (<mcId>/<yyyyMMdd>/…, the object detection's files)
+                var mine = parts.Length > 1 && parts.Take(2).Any(mcIds.Contains);
+                if (mine) MakeObjectDetectionFile(parts, root);
+                var exists = mine && file.FullName.StartsWith(root + Path.DirectorySeparatorChar) && file.Exists;
                 return new ServerFileCompareAndReadData
                 {
                     Path = x.Path,

@@ -82,6 +82,8 @@ namespace Ralvero.Common.Data
         public static string RemoveWPipe(this string str) => str.RemoveBracket("||");
         /// <summary>The lines of the text (CRLF, CR or LF)</summary>
         public static string[] SplitCRLF(this string str) => (str ?? "").Replace("\r\n", "\n").Replace('\r', '\n').Split('\n');
+        /// <summary>The lines joined with CRLF</summary>
+        public static string JoinCRLF(this IEnumerable<string> lines) => string.Join("\r\n", lines);
         /// <summary>The text without the bracket at its start and end: "||a||".RemoveBracket("||") gives "a"</summary>
         public static string RemoveBracket(this string str, string bracket)
         {
@@ -287,6 +289,8 @@ namespace Ralvero.Common.Data
         /// <summary>The Sunday that starts the date's week (time of day dropped)</summary>
         public static DateTime ToSunday(this DateTime d) => d.Date.AddDays(-(int)d.DayOfWeek);
         public static bool NearlyEquals(this DateTime d, DateTime other, TimeSpan tolerance) => (d - other).Duration() <= tolerance;
+        /// <summary>The same to the millisecond</summary>
+        public static bool NearlyEquals(this DateTime d, DateTime other) => d.NearlyEquals(other, TimeSpan.FromMilliseconds(1));
     }
 
     /// <summary>Extensions of TimeSpan</summary>
@@ -304,6 +308,7 @@ namespace Ralvero.Common.Data
         public static DateTime Ago(this TimeSpan t) => DateTime.Now - t;
         /// <summary>The time this long after now</summary>
         public static DateTime Later(this TimeSpan t) => DateTime.Now + t;
+        public static string ToHHMMSS(this TimeSpan t) => $"{(int)t.TotalHours:00}:{t.Minutes:00}:{t.Seconds:00}";
         public static string ToHHMMSSFFF(this TimeSpan t) => $"{(int)t.TotalHours:00}:{t.Minutes:00}:{t.Seconds:00}.{t.Milliseconds:000}";
         /// <summary>Runs the function and waits for it at most this long (Skin.Wait: a timeout throws)</summary>
         public static T Wait<T>(this TimeSpan t, Func<T> func) => Skin.Wait(t, func);
@@ -500,6 +505,7 @@ namespace Ralvero.Common.Data
     public static class ICollectionMixIn
     {
         public static bool IsNullOrEmpty<T>(this ICollection<T> items) => items == null || items.Count == 0;
+        public static bool IsNotEmpty<T>(this ICollection<T> items) => items.IsNullOrEmpty().Not();
         /// <summary>Cuts the list to count items, or pads it with default values up to count</summary>
         public static void Resize<T>(this List<T> list, int count)
         {

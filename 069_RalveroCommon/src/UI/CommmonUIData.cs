@@ -348,6 +348,13 @@ namespace Ralvero.Common.UI
             Items.RemoveAt(index);
         }
 
+        /// <summary>Adds new controls, or removes the last ones, until count are held</summary>
+        public void Resize(int count)
+        {
+            while (Count > count) RemoveAt(Count - 1);
+            while (Count < count) Add();
+        }
+
         bool ICollection<TCtl>.Remove(TCtl item)
         {
             TermCtl(item);

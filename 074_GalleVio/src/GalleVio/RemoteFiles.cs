@@ -155,7 +155,7 @@ namespace GalleVio
         {
             // The file name comes from the full date and time, so two frames taken in the same
             // second map to the same path.
-            return RemoteFolders.ObjectDetectionImage(mcId, date) + @"\" + date.ToYYYYMMDD_HHMMSS() + "_Raw.jpg";
+            return RemoteFolders.ObjectDetectionImage(mcId, date) + @"\" + date.ToYYYYMMDD_HHMMSS(true) + "_Raw.jpg";
         }
 
         /// <summary>物体検知機能による物体検知結果撮影フレーム画像へのパスの算出</summary>
@@ -163,7 +163,7 @@ namespace GalleVio
         /// <param name="date">日付</param>
         public static string ObjectDetectionResultImage(string mcId, DateTime date)
         {
-            return RemoteFolders.ObjectDetectionImage(mcId, date) + @"\" + date.ToYYYYMMDD_HHMMSS() + "_Result.jpg";
+            return RemoteFolders.ObjectDetectionImage(mcId, date) + @"\" + date.ToYYYYMMDD_HHMMSS(true) + "_Result.jpg";
         }
     }
 }

@@ -49,7 +49,7 @@ namespace GalleVio
         /// <summary>工作機械の日付フォルダ</summary>
         public static string McDay(string mcId, DateTime beginDate)
         {
-            string dirName = beginDate.ToYYYYMMDD();
+            string dirName = beginDate.ToYYYYMMDD(true);
             // A null mcId yields only the day folder name, so callers can build a path relative to
             // an already-selected machine folder.
             if (mcId == null) return dirName;

@@ -8,7 +8,6 @@ using Ralvero.Common.UI;
 using Ralvero.Common.Data;
 using static EvlaTix.KMLib.Controls.Gui;
 using static EvlaTix.ViewerPluginBase.Program;
-using static Ralvero.Common.Data.Module;
 
 namespace EvlaTix.ObjectDetectionResultPlugin
 {

@@ -7,7 +7,6 @@ using System.Reflection;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib.ObjectDetections;
 using EvlaTix.KMLib.ShareConfigs;
-using static Ralvero.Common.Data.Module;
 
 using EvlaTix.KMLib;
 using static EvlaTix.ViewerPluginBase.Program;
@@ -18,9 +17,15 @@ namespace EvlaTix.ObjectDetectionResultPlugin
     /// </summary>
     public enum GraphType
     {
+        [KeyValue("Name", 2)]
         TimeChart,
+        [KeyValue("Name", "Circle graph")]
         CircleGraph,
-        BarGraph
+        [KeyValue("Name", "Bar graph")]
+        BarGraph,
+        [KeyValue("Name", 3)]
+        Line,
+        Timechart = TimeChart,
     };
 
     /// <summary>
@@ -38,7 +43,7 @@ namespace EvlaTix.ObjectDetectionResultPlugin
     /// <summary>
     /// 設定
     /// </summary>
-    [TypeConverter(typeof(Common.UI.CommentPropertyConverter))]
+    [TypeConverter(typeof(Ralvero.Common.UI.CommentPropertyConverter))]
     class Config : DataShareConfigBase
     {
         /// <summary>
@@ -59,7 +64,7 @@ namespace EvlaTix.ObjectDetectionResultPlugin
             return flow;
         }
 
-        protected override bool ReadInner(Common.Data.IniBase ini)
+        protected override bool ReadInner(Ralvero.Common.Data.IniBase ini)
         {
             // Base keys are read first; if they fail, this class's keys are left untouched and
             // false is returned.
@@ -68,7 +73,7 @@ namespace EvlaTix.ObjectDetectionResultPlugin
             return GetFlow().Read(ini);
 
         }
-        protected override bool WriteInner(Common.Data.IniBase ini, bool all)
+        protected override bool WriteInner(Ralvero.Common.Data.IniBase ini, bool all)
         {
             // Same order on write: a failed base write skips these keys.
             if(base.WriteInner(ini, all).Not()) { return false; }
@@ -106,6 +111,12 @@ namespace EvlaTix.ObjectDetectionResultPlugin
 
         #endregion コンストラクタ
         #region 定数
+
+        /// <summary>The graph whose spans open their pictures (MainSeq.ShowMenu): the time chart of the counts</summary>
+        public static class Key
+        {
+            public const GraphType ObjectCountGraph = GraphType.TimeChart;
+        }
 
         /// <summary>
         /// このプラグインのGUIDを定義する

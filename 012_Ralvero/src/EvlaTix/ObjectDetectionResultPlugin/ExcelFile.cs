@@ -8,9 +8,10 @@ using Ralvero.Common.Data.EPPlus;
 using static Ralvero.Common.Data.EPPlus.EPPlusMixIn;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
+using EvlaTix.KMV;
+using OfficeOpenXml;
 using static EvlaTix.ViewerPluginBase.Program;
 
-using static Ralvero.Common.Data.Module;
 
 namespace EvlaTix.ObjectDetectionResultPlugin
 {
@@ -35,7 +36,7 @@ namespace EvlaTix.ObjectDetectionResultPlugin
             {
                 var ws = book.Sheets().First();
 
-                var cell = ws.Cells[1, 1];
+                ExcelRangeBase cell = ws.Cells[1, 1];
 
                 // Nine headers, one per offset 0 to 8 in the data rows; data starts on row 2.
                 var items = List.New(ResStr(3), ResStr(4)
@@ -100,7 +101,7 @@ namespace EvlaTix.ObjectDetectionResultPlugin
                 ws.Cells.AutoFitColumns();
             })).IfFalseThenException();
 
-            Common.UI.Toast.Show(ResStr(12));
+            Ralvero.Common.UI.Toast.Show(ResStr(12));
 
         }
 

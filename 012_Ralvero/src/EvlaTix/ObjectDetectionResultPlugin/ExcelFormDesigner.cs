@@ -8,7 +8,6 @@ using EvlaTix.KMLib.Forms;
 
 using static EvlaTix.ViewerPluginBase.Program;
 
-using static Ralvero.Common.Data.Module;
 using static Ralvero.Common.Data.ObjectMixIn;
 
 namespace EvlaTix.ObjectDetectionResultPlugin

@@ -15,6 +15,17 @@ namespace System.Drawing
     {
         static int[] CustomColors { get; set; } = new int[0];
 
+        /// <summary>The Turbo colour map (dark blue, cyan, green, yellow, red, dark red) spread over min to max</summary>
+        public static ColorMap GetColorMapTurbo(double min, double max) => new ColorMap(min, max, x =>
+        {
+            // A polynomial fit of the map: each channel is c0 + c1 x + … + c5 x^5
+            double Channel(params double[] c) => Enumerable.Range(0, 6).Sum(i => c[i] * Math.Pow(x, i)).ToBetween(0, 1) * 255;
+            return Color.FromArgb(
+                (int)Channel(0.13572138, 4.61539260, -42.66032258, 132.13108234, -152.94239396, 59.28637943),
+                (int)Channel(0.09140261, 2.19418839, 4.84296658, -14.18503333, 4.27729857, 2.82956604),
+                (int)Channel(0.10667330, 12.64194608, -60.58204836, 110.36276771, -89.90310912, 27.34824973));
+        });
+
         public static void AddToCustomColor(this Color color)
         {
             var list = CustomColors.ToList();
@@ -66,5 +77,20 @@ namespace System.Drawing
         {
             return new SolidBrush(color);
         }
+    }
+
+    /// <summary>Colours spread over the values min to max (a value outside takes the nearer end's colour)</summary>
+    public class ColorMap
+    {
+        readonly double min, max;
+        readonly Func<double, Color> colorAt;
+
+        /// <param name="colorAt">the colour at a point of the map, 0 to 1</param>
+        public ColorMap(double min, double max, Func<double, Color> colorAt)
+        {
+            (this.min, this.max, this.colorAt) = (min, max, colorAt);
+        }
+
+        public Color GetColor(double value) => colorAt(((value - min) / (max - min)).ToBetween(0, 1));
     }
 }

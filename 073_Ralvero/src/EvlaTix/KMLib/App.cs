@@ -21,6 +21,9 @@ namespace EvlaTix.KMLib
         /// <summary>The viewer's document folder (set by the viewer at its start)</summary>
         public static string DocPath { get; set; }
 
+        /// <summary>The local copy of the server's files (the viewer's)</summary>
+        public static FileCache Cache => FileCache.Default;
+
         public static void AddDetailLog(string msg)
         {
             if (DetailLogEnabled)

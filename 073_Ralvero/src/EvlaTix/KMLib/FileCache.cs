@@ -45,6 +45,14 @@ namespace EvlaTix.KMLib
             }
         }
 
+        /// <summary>Reads the files from the server again (they may have grown since); false without a server</summary>
+        public bool RefreshFiles(List<string> serverPaths)
+        {
+            if (Service == null) return false;
+            RefreshFiles(serverPaths, true);
+            return true;
+        }
+
         /// <summary>The local path of the server file, read from the server when missing; null when it is nowhere</summary>
         public string GetFile(string serverPath)
         {

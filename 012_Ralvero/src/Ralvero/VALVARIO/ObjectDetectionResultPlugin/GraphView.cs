@@ -19,7 +19,7 @@ internal class GraphView: UserControl {
 	public GraphView() {
 		InitializeComponent();
 		graph.ShowPosLabel = true;
-		graph.XAxis.SetParam(true, Day(0).ToDblForTChart(), Day(1).ToDblForTChart());
+		graph.XAxis.SetParam(true, 0.Day().ToDblForTChart(), 1.Day().ToDblForTChart());
 		graph.XAxis.Labels.SetParam(true, 9);
 		graph.XAxis.Labels.DateTimeFormat = "HH:mm";
 		graph.XAxis.SetLimit(graph.XAxis.Minimum, graph.XAxis.Maximum);
@@ -134,10 +134,10 @@ internal class GraphView: UserControl {
 		graph.XAxis.Minimum = Seq.BeginTime.ToDblForTChart();
 		// The visible span is one day divided by the zoom rate. A rate of 4 shows 6 hours with
 		// 30-minute ticks, and a rate of 16 shows 1.5 hours with 10-minute ticks.
-		graph.XAxis.Maximum = graph.XAxis.Minimum + Day(1).ToDblForTChart() / Seq.GraphZoomRate;
-		var incrTime = Hour(1);
-		if (Seq.GraphZoomRate >= 4) incrTime = Minute(30);
-		if (Seq.GraphZoomRate >= 16) incrTime = Minute(10);
+		graph.XAxis.Maximum = graph.XAxis.Minimum + 1.Day().ToDblForTChart() / Seq.GraphZoomRate;
+		var incrTime = 1.Hour();
+		if (Seq.GraphZoomRate >= 4) incrTime = 30.Minute();
+		if (Seq.GraphZoomRate >= 16) incrTime = 10.Minute();
 		graph.XAxis.Increment = incrTime.ToDblForTChart();
 	}
 
@@ -169,7 +169,7 @@ internal class GraphView: UserControl {
 	TimeSpan GetTime(DateTime date) {
 		// The offset from the configured day is kept between 0 and one day, so times outside the
 		// day land on the chart edges.
-		return (date - this.Config.DateOnly).ToBetween(Day(0), Day(1));
+		return (date - this.Config.DateOnly).ToBetween(0.Day(), 1.Day());
 	}
 
 	void RefreshTimechartText() {

@@ -99,7 +99,7 @@ namespace EvlaTix.ObjectDetectionResultPlugin
 			BoolMixIn.IfFalseThenException(
 				App.Cache.RefreshFiles(new() { remotePath }));
 
-			var file = FileCache.GetFile(remotePath);
+			var file = new System.IO.FileInfo(App.Cache.GetLocalPath(remotePath));
 
 			// With no file for that day the list stays cleared and the form draws an empty view.
 			if( file.Exists )

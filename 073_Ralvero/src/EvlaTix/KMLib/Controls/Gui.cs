@@ -51,7 +51,7 @@ namespace EvlaTix.KMLib.Controls
         public static Color GetBarGraphColor(int index) => GetGraphColor(index).Blend(Color.White, 0.2);
 
         /// <summary>Gives the control and all its children the theme's colours</summary>
-        public static void Init(Control ctl)
+        public static void Init(this Control ctl)
         {
             if (ctl == null) return;
             Apply(ctl);

@@ -273,8 +273,8 @@ namespace EvlaTix.ObjectDetectionResultPlugin.ImageViews
         private KMLib.Controls.KmRadioButton rdoResultImage;
         private KMLib.Controls.KmRadioButton rdoRawImage;
         private System.Windows.Forms.Panel panel1;
-        private Common.UI.ImageView imageView;
-        private Common.UI.Editor editor;
+        private Ralvero.Common.UI.ImageView imageView;
+        private Ralvero.Common.UI.Editor editor;
         private System.Windows.Forms.Label lblInfo;
         private KMV.Controls.CheckablePanel checkablePanel3;
         private System.Windows.Forms.Label lblDate;

@@ -1,11 +1,8 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.KMCommon.Objects;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Controls.DgvCustom;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Objects;
 using EvlaTix.KMLib.ObjectDetections;
 using EvlaTix.KMV.Controls;
 using EvlaTix.ViewerPluginBase;
@@ -59,7 +56,7 @@ namespace EvlaTix.ObjectDetectionResultPlugin.ImageViews
             this.InvokeIfRequired(() =>
             {
                 mcSelectCtrl.McInfo = Seq.Mc;
-                lblDate.Text = Seq.ObjectStatus.BeginDate.ToYYYYMMDD_HHMMSS(isJst: false);
+                lblDate.Text = Seq.ObjectStatus.BeginDate.ToYYYYMMDD_HHMMSS(false);
                 lblInfo.Text = GetInfoString();
 
                 var image = Seq.Images[Seq.ImageType].CloneAndCast<Bitmap>();

@@ -57,6 +57,14 @@ namespace EvlaTix.KMV.Controls
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
         public Func<List<MachineInfo>> GetMcInfosFunc { get; set; }
 
+        /// <summary>Which of the machines offered may be chosen</summary>
+        [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public Func<MachineInfo, bool> SelectFilter { get; set; } = _ => true;
+
+        /// <summary>False: the machine is shown only, not chosen here</summary>
+        [DefaultValue(true)]
+        public bool CanMcSelect { get => btnSelect.Enabled; set => btnSelect.Enabled = value; }
+
         /// <summary>The chosen machine</summary>
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
         public MachineInfo McInfo
@@ -70,7 +78,7 @@ namespace EvlaTix.KMV.Controls
             using (var frm = new KmSelectForm<MachineInfo>())
             {
                 frm.Text = Text;
-                frm.SetItems((GetMcInfosFunc?.Invoke() ?? new List<MachineInfo>()).Select(x => new KmSelectFormItem<MachineInfo>(x.ToString(), x)));
+                frm.SetItems((GetMcInfosFunc?.Invoke() ?? new List<MachineInfo>()).Where(SelectFilter).Select(x => new KmSelectFormItem<MachineInfo>(x.ToString(), x)));
                 if (frm.ShowDialog(this) != DialogResult.OK || frm.SelectedValue == null) return;
                 McInfo = frm.SelectedValue;
             }
