@@ -53,14 +53,14 @@ namespace EvlaTix.KMLib.Tests
                 var all = new MachineInfos();
                 all.Refresh(false);
                 // The disabled mc-004 stays out; Japan sorts before USA
-                Assert.Equal(new[] { "mc-001", "mc-002", "mc-003", "mc-101" }, all.Select(x => x.McId));
+                Assert.Equal(new[] { "mc-001", "mc-002", "mc-005", "mc-003", "mc-101" }, all.Select(x => x.McId));
                 Assert.Equal("MC-2 Horizontal center", all[1].Name);
-                Assert.Equal(new[] { "mc-001", "mc-002", "mc-003" }, all.MyCompanyMcs().Select(x => x.McId));
+                Assert.Equal(new[] { "mc-001", "mc-002", "mc-005", "mc-003" }, all.MyCompanyMcs().Select(x => x.McId));
                 Assert.False(all.Single(x => x.McId == "mc-101").IsMyCompany);
 
                 IMachineInfos mine = new MachineInfos();
                 mine.Refresh(true);
-                Assert.Equal(new[] { "mc-001", "mc-002", "mc-003" }, mine.Select(x => x.McId));
+                Assert.Equal(new[] { "mc-001", "mc-002", "mc-005", "mc-003" }, mine.Select(x => x.McId));
                 Assert.Equal(new[] { "mc-003", "mc-001" }, mine.GetItemsFromId(new[] { "mc-003", "mc-404", "mc-001" }).Select(x => x.McId));
             }
         }

@@ -49,7 +49,7 @@ namespace EvlaTix.KMV.Tests
             timer.Stop();
 
             // The company's machines of machines.csv, the disabled one too
-            Assert.Equal(new[] { "mc-001", "mc-002", "mc-003", "mc-004" }, shown);
+            Assert.Equal(new[] { "mc-001", "mc-002", "mc-003", "mc-004", "mc-005" }, shown);
         }
     }
 }

@@ -78,7 +78,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new[] { "V-100|Company|Japan|Sample Works|", "V-200|Factory|Japan|Sample Works|Nagoya" }, rows);
             // the enabled machines of Sample Works in Japan (mc-004 is disabled)
             var vm = Loaded();
-            Assert.All(vm.VenderCodeMng, x => Assert.Equal(new[] { "mc-001", "mc-002", "mc-003" }, x.Value.TypicalMcIds.OrderBy(id => id)));
+            Assert.All(vm.VenderCodeMng, x => Assert.Equal(new[] { "mc-001", "mc-002", "mc-003", "mc-005" }, x.Value.TypicalMcIds.OrderBy(id => id)));
         }
 
         [Fact]
@@ -101,7 +101,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
             var back = Loaded().VenderCodeMng.Single(x => x.VenderCode == "V-300");
             Assert.Equal(("admin", McLocationCategoryType.Company, "Japan", "Sample Works"), (back.Value.UserId, back.McLocationCategoryType, back.Country, back.Company));
-            Assert.Equal(3, back.Value.TypicalMcIds.Count);
+            Assert.Equal(4, back.Value.TypicalMcIds.Count);
             Assert.Contains("U-900", File.ReadAllText(Path.Combine(DataDir, "vender_codes.csv")));
         }
 

@@ -55,7 +55,7 @@ namespace Ralvero.Valvario.KMC.Tests
                 Assert.True(ws.IsConnected);
                 Assert.True(ws.IsMasterId());
                 // Sample Works' machines, the disabled one left out.
-                Assert.Equal(new[] { "mc-001", "mc-002", "mc-003" }, ws.GetMcInfos().Select(x => x.McId).OrderBy(x => x));
+                Assert.Equal(new[] { "mc-001", "mc-002", "mc-003", "mc-005" }, ws.GetMcInfos().Select(x => x.McId).OrderBy(x => x));
                 Assert.Equal("MC-2 Horizontal center", ws.GetMcInfo("mc-002").Name);
                 Assert.Equal("Sample Works", ws.UserCompany);
             }
