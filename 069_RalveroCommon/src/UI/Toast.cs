@@ -54,7 +54,9 @@ namespace Ralvero.Common.UI
             Last = toast;
             toast.CloseTimer.Start();
             // With no message loop on this thread (a console program), the toast runs one of its own for its time.
-            if (Application.MessageLoop) toast.Show(); else Application.Run(toast);
+            // (Mono clears MessageLoop when a modal dialog ends, while the program's loop still runs: its open
+            // windows say so; a loop of the toast's own would end the program's when the toast closes)
+            if (Application.MessageLoop || Application.OpenForms.Count > 0) toast.Show(); else Application.Run(toast);
             return toast;
         }
     }
