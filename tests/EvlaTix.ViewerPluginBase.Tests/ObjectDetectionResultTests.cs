@@ -61,7 +61,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         static T Member<T>(object o, string name) => (T)(o.GetType().GetProperty(name, BindingFlags.NonPublic | BindingFlags.Instance)?.GetValue(o)
             ?? o.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(o));
 
-        /// <summary>Runs act while a timer answers its dialogs (OK, Save) and gives the texts the message boxes showed</summary>
+        /// <summary>Runs act while a timer answers its dialogs (OK, Save)</summary>
         static void AnsweringDialogs(Action act)
         {
             using (var timer = new Timer { Interval = 200 })

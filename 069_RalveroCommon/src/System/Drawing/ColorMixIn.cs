@@ -15,16 +15,27 @@ namespace System.Drawing
     {
         static int[] CustomColors { get; set; } = new int[0];
 
-        /// <summary>The Turbo colour map (dark blue, cyan, green, yellow, red, dark red) spread over min to max</summary>
-        public static ColorMap GetColorMapTurbo(double min, double max) => new ColorMap(min, max, x =>
+        /// <summary>The Turbo colour map (dark blue, cyan, green, yellow, red, dark red): its colours at 65 points from min to max</summary>
+        public static KeyValueList<double, Color> GetColorMapTurbo(double min, double max) =>
+            new KeyValueList<double, Color>(Enumerable.Range(0, 65).Select(i =>
+            {
+                // A polynomial fit of the map: each channel is c0 + c1 x + … + c5 x^5
+                var x = i / 64.0;
+                int Channel(params double[] c) => (int)(Enumerable.Range(0, 6).Sum(n => c[n] * Math.Pow(x, n)).ToBetween(0, 1) * 255);
+                return new KeyValuePair<double, Color>(min + (max - min) * x, Color.FromArgb(
+                    Channel(0.13572138, 4.61539260, -42.66032258, 132.13108234, -152.94239396, 59.28637943),
+                    Channel(0.09140261, 2.19418839, 4.84296658, -14.18503333, 4.27729857, 2.82956604),
+                    Channel(0.10667330, 12.64194608, -60.58204836, 110.36276771, -89.90310912, 27.34824973)));
+            }));
+
+        /// <summary>The colour map's colour at the value: mixed from its two nearest points; outside the map, the nearer end's</summary>
+        public static Color GetColor(this KeyValueList<double, Color> map, double value)
         {
-            // A polynomial fit of the map: each channel is c0 + c1 x + … + c5 x^5
-            double Channel(params double[] c) => Enumerable.Range(0, 6).Sum(i => c[i] * Math.Pow(x, i)).ToBetween(0, 1) * 255;
-            return Color.FromArgb(
-                (int)Channel(0.13572138, 4.61539260, -42.66032258, 132.13108234, -152.94239396, 59.28637943),
-                (int)Channel(0.09140261, 2.19418839, 4.84296658, -14.18503333, 4.27729857, 2.82956604),
-                (int)Channel(0.10667330, 12.64194608, -60.58204836, 110.36276771, -89.90310912, 27.34824973));
-        });
+            var upper = map.FindIndex(x => x.Key >= value);
+            if (upper <= 0) return upper == 0 ? map[0].Value : map.Last().Value;
+            var (a, b) = (map[upper - 1], map[upper]);
+            return a.Value.Blend(b.Value, (value - a.Key) / (b.Key - a.Key));
+        }
 
         public static void AddToCustomColor(this Color color)
         {
@@ -77,20 +88,5 @@ namespace System.Drawing
         {
             return new SolidBrush(color);
         }
-    }
-
-    /// <summary>Colours spread over the values min to max (a value outside takes the nearer end's colour)</summary>
-    public class ColorMap
-    {
-        readonly double min, max;
-        readonly Func<double, Color> colorAt;
-
-        /// <param name="colorAt">the colour at a point of the map, 0 to 1</param>
-        public ColorMap(double min, double max, Func<double, Color> colorAt)
-        {
-            (this.min, this.max, this.colorAt) = (min, max, colorAt);
-        }
-
-        public Color GetColor(double value) => colorAt(((value - min) / (max - min)).ToBetween(0, 1));
     }
 }
