@@ -469,17 +469,17 @@ namespace EvlaTix.KMV
         /// Shows a modal dialog owned by the main form and disposes the form when it closes. The
         /// dialog result is returned to the caller.
         /// </summary>
-        // As IViewer: AxisTorqueChara and its form are declared nowhere yet, CutGraph (EvlaTix.KMLib.CutResults) and CutGraphViewer come with the cut result screens:
+        // As IViewer: AxisTorqueChara and its form are declared nowhere yet:
         // public DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled=true)
         // {
         //     var form = new AxisTorqueCharaForm(axisCharas, isEditMode, saveImageFuncEnabled);
         //     return form.ShowDialogAndDispose(Program.MainForm);
         // }
 
-        // public void InitCutGraph(CutGraph graph)
-        // {
-        //     CutGraphViewer.Init(graph);
-        // }
+        public void InitCutGraph(CutGraph graph)
+        {
+            CutResultForms.CutGraphViewer.Init(graph);
+        }
         public void ShowManageEdgeDeviceForm()
         {
             Program.PluginMng.ShowManageEdgeDeviceForm();

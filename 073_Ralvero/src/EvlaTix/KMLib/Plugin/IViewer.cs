@@ -93,11 +93,9 @@ namespace EvlaTix.KMLib.Plugin
         bool EditOperationRateThreshold();
         // KML.Config is in EvlaTix.KML, which references this assembly:
         // (bool success, KML.Config config) ReadLoggerConfig(string mcid);
-        // AxisTorqueChara is declared nowhere yet; CutGraph (EvlaTix.KMLib.CutResults) is the cut-result
-        // graph control of the cut result screens (Draw, HighLights, GraphLengthUnit, series settings,
-        // time-chart and error graphs…), declared nowhere yet: it comes with those screens:
+        // AxisTorqueChara is declared nowhere yet:
         // DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled = true);
-        // void InitCutGraph(CutGraph graph);
+        void InitCutGraph(CutResults.CutGraph graph);
         void ShowManageEdgeDeviceForm();
         void ShowManageEdgeDeviceForm(string filterStr);
         bool ChipFragAutoTuneMenuEnabled { get; }

@@ -31,6 +31,14 @@ namespace EvlaTix.KMLib.ShareConfigs
             OrderNumber = src.OrderNumber;
         }
 
+        /// <summary>A copy with the same trend and display settings</summary>
+        public CutResultGraphDisplayItem Clone()
+        {
+            var item = new CutResultGraphDisplayItem { TrendInfo = TrendInfo };
+            item.CopyConfigProp(this);
+            return item;
+        }
+
         /// <summary>Takes the display settings of a saved item</summary>
         public void CopyFromConfigItem(CutResultGraphDisplayItemConfig config)
         {

@@ -1,0 +1,154 @@
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+using Ralvero.Common.Data;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Work;
+
+namespace EvlaTix.KMLib.Controls
+{
+    /// <summary>A program block shown highlighted, with its span</summary>
+    public class PrgCodeHighlightInfo
+    {
+        public PrgSpan Span { get; }
+
+        public PrgCodeHighlightInfo(PrgSpan span)
+        {
+            Span = span;
+        }
+    }
+
+    /// <summary>
+    /// The program code view of a cut's path: one row per program block run (its time, program,
+    /// block number and the block's text from the cut's program), the program picked in the combo
+    /// box (all with PgComboEnabled off). Selecting rows selects their spans.
+    /// </summary>
+    public class PrgCodeViewCtrl : UserControl
+    {
+        readonly ComboBox cmbPrg = new ComboBox { Dock = DockStyle.Top, DropDownStyle = ComboBoxStyle.DropDownList };
+        readonly DataGridView dgv = new DataGridView
+        {
+            Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, AllowUserToDeleteRows = false, RowHeadersVisible = false,
+            SelectionMode = DataGridViewSelectionMode.FullRowSelect, MultiSelect = false, AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill,
+        };
+        List<PrgSpan> rowSpans = new List<PrgSpan>();
+        ICutResult result;
+        PathResult path;
+        int pathIndex;
+
+        public event EventHandler SelectionChange;
+        public event EventHandler HighLightChange;
+
+        public bool CodeSelectEnabled { get; set; }
+        public bool DisableOffsetRangeSelect { get; set; }
+        public bool EnableMultiSelect { get => dgv.MultiSelect; set => dgv.MultiSelect = value; }
+        public bool EnableSkipSelect { get; set; }
+        /// <summary>Which spans are listed (all when null)</summary>
+        public Func<PrgSpan, bool> GetSpanVisibleFunc { get; set; }
+        public bool PgComboEnabled { get => cmbPrg.Visible; set => cmbPrg.Visible = value; }
+        /// <summary>No SelectionChange is raised while set</summary>
+        public bool SelectionChangedDisable { get; set; }
+        public Color SeparatorColor { get; set; } = SystemColors.Control;
+        public int SeparatorWidth { get; set; }
+
+        /// <summary>The spans of the selected rows, in time order</summary>
+        public List<PrgSpan> SelectedSpans => dgv.SelectedRows.Cast<DataGridViewRow>().Select(x => rowSpans[x.Index]).OrderBy(x => x.BeginDate).ToList();
+        /// <summary>The spans whose code is selected</summary>
+        public List<PrgSpan> SelectedCodePrgSpan => SelectedSpans;
+        public List<PrgCodeHighlightInfo> SelectedHighlightInfos => SelectedSpans.Select(x => new PrgCodeHighlightInfo(x)).ToList();
+
+        public PrgCodeViewCtrl()
+        {
+            dgv.Columns.Add("clmTime", "Time");
+            dgv.Columns.Add("clmPrg", "Program");
+            dgv.Columns.Add("clmBlock", "N");
+            dgv.Columns.Add("clmCode", "Code");
+            dgv.Columns[0].FillWeight = 25;
+            dgv.Columns[1].FillWeight = 15;
+            dgv.Columns[2].FillWeight = 10;
+            dgv.Columns[3].FillWeight = 50;
+            dgv.SelectionChanged += (s, e) =>
+            {
+                if (SelectionChangedDisable) { return; }
+                SelectionChange?.Invoke(this, EventArgs.Empty);
+                HighLightChange?.Invoke(this, EventArgs.Empty);
+            };
+            cmbPrg.SelectedIndexChanged += (s, e) => Draw();
+            Controls.Add(dgv);
+            Controls.Add(cmbPrg);
+        }
+
+        /// <summary>Shows the blocks of a path of the cut</summary>
+        public void Init(ICutResult result, PathResult path, int pathIndex)
+        {
+            this.result = result;
+            this.path = path;
+            this.pathIndex = pathIndex;
+            cmbPrg.Items.Clear();
+            cmbPrg.Items.AddRange(Spans().Select(x => x.PrgName).Distinct().Cast<object>().ToArray());
+            if (cmbPrg.Items.Count > 0) { cmbPrg.SelectedIndex = 0; }
+            Draw();
+        }
+
+        IEnumerable<PrgSpan> Spans() => (path?.PrgSpans ?? new List<PrgSpan>()).Where(x => GetSpanVisibleFunc?.Invoke(x) ?? true);
+
+        /// <summary>The text of a block: the line of its program that the block number names ("" when the cut holds no text of it)</summary>
+        public string GetCode(PrgSpan span)
+        {
+            var codes = result?.PrgCodes.ElementAtOrDefault(pathIndex);
+            if (codes == null || codes.TryGetValue(span.PrgName, out var code).Not()) { return ""; }
+            return span.BlockNo >= 0 && span.BlockNo < code.Count ? code[span.BlockNo] : "";
+        }
+
+        /// <summary>Lists the blocks again, keeping the selection</summary>
+        public void Draw()
+        {
+            var selected = SelectedSpans;
+            var prg = PgComboEnabled ? cmbPrg.SelectedItem as string : null;
+            rowSpans = Spans().Where(x => prg == null || x.PrgName == prg).ToList();
+            var old = SelectionChangedDisable;
+            SelectionChangedDisable = true;
+            dgv.Rows.Clear();
+            foreach (var span in rowSpans)
+            {
+                dgv.Rows.Add(span.BeginDate.ToString("HH:mm:ss.f"), span.PrgName, span.BlockNo, GetCode(span));
+            }
+            dgv.ClearSelection();
+            foreach (var span in selected.Where(rowSpans.Contains))
+            {
+                dgv.Rows[rowSpans.IndexOf(span)].Selected = true;
+            }
+            SelectionChangedDisable = old;
+        }
+
+        /// <summary>The grid's font follows the control's</summary>
+        public void SetPgDgvFont()
+        {
+            dgv.Font = Font;
+        }
+
+        /// <summary>Selects the block run at the time</summary>
+        public void Select(DateTime date)
+        {
+            var i = rowSpans.FindIndex(x => x.BeginDate <= date && date < x.EndDate);
+            if (i < 0) { return; }
+            dgv.ClearSelection();
+            dgv.Rows[i].Selected = true;
+            dgv.FirstDisplayedScrollingRowIndex = i;
+        }
+
+        /// <summary>Selects a block without raising SelectionChange</summary>
+        public void SetSelectedSpan(PrgSpan span)
+        {
+            if (PgComboEnabled && cmbPrg.Items.Contains(span.PrgName)) { cmbPrg.SelectedItem = span.PrgName; }
+            var old = SelectionChangedDisable;
+            SelectionChangedDisable = true;
+            dgv.ClearSelection();
+            var i = rowSpans.IndexOf(span);
+            if (i >= 0) { dgv.Rows[i].Selected = true; }
+            SelectionChangedDisable = old;
+        }
+    }
+}

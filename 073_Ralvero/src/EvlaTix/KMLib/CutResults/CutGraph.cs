@@ -1,0 +1,225 @@
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using GalleVio.Enums;
+using EvlaTix.KMLib.ShareConfigs;
+using Steema.TeeChart;
+using Steema.TeeChart.Styles;
+using Steema.TeeChart.Tools;
+
+namespace EvlaTix.KMLib.CutResults
+{
+    /// <summary>A time clicked on a graph</summary>
+    public class DateTimeEventArg : EventArgs
+    {
+        public DateTime Date { get; }
+
+        public DateTimeEventArg(DateTime date)
+        {
+            Date = date;
+        }
+    }
+
+    /// <summary>
+    /// The cut result's trend graph: the trends of the shown path of a CutResultSeq over the cut's
+    /// time, one line per visible display item (every trend of the path when none is set), with
+    /// the highlighted spans as bands. A click on the plot raises GraphClick with its time.
+    /// </summary>
+    public class CutGraph : UserControl
+    {
+        readonly TChart chart = new TChart { Dock = DockStyle.Fill };
+        readonly Button btnSeriesSetting = new Button { Text = "…", Width = 28, Height = 24, Anchor = AnchorStyles.Top | AnchorStyles.Right };
+        static readonly Color[] Palette = { Color.Blue, Color.Red, Color.Green, Color.DarkOrange, Color.Purple, Color.Teal, Color.Brown, Color.Magenta };
+        EventHandler seriesSettingClick;
+
+        public bool EnableErrGraph { get; set; }
+        public bool EnableTimeChartGraph { get; set; }
+        public bool GraphConfigEnabled { get; set; }
+        public LengthUnitType GraphLengthUnit { get; set; }
+        public bool IsMultiEqualize { get; set; }
+        public bool MaxLineEnabled { get; set; }
+        /// <summary>The value the max line marks (none at 0)</summary>
+        public double MaxValue { get; set; }
+        /// <summary>The tool shown, -1 for all</summary>
+        public int ToolNo { get; set; } = -1;
+        public bool SeriesSettingConfigButtonVisible { get => btnSeriesSetting.Visible; set => btnSeriesSetting.Visible = value; }
+
+        /// <summary>The spans drawn as bands (DrawHighLight)</summary>
+        public List<IDateTimeRange> HighLights { get; } = new List<IDateTimeRange>();
+        /// <summary>The trends drawn, with their colors and visibility</summary>
+        public List<CutResultGraphDisplayItem> DisplayGraphItems { get; private set; } = new List<CutResultGraphDisplayItem>();
+        public CutResultSeq Seq { get; private set; }
+        /// <summary>The chart, for reading what is drawn</summary>
+        public TChart Chart => chart;
+
+        public event EventHandler<DateTimeEventArg> GraphClick;
+        public event EventHandler DisplayValueTypeChange;
+        public event EventHandler GraphZoomScrollChange;
+
+        public CutGraph()
+        {
+            chart.Legend.Visible = true;
+            chart.Axes.Bottom.Labels.DateTimeFormat = "HH:mm:ss";
+            chart.MouseClick += (s, e) =>
+            {
+                if (Seq == null || e.Button != MouseButtons.Left) { return; }
+                GraphClick?.Invoke(this, new DateTimeEventArg(Utils.DateTime(chart.Axes.Bottom.CalcPosPoint(e.X))));
+            };
+            chart.Zoomed += (s, e) => GraphZoomScrollChange?.Invoke(this, EventArgs.Empty);
+            chart.UndoneZoom += (s, e) => GraphZoomScrollChange?.Invoke(this, EventArgs.Empty);
+            btnSeriesSetting.Click += (s, e) => (seriesSettingClick ?? ShowConfigForm)(this, e);
+            Controls.Add(btnSeriesSetting);
+            Controls.Add(chart);
+            btnSeriesSetting.BringToFront();
+            Resize += (s, e) => btnSeriesSetting.Left = Width - btnSeriesSetting.Width - 2;
+        }
+
+        /// <summary>Sets the cut drawn</summary>
+        public void Init(CutResultSeq seq)
+        {
+            Seq = seq;
+        }
+
+        /// <summary>Draws from the given items (the list itself is kept, not a copy)</summary>
+        public void OverwriteDisplayGraphItemsReference(List<CutResultGraphDisplayItem> items)
+        {
+            DisplayGraphItems = items;
+        }
+
+        /// <summary>What the series setting button does instead of the graph's own settings dialog</summary>
+        public void SetSeriesSettingClick(EventHandler handler)
+        {
+            seriesSettingClick = handler;
+        }
+
+        /// <summary>Tells the controls drawn beside the graph that its range or trends changed</summary>
+        public void NotifyChangeToAttachedControls()
+        {
+            GraphZoomScrollChange?.Invoke(this, EventArgs.Empty);
+        }
+
+        /// <summary>Draws the visible trends; resetZoom: the whole cut is shown again</summary>
+        public void Draw(bool resetZoom)
+        {
+            chart.Series.Clear();
+            if (Seq == null) { return; }
+            var result = Seq.Result;
+            var path = result.PathResults.ElementAtOrDefault(Seq.PathIndex);
+            if (path == null) { return; }
+            var interval = result.TrendInterval > 0 ? result.TrendInterval : 100;
+            if (DisplayGraphItems.Count == 0)
+            {
+                // Without display items, every trend of the path is shown
+                DisplayGraphItems.AddRange(path.ListTrends.Keys.Select((x, i) => new CutResultGraphDisplayItem { TrendInfo = x, Color = Palette[i % Palette.Length], OrderNumber = i }));
+            }
+            foreach (var item in DisplayGraphItems.Where(x => x.Visible).OrderBy(x => x.OrderNumber))
+            {
+                if (path.ListTrends.TryGetValue(item.TrendInfo, out var values).Not()) { continue; }
+                var line = new Line { Title = item.TrendInfo.NameWithUnit, Color = item.Color };
+                for (int i = 0; i < values.Count; i++)
+                {
+                    if (double.IsNaN(values[i])) { continue; }
+                    line.Add(result.BeginDate.AddMilliseconds(i * interval), values[i]);
+                }
+                chart.Series.Add(line);
+            }
+            if (resetZoom)
+            {
+                chart.Axes.Bottom.Automatic = true;
+            }
+            DrawMax();
+            DrawHighLight();
+        }
+
+        /// <summary>Draws the max line at MaxValue (when MaxLineEnabled)</summary>
+        public void DrawMax()
+        {
+            RemoveTools<ColorLine>();
+            if (MaxLineEnabled && MaxValue > 0)
+            {
+                var max = new ColorLine { Axis = chart.Axes.Left, Value = MaxValue, AllowDrag = false };
+                max.Pen.Color = Color.Red;
+                chart.Tools.Add(max);
+            }
+            chart.Invalidate();
+        }
+
+        /// <summary>Draws HighLights as bands over the time axis</summary>
+        public void DrawHighLight()
+        {
+            RemoveTools<ColorBand>();
+            foreach (var span in HighLights.Where(x => x != null))
+            {
+                var band = new ColorBand { Axis = chart.Axes.Bottom, Start = Utils.DateTime(span.BeginDate), End = Utils.DateTime(span.EndDate) };
+                band.Brush.Color = Color.Yellow;
+                band.Brush.Transparency = 50;
+                band.Pen.Visible = false;
+                chart.Tools.Add(band);
+            }
+            chart.Invalidate();
+        }
+
+        void RemoveTools<T>() where T : Tool
+        {
+            for (int i = chart.Tools.Count - 1; i >= 0; i--)
+            {
+                if (chart.Tools[i] is T) { chart.Tools.RemoveAt(i); }
+            }
+        }
+
+        void ShowConfigForm(object sender, EventArgs e)
+        {
+            using (var dlg = new CutGraphConfigForm { Seq = Seq })
+            {
+                dlg.Items.Initialize(DisplayGraphItems.Select(x => x.Clone()));
+                if (dlg.ShowDialog(this) != DialogResult.OK) { return; }
+                DisplayGraphItems = dlg.Items.Select(x => x.Clone()).ToList();
+            }
+            Draw(false);
+            DisplayValueTypeChange?.Invoke(this, EventArgs.Empty);
+        }
+    }
+
+    /// <summary>The cut graph's series settings: which trends are shown</summary>
+    public class CutGraphConfigForm : Form
+    {
+        readonly CheckedListBox lst = new CheckedListBox { Dock = DockStyle.Fill, CheckOnClick = true };
+
+        /// <summary>The display items edited (copies of the graph's)</summary>
+        public List<CutResultGraphDisplayItem> Items { get; } = new List<CutResultGraphDisplayItem>();
+        public CutResultSeq Seq { get; set; }
+
+        public CutGraphConfigForm()
+        {
+            Text = "Graph";
+            Size = new Size(360, 400);
+            StartPosition = FormStartPosition.CenterParent;
+            var pnl = new FlowLayoutPanel { Dock = DockStyle.Bottom, Height = 36, FlowDirection = FlowDirection.RightToLeft };
+            var ok = new Button { Text = "OK", DialogResult = DialogResult.OK };
+            var cancel = new Button { Text = "Cancel", DialogResult = DialogResult.Cancel };
+            pnl.Controls.AddRange(new Control[] { cancel, ok });
+            Controls.Add(lst);
+            Controls.Add(pnl);
+            AcceptButton = ok;
+            CancelButton = cancel;
+            Load += (s, e) =>
+            {
+                foreach (var item in Items)
+                {
+                    lst.Items.Add(item.TrendInfo.NameWithUnit, item.Visible);
+                }
+            };
+            FormClosing += (s, e) =>
+            {
+                for (int i = 0; i < Items.Count; i++)
+                {
+                    Items[i].Visible = lst.GetItemChecked(i);
+                }
+            };
+        }
+    }
+}
