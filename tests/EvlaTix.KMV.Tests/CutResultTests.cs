@@ -4,9 +4,16 @@ using System.Reflection;
 using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.CutResults;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMVL.Ctrls;
+using EvlaTix.KMV.CutResultForms;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Forms;
+using GalleVio.AzureDb;
+using GalleVio.AzureDb.SearchConditions;
+using System.Collections.Generic;
 using Steema.TeeChart.Styles;
 using Xunit;
 
@@ -62,6 +69,94 @@ namespace EvlaTix.KMV.Tests
                 Assert.Equal(Begin.AddMinutes(1).ToOADate(), band.Start, 6);
                 Assert.Equal(Begin.AddMinutes(2.5).ToOADate(), band.End, 6);
             }
+        }
+    
+
+        /// <summary>The cut graph's lines: their titles and the first line's values</summary>
+        static void AssertDrawsTheStandInsTrends(CutResultForm form)
+        {
+            var graph = Field<CutGraphViewer>(form, "graph");
+            var lines = graph.Chart.Series.Cast<Line>().ToList();
+            Assert.Equal(new[] { "CutForce", "X", "Z" }, lines.Select(x => x.Title).ToArray());
+            Assert.Equal(new[] { 10d, 40, 25, 5 }, new[] { 0, 15, 40, 60 }.Select(i => lines[0].YValues[i]).ToArray());
+        }
+
+        [Fact]
+        public void The_process_end_rows_menu_opens_the_cut_result_that_draws_the_stand_ins_trends_and_lists_its_blocks_and_tools()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            var c = (ProcessEndSearchCondition)HistoryDataSearchForm.ConditionOf(MessageType.ProcessEnd);
+            c.FromDate = new DateTime(2026, 11, 1);
+            c.ToDate = new DateTime(2026, 11, 30);
+            c.McIdFilterEnabled = true;
+            c.SelectedMcIdList = new List<string> { "mc-001" };
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == HistoryDataSearchForm.MenuIdOf(MessageType.ProcessEnd)).Action();
+            var search = Application.OpenForms.OfType<HistoryDataSearchForm>().Last();
+            search.BeginSearch();
+            var row = search.Rows.Cast<ProcessEndColumns>().Single(x => x.StartDate == Begin);
+
+            var items = (List<KmSelectFormItem<System.Action>>)typeof(HistoryDataMenu).GetMethod("MessageActions", BindingFlags.Instance | BindingFlags.NonPublic)
+                .Invoke(search.CreateMenu(row), new object[] { MessageType.ProcessEnd });
+            items.Single(x => x.Name == Program.ResStr.Get("HistoryDataMenu", 5)).Value();
+            Application.DoEvents();
+
+            var form = Application.OpenForms.OfType<CutResultForm>().Last();
+            Assert.Equal(Program.MainForm, form.MdiParent);
+            AssertDrawsTheStandInsTrends(form);
+            // The program view lists the four blocks with their code; the tool view the file's two tools
+            var prg = Field<CutPrgView>(form, "prgView");
+            var code = (KMV.Controls.PrgCodeViewCtrl)prg.Controls[0];
+            var inner = (PrgCodeViewCtrl)code.Controls[0];
+            Assert.Equal(4, ((DataGridView)inner.Controls.OfType<DataGridView>().Single()).Rows.Count);
+            prg.Select(Begin.AddMinutes(3));
+            Assert.Equal("G01 X100.0 F500", inner.GetCode(Assert.Single(prg.GetSelectedSpans1())));
+            var tools = (DataGridView)Field<CutToolView>(form, "toolView").Controls.Find("dgvSpan", true).Single();
+            Assert.Equal(new[] { "1", "2" }, tools.Rows.Cast<DataGridViewRow>().Select(x => x.Cells[0].Value?.ToString() ?? "").ToArray());
+            form.Close();
+            search.Close();
+        }
+
+        [Fact]
+        public void The_menus_process_data_item_searches_the_machines_process_and_draws_its_trends()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == "ProcessData").Action();
+            var form = Application.OpenForms.OfType<CutResultForm>().Last();
+            Application.DoEvents();
+
+            var ctrl = Field<CutResultSearchCtrl>(form, "ctrlSearch");
+            var mcs = Field<ComboBox>(ctrl, "cmbMc");
+            mcs.SelectedIndex = mcs.Items.Cast<MachineInfo>().ToList().FindIndex(x => x.McId == "mc-001");
+            Field<DateTimePicker>(ctrl, "dtpBegin").Value = Begin;
+            Field<Button>(ctrl, "btnSearch").PerformClick();
+            Application.DoEvents();
+
+            AssertDrawsTheStandInsTrends(form);
+            form.Close();
+        }
+
+        [Fact]
+        public void A_process_without_a_cut_result_file_gives_its_message_and_opens_nothing()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            string message = null;
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var box = Application.OpenForms.OfType<Form>().FirstOrDefault(x => x is Ralvero.Common.UI.IMsgBoxForm && x.Visible);
+                if (box == null) return;
+                message = string.Join(" ", box.Controls.OfType<Label>().Select(x => x.Text));
+                box.Close();
+            };
+            timer.Start();
+            var opened = CutResultMixin.Show(new CutResult(new MachineInfo { McId = "mc-001" }), Begin.AddDays(1), -1, "mc-001");
+            timer.Stop();
+
+            Assert.Null(opened);
+            Assert.Contains("No cut result of mc-001 at 2026/11/03 08:00:00", message);
         }
     }
 }

@@ -17,6 +17,7 @@ namespace Ralvero.Common.Data
         public Statistics(IEnumerable<int> values) : base(values.Select(x => (double)x)) { }
 
         public double Ave => Count == 0 ? double.NaN : this.Average();
+        public double Max => Count == 0 ? double.NaN : Enumerable.Max(this);
         /// <summary>Population standard deviation (divided by n)</summary>
         public double Sdp => Count == 0 ? double.NaN : Math.Sqrt(this.Sum(x => (x - Ave) * (x - Ave)) / Count);
         /// <summary>Sample standard deviation (divided by n - 1)</summary>

@@ -44,6 +44,8 @@ namespace GalleVio
 
         /// <summary>The kinds whose cut results can be laid over each other (machine tools)</summary>
         public static bool CutResultOverlaySupport(this MachineMajorType type) => type.IsMc();
+        /// <summary>The machine has tool data (machining)</summary>
+        public static bool ToolSupport(this MachineMajorType type) => type.IsMc();
 
         /// <summary>The kinds whose processes have supplement files (machine tools)</summary>
         public static bool ProcessSupplementSupport(this MachineMajorType type) => type.IsMc();

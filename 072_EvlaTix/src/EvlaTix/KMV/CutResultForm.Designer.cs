@@ -689,7 +689,7 @@ namespace EvlaTix.KMV {
     private Label lblUnregisterdToolsInfo;
 
     /// <summary> 編集フロー </summary>
-    private Common.UI.Editor editor;
+    private Ralvero.Common.UI.Editor editor;
 
     /// <summary> コントロール </summary>
     private OutputShortcutFileCtrl outputShortcutFileCtrl1;
@@ -707,7 +707,7 @@ namespace EvlaTix.KMV {
     private ToolStripMenuItem tsmNeckProcessSearch;
 
     /// <summary> パネル </summary>
-    private Common.UI.LinerPanel panel1;
+    private Ralvero.Common.UI.LinerPanel panel1;
 
     /// <summary> 検索状況表示ビュー </summary>
     private CutResultSearchCtrl ctrlSearch;

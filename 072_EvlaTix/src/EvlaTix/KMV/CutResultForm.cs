@@ -7,12 +7,14 @@ using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.CutResultForms;
 using EvlaTix.KMV.Forms;
-using EvlaTix.KMV.ProcessSupplements;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
 using GalleVio;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.Enums;
+using EvlaTix.ViewerPluginBase.FuncArgses;
+using SearchConfig = GalleVio.Ai.SearchConfig;
+using LoadViews = GalleVio.LoadViews;
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -22,7 +24,6 @@ using System.Windows.Forms;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Work;
-using EvlaTix.AbnormalDetectionAiPlugin;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.ToolRelated;
 
@@ -39,8 +40,9 @@ namespace EvlaTix.KMV
     /// <summary> 共有検索条件 </summary>
     internal CutResultSearchConfig Config { get; set; } = new CutResultSearchConfig();
 
-    /// <summary> ツール画面 </summary>
-    private Forms.ToolsViewForm ToolsForm { get; set; }
+    // Next issue: the tools window (Forms/ToolsViewForm) needs the tool editor ToolsEditor, declared nowhere yet
+    // /// <summary> ツール画面 </summary>
+    // private Forms.ToolsViewForm ToolsForm { get; set; }
 
     /// <summary> 現在表示している位置情報 </summary>
     private CutResultSeq Seq { get; } = new CutResultSeq();
@@ -92,7 +94,8 @@ namespace EvlaTix.KMV
       this.ChangeFont();
       this.RefreshTabIndex();
 
-      if (Program.Config.App.EnableAutoDisplaySoftKey) { SoftKeyControl.SetKeyboardEvent(this); }
+      // Next issue: the on-screen keyboard (SoftKeyControl) is declared nowhere yet
+      // if (Program.Config.App.EnableAutoDisplaySoftKey) { SoftKeyControl.SetKeyboardEvent(this); }
 
       this.Disposed += CutPrgView_Disposed;
       this.split.SplitterMoved += OnSplitterMoved;
@@ -168,11 +171,12 @@ namespace EvlaTix.KMV
       prgView.Select(toolNo, blockNo);
     }
 
-    /// <summary> 共有設定を設定する </summary>
-    internal void SetShareConfig(CutResultFormShareConfig config) {
-      graph.SetShareConfig(config);
-      Seq.SetValueFromShareConfig(config);
-    }
+    // Next issue: the cut result's share file (CutResultFormShareConfig) is declared nowhere yet
+    // /// <summary> 共有設定を設定する </summary>
+    // internal void SetShareConfig(CutResultFormShareConfig config) {
+    // graph.SetShareConfig(config);
+    // Seq.SetValueFromShareConfig(config);
+    // }
 
     /// <summary> メニュー項目を追加する </summary>
     private void AddCutResultMenuItem(MachineMajorType type) {
@@ -201,51 +205,55 @@ namespace EvlaTix.KMV
 
     /// <summary> FFTデータ取得ボタンをクリックしたときの処理 </summary>
     private void btnFftData_Click(object sender, EventArgs e) {
-      if (Seq.Result.IsNull) { return; }
-
-      try {
-        Skin.CancelableProgress(ResStr(43), (c) => {
-          var res = Seq.Result;
-          //FFTデータ読み込み
-          ReadCsvFftData(res);
-          // Cancellation is checked only after the file read. A cancel during the read still stops
-          // the graph from being drawn.
-          if (c.CancellationPending) { return; }
-
-          //CSVファイル
-          var trendTypes = CutResultTrendTypeMixIn.FftCsvs;
-          // Builds one list per FFT trend type. Types with no data are dropped before drawing.
-          var csvFft = trendTypes.ToList(x => res.TargetPathResult.ListTrends[x].ToList()) //全部
-            .Where(x => x.Any()) //中身あり
-            .ToList();
-          graph.DrawFftGraph(new CsvFftData(csvFft));
-          //格納されているトレンド情報をクリアする
-          trendTypes.ForEach(x => res.TargetPathResult.ListTrends.ValueOrDefault(x)?.Clear());
-        });
-      } catch (Exception ex) {
-        Program.ShowErrMsgBox(ex);
-      }
+      // Next issue: the FFT data (CsvFftData, CsvFftExcel, CutResultTrendTypeMixIn.FftCsvs, CutResultFileReader.ReadCsvFftData) are declared nowhere yet
+      // if (Seq.Result.IsNull) { return; }
+      //
+      // try {
+      // Skin.CancelableProgress(ResStr(43), (c) => {
+      // var res = Seq.Result;
+      // //FFTデータ読み込み
+      // ReadCsvFftData(res);
+      // // Cancellation is checked only after the file read. A cancel during the read still stops
+      // // the graph from being drawn.
+      // if (c.CancellationPending) { return; }
+      //
+      // //CSVファイル
+      // var trendTypes = CutResultTrendTypeMixIn.FftCsvs;
+      // // Builds one list per FFT trend type. Types with no data are dropped before drawing.
+      // var csvFft = trendTypes.ToList(x => res.TargetPathResult.ListTrends[x].ToList()) //全部
+      // .Where(x => x.Any()) //中身あり
+      // .ToList();
+      // graph.DrawFftGraph(new CsvFftData(csvFft));
+      // //格納されているトレンド情報をクリアする
+      // trendTypes.ForEach(x => res.TargetPathResult.ListTrends.ValueOrDefault(x)?.Clear());
+      // });
+      // } catch (Exception ex) {
+      // Program.ShowErrMsgBox(ex);
+      // }
+      //
     }
 
-    /// <summary> FFTデータ読み込み </summary>
-    private static void ReadCsvFftData(ICutResult res) {
-      using (var reader = new CutResultFileReader(res.BeginDate)) {
-        // A false result from the reader is turned into an exception through
-        // Program.ThrowException.
-        if ((reader.ReadCsvFftData((CutResult)res, res.Mc.McId)).Not()) {
-          Program.ThrowException();
-        }
-      }
-    }
+    // Next issue: the FFT data (CsvFftData, CsvFftExcel, CutResultTrendTypeMixIn.FftCsvs, CutResultFileReader.ReadCsvFftData) are declared nowhere yet
+    // /// <summary> FFTデータ読み込み </summary>
+    // private static void ReadCsvFftData(ICutResult res) {
+    // using (var reader = new CutResultFileReader(res.BeginDate)) {
+    // // A false result from the reader is turned into an exception through
+    // // Program.ThrowException.
+    // if ((reader.ReadCsvFftData((CutResult)res, res.Mc.McId)).Not()) {
+    // Program.ThrowException();
+    // }
+    // }
+    // }
 
-    /// <summary> 高サンプリングデータを読み込む </summary>
-    private static void ReadHighSamplingData(ICutResult res, HighSamplingMeasInfo measInfo) {
-      using (var reader = new CutResultFileReader(res.BeginDate)) {
-        if ((reader.ReadHighSamplingData((CutResult)res, measInfo)).Not()) {
-          Program.ThrowException();
-        }
-      }
-    }
+    // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
+    // /// <summary> 高サンプリングデータを読み込む </summary>
+    // private static void ReadHighSamplingData(ICutResult res, HighSamplingMeasInfo measInfo) {
+    // using (var reader = new CutResultFileReader(res.BeginDate)) {
+    // if ((reader.ReadHighSamplingData((CutResult)res, measInfo)).Not()) {
+    // Program.ThrowException();
+    // }
+    // }
+    // }
 
     /// <summary> コンテキストメニューを表示する。 </summary>
     private void btnMenu_Click(object sender, EventArgs e) {
@@ -407,7 +415,9 @@ namespace EvlaTix.KMV
       tsmCompareTimeStudies.Visible = isMc;
       // The menu shows for a machine with acceleration data, or for any machine type that has
       // acceleration FFT data.
-      tsmFftOut.Visible = (isMc && Seq.PathResult.AccDataExists.Any(x => x)) || Seq.PathResult.AccFftDataExists.Any(x => x);
+      // Next issue: the acceleration and FFT data (PathResult.AccDataExists, AccFftDataExists) are declared nowhere yet
+      // tsmFftOut.Visible = (isMc && Seq.PathResult.AccDataExists.Any(x => x)) || Seq.PathResult.AccFftDataExists.Any(x => x);
+      tsmFftOut.Visible = false;
       tsmLoadEqualize.Visible = isMc;
       tsmShowTools.Visible = isMc;
       tsmExcelCheckSheet.Visible = ExcelCheckSheetExist;
@@ -438,9 +448,11 @@ namespace EvlaTix.KMV
         AutoCollapsed = false;
       }
 
-      btnFftExcelOut.Visible = Seq.Result.FftCsvEnabled;
-      btnFftData.Visible = Seq.Result.FftCsvEnabled;
-      btnHighSampling.Visible = Seq.Result.HighSamplingMeasInfos.MeasInfos.Count > 0;
+      // Next issue: the FFT and high sampling data (FftCsvEnabled, HighSamplingMeasInfos) are declared nowhere yet
+      // btnFftExcelOut.Visible = Seq.Result.FftCsvEnabled;
+      // btnFftData.Visible = Seq.Result.FftCsvEnabled;
+      // btnHighSampling.Visible = Seq.Result.HighSamplingMeasInfos.MeasInfos.Count > 0;
+      btnFftExcelOut.Visible = btnFftData.Visible = btnHighSampling.Visible = false;
     }
 
     /// <summary> 設定値をコントロールへ反映する </summary>
@@ -511,16 +523,18 @@ namespace EvlaTix.KMV
 
     /// <summary> ショートカットファイルを出力する </summary>
     private void outputShortcutFileCtrl1_OutputShortcut(object sender, EventArgs e) {
-      var config = new CutResultFormShareConfig {
-        TargetType = TargetFormType.CutResult,
-        BeginDate = Seq.Result.BeginDate,
-        McIds = Seq.GetMcIds(),
-        ToolNo = Seq.ToolNo,
-        GraphDisplayItems = graph.DisplayGraphItems.Select(x => x.CloneAndCast<CutResultGraphDisplayItem>()).ToList(),
-      };
-      if (ShareFileMngLib.OutputShareConfig(config).Not()) {
-        Program.ShowErrMsgBox();
-      }
+      // Next issue: the cut result's share file (CutResultFormShareConfig) is declared nowhere yet
+      // var config = new CutResultFormShareConfig {
+      // TargetType = TargetFormType.CutResult,
+      // BeginDate = Seq.Result.BeginDate,
+      // McIds = Seq.GetMcIds(),
+      // ToolNo = Seq.ToolNo,
+      // GraphDisplayItems = graph.DisplayGraphItems.Select(x => x.CloneAndCast<CutResultGraphDisplayItem>()).ToList(),
+      // };
+      // if (ShareFileMngLib.OutputShareConfig(config).Not()) {
+      // Program.ShowErrMsgBox();
+      // }
+      //
     }
 
     /// <summary> プログラムビューの描画が変更されたときの処理 </summary>
@@ -573,8 +587,9 @@ namespace EvlaTix.KMV
       ExcelCheckSheetExist = exists[key];
 
       // GetExist is queried only for machine types that support supplements.
-      ProcessSupplementExist = (Seq.Result?.MachineMajorType.ProcessSupplementSupport() ?? false)
-        && ProcessSupplement.GetExist(Seq.Result.Mc.McId, Seq.Result.BeginDate);
+      // Next issue: the process supplements (ProcessSupplements) are out of the build yet
+      // ProcessSupplementExist = (Seq.Result?.MachineMajorType.ProcessSupplementSupport() ?? false)
+      //   && ProcessSupplement.GetExist(Seq.Result.Mc.McId, Seq.Result.BeginDate);
 
       graph.NotifyChangeToAttachedControls();
       graph.Draw(false);
@@ -638,12 +653,14 @@ namespace EvlaTix.KMV
 
     /// <summary> 工具管理画面を表示して編集する </summary>
     private void ShowToolMngFrmAndEdit(List<int> addNos) {
-      Skin.Log(this.Method(nameof(ShowToolMngFrmAndEdit)), "", () => {
-        // Only the first machine is used. With no machine, nothing is shown.
-        var mc = Seq.Mcs.FirstOrDefault();
-        if (mc == null) { return; }
-        ToolsEditForm.ShowToolMngFrmAndEdit(mc.Result.Mc, mc.Result.TargetPathNo, Program.AddChildForm, Program.Config.App.EnableAutoDisplaySoftKey, addNos, null);
-      });
+      // Next issue: the tool data editor (ToolsEditForm) is declared nowhere yet
+      // Skin.Log(this.Method(nameof(ShowToolMngFrmAndEdit)), "", () => {
+      // // Only the first machine is used. With no machine, nothing is shown.
+      // var mc = Seq.Mcs.FirstOrDefault();
+      // if (mc == null) { return; }
+      // ToolsEditForm.ShowToolMngFrmAndEdit(mc.Result.Mc, mc.Result.TargetPathNo, Program.AddChildForm, Program.Config.App.EnableAutoDisplaySoftKey, addNos, null);
+      // });
+      //
     }
 
     /// <summary> 未登録ツール情報を表示する </summary>
@@ -699,9 +716,11 @@ namespace EvlaTix.KMV
 
     /// <summary> 設計書比較 </summary>
     private void tsmCompareTimeStudies_Click(object sender, EventArgs e) {
-      using (var frm = new TimeStudyComparisonForm(Seq.Result, Seq.PathIndex)) {
-        frm.ShowDialog(this);
-      }
+      // Next issue: the time study comparison (TimeStudyComparisonForm) is declared nowhere yet
+      // using (var frm = new TimeStudyComparisonForm(Seq.Result, Seq.PathIndex)) {
+      // frm.ShowDialog(this);
+      // }
+      //
     }
 
     /// <summary> Excelチェックシート出力 </summary>
@@ -711,72 +730,82 @@ namespace EvlaTix.KMV
 
     /// <summary> FFTデータExcel出力 </summary>
     private void tsmFftOut_Click(object sender, EventArgs e) {
-      using (var frm = new OutputCutResultForm(Seq.Result, true, 0)) {
-        frm.ShowDialog(this);
-      }
+      // Next issue: the cut result's Excel output (OutputCutResultForm, CutResultExcel) is out of the build yet
+      // using (var frm = new OutputCutResultForm(Seq.Result, true, 0)) {
+      // frm.ShowDialog(this);
+      // }
+      //
     }
 
     /// <summary> 切削抵抗一定化NCプログラム出力 </summary>
     private void tsmLoadEqualize_Click(object sender, EventArgs e) {
-      Seq.Result.CheckPrgNonShare();
-      // Without cutting force data there is nothing to equalize, so a message is shown and no form
-      // is opened.
-      if (Seq.PathResult.Trends[CutResultTrendType.CuttingForce].Count == 0) {
-        MsgBox.Show(ResStr(1));
-        return;
-      }
-
-      var frm = new LoadEqualizeForm(Seq.PathIndex);
-      frm.Result = Seq.Result;
-      frm.MachineName = Seq.Result.Mc.McStr(",");
-      // This sets the shared configuration itself, not a copy, so the flag stays on after the form
-      // closes.
-      Program.Config.LoadEqualize.Conditions.ModalFBackEnabled = true;
-      frm.Config.CopyFrom(Program.Config.LoadEqualize);
-      // Feed per minute is used only when FocusType equals the string for MC.
-      frm.Config.Conditions.FeedRateIsMin = Seq.Result.Mc.FocusType == MtTypeMixin.MtTypeToStr(MtType.MC);
-      frm.Config.Conditions.FeedRateIsModal = false;
-      // Items are cloned so edits in the child form do not change this graph.
-      frm.DisplayGraphItems.Clear();
-      foreach (var item in graph.DisplayGraphItems) {
-        frm.DisplayGraphItems.Add(item.Clone());
-      }
-      // On close, the form's settings are written back to both the running and the edited
-      // configuration.
-      frm.FormClosed += (_, _) => {
-        Program.Config.LoadEqualize.CopyFrom(frm.Config);
-        Program.EditedConfig.LoadEqualize.CopyFrom(frm.Config);
-      };
-      // Opened as a non-modal child form, unlike the dialog-based exports.
-      Program.AddChildForm(frm);
+      // Next issue: the load equalizing screen (LoadEqualizeFuncs, Config.LoadEqualize) is out of the build yet
+      // Seq.Result.CheckPrgNonShare();
+      // // Without cutting force data there is nothing to equalize, so a message is shown and no form
+      // // is opened.
+      // if (Seq.PathResult.Trends[CutResultTrendType.CuttingForce].Count == 0) {
+      // MsgBox.Show(ResStr(1));
+      // return;
+      // }
+      //
+      // var frm = new LoadEqualizeForm(Seq.PathIndex);
+      // frm.Result = Seq.Result;
+      // frm.MachineName = Seq.Result.Mc.McStr(",");
+      // // This sets the shared configuration itself, not a copy, so the flag stays on after the form
+      // // closes.
+      // Program.Config.LoadEqualize.Conditions.ModalFBackEnabled = true;
+      // frm.Config.CopyFrom(Program.Config.LoadEqualize);
+      // // Feed per minute is used only when FocusType equals the string for MC.
+      // frm.Config.Conditions.FeedRateIsMin = Seq.Result.Mc.FocusType == MtTypeMixin.MtTypeToStr(MtType.MC);
+      // frm.Config.Conditions.FeedRateIsModal = false;
+      // // Items are cloned so edits in the child form do not change this graph.
+      // frm.DisplayGraphItems.Clear();
+      // foreach (var item in graph.DisplayGraphItems) {
+      // frm.DisplayGraphItems.Add(item.Clone());
+      // }
+      // // On close, the form's settings are written back to both the running and the edited
+      // // configuration.
+      // frm.FormClosed += (_, _) => {
+      // Program.Config.LoadEqualize.CopyFrom(frm.Config);
+      // Program.EditedConfig.LoadEqualize.CopyFrom(frm.Config);
+      // };
+      // // Opened as a non-modal child form, unlike the dialog-based exports.
+      // Program.AddChildForm(frm);
+      //
     }
 
     /// <summary> ネック工程検索 </summary>
     private void tsmNeckProcessSearch_Click(object sender, EventArgs e) {
-      var config = new NeckProcessSearchConfig();
-      config.McSearchEnabled = false;
-      config.TargetMc = new List<MachineInfo>();
-      config.TargetMc.Add(Seq.Result.Mc);
-      var mainPg = Seq.Result.MainPgInfo;
-      config.TargetPartsNo = mainPg.PartCode;
-      config.BeginDate = Seq.Result.BeginDate.AddDays(-30);
-      config.EndDate = Seq.Result.BeginDate;
-      // The preselected time is 30 minutes after the process start. Example: a start at 10:00
-      // gives 10:30.
-      config.SelectedBeginDate = Seq.Result.BeginDate.AddHours(0.5);
-      config.Show(false);
+      // Next issue: the neck process search (NeckProcessSearchConfig) is declared nowhere yet
+      // var config = new NeckProcessSearchConfig();
+      // config.McSearchEnabled = false;
+      // config.TargetMc = new List<MachineInfo>();
+      // config.TargetMc.Add(Seq.Result.Mc);
+      // var mainPg = Seq.Result.MainPgInfo;
+      // config.TargetPartsNo = mainPg.PartCode;
+      // config.BeginDate = Seq.Result.BeginDate.AddDays(-30);
+      // config.EndDate = Seq.Result.BeginDate;
+      // // The preselected time is 30 minutes after the process start. Example: a start at 10:00
+      // // gives 10:30.
+      // config.SelectedBeginDate = Seq.Result.BeginDate.AddHours(0.5);
+      // config.Show(false);
+      //
     }
 
     /// <summary> 測定データExcel出力 </summary>
     private void tsmOutputCutResult_Click(object sender, EventArgs e) {
-      using (var frm = new OutputCutResultForm(Seq.Result, false, Seq.PathIndex)) {
-        frm.ShowDialog(this);
-      }
+      // Next issue: the cut result's Excel output (OutputCutResultForm, CutResultExcel) is out of the build yet
+      // using (var frm = new OutputCutResultForm(Seq.Result, false, Seq.PathIndex)) {
+      // frm.ShowDialog(this);
+      // }
+      //
     }
 
     /// <summary> 工程設計書出力 </summary>
     private void tsmOutputTimeStudy_Click(object sender, EventArgs e) {
-      new AirCutForceInputForm(Seq.Result, Seq.PathIndex).ShowDialogAndDispose(this);
+      // Next issue: the time study (AirCutForceInputForm) is declared nowhere yet
+      // new AirCutForceInputForm(Seq.Result, Seq.PathIndex).ShowDialogAndDispose(this);
+      //
     }
 
     /// <summary> 工程データ重ね合わせ </summary>
@@ -792,7 +821,9 @@ namespace EvlaTix.KMV
 
     /// <summary> 補足データ </summary>
     private void tsmProcessSupplement_Click(object sender, EventArgs e) {
-      ProcessSupplement.Download(Seq.Result.Mc.McId, Seq.Result.Mc.MajorType, Seq.Result.BeginDate, Seq.Result.Mc.Name);
+      // Next issue: the process supplements (ProcessSupplements) are out of the build yet
+      // ProcessSupplement.Download(Seq.Result.Mc.McId, Seq.Result.Mc.MajorType, Seq.Result.BeginDate, Seq.Result.Mc.Name);
+      //
     }
 
     /// <summary> 同一工程検索 </summary>
@@ -802,26 +833,28 @@ namespace EvlaTix.KMV
 
     /// <summary> 使用した登録工具一覧表示 </summary>
     private void tsmShowTools_Click(object sender, EventArgs e) {
-      // Only one tools window is kept. A second click brings the existing one forward, and
-      // FormClosed clears the reference.
-      if (ToolsForm != null) {
-        ToolsForm.Focus();
-        ToolsForm.RestoreMinimizedWindow();
-        return;
-      }
-
-      ToolsForm = new Forms.ToolsViewForm();
-      ToolsForm.PathNo = Seq.PathIndex;
-      // The window gets its own copy of the result's tools.
-      ToolsForm.DisplayTools = new Tools();
-      ToolsForm.DisplayTools.CopyFrom(Seq.Result.Tools);
-      ToolsForm.McInfo = Seq.Result.Mc;
-      ToolsForm.FormClosed += (_, _) => {
-        ToolsForm = null;
-      };
-      ToolsForm.ToolInfos = Seq.ToolInfos.Value;
-      ToolsForm.Initialize();
-      ToolsForm.Show();
+      // Next issue: the tools window (Forms/ToolsViewForm) needs the tool editor ToolsEditor, declared nowhere yet
+      // // Only one tools window is kept. A second click brings the existing one forward, and
+      // // FormClosed clears the reference.
+      // if (ToolsForm != null) {
+      // ToolsForm.Focus();
+      // ToolsForm.RestoreMinimizedWindow();
+      // return;
+      // }
+      //
+      // ToolsForm = new Forms.ToolsViewForm();
+      // ToolsForm.PathNo = Seq.PathIndex;
+      // // The window gets its own copy of the result's tools.
+      // ToolsForm.DisplayTools = new Tools();
+      // ToolsForm.DisplayTools.CopyFrom(Seq.Result.Tools);
+      // ToolsForm.McInfo = Seq.Result.Mc;
+      // ToolsForm.FormClosed += (_, _) => {
+      // ToolsForm = null;
+      // };
+      // ToolsForm.ToolInfos = Seq.ToolInfos.Value;
+      // ToolsForm.Initialize();
+      // ToolsForm.Show();
+      //
     }
 
     /// <summary> 工具リスト編集 </summary>
@@ -839,25 +872,27 @@ namespace EvlaTix.KMV
 
     /// <summary> FFTデータをEXCEL出力する </summary>
     private void btnFftExcelOut_Click(object sender, EventArgs e) {
-      var res = Seq.Result;
-      var defaultFile = Path.Combine(Program.DocPath, string.Format(ResStr(47), res.Mc.Name, res.BeginDate.ToYYYYMMDD_HHMM(true))).ToFile();
-      var outFilePath = defaultFile.SelectWriteFileAndOpen(this, ".xlsx");
-      // A null path means the user cancelled the file dialog.
-      if (outFilePath == null) { return; }
-
-      Skin.CancelableProgress(ResStr(48), (c) => {
-        //FFTデータ読み込み
-        ReadCsvFftData(res);
-        if (c.CancellationPending) { return; }
-
-        var trendTypes = CutResultTrendTypeMixIn.FftCsvs;
-        var csvFft = trendTypes.ToList(x => res.TargetPathResult.ListTrends[x].ToList())
-          .Where(x => x.Any())
-          .ToList();
-        CsvFftExcel.Out(outFilePath.FullName, res, new CsvFftData(csvFft));
-        //格納されているトレンド情報をクリアする
-        trendTypes.ForEach(x => res.TargetPathResult.ListTrends.ValueOrDefault(x)?.Clear());
-      });
+      // Next issue: the FFT data (CsvFftData, CsvFftExcel, CutResultTrendTypeMixIn.FftCsvs, CutResultFileReader.ReadCsvFftData) are declared nowhere yet
+      // var res = Seq.Result;
+      // var defaultFile = Path.Combine(Program.DocPath, string.Format(ResStr(47), res.Mc.Name, res.BeginDate.ToYYYYMMDD_HHMM(true))).ToFile();
+      // var outFilePath = defaultFile.SelectWriteFileAndOpen(this, ".xlsx");
+      // // A null path means the user cancelled the file dialog.
+      // if (outFilePath == null) { return; }
+      //
+      // Skin.CancelableProgress(ResStr(48), (c) => {
+      // //FFTデータ読み込み
+      // ReadCsvFftData(res);
+      // if (c.CancellationPending) { return; }
+      //
+      // var trendTypes = CutResultTrendTypeMixIn.FftCsvs;
+      // var csvFft = trendTypes.ToList(x => res.TargetPathResult.ListTrends[x].ToList())
+      // .Where(x => x.Any())
+      // .ToList();
+      // CsvFftExcel.Out(outFilePath.FullName, res, new CsvFftData(csvFft));
+      // //格納されているトレンド情報をクリアする
+      // trendTypes.ForEach(x => res.TargetPathResult.ListTrends.ValueOrDefault(x)?.Clear());
+      // });
+      //
     }
 
     /// <summary> プログラム評価 </summary>
@@ -881,79 +916,87 @@ namespace EvlaTix.KMV
 
     /// <summary> 高サンプリングデータ表示 </summary>
     private void tsmShowHighSampleData_Click(object sender, EventArgs e) {
-      var (cancel, selectInfo) = SelectHighSamplingMeasInfo();
-      if (cancel) { return; }
-
-      Skin.Progress(ResStr(52), () => {
-        ReadHighSamplingData(Seq.Result, selectInfo);
-        graph.DrawHighSamplingGraph();
-      });
+      // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
+      // var (cancel, selectInfo) = SelectHighSamplingMeasInfo();
+      // if (cancel) { return; }
+      //
+      // Skin.Progress(ResStr(52), () => {
+      // ReadHighSamplingData(Seq.Result, selectInfo);
+      // graph.DrawHighSamplingGraph();
+      // });
+      //
     }
 
-    /// <summary> 高サンプリング測定情報を選択する </summary>
-    private (bool cancel, HighSamplingMeasInfo info) SelectHighSamplingMeasInfo(string msg = "") {
-      var form = new KmSelectForm<HighSamplingMeasInfo>();
-      form.Message = ResStr(53);
-      if (msg.IsNullOrEmpty().Not()) {
-        form.Message = msg;
-      }
-
-      var infos = Seq.Result.HighSamplingMeasInfos.MeasInfos.ToList();
-      // The list is ordered oldest measurement first.
-      infos.Sort(x => x.MeasStartDate);
-      form.SetItems(infos, x => {
-        var setting = Seq.Result.HighSamplingMeasInfos.GetSetting(x);
-        // A measurement without a matching setting is listed with empty text.
-        if (setting == null) { return ""; }
-        var text = ResStr(54).FormatStr(setting.SettingName, x.MeasStartDate.ToYYYYMMDD_HHMMSS(false));
-        if (x.ToolNo.IsNotEmpty()) {
-          text = text + "  " + ResStr(65).FormatStr(x.ToolNo);
-        }
-        return text;
-      });
-
-      // The dialog is made at least half the width and 60% of the height of the working area on
-      // the screen under the cursor. Example: a 1920×1040 area gives at least 960×624.
-      var area = Screen.FromPoint(Cursor.Position).WorkingArea;
-      form.Width = Math.Max(form.Width, (area.Width * 0.5).ToInt());
-      form.Height = Math.Max(form.Height, (area.Height * 0.6).ToInt());
-
-      if (form.ShowDialogAndDispose().IsNotOk()) {
-        // On cancel, a placeholder info is returned; callers must check the cancel flag before
-        // using it.
-        return (true, new HighSamplingMeasInfo());
-      }
-      return (false, form.SelectedValue);
-    }
+    // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
+    // /// <summary> 高サンプリング測定情報を選択する </summary>
+    // private (bool cancel, HighSamplingMeasInfo info) SelectHighSamplingMeasInfo(string msg = "") {
+    // var form = new KmSelectForm<HighSamplingMeasInfo>();
+    // form.Message = ResStr(53);
+    // if (msg.IsNullOrEmpty().Not()) {
+    // form.Message = msg;
+    // }
+    //
+    // var infos = Seq.Result.HighSamplingMeasInfos.MeasInfos.ToList();
+    // // The list is ordered oldest measurement first.
+    // infos.Sort(x => x.MeasStartDate);
+    // form.SetItems(infos, x => {
+    // var setting = Seq.Result.HighSamplingMeasInfos.GetSetting(x);
+    // // A measurement without a matching setting is listed with empty text.
+    // if (setting == null) { return ""; }
+    // var text = ResStr(54).FormatStr(setting.SettingName, x.MeasStartDate.ToYYYYMMDD_HHMMSS(false));
+    // if (x.ToolNo.IsNotEmpty()) {
+    // text = text + "  " + ResStr(65).FormatStr(x.ToolNo);
+    // }
+    // return text;
+    // });
+    //
+    // // The dialog is made at least half the width and 60% of the height of the working area on
+    // // the screen under the cursor. Example: a 1920×1040 area gives at least 960×624.
+    // var area = Screen.FromPoint(Cursor.Position).WorkingArea;
+    // form.Width = Math.Max(form.Width, (area.Width * 0.5).ToInt());
+    // form.Height = Math.Max(form.Height, (area.Height * 0.6).ToInt());
+    //
+    // if (form.ShowDialogAndDispose().IsNotOk()) {
+    // // On cancel, a placeholder info is returned; callers must check the cancel flag before
+    // // using it.
+    // return (true, new HighSamplingMeasInfo());
+    // }
+    // return (false, form.SelectedValue);
+    // }
 
     /// <summary> 高サンプリングデータEXCEL出力 </summary>
     private void tsmHighSampleOutToExcel_Click(object sender, EventArgs e) {
-      HighSamplingOutToFile(new HighSpeedSamplingResultExcel());
+      // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
+      // HighSamplingOutToFile(new HighSpeedSamplingResultExcel());
+      //
     }
 
     /// <summary> 高サンプリングデータCSV出力 </summary>
     private void tsmHighSampleOutToCsv_Click(object sender, EventArgs e) {
-      HighSamplingOutToFile(new HighSpeedSamplingResultCsv());
+      // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
+      // HighSamplingOutToFile(new HighSpeedSamplingResultCsv());
+      //
     }
 
-    /// <summary> 高サンプリングデータをファイルに出力する </summary>
-    private void HighSamplingOutToFile(HighSpeedSamplingResultFile outputFile) {
-      // This method reads no data itself, so an export works only once trends are present in
-      // HighSamplingResult.
-      if (Seq.Result.TargetPathResult.HighSamplingResult.TrendCount <= 0) {
-        Program.ThrowException(ResStr(55));
-      }
-
-      // The default file name uses the current time, not the process start time.
-      var file = ResStr(56).FormatStr(Program.DocPath, DateTime.Now.ToYYYYMMDD_HHMM(true), outputFile.Ext).ToFile();
-      // A cancelled dialog yields null, which ends the export here.
-      file = file.SelectWriteFileAndOpen(this, outputFile.Ext).IfNullThenCancel();
-
-      Skin.Progress(ResStr(57), () => {
-        outputFile.Output(Seq.Result, file);
-        Toast.Show(ResStr(64));
-      });
-    }
+    // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
+    // /// <summary> 高サンプリングデータをファイルに出力する </summary>
+    // private void HighSamplingOutToFile(HighSpeedSamplingResultFile outputFile) {
+    // // This method reads no data itself, so an export works only once trends are present in
+    // // HighSamplingResult.
+    // if (Seq.Result.TargetPathResult.HighSamplingResult.TrendCount <= 0) {
+    // Program.ThrowException(ResStr(55));
+    // }
+    //
+    // // The default file name uses the current time, not the process start time.
+    // var file = ResStr(56).FormatStr(Program.DocPath, DateTime.Now.ToYYYYMMDD_HHMM(true), outputFile.Ext).ToFile();
+    // // A cancelled dialog yields null, which ends the export here.
+    // file = file.SelectWriteFileAndOpen(this, outputFile.Ext).IfNullThenCancel();
+    //
+    // Skin.Progress(ResStr(57), () => {
+    // outputFile.Output(Seq.Result, file);
+    // Toast.Show(ResStr(64));
+    // });
+    // }
 
     /// <summary> 高サンプリング測定設定 </summary>
     private void tsmHighSamplingDataSetting_Click(object sender, EventArgs e) {

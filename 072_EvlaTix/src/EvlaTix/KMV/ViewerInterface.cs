@@ -16,7 +16,7 @@ using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Work;
-// using EvlaTix.KMV.CutResultForms; (its screens come with a later issue)
+using EvlaTix.KMV.CutResultForms;
 using EvlaTix.KMV.DataSources;
 // using EvlaTix.KMV.DataSources.Plugin; (its screens come with a later issue)
 using EvlaTix.KMV.Forms;
@@ -176,8 +176,7 @@ namespace EvlaTix.KMV
             config.Config.CopyFrom(Program.Config.LoadResultConfig);
             config.Config.TargetMc.CopyFrom(mc);
 
-            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
-            // CutResultMixin.Show(new CutResult(config), beginDate, toolNo, mc.McId);
+            CutResultMixin.Show(new CutResult(config), beginDate, toolNo, mc.McId);
         }
         
         public FileCache Cache { get { return Program.Cache; } }
@@ -271,8 +270,7 @@ namespace EvlaTix.KMV
                 config.Config.CopyFrom(Program.Config.LoadResultConfig);
                 config.Config.TargetMc = mcInfo;
 
-                // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
-                // CutResultMixin.Show(new CutResult(config), cutBeginDate, toolNo, mcInfo.McId);
+                CutResultMixin.Show(new CutResult(config), cutBeginDate, toolNo, mcInfo.McId);
             }));
         }
 

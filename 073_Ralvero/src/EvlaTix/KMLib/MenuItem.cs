@@ -15,6 +15,8 @@ namespace EvlaTix.KMLib
         public Action Action { get; set; }
         public Image Icon { get; set; }
         public double Order { get; set; }
+        /// <summary>The order among the cut result screen's items (Order)</summary>
+        public double PriorityNo => Order;
         public MenuCategory Category { get; set; }
         public string Summary { get; set; }
         public string MenuId { get; set; }

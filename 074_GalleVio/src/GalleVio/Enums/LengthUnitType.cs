@@ -11,5 +11,6 @@ namespace GalleVio.Enums
 
         Millimeter = Mill,
         Metric = Mill,
+        MILLMETER = Mill,
     }
 }

@@ -15,5 +15,8 @@ namespace GalleVio.Enums
         public static string Name(this LengthUnitType type) => type.IsInch() ? "inch" : "mm";
 
         public static bool IsInch(this LengthUnitType type) => type == LengthUnitType.Inch;
+
+        /// <summary>A length in millimeters in this unit</summary>
+        public static double MmToInch(this LengthUnitType type, double mm) => type.IsInch() ? mm / 25.4 : mm;
     }
 }

@@ -28,5 +28,10 @@ namespace GalleVio.LoadViews
         PauseReasonProgramName = 17,
         SubProcessPrgName = 18,
         SubProcessProcessName = 19,
+
+        /// <summary>The cut result's views: by program, by tool, by alarm</summary>
+        CUTPGM = 20,
+        CUTTOOL = 21,
+        CUTERR = 22,
     }
 }

@@ -34,6 +34,8 @@ namespace EvlaTix.KMV.Forms
             .Select((type, i) => new MenuItem(type.Name(), () => HistoryDataSearchForm.Show(type), null, 100 + i, MenuCategory.Normal, type.Name(), HistoryDataSearchForm.MenuIdOf(type)))
             .Concat(new List<MenuItem>
         {
+            // The cut result screen with its search (the machine and the process begin)
+            new MenuItem(Program.ResStr.Get(nameof(CutResultForm), 12), () => Program.AddChildForm(new CutResultForm { SearchEnabled = true }), Properties.Resources.ProcessData, 90, MenuCategory.Normal, Program.ResStr.Get(nameof(CutResultForm), 12), CutResultForm.GetMenuId()),
             new MenuItem(ResStr(2), () => Program.EditedConfig.Show(), null, 1000, MenuCategory.User, ResStr(3), "Config"),
         }).Concat(Program.AdminFunctions.CreateMenuItems(Program.MainForm).Select(AsAdminFunction)).ToList();
 

@@ -44,6 +44,19 @@ namespace EvlaTix.KMV.Properties
         public static Bitmap WattMeter => Blank();
         public static Bitmap WeldingAmountCalc => Blank();
 
+        // The cut result screen's buttons and menu
+        public static Bitmap Menu20 => Blank();
+        public static Bitmap Report => Blank();
+        public static Bitmap ReportComparison => Blank();
+        public static Bitmap ManageCuttingTools => Blank();
+        public static Bitmap ProcessEnd => Blank();
+        public static Bitmap ChipFlagmentForm => Blank();
+        public static Bitmap CalcCutConditionOnHob_Menu => Blank();
+        public static Bitmap AbnormalDetectionAiLearning => Blank();
+        public static Bitmap ChatterSuppressionPrg => Blank();
+        public static Bitmap HighSamplingMenuIcon => Blank();
+        public static Bitmap Excel20 => Blank();
+
         // The history kinds' window icons
         static Icon BlankIcon() => Icon.FromHandle(Blank().GetHicon());
         public static Icon AiAlarmIcon => BlankIcon();

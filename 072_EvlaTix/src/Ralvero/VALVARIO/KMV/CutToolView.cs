@@ -13,6 +13,7 @@ namespace EvlaTix.KMV
     using Ralvero.Common.Data;
     using Ralvero.Common.UI;
 
+    using GalleVio;
     using GalleVio.Enums;
     using GalleVio.SqlServerModel;
 

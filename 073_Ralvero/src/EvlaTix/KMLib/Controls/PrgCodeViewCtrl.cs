@@ -123,6 +123,58 @@ namespace EvlaTix.KMLib.Controls
             SelectionChangedDisable = old;
         }
 
+        /// <summary>Selection changes are told (SelectionChangedDisable off)</summary>
+        public bool DoSpanSelectionChange => SelectionChangedDisable.Not();
+        public List<PrgSpan> SelectedAllSpans => SelectedSpans;
+        /// <summary>The spans of the selected blocks, as the view highlights them</summary>
+        public List<IDateTimeRange> HighLights => SelectedSpans.Cast<IDateTimeRange>().ToList();
+
+        /// <summary>Selects the blocks that run within the ranges</summary>
+        public void SetHighLights(List<IDateTimeRange> ranges)
+        {
+            var old = SelectionChangedDisable;
+            SelectionChangedDisable = true;
+            dgv.ClearSelection();
+            for (int i = 0; i < rowSpans.Count; i++)
+            {
+                dgv.Rows[i].Selected = ranges.Any(r => rowSpans[i].BeginDate < r.EndDate && r.BeginDate < rowSpans[i].EndDate);
+            }
+            SelectionChangedDisable = old;
+        }
+
+        /// <summary>SetHighLights, showing the first block selected</summary>
+        public void SetHighLightsAndScroll(List<IDateTimeRange> ranges)
+        {
+            SetHighLights(ranges);
+            if (dgv.SelectedRows.Count > 0) { dgv.FirstDisplayedScrollingRowIndex = dgv.SelectedRows.Cast<DataGridViewRow>().Min(x => x.Index); }
+        }
+
+        /// <summary>The largest value of the trend over the selected blocks</summary>
+        public double GetMaxValue(CutResultTrendInfo info)
+        {
+            if (info == null || path == null) { return 0; }
+            var values = SelectedSpans.SelectMany(x => path.GetTrend(info.TrendType, x)).ToList();
+            return values.Count == 0 ? 0 : values.Max();
+        }
+
+        /// <summary>Shows another path (or machine) of the cut</summary>
+        public void SetResult(ICutResult result, PathResult path, int pathIndex) => Init(result, path, pathIndex);
+
+        /// <summary>Selects the block of the number run while the tool cut</summary>
+        public void Select(int toolNo, int blockNo)
+        {
+            var tool = path?.ToolSpans.FirstOrDefault(x => x.ToolNo == toolNo);
+            var i = rowSpans.FindIndex(x => x.BlockNo == blockNo && (tool == null || (x.BeginDate >= tool.BeginDate && x.BeginDate < tool.EndDate)));
+            if (i < 0) { return; }
+            dgv.ClearSelection();
+            dgv.Rows[i].Selected = true;
+        }
+
+        public void SetSelectionBackColor(Color color)
+        {
+            dgv.DefaultCellStyle.SelectionBackColor = color;
+        }
+
         /// <summary>The grid's font follows the control's</summary>
         public void SetPgDgvFont()
         {

@@ -7,6 +7,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using GalleVio.Enums;
 using EvlaTix.KMLib.ShareConfigs;
+using EvlaTix.KMLib.Work;
 using Steema.TeeChart;
 using Steema.TeeChart.Styles;
 using Steema.TeeChart.Tools;
@@ -56,7 +57,22 @@ namespace EvlaTix.KMLib.CutResults
         /// <summary>The chart, for reading what is drawn</summary>
         public TChart Chart => chart;
 
+        /// <summary>The colors of HighLights' bands (yellow where none is given)</summary>
+        public List<Color> HighLightsColors { get; } = new List<Color>();
+        /// <summary>The first trend drawn</summary>
+        public CutResultTrendInfo FirstVisibleTrendInfo => DisplayGraphItems.Where(x => x.Visible).OrderBy(x => x.OrderNumber).FirstOrDefault()?.TrendInfo;
+        /// <summary>The trends drawn, with the time range shown</summary>
+        public List<(CutResultGraphDisplayItem Item, IDateTimeRange Range)> GraphItemsAndRanges
+        {
+            get
+            {
+                var range = new DateTimeRange(Utils.DateTime(chart.Axes.Bottom.Minimum), Utils.DateTime(chart.Axes.Bottom.Maximum));
+                return DisplayGraphItems.Where(x => x.Visible).Select(x => (x, (IDateTimeRange)range)).ToList();
+            }
+        }
+
         public event EventHandler<DateTimeEventArg> GraphClick;
+        public event EventHandler ToolNoChange;
         public event EventHandler DisplayValueTypeChange;
         public event EventHandler GraphZoomScrollChange;
 
@@ -152,10 +168,12 @@ namespace EvlaTix.KMLib.CutResults
         public void DrawHighLight()
         {
             RemoveTools<ColorBand>();
-            foreach (var span in HighLights.Where(x => x != null))
+            for (int i = 0; i < HighLights.Count; i++)
             {
+                var span = HighLights[i];
+                if (span == null) { continue; }
                 var band = new ColorBand { Axis = chart.Axes.Bottom, Start = Utils.DateTime(span.BeginDate), End = Utils.DateTime(span.EndDate) };
-                band.Brush.Color = Color.Yellow;
+                band.Brush.Color = i < HighLightsColors.Count ? HighLightsColors[i] : Color.Yellow;
                 band.Brush.Transparency = 50;
                 band.Pen.Visible = false;
                 chart.Tools.Add(band);

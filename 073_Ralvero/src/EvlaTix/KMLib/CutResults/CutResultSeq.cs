@@ -1,4 +1,10 @@
+using System;
 using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Forms;
+using Ralvero.Common.Data;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Work;
 
 namespace EvlaTix.KMLib.CutResults
@@ -9,7 +15,7 @@ namespace EvlaTix.KMLib.CutResults
     /// </summary>
     public class CutResultSeq
     {
-        public ICutResult Result { get; }
+        public ICutResult Result { get; private set; }
         public int PathIndex { get; set; }
         /// <summary>The tool shown, -1 for all</summary>
         public int ToolNo { get; set; }
@@ -18,28 +24,101 @@ namespace EvlaTix.KMLib.CutResults
         /// <summary>Set by a view that cannot draw several machines</summary>
         public bool MultiMcForcedUnsupport { get; set; }
         /// <summary>The machines drawn, each with its path of the cut</summary>
-        public List<CutResultSeqMc> Mcs { get; } = new List<CutResultSeqMc>();
+        public List<CutResultSeqMcInfo> Mcs { get; } = new List<CutResultSeqMcInfo>();
+        int selectedIndex;
+        /// <summary>The machine the views show</summary>
+        public CutResultSeqMcInfo SelectedMc => Mcs.ElementAtOrDefault(selectedIndex) ?? Mcs.FirstOrDefault();
+        public PathResult PathResult => SelectedMc?.PathResult;
+        /// <summary>The server's tool catalogue, read when first needed</summary>
+        public Lazy<ToolInfos> ToolInfos { get; } = new Lazy<ToolInfos>(() =>
+        {
+            var infos = new ToolInfos();
+            infos.GetFromServer(PluginHost.Service);
+            return infos;
+        });
+
+        public event EventHandler SelectedMcChanged;
+
+        /// <summary>No cut yet</summary>
+        public CutResultSeq() : this(new CutResult(), 0, -1, false)
+        {
+        }
 
         public CutResultSeq(ICutResult result, int pathIndex, int toolNo, bool multiMcEnabled)
         {
-            Result = result;
             PathIndex = pathIndex;
             ToolNo = toolNo;
             MultiMcEnabled = multiMcEnabled;
-            Mcs.Add(new CutResultSeqMc(result.Mc, result.PathResults.Count > pathIndex && pathIndex >= 0 ? result.PathResults[pathIndex] : null));
+            SetResult(result);
+        }
+
+        void SetResult(ICutResult result)
+        {
+            Result = result;
+            Mcs.Clear();
+            Mcs.Add(new CutResultSeqMcInfo(result, PathIndex));
+            selectedIndex = 0;
+        }
+
+        /// <summary>Reads the cut of the machine that began at the time and shows it (an empty cut when there is none)</summary>
+        public void RefreshCutResult(DateTime beginDate, MachineInfo mc, LoadResultConfig config)
+        {
+            var load = new LoadResult();
+            load.Config.CopyFrom(config);
+            load.Config.TargetMc = mc;
+            var result = new CutResult(load) { TargetPathNo = PathIndex };
+            using (var reader = new CutResultFileReader(beginDate))
+            {
+                if (reader.ReadAll(result, mc.McId).Not())
+                {
+                    result = new CutResult(mc);
+                }
+            }
+            SetResult(result);
+            SelectedMcChanged?.Invoke(this, EventArgs.Empty);
+        }
+
+        public List<string> GetMcIds() => Mcs.Select(x => x.Result.Mc.McId).ToList();
+
+        /// <summary>Shows the machine of the index</summary>
+        public void SelectMc(IWin32Window owner, int index)
+        {
+            if (Mcs.ContainsIndex(index).Not()) { return; }
+            selectedIndex = index;
+            SelectedMcChanged?.Invoke(this, EventArgs.Empty);
+        }
+
+        /// <summary>Removes a machine drawn with the cut (the cut's own machine stays)</summary>
+        public void RemoveMc(IWin32Window owner, int index)
+        {
+            if (index <= 0 || index >= Mcs.Count) { return; }
+            Mcs.RemoveAt(index);
+            selectedIndex = Math.Min(selectedIndex, Mcs.Count - 1);
+            SelectedMcChanged?.Invoke(this, EventArgs.Empty);
+        }
+
+        /// <summary>The path shown must be one of the cut's</summary>
+        public void Validate()
+        {
+            if (Result.IsNull.Not() && Result.PathResults.ContainsIndex(PathIndex).Not())
+            {
+                throw new InvalidOperationException($"The cut has no path {PathIndex + 1}");
+            }
         }
     }
 
     /// <summary>One machine drawn in a cut result view, with its path</summary>
-    public class CutResultSeqMc
+    public class CutResultSeqMcInfo
     {
-        public MachineInfo McInfo { get; }
-        public PathResult PathResult { get; }
+        public ICutResult Result { get; }
+        public int PathIndex { get; }
+        public MachineInfo McInfo => Result.Mc;
+        public PathResult PathResult => Result.PathResults.ElementAtOrDefault(PathIndex);
 
-        public CutResultSeqMc(MachineInfo mcInfo, PathResult pathResult)
+        public CutResultSeqMcInfo(ICutResult result, int pathIndex)
         {
-            McInfo = mcInfo;
-            PathResult = pathResult;
+            Result = result;
+            PathIndex = pathIndex;
         }
     }
 }

@@ -21,6 +21,14 @@ namespace EvlaTix.KMLib.ToolRelated
         public double SumProcessTime { get; set; }
         public double WearDist { get; set; }
         public int WorkNum { get; set; }
+        /// <summary>The cutter head's maker (a ToolInfos maker number), model, the holder's and arbor's models and the arbor's connection diameter</summary>
+        public int CutterHeadMaker { get; set; }
+        public string CutterHeadNum { get; set; } = "";
+        public string HolderNum { get; set; } = "";
+        public string ArborNum { get; set; } = "";
+        public double ConnectionArborDia { get; set; }
+        /// <summary>Length by diameter (0 without a diameter)</summary>
+        public double LengthDia => Dia == 0 ? 0 : Length / Dia;
 
         /// <summary>"T12 name", with "(φdia)" after the number when withDia</summary>
         public string ToName(bool withDia, bool isH)
@@ -75,6 +83,11 @@ namespace EvlaTix.KMLib.ToolRelated
                 f.Add(x => x.SumProcessTime, 0d);
                 f.Add(x => x.WearDist, 0d);
                 f.Add(x => x.WorkNum, 0);
+                f.Add(x => x.CutterHeadMaker, 0);
+                f.Add(x => x.CutterHeadNum, "");
+                f.Add(x => x.HolderNum, "");
+                f.Add(x => x.ArborNum, "");
+                f.Add(x => x.ConnectionArborDia, 0d);
                 return f;
             }
         }
@@ -91,6 +104,7 @@ namespace EvlaTix.KMLib.ToolRelated
 
         /// <summary>The tool of that number, or null</summary>
         public Tool Find(int no) => TryGetValue(no, out var tool) ? tool : null;
+        public bool Contains(int no) => ContainsKey(no);
     }
 
     /// <summary>

@@ -27,6 +27,15 @@ namespace EvlaTix.KMLib.Work
         LoadResult LoadResult { get; }
         PathResult FirstPath { get; }
         PathResult TargetPathResult { get; }
+        /// <summary>No cut was read into it</summary>
+        bool IsNull { get; }
+        string MainPrgName { get; }
+        MachineMajorType MachineMajorType { get; }
+        Tools Tools { get; }
+        /// <summary>The part, process and program of the cut</summary>
+        PipeProcessInfo GetProcessInfo();
+        /// <summary>Shows the position trends in the account's length unit</summary>
+        void CreateDisplayTrends(GalleVio.Enums.LengthUnitType unit);
     }
 
     /// <summary>
@@ -54,6 +63,32 @@ namespace EvlaTix.KMLib.Work
         public string MainPrgName => MainPgInfo.Name;
         public PathResult TargetPathResult => PathResults.ElementAtOrDefault(TargetPathNo);
         public PathResult FirstPath => PathResults.FirstOrDefault();
+        public bool IsNull => PathResults.Count == 0;
+        GalleVio.Enums.LengthUnitType displayUnit = GalleVio.Enums.LengthUnitType.Mill;
+        static readonly CutResultTrendType[] PositionTrends = { CutResultTrendType.WarkX, CutResultTrendType.WarkY, CutResultTrendType.WarkZ };
+
+        public PipeProcessInfo GetProcessInfo() => new PipeProcessInfo
+        {
+            PartsNum = MainPgInfo.PartCode,
+            PartsName = MainPgInfo.PartName,
+            ProcessName = MainPgInfo.ProcessName,
+            PrgName = MainPrgName,
+            Material = MainPgInfo.Material,
+            StartDate = BeginDate,
+            EndDate = EndDate,
+        };
+
+        public void CreateDisplayTrends(GalleVio.Enums.LengthUnitType unit)
+        {
+            if (unit == displayUnit) { return; }
+            // The position trends are read in millimeters; back to millimeters first, then into the unit
+            var factor = GalleVio.Enums.LengthUnitTypeMixin.MmToInch(unit, 1) / GalleVio.Enums.LengthUnitTypeMixin.MmToInch(displayUnit, 1);
+            foreach (var trend in PathResults.SelectMany(p => p.ListTrends).Where(x => PositionTrends.Contains(x.Key.TrendType)))
+            {
+                for (int i = 0; i < trend.Value.Count; i++) { trend.Value[i] *= factor; }
+            }
+            displayUnit = unit;
+        }
 
         public CutResult() : this(new MachineInfo())
         {

@@ -14,7 +14,7 @@ namespace EvlaTix.KMLib.Work
     /// <summary>
     /// Where the server keeps a cut's recording: one folder per machine and cut start,
     /// "CutResults/{mcId}/{yyyyMMdd}/{yyyyMMdd_HHmmss}/", holding
-    /// General.ini (the cut, its main program, each path's program blocks as [Path{p}\Span{i}]),
+    /// General.ini (the cut, its main program, each path's program blocks as [Path{p}\Span{i}] and tools as [Path{p}\Tool{i}]),
     /// Path{p}.csv (each path's trends: a header of trend keys, then one line of values per sample),
     /// Prg/{p}_{program}.txt (program texts), Tools.ini (the machine's tool data), and the quality
     /// data Quality.xlsx.
@@ -156,6 +156,21 @@ namespace EvlaTix.KMLib.Work
                     return false;
                 }
                 path.PrgSpans.Add(span);
+            }
+            // The tools used: [Path{p}\Tool{i}] ToolNo, BeginDate, EndDate (the tool cuts over its span)
+            ini.Section = $"Path{path.PathIndex}";
+            var tools = ini.GetValue("ToolSpanCount", 0);
+            for (int i = 0; i < tools; i++)
+            {
+                var tool = new ToolSpan { Path = path };
+                ini.DoChild($"Tool{i}", () =>
+                {
+                    tool.ToolNo = ini.GetValue("ToolNo", 0);
+                    tool.BeginDate = ini.GetValue("BeginDate", default(DateTime));
+                    tool.EndDate = ini.GetValue("EndDate", default(DateTime));
+                });
+                tool.CutSpans.Add(new CutSpan { BeginDate = tool.BeginDate, EndDate = tool.EndDate });
+                path.ToolSpans.Add(tool);
             }
             return true;
         }

@@ -1,4 +1,3 @@
-using EvlaTix.KMLib.Machines.Inspections;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib;
 using System;
@@ -6,12 +5,9 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Media.Media3D;
 using System.Windows;
-using System.Xaml.Schema;
 using Microsoft.VisualBasic;
 using System.Drawing.Text;
 using System.Dynamic;
-using EvlaTix.KMLib.Machines;
-using ViewerPluginBase;
 using Ralvero.Common.Data;
 using OfficeOpenXml.ConditionalFormatting;
 

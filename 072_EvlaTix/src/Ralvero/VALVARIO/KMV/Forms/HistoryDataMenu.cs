@@ -20,6 +20,7 @@ using GalleVio.Ai;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Forms;
+using EvlaTix.KMV.CutResultForms;
 using EvlaTix.KMV.HistoryDataSearches;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.DataColumns;
@@ -85,13 +86,13 @@ namespace EvlaTix.KMV.Forms
             target.Switch()
                 .Case(x => x.IsCuttingCondition(), () =>
                 {
-                    // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(1), DisplayCutResultForCuttingCondition, Properties.Resources.ProcessData);
+                    ret.Add(ResStr(1), DisplayCutResultForCuttingCondition, Properties.Resources.ProcessData);
                 })
                 .Case(x => x.IsWeldingCondition(), () =>
                 {
                     if (McInfo?.MajorType.ResultSupport() ?? false)
                     {
-                        // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(1), DisplayCutResultForProcess, Properties.Resources.ProcessData);
+                        ret.Add(ResStr(1), DisplayCutResultForProcess, Properties.Resources.ProcessData);
                     }
 
                     if (Program.PluginMng.WeldingAmountCalcSupport)
@@ -103,7 +104,7 @@ namespace EvlaTix.KMV.Forms
                 {
                     if (McInfo?.MajorType.ResultSupport() ?? false)
                     {
-                        // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(2), DisplayCutResultForProcessPause, Properties.Resources.ProcessData);
+                        ret.Add(ResStr(2), DisplayCutResultForProcessPause, Properties.Resources.ProcessData);
                     }
                 })
                 .Case(MessageType.Alarm, () =>
@@ -132,7 +133,7 @@ namespace EvlaTix.KMV.Forms
                 {
                     if(McInfo?.MajorType.ResultSupport() ?? false)
                     {
-                        // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(1), DisplayCutResultForProcess, Properties.Resources.ProcessData);
+                        ret.Add(ResStr(1), DisplayCutResultForProcess, Properties.Resources.ProcessData);
                     }
 
                     ret.Add(ResStr(35), DisplayAiAbnormalDetectionResult, Properties.Resources.AiAlarm);
@@ -140,7 +141,7 @@ namespace EvlaTix.KMV.Forms
                 })
                 .Case(MessageType.CuttingChipsChange, () =>
                 {
-                    // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(1), DisplayCutResultForCuttingChipsChange, Properties.Resources.ProcessData);
+                    // Next issue: DbManager.GetMcList's form it calls is declared nowhere yet: ret.Add(ResStr(1), DisplayCutResultForCuttingChipsChange, Properties.Resources.ProcessData);
                 })
                 .Case(MessageType.WattMeter, () =>
                 {
@@ -155,7 +156,7 @@ namespace EvlaTix.KMV.Forms
                 })
                 .Case(x => x.EqualsAny(MessageType.ConsumableChange, MessageType.TimeCheck), () =>
                 {
-                    // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(40), DisplayCutResultForPhoto, Properties.Resources.ProcessData);
+                    // Next issue: DbManager.GetMcList's form it calls is declared nowhere yet: ret.Add(ResStr(40), DisplayCutResultForPhoto, Properties.Resources.ProcessData);
                     ret.Add(ResStr(46), () => ShowPhoto(false), Properties.Resources.PhotoWin);
                     ret.Add(ResStr(41), () => DownloadPhotoFile(false), Properties.Resources.Photo);
 
@@ -180,7 +181,7 @@ namespace EvlaTix.KMV.Forms
                 {
                     if(McInfo?.MajorType.ResultSupport() ?? false)
                     {
-                        // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(5), DisplayCutResultForProcess, Properties.Resources.ProcessData);
+                        ret.Add(ResStr(5), DisplayCutResultForProcess, Properties.Resources.ProcessData);
                     }
                     ret.Add(ResStr(24), OutputProcessDataExcel, Properties.Resources.Excel);
                 })
@@ -226,7 +227,7 @@ namespace EvlaTix.KMV.Forms
                 }
                 if (McInfo?.MajorType.ResultSupport() ?? false)
                 {
-                    // Next issue: the cut result screen is out of the build yet: ret.Add(ResStr(5), DisplayCutResultForProcess, Properties.Resources.ProcessData);
+                    ret.Add(ResStr(5), DisplayCutResultForProcess, Properties.Resources.ProcessData);
                 }
                 // Next issue: the load equalizing screen (LoadEqualizeFuncs) is out of the build yet
                 // if (McInfo?.MajorType.IsMc() ?? false)
@@ -322,14 +323,13 @@ namespace EvlaTix.KMV.Forms
 
         private void DisplayCutResult(MachineInfo info, DateTime beginDate, int toolNo = -1)
         {
-            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
-            // var config = new LoadResult();
-            // config.Config.CopyFrom(Program.Config.LoadResultConfig);
-            // config.Config.TargetMc = info;
-            //
-            // // The cut result opens at the given start time; a tool number of -1 is passed when no
-            // // tool is chosen.
-            // CutResultMixin.Show(new CutResult(config), beginDate, toolNo, info.McId);
+            var config = new LoadResult();
+            config.Config.CopyFrom(Program.Config.LoadResultConfig);
+            config.Config.TargetMc = info;
+
+            // The cut result opens at the given start time; a tool number of -1 is passed when no
+            // tool is chosen.
+            CutResultMixin.Show(new CutResult(config), beginDate, toolNo, info.McId);
         }
 
         private void DisplayCutResultForProcess()
@@ -350,152 +350,153 @@ namespace EvlaTix.KMV.Forms
 
         private void DisplayCutResultForCuttingChipsChange()
         {
-            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
-            // if (TargetValue is CuttingChipsChangeColumns condition)
-            // {
-            //     if (condition.ProgramName.IsNullOrEmpty())
-            //     {
-            //         MsgBox.Show(string.Format(ResStr(27)), ResStr(28));
-            //         return;
-            //     }
-            //
-            //     SearchResult<ProcessStart> processStarts = null;
-            //     MachineInfo mc = null;
-            //     Skin.Progress(ResStr(029), () =>
-            //     {
-            //         var c = new ProcessStartSearchCondition
-            //         {
-            //             SortColumn = "StartDate",
-            //             Acending = true,
-            //             FromDate = condition.Date.AddDays(-7),
-            //             ToDate = condition.Date.AddDays(7),
-            //             McIdFilterEnabled = true,
-            //             SelectedMcIdList = new List<string> { condition.McId }
-            //         };
-            //         processStarts = Program.Service.SearchDwhProcessStart(c, int.MaxValue, 0);
-            //
-            //         var mcList = Program.DbManager.GetMcList(includeVisible: false, includeUsing: true, includeLimit: false,
-            //             withTitle: false, addDefaultMcInfo: true);
-            //         mc = mcList.FirstOrDefault(x => x.McId.Equals(condition.McId));
-            //     });
-            //     // A null result, an unknown machine or an empty list all end in the same message.
-            //     if (null == processStarts || null == mc || processStarts.Count <= 0)
-            //     {
-            //         MsgBox.Show(string.Format(ResStr(30), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(31));
-            //         return;
-            //     }
-            //     ProcessStart processStart = null;
-            //     var array = processStarts.ResultList;
-            //     // The loop relies on the search being sorted ascending by StartDate; if every
-            //     // start is before the change date nothing is chosen, even though the last start
-            //     // would contain it.
-            //     for (int i = 0; i < processStarts.Count; i++)
-            //     {
-            //         if (array[i].StartDate >= condition.Date)
-            //         {
-            //             // The matching process is the one before the first start at or after the
-            //             // chip change time; when that first start is index 0, ValueOrDefault
-            //             // yields null and the "not found" message is shown.
-            //             processStart = array.ValueOrDefault(i - 1);
-            //             break;
-            //         }
-            //     }
-            //     if (null == processStart)
-            //     {
-            //         MsgBox.Show(string.Format(ResStr(32), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(33));
-            //         return;
-            //     }
-            //
-            //     DisplayCutResult(mc, processStart.StartDate);
-            //
-            // }
+          // Next issue: DbManager.GetMcList in the form called here (includeVisible, includeUsing, includeLimit, withTitle, addDefaultMcInfo) is declared nowhere yet
+          // if (TargetValue is CuttingChipsChangeColumns condition)
+          // {
+          // if (condition.ProgramName.IsNullOrEmpty())
+          // {
+          // MsgBox.Show(string.Format(ResStr(27)), ResStr(28));
+          // return;
+          // }
+          //
+          // SearchResult<ProcessStart> processStarts = null;
+          // MachineInfo mc = null;
+          // Skin.Progress(ResStr(029), () =>
+          // {
+          // var c = new ProcessStartSearchCondition
+          // {
+          // SortColumn = "StartDate",
+          // Acending = true,
+          // FromDate = condition.Date.AddDays(-7),
+          // ToDate = condition.Date.AddDays(7),
+          // McIdFilterEnabled = true,
+          // SelectedMcIdList = new List<string> { condition.McId }
+          // };
+          // processStarts = Program.Service.SearchDwhProcessStart(c, int.MaxValue, 0);
+          //
+          // var mcList = Program.DbManager.GetMcList(includeVisible: false, includeUsing: true, includeLimit: false,
+          // withTitle: false, addDefaultMcInfo: true);
+          // mc = mcList.FirstOrDefault(x => x.McId.Equals(condition.McId));
+          // });
+          // // A null result, an unknown machine or an empty list all end in the same message.
+          // if (null == processStarts || null == mc || processStarts.Count <= 0)
+          // {
+          // MsgBox.Show(string.Format(ResStr(30), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(31));
+          // return;
+          // }
+          // ProcessStart processStart = null;
+          // var array = processStarts.ResultList;
+          // // The loop relies on the search being sorted ascending by StartDate; if every
+          // // start is before the change date nothing is chosen, even though the last start
+          // // would contain it.
+          // for (int i = 0; i < processStarts.Count; i++)
+          // {
+          // if (array[i].StartDate >= condition.Date)
+          // {
+          // // The matching process is the one before the first start at or after the
+          // // chip change time; when that first start is index 0, ValueOrDefault
+          // // yields null and the "not found" message is shown.
+          // processStart = array.ValueOrDefault(i - 1);
+          // break;
+          // }
+          // }
+          // if (null == processStart)
+          // {
+          // MsgBox.Show(string.Format(ResStr(32), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(33));
+          // return;
+          // }
+          //
+          // DisplayCutResult(mc, processStart.StartDate);
+          //
+          // }
+          //
         }
 
         private void DisplayCutResultForProcessPause()
         {
-            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
-            // if (TargetValue is ProcessPauseColumns clm)
-            // {
-            //     var searchCondition = new ProcessEndSearchCondition();
-            //     {
-            //         searchCondition.SortColumn = "StartDate";
-            //         // The search begins one day before the pause so a process that started the day
-            //         // before and ran through the pause is still included.
-            //         searchCondition.FromDate = clm.StartDate.AddDays(-1);
-            //         searchCondition.ToDate = clm.EndDate;
-            //         searchCondition.McIdFilterEnabled = true;
-            //         searchCondition.SelectedMcIdList = new List<string>(1) { clm.McId };
-            //     }
-            //     // At most 1000 process ends are read; a containing process beyond that count is
-            //     // not found.
-            //     var processEnds = Program.Service.SearchDwhProcessEnd(searchCondition, 1000, 0);
-            //     if (processEnds.ResultList.IsNullOrEmpty())
-            //     {
-            //         Program.ShowErrMsgBox(ResStr(10), Ralvero.Common.UI.MsgBoxButtons.OK);
-            //         return;
-            //     }
-            //     // Only a process end that fully contains the pause, starting at or before its
-            //     // start and ending at or after its end, is accepted.
-            //     var processEnd = processEnds
-            //         .ResultList
-            //         .FirstOrDefault(x => x.StartDate <= clm.StartDate && x.EndDate >= clm.EndDate)
-            //         ?.ToColumns();
-            //     if (processEnd is null)
-            //     {
-            //         Program.ShowErrMsgBox(ResStr(10), Ralvero.Common.UI.MsgBoxButtons.OK);
-            //         return;
-            //     }
-            //
-            //     // mc can be null here when the process end's machine is missing from AllMcs.
-            //     var mc = AllMcs.FirstOrDefault(x => x.McId == processEnd.McId);
-            //     DisplayCutResult(mc, processEnd.StartDate);
-            // }
+            if (TargetValue is ProcessPauseColumns clm)
+            {
+                var searchCondition = new ProcessEndSearchCondition();
+                {
+                    searchCondition.SortColumn = "StartDate";
+                    // The search begins one day before the pause so a process that started the day
+                    // before and ran through the pause is still included.
+                    searchCondition.FromDate = clm.StartDate.AddDays(-1);
+                    searchCondition.ToDate = clm.EndDate;
+                    searchCondition.McIdFilterEnabled = true;
+                    searchCondition.SelectedMcIdList = new List<string>(1) { clm.McId };
+                }
+                // At most 1000 process ends are read; a containing process beyond that count is
+                // not found.
+                var processEnds = Program.Service.SearchDwhProcessEnd(searchCondition, 1000, 0);
+                if (processEnds.ResultList.IsNullOrEmpty())
+                {
+                    Program.ShowErrMsgBox(ResStr(10), Ralvero.Common.UI.MsgBoxButtons.OK);
+                    return;
+                }
+                // Only a process end that fully contains the pause, starting at or before its
+                // start and ending at or after its end, is accepted.
+                var processEnd = processEnds
+                    .ResultList
+                    .FirstOrDefault(x => x.StartDate <= clm.StartDate && x.EndDate >= clm.EndDate)
+                    ?.ToColumns();
+                if (processEnd is null)
+                {
+                    Program.ShowErrMsgBox(ResStr(10), Ralvero.Common.UI.MsgBoxButtons.OK);
+                    return;
+                }
+
+                // mc can be null here when the process end's machine is missing from AllMcs.
+                var mc = AllMcs.FirstOrDefault(x => x.McId == processEnd.McId);
+                DisplayCutResult(mc, processEnd.StartDate);
+            }
         }
 
         private void DisplayCutResultForPhoto()
         {
-            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
-            // if (!(TargetValue is IPhotoColumns condition))
-            // {
-            //     return;
-            // }
-            //
-            // // DWHから工程開始を引く
-            // // 表示したい時間が含まれるものを引く
-            // // 画像の日付が含まれる工程開始の範囲を取る
-            // (SearchResult<ProcessStart> processStarts, MachineInfo mc) 
-            //     = Skin.Progress(ResStr(43), () =>
-            // {
-            //     var searchCondition = new ProcessStartSearchCondition
-            //     {
-            //         SortColumn = "StartDate",
-            //         Acending = true,
-            //         FromDate = condition.Date.AddDays(-7),
-            //         ToDate = condition.Date.AddDays(7),
-            //         McIdFilterEnabled = true,
-            //         SelectedMcIdList = new List<string> { condition.McId }
-            //     };
-            //     var starts = Program.Service.SearchDwhProcessStart(searchCondition, int.MaxValue, 0);
-            //
-            //     var machine = Program.DbManager.GetMcList(includeVisible: false, includeUsing: true, includeLimit: false,
-            //             withTitle: false, addDefaultMcInfo: true)
-            //         .FirstOrDefault(x => x.McId.Equals(condition.McId));
-            //
-            //     return (starts, machine);
-            // });
-            // // Because the list is sorted ascending, LastOrDefault gives the latest start at or
-            // // before the photo time, that is, the process running when the photo was taken.
-            // var processStart = processStarts?.ResultList
-            //     .LastOrDefault(x => x.StartDate <= condition.Date);
-            // if (processStart is null || mc is null)
-            // {
-            //     MsgBox.Show(ResStr(44).FormatStr(condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(45));
-            //     return;
-            // }
-            //
-            // // The cut result opens for McInfo, the machine looked up from TargetValue, not for the
-            // // mc found inside the progress call; mc is only used for the null check.
-            // DisplayCutResult(processStart.StartDate);
+          // Next issue: DbManager.GetMcList in the form called here (includeVisible, includeUsing, includeLimit, withTitle, addDefaultMcInfo) is declared nowhere yet
+          // if (!(TargetValue is IPhotoColumns condition))
+          // {
+          // return;
+          // }
+          //
+          // // DWHから工程開始を引く
+          // // 表示したい時間が含まれるものを引く
+          // // 画像の日付が含まれる工程開始の範囲を取る
+          // (SearchResult<ProcessStart> processStarts, MachineInfo mc)
+          // = Skin.Progress(ResStr(43), () =>
+          // {
+          // var searchCondition = new ProcessStartSearchCondition
+          // {
+          // SortColumn = "StartDate",
+          // Acending = true,
+          // FromDate = condition.Date.AddDays(-7),
+          // ToDate = condition.Date.AddDays(7),
+          // McIdFilterEnabled = true,
+          // SelectedMcIdList = new List<string> { condition.McId }
+          // };
+          // var starts = Program.Service.SearchDwhProcessStart(searchCondition, int.MaxValue, 0);
+          //
+          // var machine = Program.DbManager.GetMcList(includeVisible: false, includeUsing: true, includeLimit: false,
+          // withTitle: false, addDefaultMcInfo: true)
+          // .FirstOrDefault(x => x.McId.Equals(condition.McId));
+          //
+          // return (starts, machine);
+          // });
+          // // Because the list is sorted ascending, LastOrDefault gives the latest start at or
+          // // before the photo time, that is, the process running when the photo was taken.
+          // var processStart = processStarts?.ResultList
+          // .LastOrDefault(x => x.StartDate <= condition.Date);
+          // if (processStart is null || mc is null)
+          // {
+          // MsgBox.Show(ResStr(44).FormatStr(condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(45));
+          // return;
+          // }
+          //
+          // // The cut result opens for McInfo, the machine looked up from TargetValue, not for the
+          // // mc found inside the progress call; mc is only used for the null check.
+          // DisplayCutResult(processStart.StartDate);
+          //
         }
 
         private void DisplayWeldingAmountCalc()

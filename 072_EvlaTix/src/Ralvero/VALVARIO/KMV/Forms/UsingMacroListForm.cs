@@ -8,7 +8,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using GalleVio;
 using GalleVio.Enums;
-using GalleVio.Loggers;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 

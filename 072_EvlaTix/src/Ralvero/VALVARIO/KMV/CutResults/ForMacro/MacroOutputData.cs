@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Log;
 using EvlaTix.KMLib.ToolRelated;
 
 namespace EvlaTix.KMV.CutResults.ForMacro
