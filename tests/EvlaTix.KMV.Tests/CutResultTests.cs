@@ -158,5 +158,32 @@ namespace EvlaTix.KMV.Tests
             Assert.Null(opened);
             Assert.Contains("No cut result of mc-001 at 2026/11/03 08:00:00", message);
         }
+    
+
+        /// <summary>The application sequence as the chip fragmentation plug-ins derive it</summary>
+        class ChipFragSeq : KMVL.ChipFragmentationPrgs.Seqs.ChipFragmentAppSeq
+        {
+            public ChipFragSeq() : base(new KMVL.ChipFragmentationPrgs.Seqs.ChipFragmentConfig()) { }
+            public override KMVL.ChipFragmentationPrgs.StepCtrlBase GetNextPageAfterSelectMc(KMVL.ChipFragmentationPrgs.ProcessSearchConfig searchConfig) => null;
+        }
+
+        [Fact]
+        public void The_auto_tune_history_lists_the_stand_ins_runs_of_the_machine_newest_first()
+        {
+            Fx.Start();
+            using (var form = new KMVL.ChipFragmentationPrgs.Forms.AutoTuneHistoryForm(new ChipFragSeq(), false))
+            {
+                form.Show();
+                typeof(KMVL.ChipFragmentationPrgs.Forms.AutoTuneHistoryForm).GetProperty("SelectedMc", BindingFlags.NonPublic | BindingFlags.Instance)
+                    .SetValue(form, new MachineInfo { McId = "mc-001" });
+                typeof(KMVL.ChipFragmentationPrgs.Forms.AutoTuneHistoryForm).GetMethod("SearchAndDraw", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(form, null);
+
+                var table = Field<KMVL.ChipFragmentationPrgs.Ctrls.AutoTuneHistoryTableCtrl>(form, "ctrlAutoTuneHistoryTable");
+                var rows = Field<DataGridView>(table, "dgvAutoTuneHistory").Rows.Cast<DataGridViewRow>()
+                    .Select(x => (KMVL.ChipFragmentationPrgs.AutoTuneHistoryColumns)x.DataBoundItem).ToList();
+                Assert.Equal(new[] { "AT-2", "AT-1" }, rows.Select(x => x.Id).ToArray());
+                Assert.Equal(new DateTime(2026, 11, 2, 9, 0, 0), rows[1].StartDate);
+            }
+        }
     }
 }

@@ -24,6 +24,12 @@ namespace EvlaTix.KMVL
         public static string Name(this GalleVio.ChipFragmentationPrgs.TuneAxisType type) => NameOf(type);
         public static string GetName(this GalleVio.ChipFragmentationPrgs.ChipFragAutoTuneState type) => NameOf(type);
 
+        /// <summary>The color a run's state is shown in: finished green, aborted or failed red, running yellow</summary>
+        public static System.Drawing.Color GetStatusColor(this GalleVio.ChipFragmentationPrgs.ChipFragAutoTuneState type) =>
+            type == GalleVio.ChipFragmentationPrgs.ChipFragAutoTuneState.TuneEnd ? System.Drawing.Color.LightGreen
+            : type == GalleVio.ChipFragmentationPrgs.ChipFragAutoTuneState.Abort || type == GalleVio.ChipFragmentationPrgs.ChipFragAutoTuneState.Error ? System.Drawing.Color.LightPink
+            : System.Drawing.Color.LightYellow;
+
         static string NameOf(Enum value)
         {
             var name = KeyValueAttribute.GetDictionary(value).ValueOrDefault("Name");

@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using System.Data.Linq.Mapping;
 
 namespace GalleVio.AzureDb
@@ -77,5 +78,14 @@ namespace GalleVio.AzureDb
         public string DataAttributeStr { get; set; } = "";
         [Column(DbType = "Int NOT NULL")]
         public int SystemNo { get; set; }
+    }
+}
+
+namespace GalleVio.AzureDb
+{
+    public partial class ProcessStart
+    {
+        /// <summary>The process as one line: main program, parts number and name, process name (the ones set)</summary>
+        public string GetProcessStr() => string.Join(" ", new[] { MainPrgNo, WorkPartsNo, WorkPartsName, ProcessName }.Where(x => !string.IsNullOrEmpty(x)));
     }
 }

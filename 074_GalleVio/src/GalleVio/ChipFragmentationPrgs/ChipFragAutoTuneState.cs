@@ -13,6 +13,7 @@ namespace GalleVio.ChipFragmentationPrgs
         Measuring = 4,
         TuneEnd = 5,
         FinOrStop = TuneEnd,
+        Completed = TuneEnd,
         Abort = 6,
         Error = 7,
     }

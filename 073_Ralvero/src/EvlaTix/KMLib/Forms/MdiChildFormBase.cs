@@ -53,7 +53,11 @@ namespace EvlaTix.KMLib.Forms
 
         /// <summary>The id of the screen's menu entry</summary>
         [Browsable(false)]
-        public abstract string MenuId { get; }
+        public virtual string MenuId => "";
+
+        /// <summary>A control's font and tab order as the viewer sets them (ControlMixIn)</summary>
+        protected static void ChangeFont(Control ctl) => ctl.ChangeFont();
+        protected static void RefreshTabIndex(Control ctl) => ctl.RefreshTabIndex();
 
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
         public FormExtensionInfo ExInfo { get; }

@@ -726,9 +726,7 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
         }
         public void ShowAutoTuneHistoryForm(bool setCurrentProcess = true)
         {
-            // The auto-tune history form is out of the build yet (it needs the viewer's machine picker, see the csproj):
-            // FormMixIn.ShowDialogAndDispose(new AutoTuneHistoryForm(this, setCurrentProcess));
-            Program.ThrowException(nameof(ShowAutoTuneHistoryForm) + ": the auto-tune history form is not in this build");
+            FormMixIn.ShowDialogAndDispose(new Forms.AutoTuneHistoryForm(this, setCurrentProcess));
         }
         public List<ChipFragAutoTuneProgressInfo> SearchAutoTuneHistories(MachineInfo mc, ProcessStart process)
         {

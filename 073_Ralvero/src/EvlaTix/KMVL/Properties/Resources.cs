@@ -40,6 +40,7 @@ namespace EvlaTix.KMVL.Properties
 
         /// <summary>The folder and path images of the result page and output form: blank placeholders (the pictures are not in the tree)</summary>
         public static System.Drawing.Bitmap Folder => Blank();
+        public static System.Drawing.Bitmap Cancel20 => Blank();
         public static System.Drawing.Bitmap PathImage => Blank();
 
         public static string M_PerMin_Rpm_3Axis => Macro("CHIP FRAG MM/MIN RPM", "#9/#19", "#9");

@@ -142,7 +142,7 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs.Forms
             btnClearSelectedProcess.Visible = processStartSelected;
 
             if (processStartSelected.Not()) return;
-            lblStartDate.Text = SelectedProcessStart.StartDate.ToYYYYMMDD_HHMMSS(toLongDate: false);
+            lblStartDate.Text = SelectedProcessStart.StartDate.ToYYYYMMDD_HHMMSS(false);
             lblProcessName.Text = SelectedProcessStart.GetProcessStr();
         }
 

@@ -43,6 +43,18 @@ namespace EvlaTix.KMV.DataSources
         /// Lets the user pick the shown columns of columns (withDetail: the detail columns offered too);
         /// the picked property names, or null when cancelled.
         /// </summary>
+        public static bool SelectAndReflectSettingsWithOk(IWin32Window owner, List<GridDisplayInfo> columns, Dictionary<string, bool> visibles)
+        {
+            // A column missing from visibles is shown
+            var picked = Select(owner, columns, new HashSet<string>(columns.Select(x => x.DisplayProperty).Where(x => visibles.TryGetValue(x, out var v) ? v : true)), true);
+            if (picked == null) return false;
+            foreach (var column in columns) visibles[column.DisplayProperty] = picked.Contains(column.DisplayProperty);
+            return true;
+        }
+
+        /// <summary>
+        /// Lets the user pick the shown columns (SelectAndReflectSettingsWithOk: into visibles, false when cancelled)
+        /// </summary>
         public static HashSet<string> Select(IWin32Window owner, List<GridDisplayInfo> columns, HashSet<string> selected, bool withDetail)
         {
             using var form = new CommonColumnVisibleSelectForm();

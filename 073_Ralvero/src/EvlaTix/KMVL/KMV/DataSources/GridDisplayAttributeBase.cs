@@ -108,6 +108,10 @@ namespace EvlaTix.KMV.DataSources
         public string Format { get; set; } = "";
         /// <summary>The column is no longer shown (its attribute's IsObsolate)</summary>
         public bool IsObsolate { get; set; }
+        public bool IsRight { get; set; }
+        public bool IsCenter { get; set; }
+        /// <summary>The column stays when the grid scrolls sideways</summary>
+        public bool IsFrozen { get; set; }
 
         /// <summary>The grid column of this column (a text column)</summary>
         public System.Windows.Forms.DataGridViewColumn ToColumn(System.Windows.Forms.DataGridView dgv) => ToTextBoxColumn(dgv);
@@ -127,6 +131,8 @@ namespace EvlaTix.KMV.DataSources
                     ColumnOrder = x.a.ColumnOrder,
                     Format = x.a.Format,
                     IsObsolate = x.a.IsObsolate,
+                    IsRight = x.a.IsRight,
+                    IsCenter = x.a.IsCenter,
                 })
                 .ToList();
     }
