@@ -65,8 +65,7 @@ namespace EvlaTix.KMLib.Plugin
         void ShowExampleUrl();
         void ShowBbs(string url);
         void ShowWebWithFindFirstUrlByGoogleSearch(List<List<string>> keywords, string title);
-        // CutResultOverlayConfig is in EvlaTix.KMVL, which references this assembly:
-        // void ShowCutResultOverlay(CutResultOverlayConfig config);
+        void ShowCutResultOverlay(EvlaTix.KMV.CutResultOverlayConfig config);
         bool CutResultOverlaySupport { get; }
         void ShowEnOceanSensorData(MachineInfo mcInfo, DateTime dateOnly);
         bool GetEnOceanSensorDataEnable(List<OperationItem> ops);
