@@ -71,7 +71,7 @@ namespace EvlaTix.KMLib.CutResults
     /// </summary>
     public class CutResultSearchCtrl : UserControl
     {
-        readonly Label lblInfo = new Label { AutoSize = true, Margin = new Padding(3, 8, 12, 3) };
+        readonly Label lblInfo = new Label { AutoSize = true, MaximumSize = new Size(190, 0), Margin = new Padding(3, 8, 3, 3) };
         readonly ComboBox cmbAgg = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Width = 120 };
         readonly ComboBox cmbMc = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Width = 180 };
         readonly DateTimePicker dtpBegin = new DateTimePicker { Format = DateTimePickerFormat.Custom, CustomFormat = "yyyy/MM/dd HH:mm:ss", Width = 170 };
@@ -93,7 +93,7 @@ namespace EvlaTix.KMLib.CutResults
 
         public CutResultSearchCtrl()
         {
-            var flow = new FlowLayoutPanel { Dock = DockStyle.Fill, WrapContents = false };
+            var flow = new FlowLayoutPanel { Dock = DockStyle.Fill, FlowDirection = FlowDirection.TopDown, WrapContents = false, AutoScroll = true };
             flow.Controls.AddRange(new Control[] { lblInfo, cmbAgg, cmbMc, dtpBegin, btnSearch });
             Controls.Add(flow);
             cmbAgg.Items.AddRange(new object[] { "Program", "Tool", "Alarm" });
