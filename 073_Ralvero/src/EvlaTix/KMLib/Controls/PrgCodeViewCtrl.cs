@@ -61,10 +61,10 @@ namespace EvlaTix.KMLib.Controls
 
         public PrgCodeViewCtrl()
         {
-            dgv.Columns.Add("clmTime", "Time");
-            dgv.Columns.Add("clmPrg", "Program");
-            dgv.Columns.Add("clmBlock", "N");
-            dgv.Columns.Add("clmCode", "Code");
+            dgv.Columns.Add("clmTime", App.ResStr.Get(nameof(PrgCodeViewCtrl), 1));
+            dgv.Columns.Add("clmPrg", App.ResStr.Get(nameof(PrgCodeViewCtrl), 2));
+            dgv.Columns.Add("clmBlock", App.ResStr.Get(nameof(PrgCodeViewCtrl), 3));
+            dgv.Columns.Add("clmCode", App.ResStr.Get(nameof(PrgCodeViewCtrl), 4));
             dgv.Columns[0].FillWeight = 25;
             dgv.Columns[1].FillWeight = 15;
             dgv.Columns[2].FillWeight = 10;

@@ -213,12 +213,12 @@ namespace EvlaTix.KMLib.CutResults
 
         public CutGraphConfigForm()
         {
-            Text = "Graph";
+            Text = ResStr(1);
             Size = new Size(360, 400);
             StartPosition = FormStartPosition.CenterParent;
             var pnl = new FlowLayoutPanel { Dock = DockStyle.Bottom, Height = 36, FlowDirection = FlowDirection.RightToLeft };
-            var ok = new Button { Text = "OK", DialogResult = DialogResult.OK };
-            var cancel = new Button { Text = "Cancel", DialogResult = DialogResult.Cancel };
+            var ok = new Button { Text = ResStr(2), DialogResult = DialogResult.OK };
+            var cancel = new Button { Text = ResStr(3), DialogResult = DialogResult.Cancel };
             pnl.Controls.AddRange(new Control[] { cancel, ok });
             Controls.Add(lst);
             Controls.Add(pnl);
@@ -239,5 +239,7 @@ namespace EvlaTix.KMLib.CutResults
                 }
             };
         }
+
+        static string ResStr(int no) => App.ResStr.Get(nameof(CutGraphConfigForm), no);
     }
 }

@@ -75,7 +75,7 @@ namespace EvlaTix.KMLib.CutResults
         readonly ComboBox cmbAgg = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Width = 120 };
         readonly ComboBox cmbMc = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Width = 180 };
         readonly DateTimePicker dtpBegin = new DateTimePicker { Format = DateTimePickerFormat.Custom, CustomFormat = "yyyy/MM/dd HH:mm:ss", Width = 170 };
-        readonly Button btnSearch = new Button { Text = "Search", AutoSize = true };
+        readonly Button btnSearch = new Button { Text = ResStr(1), AutoSize = true };
         static readonly LoadAggregateType[] AggregateTypes = { LoadAggregateType.CUTPGM, LoadAggregateType.CUTTOOL, LoadAggregateType.CUTERR };
         CutResultSeq seq;
 
@@ -96,7 +96,7 @@ namespace EvlaTix.KMLib.CutResults
             var flow = new FlowLayoutPanel { Dock = DockStyle.Fill, FlowDirection = FlowDirection.TopDown, WrapContents = false, AutoScroll = true };
             flow.Controls.AddRange(new Control[] { lblInfo, cmbAgg, cmbMc, dtpBegin, btnSearch });
             Controls.Add(flow);
-            cmbAgg.Items.AddRange(new object[] { "Program", "Tool", "Alarm" });
+            cmbAgg.Items.AddRange(new object[] { ResStr(2), ResStr(3), ResStr(4) });
             cmbAgg.SelectedIndex = 0;
             cmbAgg.SelectedIndexChanged += (s, e) =>
             {
@@ -112,6 +112,8 @@ namespace EvlaTix.KMLib.CutResults
                 Search?.Invoke(this, new CutResultSearchArgs(Config.LastSelectedProcess));
             };
         }
+
+        static string ResStr(int no) => App.ResStr.Get(nameof(CutResultSearchCtrl), no);
 
         public void Init(CutResultSearchConfig config, CutResultSeq seq)
         {
@@ -161,7 +163,7 @@ namespace EvlaTix.KMLib.CutResults
         {
             if (SearchEnabled && Config.SelectedMachine == null && (seq?.Result.IsNull ?? true))
             {
-                throw new InvalidOperationException("No machine selected");
+                throw new InvalidOperationException(ResStr(5));
             }
         }
     }

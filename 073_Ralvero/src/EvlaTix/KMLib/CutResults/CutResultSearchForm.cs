@@ -18,7 +18,7 @@ namespace EvlaTix.KMLib.CutResults
         readonly ComboBox cmbMc = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Width = 200 };
         readonly DateTimePicker dtpBegin = new DateTimePicker { Width = 120 };
         readonly DateTimePicker dtpEnd = new DateTimePicker { Width = 120 };
-        readonly Button btnSearch = new Button { Text = "Search", AutoSize = true };
+        readonly Button btnSearch = new Button { Text = ResStr(1), AutoSize = true };
         readonly ListBox lst = new ListBox { Dock = DockStyle.Fill };
         List<ProcessStart> starts = new List<ProcessStart>();
 
@@ -29,14 +29,14 @@ namespace EvlaTix.KMLib.CutResults
 
         public CutResultSearchForm()
         {
-            Text = "Process";
+            Text = ResStr(2);
             Size = new Size(560, 420);
             StartPosition = FormStartPosition.CenterParent;
             var top = new FlowLayoutPanel { Dock = DockStyle.Top, Height = 34 };
             top.Controls.AddRange(new Control[] { cmbMc, dtpBegin, dtpEnd, btnSearch });
             var bottom = new FlowLayoutPanel { Dock = DockStyle.Bottom, Height = 36, FlowDirection = FlowDirection.RightToLeft };
-            var ok = new Button { Text = "OK", DialogResult = DialogResult.OK };
-            var cancel = new Button { Text = "Cancel", DialogResult = DialogResult.Cancel };
+            var ok = new Button { Text = ResStr(3), DialogResult = DialogResult.OK };
+            var cancel = new Button { Text = ResStr(4), DialogResult = DialogResult.Cancel };
             bottom.Controls.AddRange(new Control[] { cancel, ok });
             Controls.Add(lst);
             Controls.Add(top);
@@ -60,6 +60,8 @@ namespace EvlaTix.KMLib.CutResults
                 Config.LastSelectedProcess = starts[lst.SelectedIndex];
             };
         }
+
+        static string ResStr(int no) => App.ResStr.Get(nameof(CutResultSearchForm), no);
 
         /// <summary>Lists the machine's process starts of the period</summary>
         void Search()
