@@ -16,7 +16,7 @@ using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Work;
-// using EvlaTix.KMV.CutResultForms; (its screens come with a later issue)
+using EvlaTix.KMV.CutResultForms;
 using EvlaTix.KMV.DataSources;
 // using EvlaTix.KMV.DataSources.Plugin; (its screens come with a later issue)
 using EvlaTix.KMV.Forms;
@@ -176,8 +176,7 @@ namespace EvlaTix.KMV
             config.Config.CopyFrom(Program.Config.LoadResultConfig);
             config.Config.TargetMc.CopyFrom(mc);
 
-            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
-            // CutResultMixin.Show(new CutResult(config), beginDate, toolNo, mc.McId);
+            CutResultMixin.Show(new CutResult(config), beginDate, toolNo, mc.McId);
         }
         
         public FileCache Cache { get { return Program.Cache; } }
@@ -271,8 +270,7 @@ namespace EvlaTix.KMV
                 config.Config.CopyFrom(Program.Config.LoadResultConfig);
                 config.Config.TargetMc = mcInfo;
 
-                // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
-                // CutResultMixin.Show(new CutResult(config), cutBeginDate, toolNo, mcInfo.McId);
+                CutResultMixin.Show(new CutResult(config), cutBeginDate, toolNo, mcInfo.McId);
             }));
         }
 
@@ -469,17 +467,17 @@ namespace EvlaTix.KMV
         /// Shows a modal dialog owned by the main form and disposes the form when it closes. The
         /// dialog result is returned to the caller.
         /// </summary>
-        // As IViewer: AxisTorqueChara and its form are declared nowhere yet, CutGraph (EvlaTix.KMLib.CutResults) and CutGraphViewer come with the cut result screens:
+        // As IViewer: AxisTorqueChara and its form are declared nowhere yet:
         // public DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled=true)
         // {
         //     var form = new AxisTorqueCharaForm(axisCharas, isEditMode, saveImageFuncEnabled);
         //     return form.ShowDialogAndDispose(Program.MainForm);
         // }
 
-        // public void InitCutGraph(CutGraph graph)
-        // {
-        //     CutGraphViewer.Init(graph);
-        // }
+        public void InitCutGraph(CutGraph graph)
+        {
+            CutResultForms.CutGraphViewer.Init(graph);
+        }
         public void ShowManageEdgeDeviceForm()
         {
             Program.PluginMng.ShowManageEdgeDeviceForm();

@@ -65,8 +65,7 @@ namespace EvlaTix.KMLib.Plugin
         void ShowExampleUrl();
         void ShowBbs(string url);
         void ShowWebWithFindFirstUrlByGoogleSearch(List<List<string>> keywords, string title);
-        // CutResultOverlayConfig is in EvlaTix.KMVL, which references this assembly:
-        // void ShowCutResultOverlay(CutResultOverlayConfig config);
+        void ShowCutResultOverlay(EvlaTix.KMV.CutResultOverlayConfig config);
         bool CutResultOverlaySupport { get; }
         void ShowEnOceanSensorData(MachineInfo mcInfo, DateTime dateOnly);
         bool GetEnOceanSensorDataEnable(List<OperationItem> ops);
@@ -93,11 +92,9 @@ namespace EvlaTix.KMLib.Plugin
         bool EditOperationRateThreshold();
         // KML.Config is in EvlaTix.KML, which references this assembly:
         // (bool success, KML.Config config) ReadLoggerConfig(string mcid);
-        // AxisTorqueChara is declared nowhere yet; CutGraph (EvlaTix.KMLib.CutResults) is the cut-result
-        // graph control of the cut result screens (Draw, HighLights, GraphLengthUnit, series settings,
-        // time-chart and error graphs…), declared nowhere yet: it comes with those screens:
+        // AxisTorqueChara is declared nowhere yet:
         // DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled = true);
-        // void InitCutGraph(CutGraph graph);
+        void InitCutGraph(CutResults.CutGraph graph);
         void ShowManageEdgeDeviceForm();
         void ShowManageEdgeDeviceForm(string filterStr);
         bool ChipFragAutoTuneMenuEnabled { get; }

@@ -1,0 +1,189 @@
+using System;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.CutResults;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMVL.Ctrls;
+using EvlaTix.KMV.CutResultForms;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Forms;
+using GalleVio.AzureDb;
+using GalleVio.AzureDb.SearchConditions;
+using System.Collections.Generic;
+using Steema.TeeChart.Styles;
+using Xunit;
+
+namespace EvlaTix.KMV.Tests
+{
+    /// <summary>The cut results: the stand-in's cut-result file of mc-001's process of 2026/11/02 08:00 (SampleData/files/CutResults)</summary>
+    public class CutResultTests : IClassFixture<ServerFixture>
+    {
+        readonly ServerFixture Fx;
+        static readonly DateTime Begin = new DateTime(2026, 11, 2, 8, 0, 0);
+
+        public CutResultTests(ServerFixture fx)
+        {
+            Fx = fx;
+        }
+
+        static T Field<T>(object o, string name) => (T)o.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(o);
+
+        [Fact]
+        public void The_span_picker_draws_the_cuts_load_trends_and_shows_the_code_of_the_selected_span()
+        {
+            Fx.Start();
+            var cut = new CutResult(new MachineInfo { McId = "mc-001" });
+            using (var reader = new CutResultFileReader(Begin))
+            {
+                Assert.True(reader.ReadAll(cut, "mc-001"), reader.LastErrMsg);
+            }
+            var ctrl = new PrgSpanSelectCtrl { Dock = DockStyle.Fill };
+            ctrl.Init(new PrgSpanSelectCtrlInitArgs { CurrentResult = cut });
+            var graph = Field<CutGraph>(ctrl, "graph");
+            KMVL.Program.Viewer.InitCutGraph(graph);
+            using (var form = new Form { Width = 1000, Height = 700 })
+            {
+                form.Controls.Add(ctrl);
+                form.Show();
+                Application.DoEvents();
+
+                // One line per trend of the file, its values at the file's times
+                var lines = graph.Chart.Series.Cast<Line>().ToList();
+                Assert.Equal(new[] { "CutForce", "X", "Z" }, lines.Select(x => x.Title).ToArray());
+                Assert.Equal(61, lines[0].Count);
+                Assert.Equal(10, lines[0].YValues[0]);
+                Assert.Equal(25, lines[0].YValues[40]);
+                Assert.Equal(Begin.AddSeconds(200).ToOADate(), lines[0].XValues[40], 6);
+
+                // A click on the graph at 08:02:00 selects the block run then, its code and span
+                var prg = Field<PrgCodeViewCtrl>(ctrl, "ctrlPrg");
+                prg.Select(Begin.AddMinutes(2));
+                var span = Assert.Single(prg.SelectedSpans);
+                Assert.Equal(2, span.BlockNo);
+                Assert.Equal("G01 Z-5.0 F300", prg.GetCode(span));
+                var band = Assert.Single(graph.Chart.Tools.OfType<Steema.TeeChart.Tools.ColorBand>());
+                Assert.Equal(Begin.AddMinutes(1).ToOADate(), band.Start, 6);
+                Assert.Equal(Begin.AddMinutes(2.5).ToOADate(), band.End, 6);
+            }
+        }
+    
+
+        /// <summary>The cut graph's lines: their titles and the first line's values</summary>
+        static void AssertDrawsTheStandInsTrends(CutResultForm form)
+        {
+            var graph = Field<CutGraphViewer>(form, "graph");
+            var lines = graph.Chart.Series.Cast<Line>().ToList();
+            Assert.Equal(new[] { "CutForce", "X", "Z" }, lines.Select(x => x.Title).ToArray());
+            Assert.Equal(new[] { 10d, 40, 25, 5 }, new[] { 0, 15, 40, 60 }.Select(i => lines[0].YValues[i]).ToArray());
+        }
+
+        [Fact]
+        public void The_process_end_rows_menu_opens_the_cut_result_that_draws_the_stand_ins_trends_and_lists_its_blocks_and_tools()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            var c = (ProcessEndSearchCondition)HistoryDataSearchForm.ConditionOf(MessageType.ProcessEnd);
+            c.FromDate = new DateTime(2026, 11, 1);
+            c.ToDate = new DateTime(2026, 11, 30);
+            c.McIdFilterEnabled = true;
+            c.SelectedMcIdList = new List<string> { "mc-001" };
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == HistoryDataSearchForm.MenuIdOf(MessageType.ProcessEnd)).Action();
+            var search = Application.OpenForms.OfType<HistoryDataSearchForm>().Last();
+            search.BeginSearch();
+            var row = search.Rows.Cast<ProcessEndColumns>().Single(x => x.StartDate == Begin);
+
+            var items = (List<KmSelectFormItem<System.Action>>)typeof(HistoryDataMenu).GetMethod("MessageActions", BindingFlags.Instance | BindingFlags.NonPublic)
+                .Invoke(search.CreateMenu(row), new object[] { MessageType.ProcessEnd });
+            items.Single(x => x.Name == Program.ResStr.Get("HistoryDataMenu", 5)).Value();
+            Application.DoEvents();
+
+            var form = Application.OpenForms.OfType<CutResultForm>().Last();
+            Assert.Equal(Program.MainForm, form.MdiParent);
+            AssertDrawsTheStandInsTrends(form);
+            // The program view lists the four blocks with their code; the tool view the file's two tools
+            var prg = Field<CutPrgView>(form, "prgView");
+            var code = (KMV.Controls.PrgCodeViewCtrl)prg.Controls[0];
+            var inner = (PrgCodeViewCtrl)code.Controls[0];
+            Assert.Equal(4, ((DataGridView)inner.Controls.OfType<DataGridView>().Single()).Rows.Count);
+            prg.Select(Begin.AddMinutes(3));
+            Assert.Equal("G01 X100.0 F500", inner.GetCode(Assert.Single(prg.GetSelectedSpans1())));
+            var tools = (DataGridView)Field<CutToolView>(form, "toolView").Controls.Find("dgvSpan", true).Single();
+            Assert.Equal(new[] { "1", "2" }, tools.Rows.Cast<DataGridViewRow>().Select(x => x.Cells[0].Value?.ToString() ?? "").ToArray());
+            form.Close();
+            search.Close();
+        }
+
+        [Fact]
+        public void The_menus_process_data_item_searches_the_machines_process_and_draws_its_trends()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == "ProcessData").Action();
+            var form = Application.OpenForms.OfType<CutResultForm>().Last();
+            Application.DoEvents();
+
+            var ctrl = Field<CutResultSearchCtrl>(form, "ctrlSearch");
+            var mcs = Field<ComboBox>(ctrl, "cmbMc");
+            mcs.SelectedIndex = mcs.Items.Cast<MachineInfo>().ToList().FindIndex(x => x.McId == "mc-001");
+            Field<DateTimePicker>(ctrl, "dtpBegin").Value = Begin;
+            Field<Button>(ctrl, "btnSearch").PerformClick();
+            Application.DoEvents();
+
+            AssertDrawsTheStandInsTrends(form);
+            form.Close();
+        }
+
+        [Fact]
+        public void A_process_without_a_cut_result_file_gives_its_message_and_opens_nothing()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            string message = null;
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var box = Application.OpenForms.OfType<Form>().FirstOrDefault(x => x is Ralvero.Common.UI.IMsgBoxForm && x.Visible);
+                if (box == null) return;
+                message = string.Join(" ", box.Controls.OfType<Label>().Select(x => x.Text));
+                box.Close();
+            };
+            timer.Start();
+            var opened = CutResultMixin.Show(new CutResult(new MachineInfo { McId = "mc-001" }), Begin.AddDays(1), -1, "mc-001");
+            timer.Stop();
+
+            Assert.Null(opened);
+            Assert.Contains("No cut result of mc-001 at 2026/11/03 08:00:00", message);
+        }
+    
+
+        /// <summary>The application sequence as the chip fragmentation plug-ins derive it</summary>
+        class ChipFragSeq : KMVL.ChipFragmentationPrgs.Seqs.ChipFragmentAppSeq
+        {
+            public ChipFragSeq() : base(new KMVL.ChipFragmentationPrgs.Seqs.ChipFragmentConfig()) { }
+            public override KMVL.ChipFragmentationPrgs.StepCtrlBase GetNextPageAfterSelectMc(KMVL.ChipFragmentationPrgs.ProcessSearchConfig searchConfig) => null;
+        }
+
+        [Fact]
+        public void The_auto_tune_history_lists_the_stand_ins_runs_of_the_machine_newest_first()
+        {
+            Fx.Start();
+            using (var form = new KMVL.ChipFragmentationPrgs.Forms.AutoTuneHistoryForm(new ChipFragSeq(), false))
+            {
+                form.Show();
+                typeof(KMVL.ChipFragmentationPrgs.Forms.AutoTuneHistoryForm).GetProperty("SelectedMc", BindingFlags.NonPublic | BindingFlags.Instance)
+                    .SetValue(form, new MachineInfo { McId = "mc-001" });
+                typeof(KMVL.ChipFragmentationPrgs.Forms.AutoTuneHistoryForm).GetMethod("SearchAndDraw", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(form, null);
+
+                var table = Field<KMVL.ChipFragmentationPrgs.Ctrls.AutoTuneHistoryTableCtrl>(form, "ctrlAutoTuneHistoryTable");
+                var rows = Field<DataGridView>(table, "dgvAutoTuneHistory").Rows.Cast<DataGridViewRow>()
+                    .Select(x => (KMVL.ChipFragmentationPrgs.AutoTuneHistoryColumns)x.DataBoundItem).ToList();
+                Assert.Equal(new[] { "AT-2", "AT-1" }, rows.Select(x => x.Id).ToArray());
+                Assert.Equal(new DateTime(2026, 11, 2, 9, 0, 0), rows[1].StartDate);
+            }
+        }
+    }
+}
