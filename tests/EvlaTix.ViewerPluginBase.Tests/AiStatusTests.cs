@@ -101,7 +101,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void A_refresh_shows_each_AI_of_the_chosen_lines_with_its_judgements_in_the_period()
         {
             var (seq, _, dgv) = Refreshed();
-            Assert.Equal(new[] { "Japan|Sample Works|Nagoya|B1|Line A", "Japan|Sample Works|Nagoya|B2|Line W" }, seq.Config.McLocationStrs);
+            Assert.Equal(new[] { "Japan|Sample Works|Nagoya|B1|Line A", "Japan|Sample Works|Nagoya|B2|Line B", "Japan|Sample Works|Nagoya|B2|Line W" }, seq.Config.McLocationStrs);
             var items = seq.Result.Items;
             Assert.Equal(new[] { "AI-F1", "AI-S1", "AI-W1" }, items.Keys.OrderBy(x => x));
             Assert.Equal(93.75, items["AI-S1"].OkRate);
