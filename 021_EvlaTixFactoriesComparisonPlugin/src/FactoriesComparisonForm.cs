@@ -1040,7 +1040,7 @@ namespace EvlaTix.FactoriesComparisonPlugin.Forms
 
         private void editDashboardCtrl1_EditDashboard(object sender, EventArgs e)
         {
-            ViewerPluginBase.Program.Viewer.AddDashboardApp(KMVL.AppDashboards.DashboardAppType.FactoriesComparison);
+            ViewerPluginBase.Program.Viewer.AddDashboardApp(DashboardAppType.FactoriesComparison);
         }
     }
 }

@@ -224,13 +224,13 @@ namespace Steema.TeeChart
             return v.ToString(string.IsNullOrEmpty(Labels.ValueFormat) ? "G" : Labels.ValueFormat, CultureInfo.CurrentCulture);
         }
 
-        /// <summary>Label positions and texts: the points' labels of a labelled series, else evenly spaced values.</summary>
+        /// <summary>Label positions and texts: the points' labels of a labelled series (on its category axis: X, or Y for a HorizBar), else evenly spaced values.</summary>
         internal List<Tuple<double, string>> LabelValues(Graphics g)
         {
             var ret = new List<Tuple<double, string>>();
             double lo = Minimum, hi = Maximum;
             if (lo > hi) { var t = lo; lo = hi; hi = t; }
-            var labelled = SeriesOn().FirstOrDefault(s => s.Labels.Any(l => !string.IsNullOrEmpty(l)));
+            var labelled = SeriesOn().FirstOrDefault(s => Horizontal != (s is HorizBar) && s.Labels.Any(l => !string.IsNullOrEmpty(l)));
             if (Labels.Style == AxisLabelStyle.Text || (Labels.Style == AxisLabelStyle.Auto && labelled != null))
             {
                 if (labelled == null) return ret;

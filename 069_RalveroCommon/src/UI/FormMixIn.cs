@@ -179,6 +179,8 @@ namespace Ralvero.Common.UI
             // added as a child control.
             frm.TopLevel = false;
             frm.FormBorderStyle = FormBorderStyle.None;
+            // Mono's host does not show the control it hosts, and a form starts hidden.
+            frm.Visible = true;
 
             var host = new ToolStripControlHost(frm);
             host.Margin = Padding.Empty;

@@ -7,5 +7,6 @@ namespace GalleVio.Enums
     {
         Name = 0,
         RunningRate = 1,
+        OperatingRatio = RunningRate,
     }
 }

@@ -15,5 +15,8 @@ namespace GalleVio.FactoryComparison
         Month = 6,
 
         Company = 7,
+
+        /// <summary>As GraphGroupType only: the graph shows the groups of GroupType, not periods</summary>
+        AggregateType = 8,
     }
 }

@@ -38,7 +38,7 @@ namespace GalleVio.FactoryComparison {
         /// GetEnumOrderNo, not by enum value.
         /// </summary>
         public static List<GroupType> GetAll(bool noneOperatingRatioType, bool nonCompany) {
-            var all = EnumMixIn.GetAll<GroupType>();
+            var all = EnumMixIn.GetAll<GroupType>().Where(x => x != GroupType.AggregateType).ToList();
             if (noneOperatingRatioType) {
                 all = all.Where(x => IsOperatingRatioType(x).Not()).ToList();
             }

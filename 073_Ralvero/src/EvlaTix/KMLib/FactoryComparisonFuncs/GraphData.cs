@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using GalleVio;
 using GalleVio.AzureDb;
 
 namespace EvlaTix.KMLib.FactoryComparisonFuncs
@@ -17,6 +18,8 @@ namespace EvlaTix.KMLib.FactoryComparisonFuncs
         public double SpanTime { get; set; }
         public double RunningTime { get; set; }
         public double PowerOnTime { get; set; }
+        public double PauseTime { get; set; }
+        public double StopTime { get; set; }
 
         /// <summary>Sums the records of the group's machines</summary>
         public void CalcAverage(List<Aggregate> aggregates, List<MachineInfo> machines)
@@ -27,6 +30,25 @@ namespace EvlaTix.KMLib.FactoryComparisonFuncs
             SpanTime = targets.Sum(x => (x.AggregateTo - x.AggregateFrom).TotalSeconds);
             RunningTime = targets.Sum(x => x.RunningTime);
             PowerOnTime = targets.Sum(x => x.PowerOnTime);
+            PauseTime = targets.Sum(x => x.PauseTime);
+            StopTime = targets.Sum(x => x.StopTime);
+        }
+
+        /// <summary>
+        /// The seconds of the operation state in the summed records: running, pause, stop and (not powerOnOnly) power off, as
+        /// GraphDatas.GetOperationTypes lists them; NaN for another state. The records hold the same times for every machine
+        /// type, so majorType picks no other time.
+        /// </summary>
+        public double GetValue(OperationType type, MachineMajorType majorType)
+        {
+            switch (type)
+            {
+                case OperationType.Operating: return RunningTime;
+                case OperationType.Pause: return PauseTime;
+                case OperationType.Stop: return StopTime;
+                case OperationType.McPowerOff: return Math.Max(0, SpanTime - PowerOnTime);
+                default: return double.NaN;
+            }
         }
 
         /// <summary>Running time over the power-on time (powerOnOnly) or over the whole span; NaN without either</summary>

@@ -1,3 +1,4 @@
+using System;
 using System.Collections.Generic;
 using System.Linq;
 using GalleVio;
@@ -18,6 +19,8 @@ namespace EvlaTix.KMLib.FactoryComparisonFuncs
         public string LineName { get; set; } = "";
         public string McId { get; set; } = "";
         public string Name { get; set; } = "";
+        /// <summary>The first day of the key's period, where the groups are periods (a GroupType that IsOperatingRatioType)</summary>
+        public DateTime Period { get; set; }
         /// <summary>The machine type most of the group's machines have (set by CalcMajorType)</summary>
         public MachineMajorType MajorType { get; set; }
 
@@ -36,7 +39,20 @@ namespace EvlaTix.KMLib.FactoryComparisonFuncs
 
         public string DisplayStr(GroupType type) => string.Join(" ", DisplayStrList(type));
 
-        string Id => string.Join("\t", Country, Company, Factory, Building, LineName, McId);
+        /// <summary>
+        /// The key's texts for the label rows under the graph's bar: a period's date, or the places from the group's own
+        /// level up to the country (narrowFirst) or from the country down
+        /// </summary>
+        public List<string> CreateDispList(GroupType type, bool narrowFirst)
+        {
+            if (type.IsOperatingRatioType())
+                return new List<string> { Period.ToString(type == GroupType.Month ? "yyyy/MM" : "yyyy/MM/dd") };
+            var list = DisplayStrList(type);
+            if (narrowFirst) list.Reverse();
+            return list;
+        }
+
+        string Id => string.Join("\t", Country, Company, Factory, Building, LineName, McId, Period.Ticks);
 
         public override bool Equals(object obj) => obj is GrpValueKey key && key.Id == Id;
 
