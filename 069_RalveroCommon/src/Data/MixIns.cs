@@ -258,7 +258,8 @@ namespace Ralvero.Common.Data
             d.ToString(withoutSeparator ? pattern.Replace("/", "").Replace(":", "").Replace(".", "").Replace(" ", "") : pattern, CultureInfo.InvariantCulture);
         public static string ToYYYYMMDD_HHMMSSFFF(this DateTime d, bool withoutSeparator = false) => Format(d, "yyyy/MM/dd HH:mm:ss.fff", withoutSeparator);
         public static string ToYYYYMMDD_HHMMSS(this DateTime d, bool withoutSeparator = false) => Format(d, "yyyy/MM/dd HH:mm:ss", withoutSeparator);
-        public static string ToYYYYMMDD_HHMM(this DateTime d, bool withoutSeparator = false) => Format(d, "yyyy/MM/dd HH:mm", withoutSeparator);
+        /// <summary>Without separators unless asked: its callers name files with it</summary>
+        public static string ToYYYYMMDD_HHMM(this DateTime d, bool withoutSeparator = true) => Format(d, "yyyy/MM/dd HH:mm", withoutSeparator);
         public static string ToYYYYMMDD(this DateTime d, bool withoutSeparator = false) => Format(d, "yyyy/MM/dd", withoutSeparator);
         public static string ToYYMMDD_HHMMSSFFF(this DateTime d, bool withoutSeparator = false) => Format(d, "yy/MM/dd HH:mm:ss.fff", withoutSeparator);
         public static string ToYYMMDD_HHMMSS(this DateTime d, bool withoutSeparator = false) => Format(d, "yy/MM/dd HH:mm:ss", withoutSeparator);
