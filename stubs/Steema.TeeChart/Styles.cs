@@ -207,6 +207,28 @@ namespace Steema.TeeChart.Styles
             }
             DrawPointers(g);
         }
+
+        /// <summary>A point on the line, else the nearer end of the stretch whose fill holds (x, y).</summary>
+        public override int Clicked(int x, int y)
+        {
+            int i = base.Clicked(x, y);
+            if (i >= 0 || chart == null) return i;
+            var a = GetVertAxis;
+            Func<int, bool, int> edge = (k, top) =>
+            {
+                double lo, hi; Span(k, out lo, out hi);
+                return a.CalcPosValue(top ? hi : IsStacked ? lo : Math.Max(a.Minimum, Math.Min(a.Maximum, 0)));
+            };
+            for (int k = 0; k + 1 < Count; ++k)
+            {
+                int x0 = CalcXPos(k), x1 = CalcXPos(k + 1);
+                if (IsNull(k) || IsNull(k + 1) || x0 == x1 || x < Math.Min(x0, x1) || x > Math.Max(x0, x1)) continue;
+                double t = (double)(x - x0) / (x1 - x0);
+                double top = edge(k, true) + t * (edge(k + 1, true) - edge(k, true)), bottom = edge(k, false) + t * (edge(k + 1, false) - edge(k, false));
+                if (y >= Math.Min(top, bottom) && y <= Math.Max(top, bottom)) return t < 0.5 ? k : k + 1;
+            }
+            return -1;
+        }
     }
 
     /// <summary>Bars from the origin to each value; vertical, or horizontal (HorizBar).</summary>

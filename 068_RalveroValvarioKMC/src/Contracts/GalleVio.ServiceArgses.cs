@@ -499,6 +499,9 @@ namespace GalleVio.ServiceArgses
     }
     public partial class SearchCycleTimeHistoryArgs
     {
+        public System.Collections.Generic.List<string> TargetMcIdList { get; set; } = new System.Collections.Generic.List<string>();
+        public System.DateTime SearchStart { get; set; }
+        public System.DateTime SearchEnd { get; set; }
     }
     public partial class SearchDeviceInstallAppListArgs
     {

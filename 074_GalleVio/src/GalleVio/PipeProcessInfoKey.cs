@@ -16,8 +16,12 @@ namespace GalleVio
 
         public string MainProgramName => PrgName;
 
-        /// <summary>The non-empty fields, part number first, joined by " / "</summary>
-        public string ProcessDisplayStr => string.Join(" / ", new[] { PartsNum, PartsName, ProcessName, PrgName }.Where(x => !string.IsNullOrEmpty(x)));
+        /// <summary>
+        /// The non-empty fields, part number first, joined by " / "; the program only when the part number or the
+        /// process name is missing (a part's process is one process whatever its programs)
+        /// </summary>
+        public string ProcessDisplayStr => string.Join(" / ", new[] { PartsNum, PartsName, ProcessName,
+            string.IsNullOrEmpty(PartsNum) || string.IsNullOrEmpty(ProcessName) ? PrgName : "" }.Where(x => !string.IsNullOrEmpty(x)));
 
         public override bool Equals(object obj) => obj is PipeProcessInfoKey k
             && k.PartsNum == PartsNum && k.PartsName == PartsName && k.ProcessName == ProcessName

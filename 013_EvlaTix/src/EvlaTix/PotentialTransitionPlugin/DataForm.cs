@@ -14,6 +14,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
+using Program = EvlaTix.ViewerPluginBase.Program;
 
 namespace EvlaTix.PotentialTransitionPlugin {
   internal partial class DataForm : MdiChildFormBase {
@@ -218,7 +219,7 @@ namespace EvlaTix.PotentialTransitionPlugin {
 
         if (mcs.IsNullOrEmpty()) return "";
 
-        var texts = new List<Common.Func<MachineInfo, string>> {
+        var texts = new List<System.Func<MachineInfo, string>> {
           x => x.Country,
           x => x.Company,
           x => x.Factory,

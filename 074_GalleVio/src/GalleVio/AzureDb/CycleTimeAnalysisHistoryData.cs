@@ -53,8 +53,8 @@ namespace GalleVio.AzureDb
         public DateTime WriteDate { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string DataAttributeStr { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string AggregateMonth { get; set; } = "";
+        [Column(DbType = "DateTime2 NOT NULL")]
+        public DateTime AggregateMonth { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double VolumeCountSum { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
@@ -63,24 +63,24 @@ namespace GalleVio.AzureDb
         public string ProductionLoad { get; set; } = "";
         [Column(DbType = "Float NOT NULL")]
         public double ToolPotentialSum { get; set; }
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string ToolPotentialMedian { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double ToolPotentialMedian { get; set; }
         [Column(DbType = "Int")]
         public int? LoadEqualizeCount { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double LoadEqualizePotentialSum { get; set; }
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string LoadEqualizePotentialMedian { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double LoadEqualizePotentialMedian { get; set; }
         [Column(DbType = "Bit NOT NULL")]
         public bool TapFastExtractionEnabled { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double TapFastExtractionValueSum { get; set; }
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string TapFastExtractionValueMedian { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double TapFastExtractionValueMedian { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double AirCutPotentialSum { get; set; }
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string AirCutPotentialMedian { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double AirCutPotentialMedian { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double PauseTimeSum { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]

@@ -65,8 +65,37 @@ namespace EvlaTix.KMV.Controls
             set { mcInfo = value; lblMc.Text = value?.McId.IsNullOrEmpty() == false ? value.ToString() : ""; }
         }
 
+        /// <summary>The chosen machines (with CanMultiSelect)</summary>
+        [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public List<MachineInfo> McInfos
+        {
+            get => mcInfos.ToList();
+            set { mcInfos = (value ?? new List<MachineInfo>()).ToList(); lblMc.Text = mcInfos.Select(x => x.ToString()).JoinStr(", "); }
+        }
+        private List<MachineInfo> mcInfos = new List<MachineInfo>();
+
+        /// <summary>Those of mcs that GetMcInfosFunc offers</summary>
+        public List<MachineInfo> ValidateMcInfos(List<MachineInfo> mcs)
+        {
+            var ids = (GetMcInfosFunc?.Invoke() ?? new List<MachineInfo>()).Select(x => x.McId).ToList();
+            return (mcs ?? new List<MachineInfo>()).Where(x => ids.Contains(x.McId)).ToList();
+        }
+
         private void SelectMc()
         {
+            if (CanMultiSelect)
+            {
+                using (var frm = new KmListSelectForm<MachineInfo> { MultiSelect = true, SelectedUpperLimit = SelectedUpperLimit, Text = Text })
+                {
+                    frm.Values = GetMcInfosFunc?.Invoke() ?? new List<MachineInfo>();
+                    var ids = mcInfos.Select(x => x.McId).ToList();
+                    frm.SetSelectedValues(frm.Values.Where(x => ids.Contains(x.McId)));
+                    if (frm.ShowDialog(this) != DialogResult.OK) return;
+                    McInfos = frm.GetSelectedValues();
+                }
+                OnCtlChange(true);
+                return;
+            }
             using (var frm = new KmSelectForm<MachineInfo>())
             {
                 frm.Text = Text;
@@ -107,5 +136,7 @@ namespace EvlaTix.KMV.Controls
             Min = from;
             Max = to;
         }
+
+        public (DateTime Min, DateTime Max) GetValue() => (Min, Max);
     }
 }
