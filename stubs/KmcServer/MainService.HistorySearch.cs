@@ -108,7 +108,7 @@ namespace KmcServer
             SearchHistory<ProcessStop>(loginKey, "process_stops.csv", "StartDate", condition, limit, offset);
 
         public SearchResult<Aggregate> SearchDwhAggregate2(string loginKey, AggregateSearchCondition condition, int limit, int offset) =>
-            SearchHistory<Aggregate>(loginKey, "aggregates.csv", "AggregateFrom", condition, limit, offset);
+            SearchHistory<Aggregate>(loginKey, "aggregates.csv|power_aggregates.csv", "AggregateFrom", condition, limit, offset);
 
         public SearchResult<AiAlarm> SearchDwhAiAlarm(string loginKey, AiAlarmSearchCondition condition, int limit, int offset) =>
             SearchHistory<AiAlarm>(loginKey, "ai_alarms.csv", "StartDate", condition, limit, offset);
@@ -186,7 +186,7 @@ namespace KmcServer
             var user = Get(loginKey).User;
             var machines = (allMachines ? Store.Machines : Visible(user, false)).ToDictionary(x => x.McId);
             var mcIdProp = Property(typeof(T), "McId", file);
-            var q = ReadRecords<T>(file).Where(x => machines.ContainsKey((string)mcIdProp.GetValue(x) ?? ""));
+            var q = file.Split('|').SelectMany(ReadRecords<T>).Where(x => machines.ContainsKey((string)mcIdProp.GetValue(x) ?? ""));
             if (dateProperty != null)
             {
                 var from = (DateTime)Member(condition, "FromDate");
@@ -276,13 +276,18 @@ namespace KmcServer
             var lines = File.ReadAllLines(path);
             var header = lines.FirstOrDefault(x => x.TrimStart().StartsWith("#"))?.TrimStart().TrimStart('#')
                 ?? throw new InvalidDataException(file + ": no comment line naming the columns");
-            var props = header.Split(',').Select(x => Property(typeof(T), x.Trim(), file)).ToArray();
+            // a column "Xxx.Yyy" sets the member Yyy of the record's Xxx
+            var props = header.Split(',').Select(x => x.Trim().Split('.')).Select(x => (Outer: x.Length > 1 ? Property(typeof(T), x[0], file) : null, Name: x.Last())).ToArray();
+            var setters = props.Select(x => (Outer: x.Outer, Prop: Property(x.Outer?.PropertyType ?? typeof(T), x.Name, file))).ToArray();
             return lines.Where(x => x.Trim().Length > 0 && !x.TrimStart().StartsWith("#")).Select(line =>
             {
                 var cells = Cells(line);
                 var record = new T();
-                for (var i = 0; i < props.Length && i < cells.Count; i++)
-                    props[i].SetValue(record, Parse(cells[i].Trim(), props[i].PropertyType));
+                for (var i = 0; i < setters.Length && i < cells.Count; i++)
+                {
+                    var (outer, prop) = setters[i];
+                    prop.SetValue(outer == null ? record : outer.GetValue(record), Parse(cells[i].Trim(), prop.PropertyType));
+                }
                 return record;
             }).ToList();
         }

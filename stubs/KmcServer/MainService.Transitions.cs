@@ -1,7 +1,8 @@
 // Stand-in for the server's monthly cycle-time analysis history (SearchCycleTimeHistory), which the improvement-potential
 // trend (013) reads: the rows of cycle_time_history.csv (one a machine, month and process, the potentials in seconds)
 // of the asked machines that the session's user sees, whose month lies within the asked span.
-// The power trend (030) reads aggregates.csv through SearchDwhAggregate2 (MainService.HistorySearch.cs).
+// The power trend (030) reads the monthly energies of power_aggregates.csv (besides aggregates.csv) through
+// SearchDwhAggregate2 (MainService.HistorySearch.cs).
 using System.Collections.Generic;
 using System.Linq;
 using System.ServiceModel;

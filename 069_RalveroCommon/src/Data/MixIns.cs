@@ -120,6 +120,10 @@ namespace Ralvero.Common.Data
             return kept;
         }
 
+        /// <summary>The items, each kept once by its key (the first of each key)</summary>
+        public static IEnumerable<T> Distinct<T, TKey>(this IEnumerable<T> source, Func<T, TKey> key) =>
+            source.GroupBy(key).Select(x => x.First());
+
         /// <summary>Runs action on each key and value</summary>
         public static void ForEach<TKey, TValue>(this IDictionary<TKey, TValue> dictionary, Action<TKey, TValue> action)
         {

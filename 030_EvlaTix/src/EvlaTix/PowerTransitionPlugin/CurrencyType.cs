@@ -3,7 +3,6 @@ namespace EvlaTix.PowerTransitionPlugin
 	using System.Collections.Generic;
 	using Ralvero.Common;
 	using Ralvero.Common.Data;
-	using ViewerPlugin;
 
 	public enum CurrencyType
 	{

@@ -4,7 +4,6 @@ namespace EvlaTix.PowerTransitionPlugin
 	using Ralvero.Common;
 	using Ralvero.Common.Data;
 	using EvlaTix.KMLib.ShareConfigs;
-	using EvlaTix.KMLib.UserDatas;
 	using EvlaTix.KMVL;
 	using GalleVio.AzureDb;
 

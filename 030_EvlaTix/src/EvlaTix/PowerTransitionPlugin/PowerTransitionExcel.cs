@@ -58,7 +58,7 @@ namespace EvlaTix.PowerTransitionPlugin
                     name: ResStr(6),
                     yAxisName: ResStr(7),
                     convertVal: val => val * co2Emission.Coefficient);
-                WriteSheet(book.Worksheets.Add(""), co2Info);
+                WriteSheet(book.Worksheets.Add(co2Info.Name), co2Info);
             }
 
             if (config.ElectricityPrice.IsEnabled)
@@ -69,7 +69,7 @@ namespace EvlaTix.PowerTransitionPlugin
                     yAxisName: string.Format(ResStr(9), electricityPrice.PricePerUnit,
                         electricityPrice.CurrencyType.Name()),
                     convertVal: val => Math.Floor(val * electricityPrice.PricePerUnit));
-                WriteSheet(book.Worksheets.Add(""), electricInfo);
+                WriteSheet(book.Worksheets.Add(electricInfo.Name), electricInfo);
             }
 
             // Layout: row 1 holds dates from column 2 on, one row per item, then a total row, then

@@ -9,6 +9,7 @@ using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMVL;
 using EvlaTix.ViewerPluginBase;
+using Program = EvlaTix.ViewerPluginBase.Program;
 
 // ReSharper disable InconsistentNaming
 

@@ -25,10 +25,10 @@ namespace EvlaTix.PowerTransitionPlugin
         /// </summary>
         public static List<TransitionGroupType> ChildTypes(this TransitionGroupType type) =>
             type switch {
-                TransitionGroupType.Country => Common.Data.List.New(TransitionGroupType.Company),
-                TransitionGroupType.Company => Common.Data.List.New(TransitionGroupType.Factory),
-                TransitionGroupType.Factory => Common.Data.List.New(TransitionGroupType.McName),
-                TransitionGroupType.McName => Common.Data.List.New(TransitionGroupType.OpType),
+                TransitionGroupType.Country => Ralvero.Common.Data.List.New(TransitionGroupType.Company),
+                TransitionGroupType.Company => Ralvero.Common.Data.List.New(TransitionGroupType.Factory),
+                TransitionGroupType.Factory => Ralvero.Common.Data.List.New(TransitionGroupType.McName),
+                TransitionGroupType.McName => Ralvero.Common.Data.List.New(TransitionGroupType.OpType),
                 _ => new List<TransitionGroupType>(),
             };
     }

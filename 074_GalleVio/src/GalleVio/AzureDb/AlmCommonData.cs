@@ -128,6 +128,8 @@ namespace GalleVio.AzureDb
         /// 15分
         /// </summary>
         Min15,
+        Week = Weekly,
+        Month = Monthly,
     }
 
     /// <summary>

@@ -16,6 +16,7 @@ using EvlaTix.KMVL;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
+using Program = EvlaTix.ViewerPluginBase.Program;
 
 namespace EvlaTix.PowerTransitionPlugin
 {
@@ -336,7 +337,7 @@ namespace EvlaTix.PowerTransitionPlugin
             var mcs = Seq.SelectedMcs;
             if (mcs.IsNullOrEmpty()) return "";
 
-            var names = new List<Ralvero.Common.Func<MachineInfo, string>>()
+            var names = new List<System.Func<MachineInfo, string>>()
             {
                 x => x.Country,
                 x => x.Company,

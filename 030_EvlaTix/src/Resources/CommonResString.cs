@@ -1,0 +1,11 @@
+namespace EvlaTix.PowerTransitionPlugin.Resources
+{
+    /// <summary>The plug-in's string table (CommonResString.resx: keys "Class_No_EN"/"_JP")</summary>
+    internal class CommonResString
+    {
+        private static global::System.Resources.ResourceManager resourceMan;
+
+        internal static global::System.Resources.ResourceManager ResourceManager =>
+            resourceMan ??= new global::System.Resources.ResourceManager("EvlaTix.PowerTransitionPlugin.Resources.CommonResString", typeof(CommonResString).Assembly);
+    }
+}
