@@ -11,6 +11,17 @@ namespace Ralvero.Common.Data
         bool CancellationPending { get; }
     }
 
+    public static class CancellationPendingMixIn
+    {
+        /// <summary>Runs func to its end, then stops the job (OperationCanceledException) if it was asked to stop meanwhile</summary>
+        public static T ForcedCancelableInvoke<T>(this ICancellationPending cancel, Func<T> func)
+        {
+            var ret = func();
+            if (cancel?.CancellationPending == true) throw new OperationCanceledException();
+            return ret;
+        }
+    }
+
     /// <summary>
     /// One background job on its own thread: Start runs it, Cancel asks it to stop (the job polls
     /// <see cref="CancellationPending"/>), Wait and CancelAndWait join it. An exception that ends

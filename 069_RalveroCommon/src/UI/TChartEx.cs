@@ -16,6 +16,9 @@ namespace Ralvero.Common.UI
     /// </summary>
     public class TChartEx : TChart
     {
+        /// <summary>The chart's series at the index</summary>
+        public Series this[int index] => Series[index];
+
         readonly Label posLabel = new Label { AutoSize = true, Visible = false, BorderStyle = BorderStyle.FixedSingle };
         readonly HashSet<Series> dummySeries = new HashSet<Series>();
         readonly Dictionary<Steema.TeeChart.Axis, Range<double>> axisLimits = new Dictionary<Steema.TeeChart.Axis, Range<double>>();

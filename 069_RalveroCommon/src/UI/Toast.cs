@@ -41,7 +41,7 @@ namespace Ralvero.Common.UI
         public static Toast Show(IWin32Window owner, string message) => Show(owner, message, 2000, false);
 
         /// <summary>Shows the message for msec milliseconds over the owner (null: the main screen)</summary>
-        public static Toast Show(IWin32Window owner, string message, int msec, bool topMost)
+        public static Toast Show(IWin32Window owner, string message, int msec, bool topMost = false)
         {
             var ownerForm = owner as Form ?? (owner as Control)?.FindForm();
             if (ownerForm != null && ownerForm.InvokeRequired)

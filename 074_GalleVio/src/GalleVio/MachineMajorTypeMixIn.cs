@@ -57,6 +57,22 @@ namespace GalleVio
         /// <summary>Every kind but the no-logger kind (and All, the display filter) sends its data through a logger.</summary>
         public static bool LoggingSupport(this MachineMajorType type) => type != MachineMajorType.LoggerLess && type != MachineMajorType.All;
 
+        /// <summary>The state of the kind's real work: welding for welders, cutting for the others</summary>
+        public static EvlaTix.KMLib.OperationType RealWorkOperationType(this MachineMajorType type) =>
+            type.IsWelderGroup() ? EvlaTix.KMLib.OperationType.Weld : EvlaTix.KMLib.OperationType.Cut;
+
+        /// <summary>What the kind's programs are called: jobs for welders, programs for the others</summary>
+        public static string ProgramWord(this MachineMajorType type) => type.IsWelderGroup() ? "Job" : "Program";
+
+        /// <summary>The state the kind stands in when stopped</summary>
+        public static EvlaTix.KMLib.OperationType StopOperationType(this MachineMajorType type) => EvlaTix.KMLib.OperationType.Stop;
+
+        /// <summary>The kinds whose programs call tools (machine tools)</summary>
+        public static bool ToolSupport(this MachineMajorType type) => type.IsMc();
+
+        /// <summary>The kinds whose logs name the part beside its code (machine tools and welders)</summary>
+        public static bool PartsNameSupport(this MachineMajorType type) => type.ResultSupport();
+
         /// <summary>The kind's picture (a new copy), shown where a machine has no photo of its own.</summary>
         public static System.Drawing.Bitmap Image(this MachineMajorType type) => new System.Drawing.Bitmap(
             type.IsWelderGroup() ? Properties.Resources.WelderIcon

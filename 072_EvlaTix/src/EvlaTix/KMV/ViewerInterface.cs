@@ -154,8 +154,7 @@ namespace EvlaTix.KMV
             result.Config.GraphType = graphType;
             result.Config.AggregateType = loadAggregateType;
 
-            // Next issue: the load result screens (LoadResultForms) are out of the build yet
-            // LoadResultFormSeq.ShowAndDraw(result, true);
+            LoadResultFormSeq.ShowAndDraw(result, true);
         }
 
         public void ShowMcPositionEditForm(IWin32Window owner, MachineInfo mc, double zoom, MapType mapType)
@@ -293,8 +292,7 @@ namespace EvlaTix.KMV
                 obj.Config.AddMcList = addMc;
                 obj.Config.GraphType = LoadGraphType.TimeChart;
 
-                // Next issue: the load result screens (LoadResultForms) are out of the build yet
-                // LoadResultFormSeq.ShowAndDraw(obj, true);
+                LoadResultFormSeq.ShowAndDraw(obj, true);
             }));
         }
 

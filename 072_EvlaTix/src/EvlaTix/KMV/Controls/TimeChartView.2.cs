@@ -36,11 +36,11 @@ namespace EvlaTix.KMV.Controls
 				return;
 			}
 
-			System.Drawing.Color c = EvlaTix.KMLib.OperationTypeMixIn.GraphColor(op.Type);
+			System.Drawing.Color c = EvlaTix.KMLib.OperationTypeColorMixIn.GraphColor(op.Type);
 
 			if (graphX == graph)
 			{
-				c = EvlaTix.KMLib.OperationTypeMixIn.GraphColor(op.Type);
+				c = EvlaTix.KMLib.OperationTypeColorMixIn.GraphColor(op.Type);
 			}
 
 			if (op.Type == EvlaTix.KMLib.OperationType.None)
@@ -241,7 +241,7 @@ namespace EvlaTix.KMV.Controls
 		/// Operations must be in time order; any gap between them and the rest of the day up to 24
 		/// h is filled with an empty bar.
 		/// </summary>
-		private void AddOperationsBarGraph(Ralvero.Common.UI.TChartEx graphX, int index, System.DateTime date, System.Collections.Generic.IEnumerable<EvlaTix.KMLib.Operation.Operation> ops, EvlaTix.KMLib.TimeChartFuncs.GraphIndexInfo info, bool forImage, bool frameOnly)
+		private void AddOperationsBarGraph(Ralvero.Common.UI.TChartEx graphX, int index, System.DateTime date, System.Collections.Generic.IEnumerable<EvlaTix.KMLib.Operation.Operation> ops, EvlaTix.KMLib.TimeChartFuncs.GraphIndexInfo info, bool forImage, bool frameOnly = false)
 		{
 			BarBeginTime = System.TimeSpan.Zero;
 

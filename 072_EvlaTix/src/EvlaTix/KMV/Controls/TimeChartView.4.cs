@@ -1,3 +1,4 @@
+using EvlaTix.KMLib.Forms;
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -293,16 +294,18 @@ namespace EvlaTix.KMV.Controls {
 			// Targets count as the same when path index and cut start match to the second; machine
 			// is not compared, and the first of each group is kept.
 			Targets = Targets.Distinct((x, y) => x.Item2 == y.Item2 && x.Item3.EqualsWithoutMsec(y.Item3)).ToList();
-			CutResultExcels.Write(path, interval, Targets);
+			// Next issue: the cut results' Excel (CutResultExcels) comes with the cut result screen (issue 24)
+			// CutResultExcels.Write(path, interval, Targets);
 		}
 
 		private void OutputShortcut() {
-			var config = new TimeChartShareConfig();
-			config.TargetType = TargetFormType.TimeChart;
-			config.LoadConfig.CopyFrom(Result.Config);
-			// A failed share-config save shows the standard error box.
-			if (!ShareFileMngLib.OutputShareConfig(config))
-				Program.ShowErrMsgBox();
+			// Next issue: the share files (DataShareFuncs/ShareConfigs, TimeChartShareConfig) are out of the build yet
+			// var config = new TimeChartShareConfig();
+			// config.TargetType = TargetFormType.TimeChart;
+			// config.LoadConfig.CopyFrom(Result.Config);
+			// // A failed share-config save shows the standard error box.
+			// if (!ShareFileMngLib.OutputShareConfig(config))
+			// 	Program.ShowErrMsgBox();
 		}
 
 		private void pnlPieChart_SizeChanged(object sender, EventArgs e) {
@@ -312,6 +315,7 @@ namespace EvlaTix.KMV.Controls {
 		}
 
 		private static string ResStr(int no) => Program.ResStr.Get(nameof(TimeChartView), no);
+		private static string ResStr(string name) => Program.ResStr.Get(nameof(TimeChartView), name);
 
 		private void Rezoom(double xOldMin, double xOldMax) {
 			var ss = new List<Steema.TeeChart.Styles.Shape>();

@@ -33,10 +33,6 @@ namespace EvlaTix.KMV.Controls
     {
         private const int CullDot = 5;
 
-        /// <summary> 
-        /// 必要なデザイナー変数です。
-        /// </summary>
-        private System.ComponentModel.IContainer components;
 
         private Ralvero.Common.UI.TChartEx graph;
         private Ralvero.Common.UI.TChartEx subGraph;
@@ -251,7 +247,7 @@ namespace EvlaTix.KMV.Controls
         /// <summary>
         /// ショートカットで出力処理を行う
         /// </summary>
-        public override Action ShortcutOutputAct => OutputShortcut;
+        public override System.Action ShortcutOutputAct => OutputShortcut;
 
         /// <summary>
         /// 機械を複数登録しているか
@@ -431,7 +427,7 @@ namespace EvlaTix.KMV.Controls
             DoDraw = true;
             try
             {
-                Skin.CancelableProgress(this.ResStr(5), (args) =>
+                Skin.CancelableProgress(ResStr(5), (args) =>
                 {
                     // 軸変更のための変数初期化
                     SubOperations.Clear();
@@ -585,9 +581,9 @@ namespace EvlaTix.KMV.Controls
             var width = 30;
 
             var menu = new TimeChartMenu(info, McInfos, Result.Config, OperationsDic);
-            var iconInfos = new List<(bool visible, Image image, Action action)>();
-            iconInfos.Add((menuInfo.VisibleEnOceanSensorData, Resources.EnOceanSensorData, () => { menu.ShowEnOceanSensorData(); }));
-            iconInfos.Add((menuInfo.VisibleWorkerData, Resources.WorkerLinkage, () => { menu.ShowWorkerLinkData(); }));
+            var iconInfos = new List<(bool visible, Image image, System.Action action)>();
+            iconInfos.Add((menuInfo.VisibleEnOceanSensorData, Properties.Resources.EnOceanSensorData, () => { menu.ShowEnOceanSensorData(); }));
+            iconInfos.Add((menuInfo.VisibleWorkerData, Properties.Resources.WorkerLinkage, () => { menu.ShowWorkerLinkData(); }));
 
             foreach (var iconInfo in iconInfos)
             {

@@ -35,6 +35,7 @@ namespace EvlaTix.KMV.Forms
             .Concat(new List<MenuItem>
         {
             new MenuItem(ResStr(2), () => Program.EditedConfig.Show(), null, 1000, MenuCategory.User, ResStr(3), "Config"),
+            new MenuItem(LoadResultForms.LoadResultForm.ResStr(4), () => LoadResultForms.LoadResultFormSeq.Show(new[] { GalleVio.LoadViews.LoadGraphType.TimeChart }), null, 200, MenuCategory.Normal, LoadResultForms.LoadResultForm.ResStr(4), "TimeChart"),
         }).Concat(Program.AdminFunctions.CreateMenuItems(Program.MainForm).Select(AsAdminFunction)).ToList();
 
         /// <summary>The item's job run through the administrator functions' password and access level</summary>

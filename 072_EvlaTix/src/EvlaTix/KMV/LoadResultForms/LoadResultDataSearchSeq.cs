@@ -5,12 +5,10 @@ using System.Windows.Forms;
 
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Ex;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.DataSearchs;
 using EvlaTix.KMLib.Work;
-using EvlaTix.KMPipe;
 using EvlaTix.KMV.Forms;
 
 using GalleVio.LoadViews;

@@ -1,3 +1,4 @@
+using EvlaTix.KMLib.Forms;
 using System;
 using System.Drawing;
 using System.Windows.Forms;

@@ -41,6 +41,10 @@ namespace EvlaTix.KMV.Properties
         public static Bitmap ProgramEvaluation => Blank();
         public static Bitmap SuperimposeData => Blank();
         public static Bitmap TimeChart => Blank();
+        // The time chart's menu and row icons
+        public static Bitmap TimeChartFile => Blank();
+        public static Bitmap EnOceanSensorData => Blank();
+        public static Bitmap WorkerLinkage => Blank();
         public static Bitmap WattMeter => Blank();
         public static Bitmap WeldingAmountCalc => Blank();
 

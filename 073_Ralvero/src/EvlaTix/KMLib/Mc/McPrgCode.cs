@@ -63,6 +63,6 @@ namespace EvlaTix.KMLib.Mc
             return i < 0 ? ("", almMsg ?? "") : (almMsg.Substring(0, i), almMsg.Substring(i + 1));
         }
 
-        public string GetFormatedAlarmStr() => AlmMsgs.Select(x => { var (no, msg) = GetNoAndMsg(x); return no == "" ? msg : $"[{no}] {msg}"; }).JoinStr("\n");
+        public string GetFormatedAlarmStr(string separator = "\n") => AlmMsgs.Select(x => { var (no, msg) = GetNoAndMsg(x); return no == "" ? msg : $"[{no}] {msg}"; }).JoinStr(separator);
     }
 }

@@ -20,6 +20,24 @@ namespace EvlaTix.KMLib.Operation
         public string PartsCode { get; set; } = "";
         public string ProcessName { get; set; } = "";
         public string AlarmStr { get; set; } = "";
+        public string PartsName { get; set; } = "";
+        /// <summary>The works (serial numbers) the operation machined</summary>
+        public List<string> WorkIds { get; set; } = new List<string>();
+        /// <summary>The program running now (a sub program of the main one); the main program when the log names none</summary>
+        public string PrgName { get; set; } = "";
+        public int ToolNo { get; set; } = -1;
+        public string ToolNoStr => ToolNo < 0 ? "" : $"T{ToolNo}";
+        public MachineInfo McInfo { get; set; } = new MachineInfo();
+
+        /// <summary>The begin of the program run (the stretch of running states of one main program) the operation belongs to</summary>
+        public DateTime CutBeginDate { get; set; }
+        public TimeSpan BeginTimeByCutBase => BeginDate - CutBeginDate;
+        public TimeSpan EndTimeByCutBase => EndDate - CutBeginDate;
+
+        /// <summary>The label of a bar in the simple mode: program, part and process</summary>
+        public string SimpleLabel => GetProcessStr(false);
+        /// <summary>The label of a bar in the detailed mode: the period first</summary>
+        public string DetailLabel => GetProcessStr(true);
 
         public TimeSpan Span => EndDate - BeginDate;
 
@@ -35,7 +53,12 @@ namespace EvlaTix.KMLib.Operation
             return lines.JoinStr("\n");
         }
 
-        public Operation Clone() => (Operation)MemberwiseClone();
+        public Operation Clone()
+        {
+            var ret = (Operation)MemberwiseClone();
+            ret.WorkIds = WorkIds.ToList();
+            return ret;
+        }
 
         public override string ToString() => $"{Type} {BeginDate:yyyy/MM/dd HH:mm:ss}-{EndDate:HH:mm:ss}";
     }
@@ -43,18 +66,22 @@ namespace EvlaTix.KMLib.Operation
     /// <summary>
     /// A machine's operating history: for each path, each day's operations in time order. Read from
     /// the server's daily operation logs, "Operations/{mcId}/{yyyyMMdd}.csv", one line an operation:
-    /// path index, begin, end (yyyy/MM/dd HH:mm:ss), type, main program, part code, process.
+    /// path index, begin, end (yyyy/MM/dd HH:mm:ss), type, main program, part code, process, and
+    /// optionally part name, work ids (separated by '|'), tool number and the running (sub) program.
     /// </summary>
     public class Operations
     {
         public const string DateFormat = "yyyy/MM/dd HH:mm:ss";
 
-        /// <summary>Operations of each path, by day</summary>
-        public List<SortedDictionary<DateTime, List<Operation>>> PathItems { get; } = new List<SortedDictionary<DateTime, List<Operation>>>();
+        /// <summary>Operations of each path (by its index), by day</summary>
+        public SortedDictionary<int, SortedDictionary<DateTime, List<Operation>>> PathItems { get; } = new SortedDictionary<int, SortedDictionary<DateTime, List<Operation>>>();
 
         public int PathCount => PathItems.Count;
 
-        public SortedDictionary<DateTime, List<Operation>> FirstPath => PathItems.FirstOrDefault() ?? new SortedDictionary<DateTime, List<Operation>>();
+        /// <summary>The path's operations by day</summary>
+        public SortedDictionary<DateTime, List<Operation>> this[int pathIndex] => PathItems[pathIndex];
+
+        public SortedDictionary<DateTime, List<Operation>> FirstPath => PathItems.Values.FirstOrDefault() ?? new SortedDictionary<DateTime, List<Operation>>();
 
         public static string GetServerPath(string mcId, DateTime date) => $"Operations/{mcId}/{date:yyyyMMdd}.csv";
 
@@ -79,9 +106,10 @@ namespace EvlaTix.KMLib.Operation
                 var lines = file == null ? new string[0] : File.ReadAllLines(file);
                 foreach (var ope in lines.Where(x => x.Trim() != "" && x.StartsWith("#").Not()).Select(x => Parse(mc.McId, x)))
                 {
+                    ope.McInfo = mc;
                     while (PathItems.Count <= ope.PathIndex)
                     {
-                        PathItems.Add(new SortedDictionary<DateTime, List<Operation>>());
+                        PathItems[PathItems.Count] = new SortedDictionary<DateTime, List<Operation>>();
                     }
                     GetDay(ope.PathIndex, date).Add(ope);
                 }
@@ -89,11 +117,12 @@ namespace EvlaTix.KMLib.Operation
                 {
                     if (PathItems.Count <= p)
                     {
-                        PathItems.Add(new SortedDictionary<DateTime, List<Operation>>());
+                        PathItems[p] = new SortedDictionary<DateTime, List<Operation>>();
                     }
                     GetDay(p, date).Sort((x, y) => x.BeginDate.CompareTo(y.BeginDate));
                 }
             }
+            SetCutBeginDates();
         }
 
         List<Operation> GetDay(int pathIndex, DateTime date)
@@ -120,12 +149,70 @@ namespace EvlaTix.KMLib.Operation
                 MainPrgName = Cell(4),
                 PartsCode = Cell(5),
                 ProcessName = Cell(6),
+                PartsName = Cell(7),
+                WorkIds = Cell(8).Split('|').Where(x => x != "").ToList(),
+                ToolNo = Cell(9) == "" ? -1 : int.Parse(Cell(9), CultureInfo.InvariantCulture),
+                PrgName = Cell(10) == "" ? Cell(4) : Cell(10),
             };
+        }
+
+        /// <summary>
+        /// Sets each operation's CutBeginDate: the begin of its program run, the neighbouring
+        /// program-running operations of one main program (any other operation begins its own).
+        /// </summary>
+        private void SetCutBeginDates()
+        {
+            foreach (var path in PathItems.Values)
+            {
+                Operation prev = null;
+                foreach (var ope in path.Values.SelectMany(x => x))
+                {
+                    var sameRun = prev != null && ope.Type.IsPrgExec(true) && prev.Type.IsPrgExec(true)
+                        && prev.MainPrgName == ope.MainPrgName && prev.EndDate >= ope.BeginDate;
+                    ope.CutBeginDate = sameRun ? prev.CutBeginDate : ope.BeginDate;
+                    prev = ope;
+                }
+            }
+        }
+
+        /// <summary>The operations of the path's program run that began at cutBeginDate, in time order</summary>
+        public List<Operation> GetPart(DateTime cutBeginDate, int pathIndex)
+            => (PathItems.ValueOrDefault(pathIndex)?.Values.SelectMany(x => x) ?? Enumerable.Empty<Operation>())
+                .Where(x => x.CutBeginDate == cutBeginDate && x.Type.IsPrgExec(true)).OrderBy(x => x.BeginDate).ToList();
+
+        /// <summary>The dates of the path that have operations logged</summary>
+        public List<DateTime> PathDates(int pathIndex) => PathItems.ValueOrDefault(pathIndex)?.Keys.ToList() ?? new List<DateTime>();
+
+        /// <summary>
+        /// The simple view of the history: each operation of the same kind as type (running a program,
+        /// or stopped) becomes type, except the types in keep; neighbours of one type, program, part
+        /// and process are joined.
+        /// </summary>
+        public Operations GetSimple(OperationType type, List<OperationType> keep)
+        {
+            bool SameKind(OperationType t) => type.IsPrgExec(true) ? t.IsPrgExec(true) : type.IsStop() ? t.IsStop() : t == type;
+            var ret = new Operations();
+            foreach (var path in PathItems)
+            {
+                var days = new SortedDictionary<DateTime, List<Operation>>();
+                foreach (var day in path.Value)
+                {
+                    days[day.Key] = Join(day.Value.Select(x =>
+                    {
+                        var ope = x.Clone();
+                        if (SameKind(ope.Type) && (keep == null || keep.Contains(ope.Type).Not())) ope.Type = type;
+                        return ope;
+                    }));
+                }
+                ret.PathItems[path.Key] = days;
+            }
+            ret.SetCutBeginDates();
+            return ret;
         }
 
         /// <summary>The operation of the path at the time, or null</summary>
         public Operation GetOperation(DateTime date, int pathIndex)
-            => PathItems.ElementAtOrDefault(pathIndex)?.ValueOrDefault(date.Date)?.FirstOrDefault(x => x.BeginDate <= date && date < x.EndDate);
+            => PathItems.ValueOrDefault(pathIndex)?.ValueOrDefault(date.Date)?.FirstOrDefault(x => x.BeginDate <= date && date < x.EndDate);
 
         /// <summary>The operation type of the path at each time (None where no operation was logged)</summary>
         public List<OperationType> GetOperationTypes(IEnumerable<DateTime> dates, int pathIndex)
@@ -135,7 +222,13 @@ namespace EvlaTix.KMLib.Operation
         /// Joins neighbouring operations of the same type, program, part and process into one
         /// (copies: the given ones stay as they are).
         /// </summary>
-        public static List<Operation> Join(IEnumerable<Operation> operations)
+        public static List<Operation> Join(IEnumerable<Operation> operations) => operations.Join();
+    }
+
+    public static class OperationListMixIn
+    {
+        /// <summary>As Operations.Join</summary>
+        public static List<Operation> Join(this IEnumerable<Operation> operations)
         {
             var ret = new List<Operation>();
             foreach (var ope in (operations ?? Enumerable.Empty<Operation>()).OrderBy(x => x.BeginDate))

@@ -1,5 +1,7 @@
 using System;
 using System.Collections.Generic;
+using System.Linq;
+using Ralvero.Common;
 using Ralvero.Common.Data;
 using GalleVio.LoadViews;
 using EvlaTix.KMLib.ToolRelated;
@@ -9,7 +11,7 @@ namespace EvlaTix.KMLib.Work
     /// <summary>A load (operating) result view: its settings, and the target machine's tools</summary>
     public class LoadResult
     {
-        public LoadResultConfig Config { get; } = new LoadResultConfig();
+        public LoadResultConfig Config { get; set; } = new LoadResultConfig();
         public Tools Tools { get; private set; } = new Tools();
 
         /// <summary>Reads the target machine's tool data through the viewer (Tools); empty tools when it cannot be had</summary>
@@ -21,6 +23,28 @@ namespace EvlaTix.KMLib.Work
                 Tools = tools;
             }
             return Tools;
+        }
+
+        /// <summary>The target machine's operations over the period</summary>
+        public Operation.Operations GetOperations() => ReadOperations(Config.TargetMc);
+
+        /// <summary>The operations over the period of each machine drawn with the target</summary>
+        public Dictionary<MachineInfo, Operation.Operations> GetAddMcOperations()
+            => Config.AddMcList.Where(x => x.McId != Config.TargetMc.McId).GroupBy(x => x.McId).ToDictionary(x => x.First(), x => ReadOperations(x.First()));
+
+        private Operation.Operations ReadOperations(MachineInfo mc)
+        {
+            var ret = new Operation.Operations();
+            ret.Read(mc, Config.BeginDate, Config.EndDate);
+            return ret;
+        }
+
+        /// <summary>A copy with its own settings (the tools shared)</summary>
+        public LoadResult Clone2()
+        {
+            var ret = new LoadResult { Tools = Tools };
+            ret.Config.CopyFrom(Config);
+            return ret;
         }
     }
 }
@@ -41,6 +65,13 @@ namespace EvlaTix.KMLib
         public LoadAggregateType AggregateType { get; set; }
         /// <summary>The tool the view is about, -1 for all</summary>
         public int ToolNo { get; set; } = -1;
+        /// <summary>The view redraws by itself as new data comes (not written with the settings)</summary>
+        public bool IsAutoUpdate { get; set; }
+        /// <summary>The sizes and modes the views keep (not written with the settings)</summary>
+        public AppValuesConfig AppValues { get; } = new AppValuesConfig();
+
+        /// <summary>The heading of the result sheets: the machines and the period</summary>
+        public string GetStatus => $"{new[] { TargetMc }.Concat(AddMcList).Select(x => x.Name).JoinStr(", ")}  {BeginDate:yyyy/MM/dd} - {EndDate:yyyy/MM/dd}";
 
         protected override bool ReadInner(IniBase ini)
         {

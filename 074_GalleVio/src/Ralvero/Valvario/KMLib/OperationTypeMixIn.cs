@@ -1,4 +1,5 @@
 using System.Collections.Generic;
+using System.Linq;
 using GalleVio;
 using Ralvero.Common.Data;
 
@@ -35,6 +36,17 @@ namespace EvlaTix.KMLib
             OperationType.RingSensor, OperationType.CutSpeedZero, OperationType.Warm,
             OperationType.AppliedSystemVarOperation,
         };
+
+        /// <summary>The machine runs its program (PrgExecTypes); withPrgEnd also counts the program's end</summary>
+        public static bool IsPrgExec(this OperationType type, bool withPrgEnd) =>
+            PrgExecTypes.Contains(type) || (withPrgEnd && type == OperationType.PrgEnd);
+
+        /// <summary>The state is the real work: cutting, welding, machining by others</summary>
+        public static bool IsRealWork(this OperationType type) =>
+            type.EqualsAny(OperationType.Cut, OperationType.Weld, OperationType.ExternalCut, OperationType.WireCut, OperationType.Gouging);
+
+        /// <summary>A transfer robot's state (its jobs are labelled, not named by a program)</summary>
+        public static bool IsTransferRobotType(this OperationType type) => type.EqualsAny(OperationType.RobotArmWork, OperationType.MoveToStation, OperationType.RobotCharge);
 
         /// <summary>The state's display name (the "OperationType" section of the string table)</summary>
         public static string Name(this OperationType type) => Info[type].GetName();

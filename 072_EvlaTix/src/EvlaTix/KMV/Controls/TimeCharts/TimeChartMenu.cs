@@ -66,11 +66,11 @@ namespace EvlaTix.KMV.Controls.TimeCharts
 			if (info.VisibleEnOceanSensorData)
 			{
 				// Each entry pairs a caption, the action run on selection and an icon.
-				ret.Add(ResStr(2), ShowEnOceanSensorData, Resources.EnOceanSensorData);
+				ret.Add(ResStr(2), ShowEnOceanSensorData, Properties.Resources.EnOceanSensorData);
 			}
 			if (info.VisibleWorkerData)
 			{
-				ret.Add(ResStr(3), ShowWorkerLinkData, Resources.WorkerLinkage);
+				ret.Add(ResStr(3), ShowWorkerLinkData, Properties.Resources.WorkerLinkage);
 			}
 			return ret;
 		}

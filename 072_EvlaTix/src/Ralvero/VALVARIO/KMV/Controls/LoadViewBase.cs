@@ -1,3 +1,5 @@
+using EvlaTix.KMLib.Forms;
+using GalleVio.LoadViews;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;

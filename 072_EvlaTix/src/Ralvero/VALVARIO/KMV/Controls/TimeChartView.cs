@@ -2,14 +2,12 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.FanucOpeHistoryFuncs;
 using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.TimeChartFuncs;
 using EvlaTix.KMLib.WorkerDataLinkages;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV;
 using EvlaTix.KMV.Forms;
-using KomMicsClient;
 using Steema.TeeChart.Styles;
 using System;
 using System.Collections.Generic;
@@ -71,7 +69,8 @@ namespace EvlaTix.KMV.Controls
             if (SubOperations.IsNullOrEmpty()) return;                                                                      // 稼働データリストが空の場合は終了
             var result = Result.Clone2();                                                                                   // 切削結果データはクローンから作成する（別スレッドでフィルタ処理をした際にクローン作成するときに競合させないように）
             result.Config.TargetMc = SubGraphInfo.McInfo;                                                                   // 切削結果から作成する時系列グラフは対象MC以外不要なので対象MCだけに絞る（ビューを閉じたときにデータ保存してしまうのを抑制）
-            Skin.ExceptionMsg(() => new CutResult(result).Show(SubOperations.First().CutBeginDate, ToolRelated.Tool.InvalidNo, ((MachineInfoKey)SubGraphInfo.McInfo).McId, -1, SubGraphPathIndex));
+            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
+            // Skin.ExceptionMsg(() => new CutResult(result).Show(SubOperations.First().CutBeginDate, ToolRelated.Tool.InvalidNo, ((MachineInfoKey)SubGraphInfo.McInfo).McId, -1, SubGraphPathIndex));
         }
 
         /// <summary>時系列グラフ画面のサイズ変更時の処理</summary>
@@ -84,9 +83,10 @@ namespace EvlaTix.KMV.Controls
         /// <summary>切削結果出力メニュークリック</summary>
         private void tsmOutputCutResult_Click(object sender, EventArgs e)
         {
-            var frm = new BatchOutputCutResultForm(GetFirstCutResult());
-            if (frm.ShowDialogAndDispose(this).IsNotOk()) return;
-            OutputCutResults(frm.BeginDate, frm.EndDate, frm.BeginTime, frm.EndTime, frm.SavePath, frm.Interval);
+            // Next issue: the cut results' batch output dialog (BatchOutputCutResultForm) comes with the cut result screen
+            // var frm = new BatchOutputCutResultForm(GetFirstCutResult());
+            // if (frm.ShowDialogAndDispose(this).IsNotOk()) return;
+            // OutputCutResults(frm.BeginDate, frm.EndDate, frm.BeginTime, frm.EndTime, frm.SavePath, frm.Interval);
         }
 
         /// <summary>画像保存メニュークリック</summary>
@@ -106,12 +106,13 @@ namespace EvlaTix.KMV.Controls
         private void tsmTimeChart_Click(object sender, EventArgs e)
         {
             // Default file name is DocPath\<graph type name>_<yyyyMMddHHmmss>.
-            string writePath = KmSaveFileDialog.ShowAndOpen(this, new List<string>() { "xlsx" }, "{0}\\{1}_{2:yyyyMMddHHmmss}".FormatStr(Program.DocPath, Result.Config.GraphType.Name(""), System.DateTime.Now));
-            if (writePath.IsNullOrEmpty()) return;
+            // string writePath = KmSaveFileDialog.ShowAndOpen(this, new List<string>() { "xlsx" }, "{0}\\{1}_{2:yyyyMMddHHmmss}".FormatStr(Program.DocPath, Result.Config.GraphType.Name(""), System.DateTime.Now));
+            // if (writePath.IsNullOrEmpty()) return;
             // A failed or cancelled progress run is raised as an exception, so the success toast
             // is skipped.
-            if (Skin.Progress(ResStr(32), () => new ExcelOutPutSeq(VisibleInfos, OperationsDic, InfoMcErrors, null, null).OutPut(writePath)).Not()) Program.ThrowException();
-            Toast.Show(ResStr(34));
+            // Next issue: KMLib's ExcelOutPutSeq is out of the build yet (its worker-linkage and FANUC history pairs)
+            // if (Skin.Progress(ResStr(32), () => new ExcelOutPutSeq(VisibleInfos, OperationsDic, InfoMcErrors, null, null).OutPut(writePath)).Not()) Program.ThrowException();
+            // Toast.Show(ResStr(34));
         }
 
         /// <summary>同時停止円グラフ帯を作成する</summary>
@@ -160,7 +161,8 @@ namespace EvlaTix.KMV.Controls
         {
             // ApplyAction redraws while the dialog is open. The call below redraws once more after
             // it closes.
-            new TimeChartBandForm() { ApplyAction = () => DrawGraph(true) }.ShowDialogAndDispose(Program.MainForm).IfNotOkThenCancel();
+            // Next issue: the band dialog (TimeChartBandForm) is declared nowhere yet; the bands are read from the settings (TimeChart, Band)
+            // new TimeChartBandForm() { ApplyAction = () => DrawGraph(true) }.ShowDialogAndDispose(Program.MainForm).IfNotOkThenCancel();
             DrawGraph(true);
         }
 

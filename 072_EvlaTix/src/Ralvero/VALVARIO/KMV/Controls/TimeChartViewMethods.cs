@@ -2,7 +2,7 @@
 
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Log;
+using Steema.TeeChart;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Mc;
@@ -11,7 +11,6 @@ using EvlaTix.KMLib.TimeChartFuncs;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV.Configs;
 using EvlaTix.KMV.Controls.TimeCharts;
-using SelsarenMicsClient;
 using System;
 using System.Collections.Generic;
 using System.Diagnostics;
@@ -264,7 +263,7 @@ namespace EvlaTix.KMV.Controls
 					c.Top = PieBottom;
 					// Each day's pie is as tall as its visible rows; for example 3 rows of 20
 					// pixels give 60 pixels, stacked under the previous day.
-					int height = VisibleInfos.Count(x => x.Date.Equals(date)) * (graph.YAxis.CalcYPosValue(1) - graph.YAxis.CalcYPosValue(0)).Abs();
+					int height = VisibleInfos.Count(x => x.Date.Equals(date)) * Math.Abs(graph.YAxis.CalcYPosValue(1) - graph.YAxis.CalcYPosValue(0));
 
 					PieBottom += height;
 					c.Height = height;
