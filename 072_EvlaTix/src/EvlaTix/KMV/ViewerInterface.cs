@@ -154,7 +154,7 @@ namespace EvlaTix.KMV
             result.Config.GraphType = graphType;
             result.Config.AggregateType = loadAggregateType;
 
-            LoadResultFormSeq.ShowAndDraw(result, true);
+            LoadResultForms.LoadResultFormSeq.ShowAndDraw(result, true);
         }
 
         public void ShowMcPositionEditForm(IWin32Window owner, MachineInfo mc, double zoom, MapType mapType)
@@ -292,7 +292,7 @@ namespace EvlaTix.KMV
                 obj.Config.AddMcList = addMc;
                 obj.Config.GraphType = LoadGraphType.TimeChart;
 
-                LoadResultFormSeq.ShowAndDraw(obj, true);
+                LoadResultForms.LoadResultFormSeq.ShowAndDraw(obj, true);
             }));
         }
 
