@@ -534,7 +534,9 @@ namespace Steema.TeeChart.Styles
         public ShapeStyles Style { get; set; } = ShapeStyles.Rectangle;
         public ChartPen Pen { get; } = new ChartPen();
         public ChartFont Font { get; } = new ChartFont();
-        public string[] Text { get; set; } = new string[0];
+        private string[] text = new string[0];
+        /// <summary>The text lines drawn in the shape (null clears them)</summary>
+        public string[] Text { get => text; set => text = value ?? new string[0]; }
 
         void Ensure() { while (Count < 2) Add(0, 0); }
         public double X0 { get { Ensure(); return XValues[0]; } set { Ensure(); XValues[0] = value; } }

@@ -43,6 +43,8 @@ namespace EvlaTix.KMV.Tests
             form.Result.Config.AddMcList = new List<MachineInfo> { mcs.Single(x => x.McId == "mc-002") };
             form.Result.Config.BeginDate = Day;
             form.Result.Config.EndDate = Day;
+            // The detailed mode: each state as its log gives it (the simple mode joins a program's pauses into its work)
+            form.Result.Config.AppValues.Set(typeof(TimeChartView), "UseSimple", false);
             form.DrawGraphCtrls(false, 0);
             Application.DoEvents();
 

@@ -92,6 +92,11 @@ namespace EvlaTix.KMV.Controls
             // need the running program.
             if (EvlaTix.KMV.Program.IsDesignMode) return;
 
+            // Under Mono the auto-sized tool row (a LinerPanel) and its auto-sized, height-filling buttons
+            // resize each other without end: the row and its buttons keep their designed sizes
+            foreach (var ctl in new Control[] { panel5, lpPrgNo, lpUseSimple, btnBandEdit, btnDateSelect })
+                ctl.AutoSize = false;
+
             //コントロールの初期化
             Gui.Init(this);
             lblPrgNo.Text = ResStr(16);
