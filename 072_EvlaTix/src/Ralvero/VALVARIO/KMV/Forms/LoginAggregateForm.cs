@@ -510,7 +510,7 @@ namespace EvlaTix.KMV.Forms
             return radius;
         }
 
-        private static string ResStr(int no) => Program.ResStr.Get("LoginAggregate", no);
+        internal static string ResStr(int no) => Program.ResStr.Get("LoginAggregate", no);
 
         private void splitContainer1_SplitterMoved(object sender, SplitterEventArgs e)
         {
