@@ -17,6 +17,8 @@ namespace EvlaTix.KMLib.AppDashBoards
         public Action LoadConfigAct { get; set; } = () => { };
         /// <summary>Hands an app's action (machines selected, refresh…) to the dashboard</summary>
         public Action<UpdateActionArgs> UpdateAction { get; set; } = _ => { };
+        /// <summary>Asks the dashboard to open a machine's time chart; false when no app of the dashboard did (the caller opens its own)</summary>
+        public Func<OpenTimeChartActionArgs, bool> OpenTimeChartAction { get; set; } = _ => false;
 
         /// <summary>
         /// Gives the app a config of its own type when the dashboard has none yet, and returns it.

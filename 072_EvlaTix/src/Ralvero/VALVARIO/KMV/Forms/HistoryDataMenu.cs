@@ -108,7 +108,7 @@ namespace EvlaTix.KMV.Forms
                 })
                 .Case(MessageType.Alarm, () =>
                 {
-                    // Next issue: the time chart is out of the build yet: ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
                 })
                 .Case(MessageType.ProcessEnd, () =>
                 {
@@ -136,7 +136,7 @@ namespace EvlaTix.KMV.Forms
                     }
 
                     ret.Add(ResStr(35), DisplayAiAbnormalDetectionResult, Properties.Resources.AiAlarm);
-                    // Next issue: the time chart is out of the build yet: ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
                 })
                 .Case(MessageType.CuttingChipsChange, () =>
                 {
@@ -151,7 +151,7 @@ namespace EvlaTix.KMV.Forms
                         ret.Add(ResStr(37), DisplayEnergyForm, Properties.Resources.WattMeter);
                     }
 
-                    // Next issue: the time chart is out of the build yet: ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
                 })
                 .Case(x => x.EqualsAny(MessageType.ConsumableChange, MessageType.TimeCheck), () =>
                 {
@@ -191,11 +191,11 @@ namespace EvlaTix.KMV.Forms
                         ret.Add(ResStr(37), DisplayEnergyForm, Properties.Resources.WattMeter);
                     }
 
-                    // Next issue: the time chart is out of the build yet: ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
                 })
                 .Case(MessageType.XBarChart, () =>
                 {
-                    // Next issue: the time chart is out of the build yet: ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
 
                     if (TargetValue is ConsumableChangeColumns consumableChange && consumableChange.HasPhoto)
                     {
@@ -554,59 +554,58 @@ namespace EvlaTix.KMV.Forms
 
         private void DisplayTimeChart()
         {
-            // Next issue: the time chart (LoadResultForms, the dashboard's OpenTimeChartAction) is out of the build yet
-            // DateTime fromDate, toDate;
-            //
-            // if (TargetValue is AlarmColumns alarmClm)
-            // {
-            //     // Alarm, aggregate, AI alarm and stop ranges are cut to the date part so the chart
-            //     // covers whole days; for a range ending on the same day both dates are equal.
-            //     fromDate = alarmClm.AlarmStartDate.Date;
-            //     toDate = alarmClm.AlarmEndDate.Date;
-            // }
-            // else if (TargetValue is AggregateColumns aggregateClm)
-            // {
-            //     fromDate = aggregateClm.AggregateFrom.Date;
-            //     toDate = aggregateClm.AggregateTo.Date;
-            // }
-            // else if (TargetValue is AiAlarmColumns aiAlarmColumns)
-            // {
-            //     fromDate = aiAlarmColumns.StartDate.Date;
-            //     toDate = aiAlarmColumns.EndDate.Date;
-            // }
-            // else if (TargetValue is ProcessStopColumns processStopClm)
-            // {
-            //     fromDate = processStopClm.StartDate.Date;
-            //     toDate = processStopClm.EndDate.Date;
-            // }
-            // else if (TargetValue is ConsumableChangeColumns consumableChangeClm)
-            // {
-            //     // Consumable change dates keep their time of day, unlike the other types.
-            //     fromDate = consumableChangeClm.Date;
-            //     toDate = consumableChangeClm.Date;
-            // }
-            // else
-            // {
-            //     return;
-            // }
-            //
-            // // McInfo.McId is read with no null check, so a null McInfo throws here.
-            // var args = new OpenTimeChartActionArgs(McInfo.McId, fromDate, toDate, DashboardSeq);
-            // // When a dashboard handles the request and returns true, the standalone time chart
-            // // form is not opened.
-            // if (DashboardSeq?.OpenTimeChartAction.Invoke(args) ?? false)
-            // {
-            //     return;
-            // }
-            //
-            // var config = new LoadResult();
-            // config.Config.CopyFrom(Program.Config.LoadResultConfig);
-            // config.Config.TargetMc = McInfo;
-            // config.Config.BeginDate = fromDate;
-            // config.Config.EndDate = toDate;
-            // config.Config.GraphType = GalleVio.LoadViews.LoadGraphType.TimeChart;
-            //
-            // LoadResultFormSeq.ShowAndDraw(config);
+            DateTime fromDate, toDate;
+
+            if (TargetValue is AlarmColumns alarmClm)
+            {
+                // Alarm, aggregate, AI alarm and stop ranges are cut to the date part so the chart
+                // covers whole days; for a range ending on the same day both dates are equal.
+                fromDate = alarmClm.AlarmStartDate.Date;
+                toDate = alarmClm.AlarmEndDate.Date;
+            }
+            else if (TargetValue is AggregateColumns aggregateClm)
+            {
+                fromDate = aggregateClm.AggregateFrom.Date;
+                toDate = aggregateClm.AggregateTo.Date;
+            }
+            else if (TargetValue is AiAlarmColumns aiAlarmColumns)
+            {
+                fromDate = aiAlarmColumns.StartDate.Date;
+                toDate = aiAlarmColumns.EndDate.Date;
+            }
+            else if (TargetValue is ProcessStopColumns processStopClm)
+            {
+                fromDate = processStopClm.StartDate.Date;
+                toDate = processStopClm.EndDate.Date;
+            }
+            else if (TargetValue is ConsumableChangeColumns consumableChangeClm)
+            {
+                // Consumable change dates keep their time of day, unlike the other types.
+                fromDate = consumableChangeClm.Date;
+                toDate = consumableChangeClm.Date;
+            }
+            else
+            {
+                return;
+            }
+
+            // McInfo.McId is read with no null check, so a null McInfo throws here.
+            var args = new OpenTimeChartActionArgs(McInfo.McId, fromDate, toDate, DashboardSeq);
+            // When a dashboard handles the request and returns true, the standalone time chart
+            // form is not opened.
+            if (DashboardSeq?.OpenTimeChartAction.Invoke(args) ?? false)
+            {
+                return;
+            }
+
+            var config = new LoadResult();
+            config.Config.CopyFrom(Program.Config.LoadResultConfig);
+            config.Config.TargetMc = McInfo;
+            config.Config.BeginDate = fromDate;
+            config.Config.EndDate = toDate;
+            config.Config.GraphType = GalleVio.LoadViews.LoadGraphType.TimeChart;
+
+            LoadResultForms.LoadResultFormSeq.ShowAndDraw(config);
         }
 
         private void DisplayAiAbnormalDetectionResult()
