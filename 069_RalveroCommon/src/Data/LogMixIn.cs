@@ -9,3 +9,12 @@ namespace Ralvero.Common.Data
             => Skin.Log($"{method.TypeName}.{method.Name} {values}".Trim(), act);
     }
 }
+
+namespace Ralvero.Common.Data
+{
+    /// <summary>Lazy values made from a factory (Lazy.New(() => …))</summary>
+    public static class Lazy
+    {
+        public static System.Lazy<T> New<T>(System.Func<T> valueFactory) => new System.Lazy<T>(valueFactory);
+    }
+}

@@ -62,6 +62,10 @@ namespace Ralvero.Common.Data
         public Switcher<T, TResult> Case<TResult>(T value, TResult result) =>
             new Switcher<T, TResult>(Value, Matched, Pending).Case(value, result);
 
+        /// <summary>A case whose result is made from the value</summary>
+        public Switcher<T, TResult> Case<TResult>(T value, Func<T, TResult> func) =>
+            new Switcher<T, TResult>(Value, Matched, Pending).Case(value, func);
+
         public void Default(System.Action action)
         {
             if (!Matched) action();
@@ -99,6 +103,12 @@ namespace Ralvero.Common.Data
         public new Switcher<T, TResult> Case(T value, TResult result)
         {
             if (Hit(value)) Result = result;
+            return this;
+        }
+
+        public Switcher<T, TResult> Case(T value, Func<T, TResult> func)
+        {
+            if (Hit(value)) Result = func(Value);
             return this;
         }
 

@@ -445,16 +445,12 @@ namespace EvlaTix.KMV
 
         public OperationRateThreshold GetOperationRateThreshold(OperationRateValueType type)
         {
-            // Next issue: the operation rate thresholds (OperationRates, with Config.OperationRate's values) are out of the build yet
-            // return OperationRateThresholdMixIn.GetThreshold(type);
-            return null;
+            return OperationRates.OperationRateThresholdMixIn.GetThreshold(type);
         }
 
         public bool EditOperationRateThreshold()
         {
-            // Next issue: the operation rate threshold screen (OperationRates) is out of the build yet
-            // return OperationRateThresholdForm.ShowDialog();
-            return false;
+            return OperationRates.OperationRateThresholdForm.ShowDialog();
         }
 
         // As IViewer: KML.Config is in EvlaTix.KML, which references KMLib:

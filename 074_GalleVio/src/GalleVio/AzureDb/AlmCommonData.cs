@@ -128,6 +128,7 @@ namespace GalleVio.AzureDb
         /// 15分
         /// </summary>
         Min15,
+        Day = Daily,
     }
 
     /// <summary>

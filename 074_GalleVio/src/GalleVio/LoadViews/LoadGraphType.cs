@@ -10,5 +10,6 @@ namespace GalleVio.LoadViews
         TimeChart = 2,
         Load = 3,
         Volume = 4,
+        Timechart = TimeChart,
     }
 }

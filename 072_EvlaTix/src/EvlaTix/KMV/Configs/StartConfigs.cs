@@ -53,7 +53,7 @@ namespace EvlaTix.KMV.Configs
     }
 
     // The settings of screens that are not in the build yet (cutting condition columns, time study, cut
-    // result graphs, high-sampling graph, operation rate, running-time report): the
+    // result graphs, high-sampling graph): the
     // settings file keeps their sections; their values come with those screens.
 
     /// <summary>Settings of a screen not in the build yet, read and written as an empty section</summary>
@@ -68,6 +68,4 @@ namespace EvlaTix.KMV.Configs
     public class CutResultGraphLoadConfig : ScreenConfigBase { }
     public class CutResultGraphFftConfig : ScreenConfigBase { }
     public class HighSamplingGraphConfig : ScreenConfigBase { }
-    public class RunningTimeRateReportSearchConfig : ScreenConfigBase { }
-    public class OperationRateConfig : ScreenConfigBase { }
 }

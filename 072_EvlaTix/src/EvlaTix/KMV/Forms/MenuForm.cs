@@ -37,6 +37,7 @@ namespace EvlaTix.KMV.Forms
             new MenuItem(ResStr(2), () => Program.EditedConfig.Show(), null, 1000, MenuCategory.User, ResStr(3), "Config"),
             new MenuItem(LoadResultForms.LoadResultForm.ResStr(4), () => LoadResultForms.LoadResultFormSeq.Show(new[] { GalleVio.LoadViews.LoadGraphType.TimeChart }), null, 200, MenuCategory.Normal, LoadResultForms.LoadResultForm.ResStr(4), "TimeChart"),
             new MenuItem(LoginAggregateForm.ResStr(43), () => Program.AddChildForm(new LoginAggregateForm()), null, 210, MenuCategory.Normal, LoginAggregateForm.ResStr(43), LoginAggregateForm.GetMenuId()),
+            new MenuItem(OperationRateForm.ResStr(37), () => Program.AddChildForm(new OperationRateForm()), null, 220, MenuCategory.Normal, OperationRateForm.ResStr(37), OperationRateForm.GetMenuId()),
         }).Concat(Program.AdminFunctions.CreateMenuItems(Program.MainForm).Select(AsAdminFunction)).ToList();
 
         /// <summary>The item's job run through the administrator functions' password and access level</summary>

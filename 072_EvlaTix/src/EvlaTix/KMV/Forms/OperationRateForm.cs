@@ -23,6 +23,7 @@ using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.LoadViews;
+using GalleVio.OperationRates;
 using OfficeOpenXml;
 using OfficeOpenXml.Style;
 
@@ -318,10 +319,10 @@ namespace EvlaTix.KMV.Forms
 
             MachineInfo mc = dgvReport.Rows[e.RowIndex].TagOrDefault<MachineInfo>();
             List<KmSelectFormItem<System.Action>> sel = new List<KmSelectFormItem<System.Action>>();
-            sel.Add(ResStr(40), () => ShowTimeChart(mc, e.ColumnIndex), Resources.TimeChart);
+            sel.Add(ResStr(40), () => ShowTimeChart(mc, e.ColumnIndex), Properties.Resources.TimeChart);
 
             if (mc.MajorType.IsWelderRobot() && Program.PluginMng.WelderProductivitySupport)
-                sel.Add(ResStr(41), () => ShowWelderProductivity(mc), Resources.WelderProductivity);
+                sel.Add(ResStr(41), () => ShowWelderProductivity(mc), Properties.Resources.WelderProductivity);
 
             if (sel.Count <= 0) return;
 
@@ -698,7 +699,7 @@ namespace EvlaTix.KMV.Forms
 
         private static string AvgDisplayProperty => "Avg";
 
-        private static string ResStr(int no)
+        internal static string ResStr(int no)
         {
             return Program.ResStr.Get("OperationRateReportForm", no);
         }

@@ -2,6 +2,7 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using GalleVio;
 using GalleVio.OperationRates;
+using AzureDb = GalleVio.AzureDb;
 using System;
 using System.Collections.Generic;
 

@@ -45,6 +45,13 @@ namespace EvlaTix.KMV.Properties
         public static Bitmap TimeChartFile => Blank();
         public static Bitmap EnOceanSensorData => Blank();
         public static Bitmap WorkerLinkage => Blank();
+        // The operating status monitor's buttons and menu
+        public static Bitmap Refresh24 => Blank();
+        public static Bitmap ArrowBottom14B => Blank();
+        public static Bitmap Select20 => Blank();
+        public static Bitmap Excel20 => Blank();
+        public static Bitmap Edit20 => Blank();
+        public static Bitmap WelderProductivity => Blank();
         public static Bitmap WattMeter => Blank();
         public static Bitmap WeldingAmountCalc => Blank();
 

@@ -26,7 +26,7 @@ namespace EvlaTix.KMLib.Forms
         private readonly Splitter splConfig;
         private bool _configPanelVisible = true;
         private bool _configTitleVisible = true;
-        private bool _configToolPanelVisible;
+        private bool _configToolPanelVisible = true;
         private bool _toolPanelVisible = true;
 
         protected MdiChildFormBase()
@@ -38,7 +38,7 @@ namespace EvlaTix.KMLib.Forms
             pnlTool = new Panel { Dock = DockStyle.Top, Name = "pnlTool", Height = 45 };
             splConfig = new Splitter { Dock = DockStyle.Left, Name = "splConfig", Width = 4, MinSize = 100 };
             pnlConfig = new Panel { Dock = DockStyle.Left, Name = "pnlConfig", Width = 250 };
-            pnlConfigTool = new Panel { Dock = DockStyle.Bottom, Name = "pnlConfigTool", Height = 45, Visible = false };
+            pnlConfigTool = new Panel { Dock = DockStyle.Bottom, Name = "pnlConfigTool", Height = 45 };
             lblConfigTitle = new Label { Dock = DockStyle.Top, Name = "lblConfigTitle", Height = 28, TextAlign = ContentAlignment.MiddleLeft, Padding = new Padding(4, 0, 0, 0) };
             pnlConfig.Controls.Add(pnlConfigTool);
             pnlConfig.Controls.Add(lblConfigTitle);
@@ -88,7 +88,8 @@ namespace EvlaTix.KMLib.Forms
             set => pnlConfig.Width = value;
         }
 
-        [DefaultValue(false)]
+        /// <summary>The config panel's tool row (shown unless a screen hides it)</summary>
+        [DefaultValue(true)]
         public bool ConfigToolPanelVisible
         {
             get => _configToolPanelVisible;

@@ -65,6 +65,8 @@ namespace EvlaTix.KMLib
         public LoadAggregateType AggregateType { get; set; }
         /// <summary>The tool the view is about, -1 for all</summary>
         public int ToolNo { get; set; } = -1;
+        /// <summary>The process the view is about ("-" for all)</summary>
+        public LoadResultTargetProcess TargetProcess { get; } = new LoadResultTargetProcess();
         /// <summary>The view redraws by itself as new data comes (not written with the settings)</summary>
         public bool IsAutoUpdate { get; set; }
         /// <summary>The sizes and modes the views keep (not written with the settings)</summary>
@@ -112,5 +114,11 @@ namespace EvlaTix.KMLib
             ini.SetValue("AddMcCount", AddMcList.Count);
             return AddMcList.Select((mc, i) => mc.WriteChild(ini, all, $"AddMc{i}")).All(x => x);
         }
+    }
+
+    /// <summary>The process a load result view is about: its program ("-" for all)</summary>
+    public class LoadResultTargetProcess
+    {
+        public string PrgName { get; set; } = "-";
     }
 }

@@ -50,7 +50,8 @@ namespace GalleVio.AzureDb.SearchConditions
         protected override string DefaultFilePath => "";
     }
 
-    public class AggregateSearchCondition : HistorySearchConditionBase<AggregateSearchCondition> { public AggregateSearchCondition() : base("StartDate") { } }
+    public class AggregateSearchCondition : HistorySearchConditionBase<AggregateSearchCondition> { public AggregateSearchCondition() : base("StartDate") { } /// <summary>Daily, weekly or monthly sums (the operation rates)</summary>
+        public AggregateType SelectedAggregateType { get; set; } }
     public partial class AlarmSearchCondition : HistorySearchConditionBase<AlarmSearchCondition> { public AlarmSearchCondition() : base("StartDate") { } }
     public partial class CuttingConditionSearchCondition : HistorySearchConditionBase<CuttingConditionSearchCondition> { public CuttingConditionSearchCondition() : base("StartDate") { } }
     public class WeldingConditionSearchCondition : HistorySearchConditionBase<WeldingConditionSearchCondition> { public WeldingConditionSearchCondition() : base("StartDate") { } }
