@@ -154,8 +154,7 @@ namespace EvlaTix.KMV
             result.Config.GraphType = graphType;
             result.Config.AggregateType = loadAggregateType;
 
-            // Next issue: the load result screens (LoadResultForms) are out of the build yet
-            // LoadResultFormSeq.ShowAndDraw(result, true);
+            LoadResultForms.LoadResultFormSeq.ShowAndDraw(result, true);
         }
 
         public void ShowMcPositionEditForm(IWin32Window owner, MachineInfo mc, double zoom, MapType mapType)
@@ -291,8 +290,7 @@ namespace EvlaTix.KMV
                 obj.Config.AddMcList = addMc;
                 obj.Config.GraphType = LoadGraphType.TimeChart;
 
-                // Next issue: the load result screens (LoadResultForms) are out of the build yet
-                // LoadResultFormSeq.ShowAndDraw(obj, true);
+                LoadResultForms.LoadResultFormSeq.ShowAndDraw(obj, true);
             }));
         }
 
@@ -445,16 +443,12 @@ namespace EvlaTix.KMV
 
         public OperationRateThreshold GetOperationRateThreshold(OperationRateValueType type)
         {
-            // Next issue: the operation rate thresholds (OperationRates, with Config.OperationRate's values) are out of the build yet
-            // return OperationRateThresholdMixIn.GetThreshold(type);
-            return null;
+            return OperationRates.OperationRateThresholdMixIn.GetThreshold(type);
         }
 
         public bool EditOperationRateThreshold()
         {
-            // Next issue: the operation rate threshold screen (OperationRates) is out of the build yet
-            // return OperationRateThresholdForm.ShowDialog();
-            return false;
+            return OperationRates.OperationRateThresholdForm.ShowDialog();
         }
 
         // As IViewer: KML.Config is in EvlaTix.KML, which references KMLib:

@@ -130,6 +130,7 @@ namespace GalleVio.AzureDb
         Min15,
         Week = Weekly,
         Month = Monthly,
+        Day = Daily,
     }
 
     /// <summary>

@@ -135,8 +135,9 @@ namespace EvlaTix.KMV
             base.Init(seq);
             dgv.Rows.Clear();
             alarms = Result is CutResult cut && cut.IsNull.Not()
-                ? cut.GetOperations().PathItems.ElementAtOrDefault(PathIndex)?.Values.SelectMany(x => x)
-                    .Where(x => x.AlarmStr != "" && x.BeginDate < cut.EndDate && x.EndDate > cut.BeginDate).ToList() ?? new List<KMLib.Operation.Operation>()
+                && cut.GetOperations().PathItems.TryGetValue(PathIndex, out var path)
+                ? path.Values.SelectMany(x => x)
+                    .Where(x => x.AlarmStr != "" && x.BeginDate < cut.EndDate && x.EndDate > cut.BeginDate).ToList()
                 : new List<KMLib.Operation.Operation>();
             foreach (var alarm in alarms)
             {

@@ -41,6 +41,17 @@ namespace EvlaTix.KMV.Properties
         public static Bitmap ProgramEvaluation => Blank();
         public static Bitmap SuperimposeData => Blank();
         public static Bitmap TimeChart => Blank();
+        // The time chart's menu and row icons
+        public static Bitmap TimeChartFile => Blank();
+        public static Bitmap EnOceanSensorData => Blank();
+        public static Bitmap WorkerLinkage => Blank();
+        // The operating status monitor's buttons and menu
+        public static Bitmap Refresh24 => Blank();
+        public static Bitmap ArrowBottom14B => Blank();
+        public static Bitmap Select20 => Blank();
+        public static Bitmap Excel20 => Blank();
+        public static Bitmap Edit20 => Blank();
+        public static Bitmap WelderProductivity => Blank();
         public static Bitmap WattMeter => Blank();
         public static Bitmap WeldingAmountCalc => Blank();
 
@@ -55,7 +66,6 @@ namespace EvlaTix.KMV.Properties
         public static Bitmap AbnormalDetectionAiLearning => Blank();
         public static Bitmap ChatterSuppressionPrg => Blank();
         public static Bitmap HighSamplingMenuIcon => Blank();
-        public static Bitmap Excel20 => Blank();
 
         // The history kinds' window icons
         static Icon BlankIcon() => Icon.FromHandle(Blank().GetHicon());

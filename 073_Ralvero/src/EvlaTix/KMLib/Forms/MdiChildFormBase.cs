@@ -92,6 +92,7 @@ namespace EvlaTix.KMLib.Forms
             set => pnlConfig.Width = value;
         }
 
+        /// <summary>The config panel's tool row (shown unless a screen hides it)</summary>
         [DefaultValue(true)]
         public bool ConfigToolPanelVisible
         {
