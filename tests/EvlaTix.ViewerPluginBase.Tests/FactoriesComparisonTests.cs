@@ -63,8 +63,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Handler(form, "ctrl_change");
                 Handler(form, "btnRefresh_Click");
             });
-            // mc-001 18000 / 28800, mc-002 10800 / 28800, mc-003 7200 / 14400
-            Assert.Equal(new[] { 62.5, 37.5, 50 }, shown.Last().Last());
+            // mc-001 18000 / 28800, mc-002 10800 / 28800, the camera machine mc-005 no operating time, mc-003 7200 / 14400
+            Assert.Equal(new[] { 62.5, 37.5, 0, 50 }, shown.Last().Last());
         }
 
         [Fact]
