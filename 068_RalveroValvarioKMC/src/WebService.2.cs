@@ -668,6 +668,18 @@ namespace Ralvero.Valvario.KMC
         }
 
         /// <summary>
+        /// Runs a server call with no synchronization context: Mono's HTTP client goes on with a call through the
+        /// calling thread's context, and a window's thread that waits for the answer never runs it.
+        /// </summary>
+        internal static TResult WithoutSynchronizationContext<TResult>(System.Func<TResult> func)
+        {
+            var context = SynchronizationContext.Current;
+            SynchronizationContext.SetSynchronizationContext(null);
+            try { return func(); }
+            finally { SynchronizationContext.SetSynchronizationContext(context); }
+        }
+
+        /// <summary>
         /// Runs a call with connection handling. Unless ForRelogin is set, the connection is
         /// checked or a relogin is made under ServiceExecLockObj first. A failure that happens
         /// within 2 minutes is retried once after a relogin, if retry is allowed. Any final failure
@@ -687,13 +699,7 @@ namespace Ralvero.Valvario.KMC
                     args.IsSuccess = false;
                     Executing.Invoke(this, args);
 
-                    // (no synchronization context during the call: Mono's WCF client may post its completion
-                    // to it, and a window's thread waiting for the answer would never run it)
-                    var context = SynchronizationContext.Current;
-                    SynchronizationContext.SetSynchronizationContext(null);
-                    TResult result;
-                    try { result = func(); }
-                    finally { SynchronizationContext.SetSynchronizationContext(context); }
+                    var result = WithoutSynchronizationContext(func);
                     args.IsSuccess = true;
                     return result;
                 }

@@ -207,7 +207,7 @@ namespace Ralvero.Valvario.KMC {
                     msgArgs.AddLog("Work.CancelAndWait");
                     Callback.Unregist();
                     if (MainService != null && LoginKey.Any() && !LoginDisabled && IsConnected) {
-                        MainService.Logout(LoginKey);
+                        WithoutSynchronizationContext(() => { MainService.Logout(LoginKey); return true; });
                     }
                     msgArgs.AddLog("MainService.Logout");
                     Callback?.Dispose();
@@ -536,7 +536,7 @@ namespace Ralvero.Valvario.KMC {
         }
         private void TestCommunication() {
             Log.Add(Current.Method);
-            MainService!.TestCommunication();
+            WithoutSynchronizationContext(() => { MainService!.TestCommunication(); return true; });
         }
         private void OpenMainServiceInner(string userName, string remoteAddress) {
 

@@ -46,21 +46,49 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Directory.Delete(DataDir, true);
         }
 
+        /// <summary>
+        /// The reload thread's refresh comes while the form's window is being made (under Mono the form then
+        /// needs no Invoke, though its window exists) and is still filling the list when the form's own refresh runs:
+        /// it is handed to the form's thread, so each device is listed once.
+        /// </summary>
         [Fact]
-        public void The_form_opened_ten_times_lists_each_device_once()
+        public void A_refresh_of_the_reload_thread_while_the_window_is_made_lists_each_device_once()
         {
-            for (var n = 0; n < 10; n++)
-                using (var form = new StatusForm())
+            var loaded = new ManualResetEventSlim();
+            Service.Executed += (s, e) => { if (e.MethodName == nameof(WebService.GetEdgeDeviceMngInfoList)) loaded.Set(); };
+            using (var form = new StatusForm())
+            {
+                // The form's first reload has read the devices (its refresh found no window yet)
+                Assert.True(loaded.Wait(TimeSpan.FromSeconds(20)));
+                Thread.Sleep(200);
+                var dgv = form.Controls.Cast<System.Windows.Forms.Control>().SelectMany(Descendants).OfType<System.Windows.Forms.DataGridView>().Single();
+                var uiThread = Thread.CurrentThread;
+                var filling = new ManualResetEventSlim();
+                var returned = new ManualResetEventSlim();
+                var formRefreshed = new ManualResetEventSlim();
+                Exception error = null;
+                // The reload thread, once it fills rows itself, waits there until the form's own refresh has run
+                dgv.RowsAdded += (s, e) =>
                 {
-                    // Shown as the viewer shows it, while its reload thread reads the server
-                    form.Show();
-                    var dgv = form.Controls.Cast<System.Windows.Forms.Control>().SelectMany(Descendants).OfType<System.Windows.Forms.DataGridView>().Single();
-                    var until = DateTime.Now.AddSeconds(20);
-                    while (dgv.Rows.Count == 0 && DateTime.Now < until) { System.Windows.Forms.Application.DoEvents(); Thread.Sleep(20); }
-                    for (var i = 0; i < 25; i++) { System.Windows.Forms.Application.DoEvents(); Thread.Sleep(20); }
-                    // dev-005 is disused
-                    Assert.Equal(new[] { "dev-001", "dev-002", "dev-003", "dev-004" }, dgv.Rows.Cast<System.Windows.Forms.DataGridViewRow>().Select(x => ((GalleVio.EdgeDeviceMngInfo)x.Tag).Id));
-                }
+                    if (Thread.CurrentThread == uiThread) return;
+                    filling.Set();
+                    formRefreshed.Wait(TimeSpan.FromSeconds(5));
+                };
+                var reload = new Thread(() => { try { form.RefreshDgv(); } catch (Exception ex) { error = ex; } finally { returned.Set(); } });
+                form.HandleCreated += (s, e) =>
+                {
+                    reload.Start();
+                    WaitHandle.WaitAny(new[] { filling.WaitHandle, returned.WaitHandle }, TimeSpan.FromSeconds(10));
+                };
+                form.Show();
+                form.RefreshDgv();
+                formRefreshed.Set();
+                reload.Join();
+                for (var i = 0; i < 25; i++) { System.Windows.Forms.Application.DoEvents(); Thread.Sleep(20); }
+                Assert.Null(error);
+                // dev-005 is disused
+                Assert.Equal(new[] { "dev-001", "dev-002", "dev-003", "dev-004" }, dgv.Rows.Cast<System.Windows.Forms.DataGridViewRow>().Select(x => ((GalleVio.EdgeDeviceMngInfo)x.Tag).Id));
+            }
         }
 
         static IEnumerable<System.Windows.Forms.Control> Descendants(System.Windows.Forms.Control c) =>

@@ -1377,7 +1377,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
     }
 
     /// <summary>
-    /// The binding is made in code (basic HTTP without keep-alive, HTTPS when the address asks for it, no message size limit), so no
+    /// The binding is made in code (basic HTTP, HTTPS when the address asks for it, no message size limit), so no
     /// configuration file has to name the endpoint.
     /// </summary>
     public partial class MainServiceClient : ClientBase<IMainService>, IMainService, IFallbackMethods
@@ -1403,11 +1403,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
                 ReceiveTimeout = TimeSpan.FromMinutes(10),
             };
             binding.ReaderQuotas = System.Xml.XmlDictionaryReaderQuotas.Max;
-            // Each call on a connection of its own: the server closes a connection after an error reply or when idle,
-            // and Mono's client waited for good on such a connection when it used it again
-            var custom = new CustomBinding(binding);
-            custom.Elements.Find<HttpTransportBindingElement>().KeepAliveEnabled = false;
-            return custom;
+            return binding;
         }
 
         public GalleVio.ServiceArgses.AbortChipFragAutoTuneResult AbortChipFragAutoTune(string loginKey, GalleVio.ServiceArgses.AbortChipFragAutoTuneArgs args) => base.Channel.AbortChipFragAutoTune(loginKey, args);
