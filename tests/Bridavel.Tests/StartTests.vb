@@ -71,15 +71,6 @@ Public Class StartTests
         g_RegData.CommonSection = "COMMON"
         g_RegData.WorkSection = "WORK"
         g_RegData.WindowPosSection = "WINDOW"
-        ' The user's registry keeps what an earlier (or killed) run left: the windows the view opens again at its
-        ' start (the teaching recorder then stops the start with a modal box when the robot has no tool) and the
-        ' controller connections. The tests' start opens none of them.
-        For i As Short = 0 To 8
-            g_RegData.PreDispWindow(i) = "False"
-        Next
-        For i As Short = 0 To 3
-            g_RegData.RobotConnect(i) = "False"
-        Next
 
         Dim rbt As clsRobotfile = clsRobotfile.Instance()
         Assert.True(rbt.RobotFile(Path.Combine(exeDir, "robot.csv")), "robot.csv is read")
