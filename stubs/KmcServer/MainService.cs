@@ -20,7 +20,7 @@ namespace KmcServer
         }
     }
 
-    [ServiceBehavior(InstanceContextMode = InstanceContextMode.Single, ConcurrencyMode = ConcurrencyMode.Multiple, UseSynchronizationContext = false)]
+    [ServiceBehavior(InstanceContextMode = InstanceContextMode.Single, ConcurrencyMode = ConcurrencyMode.Multiple)]
     public partial class MainService : IMainServiceContract
     {
         public const string WrongPasswordMessage = "The user name or password is incorrect.";

@@ -147,9 +147,6 @@ namespace EvlaTix.KMV
                 UserCompanyName = app.UserCompanyName, Place = app.Place, Department = app.Department, Group = app.Group,
                 Division = app.Division, PersonalName = app.PersonalName, UserMailAddress = app.UserMailAddress,
             };
-            // Mono's HTTP transport holds a server connection per reply still being read; with .NET's default of
-            // two per server, the history search's third call in a row waited for good
-            if (Environment.GetEnvironmentVariable("PROBE_CL") != "2") System.Net.ServicePointManager.DefaultConnectionLimit = Math.Max(System.Net.ServicePointManager.DefaultConnectionLimit, 16);
             Service.Init(user, password, address, "", info, EditedConfig.ViewerId);
             EditedConfig.App.LastLoginId = user;
             EditedConfig.App.SetPasswd(password);
