@@ -1,4 +1,5 @@
 // Stand-in for devDept.Geometry (Eyeshot's geometry types): points, vectors and planes, with the members the tree calls.
+using System;
 namespace devDept.Geometry
 {
     public class Point2D
@@ -36,6 +37,21 @@ namespace devDept.Geometry
         public Vector3D AxisX { get; }
         public Vector3D AxisY { get; }
         public Plane(Point3D origin, Vector3D axisX, Vector3D axisY) { Origin = origin; AxisX = axisX; AxisY = axisY; }
+        /// <summary>The plane through origin whose normal is given: its axes are two unit vectors across the normal</summary>
+        public Plane(Point3D origin, Vector3D normal)
+        {
+            Origin = origin;
+            var n = Unit(normal.X, normal.Y, normal.Z);
+            var t = Math.Abs(n.X) < 0.9 ? new Vector3D(1, 0, 0) : new Vector3D(0, 1, 0);
+            AxisX = Unit(n.Y * t.Z - n.Z * t.Y, n.Z * t.X - n.X * t.Z, n.X * t.Y - n.Y * t.X);
+            AxisY = Unit(n.Y * AxisX.Z - n.Z * AxisX.Y, n.Z * AxisX.X - n.X * AxisX.Z, n.X * AxisX.Y - n.Y * AxisX.X);
+        }
+
+        static Vector3D Unit(double x, double y, double z)
+        {
+            var len = Math.Sqrt(x * x + y * y + z * z);
+            return len > 0 ? new Vector3D(x / len, y / len, z / len) : new Vector3D(0, 0, 1);
+        }
 
         public static Plane XY => new Plane(new Point3D(0, 0, 0), new Vector3D(1, 0, 0), new Vector3D(0, 1, 0));
         public static Plane ZY => new Plane(new Point3D(0, 0, 0), new Vector3D(0, 0, 1), new Vector3D(0, 1, 0));

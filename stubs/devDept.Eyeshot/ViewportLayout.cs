@@ -16,19 +16,24 @@ namespace devDept.Eyeshot
 
     public class MouseButton
     {
+        public MouseButton(mouseButtonsZPR button, modifierKeys modifierKeys) : this(button == mouseButtonsZPR.Left ? MouseButtons.Left : button == mouseButtonsZPR.Right ? MouseButtons.Right : MouseButtons.Middle, modifierKeys) { }
         public MouseButtons Button { get; }
         public modifierKeys ModifierKeys { get; }
         public MouseButton(MouseButtons button, modifierKeys modifierKeys) { Button = button; ModifierKeys = modifierKeys; }
     }
 
-    public class PanSettings { public MouseButton MouseButton { get; set; } }
-    public class RotateSettings { public MouseButton MouseButton { get; set; } }
+    public class PanSettings { public MouseButton MouseButton { get; set; } public PanSettings() { } public PanSettings(MouseButton button, params object[] settings) { MouseButton = button; } }
+    public class RotateSettings { public MouseButton MouseButton { get; set; } public RotateSettings() { } public RotateSettings(MouseButton button, params object[] settings) { MouseButton = button; } }
     public class DisplayModeSettings { public bool ShowEdges { get; set; } = true; public bool ShowInternalWires { get; set; } }
-    public class VisibleItem { public bool Visible { get; set; } = true; }
-    public class CoordinateSystemIcon : VisibleItem { }
-    public class OriginSymbol : VisibleItem { }
+    public class VisibleItem { public bool Visible { get; set; } = true; public Font LabelFont { get; set; } }
+    public class CoordinateSystemIcon : VisibleItem { public CoordinateSystemIcon() { } public CoordinateSystemIcon(params object[] settings) { } }
+    public class OriginSymbol : VisibleItem { public OriginSymbol() { } public OriginSymbol(params object[] settings) { } }
     public class ViewCubeIcon : VisibleItem
     {
+        public ViewCubeIcon() { }
+        public ViewCubeIcon(params object[] settings) { }
+        public Font Font { get; set; }
+        public Quaternion InitialRotation { get; set; }
         public bool ShowRing { get; set; } = true;
         public bool Lighting { get; set; }
         public Color TextColor { get; set; } = Color.Black;
@@ -36,19 +41,26 @@ namespace devDept.Eyeshot
 
     public class ToolBarButton
     {
+        public enum styleType { PushButton, ToggleButton }
+        public ToolBarButton() { }
+        /// <summary>The designer's button: its name, style, and whether it is pushed and shown</summary>
+        public ToolBarButton(string name, styleType style, bool pushed, bool visible) { Pushed = pushed; Visible = visible; }
         public bool Visible { get; set; } = true;
         public bool Pushed { get; set; }
     }
-    public class ZoomToolBarButton : ToolBarButton { }
-    public class PanToolBarButton : ToolBarButton { }
-    public class RotateToolBarButton : ToolBarButton { }
-    public class HomeToolBarButton : ToolBarButton { }
-    public class MagnifyingGlassToolBarButton : ToolBarButton { }
-    public class ZoomFitToolBarButton : ToolBarButton { }
-    public class ZoomWindowToolBarButton : ToolBarButton { }
+    public class ZoomToolBarButton : ToolBarButton { public ZoomToolBarButton() { } public ZoomToolBarButton(string name, styleType style, bool pushed, bool visible) : base(name, style, pushed, visible) { } }
+    public class PanToolBarButton : ToolBarButton { public PanToolBarButton() { } public PanToolBarButton(string name, styleType style, bool pushed, bool visible) : base(name, style, pushed, visible) { } }
+    public class RotateToolBarButton : ToolBarButton { public RotateToolBarButton() { } public RotateToolBarButton(string name, styleType style, bool pushed, bool visible) : base(name, style, pushed, visible) { } }
+    public class HomeToolBarButton : ToolBarButton { public HomeToolBarButton() { } public HomeToolBarButton(string name, styleType style, bool pushed, bool visible) : base(name, style, pushed, visible) { } }
+    public class MagnifyingGlassToolBarButton : ToolBarButton { public MagnifyingGlassToolBarButton() { } public MagnifyingGlassToolBarButton(string name, styleType style, bool pushed, bool visible) : base(name, style, pushed, visible) { } }
+    public class ZoomFitToolBarButton : ToolBarButton { public ZoomFitToolBarButton() { } public ZoomFitToolBarButton(string name, styleType style, bool pushed, bool visible) : base(name, style, pushed, visible) { } }
+    public class ZoomWindowToolBarButton : ToolBarButton { public ZoomWindowToolBarButton() { } public ZoomWindowToolBarButton(string name, styleType style, bool pushed, bool visible) : base(name, style, pushed, visible) { } }
 
     public class ToolBar
     {
+        public enum positionType { HorizontalTopCenter }
+        public ToolBar() { }
+        public ToolBar(positionType position, bool visible, ToolBarButton[] buttons) { Buttons.Clear(); Buttons.AddRange(buttons); }
         public List<ToolBarButton> Buttons { get; } = new List<ToolBarButton>
         {
             new HomeToolBarButton(), new MagnifyingGlassToolBarButton(), new ZoomWindowToolBarButton(), new ZoomToolBarButton(),
@@ -59,6 +71,9 @@ namespace devDept.Eyeshot
     /// <summary>A grid on a plane, from Min to Max in the plane's axes, a line every Step</summary>
     public class Grid
     {
+        public Grid() { }
+        /// <summary>The designer's grid: its extent, step and plane (its colours and flags are not drawn)</summary>
+        public Grid(Point2D min, Point2D max, double step, Plane plane, params object[] settings) { Min = min; Max = max; Step = step; Plane = plane; }
         public Plane Plane { get; set; } = Plane.XY;
         public Point2D Min { get; set; } = new Point2D(-100, -100);
         public Point2D Max { get; set; } = new Point2D(100, 100);
@@ -72,7 +87,7 @@ namespace devDept.Eyeshot
 
     public class LayerList : List<Layer> { }
 
-    public class ViewportLayout : UserControl
+    public partial class ViewportLayout : UserControl
     {
         public ViewportLayout()
         {
@@ -90,8 +105,8 @@ namespace devDept.Eyeshot
         public OriginSymbol OriginSymbol { get; } = new OriginSymbol();
         public ViewCubeIcon ViewCubeIcon { get; } = new ViewCubeIcon();
         public ToolBar ToolBar { get; } = new ToolBar();
-        public DisplayModeSettings Shaded { get; } = new DisplayModeSettings();
-        public DisplayModeSettings Rendered { get; } = new DisplayModeSettings();
+        public DisplayModeSettings Shaded { get; set; } = new DisplayModeSettings();
+        public DisplayModeSettings Rendered { get; set; } = new DisplayModeSettings();
         public EntityList Entities { get; } = new EntityList();
         public LayerList Layers { get; } = new LayerList();
         public List<LeaderAndText> Labels { get; } = new List<LeaderAndText>();

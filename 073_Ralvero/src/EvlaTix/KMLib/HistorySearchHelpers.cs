@@ -15,13 +15,6 @@ namespace EvlaTix.KMLib
         public static string GetHistoryStr(int runState) => runState.ToString();
     }
 
-    /// <summary>A part's 3D data file</summary>
-    public static class Parts3DInfo
-    {
-        /// <summary>Whether the viewer can download the file (a file name is given)</summary>
-        public static bool CanDownload(string filePath) => !string.IsNullOrEmpty(Path.GetFileName(filePath ?? ""));
-    }
-
     /// <summary>What the work material picker offers and has picked</summary>
     public class WorkMaterialSelectArgs
     {
@@ -43,6 +36,18 @@ namespace EvlaTix.KMLib
             };
             form.SetSelectedValues(args.SelectedMaterialList ?? new List<WorkMaterial>());
             return form.ShowDialog(owner).IsOk() ? form.GetSelectedValues() : new List<WorkMaterial>();
+        }
+
+        /// <summary>The work material picker for one material: the picked one (null when cancelled or none is picked)</summary>
+        public static WorkMaterial SelectWorkMaterial(IWin32Window owner, WorkMaterialSelectArgs args)
+        {
+            using var form = new KmListSelectForm<WorkMaterial>
+            {
+                Values = args.SelectItems.Where(x => !string.IsNullOrEmpty(x.Name)).ToList(),
+                ValueNameSelector = x => x.Name,
+            };
+            form.SetSelectedValues(args.SelectedMaterialList ?? new List<WorkMaterial>());
+            return form.ShowDialog(owner).IsOk() ? form.GetSelectedValues().FirstOrDefault() : null;
         }
     }
 }

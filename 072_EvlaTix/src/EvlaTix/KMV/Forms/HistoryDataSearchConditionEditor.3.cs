@@ -3,6 +3,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Km3D;
 using EvlaTix.KMV.DataSources;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;

@@ -311,16 +311,16 @@ namespace EvlaTix.Parts3DDatabase.Forms
         private KMLib.Controls.KmButton btnOk;
         private System.Windows.Forms.Panel panel1;
         private KMLib.Controls.KmButton btnCancel;
-        private Common.UI.LinerPanel linerPanel4;
+        private Ralvero.Common.UI.LinerPanel linerPanel4;
         private System.Windows.Forms.TextBox txtMaterial;
         private System.Windows.Forms.Label label3;
-        private Common.UI.LinerPanel linerPanel3;
+        private Ralvero.Common.UI.LinerPanel linerPanel3;
         private System.Windows.Forms.TextBox txtPartsName;
         private System.Windows.Forms.Label label2;
-        private Common.UI.LinerPanel linerPanel2;
+        private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.TextBox txtPartsNum;
         private System.Windows.Forms.Label label1;
         private KMLib.Controls.KmButton btnMatMenu;
-        private Common.UI.Editor editor;
+        private Ralvero.Common.UI.Editor editor;
     }
 }

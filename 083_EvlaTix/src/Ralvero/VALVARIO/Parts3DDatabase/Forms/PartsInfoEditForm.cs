@@ -4,15 +4,14 @@ using System.Linq;
 using System.Windows.Forms;
 using System.Text.RegularExpressions;
 
-using EvlaTix.ViewerPlugin;
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
+using GalleVio;
 using GalleVio.SqlServerModel;
-using EvlaTix.KMLib.WorkMaterials;
 
 
 namespace EvlaTix.Parts3DDatabase.Forms
