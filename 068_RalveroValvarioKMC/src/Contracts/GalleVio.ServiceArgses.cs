@@ -732,6 +732,9 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdatePartsNumInfoArgs
     {
+        public GalleVio.SqlServerModel.PartsNums TargetNums { get; set; }
+        public string PartsName { get; set; }
+        public string Material { get; set; }
     }
     public partial class UpdatePrgChangeArgs
     {

@@ -551,6 +551,12 @@ namespace Ralvero.Common.Data
         public static CultureInfo English { get; } = new CultureInfo("en-US");
     }
 
+    /// <summary>Extensions of folders</summary>
+    public static class DirectoryInfoMixIn
+    {
+        public static FileInfo GetFile(this DirectoryInfo dir, string name) => new FileInfo(Path.Combine(dir.FullName, name));
+    }
+
     /// <summary>Extensions of files</summary>
     public static class FileInfoMixIn
     {
@@ -577,7 +583,6 @@ namespace Ralvero.Common.Data
                 res = file.ChangeName($"{Path.GetFileNameWithoutExtension(file.Name)} ({i}){file.Extension}");
             return res;
         }
-        public static FileInfo GetFile(this DirectoryInfo dir, string name) => new FileInfo(Path.Combine(dir.FullName, name));
         /// <summary>Throws an IOException when another process holds the file open</summary>
         public static void IfLockedThenException(this FileInfo file)
         {

@@ -158,6 +158,9 @@ namespace Ralvero.Common.Data
 
     public static class IComparableMixIn
     {
+        /// <summary>The values in their natural order</summary>
+        public static IOrderedEnumerable<T> OrderBy<T>(this IEnumerable<T> source) => source.OrderBy(x => x);
+
         /// <summary>The value kept within min..max (min wins when max is below it)</summary>
         public static T ToBetween<T>(this T value, T min, T max) where T : IComparable<T>
         {

@@ -367,6 +367,13 @@ namespace Ralvero.Common.UI
             Height = height + (BorderStyle == BorderStyle.None ? 0 : 2);
         }
 
+        /// <summary>Sets the height to show every row, up to maxHeight</summary>
+        public void ResizeAutoHeight(int maxHeight)
+        {
+            ResizeAutoHeight();
+            Height = Math.Min(Height, maxHeight);
+        }
+
         /// <summary>Sets the width to show every column</summary>
         public void ResizeAutoWidth()
         {

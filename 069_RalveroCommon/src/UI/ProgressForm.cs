@@ -59,6 +59,24 @@ namespace Ralvero.Common.UI
             get => CancelButton2.Visible;
             set => CancelButton2.Visible = value;
         }
+
+        /// <summary>
+        /// Shows a progress window (set up by setup) beside the caller's work, without waiting; it closes when the
+        /// returned work is cancelled.
+        /// </summary>
+        public static AsyncWork ShowAsync(Action<ProgressForm> setup)
+        {
+            var form = new ProgressForm { CancelButtonVisible = false };
+            setup(form);
+            form.Show();
+            var work = new AsyncWork();
+            work.Start(() =>
+            {
+                while (!work.CancellationPending) System.Threading.Thread.Sleep(20);
+                form.BeginInvoke((System.Action)form.Dispose);
+            });
+            return work;
+        }
     }
 
     public static class ProgressFormMixIn

@@ -15,6 +15,9 @@ namespace System.Drawing
     {
         static int[] CustomColors { get; set; } = new int[0];
 
+        /// <summary>The colour ratio (0..1) of the way from color to the other (UiMixIns.Blend)</summary>
+        public static Color Blend(Color color, Color other, double ratio) => UiMixIns.Blend(color, other, ratio);
+
         public static void AddToCustomColor(this Color color)
         {
             var list = CustomColors.ToList();

@@ -16,6 +16,11 @@ namespace GalleVio.SqlServerModel
         /// <summary>True when the logged-in user's company created the attribute (filled in by the server)</summary>
         [NonDb]
         public bool IsMyAttribute { get; set; }
+        /// <summary>Address of the company that created the attribute (filled in by the server)</summary>
+        [NonDb]
+        public string CreateAddress { get; set; } = "";
+        /// <summary>Whether an attribute id stands for no attribute (the columns' defaults -1 and -10)</summary>
+        public static bool IsNoneAttData(int id) => id < 0;
         [Column(DbType = "Int NOT NULL", IsPrimaryKey = true)]
         public int ID { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]

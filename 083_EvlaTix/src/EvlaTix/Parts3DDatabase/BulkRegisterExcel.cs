@@ -49,7 +49,7 @@ namespace EvlaTix.Parts3DDatabase
 			{
 				return;
 			}
-			Skin.Progress(ResStr2(1), delegate
+			Skin.Progress(ResStr2(1), delegate ()
 			{
 				BoolMixIn.IfFalseThenException(ExcelEPPlus.Write(this.FileInfo.FullName, delegate (OfficeOpenXml.ExcelWorkbook book)
 				{

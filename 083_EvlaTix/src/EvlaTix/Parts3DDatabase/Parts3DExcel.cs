@@ -48,7 +48,7 @@ namespace EvlaTix.Parts3DDatabase
 			{
 				return;
 			}
-			Skin.Progress(ResStr2(1), delegate
+			Skin.Progress(ResStr2(1), delegate ()
 			{
 				BoolMixIn.IfFalseThenException(ExcelEPPlus.Write(file.FullName, delegate (OfficeOpenXml.ExcelWorkbook book)
 				{

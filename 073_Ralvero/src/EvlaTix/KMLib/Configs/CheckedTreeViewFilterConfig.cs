@@ -7,12 +7,16 @@ namespace EvlaTix.KMLib
     {
         public bool Use { get; set; }
 
+        /// <summary>The text the names shown must hold</summary>
+        public string Text { get; set; } = "";
+
         private IniFlow<CheckedTreeViewFilterConfig> Flow
         {
             get
             {
                 var ret = new IniFlow<CheckedTreeViewFilterConfig>(this);
                 ret.Add(x => x.Use, false);
+                ret.Add(x => x.Text, "");
                 return ret;
             }
         }

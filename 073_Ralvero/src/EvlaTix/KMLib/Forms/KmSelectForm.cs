@@ -65,5 +65,56 @@ namespace EvlaTix.KMLib.Forms
     /// <summary>The viewer's list dialog that picks one or (MultiSelect) several values (Ralvero.Common's ListSelectForm)</summary>
     public class KmListSelectForm<TValue> : ListSelectForm<TValue>
     {
+        private readonly TextBox txtFilter = new TextBox { Dock = DockStyle.Top, Visible = false };
+        private CheckedTreeViewFilterConfig Filter { get; set; } = new CheckedTreeViewFilterConfig();
+
+        public KmListSelectForm()
+        {
+            Controls.Add(txtFilter);
+            txtFilter.TextChanged += (s, e) =>
+            {
+                Filter.Text = txtFilter.Text;
+                ApplyFilter();
+            };
+        }
+
+        /// <summary>Whether two values are the same entry (the preselected values are matched to the list by it)</summary>
+        public System.Func<TValue, TValue, bool> ValueEquals { get; set; }
+
+        /// <summary>The value picked (one selection)</summary>
+        public TValue SelectedValue
+        {
+            get => GetSelectedValues().FirstOrDefault();
+            set => SetSelectedValues(new List<TValue> { value });
+        }
+
+        /// <summary>Shows a filter box over the list when the filter is used, with the filter's text</summary>
+        public void SetFilter(CheckedTreeViewFilterConfig filter)
+        {
+            Filter = (CheckedTreeViewFilterConfig)filter.Clone();
+            txtFilter.Visible = Filter.Use;
+            txtFilter.Text = Filter.Text;
+        }
+
+        /// <summary>The filter as the user left it</summary>
+        public CheckedTreeViewFilterConfig GetFilter() => Filter;
+
+        /// <summary>The list shows the values whose names hold the filter's text (all when it is empty or unused)</summary>
+        private void ApplyFilter()
+        {
+            var text = Filter.Use ? Filter.Text ?? "" : "";
+            Items = Values.Where(x => text == "" || ValueNameSelector(x).IndexOf(text, System.StringComparison.OrdinalIgnoreCase) >= 0).ToList().ToTree(x => "");
+        }
+
+        protected override void OnLoad(System.EventArgs e)
+        {
+            if (ValueEquals != null)
+            {
+                var selected = GetSelectedValues();
+                SetSelectedValues(Values.Where(v => selected.Any(s => ValueEquals(v, s))));
+            }
+            ApplyFilter();
+            base.OnLoad(e);
+        }
     }
 }

@@ -261,7 +261,7 @@ namespace EvlaTix.Parts3DDatabase.Forms
 				// upload unless in edit mode.
 				if (data.Count >= Parts3D.PartsNumLimit)
 				{
-					alreadyUploadPartsNumList.Add(num);
+					alreadyUploadPartsNumList.Add(num.PartsNum);
 				}
 
 				//同じファイル名のデータは更新できるようにする
