@@ -18,7 +18,7 @@ namespace Ralvero.Common.Data
         /// </summary>
         private static readonly ConcurrentDictionary<Tuple<Type, Type>, IObjectCopy> _cache = new ConcurrentDictionary<Tuple<Type, Type>, IObjectCopy>();
 
-        public static TResult Clone<TResult>(this object source) where TResult : new()
+        public static TResult Clone<TResult>(object source) where TResult : new()
         {
             var target = new TResult();
 

@@ -345,5 +345,8 @@ namespace GalleVio.SqlServerModel
         /// </summary>
         [NonDb]
         public bool MyPartsNum { get; set; }
+
+        /// <summary>A copy of the part number's values, as a new T (its properties of the same name and type)</summary>
+        public T Clone<T>() where T : new() => NameBasedConverter.Clone<T>(this);
     }
 }
