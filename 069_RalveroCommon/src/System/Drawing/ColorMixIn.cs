@@ -36,6 +36,8 @@ namespace System.Drawing
             var (a, b) = (map[upper - 1], map[upper]);
             return a.Value.Blend(b.Value, (value - a.Key) / (b.Key - a.Key));
         }
+        /// <summary>The colour ratio (0..1) of the way from color to the other (UiMixIns.Blend)</summary>
+        public static Color Blend(Color color, Color other, double ratio) => UiMixIns.Blend(color, other, ratio);
 
         public static void AddToCustomColor(this Color color)
         {
