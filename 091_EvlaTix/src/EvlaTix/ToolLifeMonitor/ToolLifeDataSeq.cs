@@ -5,7 +5,6 @@ namespace EvlaTix.ToolLifeMonitor
     using System.Linq;
     using Ralvero.Common;
     using Ralvero.Common.Data;
-    using Ralvero.Common.Data.Mobile;
     using Ralvero.Common.UI;
     using EvlaTix.KMLib;
     using EvlaTix.KMLib.ToolRelated;

@@ -8,7 +8,6 @@ using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;
 using GalleVio.Enums;
 using GalleVio.SqlServerModel;
-using ViewerPlugin;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
@@ -333,7 +332,7 @@ namespace EvlaTix.ToolLifeMonitor
         /// <returns></returns>
         private static string ResStr(int no)
         {
-            return global::ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), no);
+            return ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), no);
         }
     }
 }

@@ -8,12 +8,9 @@ using System.Windows.Forms;
 
 using Ralvero.Common;
 using Ralvero.Common.UI;
-using Ralvero.Common.DataSource;
 
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.SqlServerDataSource;
-using GalleVio.SqlServerModel.Extensions;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ToolLifeMonitor.Forms;
 

@@ -241,7 +241,7 @@ namespace EvlaTix.ToolLifeMonitor.Forms
         private System.Windows.Forms.Label label3;
         private UI.NumericBox numChartMin;
         private System.Windows.Forms.Panel panel3;
-        private Common.UI.Editor editor;
+        private Ralvero.Common.UI.Editor editor;
         private KMLib.Controls.KmButton kmButton1;
     }
 }

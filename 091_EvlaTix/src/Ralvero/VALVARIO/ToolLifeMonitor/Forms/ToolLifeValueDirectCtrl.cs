@@ -2,7 +2,6 @@ using System;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.KML.Enums;
 
 namespace EvlaTix.ToolLifeMonitor.Forms {	
 
