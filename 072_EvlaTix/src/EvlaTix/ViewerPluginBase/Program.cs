@@ -36,6 +36,9 @@ namespace EvlaTix.ViewerPluginBase
         public static void ThrowException(string category, string msg) => Ralvero.Common.Data.Err.Common.ThrowException(category, msg);
         public static void ThrowCancel() => Ralvero.Common.Data.Err.Common.ThrowCancel();
 
+        /// <summary>Runs act behind the viewer's progress window showing msg</summary>
+        public static void Progress(string msg, Ralvero.Common.Action act) => Skin.Progress(msg, act);
+
         public static void SetErr(Exception ex) => Ralvero.Common.Data.Err.Common.SetErr(ex);
         public static void SetErr(string msg) => Ralvero.Common.Data.Err.Common.SetErr(msg);
         public static void SetErr(string category, string msg) => Ralvero.Common.Data.Err.Common.SetErr(category, msg);

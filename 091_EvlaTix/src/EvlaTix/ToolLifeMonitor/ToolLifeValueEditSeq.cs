@@ -321,7 +321,7 @@ namespace EvlaTix.ToolLifeMonitor
         {
             // The first line is the head prefix and tool number; the second is the display value,
             // split by a line feed for the multi-line cell.
-            return $"{ToolBase.ToolHeadStr(lifeInfo.ToolIsH)}{lifeInfo.ToolNo}\n" +
+            return $"{EvlaTix.KMLib.ToolRelated.ToolBase.ToolHeadStrOf(lifeInfo.ToolIsH)}{lifeInfo.ToolNo}\n" +
                     $"{MonitorForm.GetDisplayValue(lifeInfo, false,false, true)}";
         }
 

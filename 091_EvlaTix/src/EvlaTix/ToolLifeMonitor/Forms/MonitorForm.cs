@@ -10,6 +10,7 @@ using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMV.Controls;
 using EvlaTix.KMVL.AppDashboards;
+using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AutomaticProductionLoads;
 using GalleVio.AzureDb;
@@ -27,11 +28,11 @@ using System.Windows.Forms;
 namespace EvlaTix.ToolLifeMonitor.Forms;
 
 internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
-    internal static readonly Color ResetColor = ColorMixIn.Blend(Color.FromArgb(255, 0, 170, 255), Color.White, 0.2);
-    internal static readonly Color OkColor = ColorMixIn.Blend(Color.FromArgb(255, 0, 255, 0), Color.Black, 0.4);//背景色
+    internal static readonly Color ResetColor = UiMixIns.Blend(Color.FromArgb(255, 0, 170, 255), Color.White, 0.2);
+    internal static readonly Color OkColor = UiMixIns.Blend(Color.FromArgb(255, 0, 255, 0), Color.Black, 0.4);//背景色
     internal static readonly Color OkColorBase = Color.FromArgb(255, 0, 255, 0);
-    internal static readonly Color PreToolChangeColor = ColorMixIn.Blend(Color.FromArgb(255, 255, 255, 100), Color.Black, 0.5);//背景色
-    internal static readonly Color ToolChangeColor = ColorMixIn.Blend(Color.FromArgb(255, 255, 0, 0), Color.Black, 0.4);//背景色
+    internal static readonly Color PreToolChangeColor = UiMixIns.Blend(Color.FromArgb(255, 255, 255, 100), Color.Black, 0.5);//背景色
+    internal static readonly Color ToolChangeColor = UiMixIns.Blend(Color.FromArgb(255, 255, 0, 0), Color.Black, 0.4);//背景色
     internal static readonly Color ToolChangeColorBase = Color.FromArgb(255, 255, 0, 0);
     private const double FastSpanSec = 60.0;
     public static List<string> AllInfoClmNameList => new List<string>() {
@@ -50,7 +51,7 @@ internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
     public MonitorForm(ToolMonitorSeq seq) {
         InitializeComponent();
         // In the designer no Seq exists, so setup stops here.
-        if (ViewerPlugin.Program.IsDesignMode) return;
+        if (ViewerPluginBase.Program.IsDesignMode) return;
         Gui.Init(this);
         this.ChangeFont();
         this.RefreshTabIndex();
@@ -270,7 +271,7 @@ internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
     }
 
     private void ResetToolLife(MachineInfo? targetMc, ToolLife targetLife) {
-        if (MsgBox.Show(ResStr(1).FormatStr(targetLife.ToolNo, targetLife.ToolDia, targetLife.ToolName, targetLife.DisplayLifePercent.ToString("0.0"), targetMc.ToDisplayStringWithCountry("_"), targetLife.ToolIsH.ToolHeadStr()), ResStr(8), MsgBoxButtons.YesNo).IsNotOk()) return;
+        if (MsgBox.Show(ResStr(1).FormatStr(targetLife.ToolNo, targetLife.ToolDia, targetLife.ToolName, targetLife.DisplayLifePercent.ToString("0.0"), targetMc.ToDisplayStringWithCountry("_"), EvlaTix.KMLib.ToolRelated.ToolBase.ToolHeadStrOf(targetLife.ToolIsH)), ResStr(8), MsgBoxButtons.YesNo).IsNotOk()) return;
         var resetInfo = new ToolLifeResetInfo() {
             McId = targetLife.McId,
             PathNo = targetLife.PathNo,
@@ -481,7 +482,7 @@ internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
     }
 
     private string GetToolValueStr(ToolLife lifeInfo) {
-        var _head = lifeInfo.ToolIsH.ToolHeadStr();
+        var _head = EvlaTix.KMLib.ToolRelated.ToolBase.ToolHeadStrOf(lifeInfo.ToolIsH);
         if (ReduceEnabled) {
             return $"{_head}{lifeInfo.ToolNo}\n{GetDisplayValue(lifeInfo, ReduceEnabled, LifeIsPercent, noRemain: false)}";
         }
@@ -558,7 +559,7 @@ internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
             ToolSortItem = ToolSortItem,
             ToolSortOrderItem = ToolSortOrder,
         });
-        if (res.Not()) ViewerPlugin.Program.ShowErrMsgBox();
+        if (res.Not()) ViewerPluginBase.Program.ShowErrMsgBox();
     }
 
     private void RefreshToolLifeList(bool isAutoRefresh = false) {
@@ -752,7 +753,7 @@ internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
     #endregion IDashboardApp インターフェース
 
     private void editDashboardCtrl1_EditDashboard(object sender, EventArgs e) {
-        ViewerPlugin.Program.Viewer.AddDashboardApp(DashboardAppType.ToolLifeMonitor);
+        ViewerPluginBase.Program.Viewer.AddDashboardApp(DashboardAppType.ToolLifeMonitor);
     }
 
     private void ctrl_change(object sender, EventArgs e) {
