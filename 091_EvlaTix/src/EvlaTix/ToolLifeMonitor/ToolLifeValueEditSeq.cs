@@ -8,7 +8,6 @@ using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;
 using GalleVio.Enums;
 using GalleVio.SqlServerModel;
-using ViewerPlugin;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
@@ -322,7 +321,7 @@ namespace EvlaTix.ToolLifeMonitor
         {
             // The first line is the head prefix and tool number; the second is the display value,
             // split by a line feed for the multi-line cell.
-            return $"{ToolBase.ToolHeadStr(lifeInfo.ToolIsH)}{lifeInfo.ToolNo}\n" +
+            return $"{EvlaTix.KMLib.ToolRelated.ToolBase.ToolHeadStrOf(lifeInfo.ToolIsH)}{lifeInfo.ToolNo}\n" +
                     $"{MonitorForm.GetDisplayValue(lifeInfo, false,false, true)}";
         }
 
@@ -333,7 +332,7 @@ namespace EvlaTix.ToolLifeMonitor
         /// <returns></returns>
         private static string ResStr(int no)
         {
-            return global::ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), no);
+            return ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), no);
         }
     }
 }
