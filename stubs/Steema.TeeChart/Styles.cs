@@ -378,13 +378,17 @@ namespace Steema.TeeChart.Styles
         {
             if (!base.ValueRange(horizontal, out min, out max)) return false;
             if (!horizontal)
-                for (int i = 0; i < Count; ++i) if (!IsNull(i)) { if (ErrorStyle == ErrorStyles.Bottom) min = Math.Min(min, YValues[i] - ErrorValues[i]); else max = Math.Max(max, YValues[i] + ErrorValues[i]); }
+                for (int i = 0; i < Count; ++i) if (!IsNull(i)) { if (ErrorStyle == ErrorStyles.Bottom) min = Math.Min(min, YValues[i] - ErrorOf(i)); else max = Math.Max(max, YValues[i] + ErrorOf(i)); }
             return true;
         }
 
+        /// <summary>The whisker's length of point i</summary>
+        internal virtual double ErrorOf(int i) { return ErrorValues[i]; }
+        internal virtual bool DrawsBars { get { return true; } }
+
         internal override void Draw(Graphics g)
         {
-            base.Draw(g);
+            if (DrawsBars) base.Draw(g);
             using (var p = ErrorPen.MakePen())
                 for (int i = 0; i < Count; ++i)
                 {
@@ -393,10 +397,18 @@ namespace Steema.TeeChart.Styles
                     int cx = r.Left + r.Width / 2, hw = r.Width * ErrorWidth / 200;
                     int y = CalcYPosValue(YValues[i]);
                     bool up = ErrorStyle == ErrorStyles.Top, down = ErrorStyle == ErrorStyles.Bottom;
-                    if (up) { int y1 = CalcYPosValue(YValues[i] + ErrorValues[i]); g.DrawLine(p, cx, y, cx, y1); g.DrawLine(p, cx - hw, y1, cx + hw, y1); }
-                    if (down) { int y1 = CalcYPosValue(YValues[i] - ErrorValues[i]); g.DrawLine(p, cx, y, cx, y1); g.DrawLine(p, cx - hw, y1, cx + hw, y1); }
+                    if (up) { int y1 = CalcYPosValue(YValues[i] + ErrorOf(i)); g.DrawLine(p, cx, y, cx, y1); g.DrawLine(p, cx - hw, y1, cx + hw, y1); }
+                    if (down) { int y1 = CalcYPosValue(YValues[i] - ErrorOf(i)); g.DrawLine(p, cx, y, cx, y1); g.DrawLine(p, cx - hw, y1, cx + hw, y1); }
                 }
         }
+    }
+
+    /// <summary>Error whiskers without bars: each point's error, by its size, above or below (ErrorStyle) its value.</summary>
+    public class Error : ErrorBar
+    {
+        public int Add(double x, double y, double error) { int i = Add(x, y); ErrorValues[i] = error; return i; }
+        internal override double ErrorOf(int i) { return Math.Abs(ErrorValues[i]); }
+        internal override bool DrawsBars { get { return false; } }
     }
 
     /// <summary>Series drawn as a circle in the plot area: pies and donuts.</summary>

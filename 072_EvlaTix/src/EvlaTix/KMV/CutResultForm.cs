@@ -776,20 +776,18 @@ namespace EvlaTix.KMV
 
     /// <summary> ネック工程検索 </summary>
     private void tsmNeckProcessSearch_Click(object sender, EventArgs e) {
-      // Next issue: the neck process search (NeckProcessSearchConfig) is declared nowhere yet
-      // var config = new NeckProcessSearchConfig();
-      // config.McSearchEnabled = false;
-      // config.TargetMc = new List<MachineInfo>();
-      // config.TargetMc.Add(Seq.Result.Mc);
-      // var mainPg = Seq.Result.MainPgInfo;
-      // config.TargetPartsNo = mainPg.PartCode;
-      // config.BeginDate = Seq.Result.BeginDate.AddDays(-30);
-      // config.EndDate = Seq.Result.BeginDate;
-      // // The preselected time is 30 minutes after the process start. Example: a start at 10:00
-      // // gives 10:30.
-      // config.SelectedBeginDate = Seq.Result.BeginDate.AddHours(0.5);
-      // config.Show(false);
-      //
+      var config = new NeckProcessSearchConfig();
+      config.McSearchEnabled = false;
+      config.TargetMc = new List<MachineInfo>();
+      config.TargetMc.Add(Seq.Result.Mc);
+      var mainPg = Seq.Result.MainPgInfo;
+      config.TargetPartsNo = mainPg.PartCode;
+      config.BeginDate = Seq.Result.BeginDate.AddDays(-30);
+      config.EndDate = Seq.Result.BeginDate;
+      // The preselected time is 30 minutes after the process start. Example: a start at 10:00
+      // gives 10:30.
+      config.SelectedBeginDate = Seq.Result.BeginDate.AddHours(0.5);
+      config.Show(false);
     }
 
     /// <summary> 測定データExcel出力 </summary>

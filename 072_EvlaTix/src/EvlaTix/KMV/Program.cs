@@ -39,6 +39,8 @@ namespace EvlaTix.KMV
         /// <summary>The copy of the settings the screens edit; copied into Config before it is written</summary>
         public static Config EditedConfig { get; private set; }
         public static DbManager DbManager { get; private set; }
+        /// <summary>The neck process search's settings of the menu's screen, kept from one opening to the next</summary>
+        public static NeckProcessSearchConfig MenuNeckProcessConfig { get; } = new NeckProcessSearchConfig();
         /// <summary>The local copies of the server's files (in TempDir)</summary>
         public static EvlaTix.KMLib.FileCache Cache { get; private set; }
         /// <summary>Loads the settings' backend pages once an hour</summary>

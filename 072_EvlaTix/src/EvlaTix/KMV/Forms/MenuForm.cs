@@ -40,6 +40,8 @@ namespace EvlaTix.KMV.Forms
             new MenuItem(LoadResultForms.LoadResultForm.ResStr(4), () => LoadResultForms.LoadResultFormSeq.Show(new[] { GalleVio.LoadViews.LoadGraphType.TimeChart }), null, 200, MenuCategory.Normal, LoadResultForms.LoadResultForm.ResStr(4), "TimeChart"),
             new MenuItem(LoginAggregateForm.ResStr(43), () => Program.AddChildForm(new LoginAggregateForm()), null, 210, MenuCategory.Normal, LoginAggregateForm.ResStr(43), LoginAggregateForm.GetMenuId()),
             new MenuItem(OperationRateForm.ResStr(37), () => Program.AddChildForm(new OperationRateForm()), null, 220, MenuCategory.Normal, OperationRateForm.ResStr(37), OperationRateForm.GetMenuId()),
+            // The neck process search of the menu: its settings kept from one opening to the next
+            new MenuItem(Program.ResStr.Get(nameof(NeckProcessSearchForm), 25), () => Program.MenuNeckProcessConfig.Show(true), Properties.Resources.BottleneckSearch, 230, MenuCategory.Normal, Program.ResStr.Get(nameof(NeckProcessSearchForm), 25), NeckProcessSearchForm.GetMenuId()),
         }).Concat(Program.AdminFunctions.CreateMenuItems(Program.MainForm).Select(AsAdminFunction)).ToList();
 
         /// <summary>The item's job run through the administrator functions' password and access level</summary>

@@ -470,7 +470,7 @@ namespace EvlaTix.KMV.Forms
 			LoadResult loadResult = new LoadResult();
 			loadResult.Config.CopyFrom(Program.Config.LoadResultConfig);
 			loadResult.Config.TargetMc.CopyFrom(machineInfo);
-			CutResultMixin.Show(new CutResult(loadResult), startDate, mcId, -1, 0);
+			CutResultForms.CutResultMixin.Show(new CutResult(loadResult), startDate, -1, mcId);
 		}
 
 		/// <summary>
@@ -504,7 +504,7 @@ namespace EvlaTix.KMV.Forms
 					List<double> list3 = (from x in this.GraphProcessNames
 										  select this.GraphDatas[x].Min - this.GraphDatas[x].Average).ToList<double>();
 					Color b = Color.Black;
-					Color blend = Ralvero.Common.Data.ColorMixIn.Blend(this.graph.GetStandardBarColor(0), b, 0.2);
+					Color blend = Ralvero.Common.Data.UiMixIns.Blend(this.graph.GetStandardBarColor(0), b, 0.2);
 					ErrorBar errorBar = this.CreateErrorBarSeries<double, double>(xs, list, this.GraphProcessNames, blend);
 					((TChart)this.graph).Series.Add(errorBar);
 					errorBar.ErrorValues.Value = list2.ToArray();
@@ -737,7 +737,7 @@ namespace EvlaTix.KMV.Forms
 		{
 			try
 			{
-				this._displayInfo = Program.Config.ColumnVisibilityConfig.DisplayInfo?[MessageType.EndProcessResult];
+				this._displayInfo = Program.Config.ColumnVisibilityConfig.DisplayInfo?[MessageType.ProcessEnd];
 				this.FormInvoke(delegate ()
 				{
 					base.Enabled = false;

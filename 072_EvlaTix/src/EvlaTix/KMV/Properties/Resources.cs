@@ -11,6 +11,7 @@ namespace EvlaTix.KMV.Properties
         static Bitmap Blank() => new Bitmap(16, 16);
 
         public static Bitmap Ok15 => Blank();
+        public static Bitmap Graph24 => Blank();
         public static Bitmap Cancel15 => Blank();
         public static Bitmap Administrator => Blank();
         public static Bitmap AccountRestriction => Blank();

@@ -237,10 +237,15 @@ namespace EvlaTix.KMV.Forms
 
                 var qualityKey = new QualityDataKey(clm.McId, clm.StartDate);
 
+                if (McInfo?.MajorType.IsMc() ?? false)
+                {
+                    ret.Add(ResStr(9), DisplayNeckProcessForm, Properties.Resources.BottleneckSearch);
+                }
+
                 // && binds tighter than ||, so developer debug mode shows the item whatever the
                 // quality data dictionary holds, and otherwise only when this row's key is present
                 // and true.
-                // Next issue: the quality data downloads (070's WebServiceMixin, QualityExcelDlForm), the neck process search
+                // Next issue: the quality data downloads (070's WebServiceMixin, QualityExcelDlForm)
                 // and the process data Excel (the cut result screens) are out of the build yet
                 // if (Program.Config.DeveloperDebug || IsExistQualityDatas.ContainsKey(qualityKey) && IsExistQualityDatas[qualityKey])
                 // {
@@ -251,11 +256,6 @@ namespace EvlaTix.KMV.Forms
                 // if (Program.Config.DeveloperDebug || IsExistQualityDatas.Values.FirstOrDefault(x => x))
                 // {
                 //     ret.Add(ResStr(8), GetAllQualityData, Properties.Resources.Excel);
-                // }
-                //
-                // if (McInfo?.MajorType.IsMc() ?? false)
-                // {
-                //     ret.Add(ResStr(9), DisplayNeckProcessForm, Properties.Resources.BottleneckSearch);
                 // }
                 //
                 //
@@ -510,24 +510,23 @@ namespace EvlaTix.KMV.Forms
 
         private void DisplayNeckProcessForm()
         {
-            // Next issue: the neck process search (Forms/NeckProcessSearchForm) is out of the build yet
-            // if (TargetValue is ProcessEndColumns clm)
-            // {
-            //     var config = new NeckProcessSearchConfig();
-            //
-            //     config.McSearchEnabled = McInfoSearchEnabled;
-            //     config.TargetMc = new List<MachineInfo>();
-            //     if (SelectedMcInfos != null)
-            //     {
-            //         config.TargetMc.AddRange(SelectedMcInfos);
-            //     }
-            //
-            //     config.TargetPartsNo = clm.WorkPartsNo;
-            //     config.BeginDate = SearchCondition.BeginDate;
-            //     config.EndDate = SearchCondition.EndDate;
-            //     config.SelectedBeginDate = clm.StartDate;
-            //     config.Show(false);
-            // }
+            if (TargetValue is ProcessEndColumns clm)
+            {
+                var config = new NeckProcessSearchConfig();
+
+                config.McSearchEnabled = McInfoSearchEnabled;
+                config.TargetMc = new List<MachineInfo>();
+                if (SelectedMcInfos != null)
+                {
+                    config.TargetMc.AddRange(SelectedMcInfos);
+                }
+
+                config.TargetPartsNo = clm.WorkPartsNo;
+                config.BeginDate = SearchCondition.BeginDate;
+                config.EndDate = SearchCondition.EndDate;
+                config.SelectedBeginDate = clm.StartDate;
+                config.Show(false);
+            }
         }
 
         private void DisplayOverlayForm()
