@@ -259,8 +259,9 @@ namespace Steema.TeeChart.Styles
 
         List<CustomBar> Siblings()
         {
-            if (chart == null) return new List<CustomBar> { this };
-            return chart.Series.OfType<CustomBar>().Where(s => s.Active && s.IsHorizontal == IsHorizontal && s.CatAxis == CatAxis).ToList();
+            // Error whiskers take no bar's place: they stand on the middle of their category
+            if (chart == null || this is Error) return new List<CustomBar> { this };
+            return chart.Series.OfType<CustomBar>().Where(s => s.Active && s.IsHorizontal == IsHorizontal && s.CatAxis == CatAxis && !(s is Error)).ToList();
         }
 
         bool IsStacked { get { return MultiBar == MultiBars.Stacked || MultiBar == MultiBars.Stacked100; } }
