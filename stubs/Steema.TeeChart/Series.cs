@@ -20,6 +20,12 @@ namespace Steema.TeeChart.Styles
     {
         public StringList() { }
         internal StringList(IEnumerable<string> items) : base(items) { }
+        /// <summary>A point's label; "" past the labelled ones, and setting one there labels the points up to it.</summary>
+        public new string this[int index]
+        {
+            get { return index < Count ? base[index] : ""; }
+            set { while (Count <= index) Add(""); base[index] = value; }
+        }
     }
 
     public class ValueList : IEnumerable<double>
@@ -189,8 +195,9 @@ namespace Steema.TeeChart.Styles
             if (XValues.Order == ValueListOrder.Ascending) { while (i > 0 && XValues[i - 1] > x) --i; }
             else if (XValues.Order == ValueListOrder.Descending) { while (i > 0 && XValues[i - 1] < x) --i; }
             XValues.Insert(i, x); YValues.Insert(i, y);
-            while (Labels.Count < i) Labels.Add("");
-            Labels.Insert(i, text ?? ""); Colors.Insert(i, color); nulls.Insert(i, double.IsNaN(y));
+            // Labels grow with the first labelled point, so that Labels.AddRange after unlabelled points labels them.
+            if (!string.IsNullOrEmpty(text) || i < Labels.Count) { while (Labels.Count < i) Labels.Add(""); Labels.Insert(i, text ?? ""); }
+            Colors.Insert(i, color); nulls.Insert(i, double.IsNaN(y));
             AddExtra(i);
             Changed();
             return i;
