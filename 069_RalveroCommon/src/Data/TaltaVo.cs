@@ -693,10 +693,11 @@ namespace Ralvero.Common.UI {
 		// Members the callers name (issue «Ralvero.Common UI builds»)
 		Center,
 		Right,
-		Vertical,
-		Horizontal,
+		Horizontal = Right + 2,
 		Default,
-		Middle
+		Middle,
+		// the items one under another, as Top lays them
+		Vertical = Top
 	}
 
 	public enum LinerPanelHorizontalDock {

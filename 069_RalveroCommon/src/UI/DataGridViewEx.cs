@@ -373,6 +373,10 @@ namespace Ralvero.Common.UI
         /// <summary>Sets the width to show every column</summary>
         public void ResizeAutoWidth()
         {
+            // Mono does not refit a column sized by its cells when their values change: fit them first.
+            foreach (var c in Columns.Cast<DataGridViewColumn>().Where(c => c.Visible && c.InheritedAutoSizeMode != DataGridViewAutoSizeColumnMode.None
+                && c.InheritedAutoSizeMode != DataGridViewAutoSizeColumnMode.Fill && c.InheritedAutoSizeMode != DataGridViewAutoSizeColumnMode.ColumnHeader))
+                AutoResizeColumn(c.Index, c.InheritedAutoSizeMode);
             int width = (RowHeadersVisible ? RowHeadersWidth : 0) + Columns.Cast<DataGridViewColumn>().Where(c => c.Visible).Sum(c => c.Width);
             if (Controls.OfType<VScrollBar>().Any(s => s.Visible)) width += SystemInformation.VerticalScrollBarWidth;
             Width = width + (BorderStyle == BorderStyle.None ? 0 : 2);
