@@ -202,6 +202,16 @@ namespace Ralvero.Common.UI
                     PaintSpan(e, key.Value, _spans[key.Value]);
                     return;
                 }
+                // Mono draws no text in a cell lower than its font's line and 4 pixels (and sizes no row to that): such a text cell's text is drawn here.
+                if (Type.GetType("Mono.Runtime") != null && this[e.ColumnIndex, e.RowIndex] is DataGridViewTextBoxCell && e.CellBounds.Height < e.CellStyle.Font.Height + 4)
+                {
+                    bool selected = (e.State & DataGridViewElementStates.Selected) != 0;
+                    e.Paint(e.ClipBounds, e.PaintParts & ~DataGridViewPaintParts.ContentForeground);
+                    TextRenderer.DrawText(e.Graphics, e.FormattedValue?.ToString() ?? "", e.CellStyle.Font, e.CellBounds, selected ? e.CellStyle.SelectionForeColor : e.CellStyle.ForeColor,
+                        e.CellStyle.Alignment.ToTextFormatFlags(RightToLeft == RightToLeft.Yes, e.CellStyle.WrapMode));
+                    e.Handled = true;
+                    return;
+                }
             }
             base.OnCellPainting(e);
         }
