@@ -56,6 +56,9 @@ namespace Ralvero.Common.UI
             if (Style != ButtonStyle.Gradation && Style != ButtonStyle.Reflection)
             {
                 base.OnPaint(pevent);
+                // Mono's button draws no text whose line is higher than the button less 11 pixels: such a text is drawn here.
+                if (System.Type.GetType("Mono.Runtime") != null && Image == null && Height < Font.Height + 11)
+                    TextRenderer.DrawText(pevent.Graphics, Text, Font, ClientRectangle, Enabled ? ForeColor : SystemColors.GrayText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
                 return;
             }
             var g = pevent.Graphics;
