@@ -68,6 +68,51 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_click_on_a_factorys_bar_drills_down_to_the_group_picked()
+        {
+            var shown = Run(new FactoriesComparisonForm(), false, Dialogs, Server.DataDir, form =>
+            {
+                // the pick of the group under the factory: its machines
+                var pick = new Timer { Interval = 30 };
+                pick.Tick += (s, e) =>
+                {
+                    var select = Application.OpenForms.OfType<KMLib.Forms.KmSelectForm<GroupType>>().FirstOrDefault(x => x.Visible);
+                    if (select == null) return;
+                    pick.Stop();
+                    select.SelectedValue = GroupType.Machine;
+                    typeof(Ralvero.Common.UI.SelectForm<GroupType>).GetMethod("Close", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance, null, new[] { typeof(bool) }, null).Invoke(select, new object[] { true });
+                };
+                pick.Start();
+                var graph = (Ralvero.Common.UI.TChartEx)form.Controls.Find("graph", true).Single();
+                form.GetType().GetMethod("graph_ClickSeries", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                    .Invoke(form, new object[] { graph, graph.Series[0], 0, new MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0) });
+            });
+            // the machines counted in the Nagoya factory's bar (the camera mc-005 has no operating time): mc-001, mc-002, mc-003
+            Assert.Equal(new[] { 62.5, 37.5, 50 }, shown.Last().Last());
+        }
+
+        [Fact]
+        public void A_share_file_opens_the_search_by_machine_again()
+        {
+            Run(new FactoriesComparisonForm(), false, Dialogs, Server.DataDir, form =>
+            {
+                ((ComboBox)form.Controls.Find("cboGrpType", true).Single()).SelectedIndex = GroupTypeMixin.GetAll(true, false).IndexOf(GroupType.Machine);
+                Handler(form, "ctrl_change");
+                Handler(form, "btnRefresh_Click");
+            }, form =>
+            {
+                Handler(form, "outputShortcutFileCtrl_OutputShortcut");
+                form.Close();
+            });
+            var file = Directory.GetFiles(Server.DataDir, "*" + KMLib.ShareConfigs.DataShareConfigBase.Extension).Single();
+
+            var plugin = new ViewerPlugin();
+            plugin.OpenFronShareConfig(plugin.ReadShareConfig(KMLib.ShareConfigs.FactoriesComparisonShareConfig.Guid, file));
+            var shown = Run(Children.Last(), false, Dialogs, Server.DataDir);
+            Assert.Equal(new[] { 62.5, 37.5, 0, 50 }, shown.Last().Last());
+        }
+
+        [Fact]
         public void The_excel_output_writes_each_bars_rate_and_hours()
         {
             Run(new FactoriesComparisonForm(), false, Dialogs, Server.DataDir, form =>
