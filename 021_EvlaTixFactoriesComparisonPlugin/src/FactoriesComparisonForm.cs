@@ -895,6 +895,9 @@ namespace EvlaTix.FactoriesComparisonPlugin.Forms
                         using (var bmp = new Bitmap(pnlGraph.Width, pnlGraph.Height))
                         {
                             pnlGraph.DrawToBitmap(bmp, new Rectangle(0, 0, pnlGraph.Width, pnlGraph.Height));
+                            // Mono's DrawToBitmap draws no child controls: the label grid is drawn into its place.
+                            if (Type.GetType("Mono.Runtime") != null)
+                                dgvLabel.DrawToBitmap(bmp, new Rectangle(pnlGraph.PointToClient(dgvLabel.PointToScreen(Point.Empty)), dgvLabel.Size));
                             AddGraphImg(bmp);
                             bmp.Save(selectName);
                         }
