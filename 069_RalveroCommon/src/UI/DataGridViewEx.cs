@@ -202,6 +202,16 @@ namespace Ralvero.Common.UI
                     PaintSpan(e, key.Value, _spans[key.Value]);
                     return;
                 }
+                // Mono draws no text in a cell lower than its font's line and 4 pixels (and sizes no row to that): such a text cell's text is drawn here.
+                if (Type.GetType("Mono.Runtime") != null && this[e.ColumnIndex, e.RowIndex] is DataGridViewTextBoxCell && e.CellBounds.Height < e.CellStyle.Font.Height + 4)
+                {
+                    bool selected = (e.State & DataGridViewElementStates.Selected) != 0;
+                    e.Paint(e.ClipBounds, e.PaintParts & ~DataGridViewPaintParts.ContentForeground);
+                    TextRenderer.DrawText(e.Graphics, e.FormattedValue?.ToString() ?? "", e.CellStyle.Font, e.CellBounds, selected ? e.CellStyle.SelectionForeColor : e.CellStyle.ForeColor,
+                        e.CellStyle.Alignment.ToTextFormatFlags(RightToLeft == RightToLeft.Yes, e.CellStyle.WrapMode));
+                    e.Handled = true;
+                    return;
+                }
             }
             base.OnCellPainting(e);
         }
@@ -380,6 +390,10 @@ namespace Ralvero.Common.UI
         /// <summary>Sets the width to show every column</summary>
         public void ResizeAutoWidth()
         {
+            // Mono does not refit a column sized by its cells when their values change: fit them first.
+            foreach (var c in Columns.Cast<DataGridViewColumn>().Where(c => c.Visible && c.InheritedAutoSizeMode != DataGridViewAutoSizeColumnMode.None
+                && c.InheritedAutoSizeMode != DataGridViewAutoSizeColumnMode.Fill && c.InheritedAutoSizeMode != DataGridViewAutoSizeColumnMode.ColumnHeader))
+                AutoResizeColumn(c.Index, c.InheritedAutoSizeMode);
             int width = (RowHeadersVisible ? RowHeadersWidth : 0) + Columns.Cast<DataGridViewColumn>().Where(c => c.Visible).Sum(c => c.Width);
             if (Controls.OfType<VScrollBar>().Any(s => s.Visible)) width += SystemInformation.VerticalScrollBarWidth;
             Width = width + (BorderStyle == BorderStyle.None ? 0 : 2);
