@@ -251,6 +251,31 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Part_info_import_reads_the_workbook_and_saves_the_names_of_the_known_part_numbers()
+        {
+            var form = OpenFromMenu();
+            var book = Path.Combine(Server.DataDir, "infos.xlsx");
+            using (var package = new ExcelPackage())
+            {
+                var sheet = package.Workbook.Worksheets.Add("PartsInfos");
+                sheet.Cells["A1:C1"].LoadFromArrays(new[] { new object[] { "PartNumber", "PartName", "Material" } });
+                sheet.Cells["A2:C3"].LoadFromArrays(new[] { new object[] { "p-10", "Plate", "*" }, new object[] { "P-99", "UNKNOWN", "SS400" } });
+                package.SaveAs(new FileInfo(book));
+            }
+            var import = Ctl<Control>(form, "btnPartsInfoImport");
+            var messages = PlayDialogs(() =>
+            {
+                Click(form, "btnPartsInfoImport");
+                Pump(() => import.Enabled);
+            }, path: book);
+            Assert.Equal("The part info is imported.", messages.Single());
+            var stored = Server.Service.GetPartsNumList();
+            Assert.Equal("Plate", stored.Single(x => x.PartsNum == "P-10").PartsName);
+            Assert.Equal("S45C", stored.Single(x => x.PartsNum == "P-10").PartsMaterial);
+            Assert.DoesNotContain(stored, x => x.PartsNum == "P-99");
+        }
+
+        [Fact]
         public void Bulk_registration_registers_each_file_under_its_name_and_reports_the_refused_ones()
         {
             var dir = Directory.CreateDirectory(Path.Combine(Server.DataDir, "bulk")).FullName;
