@@ -10,6 +10,7 @@ using EvlaTix.KMLib.Plugin;
 using EvlaTix.Parts3DDatabase;
 using EvlaTix.Parts3DDatabase.Forms;
 using GalleVio;
+using GalleVio.AzureDb.SearchConditions;
 using GalleVio.Enums;
 using GalleVio.SqlServerModel;
 using Moq;
@@ -273,6 +274,26 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("Plate", stored.Single(x => x.PartsNum == "P-10").PartsName);
             Assert.Equal("S45C", stored.Single(x => x.PartsNum == "P-10").PartsMaterial);
             Assert.DoesNotContain(stored, x => x.PartsNum == "P-99");
+        }
+
+        [Fact]
+        public void The_history_buttons_open_the_viewers_histories_of_the_part_number_on_its_machines_from_a_month_before_the_first()
+        {
+            var form = OpenFromMenu();
+            Select(form, "P-50");
+            ProcessEndSearchCondition end = null;
+            ProcessStartSearchCondition start = null;
+            Server.Viewer.Setup(x => x.ShowProcessEndHistoryForm(It.IsAny<ProcessEndSearchCondition>())).Callback<ProcessEndSearchCondition>(x => end = x);
+            Server.Viewer.Setup(x => x.ShowProcessStartHistoryForm(It.IsAny<ProcessStartSearchCondition>())).Callback<ProcessStartSearchCondition>(x => start = x);
+            Click(form, "btnProcessEnd");
+            Click(form, "btnProcessStart");
+            Assert.Equal(new DateTime(2026, 9, 5), end.FromDate);
+            Assert.Equal(new DateTime(2026, 9, 5), start.FromDate);
+            Assert.Equal(new[] { "MC-01", "MC-02" }, end.SelectedMcIdList);
+            Assert.Equal(end.SelectedMcIdList, start.SelectedMcIdList);
+            Assert.True(end.McIdFilterEnabled && start.McIdFilterEnabled);
+            Assert.Equal(new[] { "P-50" }, end.SelectedWorkPartsNoList);
+            Assert.Equal(new[] { "P-50" }, start.SelectedWorkPartsNoList);
         }
 
         [Fact]
