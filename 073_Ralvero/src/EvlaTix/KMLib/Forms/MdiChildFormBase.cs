@@ -42,6 +42,14 @@ namespace EvlaTix.KMLib.Forms
             lblConfigTitle = new Label { Dock = DockStyle.Top, Name = "lblConfigTitle", Height = 28, TextAlign = ContentAlignment.MiddleLeft, Padding = new Padding(4, 0, 0, 0) };
             pnlConfig.Controls.Add(pnlConfigTool);
             pnlConfig.Controls.Add(lblConfigTitle);
+            // The title and the tool row dock before what the screen adds to pnlConfig, so that its
+            // list fills the room between them rather than under them.
+            pnlConfig.ControlAdded += (s, e) =>
+            {
+                if (e.Control == lblConfigTitle || e.Control == pnlConfigTool) return;
+                pnlConfigTool.SendToBack();
+                lblConfigTitle.SendToBack();
+            };
             // Docking goes from the last added: config on the left, then the splitter, then the right side.
             Controls.Add(pnlMain);
             Controls.Add(pnlBottom);
