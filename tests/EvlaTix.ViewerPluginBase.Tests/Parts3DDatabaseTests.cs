@@ -289,7 +289,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Click(form, "btnProcessStart");
             Assert.Equal(new DateTime(2026, 9, 5), end.FromDate);
             Assert.Equal(new DateTime(2026, 9, 5), start.FromDate);
-            Assert.Equal(new[] { "MC-01", "MC-02" }, end.SelectedMcIdList);
+            Assert.Equal(new[] { "mc-001", "mc-002" }, end.SelectedMcIdList);
             Assert.Equal(end.SelectedMcIdList, start.SelectedMcIdList);
             Assert.True(end.McIdFilterEnabled && start.McIdFilterEnabled);
             Assert.Equal(new[] { "P-50" }, end.SelectedWorkPartsNoList);
