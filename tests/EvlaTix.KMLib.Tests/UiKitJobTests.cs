@@ -108,6 +108,22 @@ namespace EvlaTix.KMLib.Tests
         }
 
         [Fact]
+        public void MdiChildFormsConfigListFillsTheRoomBetweenTheTitleAndTheToolRow()
+        {
+            using (var screen = new TestScreen { ConfigTitle = "Condition", Width = 800, Height = 500 })
+            {
+                var list = new ListBox { Dock = DockStyle.Fill, IntegralHeight = false };
+                screen.Config.Controls.Add(list);
+                screen.Show();
+                var title = screen.Config.Controls.Find("lblConfigTitle", false).Single();
+                var tool = screen.Config.Controls.Find("pnlConfigTool", false).Single();
+                Assert.Equal(title.Bottom, list.Top);
+                Assert.Equal(tool.Top, list.Bottom);
+                screen.Close();
+            }
+        }
+
+        [Fact]
         public void MdiChildFormShowsAndHidesItsConfigPanelAndKeepsItsWidth()
         {
             var values = new AppValuesConfig();
