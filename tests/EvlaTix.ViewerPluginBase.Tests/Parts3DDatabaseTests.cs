@@ -10,6 +10,7 @@ using EvlaTix.KMLib.Plugin;
 using EvlaTix.Parts3DDatabase;
 using EvlaTix.Parts3DDatabase.Forms;
 using GalleVio;
+using GalleVio.AzureDb.SearchConditions;
 using GalleVio.Enums;
 using GalleVio.SqlServerModel;
 using Moq;
@@ -248,6 +249,51 @@ namespace EvlaTix.ViewerPluginBase.Tests
             });
             Assert.Single(messages);
             Assert.Equal("COVER 2", Server.Service.GetPartsNumList().Single(x => x.PartsNum == "P-30").PartsName);
+        }
+
+        [Fact]
+        public void Part_info_import_reads_the_workbook_and_saves_the_names_of_the_known_part_numbers()
+        {
+            var form = OpenFromMenu();
+            var book = Path.Combine(Server.DataDir, "infos.xlsx");
+            using (var package = new ExcelPackage())
+            {
+                var sheet = package.Workbook.Worksheets.Add("PartsInfos");
+                sheet.Cells["A1:C1"].LoadFromArrays(new[] { new object[] { "PartNumber", "PartName", "Material" } });
+                sheet.Cells["A2:C3"].LoadFromArrays(new[] { new object[] { "p-10", "Plate", "*" }, new object[] { "P-99", "UNKNOWN", "SS400" } });
+                package.SaveAs(new FileInfo(book));
+            }
+            var import = Ctl<Control>(form, "btnPartsInfoImport");
+            var messages = PlayDialogs(() =>
+            {
+                Click(form, "btnPartsInfoImport");
+                Pump(() => import.Enabled);
+            }, path: book);
+            Assert.Equal("The part info is imported.", messages.Single());
+            var stored = Server.Service.GetPartsNumList();
+            Assert.Equal("Plate", stored.Single(x => x.PartsNum == "P-10").PartsName);
+            Assert.Equal("S45C", stored.Single(x => x.PartsNum == "P-10").PartsMaterial);
+            Assert.DoesNotContain(stored, x => x.PartsNum == "P-99");
+        }
+
+        [Fact]
+        public void The_history_buttons_open_the_viewers_histories_of_the_part_number_on_its_machines_from_a_month_before_the_first()
+        {
+            var form = OpenFromMenu();
+            Select(form, "P-50");
+            ProcessEndSearchCondition end = null;
+            ProcessStartSearchCondition start = null;
+            Server.Viewer.Setup(x => x.ShowProcessEndHistoryForm(It.IsAny<ProcessEndSearchCondition>())).Callback<ProcessEndSearchCondition>(x => end = x);
+            Server.Viewer.Setup(x => x.ShowProcessStartHistoryForm(It.IsAny<ProcessStartSearchCondition>())).Callback<ProcessStartSearchCondition>(x => start = x);
+            Click(form, "btnProcessEnd");
+            Click(form, "btnProcessStart");
+            Assert.Equal(new DateTime(2026, 9, 5), end.FromDate);
+            Assert.Equal(new DateTime(2026, 9, 5), start.FromDate);
+            Assert.Equal(new[] { "mc-001", "mc-002" }, end.SelectedMcIdList);
+            Assert.Equal(end.SelectedMcIdList, start.SelectedMcIdList);
+            Assert.True(end.McIdFilterEnabled && start.McIdFilterEnabled);
+            Assert.Equal(new[] { "P-50" }, end.SelectedWorkPartsNoList);
+            Assert.Equal(new[] { "P-50" }, start.SelectedWorkPartsNoList);
         }
 
         [Fact]
