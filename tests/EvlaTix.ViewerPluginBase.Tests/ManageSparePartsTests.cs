@@ -49,8 +49,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             return seq;
         }
 
-        /// <summary>Runs act while a timer answers the stock dialog (count typed, OK) and keeps the messages' texts (their first button)</summary>
-        static List<string> Answering(Action act, int count)
+        /// <summary>Runs act while a timer answers the stock dialog (count typed, OK) and the messages (their first button)</summary>
+        static List<string> Answering(Action act, int count, bool stops = false)
         {
             var texts = new List<string>();
             using (var timer = new System.Windows.Forms.Timer { Interval = 200 })
@@ -68,7 +68,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
                         {
                             texts.Add("typed");
                             All(form).OfType<NumericBox>().Single().Text = count.ToString();
-                            ((Button)form.Controls.Find("btnOk", true).Single()).PerformClick();
+                            var ok = (Button)form.Controls.Find("btnOk", true).Single();
+                            // a check that stops is clicked in the tick (its exception comes out here); else after it, so that the
+                            // timer goes on to answer the confirmation it opens
+                            if (stops) ok.PerformClick(); else form.BeginInvoke((Action)ok.PerformClick);
                         }
                     }
                 };
@@ -107,8 +110,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void Retrieving_more_than_the_stock_gives_its_message_and_books_nothing()
         {
             var seq = Searched();
-            var texts = Answering(() => Assert.False(seq.DoStoringOrRetrieving("sp-001", false)), 20);
-            Assert.Contains(texts, x => x.Contains("20 pieces cannot be retrieved"));
+            // the dialog's check stops with its message (the viewer shows it)
+            var ex = Assert.ThrowsAny<Exception>(() => Answering(() => seq.DoStoringOrRetrieving("sp-001", false), 20, true));
+            Assert.Equal("20 pieces cannot be retrieved: enter a number within 1 to 12.", ex.Message);
             Assert.Equal(12, Searched().SearchedInfos["sp-001"].Stock);
         }
 
