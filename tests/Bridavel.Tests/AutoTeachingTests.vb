@@ -31,6 +31,8 @@ Public Class AutoTeachingTests
                               StartTests.StartBehindLicenceCheck(exeDir)
                               Dim act As New System.Windows.Forms.Timer With {.Interval = 3000}
                               AddHandler act.Tick, Sub()
+                                                       ' Not inside the display's handler, while the models are still loading (a slow machine)
+                                                       If Not StartTests.Displayed Then Exit Sub
                                                        act.Stop()
                                                        ' The job name dialog is modal: it is filled in and confirmed from a timer of its own loop.
                                                        Dim answer As New System.Windows.Forms.Timer With {.Interval = 500}

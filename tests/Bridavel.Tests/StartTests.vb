@@ -41,7 +41,11 @@ Public Class StartTests
     ''' The control window's model boxes and its display button (the view then renders from a loop of its
     ''' own, as under Main's loop), then the messages pumped until finished() or the seconds have passed.
     ''' </summary>
+    ''' <summary>True once the display button's handler has returned (a timer's tick may come inside it)</summary>
+    Friend Shared Displayed As Boolean
+
     Friend Shared Sub DisplayModels(ByVal robotFile As String, ByVal workFile As String, ByVal finished As Func(Of Boolean), ByVal seconds As Integer)
+        Displayed = False
         With frmControl.Instance
             ._txtData_0.Text = robotFile
             ._chkData_0.Checked = True
@@ -49,6 +53,7 @@ Public Class StartTests
             ._chkData_1.Checked = True
             .cmdDisplay.PerformClick()
         End With
+        Displayed = True
         Dim until As DateTime = DateTime.Now.AddSeconds(seconds)
         While Not finished() AndAlso DateTime.Now < until
             Application.DoEvents()
