@@ -673,9 +673,6 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdateExpendablePartsInfoArgs
     {
-        public bool HasSpecFileBinary { get; set; }
-        public GalleVio.SqlServerModel.McMaintenanceItem Info { get; set; }
-        public bool IsNewInfo { get; set; }
     }
     public partial class UpdateExpendablePartsInfoResult
     {

@@ -14,6 +14,7 @@ namespace Ralvero.Common.Data
     {
         public bool IsSuccess { get; }
         public T Value { get; }
+        public bool IsFail => !IsSuccess;
 
         public SuccessAnd(bool isSuccess, T value)
         {

@@ -24,5 +24,20 @@ namespace GalleVio.ServiceArgses
         /// 管理情報の登録ボタン押下から変更済み
         /// </summary>
         AlreadyEdited = 3,
+
+        /// <summary>
+        /// 指定部品の管理情報なし
+        /// </summary>
+        ExpendableDataNotFound = NotFound,
+
+        /// <summary>
+        /// 管理情報の登録ボタン押下から変更済み
+        /// </summary>
+        LastEditedDateDiff = AlreadyEdited,
+
+        /// <summary>
+        /// 編集者を特定できない
+        /// </summary>
+        IndeterminateEditInfo = 4,
     }
 }

@@ -20,5 +20,14 @@ namespace GalleVio.ServiceArgses
         /// </summary>
         Locked = 2,
 
+        /// <summary>
+        /// 他ユーザーの管理情報
+        /// </summary>
+        Improper = 3,
+
+        /// <summary>
+        /// 中断データとして削除済み
+        /// </summary>
+        SuspensionDataDeleted = 4,
     }
 }

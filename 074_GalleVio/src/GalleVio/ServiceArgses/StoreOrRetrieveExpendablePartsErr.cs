@@ -24,5 +24,20 @@ namespace GalleVio.ServiceArgses
         /// 在庫過不足
         /// </summary>
         RangeOver = 3,
+
+        /// <summary>
+        /// 同時操作と競合
+        /// </summary>
+        Versus = Locked,
+
+        /// <summary>
+        /// 他ユーザーの在庫情報
+        /// </summary>
+        Improper = 4,
+
+        /// <summary>
+        /// 在庫過不足（現在の在庫数を返す）
+        /// </summary>
+        LackAppend = RangeOver,
     }
 }

@@ -19,5 +19,15 @@ namespace GalleVio.ServiceArgses
         /// 指定区分の消耗品管理情報無し
         /// </summary>
         NotFound = 2,
+
+        /// <summary>
+        /// 編集者を特定できない
+        /// </summary>
+        IndeterminateEditInfo = 3,
+
+        /// <summary>
+        /// 仕様書PDFなし
+        /// </summary>
+        NoSpecPdfFileFound = 4,
     }
 }

@@ -5,8 +5,6 @@ using System.Windows.Forms;
 
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Text;
-using Ralvero.Common.Time;
 using Ralvero.Common.UI;
 
 using EvlaTix.KMLib.Controls;
@@ -98,7 +96,7 @@ namespace EvlaTix.ManageSpareParts.Ctrls
                     var isImg = x.Item2 || x.Item3;
                     var c =                     
                                 isImg.Not() ? x.Item1.ToColumn(dgvExpendablePartsInfoList)
-                                : Common.Data.Skin.Invoke(() => {
+                                : Ralvero.Common.Data.Skin.Invoke(() => {
 
                                     var c1 = x.Item1.ToDgvColumn<DataGridViewImageColumn>(dgvExpendablePartsInfoList.Font, true);
                                     c1.Visible = true; // これがないとイメージクリームヘッダ作成の時に落ちる
@@ -148,16 +146,16 @@ namespace EvlaTix.ManageSpareParts.Ctrls
             {
                 // With no cancel option the draw always runs to the end, so this path always
                 // reports true.
-                Common.Data.Skin.Progress(ResStr(7), () => DrawInner(null));
+                Ralvero.Common.Data.Skin.Progress(ResStr(7), () => DrawInner(null));
                 return true;
             }
             else
             {
                 var done = false;
 
-                Common.Data.Skin.ExceptionResult(() =>
+                Ralvero.Common.Data.Skin.ExceptionResult(() =>
                 {
-                    Common.Data.Skin.CancelableProgress(ResStr(7), args =>
+                    Ralvero.Common.Data.Skin.CancelableProgress(ResStr(7), args =>
                     {
                         DrawInner(args);
                         if (args.CancellationPending)

@@ -210,7 +210,7 @@ namespace EvlaTix.ManageSpareParts.Ctrls
 
         #endregion
 
-        private Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
         private KMLib.Controls.KmDataGridView dgvExpendablePartsInfoList;
         private KMLib.Controls.KmButton btnColumnVisibleConfig;
         private KMLib.Controls.KmButton btnAddParts;

@@ -219,11 +219,11 @@ namespace EvlaTix.ManageSpareParts.Forms
 
         #endregion
 
-        private Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
         private PrimaryButton btnUpdate;
         private Panel pnlContent;
         private Editor editor;
-        private VALVARIO.KMV.Controls.CheckablePanel pnlFactorySearch;
+        private KMV.Controls.CheckablePanel pnlFactorySearch;
         private Panel pnlFactorySelect;
         private KmButton btnFactorySelect;
         private Label labelSelectedFactory;

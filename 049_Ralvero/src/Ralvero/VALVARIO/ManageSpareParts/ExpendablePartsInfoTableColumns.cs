@@ -117,7 +117,7 @@ namespace EvlaTix.ManageSpareParts
         /// Each tuple is the column info plus two flags: whether it is the stock-in image column
         /// and whether it is the stock-out image column.
         /// </summary>
-        public static List<(GridDisplayInfo, bool, bool)> GetInfos() => 
+        public static List<(GridDisplayInfo Info, bool IsU, bool IsHide)> GetInfos() => 
             GridDisplayInfo.GetDisplayColumns(typeof(ExpendablePartsInfoTableColumns), Prog.Viewer.Service?.AccountLengthUnit)
                 .ToList(x => (x, x.Format == InImageFormatTag, x.Format == OutImageFormatTag));
 

@@ -8,6 +8,6 @@ namespace EvlaTix.ManageSpareParts
     /// </summary>
     public sealed class GridDisplayAttribute : KMV.DataSources.GridDisplayAttributeBase
     {
-        protected override Common.ResString ResString => ViewerPlugin.ResStr;
+        protected override Ralvero.Common.ResString ResString => ViewerPlugin.ResStr;
     }
 }

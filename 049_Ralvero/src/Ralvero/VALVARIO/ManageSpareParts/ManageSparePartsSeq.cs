@@ -10,7 +10,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
-using EvlaTix.KMLib.Columns;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.ManageSpareParts.Properties;
 using EvlaTix.ManageSpareParts.Forms;
@@ -18,6 +17,7 @@ using GalleVio;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.AzureDb;
 using GalleVio.ServiceArgses;
+using MessageBoxResult = Ralvero.Common.UI.MsgBoxButtons;
 
 namespace EvlaTix.ManageSpareParts
 {

@@ -9,10 +9,10 @@ using Ralvero.Common.Data;
 
 namespace EvlaTix.ManageSpareParts
 {
-    public class ViewerPlugin : ViewerPluginBase
+    public class ViewerPlugin : EvlaTix.ViewerPluginBase.ViewerPluginBase
     {
         internal static Config Config { get; } = new Config();
-        public static Common.ResString ResStr { get; } = new Common.ResString(Resources.CommonResString.ResourceManager);
+        public static Ralvero.Common.ResString ResStr { get; } = new Ralvero.Common.ResString(Resources.CommonResString.ResourceManager);
         public override string Name => this.GetType().GetAssemblyName();
         /// <summary>
         /// The assembly name comes first so the GUID suffix stays unique even if another plugin

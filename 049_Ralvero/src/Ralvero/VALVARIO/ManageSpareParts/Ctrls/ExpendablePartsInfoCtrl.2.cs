@@ -8,7 +8,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using GalleVio;
 using GalleVio.AzureDb;
-using ViewerPlugin;
 
 namespace EvlaTix.ManageSpareParts.Ctrls {
 	public partial class ExpendablePartsInfoCtrl : UserControl {
@@ -81,6 +80,17 @@ namespace EvlaTix.ManageSpareParts.Ctrls {
 			Draw(true);
 			SpecPdfSeq.Register(this, Item);
 			Draw(true);
+		}
+
+		// An address is edited in two boxes: the part before the '@' and the domain after it.
+		private static void SetMailAddress(TextBox body, TextBox domain, string address) {
+			var i = (address ?? "").LastIndexOf('@');
+			body.Text = i < 0 ? address ?? "" : address.Substring(0, i);
+			domain.Text = i < 0 ? "" : address.Substring(i + 1);
+		}
+
+		private static void GetMailAddress(TextBox body, TextBox domain, Action<string> setAddress) {
+			setAddress(body.Text.Trim().IsNullOrWhiteSpace() && domain.Text.Trim().IsNullOrWhiteSpace() ? "" : body.Text.Trim() + "@" + domain.Text.Trim());
 		}
 
 		private static string ResStr(int no) =>

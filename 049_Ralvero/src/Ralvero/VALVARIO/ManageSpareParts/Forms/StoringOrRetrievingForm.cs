@@ -4,7 +4,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.General;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;
 
