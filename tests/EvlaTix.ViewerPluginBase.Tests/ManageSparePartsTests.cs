@@ -69,9 +69,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
                             texts.Add("typed");
                             All(form).OfType<NumericBox>().Single().Text = count.ToString();
                             var ok = (Button)form.Controls.Find("btnOk", true).Single();
-                            // a check that stops is clicked in the tick (its exception comes out here); else after it, so that the
-                            // timer goes on to answer the confirmation it opens
-                            if (stops) ok.PerformClick(); else form.BeginInvoke((Action)ok.PerformClick);
+                            // a check that stops is clicked in the tick: its message is taken as the viewer's handler would
+                            // and the dialog, left open, is cancelled; else after it, so that the timer answers the confirmation
+                            if (!stops) form.BeginInvoke((Action)ok.PerformClick);
+                            else try { ok.PerformClick(); } catch (Exception ex) { texts.Add(ex.Message); form.Close(); }
                         }
                     }
                 };
@@ -110,9 +111,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void Retrieving_more_than_the_stock_gives_its_message_and_books_nothing()
         {
             var seq = Searched();
-            // the dialog's check stops with its message (the viewer shows it)
-            var ex = Assert.ThrowsAny<Exception>(() => Answering(() => seq.DoStoringOrRetrieving("sp-001", false), 20, true));
-            Assert.Equal("20 pieces cannot be retrieved: enter a number within 1 to 12.", ex.Message);
+            var texts = Answering(() => Assert.False(seq.DoStoringOrRetrieving("sp-001", false)), 20, true);
+            Assert.Contains("20 pieces cannot be retrieved: enter a number within 1 to 12.", texts);
             Assert.Equal(12, Searched().SearchedInfos["sp-001"].Stock);
         }
 
