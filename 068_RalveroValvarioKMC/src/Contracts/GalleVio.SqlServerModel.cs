@@ -4,10 +4,6 @@ using System.Collections.Generic;
 
 namespace GalleVio.SqlServerModel
 {
-    public partial class McAccident2Info
-    {
-        public string Id { get; set; } = "";
-    }
     public partial class McMaintenanceItem
     {
     }

@@ -294,9 +294,6 @@ namespace GalleVio
     public partial class MailUnsubscribeConfig
     {
     }
-    public partial class McAccident2StaffList
-    {
-    }
     public partial class McDocumentInfo
     {
     }

@@ -333,7 +333,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetAllMailNotificationDatas", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetAllMailNotificationDatasResponse")]
         System.Collections.Generic.List<GalleVio.MailNotificationData> GetAllMailNotificationDatas(string loginKey);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetAllMcAccident2StaffList", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetAllMcAccident2StaffListResponse")]
-        System.Collections.Generic.List<GalleVio.McAccident2StaffList> GetAllMcAccident2StaffList(string loginKey);
+        System.Collections.Generic.List<GalleVio.SqlServerModel.McAccident2StaffList> GetAllMcAccident2StaffList(string loginKey);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetAllPcAuthenticationList", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetAllPcAuthenticationListResponse")]
         System.Collections.Generic.List<GalleVio.PcAuthenticationInfo> GetAllPcAuthenticationList(string loginKey);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetAllRoughCutTargetInfos", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetAllRoughCutTargetInfosResponse")]
@@ -1570,7 +1570,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public System.Collections.Generic.List<GalleVio.LoggerDeviceManagementInfo> GetAllLoggerEdgeDeviceInfo(string loginKey) => base.Channel.GetAllLoggerEdgeDeviceInfo(loginKey);
         public System.Collections.Generic.List<GalleVio.MachineryShareInfo> GetAllMachineryShareInfo(string loginKey) => base.Channel.GetAllMachineryShareInfo(loginKey);
         public System.Collections.Generic.List<GalleVio.MailNotificationData> GetAllMailNotificationDatas(string loginKey) => base.Channel.GetAllMailNotificationDatas(loginKey);
-        public System.Collections.Generic.List<GalleVio.McAccident2StaffList> GetAllMcAccident2StaffList(string loginKey) => base.Channel.GetAllMcAccident2StaffList(loginKey);
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.McAccident2StaffList> GetAllMcAccident2StaffList(string loginKey) => base.Channel.GetAllMcAccident2StaffList(loginKey);
         public System.Collections.Generic.List<GalleVio.PcAuthenticationInfo> GetAllPcAuthenticationList(string loginKey) => base.Channel.GetAllPcAuthenticationList(loginKey);
         public System.Collections.Generic.List<GalleVio.SqlServerModel.RoughCutTargetInfo> GetAllRoughCutTargetInfos(string loginKey) => base.Channel.GetAllRoughCutTargetInfos(loginKey);
         public System.Collections.Generic.List<GalleVio.SpecificCutForceKcInfo> GetAllSpecificCutForceKcInfos(string loginKey) => base.Channel.GetAllSpecificCutForceKcInfos(loginKey);

@@ -652,7 +652,7 @@ namespace Ralvero.Common.UI
       return (OpenStatus != 0);
     }
 
-    public static void SetDoubleBuffered(this Control ctl, bool enabled, bool recursive = false)
+    public static void SetDoubleBuffered(this Control ctl, bool enabled = true, bool recursive = false)
     {
       SetDoubleBufferedDelegate(ctl, enabled);
       if (recursive.Not()) {

@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Linq.Expressions;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
+using GalleVio;
 using GalleVio.McAccidentStatus2;
 
 namespace EvlaTix.McAccidentStatusPlugin

@@ -1,11 +1,12 @@
+using Ralvero.Common;
 using Ralvero.Common.Data;
-using EvlaTix.ExDataTableSource;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
 using GalleVio.McAccidentStatus2;
 using GalleVio.SqlServerModel;
 using System;
 using System.Collections.Generic;
+using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 
@@ -90,6 +91,23 @@ namespace EvlaTix.McAccidentStatusPlugin
             dlg.Height = (dlg.Height, (int)(wa.Height * 0.9)).Min();
             dlg.Width = (dlg.Width, (int)(wa.Width * 0.9)).Min();
         }
+
+        /// <summary>Ends the current job as cancelled when the value is false</summary>
+        public static void IfFalseThenCancel(this bool value)
+        {
+            if (!value) Ralvero.Common.Data.Err.Common.ThrowCancel();
+        }
+
+        /// <summary>The value, or the current job ended as cancelled when it is null</summary>
+        public static T IfNullThenCancel<T>(this T value) where T : class
+        {
+            if (value == null) Ralvero.Common.Data.Err.Common.ThrowCancel();
+            return value;
+        }
+
+        /// <summary>The files the user picks in the open dialog, starting in this folder</summary>
+        public static List<FileInfo> SelectReadFiles(this DirectoryInfo dir, IWin32Window owner, List<string> exts, bool checkFileExists) =>
+            Utils.SelectReadFiles(owner, exts, Path.Combine(dir.FullName, "*"), checkFileExists).Select(x => new FileInfo(x)).ToList();
 
         static string ResStr(int no) => ViewerPlugin.ResStr.Get("McAccident2Seq", no);
     }

@@ -1,6 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.ExceptionEx;
-using Ralvero.Common.Form;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
@@ -9,7 +7,7 @@ using GalleVio.McAccidentStatus2;
 using System;
 using System.Linq;
 using System.Windows.Forms;
-using static EvlaTix.KMLib.Controls.Gui;
+using EvlaTix.KMLib.Controls;
 
 // クラス名       ： 稼働状況・事故管理資料登録ダイアログ
 // クラス概要     ： 稼働状況・事故登録ページ、資料登録アイコン押下時に表示し、事故の資料を登録できます。
@@ -37,9 +35,9 @@ namespace EvlaTix.McAccidentStatusPlugin
                 return;
             }
 
-            Init(this);
-            ChangeFont(this);
-            RefreshTabIndex(this);
+            Gui.Init(this);
+            this.ChangeFont();
+            this.RefreshTabIndex();
 
             this.AdjustWindowSize();
 
@@ -60,7 +58,7 @@ namespace EvlaTix.McAccidentStatusPlugin
             // the shared Seq.
             DocViews.CtlInitMathod = x =>
             {
-                Init(x);
+                Gui.Init(x);
                 x.ChangeFont();
                 x.RefreshTabIndex();
                 pnlDocs.SetHorizontalDock(x, LinerPanelHorizontalDock.Fill);
@@ -81,7 +79,7 @@ namespace EvlaTix.McAccidentStatusPlugin
 
                 // Resize makes the view count equal the key count, so Zip pairs every key. Keys
                 // are assigned in reverse order.
-                foreach (var (e, x) in Seq.DispDocsDict.Keys.ToArray().Reverse().Zip(DocViews))
+                foreach (var (e, x) in Seq.DispDocsDict.Keys.AsEnumerable().Reverse().Zip(DocViews))
                 {
                     x.Type = e;
                     x.Draw();

@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.ExceptionEx;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Properties;
 using EvlaTix.ViewerPluginBase;

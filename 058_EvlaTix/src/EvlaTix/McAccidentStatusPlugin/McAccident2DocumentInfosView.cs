@@ -54,7 +54,7 @@ namespace EvlaTix.McAccidentStatusPlugin
 
             DocViews.Resize(docs.Count);
 
-            foreach (var (e, y) in docs.ToArray().Reverse().Zip(DocViews))
+            foreach (var (e, y) in docs.AsEnumerable().Reverse().Zip(DocViews))
             {
                 y.Info = e;
                 y.Draw();

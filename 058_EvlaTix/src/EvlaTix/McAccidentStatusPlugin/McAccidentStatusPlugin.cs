@@ -1,17 +1,12 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.Tools;
 using Ralvero.Common.UI;
 using EvlaTix.McAccidentStatusPlugin.Forms;
 using EvlaTix.McAccidentStatusPlugin.Properties;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Columns;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.DataSources;
-using EvlaTix.KMV.Plugin.ViewForms;
 using EvlaTix.ViewerPluginBase;
-using EvlaTix.ViewerPluginBase.FormControls;
-using EvlaTix.ViewerPluginBase.GridsData;
 using GalleVio;
 using GalleVio.McAccidentStatus2;
 using GalleVio.ServiceArgses;
@@ -490,7 +485,7 @@ namespace EvlaTix.McAccidentStatusPlugin
 			}
 		}
 
-		public void SkipAutoRefresh(Action act)
+		public void SkipAutoRefresh(System.Action act)
 		{
 			SkipAutoRefresh(() =>
 			{

@@ -59,7 +59,12 @@ namespace EvlaTix.ViewerPluginBase
             form.BeginInvoke((System.Action)(() => ShowErrMsgBox(msg)));
         }
 
-        public static void AddLog(string msg) => Log.Add(msg);
+        /// <summary>Writes the log; isDetail: the detailed log, when the viewer has it on</summary>
+        public static void AddLog(string msg, bool isDetail = false)
+        {
+            if (isDetail) AddDetailLog(msg);
+            else Log.Add(msg);
+        }
         public static void AddLog(MethodBase method, string msg = "") => Log.Add(method, msg);
         public static void AddLog(MethodInfoLite method, string msg = "") => Log.Add(method, msg);
 

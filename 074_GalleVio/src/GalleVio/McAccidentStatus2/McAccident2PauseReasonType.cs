@@ -9,6 +9,8 @@ namespace GalleVio.McAccidentStatus2
     {
         [KeyValue("Name", "")]
         None = 0,
+        [KeyValue("Name", "")]
+        Unset = None,
 
         [KeyValue("Name", 1)]
         WaitingParts = 1,

@@ -1,11 +1,7 @@
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Controls.Dialogs;
-using EvlaTix.KMLib.ThemeUtil;
-using EvlaTix.KomMicsDataSet;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
-using ViewerPlugin;
 
 namespace EvlaTix.McAccidentStatusPlugin.Ctrls
 {

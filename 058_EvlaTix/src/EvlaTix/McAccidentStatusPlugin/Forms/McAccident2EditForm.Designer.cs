@@ -7,16 +7,10 @@ using System.Windows.Forms;
 
 using Ralvero.Common;
 using Ralvero.Common.UI;
-using Ralvero.Common.Utility;
-using Ralvero.Common.Utility.Extension;
-using Ralvero.KOMTRAX;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Dialogs;
-using EvlaTix.KMLib.Charts;
 using EvlaTix.McAccidentStatusPlugin.Properties;
-using EvlaTix.McAccidentStatusPlugin.Dataset2TableAdapters;
 using EvlaTix.McAccidentStatusPlugin.Forms;
 using EvlaTix.McAccidentStatusPlugin.Ctrls;
 

@@ -51,7 +51,7 @@ namespace EvlaTix.McAccidentStatusPlugin.Forms
             // Confirmation is asked only when something changed. Unchanged records close at once.
             if (Seq.IsChanged)
             {
-                MsgBoxButtonsFunction.IfNotOkThenCancel(
+                MsgBoxButtonsMixIn.IfNotOkThenCancel(
                     MsgBox.Show(ResStr(5), Program.Name, MsgBoxButtons.OKCancel));
             }
 

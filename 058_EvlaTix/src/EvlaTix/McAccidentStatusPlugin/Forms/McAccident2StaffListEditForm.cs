@@ -6,7 +6,6 @@ using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.McAccidentStatus2;
 using GalleVio.SqlServerModel;
-using ViewerPlugin;
 
 namespace EvlaTix.McAccidentStatusPlugin.Forms
 {

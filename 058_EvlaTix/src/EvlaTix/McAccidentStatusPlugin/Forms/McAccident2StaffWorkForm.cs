@@ -223,7 +223,7 @@ namespace EvlaTix.McAccidentStatusPlugin.Forms
 
             if (e.ColumnIndex == colCalender.Index)
             {
-                DateSelectForm.ShowAndSelectDate(
+                DateTimeSelectForm.ShowAndSelectDate(
                     dgv,
                    () => item.ActionDate.LocalDateTime,
                    date => item.ActionDate = date,

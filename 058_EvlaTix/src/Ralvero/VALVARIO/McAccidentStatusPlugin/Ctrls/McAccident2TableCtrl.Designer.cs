@@ -211,7 +211,7 @@ namespace EvlaTix.McAccidentStatusPlugin.Ctrls
 			IgnoreSelectionChanged(() => base.OnColumnHeaderMouseClick(e));
 		}
 
-		public void IgnoreSelectionChanged(Action act)
+		public void IgnoreSelectionChanged(System.Action act)
 		{
 			try
 			{

@@ -8,7 +8,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMV.DataSources;
-using EvlaTix.ViewerPlugin;
 using GalleVio.McAccidentStatus2;
 
 namespace EvlaTix.McAccidentStatusPlugin.Ctrls

@@ -5,8 +5,6 @@ using System.Linq.Expressions;
 using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.IO;
-using Ralvero.Common.IO.Xml;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
@@ -473,5 +471,14 @@ namespace EvlaTix.McAccidentStatusPlugin.Forms
         private KmButton btnNow;
         private KmButton btnOk;
 
+    }
+}
+
+namespace Ralvero.Common.UI
+{
+    /// <summary>The background sizes of a button (ButtonEx.BackgroundSize)</summary>
+    static class ButtonBackgroundSizes
+    {
+        public const int UseComponent = 0;
     }
 }

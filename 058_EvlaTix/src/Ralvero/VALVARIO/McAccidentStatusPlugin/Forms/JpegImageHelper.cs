@@ -8,7 +8,7 @@ namespace EvlaTix.McAccidentStatusPlugin.Forms
 {
 	internal static class JpegImageHelper
 	{
-		public static Bitmap GetThumb(byte[] jpgBytes, int size)
+		public static Bitmap GetThumb(this byte[] jpgBytes, int size)
 		{
 			// The stream must stay open while the image is in use, so the thumbnail is drawn
 			// inside the using block.
@@ -18,7 +18,7 @@ namespace EvlaTix.McAccidentStatusPlugin.Forms
 				return ResizeKeepAspect(img, size);
 			}
 		}
-		public static byte[] GetLimitedJpegBytes(string inputPath, int limitBytes, int limitSize)
+		public static byte[] GetLimitedJpegBytes(this string inputPath, int limitBytes, int limitSize)
 		{
 			Image? img = null;
 			Image? resized = null;
@@ -45,7 +45,7 @@ namespace EvlaTix.McAccidentStatusPlugin.Forms
 				}
 
 				var final = EncJpegUnderSize(useImg, limitBytes);
-				ViewerPluginBase.Program.AddLog($"{Data.Current.MethodName} converted ({img.Width}x{img.Height},{originalBytes.Length}) -> ({useImg.Width}x{useImg.Height},{final.bytes.Length},{final.quality}) : {inputPath}", false);
+				ViewerPluginBase.Program.AddLog($"{Ralvero.Common.Data.Current.MethodName} converted ({img.Width}x{img.Height},{originalBytes.Length}) -> ({useImg.Width}x{useImg.Height},{final.bytes.Length},{final.quality}) : {inputPath}", false);
 				return final.bytes;
 			}
 			finally
