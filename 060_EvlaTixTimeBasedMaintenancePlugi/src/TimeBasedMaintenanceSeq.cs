@@ -386,7 +386,7 @@ namespace EvlaTix.TimeBasedMaintenancePlugin
             // both use it.
             this.Config.SearchCondition.CopyFrom(this.SearchCondition);
 
-            this.Form.Update(this.DisplayMc, updateDisplayConditions: true, prepareListSource: false);
+            this.Form.Update(this.DisplayMc, resetDisplayCondition: true, cancelable: false);
         }
 
         /// <summary>画面を更新する。</summary>
@@ -395,7 +395,7 @@ namespace EvlaTix.TimeBasedMaintenancePlugin
             // The working condition is pushed to the config before redrawing, so it is saved on
             // close.
             this.Config.SearchCondition.CopyFrom(this.SearchCondition);
-            this.Form.Update(this.DisplayMc, updateDisplayConditions: false, prepareListSource: false);
+            this.Form.Update(this.DisplayMc, resetDisplayCondition: false, cancelable: false);
         }
 
         /// <summary>汎用のリソースをキー指定で呼び出す。</summary>

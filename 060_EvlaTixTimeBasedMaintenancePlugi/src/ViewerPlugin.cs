@@ -10,7 +10,7 @@ namespace EvlaTix.TimeBasedMaintenancePlugin
     using EvlaTix.KMV;
     using EvlaTix.ViewerPluginBase;
 
-    public class ViewerPlugin : ViewerPluginBase
+    public class ViewerPlugin : EvlaTix.ViewerPluginBase.ViewerPluginBase
     {
         /// <summary>表示名称</summary>
         public override string Name => this.GetType().GetAssemblyName();

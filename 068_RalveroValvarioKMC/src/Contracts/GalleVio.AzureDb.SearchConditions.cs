@@ -27,10 +27,6 @@ namespace GalleVio.AzureDb.SearchConditions
         /// <summary>An empty machine list stands for every machine</summary>
         public bool McIdEmptyIsAllMc { get; set; }
     }
-    public partial class McMaintenanceItemSearchCondition
-    {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
-    }
     public partial class RemoteDesktopHistorySearchCondition
     {
         public System.Collections.Generic.List<string> McIds { get; set; }

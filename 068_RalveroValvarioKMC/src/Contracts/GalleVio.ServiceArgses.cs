@@ -378,9 +378,6 @@ namespace GalleVio.ServiceArgses
     {
         public System.Collections.Generic.List<string> McIdList { get; set; }
     }
-    public partial class McMaintenanceItemSearchResult
-    {
-    }
     public partial class NotifyAppRestartArgs
     {
         public string McId { get; set; }

@@ -264,9 +264,11 @@ public class IniFlow<TTarget>
         AddSetGet(setter, getter, key, GetDef);
     }
 
-    public void Add<TValue>(Expression<Func<TTarget, TValue>> getAction, TValue def)
+    /// <summary>Returns the flow itself, so that keys can be added in a chain.</summary>
+    public IniFlow<TTarget> Add<TValue>(Expression<Func<TTarget, TValue>> getAction, TValue def)
     {
         Add(getAction, () => def);
+        return this;
     }
 
     public void Add<TValue>(Expression<Func<TTarget, TValue>> getAction)
@@ -379,9 +381,11 @@ public class IniFlow<TTarget>
         AddWrite(() => Ini.DoActionWithChildSubKey(childSubKey, () => config?.Write(Ini, All) ?? true));
     }
 
-    public void AddChildConfig(ConfigBase config, string section = "")
+    /// <summary>Returns the flow itself, so that keys can be added in a chain.</summary>
+    public IniFlow<TTarget> AddChildConfig(ConfigBase config, string section = "")
     {
         AddChildConfig(() => config, section);
+        return this;
     }
 
     /// <summary>

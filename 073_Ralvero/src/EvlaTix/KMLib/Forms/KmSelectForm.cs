@@ -18,6 +18,12 @@ namespace EvlaTix.KMLib.Forms
         public Image Image { get; set; }
     }
 
+    public static class KmSelectFormItemMixIn
+    {
+        /// <summary>Adds an entry with its icon</summary>
+        public static void Add<T>(this List<KmSelectFormItem<T>> items, string name, T value, Image image) => items.Add(new KmSelectFormItem<T>(name, value, image));
+    }
+
     /// <summary>
     /// The viewer's pick-one dialog (Ralvero.Common's SelectForm: OK or a double-click takes the
     /// selected entry into SelectedValue, Cancel leaves SelectedValue as it was); entries that

@@ -29,7 +29,7 @@ namespace EvlaTix.KMLib.Plugin
         List<MachineInfo> GetMcList(bool dispOnly, bool withEdgeData, bool disposalOnly, bool disposalIncludes, bool callByFormCtor = false);
         bool GetMcList(out List<MachineInfo> mcs, bool dispOnly, bool withEdgeData, bool disposalOnly, bool disposalIncludes, bool callByFormCtor = false);
         /// <summary>Every machine the user sees, and the ids of those of the user's company and group</summary>
-        (List<MachineInfo> myCompany, List<string> myCompanyAndGroupMcIds) GetAllMcInfosAndFullAccessMcIds(bool enableOnly, bool strokesRefresh);
+        (List<MachineInfo> myCompany, List<string> myCompanyAndGroupMcIds) GetAllMcInfosAndFullAccessMcIds(bool allowLongDescriptionBind, bool needsAccessControlList);
 
         /// <summary>Fetches the machine's tool data from the server into its edited tools file</summary>
         bool ReadTools(string mcId);
