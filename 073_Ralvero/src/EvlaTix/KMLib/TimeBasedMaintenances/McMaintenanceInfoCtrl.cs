@@ -25,13 +25,19 @@ namespace EvlaTix.KMLib.TimeBasedMaintenances
 
         public McMaintenanceInfoCtrl()
         {
-            Height = 120;
             lnkShortage.Text = ResStr(1);
             Controls.Add(lblInfo);
             Controls.Add(lnkShortage);
             Controls.Add(pic);
             lnkShortage.LinkClicked += (s, e) => shortageAction?.Invoke();
         }
+
+        /// <summary>Not sized to its content (its parts are docked, so that would leave them no room)</summary>
+        public override bool AutoSize { get => false; set { } }
+
+        /// <summary>At least 120 high</summary>
+        protected override void SetBoundsCore(int x, int y, int width, int height, BoundsSpecified specified) =>
+            base.SetBoundsCore(x, y, width, Math.Max(height, 120), specified);
 
         public Image McImage => pic.Image;
 
