@@ -17,9 +17,32 @@ namespace GalleVio.AzureDb.SearchConditions
     public partial class KaizenConsiderResultSearchCondition
     {
     }
-    public partial class McAccidentSearchCondition
+    public partial class McAccidentSearchCondition : Ralvero.Common.Data.ConfigBase
     {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
+        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; } = new System.Collections.Generic.List<string>();
+        /// <summary>The breakdowns whose repair ended in this period (EndDate)</summary>
+        public DateTime EndFromDate { get; set; }
+        public DateTime EndToDate { get; set; }
+        /// <summary>Only the breakdowns whose repair is completed</summary>
+        public bool OnlyCompleted { get; set; }
+        /// <summary>The screen that searches (for the server's log)</summary>
+        public string FormName { get; set; } = "";
+
+        private Ralvero.Common.Data.IniFlow<McAccidentSearchCondition> Flow
+        {
+            get
+            {
+                var flow = new Ralvero.Common.Data.IniFlow<McAccidentSearchCondition>(this);
+                flow.Add(x => x.SelectedMcIdList, new System.Collections.Generic.List<string>());
+                flow.Add(x => x.EndFromDate, default(DateTime));
+                flow.Add(x => x.EndToDate, default(DateTime));
+                flow.Add(x => x.OnlyCompleted, false);
+                flow.Add(x => x.FormName, "");
+                return flow;
+            }
+        }
+        protected override bool ReadInner(Ralvero.Common.Data.IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(Ralvero.Common.Data.IniBase ini, bool all) => Flow.Write(ini, all);
     }
     public partial class McIndicatorInfoSearchCondition
     {

@@ -14,6 +14,8 @@ namespace Ralvero.Common.Data
     public static class StringMixIn
     {
         public static string FormatStr(this string format, params object[] args) => string.Format(format, args);
+        /// <summary>Runs the function under the progress window with this message (Skin.Progress)</summary>
+        public static TResult Progress<TResult>(this string msg, Func<TResult> func) => Skin.Progress(msg, func);
         public static bool IsNullOrEmpty(this string str) => string.IsNullOrEmpty(str);
         /// <summary>Splits at the first separator: ("a", "b,c") for "a,b,c"; the whole text and "" without one</summary>
         public static (string, string) SplitTwo(this string text, char separator)
@@ -453,6 +455,10 @@ namespace Ralvero.Common.Data
         /// <summary>Every pair of an item of the first sequence with one of the second</summary>
         public static IEnumerable<(T1, T2)> Product<T1, T2>(this IEnumerable<T1> a, IEnumerable<T2> b) =>
             a.SelectMany(x => b.Select(y => (x, y)));
+        /// <summary>Every pair of an item of the first sequence with an item of the second and its index (AndIndex)</summary>
+        public static IEnumerable<(T1, (T2, T3))> Product<T1, T2, T3>(this IEnumerable<T1> a, (IEnumerable<T2>, IEnumerable<T3>) b) => a.Product(b.ToList());
+        /// <summary>The items of all the sequences, one after another</summary>
+        public static IEnumerable<T> Flat<T>(this IEnumerable<IEnumerable<T>> items) => items.SelectMany(x => x);
         public static string JoinStr<T, TValue>(this IEnumerable<T> items, string separator, Func<T, TValue> selector) => items.Select(selector).JoinStr(separator);
         /// <summary>The selected values joined with ","</summary>
         public static string JoinStr<T, TValue>(this IEnumerable<T> items, Func<T, TValue> selector) => items.Select(selector).JoinStr(",");

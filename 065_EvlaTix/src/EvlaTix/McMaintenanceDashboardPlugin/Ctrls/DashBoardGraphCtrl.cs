@@ -14,7 +14,6 @@ using Steema.TeeChart;
 using Steema.TeeChart.Drawing;
 using Steema.TeeChart.Styles;
 using BoolMixIn = Ralvero.Common.Data.BoolMixIn;
-using ColorMixIn = Ralvero.Common.Data.ColorMixIn;
 using DateTimeMixIn = Ralvero.Common.Data.DateTimeMixIn;
 using DoubleMixIn = Ralvero.Common.Data.DoubleMixIn;
 using IDictionaryMixIn = Ralvero.Common.Data.IDictionaryMixIn;
@@ -31,7 +30,7 @@ namespace EvlaTix.McMaintenanceDashboardPlugin.Ctrls
     {
         public DashboardGraphType Type { get; set; }
 
-        private float FontSize => 10 * Common.UI.ControlMixIn.ForcedFontSizeRate;
+        private float FontSize => 10 * Ralvero.Common.UI.ControlMixIn.ForcedFontSizeRate;
 
         public DashBoardGraphCtrl()
         {

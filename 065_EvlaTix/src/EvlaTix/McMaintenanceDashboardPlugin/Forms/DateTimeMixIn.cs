@@ -22,8 +22,8 @@ namespace EvlaTix.McMaintenanceDashboardPlugin.Forms
             // The end is the day before the next start, e.g. 2023-04-01 gives 2024-03-31, both at
             // midnight, so later times on March 31 exceed Max.
             return (thisFy_Start <= date) ?
-                new Common.Data.Range<System.DateTime>(thisFy_Start, thisFy_Start.AddYears(1).AddDays(-1)) :
-                new Common.Data.Range<System.DateTime>(thisFy_Start.AddYears(-1), thisFy_Start.AddDays(-1));
+                new Ralvero.Common.Data.Range<System.DateTime>(thisFy_Start, thisFy_Start.AddYears(1).AddDays(-1)) :
+                new Ralvero.Common.Data.Range<System.DateTime>(thisFy_Start.AddYears(-1), thisFy_Start.AddDays(-1));
         }
 
         /// <summary>

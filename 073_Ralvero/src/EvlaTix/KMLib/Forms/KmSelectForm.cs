@@ -66,16 +66,25 @@ namespace EvlaTix.KMLib.Forms
     public class KmListSelectForm<TValue> : ListSelectForm<TValue>
     {
         private readonly TextBox txtFilter = new TextBox { Dock = DockStyle.Top, Visible = false };
+        private readonly Label lblMessage = new Label { Dock = DockStyle.Top, AutoSize = true, Visible = false, Padding = new Padding(0, 0, 0, 8) };
         private CheckedTreeViewFilterConfig Filter { get; set; } = new CheckedTreeViewFilterConfig();
 
         public KmListSelectForm()
         {
             Controls.Add(txtFilter);
+            Controls.Add(lblMessage);
             txtFilter.TextChanged += (s, e) =>
             {
                 Filter.Text = txtFilter.Text;
                 ApplyFilter();
             };
+        }
+
+        /// <summary>The text shown over the list (none when empty)</summary>
+        public string Message
+        {
+            get => lblMessage.Text;
+            set { lblMessage.Text = value; lblMessage.Visible = !string.IsNullOrEmpty(value); }
         }
 
         /// <summary>Whether two values are the same entry (the preselected values are matched to the list by it)</summary>
