@@ -526,6 +526,8 @@ namespace GalleVio.ServiceArgses
     public partial class SearchMachineryScheduleArgs
     {
         public System.Collections.Generic.List<string> McIds { get; set; }
+        public DateTime SearchStart { get; set; }
+        public DateTime SearchEnd { get; set; }
     }
     public partial class SearchMcAccident2InfoArgs
     {

@@ -1,6 +1,7 @@
 // Data contracts the server operations of MainServiceReference carry, written from their use in WebService.
 using System;
 using System.Collections.Generic;
+using System.Linq;
 
 namespace GalleVio
 {
@@ -365,8 +366,18 @@ namespace GalleVio
     public partial class PowerMeterInfo
     {
     }
-    public partial class ProcessToolInfo
+    /// <summary>The tools one process (part, process name, main program) of a machine used</summary>
+    public partial class ProcessToolInfo : GalleVio.AutomaticProductionLoads.IProcessInfo
     {
+        public string McId { get; set; } = "";
+        public string WorkPartsNo { get; set; } = "";
+        public string ProcessName { get; set; } = "";
+        public string MainPrgNo { get; set; } = "";
+        /// <summary>The tool numbers, comma-separated</summary>
+        public string UsedTools { get; set; } = "";
+        public List<string> UsedToolsList => (UsedTools ?? "").Split(',').Select(x => x.Trim()).Where(x => x.Length > 0).ToList();
+        string GalleVio.AutomaticProductionLoads.IProcessInfo.PartsNum => WorkPartsNo;
+        string GalleVio.AutomaticProductionLoads.IProcessInfo.MainProgramName => MainPrgNo;
     }
     public partial class ProductionScheduleCsvInfo
     {

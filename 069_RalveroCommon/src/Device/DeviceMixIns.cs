@@ -86,6 +86,7 @@ namespace Ralvero.Common.Data
         /// <summary>The action started on a worker thread, not awaited</summary>
         public static Action Async(this Action act) => () => Skin.Async(act);
 
+        public static bool CancelableSleep(this AsyncWork work, TimeSpan time) => work.CancelableSleep((int)time.TotalMilliseconds);
         /// <summary>Sleeps msec in short steps; false once the work is cancelled</summary>
         public static bool CancelableSleep(this AsyncWork work, int msec)
         {

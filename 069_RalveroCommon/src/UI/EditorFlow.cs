@@ -13,7 +13,7 @@ namespace Ralvero.Common.UI
     /// <summary>
     /// 画面とConfigプロパティをつなぐ機能
     /// </summary>
-    public class EditorFlow<TConfig>
+    public class EditorFlow<TConfig> : System.Collections.IEnumerable
     {
 
 
@@ -408,6 +408,9 @@ namespace Ralvero.Common.UI
         // ============================================================
 
 
+
+        /// <summary>Lets a flow be written as a collection initializer of its Adds</summary>
+        System.Collections.IEnumerator System.Collections.IEnumerable.GetEnumerator() => ConfigToCtls.GetEnumerator();
 
         public EditorFlow(TConfig config)
         {

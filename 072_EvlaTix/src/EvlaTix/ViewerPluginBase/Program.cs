@@ -39,6 +39,12 @@ namespace EvlaTix.ViewerPluginBase
         /// <summary>Runs act behind the viewer's progress window showing msg</summary>
         public static void Progress(string msg, Ralvero.Common.Action act) => Skin.Progress(msg, act);
 
+        /// <summary>Runs act on a worker thread</summary>
+        public static void Async(System.Action act) => Skin.Async(() => act());
+
+        /// <summary>Runs act between the log's START and END lines of msg</summary>
+        public static void Log(string category, string msg, System.Action act) => Skin.Log(category, msg, () => act());
+
         public static void SetErr(Exception ex) => Ralvero.Common.Data.Err.Common.SetErr(ex);
         public static void SetErr(string msg) => Ralvero.Common.Data.Err.Common.SetErr(msg);
         public static void SetErr(string category, string msg) => Ralvero.Common.Data.Err.Common.SetErr(category, msg);
@@ -59,9 +65,9 @@ namespace EvlaTix.ViewerPluginBase
             form.BeginInvoke((System.Action)(() => ShowErrMsgBox(msg)));
         }
 
-        public static void AddLog(string msg) => Log.Add(msg);
-        public static void AddLog(MethodBase method, string msg = "") => Log.Add(method, msg);
-        public static void AddLog(MethodInfoLite method, string msg = "") => Log.Add(method, msg);
+        public static void AddLog(string msg) => Ralvero.Common.Data.Log.Add(msg);
+        public static void AddLog(MethodBase method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
+        public static void AddLog(MethodInfoLite method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
 
         /// <summary>Writes the detailed log when the viewer has it on (EvlaTix.KMLib.App)</summary>
         public static void AddDetailLog(string msg) => KMLib.App.AddDetailLog(msg);

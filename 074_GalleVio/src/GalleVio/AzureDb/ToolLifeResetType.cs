@@ -16,5 +16,8 @@ namespace GalleVio.AzureDb {
         LoggerManual = 2,
         [KeyValue("Name", 3)]
         ViewerManual = 3,
+        // The viewer's requests (091): a restart of the tool's life, and a life value set from its screen.
+        RestartToolLife = 4,
+        Ui = 5,
     }
 }

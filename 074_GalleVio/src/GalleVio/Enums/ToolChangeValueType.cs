@@ -12,5 +12,13 @@ namespace GalleVio.Enums
         CutForceTotal = 4,
         MacroValue_Register = 5,
         CutForceDistanceIntegralValue,
+        // Members the tool-life monitor (091) names: the life kinds a machine's tool life is counted in.
+        CountValue = 7,
+        CutCycleValue = 8,
+        TimeValue = 9,
+        MachiningTimeValue = 10,
+        CutForce = 11,
+        CutForceDist = 12,
+        Part = 13,
     }
 }

@@ -20,8 +20,13 @@ namespace GalleVio.SqlServerModel
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string ToolNo { get; set; } = "";
         [Column(DbType = "Int NOT NULL")]
-        public int ResetType { get; set; }
+        public GalleVio.AzureDb.ToolLifeResetType ResetType { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string ResetUserName { get; set; } = "";
+        /// <summary>With ResetType Ui: the life kind and value the machine's tool is set to</summary>
+        [Column(DbType = "Int NOT NULL")]
+        public GalleVio.Enums.ToolChangeValueType SetToolLifeType { get; set; }
+        [Column(DbType = "Float NOT NULL")]
+        public double SetToolLifeValue { get; set; }
     }
 }

@@ -191,6 +191,9 @@ namespace EvlaTix.ToolLifeMonitor
             this.ProcessToolUpdateDate = DateTime.Now;
         }
 
+        /// <summary>Runs act unless another thread is inside it or RefreshToolLifeList</summary>
+        public void TryLock(System.Action act) => Skin.TryLock(this, () => act());
+
         public List<ToolLifeResetInfo> GetToolLifeResetInfos()
         {
             return this.CurrentToolLifeResetList.ToList();

@@ -46,6 +46,9 @@ namespace EvlaTix.KMLib.Controls
             ApplyVisualStyle();
         }
 
+        /// <summary>Every cell of the grid, row by row</summary>
+        public List<DataGridViewCell> ToList() => Rows.Cast<DataGridViewRow>().SelectMany(x => x.Cells.Cast<DataGridViewCell>()).ToList();
+
         public DataGridViewVisualStyle VisualStyle
         {
             get => _visualStyle;

@@ -113,6 +113,9 @@ namespace EvlaTix.KMLib.ToolRelated
     /// </summary>
     public class Tools : ConfigBase
     {
+        /// <summary>The most tools of one machine a list shows</summary>
+        public const int PageToolLimit = 50;
+
         /// <summary>Tools of each path, by path index (0 first)</summary>
         public SortedDictionary<int, PathTools> Paths { get; } = new SortedDictionary<int, PathTools>();
 

@@ -432,7 +432,7 @@ internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
     /// Types without value support fall back to percent even in value mode. Count-, cycle- and
     /// time-like types share the MinuteValue threshold. Any other type throws.
     /// </summary>
-    internal static LifeValueType GetLifeValueType(ToolLife lifeInfo, bool lifeIsPercent) {
+    internal static LifeValueType GetLifeValueType(ToolLife lifeInfo, bool lifeIsPercent = false) {
         if (lifeIsPercent || lifeInfo.ToolLifeValueUnsupported) {
             return LifeValueType.Percent;
         } else {

@@ -82,6 +82,10 @@ namespace EvlaTix.KMV.Controls
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
         public Func<MachineInfo, bool> SelectFilter { get; set; } = _ => true;
 
+        /// <summary>Whether the machines chosen (with CanMultiSelect) may be taken; false keeps the last choice</summary>
+        [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public Func<List<MachineInfo>, bool> McsSelectedFunc { get; set; } = _ => true;
+
         /// <summary>False: the machine is shown only, not chosen here</summary>
         [DefaultValue(true)]
         public bool CanMcSelect { get => btnSelect.Enabled; set => btnSelect.Enabled = value; }
@@ -119,7 +123,7 @@ namespace EvlaTix.KMV.Controls
                     frm.Values = GetMcInfosFunc?.Invoke() ?? new List<MachineInfo>();
                     var ids = mcInfos.Select(x => x.McId).ToList();
                     frm.SetSelectedValues(frm.Values.Where(x => ids.Contains(x.McId)));
-                    if (frm.ShowDialog(this) != DialogResult.OK) return;
+                    if (frm.ShowDialog(this) != DialogResult.OK || !McsSelectedFunc(frm.GetSelectedValues())) return;
                     McInfos = frm.GetSelectedValues();
                 }
                 OnCtlChange(true);

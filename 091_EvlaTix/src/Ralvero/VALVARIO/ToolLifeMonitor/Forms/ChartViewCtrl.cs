@@ -67,7 +67,7 @@ namespace EvlaTix.ToolLifeMonitor.Forms
             });
             // Makes the control count equal the pair count so each machine gets exactly one chart,
             // in sorted order.
-            Graphs.Resize(tmpPairs.Count, null);
+            Graphs.Resize(tmpPairs.Count, (ChartViewChildCtrl)null);
             foreach (var ((mcInfo, sims), ctrl) in (tmpPairs, Graphs))
             {
                 ctrl.Init(mcInfo, MonitorSeq);

@@ -1,0 +1,14 @@
+using System;
+
+namespace GalleVio.SqlServerModel
+{
+    public partial class MachinerySchedule
+    {
+        /// <summary>The start and end, held in UTC by the server, turned into local time</summary>
+        public void DateToLocalTime()
+        {
+            StartDate = DateTime.SpecifyKind(StartDate, DateTimeKind.Utc).ToLocalTime();
+            EndDate = DateTime.SpecifyKind(EndDate, DateTimeKind.Utc).ToLocalTime();
+        }
+    }
+}
