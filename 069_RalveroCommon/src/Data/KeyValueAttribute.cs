@@ -48,6 +48,9 @@ namespace Ralvero.Common.Data
 
         public void Add(TKey key, TValue value) => Add(new KeyValuePair<TKey, TValue>(key, value));
 
+        /// <summary>Adds the key with the default value</summary>
+        public void Add(TKey key) => Add(key, default(TValue));
+
         public bool ContainsKey(TKey key) => this.Any(x => EqualityComparer<TKey>.Default.Equals(x.Key, key));
 
         public bool ContainsValue(TValue value) => this.Any(x => EqualityComparer<TValue>.Default.Equals(x.Value, value));

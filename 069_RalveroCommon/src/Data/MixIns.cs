@@ -473,6 +473,13 @@ namespace Ralvero.Common.Data
             while (list.Count > count) list.RemoveAt(list.Count - 1);
             while (list.Count < count) list.Add(newItem());
         }
+        /// <summary>Moves the given items of the list (in their order) to its front</summary>
+        public static void MoveFirst<T>(this IList<T> list, IEnumerable<T> items)
+        {
+            var first = items.Where(list.Contains).ToList();
+            foreach (var item in first) list.Remove(item);
+            for (int i = 0; i < first.Count; i++) list.Insert(i, first[i]);
+        }
         public static T ValueOrDefault<T>(this IList<T> list, int index, T defaultValue = default(T)) =>
             list != null && index >= 0 && index < list.Count ? list[index] : defaultValue;
         public static bool ContainsIndex<T>(this IList<T> list, int index) => list != null && index >= 0 && index < list.Count;

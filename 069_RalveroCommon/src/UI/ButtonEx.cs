@@ -20,9 +20,9 @@ namespace Ralvero.Common.UI
         public Color FillColor { get; set; } = SystemColors.Control;
         public Color FillColor2 { get; set; } = SystemColors.ControlLight;
 
-        /// <summary>Size of the background image in pixels (0: as the layout says)</summary>
-        [DefaultValue(0)]
-        public int BackgroundSize { get; set; }
+        /// <summary>Size of the background image (Normal: as the layout says)</summary>
+        [DefaultValue(EnlargeSize.Normal)]
+        public EnlargeSize BackgroundSize { get; set; }
 
         public Image EnabledImage
         {
@@ -77,5 +77,11 @@ namespace Ralvero.Common.UI
             using (var pen = new Pen(Focused ? SystemColors.Highlight : SystemColors.ControlDark))
                 g.DrawRectangle(pen, 0, 0, Width - 1, Height - 1);
         }
+    }
+
+    /// <summary>How a button's background image is sized</summary>
+    public enum EnlargeSize
+    {
+        Normal = 0,
     }
 }

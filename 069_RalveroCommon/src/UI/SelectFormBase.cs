@@ -17,6 +17,7 @@ namespace Ralvero.Common.UI
     {
         private readonly TreeView tvItems = new TreeView { Dock = DockStyle.Fill, HideSelection = false };
         private readonly MsgBoxButtonMenu ButtonMenu = new MsgBoxButtonMenu { Dock = DockStyle.Bottom, Height = 44, Padding = new Padding(0, 8, 0, 0) };
+        private readonly Label lblMessage = new Label { Dock = DockStyle.Top, Height = 0 };
         private Dictionary<string, List<TValue>> _items = new Dictionary<string, List<TValue>>();
         private List<TValue> _selected = new List<TValue>();
 
@@ -28,6 +29,7 @@ namespace Ralvero.Common.UI
             Size = new Size(400, 500);
             Controls.Add(tvItems);
             Controls.Add(ButtonMenu);
+            Controls.Add(lblMessage);
             ButtonMenu.Init(MsgBoxButtons.OKCancel);
             ButtonMenu.ButtonClick += (s, e) => Close(ButtonMenu.Result.IsOk());
             tvItems.AfterCheck += (s, e) =>
@@ -51,6 +53,17 @@ namespace Ralvero.Common.UI
 
         /// <summary>Whether the branch names show (else the values stand at the top level)</summary>
         public bool BranchVisible { get; set; } = true;
+
+        /// <summary>A text shown above the list</summary>
+        public string Message
+        {
+            get => lblMessage.Text;
+            set
+            {
+                lblMessage.Text = value ?? "";
+                lblMessage.Height = string.IsNullOrEmpty(value) ? 0 : TextRenderer.MeasureText(value, lblMessage.Font).Height + 8;
+            }
+        }
 
         /// <summary>Whether the branches open when the form shows</summary>
         public bool AllExpandEnabled { get; set; } = true;

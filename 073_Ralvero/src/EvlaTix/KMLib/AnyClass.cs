@@ -53,16 +53,21 @@ namespace EvlaTix.KMLib
         }
 
         /// <summary>
-        /// Lets write fill a new workbook in a temporary file, which is deleted afterwards.
+        /// Lets write fill a new workbook in a temporary file, which is deleted afterwards (a copy of the
+        /// model workbook when one is given).
         /// </summary>
-        public static void WriteTempExcel(Action<ExcelWorkbook> write)
+        public static void WriteTempExcel(Action<ExcelWorkbook> write, string modelPath = null)
         {
             var path = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") + ".xlsx");
             try
             {
+                if (modelPath != null && File.Exists(modelPath))
+                {
+                    File.Copy(modelPath, path);
+                }
                 using (var pack = new ExcelPackage(new FileInfo(path)))
                 {
-                    pack.Workbook.Worksheets.Add("Sheet1");
+                    if (pack.Workbook.Worksheets.Count == 0) pack.Workbook.Worksheets.Add("Sheet1");
                     write(pack.Workbook);
                 }
             }

@@ -34,5 +34,9 @@ namespace GalleVio.KaizenApps
         WorkInterruption,
         Other,
         Unknown,
+        /// <summary>The operation aggregate's filter for every reason</summary>
+        All,
+        /// <summary>A pause the machine made itself (an M code's stop)</summary>
+        Auto,
     }
 }

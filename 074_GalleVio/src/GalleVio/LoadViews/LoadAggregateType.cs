@@ -33,5 +33,14 @@ namespace GalleVio.LoadViews
         CUTPGM = 20,
         CUTTOOL = 21,
         CUTERR = 22,
+
+        /// <summary>The operation aggregate's kinds: the whole period as one bar (Unknown), by program (PRG, an alias of Prg),
+        /// cutting time by program and day or period, pause reasons (alias of Pause), pause reasons by program (alias of PausePrg)</summary>
+        Unknown = -1,
+        PRG = Prg,
+        DayCutPRG = 23,
+        PeriodCutPRG = 24,
+        PauseReason = Pause,
+        PRGPauseReason = PausePrg,
     }
 }

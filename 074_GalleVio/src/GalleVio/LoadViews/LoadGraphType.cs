@@ -11,5 +11,7 @@ namespace GalleVio.LoadViews
         Load = 3,
         Volume = 4,
         Timechart = TimeChart,
+        /// <summary>The operation aggregate is drawn as bars: the name its view checks</summary>
+        Bar = OperationAggeregate,
     }
 }

@@ -643,7 +643,7 @@ namespace EvlaTix.KMV.Controls
         {
             var dates = this.Result.Config.GetDates();
             var aggregateType = this.Result.Config.AggregateType;
-            var cutTypes = Seq.GetOperationTypeValuePairs(spans, OperationType.Cutting)
+            var cutTypes = Seq.GetOperationTypeValuePairs(spans, OperationType.Cut)
                 .ToDictionary(x => x.Key, x => x.Value);
 
             // There is one bar per (program, date) pair, program-major. For example, 3 programs
@@ -657,7 +657,7 @@ namespace EvlaTix.KMV.Controls
                     labels.Add(StringMixIn.FormatStr("{0}\n{1}-", type, date.ToYYMMDD(false)));
 
             GraphSeriesClear();
-            var cutType = OperationType.Cutting;
+            var cutType = OperationType.Cut;
             var cutYs = new List<double>();
             foreach (var opeSpan in cutTypes.Keys.ToList())
                 foreach (var date in dates)

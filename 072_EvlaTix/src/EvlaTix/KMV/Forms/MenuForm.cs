@@ -38,6 +38,7 @@ namespace EvlaTix.KMV.Forms
             new MenuItem(Program.ResStr.Get(nameof(CutResultForm), 12), () => Program.AddChildForm(new CutResultForm { SearchEnabled = true }), Properties.Resources.ProcessData, 90, MenuCategory.Normal, Program.ResStr.Get(nameof(CutResultForm), 12), CutResultForm.GetMenuId()),
             new MenuItem(ResStr(2), () => Program.EditedConfig.Show(), null, 1000, MenuCategory.User, ResStr(3), "Config"),
             new MenuItem(LoadResultForms.LoadResultForm.ResStr(4), () => LoadResultForms.LoadResultFormSeq.Show(new[] { GalleVio.LoadViews.LoadGraphType.TimeChart }), null, 200, MenuCategory.Normal, LoadResultForms.LoadResultForm.ResStr(4), "TimeChart"),
+            new MenuItem(LoadResultForms.LoadResultForm.ResStr(9), () => LoadResultForms.LoadResultFormSeq.Show(new[] { GalleVio.LoadViews.LoadGraphType.OperationAggeregate }), null, 205, MenuCategory.Normal, LoadResultForms.LoadResultForm.ResStr(9), "OperationAggregate"),
             new MenuItem(LoginAggregateForm.ResStr(43), () => Program.AddChildForm(new LoginAggregateForm()), null, 210, MenuCategory.Normal, LoginAggregateForm.ResStr(43), LoginAggregateForm.GetMenuId()),
             new MenuItem(OperationRateForm.ResStr(37), () => Program.AddChildForm(new OperationRateForm()), null, 220, MenuCategory.Normal, OperationRateForm.ResStr(37), OperationRateForm.GetMenuId()),
             // The neck process search of the menu: its settings kept from one opening to the next

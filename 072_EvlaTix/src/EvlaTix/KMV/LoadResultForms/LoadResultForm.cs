@@ -38,11 +38,19 @@ public class LoadResultForm : MdiChildFormBase
   private readonly DateTimePicker dtpBegin = new() { Dock = DockStyle.Top, Format = DateTimePickerFormat.Short, Name = "dtpBegin" };
   private readonly DateTimePicker dtpEnd = new() { Dock = DockStyle.Top, Format = DateTimePickerFormat.Short, Name = "dtpEnd" };
   private readonly ComboBox cboGraphType = new() { Dock = DockStyle.Top, DropDownStyle = ComboBoxStyle.DropDownList, Name = "cboGraphType" };
+  private readonly ComboBox cboAggregateType = new() { Dock = DockStyle.Top, DropDownStyle = ComboBoxStyle.DropDownList, Name = "cboAggregateType" };
   private readonly KmButton btnDraw = new() { Dock = DockStyle.Top, Height = 40, Name = "btnDraw" };
   private readonly KmButton btnExcel = new() { Dock = DockStyle.Left, Width = 120, Name = "btnExcel" };
 
   /// <summary>The graph types that have a view here</summary>
-  private static readonly LoadGraphType[] ViewTypes = { LoadGraphType.TimeChart };
+  private static readonly LoadGraphType[] ViewTypes = { LoadGraphType.TimeChart, LoadGraphType.OperationAggeregate };
+
+  /// <summary>The operation aggregate's kinds offered</summary>
+  private static readonly LoadAggregateType[] AggregateTypes =
+  {
+    LoadAggregateType.Day, LoadAggregateType.Week, LoadAggregateType.Month, LoadAggregateType.PRG, LoadAggregateType.DayCutPRG,
+    LoadAggregateType.PeriodCutPRG, LoadAggregateType.PauseReason, LoadAggregateType.PRGPauseReason,
+  };
 
   public LoadResultForm(LoadResultFormSeq seq)
   {
@@ -52,12 +60,13 @@ public class LoadResultForm : MdiChildFormBase
     btnMc.Text = ResStr(5);
     btnDraw.Text = ResStr(6);
     btnExcel.Text = "Excel";
-    foreach (var ctl in new Control[] { btnDraw, cboGraphType, dtpEnd, dtpBegin, btnMc, lblMc })
+    foreach (var ctl in new Control[] { btnDraw, cboAggregateType, cboGraphType, dtpEnd, dtpBegin, btnMc, lblMc })
       pnlConfig.Controls.Add(ctl);
     pnlTool.Controls.Add(btnExcel);
     btnMc.Click += (s, e) => Skin.ExceptionMsg(SelectMcs);
     btnDraw.Click += (s, e) => Skin.ExceptionMsg(() => { CtlToConfig(); DrawGraphCtrls(false, 0); });
     btnExcel.Click += (s, e) => Skin.ExceptionMsg(() => View?.ResultFileOut());
+    cboGraphType.SelectedIndexChanged += (s, e) => cboAggregateType.Visible = cboGraphType.SelectedItem<LoadGraphType>() == LoadGraphType.OperationAggeregate;
     Load += (s, e) => ConfigToCtl();
   }
 
@@ -68,6 +77,10 @@ public class LoadResultForm : MdiChildFormBase
     var types = GraphTypes.Count > 0 ? GraphTypes : ViewTypes.ToList();
     cboGraphType.Items.Set(types, x => x.Name());
     cboGraphType.SelectItem(types.Contains(Result.Config.GraphType) ? Result.Config.GraphType : types.First());
+    cboAggregateType.Items.Set(AggregateTypes.ToList(), x => x.Name());
+    cboAggregateType.SelectItem(AggregateTypes.Contains(Result.Config.AggregateType) ? Result.Config.AggregateType : LoadAggregateType.Day);
+    if (types.First() == LoadGraphType.OperationAggeregate)
+      Text = ResStr(9);
     dtpBegin.Value = Result.Config.BeginDate.Date;
     dtpEnd.Value = Result.Config.EndDate.Date;
     lblMc.Text = new[] { Result.Config.TargetMc }.Concat(Result.Config.AddMcList).Where(x => x.McId.IsNullOrEmpty().Not()).Select(x => x.Name).JoinStr("\n");
@@ -76,6 +89,7 @@ public class LoadResultForm : MdiChildFormBase
   private void CtlToConfig()
   {
     Result.Config.GraphType = cboGraphType.SelectedItem<LoadGraphType>();
+    Result.Config.AggregateType = cboAggregateType.SelectedItem<LoadAggregateType>();
     Result.Config.BeginDate = dtpBegin.Value.Date;
     Result.Config.EndDate = dtpEnd.Value.Date;
   }
@@ -104,9 +118,11 @@ public class LoadResultForm : MdiChildFormBase
       Program.ThrowException(ResStr(7));
     if (Result.Config.EndDate < Result.Config.BeginDate)
       Program.ThrowException(ResStr(8));
-    if (ViewTypes.Contains(Result.Config.GraphType).Not())
-      Result.Config.GraphType = GraphTypes.Concat(ViewTypes).First(x => ViewTypes.Contains(x));
-    var type = typeof(TimeChartView);
+    // the form's graph types that have a view (every type with a view when the form names none)
+    var types = GraphTypes.Count == 0 ? ViewTypes.ToList() : GraphTypes.Where(ViewTypes.Contains).DefaultIfEmpty(ViewTypes.First()).ToList();
+    if (types.Contains(Result.Config.GraphType).Not())
+      Result.Config.GraphType = types.First();
+    var type = Result.Config.GraphType == LoadGraphType.OperationAggeregate ? typeof(OperationAggeregateView) : typeof(TimeChartView);
     if (View?.GetType() != type)
     {
       if (View != null)
@@ -119,6 +135,7 @@ public class LoadResultForm : MdiChildFormBase
       View.Dock = DockStyle.Fill;
       View.SelectedPathIndex = pathIndex;
       View.SetSeq(Seq);
+      (View as OperationAggeregateView)?.Init(Seq.AppValues);
       pnlMain.Controls.Add(View);
     }
     if (redraw)

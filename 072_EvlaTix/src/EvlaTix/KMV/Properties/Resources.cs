@@ -32,6 +32,7 @@ namespace EvlaTix.KMV.Properties
         public static Bitmap DriveRecorder => Blank();
         public static Bitmap DriveRecorderWin => Blank();
         public static Bitmap Excel => Blank();
+        public static Bitmap BarGraphFile => Blank();
         public static Bitmap ImageJudge => Blank();
         public static Bitmap Machine3d => Blank();
         public static Bitmap PdfFile => Blank();

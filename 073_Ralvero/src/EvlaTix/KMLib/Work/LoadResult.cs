@@ -39,6 +39,47 @@ namespace EvlaTix.KMLib.Work
             return ret;
         }
 
+        /// <summary>
+        /// The operation aggregate of the target machine: its operations over the period split into the
+        /// config's periods (from the day shift's begin when it is on), the pauses' reasons from the pause history
+        /// </summary>
+        public Operation.OperationSpans GetOperationSpans()
+        {
+            var dates = Config.GetDates().Select(x => Config.EnableDayNightShiftTime ? x.Add(Config.DayShiftBeginTime) : x).ToList();
+            var end = Config.EndDate.Date.AddDays(1) + (Config.EnableDayNightShiftTime ? Config.DayShiftBeginTime : TimeSpan.Zero);
+            var operations = ReadOperations(Config.TargetMc);
+            if (Config.EnableDayNightShiftTime)
+            {
+                // the last shift runs into the next day
+                var next = ReadOperations(Config.TargetMc, Config.EndDate.Date.AddDays(1));
+                foreach (var path in next.PathItems)
+                    foreach (var day in path.Value)
+                        if (operations.PathItems.ContainsKey(path.Key))
+                            operations.PathItems[path.Key][day.Key] = day.Value;
+            }
+            var cond = new GalleVio.AzureDb.SearchConditions.ProcessPauseSearchCondition
+            {
+                McIdFilterEnabled = true,
+                SelectedMcIdList = new List<string> { Config.TargetMc.McId },
+                SortColumn = "StartDate",
+                Acending = true,
+                FromDate = dates.First(),
+                ToDate = end,
+            };
+            var pauses = ((Ralvero.Valvario.KMC.WebService)Plugin.PluginHost.Service).SearchDwhProcessPause(cond).ResultList;
+            var ret = Operation.OperationSpans.Create(operations, dates, end, pauses);
+            ret.CheckPrg = Config.IgnorePrg == false;
+            ret.CheckProcessName = Config.IgnoreProcessName == false;
+            return ret;
+        }
+
+        private Operation.Operations ReadOperations(MachineInfo mc, DateTime day)
+        {
+            var ret = new Operation.Operations();
+            ret.Read(mc, day, day);
+            return ret;
+        }
+
         /// <summary>A copy with its own settings (the tools shared)</summary>
         public LoadResult Clone2()
         {
@@ -71,6 +112,33 @@ namespace EvlaTix.KMLib
         public bool IsAutoUpdate { get; set; }
         /// <summary>The sizes and modes the views keep (not written with the settings)</summary>
         public AppValuesConfig AppValues { get; } = new AppValuesConfig();
+
+        /// <summary>The operation aggregate's periods: from the day shift's begin (its time of day) when on</summary>
+        public bool EnableDayNightShiftTime { get; set; }
+        public TimeSpan DayShiftBeginTime { get; set; } = TimeSpan.FromHours(8);
+        /// <summary>The pause reason the aggregate by program and reason shows (All: every reason)</summary>
+        public GalleVio.KaizenApps.PauseReasons PauseReasonFilter { get; set; } = GalleVio.KaizenApps.PauseReasons.All;
+        /// <summary>Running time that names no program (no process) counts too; when off the aggregate leaves it out</summary>
+        public bool IgnorePrg { get; set; } = true;
+        public bool IgnoreProcessName { get; set; } = true;
+
+        /// <summary>
+        /// The first day of each period of the aggregate: each day, every 7 days, each month (the first from the
+        /// begin), or the whole period (any other kind)
+        /// </summary>
+        public List<DateTime> GetDates()
+        {
+            var ret = new List<DateTime>();
+            for (var d = BeginDate.Date; d <= EndDate.Date;)
+            {
+                ret.Add(d);
+                if (AggregateType == LoadAggregateType.Day) d = d.AddDays(1);
+                else if (AggregateType == LoadAggregateType.Week) d = d.AddDays(7);
+                else if (AggregateType == LoadAggregateType.Month) d = new DateTime(d.Year, d.Month, 1).AddMonths(1);
+                else break;
+            }
+            return ret;
+        }
 
         /// <summary>The heading of the result sheets: the machines and the period</summary>
         public string GetStatus => $"{new[] { TargetMc }.Concat(AddMcList).Select(x => x.Name).JoinStr(", ")}  {BeginDate:yyyy/MM/dd} - {EndDate:yyyy/MM/dd}";

@@ -48,6 +48,26 @@ namespace EvlaTix.KMLib
         /// <summary>A transfer robot's state (its jobs are labelled, not named by a program)</summary>
         public static bool IsTransferRobotType(this OperationType type) => type.EqualsAny(OperationType.RobotArmWork, OperationType.MoveToStation, OperationType.RobotCharge);
 
+        /// <summary>The states the operation aggregate sums, in its order; withNone adds None, withOff the power-off state</summary>
+        public static IList<OperationType> GetAll(bool withNone, bool withOff)
+        {
+            var ret = new List<OperationType> { OperationType.Cut, OperationType.FastFeed, OperationType.Other, OperationType.Pause, OperationType.Stop, OperationType.PlanStop };
+            if (withOff) ret.Add(OperationType.MachineOff);
+            if (withNone) ret.Insert(0, OperationType.None);
+            return ret;
+        }
+
+        /// <summary>The states the operation aggregate sums for a kind of machine (a welding robot welds instead of cutting)</summary>
+        public static IList<OperationType> GetAll(MachineMajorType? majorType)
+        {
+            var ret = GetAll(false, true);
+            if (majorType == MachineMajorType.溶接ロボット) ret[0] = OperationType.Weld;
+            return ret;
+        }
+
+        /// <summary>The state counts as operating (running the program) in the operation rate</summary>
+        public static bool IsOperation(OperationType type) => type.IsPrgExec(false);
+
         /// <summary>The state's display name (the "OperationType" section of the string table)</summary>
         public static string Name(this OperationType type) => Info[type].GetName();
 
