@@ -8,7 +8,6 @@ using EvlaTix.EnOceanSensorInfoPlugin;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.DataSearchs;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Owg.Dtos;
 using EvlaTix.ViewerPluginBase;
 
 namespace EvlaTix.ExcelLinkagePlugin

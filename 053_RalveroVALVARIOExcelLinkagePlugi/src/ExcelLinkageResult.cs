@@ -5,7 +5,6 @@ using System.Linq;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.DataSearchs;
-using EvlaTix.KMLib.Owg.Dtos;
 
 namespace EvlaTix.ExcelLinkagePlugin
 {

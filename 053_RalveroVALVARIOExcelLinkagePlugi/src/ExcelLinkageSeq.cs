@@ -7,7 +7,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.EnOceanSensorInfoPlugin;
 using EvlaTix.ViewerPluginBase;
-using GalleVio.ExcelLinkages;
 
 namespace EvlaTix.ExcelLinkagePlugin
 {

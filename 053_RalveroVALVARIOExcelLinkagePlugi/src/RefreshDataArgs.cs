@@ -1,6 +1,5 @@
 using System;
 
-using GalleVio.ExcelLinkages;
 
 namespace EvlaTix.ExcelLinkagePlugin
 {

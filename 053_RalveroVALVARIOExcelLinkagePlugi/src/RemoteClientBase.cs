@@ -1,5 +1,6 @@
 using System;
 
+using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.EnOceanSensorInfoPlugin;

@@ -168,6 +168,8 @@ namespace Ralvero.Common.Data {
 		/// <summary>
 		/// 全種別
 		/// </summary>
+		public static T ToEnum<T>(this string value) => Parse<T>(value);
+
 		public static List<T> GetAll<T>() =>
 			((T[])Enum.GetValues(typeof(T))).ToList();
 

@@ -54,8 +54,10 @@ namespace Ralvero.Common.Data
         public static bool ContainsAny(this string str, params string[] values) => values.Any(x => (str ?? "").Contains(x));
         public static byte[] EncodeToBytes(this string str, Encoding encoding) => encoding.GetBytes(str ?? "");
         public static byte[] EncodeToBytes(this string str) => Encoding.UTF8.GetBytes(str ?? "");
-        /// <summary>Text safe inside a WMI/SQL string literal: backslashes and quotes escaped</summary>
-        public static string Escape(string str) => (str ?? "").Replace("\\", "\\\\").Replace("'", "\\'").Replace("\"", "\\\"");
+        /// <summary>Text safe inside a WMI/SQL string literal, on one line: backslashes, quotes and line breaks escaped</summary>
+        public static string Escape(this string str) => (str ?? "").Replace("\\", "\\\\").Replace("'", "\\'").Replace("\"", "\\\"").Replace("\r", "\\r").Replace("\n", "\\n");
+        /// <summary>The text Escape was given</summary>
+        public static string Unescape(this string str) => Regex.Replace(str ?? "", @"\\(.)", m => m.Groups[1].Value == "r" ? "\r" : m.Groups[1].Value == "n" ? "\n" : m.Groups[1].Value);
         public static string Encrypto(this string str, string key) => CryptoString.Encrypto(str, key);
         public static string Decrypto(this string str, string key) => CryptoString.Decrypto(str, key);
         public static string Encrypto(this string str) => CryptoString.Encrypto(str);
@@ -577,6 +579,7 @@ namespace Ralvero.Common.Data
         public static IList<FileInfo> SelectReadFiles(this FileInfo file, System.Windows.Forms.IWin32Window owner, string ext, bool checkFileExists) =>
             Utils.SelectReadFiles(owner, ext, file.FullName, checkFileExists).Select(x => new FileInfo(x)).ToList();
         public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
+        public static string[] ReadAllLines(this FileInfo file) => File.ReadAllLines(file.FullName);
         public static string NameWithoutExtension(this FileInfo file) => Path.GetFileNameWithoutExtension(file.Name);
         /// <summary>The folder the user picks (starting at this one); null when cancelled</summary>
         public static DirectoryInfo SelectDir(this DirectoryInfo dir, System.Windows.Forms.IWin32Window owner)

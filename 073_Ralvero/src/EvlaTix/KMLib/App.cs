@@ -40,6 +40,9 @@ namespace EvlaTix.KMLib
         /// <summary>Shows an error message box (as Err.Common does)</summary>
         public static Ralvero.Common.UI.MsgBoxButtons ShowErrMsgBox(string msg, Ralvero.Common.UI.MsgBoxButtons buttons = Ralvero.Common.UI.MsgBoxButtons.OK) => Ralvero.Common.Data.Err.Common.ShowErrMsgBox(msg, buttons);
 
+        /// <summary>The viewer's setting that shows the developers' functions</summary>
+        public static bool DeveloperDebug => Plugin.PluginHost.Viewer?.Config?.DeveloperDebug ?? false;
+
         /// <summary>True while a form is opened by the Windows Forms designer</summary>
         public static bool IsDesignMode => LicenseManager.UsageMode == LicenseUsageMode.Designtime;
     }

@@ -58,6 +58,9 @@ namespace EvlaTix.KMLib.DataSearchs
     {
         /// <summary>The search's name (section "DataSearchType" of the library's string table)</summary>
         public static string Name(this DataSearchType type) => App.ResStr.Get(nameof(DataSearchType), type.ToString());
+
+        /// <summary>Every kind of search</summary>
+        public static List<DataSearchType> GetAll() => EnumMixIn.GetAll<DataSearchType>();
     }
 }
 

@@ -29,7 +29,7 @@ namespace EvlaTix.KMLib.DataSearchs
     }
 
     /// <summary>One data search: its condition, its editor, and the cells it produces</summary>
-    public interface IDataSearchSeq
+    public interface IDataSearchSeq : System.IDisposable
     {
         ConfigBase Config { get; }
         ConfigCtlBase NewEditorControl();
