@@ -24,7 +24,8 @@ namespace Ralvero.Common
 
     protected void Disconnect()
     {
-      (Server as IpcServerBase<TServer, TClient>)?.Detach();
+      // Called on the proxy as it is: Mono aborts on a call through the proxy cast to the generic base
+      Server?.Detach();
       Server = null;
       ServerProcess?.Dispose();
       ServerProcess = null;

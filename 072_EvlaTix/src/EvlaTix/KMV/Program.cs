@@ -13,6 +13,7 @@ using Ralvero.Valvario.KMC;
 using EvlaTix.KMV.Forms;
 
 [assembly: System.Runtime.CompilerServices.InternalsVisibleTo("EvlaTix.KMV.Tests")]
+[assembly: System.Runtime.CompilerServices.InternalsVisibleTo("EvlaTix.ViewerPluginBase.Tests")]
 
 namespace EvlaTix.KMV
 {

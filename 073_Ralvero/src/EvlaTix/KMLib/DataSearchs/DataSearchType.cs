@@ -37,7 +37,8 @@ namespace EvlaTix.KMLib.DataSearchs
         List<CellInfo> CreateData();
     }
 
-    /// <summary>One cell of a search result (1-based row and column, as in a worksheet)</summary>
+    /// <summary>One cell of a search result (1-based row and column, as in a worksheet); it goes to the Excel add-in over IPC</summary>
+    [System.Serializable]
     public class CellInfo
     {
         public int Row { get; set; }
