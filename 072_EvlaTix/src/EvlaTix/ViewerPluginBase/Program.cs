@@ -69,10 +69,10 @@ namespace EvlaTix.ViewerPluginBase
         public static void AddLog(string msg, bool isDetail = false)
         {
             if (isDetail) AddDetailLog(msg);
-            else Log.Add(msg);
+            else Ralvero.Common.Data.Log.Add(msg);
         }
-        public static void AddLog(MethodBase method, string msg = "") => Log.Add(method, msg);
-        public static void AddLog(MethodInfoLite method, string msg = "") => Log.Add(method, msg);
+        public static void AddLog(MethodBase method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
+        public static void AddLog(MethodInfoLite method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
 
         /// <summary>Writes the detailed log when the viewer has it on (EvlaTix.KMLib.App)</summary>
         public static void AddDetailLog(string msg) => KMLib.App.AddDetailLog(msg);
