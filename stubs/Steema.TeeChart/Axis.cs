@@ -163,14 +163,15 @@ namespace Steema.TeeChart
                 start = cr.Left + (int)(cr.Width * StartPosition / 100) + MinimumOffset;
                 end = cr.Left + (int)(cr.Width * EndPosition / 100) - MaximumOffset;
                 int off = (int)(PositionUnits == PositionUnits.Pixels ? RelativePosition : cr.Height * RelativePosition / 100);
-                position = OtherSide ? cr.Top - off : cr.Bottom + off;
+                // A positive offset moves the axis into the plot, a negative one out into the margin
+                position = OtherSide ? cr.Top + off : cr.Bottom - off;
             }
             else
             {
                 start = cr.Top + (int)(cr.Height * StartPosition / 100) + MaximumOffset;
                 end = cr.Top + (int)(cr.Height * EndPosition / 100) - MinimumOffset;
                 int off = (int)(PositionUnits == PositionUnits.Pixels ? RelativePosition : cr.Width * RelativePosition / 100);
-                position = OtherSide ? cr.Right + off : cr.Left - off;
+                position = OtherSide ? cr.Right - off : cr.Left + off;
             }
         }
 

@@ -287,7 +287,8 @@ namespace Steema.TeeChart
             bool pieOnly = Series.Count > 0 && Series.All(s => s is Circular);
             if (Axes.Visible && !pieOnly)
             {
-                foreach (var a in Axes.All.Where(a => a.Visible && a.HasSeries))
+                // Only the standard axes take room here: custom axes stand in the panel margins the code leaves for them
+                foreach (var a in Axes.All.Take(6).Where(a => a.Visible && a.HasSeries))
                 {
                     int space = a.LabelSpace(g);
                     if (a.Horizontal) { if (a.OtherSide) { cr.Y += space; cr.Height -= space; } else cr.Height -= space; }
