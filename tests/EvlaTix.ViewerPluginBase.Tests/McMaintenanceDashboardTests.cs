@@ -183,6 +183,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 }));
 
             Assert.Equal(new List<DashboardGraphType> { DashboardGraphType.MtbfAllImpact, DashboardGraphType.MttrAllImpact }, shown);
+            // the choice is kept in the plug-in's settings for the next dashboard
+            Play(OpenByMenu(), (Is<Form>(), f =>
+            {
+                shown = Find<TableLayoutPanel>(Named<Control>(f, "ctrlGraphTableView")).Single().Controls.OfType<DashBoardGraphCtrl>().Select(x => x.Type).ToList();
+                f.Close();
+            }));
+            Assert.Equal(new List<DashboardGraphType> { DashboardGraphType.MtbfAllImpact, DashboardGraphType.MttrAllImpact }, shown);
         }
 
         [Fact]
