@@ -23,12 +23,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
     /// The viewer's start (login to the stand-in server on 127.0.0.1 with a copy of its sample data, the plug-ins loaded
     /// from the exe's folder, the main window), which the Excel linkage's tests share
     /// </summary>
-    public sealed class ViewerStart : IDisposable
+    public sealed class ExcelLinkageViewerStart : IDisposable
     {
         public readonly string Root = Path.Combine(Path.GetTempPath(), "vpb-excel-" + Guid.NewGuid().ToString("N"));
         readonly System.ServiceModel.ServiceHost Host;
 
-        public ViewerStart()
+        public ExcelLinkageViewerStart()
         {
             var data = Path.Combine(Root, "server");
             var sample = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData");
@@ -68,7 +68,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
     /// <summary>The Excel linkage (part 053): its screen from the viewer's menu, and its IPC server answering the Excel add-in</summary>
     [Collection("Viewer")]
-    public class ExcelLinkageTests : IClassFixture<ViewerStart>
+    public class ExcelLinkageTests : IClassFixture<ExcelLinkageViewerStart>
     {
         /// <summary>The add-in's side of the channel, as the add-in calls it</summary>
         class AddIn : RemoteClientBase
@@ -78,7 +78,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             public ExcelLinkageResult RefreshData(string configStr) => Server.RefreshData(new RefreshDataArgs { ConfigStr = configStr });
         }
 
-        public ExcelLinkageTests(ViewerStart start)
+        public ExcelLinkageTests(ExcelLinkageViewerStart start)
         {
         }
 
