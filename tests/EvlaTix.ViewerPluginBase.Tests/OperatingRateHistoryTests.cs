@@ -142,11 +142,17 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var groups = new List<string>();
             Run(form, false, f =>
             {
-                var grid = (DataGridView)f.Controls.Find("dgvLabel", true).Single();
-                Application.DoEvents();
-                groups.AddRange(grid.Rows.Cast<DataGridViewRow>().Select(r => string.Join(" ", r.Cells.Cast<DataGridViewCell>().Where(c => c.Visible && c.Value != null).Select(c => c.Value))));
-                Handler(f, "tsmExcel_Click");
-                f.Close();
+                // the groups' list is filled when the loop is next idle (the form's OnIdle, subscribed before this)
+                EventHandler listed = null;
+                listed = (s, e) =>
+                {
+                    Application.Idle -= listed;
+                    var grid = (DataGridView)f.Controls.Find("dgvLabel", true).Single();
+                    groups.AddRange(grid.Rows.Cast<DataGridViewRow>().Select(r => string.Join(" ", r.Cells.Cast<DataGridViewCell>().Where(c => c.Visible && c.Value != null).Select(c => c.Value))));
+                    Handler(f, "tsmExcel_Click");
+                    f.Close();
+                };
+                Application.Idle += listed;
             });
             Assert.Equal(new[] { "Japan Sample Works Nagoya" }, groups);
             var file = Directory.GetFiles(Server.DataDir, "OperationRateGraphData_*.xlsx").Single();
