@@ -68,7 +68,7 @@ namespace KmcServer
         public List<ToolManufacture> GetToolManufacture(string loginKey)
         {
             Get(loginKey);
-            return MasterRows("tool_masters.csv", "Manufacture").Select(r => new ToolManufacture { Id = int.Parse(r[1]), JapaneseStr = r[2], EnglishStr = r[3] }).ToList();
+            return MasterRows("tool_masters.csv", "Manufacture").Select(r => new ToolManufacture { Id = int.Parse(r[1]), JapaneseStr = r[2], EnglishStr = r[3], IsOther = r.Length > 4 && bool.Parse(r[4]) }).ToList();
         }
 
         /// <summary>work_materials.csv: number, code, name</summary>

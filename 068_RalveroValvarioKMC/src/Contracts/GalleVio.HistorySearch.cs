@@ -13,9 +13,13 @@ namespace GalleVio
         public int Id { get; set; }
         public string JapaneseStr { get; set; } = "";
         public string EnglishStr { get; set; } = "";
+        /// <summary>The catalogue's entry that stands for the makers it does not name</summary>
+        public bool IsOther { get; set; }
 
         /// <summary>The maker's name in the display language</summary>
-        public string GetName() => ResString.Language == "JP" ? JapaneseStr : EnglishStr;
+        public string GetName() => GetName(ResString.Language);
+        /// <summary>The maker's name in the language given ("JP" or another)</summary>
+        public string GetName(string language) => language == "JP" ? JapaneseStr : EnglishStr;
     }
 
     public partial class WorkMaterial

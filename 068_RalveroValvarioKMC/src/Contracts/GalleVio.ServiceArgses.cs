@@ -648,6 +648,8 @@ namespace GalleVio.ServiceArgses
     public partial class ToolShareSearchArgs
     {
         public System.Collections.Generic.List<string> McIdList { get; set; }
+        /// <summary>The tools of every user's machines (McIdList unused)</summary>
+        public bool IsAllUser { get; set; }
     }
     public partial class ToolsUnitedApiTestArgs
     {

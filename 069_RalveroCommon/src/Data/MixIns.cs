@@ -670,6 +670,13 @@ namespace Ralvero.Common.Data
     {
         /// <summary>A reversed copy of the items</summary>
         public static List<T> ReverseList<T>(this IEnumerable<T> items) => items.Reverse().ToList();
+        /// <summary>The items in order, split into count parts of at most ceil(n / count) items each</summary>
+        public static IEnumerable<IEnumerable<T>> Divide<T>(this IEnumerable<T> items, int count)
+        {
+            var list = items.ToList();
+            var size = Math.Max(1, (list.Count + count - 1) / Math.Max(1, count));
+            for (var i = 0; i < list.Count; i += size) yield return list.Skip(i).Take(size);
+        }
     }
 
     /// <summary>Short ways to make lists</summary>

@@ -549,7 +549,8 @@ namespace Ralvero.Common.UI
                         name.Tag = x;
 
                         separator.OwningColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.None;
-                        separator.OwningColumn.Width = this.ItemSeparatorSize;
+                        // Mono throws below MinimumWidth, where .NET takes the minimum
+                        separator.OwningColumn.Width = Math.Max(this.ItemSeparatorSize, separator.OwningColumn.MinimumWidth);
                     }
 
                     if (isAutoWidth)
@@ -595,7 +596,8 @@ namespace Ralvero.Common.UI
                         name.Tag = x;
 
                         separator.OwningColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.None;
-                        separator.OwningColumn.Width = this.ItemSeparatorSize;
+                        // Mono throws below MinimumWidth, where .NET takes the minimum
+                        separator.OwningColumn.Width = Math.Max(this.ItemSeparatorSize, separator.OwningColumn.MinimumWidth);
                         // The separator column is hidden when ItemSeparatorSize is zero or less.
                         separator.OwningColumn.Visible = this.ItemSeparatorSize >= 1;
                     }

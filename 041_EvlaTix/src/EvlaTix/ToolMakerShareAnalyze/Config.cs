@@ -56,7 +56,7 @@ namespace EvlaTix.ToolMakerShareAnalyze
         {
             Flow = new IniFlow<SearchConfig>(this);
             // An empty UserID is the default when the INI file has no value.
-            Flow.Add<string>(x => x.UserID, defValue: "");
+            Flow.Add<string>(x => x.UserID, def: "");
 
             Clear();
         }

@@ -6,13 +6,13 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.Enums;
 using GalleVio.ServiceArgses;
-using GalleVio.StaticProperties;
 using Skin = Ralvero.Common.Data.Skin;
 
 
@@ -226,7 +226,7 @@ namespace EvlaTix.ToolMakerShareAnalyze
                     if (obj.CancellationPending)
                         return false;
 
-                    e.ExportDwhLoggerTools(name, lst[i].ToList(), LastArgs.IsAllUser, Common.ResString.Language.Equals("JP") ? JpStr : EnStr, null, true);
+                    e.ExportDwhLoggerTools(name, lst[i].ToList(), LastArgs.IsAllUser, Ralvero.Common.ResString.Language.Equals("JP") ? JpStr : EnStr, null, true);
 
                     if (obj.CancellationPending)
                         return false;

@@ -31,6 +31,11 @@ namespace GalleVio.Enums
         [KeyValue("Name", 5)]
         [KeyValue("IsNearGeneral", true)]
         [KeyValue("IsMaker", true)]
-        ToolMaker = 4
+        ToolMaker = 4,
+
+        [KeyValue("Name", 6)]
+        [KeyValue("IsNearGeneral", false)]
+        [KeyValue("IsMaker", false)]
+        OwnerUser = 5
     }
 }

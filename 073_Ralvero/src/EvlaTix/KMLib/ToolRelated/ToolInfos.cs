@@ -29,8 +29,6 @@ namespace EvlaTix.KMLib.ToolRelated
         public ToolCategory FindCategory(int no) => ToolCategories.FirstOrDefault(x => x.No == no);
         public ToolSubcategory FindSubcategory(int no) => ToolSubcategories.FirstOrDefault(x => x.No == no);
         public ToolSubstrate FindSubstrate(int no) => ToolSubstrates.FirstOrDefault(x => x.No == no);
-        // ToolManufacture (068's contracts) declares no members yet: a maker is found by its index
-        // until it has its No.
-        public ToolManufacture FindManufacture(int no) => no >= 0 && no < ToolManufacture.Count ? ToolManufacture[no] : null;
+        public ToolManufacture FindManufacture(int no) => ToolManufacture.FirstOrDefault(x => x.Id == no);
     }
 }

@@ -29,7 +29,8 @@ namespace EvlaTix.ToolMakerShareAnalyze.Forms
 			legendView.ForeColor = Gui.TextColor;
 
 			dgv.RowTemplate.Height = 50;
-			clmHeader1.DefaultCellStyle.Font = FontMixIn.CreateSizeChangedFont(clmHeader1.InheritedStyle.Font, 15);
+			// Mono's column InheritedStyle leaves out the grid's font
+			clmHeader1.DefaultCellStyle.Font = FontMixIn.CreateSizeChangedFont(clmHeader1.InheritedStyle.Font ?? dgv.DefaultCellStyle.Font, 15);
 
 			{
 				btnUpdate.Text = ResStr(1);
@@ -368,7 +369,7 @@ namespace EvlaTix.ToolMakerShareAnalyze.Forms
 
 						// The combo box is filled through BeginInvoke so the work runs on the UI
 						// thread.
-						BeginInvoke((Action)(() => {
+						BeginInvoke((System.Action)(() => {
 							cboTargetUser.Items.Set(userlist, x => x.Name);
 						}));
 
