@@ -125,6 +125,28 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Minor_categories_redraw_the_last_search_a_row_a_subcategory_under_its_spanned_category()
+        {
+            string[] rows = null;
+            int spanned = 0;
+            Play(OpenByMenu(),
+                (Is<ShareGraphForm>(), f =>
+                {
+                    Loaded(f);
+                    // a new search would find no tools
+                    File.WriteAllText(Path.Combine(DataDir, "logger_tools.csv"), "# no tools\n");
+                    Named<BoolBox>(f, "bolMajorCategoryEnabled").Value = false;
+                    WaitFor(() => Grid(f).RowCount == 3);
+                    rows = Grid(f).Rows.Cast<DataGridViewRow>().Select(x => $"{x.Cells[0].Value}/{x.Cells[1].Value}: {string.Join(",", x.Cells[2].AsMultiHBarChart().ChartValues)}").ToArray();
+                    spanned = Grid(f)[0, 0].GetSpanCells().Count;
+                    f.Close();
+                }));
+
+            Assert.Equal(new[] { "End mill/Square: 2,1,0", "End mill/Ball: 0,0,1", "Drill/Solid: 0,1,0" }, rows);
+            Assert.Equal(2, spanned);
+        }
+
+        [Fact]
         public void Excel_output_writes_the_searched_tools_to_the_workbook_chosen()
         {
             var file = Path.Combine(DataDir, "share.xlsm");
