@@ -519,7 +519,7 @@ namespace EvlaTix.McAccidentStatusPlugin.Forms
 							}
 						},
 						{
-							McAccident2StateType.Repairing, new List<Control>()
+							McAccident2StateType.Repaired, new List<Control>()
 							{
 								pnlPaused,
 								pnlRepairing,
