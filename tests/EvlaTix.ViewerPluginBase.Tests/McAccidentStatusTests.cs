@@ -130,16 +130,32 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void A_request_for_the_machine_shown_is_registered_and_listed()
+        public void A_request_for_the_machine_shown_is_registered_with_its_photo_and_listed()
         {
+            Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop));
+            var png = Path.Combine(DataDir, "leak.png");
+            using (var bitmap = new System.Drawing.Bitmap(64, 48)) bitmap.Save(png, System.Drawing.Imaging.ImageFormat.Png);
             string asked = null;
-            string[] listed = null;
+            string[] photos = null, listed = null;
             Play(OpenByMenu(),
                 (Is<McAccident2MainForm>(), f => { ShowMachine(f, "mc-002"); ClickInList(f, "btnAddAccident"); }),
-                (Is<McAccident2RequestForm>(), f => { FillRequest(f, "Hydraulic pressure low"); Click(f, "btnOk"); }),
+                (Is<McAccident2RequestForm>(), f => Click(f, "btnAddPhoto")),
+                // the open dialog: the file's path typed, then Open
+                (f => Find<Button>(f).Any(b => b.Text.Replace("&", "") == "Open"), f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = png;
+                    Find<Button>(f).First(b => b.Text.Replace("&", "") == "Open").PerformClick();
+                }),
+                (f => f is McAccident2RequestForm && Named<DataGridView>(f, "dgvPhotos").Rows.Count == 1, f =>
+                {
+                    photos = Named<DataGridView>(f, "dgvPhotos").Rows.Cast<DataGridViewRow>().Select(x => x.Cells["colFileName"].Value.ToString()).ToArray();
+                    FillRequest(f, "Hydraulic pressure low");
+                    Click(f, "btnOk");
+                }),
                 (IsMessage, f => { asked = MessageOf(f); Confirm(f); }),
                 (f => f is McAccident2MainForm && Rows(f).Length == 2, f => { listed = Rows(f).Select(x => x.Subject).ToArray(); f.Close(); }));
 
+            Assert.Equal(new[] { "leak.jpg" }, photos);
             // no recipients: the confirmation says so
             Assert.Contains("These are not entered:", asked);
             Assert.Equal(new[] { "Hydraulic pressure low", "Coolant leak" }, listed);
@@ -147,6 +163,37 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 .Single(x => x.Request.Subject == "Hydraulic pressure low");
             Assert.Equal((McAccident2StateType.Requested, "Kato", "Team C"), (added.State, added.Request.ClientName, added.Request.ClientGroup));
             Assert.True(added.RequestedDate > DateTimeOffset.Now.AddMinutes(-5));
+            var photo = added.Docs.Files.Single();
+            Assert.Equal((McAccident2DocumentType.Inspect, "leak.jpg"), (photo.Type, photo.Title));
+            var jpeg = Service.GetMcAccident2Document(new GalleVio.ServiceArgses.GetMcAccident2DocumentArgs { AccidentId = added.Id, File = photo }).DataBytes;
+            Assert.Equal(new byte[] { 0xFF, 0xD8 }, jpeg.Take(2));
+        }
+
+        [Fact]
+        public void A_save_over_another_users_newer_one_asks_and_overwrites_it()
+        {
+            string[] asked = null;
+            var messages = new System.Collections.Generic.List<string>();
+            Play(OpenByMenu(),
+                (Is<McAccident2MainForm>(), f => ClickInList(f, "btnEdit", "acc-002")),
+                (Is<McAccident2EditForm>(), f =>
+                {
+                    // another user saves the breakdown meanwhile
+                    var other = Service.GetMcAccident2Info("acc-002");
+                    other.Request.Notices = "Checked by the night shift";
+                    Service.UpdateMcAccident2Info(new GalleVio.ServiceArgses.UpdateMcAccident2InfoArgs { Accident = other });
+                    Named<TextBox>(f, "txtSubject").Text = "Coolant leak at the pump";
+                    Click(f, "btnSave");
+                }),
+                (IsMessage, f => { messages.Add(MessageOf(f)); Confirm(f); }),
+                (IsMessage, f => { messages.Add(MessageOf(f)); Confirm(f); }),
+                (Is<McAccident2MainForm>(), f => f.Close()));
+
+            asked = messages.ToArray();
+            Assert.Contains("Save?", asked[0]);
+            Assert.Contains("Another user saved it first. Overwrite?", asked[1]);
+            var saved = Service.GetMcAccident2Info("acc-002");
+            Assert.Equal(("Coolant leak at the pump", ""), (saved.Request.Subject, saved.Request.Notices));
         }
 
         [Fact]
