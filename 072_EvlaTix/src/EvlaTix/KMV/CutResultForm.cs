@@ -716,11 +716,9 @@ namespace EvlaTix.KMV
 
     /// <summary> 設計書比較 </summary>
     private void tsmCompareTimeStudies_Click(object sender, EventArgs e) {
-      // Next issue: the time study comparison (TimeStudyComparisonForm) is declared nowhere yet
-      // using (var frm = new TimeStudyComparisonForm(Seq.Result, Seq.PathIndex)) {
-      // frm.ShowDialog(this);
-      // }
-      //
+      using (var frm = new TimeStudyComparisonForm(Seq.Result, Seq.PathIndex)) {
+      frm.ShowDialog(this);
+      }
     }
 
     /// <summary> Excelチェックシート出力 </summary>
