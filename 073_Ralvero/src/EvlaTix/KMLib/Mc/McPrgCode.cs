@@ -56,13 +56,13 @@ namespace EvlaTix.KMLib.Mc
         public List<string> AlmMsgs { get; set; } = new List<string>();
         public bool AlmIsAbnormality { get; set; }
 
-        /// <summary>Splits "1010:OVER TRAVEL" into its number and message; no number gives ("", text)</summary>
-        public static (string no, string msg) GetNoAndMsg(string almMsg)
+        /// <summary>Splits "1010:OVER TRAVEL" into its number and message; no number gives (-1, text)</summary>
+        public static (int no, string msg) GetNoAndMsg(string almMsg)
         {
             var i = (almMsg ?? "").IndexOf(':');
-            return i < 0 ? ("", almMsg ?? "") : (almMsg.Substring(0, i), almMsg.Substring(i + 1));
+            return i >= 0 && int.TryParse(almMsg.Substring(0, i), out var no) ? (no, almMsg.Substring(i + 1)) : (-1, almMsg ?? "");
         }
 
-        public string GetFormatedAlarmStr(string separator = "\n") => AlmMsgs.Select(x => { var (no, msg) = GetNoAndMsg(x); return no == "" ? msg : $"[{no}] {msg}"; }).JoinStr(separator);
+        public string GetFormatedAlarmStr(string separator = "\n") => AlmMsgs.Select(x => { var (no, msg) = GetNoAndMsg(x); return no < 0 ? msg : $"[{no}] {msg}"; }).JoinStr(separator);
     }
 }

@@ -21,6 +21,9 @@ namespace EvlaTix.KMLib.Operation
         public string ProcessName { get; set; } = "";
         public string AlarmStr { get; set; } = "";
         public string PartsName { get; set; } = "";
+        /// <summary>The work's material and heat treatment (optional columns of the log)</summary>
+        public string Material { get; set; } = "";
+        public string HeatTreatmentSymbol { get; set; } = "";
         /// <summary>The works (serial numbers) the operation machined</summary>
         public List<string> WorkIds { get; set; } = new List<string>();
         /// <summary>The program running now (a sub program of the main one); the main program when the log names none</summary>
@@ -31,6 +34,7 @@ namespace EvlaTix.KMLib.Operation
 
         /// <summary>The begin of the program run (the stretch of running states of one main program) the operation belongs to</summary>
         public DateTime CutBeginDate { get; set; }
+        public bool CutBeginDateIsDefault => CutBeginDate == default(DateTime);
         public TimeSpan BeginTimeByCutBase => BeginDate - CutBeginDate;
         public TimeSpan EndTimeByCutBase => EndDate - CutBeginDate;
 
@@ -67,7 +71,8 @@ namespace EvlaTix.KMLib.Operation
     /// A machine's operating history: for each path, each day's operations in time order. Read from
     /// the server's daily operation logs, "Operations/{mcId}/{yyyyMMdd}.csv", one line an operation:
     /// path index, begin, end (yyyy/MM/dd HH:mm:ss), type, main program, part code, process, and
-    /// optionally part name, work ids (separated by '|'), tool number and the running (sub) program.
+    /// optionally part name, work ids (separated by '|'), tool number, the running (sub) program, the work's
+    /// material and heat treatment.
     /// </summary>
     public class Operations
     {
@@ -153,6 +158,8 @@ namespace EvlaTix.KMLib.Operation
                 WorkIds = Cell(8).Split('|').Where(x => x != "").ToList(),
                 ToolNo = Cell(9) == "" ? -1 : int.Parse(Cell(9), CultureInfo.InvariantCulture),
                 PrgName = Cell(10) == "" ? Cell(4) : Cell(10),
+                Material = Cell(11),
+                HeatTreatmentSymbol = Cell(12),
             };
         }
 

@@ -2,6 +2,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.TimeChartFuncs;
 using EvlaTix.KMLib.WorkerDataLinkages;
@@ -16,6 +17,7 @@ using System.Linq;
 using System.Windows.Forms;
 using ToolRelated = EvlaTix.KMLib.ToolRelated;
 using GalleVio;
+using GalleVio.LoadViews;
 
 namespace EvlaTix.KMV.Controls
 {
@@ -106,13 +108,12 @@ namespace EvlaTix.KMV.Controls
         private void tsmTimeChart_Click(object sender, EventArgs e)
         {
             // Default file name is DocPath\<graph type name>_<yyyyMMddHHmmss>.
-            // string writePath = KmSaveFileDialog.ShowAndOpen(this, new List<string>() { "xlsx" }, "{0}\\{1}_{2:yyyyMMddHHmmss}".FormatStr(Program.DocPath, Result.Config.GraphType.Name(""), System.DateTime.Now));
-            // if (writePath.IsNullOrEmpty()) return;
+            string writePath = KmSaveFileDialog.ShowAndOpen(this, new List<string>() { "xlsx" }, "{0}\\{1}_{2:yyyyMMddHHmmss}".FormatStr(Program.DocPath, Result.Config.GraphType.Name(""), System.DateTime.Now));
+            if (writePath.IsNullOrEmpty()) return;
             // A failed or cancelled progress run is raised as an exception, so the success toast
             // is skipped.
-            // Next issue: KMLib's ExcelOutPutSeq is out of the build yet (its worker-linkage and FANUC history pairs)
-            // if (Skin.Progress(ResStr(32), () => new ExcelOutPutSeq(VisibleInfos, OperationsDic, InfoMcErrors, null, null).OutPut(writePath)).Not()) Program.ThrowException();
-            // Toast.Show(ResStr(34));
+            if (Skin.Progress(ResStr(32), () => new ExcelOutPutSeq(VisibleInfos, OperationsDic, InfoMcErrors, null, null).OutPut(writePath)).Not()) Program.ThrowException();
+            Toast.Show(ResStr(34));
         }
 
         /// <summary>同時停止円グラフ帯を作成する</summary>
