@@ -74,10 +74,10 @@ namespace GalleVio.Remotes
 
 namespace GalleVio.KaizenApps
 {
-    /// <summary>The stop reasons a pause's comment names (a comment holding the reason's name)</summary>
+    /// <summary>The stop reasons a pause's comment names (a comment holding the reason's name); All is the filter of every reason, not one</summary>
     public static class PauseReasonsMixin
     {
-        public static List<PauseReasons> GetAllwithoutNone() => EnumValues.All<PauseReasons>().Where(x => x != PauseReasons.None && x != PauseReasons.Empty).ToList();
+        public static List<PauseReasons> GetAllwithoutNone() => EnumValues.All<PauseReasons>().Where(x => x != PauseReasons.None && x != PauseReasons.Empty && x != PauseReasons.All).ToList();
         public static List<string> Comments(this PauseReasons reason) => new List<string> { reason.ToString() };
         public static PauseReasons FromComment(string comment) => GetAllwithoutNone().Where(x => Comments(x).Contains(comment)).FirstOrDefault(PauseReasons.Other);
     }
