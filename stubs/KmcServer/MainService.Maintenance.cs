@@ -1,8 +1,10 @@
 // Stand-in for the server's time-based maintenance (SearchDwhMcMaintenanceItem, AddMcMaintenanceItem, StartMcInspection,
-// CompleteMcInspection): the maintenance items in maintenance_items.tsv (Id, McId, Type, MaintenanceName, Content,
+// CompleteMcInspection) and accident history (SearchDwhMcAccidents, SearchDwhMcAccidentDocumentInfos): the maintenance items in maintenance_items.tsv (Id, McId, Type, MaintenanceName, Content,
 // McPartsName, McPartsMaker, McPartsNo, ImpactLevel, MaintenanceStaffMailAddress, StartDate, EndDate, Cycle, CycleUnit)
 // and the inspections recorded in mc_inspections.tsv (Id, McId, MaintenanceId, Type, ScheduledDate, State, Result,
-// StartDate, EndDate, ActualManHours, Remarks), tab-separated; only the machines the session's user sees. The
+// StartDate, EndDate, ActualManHours, Remarks), the accidents in mc_accidents.tsv (Id, McId, MaintenanceName, Content,
+// McPartsName, OccuredDate, State, ImpactLevel, MaintenanceStaffMailAddress, StartDate, EndDate) and their documents in
+// mc_accident_documents.tsv (Id, McId, MaintenanceId, Type, Title), tab-separated; only the machines the session's user sees. The
 // scheduled inspections are worked out by the client from the items.
 using System;
 using System.Collections.Generic;
@@ -28,6 +30,12 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/StartMcInspection", ReplyAction = MainServiceNs.Ns + "/IMainService/StartMcInspectionResponse")]
         McInspectionStartResult StartMcInspection(string loginKey, McInspection inspection);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhMcAccidents", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhMcAccidentsResponse")]
+        Dictionary<string, List<McAccident>> SearchDwhMcAccidents(string loginKey, McAccidentSearchCondition condition);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhMcAccidentDocumentInfos", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhMcAccidentDocumentInfosResponse")]
+        Dictionary<string, List<McAccidentDocumentInfo>> SearchDwhMcAccidentDocumentInfos(string loginKey, GalleVio.ServiceArgses.SearchMcAccidentDocumentInfoArgs args);
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/CompleteMcInspection", ReplyAction = MainServiceNs.Ns + "/IMainService/CompleteMcInspectionResponse")]
         McInspectionCompleteResult CompleteMcInspection(string loginKey, McInspection inspection);
@@ -141,6 +149,40 @@ namespace KmcServer
                 recorded.EndDate = inspection.EndDate == default ? DateTime.Now : inspection.EndDate;
                 WriteInspections(all);
                 return new McInspectionCompleteResult { CompletedInspection = recorded };
+            }
+        }
+
+        /// <summary>
+        /// The accidents of the selected machines the user sees that occurred in the period (of the staff listed when
+        /// MaintenanceStaffMailAddressFilterEnabled), by machine
+        /// </summary>
+        public Dictionary<string, List<McAccident>> SearchDwhMcAccidents(string loginKey, McAccidentSearchCondition condition)
+        {
+            var mcIds = new HashSet<string>(Visible(Get(loginKey).User, false).Select(x => x.McId).Where(condition.SelectedMcIdList.Contains));
+            lock (Store)
+            {
+                return MaintRows(Path.Combine(Store.Dir, "mc_accidents.tsv")).Select(r => new McAccident
+                {
+                    Id = r[0], McId = r[1], MaintenanceName = r[2], Content = r[3], McPartsName = r[4], OccuredDate = MaintDay(r[5]),
+                    State = MaintEnum<GalleVio.McAccidentStatus.McAccidentState>(r[6]), ImpactLevel = MaintEnum<ImpactLevel>(r[7]),
+                    MaintenanceStaffMailAddress = r[8], StartDate = MaintDay(r[9]), EndDate = MaintDay(r[10]),
+                })
+                .Where(x => mcIds.Contains(x.McId) && x.OccuredDate.Date >= condition.AccidentFromDate.Date && x.OccuredDate.Date <= condition.AccidentToDate.Date)
+                .Where(x => !condition.MaintenanceStaffMailAddressFilterEnabled || condition.MaintenanceStaffMailAddressList.Contains(x.MaintenanceStaffMailAddress))
+                .GroupBy(x => x.McId).ToDictionary(x => x.Key, x => x.OrderBy(y => y.OccuredDate).ToList());
+            }
+        }
+
+        /// <summary>The documents of the accidents asked for, by accident</summary>
+        public Dictionary<string, List<McAccidentDocumentInfo>> SearchDwhMcAccidentDocumentInfos(string loginKey, GalleVio.ServiceArgses.SearchMcAccidentDocumentInfoArgs args)
+        {
+            Get(loginKey);
+            lock (Store)
+            {
+                return MaintRows(Path.Combine(Store.Dir, "mc_accident_documents.tsv"))
+                    .Select(r => new McAccidentDocumentInfo { Id = r[0], McId = r[1], MaintenanceId = r[2], Type = MaintEnum<McMaintenanceDocumentType>(r[3]), Title = r[4] })
+                    .Where(x => args.MaintenanceIds.Contains(x.MaintenanceId))
+                    .GroupBy(x => x.MaintenanceId).ToDictionary(x => x.Key, x => x.ToList());
             }
         }
     }

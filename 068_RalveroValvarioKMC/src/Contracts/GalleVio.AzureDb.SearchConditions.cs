@@ -19,7 +19,7 @@ namespace GalleVio.AzureDb.SearchConditions
     }
     public partial class McAccidentSearchCondition
     {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
+        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; } = new System.Collections.Generic.List<string>();
     }
     public partial class McIndicatorInfoSearchCondition
     {

@@ -86,6 +86,20 @@ namespace GalleVio.AzureDb.SearchConditions
     }
 }
 
+namespace GalleVio.AzureDb.SearchConditions
+{
+    /// <summary>The accidents of the selected machines that occurred in the period (of the staff listed when filtered)</summary>
+    public partial class McAccidentSearchCondition
+    {
+        public DateTime AccidentFromDate { get; set; }
+        public DateTime AccidentToDate { get; set; }
+        public bool MaintenanceStaffMailAddressFilterEnabled { get; set; }
+        public List<string> MaintenanceStaffMailAddressList { get; set; } = new List<string>();
+        /// <summary>The screen that searches (for the server's log)</summary>
+        public string FormName { get; set; } = "";
+    }
+}
+
 namespace GalleVio
 {
     public partial class McMaintenanceItemSearchResult

@@ -90,6 +90,9 @@ namespace Ralvero.Common.Data
         /// <summary>The column's cell in the row</summary>
         public static DataGridViewCell Cell(this DataGridViewColumn column, int rowIndex) => column.DataGridView[column.Index, rowIndex];
 
+        /// <summary>The column's cell in the row</summary>
+        public static DataGridViewCell Cell(this DataGridViewColumn column, DataGridViewRow row) => row.Cells[column.Index];
+
         /// <summary>The row's cell of the column</summary>
         public static DataGridViewCell Cell(this DataGridViewRow row, DataGridViewColumn column) => row.Cells[column.Index];
 

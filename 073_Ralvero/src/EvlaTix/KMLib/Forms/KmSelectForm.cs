@@ -72,16 +72,25 @@ namespace EvlaTix.KMLib.Forms
     public class KmListSelectForm<TValue> : ListSelectForm<TValue>
     {
         private readonly TextBox txtFilter = new TextBox { Dock = DockStyle.Top, Visible = false };
+        private readonly Label lblMessage = new Label { Dock = DockStyle.Top, AutoSize = false, Height = 24, Visible = false };
         private CheckedTreeViewFilterConfig Filter { get; set; } = new CheckedTreeViewFilterConfig();
 
         public KmListSelectForm()
         {
             Controls.Add(txtFilter);
+            Controls.Add(lblMessage);
             txtFilter.TextChanged += (s, e) =>
             {
                 Filter.Text = txtFilter.Text;
                 ApplyFilter();
             };
+        }
+
+        /// <summary>A line over the list telling what to pick (none when empty)</summary>
+        public string Message
+        {
+            get => lblMessage.Text;
+            set { lblMessage.Text = value; lblMessage.Visible = string.IsNullOrEmpty(value) == false; }
         }
 
         /// <summary>Whether two values are the same entry (the preselected values are matched to the list by it)</summary>

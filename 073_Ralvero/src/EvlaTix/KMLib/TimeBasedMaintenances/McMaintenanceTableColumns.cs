@@ -26,3 +26,13 @@ namespace EvlaTix.KMLib.TimeBasedMaintenances
         };
     }
 }
+
+namespace EvlaTix.KMLib.TimeBasedMaintenances
+{
+    public static class McInspectionResultTypeMixIn
+    {
+        /// <summary>"" (no result yet), OK or NG</summary>
+        public static string GetName(this GalleVio.TimeBasedMaintenance.McInspectionResultType result) =>
+            result == GalleVio.TimeBasedMaintenance.McInspectionResultType.None ? "" : App.ResStr.Get("McInspectionResultType", (int)result);
+    }
+}

@@ -7,7 +7,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.McMaintenanceHistoryPlanPlugin.Const;
 using EvlaTix.ViewerPluginBase;
 
 namespace EvlaTix.McMaintenanceHistoryPlanPlugin.Ctrls

@@ -528,7 +528,7 @@ namespace EvlaTix.McMaintenanceHistoryPlanPlugin.Forms
             this.btnOutputExcel.FillColor = System.Drawing.Color.Transparent;
             this.btnOutputExcel.FillColor2 = System.Drawing.Color.Transparent;
             this.btnOutputExcel.Font = new System.Drawing.Font("MS UI Gothic", 11.25F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
-            this.btnOutputExcel.Image = Resources.Excel20;
+            this.btnOutputExcel.Image = Properties.Resources.Excel20;
             this.btnOutputExcel.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft;
             this.btnOutputExcel.Location = new System.Drawing.Point(2, 2);
             this.btnOutputExcel.Name = "btnOutputExcel";
@@ -561,7 +561,7 @@ namespace EvlaTix.McMaintenanceHistoryPlanPlugin.Forms
             this.btnColumnVisibleConfig.FillColor = System.Drawing.Color.Transparent;
             this.btnColumnVisibleConfig.FillColor2 = System.Drawing.Color.Transparent;
             this.btnColumnVisibleConfig.Font = new System.Drawing.Font("MS UI Gothic", 11.25F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
-            this.btnColumnVisibleConfig.Image = Resources.Select20;
+            this.btnColumnVisibleConfig.Image = Properties.Resources.Select20;
             this.btnColumnVisibleConfig.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft;
             this.btnColumnVisibleConfig.Location = new System.Drawing.Point(173, 2);
             this.btnColumnVisibleConfig.Name = "btnColumnVisibleConfig";

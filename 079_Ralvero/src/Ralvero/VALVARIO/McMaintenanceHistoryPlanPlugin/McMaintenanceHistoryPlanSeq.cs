@@ -1,7 +1,7 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Columns;
+using EvlaTix.KMV.DataSources;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.McMaintenanceHistoryPlanPlugin.ViewModels;

@@ -23,6 +23,7 @@ namespace EvlaTix.KMV.DataSources
         public bool IsSortEnable { get; set; } = true;
         public bool IsRight { get; set; }
         public bool IsCenter { get; set; }
+        public bool IsFrozen { get; set; }
         public string Format { get; set; } = "";
 
         /// <summary>The header's English text where Resource is a plain (Japanese) text</summary>
@@ -133,6 +134,7 @@ namespace EvlaTix.KMV.DataSources
                     IsObsolate = x.a.IsObsolate,
                     IsRight = x.a.IsRight,
                     IsCenter = x.a.IsCenter,
+                    IsFrozen = x.a.IsFrozen,
                 })
                 .ToList();
     }

@@ -1,5 +1,4 @@
 using System;
-using ViewerPlugin;
 
 namespace EvlaTix.McMaintenanceHistoryPlanPlugin.Ctrls
 {

@@ -72,10 +72,10 @@ namespace EvlaTix.McMaintenanceHistoryPlanPlugin.ViewModels
                 case GalleVio.McAccidentStatus.McAccidentState.None:
                     return LaunchState.None;
 
-                case GalleVio.McAccidentStatus.McAccidentState.NotStarted:
+                case GalleVio.McAccidentStatus.McAccidentState.NotEdited:
                     return LaunchState.NotStarted;
 
-                case GalleVio.McAccidentStatus.McAccidentState.Launched:
+                case GalleVio.McAccidentStatus.McAccidentState.Started:
                     return LaunchState.Started;
 
                 case GalleVio.McAccidentStatus.McAccidentState.Completed:
