@@ -32,15 +32,14 @@ namespace EvlaTix.McMaintenanceHistoryPlanPlugin.Ctrls
 
         public void Init(McMaintenanceHistoryPlanSeq seq) => Seq = seq;
 
-        /// <summary>The columns chosen in the sequence's ClmVisibles</summary>
+        /// <summary>The columns chosen in the sequence's ClmVisibles (only those: the Excel output writes every column)</summary>
         public void ResetColumns()
         {
             dgv.Columns.Clear();
-            foreach (var info in McMaintenanceHistoryDataColumnsBase.GetInfos().OrderBy(x => x.ColumnOrder))
+            foreach (var info in McMaintenanceHistoryDataColumnsBase.GetInfos().OrderBy(x => x.ColumnOrder).Where(x => Seq.ClmVisibles.ValueOrDefault(x.DisplayProperty, x.IsDetail.Not())))
             {
                 var clm = info.ToColumn(dgv);
-                clm.Visible = Seq.ClmVisibles.ValueOrDefault(info.DisplayProperty, info.IsDetail.Not());
-                clm.Frozen = info.IsFrozen && clm.Visible;
+                clm.Frozen = info.IsFrozen;
                 dgv.Columns.Add(clm);
             }
         }
