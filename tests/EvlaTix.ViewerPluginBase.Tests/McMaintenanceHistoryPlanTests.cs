@@ -8,6 +8,7 @@ using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.TimeBasedMaintenances;
 using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.DataSources;
 using EvlaTix.McMaintenanceHistoryPlanPlugin;
 using EvlaTix.McMaintenanceHistoryPlanPlugin.Forms;
 using EvlaTix.McMaintenanceHistoryPlanPlugin.ViewModels;
@@ -161,6 +162,57 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Assert.Contains("Coolant leak", values);
                 Assert.Equal(9, values.Count(x => x == "Way cover cleaning"));
             }
+        }
+
+        [Fact]
+        public void Columns_shows_the_columns_chosen_and_keeps_them_in_the_settings()
+        {
+            string[] headers = null;
+            Play(OpenByMenu(),
+                (Is<McMaintenanceHistoryPlanForm>(), f => { Loaded(f); Named<Button>(f, "btnColumnVisibleConfig").PerformClick(); }),
+                (Is<CommonColumnVisibleSelectForm>(), f =>
+                {
+                    var list = Find<CheckedListBox>(f).Single();
+                    for (int i = 0; i < list.Items.Count; i++)
+                        list.SetItemChecked(i, new[] { "MachineryName", "MaintenanceName", "LaunchStateStr" }.Contains(((KMV.DataSources.GridDisplayInfo)list.Items[i]).DisplayProperty));
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }),
+                (Is<McMaintenanceHistoryPlanForm>(), f =>
+                {
+                    headers = Table(f).Columns.Cast<DataGridViewColumn>().Select(x => x.HeaderText).ToArray();
+                    f.Close();
+                }));
+
+            Assert.Equal(new[] { "Machine", "Maintenance", "State" }, headers);
+            Assert.True(ViewerPlugin.Config.TableClmVisibles["LaunchStateStr"]);
+            Assert.False(ViewerPlugin.Config.TableClmVisibles["McPartsName"]);
+        }
+
+        [Fact]
+        public void The_calendars_next_month_past_the_period_asks_then_widens_the_period_and_searches_again()
+        {
+            string asked = null, month = null, entry = null;
+            Play(OpenByMenu(),
+                (Is<McMaintenanceHistoryPlanForm>(), f =>
+                {
+                    Loaded(f);
+                    Named<BoolBox>(f, "bbxDispleydData").Value = false;
+                    Click(f, "btnMoveNextMonth");
+                }),
+                (IsMessage, f => { asked = MessageOf(f); ((IMsgBoxForm)f).ClickFirstButton(); }),
+                (x => x is McMaintenanceHistoryPlanForm && Named<Button>(x, "btnSelectYearMonth").Text == "2027/01", f =>
+                {
+                    var calendar = Named<DataGridView>(f, "dgvHistoryPlanCalendar");
+                    month = Named<Button>(f, "btnSelectYearMonth").Text;
+                    entry = calendar[4, 1].Value?.ToString();
+                    f.Close();
+                }));
+
+            Assert.Contains("Widen the period and search again?", asked);
+            Assert.Equal("2027/01", month);
+            // the way cover cleaning of 5 Jan 2027, searched with the period widened to January
+            Assert.Equal("Way cover cleaning", entry);
+            Assert.Equal(new DateTime(2027, 1, 31), ViewerPlugin.Config.SearchCondition.ToDate);
         }
 
         [Fact]
