@@ -3,7 +3,7 @@
 // McPartsName, McPartsMaker, McPartsNo, ImpactLevel, MaintenanceStaffMailAddress, StartDate, EndDate, Cycle, CycleUnit)
 // and the inspections recorded in mc_inspections.tsv (Id, McId, MaintenanceId, Type, ScheduledDate, State, Result,
 // StartDate, EndDate, ActualManHours, Remarks), the accidents in mc_accidents.tsv (Id, McId, MaintenanceName, Content,
-// McPartsName, OccuredDate, State, ImpactLevel, MaintenanceStaffMailAddress, StartDate, EndDate) and their documents in
+// McPartsName, OccuredDate, State, ImpactLevel, MaintenanceStaffMailAddress, StartDate, EndDate, and optional ActualManHours, Money, CurrencySymbol) and their documents in
 // mc_accident_documents.tsv (Id, McId, MaintenanceId, Type, Title), tab-separated; only the machines the session's user sees. The
 // scheduled inspections are worked out by the client from the items.
 using System;
@@ -158,18 +158,25 @@ namespace KmcServer
         /// </summary>
         public Dictionary<string, List<McAccident>> SearchDwhMcAccidents(string loginKey, McAccidentSearchCondition condition)
         {
-            var mcIds = new HashSet<string>(Visible(Get(loginKey).User, false).Select(x => x.McId).Where(condition.SelectedMcIdList.Contains));
+            var mcIds = Visible(Get(loginKey).User, false).Select(x => x.McId).Where(condition.SelectedMcIdList.Contains).ToList();
             lock (Store)
             {
-                return MaintRows(Path.Combine(Store.Dir, "mc_accidents.tsv")).Select(r => new McAccident
+                var accidents = MaintRows(Path.Combine(Store.Dir, "mc_accidents.tsv")).Select(r => new McAccident
                 {
                     Id = r[0], McId = r[1], MaintenanceName = r[2], Content = r[3], McPartsName = r[4], OccuredDate = MaintDay(r[5]),
                     State = MaintEnum<GalleVio.McAccidentStatus.McAccidentState>(r[6]), ImpactLevel = MaintEnum<ImpactLevel>(r[7]),
                     MaintenanceStaffMailAddress = r[8], StartDate = MaintDay(r[9]), EndDate = MaintDay(r[10]),
+                    ActualManHours = r.Length > 11 && r[11] != "" ? double.Parse(r[11], CultureInfo.InvariantCulture) : 0,
+                    Money = r.Length > 12 && r[12] != "" ? double.Parse(r[12], CultureInfo.InvariantCulture) : 0,
+                    CurrencySymbol = r.Length > 13 ? r[13] : "",
                 })
-                .Where(x => mcIds.Contains(x.McId) && x.OccuredDate.Date >= condition.AccidentFromDate.Date && x.OccuredDate.Date <= condition.AccidentToDate.Date)
+                // occurred in the accident period, or (the dashboard's) repair ended in the end period, when given
+                .Where(x => condition.AccidentToDate == default || (x.OccuredDate.Date >= condition.AccidentFromDate.Date && x.OccuredDate.Date <= condition.AccidentToDate.Date))
+                .Where(x => condition.EndToDate == default || (x.EndDate != default && x.EndDate >= condition.EndFromDate.Date && x.EndDate < condition.EndToDate.Date.AddDays(1)))
+                .Where(x => !condition.OnlyCompleted || x.State == GalleVio.McAccidentStatus.McAccidentState.Completed)
                 .Where(x => !condition.MaintenanceStaffMailAddressFilterEnabled || condition.MaintenanceStaffMailAddressList.Contains(x.MaintenanceStaffMailAddress))
-                .GroupBy(x => x.McId).ToDictionary(x => x.Key, x => x.OrderBy(y => y.OccuredDate).ToList());
+                .ToList();
+                return mcIds.ToDictionary(x => x, x => accidents.Where(a => a.McId == x).OrderBy(a => a.OccuredDate).ToList());
             }
         }
 

@@ -14,7 +14,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
 {
     /// <summary>
     /// The maintenance dashboard (part 065): opened by its menu item, its graphs computed from the breakdowns of
-    /// dwh_mc_accidents.csv (by the fiscal year of the repair's end; MTBF, MTTR and availability per machine by the
+    /// mc_accidents.tsv (by the fiscal year of the repair's end; MTBF, MTTR and availability per machine by the
     /// fiscal year of the breakdown, then averaged)
     /// </summary>
     [Collection("Viewer")]

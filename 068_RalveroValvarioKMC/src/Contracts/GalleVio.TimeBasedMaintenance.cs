@@ -95,8 +95,6 @@ namespace GalleVio.AzureDb.SearchConditions
         public DateTime AccidentToDate { get; set; }
         public bool MaintenanceStaffMailAddressFilterEnabled { get; set; }
         public List<string> MaintenanceStaffMailAddressList { get; set; } = new List<string>();
-        /// <summary>The screen that searches (for the server's log)</summary>
-        public string FormName { get; set; } = "";
     }
 }
 

@@ -459,8 +459,6 @@ namespace Ralvero.Common.Data
             a.SelectMany(x => b.Select(y => (x, y)));
         /// <summary>Every pair of an item of the first sequence with an item of the second and its index (AndIndex)</summary>
         public static IEnumerable<(T1, (T2, T3))> Product<T1, T2, T3>(this IEnumerable<T1> a, (IEnumerable<T2>, IEnumerable<T3>) b) => a.Product(b.ToList());
-        /// <summary>The items of all the sequences, one after another</summary>
-        public static IEnumerable<T> Flat<T>(this IEnumerable<IEnumerable<T>> items) => items.SelectMany(x => x);
         public static string JoinStr<T, TValue>(this IEnumerable<T> items, string separator, Func<T, TValue> selector) => items.Select(selector).JoinStr(separator);
         /// <summary>The selected values joined with ","</summary>
         public static string JoinStr<T, TValue>(this IEnumerable<T> items, Func<T, TValue> selector) => items.Select(selector).JoinStr(",");

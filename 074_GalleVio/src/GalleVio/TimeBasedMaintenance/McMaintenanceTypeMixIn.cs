@@ -10,14 +10,6 @@ namespace GalleVio.TimeBasedMaintenance
         static Ralvero.Common.Data.EnumInfo<McMaintenanceType> Info { get; } = new Ralvero.Common.Data.EnumInfo<McMaintenanceType>(PipeApp.ResStr, "McMaintenanceType");
     }
 
-    /// <summary>The impact levels' names (A to E)</summary>
-    public static class ImpactLevelMixIn
-    {
-        public static string Name(this ImpactLevel level) => Info[level].GetName();
-
-        static Ralvero.Common.Data.EnumInfo<ImpactLevel> Info { get; } = new Ralvero.Common.Data.EnumInfo<ImpactLevel>(PipeApp.ResStr, "ImpactLevel");
-    }
-
     public static class McInspectionStateMixIn
     {
         /// <summary>The inspection is done (its result recorded)</summary>
