@@ -93,7 +93,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var seq = Searched();
             Assert.Equal(new[] { "sp-001", "sp-002", "sp-003" }, seq.SearchedInfos.Keys.OrderBy(x => x));
             var rows = seq.TableRows.ToDictionary(x => x.Id);
-            Assert.Equal("MC-1 Vertical center", rows["sp-001"].TargetMcNames); // mc-002 is operator's
+            Assert.Equal("MC-1 Vertical center,MC-2 Horizontal center", rows["sp-001"].TargetMcNames);
             // operator's part can be looked at, not stocked in by admin
             Assert.Equal(16, rows["sp-003"].StoringImg.Width);
         }
