@@ -161,21 +161,21 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var form = Show(() => new ViewerPlugin().GetMenuItems().Single().Action());
             EnableResets(form);
-            var messages = OpenToolMenu(form, "MC-1 Vertical center", "2", 63, dialog =>
+            var messages = OpenToolMenu(form, "MC-2 Horizontal center", "5", 63, dialog =>
             {
-                // 930 used of a count life: set to 100
-                Ctl<Ralvero.Common.UI.NumericBox>(dialog, "numValue").Value = 100;
+                // 75 of 300 minutes used: set to 10 minutes
+                Ctl<Ralvero.Common.UI.NumericBox>(dialog, "numValue").Value = 10;
                 Click(dialog, "btnWrite");
             });
-            Assert.Contains(ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), 3), messages);
+            Assert.Equal(new[] { ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), 3) }, messages);
 
-            var request = Server.Service.GetToolLifeResetList(new List<string> { "mc-001" }).Single();
-            Assert.Equal(("2", ToolLifeResetType.Ui, ToolChangeValueType.CountValue, 100d, "Admin Test"),
+            var request = Server.Service.GetToolLifeResetList(new List<string> { "mc-002" }).Single();
+            Assert.Equal(("5", ToolLifeResetType.Ui, ToolChangeValueType.TimeValue, 600d, "Admin Test"),
                 (request.ToolNo, request.ResetType, request.SetToolLifeType, request.SetToolLifeValue, request.ResetUserName));
             Click(form, "btnUpdate");
-            Pump(() => Ctl<DataGridView>(form, "dgv").Rows[0].Cells.Cast<DataGridViewCell>().Any(x => x.Style.ForeColor == MonitorForm.ResetColor));
-            var marked = Ctl<DataGridView>(form, "dgv").Rows[0].Cells.Cast<DataGridViewCell>().Single(x => x.Style.ForeColor == MonitorForm.ResetColor);
-            Assert.Equal("2", ((ToolLife)marked.Tag).ToolNo);
+            Pump(() => Ctl<DataGridView>(form, "dgv").Rows[1].Cells.Cast<DataGridViewCell>().Any(x => x.Style.ForeColor == MonitorForm.ResetColor));
+            var marked = Ctl<DataGridView>(form, "dgv").Rows[1].Cells.Cast<DataGridViewCell>().Single(x => x.Style.ForeColor == MonitorForm.ResetColor);
+            Assert.Equal("5", ((ToolLife)marked.Tag).ToolNo);
         }
 
         [Fact]
@@ -220,7 +220,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var form = Show(() => new ViewerPlugin().GetMenuItems().Single().Action());
             var file = Path.Combine(Server.DataDir, "monitor" + DataShareConfigBase.Extension);
-            PlayDialogs(() => Click(form, "outputShortcutFileCtrl"), path: file);
+            PlayDialogs(Ctl<OutputShortcutFileCtrl>(form, "outputShortcutFileCtrl").PerformClick, path: file);
             Pump(() => File.Exists(file));
 
             ViewerPlugin.Config.SelectedMcs = new List<string>();
