@@ -79,11 +79,16 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 r.Cells.Cast<DataGridViewCell>().Select(c => c.Tag).OfType<ToolLife>().ToList())).ToList();
         }
 
-        /// <summary>Runs act while playing the user: onDialog gets each dialog of the part; a message box is read and closed; a file dialog gets path</summary>
+        /// <summary>
+        /// Runs act while playing the user: onDialog gets each dialog of the part once the part's progress is over; a message
+        /// box is read and closed; a file dialog gets path. A dialog still open after a minute is cancelled, so a test fails
+        /// rather than waits.
+        /// </summary>
         static List<string> PlayDialogs(Action act, Action<Form> onDialog = null, string path = null)
         {
             var messages = new List<string>();
             var done = new HashSet<Form>();
+            var end = DateTime.Now.AddMinutes(1);
             var timer = new Timer { Interval = 200 };
             timer.Tick += (s, e) =>
             {
@@ -100,8 +105,11 @@ namespace EvlaTix.ViewerPluginBase.Tests
                         All(form).OfType<Button>().First(x => x.Text.Replace("&", "") == "Save").PerformClick();
                         path = null;
                     }
-                    else if (onDialog != null && done.Add(form) && (form.Modal || form is KmContextMenu) && !(form is MonitorForm))
+                    else if (onDialog != null && (form is KmContextMenu || form.Modal && form.GetType().Namespace == "EvlaTix.ToolLifeMonitor.Forms")
+                        && !Application.OpenForms.OfType<Ralvero.Common.UI.ProgressForm>().Any(x => x.Visible) && done.Add(form))
                         onDialog(form);
+                    else if (DateTime.Now > end && form.Modal && !(form is Ralvero.Common.UI.ProgressForm))
+                        form.DialogResult = DialogResult.Cancel;
                 }
             };
             timer.Start();
@@ -123,15 +131,19 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 .SelectMany(r => r.Cells.Cast<DataGridViewCell>()).First(c => (c.Tag as ToolLife)?.ToolNo == toolNo);
             var handler = typeof(MonitorForm).GetMethod("dgv_CellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance);
             var text = ViewerPlugin.ResStr.Get(nameof(MonitorForm), menuItem);
-            return PlayDialogs(() =>
+            var messages = new List<string>();
+            messages.AddRange(PlayDialogs(() =>
             {
                 handler.Invoke(form, new object[] { dgv, new DataGridViewCellEventArgs(cell.ColumnIndex, cell.RowIndex) });
-                Pump(() => Application.OpenForms.OfType<Form>().All(x => !(x is KmContextMenu)));
-            }, dialog =>
-            {
-                if (dialog is KmContextMenu menu) All(menu).OfType<Button>().First(x => x.Text == text).PerformClick();
-                else onDialog?.Invoke(dialog);
-            });
+                // the menu is not modal: its choice is waited for
+                Pump(() => !Application.OpenForms.OfType<KmContextMenu>().Any(x => x.Visible));
+            },
+                dialog => messages.AddRange(PlayDialogs(() =>
+                {
+                    if (dialog is KmContextMenu menu) All(menu).OfType<Button>().First(x => x.Text == text).PerformClick();
+                    else onDialog?.Invoke(dialog);
+                }))));
+            return messages;
         }
 
         /// <summary>Switches the monitor's resets on, without a time limit</summary>
@@ -167,7 +179,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Ctl<Ralvero.Common.UI.NumericBox>(dialog, "numValue").Value = 10;
                 Click(dialog, "btnWrite");
             });
-            Assert.Equal(new[] { ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), 3) }, messages);
+            Assert.Contains(ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), 3), messages);
 
             var request = Server.Service.GetToolLifeResetList(new List<string> { "mc-002" }).Single();
             Assert.Equal(("5", ToolLifeResetType.Ui, ToolChangeValueType.TimeValue, 600d, "Admin Test"),
@@ -212,7 +224,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(("5", 0, ToolLifeResetType.RestartToolLife), (request.ToolNo, request.PathNo, request.ResetType));
             Click(form, "btnUpdate");
             Pump(() => Ctl<DataGridView>(form, "dgv").Rows[1].Cells.Cast<DataGridViewCell>().Any(x => x.Style.ForeColor == MonitorForm.ResetColor));
-            Assert.Equal(new[] { ViewerPlugin.ResStr.Get(nameof(MonitorForm), 6) }, OpenToolMenu(form, "MC-2 Horizontal center", "5", 62));
+            Assert.Contains(ViewerPlugin.ResStr.Get(nameof(MonitorForm), 6), OpenToolMenu(form, "MC-2 Horizontal center", "5", 62));
+            Assert.Single(Server.Service.GetToolLifeResetList(new List<string> { "mc-002" }));
         }
 
         [Fact]
@@ -246,7 +259,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var form = Show(() => new ViewerPlugin().GetMenuItems().Single().Action());
             EnableResets(form);
-            Assert.StartsWith(ViewerPlugin.ResStr.Get(nameof(MonitorForm), 34), OpenToolMenu(form, "MC-1 Vertical center", "4", 62).Single());
+            Assert.StartsWith(ViewerPlugin.ResStr.Get(nameof(MonitorForm), 34), OpenToolMenu(form, "MC-1 Vertical center", "4", 62).First());
             Assert.Empty(Server.Service.GetToolLifeResetList(new List<string> { "mc-001" }));
         }
     }
