@@ -2,7 +2,8 @@
 // asked machines from tool_lives.csv; a reset request (a restart or a life-value setting from the viewer) is kept in
 // tool_life_resets.csv until the machine's logger completes it (ToolLifeResetComplete, which no stand-in logger calls).
 // Beside them, for the monitor's refresh and chart: the machines' current states (mc_states.csv), their schedules in the
-// asked period (machinery_schedules.csv) and their tools' wear per process (tool_wear_rates.csv).
+// asked period (machinery_schedules.csv), their tools' wear per process (tool_wear_rates.csv) and their monthly stops
+// between processes (aggregate_process_stops.csv).
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -34,6 +35,9 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchMachinerySchedule", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchMachineryScheduleResponse")]
         List<MachinerySchedule> SearchMachinerySchedule(string loginKey, SearchMachineryScheduleArgs args);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchAggregateProcessStop", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchAggregateProcessStopResponse")]
+        List<AggregateProcessStop> SearchAggregateProcessStop(string loginKey, SearchAggProcessStopArgs args);
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchMcToolWearRate", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchMcToolWearRateResponse")]
         List<McToolWearRate> SearchMcToolWearRate(string loginKey, SearchMcToolWearRateArgs args);
@@ -100,6 +104,15 @@ namespace KmcServer
             return ToolLifeRows("tool_wear_rates.csv").Where(r => args.McIds.Contains(r[1])).Select(r => new McToolWearRate
             {
                 Id = r[0], McId = r[1], PathNo = int.Parse(r[2]), ToolNo = r[3], ProcessName = r[4], PartsNum = r[5], MainProgramName = r[6], ToolLifeUsageRateData = r[7],
+            }).ToList();
+        }
+
+        public List<AggregateProcessStop> SearchAggregateProcessStop(string loginKey, SearchAggProcessStopArgs args)
+        {
+            Get(loginKey);
+            return ToolLifeRows("aggregate_process_stops.csv").Where(r => args.McIds.Contains(r[0])).Select(r => new AggregateProcessStop
+            {
+                McId = r[0], AggMonth = r[1], StopTimeAve = Num(r[2]), StopTimeMedian = Num(r[3]), NextWorkPartsNo = r[4], NextProcessName = r[5], NextMainPrgNo = r[6],
             }).ToList();
         }
 

@@ -131,19 +131,16 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 .SelectMany(r => r.Cells.Cast<DataGridViewCell>()).First(c => (c.Tag as ToolLife)?.ToolNo == toolNo);
             var handler = typeof(MonitorForm).GetMethod("dgv_CellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance);
             var text = ViewerPlugin.ResStr.Get(nameof(MonitorForm), menuItem);
-            var messages = new List<string>();
-            messages.AddRange(PlayDialogs(() =>
+            // the menu's choice and the dialog's buttons are clicked from the message loop, not inside the player's timer
+            return PlayDialogs(() =>
             {
                 handler.Invoke(form, new object[] { dgv, new DataGridViewCellEventArgs(cell.ColumnIndex, cell.RowIndex) });
-                // the menu is not modal: its choice is waited for
-                Pump(() => !Application.OpenForms.OfType<KmContextMenu>().Any(x => x.Visible));
-            },
-                dialog => messages.AddRange(PlayDialogs(() =>
-                {
-                    if (dialog is KmContextMenu menu) All(menu).OfType<Button>().First(x => x.Text == text).PerformClick();
-                    else onDialog?.Invoke(dialog);
-                }))));
-            return messages;
+                Pump(() => !Application.OpenForms.OfType<Form>().Any(x => x.Visible && (x is KmContextMenu || x.Modal && !(x is MonitorForm))));
+            }, dialog => dialog.BeginInvoke((Action)(() =>
+            {
+                if (dialog is KmContextMenu menu) All(menu).OfType<Button>().First(x => x.Text == text).PerformClick();
+                else onDialog?.Invoke(dialog);
+            })));
         }
 
         /// <summary>Switches the monitor's resets on, without a time limit</summary>
@@ -198,7 +195,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var messages = OpenToolMenu(form, "MC-2 Horizontal center", "1", 63, dialog =>
             {
                 Ctl<Ralvero.Common.UI.BoolBox>(dialog, "bolDirect").Value = false;
-                var dgv = Ctl<DataGridView>(dialog, "dgv");
+                var dgv = Ctl<DataGridView>(Ctl<ToolLifeValueCopyCtrl>(dialog, "toolLifeValueCopyCtrl"), "dgv");
                 var from = dgv.Rows.Cast<DataGridViewRow>().SelectMany(r => r.Cells.Cast<DataGridViewCell>())
                     .First(c => (c.Tag as ToolLife)?.McId == "mc-001" && ((ToolLife)c.Tag).ToolNo == "1");
                 typeof(ToolLifeValueCopyCtrl).GetMethod("dgv_CellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
@@ -262,5 +259,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.StartsWith(ViewerPlugin.ResStr.Get(nameof(MonitorForm), 34), OpenToolMenu(form, "MC-1 Vertical center", "4", 62).First());
             Assert.Empty(Server.Service.GetToolLifeResetList(new List<string> { "mc-001" }));
         }
+
     }
 }
