@@ -195,11 +195,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var messages = OpenToolMenu(form, "MC-2 Horizontal center", "1", 63, dialog =>
             {
                 Ctl<Ralvero.Common.UI.BoolBox>(dialog, "bolDirect").Value = false;
-                var dgv = Ctl<DataGridView>(Ctl<ToolLifeValueCopyCtrl>(dialog, "toolLifeValueCopyCtrl"), "dgv");
+                var copy = Ctl<ToolLifeValueCopyCtrl>(dialog, "toolLifeValueCopyCtrl");
+                var dgv = (DataGridView)typeof(ToolLifeValueCopyCtrl).GetField("dgv", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(copy);
                 var from = dgv.Rows.Cast<DataGridViewRow>().SelectMany(r => r.Cells.Cast<DataGridViewCell>())
                     .First(c => (c.Tag as ToolLife)?.McId == "mc-001" && ((ToolLife)c.Tag).ToolNo == "1");
                 typeof(ToolLifeValueCopyCtrl).GetMethod("dgv_CellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
-                    .Invoke(Ctl<ToolLifeValueCopyCtrl>(dialog, "toolLifeValueCopyCtrl"), new object[] { dgv, new DataGridViewCellEventArgs(from.ColumnIndex, from.RowIndex) });
+                    .Invoke(copy, new object[] { dgv, new DataGridViewCellEventArgs(from.ColumnIndex, from.RowIndex) });
                 Click(dialog, "btnWrite");
             });
             Assert.Contains(ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), 6), messages);
