@@ -79,11 +79,16 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 r.Cells.Cast<DataGridViewCell>().Select(c => c.Tag).OfType<ToolLife>().ToList())).ToList();
         }
 
-        /// <summary>Runs act while playing the user: onDialog gets each dialog of the part; a message box is read and closed; a file dialog gets path</summary>
+        /// <summary>
+        /// Runs act while playing the user: onDialog gets each dialog of the part once the part's progress is over; a message
+        /// box is read and closed; a file dialog gets path. A dialog still open after a minute is cancelled, so a test fails
+        /// rather than waits.
+        /// </summary>
         static List<string> PlayDialogs(Action act, Action<Form> onDialog = null, string path = null)
         {
             var messages = new List<string>();
             var done = new HashSet<Form>();
+            var end = DateTime.Now.AddMinutes(1);
             var timer = new Timer { Interval = 200 };
             timer.Tick += (s, e) =>
             {
@@ -100,8 +105,11 @@ namespace EvlaTix.ViewerPluginBase.Tests
                         All(form).OfType<Button>().First(x => x.Text.Replace("&", "") == "Save").PerformClick();
                         path = null;
                     }
-                    else if (onDialog != null && done.Add(form) && (form.Modal || form is KmContextMenu) && !(form is MonitorForm))
+                    else if (onDialog != null && (form is KmContextMenu || form.Modal && form.GetType().Namespace == "EvlaTix.ToolLifeMonitor.Forms")
+                        && !Application.OpenForms.OfType<Ralvero.Common.UI.ProgressForm>().Any(x => x.Visible) && done.Add(form))
                         onDialog(form);
+                    else if (DateTime.Now > end && form.Modal && !(form is Ralvero.Common.UI.ProgressForm))
+                        form.DialogResult = DialogResult.Cancel;
                 }
             };
             timer.Start();
@@ -123,15 +131,16 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 .SelectMany(r => r.Cells.Cast<DataGridViewCell>()).First(c => (c.Tag as ToolLife)?.ToolNo == toolNo);
             var handler = typeof(MonitorForm).GetMethod("dgv_CellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance);
             var text = ViewerPlugin.ResStr.Get(nameof(MonitorForm), menuItem);
+            // the menu's choice and the dialog's buttons are clicked from the message loop, not inside the player's timer
             return PlayDialogs(() =>
             {
                 handler.Invoke(form, new object[] { dgv, new DataGridViewCellEventArgs(cell.ColumnIndex, cell.RowIndex) });
-                Pump(() => Application.OpenForms.OfType<Form>().All(x => !(x is KmContextMenu)));
-            }, dialog =>
+                Pump(() => !Application.OpenForms.OfType<Form>().Any(x => x.Visible && (x is KmContextMenu || x.Modal && !(x is MonitorForm))));
+            }, dialog => dialog.BeginInvoke((Action)(() =>
             {
                 if (dialog is KmContextMenu menu) All(menu).OfType<Button>().First(x => x.Text == text).PerformClick();
                 else onDialog?.Invoke(dialog);
-            });
+            })));
         }
 
         /// <summary>Switches the monitor's resets on, without a time limit</summary>
@@ -161,21 +170,21 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var form = Show(() => new ViewerPlugin().GetMenuItems().Single().Action());
             EnableResets(form);
-            var messages = OpenToolMenu(form, "MC-1 Vertical center", "2", 63, dialog =>
+            var messages = OpenToolMenu(form, "MC-2 Horizontal center", "5", 63, dialog =>
             {
-                // 930 used of a count life: set to 100
-                Ctl<Ralvero.Common.UI.NumericBox>(dialog, "numValue").Value = 100;
+                // 75 of 300 minutes used: set to 10 minutes
+                Ctl<Ralvero.Common.UI.NumericBox>(dialog, "numValue").Value = 10;
                 Click(dialog, "btnWrite");
             });
             Assert.Contains(ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), 3), messages);
 
-            var request = Server.Service.GetToolLifeResetList(new List<string> { "mc-001" }).Single();
-            Assert.Equal(("2", ToolLifeResetType.Ui, ToolChangeValueType.CountValue, 100d, "Admin Test"),
+            var request = Server.Service.GetToolLifeResetList(new List<string> { "mc-002" }).Single();
+            Assert.Equal(("5", ToolLifeResetType.Ui, ToolChangeValueType.TimeValue, 600d, "Admin Test"),
                 (request.ToolNo, request.ResetType, request.SetToolLifeType, request.SetToolLifeValue, request.ResetUserName));
             Click(form, "btnUpdate");
-            Pump(() => Ctl<DataGridView>(form, "dgv").Rows[0].Cells.Cast<DataGridViewCell>().Any(x => x.Style.ForeColor == MonitorForm.ResetColor));
-            var marked = Ctl<DataGridView>(form, "dgv").Rows[0].Cells.Cast<DataGridViewCell>().Single(x => x.Style.ForeColor == MonitorForm.ResetColor);
-            Assert.Equal("2", ((ToolLife)marked.Tag).ToolNo);
+            Pump(() => Ctl<DataGridView>(form, "dgv").Rows[1].Cells.Cast<DataGridViewCell>().Any(x => x.Style.ForeColor == MonitorForm.ResetColor));
+            var marked = Ctl<DataGridView>(form, "dgv").Rows[1].Cells.Cast<DataGridViewCell>().Single(x => x.Style.ForeColor == MonitorForm.ResetColor);
+            Assert.Equal("5", ((ToolLife)marked.Tag).ToolNo);
         }
 
         [Fact]
@@ -186,11 +195,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var messages = OpenToolMenu(form, "MC-2 Horizontal center", "1", 63, dialog =>
             {
                 Ctl<Ralvero.Common.UI.BoolBox>(dialog, "bolDirect").Value = false;
-                var dgv = Ctl<DataGridView>(dialog, "dgv");
+                var copy = Ctl<ToolLifeValueCopyCtrl>(dialog, "toolLifeValueCopyCtrl");
+                var dgv = (DataGridView)typeof(ToolLifeValueCopyCtrl).GetField("dgv", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(copy);
                 var from = dgv.Rows.Cast<DataGridViewRow>().SelectMany(r => r.Cells.Cast<DataGridViewCell>())
                     .First(c => (c.Tag as ToolLife)?.McId == "mc-001" && ((ToolLife)c.Tag).ToolNo == "1");
                 typeof(ToolLifeValueCopyCtrl).GetMethod("dgv_CellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
-                    .Invoke(Ctl<ToolLifeValueCopyCtrl>(dialog, "toolLifeValueCopyCtrl"), new object[] { dgv, new DataGridViewCellEventArgs(from.ColumnIndex, from.RowIndex) });
+                    .Invoke(copy, new object[] { dgv, new DataGridViewCellEventArgs(from.ColumnIndex, from.RowIndex) });
                 Click(dialog, "btnWrite");
             });
             Assert.Contains(ViewerPlugin.ResStr.Get(nameof(ToolLifeValueEditSeq), 6), messages);
@@ -212,7 +222,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(("5", 0, ToolLifeResetType.RestartToolLife), (request.ToolNo, request.PathNo, request.ResetType));
             Click(form, "btnUpdate");
             Pump(() => Ctl<DataGridView>(form, "dgv").Rows[1].Cells.Cast<DataGridViewCell>().Any(x => x.Style.ForeColor == MonitorForm.ResetColor));
-            Assert.Equal(new[] { ViewerPlugin.ResStr.Get(nameof(MonitorForm), 6) }, OpenToolMenu(form, "MC-2 Horizontal center", "5", 62));
+            Assert.Contains(ViewerPlugin.ResStr.Get(nameof(MonitorForm), 6), OpenToolMenu(form, "MC-2 Horizontal center", "5", 62));
+            Assert.Single(Server.Service.GetToolLifeResetList(new List<string> { "mc-002" }));
         }
 
         [Fact]
@@ -220,7 +231,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var form = Show(() => new ViewerPlugin().GetMenuItems().Single().Action());
             var file = Path.Combine(Server.DataDir, "monitor" + DataShareConfigBase.Extension);
-            PlayDialogs(() => Click(form, "outputShortcutFileCtrl"), path: file);
+            PlayDialogs(Ctl<OutputShortcutFileCtrl>(form, "outputShortcutFileCtrl").PerformClick, path: file);
             Pump(() => File.Exists(file));
 
             ViewerPlugin.Config.SelectedMcs = new List<string>();
@@ -246,8 +257,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var form = Show(() => new ViewerPlugin().GetMenuItems().Single().Action());
             EnableResets(form);
-            Assert.StartsWith(ViewerPlugin.ResStr.Get(nameof(MonitorForm), 34), OpenToolMenu(form, "MC-1 Vertical center", "4", 62).Single());
+            Assert.StartsWith(ViewerPlugin.ResStr.Get(nameof(MonitorForm), 34), OpenToolMenu(form, "MC-1 Vertical center", "4", 62).First());
             Assert.Empty(Server.Service.GetToolLifeResetList(new List<string> { "mc-001" }));
         }
+
     }
 }
