@@ -52,6 +52,14 @@ namespace KmcServer
                 OperationWriteTimeUtc = r.Length > 11 && r[11] != "" ? DateTime.Parse(r[11], CultureInfo.InvariantCulture) : default,
                 RatedLoad = r.Length > 12 ? r[12] : "",
             }).ToList();
+            // The macro variables each machine's logger functions use (using_macros.csv: McId,MacroNo,IsWrite,Feature)
+            var macros = Rows("using_macros.csv").ToList();
+            Machines.ForEach(m => m.UsingMacroInfo.Items = macros.Where(r => r[0] == m.McId).Select(r => new UsingMacroInfoItem
+            {
+                MacroNo = int.Parse(r[1], CultureInfo.InvariantCulture),
+                IsWrite = bool.Parse(r[2]),
+                Feature = (UsingMacroFeatureType)Enum.Parse(typeof(UsingMacroFeatureType), r[3], true),
+            }).ToList());
             DisabledMenus = Rows("disabled_menus.csv").Select(r => new KeyValuePair<string, string>(r[0], r[1])).ToList();
             Records = Rows("process_records.csv").Select(ParseRecord).ToList();
             Settings = File.ReadAllLines(Path.Combine(dir, "settings.ini"))

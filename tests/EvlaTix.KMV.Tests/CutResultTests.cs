@@ -1,4 +1,6 @@
 using System;
+using System.IO;
+using OfficeOpenXml;
 using System.Linq;
 using System.Reflection;
 using System.Windows.Forms;
@@ -159,6 +161,143 @@ namespace EvlaTix.KMV.Tests
             Assert.Contains("No cut result of mc-001 at 2026/11/03 08:00:00", message);
         }
     
+
+        /// <summary>mc-001's process of 2026/11/20 09:00 (one minute, 5 s samples, two tools, its operation log of that day)</summary>
+        static readonly DateTime Begin20 = new DateTime(2026, 11, 20, 9, 0, 0);
+
+        /// <summary>
+        /// Opens mc-001's cut of 2026/11/20 09:00, then its «measurement data Excel» item, where fill sets the dialog;
+        /// the message boxes' texts are given back (each closed).
+        /// </summary>
+        static List<string> OutputExcel(Action<OutputCutResultForm> fill)
+        {
+            HistoryDataSearchTests.ShowMainForm();
+            var mc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            var form = CutResultMixin.Show(new CutResult(mc), Begin20, -1, "mc-001");
+            var messages = new List<string>();
+            var filled = false;
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var box = Application.OpenForms.OfType<Form>().FirstOrDefault(x => x is Ralvero.Common.UI.IMsgBoxForm && x.Visible);
+                if (box != null)
+                {
+                    messages.Add(string.Join(" ", box.Controls.OfType<Label>().Select(x => x.Text)));
+                    box.Close();
+                    return;
+                }
+                var dialog = Application.OpenForms.OfType<OutputCutResultForm>().FirstOrDefault(x => x.Visible);
+                if (dialog == null) return;
+                if (filled)
+                {
+                    dialog.Close();
+                    return;
+                }
+                filled = true;
+                fill(dialog);
+                // Clicked after the tick: the click's message boxes run their own loop, in which the timer ticks again
+                dialog.BeginInvoke((Action)(() => Field<Button>(dialog, "btnOutput").PerformClick()));
+            };
+            timer.Start();
+            typeof(CutResultForm).GetMethod("tsmOutputCutResult_Click", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(form, new object[] { null, EventArgs.Empty });
+            timer.Stop();
+            form.Close();
+            return messages;
+        }
+
+        static void Fill(OutputCutResultForm dialog, string dir, bool macro)
+        {
+            Field<TextBox>(dialog, "txtSavePath").Text = dir;
+            Field<NumericUpDown>(dialog, "nudInterval").Value = 5;
+            Field<CheckBox>(dialog, "chkMacro").Checked = macro;
+        }
+
+        static string ExcelPath(string dir) => Path.Combine(dir, "CutResult_20261120090000_MC-1 Vertical center_Path1.xlsx");
+
+        [Fact]
+        public void The_cut_results_Excel_output_writes_the_trends_tools_and_program_of_the_cut()
+        {
+            Fx.Start();
+            var dir = Path.Combine(Fx.Root, "excel");
+            var messages = OutputExcel(x => Fill(x, dir, false));
+
+            Assert.Contains(ExcelPath(dir), Assert.Single(messages));
+            using (var book = new ExcelPackage(new FileInfo(ExcelPath(dir))))
+            {
+                var sheet = book.Workbook.Worksheets["CutResult"];
+                Assert.Contains("P-20", sheet.Cells[1, 1].Text);
+                var titles = Enumerable.Range(1, sheet.Dimension.End.Column).Select(c => sheet.Cells[2, c].Text).ToList();
+                double Cell(int row, string title) => Convert.ToDouble(sheet.Cells[row, titles.IndexOf(title) + 1].Value);
+                // One row a 5 s sample from 09:00:00 to 09:00:55: the file's values, the operation log's state, the tool and the block's program
+                Assert.Equal(14, sheet.Dimension.End.Row);
+                Assert.Equal(Enumerable.Repeat(500d, 6).Concat(Enumerable.Repeat(800d, 6)), Enumerable.Range(3, 12).Select(r => Cell(r, "モーダルF[単位無]")));
+                Assert.Equal(3000, Cell(14, "モーダルS[単位無]"));
+                Assert.Equal(54, Cell(14, "モーダルGコード"));
+                Assert.Equal(new[] { "早送り", "加工", "ATC.APC等" }, new[] { 3, 5, 8 }.Select(r => sheet.Cells[r, titles.IndexOf("稼働状況") + 1].Text));
+                Assert.Equal(new[] { "1", "2" }, new[] { 3, 14 }.Select(r => sheet.Cells[r, titles.IndexOf("現在の工具番号") + 1].Text));
+                Assert.Equal("O2000", sheet.Cells[14, titles.IndexOf("現在のプログラム") + 1].Text);
+                Assert.Equal("Drill D8", book.Workbook.Worksheets[ToolExcel.InfosSheetName].Cells[4, 2].Text);
+                Assert.Equal("G54 G01 X80.0 F800 S3000", book.Workbook.Worksheets["O2000"].Cells[5, 1].Text);
+                Assert.Null(book.Workbook.Worksheets["CuttingCondition"]);
+            }
+        }
+
+        [Fact]
+        public void The_macro_output_adds_the_cutting_conditions_and_the_tools_pareto_to_the_workbook()
+        {
+            Fx.Start();
+            var dir = Path.Combine(Fx.Root, "macro");
+            OutputExcel(x => Fill(x, dir, true));
+
+            using (var book = new ExcelPackage(new FileInfo(ExcelPath(dir))))
+            {
+                var conditions = book.Workbook.Worksheets["CuttingCondition"];
+                var pareto = book.Workbook.Worksheets["Pareto"];
+                Assert.Equal(2, conditions.Index);
+                Assert.Equal(3, pareto.Index);
+                // The cutting runs from row 4: tool, program, S, F, cutting minutes (3 and 4 samples of 5 s)
+                object[] Run(int row) => new[] { 3, 4, 35, 37, 40 }.Select(c => conditions.Cells[row, c].Value).ToArray();
+                Assert.Equal(new object[] { "1", "O2000", 2000d, 500d, 0.25 }, Run(4));
+                Assert.Equal(new object[] { "2", "O2000", 3000d, 800d, 4 * 5 / 60d }, Run(5));
+                Assert.Null(conditions.Cells[6, 3].Value);
+                // The Pareto: a row a tool, then the totals of cutting, rapid feed, ATC and all (minutes): 7, 3, 2 and 12 samples
+                Assert.Equal(new[] { "1", "2" }, new[] { 3, 4 }.Select(r => pareto.Cells[r, 2].Text).OrderBy(x => x));
+                Assert.Equal(new[] { 7 * 5 / 60d, 0.25, 2 * 5 / 60d, 1 }.Select(x => Math.Round(x, 9)), new[] { 5, 6, 7, 8 }.Select(c => Math.Round(Convert.ToDouble(pareto.Cells[5, c].Value), 9)));
+            }
+        }
+
+        [Fact]
+        public void The_Excel_output_without_a_folder_says_to_choose_one_and_writes_nothing()
+        {
+            Fx.Start();
+            var messages = OutputExcel(x => Fill(x, "", false));
+
+            Assert.Equal(Program.ResStr.Get(nameof(OutputCutResultForm), 9), Assert.Single(messages));
+        }
+
+        [Fact]
+        public void The_using_macro_list_shows_the_machines_macro_variables_read_and_written_by_each_function()
+        {
+            Fx.Start();
+            var mc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            List<string[]> rows = null;
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var form = Application.OpenForms.OfType<UsingMacroListForm>().FirstOrDefault(x => x.Visible);
+                if (form == null) return;
+                rows = Field<DataGridView>(form, "dgv").Rows.Cast<DataGridViewRow>().Select(r => r.Cells.Cast<DataGridViewCell>().Select(c => c.Value?.ToString() ?? "").ToArray()).ToList();
+                form.Close();
+            };
+            timer.Start();
+            UsingMacroListForm.Show(mc);
+            timer.Stop();
+
+            string Feature(GalleVio.Enums.UsingMacroFeatureType x) => GalleVio.UsingMacroFeatureTypeMixIn.Name(x);
+            Assert.Equal(new[] { "120", "500", "510" }, rows.Select(x => x[0]).ToArray());
+            Assert.Equal(new[] { "120", "", "○", Feature(GalleVio.Enums.UsingMacroFeatureType.ToolChange) }, rows[0]);
+            Assert.Equal(new[] { "510", "○", "○", Feature(GalleVio.Enums.UsingMacroFeatureType.ProcessEndMacro) + ", " + Feature(GalleVio.Enums.UsingMacroFeatureType.ProcessEndSendMacro) }, rows[2]);
+        }
 
         /// <summary>The application sequence as the chip fragmentation plug-ins derive it</summary>
         class ChipFragSeq : KMVL.ChipFragmentationPrgs.Seqs.ChipFragmentAppSeq

@@ -161,7 +161,7 @@ namespace Ralvero.Common.Data {
 		public static T Parse<T>(string value) =>
 			(T)Enum.Parse(typeof(T), value, true);
 
-		public static T ParseOrDefault<T>(string value, T defaultValue) where T : struct {
+		public static T ParseOrDefault<T>(this string value, T defaultValue) where T : struct {
 			return Enum.TryParse(value, true, out T retVal) ? retVal : defaultValue;
 		}
 

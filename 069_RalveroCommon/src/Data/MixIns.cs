@@ -497,9 +497,9 @@ namespace Ralvero.Common.Data
             a.Zip(b, c, d).Zip(e, (x, v) => (x.Item1, x.Item2, x.Item3, x.Item4, v));
         public static IEnumerable<(T1, T2, T3, T4, T5, T6)> Zip<T1, T2, T3, T4, T5, T6>(this IEnumerable<T1> a, IEnumerable<T2> b, IEnumerable<T3> c, IEnumerable<T4> d, IEnumerable<T5> e, IEnumerable<T6> f) =>
             a.Zip(b, c, d, e).Zip(f, (x, u) => (x.Item1, x.Item2, x.Item3, x.Item4, x.Item5, u));
-        /// <summary>The items paired with their indexes, for "foreach (var (item, index) in items.AndIndex())"</summary>
-        public static (IEnumerable<T>, IEnumerable<int>) AndIndex<T>(this IEnumerable<T> items) =>
-            (items, Enumerable.Range(0, int.MaxValue));
+        /// <summary>The items paired with their indexes, for "foreach (var (item, index) in items.AndIndex())" and "items.AndIndex().Select(x => x.Index)"</summary>
+        public static IEnumerable<(T Item, int Index)> AndIndex<T>(this IEnumerable<T> items) =>
+            items.Select((x, i) => (x, i));
         /// <summary>The sequence as a list, cast when it already is one</summary>
         public static IList<T> CastOrToIList<T>(this IEnumerable<T> items) => items as IList<T> ?? items.ToList();
         public static bool Any<T>(this IEnumerable<T> items, T item) => items.Contains(item);
@@ -535,6 +535,11 @@ namespace Ralvero.Common.Data
         {
             if (!dic.TryGetValue(key, out var value)) dic[key] = value = valueOf(key);
             return value;
+        }
+        public static TValue GetOrAdd<TKey, TValue>(this IDictionary<TKey, TValue> dic, TKey key, TValue value)
+        {
+            if (!dic.TryGetValue(key, out var found)) dic[key] = found = value;
+            return found;
         }
         public static Dictionary<TKey, TValue> ToDictionary<TKey, TValue>(this IEnumerable<KeyValuePair<TKey, TValue>> items) =>
             items.ToDictionary(x => x.Key, x => x.Value);

@@ -79,7 +79,9 @@ namespace GalleVio.KaizenApps
     {
         public static List<PauseReasons> GetAllwithoutNone() => EnumValues.All<PauseReasons>().Where(x => x != PauseReasons.None && x != PauseReasons.Empty).ToList();
         public static List<string> Comments(this PauseReasons reason) => new List<string> { reason.ToString() };
-        public static PauseReasons FromComment(string comment) => GetAllwithoutNone().Where(x => Comments(x).Contains(comment)).FirstOrDefault(PauseReasons.Other);
+        public static PauseReasons FromComment(this string comment) => GetAllwithoutNone().Where(x => Comments(x).Contains(comment)).FirstOrDefault(PauseReasons.Other);
+        /// <summary>The reasons' comments a pause's comment holds ("a,b")</summary>
+        public static List<string> CommentToPauseComment(this string comment) => (comment ?? "").Split(',').Select(x => x.Trim()).Where(x => x != "").ToList();
     }
 
     public static class PauseReasonTypeMixin

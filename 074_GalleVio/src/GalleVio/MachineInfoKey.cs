@@ -40,6 +40,9 @@ namespace GalleVio
 
         public DateTime GetOperationWriteUtcDate() => OperationWriteTimeUtc;
 
+        /// <summary>The macro variables the machine's logger functions use</summary>
+        public UsingMacroInfo UsingMacroInfo { get; set; } = new UsingMacroInfo();
+
         /// <summary>
         /// Orders machines by country, company, factory, building, line and name, then (with
         /// includeMcId) by id.
@@ -65,6 +68,8 @@ namespace GalleVio
                 flow.Add(x => x.FocusType, "");
                 flow.Add(x => x.EditUser, "");
                 flow.Add(x => x.OperationWriteTimeUtc, "OperationWriteTimeUtc", default(DateTime));
+                flow.AddRead(() => UsingMacroInfo = UsingMacroInfo.Parse(flow.Ini.GetValue(nameof(UsingMacroInfo), "")));
+                flow.AddWrite(() => flow.Ini.SetValue(nameof(UsingMacroInfo), UsingMacroInfo.ToString()));
                 return flow;
             }
         }

@@ -26,6 +26,22 @@ namespace GalleVio
 
         public static bool IsTransferRobotsArm(this MachineMajorType type) => type == MachineMajorType.搬送ロボット;
 
+        /// <summary>No handling robot, IoT positioner or CSV linkage kind is registered among the kinds.</summary>
+        public static bool IsHandlingRobot(this MachineMajorType type) => false;
+        public static bool IsIotPositioner(this MachineMajorType type) => false;
+        public static bool IsCsvGroup(this MachineMajorType type) => false;
+
+        /// <summary>The cut result's blocks carry block numbers on machine tools, log numbers on welders.</summary>
+        public static bool BlockNoSupport(this MachineMajorType type) => type.IsMc();
+        public static bool LogNoSupport(this MachineMajorType type) => type.IsWelderGroup();
+        public static string BlockWord(this MachineMajorType type) => Ralvero.Common.ResString.Language == "JP"
+            ? (type.IsWelderGroup() ? "行" : "ブロック")
+            : (type.IsWelderGroup() ? "Line" : "Block");
+
+        /// <summary>No kind records sub-process names or a potential trend.</summary>
+        public static bool SubProcessNameSupport(this MachineMajorType type) => false;
+        public static bool PotentialTrendSupport(this MachineMajorType type) => false;
+
         /// <summary>Machine tools: the machining center and the plain machine.</summary>
         public static bool IsMc(this MachineMajorType type) =>
             type == MachineMajorType.MachiningCenter || type == MachineMajorType.Machine;
@@ -64,7 +80,9 @@ namespace GalleVio
             type.IsWelderGroup() ? EvlaTix.KMLib.OperationType.Weld : EvlaTix.KMLib.OperationType.Cut;
 
         /// <summary>What the kind's programs are called: jobs for welders, programs for the others</summary>
-        public static string ProgramWord(this MachineMajorType type) => type.IsWelderGroup() ? "Job" : "Program";
+        public static string ProgramWord(this MachineMajorType type) => Ralvero.Common.ResString.Language == "JP"
+            ? (type.IsWelderGroup() ? "ジョブ" : "プログラム")
+            : (type.IsWelderGroup() ? "Job" : "Program");
 
         /// <summary>The state the kind stands in when stopped</summary>
         public static EvlaTix.KMLib.OperationType StopOperationType(this MachineMajorType type) => EvlaTix.KMLib.OperationType.Stop;

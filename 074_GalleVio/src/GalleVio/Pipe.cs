@@ -16,7 +16,10 @@ namespace GalleVio
         Func,
         Torque,
         MainAxisLoad,
-        None
+        None,
+        Torque_tMs,
+        Hobbing_tMs,
+        Hobbing_os,
     }
 
     public enum CallbackNotifyType

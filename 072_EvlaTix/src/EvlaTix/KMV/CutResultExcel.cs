@@ -15,6 +15,8 @@ using EvlaTix.KMV.CutResults;
 using GalleVio;
 using GalleVio.CutResults;
 using GalleVio.KaizenApps;
+using Common = Ralvero.Common.Data;
+using ToolBase = EvlaTix.KMLib.ToolRelated.ToolBase;
 
 namespace EvlaTix.KMV
 {
@@ -105,8 +107,8 @@ namespace EvlaTix.KMV
 		{
 			List<ColumnInfo> cols = new List<ColumnInfo>();
 
-			cols.Add(new ColumnInfo(ResStr(3), (args) => args.Date.ToYYYYMMDD().ToInt()));
-			cols.Add(new ColumnInfo(ResStr(4), (args) => args.Date.ToHHMM().ToInt()));
+			cols.Add(new ColumnInfo(ResStr(3), (args) => args.Date.ToYYYYMMDD(true).ToInt()));
+			cols.Add(new ColumnInfo(ResStr(4), (args) => args.Date.ToHHMM(true).ToInt()));
 			cols.Add(new ColumnInfo(ResStr(5), (args) => args.Date.Second.ToString()));
 			cols.Add(new ColumnInfo(ResStr(6), (args) => args.Date.Millisecond));
 			cols.Add(new ColumnInfo(ResStr(7), (args) => args.Operation != null ? args.Operation.Type.Name() : OperationType.Normal.Name()));
@@ -236,6 +238,11 @@ namespace EvlaTix.KMV
 				cols.Add(new ColumnInfo(CutResultTrendType.NonMachiningTime, res));
 				cols.Add(new ColumnInfo(CutResultTrendType.CutTime, res));
 				cols.Add(new ColumnInfo(CutResultTrendType.CycleTime, res));
+				// The modal F, S and G codes and the B axis, whose columns the macro output (CutResultMacroFunc) reads by their titles
+				cols.Add(new ColumnInfo(CutResultTrendType.ModalF, res));
+				cols.Add(new ColumnInfo(CutResultTrendType.ModalS, res));
+				cols.Add(new ColumnInfo(CutResultTrendType.B, res));
+				cols.Add(new ColumnInfo(CutResultTrendType.ModalG, res));
 				foreach (var i in Enumerable.Range(0, pathResult.AddAxisCount))
 				{
 					var addAxisInfo = pathResult.AddAxisInfos[i];
@@ -797,13 +804,14 @@ namespace EvlaTix.KMV
 						// right after the first sheet.
 						if (i.Equals(0))
 						{
-							if (args?.HighSamplingOutEnabled == true)
-							{
-								var sheet = wb.Worksheets.Add("CutResult(highSampling-data)");
-								wb.Worksheets.MoveAfter(sheet.Index, 1);
-								var writer = new HighSpeedSamplingResultExcel();
-								writer.OutputToSheet(res, sheet, res.TargetPathResult.HighSamplingResult);
-							}
+							// Next issue: the high sampling data (HighSpeedSamplingResultExcel, PathResult.HighSamplingResult) are declared nowhere yet
+							// if (args?.HighSamplingOutEnabled == true)
+							// {
+							// 	var sheet = wb.Worksheets.Add("CutResult(highSampling-data)");
+							// 	wb.Worksheets.MoveAfter(sheet.Index, 1);
+							// 	var writer = new HighSpeedSamplingResultExcel();
+							// 	writer.OutputToSheet(res, sheet, res.TargetPathResult.HighSamplingResult);
+							// }
 						}
 					});
 					// A cancel ends the loop without reporting failure; the files written so far
@@ -936,43 +944,44 @@ namespace EvlaTix.KMV
 			var sheet = EPPlusMixIn.Add(wb.Worksheets, "");
 			sheet.Name = type.Name(CutTorqueSrc.Hobbing_os);
 
-			// Row 0 of the list trend holds the frequency axis, and each following row holds one
-			// spectrum.
-			var fftData = new List<List<float>>(resPathResult.ListTrends[type].GetRange(1, resPathResult.ListTrends[type].Count - 1));
-			var freqs = new List<float>(resPathResult.ListTrends[type][0]);
-			foreach (var i in freqs.Indexes())
-			{
-				sheet.WriteCell(1, 2 + i, $"{freqs[i]}Hz");
-			}
-			int dataCount = resPathResult.ListTrends[type].Count - 1;
-			var secs = resPathResult.GetSecondsFromDataCount(dataCount);
-			// Timestamps are counted from the trend's own begin date; when that is unset, the
-			// result's begin date is used.
-			var start = resPathResult.TrendBeginDate.IsDefault() ? res.BeginDate : resPathResult.TrendBeginDate;
-			var data = new List<object[]>();
-			foreach (var i in fftData.Indexes())
-			{
-				var row = new object[freqs.Count + 1];
-				row[0] = start.AddSeconds(secs[i]).ToYYYYMMDD_HHMMSSFFF();
-				foreach (var i2 in freqs.Indexes())
-				{
-					row[1 + i2] = fftData[i][i2];
-				}
-				data.Add(row);
-			}
-			object[,] wd = new object[data.Count, data[0].Length];
-			for (int i1 = 0; i1 < wd.GetLength(0); ++i1)
-			{
-				for (int i2 = 0; i2 < wd.GetLength(1); ++i2)
-				{
-					wd[i1, i2] = data[i1][i2];
-				}
-			}
-			sheet.WriteRange(2, 1, wd);
-			sheet.Column(1).AutoFit();
-			// The number format covers one row and one column past the data, which only formats
-			// empty cells.
-			sheet.Cells[2, 2, 2 + data.Count, 2 + data[0].Length].Style.Numberformat.Format = "0.000";
+			// Next issue: the acceleration spectra (PathResult's list trends by kind, TrendBeginDate, GetSecondsFromDataCount) are declared nowhere yet
+			// // Row 0 of the list trend holds the frequency axis, and each following row holds one
+			// // spectrum.
+			// var fftData = new List<List<float>>(resPathResult.ListTrends[type].GetRange(1, resPathResult.ListTrends[type].Count - 1));
+			// var freqs = new List<float>(resPathResult.ListTrends[type][0]);
+			// foreach (var i in freqs.Indexes())
+			// {
+			// 	sheet.WriteCell(1, 2 + i, $"{freqs[i]}Hz");
+			// }
+			// int dataCount = resPathResult.ListTrends[type].Count - 1;
+			// var secs = resPathResult.GetSecondsFromDataCount(dataCount);
+			// // Timestamps are counted from the trend's own begin date; when that is unset, the
+			// // result's begin date is used.
+			// var start = resPathResult.TrendBeginDate.IsDefault() ? res.BeginDate : resPathResult.TrendBeginDate;
+			// var data = new List<object[]>();
+			// foreach (var i in fftData.Indexes())
+			// {
+			// 	var row = new object[freqs.Count + 1];
+			// 	row[0] = start.AddSeconds(secs[i]).ToYYYYMMDD_HHMMSSFFF();
+			// 	foreach (var i2 in freqs.Indexes())
+			// 	{
+			// 		row[1 + i2] = fftData[i][i2];
+			// 	}
+			// 	data.Add(row);
+			// }
+			// object[,] wd = new object[data.Count, data[0].Length];
+			// for (int i1 = 0; i1 < wd.GetLength(0); ++i1)
+			// {
+			// 	for (int i2 = 0; i2 < wd.GetLength(1); ++i2)
+			// 	{
+			// 		wd[i1, i2] = data[i1][i2];
+			// 	}
+			// }
+			// sheet.WriteRange(2, 1, wd);
+			// sheet.Column(1).AutoFit();
+			// // The number format covers one row and one column past the data, which only formats
+			// // empty cells.
+			// sheet.Cells[2, 2, 2 + data.Count, 2 + data[0].Length].Style.Numberformat.Format = "0.000";
 		}
 
 		static void WriteCutResultAccFfts(ExcelWorkbook wb, ICutResult res, int pathIndex)

@@ -152,7 +152,7 @@ namespace EvlaTix.KMV
             // Set on shared static state before each write, since targets may have different
             // machine types.
             CutResultExcel.MtType = mcInfo.FocusType.StrToMtType();
-            return CutResultExcel.Write(savePath, fileName, cutResult, new TimeSpan(0, 0, 0, sec, msec), operations, false, pathIndex, mcInfo: mcInfo, cancel: cancel, output: null);
+            return CutResultExcel.Write(savePath, fileName, cutResult, new TimeSpan(0, 0, 0, sec, msec), operations, false, pathIndex, info: mcInfo, cancel: cancel, args: null);
         }
 
         static string ResStr(int no) => Program.ResStr.Get("TimeChartView", no);

@@ -730,11 +730,9 @@ namespace EvlaTix.KMV
 
     /// <summary> FFTデータExcel出力 </summary>
     private void tsmFftOut_Click(object sender, EventArgs e) {
-      // Next issue: the cut result's Excel output (OutputCutResultForm, CutResultExcel) is out of the build yet
-      // using (var frm = new OutputCutResultForm(Seq.Result, true, 0)) {
-      // frm.ShowDialog(this);
-      // }
-      //
+      using (var frm = new OutputCutResultForm(Seq.Result, true, 0)) {
+        frm.ShowDialog(this);
+      }
     }
 
     /// <summary> 切削抵抗一定化NCプログラム出力 </summary>
@@ -792,11 +790,9 @@ namespace EvlaTix.KMV
 
     /// <summary> 測定データExcel出力 </summary>
     private void tsmOutputCutResult_Click(object sender, EventArgs e) {
-      // Next issue: the cut result's Excel output (OutputCutResultForm, CutResultExcel) is out of the build yet
-      // using (var frm = new OutputCutResultForm(Seq.Result, false, Seq.PathIndex)) {
-      // frm.ShowDialog(this);
-      // }
-      //
+      using (var frm = new OutputCutResultForm(Seq.Result, false, Seq.PathIndex)) {
+        frm.ShowDialog(this);
+      }
     }
 
     /// <summary> 工程設計書出力 </summary>

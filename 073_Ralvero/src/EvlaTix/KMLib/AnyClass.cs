@@ -6,6 +6,7 @@ using System.Linq;
 using OfficeOpenXml;
 using Ralvero.Common;
 using Ralvero.Common.Data;
+using Ralvero.Common.Data.EPPlus;
 
 namespace EvlaTix.KMLib
 {
@@ -17,6 +18,17 @@ namespace EvlaTix.KMLib
     {
         /// <summary>Language of a new installation</summary>
         public const string DefaultLanguage = "ja-JP";
+
+        /// <summary>Writes a program of the cut's path into the sheet (named as the program), one line a row</summary>
+        public static void WriteProgram(ExcelWorksheet sheet, Work.ICutResult res, string prgName, int pathIndex)
+        {
+            sheet.SetName(prgName);
+            var code = res.PrgCodes.ElementAtOrDefault(pathIndex)?.ValueOrDefault(prgName);
+            foreach (var (line, i) in (code?.Lines ?? new List<string>()).AndIndex())
+            {
+                sheet.Cells[i + 1, 1].Value = line;
+            }
+        }
 
         public const double MmPerInch = 25.4;
 

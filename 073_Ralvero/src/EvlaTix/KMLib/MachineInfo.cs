@@ -144,6 +144,7 @@ namespace EvlaTix.KMLib
         public const string OspNcLibGuid = "5906F7F0-581C-4218-830D-9A1ABE8C5CDA";
 
         public bool NcIsFanuc => NcLibGuid.IsNullOrEmpty();
+        public bool MachineMakerIsFanuc => MachineMaker.IndexOf("FANUC", System.StringComparison.OrdinalIgnoreCase) >= 0;
         public bool NcIsMitsubishi => NcLibGuid == MitsubishiNcLibGuid;
         public bool NcIsOsp => NcLibGuid == OspNcLibGuid;
 

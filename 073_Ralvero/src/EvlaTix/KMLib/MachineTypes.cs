@@ -36,7 +36,7 @@ namespace EvlaTix.KMLib
         public static string MtTypeToStr(MtType type) => type == MtType.No ? "" : type.ToString();
 
         /// <summary>The type named by a focus type text (case ignored); unknown text gives No</summary>
-        public static MtType StrToMtType(string str)
+        public static MtType StrToMtType(this string str)
             => Enum.TryParse<MtType>((str ?? "").Trim(), true, out var ret) ? ret : MtType.No;
 
         public static bool IsLathe(this MtType type)

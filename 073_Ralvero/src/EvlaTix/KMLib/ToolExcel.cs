@@ -21,11 +21,35 @@ namespace EvlaTix.KMLib
         public const string JpLanguage = "日本語";
 
         private readonly ToolInfos toolInfos;
+        private readonly PathTools path;
+
+        /// <summary>The workbook whose InfosSheetName sheet the cut result's Excel copies for its tools (beside the exe in Resources/)</summary>
+        public static string TemplatePath => Path.Combine(System.AppDomain.CurrentDomain.BaseDirectory, "Resources", "ToolInfos.xlsx");
 
         /// <param name="path">the machine path whose tools are written (null: the tools handed to the export)</param>
         public ToolExcel(PathTools path, ToolInfos toolInfos)
         {
             this.toolInfos = toolInfos ?? new ToolInfos();
+            this.path = path ?? new PathTools();
+        }
+
+        /// <summary>
+        /// Writes the path's tools into the sheet, one row a tool under a title row: number, name, category,
+        /// maker, diameter, length and cutting edges (withTitle: the machine's name above the title row).
+        /// </summary>
+        public void ExportToolInfo(ExcelWorksheet sheet, MachineInfo mc, bool withTitle)
+        {
+            var jp = Ralvero.Common.ResString.Language == "JP";
+            var row = 1;
+            if (withTitle) sheet.Cells[row++, 1].Value = mc?.Name ?? "";
+            var titles = jp ? new[] { "工具番号", "工具名", "工具種類", "メーカー", "工具径", "工具長", "刃数" } : new[] { "Tool no.", "Tool name", "Tool category", "Maker", "Diameter", "Length", "Cutting edges" };
+            for (var c = 0; c < titles.Length; c++) sheet.Cells[row, c + 1].Value = titles[c];
+            foreach (var tool in path.Values)
+            {
+                row++;
+                var cells = new object[] { tool.No, tool.Name, CategoryName(toolInfos.FindCategory(tool.ToolCategory), jp), MakerName(toolInfos.FindManufacture(tool.Tool_ChipMaker), jp), tool.Dia, tool.Length, tool.CutterCount };
+                for (var c = 0; c < cells.Length; c++) sheet.Cells[row, c + 1].Value = cells[c];
+            }
         }
 
         /// <summary>

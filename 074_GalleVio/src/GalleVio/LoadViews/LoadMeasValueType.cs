@@ -14,5 +14,6 @@ namespace GalleVio.LoadViews
 
         TotalPower = LoadMeasValueType.Data001 + 1,
         LaserPower = LoadMeasValueType.Data001 + 2,
+        ComprehensivePowerDerived = LoadMeasValueType.Data001 + 3,
     }
 }

@@ -47,7 +47,7 @@ namespace EvlaTix.KMLib.Mc
     }
 
     /// <summary>An alarm a machine raised during a cut</summary>
-    public class McAlarm
+    public class McAlarm : Ralvero.Common.Data.IDateTimeRange
     {
         public System.DateTime BeginDate { get; set; }
         public System.DateTime EndDate { get; set; }

@@ -18,6 +18,9 @@ namespace EvlaTix.KMLib.Mc
         public int BlockNo { get; set; }
         public int LogNo { get; set; } = InvalidLogNo;
         public string PrgName { get; set; } = "";
+        /// <summary>The person who ran the block and the sub-process it belongs to</summary>
+        public string PersonId { get; set; } = "";
+        public string SubProcessName { get; set; } = "";
         /// <summary>The addresses and values of the block (e.g. G 1, X 10.5)</summary>
         public List<PrgVar> Vars { get; set; } = new List<PrgVar>();
 
@@ -35,6 +38,8 @@ namespace EvlaTix.KMLib.Mc
                 f.Add(x => x.BlockNo, 0);
                 f.Add(x => x.LogNo, InvalidLogNo);
                 f.Add(x => x.PrgName, "");
+                f.Add(x => x.PersonId, "");
+                f.Add(x => x.SubProcessName, "");
                 f.AddRead(() => Vars = PrgVar.Parse(f.Ini.GetValue(nameof(Vars), "")));
                 f.AddWrite(() => f.Ini.SetValue(nameof(Vars), Vars.JoinStr(" ")));
                 return f;

@@ -25,6 +25,8 @@ namespace EvlaTix.KMLib.Operation
         public List<string> WorkIds { get; set; } = new List<string>();
         /// <summary>The program running now (a sub program of the main one); the main program when the log names none</summary>
         public string PrgName { get; set; } = "";
+        /// <summary>A pause's comment (its stop reasons)</summary>
+        public string PauseComment { get; set; } = "";
         public int ToolNo { get; set; } = -1;
         public string ToolNoStr => ToolNo < 0 ? "" : $"T{ToolNo}";
         public MachineInfo McInfo { get; set; } = new MachineInfo();

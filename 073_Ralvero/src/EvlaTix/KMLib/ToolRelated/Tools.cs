@@ -105,6 +105,9 @@ namespace EvlaTix.KMLib.ToolRelated
         /// <summary>The tool of that number, or null</summary>
         public Tool Find(int no) => TryGetValue(no, out var tool) ? tool : null;
         public bool Contains(int no) => ContainsKey(no);
+        /// <summary>The tools by number</summary>
+        public PathTools Items => this;
+        public ToolExcel Excel(ToolInfos toolInfos) => new ToolExcel(this, toolInfos);
     }
 
     /// <summary>

@@ -162,7 +162,7 @@ namespace EvlaTix.KMLib.Work
         public List<CutResultTrendInfo> TrendInfosOfTrendType(CutResult result, IEnumerable<CutResultTrendType> types)
             => ListTrends.Keys.Where(x => types.Contains(x.TrendType)).ToList();
 
-        public List<CutResultTrendInfo> TrendInfosOfAddAxis(CutResult result) => ListTrends.Keys.Where(x => x.AddAxisIndex >= 0).ToList();
+        public List<CutResultTrendInfo> TrendInfosOfAddAxis(ICutResult result) => ListTrends.Keys.Where(x => x.AddAxisIndex >= 0).ToList();
 
         public List<CutResultTrendInfo> TrendInfosOfPmc(CutResult result) => ListTrends.Keys.Where(x => x.PmcAddressIndex >= 0).ToList();
     }

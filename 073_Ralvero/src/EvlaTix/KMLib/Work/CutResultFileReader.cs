@@ -203,9 +203,11 @@ namespace EvlaTix.KMLib.Work
             }
         }
 
-        /// <summary>"CutForce" or "Kind_axis_address" (CutResultTrendInfo.Key)</summary>
-        static CutResultTrendInfo ParseTrendKey(string key)
+        /// <summary>"CutForce" or "Kind_axis_address" (CutResultTrendInfo.Key), optionally followed by ":name:unit" (the recorded trend's name)</summary>
+        static CutResultTrendInfo ParseTrendKey(string cell)
         {
+            var named = cell.Split(':');
+            var key = named[0];
             var parts = key.Trim().Split('_');
             var info = new CutResultTrendInfo((CutResultTrendType)Enum.Parse(typeof(CutResultTrendType), parts[0], true));
             if (parts.Length >= 3)
@@ -213,6 +215,8 @@ namespace EvlaTix.KMLib.Work
                 info.AddAxisIndex = int.Parse(parts[1], CultureInfo.InvariantCulture);
                 info.PmcAddressIndex = int.Parse(parts[2], CultureInfo.InvariantCulture);
             }
+            info.Name = named.ElementAtOrDefault(1)?.Trim() ?? "";
+            info.Unit = named.ElementAtOrDefault(2)?.Trim() ?? "";
             return info;
         }
 

@@ -53,3 +53,17 @@ namespace EvlaTix.KMLib
         JOG = 6,
     }
 }
+
+namespace EvlaTix.KMLib
+{
+    /// <summary>A welder's operating status as its cut result records it (the cut result Excel's cause column)</summary>
+    public enum WelderOperatingStatus
+    {
+        One = 1,
+    }
+
+    public static class WelderOperatingStatusMixIn
+    {
+        public static string Name(this WelderOperatingStatus status) => status.ToString();
+    }
+}

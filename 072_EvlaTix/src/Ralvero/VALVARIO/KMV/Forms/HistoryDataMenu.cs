@@ -245,8 +245,7 @@ namespace EvlaTix.KMV.Forms
                 // && binds tighter than ||, so developer debug mode shows the item whatever the
                 // quality data dictionary holds, and otherwise only when this row's key is present
                 // and true.
-                // Next issue: the quality data downloads (070's WebServiceMixin, QualityExcelDlForm)
-                // and the process data Excel (the cut result screens) are out of the build yet
+                // Next issue: the quality data downloads (070's WebServiceMixin, QualityExcelDlForm) are out of the build yet
                 // if (Program.Config.DeveloperDebug || IsExistQualityDatas.ContainsKey(qualityKey) && IsExistQualityDatas[qualityKey])
                 // {
                 //     ret.Add(ResStr(7), GetQualityData, Properties.Resources.Excel);
@@ -260,7 +259,7 @@ namespace EvlaTix.KMV.Forms
                 //
                 //
                 //
-                // ret.Add(ResStr(24), OutputProcessDataExcel, Properties.Resources.Excel);
+                ret.Add(ResStr(24), OutputProcessDataExcel, Properties.Resources.Excel);
 
                 // The energy item is added only for a real ProcessEnd row, not for a ProcessStart
                 // row converted above.
@@ -731,20 +730,18 @@ namespace EvlaTix.KMV.Forms
 
         private void OutputProcessDataExcel()
         {
-            // Next issue: the process data Excel (the cut result screens) is out of the build yet
-            // if (!(TargetValue is IProcessColumns clm))
-            // {
-            //     return;
-            // }
-            // var cutResult = new CutResult(McInfo);
-            // using (var reader = new CutResultFileReader(clm.ProcessBeginDate))
-            // {
-            //     // A failed read is turned into an exception, so the Excel output form only opens
-            //     // with a complete result.
-            //     reader.ReadAll(cutResult, clm.McId, true).IfFalseThenException();
-            // }
-            // new OutputCutResultForm(cutResult).ShowDialogAndDispose();
-            //
+            if (!(TargetValue is IProcessColumns clm))
+            {
+                return;
+            }
+            var cutResult = new CutResult(McInfo);
+            using (var reader = new CutResultFileReader(clm.ProcessBeginDate))
+            {
+                // A failed read is turned into an exception, so the Excel output form only opens
+                // with a complete result.
+                reader.ReadAll(cutResult, clm.McId, true).IfFalseThenException();
+            }
+            new OutputCutResultForm(cutResult).ShowDialogAndDispose();
         }
 
         private void DisplayEnergyForm()

@@ -31,6 +31,7 @@ namespace EvlaTix.KMLib.Work
         public string Key => $"{TrendType}_{AddAxisIndex}_{PmcAddressIndex}";
 
         public string NameWithUnit => (Name == "" ? TrendType.ToString() : Name) + (Unit == "" ? "" : $"[{Unit}]");
+        public string NameAndUnit => NameWithUnit;
 
         public override bool Equals(object obj) => obj is CutResultTrendInfo other && other.Key == Key;
 
