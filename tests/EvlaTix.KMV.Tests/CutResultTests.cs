@@ -166,14 +166,11 @@ namespace EvlaTix.KMV.Tests
         static readonly DateTime Begin20 = new DateTime(2026, 11, 20, 9, 0, 0);
 
         /// <summary>
-        /// Opens mc-001's cut of 2026/11/20 09:00, then its «measurement data Excel» item, where fill sets the dialog;
-        /// the message boxes' texts are given back (each closed).
+        /// Runs open, which shows the dialog; fill sets the dialog, whose button is then clicked; the message boxes'
+        /// texts are given back (each closed).
         /// </summary>
-        static List<string> OutputExcel(Action<OutputCutResultForm> fill)
+        static List<string> RunDialog<TDialog>(Action open, Action<TDialog> fill, string button) where TDialog : Form
         {
-            HistoryDataSearchTests.ShowMainForm();
-            var mc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
-            var form = CutResultMixin.Show(new CutResult(mc), Begin20, -1, "mc-001");
             var messages = new List<string>();
             var filled = false;
             var timer = new Timer { Interval = 200 };
@@ -186,7 +183,7 @@ namespace EvlaTix.KMV.Tests
                     box.Close();
                     return;
                 }
-                var dialog = Application.OpenForms.OfType<OutputCutResultForm>().FirstOrDefault(x => x.Visible);
+                var dialog = Application.OpenForms.OfType<TDialog>().FirstOrDefault(x => x.Visible);
                 if (dialog == null) return;
                 if (filled)
                 {
@@ -196,11 +193,22 @@ namespace EvlaTix.KMV.Tests
                 filled = true;
                 fill(dialog);
                 // Clicked after the tick: the click's message boxes run their own loop, in which the timer ticks again
-                dialog.BeginInvoke((Action)(() => Field<Button>(dialog, "btnOutput").PerformClick()));
+                dialog.BeginInvoke((Action)(() => Field<Button>(dialog, button).PerformClick()));
             };
             timer.Start();
-            typeof(CutResultForm).GetMethod("tsmOutputCutResult_Click", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(form, new object[] { null, EventArgs.Empty });
+            open();
             timer.Stop();
+            return messages;
+        }
+
+        /// <summary>Opens mc-001's cut of 2026/11/20 09:00, then its «measurement data Excel» item, where fill sets the dialog</summary>
+        static List<string> OutputExcel(Action<OutputCutResultForm> fill)
+        {
+            HistoryDataSearchTests.ShowMainForm();
+            var mc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            var form = CutResultMixin.Show(new CutResult(mc), Begin20, -1, "mc-001");
+            var messages = RunDialog(() => typeof(CutResultForm).GetMethod("tsmOutputCutResult_Click", BindingFlags.Instance | BindingFlags.NonPublic)
+                .Invoke(form, new object[] { null, EventArgs.Empty }), fill, "btnOutput");
             form.Close();
             return messages;
         }
@@ -263,6 +271,38 @@ namespace EvlaTix.KMV.Tests
                 // The Pareto: a row a tool, then the totals of cutting, rapid feed, ATC and all (minutes): 7, 3, 2 and 12 samples
                 Assert.Equal(new[] { "1", "2" }, new[] { 3, 4 }.Select(r => pareto.Cells[r, 2].Text).OrderBy(x => x));
                 Assert.Equal(new[] { 7 * 5 / 60d, 0.25, 2 * 5 / 60d, 1 }.Select(x => Math.Round(x, 9)), new[] { 5, 6, 7, 8 }.Select(c => Math.Round(Convert.ToDouble(pareto.Cells[5, c].Value), 9)));
+            }
+        }
+
+        [Fact]
+        public void The_time_charts_batch_output_writes_the_cut_result_of_each_program_run_of_the_day()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == "TimeChart").Action();
+            var chart = Application.OpenForms.OfType<KMV.LoadResultForms.LoadResultForm>().Last();
+            chart.Result.Config.TargetMc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            chart.Result.Config.BeginDate = chart.Result.Config.EndDate = Begin20.Date;
+            chart.DrawGraphCtrls(false, 0);
+            Application.DoEvents();
+            var dir = Path.Combine(Fx.Root, "batch");
+
+            var messages = RunDialog<BatchOutputCutResultForm>(() => typeof(KMV.Controls.TimeChartView).GetMethod("tsmOutputCutResult_Click", BindingFlags.Instance | BindingFlags.NonPublic)
+                .Invoke(chart.View, new object[] { null, EventArgs.Empty }), x =>
+                {
+                    Field<TextBox>(x, "txtSavePath").Text = dir;
+                    Field<NumericUpDown>(x, "nudInterval").Value = 5;
+                }, "btnOk");
+            chart.Close();
+
+            // One line a run in the summary: the run of 09:00 written
+            Assert.Contains(Program.ResStr.Get("TimeChartView", 30) + " 2026/11/20 09:00:00", Assert.Single(messages));
+            var file = Path.Combine(dir, "CutResult_20261120090000_mc_mc_MC-1 Vertical center_Path1.xlsx");
+            using (var book = new ExcelPackage(new FileInfo(file)))
+            {
+                var sheet = book.Workbook.Worksheets["CutResult"];
+                Assert.Equal(14, sheet.Dimension.End.Row);
+                Assert.Equal("3000", sheet.Cells[14, Enumerable.Range(1, sheet.Dimension.End.Column).Single(c => sheet.Cells[2, c].Text == "モーダルS[単位無]")].Text);
             }
         }
 

@@ -294,8 +294,7 @@ namespace EvlaTix.KMV.Controls {
 			// Targets count as the same when path index and cut start match to the second; machine
 			// is not compared, and the first of each group is kept.
 			Targets = Targets.Distinct((x, y) => x.Item2 == y.Item2 && x.Item3.EqualsWithoutMsec(y.Item3)).ToList();
-			// Next issue: the cut results' Excel (CutResultExcels) comes with the cut result screen (issue 24)
-			// CutResultExcels.Write(path, interval, Targets);
+			CutResultExcels.Write(path, interval, Targets);
 		}
 
 		private void OutputShortcut() {

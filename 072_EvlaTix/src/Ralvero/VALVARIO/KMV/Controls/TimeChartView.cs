@@ -83,10 +83,9 @@ namespace EvlaTix.KMV.Controls
         /// <summary>切削結果出力メニュークリック</summary>
         private void tsmOutputCutResult_Click(object sender, EventArgs e)
         {
-            // Next issue: the cut results' batch output dialog (BatchOutputCutResultForm) comes with the cut result screen
-            // var frm = new BatchOutputCutResultForm(GetFirstCutResult());
-            // if (frm.ShowDialogAndDispose(this).IsNotOk()) return;
-            // OutputCutResults(frm.BeginDate, frm.EndDate, frm.BeginTime, frm.EndTime, frm.SavePath, frm.Interval);
+            var frm = new BatchOutputCutResultForm(GetFirstCutResult());
+            if (frm.ShowDialogAndDispose(this).IsNotOk()) return;
+            OutputCutResults(frm.BeginDate, frm.EndDate, frm.BeginTime, frm.EndTime, frm.SavePath, frm.Interval);
         }
 
         /// <summary>画像保存メニュークリック</summary>
