@@ -126,6 +126,10 @@ namespace Ralvero.Common.Data
             return kept;
         }
 
+        /// <summary>The items of source, then those of second that equal none before them</summary>
+        public static IEnumerable<T> Union<T>(this IEnumerable<T> source, IEnumerable<T> second, Func<T, T, bool> equals) =>
+            source.Union(second, new LambdaEqualityComparer<T>(equals));
+
         /// <summary>The items, each kept once by its key (the first of each key)</summary>
         public static IEnumerable<T> Distinct<T, TKey>(this IEnumerable<T> source, Func<T, TKey> key) =>
             source.GroupBy(key).Select(x => x.First());

@@ -118,7 +118,7 @@ namespace EvlaTix.AlarmAnalyzerPlugin
 
         GalleVio.SearchResult<GalleVio.AzureDb.Plugin.IAlarm> SearchAlarm(GalleVio.AzureDb.SearchConditions.AlarmSearchCondition searchCondition)
         {
-            var result = ViewerProgram.Viewer.Service.SearchDwhAlarm(searchCondition);
+            var result = ViewerProgram.Viewer.Service.SearchDwhAlarm(searchCondition, int.MaxValue, 0);
             return result;
         }
 

@@ -118,7 +118,7 @@ namespace EvlaTix.AlarmAnalyzerPlugin {
         public void SetClmVisible( List<DgvClmVisibleInfo> visibleList ) {
             foreach (var info in visibleList) {
                 // Column名で設定されている固定列
-                if (info.ColumnName.Not().IsNullOrEmpty()) {
+                if (info.ColumnName.IsNullOrEmpty().Not()) {
                     Dgv.Columns[info.ColumnName].Visible = info.Visible;
                     continue;
                 }

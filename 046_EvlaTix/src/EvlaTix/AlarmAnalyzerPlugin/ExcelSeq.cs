@@ -4,6 +4,7 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
 
 namespace EvlaTix.AlarmAnalyzerPlugin {

@@ -1,7 +1,6 @@
 using System;
 using Ralvero.Common.Data;
 using GalleVio.AzureDb.Plugin;
-using ViewerPlugin;
 
 namespace EvlaTix.AlarmAnalyzerPlugin
 {

@@ -52,7 +52,7 @@ namespace GalleVio.AzureDb.SearchConditions
 
     public partial class AggregateSearchCondition : HistorySearchConditionBase<AggregateSearchCondition> { public AggregateSearchCondition() : base("StartDate") { } }
     public partial class AggregateSearchCondition : Plugin.IAggregateSearchCondition { public AggregateType SelectedAggregateType { get; set; } = AggregateType.Daily; }
-    public partial class AlarmSearchCondition : HistorySearchConditionBase<AlarmSearchCondition> { public AlarmSearchCondition() : base("StartDate") { } }
+    public partial class AlarmSearchCondition : HistorySearchConditionBase<AlarmSearchCondition>, Plugin.IAlarmSearchCondition { public AlarmSearchCondition() : base("StartDate") { } }
     public partial class CuttingConditionSearchCondition : HistorySearchConditionBase<CuttingConditionSearchCondition> { public CuttingConditionSearchCondition() : base("StartDate") { } }
     public class WeldingConditionSearchCondition : HistorySearchConditionBase<WeldingConditionSearchCondition> { public WeldingConditionSearchCondition() : base("StartDate") { } }
     public partial class CuttingChipsChangeSearchCondition : HistorySearchConditionBase<CuttingChipsChangeSearchCondition> { public CuttingChipsChangeSearchCondition() : base("StartDate") { } }

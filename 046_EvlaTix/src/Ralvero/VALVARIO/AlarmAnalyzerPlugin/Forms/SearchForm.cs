@@ -14,7 +14,7 @@ using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.Controls;
 using GalleVio.AzureDb.SearchConditions;
 using static EvlaTix.ViewerPluginBase.Program;
-using AggregateInterval = EvlaTix.ViewerPluginBase.AggregateInterval;
+using AggregateInterval = EvlaTix.AlarmAnalyzerPlugin.AggregateInterval;
 
 namespace EvlaTix.AlarmAnalyzerPlugin.Forms
 {
