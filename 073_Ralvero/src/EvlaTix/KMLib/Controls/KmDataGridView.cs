@@ -102,11 +102,12 @@ namespace EvlaTix.KMLib.Controls
         /// <summary>
         /// Sorts by the column. Mono's grid sorts without raising SortCompare, so there the rows
         /// are put in the order that SortCompare (and with it SortOption) gives, the tied rows
-        /// keeping their order.
+        /// keeping their order (Mono's own sort fails on an empty cell: the order below stands then).
         /// </summary>
         public override void Sort(DataGridViewColumn dataGridViewColumn, ListSortDirection direction)
         {
-            base.Sort(dataGridViewColumn, direction);
+            try { base.Sort(dataGridViewColumn, direction); }
+            catch (InvalidOperationException) when (Type.GetType("Mono.Runtime") != null && DataSource == null && !VirtualMode) { }
             if (Type.GetType("Mono.Runtime") == null || DataSource != null || VirtualMode) return;
             int sign = direction == ListSortDirection.Ascending ? 1 : -1;
             var rows = Rows.Cast<DataGridViewRow>().Where(x => !x.IsNewRow).ToList();

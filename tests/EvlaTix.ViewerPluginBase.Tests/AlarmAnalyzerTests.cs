@@ -1,0 +1,122 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.AlarmAnalyzerPlugin;
+using EvlaTix.AlarmAnalyzerPlugin.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using Moq;
+using OfficeOpenXml;
+using Ralvero.Common.UI;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The alarm analysis (part 046): opened by its menu item, its aggregates computed per machine and alarm from
+    /// the alarms of alarms.csv that the stand-in server finds for the chosen machines and period
+    /// </summary>
+    [Collection("Viewer")]
+    public class AlarmAnalyzerTests : PluginJobTest
+    {
+        public AlarmAnalyzerTests()
+        {
+            var mcs = new MachineInfos { Service = Service };
+            mcs.Refresh(false);
+            Viewer.Setup(x => x.MachineInfos).Returns(mcs);
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            Viewer.Setup(x => x.DocPath).Returns(DataDir);
+            // The analysis is an MDI child in the viewer; here it is shown modal until the test closes it, then disposed
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+        }
+
+        public override void Dispose()
+        {
+            // A closed analysis leaves its settings in the plug-in's shared config: back to none for the next test
+            var config = new ViewerPlugin().GetConfig();
+            config.CopyFrom((Ralvero.Common.Data.ConfigBase)Activator.CreateInstance(config.GetType(), true));
+            base.Dispose();
+        }
+
+        static System.Action OpenByMenu()
+        {
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            Assert.Equal("Alarm analysis", item.Text);
+            return () => item.Action();
+        }
+
+        /// <summary>The machine picker: mc-001, mc-002 and mc-003 ticked, OK</summary>
+        static (Func<Form, bool>, Action<Form>) PickMachines() => (Is<McSelectForm>(), f =>
+        {
+            var view = ((McSelectForm)f).View;
+            view.SetSelectedValues(((MachineInfos)KMVL.Program.Viewer.MachineInfos).Where(x => x.McId == "mc-001" || x.McId == "mc-002" || x.McId == "mc-003"));
+            Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+        });
+
+        /// <summary>1 November to 1 December 2026 (a span of 30 days, even, which the form widens by one day to 2 December), then Update, waiting for the grid</summary>
+        static DataGridView Analyze(Form f)
+        {
+            var range = Named<EvlaTix.KMV.Controls.CheckableDateRangeCtrl>(f, "dateRangeCtrl");
+            range.Min = new DateTime(2026, 11, 1);
+            range.Max = new DateTime(2026, 12, 1);
+            Idle(f);
+            Press(f, "btnUpdate");
+            var dgv = Named<DataGridView>(f, "dgv");
+            var until = DateTime.Now.AddSeconds(20);
+            while (dgv.RowCount <= 2 && DateTime.Now < until) Idle(f);
+            Idle(f);
+            return dgv;
+        }
+
+        /// <summary>Waits for the analysis the form runs in the background (from its start or Update) to end: its buttons are enabled again</summary>
+        static void Idle(Form f)
+        {
+            var until = DateTime.Now.AddSeconds(20);
+            do { Application.DoEvents(); System.Threading.Thread.Sleep(50); } while (!Named<Button>(f, "btnUpdate").Enabled && DateTime.Now < until);
+        }
+
+        /// <summary>Clicks the button as the user does, also where the form's layout under Xvfb leaves it out of sight (PerformClick then does nothing)</summary>
+        static void Press(Form f, string name) => typeof(Control).GetMethod("OnClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+            .Invoke(Named<Button>(f, name), new object[] { EventArgs.Empty });
+
+        static DataGridViewRow RowOf(DataGridView dgv, string mcId) => dgv.Rows.Cast<DataGridViewRow>().Single(x => (x.Tag as AlarmAnalyzeResult)?.McId == mcId);
+
+        static string Text(DataGridViewRow row, string column) => row.Cells[column].FormattedValue?.ToString();
+
+        [Fact]
+        public void The_menu_item_opens_the_analysis_and_Update_aggregates_the_alarms_per_machine_and_alarm()
+        {
+            var rows = new Dictionary<string, string[]>();
+            List<(string title, double last, int points)> series = null;
+            Play(OpenByMenu(),
+                (Is<SearchForm>(), f => { Idle(f); Press(f, "btnMcSelect"); }),
+                PickMachines(),
+                (Is<SearchForm>(), f =>
+                {
+                    var dgv = Analyze(f);
+                    foreach (var mc in new[] { "mc-001", "mc-002", "mc-003" })
+                    {
+                        var row = RowOf(dgv, mc);
+                        rows[mc] = new[] { "clmMachineName", "clmAllIncreaseRate", "clmAllCount", "clmAllTime", "clmTotalCount_0_AlarmMsg", "clmTotalCount_0_TotalCount", "clmTotalCount_1_AlarmMsg" }
+                            .Select(x => Text(row, x)).ToArray();
+                    }
+                    // a machine's row draws its cumulative graph, one line an alarm
+                    RowOf(dgv, "mc-001").Selected = true;
+                    series = Named<TChartEx>(f, "graph").Series.Cast<Steema.TeeChart.Styles.Series>()
+                        .Select(x => (x.Title, x.YValues[x.Count - 1], x.Count)).ToList();
+                    f.Close();
+                }));
+
+            // 1 Nov to 2 Dec (32 days): the early half to 16 Nov, the late from 17 Nov. mc-001: 1001 on 2 Nov (1.5 min),
+            // 2005 on 10 Nov (40 s) and 1 Dec (1 min): early 2, late 1, -50 %; 190 s in all
+            Assert.Equal(new[] { "MC-1 Vertical center", "-50.00", "3", "0.053", "Door open", "2", "Spindle overload" }, rows["mc-001"]);
+            // mc-002: 1001 on 15 Nov, 4 min; mc-003: E662 on 8 Nov, 1 min; both early only
+            Assert.Equal(new[] { "MC-2 Horizontal center", "-100.00", "1", "0.067", "Spindle overload", "1", "" }, rows["mc-002"]);
+            Assert.Equal(new[] { "Welder 1", "-100.00", "1", "0.017", "Arc start failure", "1", "" }, rows["mc-003"]);
+            // by day, in alarm No. order: running totals to 2 Dec
+            Assert.Equal(new List<(string, double, int)> { ("1001. Spindle overload", 1, 32), ("2005. Door open", 2, 32) }, series);
+        }
+    }
+}
