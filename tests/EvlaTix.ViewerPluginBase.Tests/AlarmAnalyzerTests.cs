@@ -118,5 +118,82 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // by day, in alarm No. order: running totals to 2 Dec
             Assert.Equal(new List<(string, double, int)> { ("1001. Spindle overload", 1, 32), ("2005. Door open", 2, 32) }, series);
         }
+
+        [Fact]
+        public void Columns_unticked_in_the_column_dialog_are_hidden_and_the_others_stay()
+        {
+            var visible = new Dictionary<string, bool>();
+            Play(OpenByMenu(),
+                (Is<SearchForm>(), f => { Idle(f); Press(f, "btnMcSelect"); }),
+                PickMachines(),
+                (Is<SearchForm>(), f => { Analyze(f); Press(f, "btnClmVisibleSw"); }),
+                (Is<ClmVisibleForm>(), f =>
+                {
+                    // the base columns by their headers, the top lists by measure and rank
+                    foreach (var row in Named<DataGridView>(f, "dgvVisibles").Rows.Cast<DataGridViewRow>())
+                        if (new[] { "Country", "Total countNo.1" }.Contains(row.Cells["NameColumn"].Value)) row.Cells["CheckColumn"].Value = false;
+                    Press(f, "btnOk");
+                }),
+                (Is<SearchForm>(), f =>
+                {
+                    foreach (DataGridViewColumn column in Named<DataGridView>(f, "dgv").Columns) visible[column.Name] = column.Visible;
+                    f.Close();
+                }));
+
+            Assert.False(visible["clmCountry"]);
+            Assert.True(visible["clmCompany"]);
+            Assert.False(visible["clmTotalCount_0_AlarmMsg"]);
+            Assert.False(visible["clmTotalCount_0_TotalTime"]);
+            Assert.True(visible["clmTotalCount_1_AlarmMsg"]);
+            Assert.True(visible["clmCountIncreaseRate_0_AlarmMsg"]);
+        }
+
+        [Fact]
+        public void Excel_output_writes_the_grid_as_shown()
+        {
+            var file = Path.Combine(DataDir, "alarms.xlsx");
+            Play(OpenByMenu(),
+                (Is<SearchForm>(), f => { Idle(f); Press(f, "btnMcSelect"); }),
+                PickMachines(),
+                (Is<SearchForm>(), f => { Analyze(f); Press(f, "btnOutToExcel"); }),
+                (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+                }),
+                (Is<SearchForm>(), f => f.Close()));
+
+            List<List<string>> rows;
+            using (var book = new ExcelPackage(new FileInfo(file)))
+            {
+                var sheet = book.Workbook.Worksheets.First();
+                rows = Enumerable.Range(1, sheet.Dimension.End.Row)
+                    .Select(r => Enumerable.Range(1, sheet.Dimension.End.Column).Select(c => sheet.Cells[r, c].Value?.ToString() ?? "").ToList()).ToList();
+            }
+            // the two header rows, then a row a machine
+            Assert.Equal(new[] { "Country", "Company", "Factory", "Building", "Line", "Machine" }, rows[0].Take(6));
+            Assert.Contains("Total count No.1", rows[0]);
+            var mc1 = rows.Single(x => x.Contains("MC-1 Vertical center"));
+            Assert.Equal(new[] { "Japan", "Sample Works", "Nagoya", "B1", "Line A", "MC-1 Vertical center", "-50", "3" }, mc1.Take(8));
+            Assert.Contains("Door open", mc1);
+        }
+
+        [Fact]
+        public void An_alarm_No_with_a_letter_is_refused_with_its_message()
+        {
+            string message = null;
+            Play(OpenByMenu(),
+                (Is<SearchForm>(), f => { Idle(f); Named<CheckBox>(f, "chkAlarmNo").Checked = true; Press(f, "btnAlarmNo"); }),
+                (Is<ItemsInputForm>(), f =>
+                {
+                    ((ItemsInputForm)f).TextBox.Text = "12a";
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }),
+                (x => IsMessage(x), box => { message = MessageOf(box); box.Close(); }),
+                (Is<ItemsInputForm>(), f => Find<Button>(f).First(x => x.Text == "Cancel").PerformClick()),
+                (Is<SearchForm>(), f => f.Close()));
+
+            Assert.Contains("An alarm No. holds the digits 0-9 only.", message);
+        }
     }
 }
