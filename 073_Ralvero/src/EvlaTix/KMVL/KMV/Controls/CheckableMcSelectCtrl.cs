@@ -22,7 +22,20 @@ namespace EvlaTix.KMV.Controls
         {
             Padding = new Padding(0, 22, 0, 0);
             Controls.Add(TitleCheckBox);
-            TitleCheckBox.CheckedChanged += (s, e) => OnCtlChange(true);
+            TitleCheckBox.CheckedChanged += (s, e) => { ShowContentIfChecked(); OnCtlChange(true); };
+        }
+
+        /// <summary>A checked condition shows its content (a designer may leave the content hidden)</summary>
+        void ShowContentIfChecked()
+        {
+            if (!TitleChecked) return;
+            foreach (Control ctl in Controls) if (ctl != TitleCheckBox) ctl.Visible = true;
+        }
+
+        protected override void OnCreateControl()
+        {
+            base.OnCreateControl();
+            ShowContentIfChecked();
         }
 
         protected override void OnLayout(LayoutEventArgs e)
