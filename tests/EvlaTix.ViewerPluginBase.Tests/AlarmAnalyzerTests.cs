@@ -62,7 +62,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             range.Min = new DateTime(2026, 11, 1);
             range.Max = new DateTime(2026, 12, 1);
             Idle(f);
-            Press(f, "btnUpdate");
+            Click(f, "btnUpdate");
             var dgv = Named<DataGridView>(f, "dgv");
             var until = DateTime.Now.AddSeconds(20);
             while (dgv.RowCount <= 2 && DateTime.Now < until) Idle(f);
@@ -77,10 +77,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
             do { Application.DoEvents(); System.Threading.Thread.Sleep(50); } while (!Named<Button>(f, "btnUpdate").Enabled && DateTime.Now < until);
         }
 
-        /// <summary>Clicks the button as the user does, also where the form's layout under Xvfb leaves it out of sight (PerformClick then does nothing)</summary>
-        static void Press(Form f, string name) => typeof(Control).GetMethod("OnClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
-            .Invoke(Named<Button>(f, name), new object[] { EventArgs.Empty });
-
         static DataGridViewRow RowOf(DataGridView dgv, string mcId) => dgv.Rows.Cast<DataGridViewRow>().Single(x => (x.Tag as AlarmAnalyzeResult)?.McId == mcId);
 
         static string Text(DataGridViewRow row, string column) => row.Cells[column].FormattedValue?.ToString();
@@ -91,7 +87,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var rows = new Dictionary<string, string[]>();
             List<(string title, double last, int points)> series = null;
             Play(OpenByMenu(),
-                (Is<SearchForm>(), f => { Idle(f); Press(f, "btnMcSelect"); }),
+                (Is<SearchForm>(), f => { Idle(f); Click(f, "btnMcSelect"); }),
                 PickMachines(),
                 (Is<SearchForm>(), f =>
                 {
@@ -124,15 +120,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var visible = new Dictionary<string, bool>();
             Play(OpenByMenu(),
-                (Is<SearchForm>(), f => { Idle(f); Press(f, "btnMcSelect"); }),
+                (Is<SearchForm>(), f => { Idle(f); Click(f, "btnMcSelect"); }),
                 PickMachines(),
-                (Is<SearchForm>(), f => { Analyze(f); Press(f, "btnClmVisibleSw"); }),
+                (Is<SearchForm>(), f => { Analyze(f); Click(f, "btnClmVisibleSw"); }),
                 (Is<ClmVisibleForm>(), f =>
                 {
                     // the base columns by their headers, the top lists by measure and rank
                     foreach (var row in Named<DataGridView>(f, "dgvVisibles").Rows.Cast<DataGridViewRow>())
                         if (new[] { "Country", "Total countNo.1" }.Contains(row.Cells["NameColumn"].Value)) row.Cells["CheckColumn"].Value = false;
-                    Press(f, "btnOk");
+                    Click(f, "btnOk");
                 }),
                 (Is<SearchForm>(), f =>
                 {
@@ -153,9 +149,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var file = Path.Combine(DataDir, "alarms.xlsx");
             Play(OpenByMenu(),
-                (Is<SearchForm>(), f => { Idle(f); Press(f, "btnMcSelect"); }),
+                (Is<SearchForm>(), f => { Idle(f); Click(f, "btnMcSelect"); }),
                 PickMachines(),
-                (Is<SearchForm>(), f => { Analyze(f); Press(f, "btnOutToExcel"); }),
+                (Is<SearchForm>(), f => { Analyze(f); Click(f, "btnOutToExcel"); }),
                 (f => f.GetType().FullName.Contains("CommonDialog"), f =>
                 {
                     Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
@@ -183,7 +179,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             string message = null;
             Play(OpenByMenu(),
-                (Is<SearchForm>(), f => { Idle(f); Named<CheckBox>(f, "chkAlarmNo").Checked = true; Press(f, "btnAlarmNo"); }),
+                (Is<SearchForm>(), f => { Idle(f); Named<CheckBox>(f, "chkAlarmNo").Checked = true; Click(f, "btnAlarmNo"); }),
                 (Is<ItemsInputForm>(), f =>
                 {
                     ((ItemsInputForm)f).TextBox.Text = "12a";
