@@ -1,5 +1,6 @@
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using System;
 using System.Collections.Generic;
 using System.Windows.Forms;

@@ -81,6 +81,10 @@ namespace GalleVio.AzureDb
         public int WeldSpeed { get; set; }
         public string WireName { get; set; } = "";
         public string Gas { get; set; } = "";
+        /// <summary>The welder's wire diameter (mm), wire type key and protruding length (mm), as MachineInfoKey keeps them</summary>
+        public string WireDiameter { get; set; } = "";
+        public string WireType { get; set; } = "";
+        public string ProtrudingLength { get; set; } = "";
     }
 
     /// <summary>The newest welding condition of each job step.</summary>

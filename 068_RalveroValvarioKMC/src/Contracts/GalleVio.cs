@@ -509,8 +509,16 @@ namespace GalleVio
     public partial class WelderAbnormalPreDetConfig
     {
     }
+    /// <summary>
+    /// The wire's melting rate for one wire diameter, wire type, gas and protruding length:
+    /// A × current + B × current² (g/min).
+    /// </summary>
     public partial class WeldingCoefficient
     {
+        public double A { get; set; }
+        public double B { get; set; }
+
+        public double MeltingRate(double current) => A * current + B * current * current;
     }
     public partial class WeldingCoefficientKey
     {

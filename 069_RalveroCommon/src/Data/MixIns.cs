@@ -238,7 +238,7 @@ namespace Ralvero.Common.Data
         public static TimeSpan Minute(this double value) => TimeSpan.FromMinutes(value);
         public static List<double> ToDbls(this IEnumerable<float> values) => values.Select(x => (double)x).ToList();
         /// <summary>The value in the format, or textIfNaN when it is NaN</summary>
-        public static string ToString(double value, string format, string textIfNaN) => double.IsNaN(value) ? textIfNaN : value.ToString(format);
+        public static string ToString(this double value, string format, string textIfNaN) => double.IsNaN(value) ? textIfNaN : value.ToString(format);
     }
 
     /// <summary>Extensions of float</summary>

@@ -29,7 +29,14 @@ namespace GalleVio
 
     public static class WireTypeMixIn
     {
+        private static EnumInfo<WireType> Info { get; } = new EnumInfo<WireType>();
         public static List<string> GetNames() => EnumValues.All<WireType>().Where(x => x != WireType.None).Select(x => x.ToString()).ToList();
+        public static List<WireType> GetAll() => EnumValues.All<WireType>();
+        /// <summary>The name shown (as GetNames lists it; none for None)</summary>
+        public static string Name(this WireType type) => type == WireType.None ? "" : type.ToString();
+        public static string Key(this WireType type) => Info[type].GetValue<string>("Key");
+        /// <summary>The wire type whose key or name is s, None for no match</summary>
+        public static WireType FromString(string s) => GetAll().FirstOrDefault(x => x.Key().EqualsIgnoreCase(s) || x.Name().EqualsIgnoreCase(s));
     }
 }
 

@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.Linq;
 using Ralvero.Common.Data;
 
 namespace GalleVio
@@ -19,6 +20,18 @@ namespace GalleVio
         /// <summary>The wire protruding lengths a welder may be set to (mm)</summary>
         public static List<double> AllProtrudingLengths => new List<double> { 10, 15, 20, 25 };
         public const string NoLoggerName = "NoLogger";
+
+        /// <summary>A welder's wire diameter (mm), wire type key, gas key and protruding length (mm)</summary>
+        public string WireDiameter { get; set; } = "";
+        public string WireType { get; set; } = "";
+        public string Gas { get; set; } = "";
+        public string ProtrudingLength { get; set; } = "";
+
+        /// <summary>The choices of these for the machine's kind: wire and protruding length for arc welders only</summary>
+        public List<string> WireDiameters => MajorType.IsArcWelder() ? AllWireDiameters.Select(x => x.ToString()).ToList() : new List<string>();
+        public List<string> WireTypeNames => MajorType.IsArcWelder() ? WireTypeMixIn.GetAll().Select(x => x.Name()).ToList() : new List<string>();
+        public List<string> GasNames => GasMixIn.GetGases(MajorType).Select(x => x.Name()).ToList();
+        public List<string> ProtrudingLengths => MajorType.IsArcWelder() ? AllProtrudingLengths.Select(x => x.ToString()).ToList() : new List<string>();
 
         /// <summary>Model or type text of the machine</summary>
         public string McType { get; set; } = "";

@@ -73,6 +73,7 @@ namespace EvlaTix.ViewerPluginBase
         }
         public static void AddLog(MethodBase method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
         public static void AddLog(MethodInfoLite method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
+        public static void AddLog(MethodInfoLite method, string msg, bool err) => Ralvero.Common.Data.Log.Add(method, msg, err);
 
         /// <summary>Writes the detailed log when the viewer has it on (EvlaTix.KMLib.App)</summary>
         public static void AddDetailLog(string msg) => KMLib.App.AddDetailLog(msg);

@@ -24,10 +24,12 @@ namespace EvlaTix.KMLib.Forms
         protected Panel pnlBottom;
         private readonly Label lblConfigTitle;
         private readonly Splitter splConfig;
+        private readonly Splitter splBottom;
         private bool _configPanelVisible = true;
         private bool _configTitleVisible = true;
         private bool _configToolPanelVisible = true;
         private bool _toolPanelVisible = true;
+        private bool _bottomSplitterVisible;
 
         protected MdiChildFormBase()
         {
@@ -35,6 +37,7 @@ namespace EvlaTix.KMLib.Forms
             SuspendLayout();
             pnlMain = new Panel { Dock = DockStyle.Fill, Name = "pnlMain" };
             pnlBottom = new Panel { Dock = DockStyle.Bottom, Name = "pnlBottom", Height = 0 };
+            splBottom = new Splitter { Dock = DockStyle.Bottom, Name = "splBottom", Height = 4, Visible = false };
             pnlTool = new Panel { Dock = DockStyle.Top, Name = "pnlTool", Height = 45 };
             splConfig = new Splitter { Dock = DockStyle.Left, Name = "splConfig", Width = 4, MinSize = 100 };
             pnlConfig = new Panel { Dock = DockStyle.Left, Name = "pnlConfig", Width = 250 };
@@ -52,6 +55,7 @@ namespace EvlaTix.KMLib.Forms
             };
             // Docking goes from the last added: config on the left, then the splitter, then the right side.
             Controls.Add(pnlMain);
+            Controls.Add(splBottom);
             Controls.Add(pnlBottom);
             Controls.Add(pnlTool);
             Controls.Add(splConfig);
@@ -120,6 +124,14 @@ namespace EvlaTix.KMLib.Forms
         {
             get => _toolPanelVisible;
             set => pnlTool.Visible = _toolPanelVisible = value;
+        }
+
+        /// <summary>Whether the splitter over pnlBottom shows, so that its height can be dragged</summary>
+        [DefaultValue(false)]
+        public bool BottomSplitterVisible
+        {
+            get => _bottomSplitterVisible;
+            set => splBottom.Visible = _bottomSplitterVisible = value;
         }
 
         [DefaultValue(45)]
