@@ -155,6 +155,9 @@ namespace Steema.TeeChart.Styles
         internal void OnMouseEnter() { MouseEnter?.Invoke(this, EventArgs.Empty); }
         internal void OnMouseLeave() { MouseLeave?.Invoke(this, EventArgs.Empty); }
         internal void OnDblClick(System.Windows.Forms.MouseEventArgs e) { DblClick?.Invoke(this, e); }
+        /// <summary>A click on one of the series' points (or bars).</summary>
+        public event System.Windows.Forms.MouseEventHandler Click;
+        internal void OnClick(System.Windows.Forms.MouseEventArgs e) { Click?.Invoke(this, e); }
         internal bool HasMouseEvents { get { return MouseEnter != null || MouseLeave != null || Cursor != null; } }
 
         Color DefaultColor

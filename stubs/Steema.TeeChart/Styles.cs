@@ -13,6 +13,8 @@ namespace Steema.TeeChart.Styles
     public enum BarStyles { Rectangle }
     public enum MultiAreas { None, Stacked }
     public enum CustomStack { None, Stack, Stack100 }
+    public enum ShapeTextHorizAlign { Left, Center, Right }
+    public enum ShapeTextVertAlign { Top, Center, Bottom }
     public enum MultiBars { Side, SideAll, Stacked, Stacked100, Stack = Stacked }
     public enum ShapeStyles { Rectangle, Line }
     public enum PieOtherStyles { None }
@@ -573,6 +575,9 @@ namespace Steema.TeeChart.Styles
         private string[] text = new string[0];
         /// <summary>The text lines drawn in the shape (null clears them)</summary>
         public string[] Text { get => text; set => text = value ?? new string[0]; }
+        /// <summary>Where the text stands against the shape's box: a Right text ends at its right edge, a Bottom one at its bottom</summary>
+        public ShapeTextHorizAlign HorizAlignment { get; set; } = ShapeTextHorizAlign.Center;
+        public ShapeTextVertAlign VertAlignment { get; set; } = ShapeTextVertAlign.Center;
 
         void Ensure() { while (Count < 2) Add(0, 0); }
         public double X0 { get { Ensure(); return XValues[0]; } set { Ensure(); XValues[0] = value; } }
@@ -602,8 +607,12 @@ namespace Steema.TeeChart.Styles
             }
             if (Text.Length > 0)
                 using (var f = Font.DrawingFont) using (var tb = new SolidBrush(Font.Color))
-                using (var sf = new StringFormat { Alignment = StringAlignment.Center, LineAlignment = StringAlignment.Center })
-                    g.DrawString(string.Join(Environment.NewLine, Text), f, tb, r, sf);
+                {
+                    var s = string.Join(Environment.NewLine, Text);
+                    var size = g.MeasureString(s, f);
+                    float Place(float lo, float span, float len, int align) => align == 0 ? lo : align == 2 ? lo + span - len : lo + (span - len) / 2;
+                    g.DrawString(s, f, tb, Place(r.Left, r.Width, size.Width, (int)HorizAlignment), Place(r.Top, r.Height, size.Height, (int)VertAlignment));
+                }
         }
 
         public override int Clicked(int x, int y)

@@ -162,6 +162,7 @@ namespace Steema.TeeChart
                 if (row != null) { row.Series.Active = !row.Series.Active; Invalidate(); }
             }
             if (!dragged) foreach (var a in Tools.OfType<Annotation>().Where(a => a.Active && a.Box.Contains(e.Location)).ToList()) a.OnClick();
+            if (!dragged) Series.Reverse().FirstOrDefault(x => x.Active && x.Clicked(e.X, e.Y) >= 0)?.OnClick(e);
             if (!dragged && ClickSeries != null)
             {
                 foreach (var s in Series.Reverse().Where(s => s.Active))

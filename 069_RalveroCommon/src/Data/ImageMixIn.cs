@@ -7,6 +7,14 @@ using Ralvero.Common.Data;
 
 namespace Ralvero.Common.Data {
     public static class ImageMixIn {
+        /// <summary>The image drawn into a bitmap of size, as large as it fits with its aspect kept, centred</summary>
+        public static Bitmap Zoom(this Image img, Size size) {
+            var ret = new Bitmap(Math.Max(1, size.Width), Math.Max(1, size.Height));
+            var rate = Math.Min((double)ret.Width / img.Width, (double)ret.Height / img.Height);
+            int w = (int)(img.Width * rate), h = (int)(img.Height * rate);
+            using (var g = Graphics.FromImage(ret)) g.DrawImage(img, (ret.Width - w) / 2, (ret.Height - h) / 2, w, h);
+            return ret;
+        }
         #region
 
         /// <summary>

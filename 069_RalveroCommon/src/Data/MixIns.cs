@@ -513,11 +513,13 @@ namespace Ralvero.Common.Data
         public static IEnumerable<(T1, T2, T3, T4, T5, T6)> Zip<T1, T2, T3, T4, T5, T6>(this IEnumerable<T1> a, IEnumerable<T2> b, IEnumerable<T3> c, IEnumerable<T4> d, IEnumerable<T5> e, IEnumerable<T6> f) =>
             a.Zip(b, c, d, e).Zip(f, (x, u) => (x.Item1, x.Item2, x.Item3, x.Item4, x.Item5, u));
         /// <summary>The items paired with their indexes, for "foreach (var (item, index) in items.AndIndex())"</summary>
-        public static (IEnumerable<T>, IEnumerable<int>) AndIndex<T>(this IEnumerable<T> items) =>
-            (items, Enumerable.Range(0, int.MaxValue));
+        public static IEnumerable<(T Item, int Index)> AndIndex<T>(this IEnumerable<T> items) => items.Select((x, i) => (x, i));
         /// <summary>The sequence as a list, cast when it already is one</summary>
         public static IList<T> CastOrToIList<T>(this IEnumerable<T> items) => items as IList<T> ?? items.ToList();
         public static bool Any<T>(this IEnumerable<T> items, T item) => items.Contains(item);
+        public static int Count<T>(this IEnumerable<T> items, T item) => items.Count(x => Equals(x, item));
+        /// <summary>The last count items</summary>
+        public static IEnumerable<T> TakeLast<T>(this IEnumerable<T> items, int count) { var list = items.ToList(); return list.Skip(Math.Max(0, list.Count - count)); }
         public static string ToHexStr(this byte[] bytes) => bytes == null ? "" : string.Concat(bytes.Select(x => x.ToString("X2")));
         public static string ToHexStr(this byte value) => value.ToString("X2");
     }
@@ -546,6 +548,7 @@ namespace Ralvero.Common.Data
             dic.Clear();
             foreach (var key in list) dic[key] = valueOf(key);
         }
+        public static TValue GetOrAdd<TKey, TValue>(this IDictionary<TKey, TValue> dic, TKey key, TValue value) => dic.GetOrAdd(key, _ => value);
         public static TValue GetOrAdd<TKey, TValue>(this IDictionary<TKey, TValue> dic, TKey key, Func<TKey, TValue> valueOf)
         {
             if (!dic.TryGetValue(key, out var value)) dic[key] = value = valueOf(key);

@@ -34,6 +34,8 @@ namespace GalleVio
         /// <summary>The machine's serial number and its controller's software version (as the maker chat shows them)</summary>
         public string SerialNo { get; set; } = "";
         public string ControllerVersion { get; set; } = "";
+        /// <summary>The machine's stroke limits, one per path</summary>
+        public List<SqlServerModel.McStrokes> Strokes { get; set; } = new List<SqlServerModel.McStrokes>();
 
         /// <summary>When the machine's logger last wrote its operation state (UTC)</summary>
         public DateTime OperationWriteTimeUtc { get; set; }

@@ -60,7 +60,7 @@ namespace EvlaTix.MachineToolsGroupingPlugin
 		public void ShowForm()
 		{
 			Config.CopyFrom(ViewerPlugin.Config);
-			(Mcs, FullAccessMcIds) = Progress(ResStr(1), () => ((KMLib.Plugin.IDbManager)Program.Viewer.DbManager).GetAllMcInfosAndFullAccessMcIds(true, true));
+			(Mcs, FullAccessMcIds) = Progress(ResStr(1), () => Program.Viewer.DbManager.GetAllMcInfosAndFullAccessMcIds(true, true));
 			PartsNums = Progress(ResStr(2), () => GetPartsNums(FullAccessMcIds));
 			Form.FormClosed += Form_FormClosed;
 			Program.Viewer.AddChildForm(Form);

@@ -93,6 +93,13 @@ namespace GalleVio.AzureDb
         public double OtherTime { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double PauseTime { get; set; }
+        /// <summary>The estimated size of the work (mm, negative when not estimated)</summary>
+        [Column(DbType = "Float NOT NULL")]
+        public double EstWorkSizeX { get; set; }
+        [Column(DbType = "Float NOT NULL")]
+        public double EstWorkSizeY { get; set; }
+        [Column(DbType = "Float NOT NULL")]
+        public double EstWorkSizeZ { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string LinkExcelName { get; set; } = "";
         [Column(DbType = "Int")]

@@ -128,7 +128,7 @@ namespace EvlaTix.MachineToolsGroupingPlugin.Ctrls
                 // The key is parsed back into the label position. ValueOrDefault covers a key with
                 // fewer than two parts.
                 var ss = strokesStr.Split(',')
-                    .ToList(s => StringMixIn.ToDbl(s));
+                    .ToList(s => s.ToDbl());
                 (double x, double y) = (ss.ValueOrDefault(0), ss.ValueOrDefault(1));
 
                 AddTextShape(x, y, mcNames.JoinStr(" & "), MachineToolsGroupingSeq.GetMcColor().Blend(Color.Black, 0.3));

@@ -11,7 +11,6 @@ using System.Drawing;
 using System.Globalization;
 using System.Linq;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.MachineToolsGroupingPlugin.Ctrls
 {

@@ -4,7 +4,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.MachineToolsGroupingPlugin.Properties;
 using EvlaTix.ViewerPluginBase;
-using ViewerPlugin;
 
 namespace EvlaTix.MachineToolsGroupingPlugin.Ctrls {
 	public partial class MachineToolTypeSelectCtrl : UserControl {

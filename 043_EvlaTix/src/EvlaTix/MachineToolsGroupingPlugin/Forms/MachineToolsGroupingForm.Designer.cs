@@ -247,11 +247,11 @@ namespace EvlaTix.MachineToolsGroupingPlugin.Forms
         #endregion
         private Ralvero.Common.UI.LinerPanel linerPanel1;
         private KMLib.Controls.PrimaryButton btnUpdate;
-        private Common.UI.Editor editor;
+        private Ralvero.Common.UI.Editor editor;
         private System.Windows.Forms.Panel panel4;
         private KMV.Controls.CheckableMcSelectCtrl ctrlMcSelect;
-        private Common.UI.LinerPanel linerPanel3;
-        private Common.UI.Caption capMachineType;
+        private Ralvero.Common.UI.LinerPanel linerPanel3;
+        private Ralvero.Common.UI.Caption capMachineType;
         private System.Windows.Forms.Panel pnlMachineType;
         private KMLib.Controls.KmPictureBox pbxMachineType;
         private Ctrls.MachineToolTypeSelectCtrl ctrlMachineToolTypeSelect;

@@ -210,8 +210,8 @@ namespace EvlaTix.MachineToolsGroupingPlugin
         {
             // The dictionary is dumped separately from the object, so edits to machine choices
             // count as changes.
-            return Ralvero.Common.ObjectMixIn.GetDump( src) != Ralvero.Common.ObjectMixIn.GetDump( edited)
-                   || Ralvero.Common.ObjectMixIn.GetDump( src.WillProductByMcs) != Ralvero.Common.ObjectMixIn.GetDump( edited.WillProductByMcs);
+            return Ralvero.Common.Data.ObjectMixIn.GetDump( src) != Ralvero.Common.Data.ObjectMixIn.GetDump( edited)
+                   || Ralvero.Common.Data.ObjectMixIn.GetDump( src.WillProductByMcs) != Ralvero.Common.Data.ObjectMixIn.GetDump( edited.WillProductByMcs);
         }
 
         public static bool HasDiff( Dictionary<GroupingPartsNumDataKey,GroupingPartsNumData> srcs, Dictionary<GroupingPartsNumDataKey,GroupingPartsNumData> editeds)

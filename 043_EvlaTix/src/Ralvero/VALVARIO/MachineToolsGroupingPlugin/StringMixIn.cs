@@ -1,4 +1,5 @@
 using EvlaTix.KMLib.Mc;
+using GalleVio.SqlServerModel;
 
 namespace EvlaTix.MachineToolsGroupingPlugin
 {

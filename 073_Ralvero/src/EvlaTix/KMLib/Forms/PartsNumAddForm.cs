@@ -17,6 +17,7 @@ namespace EvlaTix.KMLib.Forms
 
         /// <summary>How many part numbers may be chosen</summary>
         public int SelectedCount { get; set; } = int.MaxValue;
+        List<PartsNums> partsNumsGiven = new List<PartsNums>();
         /// <summary>The period searched, shown in the title</summary>
         public DateTime BeginDate { get; set; }
         public DateTime EndDate { get; set; }
@@ -33,11 +34,14 @@ namespace EvlaTix.KMLib.Forms
         {
             Text = $"{BeginDate:d} - {EndDate:d}";
             list.IsSingleSelect = SelectedCount == 1;
-            var nums = (partsNums ?? new List<PartsNums>()).GroupBy(x => x.PartsNum).ToList();
+            partsNumsGiven = partsNums ?? new List<PartsNums>();
+            var nums = partsNumsGiven.GroupBy(x => x.PartsNum).ToList();
             list.SetItems(nums.Select(x => x.Key), x => $"{x}  {nums.First(g => g.Key == x).First().PartsName}".TrimEnd());
             list.SelectItems(searchPartsNums ?? new List<string>());
         }
 
         public List<string> GetSearchPartsNums() => list.SelectedItems<string>();
+        /// <summary>The given part numbers whose number is chosen</summary>
+        public List<PartsNums> GetSearchPartsNumsObjs() => partsNumsGiven.Where(x => GetSearchPartsNums().Contains(x.PartsNum)).ToList();
     }
 }

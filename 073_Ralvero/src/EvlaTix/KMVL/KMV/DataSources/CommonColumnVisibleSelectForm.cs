@@ -9,6 +9,14 @@ namespace EvlaTix.KMV.DataSources
     /// <summary>The grid column kit: a grid column made from a column's display information</summary>
     public partial class GridDisplayInfo
     {
+        /// <summary>A column of type T with this header, wide enough for the header in font</summary>
+        public T ToDgvColumn<T>(Font font, bool readOnly) where T : DataGridViewColumn, new()
+        {
+            var column = new T { Name = DisplayProperty, DataPropertyName = DisplayProperty, HeaderText = Header, ReadOnly = readOnly };
+            column.DefaultCellStyle.Format = Format;
+            column.Width = Width > 0 ? Width : TextRenderer.MeasureText(Header ?? "", font).Width + 24;
+            return column;
+        }
         /// <summary>A text column of dgv bound to the column's property, with its header, format and width</summary>
         public DataGridViewTextBoxColumn ToTextBoxColumn(DataGridView dgv)
         {
