@@ -52,6 +52,7 @@ namespace KmcServer
                 OperationWriteTimeUtc = r.Length > 11 && r[11] != "" ? DateTime.Parse(r[11], CultureInfo.InvariantCulture) : default,
                 RatedLoad = r.Length > 12 ? r[12] : "",
                 EditUser = r.Length > 13 ? r[13] : "",
+                FocusType = r.Length > 14 ? r[14] : "",
             }).ToList();
             DisabledMenus = Rows("disabled_menus.csv").Select(r => new KeyValuePair<string, string>(r[0], r[1])).ToList();
             Records = Rows("process_records.csv").Select(ParseRecord).ToList();
