@@ -29,6 +29,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // The screen is an MDI child in the viewer; here it is shown modal until the test closes it, then disposed
             Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
             string Day(int days) => DateTime.Today.AddDays(-days).ToString("yyyy-MM-ddTHH:mm:ss");
+            // no other process ends (those of process_ends.csv count no pieces)
+            File.WriteAllLines(Path.Combine(DataDir, "process_ends.csv"), File.ReadAllLines(Path.Combine(DataDir, "process_ends.csv")).Take(1));
             // P30 (plain) and P-30 are one part number: 10 pieces of 300 s on mc-001, 20 of 400 s on mc-002
             File.WriteAllLines(Path.Combine(DataDir, "grouping_process_ends.csv"), new[]
             {
@@ -60,13 +62,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
             while (!done() && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
         }
 
-        /// <summary>Chooses machining (the chooser is enabled shortly after the screen opens)</summary>
+        /// <summary>Chooses machining</summary>
         static CheckableMcSelectCtrl SelectMachining(Form f)
         {
-            var chooser = Named<Control>(f, "ctrlMachineToolTypeSelect");
-            WaitFor(() => chooser.Enabled);
-            Click(f, "btnSelectMaching");
-            return Named<CheckableMcSelectCtrl>(f, "ctrlMcSelect");
+            // the chooser's buttons take clicks a moment after the screen opens: the click is raised as it comes
+            var button = Named<Button>(f, "btnSelectMaching");
+            typeof(Control).GetMethod("OnClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(button, new object[] { EventArgs.Empty });
+            var mcSelect = Named<CheckableMcSelectCtrl>(f, "ctrlMcSelect");
+            WaitFor(() => mcSelect.GetMcInfosFunc != null);
+            return mcSelect;
         }
 
         static void UpdateWithAllMachines(Form f)
@@ -74,6 +78,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var mcSelect = SelectMachining(f);
             mcSelect.McInfos = mcSelect.GetMcInfosFunc();
             Click(f, "btnUpdate");
+            // the grid and the graphs are drawn on the screen's thread after the search
+            var grid = Named<DataGridView>(f, "dgvGroupingPartsNumData");
+            WaitFor(() => grid.RowCount > 0 && grid.Rows[0].Tag != null);
         }
 
         static Dictionary<string, GroupingPartsNumData> Rows(Form f) =>

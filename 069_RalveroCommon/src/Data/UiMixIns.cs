@@ -21,8 +21,8 @@ namespace Ralvero.Common.Data
         /// <summary>Whether the colour is light (perceived brightness over half)</summary>
         public static bool IsLight(this Color color) => (color.R * 299 + color.G * 587 + color.B * 114) / 1000 >= 128;
 
-        /// <summary>A text colour readable on the background: black on light, white on dark</summary>
-        public static Color BackToFore(this Color backColor) => backColor.IsLight() ? Color.Black : Color.White;
+        /// <summary>A text colour readable on the background: black on light, white on dark; none (the default) on no background</summary>
+        public static Color BackToFore(this Color backColor) => backColor.IsEmpty ? Color.Empty : backColor.IsLight() ? Color.Black : Color.White;
 
         /// <summary>value / divisor, or defaultValue when the divisor is 0</summary>
         public static int Div(this int value, int divisor, int defaultValue) => divisor == 0 ? defaultValue : value / divisor;
