@@ -25,6 +25,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var (mcs, mcIds) = Service.GetAllMcInfosAndFullAccessMcIds(true, true);
             Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            // the plug-in's settings as the viewer reads them at its start (an empty list per machine tool type)
+            ViewerPlugin.Config.Validate();
             Viewer.Setup(x => x.DbManager.GetAllMcInfosAndFullAccessMcIds(true, true)).Returns((mcs.ToMachineInfos(), mcIds));
             // The screen is an MDI child in the viewer; here it is shown modal until the test closes it, then disposed
             Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
@@ -133,9 +135,11 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     // 11 pieces of P-30 instead of 30: 6 on mc-001, 5 on mc-002
                     var grid = Named<DataGridView>(f, "dgvGroupingPartsNumData");
                     var row = grid.Rows.Cast<DataGridViewRow>().Single(x => ((GroupingPartsNumData)x.Tag).PartsNum == "P-30");
-                    grid.CurrentCell = row.Cells["clmProductionNum"];
-                    row.Cells["clmProductionNum"].Value = "11";
-                    grid.CurrentCell = row.Cells["clmPartsNum"];
+                    var cell = row.Cells["clmProductionNum"];
+                    cell.Value = "11";
+                    // the cell is left: the grid validates it
+                    typeof(DataGridView).GetMethod("OnCellValidated", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                        .Invoke(grid, new object[] { new DataGridViewCellEventArgs(cell.ColumnIndex, row.Index) });
                     edited = Loads(f);
                     f.Close();
                 }));
