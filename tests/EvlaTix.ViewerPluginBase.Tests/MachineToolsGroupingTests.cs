@@ -87,12 +87,11 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
         static Dictionary<string, GroupingPartsNumData> Rows(Form f) =>
             Named<DataGridView>(f, "dgvGroupingPartsNumData").Rows.Cast<DataGridViewRow>().Select(x => (GroupingPartsNumData)x.Tag)
-                .Where(x => x.PartsNum.StartsWith("P-30") || x.PartsNum.StartsWith("P-60")).ToDictionary(x => x.PartsNum);
+                .ToDictionary(x => x.PartsNum);
 
         /// <summary>Each part number's load (h) on mc-001 and mc-002, as the load graph's bars stand</summary>
         static Dictionary<string, List<double>> Loads(Form f) =>
             Find<TChartEx>(Find<ProductionLoadGraphCtrl>(f).Single()).Single().Series.Cast<Steema.TeeChart.Styles.Series>()
-                .Where(x => ((GroupingPartsNumData)x.Tag).PartsNum != "P-10" && ((GroupingPartsNumData)x.Tag).PartsNum != "P-20")
                 .ToDictionary(x => ((GroupingPartsNumData)x.Tag).PartsNum, x => x.YValues.ToList().Select(v => Math.Round(v, 4)).ToList());
 
         [Fact]
