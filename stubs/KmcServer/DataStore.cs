@@ -52,6 +52,7 @@ namespace KmcServer
                 OperationWriteTimeUtc = r.Length > 11 && r[11] != "" ? DateTime.Parse(r[11], CultureInfo.InvariantCulture) : default,
                 RatedLoad = r.Length > 12 ? r[12] : "",
                 EditUser = r.Length > 13 ? r[13] : "",
+                FocusType = r.Length > 14 ? r[14] : "",
             }).ToList();
             // The macro variables each machine's logger functions use (using_macros.csv: McId,MacroNo,IsWrite,Feature)
             var macros = Rows("using_macros.csv").ToList();

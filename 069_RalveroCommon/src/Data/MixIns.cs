@@ -520,6 +520,9 @@ namespace Ralvero.Common.Data
         /// <summary>The sequence as a list, cast when it already is one</summary>
         public static IList<T> CastOrToIList<T>(this IEnumerable<T> items) => items as IList<T> ?? items.ToList();
         public static bool Any<T>(this IEnumerable<T> items, T item) => items.Contains(item);
+        public static int Count<T>(this IEnumerable<T> items, T item) => items.Count(x => Equals(x, item));
+        /// <summary>The last count items</summary>
+        public static IEnumerable<T> TakeLast<T>(this IEnumerable<T> items, int count) { var list = items.ToList(); return list.Skip(Math.Max(0, list.Count - count)); }
         public static string ToHexStr(this byte[] bytes) => bytes == null ? "" : string.Concat(bytes.Select(x => x.ToString("X2")));
         public static string ToHexStr(this byte value) => value.ToString("X2");
     }
@@ -548,6 +551,7 @@ namespace Ralvero.Common.Data
             dic.Clear();
             foreach (var key in list) dic[key] = valueOf(key);
         }
+        public static TValue GetOrAdd<TKey, TValue>(this IDictionary<TKey, TValue> dic, TKey key, TValue value) => dic.GetOrAdd(key, _ => value);
         public static TValue GetOrAdd<TKey, TValue>(this IDictionary<TKey, TValue> dic, TKey key, Func<TKey, TValue> valueOf)
         {
             if (!dic.TryGetValue(key, out var value)) dic[key] = value = valueOf(key);
