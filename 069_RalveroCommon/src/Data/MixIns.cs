@@ -557,11 +557,6 @@ namespace Ralvero.Common.Data
             if (!dic.TryGetValue(key, out var value)) dic[key] = value = valueOf(key);
             return value;
         }
-        public static TValue GetOrAdd<TKey, TValue>(this IDictionary<TKey, TValue> dic, TKey key, TValue value)
-        {
-            if (!dic.TryGetValue(key, out var found)) dic[key] = found = value;
-            return found;
-        }
         public static Dictionary<TKey, TValue> ToDictionary<TKey, TValue>(this IEnumerable<KeyValuePair<TKey, TValue>> items) =>
             items.ToDictionary(x => x.Key, x => x.Value);
     }
