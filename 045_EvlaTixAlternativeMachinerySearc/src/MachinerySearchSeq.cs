@@ -1,6 +1,7 @@
 using GalleVio.AzureDb.Plugin;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.OperationRates;

@@ -41,8 +41,8 @@ namespace EvlaTix.AlternativeMachinerySearch
       };
     }
 
-    public static Common.ResString ResStr { get; } =
-      new Common.ResString(Resources.CommonResString.ResourceManager);
+    public static Ralvero.Common.ResString ResStr { get; } =
+      new Ralvero.Common.ResString(Resources.CommonResString.ResourceManager);
 
 
     /// <summary>

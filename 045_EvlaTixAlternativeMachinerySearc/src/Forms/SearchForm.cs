@@ -49,7 +49,7 @@ namespace EvlaTix.AlternativeMachinerySearch.Forms
 			this.ChangeFont();
 			Gui.Init(this);
 
-			btnSearch.Image = Resources.Refresh24;
+			btnSearch.Image = KMLib.Properties.Resources.Refresh24;
 			btnSearch.Text = ResStr(3);
 			chkMcSelect.Text = ResStr(4);
 			caption1.Text = ResStr(5);

@@ -1,4 +1,6 @@
 using System;
+using System.Collections.Generic;
+using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 
@@ -46,6 +48,17 @@ namespace EvlaTix.KMLib
             => type != MtType.No && type.IsLathe().Not() && type.IsLaser().Not();
 
         public static bool IsLaser(this MtType type) => false;
+
+        /// <summary>
+        /// The focus type texts (every spelling of the names) of the machines that can take over the work of a machine
+        /// of this type: the lathes for a lathe, the machining types for a machining type
+        /// </summary>
+        public static List<string> AlternativeMtTypes(this MtType type)
+            => Enum.GetNames(typeof(MtType)).Where(x =>
+            {
+                var t = x.StrToMtType();
+                return type.IsLathe() && t.IsLathe() || type.IsMachining() && t.IsMachining();
+            }).ToList();
     }
 
     /// <summary>Axis of a machine</summary>

@@ -126,5 +126,11 @@ namespace GalleVio.AzureDb {
         [KeyValue("IsPm1", true)]
         StagnationPm1Avg,
         #endregion
+        /// <summary>The running time rate of the DWH aggregates (the alternative machine search colours it)</summary>
+        [KeyValue("Name", 20)]
+        [KeyValue("Unit", "%")]
+        [KeyValue("IsWelder", false)]
+        [KeyValue("Format", "0%")]
+        AggRate,
     }
 }

@@ -10,6 +10,8 @@ namespace GalleVio.LoadViews
         TimeChart = 2,
         Load = 3,
         Volume = 4,
+        /// <summary>The load result with both of its graphs to choose from (the time chart first)</summary>
+        Both = 5,
         Timechart = TimeChart,
         /// <summary>The operation aggregate is drawn as bars: the name its view checks</summary>
         Bar = OperationAggeregate,

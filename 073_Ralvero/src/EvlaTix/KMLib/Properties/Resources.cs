@@ -14,6 +14,7 @@ namespace EvlaTix.KMLib.Properties
         public static Bitmap Cancel20 => Blank();
         public static Bitmap Picture => Blank();
         public static Bitmap Pin => Blank();
+        public static Bitmap Refresh24 => Blank();
         public static Bitmap TimeChart => Blank();
     }
 }
