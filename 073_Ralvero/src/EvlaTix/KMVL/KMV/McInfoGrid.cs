@@ -135,6 +135,7 @@ namespace EvlaTix.KMV
                     if (row.Cells[i].Value is double rate && OperationRateThreshold != null)
                         row.Cells[i].Style.BackColor = OperationRateThreshold.GetColor(rate, OperationRateValueType.AggRate, false);
             }
+            dgv.AutoResizeColumns();
         }
 
         /// <summary>With AutoSizeEnabled, the height that shows the header and the machines' rows</summary>
