@@ -71,7 +71,7 @@ namespace EvlaTix.ScheduleRegistrationPlugin
 
         /// <summary>IConfigが正しく設定できているかどうかを確認する</summary>
         /// <returns>正しくない場合はそのエラー</returns>
-        public (bool, List<string>) CheckConfig()
+        public (bool ok, List<string> msgs) CheckConfig()
         {
             var message = new List<string>();
 

@@ -67,7 +67,7 @@ namespace EvlaTix.ScheduleRegistrationPlugin
             // total that is trimmed.
             Exec(c =>
             {
-                Table<ImportHistory> table = c.GetTable<ImportHistory>();
+                System.Data.Linq.Table<ImportHistory> table = c.GetTable<ImportHistory>();
                 AddLog(MethodInfoLiteMixIn.Method(this, nameof(WriteImportHistory)), "History Insert");
                 table.InsertOnSubmit(data);
                 c.SubmitChanges();
@@ -100,7 +100,7 @@ namespace EvlaTix.ScheduleRegistrationPlugin
             List<ImportHistory> ret = new List<ImportHistory>();
             Exec(c =>
             {
-                Table<ImportHistory> table = c.GetTable<ImportHistory>();
+                System.Data.Linq.Table<ImportHistory> table = c.GetTable<ImportHistory>();
                 ret = table.Select(x => x).ToList();
             });
             return ret;

@@ -126,7 +126,7 @@ namespace EvlaTix.ScheduleRegistrationPlugin
 					}
 
 					//CSVの列数が受け取れる最低列数を満たしているかのチェック
-					if (csv.Count < 1 || csv[1].Count < CsvColumnTypeMixin.GetAll().Count) {
+					if (csv.Count < 1 || csv[0].Count < CsvColumnTypeMixin.GetAll().Count) {
 						Plugin.ThrowException(ResStr(1));
 					}
 

@@ -45,6 +45,8 @@ namespace EvlaTix.ScheduleRegistrationPlugin
 
 		public override bool Term()
 		{
+			ScheduleSeq.Term();
+			HistorySeq.Term();
 			return true;
 		}
 

@@ -26,10 +26,34 @@ namespace System.Data.SQLite
         public override void ChangeDatabase(string databaseName) => Inner.ChangeDatabase(databaseName);
         public override void Open() => Inner.Open();
         public override void Close() => Inner.Close();
-        protected override DbTransaction BeginDbTransaction(IsolationLevel isolationLevel) => Inner.BeginTransaction(isolationLevel);
+        protected override DbTransaction BeginDbTransaction(IsolationLevel isolationLevel) => new SQLiteTransaction(Inner.BeginTransaction(isolationLevel), this);
         protected override DbCommand CreateDbCommand() => new SQLiteCommand("", this);
         public new SQLiteCommand CreateCommand() => new SQLiteCommand("", this);
         public override DataTable GetSchema(string collectionName) => Inner.GetSchema(collectionName);
+
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing) Inner.Dispose();
+            base.Dispose(disposing);
+        }
+    }
+
+    /// <summary>A transaction whose Connection is the wrapping connection (LINQ to SQL checks that it is its own)</summary>
+    public class SQLiteTransaction : DbTransaction
+    {
+        internal SqliteTransaction Inner { get; }
+        private readonly SQLiteConnection _connection;
+
+        internal SQLiteTransaction(SqliteTransaction inner, SQLiteConnection connection)
+        {
+            Inner = inner;
+            _connection = connection;
+        }
+
+        protected override DbConnection DbConnection => _connection;
+        public override IsolationLevel IsolationLevel => Inner.IsolationLevel;
+        public override void Commit() => Inner.Commit();
+        public override void Rollback() => Inner.Rollback();
 
         protected override void Dispose(bool disposing)
         {
@@ -74,7 +98,16 @@ namespace System.Data.SQLite
         /// <summary>The command's parameters (Add(name, DbType), [index].Value)</summary>
         public new SQLiteParameterCollection Parameters => new SQLiteParameterCollection(Inner.Parameters);
         protected override DbParameterCollection DbParameterCollection => Inner.Parameters;
-        protected override DbTransaction DbTransaction { get => Inner.Transaction; set => Inner.Transaction = (SqliteTransaction)value; }
+        private SQLiteTransaction _transaction;
+        protected override DbTransaction DbTransaction
+        {
+            get => _transaction;
+            set
+            {
+                _transaction = (SQLiteTransaction)value;
+                Inner.Transaction = _transaction?.Inner;
+            }
+        }
 
         public override void Cancel() => Inner.Cancel();
         public override int ExecuteNonQuery() => Inner.ExecuteNonQuery();

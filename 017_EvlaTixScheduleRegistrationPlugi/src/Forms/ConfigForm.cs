@@ -3,7 +3,7 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Utils;
+using Common = Ralvero.Common;
 using EvlaTix.ScheduleRegistrationPlugin.Properties;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
@@ -95,7 +95,7 @@ namespace EvlaTix.ScheduleRegistrationPlugin.Forms
                 // each setting through the row Tag.
                 ClmNumDgvInit();
                 DrawMcDgv();
-                editor.Update(updateControlValue: false);
+                editor.Update(doCtlToConfig: false);
                 TopMost = true;
             }
             catch (Exception ex)
@@ -240,7 +240,7 @@ namespace EvlaTix.ScheduleRegistrationPlugin.Forms
             if (n.IsNullOrEmpty())
                 return;
             EditedImportConfig.TargetFolder = n;
-            editor.Update(updateControlValue: false);
+            editor.Update(doCtlToConfig: false);
         }
 
         private void ctrl_change(object sender, EventArgs e)
@@ -279,7 +279,7 @@ namespace EvlaTix.ScheduleRegistrationPlugin.Forms
             // The grid is rebuilt before the editor runs, so ConfigToCtl finds tagged rows for the
             // new machines.
             DrawMcDgv();
-            editor.Update(updateControlValue: false);
+            editor.Update(doCtlToConfig: false);
         }
 
         #endregion

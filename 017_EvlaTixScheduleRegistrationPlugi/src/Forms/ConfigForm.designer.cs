@@ -1,3 +1,5 @@
+using Common = Ralvero.Common;
+
 namespace EvlaTix.ScheduleRegistrationPlugin.Forms
 {
     partial class ConfigForm

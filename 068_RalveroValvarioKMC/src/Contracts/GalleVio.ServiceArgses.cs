@@ -692,6 +692,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdateMachineryScheduleArgs
     {
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.MachinerySchedule> Data { get; set; }
     }
     public partial class UpdateMcAccident2InfoArgs
     {

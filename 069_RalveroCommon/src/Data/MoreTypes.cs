@@ -131,6 +131,9 @@ namespace Ralvero.Common.Data
     {
         public Encoding Encoding { get; set; } = SJis.Encoding;
 
+        /// <summary>Remove: a quote left inside a read cell is dropped as well</summary>
+        public CsvBracketMode BracketMode { get; set; }
+
         /// <summary>A new empty row, added at the end</summary>
         public new List<string> Add()
         {
@@ -206,7 +209,18 @@ namespace Ralvero.Common.Data
                 if (!quoted) { row.Add(cell.ToString()); cell.Clear(); }
             }
             if (quoted && row != null) row.Add(cell.ToString());
+            if (BracketMode == CsvBracketMode.Remove)
+                foreach (var r in this) for (var i = 0; i < r.Count; i++) r[i] = r[i].Replace("\"", "");
         }
+    }
+
+    /// <summary>How the quotes of a read CSV's cells are taken</summary>
+    public enum CsvBracketMode
+    {
+        /// <summary>A quoted cell may hold commas and doubled quotes, which stand for one quote</summary>
+        Allow,
+        /// <summary>As Allow, and the quotes left in the cells are dropped</summary>
+        Remove,
     }
 
     /// <summary>Short way to make a key/value pair</summary>

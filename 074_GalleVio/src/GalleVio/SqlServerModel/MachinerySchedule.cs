@@ -13,8 +13,8 @@ namespace GalleVio.SqlServerModel
         public string Id { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string McId { get; set; } = "";
-        [Column(DbType = "Int NOT NULL")]
-        public int Order { get; set; }
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string Order { get; set; } = "";
         [Column(DbType = "DateTime2 NOT NULL")]
         public DateTime StartDate { get; set; }
         [Column(DbType = "DateTime2 NOT NULL")]
