@@ -157,6 +157,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_csv_with_too_few_columns_goes_to_ErrCsv_and_the_history_gives_the_reason()
+        {
+            Directory.CreateDirectory(CsvDir);
+            File.WriteAllLines(Path.Combine(CsvDir, "short.csv"), new[] { "501,OP10,vc-1" }, SJis.Encoding);
+            new ViewerPlugin().InitDevice();
+            // the timer's action, run now rather than at its first tick
+            ViewerPlugin.ScheduleSeq.CsvSendAction();
+
+            Assert.Single(Directory.GetFiles(Path.Combine(CsvDir, "ErrCsv"), "*_short.csv"));
+            var history = ViewerPlugin.HistorySeq.GetImportHistories().Single();
+            Assert.Equal(("short.csv", 0, "The CSV file has too few columns."), (history.FileName, history.IsSuccess, history.ErrMessage));
+        }
+
+        [Fact]
         public void The_debug_schedule_hook_writes_a_schedule_csv_into_the_target_folder()
         {
             new ViewerPlugin().InitDevice();
