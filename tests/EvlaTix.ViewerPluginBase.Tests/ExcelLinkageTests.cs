@@ -61,6 +61,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // The error boxes' handlers the start and EditConfig set
             foreach (var (type, name) in new[] { (typeof(KMV.Program), "ShowThreadException"), (typeof(RemoteServer), "Application_ThreadException") })
                 Application.ThreadException -= (ThreadExceptionEventHandler)Delegate.CreateDelegate(typeof(ThreadExceptionEventHandler), type.GetMethod(name, BindingFlags.NonPublic | BindingFlags.Static));
+            // The add-in's channel, whose listening thread would otherwise outlive the tests
+            foreach (var channel in System.Runtime.Remoting.Channels.ChannelServices.RegisteredChannels.OfType<IpcBothConnectionChannel>().ToList())
+            {
+                channel.StopListening(null);
+                System.Runtime.Remoting.Channels.ChannelServices.UnregisterChannel(channel);
+            }
             Host.Close();
             Directory.Delete(Root, true);
         }
