@@ -176,7 +176,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             new ViewerPlugin().InitDevice();
             ((ViewerPluginBase)new ViewerPlugin()).CreateDebugScheduleCsv();
             var file = Path.Combine(CsvDir, "DebugSchedule.csv");
-            WaitFor(() => File.Exists(file));
+            WaitFor(() => File.Exists(file) && new FileInfo(file).Length > 0);
 
             // one row for each of the debug machines, none of them a target here: an hour each, from the same start
             var rows = File.ReadAllLines(file, SJis.Encoding).Select(x => x.Split(',')).ToList();
