@@ -1,3 +1,4 @@
+using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.SqlServerModel;
 using GalleVio.StandardCuttingConditions;
@@ -156,7 +157,7 @@ namespace EvlaTix.StandardCuttingConditionPlugin
                     for (int i = 0; i < list.Items.Count; i++)
                     {
                         GalleVio.AzureDb.StandardCuttingCondition item = list[i];
-                        CellReferences.KM_ToolCategory.Offset(i, 0).SetValue(ToolInfos.FindCategory(item.ToolCategory).GetName());
+                        CellReferences.KM_ToolCategory.Offset(i, 0).SetValue(ToolInfos.FindCategory(item.ToolCategory)?.GetName());
                         CellReferences.KM_ToolSubcategory.Offset(i, 0).SetValue(ToolInfos.FindSubcategory(item.ToolSubcategory).GetNameWithTag());
                         // A material id with no match is written as the first material's code, so
                         // WorkMaterials must hold at least one entry, or this line throws.

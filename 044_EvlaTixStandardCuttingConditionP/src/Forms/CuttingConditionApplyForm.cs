@@ -8,6 +8,7 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
+using GalleVio;
 using GalleVio.SqlServerModel;
 
 namespace EvlaTix.StandardCuttingConditionPlugin.Forms

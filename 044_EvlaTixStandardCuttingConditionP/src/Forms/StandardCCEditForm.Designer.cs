@@ -565,10 +565,10 @@ namespace EvlaTix.StandardCuttingConditionPlugin.Forms {
 
         #endregion
 
-        private Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
         private KMLib.Controls.PrimaryButton btnUpdate;
-        private KMV.Controls.CheckableDateRangeCtrl dateRangeCtrl;
-        private Common.UI.LinerPanel linerPanel2;
+        private EvlaTix.KMV.Controls.CheckableDateRangeCtrl dateRangeCtrl;
+        private Ralvero.Common.UI.LinerPanel linerPanel2;
         private KMLib.Controls.KmButton btnEditCancel;
         private KMLib.Controls.KmButton btnEdit;
         private System.Windows.Forms.Panel panel1;
@@ -578,7 +578,7 @@ namespace EvlaTix.StandardCuttingConditionPlugin.Forms {
         private System.Windows.Forms.ToolStripMenuItem tsmExcelExport;
         private System.Windows.Forms.ToolStripMenuItem tsmExcelImport;
         private System.Windows.Forms.ContextMenuStrip cms;
-        private Common.UI.Editor editor;
+        private Ralvero.Common.UI.Editor editor;
         private KMLib.Controls.KmButton btnEditEnd;
         private System.Windows.Forms.Panel panel2;
         private KMLib.Controls.KmButton btnCondDelete;
@@ -586,13 +586,13 @@ namespace EvlaTix.StandardCuttingConditionPlugin.Forms {
         private System.Windows.Forms.DataGridViewTextBoxColumn clmToolMajorType;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmToolMinorType;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmWorkMaterial;
-        private Common.UI.DataGridViewNumericColumn clmToolDiaMin;
-        private Common.UI.DataGridViewNumericColumn clmToolDiaMax;
-        private Common.UI.DataGridViewNumericColumn clmLength_DiaMax;
+        private Ralvero.Common.UI.DataGridViewNumericColumn clmToolDiaMin;
+        private Ralvero.Common.UI.DataGridViewNumericColumn clmToolDiaMax;
+        private Ralvero.Common.UI.DataGridViewNumericColumn clmLength_DiaMax;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmCuttingRoughness;
-        private Common.UI.DataGridViewNumericColumn clmCutSpeed;
-        private Common.UI.DataGridViewNumericColumn clmMmPerRev;
-        private Common.UI.DataGridViewNumericColumn clmMmPerTooth;
+        private Ralvero.Common.UI.DataGridViewNumericColumn clmCutSpeed;
+        private Ralvero.Common.UI.DataGridViewNumericColumn clmMmPerRev;
+        private Ralvero.Common.UI.DataGridViewNumericColumn clmMmPerTooth;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmToolChipMaker;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmToolModelNo;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmToolName;

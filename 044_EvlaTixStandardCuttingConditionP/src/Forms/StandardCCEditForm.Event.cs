@@ -3,6 +3,7 @@ using Ralvero.Common.UI;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMLib.Forms;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -68,7 +69,7 @@ namespace EvlaTix.StandardCuttingConditionPlugin.Forms {
         }
 
         private void btnMenu_Click(object sender, EventArgs e) {
-            var menu = new VALVARIO.KMLib.Forms.KmContextMenu(cms);
+            var menu = new EvlaTix.KMLib.Forms.KmContextMenu(cms);
             menu.ShowLower(btnMenu);
         }
 

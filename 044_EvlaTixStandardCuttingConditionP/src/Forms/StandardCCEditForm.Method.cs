@@ -7,7 +7,8 @@ using GalleVio.StandardCuttingConditions;
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using EvlaTix.KMLib.WorkMaterials;
+using EvlaTix.KMLib;
+using GalleVio;
 using EvlaTix.KMLib.Forms;
 using System.Windows.Forms;
 using GalleVio.SqlServerModel;
@@ -57,7 +58,7 @@ namespace EvlaTix.StandardCuttingConditionPlugin.Forms {
             row.Tag = cond;
             row.Cell(clmId).Value = cond.ID;
             row.Cell(clmToolMajorType).Tag = cond.ToolCategory;
-            row.Cell(clmToolMajorType).Value = ToolInfos.FindCategory(cond.ToolCategory).GetName();
+            row.Cell(clmToolMajorType).Value = ToolInfos.FindCategory(cond.ToolCategory)?.GetName();
             
             // A subcategory that does not belong to the row's category is reset to -1 on the
             // condition itself. This clears a stale subcategory left over from a category change,
@@ -67,7 +68,7 @@ namespace EvlaTix.StandardCuttingConditionPlugin.Forms {
                 cond.ToolSubcategory = -1;
             }
             row.Cell(clmToolMinorType).Tag = cond.ToolSubcategory;
-            row.Cell(clmToolMinorType).Value = ToolInfos.FindSubcategory(cond.ToolSubcategory).GetName();
+            row.Cell(clmToolMinorType).Value = ToolInfos.FindSubcategory(cond.ToolSubcategory)?.GetName();
 
             row.Cell(clmWorkMaterial).Tag = cond.WorkMaterial;
             // When the work material is not found, the cell shows an empty code, but the Tag still
@@ -86,17 +87,17 @@ namespace EvlaTix.StandardCuttingConditionPlugin.Forms {
             row.Cell(clmMmPerTooth).Value = cond.MmPerTooth;
 
             row.Cell(clmToolChipMaker).Tag = cond.ToolChipMaker;
-            row.Cell(clmToolChipMaker).Value = ToolInfos.FindManufacture(cond.ToolChipMaker).GetName();
+            row.Cell(clmToolChipMaker).Value = ToolInfos.FindManufacture(cond.ToolChipMaker)?.GetName();
 
             row.Cell(clmToolModelNo).Value = cond.ToolModelNo;
             row.Cell(clmToolName).Value = cond.ToolName;
             
             row.Cell(clmCutterHeadMaker).Tag = cond.CutterHeadMaker;
-            row.Cell(clmCutterHeadMaker).Value = ToolInfos.FindManufacture(cond.CutterHeadMaker).GetName();
+            row.Cell(clmCutterHeadMaker).Value = ToolInfos.FindManufacture(cond.CutterHeadMaker)?.GetName();
             row.Cell(clmCutterHeadModelNo).Value = cond.CutterHeadModelNo;
 
             row.Cell(clmToolSubstrate).Tag = cond.ToolSubstrate;
-            row.Cell(clmToolSubstrate).Value = ToolInfos.FindSubstrate(cond.ToolSubstrate).GetName();
+            row.Cell(clmToolSubstrate).Value = ToolInfos.FindSubstrate(cond.ToolSubstrate)?.GetName();
 
             row.Cell(clmCutterHeadType).Tag = cond.CutterHeadType;
             row.Cell(clmCutterHeadType).Value = cond.CutterHeadTypeEnum.Name();

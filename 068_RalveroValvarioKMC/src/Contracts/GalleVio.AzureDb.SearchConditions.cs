@@ -54,8 +54,24 @@ namespace GalleVio.AzureDb.SearchConditions
     {
         public System.Collections.Generic.List<string> McIds { get; set; }
     }
-    public partial class StandardCuttingConditionSearchArgs
+    /// <summary>The standard cutting conditions updated in a period</summary>
+    public partial class StandardCuttingConditionSearchArgs : Ralvero.Common.Data.ConfigBase
     {
+        public DateTime StartDate { get; set; }
+        public DateTime EndDate { get; set; }
+
+        private Ralvero.Common.Data.IniFlow<StandardCuttingConditionSearchArgs> Flow
+        {
+            get
+            {
+                var flow = new Ralvero.Common.Data.IniFlow<StandardCuttingConditionSearchArgs>(this);
+                flow.Add(x => x.StartDate, () => DateTime.Today.AddYears(-1));
+                flow.Add(x => x.EndDate, () => DateTime.Now);
+                return flow;
+            }
+        }
+        protected override bool ReadInner(Ralvero.Common.Data.IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(Ralvero.Common.Data.IniBase ini, bool all) => Flow.Write(ini, all);
     }
     public partial class VibrationAnalysisDataSearchCondition
     {

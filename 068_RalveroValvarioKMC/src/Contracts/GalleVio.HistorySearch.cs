@@ -20,6 +20,10 @@ namespace GalleVio
         public string GetName() => GetName(ResString.Language);
         /// <summary>The maker's name in the language given ("JP" or another)</summary>
         public string GetName(string language) => language == "JP" ? JapaneseStr : EnglishStr;
+        /// <summary>The maker's tag (its number), which the standard conditions' workbook puts in brackets</summary>
+        public string TagStr => Id.ToString();
+        /// <summary>The entry that stands for no maker (id -1, no name)</summary>
+        public static ToolManufacture GetNone() => new ToolManufacture { Id = -1 };
     }
 
     public partial class WorkMaterial
@@ -27,6 +31,8 @@ namespace GalleVio
         public int No { get; set; }
         /// <summary>The material's code (the search conditions keep materials by it)</summary>
         public string MaterialCode { get; set; } = "";
+        /// <summary>The material's number (No), as the standard cutting conditions name it</summary>
+        public int Id => No;
     }
 
     public static class WorkMaterialsMixin
@@ -42,6 +48,10 @@ namespace GalleVio
         public static string GetName(ToolSubcategory info) => info?.GetName() ?? "";
         public static string GetName(ToolSubstrate info) => info?.GetName() ?? "";
         public static string GetName(ToolManufacture info) => info?.GetName() ?? "";
+        /// <summary>The name with the tag in brackets ("Square [SQ]"), as the standard conditions' workbook holds it (empty for a missing entry)</summary>
+        public static string GetNameWithTag(this ToolSubcategory info) => info == null ? "" : $"{info.GetName()} [{info.Tag}]";
+        public static string GetNameWithTag(this ToolSubstrate info) => info == null ? "" : $"{info.GetName()} [{info.Tag}]";
+        public static string GetNameWithTag(this ToolManufacture info) => info == null ? "" : $"{info.GetName()} [{info.TagStr}]";
     }
 }
 

@@ -463,8 +463,21 @@ namespace GalleVio
     public partial class SpecificCutForceKcInfo
     {
     }
+    /// <summary>
+    /// Where a data attribute's standard cutting conditions come from: the users whose conditions apply, in
+    /// order of priority (their companies in RelatedUsers, user name → company).
+    /// </summary>
     public partial class StandardCCApplyInfo
     {
+        /// <summary>The data attribute (0: the conditions of no attribute)</summary>
+        public int DataAttributeId { get; set; }
+        public string AttributeName { get; set; } = "";
+        /// <summary>The attribute is the administrator's (not editable here)</summary>
+        public bool AttIsAdmin { get; set; }
+        public string Priority1UserName { get; set; } = "";
+        public string Priority2UserName { get; set; } = "";
+        public string Priority3UserName { get; set; } = "";
+        public Dictionary<string, string> RelatedUsers { get; set; } = new Dictionary<string, string>();
     }
     public partial class StandardCCUpdateInfo
     {

@@ -19,12 +19,22 @@ namespace GalleVio
         public static string Name(this ProcessType type) => type.ToString();
         /// <summary>Every process type (withoutNone: the unset one left out)</summary>
         public static List<ProcessType> GetAll(bool withoutNone) => EnumValues.All<ProcessType>().Where(x => !withoutNone || x != ProcessType.None).ToList();
+        /// <summary>The name the standard cutting conditions show</summary>
+        public static string NameStandard(this ProcessType type) => type.Name();
+        /// <summary>The name with its tag (its number) in brackets, as the standard conditions' workbook holds it: "Roughing [2]"</summary>
+        public static string NameWithTag(this ProcessType type) => $"{type.NameStandard()} [{(int)type}]";
+        /// <summary>The kind whose tag (NameWithTag's number) is tag; None for no match</summary>
+        public static ProcessType FromTag(string tag) => GetAll(false).FirstOrDefault(x => ((int)x).ToString() == tag?.Trim(), ProcessType.None);
     }
 
     public static class ToolHeadTypeMixin
     {
         public static string Name(this ToolHeadType type) => type.ToString();
         public static List<ToolHeadType> GetAll(bool withoutNone) => EnumValues.All<ToolHeadType>().Where(x => !withoutNone || x != ToolHeadType.None).ToList();
+        /// <summary>The name with its tag (its number) in brackets, as the standard conditions' workbook holds it: "Solid [1]"</summary>
+        public static string NameWithTag(this ToolHeadType type) => $"{type.Name()} [{(int)type}]";
+        /// <summary>The kind whose tag (NameWithTag's number) is tag; None for no match</summary>
+        public static ToolHeadType FromTag(string tag) => GetAll(false).FirstOrDefault(x => ((int)x).ToString() == tag?.Trim(), ToolHeadType.None);
     }
 
     public static class WireTypeMixIn

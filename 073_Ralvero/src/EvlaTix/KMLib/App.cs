@@ -18,6 +18,11 @@ namespace EvlaTix.KMLib
         /// <summary>The viewer's folder of temporary files (pictures opened from the screens)</summary>
         public static string TempDir => System.IO.Path.Combine(System.IO.Path.GetTempPath(), "KMV");
 
+        /// <summary>The folder of the files the viewer ships beside its exe (templates): Resources</summary>
+        public static string ExeResourcesPath => System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources");
+
+        public static void ThrowException(string msg) => Ralvero.Common.Data.Err.Common.ThrowException(msg);
+
         /// <summary>The viewer's document folder (set by the viewer at its start)</summary>
         public static string DocPath { get; set; }
 

@@ -39,6 +39,12 @@ namespace EvlaTix.KMLib
             GetFormFunc = getFormFunc;
         }
 
+        /// <summary>An item of a category with its tool tip and menu id (id)</summary>
+        public MenuItem(string text, Action action, Image icon, MenuCategory category, string tooltip, string id)
+            : this(text, action, icon, 0, category, tooltip, id)
+        {
+        }
+
         public override string ToString() => Text;
     }
 

@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Data.Linq.Mapping;
 
 namespace GalleVio.AzureDb
@@ -13,11 +14,11 @@ namespace GalleVio.AzureDb
         [NonDb]
         public string CreateCompany { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL", IsPrimaryKey = true)]
-        public string ID { get; set; } = "";
+        public string ID { get; set; } = Guid.NewGuid().ToString();
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string OperationUser { get; set; } = "";
         [Column(DbType = "DateTime2 NOT NULL")]
-        public DateTime UpdateDate { get; set; }
+        public DateTimeOffset UpdateDate { get; set; }
         [Column(DbType = "Int NOT NULL")]
         public int ToolCategory { get; set; }
         [Column(DbType = "Int NOT NULL")]
@@ -52,5 +53,35 @@ namespace GalleVio.AzureDb
         public int ToolSubstrate { get; set; }
         [Column(DbType = "Int NOT NULL")]
         public int CutterHeadType { get; set; }
+
+        /// <summary>The finish (CuttingRoughness) as its kind</summary>
+        [NonDb, System.Runtime.Serialization.IgnoreDataMember]
+        public ProcessType CuttingRoughnessType { get => (ProcessType)CuttingRoughness; set => CuttingRoughness = (int)value; }
+
+        /// <summary>The cutter head type (CutterHeadType) as its kind</summary>
+        [NonDb, System.Runtime.Serialization.IgnoreDataMember]
+        public ToolHeadType CutterHeadTypeEnum { get => (ToolHeadType)CutterHeadType; set => CutterHeadType = (int)value; }
+
+        /// <summary>
+        /// The items a standard condition must have that this one lacks (unset: a negative number or none):
+        /// the tool's kinds, the work material, the diameter range, the length ratio, the finish, the cutting
+        /// speed and the feeds. Empty when it is complete.
+        /// </summary>
+        public List<string> RequiredItemCheck()
+        {
+            var ret = new List<string>();
+            void Check(bool missing, string name) { if (missing) ret.Add(name); }
+            Check(ToolCategory < 0, nameof(ToolCategory));
+            Check(ToolSubcategory < 0, nameof(ToolSubcategory));
+            Check(WorkMaterial < 0, nameof(WorkMaterial));
+            Check(ToolDiaMin < 0, nameof(ToolDiaMin));
+            Check(ToolDiaMax < 0 || ToolDiaMax < ToolDiaMin, nameof(ToolDiaMax));
+            Check(Length_DiaMax < 0, nameof(Length_DiaMax));
+            Check(CuttingRoughnessType == ProcessType.None, nameof(CuttingRoughness));
+            Check(CutSpeed <= 0, nameof(CutSpeed));
+            Check(MmPerRev < 0, nameof(MmPerRev));
+            Check(MmPerTooth < 0, nameof(MmPerTooth));
+            return ret;
+        }
     }
 }

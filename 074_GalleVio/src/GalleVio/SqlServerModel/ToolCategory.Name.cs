@@ -4,17 +4,26 @@ namespace GalleVio.SqlServerModel
 {
     public partial class ToolCategory
     {
-        /// <summary>The category's name in the display language</summary>
         public string GetName() => GetName(ResString.Language);
-        /// <summary>The name in the language given ("JP" or another)</summary>
         public string GetName(string language) => language == "JP" ? JapaneseStr : EnglishStr;
+        /// <summary>Whether name is this category's name in either language</summary>
+        public bool NameEquals(string name) => !string.IsNullOrEmpty(name) && (name == JapaneseStr || name == EnglishStr);
+        /// <summary>The entry that stands for no category (number -1, no name)</summary>
+        public static ToolCategory GetNone() => new ToolCategory { No = -1 };
     }
 
     public partial class ToolSubcategory
     {
-        /// <summary>The subcategory's name in the display language</summary>
         public string GetName() => GetName(ResString.Language);
-        /// <summary>The name in the language given ("JP" or another)</summary>
         public string GetName(string language) => language == "JP" ? JapaneseStr : EnglishStr;
+        /// <summary>The entry that stands for no subcategory (number -1, no name)</summary>
+        public static ToolSubcategory GetNone() => new ToolSubcategory { No = -1 };
+    }
+
+    public partial class ToolSubstrate
+    {
+        public string GetName(string language) => language == "JP" ? JapaneseStr : EnglishStr;
+        /// <summary>The entry that stands for no substrate (number -1, no name)</summary>
+        public static ToolSubstrate GetNone() => new ToolSubstrate { No = -1 };
     }
 }
