@@ -56,13 +56,13 @@ namespace KmcServer
         public List<ToolSubcategory> GetToolSubcategory(string loginKey)
         {
             Get(loginKey);
-            return MasterRows("tool_masters.csv", "Subcategory").Select(r => new ToolSubcategory { No = int.Parse(r[1]), JapaneseStr = r[2], EnglishStr = r[3] }).ToList();
+            return MasterRows("tool_masters.csv", "Subcategory").Select(r => new ToolSubcategory { No = int.Parse(r[1]), JapaneseStr = r[2], EnglishStr = r[3], ParentCategoryNo = r.Length > 4 ? int.Parse(r[4]) : 0, Tag = r.Length > 5 ? r[5] : "" }).ToList();
         }
 
         public List<ToolSubstrate> GetToolSubstrate(string loginKey)
         {
             Get(loginKey);
-            return MasterRows("tool_masters.csv", "Substrate").Select(r => new ToolSubstrate { No = int.Parse(r[1]), JapaneseStr = r[2], EnglishStr = r[3] }).ToList();
+            return MasterRows("tool_masters.csv", "Substrate").Select(r => new ToolSubstrate { No = int.Parse(r[1]), JapaneseStr = r[2], EnglishStr = r[3], Tag = r.Length > 4 ? r[4] : "" }).ToList();
         }
 
         public List<ToolManufacture> GetToolManufacture(string loginKey)
