@@ -1,4 +1,3 @@
-using Ralvero.Common.Data.ImMixIn;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Enums;
@@ -10,11 +9,9 @@ using System.Drawing;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
 using EvlaTix.ViewerPluginBase;
-using Ralvero.Common.System;
 using GalleVio.SqlServerModel;
 using Ralvero.Common.Data;
 using GalleVio.AzureDb;
-using Ralvero.Common.Data.ColMixIn;
 
 namespace EvlaTix.WelderAbnormalAndonPlugin.Controls
 {

@@ -16,7 +16,6 @@ using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.Enums;
 using Steema.TeeChart.Styles;
-using ViewerPlugin;
 
 namespace EvlaTix.WelderAbnormalAndonPlugin.Controls
 {

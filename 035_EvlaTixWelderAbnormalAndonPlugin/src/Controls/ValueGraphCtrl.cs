@@ -15,7 +15,6 @@ using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.WelderAbnormalAndonPlugin.Controls
 {
@@ -198,7 +197,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Controls
             }
 
             var labelList = new List<string>();
-            var valueList = new List<string>();
+            var valueList = new List<object>();
 
             labelList.Add(graph1.YAxis.Title.Text);
             valueList.Add(valInfo.YValue);
@@ -220,7 +219,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Controls
             labelList.Add(ResStr(8));
             valueList.Add(valInfo.PartsNumber);
 
-            return graph1.JoinPosInfo(labelList, valueList);
+            return graph1.JoinPosInfo(labelList, valueList.Select(x => x?.ToString()));
         }
 
         void DrawAbnormalAreaGraph()

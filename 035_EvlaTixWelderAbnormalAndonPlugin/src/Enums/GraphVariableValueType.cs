@@ -7,7 +7,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Enums
     /// <summary>
     /// グラフのY軸変数
     /// </summary>
-    internal enum GraphVariableValueType
+    public enum GraphVariableValueType
     {
         /// <summary>
         /// センサ付加設定電流
@@ -72,7 +72,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Enums
         /// </summary>
         /// <param name="trendType">トレンド種別</param>
         /// <returns>既定のY軸変数</returns>
-        public static GraphVariableValueType GetDefaultType(CutResultTrendType trendType)
+        public static GraphVariableValueType GetDefaultType(this CutResultTrendType trendType)
         {
             // Only these three trend kinds are handled; any other value of CutResultTrendType
             // throws rather than falling back to an axis.

@@ -127,7 +127,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Forms
 			// 
 			this.btnMcSelect.BackgroundImage = ((System.Drawing.Image)(resources.GetObject("btnMcSelect.BackgroundImage")));
 			this.btnMcSelect.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch;
-			this.btnMcSelect.BackgroundSize = Ralvero.Common.UI.BackgroundSize.Auto;
+			this.btnMcSelect.BackgroundSize = Ralvero.Common.UI.EnlargeSize.Normal;
 			this.btnMcSelect.DisabledImage = null;
 			this.btnMcSelect.Dock = System.Windows.Forms.DockStyle.Right;
 			this.btnMcSelect.EnabledImage = null;
@@ -314,7 +314,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Forms
 			// 
 			this.btnSwitchCtrl.BackgroundImage = ((System.Drawing.Image)(resources.GetObject("btnSwitchCtrl.BackgroundImage")));
 			this.btnSwitchCtrl.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch;
-			this.btnSwitchCtrl.BackgroundSize = Ralvero.Common.UI.BackgroundSize.Auto;
+			this.btnSwitchCtrl.BackgroundSize = Ralvero.Common.UI.EnlargeSize.Normal;
 			this.btnSwitchCtrl.DisabledImage = null;
 			this.btnSwitchCtrl.Dock = System.Windows.Forms.DockStyle.Top;
 			this.btnSwitchCtrl.EnabledImage = null;
@@ -376,7 +376,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Forms
 			// 
 			this.btnAndonConfig.BackgroundImage = ((System.Drawing.Image)(resources.GetObject("btnAndonConfig.BackgroundImage")));
 			this.btnAndonConfig.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch;
-			this.btnAndonConfig.BackgroundSize = Ralvero.Common.UI.BackgroundSize.Auto;
+			this.btnAndonConfig.BackgroundSize = Ralvero.Common.UI.EnlargeSize.Normal;
 			this.btnAndonConfig.DisabledImage = null;
 			this.btnAndonConfig.Dock = System.Windows.Forms.DockStyle.Top;
 			this.btnAndonConfig.EnabledImage = null;
@@ -468,7 +468,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Forms
 			// 
 			this.btnSlideShowPlay.BackgroundImage = ((System.Drawing.Image)(resources.GetObject("btnSlideShowPlay.BackgroundImage")));
 			this.btnSlideShowPlay.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch;
-			this.btnSlideShowPlay.BackgroundSize = Ralvero.Common.UI.BackgroundSize.Auto;
+			this.btnSlideShowPlay.BackgroundSize = Ralvero.Common.UI.EnlargeSize.Normal;
 			this.btnSlideShowPlay.DisabledImage = null;
 			this.btnSlideShowPlay.EnabledImage = null;
 			this.btnSlideShowPlay.FillColor = System.Drawing.Color.Transparent;
@@ -638,38 +638,38 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Forms
 
         #endregion
         private Controls.ValueGraphsCtrl ctrlDashboard;
-        private Common.UI.Caption caption1;
+        private Ralvero.Common.UI.Caption caption1;
         private System.Windows.Forms.Panel pnlMcSelect;
         private KMLib.Controls.KmButton btnMcSelect;
         private System.Windows.Forms.Label lblSelectedMcs;
-        private Common.UI.Editor editor;
-        private Common.UI.LinerPanel linerPanel2;
+        private Ralvero.Common.UI.Editor editor;
+        private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.Label lblEndDate;
         private System.Windows.Forms.Label label3;
         private System.Windows.Forms.Label lblStartDate;
-        private Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
         private System.Windows.Forms.Label label2;
-        private Common.UI.NumericBox numDisplayDaySpan;
+        private Ralvero.Common.UI.NumericBox numDisplayDaySpan;
         private System.Windows.Forms.Label label1;
-        private Common.UI.Caption caption2;
+        private Ralvero.Common.UI.Caption caption2;
         private System.Windows.Forms.Panel panel1;
         private KMLib.Controls.KmButton btnSwitchCtrl;
         private KMLib.Controls.KmCheckBox chkAutoRefresh;
         private System.Windows.Forms.Panel panel3;
         private System.Windows.Forms.Panel panel2;
         private KMLib.Controls.KmButton btnAndonConfig;
-        private Common.UI.PanelEx panelEx2;
-        private Common.UI.LinerPanel lpSlideShow;
+        private Ralvero.Common.UI.PanelEx panelEx2;
+        private Ralvero.Common.UI.LinerPanel lpSlideShow;
         private KMLib.Controls.KmButton btnSlideShowPlay;
         private System.Windows.Forms.Label label4;
-        private Common.UI.NumericBox numSlideShowInterval;
+        private Ralvero.Common.UI.NumericBox numSlideShowInterval;
         private System.Windows.Forms.Panel panel4;
         private System.Windows.Forms.Panel pnlSlideShow;
-        private Common.UI.Caption capSlideShow;
+        private Ralvero.Common.UI.Caption capSlideShow;
         private Controls.McStatusListCtrl ctrlMcStatus;
         private System.Windows.Forms.Timer timer;
         private System.Windows.Forms.Panel panel5;
-        private Common.UI.PanelEx panelEx1;
+        private Ralvero.Common.UI.PanelEx panelEx1;
         private KMLib.Controls.PrimaryButton btnDataRefresh;
     }
 }

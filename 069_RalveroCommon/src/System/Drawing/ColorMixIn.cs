@@ -38,6 +38,8 @@ namespace System.Drawing
         }
         /// <summary>The colour ratio (0..1) of the way from color to the other (UiMixIns.Blend)</summary>
         public static Color Blend(Color color, Color other, double ratio) => UiMixIns.Blend(color, other, ratio);
+
+        public static Color BackToFore(Color color) => UiMixIns.BackToFore(color);
         /// <summary>The colour with the alpha a (0..255)</summary>
         public static Color ChangeA(Color color, int a) => Color.FromArgb(a, color);
 

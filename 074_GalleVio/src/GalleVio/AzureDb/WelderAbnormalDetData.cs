@@ -1,4 +1,6 @@
 using System;
+using System.Collections.Generic;
+using EvlaTix.KMLib.Enums;
 using System.Data.Linq.Mapping;
 
 namespace GalleVio.AzureDb
@@ -11,10 +13,10 @@ namespace GalleVio.AzureDb
     {
         [Column(DbType = "NVarChar(1024) NOT NULL", IsPrimaryKey = true)]
         public string Id { get; set; } = "";
-        [Column(DbType = "DateTime2 NOT NULL")]
-        public DateTime ProcessStartDate { get; set; }
-        [Column(DbType = "DateTime2 NOT NULL")]
-        public DateTime ProcessEndDate { get; set; }
+        [Column(DbType = "DateTimeOffset NOT NULL")]
+        public DateTimeOffset ProcessStartDate { get; set; }
+        [Column(DbType = "DateTimeOffset NOT NULL")]
+        public DateTimeOffset ProcessEndDate { get; set; }
         [Column(DbType = "DateTime2 NOT NULL")]
         public DateTime WriteDate { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
@@ -57,8 +59,8 @@ namespace GalleVio.AzureDb
         public string WelderSerialNo { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string SetCurrent { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string SetVolt { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double SetVolt { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string WvFreq { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
@@ -75,21 +77,38 @@ namespace GalleVio.AzureDb
         public double LoadCurrentAve { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string LoadCurrentStDev { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string SensAddSetCurrent { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double SensAddSetCurrent { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double FeedLoadPreValue { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string CurrentDiff { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string VoltDiff { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string LoadCurrentDiff { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double LoadCurrentDiff { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string CurrentAbnormalLv { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string VoltAbnormalLv { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string LoadAbnormalLv { get; set; } = "";
+
+        /// <summary>The trends whose abnormality level each row holds: current, voltage and feed load</summary>
+        public static List<CutResultTrendType> AbnormalLvTypes { get; } = new List<CutResultTrendType>
+        {
+            CutResultTrendType.WelderAbnormalLvCurrent, CutResultTrendType.WelderAbnormalLvVolt, CutResultTrendType.WelderAbnormalLvLoadCurrent,
+        };
+
+        /// <summary>The row's abnormality level of each of <see cref="AbnormalLvTypes"/> ("Lv2" or "2"; empty is Lv0)</summary>
+        public Dictionary<CutResultTrendType, WelderAbnormalLvType> AbnormalLv => new Dictionary<CutResultTrendType, WelderAbnormalLvType>
+        {
+            { CutResultTrendType.WelderAbnormalLvCurrent, ParseLv(CurrentAbnormalLv) },
+            { CutResultTrendType.WelderAbnormalLvVolt, ParseLv(VoltAbnormalLv) },
+            { CutResultTrendType.WelderAbnormalLvLoadCurrent, ParseLv(LoadAbnormalLv) },
+        };
+
+        static WelderAbnormalLvType ParseLv(string lv) =>
+            string.IsNullOrWhiteSpace(lv) ? WelderAbnormalLvType.Lv0 : (WelderAbnormalLvType)Enum.Parse(typeof(WelderAbnormalLvType), lv.Trim(), true);
     }
 }

@@ -9,11 +9,8 @@ namespace EvlaTix.KMV.Forms
     internal static class Mixin
     {
         /// <summary>Sizes the column to its header and the texts given plus margin (canShrink: also narrower than now)</summary>
-        public static void DgvResize(DataGridView dgv, DataGridViewColumn clm, IEnumerable<string> lbls, bool canShrink, int margin)
-        {
-            var width = lbls.Concat(new[] { clm.HeaderText }).Select(x => TextRenderer.MeasureText(x ?? "", dgv.Font).Width).DefaultIfEmpty(0).Max() + margin;
-            clm.Width = canShrink ? width : Math.Max(clm.Width, width);
-        }
+        public static void DgvResize(DataGridView dgv, DataGridViewColumn clm, IEnumerable<string> lbls, bool canShrink, int margin) =>
+            EvlaTix.KMLib.AnyClass.DgvResize(dgv, clm, lbls, canShrink, margin);
 
         /// <summary>The collection has a column at the index</summary>
         public static bool ContainsIndex(this DataGridViewColumnCollection cols, int index) => index >= 0 && index < cols.Count;
