@@ -27,7 +27,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
         protected readonly WebService Service = new WebService();
         protected readonly Mock<IViewer> Viewer = new Mock<IViewer>();
 
-        protected PluginJobTest()
+        /// <param name="prepareData">Changes the copy of the sample data before the server reads it</param>
+        protected PluginJobTest(Action<string> prepareData = null)
         {
             Directory.CreateDirectory(DataDir);
             var sample = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SampleData");
@@ -37,6 +38,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Directory.CreateDirectory(Path.GetDirectoryName(to));
                 File.Copy(f, to);
             }
+            prepareData?.Invoke(DataDir);
             var listener = new TcpListener(IPAddress.Loopback, 0);
             listener.Start();
             var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;

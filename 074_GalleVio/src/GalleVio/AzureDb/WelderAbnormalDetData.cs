@@ -101,6 +101,7 @@ namespace GalleVio.AzureDb
         };
 
         /// <summary>The row's abnormality level of each of <see cref="AbnormalLvTypes"/> ("Lv2" or "2"; empty is Lv0)</summary>
+        [System.Runtime.Serialization.IgnoreDataMember]
         public Dictionary<CutResultTrendType, WelderAbnormalLvType> AbnormalLv => new Dictionary<CutResultTrendType, WelderAbnormalLvType>
         {
             { CutResultTrendType.WelderAbnormalLvCurrent, ParseLv(CurrentAbnormalLv) },
