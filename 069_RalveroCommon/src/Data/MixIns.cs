@@ -229,6 +229,7 @@ namespace Ralvero.Common.Data
         /// <summary>The value, or valueIfNaN when it is NaN</summary>
         public static double ToValue(this double value, double valueIfNaN) => double.IsNaN(value) ? valueIfNaN : value;
         public static double Round(this double value, int digits) => Math.Round(value, digits, MidpointRounding.AwayFromZero);
+        public static double Round(this double value) => value.Round(0);
         public static decimal ToDecimal(this double value) => (decimal)value;
         public static float ToFloat(this double value) => (float)value;
         public static int ToInt(this double value) => (int)Math.Round(value);
@@ -258,6 +259,7 @@ namespace Ralvero.Common.Data
         public static float ToBetween(this float value, float min, float max) => Math.Max(min, Math.Min(max, value));
         /// <summary>Rounded (half away from zero) to the digits after the point</summary>
         public static float Round(this float value, int digits) => (float)Math.Round(value, digits, MidpointRounding.AwayFromZero);
+        public static float Round(this float value) => value.Round(0);
         /// <summary>Rounded to the digits after the point (1.23456789 to 6 digits: 1.234568)</summary>
         public static float RoundByDigit(this float value, int digits) => value.Round(digits);
         public static float ToValue(this float value, float valueIfNaN) => float.IsNaN(value) ? valueIfNaN : value;
@@ -587,6 +589,13 @@ namespace Ralvero.Common.Data
     public static class DirectoryInfoMixIn
     {
         public static FileInfo GetFile(this DirectoryInfo dir, string name) => new FileInfo(Path.Combine(dir.FullName, name));
+        /// <summary>Deletes what the folder holds (files and subfolders); a folder that does not exist is left so</summary>
+        public static void Clear(this DirectoryInfo dir)
+        {
+            if (!dir.Exists) return;
+            foreach (var file in dir.GetFiles()) file.Delete();
+            foreach (var sub in dir.GetDirectories()) sub.Delete(true);
+        }
     }
 
     /// <summary>Extensions of files</summary>
@@ -599,6 +608,7 @@ namespace Ralvero.Common.Data
             Utils.SelectReadFiles(owner, ext, file.FullName, checkFileExists).Select(x => new FileInfo(x)).ToList();
         public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
         public static string[] ReadAllLines(this FileInfo file) => File.ReadAllLines(file.FullName);
+        public static void WriteAllText(this FileInfo file, string text, System.Text.Encoding encoding) => File.WriteAllText(file.FullName, text, encoding);
         public static string NameWithoutExtension(this FileInfo file) => Path.GetFileNameWithoutExtension(file.Name);
         /// <summary>The folder the user picks (starting at this one); null when cancelled</summary>
         public static DirectoryInfo SelectDir(this DirectoryInfo dir, System.Windows.Forms.IWin32Window owner)

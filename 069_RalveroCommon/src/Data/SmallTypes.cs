@@ -350,6 +350,17 @@ namespace Ralvero.Common.Data
     public class FixedDictionary<TKey, TValue> : System.Collections.ObjectModel.ReadOnlyDictionary<TKey, TValue>
     {
         public FixedDictionary(IDictionary<TKey, TValue> dictionary) : base(dictionary) { }
+
+        /// <summary>The value of a key; setting replaces the value of a key held (a key not held throws)</summary>
+        public new TValue this[TKey key]
+        {
+            get => base[key];
+            set
+            {
+                if (!ContainsKey(key)) throw new KeyNotFoundException(key?.ToString());
+                Dictionary[key] = value;
+            }
+        }
     }
 
     public static class FixedMixIn

@@ -4,7 +4,7 @@ using cf = Ralvero.Common.Data;
 
 namespace EvlaTix.WorkEnvironmentAndonPlugin
 {
-    [TypeConverter(typeof(Common.UI.CommentPropertyConverter))]
+    [TypeConverter(typeof(Ralvero.Common.UI.CommentPropertyConverter))]
     internal class Config : cf.ConfigBase
     {
         public cf.AppValuesConfig AppValues { get; } = new cf.AppValuesConfig();

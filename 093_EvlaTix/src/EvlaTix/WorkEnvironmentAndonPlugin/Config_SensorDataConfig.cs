@@ -1,6 +1,8 @@
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
 using System.Linq.Expressions;
 using System.Windows.Forms;
 
@@ -8,7 +10,7 @@ using cf = Ralvero.Common.Data;
 
 namespace EvlaTix.WorkEnvironmentAndonPlugin
 {
-    [TypeConverter(typeof(Common.UI.CommentPropertyConverter))]
+    [TypeConverter(typeof(Ralvero.Common.UI.CommentPropertyConverter))]
     internal class SensorDataConfig : cf.ConfigBase
     {
         /// <summary>

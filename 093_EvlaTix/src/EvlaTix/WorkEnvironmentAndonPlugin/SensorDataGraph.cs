@@ -5,7 +5,6 @@ using System.Linq;
 using System.Windows.Forms;
 using Steema.TeeChart;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.Chart;
 using Ralvero.Common.UI;
 
 using Axis = Steema.TeeChart.Axis;

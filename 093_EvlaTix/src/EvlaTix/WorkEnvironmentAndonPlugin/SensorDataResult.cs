@@ -1,6 +1,10 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using Ralvero.Common;
+using Ralvero.Common.Data;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Operation;
 
 using cf = Ralvero.Common.Data;
 using ex = EvlaTix.KMLib.Operation;

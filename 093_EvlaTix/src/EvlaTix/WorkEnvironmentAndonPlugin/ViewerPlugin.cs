@@ -3,7 +3,6 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.WorkEnvironmentAndonPlugin.Properties;
-using Ralvero.Wpf.Data;
 using EvlaTix.WorkEnvironmentAndonPlugin.Forms;
 using EvlaTix.ViewerPluginBase;
 

@@ -1,9 +1,9 @@
 using System.Collections.Generic;
 using System.Linq;
 using System.Text;
+using Ralvero.Common.Data;
 
 using cf = Ralvero.Common.Data;
-using res = EvlaTix.KMLib.App.ResStr;
 using utils = EvlaTix.KMLib.App;
 
 namespace EvlaTix.WorkEnvironmentAndonPlugin
@@ -50,7 +50,7 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin
 
         private static string Res(int no)
         {
-            return res.Get(nameof(WbgtHeatIndex), no);
+            return ViewerPlugin.ResStr.Get(nameof(WbgtHeatIndex), no);
         }
     }
 

@@ -1,8 +1,9 @@
 using System.Collections.Generic;
+using Ralvero.Common.Data;
+using EvlaTix.KMLib.Enums;
 
 using cf = Ralvero.Common.Data;
 using kmlib = EvlaTix.KMLib;
-using res = EvlaTix.KMLib.App.ResStr;
 
 namespace EvlaTix.WorkEnvironmentAndonPlugin
 {

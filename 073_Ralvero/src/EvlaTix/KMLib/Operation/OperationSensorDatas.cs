@@ -17,8 +17,8 @@ namespace EvlaTix.KMLib.Operation
     /// <summary>
     /// The sensor data (EnOcean sensors: temperatures, humidities, …) beside a machine's operations, read from the
     /// server's daily files "SensorDatas/{mcId}/{yyyyMMdd}.csv": a comment line naming the columns (Time, then
-    /// TrendType=name for each sensor), then one line a reading time (HH:mm:ss) with the values read then (an
-    /// empty cell: no reading).
+    /// TrendType=name for each sensor, or TrendType=name=device id naming the sensor's device), then one line a
+    /// reading time (HH:mm:ss) with the values read then (an empty cell: no reading).
     /// </summary>
     public static class OperationSensorDatas
     {
@@ -27,6 +27,7 @@ namespace EvlaTix.KMLib.Operation
         class DayData
         {
             public Dictionary<CutResultTrendType, string> Names { get; } = new Dictionary<CutResultTrendType, string>();
+            public Dictionary<CutResultTrendType, string> DeviceIds { get; } = new Dictionary<CutResultTrendType, string>();
             public Dictionary<CutResultTrendType, List<(DateTime Time, float Value)>> Readings { get; } = new Dictionary<CutResultTrendType, List<(DateTime, float)>>();
         }
 
@@ -44,6 +45,7 @@ namespace EvlaTix.KMLib.Operation
                 if (ok)
                 {
                     ret.Names[type] = kv.Length > 1 ? kv[1].Trim() : type.ToString();
+                    ret.DeviceIds[type] = kv.Length > 2 ? kv[2].Trim() : "";
                     ret.Readings[type] = new List<(DateTime, float)>();
                 }
                 return ok ? type : (CutResultTrendType?)null;
@@ -67,6 +69,10 @@ namespace EvlaTix.KMLib.Operation
         /// <summary>The sensor trends that have readings on the operations' days</summary>
         public static List<CutResultTrendType> GetEnabledSensorDatas(this List<Operation> ops)
             => Days(ops).Values.SelectMany(x => x.Readings.Where(r => r.Value.Any()).Select(r => r.Key)).Distinct().OrderBy(x => x).ToList();
+
+        /// <summary>The device whose sensor gives the trend on the operations' days ("" when no day names one)</summary>
+        public static string GetDeviceId(this List<Operation> ops, CutResultTrendType type, OperationTrendIndexes prev)
+            => Days(ops).Values.Select(x => x.DeviceIds.ValueOrDefault(type)).FirstOrDefault(x => !string.IsNullOrEmpty(x)) ?? "";
 
         /// <summary>
         /// One value per operation (NaN for a missing one): the trend's last reading up to the operation's end on

@@ -352,5 +352,9 @@ namespace EvlaTix.KMLib
         NoJudgment = 94,
         [KeyValue("Name", "Boot")]
         Boot = 95,
+        [KeyValue("Name", "Net Running")]
+        NetRunning = 96,
+        [KeyValue("Name", "Bracing Running")]
+        BracingRunning = 97,
     }
 }

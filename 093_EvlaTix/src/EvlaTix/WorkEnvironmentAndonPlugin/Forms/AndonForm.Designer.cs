@@ -60,7 +60,7 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin.Forms
 			this.infoListViewHost = new System.Windows.Forms.Integration.ElementHost();
 			this.infoListView = new EvlaTix.WorkEnvironmentAndonPlugin.InfoListView();
 			this.selectedInfoViewHost = new System.Windows.Forms.Integration.ElementHost();
-			this.selectedInfoView = new EvlaTix.WorkEnvironmentAndonPlugin.SelectedInfoView();
+			this.selectedInfoView = new EvlaTix.WorkEnvironmentAndonPlugin.Forms.SelectedInfoView();
 			this.pnlConfig.SuspendLayout();
 			this.pnlMain.SuspendLayout();
 			this.panel4.SuspendLayout();

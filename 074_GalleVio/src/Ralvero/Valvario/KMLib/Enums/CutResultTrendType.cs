@@ -2408,5 +2408,9 @@ namespace EvlaTix.KMLib.Enums
         GModal_10_4 = 878,
         FeedSpeed = 879,
         SpindleSpeed = 880,
+        /// <summary>温度[℃] (the kind of the numbered TemperatureN)</summary>
+        Temperature = 881,
+        /// <summary>湿度[%] (the kind of the numbered HumidityN)</summary>
+        Humidity = 882,
     }
 }
