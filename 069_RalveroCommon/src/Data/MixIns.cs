@@ -589,13 +589,6 @@ namespace Ralvero.Common.Data
     public static class DirectoryInfoMixIn
     {
         public static FileInfo GetFile(this DirectoryInfo dir, string name) => new FileInfo(Path.Combine(dir.FullName, name));
-        /// <summary>Deletes what the folder holds (files and subfolders); a folder that does not exist is left so</summary>
-        public static void Clear(this DirectoryInfo dir)
-        {
-            if (!dir.Exists) return;
-            foreach (var file in dir.GetFiles()) file.Delete();
-            foreach (var sub in dir.GetDirectories()) sub.Delete(true);
-        }
     }
 
     /// <summary>Extensions of files</summary>

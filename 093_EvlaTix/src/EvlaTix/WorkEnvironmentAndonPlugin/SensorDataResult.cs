@@ -153,14 +153,14 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin
             // A sensor belonging to another device is skipped.
             if (ops.GetDeviceId(trendType, prevResult?.LastIndexes).Equals(deviceId).Not())
             {
-                return default;
+                return new();
             }
 
             var (values, label, unit, lastIndexes) = ops.GetValuesAndName(trendType, prevResult?.LastIndexes);
             // An all-NaN series is dropped so the graph gets no empty item.
             if (values.All(x => x.IsNaN()))
             {
-                return default;
+                return new();
             }
 
             var wbgtTrendType = trendType.ToWbgtTrendType();

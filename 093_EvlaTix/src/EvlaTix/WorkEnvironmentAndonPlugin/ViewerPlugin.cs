@@ -48,7 +48,7 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin
 
         private void ClearTempFiles()
         {
-            Ralvero.Common.Data.DirectoryInfoMixIn.Clear(TempFolder.ToDir());
+            TempFolder.ToDir().Clear();
         }
 
         /// <summary>
