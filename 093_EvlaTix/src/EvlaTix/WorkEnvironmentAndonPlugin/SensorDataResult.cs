@@ -1,6 +1,10 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using Ralvero.Common;
+using Ralvero.Common.Data;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Operation;
 
 using cf = Ralvero.Common.Data;
 using ex = EvlaTix.KMLib.Operation;
@@ -149,14 +153,14 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin
             // A sensor belonging to another device is skipped.
             if (ops.GetDeviceId(trendType, prevResult?.LastIndexes).Equals(deviceId).Not())
             {
-                return default;
+                return new();
             }
 
             var (values, label, unit, lastIndexes) = ops.GetValuesAndName(trendType, prevResult?.LastIndexes);
             // An all-NaN series is dropped so the graph gets no empty item.
             if (values.All(x => x.IsNaN()))
             {
-                return default;
+                return new();
             }
 
             var wbgtTrendType = trendType.ToWbgtTrendType();

@@ -3,7 +3,6 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.WorkEnvironmentAndonPlugin.Properties;
-using Ralvero.Wpf.Data;
 using EvlaTix.WorkEnvironmentAndonPlugin.Forms;
 using EvlaTix.ViewerPluginBase;
 
@@ -49,7 +48,7 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin
 
         private void ClearTempFiles()
         {
-            Ralvero.Common.Data.DirectoryInfoMixIn.Clear(TempFolder.ToDir());
+            TempFolder.ToDir().Clear();
         }
 
         /// <summary>
