@@ -86,6 +86,10 @@ namespace KmcServer
             return ToolLifeRows("mc_states.csv").Where(r => mcIdList.Contains(r[0])).Select(r => new McStateDetail
             {
                 McId = r[0], OperationTypeValue = (int)(OperationType)Enum.Parse(typeof(OperationType), r[1]), PartsNum = r[2], ProcessName = r[3], MainProgramNo = r[4],
+                // optional: minutes from the process's begin to the current operation's, and in the current operation
+                CutBeginDate = r.Length > 6 ? DateTime.Now.AddMinutes(-Num(r[5]) - Num(r[6])) : default,
+                StartDate = r.Length > 6 ? DateTime.Now.AddMinutes(-Num(r[6])) : default,
+                ElapsedMinutesCurrentOperation = r.Length > 6 ? Num(r[6]) : 0,
             }).ToList();
         }
 

@@ -29,7 +29,7 @@ namespace GalleVio
         public int BlockNoMax { get; set; }
         public int MainRowNo { get; set; }
         public int MainRowNoMax { get; set; }
-        public int ToolNo { get; set; }
+        public string ToolNo { get; set; } = "";
         public string GCodeListStr { get; set; } = "";
 
         /// <summary>The G codes of GCodeListStr (comma separated); what does not read as a number is left out</summary>

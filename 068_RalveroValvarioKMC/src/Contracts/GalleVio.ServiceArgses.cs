@@ -469,6 +469,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class ResetProcessModelFixedTimeArgs
     {
+        public GalleVio.McProcessModelInfo TargetModel { get; set; }
     }
     public partial class RetryChipFragAutoTuneArgs
     {
@@ -534,6 +535,12 @@ namespace GalleVio.ServiceArgses
     }
     public partial class SearchMcProcessModelInfoArgs
     {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+        public string PartsNum { get; set; }
+        public string ProcessName { get; set; }
+        public string MainPrgNo { get; set; }
+        /// <summary>Only the steps of this order (the first step names each model once); 0 for all</summary>
+        public int ExecOrder { get; set; }
     }
     public partial class SearchMcToolWearRateArgs
     {

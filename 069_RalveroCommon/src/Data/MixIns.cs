@@ -184,6 +184,7 @@ namespace Ralvero.Common.Data
         /// <summary>0, 1, … value - 1</summary>
         public static List<int> Times(this int value) => Enumerable.Range(0, Math.Max(0, value)).ToList();
         public static List<T> Times<T>(this int value, Func<int, T> func) => value.Times().Select(func).ToList();
+        public static void Times(this int value, Action<int> action) { foreach (var i in value.Times()) action(i); }
         public static int ToBetween(this int value, int min, int max) => Math.Max(min, Math.Min(max, value));
         public static bool IsBetween(this int value, int min, int max) => min <= value && value <= max;
         /// <summary>from, from + 1, … to</summary>
@@ -469,6 +470,7 @@ namespace Ralvero.Common.Data
         public static string JoinStr<T>(this IEnumerable<T> items, string separator) => string.Join(separator, items ?? Enumerable.Empty<T>());
         public static object GetFirst(this IEnumerable items) => items?.Cast<object>().FirstOrDefault();
         public static List<TResult> ToList<T, TResult>(this IEnumerable<T> items, Func<T, TResult> selector) => items.Select(selector).ToList();
+        public static List<TResult> ToList<T, TResult>(this IEnumerable<T> items, Func<T, int, TResult> selector) => items.Select(selector).ToList();
         public static TResult[] ToArray<T, TResult>(this IEnumerable<T> items, Func<T, TResult> selector) => items.Select(selector).ToArray();
         /// <summary>Replaces the list's items by the ones given</summary>
         public static void Initialize<T>(this IList<T> list, IEnumerable<T> items)

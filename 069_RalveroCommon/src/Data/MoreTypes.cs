@@ -159,7 +159,7 @@ namespace Ralvero.Common.Data
         public bool Read(System.IO.FileInfo file) => Read(file.FullName);
 
         /// <summary>Writes the rows; append adds them to the end of an existing file</summary>
-        public bool Write(string path, bool append)
+        public bool Write(string path, bool append = false)
         {
             try
             {

@@ -6,8 +6,11 @@ namespace GalleVio
     /// <summary>
     /// A process as stored with the data it produced: the process key fields plus the time span it ran.
     /// </summary>
-    public class PipeProcessInfo : ConfigBase
+    public class PipeProcessInfo : ConfigBase, IProcessInfo
     {
+        public PipeProcessInfo() { }
+        public PipeProcessInfo(PipeProcessInfo src) : base(src) { }
+
         public string PartsNum { get; set; } = "";
         public string PartsName { get; set; } = "";
         public string ProcessName { get; set; } = "";
@@ -15,6 +18,9 @@ namespace GalleVio
         public string Material { get; set; } = "";
         public DateTime StartDate { get; set; }
         public DateTime EndDate { get; set; }
+
+        string IProcessInfo.PartsCode { get => PartsNum; set => PartsNum = value; }
+        string IProcessInfo.MainPrgName { get => PrgName; set => PrgName = value; }
 
         /// <summary>Sort and selection text: part number, process name and program name</summary>
         public string ProcessKey => $"{PartsNum}_{ProcessName}_{PrgName}";

@@ -76,21 +76,21 @@ namespace EvlaTix.OperationForecastPlugin
         /// time, so a paused machine at process end reports process end.
         /// </summary>
         public static void UpdateValueLbl(this IMcStateCtrl c, double? minValue, bool valueVisible, bool isPause, bool processEnd,
-            Action<string> noValueAct, Action<string> processEndAct, Action<string> pauseAct, Action<string, string> timeAct)
+            Action<string> nonValueLabelTextAction, Action<string> textLabelTextAction, Action<string> timeLabelTextAction, Action<string, string> lblsTextAction)
         {
             if (!valueVisible)
             {
-                noValueAct(NoValueStr);
+                nonValueLabelTextAction(NoValueStr);
                 return;
             }
             if (processEnd)
             {
-                processEndAct(ProcessEndStr);
+                textLabelTextAction(ProcessEndStr);
                 return;
             }
             if (isPause)
             {
-                pauseAct(ResStr(4));
+                timeLabelTextAction(ResStr(4));
                 return;
             }
 
@@ -99,7 +99,7 @@ namespace EvlaTix.OperationForecastPlugin
             // explicit; values under one minute pick resource 2, everything else, null included,
             // picks resource 3.
             var showStr = minValue < 1 && minValue != null ? ResStr(2) : ResStr(3);
-            timeAct(val, showStr);
+            lblsTextAction(val, showStr);
         }
 
         /// <summary>

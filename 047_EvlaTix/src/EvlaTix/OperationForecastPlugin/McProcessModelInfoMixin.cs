@@ -9,7 +9,7 @@ namespace EvlaTix.OperationForecastPlugin
         /// Maps the service model to a PipeProcessInfo; MainPrgNo becomes PrgName, and the other
         /// fields keep their names.
         /// </summary>
-        public static PipeProcessInfo ToProcessInfo(this GalleVio.SqlServerModel.McProcessModelInfo src) =>
+        public static PipeProcessInfo ToProcessInfo(this GalleVio.McProcessModelInfo src) =>
             new PipeProcessInfo
             {
                 PrgName = src.MainPrgNo,

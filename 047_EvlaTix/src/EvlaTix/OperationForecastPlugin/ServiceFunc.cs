@@ -1,4 +1,3 @@
-using KomMicsClient;
 using GalleVio;
 using GalleVio.AzureDb.Plugin;
 using GalleVio.Mobile;

@@ -10,7 +10,6 @@ using System.Windows.Forms;
 using System;
 using EvlaTix.KMLib;
 using EvlaTix.OperationForecastPlugin.McProcessModelEdit;
-using EvlaTix.OperationForecastPlugin.OperationForecast.Exports;
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.OperationForecastPlugin.Properties;
 using MenuItem = EvlaTix.KMLib.MenuItem;
@@ -67,6 +66,8 @@ namespace EvlaTix.OperationForecastPlugin
         /// host loads and saves into the same object the forms read.
         /// </summary>
         internal static Config Config { get; } = new Config();
+
+        internal static KMLib.Plugin.IViewer Viewer => Program.Viewer;
         public override ConfigBase GetConfig()
         {
             return Config;
@@ -95,6 +96,6 @@ namespace EvlaTix.OperationForecastPlugin
         /// Shared string table for the whole plugin. Other types look up entries by their own type
         /// name plus a number.
         /// </summary>
-        public static Common.ResString ResStr { get; } = new Common.ResString(Resources.CommonResString.ResourceManager);
+        public static Ralvero.Common.ResString ResStr { get; } = new Ralvero.Common.ResString(Resources.CommonResString.ResourceManager);
     }
 }

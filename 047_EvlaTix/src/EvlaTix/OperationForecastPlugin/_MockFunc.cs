@@ -5,6 +5,7 @@ using GalleVio.AzureDb.Plugin;
 using GalleVio.Mobile;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
+using McProcessModelInfo = GalleVio.McProcessModelInfo;
 using Ralvero.Common.Data;
 using System.Threading;
 using System.Linq;

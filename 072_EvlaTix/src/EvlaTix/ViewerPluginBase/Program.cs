@@ -71,6 +71,7 @@ namespace EvlaTix.ViewerPluginBase
             if (isDetail) AddDetailLog(msg);
             else Ralvero.Common.Data.Log.Add(msg);
         }
+        public static void AddLog(string category, string msg) => Ralvero.Common.Data.Log.Add(category, msg);
         public static void AddLog(MethodBase method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
         public static void AddLog(MethodInfoLite method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
         public static void AddLog(MethodInfoLite method, string msg, bool err) => Ralvero.Common.Data.Log.Add(method, msg, err);

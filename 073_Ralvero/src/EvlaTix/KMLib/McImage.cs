@@ -1,4 +1,6 @@
+using System.Collections.Generic;
 using System.Drawing;
+using System.Linq;
 
 namespace EvlaTix.KMLib
 {
@@ -9,5 +11,8 @@ namespace EvlaTix.KMLib
     public class McImage
     {
         public Bitmap GetImage(string mcId, bool useReadCache) => null;
+
+        /// <summary>Each machine's photo (null where it has none)</summary>
+        public List<(string mcId, Bitmap image)> GetImages(IEnumerable<string> mcIds) => mcIds.Select(x => (x, GetImage(x, true))).ToList();
     }
 }

@@ -13,6 +13,8 @@ namespace GalleVio.Mobile
         public string TargetMcId { get; set; } = "";
         /// <summary>Value of the current <see cref="EvlaTix.KMLib.OperationType"/></summary>
         public int OperationTypeValue { get; set; }
+        /// <summary>The current operation state, as OperationTypeValue</summary>
+        public int CurrentOperation { get => OperationTypeValue; set => OperationTypeValue = value; }
         /// <summary>Value of the detailed (logger-judged) operation type</summary>
         public int DetOperationTypeValue { get; set; }
         public DateTime StartDate { get; set; }

@@ -20,7 +20,6 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
   public partial class ModelEditForm : MdiChildFormBase
   {
     private readonly ModelEditSeq _seq;
-    private System.ComponentModel.IContainer components;
     private LinerPanel linerPanel1;
     private PrimaryButton btnRefresh;
     private CheckableMcSelectCtrl mcSelectCtrl;
@@ -157,7 +156,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       this.label4.Text = this.ResStr(47);
       this._seq = new ModelEditSeq();
       this._seq.SeqChanged += (EventHandler) ((_, __) => this.Draw());
-      this.mcSelectCtrl.GetMcInfosFunc = new Ralvero.Common.Func<List<EvlaTix.KMLib.MachineInfo>>(this._seq.GetMcInfosFunc);
+      this.mcSelectCtrl.GetMcInfosFunc = new Func<List<EvlaTix.KMLib.MachineInfo>>(this._seq.GetMcInfosFunc);
       this.modelGraph.Walls.Back.Color = EvlaTix.KMLib.Controls.Gui.BackColor;
       this.modelGraph.Legend.Visible = false;
       this.modelGraph.ShowPosLabel = true;
@@ -331,10 +330,10 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         // Full-height coloured block for the step. Its Tag carries the step so hit-testing in
         // CreatePosStr can find it; the two text shapes below get the same Tag for the same
         // reason.
-        this.modelGraph.AddShape<double, int>(prevPos, 0, currPos, 1, this.GetModelGraphColor(target), Steema.TeeChart.Styles.ShapeStyles.Rectangle).Tag = (object) target;
+        this.modelGraph.AddShape(prevPos, 0, currPos, 1, this.GetModelGraphColor(target), Steema.TeeChart.Styles.ShapeStyles.Rectangle).Tag = (object) target;
         // Upper text band (Y 0.5 to 0.8) shows the tool number for machining steps, or the program
         // and block numbers for pause steps.
-        Steema.TeeChart.Styles.Shape ptNo = this.modelGraph.AddShape<double, double>(prevPos, 0.5, currPos, 0.8, Color.Transparent, Steema.TeeChart.Styles.ShapeStyles.Rectangle);
+        Steema.TeeChart.Styles.Shape ptNo = this.modelGraph.AddShape(prevPos, 0.5, currPos, 0.8, Color.Transparent, Steema.TeeChart.Styles.ShapeStyles.Rectangle);
         ptNo.Tag = (object) target;
         List<string> strList = new List<string>();
         string str1;
@@ -357,7 +356,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         this.ApplyTextSizeMax(ptNo);
         // Lower text band (Y 0.1 to 0.5) shows the pause factor for pause steps and, for every
         // step, its target time with the pause type appended.
-        Steema.TeeChart.Styles.Shape infoStr = this.modelGraph.AddShape<double, double>(prevPos, 0.1, currPos, 0.5, Color.Transparent, Steema.TeeChart.Styles.ShapeStyles.Rectangle);
+        Steema.TeeChart.Styles.Shape infoStr = this.modelGraph.AddShape(prevPos, 0.1, currPos, 0.5, Color.Transparent, Steema.TeeChart.Styles.ShapeStyles.Rectangle);
         infoStr.Tag = (object) target;
         string str3 = target.IsPauseData ? " [" + GetPauseTypeStr(target) + "]" : "";
         List<string> source = new List<string>();

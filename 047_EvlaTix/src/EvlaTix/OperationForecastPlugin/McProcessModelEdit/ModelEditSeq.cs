@@ -1,8 +1,9 @@
 using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.OperationForecasts;
-using EvlaTix.KMLib.PartsCalc;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb.Plugin;
@@ -83,7 +84,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
 		{
 			var modelList = Skin.Progress(ResStr(1), () =>
 				 {
-					 var modelInfos = ServiceFunc.GetMcProcessModelInfos(new ServiceArgses.SearchMcProcessModelInfoArgs
+					 var modelInfos = ServiceFunc.GetMcProcessModelInfos(new GalleVio.ServiceArgses.SearchMcProcessModelInfoArgs
 					 {
 						 McIds = new List<string> { this.Config.Mc.McId },
 						 ExecOrder = 1
@@ -162,7 +163,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
 				&& _selectedProcess.ProcessName.IsNullOrWhiteSpace().Not()
 				&& McPrgInfo.IsDefaultProcess(_selectedProcess.ProcessName).Not();
 
-			var arg = new ServiceArgses.SearchMcProcessModelInfoArgs
+			var arg = new GalleVio.ServiceArgses.SearchMcProcessModelInfoArgs
 			{
 				McIds = new List<string> { _selectedMc.McId },
 				PartsNum = useCondition ? _selectedProcess.PartsNum : "",

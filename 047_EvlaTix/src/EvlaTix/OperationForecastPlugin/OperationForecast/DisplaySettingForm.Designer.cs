@@ -6,30 +6,30 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
         /// 必要なデザイナー変数です。
         /// </summary>
         private System.ComponentModel.IContainer components = null;
-        private Common.UI.Caption caption1;
-        private Common.UI.Caption caption2;
-        private Common.UI.PanelEx panelEx1;
-        private Common.UI.LinerPanel linerPanel2;
+        private Ralvero.Common.UI.Caption caption1;
+        private Ralvero.Common.UI.Caption caption2;
+        private Ralvero.Common.UI.PanelEx panelEx1;
+        private Ralvero.Common.UI.LinerPanel linerPanel2;
         private KMLib.Controls.KmCheckedListBox chkListViewItems;
         private System.Windows.Forms.Panel panel1;
-        private Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
         private System.Windows.Forms.Panel panel2;
-        private Common.UI.LinerPanel linerPanel3;
+        private Ralvero.Common.UI.LinerPanel linerPanel3;
         private System.Windows.Forms.Panel panel3;
         private KMLib.Controls.KmButton btnOk;
         private KMLib.Controls.KmButton btnCancel;
         private System.Windows.Forms.Panel pnlViewItems;
-        private Common.UI.LinerPanel lpChartConfig;
+        private Ralvero.Common.UI.LinerPanel lpChartConfig;
         private System.Windows.Forms.Label label5;
-        private Common.UI.NumericBox numChartMax;
+        private Ralvero.Common.UI.NumericBox numChartMax;
         private System.Windows.Forms.Label label4;
         private System.Windows.Forms.Label label3;
-        private Common.UI.NumericBox numChartMin;
+        private Ralvero.Common.UI.NumericBox numChartMin;
         private System.Windows.Forms.Label label2;
-        private Common.UI.BoolBox bolScheduleVisible;
+        private Ralvero.Common.UI.BoolBox bolScheduleVisible;
         private System.Windows.Forms.Panel panel4;
         private System.Windows.Forms.Panel panel5;
-        private Common.UI.Editor editor;
+        private Ralvero.Common.UI.Editor editor;
 
         /// <summary> 
         /// 使用中のリソースをすべてクリーンアップします。
@@ -54,22 +54,22 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
         {
             this.components = new System.ComponentModel.Container();
             System.ComponentModel.ComponentResourceManager resources = new System.ComponentModel.ComponentResourceManager(typeof(DisplaySettingForm));
-            this.caption1 = new Common.UI.Caption();
-            this.caption2 = new Common.UI.Caption();
-            this.panelEx1 = new Common.UI.PanelEx();
-            this.linerPanel1 = new Common.UI.LinerPanel();
-            this.lpChartConfig = new Common.UI.LinerPanel();
+            this.caption1 = new Ralvero.Common.UI.Caption();
+            this.caption2 = new Ralvero.Common.UI.Caption();
+            this.panelEx1 = new Ralvero.Common.UI.PanelEx();
+            this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
+            this.lpChartConfig = new Ralvero.Common.UI.LinerPanel();
             this.label5 = new System.Windows.Forms.Label();
-            this.numChartMax = new Common.UI.NumericBox();
+            this.numChartMax = new Ralvero.Common.UI.NumericBox();
             this.label4 = new System.Windows.Forms.Label();
             this.label3 = new System.Windows.Forms.Label();
-            this.numChartMin = new Common.UI.NumericBox();
+            this.numChartMin = new Ralvero.Common.UI.NumericBox();
             this.label2 = new System.Windows.Forms.Label();
             this.panel2 = new System.Windows.Forms.Panel();
-            this.linerPanel3 = new Common.UI.LinerPanel();
-            this.bolScheduleVisible = new Common.UI.BoolBox();
+            this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
+            this.bolScheduleVisible = new Ralvero.Common.UI.BoolBox();
             this.panel3 = new System.Windows.Forms.Panel();
-            this.linerPanel2 = new Common.UI.LinerPanel();
+            this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
             this.pnlViewItems = new System.Windows.Forms.Panel();
             this.chkListViewItems = new KMLib.Controls.KmCheckedListBox();
             this.panel1 = new System.Windows.Forms.Panel();
@@ -77,7 +77,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             this.btnCancel = new KMLib.Controls.KmButton();
             this.panel4 = new System.Windows.Forms.Panel();
             this.panel5 = new System.Windows.Forms.Panel();
-            this.editor = new Common.UI.Editor(this.components);
+            this.editor = new Ralvero.Common.UI.Editor(this.components);
             this.pnlMenu.SuspendLayout();
             this.pnlMain.SuspendLayout();
             this.panelEx1.SuspendLayout();
@@ -117,7 +117,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             this.caption1.Location = new System.Drawing.Point(0, 0);
             this.caption1.Name = "caption1";
             this.caption1.Size = new System.Drawing.Size(539, 26);
-            this.caption1.Style = Common.UI.CaptionStyle.Normal;
+            this.caption1.Style = Ralvero.Common.UI.CaptionStyle.Normal;
             this.caption1.TabIndex = 1;
             this.caption1.TabStop = false;
             this.caption1.Text = "||表示項目||";
@@ -131,7 +131,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             this.caption2.Location = new System.Drawing.Point(0, 202);
             this.caption2.Name = "caption2";
             this.caption2.Size = new System.Drawing.Size(539, 26);
-            this.caption2.Style = Common.UI.CaptionStyle.Normal;
+            this.caption2.Style = Ralvero.Common.UI.CaptionStyle.Normal;
             this.caption2.TabIndex = 3;
             this.caption2.TabStop = false;
             this.caption2.Text = "||スケジュール||";
@@ -208,31 +208,31 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             this.lpChartConfig.Header.TextAlign = System.Drawing.ContentAlignment.MiddleLeft;
             this.lpChartConfig.Header.Visible = false;
             this.lpChartConfig.Header.Width = 150;
-            this.linerPanel1.SetHorizontalDock(this.lpChartConfig, Common.UI.LinerPanelHorizontalDock.Fill);
+            this.linerPanel1.SetHorizontalDock(this.lpChartConfig, Ralvero.Common.UI.LinerPanelHorizontalDock.Fill);
             this.lpChartConfig.Location = new System.Drawing.Point(20, 0);
             this.lpChartConfig.Name = "lpChartConfig";
             this.lpChartConfig.Size = new System.Drawing.Size(519, 36);
             this.lpChartConfig.TabIndex = 14;
             this.lpChartConfig.UnderlineColor = System.Drawing.SystemColors.ControlDark;
             this.lpChartConfig.UnderlineVisible = false;
-            this.linerPanel1.SetVerticalDock(this.lpChartConfig, Common.UI.LinerPanelVerticalDock.Fill);
+            this.linerPanel1.SetVerticalDock(this.lpChartConfig, Ralvero.Common.UI.LinerPanelVerticalDock.Fill);
             // 
             // label5
             // 
             this.label5.AutoSize = true;
             this.label5.Font = new System.Drawing.Font("MS UI Gothic", 12F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
-            this.lpChartConfig.SetHorizontalDock(this.label5, Common.UI.LinerPanelHorizontalDock.Left);
+            this.lpChartConfig.SetHorizontalDock(this.label5, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
             this.label5.Location = new System.Drawing.Point(219, 10);
             this.label5.Name = "label5";
             this.label5.Size = new System.Drawing.Size(55, 16);
             this.label5.TabIndex = 14;
             this.label5.Text = "||時間後||";
-            this.lpChartConfig.SetVerticalDock(this.label5, Common.UI.LinerPanelVerticalDock.Bottom);
+            this.lpChartConfig.SetVerticalDock(this.label5, Ralvero.Common.UI.LinerPanelVerticalDock.Bottom);
             // 
             // numChartMax
             // 
             this.numChartMax.Font = new System.Drawing.Font("MS UI Gothic", 12F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
-            this.lpChartConfig.SetHorizontalDock(this.numChartMax, Common.UI.LinerPanelHorizontalDock.Left);
+            this.lpChartConfig.SetHorizontalDock(this.numChartMax, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
             this.numChartMax.Increment = new decimal(new int[] {
             0,
             0,
@@ -248,37 +248,37 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             0,
             0,
             0});
-            this.lpChartConfig.SetVerticalDock(this.numChartMax, Common.UI.LinerPanelVerticalDock.Bottom);
+            this.lpChartConfig.SetVerticalDock(this.numChartMax, Ralvero.Common.UI.LinerPanelVerticalDock.Bottom);
             this.numChartMax.Validated += new System.EventHandler(this.ctrl_change);
             // 
             // label4
             // 
             this.label4.AutoSize = true;
             this.label4.Font = new System.Drawing.Font("MS UI Gothic", 12F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
-            this.lpChartConfig.SetHorizontalDock(this.label4, Common.UI.LinerPanelHorizontalDock.Left);
+            this.lpChartConfig.SetHorizontalDock(this.label4, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
             this.label4.Location = new System.Drawing.Point(161, 10);
             this.label4.Name = "label4";
             this.label4.Size = new System.Drawing.Size(23, 16);
             this.label4.TabIndex = 12;
             this.label4.Text = "||～||";
-            this.lpChartConfig.SetVerticalDock(this.label4, Common.UI.LinerPanelVerticalDock.Bottom);
+            this.lpChartConfig.SetVerticalDock(this.label4, Ralvero.Common.UI.LinerPanelVerticalDock.Bottom);
             // 
             // label3
             // 
             this.label3.AutoSize = true;
             this.label3.Font = new System.Drawing.Font("MS UI Gothic", 12F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
-            this.lpChartConfig.SetHorizontalDock(this.label3, Common.UI.LinerPanelHorizontalDock.Left);
+            this.lpChartConfig.SetHorizontalDock(this.label3, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
             this.label3.Location = new System.Drawing.Point(106, 10);
             this.label3.Name = "label3";
             this.label3.Size = new System.Drawing.Size(55, 16);
             this.label3.TabIndex = 11;
             this.label3.Text = "||時間前||";
-            this.lpChartConfig.SetVerticalDock(this.label3, Common.UI.LinerPanelVerticalDock.Bottom);
+            this.lpChartConfig.SetVerticalDock(this.label3, Ralvero.Common.UI.LinerPanelVerticalDock.Bottom);
             // 
             // numChartMin
             // 
             this.numChartMin.Font = new System.Drawing.Font("MS UI Gothic", 12F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
-            this.lpChartConfig.SetHorizontalDock(this.numChartMin, Common.UI.LinerPanelHorizontalDock.Left);
+            this.lpChartConfig.SetHorizontalDock(this.numChartMin, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
             this.numChartMin.Increment = new decimal(new int[] {
             0,
             0,
@@ -294,29 +294,29 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             0,
             0,
             0});
-            this.lpChartConfig.SetVerticalDock(this.numChartMin, Common.UI.LinerPanelVerticalDock.Bottom);
+            this.lpChartConfig.SetVerticalDock(this.numChartMin, Ralvero.Common.UI.LinerPanelVerticalDock.Bottom);
             this.numChartMin.Validated += new System.EventHandler(this.ctrl_change);
             // 
             // label2
             // 
             this.label2.AutoSize = true;
             this.label2.Font = new System.Drawing.Font("MS UI Gothic", 12F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
-            this.lpChartConfig.SetHorizontalDock(this.label2, Common.UI.LinerPanelHorizontalDock.Left);
+            this.lpChartConfig.SetHorizontalDock(this.label2, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
             this.label2.Location = new System.Drawing.Point(0, 10);
             this.label2.Name = "label2";
             this.label2.Size = new System.Drawing.Size(71, 16);
             this.label2.TabIndex = 1;
             this.label2.Text = "||表示範囲||";
-            this.lpChartConfig.SetVerticalDock(this.label2, Common.UI.LinerPanelVerticalDock.Bottom);
+            this.lpChartConfig.SetVerticalDock(this.label2, Ralvero.Common.UI.LinerPanelVerticalDock.Bottom);
             // 
             // panel2
             // 
-            this.linerPanel1.SetHorizontalDock(this.panel2, Common.UI.LinerPanelHorizontalDock.Left);
+            this.linerPanel1.SetHorizontalDock(this.panel2, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
             this.panel2.Location = new System.Drawing.Point(0, 0);
             this.panel2.Name = "panel2";
             this.panel2.Size = new System.Drawing.Size(20, 36);
             this.panel2.TabIndex = 13;
-            this.linerPanel1.SetVerticalDock(this.panel2, Common.UI.LinerPanelVerticalDock.Fill);
+            this.linerPanel1.SetVerticalDock(this.panel2, Ralvero.Common.UI.LinerPanelVerticalDock.Fill);
             // 
             // linerPanel3
             // 
@@ -342,27 +342,27 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             this.bolScheduleVisible.AutoSize = true;
             this.bolScheduleVisible.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink;
             this.bolScheduleVisible.FalseText = "||非表示||";
-            this.linerPanel3.SetHorizontalDock(this.bolScheduleVisible, Common.UI.LinerPanelHorizontalDock.Left);
+            this.linerPanel3.SetHorizontalDock(this.bolScheduleVisible, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
             this.bolScheduleVisible.IsVertical = false;
             this.bolScheduleVisible.Location = new System.Drawing.Point(20, 8);
             this.bolScheduleVisible.Name = "bolScheduleVisible";
             this.bolScheduleVisible.ReversArrange = false;
             this.bolScheduleVisible.Size = new System.Drawing.Size(138, 20);
-            this.bolScheduleVisible.Style = Common.UI.BoolBoxStyle.Check;
+            this.bolScheduleVisible.Style = Ralvero.Common.UI.BoolBoxStyle.Check;
             this.bolScheduleVisible.TabIndex = 1;
             this.bolScheduleVisible.TrueText = "||表示||";
             this.bolScheduleVisible.Value = true;
-            this.linerPanel3.SetVerticalDock(this.bolScheduleVisible, Common.UI.LinerPanelVerticalDock.Bottom);
+            this.linerPanel3.SetVerticalDock(this.bolScheduleVisible, Ralvero.Common.UI.LinerPanelVerticalDock.Bottom);
             this.bolScheduleVisible.ValueChanged += new System.EventHandler(this.ctrl_change);
             // 
             // panel3
             // 
-            this.linerPanel3.SetHorizontalDock(this.panel3, Common.UI.LinerPanelHorizontalDock.Left);
+            this.linerPanel3.SetHorizontalDock(this.panel3, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
             this.panel3.Location = new System.Drawing.Point(0, 0);
             this.panel3.Name = "panel3";
             this.panel3.Size = new System.Drawing.Size(20, 36);
             this.panel3.TabIndex = 13;
-            this.linerPanel3.SetVerticalDock(this.panel3, Common.UI.LinerPanelVerticalDock.Fill);
+            this.linerPanel3.SetVerticalDock(this.panel3, Ralvero.Common.UI.LinerPanelVerticalDock.Fill);
             // 
             // linerPanel2
             // 
@@ -390,13 +390,13 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             this.pnlViewItems.BackColor = System.Drawing.Color.FromArgb(((int)(((byte)(64)))), ((int)(((byte)(64)))), ((int)(((byte)(64)))));
             this.pnlViewItems.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle;
             this.pnlViewItems.Controls.Add(this.chkListViewItems);
-            this.linerPanel2.SetHorizontalDock(this.pnlViewItems, Common.UI.LinerPanelHorizontalDock.Fill);
+            this.linerPanel2.SetHorizontalDock(this.pnlViewItems, Ralvero.Common.UI.LinerPanelHorizontalDock.Fill);
             this.pnlViewItems.Location = new System.Drawing.Point(40, 4);
             this.pnlViewItems.Name = "pnlViewItems";
             this.pnlViewItems.Padding = new System.Windows.Forms.Padding(8, 4, 4, 4);
             this.pnlViewItems.Size = new System.Drawing.Size(491, 164);
             this.pnlViewItems.TabIndex = 14;
-            this.linerPanel2.SetVerticalDock(this.pnlViewItems, Common.UI.LinerPanelVerticalDock.Fill);
+            this.linerPanel2.SetVerticalDock(this.pnlViewItems, Ralvero.Common.UI.LinerPanelVerticalDock.Fill);
             // 
             // chkListViewItems
             // 
@@ -412,12 +412,12 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             // 
             // panel1
             // 
-            this.linerPanel2.SetHorizontalDock(this.panel1, Common.UI.LinerPanelHorizontalDock.Left);
+            this.linerPanel2.SetHorizontalDock(this.panel1, Ralvero.Common.UI.LinerPanelHorizontalDock.Left);
             this.panel1.Location = new System.Drawing.Point(20, 4);
             this.panel1.Name = "panel1";
             this.panel1.Size = new System.Drawing.Size(20, 164);
             this.panel1.TabIndex = 13;
-            this.linerPanel2.SetVerticalDock(this.panel1, Common.UI.LinerPanelVerticalDock.Fill);
+            this.linerPanel2.SetVerticalDock(this.panel1, Ralvero.Common.UI.LinerPanelVerticalDock.Fill);
             this.panel1.Visible = false;
             // 
             // btnOk
@@ -433,7 +433,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             this.btnOk.Location = new System.Drawing.Point(297, 2);
             this.btnOk.Name = "btnOk";
             this.btnOk.Size = new System.Drawing.Size(120, 36);
-            this.btnOk.Style = Common.UI.ButtonStyle.Normal;
+            this.btnOk.Style = Ralvero.Common.UI.ButtonStyle.Normal;
             this.btnOk.TabIndex = 2;
             this.btnOk.Text = "OK";
             this.btnOk.UseVisualStyleBackColor = true;
@@ -452,7 +452,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             this.btnCancel.Location = new System.Drawing.Point(417, 2);
             this.btnCancel.Name = "btnCancel";
             this.btnCancel.Size = new System.Drawing.Size(120, 36);
-            this.btnCancel.Style = Common.UI.ButtonStyle.Normal;
+            this.btnCancel.Style = Ralvero.Common.UI.ButtonStyle.Normal;
             this.btnCancel.TabIndex = 3;
             this.btnCancel.Text = "||キャンセル||";
             this.btnCancel.UseVisualStyleBackColor = true;

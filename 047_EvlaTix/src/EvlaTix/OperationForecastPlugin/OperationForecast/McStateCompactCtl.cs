@@ -3,8 +3,7 @@ using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
 using System.Collections.Generic;
-using static Ralvero.Common.Data.ColorMixIn;
-using static Ralvero.Common.Data.EnumerableMixIn;
+using Ralvero.Common.Data;
 using static Ralvero.Common.Data.IListMixIn;
 using static Ralvero.Common.Data.IDictionaryMixIn;
 using static Ralvero.Common.Data.FontMixIn;
@@ -87,12 +86,12 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
                 StatePanelLabelsWithoutPauseReason[0].Select(CreateDefaultFont));
             DefaultUniqueFonts.Initialize(
                 [lblPauseReason, lblOrderNo, lblMcName, lblProcessInfo],
-                with: CreateDefaultFont);
+                CreateDefaultFont);
             // Row height in pixels at zoom 1, taken from the designer layout. Example: a 130 px
             // table with the first row at 50% gives 65.
             DefaultRowHeight = (tblTimeInfos.Height * tblTimeInfos.RowStyles[0].Height / 100f).RoundOff(0).ToInt();
-            DefaultCtrlHeights.Initialize([pnlHeader, pnlTimeInfos, pnlProcessInfo], with: x => x.Height);
-            DefaultCtrlWidths.Initialize([pnlMcStateColor, pnlManual, pnlTimeToNextStops, pnlWorkingTimes, pnlNextProcessingTimes], with: x => x.Width);
+            DefaultCtrlHeights.Initialize([pnlHeader, pnlTimeInfos, pnlProcessInfo], x => x.Height);
+            DefaultCtrlWidths.Initialize([pnlMcStateColor, pnlManual, pnlTimeToNextStops, pnlWorkingTimes, pnlNextProcessingTimes], x => x.Width);
 
             Font CreateDefaultFont(Control ctrl)
             {

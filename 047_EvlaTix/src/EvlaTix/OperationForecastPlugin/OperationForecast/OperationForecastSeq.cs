@@ -20,7 +20,6 @@ using System.Drawing;
 using System.IO;
 using System.Linq;
 using System.Threading.Tasks;
-using ViewerPlugin;
 
 namespace EvlaTix.OperationForecastPlugin.OperationForecast
 {
@@ -599,7 +598,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             {
                 return;
             }
-            _form.Draw(resized: false);
+            _form.Draw(false);
         }
 
         /// <summary>

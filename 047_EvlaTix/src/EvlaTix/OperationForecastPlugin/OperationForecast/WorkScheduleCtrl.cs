@@ -105,8 +105,8 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
                 row.Cell(clmContent).Value = item.WorkType.Name();
                 row.Cell(clmContent).Style.BackColor
                    = (item.WorkType == WorkType.ProcessEnd) ?
-                        OperationTypeMixIn.GraphColor(OperationType.ProcessEnd) :
-                        OperationTypeMixIn.GraphColor(OperationType.Produce);
+                        OperationTypeColorMixIn.GraphColor(OperationType.ProcessEnd) :
+                        OperationTypeColorMixIn.GraphColor(OperationType.Produce);
                 // Text colour follows the back colour so the label stays readable on either graph
                 // colour.
                 row.Cell(clmContent).Style.ForeColor = row.Cell(clmContent).Style.BackColor.BackToFore();

@@ -36,7 +36,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
         /// <param name="ctrl">フォント変更対象のコントロール</param>
         /// <param name="defaultFont">変更のもととなるフォント</param>
         /// <param name="scaleRate">倍率</param>
-        public static void ZoomFont(Control ctrl, Font defaultFont, float scaleRate)
+        public static void ZoomFont(this Control ctrl, Font defaultFont, float scaleRate)
         {
             // Only the size comes from defaultFont; family and style stay those of the control's
             // current font. Scaling from the default size keeps repeated zooms from compounding.
@@ -46,7 +46,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
         /// <summary>
         /// フォントの拡大縮小
         /// </summary>
-        public static void ZoomFont(IEnumerable<Control> ctrls, IEnumerable<Font> defaultFonts, float scaleRate)
+        public static void ZoomFont(this IEnumerable<Control> ctrls, IEnumerable<Font> defaultFonts, float scaleRate)
         {
             // Controls and default fonts are paired by position, so both sequences must be in the
             // same order.
@@ -59,7 +59,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
         /// <summary>
         /// フォントの拡大縮小
         /// </summary>
-        public static void ZoomFont(IEnumerable<Control> ctrls, Font defaultFont, float scaleRate)
+        public static void ZoomFont(this IEnumerable<Control> ctrls, Font defaultFont, float scaleRate)
         {
             // Every control is scaled from the same base size.
             foreach (var ctrl in ctrls)
@@ -71,7 +71,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
         /// <summary>
         /// フォントの拡大縮小
         /// </summary>
-        public static void ZoomFont(IDictionary<Control, Font> ctrlAndDefaultFonts, float scaleRate)
+        public static void ZoomFont(this IDictionary<Control, Font> ctrlAndDefaultFonts, float scaleRate)
         {
             ctrlAndDefaultFonts.ForEach((c, f) => ZoomFont(c, f, scaleRate));
         }
@@ -82,7 +82,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
         /// <param name="ctrl">変更対象のコントロール</param>
         /// <param name="defaultHeight">変更のもととなる高さ</param>
         /// <param name="scaleRate">倍率</param>
-        public static void ZoomHeight(Control ctrl, int defaultHeight, float scaleRate)
+        public static void ZoomHeight(this Control ctrl, int defaultHeight, float scaleRate)
         {
             // Always computed from the default height, so calling this again with a new rate does
             // not compound.
@@ -95,7 +95,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
         /// <param name="ctrl">変更対象のコントロール</param>
         /// <param name="defaultWidth">変更のもととなる幅</param>
         /// <param name="scaleRate">倍率</param>
-        public static void ZoomWidth(Control ctrl, int defaultWidth, float scaleRate)
+        public static void ZoomWidth(this Control ctrl, int defaultWidth, float scaleRate)
         {
             ctrl.Width = GetScaledSize(defaultWidth, scaleRate);
         }
@@ -103,7 +103,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
         /// <summary>
         /// コントロールの高さを変更する（複数コントロール一括）
         /// </summary>
-        public static void ZoomHeight(IDictionary<Control, int> ctrlAndDefaultHeights, float scaleRate)
+        public static void ZoomHeight(this IDictionary<Control, int> ctrlAndDefaultHeights, float scaleRate)
         {
             ctrlAndDefaultHeights.ForEach((c, h) => ZoomHeight(c, h, scaleRate));
         }
@@ -111,7 +111,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
         /// <summary>
         /// コントロールの幅を変更する（複数コントロール一括）
         /// </summary>
-        public static void ZoomWidth(IDictionary<Control, int> ctrlAndDefaultWidths, float scaleRate)
+        public static void ZoomWidth(this IDictionary<Control, int> ctrlAndDefaultWidths, float scaleRate)
         {
             ctrlAndDefaultWidths.ForEach((c, w) => ZoomWidth(c, w, scaleRate));
         }

@@ -102,8 +102,11 @@ namespace EvlaTix.KMLib.OperationForecasts
         public static double GetTargetTime(this McProcessModelInfo info) => info.Edited && info.FixedDuration >= 0 ? info.FixedDuration : info.GetCalcTime();
 
         /// <summary>The process a model is searched for, as the model editor heads it: part, process, main program</summary>
-        public static string ToProcessKeyForModel(IProcessInfo process)
+        public static string ToProcessKeyForModel(this IProcessInfo process)
             => process == null ? "" : new[] { process.PartsCode, process.ProcessName, process.MainPrgName }.Where(x => x.IsNullOrEmpty().Not()).JoinStr(" / ");
+
+        /// <summary>The two name the same process for a model (part, process, main program), case aside</summary>
+        public static bool EqualsProcessInfoForModel(this IProcessInfo a, IProcessInfo b) => a.ToProcessKeyForModel().EqualsIgnoreCase(b.ToProcessKeyForModel());
     }
 
     /// <summary>The pause factor of a model step as the operation forecast shows it</summary>

@@ -60,7 +60,7 @@ namespace GalleVio.AzureDb.SearchConditions
         public List<string> SelectedPcNameList { get; set; } = new List<string>();
     }
 
-    public partial class ProcessPauseSearchCondition
+    public partial class ProcessPauseSearchCondition : Plugin.IProcessPauseSearchCondition
     {
         public SearchConditionInfo<List<string>> MainProgram { get; set; } = new SearchConditionInfo<List<string>>();
         public SearchConditionInfo<List<string>> ProcessName { get; set; } = new SearchConditionInfo<List<string>>();

@@ -4,8 +4,8 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib.OperationForecasts;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.Controls;
-using EvlaTix.ViewerPluginBase.LkmV3;
 using GalleVio.SqlServerModel;
+using McProcessModelInfo = GalleVio.McProcessModelInfo;
 using Steema.TeeChart;
 using Steema.TeeChart.Styles;
 using System;
@@ -13,6 +13,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.ViewerPluginBase;
+using Utils = Ralvero.Common.Utils;
 
 namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit {
 	public partial class ModelEditForm : MdiChildFormBase {
@@ -96,7 +97,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit {
 		#endregion
 
 		//依存物：　ResString
-		private static string ResStr(int no) {
+		private string ResStr(int no) {
 			return ViewerPlugin.ResStr.Get("ModelEditForm", no);
 		}
 

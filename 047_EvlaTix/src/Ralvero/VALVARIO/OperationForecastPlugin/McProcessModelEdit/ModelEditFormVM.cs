@@ -5,7 +5,7 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.OperationForecasts;
 using GalleVio.AzureDb.Plugin;
 using GalleVio.SqlServerModel;
-using ViewerPlugin;
+using McProcessModelInfo = GalleVio.McProcessModelInfo;
 using Ralvero.Common.Data;
 
 namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit

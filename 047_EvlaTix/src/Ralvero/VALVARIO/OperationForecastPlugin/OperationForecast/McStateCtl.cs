@@ -1,8 +1,6 @@
 using Ralvero.Common;
-using Ralvero.Common.ComponentModel;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.Common.Win32;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.OperationForecasts;
 using GalleVio;
