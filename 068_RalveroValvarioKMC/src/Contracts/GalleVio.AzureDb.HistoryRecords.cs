@@ -4,8 +4,36 @@ using System;
 
 namespace GalleVio.AzureDb
 {
-    public partial class ProcessPause
+    /// <summary>A pause as the plug-ins read it (IProcessPause): the model editor matches it to its pause step by the
+    /// running program and its row (NowPrgNo, PrgRow)</summary>
+    public partial class ProcessPause : Plugin.IProcessPause
     {
+        public MessageType MessageType { get; set; }
+        public string Material { get; set; } = "";
+        public string HeatTreatmentSymbol { get; set; } = "";
+        public int? RunState { get; set; }
+        public string NowPrgNo { get; set; } = "";
+        public DateTime? NowPrgUpdateDate { get; set; }
+        public double? CurrentMainAxisOverride { get; set; }
+        public double? CurrentFeedOverrideRate { get; set; }
+        public int? PrgRow { get; set; }
+        public string SeqNo { get; set; } = "";
+        public int? CuttingRoughness { get; set; }
+        public double? ToolDiameter { get; set; }
+        public string ToolName { get; set; } = "";
+        public int? CutterCount { get; set; }
+        public double? ToolLength { get; set; }
+        public string WorkerName { get; set; } = "";
+        public string MachineType { get; set; } = "";
+        public string IpAddress { get; set; } = "";
+        public string WirelessIpAddress { get; set; } = "";
+        public string LoggerVersion { get; set; } = "";
+        public string PcName { get; set; } = "";
+        public bool TorquePresence { get; set; }
+        public int ProcessEndType { get; set; }
+        public bool ToolPresence { get; set; }
+        public double WorkerLinkOperationalLoss { get; set; }
+        public double WorkerLinkWorkingTime { get; set; }
         public string McId { get; set; } = "";
         public string Country { get; set; } = "";
         public string Company { get; set; } = "";
