@@ -91,6 +91,29 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_machines_chosen_on_the_screen_are_forecast_and_kept_in_the_settings()
+        {
+            ViewerPlugin.Config.OperationForecast.McIds = new List<string>();
+            string count = null, next = null;
+            Play(OpenByMenu(0, "Interference and work order forecast"),
+                (f => f is OperationForecastForm && Named<Button>(f, "btnMcSelect").CanSelect, f => Click(f, "btnMcSelect")),
+                (Is<KMLib.Forms.McSelectForm>(), f =>
+                {
+                    ((KMLib.Forms.McSelectForm)f).View.SetSelectedValues(((MachineInfos)KMVL.Program.Viewer.MachineInfos).Where(x => x.McId == "mc-001"));
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }),
+                (Drawn, f =>
+                {
+                    count = Text(f, "labelSelectedMc");
+                    next = Text(Row(f), "lblTimeToNextStop");
+                    f.Close();
+                }));
+
+            Assert.Equal(("1 machines selected", "8"), (count, next));
+            Assert.Equal(new[] { "mc-001" }, ViewerPlugin.Config.OperationForecast.McIds);
+        }
+
+        [Fact]
         public void The_work_schedule_lists_the_process_ends_of_todays_schedules()
         {
             // two runs of P-100 OP10 on mc-001 today, 12:00 to 13:00 and 13:00 to 14:00 (the file holds UTC)
