@@ -291,6 +291,49 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void An_operation_manual_added_to_the_process_is_stored_and_shown()
+        {
+            var file = Path.Combine(DataDir, "OP10 manual.pdf");
+            File.WriteAllText(file, "%PDF-1.4 manual of OP10");
+            string shown = null;
+            Play(OpenByMenu(1, "Machining model editor"), ChooseModel("MC-1", PickTheModel(),
+                (ModelChosen, f => { ReadAndSelectStep(f, 4); Click(f, "btmAddManual"); }),
+                // the file dialog: the file's path typed as its name, then Open
+                (x => x.GetType().Name == "DialogForm", f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Open").PerformClick();
+                }),
+                (f => f is ModelEditForm && Named<Control>(f, "pnlManualFileName").Visible, f => { shown = Named<LinkLabel>(f, "lblManual").Text; f.Close(); })));
+
+            Assert.Equal("OP10 manual.pdf", shown);
+            var stored = Service.GetOperationManualInfosByMcId(new List<string> { "mc-001" }).Single();
+            Assert.Equal(("P-100", "OP10", "O1000", "OP10 manual.pdf"), (stored.PartsNum, stored.ProcessName, stored.MainPrgNo, stored.FileName));
+            Assert.Equal("%PDF-1.4 manual of OP10", System.Text.Encoding.ASCII.GetString(Service.GetOperationManual(stored.Id).Bytes));
+        }
+
+        [Fact]
+        public void The_developers_model_output_writes_the_models_steps_to_a_csv()
+        {
+            var file = Path.Combine(DataDir, "model-out.csv");
+            Play(OpenByMenu(1, "Machining model editor"), ChooseModel("MC-1", PickTheModel(),
+                (ModelChosen, f => { ReadAndSelectStep(f, 4); Click(f, "btnDebugModelOut"); }),
+                (x => x.GetType().Name == "DialogForm", f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+                }),
+                (Is<ModelEditForm>(), f => f.Close())));
+
+            var lines = File.ReadAllLines(file);
+            Assert.Equal("No,IsPause,Duration,PrgNo,BlockNo,ToolNo,PauseComment,MainPrgNo,MainRowNo,UseWorkingTime,WorkingTime,FixedDuration,MainRowNoMax,BlockNoMax,GCodeList", lines[0]);
+            Assert.Equal(6, lines.Length);
+            Assert.StartsWith("3,False,10,O1000,130,T2,,O1000,", lines[3]);
+            Assert.EndsWith(",G01 G41.1", lines[3]);
+            Assert.StartsWith("4,True,2,O1000,300,,Chip removal,", lines[4]);
+        }
+
+        [Fact]
         public void The_reset_gives_an_edited_step_back_its_calculated_time()
         {
             var path = Path.Combine(DataDir, "mc_process_models.csv");
