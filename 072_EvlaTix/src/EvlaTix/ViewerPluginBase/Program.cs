@@ -73,7 +73,6 @@ namespace EvlaTix.ViewerPluginBase
         }
         public static void AddLog(string category, string msg) => Ralvero.Common.Data.Log.Add(category, msg);
         public static void AddLog(MethodBase method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
-        public static void AddLog(string category, string msg) => Ralvero.Common.Data.Log.Add(category, msg);
         public static void AddLog(MethodInfoLite method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
         public static void AddLog(MethodInfoLite method, string msg, bool err) => Ralvero.Common.Data.Log.Add(method, msg, err);
 
