@@ -11,5 +11,5 @@ using System.Reflection;
 [assembly: AssemblyProduct("KOM-MICS")]
 [assembly: AssemblyCulture("")]        
 [assembly: AssemblyDelaySign(false)]
-[assembly: AssemblyKeyFile("KOM-MICSPassword.snk")]
+// AssemblyKeyFile("KOM-MICSPassword.snk"): the key file is not in the tree, so the assembly is not strong-named
 [assembly: AssemblyKeyName("")]

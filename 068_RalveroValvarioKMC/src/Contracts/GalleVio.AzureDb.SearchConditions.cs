@@ -44,11 +44,24 @@ namespace GalleVio.AzureDb.SearchConditions
         protected override bool ReadInner(Ralvero.Common.Data.IniBase ini) => Flow.Read(ini);
         protected override bool WriteInner(Ralvero.Common.Data.IniBase ini, bool all) => Flow.Write(ini, all);
     }
-    public partial class McIndicatorInfoSearchCondition
+    public partial class McIndicatorInfoSearchCondition : Ralvero.Common.Data.ConfigBase
     {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
+        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; } = new System.Collections.Generic.List<string>();
         /// <summary>An empty machine list stands for every machine</summary>
         public bool McIdEmptyIsAllMc { get; set; }
+
+        private Ralvero.Common.Data.IniFlow<McIndicatorInfoSearchCondition> Flow
+        {
+            get
+            {
+                var flow = new Ralvero.Common.Data.IniFlow<McIndicatorInfoSearchCondition>(this);
+                flow.Add(x => x.SelectedMcIdList, new System.Collections.Generic.List<string>());
+                flow.Add(x => x.McIdEmptyIsAllMc, false);
+                return flow;
+            }
+        }
+        protected override bool ReadInner(Ralvero.Common.Data.IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(Ralvero.Common.Data.IniBase ini, bool all) => Flow.Write(ini, all);
     }
     public partial class RemoteDesktopHistorySearchCondition
     {

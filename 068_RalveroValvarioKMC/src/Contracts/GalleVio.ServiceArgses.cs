@@ -99,9 +99,17 @@ namespace GalleVio.ServiceArgses
     }
     public partial class DeleteMcIndicatorInfoArgs
     {
+        public string TargetIndicatorId { get; set; }
+        /// <summary>Deletes even when the row was updated after TargetUpdateTime</summary>
+        public bool IsForced { get; set; }
+        /// <summary>The row's UpdateDate as the client read it</summary>
+        public DateTime TargetUpdateTime { get; set; }
     }
     public partial class DeleteMcIndicatorInfoResult
     {
+        public DeleteMcIndicatorInfoErr Err { get; set; }
+        /// <summary>The row as stored now (Edited: someone changed it)</summary>
+        public GalleVio.SqlServerModel.McIndicatorInfo DbLatestInfo { get; set; }
     }
     public partial class DeleteObjectAiLearnImagesArgs
     {
@@ -718,9 +726,16 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdateMcIndicatorInfoArgs
     {
+        /// <summary>The new row; its UpdateDate is the one the client read</summary>
+        public GalleVio.SqlServerModel.McIndicatorInfo TargetIndicatorInfo { get; set; }
+        /// <summary>Writes even when the row was updated after the client read it</summary>
+        public bool IsForced { get; set; }
     }
     public partial class UpdateMcIndicatorInfoResult
     {
+        public UpdateMcIndicatorInfoErr Err { get; set; }
+        /// <summary>The row as stored now</summary>
+        public GalleVio.SqlServerModel.McIndicatorInfo DbLatestInfo { get; set; }
     }
     public partial class UpdateMcToolWearRateArgs
     {

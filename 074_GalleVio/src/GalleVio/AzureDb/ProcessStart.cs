@@ -83,8 +83,15 @@ namespace GalleVio.AzureDb
 
 namespace GalleVio.AzureDb
 {
-    public partial class ProcessStart
+    public partial class ProcessStart : AutomaticProductionLoads.IProcessInfo
     {
+        public string PartsNum => WorkPartsNo;
+        public string MainProgramName => MainPrgNo;
+
+        /// <summary>The parts number, its name and the process (the ones set), joined by separator</summary>
+        public string GetProcessStrWithPartsName(string separator) =>
+            string.Join(separator, new[] { WorkPartsNo, WorkPartsName, ProcessName }.Where(x => !string.IsNullOrEmpty(x)));
+
         /// <summary>The process as one line: main program, parts number and name, process name (the ones set)</summary>
         public string GetProcessStr() => string.Join(" ", new[] { MainPrgNo, WorkPartsNo, WorkPartsName, ProcessName }.Where(x => !string.IsNullOrEmpty(x)));
     }

@@ -9,6 +9,8 @@ namespace GalleVio.Enums
 
         Inch = 1,
 
+        MicroMeter = 2,
+
         Millimeter = Mill,
         Metric = Mill,
         MILLMETER = Mill,

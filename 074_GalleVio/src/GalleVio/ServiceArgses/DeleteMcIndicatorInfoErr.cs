@@ -25,5 +25,11 @@ namespace GalleVio.ServiceArgses
         /// </summary>
         Edited = 3,
 
+        // The names the indicator editor uses
+        Success = None,
+        Used = Locked,
+        NotFound = NoExists,
+        Update = Edited,
+
     }
 }

@@ -24,5 +24,11 @@ namespace GalleVio.ServiceArgses
         /// MC指標条件を編集中
         /// </summary>
         Edited = 3,
+
+        // The names the indicator editor uses
+        Success = None,
+        Misc = Locked,
+        NotFound = NoExists,
+        Update = Edited,
     }
 }

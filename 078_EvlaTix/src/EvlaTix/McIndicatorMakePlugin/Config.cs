@@ -1,5 +1,6 @@
 using Ralvero.Common.Data;
 using GalleVio.ServiceArgses;
+using GalleVio.AzureDb.SearchConditions;
 
 namespace EvlaTix.McIndicatorMakePlugin
 {

@@ -122,6 +122,6 @@ namespace EvlaTix.McIndicatorMakePlugin
 
     public sealed class GridDisplayAttribute : GridDisplayAttributeBase
     {
-        protected override Common.ResString ResString { get { return ViewerPlugin.ResStr; } }
+        protected override Ralvero.Common.ResString ResString { get { return ViewerPlugin.ResStr; } }
     }
 }

@@ -1,19 +1,17 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Db;
-using Ralvero.Common.Model;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Columns;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.McIndicators;
 using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Work;
-using EvlaTix.KMLib.Work.CutData;
 using EvlaTix.KMVL;
+using EvlaTix.KMV.DataSources;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
+using StepCtrlBase = EvlaTix.McIndicatorMakePlugin.Ctrls.StepCtrlBase;
 using EvlaTix.McIndicatorMakePlugin.Ctrls;
 using EvlaTix.McIndicatorMakePlugin.Forms;
 using EvlaTix.ViewerPluginBase;
@@ -361,7 +359,7 @@ namespace EvlaTix.McIndicatorMakePlugin
 			}
 			(bool, bool) CheckResult(DeleteMcIndicatorInfoResult res, bool retry = false)
 			{
-				Ralvero.Common.Func<(bool, bool)> check = res.Err switch
+				Func<(bool, bool)> check = res.Err switch
 				{
 					DeleteMcIndicatorInfoErr.Success => () =>
 					{
@@ -678,7 +676,7 @@ namespace EvlaTix.McIndicatorMakePlugin
 			// 結果を確認
 			(bool, bool) CheckResult(UpdateMcIndicatorInfoResult res, bool retry = false)
 			{
-				Ralvero.Common.Func<(bool, bool)> check = res.Err switch
+				Func<(bool, bool)> check = res.Err switch
 				{
 					UpdateMcIndicatorInfoErr.Success => () =>
 					{
@@ -861,7 +859,7 @@ namespace EvlaTix.McIndicatorMakePlugin
 				// 集計対象の中で、データファイルが存在する種別を取得
 				var enableOps = ops.FirstPath.SelectMany(x => x.Value).ToList();
 				var temp = enableOps.GetEnabledSensorDatas();
-				CurrentSensorDataTypes = temp.ToDictionary(x => x, x => enableOps.GetValuesAndName(x).name);
+				CurrentSensorDataTypes = temp.ToDictionary(x => x, x => enableOps.GetValuesAndName(x).Name);
 				if (CurrentSensorDataTypes.IsNullOrEmpty())
 					EvlaTix.ViewerPluginBase.Program.ThrowException(ResStr(49));
 			});

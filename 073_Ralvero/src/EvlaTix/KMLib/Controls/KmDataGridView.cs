@@ -99,6 +99,13 @@ namespace EvlaTix.KMLib.Controls
             }
         }
 
+        /// <summary>Sorts again by the column and direction the rows are sorted by (none: nothing)</summary>
+        public void Sort()
+        {
+            if (SortedColumn != null && SortOrder != SortOrder.None)
+                Sort(SortedColumn, SortOrder == SortOrder.Descending ? ListSortDirection.Descending : ListSortDirection.Ascending);
+        }
+
         /// <summary>
         /// Sorts by the column. Mono's grid sorts without raising SortCompare, so there the rows
         /// are put in the order that SortCompare (and with it SortOption) gives, the tied rows

@@ -123,6 +123,19 @@ namespace EvlaTix.KMLib.Controls
             SelectionChangedDisable = old;
         }
 
+        /// <summary>Selects the listed blocks of the rows shown, without telling the change</summary>
+        public void SetSelectedSpans(List<PrgSpan> spans)
+        {
+            var old = SelectionChangedDisable;
+            SelectionChangedDisable = true;
+            dgv.ClearSelection();
+            foreach (var span in spans.Where(rowSpans.Contains))
+            {
+                dgv.Rows[rowSpans.IndexOf(span)].Selected = true;
+            }
+            SelectionChangedDisable = old;
+        }
+
         /// <summary>Selection changes are told (SelectionChangedDisable off)</summary>
         public bool DoSpanSelectionChange => SelectionChangedDisable.Not();
         public List<PrgSpan> SelectedAllSpans => SelectedSpans;

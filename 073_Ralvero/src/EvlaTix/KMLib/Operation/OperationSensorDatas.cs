@@ -73,7 +73,7 @@ namespace EvlaTix.KMLib.Operation
         /// its day; before the day's first reading, the last one of prev (the day before). Also the trend's name,
         /// its unit and where the reading got to (prev's trends, with this one's last reading).
         /// </summary>
-        public static (List<float> Values, string Name, string Unit, OperationTrendIndexes Indexes) GetValuesAndName(this List<Operation> ops, CutResultTrendType type, OperationTrendIndexes prev)
+        public static (List<float> Values, string Name, string Unit, OperationTrendIndexes Indexes) GetValuesAndName(this List<Operation> ops, CutResultTrendType type, OperationTrendIndexes prev = null)
         {
             var days = Days(ops);
             var carried = prev != null && prev.LastValues.TryGetValue(type, out var p) ? p : float.NaN;

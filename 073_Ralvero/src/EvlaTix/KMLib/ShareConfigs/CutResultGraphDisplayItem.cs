@@ -32,6 +32,15 @@ namespace EvlaTix.KMLib.ShareConfigs
         }
 
         /// <summary>A copy with the same trend and display settings</summary>
+        static readonly Color[] DefaultColors = { Color.Blue, Color.Red, Color.Green, Color.Orange, Color.Purple, Color.Brown, Color.Teal, Color.Magenta };
+
+        /// <summary>Gives the items the default colours in turn, in their order</summary>
+        public static void ApplyDefaultColor(System.Collections.Generic.List<CutResultGraphDisplayItem> items)
+        {
+            for (var i = 0; i < items.Count; i++)
+                items[i].Color = DefaultColors[i % DefaultColors.Length];
+        }
+
         public CutResultGraphDisplayItem Clone()
         {
             var item = new CutResultGraphDisplayItem { TrendInfo = TrendInfo };

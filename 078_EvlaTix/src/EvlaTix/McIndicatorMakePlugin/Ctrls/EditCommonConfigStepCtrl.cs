@@ -1,7 +1,6 @@
 using System;
 using System.Windows.Forms;
 using Ralvero.Common;
-using EvlaTix.KMLib.Data;
 using Cfg = EvlaTix.KMLib.McIndicators.McIndicatorManageConfig;
 using Commands = EvlaTix.KMLib.McIndicators.McIndicatorManegeCommands;
 using EvlaTix.KMLib.McIndicators;

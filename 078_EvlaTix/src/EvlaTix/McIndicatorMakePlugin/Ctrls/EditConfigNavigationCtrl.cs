@@ -6,7 +6,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.McIndicators;
 using EvlaTix.ViewerPluginBase;
-using ViewerPlugin;
 
 namespace EvlaTix.McIndicatorMakePlugin.Ctrls
 {

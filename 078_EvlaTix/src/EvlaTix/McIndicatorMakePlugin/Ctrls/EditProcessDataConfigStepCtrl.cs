@@ -7,7 +7,6 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.McIndicators;
 using EvlaTix.ViewerPluginBase;
-using ViewerPlugin;
 
 namespace EvlaTix.McIndicatorMakePlugin.Ctrls
 {

@@ -3,7 +3,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.McIndicators;
-using EvlaTix.KMLib.PipeHandler;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
 using EvlaTix.McIndicatorMakePlugin.Forms;
 using EvlaTix.ViewerPluginBase;

@@ -12,7 +12,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
-using EvlaTix.KMLib.Shared;
 using Ralvero.Common;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Enums;
@@ -88,7 +87,7 @@ namespace EvlaTix.McIndicatorMakePlugin.Ctrls
             if (Seq.IsNewConfig && EditedConfig.TrendName.IsNullOrWhiteSpace())
             {
                 var item = DisplayGraphItems.FirstOrDefault().TrendInfo;
-                EditedConfig.TrendType = item.TrendType.Value;
+                EditedConfig.TrendType = item.TrendType;
                 EditedConfig.TrendName = item.NameWithUnit;
             }
 
@@ -300,9 +299,9 @@ namespace EvlaTix.McIndicatorMakePlugin.Ctrls
                 ctrlPrg.EnableSkipSelect = false;
                 var cut = Seq.CurrentResult;
                 ctrlPrg.Init(cut, cut.TargetPathResult, cut.TargetPathNo);
-                Program.AddLog(nameof(SelectProcessDataCtrl), nameof(Init)); //推定処理の初めだから、ログを取る時はこの辺を境にするべし
+                Program.AddLog($"{nameof(SelectProcessDataCtrl)}.{nameof(Init)}"); //推定処理の初めだから、ログを取る時はこの辺を境にするべし
                 graph.NotifyChangeToAttachedControls();
-                graph.Draw();
+                graph.Draw(true);
 
                 // Restore must come before DrawSpans, which pushes EditedConfig.TargetSpans into
                 // ctrlPrg and reads the selection back.

@@ -9,7 +9,6 @@ using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.McIndicators;
 using EvlaTix.KMLib.Work;
-using EvlaTix.McIndicatorMakePlugin.McIndicators;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using EvlaTix.KMLib.ShareConfigs;

@@ -1,6 +1,5 @@
 using Ralvero.Common;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.McIndicatorMakePlugin.McIndicators;
 using System.Windows.Forms;
 using EvlaTix.ViewerPluginBase;
 

@@ -1,24 +1,20 @@
 using System;
 using System.Collections.Generic;
 using Ralvero.Common;
-using Ralvero.Common.Collections;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.Table;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.DAaccess;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
-using GalleVio.ServiceResults;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.KMLib.McIndicators;
-using Ralvero.Common.Tcp.WcfIF.DataElements;
 using EvlaTix.McIndicatorMakePlugin.Properties;
 using GalleVio;
 using GalleVio.ServiceArgses;
+using GalleVio.AzureDb.SearchConditions;
 
 namespace EvlaTix.McIndicatorMakePlugin.Forms
 {
@@ -293,13 +289,13 @@ namespace EvlaTix.McIndicatorMakePlugin.Forms
             var menuList = new List<KmSelectFormItem<System.Action>>
             {
                 new KmSelectFormItem<System.Action>(ResStr(3), () => Edit(indicatorId),
-                    Resources.Edit20.Invert()),
+                    Properties.Resources.Edit20.Invert()),
                 new KmSelectFormItem<System.Action>(ResStr(4), () => Copy(indicatorId),
-                    Resources.Copy20.Invert()),
+                    Properties.Resources.Copy20.Invert()),
                 new KmSelectFormItem<System.Action>(ResStr(5), () => Delete(indicatorId),
-                    Resources.Delete20.Invert()),
+                    Properties.Resources.Delete20.Invert()),
                 new KmSelectFormItem<System.Action>(ResStr(6), () => Seq.ShowHistory(indicatorId),
-                    Resources.IndicatorHistoryForm),
+                    Properties.Resources.IndicatorHistoryForm),
             };
             var selectValueForm = new KmSelectForm<System.Action>() { Size = new Size(500, 500) };
             selectValueForm.SetItems(menuList);

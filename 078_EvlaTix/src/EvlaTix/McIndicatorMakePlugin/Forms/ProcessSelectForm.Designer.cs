@@ -235,7 +235,7 @@ namespace EvlaTix.McIndicatorMakePlugin.Forms
         private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.Label label1;
         private KMLib.Controls.KmDataGridView dgv;
-        private Common.UI.DataGridViewCheckBoxExColumn clmChk;
+        private Ralvero.Common.UI.DataGridViewCheckBoxExColumn clmChk;
         private System.Windows.Forms.DataGridViewTextBoxColumn clmProcessName;
     }
 }

@@ -33,6 +33,9 @@ namespace EvlaTix.KMLib.Work
         public string NameWithUnit => (Name == "" ? TrendType.ToString() : Name) + (Unit == "" ? "" : $"[{Unit}]");
         public string NameAndUnit => NameWithUnit;
 
+        /// <summary>A trend of the AI's abnormal value or its threshold, not a measured one</summary>
+        public bool IsAbnormalValue => TrendType == CutResultTrendType.AiAbnormalValue || TrendType == CutResultTrendType.AiAbnormalThreshold;
+
         public override bool Equals(object obj) => obj is CutResultTrendInfo other && other.Key == Key;
 
         public override int GetHashCode() => Key.GetHashCode();

@@ -8,7 +8,6 @@ namespace EvlaTix.McIndicatorMakePlugin.Ctrls {
   using EvlaTix.KMLib.McIndicators;
   using GalleVio;
   using GalleVio.McIndicators;
-  using ViewerPlugin;
   /// <summary>
   /// Read-only summary of the indicator setup being built step by step. Call Init before Draw,
   /// because Draw reads Seq without a null check.

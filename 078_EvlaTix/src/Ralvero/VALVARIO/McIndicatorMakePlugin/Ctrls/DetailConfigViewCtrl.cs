@@ -1,5 +1,4 @@
 namespace EvlaTix.McIndicatorMakePlugin.Ctrls {
-    using ViewerPlugin;
 
     using EvlaTix.ViewerPluginBase;
 
@@ -94,13 +93,13 @@ namespace EvlaTix.McIndicatorMakePlugin.Ctrls {
                 // 集計タイプ別に通知値を列挙する。
                 foreach (var (type, config1) in notifies) {
                     lines.Add("");
-                    lines.Add(DetailConfigViewCtrl.ResStr(NO: 20).FormatStr(P1: type.Name()));
+                    lines.Add(DetailConfigViewCtrl.ResStr(NO: 20).FormatStr(type.Name()));
                     // Each limit is listed only when valid, so a type can show just its heading.
                     if (McIndicatorNotifyConfig.NotifyValueIsValid(config1.NotifyMaxValue)) {
-                        lines.Add(DetailConfigViewCtrl.ResStr(NO: 21).FormatStr(P1: config1.NotifyMaxValue));
+                        lines.Add(DetailConfigViewCtrl.ResStr(NO: 21).FormatStr(config1.NotifyMaxValue));
                     }
                     if (McIndicatorNotifyConfig.NotifyValueIsValid(config1.NotifyMinValue)) {
-                        lines.Add(DetailConfigViewCtrl.ResStr(NO: 22).FormatStr(P1: config1.NotifyMinValue));
+                        lines.Add(DetailConfigViewCtrl.ResStr(NO: 22).FormatStr(config1.NotifyMinValue));
                     }
                 }
             }
@@ -112,17 +111,17 @@ namespace EvlaTix.McIndicatorMakePlugin.Ctrls {
                 lines.Add(DetailConfigViewCtrl.ResStr(NO: 23));
                 lines.Add("");
 
-                lines.Add(DetailConfigViewCtrl.ResStr(NO: 24).FormatStr(P1: exc.ExcludeType.Name()));
+                lines.Add(DetailConfigViewCtrl.ResStr(NO: 24).FormatStr(exc.ExcludeType.Name()));
 
                 var isUpper = exc.ExcludeType.IsUpper();
                 var isLower = exc.ExcludeType.IsLower();
 
                 // Both limits are listed when the exclude type counts as upper and lower.
                 if (isUpper) {
-                    lines.Add(DetailConfigViewCtrl.ResStr(NO: 25).FormatStr(P1: exc.UpperLimit));
+                    lines.Add(DetailConfigViewCtrl.ResStr(NO: 25).FormatStr(exc.UpperLimit));
                 }
                 if (isLower) {
-                    lines.Add(DetailConfigViewCtrl.ResStr(NO: 26).FormatStr(P1: exc.LowerLimit));
+                    lines.Add(DetailConfigViewCtrl.ResStr(NO: 26).FormatStr(exc.LowerLimit));
                 }
             }
             var detDispTxt = lines.JoinStr("\n");
