@@ -115,7 +115,7 @@ namespace KmcServer
             var picked = ((Member(condition, "SelectedMcIdList") as IEnumerable<string>) ?? new string[0]).ToList();
             var all = !picked.Any() && Member(condition, "McIdEmptyIsAllMc") is true;
             var mcIds = Visible(Get(loginKey).User, false).Select(x => x.McId).Where(x => all || picked.Contains(x)).ToList();
-            return ReadRecords<McIndicatorInfo>("mc_indicator_infos.csv").Where(x => mcIds.Contains(x.McId)).ToList();
+            return ReadRecords<McIndicatorInfo>("mc_indicator_infos.csv").Where(x => mcIds.Contains(x.McId)).Select(WithConfig).ToList();
         }
 
         public List<Parts3DData> Get3DPartsDataListByPartsNums(string loginKey, List<string> partsNums)

@@ -110,7 +110,10 @@ namespace EvlaTix.McIndicatorMakePlugin
         {
             // Copies by property name, so renaming a property here without a matching source
             // property leaves it at its default.
-            return NameBasedConverter.Clone<McIndicatorInfoColumns>(result);
+            var ret = NameBasedConverter.Clone<McIndicatorInfoColumns>(result);
+            // the row holds the target type as its number, which the name-based copy passes over
+            ret.TargetType = (IndicatorTargetType)result.TargetType;
+            return ret;
         }
 
         private static string ResStr(int no)

@@ -1,0 +1,248 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.McIndicators;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.McIndicatorMakePlugin;
+using EvlaTix.McIndicatorMakePlugin.Ctrls;
+using EvlaTix.McIndicatorMakePlugin.Forms;
+using GalleVio.AzureDb.SearchConditions;
+using GalleVio.McIndicators;
+using GalleVio.SqlServerModel;
+using Moq;
+using Xunit;
+using Plugin = EvlaTix.McIndicatorMakePlugin.ViewerPlugin;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The machine indicators (part 078): opened by its menu item on the machines last searched, listing their
+    /// indicators from mc_indicator_infos.csv; made through the wizard (machine and target, then the sensor data,
+    /// then the common settings) and stored by the stand-in; edited, copied, deleted and shown in the viewer's history
+    /// </summary>
+    [Collection("Viewer")]
+    public class McIndicatorMakeTests : PluginJobTest
+    {
+        public McIndicatorMakeTests()
+        {
+            var (mcs, mcIds) = Service.GetAllMcInfosAndFullAccessMcIds(true, true);
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            Viewer.Setup(x => x.DbManager.GetAllMcInfosAndFullAccessMcIds(true, false)).Returns((mcs.ToMachineInfos(), mcIds));
+            var infos = new MachineInfos { Service = Service };
+            infos.Refresh(false);
+            Viewer.Setup(x => x.MachineInfos).Returns(infos);
+            Viewer.Setup(x => x.IMainForm.ActivateMdiChild<McIndicatorMakeForm>()).Returns(false);
+            // The screen is an MDI child in the viewer; here it is shown modal until the test closes it, then disposed
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            PluginHost.Service = Service;
+            PluginHost.Cache = new FileCache(Path.Combine(DataDir, "cache"));
+            Plugin.Config.SearchCondition.SelectedMcIdList = new List<string> { "mc-001", "mc-002" };
+            // mc-001 ran today, reading the room's temperature (the sensor data of the last 7 days)
+            var today = DateTime.Today;
+            Write($"files/Operations/mc-001/{today:yyyyMMdd}.csv", "# path,begin,end,type,main program,part code,process",
+                $"0,{today:yyyy/MM/dd} 00:00:00,{today:yyyy/MM/dd} 00:00:10,Cut,O1000,P-10,Rough");
+            Write($"files/SensorDatas/mc-001/{today:yyyyMMdd}.csv", "# Time,Temperature1=Room temperature", "00:00:05,21.5");
+        }
+
+        public override void Dispose()
+        {
+            Plugin.Config.CopyFrom(new Config());
+            PluginHost.Service = null;
+            PluginHost.Cache = null;
+            base.Dispose();
+        }
+
+        void Write(string file, params string[] lines)
+        {
+            var path = Path.Combine(DataDir, file);
+            Directory.CreateDirectory(Path.GetDirectoryName(path));
+            File.WriteAllLines(path, lines);
+        }
+
+        static System.Action OpenByMenu()
+        {
+            var item = new Plugin().GetMenuItems().Single();
+            Assert.Equal("Machine indicators", item.Text);
+            return () => item.Action();
+        }
+
+        static void WaitFor(Func<bool> done)
+        {
+            var until = DateTime.Now.AddSeconds(10);
+            while (!done() && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
+        }
+
+        static DataGridView Grid(Form f) => Named<DataGridView>(Named<MainTableViewCtrl>(f, "ctrlMainTableView"), "dgv");
+
+        /// <summary>The grid's indicators once drawn, in their order</summary>
+        static List<McIndicatorInfoColumns> Listed(Form f)
+        {
+            WaitFor(() => Grid(f).RowCount > 0);
+            return Grid(f).Rows.Cast<DataGridViewRow>().Select(x => (McIndicatorInfoColumns)x.DataBoundItem).ToList();
+        }
+
+        static void SelectRow(Form f, string name)
+        {
+            var grid = Grid(f);
+            WaitFor(() => grid.Rows.Cast<DataGridViewRow>().Any(x => ((McIndicatorInfoColumns)x.DataBoundItem).IndicatorName == name));
+            grid.ClearSelection();
+            grid.Rows.Cast<DataGridViewRow>().First(x => ((McIndicatorInfoColumns)x.DataBoundItem).IndicatorName == name).Selected = true;
+        }
+
+        /// <summary>The wizard's page now shown, once it is of type T</summary>
+        static T Page<T>(Form f) where T : Control
+        {
+            var nav = Named<EditConfigNavigationCtrl>(f, "ctrlEditConfigNavigation");
+            WaitFor(() => nav.CurrentPage is T);
+            return Assert.IsType<T>(nav.CurrentPage);
+        }
+
+        static (Func<Form, bool>, Action<Form>) PickMc001() => (Is<McSelectForm>(), f =>
+        {
+            ((McSelectForm)f).View.SetSelectedValues(((MachineInfos)KMVL.Program.Viewer.MachineInfos).Where(x => x.McId == "mc-001"));
+            Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+        });
+
+        static (Func<Form, bool>, Action<Form>) Ok() => (IsMessage, box => Find<Button>(box).First(x => x.Text == "OK").PerformClick());
+
+        /// <summary>The common settings: the name, the maximum notified above 30, values above 50 left out; Save</summary>
+        static void SaveCommonSettings(Form f, string name)
+        {
+            var common = Page<EditCommonConfigStepCtrl>(f);
+            Named<TextBox>(common, "txtIndicatorName").Text = name;
+            var rows = Named<DataGridView>(common, "dgvAggregate").Rows.Cast<DataGridViewRow>().ToDictionary(x => (IndicatorAggregateType)x.Tag);
+            rows[IndicatorAggregateType.Mean].Cells["clmUse"].Value = false;
+            rows[IndicatorAggregateType.Max].Cells["clmUse"].Value = true;
+            rows[IndicatorAggregateType.Max].Cells["clmNotify"].Value = true;
+            rows[IndicatorAggregateType.Max].Cells["clmNotifyMax"].Value = "30";
+            Named<CheckBox>(common, "chkExclude").Checked = true;
+            Named<TextBox>(common, "txtUpperLimit").Text = "50";
+            Click(common, "btnSave");
+        }
+
+        /// <summary>A sensor indicator of mc-001 stored as the wizard stores it, listed when the screen opens</summary>
+        McIndicatorInfo AddSensorIndicator(string name)
+        {
+            var config = new McIndicatorManageConfig
+            {
+                McId = "mc-001", IndicatorName = name, TargetType = IndicatorTargetType.SensorData,
+                TrendType = CutResultTrendType.Temperature1, TrendName = "Room temperature",
+            };
+            var info = config.ToIndicatorInfo(id => ((MachineInfos)KMVL.Program.Viewer.MachineInfos).FirstOrDefault(x => x.McId == id), DateTime.Now.AddHours(-1));
+            Service.AddMcIndicatorInfo(info);
+            return info;
+        }
+
+        List<McIndicatorInfo> Stored() => Service.SearchMcIndicatorInfos(new McIndicatorInfoSearchCondition { SelectedMcIdList = new List<string> { "mc-001" } });
+
+        [Fact]
+        public void The_menu_item_opens_the_indicators_of_the_machines_last_searched()
+        {
+            List<McIndicatorInfoColumns> listed = null;
+            Play(OpenByMenu(), (Is<McIndicatorMakeForm>(), f => { listed = Listed(f); f.Close(); }));
+
+            // mc-101 (another company's) is not searched; by machine, then the newest first
+            Assert.Equal(new[] { ("mc-001", "Spindle load average"), ("mc-001", "Coolant temperature"), ("mc-002", "Spindle load average") },
+                listed.Select(x => (x.McId, x.IndicatorName)));
+            Assert.Equal("Sensor data", listed[1].TargetTypeStr);
+        }
+
+        [Fact]
+        public void A_sensor_indicator_made_in_the_wizard_is_stored_with_its_settings_and_listed()
+        {
+            List<McIndicatorInfoColumns> listed = null;
+            Play(OpenByMenu(),
+                (Is<McIndicatorMakeForm>(), f => { Listed(f); Click(f, "btnNewCondition"); Click(Page<SelectConditionStepCtrl>(f), "btnSelectMc"); }),
+                PickMc001(),
+                (Is<McIndicatorMakeForm>(), f =>
+                {
+                    var condition = Page<SelectConditionStepCtrl>(f);
+                    Named<RadioButton>(condition, "rdBtnSensor").Checked = true;
+                    condition.GoForward();
+                    // the sensor data of mc-001's last days: its only one, the room temperature, is taken
+                    Page<EditSensorDataConfigStepCtrl>(f).GoForward();
+                    SaveCommonSettings(f, "Room too warm");
+                }),
+                (Is<McIndicatorMakeForm>(), f => { WaitFor(() => Listed(f).Any(x => x.IndicatorName == "Room too warm")); listed = Listed(f); f.Close(); }));
+
+            var info = Stored().Single(x => x.IndicatorName == "Room too warm");
+            Assert.Contains(listed, x => x.Id == info.Id);
+            var config = info.GetConfig();
+            Assert.Equal(("mc-001", IndicatorTargetType.SensorData, CutResultTrendType.Temperature1, "Room temperature"),
+                (config.McId, config.TargetType, config.TrendType, config.TrendName));
+            Assert.Equal(IndicatorAggregateType.Max, Assert.Single(config.AggregateTypes));
+            Assert.Equal((true, 30d), (config.NotifyConfig[IndicatorAggregateType.Max].NotifyEnabled, config.NotifyConfig[IndicatorAggregateType.Max].NotifyMaxValue));
+            Assert.Equal((true, McIndicatorExcludeType.Upper, 50d), (config.ExcludeConfig.IsEnabled, config.ExcludeConfig.ExcludeType, config.ExcludeConfig.UpperLimit));
+        }
+
+        [Fact]
+        public void An_edited_indicator_is_stored_under_its_new_name()
+        {
+            var info = AddSensorIndicator("Room watch");
+            Play(OpenByMenu(),
+                (Is<McIndicatorMakeForm>(), f => { SelectRow(f, "Room watch"); Click(f, "btnEdit"); Page<EditSensorDataConfigStepCtrl>(f).GoForward(); SaveCommonSettings(f, "Room watch 2"); }),
+                Ok(),
+                (Is<McIndicatorMakeForm>(), f => f.Close()));
+
+            var stored = Stored().Single(x => x.Id == info.Id);
+            Assert.Equal("Room watch 2", stored.IndicatorName);
+            Assert.True(stored.UpdateDate > info.UpdateDate);
+        }
+
+        [Fact]
+        public void A_copy_is_stored_under_a_new_id_and_a_deleted_indicator_is_gone()
+        {
+            var info = AddSensorIndicator("Room watch");
+            Play(OpenByMenu(),
+                (Is<McIndicatorMakeForm>(), f => { SelectRow(f, "Room watch"); Click(f, "btnCopy"); SelectRow(f, "Copy of Room watch"); }),
+                (Is<McIndicatorMakeForm>(), f => { SelectRow(f, "Room watch"); Click(f, "btnDelete"); }),
+                Ok(),
+                (Is<McIndicatorMakeForm>(), f => f.Close()));
+
+            var copy = Stored().Single(x => x.IndicatorName == "Copy of Room watch");
+            Assert.NotEqual(info.Id, copy.Id);
+            Assert.Equal((copy.Id, "Copy of Room watch"), (copy.GetConfig().IndicatorId, copy.GetConfig().IndicatorName));
+            Assert.DoesNotContain(Stored(), x => x.Id == info.Id);
+        }
+
+        [Fact]
+        public void The_row_menu_shows_the_indicators_history_of_the_last_month_in_the_viewer()
+        {
+            AddSensorIndicator("Room watch");
+            McIndicatorDataSearchCondition shown = null;
+            Viewer.Setup(x => x.ShowMcIndicatorDataHistoryForm(It.IsAny<McIndicatorDataSearchCondition>())).Callback<McIndicatorDataSearchCondition>(c => shown = c);
+            Play(OpenByMenu(),
+                (Is<McIndicatorMakeForm>(), f =>
+                {
+                    SelectRow(f, "Room watch");
+                    var grid = Grid(f);
+                    var row = grid.SelectedRows[0].Index;
+                    typeof(DataGridView).GetMethod("OnCellMouseClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                        .Invoke(grid, new object[] { new DataGridViewCellMouseEventArgs(0, row, 1, 1, new MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0)) });
+                }),
+                (Is<KmSelectForm<System.Action>>(), f => { Find<ListBox>(f).Single().SelectedIndex = 3; Find<Button>(f).First(x => x.Text == "OK").PerformClick(); }),
+                (Is<McIndicatorMakeForm>(), f => f.Close()));
+
+            Assert.Equal(new[] { "mc-001" }, shown.SelectedMcIdList);
+            Assert.Equal(new[] { "Room watch" }, shown.IndicatorNameList);
+            Assert.Equal((DateTime.Today.AddMonths(-1), DateTime.Today), (shown.FromDate, shown.ToDate));
+        }
+
+        [Fact]
+        public void Next_without_a_machine_says_to_select_one_and_stays_on_the_first_step()
+        {
+            string message = null;
+            Play(OpenByMenu(),
+                (Is<McIndicatorMakeForm>(), f => { Listed(f); Click(f, "btnNewCondition"); Page<SelectConditionStepCtrl>(f).GoForward(); }),
+                (IsMessage, box => { message = MessageOf(box); box.Close(); }),
+                (Is<McIndicatorMakeForm>(), f => { Page<SelectConditionStepCtrl>(f); Click(f, "btnCancel"); f.Close(); }));
+
+            Assert.Contains("Select a machine.", message);
+        }
+    }
+}
