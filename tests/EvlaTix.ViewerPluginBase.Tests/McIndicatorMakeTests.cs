@@ -37,6 +37,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             infos.Refresh(false);
             Viewer.Setup(x => x.MachineInfos).Returns(infos);
             Viewer.Setup(x => x.IMainForm.ActivateMdiChild<McIndicatorMakeForm>()).Returns(false);
+            // the viewer's trend colours: none set
+            Viewer.Setup(x => x.ConfigGraphItem()).Returns(new List<EvlaTix.KMLib.ShareConfigs.CutResultGraphDisplayItem>());
             // The screen is an MDI child in the viewer; here it is shown modal until the test closes it, then disposed
             Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
             PluginHost.Service = Service;
@@ -69,6 +71,32 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var item = new Plugin().GetMenuItems().Single();
             Assert.Equal("Machine indicators", item.Text);
             return () => item.Action();
+        }
+
+        Exception Failed;
+
+        /// <summary>
+        /// A wizard step's act: should it fail, the edit is ended without the discard prompt and the screen closed
+        /// (the failure is raised when the job is over), so that no prompt is left waiting
+        /// </summary>
+        Action<Form> Guarded(Action<Form> act) => f =>
+        {
+            try { act(f); }
+            catch (Exception e)
+            {
+                Failed = e;
+                var screen = Application.OpenForms.OfType<McIndicatorMakeForm>().First();
+                Named<EditConfigNavigationCtrl>(screen, "ctrlEditConfigNavigation").Seq.CompleteEdit();
+                if (f != screen) f.Close();
+                screen.BeginInvoke(new System.Action(screen.Close));
+            }
+        };
+
+        /// <summary>Play, each act guarded</summary>
+        void PlayGuarded(System.Action job, params (Func<Form, bool> isIt, Action<Form> act)[] steps)
+        {
+            try { Play(job, steps.Select(x => (x.isIt, Guarded(x.act))).ToArray()); }
+            finally { if (Failed != null) throw new Exception("A step failed", Failed); }
         }
 
         static void WaitFor(Func<bool> done)
@@ -156,7 +184,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void A_sensor_indicator_made_in_the_wizard_is_stored_with_its_settings_and_listed()
         {
             List<McIndicatorInfoColumns> listed = null;
-            Play(OpenByMenu(),
+            PlayGuarded(OpenByMenu(),
                 (Is<McIndicatorMakeForm>(), f => { Listed(f); Click(f, "btnNewCondition"); Click(Page<SelectConditionStepCtrl>(f), "btnSelectMc"); }),
                 PickMc001(),
                 (Is<McIndicatorMakeForm>(), f =>
@@ -181,10 +209,49 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_process_data_indicator_is_stored_with_the_process_and_the_program_rows_picked()
+        {
+            // mc-001's run of 09:00 two days ago: the sample cut result of 20 November (O2000, blocks 1 and 2) moved to that day
+            var run = DateTime.Today.AddDays(-2).AddHours(9);
+            var from = Path.Combine(DataDir, "files/CutResults/mc-001/20261120/20261120_090000");
+            var to = Path.Combine(DataDir, $"files/CutResults/mc-001/{run:yyyyMMdd}/{run:yyyyMMdd_HHmmss}");
+            foreach (var f in Directory.GetFiles(from, "*", SearchOption.AllDirectories))
+                Write(Path.Combine(to, f.Substring(from.Length + 1)), File.ReadAllLines(f).Select(x => x.Replace("2026/11/20", $"{run:yyyy/MM/dd}")).ToArray());
+            File.AppendAllLines(Path.Combine(DataDir, "process_starts.csv"), new[] { $"mc-001,{run:s},W-2001,P-20,Cover,Finish,O2000,A5052,Sato" });
+            PlayGuarded(OpenByMenu(),
+                (Is<McIndicatorMakeForm>(), f => { Listed(f); Click(f, "btnNewCondition"); Click(Page<SelectConditionStepCtrl>(f), "btnSelectMc"); }),
+                PickMc001(),
+                (Is<McIndicatorMakeForm>(), f =>
+                {
+                    var condition = Page<SelectConditionStepCtrl>(f);
+                    Click(condition, "btnSearchProcessList");
+                    // the runs of the last month: the one of two days ago chosen
+                    Named<DataGridView>(condition, "dgvProcessList").Rows.Cast<DataGridViewRow>().Single(x => x.Cells[1].Value as string == "P-20").Selected = true;
+                    condition.GoForward();
+                    // the program's second block picked, the first trend (cutting force) aggregated
+                    var page = Page<EditProcessDataConfigStepCtrl>(f);
+                    var rows = Find<DataGridView>(Find<EvlaTix.KMLib.Controls.PrgCodeViewCtrl>(page).Single()).Single();
+                    WaitFor(() => rows.RowCount == 2);
+                    rows.ClearSelection();
+                    rows.Rows[1].Selected = true;
+                    page.GoForward();
+                    SaveCommonSettings(f, "Finish force");
+                }),
+                (Is<McIndicatorMakeForm>(), f => { WaitFor(() => Listed(f).Any(x => x.IndicatorName == "Finish force")); f.Close(); }));
+
+            var info = Stored().Single(x => x.IndicatorName == "Finish force");
+            Assert.Equal(("P-20", "Finish", "O2000"), (info.PartsNum, info.ProcessName, info.MainPrgName));
+            var config = info.GetConfig();
+            Assert.Equal((IndicatorTargetType.ProcessData, run), (config.TargetType, config.ProcessStartDate));
+            Assert.Equal(CutResultTrendType.CutForce, config.TrendType);
+            Assert.Equal(("O2000", 2), (Assert.Single(config.TargetSpans).PrgName, config.TargetSpans[0].BlockNo));
+        }
+
+        [Fact]
         public void An_edited_indicator_is_stored_under_its_new_name()
         {
             var info = AddSensorIndicator("Room watch");
-            Play(OpenByMenu(),
+            PlayGuarded(OpenByMenu(),
                 (Is<McIndicatorMakeForm>(), f => { SelectRow(f, "Room watch"); Click(f, "btnEdit"); Page<EditSensorDataConfigStepCtrl>(f).GoForward(); SaveCommonSettings(f, "Room watch 2"); }),
                 Ok(),
                 (Is<McIndicatorMakeForm>(), f => f.Close()));
@@ -198,7 +265,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void A_copy_is_stored_under_a_new_id_and_a_deleted_indicator_is_gone()
         {
             var info = AddSensorIndicator("Room watch");
-            Play(OpenByMenu(),
+            PlayGuarded(OpenByMenu(),
                 (Is<McIndicatorMakeForm>(), f => { SelectRow(f, "Room watch"); Click(f, "btnCopy"); SelectRow(f, "Copy of Room watch"); }),
                 (Is<McIndicatorMakeForm>(), f => { SelectRow(f, "Room watch"); Click(f, "btnDelete"); }),
                 Ok(),
@@ -216,7 +283,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             AddSensorIndicator("Room watch");
             McIndicatorDataSearchCondition shown = null;
             Viewer.Setup(x => x.ShowMcIndicatorDataHistoryForm(It.IsAny<McIndicatorDataSearchCondition>())).Callback<McIndicatorDataSearchCondition>(c => shown = c);
-            Play(OpenByMenu(),
+            PlayGuarded(OpenByMenu(),
                 (Is<McIndicatorMakeForm>(), f =>
                 {
                     SelectRow(f, "Room watch");
@@ -237,7 +304,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void Next_without_a_machine_says_to_select_one_and_stays_on_the_first_step()
         {
             string message = null;
-            Play(OpenByMenu(),
+            PlayGuarded(OpenByMenu(),
                 (Is<McIndicatorMakeForm>(), f => { Listed(f); Click(f, "btnNewCondition"); Page<SelectConditionStepCtrl>(f).GoForward(); }),
                 (IsMessage, box => { message = MessageOf(box); box.Close(); }),
                 (Is<McIndicatorMakeForm>(), f => { Page<SelectConditionStepCtrl>(f); Click(f, "btnCancel"); f.Close(); }));

@@ -123,15 +123,16 @@ namespace EvlaTix.KMLib.Controls
             SelectionChangedDisable = old;
         }
 
-        /// <summary>Selects the listed blocks of the rows shown, without telling the change</summary>
+        /// <summary>Selects the listed blocks among the rows shown, without telling the change</summary>
         public void SetSelectedSpans(List<PrgSpan> spans)
         {
             var old = SelectionChangedDisable;
             SelectionChangedDisable = true;
             dgv.ClearSelection();
-            foreach (var span in spans.Where(rowSpans.Contains))
+            // the spans may be copies (a stored config's): matched by their settings
+            for (var i = 0; i < rowSpans.Count; i++)
             {
-                dgv.Rows[rowSpans.IndexOf(span)].Selected = true;
+                if (spans.Any(x => x.Equals((ConfigBase)rowSpans[i]))) dgv.Rows[i].Selected = true;
             }
             SelectionChangedDisable = old;
         }
