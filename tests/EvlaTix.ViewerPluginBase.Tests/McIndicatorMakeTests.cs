@@ -166,6 +166,18 @@ namespace EvlaTix.ViewerPluginBase.Tests
             return info;
         }
 
+        /// <summary>A sample cut result of mc-001 (its folder's name) moved to the time of a process start row (its values after the date)</summary>
+        DateTime AddRun(string sample, DateTime run, string values)
+        {
+            var from = Path.Combine(DataDir, $"files/CutResults/mc-001/{sample.Substring(0, 8)}/{sample}");
+            var to = Path.Combine(DataDir, $"files/CutResults/mc-001/{run:yyyyMMdd}/{run:yyyyMMdd_HHmmss}");
+            var day = DateTime.ParseExact(sample.Substring(0, 8), "yyyyMMdd", null);
+            foreach (var f in Directory.GetFiles(from, "*", SearchOption.AllDirectories))
+                Write(Path.Combine(to, f.Substring(from.Length + 1)), File.ReadAllLines(f).Select(x => x.Replace($"{day:yyyy/MM/dd}", $"{run:yyyy/MM/dd}")).ToArray());
+            File.AppendAllLines(Path.Combine(DataDir, "process_starts.csv"), new[] { $"mc-001,{run:s},{values},A5052,Sato" });
+            return run;
+        }
+
         List<McIndicatorInfo> Stored() => Service.SearchMcIndicatorInfos(new McIndicatorInfoSearchCondition { SelectedMcIdList = new List<string> { "mc-001" } });
 
         [Fact]
@@ -212,12 +224,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void A_process_data_indicator_is_stored_with_the_process_and_the_program_rows_picked()
         {
             // mc-001's run of 09:00 two days ago: the sample cut result of 20 November (O2000, blocks 1 and 2) moved to that day
-            var run = DateTime.Today.AddDays(-2).AddHours(9);
-            var from = Path.Combine(DataDir, "files/CutResults/mc-001/20261120/20261120_090000");
-            var to = Path.Combine(DataDir, $"files/CutResults/mc-001/{run:yyyyMMdd}/{run:yyyyMMdd_HHmmss}");
-            foreach (var f in Directory.GetFiles(from, "*", SearchOption.AllDirectories))
-                Write(Path.Combine(to, f.Substring(from.Length + 1)), File.ReadAllLines(f).Select(x => x.Replace("2026/11/20", $"{run:yyyy/MM/dd}")).ToArray());
-            File.AppendAllLines(Path.Combine(DataDir, "process_starts.csv"), new[] { $"mc-001,{run:s},W-2001,P-20,Cover,Finish,O2000,A5052,Sato" });
+            var run = AddRun("20261120_090000", DateTime.Today.AddDays(-2).AddHours(9), "W-2001,P-20,Cover,Finish,O2000");
             PlayGuarded(OpenByMenu(),
                 (Is<McIndicatorMakeForm>(), f => { Listed(f); Click(f, "btnNewCondition"); Click(Page<SelectConditionStepCtrl>(f), "btnSelectMc"); }),
                 PickMc001(),
@@ -245,6 +252,45 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((IndicatorTargetType.ProcessData, run), (config.TargetType, config.ProcessStartDate));
             Assert.Equal(CutResultTrendType.CutForce, config.TrendType);
             Assert.Equal(("O2000", 2), (Assert.Single(config.TargetSpans).PrgName, config.TargetSpans[0].BlockNo));
+        }
+
+        [Fact]
+        public void An_indicator_over_every_cut_of_the_processes_picked_is_stored_with_their_runs()
+        {
+            var finish = AddRun("20261120_090000", DateTime.Today.AddDays(-2).AddHours(9), "W-2001,P-20,Cover,Finish,O2000");
+            var rough = AddRun("20261102_080000", DateTime.Today.AddDays(-3).AddHours(8), "W-2002,P-10,Bracket,Rough,O1000");
+            PlayGuarded(OpenByMenu(),
+                (Is<McIndicatorMakeForm>(), f => { Listed(f); Click(f, "btnNewCondition"); Click(Page<SelectConditionStepCtrl>(f), "btnSelectMc"); }),
+                PickMc001(),
+                (Is<McIndicatorMakeForm>(), f =>
+                {
+                    var condition = Page<SelectConditionStepCtrl>(f);
+                    Named<RadioButton>(condition, "rdBtnProcessAll").Checked = true;
+                    Click(condition, "btnSearchProcessList");
+                }),
+                // the processes of the last month's runs: the two moved here ticked
+                (Is<ProcessSelectForm>(), f =>
+                {
+                    foreach (var row in Named<DataGridView>(f, "dgv").Rows.Cast<DataGridViewRow>().Where(x => x.Tag is GalleVio.AzureDb.ProcessStart p && p.WorkPartsNo != ""
+                        && (p.StartDate == finish || p.StartDate == rough)))
+                        row.Cells["clmChk"].Value = true;
+                    Click(f, "btnOk");
+                }),
+                (Is<McIndicatorMakeForm>(), f =>
+                {
+                    Page<SelectConditionStepCtrl>(f).GoForward();
+                    var page = Page<SelectProcessDataForAll>(f);
+                    Named<Ralvero.Common.UI.BoolBox>(page, "bolCalcRange").Value = false;
+                    page.GoForward();
+                    SaveCommonSettings(f, "Every cut force");
+                }),
+                (Is<McIndicatorMakeForm>(), f => { WaitFor(() => Listed(f).Any(x => x.IndicatorName == "Every cut force")); f.Close(); }));
+
+            var config = Stored().Single(x => x.IndicatorName == "Every cut force").GetConfig();
+            Assert.Equal((IndicatorTargetType.ProcessDataAll, CalcRangeForProcessAll.CalcBeforeEnd), (config.TargetType, config.CalcRangeForProcessAll));
+            Assert.Equal(new[] { rough, finish }, config.ProcessStartDateList.OrderBy(x => x));
+            Assert.Equal(new[] { "P-10", "P-20" }, config.ProcessInfos.Select(x => x.PartsNum).OrderBy(x => x));
+            Assert.Equal(CutResultTrendType.CutForce, config.TrendType);
         }
 
         [Fact]
