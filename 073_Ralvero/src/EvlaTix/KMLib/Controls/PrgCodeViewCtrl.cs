@@ -123,6 +123,20 @@ namespace EvlaTix.KMLib.Controls
             SelectionChangedDisable = old;
         }
 
+        /// <summary>Selects the listed blocks among the rows shown, without telling the change</summary>
+        public void SetSelectedSpans(List<PrgSpan> spans)
+        {
+            var old = SelectionChangedDisable;
+            SelectionChangedDisable = true;
+            dgv.ClearSelection();
+            // the spans may be copies (a stored config's): matched by their settings
+            for (var i = 0; i < rowSpans.Count; i++)
+            {
+                if (spans.Any(x => x.Equals((ConfigBase)rowSpans[i]))) dgv.Rows[i].Selected = true;
+            }
+            SelectionChangedDisable = old;
+        }
+
         /// <summary>Selection changes are told (SelectionChangedDisable off)</summary>
         public bool DoSpanSelectionChange => SelectionChangedDisable.Not();
         public List<PrgSpan> SelectedAllSpans => SelectedSpans;
