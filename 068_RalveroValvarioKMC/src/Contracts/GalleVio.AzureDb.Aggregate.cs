@@ -111,5 +111,9 @@ namespace GalleVio.AzureDb
 
         /// <summary>The machining time</summary>
         public double GetProcessTime() => CutTime;
+
+        /// <summary>The time of one operation type (its "{type}Time" member); Develop, the production, is the machining time</summary>
+        public double GetSumValue(OperationType type) =>
+            type == OperationType.Develop ? GetProcessTime() : GetType().GetProperty(type + "Time")?.GetValue(this) is double time ? time : 0;
     }
 }

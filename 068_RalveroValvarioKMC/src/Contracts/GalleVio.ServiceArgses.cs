@@ -148,7 +148,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class GetAutomaticProductionDataArgs
     {
-        public string TargetMcId { get; set; }
+        public System.Collections.Generic.List<string> TargetMcId { get; set; }
     }
     public partial class GetChatAttachmentArgs
     {

@@ -93,6 +93,16 @@ namespace Ralvero.Common.Data
             });
         }
 
+        /// <summary>Asks where to write the grids (starting at file), writes them a sheet each; the file written, empty when the user cancels</summary>
+        public string SelectAndWrites(Dictionary<string, DataGridViewEx> nameDgvSet, FileInfo file)
+        {
+            var path = Utils.SelectWriteFile(null, "xlsx", file?.FullName ?? "");
+            if (string.IsNullOrEmpty(path))
+                return "";
+            Write(nameDgvSet, new FileInfo(path));
+            return path;
+        }
+
         public void Write(DataGridViewEx dgv, ExcelWorksheet sheet,
             ICancellationPending cancel = null)
         {

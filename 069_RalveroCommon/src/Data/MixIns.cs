@@ -285,7 +285,7 @@ namespace Ralvero.Common.Data
         public static string ToHHMMSS(this DateTime d, bool withoutSeparator = false) => Format(d, "HH:mm:ss", withoutSeparator);
         public static string ToHHMM(this DateTime d, bool withoutSeparator = false) => Format(d, "HH:mm", withoutSeparator);
         public static string ToYYYY(this DateTime d) => d.ToString("yyyy");
-        public static string ToYYYYMM(this DateTime d) => d.ToString("yyyy/MM");
+        public static string ToYYYYMM(this DateTime d, bool withoutSeparator = false) => Format(d, "yyyy/MM", withoutSeparator);
         public static string ToYY(this DateTime d) => d.ToString("yy");
         public static string ToMM(this DateTime d) => d.ToString("MM");
         public static string ToDD(this DateTime d) => d.ToString("dd");
@@ -390,6 +390,14 @@ namespace Ralvero.Common.Data
             return sorted.Count % 2 == 1 ? sorted[m] : (sorted[m - 1] + sorted[m]) / 2;
         }
         public static List<float> ToFloats(this IEnumerable<double> items) => items.Select(x => (float)x).ToList();
+        /// <summary>The middle item in order (the earlier of the two middle ones for an even count); default when empty</summary>
+        public static T Median<T>(this IEnumerable<T> items)
+        {
+            var sorted = items.OrderBy(x => x).ToList();
+            return sorted.Count == 0 ? default : sorted[(sorted.Count - 1) / 2];
+        }
+        /// <summary>No item stands twice</summary>
+        public static bool IsUnique<T>(this IEnumerable<T> items) => items.GroupBy(x => x).All(g => g.Count() == 1);
         public static T GetMin<T>(this IEnumerable<T> items) => items.Min();
         public static int GetMinIndex<T>(this IList<T> items) where T : IComparable
         {
@@ -567,6 +575,13 @@ namespace Ralvero.Common.Data
         /// <summary>The pairs with the prefix put before each key</summary>
         public static List<KeyValuePair<string, TValue>> AddKeyPrefix<TValue>(this IEnumerable<KeyValuePair<string, TValue>> items, string prefix) =>
             items.Select(x => new KeyValuePair<string, TValue>(prefix + x.Key, x.Value)).ToList();
+        /// <summary>A group as its key and its items</summary>
+        public static void Deconstruct<TKey, TValue>(this IGrouping<TKey, TValue> group, out TKey key, out IEnumerable<TValue> items)
+        {
+            key = group.Key;
+            items = group;
+        }
+
         public static void Deconstruct<TKey, TValue>(this KeyValuePair<TKey, TValue> pair, out TKey key, out TValue value)
         {
             key = pair.Key;

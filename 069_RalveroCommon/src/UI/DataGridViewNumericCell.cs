@@ -70,10 +70,11 @@ namespace Ralvero.Common.UI
     }
 
     /// <summary>A grid column of <see cref="DataGridViewNumericCell"/>s, right-aligned</summary>
-    public class DataGridViewNumericColumn : DataGridViewColumn
+    public class DataGridViewNumericColumn : DataGridViewTextBoxColumn
     {
-        public DataGridViewNumericColumn() : base(new DataGridViewNumericCell())
+        public DataGridViewNumericColumn()
         {
+            CellTemplate = new DataGridViewNumericCell();
             DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight;
         }
     }

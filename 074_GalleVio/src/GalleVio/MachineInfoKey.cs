@@ -44,6 +44,8 @@ namespace GalleVio
         public string RunningPcName { get; set; } = "";
         /// <summary>The rated load of a crane (its registered text, e.g. "2.8 t")</summary>
         public string RatedLoad { get; set; } = "";
+        /// <summary>The machine's processing capacity in hours a day (the production load forecast's capacity)</summary>
+        public double ProcessCapacity { get; set; }
         /// <summary>The machine's serial number and its controller's software version (as the maker chat shows them)</summary>
         public string SerialNo { get; set; } = "";
         public string ControllerVersion { get; set; } = "";

@@ -21,7 +21,6 @@ namespace EvlaTix.KMLib
         /// <summary>NC library of the machine's logger; empty is FANUC</summary>
         public string NcLibGuid { get; set; } = "";
         public string Remarks { get; set; } = "";
-        public string ProcessCapacity { get; set; } = "";
         public bool FanucCustomMacroEnabled { get; set; }
         public bool IsRemoteEnabled { get; set; }
         public bool IsRemoteCameraEnabled { get; set; }
@@ -189,7 +188,7 @@ namespace EvlaTix.KMLib
                 flow.Add(x => x.IsMyCompany, true);
                 flow.Add(x => x.NcLibGuid, "");
                 flow.Add(x => x.Remarks, "");
-                flow.Add(x => x.ProcessCapacity, "");
+                flow.Add(x => x.ProcessCapacity, 0.0);
                 flow.Add(x => x.FanucCustomMacroEnabled, false);
                 flow.Add(x => x.IsRemoteEnabled, false);
                 flow.Add(x => x.IsRemoteCameraEnabled, false);

@@ -128,6 +128,10 @@ namespace GalleVio.AzureDb
         /// 15分
         /// </summary>
         Min15,
+        /// <summary>
+        /// 日 (the days of the production load study)
+        /// </summary>
+        Qdc,
         Week = Weekly,
         Month = Monthly,
         Day = Daily,

@@ -1,7 +1,6 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.Common.Win32;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.Controls;
@@ -114,7 +113,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 
 		private void btnReset_Click(object sender, EventArgs e)
 		{
-			if (MsgBoxButtonsFunction.IsCancel(MsgBox.Show(ResStr(3), ResStr(4))))
+			if (MsgBoxButtonsMixIn.IsCancel(MsgBox.Show(ResStr(3), ResStr(4))))
 				return;
 
 			_Seq.ClearSearchCondition();

@@ -134,7 +134,7 @@ class AutoForecastGraphSource
         var series = new AutoForecastGraphSeries();
         var mcList = _MachineInfos.Where(x => x.IsMatch(state)).ToList();
 
-        if (state.GraphType == ForecastGraphType.Month)
+        if (state.GraphType == AutoForecastGraphType.Monthly)
         {
             // Month view always shows _YearMonthSize columns even when a month has no data, giving
             // zeros.

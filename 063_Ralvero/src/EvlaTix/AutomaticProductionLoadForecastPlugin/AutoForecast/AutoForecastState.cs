@@ -1,7 +1,6 @@
 using System;
 using System.Linq;
 using Ralvero.Common.Data;
-using ViewerPlugin;
 
 namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 {

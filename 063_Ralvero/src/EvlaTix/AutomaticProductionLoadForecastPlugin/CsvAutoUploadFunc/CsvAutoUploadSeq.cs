@@ -4,6 +4,7 @@ using System.Linq;
 using System.Threading;
 using Ralvero.Common;
 using Ralvero.Common.Data;
+using Err = Ralvero.Common.Data.Err;
 using EvlaTix.KMLib.ProductionSchedules;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.ServiceArgses;

@@ -1,6 +1,5 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
-using EvlaTix.ViewerPlugin;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AutomaticProductionLoads;
@@ -199,7 +198,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
 
         private static string ResStr(int no)
         {
-            return EvlaTix.ViewerPlugin.ResStr.Get(nameof(LoadDataExcel), no);
+            return ViewerPlugin.ResStr.Get(nameof(LoadDataExcel), no);
         }
     }
 }

@@ -61,9 +61,8 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 			// left out is never persisted.
 			Flow = new IniFlow<LoadDistributeConfig>(this);
 			Flow.Add(x => x.McIds);
-			// The span bounds are registered with reserveOnChanged, unlike the other entries.
-			Flow.Add(x => x.SpanStart, reserveOnChanged: true);
-			Flow.Add(x => x.SpanEnd, reserveOnChanged: true);
+			Flow.Add(x => x.SpanStart);
+			Flow.Add(x => x.SpanEnd);
 			Flow.Add(x => x.ScheduleId, "");
 			Flow.Add(x => x.ScheduleName, "");
 			Flow.Add(x => x.MonthlyVisibleColList2, new Dictionary<string, bool>());

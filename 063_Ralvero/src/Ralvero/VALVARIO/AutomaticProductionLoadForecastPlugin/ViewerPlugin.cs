@@ -8,7 +8,7 @@ using EvlaTix.AutomaticProductionLoadForecastPlugin.Properties;
 using EvlaTix.AutomaticProductionLoadForecastPlugin.Resources;
 using EvlaTix.KMLib;
 using EvlaTix.ViewerPluginBase;
-using EvlaTix.ViewerPluginBase.Program;
+using static EvlaTix.ViewerPluginBase.Program;
 using ResString = Ralvero.Common.ResString;
 
 namespace EvlaTix.AutomaticProductionLoadForecastPlugin
@@ -35,8 +35,8 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 
 			// 使用するメニュー回数の多いものから順に処理させるためにこの順
 			return new List<MenuItem>() {
-				new MenuItem(ResStr2(1), ShowAutoForecastForm, Properties.Resources.AutomaticProductionLoadForecast, zIndex : 8000d, category : MenuCategory.Plugin, toolTip : ResStr2(2), menuId: AutoForecastMenuId),
-				new MenuItem(ResStr2(3), ShowLoadDistributeForm, Properties.Resources.DistributeTheProductionLoad, zIndex : 8001d, category : MenuCategory.Plugin, toolTip : ResStr2(4), menuId: LoadDistributeMenuId)
+				new MenuItem(ResStr2(1), ShowAutoForecastForm, Properties.Resources.AutomaticProductionLoadForecast, positionIndex : 8000d, category : MenuCategory.Plugin, tooltip : ResStr2(2), menuId: AutoForecastMenuId),
+				new MenuItem(ResStr2(3), ShowLoadDistributeForm, Properties.Resources.DistributeTheProductionLoad, positionIndex : 8001d, category : MenuCategory.Plugin, tooltip : ResStr2(4), menuId: LoadDistributeMenuId)
 			};
 		}
 

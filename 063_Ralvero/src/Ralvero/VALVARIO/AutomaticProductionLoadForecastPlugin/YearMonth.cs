@@ -55,6 +55,8 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 		/// <param name="b">b.</param>
 		/// <returns>bool.</returns>
 		public static bool operator >(YearMonth a, YearMonth b) => b < a;
+		public static bool operator >=(YearMonth a, YearMonth b) => !(a < b);
+		public static bool operator <=(YearMonth a, YearMonth b) => !(b < a);
 
 		/// <summary>
 		/// Determines whether the specified object is equal to this instance.

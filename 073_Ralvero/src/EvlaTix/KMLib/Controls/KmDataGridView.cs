@@ -137,9 +137,11 @@ namespace EvlaTix.KMLib.Controls
         });
 
         /// <summary>Lets the user pick the visible columns; afterChanged runs when the choice is taken</summary>
-        public bool SelectColumnVisible(Action afterChanged)
+        public bool SelectColumnVisible(Action afterChanged) => SelectColumnVisible(Columns.Cast<DataGridViewColumn>().ToList(), afterChanged);
+
+        /// <summary>Lets the user pick which of the columns are visible (the others stay as they are)</summary>
+        public bool SelectColumnVisible(List<DataGridViewColumn> columns, Action afterChanged = null)
         {
-            var columns = Columns.Cast<DataGridViewColumn>().ToList();
             List<DataGridViewColumn> selected;
             using (var form = new KmListSelectForm<DataGridViewColumn>())
             {

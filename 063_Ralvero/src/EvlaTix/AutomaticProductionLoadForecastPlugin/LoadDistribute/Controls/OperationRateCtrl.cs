@@ -7,7 +7,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 
-using ViewerPlugin;
 
 
 namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls

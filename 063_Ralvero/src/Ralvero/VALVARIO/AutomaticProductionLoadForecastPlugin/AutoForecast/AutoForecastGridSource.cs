@@ -1,4 +1,4 @@
-using EvlaTix.KMLib.AutomaticProductions;
+using GalleVio;
 using GalleVio.AutomaticProductionLoads;
 using System;
 using System.Collections.Generic;

@@ -1,6 +1,5 @@
 using System;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 {
@@ -98,7 +97,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
             for (var i = 0; i < count; i++)
             {
                 var r                                 = forecasts[i];
-                var (venderCode, partsNo)             = r.Key;
+                var (venderCode, partsNo)             = ((string, string))r.Key;
                 var info                              = _Seq.VenderCodeDic[venderCode];
                 dgv[clmVenderCode, i].Value = venderCode;
                 dgv[clmCountry, i].Value    = info.Country;

@@ -1,11 +1,10 @@
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.AutomaticProductions;
-using EvlaTix.KMLib.MachineTools;
 using EvlaTix.KMLib.ProductionSchedules;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AutomaticProductionLoads;
 using GalleVio.AzureDb;
+using GalleVio.AzureDb.Plugin;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.AzureDb.SearchConditions.Plugin;
 using GalleVio.ServiceArgses;
@@ -20,12 +19,9 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using Ralvero.Common.Data.Err;
-using Ralvero.Common.Mcj;
 using System.IO;
-using Ralvero.Common.Graph;
 using EvlaTix.KMLib.FactoryComparisonFuncs;
 using EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast.Entities;
-using Ralvero.Common.Mcj.Abstraction.Service.Helpers;
 
 namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 {

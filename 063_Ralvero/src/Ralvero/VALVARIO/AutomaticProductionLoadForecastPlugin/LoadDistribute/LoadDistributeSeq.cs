@@ -598,7 +598,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
             var config = CurrentSearchedInfo;
             var condition = new AggregateSearchCondition
             {
-                SortColumn = nameof(DbAggregateInfo.AggregateFrom),
+                SortColumn = nameof(Aggregate.AggregateFrom),
                 FromDate = new DateTime(config.SpanStart.Year, config.SpanStart.Month, 1),
                 ToDate = new DateTime(config.SpanEnd.Year, config.SpanEnd.Month, 1).AddMonths(1).AddMilliseconds(-1),
 

@@ -1,4 +1,5 @@
 using System;
+using Ralvero.Common.Data;
 
 using GalleVio.AutomaticProductionLoads;
 

@@ -1,4 +1,4 @@
-using EvlaTix.AutomaticProductionLoadForecastPlugin.ViewerPlugin;
+using static EvlaTix.AutomaticProductionLoadForecastPlugin.ViewerPlugin;
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -12,7 +12,6 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using GalleVio;
 using Steema.TeeChart.Styles;
-using ViewerPlugin;
 using ExcelLineChartSerie = OfficeOpenXml.Drawing.Chart.ExcelLineChartSerie;
 
 namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
@@ -193,7 +192,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
             area1.Transparency = 70;
 
             var line1 = graph.AddLineAndPointsSeries(indexes, datas.Select(x => x.ProcessTimeSum).ToList(),
-                    OperationTypeMixIn.GraphColor(OperationType.Process).Blend(
+                    OperationTypeColorMixIn.GraphColor(OperationType.Process).Blend(
                     Color.Black, 0.3));
             line1.Title = ResStr(13);
             SetLineProp(line1, false, DashStyle.Solid);
@@ -306,6 +305,6 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
             editor.Update();
         }
 
-        private static string ResStr(int no) => global::ViewerPlugin.ResStr.Get("ResultsGraphCtrl", no);
+        private static string ResStr(int no) => ViewerPlugin.ResStr.Get("ResultsGraphCtrl", no);
     }
 }
