@@ -54,6 +54,9 @@ namespace KmcServer
                 EditUser = r.Length > 13 ? r[13] : "",
                 FocusType = r.Length > 14 ? r[14] : "",
             }).ToList();
+            // Each machine's processing capacity in hours a day (process_capacities.csv: McId,ProcessCapacity)
+            foreach (var r in Rows("process_capacities.csv"))
+                Machines.Where(m => m.McId == r[0]).ToList().ForEach(m => m.ProcessCapacity = double.Parse(r[1], CultureInfo.InvariantCulture));
             // The macro variables each machine's logger functions use (using_macros.csv: McId,MacroNo,IsWrite,Feature)
             var macros = Rows("using_macros.csv").ToList();
             Machines.ForEach(m => m.UsingMacroInfo.Items = macros.Where(r => r[0] == m.McId).Select(r => new UsingMacroInfoItem

@@ -84,6 +84,7 @@ namespace GalleVio
                 flow.Add(x => x.McType, "");
                 flow.Add(x => x.FocusType, "");
                 flow.Add(x => x.EditUser, "");
+                flow.Add(x => x.ProcessCapacity, 0.0);
                 flow.Add(x => x.OperationWriteTimeUtc, "OperationWriteTimeUtc", default(DateTime));
                 flow.AddRead(() => UsingMacroInfo = UsingMacroInfo.Parse(flow.Ini.GetValue(nameof(UsingMacroInfo), "")));
                 flow.AddWrite(() => flow.Ini.SetValue(nameof(UsingMacroInfo), UsingMacroInfo.ToString()));

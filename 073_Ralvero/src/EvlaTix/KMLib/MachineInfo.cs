@@ -188,7 +188,6 @@ namespace EvlaTix.KMLib
                 flow.Add(x => x.IsMyCompany, true);
                 flow.Add(x => x.NcLibGuid, "");
                 flow.Add(x => x.Remarks, "");
-                flow.Add(x => x.ProcessCapacity, 0.0);
                 flow.Add(x => x.FanucCustomMacroEnabled, false);
                 flow.Add(x => x.IsRemoteEnabled, false);
                 flow.Add(x => x.IsRemoteCameraEnabled, false);

@@ -1,0 +1,122 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.AutomaticProductionLoadForecastPlugin;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast;
+using EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.ProductionSchedules;
+using Moq;
+using OfficeOpenXml;
+using Ralvero.Common.UI;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The automatic production load forecast and the load distribution study (part 063): opened by their menu items,
+    /// computed from the schedule CSV the stand-in keeps (written here with months after today), the cycle times of
+    /// cycle_time_analyses.csv and the machines' capacities; the hourly CSV upload of the plug-in's Init
+    /// </summary>
+    [Collection("Viewer")]
+    public class AutomaticProductionLoadForecastTests : PluginJobTest
+    {
+        static readonly DateTime NextMonth = new DateTime(DateTime.Today.Year, DateTime.Today.Month, 1).AddMonths(1);
+
+        public AutomaticProductionLoadForecastTests()
+        {
+            var mcs = new MachineInfos { Service = Service };
+            mcs.Refresh(false);
+            Viewer.Setup(x => x.MachineInfos).Returns(mcs);
+            Viewer.Setup(x => x.GetMachineInfos(false, false, true, false, true)).Returns(mcs);
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            Viewer.Setup(x => x.DocPath).Returns(DataDir);
+            // The screens are MDI children in the viewer; here each is shown modal until the test closes it, then disposed
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            // P-10 (12 min a piece on mc-001) and P-20 (30 min on mc-002); vendor code V-200 names mc-001 and mc-002, X-999 none
+            File.WriteAllLines(Path.Combine(DataDir, "cycle_time_analyses.csv"), new[] { "# McId,PartsNum,PartsName,ProcessName,MainPrgName,ProcessTimeMid", "mc-001,P-10,Bracket,OP10,,12", "mc-002,P-20,Housing,OP10,,30" });
+            File.WriteAllLines(Path.Combine(DataDir, "production_schedules.csv"), new[] { "# Id,CsvName,ScheduleName,UpdateDate,IsAutoUploadData", "T-1,test.csv,Test plan,2026-12-01T09:00:00,False" });
+            File.WriteAllText(Path.Combine(DataDir, "production_schedules", "T-1.csv"), Schedule(("V-200", "P-10", 0, 100), ("V-200", "P-20", 1, 40), ("X-999", "P-30", 0, 25)));
+            ViewerPlugin.Config.AutoForecast.SelectedMcIdList = new List<string> { "mc-001", "mc-002" };
+        }
+
+        public override void Dispose()
+        {
+            // The screens leave their conditions in the plug-in's shared config, the upload its timer: both back for the next test
+            new ViewerPlugin().Term();
+            ViewerPlugin.Config.CopyFrom(new Config());
+            base.Dispose();
+        }
+
+        /// <summary>A schedule CSV: vendor code, part number, months after this one, quantity (due on the 10th)</summary>
+        static string Schedule(params (string code, string partsNum, int month, int quantity)[] rows) =>
+            "VenderCode,PartsNum,PartsName,ProcessName,DueDate,Quantity\r\n" +
+            string.Concat(rows.Select(r => $"{r.code},{r.partsNum},Part {r.partsNum},OP10,{NextMonth.AddMonths(r.month).AddDays(9):yyyy/MM/dd},{r.quantity}\r\n"));
+
+        static System.Action OpenByMenu(int index, string text)
+        {
+            var items = new ViewerPlugin().GetMenuItems();
+            Assert.Equal(new[] { "Automatic production load forecast", "Production load distribution study" }, items.Select(x => x.Text));
+            Assert.Equal(text, items[index].Text);
+            return () => items[index].Action();
+        }
+
+        static void WaitFor(Func<bool> done)
+        {
+            var until = DateTime.Now.AddSeconds(15);
+            while (!done() && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(20); }
+        }
+
+        /// <summary>The schedule picker: the row of the CSV, OK</summary>
+        static (Func<Form, bool>, Action<Form>) PickSchedule(string csvName) => (Is<ProductionScheduleCsvEditForm>(), f =>
+        {
+            var dgv = Named<DataGridView>(f, "dgv");
+            dgv.ClearSelection();
+            dgv.Rows.Cast<DataGridViewRow>().Single(x => (string)x.Cells[0].Value == csvName).Selected = true;
+            Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+        });
+
+        /// <summary>The forecast's Update with the test's schedule, waiting for the grid</summary>
+        static (Func<Form, bool>, Action<Form>)[] Forecast(Action<Form> then) => new (Func<Form, bool>, Action<Form>)[]
+        {
+            (Is<AutoForecastForm>(), f => Click(f, "btnUpdate")),
+            PickSchedule("test.csv"),
+            (Is<AutoForecastForm>(), f => { try { WaitFor(() => Grid(f).RowCount > 0); then(f); } catch (Exception e) { Error = e.ToString(); f.Close(); } }),
+        };
+
+        static string Error;
+
+        static DataGridView Grid(Form f) => f.Controls.Find("dgv", true).OfType<DataGridView>().Single();
+
+        /// <summary>The grid's value of a part number in a month (blank for none)</summary>
+        static string Cell(DataGridView dgv, string partsNum, DateTime month) =>
+            dgv.Rows.Cast<DataGridViewRow>().Single(x => (string)x.Cells[0].Value == partsNum)
+                .Cells[dgv.Columns.Cast<DataGridViewColumn>().Single(x => x.HeaderText == month.ToString("yyyy/MM")).Index].Value?.ToString() ?? "";
+
+        [Fact]
+        public void The_forecast_menu_item_shows_the_schedule_per_part_and_the_load_per_month()
+        {
+            List<string> row10 = null, row20 = null, parts = null;
+            List<double> load = null;
+            Play(OpenByMenu(0, "Automatic production load forecast"), Forecast(f =>
+            {
+                var dgv = Grid(f);
+                parts = dgv.Rows.Cast<DataGridViewRow>().Select(x => (string)x.Cells[0].Value).ToList();
+                row10 = new[] { 0, 1 }.Select(m => Cell(dgv, "P-10", NextMonth.AddMonths(m))).ToList();
+                row20 = new[] { 0, 1 }.Select(m => Cell(dgv, "P-20", NextMonth.AddMonths(m))).ToList();
+                var bar = Named<TChartEx>(f, "chart").Series[0];
+                load = new[] { 13, 14 }.Select(i => bar.YValues[i]).ToList();
+                f.Close();
+            }));
+            Assert.True(Error == null, Error);
+            // the unassigned code's part is not in the grid; P-10's 100 split over mc-001 and mc-002, P-20's 40 likewise
+            Assert.DoesNotContain("P-30", parts);
+            Assert.Equal(new[] { "100", "" }, row10);
+            Assert.Equal(new[] { "", "40" }, row20);
+            // next month: 50 pieces of 12 min on mc-001 (mc-002 has no P-10 cycle time); the month after: 20 pieces of 30 min on mc-002
+            Assert.Equal(new[] { 50 * 12 * 60.0, 20 * 30 * 60.0 }, load);
+        }
+    }
+}
