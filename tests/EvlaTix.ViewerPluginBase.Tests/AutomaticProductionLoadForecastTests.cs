@@ -118,5 +118,135 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // next month: 50 pieces of 12 min on mc-001 (mc-002 has no P-10 cycle time); the month after: 20 pieces of 30 min on mc-002
             Assert.Equal(new[] { 50 * 12 * 60.0, 20 * 30 * 60.0 }, load);
         }
+
+        static T Field<T>(object o, string name) =>
+            (T)o.GetType().GetField(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(o);
+
+        /// <summary>The save dialog: the file typed, Save</summary>
+        static (Func<Form, bool>, Action<Form>) SaveAs(string file) => (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+        {
+            Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+            Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+        });
+
+        static List<List<string>> Sheet(string file, int index = 0)
+        {
+            using (var book = new ExcelPackage(new FileInfo(file)))
+            {
+                var sheet = book.Workbook.Worksheets.ElementAt(index);
+                return Enumerable.Range(1, sheet.Dimension.End.Row)
+                    .Select(r => Enumerable.Range(1, sheet.Dimension.End.Column).Select(c => sheet.Cells[r, c].Value?.ToString() ?? "").ToList()).ToList();
+            }
+        }
+
+        [Fact]
+        public void The_forecast_Excel_output_writes_the_grid()
+        {
+            var file = Path.Combine(DataDir, "forecast.xlsx");
+            Play(OpenByMenu(0, "Automatic production load forecast"), Forecast(f => Field<ToolStripMenuItem>(f, "tsmExcel").PerformClick())
+                .Concat(new[] { SaveAs(file), (Is<AutoForecastForm>(), (Action<Form>)(f => f.Close())) }).ToArray());
+            var rows = Sheet(file);
+            Assert.Equal("Part number", rows[0][0]);
+            var month = rows[0].IndexOf(NextMonth.ToString("yyyy/MM"));
+            Assert.Equal("100", rows.Single(x => x[0] == "P-10")[month]);
+        }
+
+        [Fact]
+        public void Update_without_machines_says_to_select_them()
+        {
+            ViewerPlugin.Config.AutoForecast.SelectedMcIdList = new List<string>();
+            string message = null;
+            Play(OpenByMenu(0, "Automatic production load forecast"),
+                (Is<AutoForecastForm>(), f => Click(f, "btnUpdate")),
+                (IsMessage, f => { message = MessageOf(f); f.Close(); }),
+                (Is<AutoForecastForm>(), f => f.Close()));
+            Assert.Contains("Select the machines to forecast.", message);
+        }
+
+        [Fact]
+        public void A_schedule_renamed_in_the_schedule_list_is_stored_on_the_server()
+        {
+            Play(OpenByMenu(0, "Automatic production load forecast"),
+                (Is<AutoForecastForm>(), f => Field<ToolStripMenuItem>(f, "tsmCsvInfoEdit").PerformClick()),
+                (Is<ProductionScheduleCsvEditForm>(), f =>
+                {
+                    Named<DataGridView>(f, "dgv").Rows[0].Cells["clmScheduleName"].Value = "Renamed plan";
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }),
+                (Is<AutoForecastForm>(), f => f.Close()));
+            Assert.Equal("Renamed plan", Service.GetProductionScheduleCsvInfos().Single(x => x.CsvName == "test.csv").ScheduleName);
+        }
+
+        /// <summary>The monthly plan grid of the study: machine, part number and the month's quantity of each row</summary>
+        static List<string> Monthly(Form f, DateTime month)
+        {
+            var dgv = Find<DataGridView>(Named<Control>(f, "monthlyCtrl1")).First();
+            var col = dgv.Columns.Cast<DataGridViewColumn>().Single(x => x.HeaderText == month.ToString("yyyy/MM"));
+            return dgv.Rows.Cast<DataGridViewRow>().Select(r => $"{r.Cells["clmMcId"].Value} {r.Cells["clmPartsNum"].Value} {r.Cells[col.Index].Value}").OrderBy(x => x).ToList();
+        }
+
+        [Fact]
+        public void The_study_menu_item_searches_the_schedule_per_machine_and_month()
+        {
+            ViewerPlugin.Config.LoadDistribute.McIds = new List<string> { "mc-001", "mc-002" };
+            ViewerPlugin.Config.LoadDistribute.SpanStart = NextMonth;
+            ViewerPlugin.Config.LoadDistribute.SpanEnd = NextMonth.AddMonths(2);
+            List<string> first = null, second = null;
+            Play(OpenByMenu(1, "Production load distribution study"),
+                (Is<LoadDistributeForm>(), f => { WaitFor(() => Named<Button>(f, "btnSelectShedule").Enabled); Click(f, "btnSelectShedule"); }),
+                PickSchedule("test.csv"),
+                (Is<LoadDistributeForm>(), f =>
+                {
+                    WaitFor(() => Find<DataGridView>(Named<Control>(f, "monthlyCtrl1")).First().RowCount > 0);
+                    first = Monthly(f, NextMonth);
+                    second = Monthly(f, NextMonth.AddMonths(1));
+                    f.Close();
+                }));
+            // V-200's quantities split evenly over its two machines
+            Assert.Equal(new[] { "mc-001 P-10 50", "mc-001 P-20 0", "mc-002 P-10 50", "mc-002 P-20 0" }, first);
+            Assert.Equal(new[] { "mc-001 P-10 0", "mc-001 P-20 20", "mc-002 P-10 0", "mc-002 P-20 20" }, second);
+        }
+
+        [Fact]
+        public void The_load_study_button_opens_the_study_of_the_forecast()
+        {
+            List<string> first = null;
+            Play(OpenByMenu(0, "Automatic production load forecast"), Forecast(f => Click(f, "btnToLoad"))
+                .Concat(new (Func<Form, bool>, Action<Form>)[]
+                {
+                    (Is<LoadDistributeForm>(), f =>
+                    {
+                        WaitFor(() => Find<DataGridView>(Named<Control>(f, "monthlyCtrl1")).First().RowCount > 0);
+                        first = Monthly(f, NextMonth);
+                        f.Close();
+                    }),
+                    (Is<AutoForecastForm>(), f => f.Close()),
+                }).ToArray());
+            Assert.Equal(new[] { "mc-001 P-10 50", "mc-001 P-20 0", "mc-002 P-10 50", "mc-002 P-20 0" }, first);
+        }
+
+        [Fact]
+        public void Init_starts_the_hourly_upload_of_the_folder_a_bad_CSV_goes_to_ErrCsv_and_Term_stops_it()
+        {
+            var folder = Path.Combine(DataDir, "upload");
+            ViewerPlugin.Config.CsvAutoUploadConfig.Enable = true;
+            ViewerPlugin.Config.CsvAutoUploadConfig.TargetFolder = folder;
+            var plugin = new ViewerPlugin();
+            Assert.True(plugin.Init());
+            var work = ViewerPlugin.CsvAutoUploadSeq.GetType().GetProperty("Work", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(ViewerPlugin.CsvAutoUploadSeq) as Ralvero.Common.Data.TimerWork;
+            Assert.True(work.IsBusy);
+            Assert.Equal(TimeSpan.FromHours(1), work.Interval);
+            File.WriteAllText(Path.Combine(folder, "auto.csv"), Schedule(("V-200", "P-20", 0, 60)));
+            File.WriteAllText(Path.Combine(folder, "bad.csv"), "VenderCode,PartsNum\r\n");
+            // the hour's run, as the timer makes it
+            ViewerPlugin.CsvAutoUploadSeq.GetType().GetMethod("CsvSendAction", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(ViewerPlugin.CsvAutoUploadSeq, null);
+            Assert.True(plugin.Term());
+            Assert.False(work.IsBusy);
+
+            var uploaded = Service.GetProductionScheduleCsvInfos().Single(x => x.CsvName == "auto.csv");
+            Assert.True(uploaded.IsAutoUploadData);
+            Assert.Equal(new[] { "ErrCsv" }, Directory.GetFileSystemEntries(folder).Select(Path.GetFileName));
+            Assert.EndsWith("_bad.csv", Directory.GetFiles(Path.Combine(folder, "ErrCsv")).Single());
+        }
     }
 }
