@@ -115,8 +115,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.DoesNotContain("P-30", parts);
             Assert.Equal(new[] { "100", "" }, row10);
             Assert.Equal(new[] { "", "40" }, row20);
-            // next month: 50 pieces of 12 min on mc-001 (mc-002 has no P-10 cycle time); the month after: 20 pieces of 30 min on mc-002
-            Assert.Equal(new[] { 50 * 12 * 60.0, 20 * 30 * 60.0 }, load);
+            // hours: next month 50 pieces of 12 min on mc-001 (mc-002 has no P-10 cycle time); the month after 20 pieces of 30 min on mc-002
+            Assert.Equal(new[] { 50 * 12 / 60.0, 20 * 30 / 60.0 }, load);
         }
 
         static T Field<T>(object o, string name) =>
@@ -205,6 +205,45 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // V-200's quantities split evenly over its two machines
             Assert.Equal(new[] { "mc-001 P-10 50", "mc-001 P-20 0", "mc-002 P-10 50", "mc-002 P-20 0" }, first);
             Assert.Equal(new[] { "mc-001 P-10 0", "mc-001 P-20 20", "mc-002 P-10 0", "mc-002 P-20 20" }, second);
+        }
+
+        [Fact]
+        public void The_study_Excel_output_is_read_back_and_a_quantity_edited_in_it_is_imported()
+        {
+            ViewerPlugin.Config.LoadDistribute.McIds = new List<string> { "mc-001", "mc-002" };
+            ViewerPlugin.Config.LoadDistribute.SpanStart = NextMonth;
+            ViewerPlugin.Config.LoadDistribute.SpanEnd = NextMonth.AddMonths(2);
+            var file = Path.Combine(DataDir, "study.xlsx");
+            List<List<string>> written = null;
+            List<string> imported = null;
+            Play(OpenByMenu(1, "Production load distribution study"),
+                (Is<LoadDistributeForm>(), f => { WaitFor(() => Named<Button>(f, "btnSelectShedule").Enabled); Click(f, "btnSelectShedule"); }),
+                PickSchedule("test.csv"),
+                (Is<LoadDistributeForm>(), f => { WaitFor(() => Find<DataGridView>(Named<Control>(f, "monthlyCtrl1")).First().RowCount > 0); Click(f, "btnOutToExcel"); }),
+                SaveAs(file),
+                (Is<LoadDistributeForm>(), f =>
+                {
+                    written = Sheet(file);
+                    // mc-001's P-10 of next month: 50 → 70
+                    using (var book = new ExcelPackage(new FileInfo(file)))
+                    {
+                        var sheet = book.Workbook.Worksheets.First();
+                        var col = written[0].IndexOf(NextMonth.ToString("yyyy/MM")) + 1;
+                        var row = written.FindIndex(x => x[0] == "mc-001" && x.Contains("P-10")) + 1;
+                        sheet.Cells[row, col].Value = 70;
+                        book.Save();
+                    }
+                    Click(f, "btnExcelImport");
+                }),
+                (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Open").PerformClick();
+                }),
+                (Is<LoadDistributeForm>(), f => { WaitFor(() => Monthly(f, NextMonth).Contains("mc-001 P-10 70")); imported = Monthly(f, NextMonth); f.Close(); }));
+            Assert.Equal(new[] { "Machine ID [MCID]", "Machine", "Main program [MPG]", "Part number [PNUM]" }, written[0].Take(4));
+            Assert.Equal("50", written.Single(x => x[0] == "mc-001" && x.Contains("P-10"))[written[0].IndexOf(NextMonth.ToString("yyyy/MM"))]);
+            Assert.Equal(new[] { "mc-001 P-10 70", "mc-001 P-20 0", "mc-002 P-10 50", "mc-002 P-20 0" }, imported);
         }
 
         [Fact]

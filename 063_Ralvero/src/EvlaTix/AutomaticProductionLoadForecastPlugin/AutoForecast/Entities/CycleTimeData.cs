@@ -28,8 +28,8 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast.Entities
             _infos = infos ?? new List<CycleTimeAnalysisInfo>();
         }
 
-        /// <summary>The median processing time of one piece in seconds (the analysis gives minutes); 0 when not analysed</summary>
+        /// <summary>The median processing time of one piece in hours (the analysis gives minutes); 0 when not analysed</summary>
         public double GetCycleTime(CycleTimeKey key)
-            => (_infos.FirstOrDefault(x => x.McId == key.McId && x.EqualsInfo(key.Info))?.ProcessTimeMid ?? 0) * 60;
+            => (_infos.FirstOrDefault(x => x.McId == key.McId && x.EqualsInfo(key.Info))?.ProcessTimeMid ?? 0) / 60;
     }
 }
