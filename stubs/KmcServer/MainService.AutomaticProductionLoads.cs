@@ -1,7 +1,7 @@
 // Stand-in for the server's production schedules (the automatic production load forecast and the load distribution
 // study): uploaded schedule CSVs (production_schedules.csv lists them, production_schedules/{Id}.csv holds each), the
 // planned quantities read from a schedule per machine, part/process and month (a row's vendor code names its machines,
-// vender_codes.csv; a code without machines is not distributed), the produced quantities (production_volumes.csv) and
+// vender_codes.csv; a code without machines is not distributed, an unknown code is left out), the produced quantities (production_volumes.csv) and
 // the analysed cycle times (cycle_time_analyses.csv). The remote tasks end before their id is returned.
 using System;
 using System.Collections.Generic;
@@ -126,7 +126,8 @@ namespace KmcServer
 
         /// <summary>
         /// The planned quantities of the schedule (the newest, or the one asked for) due in the span: a row's quantity split
-        /// evenly over its vendor code's machines among the asked ones, with their completed quantities beside
+        /// evenly over its vendor code's machines among the asked ones, with their completed quantities beside; per vendor
+        /// code where it names none of them
         /// </summary>
         public RemoteTaskId SearchScheduleData(string loginKey, GetAutomaticProductionDataArgs args)
         {
@@ -148,7 +149,10 @@ namespace KmcServer
                 var key = new ScheduleDataKey { PartsNum = r[1], ProcessName = r[3] };
                 var quantity = double.Parse(r[5], CultureInfo.InvariantCulture);
                 ret.PartsNumNameSet[r[1]] = r[2];
-                var mcIds = (codes.FirstOrDefault(x => x.VenderCode.ToUpper() == r[0].ToUpper())?.TypicalMcIds ?? new List<string>())
+                var code = codes.FirstOrDefault(x => x.VenderCode.ToUpper() == r[0].ToUpper());
+                if (code == null)
+                    continue;
+                var mcIds = (code.TypicalMcIds ?? new List<string>())
                     .Where(x => args.TargetMcId == null || args.TargetMcId.Count == 0 || args.TargetMcId.Contains(x)).ToList();
                 if (mcIds.Count == 0)
                 {

@@ -38,7 +38,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // P-10 (12 min a piece on mc-001) and P-20 (30 min on mc-002); vendor code V-200 names mc-001 and mc-002, X-999 none
             File.WriteAllLines(Path.Combine(DataDir, "cycle_time_analyses.csv"), new[] { "# McId,PartsNum,PartsName,ProcessName,MainPrgName,ProcessTimeMid", "mc-001,P-10,Bracket,OP10,,12", "mc-002,P-20,Housing,OP10,,30" });
             File.WriteAllLines(Path.Combine(DataDir, "production_schedules.csv"), new[] { "# Id,CsvName,ScheduleName,UpdateDate,IsAutoUploadData", "T-1,test.csv,Test plan,2026-12-01T09:00:00,False" });
-            File.WriteAllText(Path.Combine(DataDir, "production_schedules", "T-1.csv"), Schedule(("V-200", "P-10", 0, 100), ("V-200", "P-20", 1, 40), ("X-999", "P-30", 0, 25)));
+            // V-300 names a factory but no machine; X-999 is no vendor code
+            File.AppendAllText(Path.Combine(DataDir, "vender_codes.csv"), "admin,V-300,Factory,Japan,Sample Works,Nagoya,,,\n");
+            File.WriteAllText(Path.Combine(DataDir, "production_schedules", "T-1.csv"), Schedule(("V-200", "P-10", 0, 100), ("V-200", "P-20", 1, 40), ("V-300", "P-30", 0, 25), ("X-999", "P-40", 0, 5)));
             ViewerPlugin.Config.AutoForecast.SelectedMcIdList = new List<string> { "mc-001", "mc-002" };
         }
 
@@ -111,8 +113,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 f.Close();
             }));
             Assert.True(Error == null, Error);
-            // the unassigned code's part is not in the grid; P-10's 100 split over mc-001 and mc-002, P-20's 40 likewise
-            Assert.DoesNotContain("P-30", parts);
+            // the parts of the code without machines and of the unknown code are not in the grid; P-10's 100 split over mc-001 and mc-002, P-20's 40 likewise
+            Assert.Equal(new[] { "P-10", "P-20" }, parts.OrderBy(x => x));
             Assert.Equal(new[] { "100", "" }, row10);
             Assert.Equal(new[] { "", "40" }, row20);
             // hours: next month 50 pieces of 12 min on mc-001 (mc-002 has no P-10 cycle time); the month after 20 pieces of 30 min on mc-002
@@ -151,6 +153,82 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("100", rows.Single(x => x[0] == "P-10")[month]);
         }
 
+        /// <summary>A click on a column of the forecast graph (the middle of its bar)</summary>
+        static void ClickBar(Form f, Func<Steema.TeeChart.Styles.Series, int> index)
+        {
+            var chart = Named<TChartEx>(f, "chart");
+            var bar = chart.Series[0];
+            var i = index(bar);
+            var e = new MouseEventArgs(MouseButtons.Left, 1, bar.CalcXPos(i), bar.GetVertAxis.CalcPosValue(bar.YValues[i] / 2), 0);
+            typeof(Control).GetMethod("OnMouseClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(chart, new object[] { e });
+        }
+
+        [Fact]
+        public void A_month_bar_shows_its_places_and_the_unassigned_bar_the_quantities_not_distributed()
+        {
+            List<string> labels = null, row = null;
+            Play(OpenByMenu(0, "Automatic production load forecast"), Forecast(f => ClickBar(f, _ => 13))
+                .Concat(new (Func<Form, bool>, Action<Form>)[]
+                {
+                    (Is<AutoForecastForm>(), f =>
+                    {
+                        labels = Named<TChartEx>(f, "chart").Series[0].Labels.Cast<string>().ToList();
+                        ClickBar(f, bar => bar.Count - 1);
+                    }),
+                    (Is<AutoForecastNotDistributedForm>(), f =>
+                    {
+                        var dgv = Named<DataGridView>(f, "dgv");
+                        var month = dgv.Columns.Cast<DataGridViewColumn>().Single(x => x.HeaderText == NextMonth.ToString("yyyy/MM")).Index;
+                        row = Enumerable.Range(0, 5).Append(month).Select(c => dgv[c, 0].Value?.ToString()).ToList();
+                        Assert.Equal(1, dgv.RowCount);
+                        f.Close();
+                    }),
+                    (Is<AutoForecastForm>(), f => f.Close()),
+                }).ToArray());
+            // next month's places: the own factory of the machines, then the unassigned
+            Assert.Equal(new[] { "Japan\nSample Works\nNagoya", "Not\nassigned" }, labels);
+            Assert.Equal(new[] { "V-300", "Japan", "Sample Works", "Nagoya", "P-30", "25" }, row);
+        }
+
+        [Fact]
+        public void A_CSV_uploaded_from_the_menu_is_on_the_server_and_its_unknown_codes_are_counted()
+        {
+            var file = Path.Combine(DataDir, "menu.csv");
+            File.WriteAllText(file, Schedule(("V-200", "P-10", 0, 10), ("Z-1", "P-50", 0, 1), ("Z-2", "P-60", 0, 1)));
+            string message = null;
+            Play(OpenByMenu(0, "Automatic production load forecast"),
+                (Is<AutoForecastForm>(), f => Field<ToolStripMenuItem>(f, "tsmCsvUpload").PerformClick()),
+                (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Open").PerformClick();
+                }),
+                (IsMessage, f => { message = MessageOf(f); f.Close(); }),
+                (Is<AutoForecastForm>(), f => f.Close()));
+            Assert.Contains("The CSV is uploaded.", message);
+            Assert.Contains("2 vendor codes are not registered.", message);
+            var info = Service.GetProductionScheduleCsvInfos().Single(x => x.CsvName == "menu.csv");
+            Assert.False(info.IsAutoUploadData);
+            Assert.Equal(DateTime.Now.ToString("yyyy/MM/dd"), info.ScheduleName);
+        }
+
+        [Fact]
+        public void The_upload_settings_dialog_sets_the_folder_and_turns_the_upload_on()
+        {
+            var folder = Path.Combine(DataDir, "csv-in");
+            Play(OpenByMenu(0, "Automatic production load forecast"),
+                (Is<AutoForecastForm>(), f => Field<ToolStripMenuItem>(f, "tsmAutoUploadConfig").PerformClick()),
+                (f => f.GetType().Name == "AutoUploadConfigForm", f =>
+                {
+                    Named<BoolBox>(f, "bolUploadEnabled").Value = true;
+                    Type(f, "txtCsvFolder", folder);
+                    Click(f, "btnOK");
+                }),
+                (Is<AutoForecastForm>(), f => f.Close()));
+            Assert.True(ViewerPlugin.Config.CsvAutoUploadConfig.Enable);
+            Assert.Equal(folder, ViewerPlugin.Config.CsvAutoUploadConfig.TargetFolder);
+        }
+
         [Fact]
         public void Update_without_machines_says_to_select_them()
         {
@@ -186,12 +264,14 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void The_study_menu_item_searches_the_schedule_per_machine_and_month()
+        public void The_study_menu_item_searches_the_schedule_per_machine_and_month_its_Excel_output_is_read_back_and_an_edited_quantity_imported()
         {
             ViewerPlugin.Config.LoadDistribute.McIds = new List<string> { "mc-001", "mc-002" };
             ViewerPlugin.Config.LoadDistribute.SpanStart = NextMonth;
             ViewerPlugin.Config.LoadDistribute.SpanEnd = NextMonth.AddMonths(2);
-            List<string> first = null, second = null;
+            var file = Path.Combine(DataDir, "study.xlsx");
+            List<List<string>> written = null;
+            List<string> first = null, second = null, imported = null;
             Play(OpenByMenu(1, "Production load distribution study"),
                 (Is<LoadDistributeForm>(), f => { WaitFor(() => Named<Button>(f, "btnSelectShedule").Enabled); Click(f, "btnSelectShedule"); }),
                 PickSchedule("test.csv"),
@@ -200,30 +280,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     WaitFor(() => Find<DataGridView>(Named<Control>(f, "monthlyCtrl1")).First().RowCount > 0);
                     first = Monthly(f, NextMonth);
                     second = Monthly(f, NextMonth.AddMonths(1));
-                    f.Close();
-                }));
-            // V-200's quantities split evenly over its two machines
-            Assert.Equal(new[] { "mc-001 P-10 50", "mc-001 P-20 0", "mc-002 P-10 50", "mc-002 P-20 0" }, first);
-            Assert.Equal(new[] { "mc-001 P-10 0", "mc-001 P-20 20", "mc-002 P-10 0", "mc-002 P-20 20" }, second);
-        }
-
-        [Fact]
-        public void The_study_Excel_output_is_read_back_and_a_quantity_edited_in_it_is_imported()
-        {
-            ViewerPlugin.Config.LoadDistribute.McIds = new List<string> { "mc-001", "mc-002" };
-            ViewerPlugin.Config.LoadDistribute.SpanStart = NextMonth;
-            ViewerPlugin.Config.LoadDistribute.SpanEnd = NextMonth.AddMonths(2);
-            var file = Path.Combine(DataDir, "study.xlsx");
-            List<List<string>> written = null;
-            List<string> imported = null;
-            Play(OpenByMenu(1, "Production load distribution study"),
-                (Is<LoadDistributeForm>(), f => { WaitFor(() => Named<Button>(f, "btnSelectShedule").Enabled); Click(f, "btnSelectShedule"); }),
-                PickSchedule("test.csv"),
-                (Is<LoadDistributeForm>(), f => { WaitFor(() => Find<DataGridView>(Named<Control>(f, "monthlyCtrl1")).First().RowCount > 0); Click(f, "btnOutToExcel"); }),
+                    Click(f, "btnOutToExcel");
+                }),
                 SaveAs(file),
                 (Is<LoadDistributeForm>(), f =>
                 {
-                    written = Sheet(file);
+                    // the workbook is written once the dialog has closed
+                    WaitFor(() => { try { written = Sheet(file); return true; } catch (Exception) { return false; } });
                     // mc-001's P-10 of next month: 50 → 70
                     using (var book = new ExcelPackage(new FileInfo(file)))
                     {
@@ -241,6 +304,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     Find<Button>(f).First(x => x.Text.Replace("&", "") == "Open").PerformClick();
                 }),
                 (Is<LoadDistributeForm>(), f => { WaitFor(() => Monthly(f, NextMonth).Contains("mc-001 P-10 70")); imported = Monthly(f, NextMonth); f.Close(); }));
+            // V-200's quantities split evenly over its two machines
+            Assert.Equal(new[] { "mc-001 P-10 50", "mc-001 P-20 0", "mc-002 P-10 50", "mc-002 P-20 0" }, first);
+            Assert.Equal(new[] { "mc-001 P-10 0", "mc-001 P-20 20", "mc-002 P-10 0", "mc-002 P-20 20" }, second);
             Assert.Equal(new[] { "Machine ID [MCID]", "Machine", "Main program [MPG]", "Part number [PNUM]" }, written[0].Take(4));
             Assert.Equal("50", written.Single(x => x[0] == "mc-001" && x.Contains("P-10"))[written[0].IndexOf(NextMonth.ToString("yyyy/MM"))]);
             Assert.Equal(new[] { "mc-001 P-10 70", "mc-001 P-20 0", "mc-002 P-10 50", "mc-002 P-20 0" }, imported);

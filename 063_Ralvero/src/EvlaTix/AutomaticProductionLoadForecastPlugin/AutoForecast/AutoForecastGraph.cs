@@ -11,7 +11,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
     /// <summary>
     /// The forecast graph of the sequence's graph source: the processing time of each column (a month, or a place in
     /// one month) in bars, red where a machine is overloaded, the capacity as a line and the quantity on the right
-    /// axis; a bar's click offers the sequence's next steps for its column.
+    /// axis; a click on a column offers the sequence's next steps for it.
     /// </summary>
     internal class AutoForecastGraph : UserControl
     {
@@ -24,6 +24,12 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
             graph.Legend.Visible = true;
             graph.Walls.Back.Brush.Color = Color.White;
             Controls.Add(graph);
+            // a click on any mark of a column (its bar, capacity or quantity) offers the column's next steps
+            graph.ClickSeries += (s, series, index, e) =>
+            {
+                if (index < _Seq.GraphSource.Series.Tags.Count)
+                    _Seq.ShowGraphActions(_Seq.GraphSource.Series.Tags[index]);
+            };
             if (Program.IsDesignMode) return;
             Gui.Init(this);
         }
@@ -43,12 +49,6 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
                 bar.ColorEach = true;
                 for (var i = 0; i < series.Count; i++)
                     bar.Add(series.XValues[i], series.ProcessTimeSeries[i], series.XLabels[i], series.OverloadSeries[i] ? Color.Red : Color.SteelBlue);
-                bar.Click += (s, e) =>
-                {
-                    var index = bar.Clicked(e.X, e.Y);
-                    if (index >= 0 && index < series.Tags.Count)
-                        _Seq.ShowGraphActions(series.Tags[index]);
-                };
                 graph.AddLineAndPointsSeries(series.XValues, series.CapacitySeries, Color.Orange).Title = ResStr(2);
                 var quantity = graph.AddLineAndPointsSeries(series.XValues, series.QuantitySeries, Color.SeaGreen);
                 quantity.Title = ResStr(3);

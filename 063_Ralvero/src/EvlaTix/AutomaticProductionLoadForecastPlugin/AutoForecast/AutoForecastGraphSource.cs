@@ -40,7 +40,7 @@ class AutoForecastGraphSource
         _MachineInfos = new List<MachineInfo>(machineInfos ?? Enumerable.Empty<MachineInfo>());
         // A catch-all unknown machine is always appended, so items whose McId equals
         // AppValue.UnknownStr are kept instead of dropped.
-        _MachineInfos.Add(new MachineInfo() { McId = AppValue.UnknownStr, Country = AppValue.UnknownStr, Company = AppValue.UnknownStr });
+        _MachineInfos.Add(new MachineInfo() { McId = AppValue.UnknownStr, Country = AppValue.UnknownStr, Company = AppValue.UnknownStr, IsMyCompany = false });
     }
 
     /// <summary> アイテムを追加します </summary>
