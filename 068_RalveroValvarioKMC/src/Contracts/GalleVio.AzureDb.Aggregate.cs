@@ -109,11 +109,11 @@ namespace GalleVio.AzureDb
             }
         }
 
-        /// <summary>The machining time</summary>
-        public double GetProcessTime() => CutTime;
+        /// <summary>The machining time in hours</summary>
+        public double GetProcessTime() => CutTime / 3600;
 
         /// <summary>The hours of one operation type (its "{type}Time" member, in seconds); Develop, the production, is the machining time</summary>
         public double GetSumValue(OperationType type) =>
-            (type == OperationType.Develop ? GetProcessTime() : GetType().GetProperty(type + "Time")?.GetValue(this) is double time ? time : 0) / 3600;
+            type == OperationType.Develop ? GetProcessTime() : (GetType().GetProperty(type + "Time")?.GetValue(this) is double time ? time : 0) / 3600;
     }
 }
