@@ -117,23 +117,4 @@ namespace EvlaTix.ManageSpareParts
             }
         }
     }
-
-    /// <summary>The machine picker of the search: the chosen machines, none when cancelled</summary>
-    internal class SelectMcByFactoryForm
-    {
-        List<MachineInfo> Mcs { get; }
-        bool MyCompanyOnly { get; }
-
-        public SelectMcByFactoryForm(List<MachineInfo> mcs, bool myCompanyOnly)
-        {
-            Mcs = mcs;
-            MyCompanyOnly = myCompanyOnly;
-        }
-
-        public List<MachineInfo> Show(IWin32Window owner, List<MachineInfo> selected)
-        {
-            var res = Mcs.SelectItemsAndSuccess(owner, MyCompanyOnly, selected);
-            return res.IsSuccess ? res.Value : new List<MachineInfo>();
-        }
-    }
 }
