@@ -242,17 +242,22 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void A_schedule_renamed_in_the_schedule_list_is_stored_on_the_server()
+        public void A_schedule_renamed_and_one_deleted_in_the_schedule_list_are_stored_on_the_server()
         {
+            File.AppendAllText(Path.Combine(DataDir, "production_schedules.csv"), "T-2,old.csv,Old plan,2026-11-01T09:00:00,False\n");
             Play(OpenByMenu(0, "Automatic production load forecast"),
                 (Is<AutoForecastForm>(), f => Field<ToolStripMenuItem>(f, "tsmCsvInfoEdit").PerformClick()),
                 (Is<ProductionScheduleCsvEditForm>(), f =>
                 {
-                    Named<DataGridView>(f, "dgv").Rows[0].Cells["clmScheduleName"].Value = "Renamed plan";
+                    var dgv = Named<DataGridView>(f, "dgv");
+                    dgv.Rows.Cast<DataGridViewRow>().Single(x => (string)x.Cells[0].Value == "test.csv").Cells["clmScheduleName"].Value = "Renamed plan";
+                    dgv.ClearSelection();
+                    dgv.Rows.Cast<DataGridViewRow>().Single(x => (string)x.Cells[0].Value == "old.csv").Selected = true;
+                    Click(f, "btnDelete");
                     Find<Button>(f).First(x => x.Text == "OK").PerformClick();
                 }),
                 (Is<AutoForecastForm>(), f => f.Close()));
-            Assert.Equal("Renamed plan", Service.GetProductionScheduleCsvInfos().Single(x => x.CsvName == "test.csv").ScheduleName);
+            Assert.Equal(new[] { "test.csv Renamed plan" }, Service.GetProductionScheduleCsvInfos().Select(x => x.CsvName + " " + x.ScheduleName));
         }
 
         /// <summary>The monthly plan grid of the study: machine, part number and the month's quantity of each row</summary>

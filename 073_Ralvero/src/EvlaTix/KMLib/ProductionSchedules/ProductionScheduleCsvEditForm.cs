@@ -22,20 +22,20 @@ namespace EvlaTix.KMLib.ProductionSchedules
         public ProductionScheduleCsvEditForm(bool isEditMode, bool isMultiSelect)
         {
             _isEditMode = isEditMode;
-            Text = isEditMode ? "Production schedules" : "Select a production schedule";
+            Text = isEditMode ? ResStr(1) : ResStr(2);
             Width = 640;
             Height = 420;
             dgv.MultiSelect = isMultiSelect;
-            dgv.Columns.Add("clmCsvName", "CSV");
-            dgv.Columns.Add("clmScheduleName", "Schedule");
-            dgv.Columns.Add("clmUpdateDate", "Updated");
+            dgv.Columns.Add("clmCsvName", ResStr(3));
+            dgv.Columns.Add("clmScheduleName", ResStr(4));
+            dgv.Columns.Add("clmUpdateDate", ResStr(5));
             dgv.Columns.OfType<DataGridViewColumn>().ForEach(x => x.ReadOnly = true);
             dgv.Columns["clmScheduleName"].ReadOnly = !isEditMode;
             dgv.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill;
             pnlMain.Controls.Add(dgv);
             if (isEditMode)
             {
-                var btnDelete = new Controls.KmButton { Text = "Delete", Dock = DockStyle.Left, Width = 100, Name = "btnDelete" };
+                var btnDelete = new Controls.KmButton { Text = ResStr(6), Dock = DockStyle.Left, Width = 100, Name = "btnDelete" };
                 btnDelete.Click += (s, e) => DeleteSelected();
                 pnlMenu.Controls.Add(btnDelete);
             }
@@ -85,5 +85,7 @@ namespace EvlaTix.KMLib.ProductionSchedules
                 PluginHost.Service.DeleteProductionScheduleCsvInfos(_deleted);
             return true;
         }
+
+        private static string ResStr(int no) => App.ResStr.Get(nameof(ProductionScheduleCsvEditForm), no);
     }
 }
