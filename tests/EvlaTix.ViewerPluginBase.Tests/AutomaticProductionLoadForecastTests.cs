@@ -42,6 +42,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             File.AppendAllText(Path.Combine(DataDir, "vender_codes.csv"), "admin,V-300,Factory,Japan,Sample Works,Nagoya,,,\n");
             File.WriteAllText(Path.Combine(DataDir, "production_schedules", "T-1.csv"), Schedule(("V-200", "P-10", 0, 100), ("V-200", "P-20", 1, 40), ("V-300", "P-30", 0, 25), ("X-999", "P-40", 0, 5)));
             ViewerPlugin.Config.AutoForecast.SelectedMcIdList = new List<string> { "mc-001", "mc-002" };
+            Error = null;
         }
 
         public override void Dispose()
@@ -88,6 +89,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             (Is<AutoForecastForm>(), f => { try { WaitFor(() => Grid(f).RowCount > 0); then(f); } catch (Exception e) { Error = e.ToString(); f.Close(); } }),
         };
 
+        /// <summary>What went wrong in the forecast's last step (its window is closed then)</summary>
         static string Error;
 
         static DataGridView Grid(Form f) => f.Controls.Find("dgv", true).OfType<DataGridView>().Single();
