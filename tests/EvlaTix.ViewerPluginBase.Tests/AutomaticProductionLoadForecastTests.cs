@@ -193,6 +193,45 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_graph_buttons_step_through_months_and_places_and_back_to_the_months()
+        {
+            var steps = new List<string>();
+            void Shown(Form f) => steps.Add(Named<Label>(f, "lblCurMonth").Text + " " + Named<Label>(f, "lblGraphState").Text + ": " + string.Join("|", Named<TChartEx>(f, "chart").Series[0].Labels.Cast<string>()).Replace("\n", "/"));
+            Play(OpenByMenu(0, "Automatic production load forecast"), Forecast(f =>
+            {
+                Click(f, "btnSingleMonth");
+                Click(f, "btnAfMonth");
+                Shown(f);
+                Click(f, "btnDrDown");
+            }).Concat(new (Func<Form, bool>, Action<Form>)[]
+            {
+                (Is<KMLib.Forms.KmSelectForm<AutoForecastGraphState>>(), f =>
+                {
+                    var list = Find<ListBox>(f).Single();
+                    list.SelectedIndex = 0;
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }),
+                (Is<AutoForecastForm>(), f =>
+                {
+                    Shown(f);
+                    Click(f, "btnDrUp");
+                    Shown(f);
+                    Click(f, "btnMonthly");
+                    steps.Add(Named<TChartEx>(f, "chart").Series[0].Count.ToString());
+                    f.Close();
+                }),
+            }).ToArray());
+            var next = NextMonth.ToString("yyyy/MM");
+            Assert.Equal(new[]
+            {
+                $"{next} All: Japan/Sample Works/Nagoya|Not/assigned",
+                $"{next} Japan > Sample Works > Nagoya: B1",
+                $"{next} All: Japan/Sample Works/Nagoya|Not/assigned",
+                "24",
+            }, steps);
+        }
+
+        [Fact]
         public void A_CSV_uploaded_from_the_menu_is_on_the_server_and_its_unknown_codes_are_counted()
         {
             var file = Path.Combine(DataDir, "menu.csv");
