@@ -359,6 +359,42 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_quantity_edited_in_the_monthly_plan_changes_the_machines_hours_against_the_capacity()
+        {
+            ViewerPlugin.Config.LoadDistribute.McIds = new List<string> { "mc-001", "mc-002" };
+            ViewerPlugin.Config.LoadDistribute.SpanStart = NextMonth;
+            ViewerPlugin.Config.LoadDistribute.SpanEnd = NextMonth.AddMonths(2);
+            var hours = new List<string>();
+            string Mc1(Form f)
+            {
+                var dgv = Find<DataGridView>(Named<Control>(f, "operationRateCtrl1")).First();
+                var col = dgv.Columns.Cast<DataGridViewColumn>().Single(x => x.HeaderText == NextMonth.ToString("yyyy/MM")).Index;
+                return dgv.Rows.Cast<DataGridViewRow>().Single(x => (string)x.Cells["clmEqName"].Value == "MC-1 Vertical center").Cells[col].FormattedValue.ToString();
+            }
+            Play(OpenByMenu(1, "Production load distribution study"),
+                (Is<LoadDistributeForm>(), f => { WaitFor(() => Named<Button>(f, "btnSelectShedule").Enabled); Click(f, "btnSelectShedule"); }),
+                PickSchedule("test.csv"),
+                (Is<LoadDistributeForm>(), f =>
+                {
+                    var dgv = Find<DataGridView>(Named<Control>(f, "monthlyCtrl1")).First();
+                    WaitFor(() => dgv.RowCount > 0);
+                    hours.Add(Mc1(f));
+                    var row = dgv.Rows.Cast<DataGridViewRow>().Single(x => (string)x.Cells["clmMcId"].Value == "mc-001" && (string)x.Cells["clmPartsNum"].Value == "P-10");
+                    var cell = row.Cells[dgv.Columns.Cast<DataGridViewColumn>().Single(x => x.HeaderText == NextMonth.ToString("yyyy/MM")).Index];
+                    // the value typed, then the cell left (the plan's CellValidated handler, which leaving the cell runs)
+                    cell.Value = 80;
+                    var monthly = Named<Control>(f, "monthlyCtrl1");
+                    monthly.GetType().GetMethod("dgv_CellValidated", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                        .Invoke(monthly, new object[] { dgv, new DataGridViewCellEventArgs(cell.ColumnIndex, cell.RowIndex) });
+                    WaitFor(() => Mc1(f) != hours[0]);
+                    hours.Add(Mc1(f));
+                    f.Close();
+                }));
+            // one shift of 8 h on 20 days at 0.85 (136 h) against 50, then 80 pieces of 12 min, spread over the 20 days
+            Assert.Equal(new[] { ((50 * 12 / 60.0 - 136) / 20).ToString("0.00"), ((80 * 12 / 60.0 - 136) / 20).ToString("0.00") }, hours);
+        }
+
+        [Fact]
         public void The_load_study_button_opens_the_study_of_the_forecast()
         {
             List<string> first = null;
