@@ -40,7 +40,7 @@ class AutoForecastGraphSource
         _MachineInfos = new List<MachineInfo>(machineInfos ?? Enumerable.Empty<MachineInfo>());
         // A catch-all unknown machine is always appended, so items whose McId equals
         // AppValue.UnknownStr are kept instead of dropped.
-        _MachineInfos.Add(new MachineInfo() { McId = AppValue.UnknownStr, Country = AppValue.UnknownStr, Company = AppValue.UnknownStr });
+        _MachineInfos.Add(new MachineInfo() { McId = AppValue.UnknownStr, Country = AppValue.UnknownStr, Company = AppValue.UnknownStr, IsMyCompany = false });
     }
 
     /// <summary> アイテムを追加します </summary>
@@ -134,7 +134,7 @@ class AutoForecastGraphSource
         var series = new AutoForecastGraphSeries();
         var mcList = _MachineInfos.Where(x => x.IsMatch(state)).ToList();
 
-        if (state.GraphType == ForecastGraphType.Month)
+        if (state.GraphType == AutoForecastGraphType.Monthly)
         {
             // Month view always shows _YearMonthSize columns even when a month has no data, giving
             // zeros.
