@@ -126,19 +126,10 @@ namespace Ralvero.Common.Data
             $"CREATE TABLE {table.TableName.Replace("[", "\"").Replace("]", "\"")} (\n  {Columns(table, x => "\"" + x + "\"", m => SqlType(m).Replace("NVARCHAR(MAX)", "VARCHAR").Replace("VARBINARY(MAX)", "BINARY").Replace("UNIQUEIDENTIFIER", "VARCHAR(36)").Replace("DATETIME", "TIMESTAMP_NTZ").Replace("BIT", "BOOLEAN"))}\n);";
     }
 
-    /// <summary>How Csv reads quoted cells</summary>
-    public enum CsvBracketMode
-    {
-        Allow,
-    }
-
     /// <summary>Rows of comma-separated text; a cell may be quoted ("a,b", "" for a quote)</summary>
     public class Csv : List<List<string>>
     {
         public Encoding Encoding { get; set; } = SJis.Encoding;
-        /// <summary>Quoted cells are read as one cell (the only mode)</summary>
-        public CsvBracketMode BracketMode { get; set; } = CsvBracketMode.Allow;
-
         /// <summary>Remove: a quote left inside a read cell is dropped as well</summary>
         public CsvBracketMode BracketMode { get; set; }
 
