@@ -198,7 +198,7 @@ namespace EvlaTix.EdgeDeviceStatusPlugin.Andons {
 		private System.Windows.Forms.Integration.ElementHost infoListViewHost;
 		private InfoListView infoListView;
 		private EvlaTix.KMLib.Controls.KmMapView map;
-		private Common.UI.LegendView legendView;
+		private Ralvero.Common.UI.LegendView legendView;
 		private System.Windows.Forms.Panel panel1;
 	}
 }

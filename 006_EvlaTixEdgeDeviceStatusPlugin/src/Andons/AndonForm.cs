@@ -7,7 +7,7 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
-using GalleVio.CommonModel;
+using GalleVio;
 using GalleVio.SqlServerModel;
 
 namespace EvlaTix.EdgeDeviceStatusPlugin.Andons {

@@ -3,6 +3,7 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.ViewerPluginBase;
+using GalleVio;
 using GalleVio.SqlServerModel;
 using System.Drawing;
 using System.Drawing.Drawing2D;

@@ -5,4 +5,10 @@ namespace Ralvero.Common.UI
     {
         object Tag { get; set; }
     }
+
+    public static class ITaggableMixIn
+    {
+        /// <summary>The item's Tag as a T, or T's default when it holds something else</summary>
+        public static T TagOrDefault<T>(this ITaggable item) => item?.Tag is T tag ? tag : default(T);
+    }
 }

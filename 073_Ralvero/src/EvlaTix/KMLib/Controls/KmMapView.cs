@@ -1,4 +1,7 @@
 using System.ComponentModel;
+using System.Drawing;
+using System.IO;
+using GalleVio;
 using Ralvero.Common.UI;
 
 namespace EvlaTix.KMLib.Controls
@@ -34,6 +37,20 @@ namespace EvlaTix.KMLib.Controls
         {
             await base.Init();
             ApplyMapType();
+        }
+
+        /// <summary>Lays a floor plan on the map: its image (saved to a temporary file) at its centre, size and angle</summary>
+        public MapImage AddFloorPlan(FloorPlanInfo info)
+        {
+            var path = Path.Combine(Path.GetTempPath(), "FloorPlans", info.Id + ".png");
+            Directory.CreateDirectory(Path.GetDirectoryName(path));
+            File.WriteAllBytes(path, info.Image);
+            var image = AddImage(path);
+            image.Center = info.Center;
+            image.Size = new SizeF((float)info.Width, (float)info.Height);
+            image.Angle = info.Angle;
+            image.Refresh();
+            return image;
         }
 
         private void ApplyMapType()
