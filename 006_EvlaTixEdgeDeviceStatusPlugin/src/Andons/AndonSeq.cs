@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.Runtime.CompilerServices;
 using System.Threading.Tasks;
 using System.Windows.Forms;
 using EvlaTix.KMLib.Forms;
@@ -35,15 +36,24 @@ namespace EvlaTix.EdgeDeviceStatusPlugin.Andons
 
         Dictionary<string, LatLng> Locations { get; set; } = new Dictionary<string, LatLng>();
 
-        AndonForm Form { get; set; }
+        /// <summary>Redraws the board (its form's Draw) once it is open</summary>
+        Action Redraw { get; set; } = () => { };
 
         /// <summary>Opens the andon of the given devices; none of them in use is an error</summary>
         public void Show(List<string> edgeDeviceIds)
         {
             Load(edgeDeviceIds);
             if (Infos.Any().Not()) ThrowException(ResStr(1));
-            Form = new AndonForm(this);
-            Viewer.AddChildForm(Form);
+            OpenForm();
+        }
+
+        // Apart from Show, so that Show's check runs where the form's WPF hosts cannot load (Mono)
+        [MethodImpl(MethodImplOptions.NoInlining)]
+        void OpenForm()
+        {
+            var form = new AndonForm(this);
+            Redraw = form.Draw;
+            Viewer.AddChildForm(form);
         }
 
         /// <summary>Reads the devices, their locations and the floor plans around them</summary>
@@ -67,7 +77,7 @@ namespace EvlaTix.EdgeDeviceStatusPlugin.Andons
         public async void RefreshFloorPlansAsync()
         {
             await Task.Run(() => RefreshFloorPlans());
-            Form?.Draw();
+            Redraw();
         }
 
         public EdgeDeviceAndonInfo GetAndonInfo(EdgeDeviceMngInfo info)
@@ -82,7 +92,7 @@ namespace EvlaTix.EdgeDeviceStatusPlugin.Andons
         public void SetSelectedInfo(EdgeDeviceMngInfo info)
         {
             SelectedInfo = info;
-            Form?.Draw();
+            Redraw();
         }
 
         /// <summary>The device's menu: its settings in the viewer's edge-device management</summary>

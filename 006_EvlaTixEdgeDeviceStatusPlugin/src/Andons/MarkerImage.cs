@@ -44,9 +44,10 @@ namespace EvlaTix.EdgeDeviceStatusPlugin.Andons
             // is and drawing changes only reach new names.
             if (File.Exists(PinFilePath)) { return; }
 
-            var path = Program.Viewer.ExePath + "\\Html\\images\\BlankPin.png";
+            var path = Program.Viewer.ExePath + "\\Html\\Images\\BlankPin.png";
             //Direct Paint
-            var img = dis.Add(new Bitmap(path));
+            // Read and written through streams: GDI+ under Mono takes no Windows path
+            var img = dis.Add(new Bitmap(dis.Add(File.OpenRead(path))));
             var gra = dis.Add(Graphics.FromImage(img));
             gra.SmoothingMode = SmoothingMode.HighQuality;
             var brush = dis.Add(new SolidBrush(Color));
@@ -81,7 +82,7 @@ namespace EvlaTix.EdgeDeviceStatusPlugin.Andons
             }
             // Bitmap.Save fails if the folder does not exist.
             PinFilePath.ToFile().CreateDirectory();
-            img.Save(PinFilePath, ImageFormat.Png);
+            using (var file = File.Create(PinFilePath)) img.Save(file, ImageFormat.Png);
         });
 
         private string SelectedStr { get => Selected ? "_Selected" : ""; }

@@ -597,8 +597,8 @@ namespace Ralvero.Common.Data
         /// <summary>The files the user picks in the open dialog, starting at this file's folder and name</summary>
         public static IList<FileInfo> SelectReadFiles(this FileInfo file, System.Windows.Forms.IWin32Window owner, string ext, bool checkFileExists) =>
             Utils.SelectReadFiles(owner, ext, file.FullName, checkFileExists).Select(x => new FileInfo(x)).ToList();
-        /// <summary>Creates the file's folder (and the folders above it) when missing</summary>
-        public static void CreateDirectory(this FileInfo file) => file.Directory.Create();
+        /// <summary>Creates the file's folder (and the folders above it) when missing; a Windows path is read as one under Mono too</summary>
+        public static void CreateDirectory(this FileInfo file) => Directory.CreateDirectory(Path.GetDirectoryName(file.FullName.Replace('\\', Path.DirectorySeparatorChar)));
         public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
         public static string[] ReadAllLines(this FileInfo file) => File.ReadAllLines(file.FullName);
         public static string NameWithoutExtension(this FileInfo file) => Path.GetFileNameWithoutExtension(file.Name);
