@@ -103,10 +103,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
             // The pin drawn once is kept and reused for the same number, selection and state
             var pin = Marker(3, seq.SelectedInfo, true).Path.Replace('\\', Path.DirectorySeparatorChar);
-            var written = File.GetLastWriteTimeUtc(pin);
-            File.SetLastWriteTimeUtc(pin, written.AddHours(-1));
+            var old = new DateTime(2020, 1, 1, 0, 0, 0, DateTimeKind.Utc);
+            File.SetLastWriteTimeUtc(pin, old);
             Assert.Equal(pin, Marker(3, seq.SelectedInfo, true).Path.Replace('\\', Path.DirectorySeparatorChar));
-            Assert.Equal(written.AddHours(-1), File.GetLastWriteTimeUtc(pin));
+            Assert.Equal(old, File.GetLastWriteTimeUtc(pin));
 
             // dev-003 is no longer asked for: the first device is selected again
             seq.Load(new List<string> { "dev-001", "dev-002" });
