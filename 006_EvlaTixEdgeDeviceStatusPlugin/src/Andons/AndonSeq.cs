@@ -9,7 +9,6 @@ using GalleVio;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
-using static EvlaTix.KMLib.App;
 using static EvlaTix.ViewerPluginBase.Program;
 
 namespace EvlaTix.EdgeDeviceStatusPlugin.Andons
