@@ -141,7 +141,7 @@ namespace Ralvero.Common.Data
         }
 
         /// <summary>value where the list holds it, else the list's first item (default for an empty list)</summary>
-        public static T ValidateValue<T>(this List<T> list, T value) => list.Contains(value) ? value : list.FirstOrDefault();
+        public static T ValidateValue<T>(this IList<T> list, T value) => list.Contains(value) ? value : list.FirstOrDefault();
 
         /// <summary>The items ordered by key, descending when descending</summary>
         public static IOrderedEnumerable<T> OrderBy<T, TKey>(this IEnumerable<T> source, bool descending, Func<T, TKey> key)
@@ -597,6 +597,9 @@ namespace Ralvero.Common.Data
         /// <summary>The files the user picks in the open dialog, starting at this file's folder and name</summary>
         public static IList<FileInfo> SelectReadFiles(this FileInfo file, System.Windows.Forms.IWin32Window owner, string ext, bool checkFileExists) =>
             Utils.SelectReadFiles(owner, ext, file.FullName, checkFileExists).Select(x => new FileInfo(x)).ToList();
+        /// <summary>The file the user picks in the open dialog (one of exts), starting at this file's folder and name; null when cancelled</summary>
+        public static FileInfo SelectReadFile(this FileInfo file, System.Windows.Forms.IWin32Window owner, IList<string> exts, bool checkFileExists) =>
+            Utils.SelectReadFile(owner, exts, file.FullName, checkFileExists) is var path && path != "" ? new FileInfo(path) : null;
         public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
         public static string[] ReadAllLines(this FileInfo file) => File.ReadAllLines(file.FullName);
         public static string NameWithoutExtension(this FileInfo file) => Path.GetFileNameWithoutExtension(file.Name);

@@ -31,7 +31,7 @@ namespace Ralvero.Common.UI
         }
 
         /// <summary>The cell of the column in the row</summary>
-        public DataGridViewCell this[DataGridViewColumn column, int rowIndex] => this[column.Index, rowIndex];
+        public DataGridViewCell this[DataGridViewColumn column, int rowIndex] { get => this[column.Index, rowIndex]; set => this[column.Index, rowIndex] = value; }
 
         /// <summary>The cell an event names</summary>
         public DataGridViewCell this[DataGridViewCellEventArgs e] => this[e.ColumnIndex, e.RowIndex];

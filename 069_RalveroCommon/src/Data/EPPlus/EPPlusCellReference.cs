@@ -23,6 +23,12 @@ namespace Ralvero.Common.Data.EPPlus
             return Cell?.GetCell(row, col);
         }
 
+        /// <summary>The cell row rows and col columns away from the referenced one (null while no range is attached)</summary>
+        public OfficeOpenXml.ExcelRangeBase Offset(int row, int col)
+        {
+            return Cell?.Offset(row, col);
+        }
+
         public int Rows
         {
             // Zero when no range is attached, so row loops run no iterations.

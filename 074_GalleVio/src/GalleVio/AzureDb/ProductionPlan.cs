@@ -13,8 +13,8 @@ namespace GalleVio.AzureDb
         public string Id { get; set; } = "";
         [Column(DbType = "DateTimeOffset NOT NULL")]
         public DateTimeOffset CreateDate { get; set; }
-        [Column(DbType = "Int NOT NULL")]
-        public int OrderNo { get; set; }
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string OrderNo { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string Client { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
@@ -31,12 +31,12 @@ namespace GalleVio.AzureDb
         public DateTime ArrivalDate { get; set; }
         [Column(DbType = "DateTime2 NOT NULL")]
         public DateTime StartDate { get; set; }
-        [Column(DbType = "DateTime2 NOT NULL")]
-        public DateTime AutoExpirationDate { get; set; }
+        [Column(DbType = "Bit NOT NULL")]
+        public bool AutoExpirationDate { get; set; }
         [Column(DbType = "DateTime2 NOT NULL")]
         public DateTime ExpirationDate { get; set; }
-        [Column(DbType = "Int NOT NULL")]
-        public int IntensityMode { get; set; }
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string IntensityMode { get; set; } = AutoIntensityMode;
         [Column(DbType = "DateTime2 NOT NULL")]
         public DateTime FinishDate { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
@@ -45,10 +45,10 @@ namespace GalleVio.AzureDb
         public string AutoProcessMinute { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string StopInPrgMinute { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string FirstSetupMinute { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string LastSetupMinute { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double FirstSetupMinute { get; set; }
+        [Column(DbType = "Float NOT NULL")]
+        public double LastSetupMinute { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double SpareRate { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]

@@ -25,10 +25,10 @@ namespace GalleVio.AzureDb
         public int NgCount { get; set; }
         [Column(DbType = "Int NOT NULL")]
         public int CorrectCount { get; set; }
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string PlanMinute { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string FinishMinute { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double PlanMinute { get; set; }
+        [Column(DbType = "Float NOT NULL")]
+        public double FinishMinute { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string Comment { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]

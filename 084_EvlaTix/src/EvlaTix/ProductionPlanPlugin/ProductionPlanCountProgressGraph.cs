@@ -3,6 +3,7 @@ using Ralvero.Common.UI;
 using GalleVio.AzureDb;
 using GalleVio.ProductionPlans;
 using Steema.TeeChart;
+using Steema.TeeChart.Styles;
 using Steema.TeeChart.Drawing;
 using System.ComponentModel;
 using System.Drawing;

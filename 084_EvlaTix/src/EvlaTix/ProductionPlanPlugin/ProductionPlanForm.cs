@@ -8,6 +8,7 @@ using GalleVio.ProductionPlans;
 using System;
 using System.Drawing.Drawing2D;
 using System.Windows.Forms;
+using Action = System.Action;
 
 namespace EvlaTix.ProductionPlanPlugin
 {

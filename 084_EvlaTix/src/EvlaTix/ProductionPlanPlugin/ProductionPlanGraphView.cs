@@ -1,6 +1,5 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Enumerable;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
@@ -8,7 +7,6 @@ using EvlaTix.ProductionPlanPlugin.Properties;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
-using GalleVio.MapType;
 using GalleVio.ProductionPlans;
 using System;
 using System.Collections.Generic;
@@ -135,7 +133,7 @@ namespace EvlaTix.ProductionPlanPlugin
 				pnlMcInfo.Visible = IsSeparatedWindow;
 				btnWindow.EnabledImage = null;
 				btnWindow.DisabledImage = null;
-				btnWindow.Image = IsSeparatedWindow ? Resources.WindowClose : Resources.Window;
+				btnWindow.Image = IsSeparatedWindow ? Properties.Resources.WindowClose : Properties.Resources.Window;
 				btnWindow.Init();
 
 				// A null plan selection means all plans, so the whole plan list is charted

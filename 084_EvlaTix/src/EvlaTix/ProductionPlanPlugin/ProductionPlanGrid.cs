@@ -7,28 +7,21 @@ using System.Linq.Expressions;
 using System.Windows.Forms;
 namespace EvlaTix.ProductionPlanPlugin
 {
-	using static Ralvero.Common.ArgMixIn;
 	using static Ralvero.Common.Data.BoolMixIn;
-	using static Ralvero.Common.Data.ColorMixIn;
+	using static System.Drawing.ColorMixIn;
 	using static Ralvero.Common.Data.DateTimeMixIn;
 	using static Ralvero.Common.Data.FloatMixIn;
 	using static Ralvero.Common.Data.FontMixIn;
 	using static Ralvero.Common.Data.IEnumerableMixIn;
-	using static Ralvero.Common.Data.IListMixIn;
-	using static Ralvero.Common.KMLog.LogMixIn;
-	using static Ralvero.Common.ObjectMixIn;
+	using static Ralvero.Common.Data.ObjectMixIn;
 	using static Ralvero.Common.UI.ControlMixIn;
 	using static Ralvero.Common.UI.DataGridViewMixIn;
 	using static Ralvero.Common.UI.DataGridViewBandMixIn;
 	using static Ralvero.Common.UI.DataGridViewCellMixIn;
-	using static Ralvero.Common.UI.DataGridViewColumnMixIn;
-	using static Ralvero.Common.UI.DialogResultMixIn;
 	using static Ralvero.Common.UI.FormMixIn;
-	using static Ralvero.Common.UI.SelectColumnMixIn;
 	using static EvlaTix.KMLib.Controls.Gui;
-	using static ViewerPlugin.ResStr;
-	using static ViewerPlugin.TopFormMixIn;
 	using Ralvero.Common.UI;
+	using Ralvero.Common.Data;
 	using EvlaTix.KMLib.Controls;
 
 	internal partial class ProductionPlanGrid : UserControl
@@ -40,11 +33,11 @@ namespace EvlaTix.ProductionPlanPlugin
 			InitializeComponent();
 			// In the designer there is no plan data, so nothing is drawn.
 			if (ViewerPluginBase.Program.IsDesignMode) return;
-			RefreshTabIndex(this);
+			ControlMixIn.RefreshTabIndex(this);
 			chkDetailVisible.Text = ResStr(42);
 			// The zoomed fonts are always derived from this unzoomed copy, so repeated draws never
 			// scale an already scaled size.
-			DefaultCellFont = CreateSizeChangedFont(grid.Font, grid.Font.Size);
+			DefaultCellFont = FontMixIn.CreateSizeChangedFont(grid.Font, grid.Font.Size);
 			Draw();
 		}
 		private ProductionPlanSeq Seq { get; set; }
@@ -73,9 +66,9 @@ namespace EvlaTix.ProductionPlanPlugin
 				Flow = new EditorFlow<ProductionPlanGrid>(this);
 				grid.ClearCellSpan();
 				Flow.Add(chkDetailVisible, x => x.Seq.DetailVisible);
-				HeaderFont = CreateSizeChangedFont(DefaultCellFont, 8 * ZoomScale);
-				grid.Font = CreateSizeChangedFont(DefaultCellFont, 9.0f * ZoomScale);
-				chkDetailVisible.Font = CreateSizeChangedFont(DefaultCellFont, 9.75f * ZoomScale);
+				HeaderFont = FontMixIn.CreateSizeChangedFont(DefaultCellFont, 8 * ZoomScale);
+				grid.Font = FontMixIn.CreateSizeChangedFont(DefaultCellFont, 9.0f * ZoomScale);
+				chkDetailVisible.Font = FontMixIn.CreateSizeChangedFont(DefaultCellFont, 9.75f * ZoomScale);
 				chkDetailVisible.Size = new Size(Zoom(90), Zoom(17));
 				grid.RowTemplate.Height = Zoom(35);
 				grid.DefaultCellStyle.WrapMode = DataGridViewTriState.True;
@@ -92,7 +85,7 @@ namespace EvlaTix.ProductionPlanPlugin
 				colSum.Frozen = true;
 				// Sizes are at least one pixel even at very small zoom. At ZoomScale 1.5, Zoom(8)
 				// gives 12.
-				int Zoom(float size) => Math.Max(1, ToInt(RoundOff(size * ZoomScale, 0)));
+				int Zoom(float size) => Math.Max(1, UiMixIns.ToInt(FloatMixIn.RoundOff(size * ZoomScale, 0)));
 				foreach (var col in grid.Columns.ToList())
 				{
 					col.Width = col
@@ -167,8 +160,8 @@ namespace EvlaTix.ProductionPlanPlugin
 					{
 						// Text colour follows the cell's inherited background so it stays readable
 						// on tinted and shaded cells.
-						cell.Style.ForeColor = BackToFore(cell.InheritedStyle.BackColor);
-						cell.Style.SelectionForeColor = BackToFore(cell.InheritedStyle.SelectionBackColor);
+						cell.Style.ForeColor = UiMixIns.BackToFore(cell.InheritedStyle.BackColor);
+						cell.Style.SelectionForeColor = UiMixIns.BackToFore(cell.InheritedStyle.SelectionBackColor);
 					}
 				});
 				Flow.AddCtlToConfig(() => CtlChange(this, EventArgs.Empty));
@@ -456,7 +449,7 @@ namespace EvlaTix.ProductionPlanPlugin
 			{
 				var date = getAction(this).date;
 				// An unset date opens the picker on today instead of the default date.
-				if (IsDefault(date))
+				if (DateTimeMixIn.IsDefault(date))
 				{
 					date = DateTime.Now.Date;
 				}
@@ -502,7 +495,7 @@ namespace EvlaTix.ProductionPlanPlugin
 		private string DateToStr(DateTime date)
 		{
 			// An unset date is shown as an empty string.
-			if (!IsDefault(date)) return date.ToYYYYMMDD();
+			if (!DateTimeMixIn.IsDefault(date)) return date.ToYYYYMMDD();
 			return "";
 		}
 		/// <summary>

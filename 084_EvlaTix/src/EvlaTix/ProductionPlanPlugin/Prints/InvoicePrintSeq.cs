@@ -1,4 +1,3 @@
-using EvlaTix.ViewerPlugin;
 using EvlaTix.KMLib;
 using Ralvero.Common.UI;
 

@@ -1,7 +1,6 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.Common.Windows.UI;
 using Ralvero.Common.Device;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
@@ -11,7 +10,6 @@ using System.Diagnostics;
 using System.Drawing;
 using System.Drawing.Printing;
 using System.IO;
-using EvlaTix.ViewerPlugin;
 
 namespace EvlaTix.ProductionPlanPlugin.Prints
 {

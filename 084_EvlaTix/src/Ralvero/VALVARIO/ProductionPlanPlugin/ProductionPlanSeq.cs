@@ -122,7 +122,7 @@ namespace EvlaTix.ProductionPlanPlugin
 			// the whole start.
 			config.ValidateAll();
 			EndEditing();
-			Skin.Progress(ResStr(5), delegate {
+			Skin.Progress(ResStr(5), () => {
 				var result = Program.Viewer.Service.BeginProductionPlanEditing(config);
 				// A range already locked by another session stops the start here, before Plans or
 				// SessionId change.
@@ -167,7 +167,7 @@ namespace EvlaTix.ProductionPlanPlugin
 			if (!PlanIsReadOnly && !Plans.ConfirmCancel(SrcPlans)) {
 				Program.ThrowCancel();
 			}
-			Skin.Progress(ResStr(6), delegate {
+			Skin.Progress(ResStr(6), () => {
 				Program.Viewer.Service.EndSession(SessionId);
 				SessionId = default(RemoteSessionId);
 			});
@@ -184,7 +184,7 @@ namespace EvlaTix.ProductionPlanPlugin
 			if (SessionId.IsDefault) {
 				return;
 			}
-			Skin.Progress(ResStr(7), delegate {
+			Skin.Progress(ResStr(7), () => {
 				var item = new ProductionPlan();
 				// Plan IDs come from the server session, so a row can only be added while a
 				// session is open.
@@ -213,7 +213,7 @@ namespace EvlaTix.ProductionPlanPlugin
 		#region 保存・取消
 
 		public void UpdatePlans() {
-			Skin.Progress(ResStr(8), delegate {
+			Skin.Progress(ResStr(8), () => {
 				Program.Viewer.Service.UpdateProductionPlans(SessionId, Plans);
 				// Reset the snapshot before restarting so the restart does not report the
 				// just-saved rows as unsaved.
@@ -342,7 +342,7 @@ namespace EvlaTix.ProductionPlanPlugin
 
 		private void WaitProcessInfosGetTask() {
 			if (ProcessInfosGetTask != null) {
-				Skin.Progress(ResStr(12), delegate {
+				Skin.Progress(ResStr(12), () => {
 					// Waits at most 20 seconds; after a timeout ProcessInfos may still be the
 					// empty list.
 					return ProcessInfosGetTask.Wait(20.Sec());

@@ -1,0 +1,9 @@
+namespace EvlaTix.ProductionPlanPlugin.Prints
+{
+    /// <summary>The code the print sequences draw on their sheets</summary>
+    enum BarcodeType
+    {
+        Code128,
+        Qr,
+    }
+}
