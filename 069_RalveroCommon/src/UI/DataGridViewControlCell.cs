@@ -44,6 +44,9 @@ namespace Ralvero.Common.UI
             base.Dispose(disposing);
         }
 
+        /// <summary>The value is the hosted control, shown as it is (Mono formats a value by this type)</summary>
+        public override Type FormattedValueType => typeof(object);
+
         /// <summary>
         /// These cells are always read-only, whatever is assigned.
         /// </summary>

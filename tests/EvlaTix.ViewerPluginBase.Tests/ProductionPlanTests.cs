@@ -1,0 +1,233 @@
+using System;
+using System.Collections.Generic;
+using System.Drawing.Printing;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.ProductionPlanPlugin;
+using GalleVio.ProductionPlans;
+using Moq;
+using OfficeOpenXml;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The production plan (part 084): opened by its menu item or the viewer's hook; Refresh opens an editing session
+    /// on the stand-in server, whose plans of mc-001 (production_plans.tsv, the days of production_plan_days.tsv,
+    /// written here in this week) are summed in the grid; saving, the plan workbook and the printed sheets
+    /// </summary>
+    [Collection("Viewer")]
+    public class ProductionPlanTests : PluginJobTest
+    {
+        static readonly DateTime Monday = DateTime.Today.AddDays(1 - ((int)DateTime.Today.DayOfWeek + 6) % 7);
+
+        public ProductionPlanTests()
+        {
+            var mcs = new MachineInfos { Service = Service };
+            mcs.Refresh(false);
+            Viewer.Setup(x => x.MachineInfos).Returns(mcs);
+            Viewer.Setup(x => x.GetMachineInfos(true)).Returns(mcs);
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            Viewer.Setup(x => x.DisableAppMenuIds).Returns(new System.Collections.ObjectModel.ReadOnlyCollection<string>(new List<string>()));
+            Viewer.Setup(x => x.DocPath).Returns(DataDir);
+            // the template beside the viewer's exe (Resources/ProductionPlanTemplate.xlsm)
+            Viewer.Setup(x => x.ExePath).Returns(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EvlaTix.KMV.exe"));
+            // The screen is an MDI child in the viewer (it sizes its graphs by its parent); here its host is shown modal
+            // until the test closes the screen
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f =>
+            {
+                using (var host = new Form { IsMdiContainer = true, Size = new System.Drawing.Size(1200, 900) })
+                {
+                    f.MdiParent = host;
+                    host.Shown += (s, e) => f.Show();
+                    f.FormClosed += (s, e) => host.Close();
+                    host.ShowDialog();
+                }
+            });
+            string Day(int days) => Monday.AddDays(days).ToString("yyyy-MM-dd");
+            // one plan of mc-001: 10 and 12 pieces planned on Monday and Tuesday, 8 of them finished (1 NG); one of mc-002
+            File.WriteAllLines(Path.Combine(DataDir, "production_plans.tsv"), new[]
+            {
+                $"mc-001\tP1\tORD-7\tAcme\tCOVER\tP-30\tRough\tManual\t{Day(4)}\t\t{Day(0)}\t\t\tfalse\t5\t1\t30\t10\t5\tfirst lot",
+                $"mc-002\tP2\tORD-8\tAcme\tFLANGE\tP-60\tFinish\tManual\t{Day(4)}\t\t{Day(0)}\t\t\tfalse\t\t\t0\t0\t0\t",
+            });
+            File.WriteAllLines(Path.Combine(DataDir, "production_plan_days.tsv"), new[]
+            {
+                $"mc-001\tP1\t{Day(0)}\t10\t8\t1\t0\t60\t50\t",
+                $"mc-001\tP1\t{Day(1)}\t12\t0\t0\t0\t72\t0\t",
+                $"mc-002\tP2\t{Day(0)}\t99\t0\t0\t0\t0\t0\t",
+            });
+        }
+
+        public override void Dispose()
+        {
+            // A closed screen leaves its machine and range in the plug-in's shared config: back to none for the next test
+            var config = new ViewerPlugin().GetConfig();
+            config.CopyFrom((Ralvero.Common.Data.ConfigBase)Activator.CreateInstance(config.GetType(), true));
+            base.Dispose();
+        }
+
+        static object Seq(Form f) => f.GetType().GetProperty("Seq", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(f);
+
+        static ProductionPlanList Plans(Form f) => (ProductionPlanList)Seq(f).GetType().GetProperty("Plans").GetValue(Seq(f));
+
+        static void WaitFor(Func<bool> done)
+        {
+            var until = DateTime.Now.AddSeconds(10);
+            while (!done() && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
+        }
+
+        static bool Busy(Form f) => (bool)f.GetType().GetProperty("IsBusy").GetValue(f);
+
+        /// <summary>Refresh: the plans of the screen's machine are loaded</summary>
+        static void Refresh(Form f)
+        {
+            Click(f, "btnRefresh");
+            WaitFor(() => Plans(f).Valid && !Busy(f));
+        }
+
+        static System.Action OpenByHook() => () => new ViewerPlugin().ShowProductionPlanForm("mc-001");
+
+        static bool IsPlanForm(Form f) => f.GetType().Name == "ProductionPlanForm";
+
+        [Fact]
+        public void The_menu_item_and_the_hook_open_the_plans_of_the_machine_summed_from_the_servers_days()
+        {
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            Assert.Equal("Production plan", item.Text);
+            string menuTitle = null;
+            Play(() => item.Action(), (IsPlanForm, f => { menuTitle = f.Text; f.Close(); }));
+            ProductionPlanList plans = null;
+            int gridRows = 0;
+            Play(OpenByHook(), (IsPlanForm, f =>
+            {
+                Refresh(f);
+                plans = Plans(f);
+                var grid = Find<DataGridView>(f).Single();
+                WaitFor(() => grid.RowCount > 7);
+                gridRows = grid.RowCount;
+                f.Close();
+            }));
+
+            Assert.Equal("Production plan", menuTitle);
+            // mc-002's plan is not listed; P1's days are summed: 22 planned, 8 finished, 1 NG, 132 minutes planned
+            var plan = plans.Items.Single();
+            Assert.Equal(("P1", "COVER", 22, 8, 1), (plan.Id, plan.PartsName, plan.Sum.PlanCount, plan.Sum.CorrectedFinishCount, plan.Sum.NgCount));
+            Assert.Equal(132d, plans.Sum.PlanMinute);
+            Assert.Equal(10, plans.GetSum(Monday).PlanCount);
+            // seven header rows and eight rows a plan
+            Assert.Equal(7 + 8, gridRows);
+        }
+
+        [Fact]
+        public void An_edited_plan_is_saved_and_read_back()
+        {
+            ProductionPlanList readBack = null;
+            Play(OpenByHook(), (IsPlanForm, f =>
+            {
+                Refresh(f);
+                var plan = Plans(f).Items.Single();
+                plan[Monday.AddDays(1)].PlanCount = 15;
+                plan[Monday.AddDays(1)].CorrectCount = 2;
+                plan.Client = "Acme Ltd";
+                Click(f, "btnSave");
+                WaitFor(() => !Busy(f) && Plans(f).Valid && Plans(f).Items.Single().Client == "Acme Ltd" && Plans(f).Items.Single() != plan);
+                f.Close();
+            }));
+            Play(OpenByHook(), (IsPlanForm, f => { Refresh(f); readBack = Plans(f); f.Close(); }));
+
+            var saved = readBack.Items.Single();
+            Assert.Equal(("Acme Ltd", 25, 10), (saved.Client, saved.Sum.PlanCount, saved.Sum.CorrectedFinishCount));
+        }
+
+        [Fact]
+        public void The_plan_workbook_is_written_from_the_template_and_read_back()
+        {
+            var file = Path.Combine(DataDir, "plans.xlsm");
+            ProductionPlanList imported = null;
+            Play(OpenByHook(),
+                (IsPlanForm, f => { Refresh(f); Click(f, "btnExcelExport"); }),
+                (x => x.GetType().FullName.Contains("CommonDialog"), f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+                }),
+                (IsPlanForm, f =>
+                {
+                    // Tuesday's plan of P1 typed into the workbook
+                    using (var book = new ExcelPackage(new FileInfo(file)))
+                    {
+                        Assert.Equal("mc-001", book.Workbook.Names["McId"].Value);
+                        Assert.Equal("P1", book.Workbook.Names["PlanId"].Value);
+                        book.Workbook.Names["DayPlanCount"].Offset(0, 1).Value = 30;
+                        book.Save();
+                    }
+                    Click(f, "btnExcelImport");
+                }),
+                (x => x.GetType().FullName.Contains("CommonDialog"), f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Open").PerformClick();
+                }),
+                // P1 is overwritten by the workbook's row
+                (IsMessage, box => ((Ralvero.Common.UI.IMsgBoxForm)box).ClickFirstButton()),
+                (IsPlanForm, f => { imported = Plans(f); f.Close(); }),
+                (IsMessage, box => ((Ralvero.Common.UI.IMsgBoxForm)box).ClickFirstButton()));
+
+            var plan = imported.Items.Single();
+            Assert.Equal(("P1", "Acme", 10, 30), (plan.Id, plan.Client, plan[Monday].PlanCount, plan[Monday.AddDays(1)].PlanCount));
+        }
+
+        [Fact]
+        public void The_barcode_and_invoice_sheets_are_drawn_in_the_print_preview()
+        {
+            var pages = new Dictionary<string, int>();
+            Play(OpenByHook(), (IsPlanForm, f =>
+            {
+                Refresh(f);
+                // three more plans: the invoice holds five a page
+                var plans = Plans(f);
+                foreach (var i in Enumerable.Range(2, 5))
+                    plans.Items.Add(new GalleVio.AzureDb.ProductionPlan { Id = "P1-" + i, McId = "mc-001" });
+                foreach (var name in new[] { "BarcodePrintSeq", "InvoicePrintSeq" })
+                {
+                    var type = typeof(ViewerPlugin).Assembly.GetType("EvlaTix.ProductionPlanPlugin.Prints." + name);
+                    var seq = Activator.CreateInstance(type, Seq(f));
+                    var document = (PrintDocument)type.GetProperty("Document").GetValue(seq);
+                    var controller = new PreviewPrintController();
+                    document.PrintController = controller;
+                    document.Print();
+                    var images = controller.GetPreviewPageInfo();
+                    // each page is drawn: not all white
+                    var bmp = (System.Drawing.Bitmap)images[0].Image;
+                    Assert.Contains(Enumerable.Range(0, bmp.Width / 4), x => bmp.GetPixel(x * 4, bmp.Height / 8).GetBrightness() < 0.5f
+                        || Enumerable.Range(0, bmp.Height / 4).Any(y => bmp.GetPixel(x * 4, y * 4).GetBrightness() < 0.5f));
+                    pages[name] = images.Length;
+                }
+                plans.Items.RemoveRange(1, 5);
+                f.Close();
+            }));
+
+            Assert.Equal(1, pages["BarcodePrintSeq"]);
+            Assert.Equal(2, pages["InvoicePrintSeq"]);
+        }
+
+        [Fact]
+        public void Refresh_without_a_machine_says_to_select_one()
+        {
+            string message = null;
+            var valid = true;
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            Play(() => item.Action(),
+                (IsPlanForm, f => Click(f, "btnRefresh")),
+                (IsMessage, box => { message = MessageOf(box); box.Close(); }),
+                (IsPlanForm, f => { WaitFor(() => !Busy(f)); valid = Plans(f).Valid; f.Close(); }));
+
+            Assert.Contains("Select a machine.", message);
+            Assert.False(valid);
+        }
+    }
+}
