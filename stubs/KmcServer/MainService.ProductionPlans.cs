@@ -31,6 +31,9 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/EndSession", ReplyAction = MainServiceNs.Ns + "/IMainService/EndSessionResponse")]
         void EndSession(string loginKey, RemoteSessionId id);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhProcessList", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhProcessListResponse")]
+        List<PipeProcessInfo> SearchDwhProcessList(string loginKey, GalleVio.AzureDb.SearchConditions.ProcessEndSearchCondition condition);
     }
 
     public partial class MainService
@@ -116,6 +119,19 @@ namespace KmcServer
             Get(loginKey);
             lock (PlanSessions)
                 PlanSessions.Remove(id);
+        }
+
+        /// <summary>The processes (part, process, program) the machines ran in the period, from the process records</summary>
+        public List<PipeProcessInfo> SearchDwhProcessList(string loginKey, GalleVio.AzureDb.SearchConditions.ProcessEndSearchCondition condition)
+        {
+            Get(loginKey);
+            return Store.Records
+                .Where(x => !condition.McIdFilterEnabled || (condition.SelectedMcIdList ?? new List<string>()).Contains(x.McId))
+                .Where(x => x.StartDate >= condition.FromDate && x.StartDate <= condition.ToDate)
+                .GroupBy(x => (x.WorkPartsNo, x.WorkPartsName, x.ProcessName, x.MainPrgNo))
+                .Select(g => new PipeProcessInfo { PartsNum = g.Key.WorkPartsNo, PartsName = g.Key.WorkPartsName, ProcessName = g.Key.ProcessName,
+                    PrgName = g.Key.MainPrgNo, StartDate = g.Min(x => x.StartDate), EndDate = g.Max(x => x.EndDate) })
+                .ToList();
         }
 
         static string PlanDate(DateTime d) => d == default(DateTime) ? "" : d.ToString("yyyy-MM-dd", CultureInfo.InvariantCulture);

@@ -86,12 +86,25 @@ namespace EvlaTix.ViewerPluginBase.Tests
         static void Refresh(Form f)
         {
             Click(f, "btnRefresh");
-            WaitFor(() => Plans(f).Valid && !Busy(f));
+            // drawn when the plans are in: the buttons that need them are enabled
+            WaitFor(() => Plans(f).Valid && !Busy(f) && Named<Button>(f, "btnSave").Enabled);
         }
 
         static System.Action OpenByHook() => () => new ViewerPlugin().ShowProductionPlanForm("mc-001");
 
+        static void Invoke(PrintDocument document, string method, EventArgs e) =>
+            typeof(PrintDocument).GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(document, new object[] { e });
+
         static bool IsPlanForm(Form f) => f.GetType().Name == "ProductionPlanForm";
+
+        Exception Failure;
+
+        /// <summary>The act, its failure kept for the test (the screen is closed on it)</summary>
+        Action<Form> Safe(Action<Form> act) => f =>
+        {
+            try { act(f); }
+            catch (Exception ex) { Failure = ex; f.Close(); }
+        };
 
         [Fact]
         public void The_menu_item_and_the_hook_open_the_plans_of_the_machine_summed_from_the_servers_days()
@@ -109,6 +122,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 var grid = Find<DataGridView>(f).Single();
                 WaitFor(() => grid.RowCount > 7);
                 gridRows = grid.RowCount;
+                System.Diagnostics.Process.Start("import", "-window root /tmp/h084/screen.png").WaitForExit(); // TEMP
                 f.Close();
             }));
 
@@ -148,8 +162,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var file = Path.Combine(DataDir, "plans.xlsm");
             ProductionPlanList imported = null;
-            Play(OpenByHook(),
-                (IsPlanForm, f => { Refresh(f); Click(f, "btnExcelExport"); }),
+            var played = Record.Exception(() => Play(OpenByHook(),
+                (IsPlanForm, Safe(f => { Refresh(f); Click(f, "btnExcelExport"); })),
                 (x => x.GetType().FullName.Contains("CommonDialog"), f =>
                 {
                     Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
@@ -175,8 +189,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 // P1 is overwritten by the workbook's row
                 (IsMessage, box => ((Ralvero.Common.UI.IMsgBoxForm)box).ClickFirstButton()),
                 (IsPlanForm, f => { imported = Plans(f); f.Close(); }),
-                (IsMessage, box => ((Ralvero.Common.UI.IMsgBoxForm)box).ClickFirstButton()));
+                (IsMessage, box => ((Ralvero.Common.UI.IMsgBoxForm)box).ClickFirstButton())));
 
+            Assert.Null(Failure);
+            Assert.Null(played);
             var plan = imported.Items.Single();
             Assert.Equal(("P1", "Acme", 10, 30), (plan.Id, plan.Client, plan[Monday].PlanCount, plan[Monday.AddDays(1)].PlanCount));
         }
@@ -185,7 +201,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void The_barcode_and_invoice_sheets_are_drawn_in_the_print_preview()
         {
             var pages = new Dictionary<string, int>();
-            Play(OpenByHook(), (IsPlanForm, f =>
+            Play(OpenByHook(), (IsPlanForm, Safe(f =>
             {
                 Refresh(f);
                 // three more plans: the invoice holds five a page
@@ -197,19 +213,29 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     var type = typeof(ViewerPlugin).Assembly.GetType("EvlaTix.ProductionPlanPlugin.Prints." + name);
                     var seq = Activator.CreateInstance(type, Seq(f));
                     var document = (PrintDocument)type.GetProperty("Document").GetValue(seq);
-                    var controller = new PreviewPrintController();
-                    document.PrintController = controller;
-                    document.Print();
-                    var images = controller.GetPreviewPageInfo();
-                    // each page is drawn: not all white
-                    var bmp = (System.Drawing.Bitmap)images[0].Image;
-                    Assert.Contains(Enumerable.Range(0, bmp.Width / 4), x => bmp.GetPixel(x * 4, bmp.Height / 8).GetBrightness() < 0.5f
-                        || Enumerable.Range(0, bmp.Height / 4).Any(y => bmp.GetPixel(x * 4, y * 4).GetBrightness() < 0.5f));
-                    pages[name] = images.Length;
+                    // Printed as the preview prints (no printer here): each page drawn on an A4 image until no more follow
+                    document.PrintController = new PreviewPrintController();
+                    Invoke(document, "OnBeginPrint", new PrintEventArgs());
+                    var count = 0;
+                    for (var more = true; more && count < 10; count++)
+                    {
+                        using (var bmp = new System.Drawing.Bitmap(827, 1169))
+                        using (var g = System.Drawing.Graphics.FromImage(bmp))
+                        {
+                            g.Clear(System.Drawing.Color.White);
+                            var page = new PrintPageEventArgs(g, new System.Drawing.Rectangle(100, 100, 627, 969), new System.Drawing.Rectangle(0, 0, 827, 1169), null);
+                            Invoke(document, "OnPrintPage", page);
+                            more = page.HasMorePages;
+                            // the page is drawn: dark pixels (text, bars) in its upper part
+                            Assert.Contains(Enumerable.Range(0, 200), y => Enumerable.Range(0, 200).Any(x => bmp.GetPixel(x * 4, y * 4).GetBrightness() < 0.5f));
+                        }
+                    }
+                    pages[name] = count;
                 }
                 plans.Items.RemoveRange(1, 5);
                 f.Close();
-            }));
+            })));
+            Assert.Null(Failure);
 
             Assert.Equal(1, pages["BarcodePrintSeq"]);
             Assert.Equal(2, pages["InvoicePrintSeq"]);

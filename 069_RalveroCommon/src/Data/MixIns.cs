@@ -586,7 +586,8 @@ namespace Ralvero.Common.Data
     /// <summary>Extensions of folders</summary>
     public static class DirectoryInfoMixIn
     {
-        public static FileInfo GetFile(this DirectoryInfo dir, string name) => new FileInfo(Path.Combine(dir.FullName, name));
+        /// <summary>The file of this folder; a Windows sub-path (Resources\x) is taken with this system's separator</summary>
+        public static FileInfo GetFile(this DirectoryInfo dir, string name) => new FileInfo(Path.Combine(dir.FullName, name.Replace('\\', Path.DirectorySeparatorChar)));
     }
 
     /// <summary>Extensions of files</summary>

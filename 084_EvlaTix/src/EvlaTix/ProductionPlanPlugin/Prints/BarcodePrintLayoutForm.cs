@@ -30,7 +30,7 @@ namespace EvlaTix.ProductionPlanPlugin.Prints
             using (var font = new Font(Font.FontFamily, 9))
             {
                 g.DrawString(ResStr(1), title, Brushes.Black, 20, 20);
-                g.DrawString(Seq.Mc.McStr("/"), font, Brushes.Black, 20, 55);
+                g.DrawString(Seq.Mc.Name, font, Brushes.Black, 20, 55);
                 var generator = Seq.CreateCodeGenerator();
                 generator.Height = 70;
                 generator.CanDrawText = true;

@@ -33,7 +33,7 @@ namespace EvlaTix.ProductionPlanPlugin.Prints
             using (var font = new Font(Font.FontFamily, 8))
             {
                 g.DrawString(ResStr(1), title, Brushes.Black, 20, 20);
-                g.DrawString($"{ResStr(2)} {Seq.Mc.McStr("/")}", font, Brushes.Black, 20, 55);
+                g.DrawString($"{ResStr(2)} {Seq.Mc.Name}", font, Brushes.Black, 20, 55);
                 g.DrawString($"{ResStr(3)} {plans.Config.DateMin.ToYYYYMMDD()} - {plans.Config.DateMax.ToYYYYMMDD()}", font, Brushes.Black, 20, 70);
                 g.DrawString($"{ResStr(4)} {Seq.PageNo} / {pageCount}", font, Brushes.Black, 500, 20);
                 var generator = Seq.CreateCodeGenerator();

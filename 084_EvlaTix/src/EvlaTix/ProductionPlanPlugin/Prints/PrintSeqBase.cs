@@ -156,8 +156,8 @@ namespace EvlaTix.ProductionPlanPlugin.Prints
         public CodeGeneratorBase CreateCodeGenerator()
         {
             return this.BarcodeType.Switch()
-                .Case(BarcodeType.Code128, () => new Code128Generator { BarWidth = 3 })
-                .Case(BarcodeType.Qr, () => new QrCodeGenerator())
+                .Case(BarcodeType.Code128, () => (CodeGeneratorBase)new Code128Generator { BarWidth = 3 })
+                .Case(BarcodeType.Qr, () => (CodeGeneratorBase)new QrCodeGenerator())
                 .Exception();
         }
 
