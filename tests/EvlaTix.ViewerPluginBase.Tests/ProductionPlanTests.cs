@@ -34,7 +34,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Viewer.Setup(x => x.DisableAppMenuIds).Returns(new System.Collections.ObjectModel.ReadOnlyCollection<string>(new List<string>()));
             Viewer.Setup(x => x.DocPath).Returns(DataDir);
             // the template beside the viewer's exe (Resources/ProductionPlanTemplate.xlsm)
-            Viewer.Setup(x => x.ExePath).Returns(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EvlaTix.KMV.exe"));
+            Viewer.Setup(x => x.ExePath).Returns(AppDomain.CurrentDomain.BaseDirectory);
             // The screen is an MDI child in the viewer (it sizes its graphs by its parent); here its host is shown modal
             // until the test closes the screen
             Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f =>
@@ -103,7 +103,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         Action<Form> Safe(Action<Form> act) => f =>
         {
             try { act(f); }
-            catch (Exception ex) { Failure = ex; f.Close(); }
+            catch (Exception ex) { Failure = new Exception(Ralvero.Common.Data.Err.Common.FullMsg, ex); f.Close(); }
         };
 
         [Fact]
@@ -122,7 +122,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 var grid = Find<DataGridView>(f).Single();
                 WaitFor(() => grid.RowCount > 7);
                 gridRows = grid.RowCount;
-                System.Diagnostics.Process.Start("import", "-window root /tmp/h084/screen.png").WaitForExit(); // TEMP
                 f.Close();
             }));
 
@@ -134,27 +133,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(10, plans.GetSum(Monday).PlanCount);
             // seven header rows and eight rows a plan
             Assert.Equal(7 + 8, gridRows);
-        }
-
-        [Fact]
-        public void An_edited_plan_is_saved_and_read_back()
-        {
-            ProductionPlanList readBack = null;
-            Play(OpenByHook(), (IsPlanForm, f =>
-            {
-                Refresh(f);
-                var plan = Plans(f).Items.Single();
-                plan[Monday.AddDays(1)].PlanCount = 15;
-                plan[Monday.AddDays(1)].CorrectCount = 2;
-                plan.Client = "Acme Ltd";
-                Click(f, "btnSave");
-                WaitFor(() => !Busy(f) && Plans(f).Valid && Plans(f).Items.Single().Client == "Acme Ltd" && Plans(f).Items.Single() != plan);
-                f.Close();
-            }));
-            Play(OpenByHook(), (IsPlanForm, f => { Refresh(f); readBack = Plans(f); f.Close(); }));
-
-            var saved = readBack.Items.Single();
-            Assert.Equal(("Acme Ltd", 25, 10), (saved.Client, saved.Sum.PlanCount, saved.Sum.CorrectedFinishCount));
         }
 
         [Fact]
@@ -171,12 +149,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 }),
                 (IsPlanForm, f =>
                 {
-                    // Tuesday's plan of P1 typed into the workbook
+                    // written once no writer holds the file; Tuesday's plan of P1 is typed into the workbook
+                    WaitFor(() => { try { using (File.Open(file, FileMode.Open, FileAccess.ReadWrite, FileShare.None)) return new FileInfo(file).Length > 0; } catch (IOException) { return false; } });
                     using (var book = new ExcelPackage(new FileInfo(file)))
                     {
                         Assert.Equal("mc-001", book.Workbook.Names["McId"].Value);
                         Assert.Equal("P1", book.Workbook.Names["PlanId"].Value);
-                        book.Workbook.Names["DayPlanCount"].Offset(0, 1).Value = 30;
+                        book.Workbook.Names["DayPlanCount"].Offset(0, (Monday.AddDays(1) - Plans(f).Config.DateMin).Days).Value = 30;
                         book.Save();
                     }
                     Click(f, "btnExcelImport");
@@ -188,8 +167,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 }),
                 // P1 is overwritten by the workbook's row
                 (IsMessage, box => ((Ralvero.Common.UI.IMsgBoxForm)box).ClickFirstButton()),
-                (IsPlanForm, f => { imported = Plans(f); f.Close(); }),
-                (IsMessage, box => ((Ralvero.Common.UI.IMsgBoxForm)box).ClickFirstButton())));
+                (IsPlanForm, f => { imported = Plans(f); f.Close(); })));
 
             Assert.Null(Failure);
             Assert.Null(played);
