@@ -141,7 +141,7 @@ namespace Ralvero.Common.Data
         }
 
         /// <summary>value where the list holds it, else the list's first item (default for an empty list)</summary>
-        public static T ValidateValue<T>(this List<T> list, T value) => list.Contains(value) ? value : list.FirstOrDefault();
+        public static T ValidateValue<T>(this IList<T> list, T value) => list.Contains(value) ? value : list.FirstOrDefault();
 
         /// <summary>The items ordered by key, descending when descending</summary>
         public static IOrderedEnumerable<T> OrderBy<T, TKey>(this IEnumerable<T> source, bool descending, Func<T, TKey> key)
@@ -605,7 +605,8 @@ namespace Ralvero.Common.Data
     /// <summary>Extensions of folders</summary>
     public static class DirectoryInfoMixIn
     {
-        public static FileInfo GetFile(this DirectoryInfo dir, string name) => new FileInfo(Path.Combine(dir.FullName, name));
+        /// <summary>The file of this folder; a Windows sub-path (Resources\x) is taken with this system's separator</summary>
+        public static FileInfo GetFile(this DirectoryInfo dir, string name) => new FileInfo(Path.Combine(dir.FullName, name.Replace('\\', Path.DirectorySeparatorChar)));
     }
 
     /// <summary>Extensions of files</summary>
@@ -618,6 +619,9 @@ namespace Ralvero.Common.Data
             Utils.SelectReadFiles(owner, ext, file.FullName, checkFileExists).Select(x => new FileInfo(x)).ToList();
         /// <summary>Creates the file's folder (and the folders above it) when missing; a Windows path is read as one under Mono too</summary>
         public static void CreateDirectory(this FileInfo file) => Directory.CreateDirectory(Path.GetDirectoryName(file.FullName.Replace('\\', Path.DirectorySeparatorChar)));
+        /// <summary>The file the user picks in the open dialog (one of exts), starting at this file's folder and name; null when cancelled</summary>
+        public static FileInfo SelectReadFile(this FileInfo file, System.Windows.Forms.IWin32Window owner, IList<string> exts, bool checkFileExists) =>
+            Utils.SelectReadFile(owner, exts, file.FullName, checkFileExists) is var path && path != "" ? new FileInfo(path) : null;
         public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
         public static string[] ReadAllLines(this FileInfo file) => File.ReadAllLines(file.FullName);
         public static void WriteAllText(this FileInfo file, string text, System.Text.Encoding encoding) => File.WriteAllText(file.FullName, text, encoding);

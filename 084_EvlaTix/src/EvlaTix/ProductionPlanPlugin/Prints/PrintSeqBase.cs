@@ -1,7 +1,6 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.Common.Windows.UI;
 using Ralvero.Common.Device;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
@@ -11,7 +10,6 @@ using System.Diagnostics;
 using System.Drawing;
 using System.Drawing.Printing;
 using System.IO;
-using EvlaTix.ViewerPlugin;
 
 namespace EvlaTix.ProductionPlanPlugin.Prints
 {
@@ -158,8 +156,8 @@ namespace EvlaTix.ProductionPlanPlugin.Prints
         public CodeGeneratorBase CreateCodeGenerator()
         {
             return this.BarcodeType.Switch()
-                .Case(BarcodeType.Code128, () => new Code128Generator { BarWidth = 3 })
-                .Case(BarcodeType.Qr, () => new QrCodeGenerator())
+                .Case(BarcodeType.Code128, () => (CodeGeneratorBase)new Code128Generator { BarWidth = 3 })
+                .Case(BarcodeType.Qr, () => (CodeGeneratorBase)new QrCodeGenerator())
                 .Exception();
         }
 
