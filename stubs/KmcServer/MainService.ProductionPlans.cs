@@ -26,12 +26,6 @@ namespace KmcServer
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/UpdateProductionPlans", ReplyAction = MainServiceNs.Ns + "/IMainService/UpdateProductionPlansResponse")]
         void UpdateProductionPlans(string loginKey, RemoteSessionId id, ProductionPlanList plans);
 
-        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/RecoverSessionLife", ReplyAction = MainServiceNs.Ns + "/IMainService/RecoverSessionLifeResponse")]
-        void RecoverSessionLife(string loginKey, RemoteSessionId id);
-
-        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/EndSession", ReplyAction = MainServiceNs.Ns + "/IMainService/EndSessionResponse")]
-        void EndSession(string loginKey, RemoteSessionId id);
-
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhProcessList", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhProcessListResponse")]
         List<PipeProcessInfo> SearchDwhProcessList(string loginKey, GalleVio.AzureDb.SearchConditions.ProcessEndSearchCondition condition);
     }
@@ -107,18 +101,6 @@ namespace KmcServer
                 WritePlans(keptPlans.Select(x => { x.McId = string.IsNullOrEmpty(x.McId) ? config.McId : x.McId; return x; }).ToList(), keptDays.Concat(newDays).ToList());
                 session.PlanIds = sent.Keys.ToList();
             }
-        }
-
-        public void RecoverSessionLife(string loginKey, RemoteSessionId id)
-        {
-            PlanSessionOf(loginKey, id);
-        }
-
-        public void EndSession(string loginKey, RemoteSessionId id)
-        {
-            Get(loginKey);
-            lock (PlanSessions)
-                PlanSessions.Remove(id);
         }
 
         /// <summary>The processes (part, process, program) the machines ran in the period, from the process records</summary>

@@ -137,15 +137,21 @@ namespace KmcServer
             .Where(p => p.CanWrite && p.Name != nameof(x.OperationUser) && p.Name != nameof(x.UpdateDate) && p.Name != nameof(x.CreateCompany))
             .Select(p => Cell(p.GetValue(x))));
 
+        /// <summary>Renews a standard cutting conditions' edit session; a production plan's (084) is only checked, it has no life</summary>
         public void RecoverSessionLife(string loginKey, RemoteSessionId id)
         {
+            lock (PlanSessions)
+                if (PlanSessions.ContainsKey(id.Id)) { PlanSessionOf(loginKey, id); return; }
             lock (EditSessions)
                 OpenSession(loginKey, id).Renewed = DateTime.UtcNow;
         }
 
+        /// <summary>Ends an edit session of the standard cutting conditions or of a production plan (084)</summary>
         public void EndSession(string loginKey, RemoteSessionId id)
         {
             Get(loginKey);
+            lock (PlanSessions)
+                PlanSessions.Remove(id.Id);
             lock (EditSessions)
                 EditSessions.Remove(id.Id);
         }
