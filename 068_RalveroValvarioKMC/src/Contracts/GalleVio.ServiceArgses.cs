@@ -210,9 +210,15 @@ namespace GalleVio.ServiceArgses
     public partial class GetHumanDetectVideoArgs
     {
         public string HumanDetectMcId { get; set; }
+        /// <summary>The time the video is to show</summary>
+        public System.DateTime Date { get; set; }
     }
     public partial class GetHumanDetectVideoResult
     {
+        /// <summary>Whether the camera recorded the time</summary>
+        public bool Exist { get; set; }
+        public string FileName { get; set; } = "";
+        public byte[] Bytes { get; set; }
     }
     public partial class GetIImageJudgeConfigsArgs
     {

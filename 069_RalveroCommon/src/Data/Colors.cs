@@ -78,6 +78,7 @@ namespace Ralvero.Common.Data
     {
         /// <summary>Pixels the text needs in the font</summary>
         public static int PreferredWidth(this Font font, string text) => TextRenderer.MeasureText(text ?? "", font).Width;
+        public static Size PreferredSize(this Font font, string text) => TextRenderer.MeasureText(text ?? "", font);
 
         public static int MaxPreferredWidth(this Font font, IEnumerable<string> texts) => texts.Select(x => PreferredWidth(font, x)).DefaultIfEmpty(0).Max();
 

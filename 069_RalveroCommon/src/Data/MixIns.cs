@@ -227,7 +227,7 @@ namespace Ralvero.Common.Data
         public static bool IsMinus(this double value) => value < 0;
         public static bool IsNanOrZero(this double value) => double.IsNaN(value) || value == 0;
         /// <summary>The value, or valueIfNaN when it is NaN</summary>
-        public static double ToValue(this double value, double valueIfNaN) => double.IsNaN(value) ? valueIfNaN : value;
+        public static double ToValue(this double value, double valueIfNaN = 0) => double.IsNaN(value) ? valueIfNaN : value;
         public static double Round(this double value, int digits) => Math.Round(value, digits, MidpointRounding.AwayFromZero);
         public static decimal ToDecimal(this double value) => (decimal)value;
         public static float ToFloat(this double value) => (float)value;
@@ -321,7 +321,7 @@ namespace Ralvero.Common.Data
         public static DateTime Ago(this TimeSpan t) => DateTime.Now - t;
         /// <summary>The time this long after now</summary>
         public static DateTime Later(this TimeSpan t) => DateTime.Now + t;
-        public static string ToHHMMSS(this TimeSpan t) => $"{(int)t.TotalHours:00}:{t.Minutes:00}:{t.Seconds:00}";
+        public static string ToHHMMSS(this TimeSpan t, bool withoutSeparator = false) => withoutSeparator ? $"{(int)t.TotalHours:00}{t.Minutes:00}{t.Seconds:00}" : $"{(int)t.TotalHours:00}:{t.Minutes:00}:{t.Seconds:00}";
         public static string ToHHMMSSFFF(this TimeSpan t) => $"{(int)t.TotalHours:00}:{t.Minutes:00}:{t.Seconds:00}.{t.Milliseconds:000}";
         /// <summary>Runs the function and waits for it at most this long (Skin.Wait: a timeout throws)</summary>
         public static T Wait<T>(this TimeSpan t, Func<T> func) => Skin.Wait(t, func);

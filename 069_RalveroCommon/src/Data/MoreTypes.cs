@@ -139,6 +139,18 @@ namespace Ralvero.Common.Data
             return row;
         }
 
+        /// <summary>A new row of the cells' texts, added at the end</summary>
+        public List<string> Add(string cell, params object[] cells)
+        {
+            var row = Add();
+            row.Add(cell);
+            row.AddRange(cells.Select(x => Convert.ToString(x, System.Globalization.CultureInfo.InvariantCulture)));
+            return row;
+        }
+
+        /// <summary>Adds the rows at the end</summary>
+        public void AddMany(params List<string>[] rows) => AddRange(rows);
+
         public string Get(int row, int col, string defaultValue) =>
             row >= 0 && row < Count && col >= 0 && col < this[row].Count ? this[row][col] : defaultValue;
 

@@ -6,7 +6,7 @@ using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
-using EvlaTix.ViewerPlugin;
+using EvlaTix.ViewerPluginBase.FuncArgses;
 using EvlaTix.KMLib.Controls;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;

@@ -8,7 +8,6 @@ using System.Windows.Forms;
 using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib;
 using Ralvero.Common.Data;
-using Ralvero.Common.Forms;
 
 namespace EvlaTix.WorkerLinkagePlugin
 {
@@ -66,7 +65,7 @@ namespace EvlaTix.WorkerLinkagePlugin
                     {
                         // Line breaks in a process string become ":" so each operation stays on
                         // one line in the export.
-                        return ope.ProcessStr.ReplaceCRLF(":");
+                        return ope.GetProcessStr(false).ReplaceCRLF(":");
                     }).ToList();
 
                     var item =  new GraphIndexInfo( time, mc, 0, firstOpeStr);

@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.Math;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
@@ -616,7 +615,7 @@ namespace EvlaTix.WorkerLinkagePlugin
 					{
 						MovieDownloader.Show(MachineInfo, mcId, date);
 					},
-					Resources.Download);
+					Properties.Resources.Download);
 
 			new KmContextMenu(items).ShowDropDown(graph, e.X, e.Y);
 		}

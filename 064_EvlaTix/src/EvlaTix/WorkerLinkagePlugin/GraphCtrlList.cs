@@ -52,14 +52,14 @@ namespace EvlaTix.WorkerLinkagePlugin
             // all charts of this Init.
             _zoomHistory = new List<Steema.TeeChart.ZoomSnapshot>();
 
-            var mcs = _seq.DataCondition.SearchMcs.Reverse().ToList();
+            var mcs = _seq.DataCondition.SearchMcs.AsEnumerable().Reverse().ToList();
 
             // Dates newest first, paired with every machine. For example, 2 dates × 3 machines
             // gives 6 graphs. Both orders are reversed because each graph docks to the top, so
             // collection order sets the vertical stacking.
             var date_mcs = _seq.DisplayDateList.OrderByDescending(x => x).Product(mcs).ToList();
 
-            Graphs.Resize(date_mcs.Count, null);
+            Graphs.Resize(date_mcs.Count, (GraphCtrl)null);
 
             // Resize above makes both sequences the same length, so every date–machine pair gets
             // exactly one graph.

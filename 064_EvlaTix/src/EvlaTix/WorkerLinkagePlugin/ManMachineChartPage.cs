@@ -1,7 +1,7 @@
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
-using Ralvero.Common.Diag;
 using Ralvero.Common.UI;
 using Ralvero.Common.Data;
 using Steema.TeeChart;

@@ -9,7 +9,6 @@ using OfficeOpenXml.Drawing;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
-using ViewerPlugin;
 
 namespace EvlaTix.WorkerLinkagePlugin
 {

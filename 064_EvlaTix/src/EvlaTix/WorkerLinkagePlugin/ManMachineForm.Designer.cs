@@ -245,11 +245,11 @@ namespace EvlaTix.WorkerLinkagePlugin
 
         #endregion
         private System.Windows.Forms.Panel pnlStepBase;
-        private Common.UI.NavigationFrame navigationFrame;
-        private Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.NavigationFrame navigationFrame;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
         private System.Windows.Forms.Integration.ElementHost elementHost1;
         private KMLib.Controls.HStepLabels2 hStepLabels2;
-        private Common.UI.LinerPanel linerPanel2;
+        private Ralvero.Common.UI.LinerPanel linerPanel2;
         private KMV.Controls.CheckablePanel pnlPeriod;
         private System.Windows.Forms.Label lblPeriod;
         private KMV.Controls.CheckablePanel pnlWorkUnits;

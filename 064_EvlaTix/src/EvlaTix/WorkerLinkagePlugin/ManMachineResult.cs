@@ -7,7 +7,6 @@ using System;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
-using ViewerPlugin;
 
 namespace EvlaTix.WorkerLinkagePlugin
 {
@@ -205,6 +204,16 @@ namespace EvlaTix.WorkerLinkagePlugin
 		public string AreaMcName { get; }
 		public LinkAreaInfo AreaInfo { get; }
 		public bool? McIsProcessing { get; }
+
+		/// <summary>areaMcType: what the machine of the worker's area does then (null: nothing known)</summary>
+		public ManMachineElementKey(ManMachineType manMachineType, string areaMcId, string areaMcName, LinkAreaInfo areaInfo, OperationType? areaMcType)
+		{
+			ManMachineType = manMachineType;
+			AreaMcId = areaMcId;
+			AreaMcName = areaMcName;
+			AreaInfo = areaInfo;
+			McIsProcessing = areaMcType == null ? (bool?)null : areaMcType == ManMachineOperationType.Process;
+		}
 
 		public bool Equals(ManMachineElementKey other)
 			=> ManMachineType == other.ManMachineType &&

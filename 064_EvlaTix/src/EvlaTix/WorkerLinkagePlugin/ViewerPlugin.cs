@@ -13,7 +13,7 @@ namespace EvlaTix.WorkerLinkagePlugin
     /// </summary>
     public class ViewerPlugin : ViewerPluginBase.ViewerPluginBase
     {
-        public static Common.ResString ResStr { get; } = new Common.ResString(Resources.CommonResString.ResourceManager);
+        public static Ralvero.Common.ResString ResStr { get; } = new Ralvero.Common.ResString(Resources.CommonResString.ResourceManager);
         public override string Name => GetType().GetAssemblyName();
         public override IList<MenuItem> GetMenuItems()
         {

@@ -8,9 +8,9 @@ using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.WorkerDataLinkages;
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.ViewerPluginBase.FuncArgses;
-using EvlaTix.ViewerPluginBase.Views;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib.FanucOpeHistoryFuncs;
+using GalleVio;
 
 namespace EvlaTix.WorkerLinkagePlugin
 {
@@ -60,7 +60,7 @@ namespace EvlaTix.WorkerLinkagePlugin
             // window opens.
             if (!HasLinkData && !HasFanucOpeData)
             {
-                Common.UI.MsgBox.Show(string.Format(ResStr(1),
+                Ralvero.Common.UI.MsgBox.Show(string.Format(ResStr(1),
                      DataCondition.StartDate.ToYYMMDD(false), DataCondition.EndDate.ToYYMMDD(false)), ResStr(2));
                 return;
             }

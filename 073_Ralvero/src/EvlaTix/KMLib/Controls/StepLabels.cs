@@ -97,27 +97,6 @@ namespace EvlaTix.KMLib.Controls
         protected override Size LabelSize => new Size(_labelWidth, System.Math.Max(20, Height - 2));
     }
 
-    /// <summary>The steps side by side, sharing the control's width</summary>
-    public class HStepLabels2 : StepLabelsBase
-    {
-        public HStepLabels2() : base(true) { }
-
-        protected override Size LabelSize
-        {
-            get
-            {
-                var count = System.Math.Max(1, Controls.Count);
-                return new Size(System.Math.Max(20, (Width - 2 * count) / count), System.Math.Max(20, Height - 2));
-            }
-        }
-
-        protected override void OnResize(System.EventArgs eventargs)
-        {
-            base.OnResize(eventargs);
-            Draw();
-        }
-    }
-
     /// <summary>The steps one below the other (LabelHeight: each label's height)</summary>
     public class VStepLabels : StepLabelsBase
     {

@@ -1,5 +1,7 @@
 using System;
 using System.Collections.Generic;
+using System.Linq;
+using Ralvero.Common.Data;
 using EvlaTix.KMLib.WorkerDataLinkages;
 
 namespace EvlaTix.KMLib.FanucOpeHistoryFuncs
@@ -15,5 +17,15 @@ namespace EvlaTix.KMLib.FanucOpeHistoryFuncs
     /// <summary>A machine's FANUC operation history spans by day</summary>
     public class FanucInfosPair : Dictionary<DateTime, List<FanucUserOpSpanInfo>>
     {
+        public FanucInfosPair() { }
+
+        /// <summary>Each day's spans as Operations reads them</summary>
+        public FanucInfosPair(Dictionary<DateTime, List<FanucUserOpSpanInfo>> infos)
+        {
+            foreach (var (date, list) in infos) this[date] = list;
+        }
+
+        /// <summary>Whether a day has a span in which the operator operates the machine</summary>
+        public bool ContainsValidData() => Values.Any(x => x.Any(y => y.UserOperationState == WorkerStateType.Operate));
     }
 }

@@ -5,6 +5,8 @@ using System.IO;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
+using EvlaTix.KMLib.FanucOpeHistoryFuncs;
+using EvlaTix.KMLib.WorkerDataLinkages;
 
 namespace EvlaTix.KMLib.Operation
 {
@@ -92,6 +94,58 @@ namespace EvlaTix.KMLib.Operation
 
         public static string GetServerPath(string mcId, DateTime date) => $"Operations/{mcId}/{date:yyyyMMdd}.csv";
 
+        /// <summary>
+        /// Read also the worker linkage of each day ("WorkerLinkages/{mcId}/{yyyyMMdd}.csv": area id, state,
+        /// begin, end, optionally the human-detection camera's machine id) with the machine's areas
+        /// ("WorkerLinkages/{mcId}/areas.csv": area id, name, kind of work, human-detection camera)
+        /// </summary>
+        public bool ReadWorkerLinkDataEnabled { get; set; }
+        /// <summary>Read also the FANUC operator history of each day ("FanucOperations/{mcId}/{yyyyMMdd}.csv": state, begin, end)</summary>
+        public bool ReadFanucOperationDataEnabled { get; set; }
+        public Dictionary<DateTime, List<LinkageInfo>> WorkerLinkageInfoList { get; } = new Dictionary<DateTime, List<LinkageInfo>>();
+        public Dictionary<DateTime, List<LinkAreaInfo>> WorkerLinkAreaInfo { get; } = new Dictionary<DateTime, List<LinkAreaInfo>>();
+        public Dictionary<DateTime, List<FanucUserOpSpanInfo>> FanucOperationInfoList { get; } = new Dictionary<DateTime, List<FanucUserOpSpanInfo>>();
+
+        static List<string[]> ReadRows(FileCache cache, string serverPath)
+        {
+            var file = cache.GetFile(serverPath);
+            var lines = file == null ? new string[0] : File.ReadAllLines(file);
+            return lines.Where(x => x.Trim() != "" && x.StartsWith("#").Not()).Select(x => x.Split(',').Select(y => y.Trim()).ToArray()).ToList();
+        }
+
+        static DateTime ParseDate(string s) => DateTime.ParseExact(s, DateFormat, CultureInfo.InvariantCulture);
+
+        void ReadLinkages(FileCache cache, MachineInfo mc, List<DateTime> dates)
+        {
+            WorkerLinkageInfoList.Clear();
+            WorkerLinkAreaInfo.Clear();
+            FanucOperationInfoList.Clear();
+            var areas = ReadWorkerLinkDataEnabled ? ReadRows(cache, $"WorkerLinkages/{mc.McId}/areas.csv").Select(c => new LinkAreaInfo
+            {
+                AreaId = c[0], Name = c[1], WorkType = (AreaWorkType)Enum.Parse(typeof(AreaWorkType), c[2], true),
+                HumanDetectMcId = c.Length > 3 ? c[3] : "",
+            }).ToList() : new List<LinkAreaInfo>();
+            foreach (var date in dates)
+            {
+                if (ReadWorkerLinkDataEnabled)
+                {
+                    WorkerLinkAreaInfo[date] = areas;
+                    WorkerLinkageInfoList[date] = ReadRows(cache, $"WorkerLinkages/{mc.McId}/{date:yyyyMMdd}.csv").Select(c => new LinkageInfo
+                    {
+                        AreaType = c[0], StateType = (WorkerStateType)Enum.Parse(typeof(WorkerStateType), c[1], true),
+                        StartDate = ParseDate(c[2]), EndDate = ParseDate(c[3]), HumanDetectMcId = c.Length > 4 ? c[4] : "",
+                    }).ToList();
+                }
+                if (ReadFanucOperationDataEnabled)
+                {
+                    FanucOperationInfoList[date] = ReadRows(cache, $"FanucOperations/{mc.McId}/{date:yyyyMMdd}.csv").Select(c => new FanucUserOpSpanInfo
+                    {
+                        UserOperationState = (WorkerStateType)Enum.Parse(typeof(WorkerStateType), c[0], true), StartDate = ParseDate(c[1]), EndDate = ParseDate(c[2]),
+                    }).ToList();
+                }
+            }
+        }
+
         public void Read(MachineInfo mc, DateTime beginDate, DateTime endDate)
         {
             var dates = new List<DateTime>();
@@ -130,6 +184,7 @@ namespace EvlaTix.KMLib.Operation
                 }
             }
             SetCutBeginDates();
+            ReadLinkages(cache, mc, dates.Select(x => x.Date).Distinct().ToList());
         }
 
         List<Operation> GetDay(int pathIndex, DateTime date)
@@ -197,7 +252,7 @@ namespace EvlaTix.KMLib.Operation
         /// or stopped) becomes type, except the types in keep; neighbours of one type, program, part
         /// and process are joined.
         /// </summary>
-        public Operations GetSimple(OperationType type, List<OperationType> keep)
+        public Operations GetSimple(OperationType type, List<OperationType> keep = null)
         {
             bool SameKind(OperationType t) => type.IsPrgExec(true) ? t.IsPrgExec(true) : type.IsStop() ? t.IsStop() : t == type;
             var ret = new Operations();

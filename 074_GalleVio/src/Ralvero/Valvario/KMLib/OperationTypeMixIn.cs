@@ -38,7 +38,7 @@ namespace EvlaTix.KMLib
         };
 
         /// <summary>The machine runs its program (PrgExecTypes); withPrgEnd also counts the program's end</summary>
-        public static bool IsPrgExec(this OperationType type, bool withPrgEnd) =>
+        public static bool IsPrgExec(this OperationType type, bool withPrgEnd = false) =>
             PrgExecTypes.Contains(type) || (withPrgEnd && type == OperationType.PrgEnd);
 
         /// <summary>The state is the real work: cutting, welding, machining by others</summary>

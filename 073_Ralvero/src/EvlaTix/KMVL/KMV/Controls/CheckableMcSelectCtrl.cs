@@ -186,3 +186,12 @@ namespace EvlaTix.KMV.Controls
         }
     }
 }
+
+namespace EvlaTix.KMV.Controls
+{
+    /// <summary>The machine picker of a screen that shows its machines and may or may not let them be picked again</summary>
+    public class CheckableMcSelectCtrl2 : CheckableMcSelectCtrl
+    {
+        public bool IsSelectable { get => CanMcSelect; set => CanMcSelect = value; }
+    }
+}
