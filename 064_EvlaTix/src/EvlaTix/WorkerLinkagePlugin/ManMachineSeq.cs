@@ -312,9 +312,9 @@ namespace EvlaTix.WorkerLinkagePlugin {
 			var iqr = q3 - q2;
 			var lower = q2 - 1.5 * iqr;
 			var upper = q3 + 1.5 * iqr;
-			// Keeps only values strictly above lower and strictly below upper, relying on the list
-			// being sorted; a value equal to a fence is dropped as an outlier.
-			var removed = list.SkipWhile(x => x <= lower).TakeWhile(x => x < upper).ToList();
+			// Keeps the values between the fences, relying on the list being sorted; a value equal to
+			// a fence stays (equal values, whose fences meet, are all kept).
+			var removed = list.SkipWhile(x => x < lower).TakeWhile(x => x <= upper).ToList();
 			if (removed.Count == list.Count) {
 				return median;
 			}

@@ -30,6 +30,7 @@ namespace EvlaTix.WorkerLinkagePlugin
                 if (!result.Exist) Program.ThrowException(ResStr(2));
 
                 var downloadDir = DownloadDir;
+                downloadDir.Create();
                 // Only the file name part of the server path is used, so the file always lands in
                 // the download folder.
                 var file = downloadDir.GetFile(System.IO.Path.GetFileName(result.FileName));
@@ -43,8 +44,12 @@ namespace EvlaTix.WorkerLinkagePlugin
                     Program.ThrowException(ResStr(2));
                 }
                 file.WriteAllBytes(result.Bytes);
-                // Opens the saved file with the program Windows associates with its type.
-                System.Diagnostics.Process.Start(file.FullName);
+                // Opens the saved file with the program Windows associates with its type; Mono cannot
+                // shell-execute a video, so off Windows it goes to the desktop's opener.
+                if (Environment.OSVersion.Platform == PlatformID.Unix)
+                    System.Diagnostics.Process.Start("xdg-open", "\"" + file.FullName + "\"");
+                else
+                    System.Diagnostics.Process.Start(file.FullName);
             });
         }
     }

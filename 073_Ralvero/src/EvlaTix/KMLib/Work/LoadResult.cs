@@ -34,7 +34,8 @@ namespace EvlaTix.KMLib.Work
 
         private Operation.Operations ReadOperations(MachineInfo mc)
         {
-            var ret = new Operation.Operations();
+            // with the worker linkage and FANUC operator history, which the time chart's menu offers
+            var ret = new Operation.Operations { ReadWorkerLinkDataEnabled = true, ReadFanucOperationDataEnabled = true };
             ret.Read(mc, Config.BeginDate, Config.EndDate);
             return ret;
         }
