@@ -180,15 +180,17 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
             // the chart page's Excel output: its chart and legend images into ManMachineExcelSeq
             var path = Path.Combine(DataDir, "ManMachineChart.xlsx");
-            using (var host = new Form())
+            using (var host = new Form { Size = new Size(1200, 800) })
             {
-                var page = new ManMachineChartPage(seq);
+                var page = new ManMachineChartPage(seq) { Dock = DockStyle.Fill };
                 host.Controls.Add(page);
                 host.Show();
+                Application.DoEvents();
                 Bitmap Img(string name) => (Bitmap)typeof(ManMachineChartPage).GetMethod(name, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(page, null);
                 using (var chart = Img("CreateChartImg"))
                 using (var legend = Img("CreateLegendImg"))
                 {
+                    Assert.InRange(chart.Width + legend.Width, 2, 20000);
                     seq.AllResult.WriteToExcel(path, chart, legend);
                 }
             }
@@ -200,13 +202,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Assert.Equal(("Machine", "MC-1 Vertical center", "P-10", "O1000"), (config.Cells[4, 1].Text, config.Cells[4, 2].Text, config.Cells[4, 4].Text, config.Cells[4, 6].Text));
                 Assert.Equal(2, book.Workbook.Worksheets["Chart"].Drawings.Count);
                 // cycles (a program run with the stops before it): mc-001 08:00-08:40, 08:40-09:20, 09:20-10:00, all
-                // 40 min; mc-002 08:00-08:50, 08:50-09:30, 09:30-10:10, 50 min; all machines at work from 5 cycle starts
+                // 40 min; mc-002 08:00-08:50 (50 min), 08:50-09:30, 09:30-10:10 (40 min). Both machines are in a cycle
+                // at each of the 5 cycle starts (08:00, 08:40, 08:50, 09:20, 09:30): mc-002's cycles there take
+                // 50, 50, 40, 40, 40 min, whose median is 40
                 var data = book.Workbook.Worksheets["Data"];
                 var rows = Enumerable.Range(1, data.Dimension.End.Row).Select(r => Enumerable.Range(1, data.Dimension.End.Column).Select(c => data.Cells[r, c].Text).ToList()).ToList();
                 var cycles = rows.Where(x => x[1] == "Cycle time").ToList();
                 Assert.Equal(new[] { "MC-1 Vertical center", "MC-2 Horizontal center" }, cycles.Select(x => x[0]));
-                Assert.Equal(new[] { "00:40:00", "00:50:00" }, cycles.Select(x => x[2]));
-                Assert.Equal(3 + 5, cycles[0].Count(x => x != ""));
+                Assert.Equal(new[] { "00:40:00", "00:40:00" }, cycles.Select(x => x[2]));
+                Assert.Equal(new[] { "00:50:00", "00:50:00", "00:40:00", "00:40:00", "00:40:00" }, cycles[1].Skip(3).Take(5));
             }
         }
 

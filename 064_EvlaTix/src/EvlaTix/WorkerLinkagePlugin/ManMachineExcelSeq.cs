@@ -53,6 +53,8 @@ namespace EvlaTix.WorkerLinkagePlugin
 		private static void WriteChartSheet(ExcelWorksheet sheet, string name, Bitmap chartImg, Bitmap legendImg)
 		{
 			sheet.Name = name;
+			// Mono's bitmaps have no resolution (0 dpi), on which EPPlus never finishes placing a picture
+			foreach (var img in new[] { chartImg, legendImg }.Where(x => x.HorizontalResolution <= 0)) img.SetResolution(96, 96);
 			sheet.Drawings.AddPicture("Legend", legendImg);
 			var chartPic = sheet.Drawings.AddPicture("Chart", chartImg);
 			// Moves the chart right past the legend by one column per 64 legend pixels, plus one.
