@@ -25,12 +25,6 @@ namespace Ralvero.Common.Data
             foreach (var item in items.ToList()) dic.Add(item.Key, item.Value);
         }
 
-        public static void Deconstruct<TKey, TElement>(this IGrouping<TKey, TElement> group, out TKey key, out IEnumerable<TElement> values)
-        {
-            key = group.Key;
-            values = group;
-        }
-
         /// <summary>The colour with its brightness (HSV value) multiplied by rate, hue and saturation kept</summary>
         public static System.Drawing.Color MulV(this System.Drawing.Color color, double rate)
         {
