@@ -35,17 +35,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Viewer.Setup(x => x.DocPath).Returns(DataDir);
             // the template beside the viewer's exe (Resources/ProductionPlanTemplate.xlsm)
             Viewer.Setup(x => x.ExePath).Returns(AppDomain.CurrentDomain.BaseDirectory);
-            // The screen is an MDI child in the viewer (it sizes its graphs by its parent); here its host is shown modal
-            // until the test closes the screen
+            // The screen is an MDI child in the viewer (it sizes its graphs by its parent), shown without waiting as
+            // there, so that the screen's close handlers are in place (the job waits until the screen is closed)
             Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f =>
             {
-                using (var host = new Form { IsMdiContainer = true, Size = new System.Drawing.Size(1200, 900) })
-                {
-                    f.MdiParent = host;
-                    host.Shown += (s, e) => f.Show();
-                    f.FormClosed += (s, e) => host.Close();
-                    host.ShowDialog();
-                }
+                var host = new Form { IsMdiContainer = true, Size = new System.Drawing.Size(1200, 900) };
+                f.MdiParent = host;
+                f.FormClosed += (s, e) => host.Close();
+                host.Show();
+                f.Show();
             });
             string Day(int days) => Monday.AddDays(days).ToString("yyyy-MM-dd");
             // one plan of mc-001: 10 and 12 pieces planned on Monday and Tuesday, 8 of them finished (1 NG); one of mc-002
@@ -90,7 +88,22 @@ namespace EvlaTix.ViewerPluginBase.Tests
             WaitFor(() => Plans(f).Valid && !Busy(f) && Named<Button>(f, "btnSave").Enabled);
         }
 
-        static System.Action OpenByHook() => () => new ViewerPlugin().ShowProductionPlanForm("mc-001");
+        static System.Action OpenByHook() => UntilClosed(() => new ViewerPlugin().ShowProductionPlanForm("mc-001"));
+
+        /// <summary>The job that opens the screen, then runs the loop until the screen is closed</summary>
+        static System.Action UntilClosed(System.Action open) => () =>
+        {
+            open();
+            while (Application.OpenForms.Cast<Form>().Any(IsPlanForm)) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
+        };
+
+        /// <summary>The screen's plans as they are before the screen is closed (closing clears them)</summary>
+        static ProductionPlanList Copy(ProductionPlanList plans)
+        {
+            var copy = new ProductionPlanList();
+            copy.CopyFrom(plans);
+            return copy;
+        }
 
         static void Invoke(PrintDocument document, string method, EventArgs e) =>
             typeof(PrintDocument).GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(document, new object[] { e });
@@ -112,13 +125,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var item = new ViewerPlugin().GetMenuItems().Single();
             Assert.Equal("Production plan", item.Text);
             string menuTitle = null;
-            Play(() => item.Action(), (IsPlanForm, f => { menuTitle = f.Text; f.Close(); }));
+            Play(UntilClosed(() => item.Action()), (IsPlanForm, f => { menuTitle = f.Text; f.Close(); }));
             ProductionPlanList plans = null;
             int gridRows = 0;
             Play(OpenByHook(), (IsPlanForm, f =>
             {
                 Refresh(f);
-                plans = Plans(f);
+                plans = Copy(Plans(f));
                 var grid = Find<DataGridView>(f).Single();
                 WaitFor(() => grid.RowCount > 7);
                 gridRows = grid.RowCount;
@@ -133,6 +146,39 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(10, plans.GetSum(Monday).PlanCount);
             // seven header rows and eight rows a plan
             Assert.Equal(7 + 8, gridRows);
+        }
+
+        [Fact]
+        public void A_days_count_edited_in_the_grid_is_saved_on_the_server_and_shown_when_reopened()
+        {
+            var lastToast = Ralvero.Common.UI.Toast.Last;
+            string saved = null;
+            (int, int) reopened = default;
+            Play(OpenByHook(), (IsPlanForm, Safe(f =>
+            {
+                Refresh(f);
+                var grid = Find<DataGridView>(f).Single();
+                WaitFor(() => grid.RowCount > 7);
+                // Monday's planned count of P1 (10), in the plan's first row, typed over with 15
+                grid.CurrentCell = grid.Rows[7].Cells.Cast<DataGridViewCell>().First(x => !x.ReadOnly && Convert.ToString(x.Value) == "10");
+                grid.BeginEdit(true);
+                grid.EditingControl.Text = "15";
+                grid.EndEdit();
+                Click(f, "btnSave");
+                // the toast of the save is shown once the plans are read again
+                WaitFor(() => Ralvero.Common.UI.Toast.Last != lastToast && !Busy(f));
+                saved = Ralvero.Common.UI.Toast.Last?.Message;
+                Ralvero.Common.UI.Toast.Last?.Close();
+                f.Close();
+            })));
+            Play(OpenByHook(), (IsPlanForm, Safe(f => { Refresh(f); var plan = Plans(f).Items.Single(); reopened = (plan[Monday].PlanCount, plan.Sum.PlanCount); f.Close(); })));
+            Assert.Null(Failure);
+
+            Assert.False(string.IsNullOrEmpty(saved));
+            var back = Service.BeginProductionPlanEditing(new ProductionPlanSearchConfig { McId = "mc-001", DateMin = Monday, DateMax = Monday.AddDays(6) });
+            Service.EndSession(back.SessionId);
+            Assert.Equal((15, 12), (back.Plans.Items.Single()[Monday].PlanCount, back.Plans.Items.Single()[Monday.AddDays(1)].PlanCount));
+            Assert.Equal((15, 27), reopened);
         }
 
         [Fact]
@@ -167,7 +213,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 }),
                 // P1 is overwritten by the workbook's row
                 (IsMessage, box => ((Ralvero.Common.UI.IMsgBoxForm)box).ClickFirstButton()),
-                (IsPlanForm, f => { imported = Plans(f); f.Close(); })));
+                (IsPlanForm, f => { imported = Copy(Plans(f)); f.Close(); }),
+                // closed unsaved: the imported plans are discarded
+                (IsMessage, box => ((Ralvero.Common.UI.IMsgBoxForm)box).ClickFirstButton())));
 
             Assert.Null(Failure);
             Assert.Null(played);
@@ -225,7 +273,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             string message = null;
             var valid = true;
             var item = new ViewerPlugin().GetMenuItems().Single();
-            Play(() => item.Action(),
+            Play(UntilClosed(() => item.Action()),
                 (IsPlanForm, f => Click(f, "btnRefresh")),
                 (IsMessage, box => { message = MessageOf(box); box.Close(); }),
                 (IsPlanForm, f => { WaitFor(() => !Busy(f)); valid = Plans(f).Valid; f.Close(); }));

@@ -45,8 +45,11 @@ namespace Ralvero.Common.UI
         public static Toast Show(IWin32Window owner, string message, int msec, bool topMost = false)
         {
             var ownerForm = owner as Form ?? (owner as Control)?.FindForm();
-            if (ownerForm != null && ownerForm.InvokeRequired)
-                return (Toast)ownerForm.Invoke(new Func<Toast>(() => Show(owner, message, msec, topMost)));
+            // Called off the screens' thread (a worker's progress block), the toast is shown on the screens' thread:
+            // a form shown, or a message loop run, on a second thread breaks Mono's windowing
+            var uiForm = ownerForm ?? Application.OpenForms.Cast<Form>().FirstOrDefault(x => x.IsHandleCreated && !(x is ProgressForm) && !(x is Toast));
+            if (uiForm != null && uiForm.InvokeRequired)
+                return (Toast)uiForm.Invoke(new Func<Toast>(() => Show(owner, message, msec, topMost)));
             var toast = new Toast(message, msec, topMost);
             var size = toast.GetPreferredSize(Size.Empty);
             var area = ownerForm != null && ownerForm.Visible ? ownerForm.Bounds : Screen.PrimaryScreen.WorkingArea;
