@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.KMV.Forms;
@@ -14,6 +15,14 @@ namespace EvlaTix.KMV.Tests
         public NeckProcessSearchNoDataTests(ServerFixture fx)
         {
             Fx = fx;
+        }
+
+        /// <summary>The open forms of type T; read again when the progress window's thread changed the list meanwhile</summary>
+        static List<T> Open<T>()
+        {
+            while (true)
+                try { return Application.OpenForms.OfType<T>().ToList(); }
+                catch (InvalidOperationException) { }
         }
 
         static string Texts(Control c) => c.Text + " " + string.Join(" ", c.Controls.Cast<Control>().Select(Texts));
@@ -39,7 +48,7 @@ namespace EvlaTix.KMV.Tests
             try
             {
                 new MenuForm().GetMenuItems().Single(x => x.MenuId == NeckProcessSearchForm.GetMenuId()).Action();
-                var form = Application.OpenForms.OfType<NeckProcessSearchForm>().Last();
+                var form = Open<NeckProcessSearchForm>().Last();
                 var wait = DateTime.Now.AddSeconds(20);
                 while (!form.Enabled && DateTime.Now < wait) Application.DoEvents();
                 ((Button)form.Controls.Find("btnRefleshGraph", true).Single()).PerformClick();
@@ -51,7 +60,7 @@ namespace EvlaTix.KMV.Tests
                 timer.Stop();
             }
             Assert.Contains(Program.ResStr.Get(nameof(NeckProcessSearchForm), 1), message);
-            Application.OpenForms.OfType<NeckProcessSearchForm>().ToList().ForEach(x => x.Close());
+            Open<NeckProcessSearchForm>().ForEach(x => x.Close());
         }
     }
 }
