@@ -305,7 +305,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     Find<ComboBox>(f).First(x => x.Text == "*").Text = pdf;
                     Find<Button>(f).First(b => b.Text.Replace("&", "") == "Open").PerformClick();
                 }),
-                (Is<McAccident2DocumentForm>(), f =>
+                // the form stays open under the dialog: its next step waits for the file listed
+                (f => f is McAccident2DocumentForm && Find<McAccident2DocumentInfoView>(f).Any(), f =>
                 {
                     listed = Find<McAccident2DocumentInfoView>(Find<McAccident2DocumentInfosView>(f).Single(x => x.Type == McAccident2DocumentType.RequestDoc))
                         .Select(x => Named<Control>(x, "lblTitle").Text).ToArray();

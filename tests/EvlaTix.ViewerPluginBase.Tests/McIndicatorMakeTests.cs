@@ -233,7 +233,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     var condition = Page<SelectConditionStepCtrl>(f);
                     Click(condition, "btnSearchProcessList");
                     // the runs of the last month: the one of two days ago chosen
-                    Named<DataGridView>(condition, "dgvProcessList").Rows.Cast<DataGridViewRow>().Single(x => x.Cells[1].Value as string == "P-20").Selected = true;
+                    var processes = Named<DataGridView>(condition, "dgvProcessList");
+                    WaitFor(() => processes.Rows.Cast<DataGridViewRow>().Any(x => x.Cells[1].Value as string == "P-20"));
+                    processes.Rows.Cast<DataGridViewRow>().Single(x => x.Cells[1].Value as string == "P-20").Selected = true;
                     condition.GoForward();
                     // the program's second block picked, the first trend (cutting force) aggregated
                     var page = Page<EditProcessDataConfigStepCtrl>(f);
