@@ -13,6 +13,8 @@ namespace Ralvero.Common.Data
     /// <summary>Extensions of string</summary>
     public static class StringMixIn
     {
+        /// <summary>Writes the text to the file (UTF-8), replacing it</summary>
+        public static void WriteTextFile(this string text, string path) => System.IO.File.WriteAllText(path, text);
         public static string FormatStr(this string format, params object[] args) => string.Format(format, args);
         /// <summary>Runs the function under the progress window with this message (Skin.Progress)</summary>
         public static TResult Progress<TResult>(this string msg, Func<TResult> func) => Skin.Progress(msg, func);
@@ -237,6 +239,7 @@ namespace Ralvero.Common.Data
         public static double ToOver(this double value, double min) => Math.Max(value, min);
         public static double ToUnder(this double value, double max) => Math.Min(value, max);
         public static bool IsBetween(this double value, double min, double max) => min <= value && value <= max;
+        public static bool IsBetween(this float value, float min, float max) => min <= value && value <= max;
         public static bool IsBetween(this DateTime value, DateTime min, DateTime max) => min <= value && value <= max;
         public static double ToBetween(this double value, double min, double max) => Math.Max(min, Math.Min(max, value));
         public static TimeSpan MSec(this double value) => TimeSpan.FromMilliseconds(value);
@@ -543,6 +546,7 @@ namespace Ralvero.Common.Data
     {
         public static bool IsNullOrEmpty<T>(this ICollection<T> items) => items == null || items.Count == 0;
         public static bool IsNotEmpty<T>(this ICollection<T> items) => items.IsNullOrEmpty().Not();
+        public static bool ContainsAny<T>(this IEnumerable<T> items, IEnumerable<T> values) => values.Any(items.Contains);
         /// <summary>Cuts the list to count items, or pads it with default values up to count</summary>
         public static void Resize<T>(this List<T> list, int count)
         {

@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.Text;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.Work;
@@ -11,8 +10,10 @@ using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Enums;
+using EvlaTix.KMV.LoadEqualizeFuncs;
+using static Ralvero.Common.Data.BoolMixIn;
 
-namespace EvlaTix.IXNEVEL
+namespace EvlaTix.KMV
 {
     public class LoadEqualizeSeq
     {

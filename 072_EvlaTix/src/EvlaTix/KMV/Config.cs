@@ -11,7 +11,7 @@ using EvlaTix.KMLib.Configs;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMVL;
 using EvlaTix.KMV.Configs;
-// using EvlaTix.KMV.LoadEqualizeFuncs;
+using EvlaTix.KMV.LoadEqualizeFuncs;
 using EvlaTix.KMV.HistoryDataSearches;
 using Ralvero.Common.UI;
 using CutPathGraphConfig = EvlaTix.KMLib.CutResults.CutPaths.CutPathGraphConfig;
@@ -43,8 +43,7 @@ namespace EvlaTix.KMV
 
         public CutPathGraphConfig CutPathGraphConfig => CutPathGraph;
 
-        // LoadEqualize: out with the load equalizing screens (its conditions read CutResultTrendInfo's fields as nullable, GalleVio's are not yet): 
-        // public LoadEqualizeConfig LoadEqualize { get; set; }
+        public LoadEqualizeConfig LoadEqualize { get; set; }
 
         public CacheConfig Cache { get; set; }
 
@@ -194,7 +193,7 @@ namespace EvlaTix.KMV
         public Config() : base()
         {
             this.App = new();
-            // this.LoadEqualize = new();
+            this.LoadEqualize = new();
             this.Cache = new();
             this.PrevMcList = new();
             this.CutPathGraph = new();
@@ -320,8 +319,8 @@ namespace EvlaTix.KMV
                     // leaving later sections at their Clear() values.
                     if (!App.Read(ini)) { return false; }
 
-                    // ini.Section = "LoadEqualize";
-                    // if (!LoadEqualize.Read(ini)) { return false; }
+                    ini.Section = "LoadEqualize";
+                    if (!LoadEqualize.Read(ini)) { return false; }
 
                     ini.Section = "Cache";
                     if (!Cache.Read(ini)) return false;
@@ -359,8 +358,8 @@ namespace EvlaTix.KMV
                     ini.Section = "App";
                     if (!App.Write(ini, all)) { return false; }
 
-                    // ini.Section = "LoadEqualize";
-                    // if (!LoadEqualize.Write(ini, all)) { return false; }
+                    ini.Section = "LoadEqualize";
+                    if (!LoadEqualize.Write(ini, all)) { return false; }
 
                     ini.Section = "Cache";
                     if (!Cache.Write(ini, all)) return false;
@@ -517,7 +516,7 @@ namespace EvlaTix.KMV
             }
             App.WebApi.ValidateTarget(DeveloperDebug);
             App.Validate();
-            // LoadEqualize.Validate();
+            LoadEqualize.Validate();
             Cache.Validate();
             AppValues.Validate();
             CutPathGraph.Validate();

@@ -55,7 +55,7 @@ namespace EvlaTix.KMV
             }
         }
 
-        public static EqualizeGCodeType DoubleToGCodeType(List<double> values)
+        public static EqualizeGCodeType DoubleToGCodeType(this List<double> values)
         {
             // Returns the first of G01, G02, G03 in enum order whose code appears in values, or
             // None if none appears. For example, {3, 1} gives G01. None and ChangeF are excluded,
@@ -65,12 +65,15 @@ namespace EvlaTix.KMV
             return gCodeType;
         }
 
-        public static EqualizeGCodeType DoubleToGCodeTypeWithFOnly(List<double> values, PrgSpan span, EqualizeInfos infos,
+        public static EqualizeGCodeType DoubleToGCodeTypeWithFOnly(this List<double> values, PrgSpan span, EqualizeInfos infos,
             Operations operations)
         {
             var gCodeType = DoubleToGCodeType(values);
             return gCodeType;
         }
+
+        /// <summary>The block gives an axis by a macro variable</summary>
+        public static bool IsPointMacro(this string code) => ConditionFuncs.IsPointMacro(code);
 
         public static bool SpanContainsCut(Operations operations, PrgSpan span, ICutResult cutResult)
         {

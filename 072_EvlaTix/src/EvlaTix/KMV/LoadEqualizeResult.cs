@@ -551,7 +551,7 @@ public class LoadEqualizeResult
         var afterPrgList = result.Aft;
         var temporaryMcCode = new McPrgCode(afterPrgList);
 
-        temporaryMcCode.SetPrgCodeInfos(MachineMajorType.Undefined, new List<GalleVio.SqlServerModel.PartsNoFormat>());
+        temporaryMcCode.SetPrgCodeInfos(MachineMajorType.Undefined, new List<GalleVio.PartsNoFormat>());
         var prgStartLine = temporaryMcCode.GetPrgRow();
 
         var newBeforePg = new List<string>();
@@ -675,7 +675,7 @@ public class LoadEqualizeResult
         });
     }
 
-    private static String ResStr(int no)
+    private String ResStr(int no)
     {
         return Program.ResStr.Get(nameof(LoadEqualizeResult), no);
     }

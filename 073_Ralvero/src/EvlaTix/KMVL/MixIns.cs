@@ -58,10 +58,6 @@ namespace EvlaTix.KMVL
             return ret;
         }
 
-        public static bool ContainsAny<T>(this IEnumerable<T> items, IEnumerable<T> values) => values.Any(items.Contains);
-
-        public static bool IsBetween(this float value, float min, float max) => min <= value && value <= max;
-
         public static void AddMany<T>(this List<T> list, params T[] items) => list.AddRange(items);
 
         /// <summary>The text on one line</summary>

@@ -167,7 +167,7 @@ namespace EvlaTix.KMLib.Controls
         public double GetMaxValue(CutResultTrendInfo info)
         {
             if (info == null || path == null) { return 0; }
-            var values = SelectedSpans.SelectMany(x => path.GetTrend(info.TrendType, x)).ToList();
+            var values = SelectedSpans.SelectMany(x => path.GetTrend(info, x)).ToList();
             return values.Count == 0 ? 0 : values.Max();
         }
 

@@ -54,7 +54,7 @@ namespace EvlaTix.KMLib.Enums
         public static bool IsAcc(this CutResultTrendType type) => type.EqualsAny(CutResultTrendType.AccX, CutResultTrendType.AccY, CutResultTrendType.AccZ, CutResultTrendType.AE);
         public static bool IsAccFft(this CutResultTrendType type) => type.EqualsAny(CutResultTrendType.AccXFft, CutResultTrendType.AccYFft, CutResultTrendType.AccZFft);
 
-        public static string Name(this CutResultTrendType type, CutTorqueSrc src) => type.ToString();
+        public static string Name(this CutResultTrendType type, CutTorqueSrc src = default) => type.ToString();
 
         public static string NameWithUnit(this CutResultTrendType type, CutTorqueSrc src, GalleVio.Enums.LengthUnitType unit)
             => type.Name(src) + (type.Unit() == "" ? "" : $"[{type.Unit()}]");

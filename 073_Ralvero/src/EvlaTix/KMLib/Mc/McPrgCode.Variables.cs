@@ -49,6 +49,8 @@ namespace EvlaTix.KMLib.Mc
         public char VariableChar { get; set; }
         public string ValueStr { get; set; } = "";
         public bool ValueIsMcVar => ValueStr.StartsWith("#") || ValueStr.StartsWith("[");
+        /// <summary>The number as written (a G or M code, or a value with its point)</summary>
+        public double Value => GetValue(1);
 
         /// <summary>The value in mm: a number without a point is in least input increments (minCoeff mm each); a variable gives 0</summary>
         public double GetValue(double minCoeff)
@@ -70,24 +72,19 @@ namespace EvlaTix.KMLib.Mc
     }
 
     /// <summary>A path's program texts by program name</summary>
-    public class PathPrgCodes
+    public class PathPrgCodes : Dictionary<string, McPrgCode>
     {
-        public Dictionary<string, McPrgCode> Items { get; }
-
-        public PathPrgCodes() : this(new Dictionary<string, McPrgCode>())
+        public PathPrgCodes()
         {
         }
 
-        public PathPrgCodes(Dictionary<string, McPrgCode> items)
+        public PathPrgCodes(Dictionary<string, McPrgCode> items) : base(items ?? new Dictionary<string, McPrgCode>())
         {
-            Items = items ?? new Dictionary<string, McPrgCode>();
         }
 
-        public McPrgCode this[string prgName] => Items[prgName];
+        public Dictionary<string, McPrgCode> Items => this;
 
-        public bool ContainsPgName(string prgName) => Items.ContainsKey(prgName);
-
-        public static implicit operator PathPrgCodes(Dictionary<string, McPrgCode> items) => new PathPrgCodes(items);
+        public bool ContainsPgName(string prgName) => ContainsKey(prgName);
     }
 
     /// <summary>Program names and numbers ("O0100" is program 100)</summary>

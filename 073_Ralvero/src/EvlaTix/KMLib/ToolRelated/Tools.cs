@@ -107,6 +107,7 @@ namespace EvlaTix.KMLib.ToolRelated
         public bool Contains(int no) => ContainsKey(no);
         /// <summary>The tools by number</summary>
         public PathTools Items => this;
+        public PathTools ToolNoKeyItems => this;
         public ToolExcel Excel(ToolInfos toolInfos) => new ToolExcel(this, toolInfos);
     }
 

@@ -21,7 +21,7 @@ namespace EvlaTix.KMLib.Work
         int TargetPathNo { get; set; }
         List<PathResult> PathResults { get; }
         /// <summary>Program texts of each path, by program name</summary>
-        List<Dictionary<string, McPrgCode>> PrgCodes { get; }
+        List<PathPrgCodes> PrgCodes { get; }
         McPrgInfo MainPgInfo { get; set; }
         /// <summary>The load result view the cut was opened from</summary>
         LoadResult LoadResult { get; }
@@ -44,6 +44,9 @@ namespace EvlaTix.KMLib.Work
     /// </summary>
     public partial class CutResult : ICutResult
     {
+        /// <summary>The feed per revolution (per cutter with cutters above 1), 0 without a spindle speed</summary>
+        public static double CalcFeedPerRev(double feedPerMin, double rev, int cutters) => rev > 0 ? feedPerMin / rev / cutters.ToOver(1) : 0;
+
         public LoadResult LoadResult { get; }
         public LoadResultConfig Config => LoadResult.Config;
         public MachineInfo Mc => Config.TargetMc;
@@ -54,7 +57,7 @@ namespace EvlaTix.KMLib.Work
         public double TrendInterval { get; set; } = 100;
         public int TargetPathNo { get; set; }
         public List<PathResult> PathResults { get; } = new List<PathResult>();
-        public List<Dictionary<string, McPrgCode>> PrgCodes { get; } = new List<Dictionary<string, McPrgCode>>();
+        public List<PathPrgCodes> PrgCodes { get; } = new List<PathPrgCodes>();
         public McPrgInfo MainPgInfo { get; set; } = new McPrgInfo();
         public Tools Tools { get; set; } = new Tools();
         /// <summary>Programs the recording holds no text of (see CheckPrgNonShare)</summary>
@@ -83,7 +86,7 @@ namespace EvlaTix.KMLib.Work
             if (unit == displayUnit) { return; }
             // The position trends are read in millimeters; back to millimeters first, then into the unit
             var factor = GalleVio.Enums.LengthUnitTypeMixin.MmToInch(unit, 1) / GalleVio.Enums.LengthUnitTypeMixin.MmToInch(displayUnit, 1);
-            foreach (var trend in PathResults.SelectMany(p => p.ListTrends).Where(x => PositionTrends.Contains(x.Key.TrendType)))
+            foreach (var trend in PathResults.SelectMany(p => p.ListTrends).Where(x => PositionTrends.Any(t => t == x.Key.TrendType)))
             {
                 for (int i = 0; i < trend.Value.Count; i++) { trend.Value[i] *= factor; }
             }
@@ -139,7 +142,7 @@ namespace EvlaTix.KMLib.Work
         public void CheckPrgNonShare()
         {
             NonSharePrgNames.Clear();
-            var codes = PrgCodes.ElementAtOrDefault(TargetPathNo) ?? new Dictionary<string, McPrgCode>();
+            var codes = PrgCodes.ElementAtOrDefault(TargetPathNo) ?? new PathPrgCodes();
             NonSharePrgNames.AddRange((TargetPathResult?.PrgSpans ?? new List<PrgSpan>())
                 .Select(x => x.PrgName).Distinct().Where(x => codes.ContainsKey(x).Not()));
         }
@@ -160,7 +163,7 @@ namespace EvlaTix.KMLib.Work
         public List<CutResultTrendInfo> TrendInfos(CutResult result) => ListTrends.Keys.ToList();
 
         public List<CutResultTrendInfo> TrendInfosOfTrendType(CutResult result, IEnumerable<CutResultTrendType> types)
-            => ListTrends.Keys.Where(x => types.Contains(x.TrendType)).ToList();
+            => ListTrends.Keys.Where(x => types.Any(t => t == x.TrendType)).ToList();
 
         public List<CutResultTrendInfo> TrendInfosOfAddAxis(ICutResult result) => ListTrends.Keys.Where(x => x.AddAxisIndex >= 0).ToList();
 

@@ -112,7 +112,7 @@ namespace EvlaTix.KMLib.Work
                     {
                         var path = new PathResult { PathIndex = p, Cut = result };
                         result.PathResults.Add(path);
-                        result.PrgCodes.Add(new Dictionary<string, McPrgCode>());
+                        result.PrgCodes.Add(new PathPrgCodes());
                         if (all && ReadSpans(ini, path).Not())
                         {
                             return Fail($"The program blocks of path {p + 1} cannot be read");

@@ -14,6 +14,9 @@ namespace EvlaTix.KMLib.Work
         public ICutResult Cut { get; set; }
 
         public MachineInfo Mc => Cut?.Mc;
+        public int TrendInterval => (int)(Cut?.TrendInterval ?? 100);
+        public DateTime BeginDate => Cut?.BeginDate ?? default;
+        public DateTime EndDate => Cut?.EndDate ?? default;
 
         /// <summary>Trends whose samples are lists (e.g. the modal G codes active at each sample)</summary>
         public Dictionary<CutResultTrendType, List<List<float>>> ListValueTrends { get; } = new Dictionary<CutResultTrendType, List<List<float>>>();
@@ -21,8 +24,10 @@ namespace EvlaTix.KMLib.Work
         public List<CutResultTrendInfo> TrendInfos(ICutResult result) => ListTrends.Keys.ToList();
 
         /// <summary>The samples of a trend within span (all of them without a span); an unrecorded trend gives an empty list</summary>
-        public List<float> GetTrend(CutResultTrendType type, IDateTimeRange span = null)
-            => Slice(ListTrends.ValueOrDefault(new CutResultTrendInfo(type)) ?? new List<double>(), span).Select(x => (float)x).ToList();
+        public List<float> GetTrend(CutResultTrendType type, IDateTimeRange span = null) => GetTrend(new CutResultTrendInfo(type), span);
+
+        public List<float> GetTrend(CutResultTrendInfo info, IDateTimeRange span = null)
+            => Slice(ListTrends.ValueOrDefault(info) ?? new List<double>(), span).Select(x => (float)x).ToList();
 
         public List<List<float>> GetListTrend(CutResultTrendType type, IDateTimeRange span = null)
             => Slice(ListValueTrends.ValueOrDefault(type) ?? new List<List<float>>(), span);

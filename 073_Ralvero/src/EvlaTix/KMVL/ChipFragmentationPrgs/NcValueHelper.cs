@@ -1,6 +1,6 @@
 using System.Globalization;
 
-namespace EvlaTix.KMVL.ChipFragmentationPrgs
+namespace EvlaTix.KMVL
 {
     /// <summary>Numbers as an NC program writes them</summary>
     public static class NcValueHelper

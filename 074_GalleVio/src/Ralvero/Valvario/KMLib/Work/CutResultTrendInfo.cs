@@ -9,11 +9,11 @@ namespace EvlaTix.KMLib.Work
     /// </summary>
     public class CutResultTrendInfo : ConfigBase
     {
-        public CutResultTrendType TrendType { get; set; } = CutResultTrendType.CutForce;
+        public CutResultTrendType? TrendType { get; set; } = CutResultTrendType.CutForce;
         /// <summary>Index of the additional axis, -1 for none</summary>
-        public int AddAxisIndex { get; set; } = -1;
+        public int? AddAxisIndex { get; set; } = -1;
         /// <summary>Index of the PMC address, -1 for none</summary>
-        public int PmcAddressIndex { get; set; } = -1;
+        public int? PmcAddressIndex { get; set; } = -1;
         /// <summary>Display name; empty gives the kind's name</summary>
         public string Name { get; set; } = "";
         public string Unit { get; set; } = "";
