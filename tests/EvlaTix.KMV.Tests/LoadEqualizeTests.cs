@@ -1,0 +1,81 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMV.LoadEqualizeFuncs;
+using Xunit;
+
+namespace EvlaTix.KMV.Tests
+{
+    /// <summary>
+    /// Load equalizing of the stand-in's cut of mc-001 of 2026/11/25 10:00 (SampleData/files/CutResults):
+    /// program O3000, whose blocks 4 and 5 (G01 at F300) cut at a load of 40 and 80
+    /// </summary>
+    public class LoadEqualizeTests : IClassFixture<ServerFixture>
+    {
+        readonly ServerFixture Fx;
+        static readonly DateTime Begin = new DateTime(2026, 11, 25, 10, 0, 0);
+
+        public LoadEqualizeTests(ServerFixture fx)
+        {
+            Fx = fx;
+        }
+
+        CutResult ReadCut()
+        {
+            Fx.Start();
+            var cut = new CutResult(new MachineInfo { McId = "mc-001" });
+            using (var reader = new CutResultFileReader(Begin))
+            {
+                Assert.True(reader.ReadAll(cut, "mc-001"), reader.LastErrMsg);
+            }
+            return cut;
+        }
+
+        /// <summary>The settings the viewer reads, with a target load of 50</summary>
+        static LoadEqualizeConditionsConfig Conditions()
+        {
+            var config = new LoadEqualizeConditionsConfig();
+            config.CopyFrom(Program.Config.LoadEqualize.Conditions);
+            config.TargetLoad = new CutResultTrendInfo(CutResultTrendType.CutForce);
+            config.TargetValue = 50;
+            config.ModalFBackEnabled = true;
+            return config;
+        }
+
+        [Fact]
+        public void The_feeds_of_the_blocks_are_set_from_the_target_load_and_the_new_program_is_written()
+        {
+            var cut = ReadCut();
+            var spans = cut.PathResults[0].PrgSpans.ToList();
+            var config = Conditions();
+            Assert.Empty(new ConditionFuncs(cut, spans, 0, config).CheckCondition().Error);
+
+            var seq = new LoadEqualizeSeq(cut, spans, 0, config);
+            seq.CalcEqualize(new List<CutResultTrendInfo> { config.TargetLoad });
+
+            // F300 times 50 / 40 and 50 / 80 (the last block's feed kept in the result); the modal F300 back after the last equalized block
+            Assert.Equal(new[] { 187.5f }, seq.Result.FeedRates);
+            var dir = Path.Combine(Fx.Root, "equalized");
+            seq.Result.OutputProgramCodes(dir, cut, null);
+            var written = File.ReadAllLines(Path.Combine(dir, "O3000.txt"));
+            var source = cut.PrgCodes[0]["O3000"].Lines;
+            Assert.StartsWith("(SELSAREN-TELNEFEN01@", written[2]);
+            Assert.Equal(new[] { "O3000", "(LOAD EQUALIZE SAMPLE)", "T1 M6", "G90 G54 G00 X0. Y0. S1000 M3", "G01 X30. F375.", "G01 X60. F187.5", "F300.", "G00 Z50.", "M30" },
+                written.Where((x, i) => i != 2).ToArray());
+            Assert.Equal(source, File.ReadAllLines(Path.Combine(dir, "O3000" + Program.ResStr.Get(nameof(LoadEqualizeResult), 1) + ".txt")));
+        }
+
+        [Fact]
+        public void A_selection_without_a_feed_move_gives_its_message()
+        {
+            var cut = ReadCut();
+            var rapid = cut.PathResults[0].PrgSpans.Where(x => x.BlockNo == 6).ToList();
+            var info = new ConditionFuncs(cut, rapid, 0, Conditions()).CheckCondition();
+            Assert.Equal(Program.ResStr.Get("LoadEqConditionFuncs", 3), Assert.Single(info.Error));
+        }
+    }
+}
