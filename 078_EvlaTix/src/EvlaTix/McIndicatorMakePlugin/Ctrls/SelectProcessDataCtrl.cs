@@ -87,7 +87,7 @@ namespace EvlaTix.McIndicatorMakePlugin.Ctrls
             if (Seq.IsNewConfig && EditedConfig.TrendName.IsNullOrWhiteSpace())
             {
                 var item = DisplayGraphItems.FirstOrDefault().TrendInfo;
-                EditedConfig.TrendType = item.TrendType;
+                EditedConfig.TrendType = item.TrendType ?? default;
                 EditedConfig.TrendName = item.NameWithUnit;
             }
 
