@@ -32,7 +32,7 @@ namespace EvlaTix.KMV.Tests
             Fx = fx;
         }
 
-        static T Field<T>(object o, string name) => (T)o.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(o);
+        internal static T Field<T>(object o, string name) => (T)o.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(o);
 
         [Fact]
         public void The_span_picker_draws_the_cuts_load_trends_and_shows_the_code_of_the_selected_span()
@@ -169,7 +169,7 @@ namespace EvlaTix.KMV.Tests
         /// Runs open, which shows the dialog; fill sets the dialog, whose button is then clicked; the message boxes'
         /// texts are given back (each closed).
         /// </summary>
-        static List<string> RunDialog<TDialog>(Action open, Action<TDialog> fill, string button) where TDialog : Form
+        internal static List<string> RunDialog<TDialog>(Action open, Action<TDialog> fill, string button) where TDialog : Form
         {
             var messages = new List<string>();
             var filled = false;

@@ -3,9 +3,15 @@ using System.Collections.Generic;
 using System.IO;
 using System.Linq;
 using EvlaTix.KMLib;
+using Ralvero.Common.Data;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Work;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.CutResultForms;
+using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.LoadEqualizeFuncs;
+using System.Reflection;
+using System.Windows.Forms;
 using Xunit;
 
 namespace EvlaTix.KMV.Tests
@@ -40,7 +46,7 @@ namespace EvlaTix.KMV.Tests
         {
             var config = new LoadEqualizeConditionsConfig();
             config.CopyFrom(Program.Config.LoadEqualize.Conditions);
-            config.TargetLoad = new CutResultTrendInfo(CutResultTrendType.CutForce);
+            config.TargetLoad = new CutResultTrendInfo(CutResultTrendType.CuttingForce);
             config.TargetValue = 50;
             config.ModalFBackEnabled = true;
             return config;
@@ -67,6 +73,44 @@ namespace EvlaTix.KMV.Tests
             Assert.Equal(new[] { "O3000", "(LOAD EQUALIZE SAMPLE)", "T1 M6", "G90 G54 G00 X0. Y0. S1000 M3", "G01 X30. F375.", "G01 X60. F187.5", "F300.", "G00 Z50.", "M30" },
                 written.Where((x, i) => i != 2).ToArray());
             Assert.Equal(source, File.ReadAllLines(Path.Combine(dir, "O3000" + Program.ResStr.Get(nameof(LoadEqualizeResult), 1) + ".txt")));
+        }
+
+        [Fact]
+        public void The_cut_results_menu_opens_load_equalizing_that_equalizes_the_picked_block_and_writes_its_program()
+        {
+            ReadCut();
+            HistoryDataSearchTests.ShowMainForm();
+            // The machine as the viewer lists it (a machining center: its feeds are per minute)
+            var mc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            var cutForm = CutResultMixin.Show(new CutResult(mc), Begin, -1, "mc-001");
+            typeof(CutResultForm).GetMethod("tsmLoadEqualize_Click", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(cutForm, new object[] { null, EventArgs.Empty });
+            var form = Application.OpenForms.OfType<LoadEqualizeForm>().Last();
+            try
+            {
+                Application.DoEvents();
+                Assert.Equal(Program.MainForm, form.MdiParent);
+                // The condition's program view lists the four blocks; a click on the graph at 10:00:10 picks block 5 (load 80)
+                var condition = Assert.Single(CutResultTests.Field<LoadEqualizeTab>(form, "tab").ConditionCtrls);
+                var prg = CutResultTests.Field<LoadEqualizePrgCtrl>(condition, "ctrlPrg");
+                prg.Select(Begin.AddSeconds(10));
+                Assert.Equal(5, Assert.Single(condition.SelectedSpans).BlockNo);
+                CutResultTests.Field<NumericUpDown>(condition, "numTargetValue").Value = 50;
+
+                CutResultTests.Field<Button>(form, "btnCalc").PerformClick();
+                var result = CutResultTests.Field<LoadEqualizeResultCtrl>(form, "resultCtrl").Results[0];
+                Assert.Contains("G01 X60. F187.5", result.Prg["O3000"].Aft);
+                Assert.Contains("G01 X30. F300.", result.Prg["O3000"].Aft);
+
+                form.Config.OutputDirectory = Path.Combine(Fx.Root, "equalized-form");
+                var messages = CutResultTests.RunDialog<LoadEqualizeOutInfoForm>(() => CutResultTests.Field<Button>(form, "btnOutput").PerformClick(), _ => { }, "btnOutput");
+                Assert.Equal(Program.ResStr.Get(nameof(LoadEqualizeForm), 4).FormatStr(form.Config.OutputDirectory), Assert.Single(messages));
+                Assert.Contains("G01 X60. F187.5", File.ReadAllLines(Path.Combine(form.Config.OutputDirectory, "O3000.txt")));
+            }
+            finally
+            {
+                form.Close();
+                cutForm.Close();
+            }
         }
 
         [Fact]

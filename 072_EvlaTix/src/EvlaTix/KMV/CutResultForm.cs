@@ -735,39 +735,38 @@ namespace EvlaTix.KMV
 
     /// <summary> 切削抵抗一定化NCプログラム出力 </summary>
     private void tsmLoadEqualize_Click(object sender, EventArgs e) {
-      // Next issue: the load equalizing screen (LoadEqualizeFuncs, Config.LoadEqualize) is out of the build yet
-      // Seq.Result.CheckPrgNonShare();
-      // // Without cutting force data there is nothing to equalize, so a message is shown and no form
-      // // is opened.
-      // if (Seq.PathResult.Trends[CutResultTrendType.CuttingForce].Count == 0) {
-      // MsgBox.Show(ResStr(1));
-      // return;
-      // }
-      //
-      // var frm = new LoadEqualizeForm(Seq.PathIndex);
-      // frm.Result = Seq.Result;
-      // frm.MachineName = Seq.Result.Mc.McStr(",");
-      // // This sets the shared configuration itself, not a copy, so the flag stays on after the form
-      // // closes.
-      // Program.Config.LoadEqualize.Conditions.ModalFBackEnabled = true;
-      // frm.Config.CopyFrom(Program.Config.LoadEqualize);
-      // // Feed per minute is used only when FocusType equals the string for MC.
-      // frm.Config.Conditions.FeedRateIsMin = Seq.Result.Mc.FocusType == MtTypeMixin.MtTypeToStr(MtType.MC);
-      // frm.Config.Conditions.FeedRateIsModal = false;
-      // // Items are cloned so edits in the child form do not change this graph.
-      // frm.DisplayGraphItems.Clear();
-      // foreach (var item in graph.DisplayGraphItems) {
-      // frm.DisplayGraphItems.Add(item.Clone());
-      // }
-      // // On close, the form's settings are written back to both the running and the edited
-      // // configuration.
-      // frm.FormClosed += (_, _) => {
-      // Program.Config.LoadEqualize.CopyFrom(frm.Config);
-      // Program.EditedConfig.LoadEqualize.CopyFrom(frm.Config);
-      // };
-      // // Opened as a non-modal child form, unlike the dialog-based exports.
-      // Program.AddChildForm(frm);
-      //
+      Seq.Result.CheckPrgNonShare();
+      // Without cutting force data there is nothing to equalize, so a message is shown and no form
+      // is opened.
+      if (Seq.PathResult.Trends[CutResultTrendType.CuttingForce].Count == 0) {
+        MsgBox.Show(ResStr(1));
+        return;
+      }
+
+      var frm = new LoadEqualizeForm(Seq.PathIndex);
+      frm.Result = Seq.Result;
+      frm.MachineName = Seq.Result.Mc.McStr(",");
+      // This sets the shared configuration itself, not a copy, so the flag stays on after the form
+      // closes.
+      Program.Config.LoadEqualize.Conditions.ModalFBackEnabled = true;
+      frm.Config.CopyFrom(Program.Config.LoadEqualize);
+      // Feed per minute is used only when FocusType equals the string for MC.
+      frm.Config.Conditions.FeedRateIsMin = Seq.Result.Mc.FocusType == MtTypeMixin.MtTypeToStr(MtType.MC);
+      frm.Config.Conditions.FeedRateIsModal = false;
+      // Items are cloned so edits in the child form do not change this graph.
+      frm.DisplayGraphItems.Clear();
+      foreach (var item in graph.DisplayGraphItems) {
+        frm.DisplayGraphItems.Add(item.Clone());
+      }
+      // On close, the form's settings are written back to both the running and the edited
+      // configuration.
+      frm.FormClosed += (_, _) => {
+        Program.Config.LoadEqualize.CopyFrom(frm.Config);
+        Program.EditedConfig.LoadEqualize.CopyFrom(frm.Config);
+      };
+      // Opened as a non-modal child form, unlike the dialog-based exports.
+      Program.AddChildForm(frm);
+
     }
 
     /// <summary> ネック工程検索 </summary>

@@ -252,8 +252,7 @@ namespace EvlaTix.KMV
 
         public void OpenLoadEqualizeForm(int pathIndex, MachineInfo mcInfo, DateTime cutBeginDate, int toolNo)
         {
-            // Next issue: the load equalizing screen (LoadEqualizeFuncs) is out of the build yet
-            // LoadEqualizeForm.OpenLoadEqualizeForm(pathIndex, mcInfo, cutBeginDate, toolNo);
+            LoadEqualizeForm.OpenLoadEqualizeForm(pathIndex, mcInfo, cutBeginDate, toolNo);
         }
 
         /// <summary>

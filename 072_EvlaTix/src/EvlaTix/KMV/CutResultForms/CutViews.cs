@@ -39,6 +39,8 @@ namespace EvlaTix.KMV
         {
         }
 
+        public void SetHighLights(IDateTimeRange range) => SetHighLights(new List<IDateTimeRange> { range });
+
         public void SetHighLights(IList<IDateTimeRange> ranges)
         {
             HighLights.Initialize(ranges);

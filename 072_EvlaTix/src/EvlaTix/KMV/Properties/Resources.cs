@@ -11,6 +11,8 @@ namespace EvlaTix.KMV.Properties
         static Bitmap Blank() => new Bitmap(16, 16);
 
         public static Bitmap Ok15 => Blank();
+        public static Bitmap close => Blank();
+        public static Bitmap Folder => Blank();
         public static Bitmap Graph24 => Blank();
         public static Bitmap Cancel15 => Blank();
         public static Bitmap Administrator => Blank();

@@ -38,6 +38,8 @@ namespace EvlaTix.KMLib.Enums
         public static List<CutResultTrendType> CutForceTypes() => Named(@"^CutForce\d*$");
         public static List<CutResultTrendType> CutTorqueTypes() => Named(@"^CutTorque\d*$");
         public static List<CutResultTrendType> CutForceRawTypes() => Named(@"^CutForceRawData\d*$");
+        /// <summary>A load of the cut: a cutting force or torque, or the spindle's load</summary>
+        public static bool IsCutLoad(this CutResultTrendType type) => CutForceTypes().Concat(CutTorqueTypes()).Contains(type) || type.EqualsAny(CutResultTrendType.CuttingForce, CutResultTrendType.Load);
 
         /// <summary>A kind of one spindle: MainAxisRev2 is the second spindle's (No 2)</summary>
         public static bool IsSpindleData(this CutResultTrendType type)

@@ -14,6 +14,16 @@ namespace EvlaTix.KMLib.Work
         public ICutResult Cut { get; set; }
 
         public MachineInfo Mc => Cut?.Mc;
+        /// <summary>The values of a trend kind (empty where the path recorded none)</summary>
+        public TrendValues Trends => new TrendValues(this);
+
+        public class TrendValues
+        {
+            readonly PathResult path;
+            public TrendValues(PathResult path) { this.path = path; }
+            public List<double> this[CutResultTrendType type] => path.ListTrends.ValueOrDefault(new CutResultTrendInfo(type)) ?? new List<double>();
+        }
+
         public int TrendInterval => (int)(Cut?.TrendInterval ?? 100);
         public DateTime BeginDate => Cut?.BeginDate ?? default;
         public DateTime EndDate => Cut?.EndDate ?? default;
