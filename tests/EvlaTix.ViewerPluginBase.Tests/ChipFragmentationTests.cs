@@ -44,7 +44,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var cut = new CutResult(mc) { BeginDate = T0, EndDate = T0.AddSeconds(10), TrendInterval = 100 };
             var path = new PathResult { Cut = cut };
             cut.PathResults.Add(path);
-            cut.PrgCodes.Add(new Dictionary<string, McPrgCode>
+            cut.PrgCodes.Add(new PathPrgCodes
             {
                 ["O0001"] = new McPrgCode(new List<string> { "O0001", "G90 G54 G00 X0. Y0.", "G01 X50. F200 S600", "M30" }),
             });

@@ -20,7 +20,7 @@ namespace EvlaTix.KMV.Controls
     public class LoadEqualizeConditionsCtrl : UserControl
     {
         readonly LoadEqualizePrgCtrl ctrlPrg = new LoadEqualizePrgCtrl { Dock = DockStyle.Fill };
-        readonly ComboBox cboTargetLoad = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Width = 180 };
+        readonly ComboBox cboTargetLoad = new ComboBox { DropDownStyle = ComboBoxStyle.DropDownList, Width = 180, DisplayMember = nameof(CutResultTrendInfo.NameWithUnit) };
         readonly NumericUpDown numTargetValue = new NumericUpDown { DecimalPlaces = 2, Maximum = 99999, Width = 100 };
         readonly NumericUpDown numMaxFeedRate = new NumericUpDown { DecimalPlaces = 2, Maximum = 99999.99m, Width = 100 };
         readonly CheckBox chkGCodeSplit = new CheckBox { AutoSize = true };
