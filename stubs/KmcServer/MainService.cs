@@ -101,6 +101,7 @@ namespace KmcServer
                 IsMachineMaker = Store.SettingList("MachineMakers").Contains(s.User.Company),
                 IsToolMaker = Store.SettingList("ToolMakers").Contains(s.User.Company),
                 DownloadSplitNum = int.TryParse(Store.Setting("DownloadSplitNum"), out var n) ? n : 1,
+                LoadEqualizeTrendValueEqualErrorCount = int.TryParse(Store.Setting("LoadEqualizeTrendValueEqualErrorCount"), out var c) ? c : 10,
             };
         }
 

@@ -76,6 +76,21 @@ namespace EvlaTix.KMV.Tests
         }
 
         [Fact]
+        public void Split_every_10_mm_each_block_becomes_moves_to_its_parts_ends_at_its_feed()
+        {
+            var cut = ReadCut();
+            var config = Conditions();
+            config.EnabledGCodeSplit = true;
+            config.GCodeDevideDist = 10;
+            new ConditionFuncs(cut, cut.PathResults[0].PrgSpans, 0, config).CheckCondition();
+            var codes = new LoadEqualizeSeq(cut, cut.PathResults[0].PrgSpans, 0, config).CalcEqualize(new List<CutResultTrendInfo> { config.TargetLoad });
+
+            // The positions where the path passed 10 and 20 mm of the block (its first and last samples left out), then its end
+            Assert.Equal(new[] { "G01 X12.5 F375.", "G01 X22.5 F375.", "G01 X30. F375.", "G01 X42.5 F187.5", "G01 X52.5 F187.5", "G01 X60. F187.5", "F300." },
+                codes["O3000"].Lines.Skip(5).Take(7).ToArray());
+        }
+
+        [Fact]
         public void The_cut_results_menu_opens_load_equalizing_that_equalizes_the_picked_block_and_writes_its_program()
         {
             ReadCut();

@@ -53,24 +53,20 @@ namespace EvlaTix.KMV.LoadEqualizeFuncs
             => new Point3DF(end.X.IsNaN() ? float.NaN : currentPt.X, end.Y.IsNaN() ? float.NaN : currentPt.Y, end.Z.IsNaN() ? float.NaN : currentPt.Z);
 
         /// <summary>
-        /// The parts end at the block's end: the last absolute point becomes the end, or the missing
-        /// increment is added, with the last load for its part
+        /// The parts end at the block's end: where the last point (the sum of the increments) falls
+        /// short of it, the end (the rest) is added as one more part with the last load
         /// </summary>
         protected static void VaridateEndValues(List<Point3DF> points, List<float> maxLoads, Point3DF start, Point3DF end, bool abs, float lastLoad)
         {
             var reached = abs ? (points.Count > 0 ? points.Last() : start)
                 : points.Aggregate(new Point3DF(0, 0, 0), (sum, p) => sum + p);
-            var rest = abs ? end : end - reached;
-            if (abs && points.Count > 0 && points.Count >= maxLoads.Count)
+            var rest = end - reached;
+            if (Mixin.IsNanOrZero(rest.X) && Mixin.IsNanOrZero(rest.Y) && Mixin.IsNanOrZero(rest.Z))
             {
-                points[points.Count - 1] = end;
                 return;
             }
-            if (abs || Mixin.IsNanOrZero(rest.X).Not() || Mixin.IsNanOrZero(rest.Y).Not() || Mixin.IsNanOrZero(rest.Z).Not())
-            {
-                points.Add(rest);
-                maxLoads.Add(lastLoad);
-            }
+            points.Add(abs ? end : rest);
+            maxLoads.Add(lastLoad);
         }
 
         /// <summary>
