@@ -1,6 +1,6 @@
 // Stand-in for the server's device locations (GetEdgeDeviceLocations, from edge_device_locations.csv: the asked ids
 // that have one) and floor plans (GetFloorPlanInfos, from floor_plans.csv: those whose area holds one of the given
-// points, all when none is given; the image is the named file of the data folder).
+// points, all when none is given; the image is the named file of the data folder; then the name and the user).
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
@@ -40,7 +40,9 @@ namespace KmcServer
                     Width = Num(r[3]),
                     Height = Num(r[4]),
                     Angle = Num(r[5]),
-                    Image = r.Length > 6 && File.Exists(Path.Combine(Store.Dir, r[6])) ? File.ReadAllBytes(Path.Combine(Store.Dir, r[6])) : new byte[0],
+                    ImageData = r.Length > 6 && File.Exists(Path.Combine(Store.Dir, r[6])) ? File.ReadAllBytes(Path.Combine(Store.Dir, r[6])) : new byte[0],
+                    Name = r.Length > 7 ? r[7] : "",
+                    UserId = r.Length > 8 ? r[8] : "",
                 })
                 .Where(x => latlngs == null || latlngs.Count == 0 || latlngs.Any(p =>
                     System.Math.Abs(p.Lat - x.Center.Lat) <= x.Height / 2 && System.Math.Abs(p.Lng - x.Center.Lng) <= x.Width / 2))

@@ -50,20 +50,27 @@ namespace KmcServer
             {
                 if (PlanSessions.Values.Any(x => x.Config.McId == config.McId))
                     return new BeginEditingProductionPlanResult { IsErrorByLocked = true };
-                var plans = new ProductionPlanList { Config = config };
-                var days = ReadPlanDays().Where(x => x.McId == config.McId && x.Date >= config.DateMin.Date && x.Date < config.DateMax.Date.AddDays(1)).ToList();
-                foreach (var plan in ReadPlans().Where(x => x.McId == config.McId))
-                {
-                    foreach (var day in days.Where(x => x.PlanId == plan.Id))
-                        plan.Items[day.Date.Date] = day;
-                    if (plan.Items.Count > 0 || (plan.DeliveryDate >= config.DateMin && plan.DeliveryDate <= config.DateMax))
-                        plans.Items.Add(plan);
-                }
-                plans.Validate();
+                var plans = PlansOf(config);
                 var id = RemoteSessionId.Create();
                 PlanSessions[id] = new PlanSession { Config = config, PlanIds = plans.Items.Select(x => x.Id).ToList() };
                 return new BeginEditingProductionPlanResult { Plans = plans, SessionId = id };
             }
+        }
+
+        /// <summary>The machine's plans with their days within the config's dates, and those delivered within them</summary>
+        ProductionPlanList PlansOf(ProductionPlanSearchConfig config)
+        {
+            var plans = new ProductionPlanList { Config = config };
+            var days = ReadPlanDays().Where(x => x.McId == config.McId && x.Date >= config.DateMin.Date && x.Date < config.DateMax.Date.AddDays(1)).ToList();
+            foreach (var plan in ReadPlans().Where(x => x.McId == config.McId))
+            {
+                foreach (var day in days.Where(x => x.PlanId == plan.Id))
+                    plan.Items[day.Date.Date] = day;
+                if (plan.Items.Count > 0 || (plan.DeliveryDate >= config.DateMin && plan.DeliveryDate <= config.DateMax))
+                    plans.Items.Add(plan);
+            }
+            plans.Validate();
+            return plans;
         }
 
         PlanSession PlanSessionOf(string loginKey, RemoteSessionId id)

@@ -116,7 +116,7 @@ namespace Ralvero.Valvario.KMC.Plugin
         /// <param name="limit">取得上限数</param>
         /// <param name="offset">何件目から取得する件数を0から始まる数で示されます</param>
         /// <returns>取得結果</returns>
-        SearchResult<IAggregate> SearchDwhAggregate(IAggregateSearchCondition condition, int limit, int offset);
+        SearchResult<IAggregate> SearchDwhAggregate(IAggregateSearchCondition condition, int limit, int offset = 0);
 
         /// <summary>
         /// DWH から加工情報を検索する。

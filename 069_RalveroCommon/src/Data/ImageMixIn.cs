@@ -7,6 +7,21 @@ using Ralvero.Common.Data;
 
 namespace Ralvero.Common.Data {
     public static class ImageMixIn {
+        /// <summary>The bitmap as a WPF image (a frozen copy, usable from any thread)</summary>
+        public static System.Windows.Media.ImageSource ToImageSource(this Bitmap bmp) {
+            using (var stream = new System.IO.MemoryStream()) {
+                bmp.Save(stream, ImageFormat.Png);
+                stream.Position = 0;
+                var image = new System.Windows.Media.Imaging.BitmapImage();
+                image.BeginInit();
+                image.CacheOption = System.Windows.Media.Imaging.BitmapCacheOption.OnLoad;
+                image.StreamSource = stream;
+                image.EndInit();
+                image.Freeze();
+                return image;
+            }
+        }
+
         /// <summary>The image drawn into a bitmap of size, as large as it fits with its aspect kept, centred</summary>
         public static Bitmap Zoom(this Image img, Size size) {
             var ret = new Bitmap(Math.Max(1, size.Width), Math.Max(1, size.Height));

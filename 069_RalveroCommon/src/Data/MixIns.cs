@@ -229,6 +229,12 @@ namespace Ralvero.Common.Data
         public static bool IsNanOrZero(this double value) => double.IsNaN(value) || value == 0;
         /// <summary>The value, or valueIfNaN when it is NaN</summary>
         public static double ToValue(this double value, double valueIfNaN = 0) => double.IsNaN(value) ? valueIfNaN : value;
+
+        /// <summary>The value, or valueIfNull (also for NaN) when it has none</summary>
+        public static double ToValue(this double? value, double valueIfNull = 0) => value?.ToValue(valueIfNull) ?? valueIfNull;
+
+        /// <summary>The value rounded, 0 when it has none</summary>
+        public static int ToInt(this double? value) => value.ToValue(0).ToInt();
         public static double Round(this double value, int digits) => Math.Round(value, digits, MidpointRounding.AwayFromZero);
         public static double Round(this double value) => value.Round(0);
         public static decimal ToDecimal(this double value) => (decimal)value;
@@ -334,6 +340,12 @@ namespace Ralvero.Common.Data
     /// <summary>Extensions of any object</summary>
     public static class ObjectMixIn
     {
+        /// <summary>Runs act on obj unless obj is null</summary>
+        public static void Do<T>(this T obj, Action<T> act) where T : class
+        {
+            if (obj != null) act(obj);
+        }
+
         /// <summary>The value as ini text (IniBase's conversion)</summary>
         public static string TToStr<T>(this T value) => IniBase.TToStr(value);
         public static T StrToT<T>(this string str) => IniBase.StrToT<T>(str);

@@ -27,6 +27,8 @@ namespace Ralvero.Common.Data
         {
         }
 
+        public static implicit operator SuccessAnd<T>((bool IsSuccess, T Value) result) => new SuccessAnd<T>(result.IsSuccess, result.Value);
+
         public void Deconstruct(out bool isSuccess, out T value)
         {
             isSuccess = IsSuccess;

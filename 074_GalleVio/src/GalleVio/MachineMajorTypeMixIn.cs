@@ -30,6 +30,17 @@ namespace GalleVio
         public static bool IsHandlingRobot(this MachineMajorType type) => false;
         public static bool IsIotPositioner(this MachineMajorType type) => false;
         public static bool IsCsvGroup(this MachineMajorType type) => false;
+        public static bool IsCsv(this MachineMajorType type) => type.IsCsvGroup();
+        public static bool IsTransferRobot(this MachineMajorType type) => type == MachineMajorType.搬送ロボット;
+        // Kinds the andon's markers name that this list of kinds does not hold
+        public static bool IsEnOcean(this MachineMajorType type) => false;
+        public static bool IsCamera(this MachineMajorType type) => false;
+        public static bool IsPlc(this MachineMajorType type) => false;
+        public static bool IsHumanDetect(this MachineMajorType type) => false;
+        public static bool IsObjectDetection(this MachineMajorType type) => false;
+        public static bool IsFallbackServer(this MachineMajorType type) => false;
+        /// <summary>The size of the kinds' and machines' small pictures</summary>
+        public static System.Drawing.Size SmallImageSize => new System.Drawing.Size(32, 32);
 
         /// <summary>The cut result's blocks carry block numbers on machine tools, log numbers on welders.</summary>
         public static bool BlockNoSupport(this MachineMajorType type) => type.IsMc();

@@ -1,4 +1,5 @@
 using Ralvero.Common.Data;
+using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.McImages;

@@ -3,7 +3,7 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib;
 using EvlaTix.ViewerPluginBase;
-using GalleVio.SqlServerModel;
+using GalleVio;
 using System;
 using System.Linq;
 using System.Collections.Generic;

@@ -1,6 +1,6 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using GalleVio.SqlServerModel;
+using GalleVio;
 using System.Linq;
 using System.Collections.Generic;
 using EvlaTix.ViewerPluginBase;
@@ -63,6 +63,13 @@ namespace EvlaTix.AndonPlugin
 
 			Latlngs = latlngs;
 			Initialize(Program.Viewer.Service.GetFloorPlanInfos(WithAccessableUser, Latlngs));
+		}
+
+		/// <summary>Holds the plans given in place of those held (the area read stays)</summary>
+		public void Initialize(IEnumerable<FloorPlanInfo> infos)
+		{
+			base.Clear();
+			AddRange(infos);
 		}
 
 		public new void Clear()

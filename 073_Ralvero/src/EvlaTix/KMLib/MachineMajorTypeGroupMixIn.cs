@@ -13,6 +13,6 @@ namespace EvlaTix.KMLib
         public static bool CanCreateProcessModel(this MachineMajorType type) => type.IsMc();
 
         /// <summary>The kind's small picture (a blank placeholder: the pictures are not in the tree)</summary>
-        public static Bitmap SmallImage(this MachineMajorType type) => new Bitmap(32, 32);
+        public static Bitmap SmallImage(this MachineMajorType type) => new Bitmap(MachineMajorTypeMixIn.SmallImageSize.Width, MachineMajorTypeMixIn.SmallImageSize.Height);
     }
 }

@@ -132,5 +132,24 @@ namespace GalleVio.AzureDb {
         [KeyValue("IsWelder", false)]
         [KeyValue("Format", "0%")]
         AggRate,
+        // The power meters' energy in each of the states P1–P3 (the andon's energy graph)
+        [KeyValue("Name", "P1")]
+        [KeyValue("Unit", "kWh")]
+        [KeyValue("IsWelder", false)]
+        [KeyValue("Format", "0.0")]
+        [KeyValue("IsEnergy", true)]
+        P1,
+        [KeyValue("Name", "P2")]
+        [KeyValue("Unit", "kWh")]
+        [KeyValue("IsWelder", false)]
+        [KeyValue("Format", "0.0")]
+        [KeyValue("IsEnergy", true)]
+        P2,
+        [KeyValue("Name", "P3")]
+        [KeyValue("Unit", "kWh")]
+        [KeyValue("IsWelder", false)]
+        [KeyValue("Format", "0.0")]
+        [KeyValue("IsEnergy", true)]
+        P3,
     }
 }

@@ -34,6 +34,8 @@ namespace GalleVio.AzureDb
         /// <summary>Corrected finished pieces in percent of the planned ones</summary>
         public string ProgressStr => Sum.PlanCount == 0 ? "" : $"{Sum.CorrectedFinishCount * 100 / Sum.PlanCount}%";
         public Color ProgressColor => Sum.PlanCount > 0 && Sum.CorrectedFinishCount >= Sum.PlanCount ? Color.LightGreen : Color.Empty;
+        /// <summary>The andon's colour of a progress (percent): green when done, yellow from half, else orange</summary>
+        public static Color GetProgressColor(double progress) => progress >= 100 ? Color.LightGreen : progress >= 50 ? Color.Gold : Color.Orange;
 
         public ProductionPlanItem this[DateTime date] => Items.ValueOrDefault(date);
 
@@ -79,6 +81,13 @@ namespace GalleVio.AzureDb
         public string PlanMinuteStr => PlanMinute.ToString("0.#");
         public string FinishMinuteStr => FinishMinute.ToString("0.#");
         public Color NgCountColor => NgCount > 0 ? Color.LightPink : Color.Empty;
+        /// <summary>The finished (and corrected) count in percent of the planned one; none without a plan</summary>
+        public double? Progress => PlanCount == 0 ? (double?)null : CorrectedFinishCount * 100d / PlanCount;
+        public Color ProgressColor => ProductionPlan.GetProgressColor(Progress ?? 0);
+        /// <summary>The count still to make (negative when more were made)</summary>
+        public int RemainingCount => PlanCount - CorrectedFinishCount;
+        /// <summary>"finished / planned"</summary>
+        public string CountStr => $"{CorrectedFinishCount} / {PlanCount}";
 
         public static ProductionPlanItem SumOf(IEnumerable<ProductionPlanItem> items, string comment = "")
         {

@@ -1,3 +1,4 @@
+using AzureDb = GalleVio.AzureDb;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;

@@ -1,3 +1,4 @@
+using Common = Ralvero.Common;
 using System.Windows.Forms;
 using System.ComponentModel;
 

@@ -4,7 +4,6 @@ using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.AzureDb.SearchConditions.Plugin;
-using GalleVio.ServiceModel;
 using System;
 using System.Collections.Generic;
 using System.Linq;

@@ -6,7 +6,7 @@ using Ralvero.Common.UI;
 
 using EvlaTix.KMLib;
 using EvlaTix.ViewerPluginBase;
-using GalleVio.SqlServerModel;
+using GalleVio;
 
 namespace EvlaTix.AndonPlugin.Controls
 {

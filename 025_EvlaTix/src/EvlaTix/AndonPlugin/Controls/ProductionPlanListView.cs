@@ -4,7 +4,6 @@ using System.Drawing;
 using System.Linq;
 using System.Threading.Tasks;
 using System.Windows.Forms;
-using EvlaTix.AndonPlugin.Models.AndonDrawing;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;

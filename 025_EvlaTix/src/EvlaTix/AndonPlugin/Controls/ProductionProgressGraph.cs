@@ -1,11 +1,9 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using InfLib3;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.ProductionPlans;
-using GalleVio.Template;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -13,17 +11,13 @@ using System.Drawing;
 using System.Linq;
 using System.Threading.Tasks;
 using System.Windows.Forms;
-using ViewerPlugin;
 using System.Collections;
 using System.Drawing.Drawing2D;
 using Steema.TeeChart.Tools;
 using Steema.TeeChart;
 using Steema.TeeChart.Styles;
 using Steema.TeeChart.Drawing;
-using Steema.TeeChart.Themes;
-using Steema.TeeChart.Interaction;
 using EvlaTix.ViewerPluginBase;
-using KomMics.Glossaries;
 
 
 namespace EvlaTix.AndonPlugin.Controls

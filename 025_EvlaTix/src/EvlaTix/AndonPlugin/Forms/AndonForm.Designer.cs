@@ -1,3 +1,4 @@
+using Common = Ralvero.Common;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.AppDashBoards;
 using EvlaTix.KMLib.Controls;
@@ -6,6 +7,7 @@ using GalleVio;
 using System;
 using System.Windows.Forms;
 using EvlaTix.AndonPlugin.Controls;
+using McMapView = EvlaTix.AndonPlugin.Controls.McMapView;
 
 namespace EvlaTix.AndonPlugin.Forms
 {

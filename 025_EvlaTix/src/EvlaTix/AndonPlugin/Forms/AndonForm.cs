@@ -7,6 +7,7 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.AndonPlugin.Controls;
+using EvlaTix.KMLib;
 using EvlaTix.KMLib.AppDashBoards;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;

@@ -44,7 +44,7 @@ namespace EvlaTix.KMLib.Controls
         {
             var path = Path.Combine(Path.GetTempPath(), "FloorPlans", info.Id + ".png");
             Directory.CreateDirectory(Path.GetDirectoryName(path));
-            File.WriteAllBytes(path, info.Image);
+            File.WriteAllBytes(path, info.ImageData);
             var image = AddImage(path);
             image.Center = info.Center;
             image.Size = new SizeF((float)info.Width, (float)info.Height);

@@ -20,6 +20,9 @@ namespace EvlaTix.KMLib.Enums
 
         public static List<CutResultTrendType> DataNs => Named(@"^Data\d+$");
         public static List<CutResultTrendType> PowerNs => Named(@"^Power\d+$");
+        /// <summary>The trend's unit (CutResultTrendTypeUnitMixIn's)</summary>
+        public static string Unit(CutResultTrendType type) => type.Unit();
+
         public static List<CutResultTrendType> TemperatureNs => Named(@"^Temperature\d+$");
         public static List<CutResultTrendType> HumidityNs => Named(@"^Humidity\d+$");
         public static List<CutResultTrendType> ResistanceNs => Named(@"^Resistance\d+$");

@@ -11,6 +11,9 @@ namespace EvlaTix.KMLib
     public static class OperationTypeMixIn
     {
         /// <summary>The machine stands stopped (a stop, planned or not)</summary>
+        /// <summary>The state's key in file names (its member name)</summary>
+        public static string Key(this OperationType type) => type.ToString();
+
         public static bool IsStop(this OperationType type) => type == OperationType.Stop || type == OperationType.PlanStop;
 
         /// <summary>The machine is on and reports (not off, nor its PC, nor out of communication)</summary>
