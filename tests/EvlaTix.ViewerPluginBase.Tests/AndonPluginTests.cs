@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.AndonPlugin;
+using EvlaTix.AndonPlugin.Controls;
 using EvlaTix.AndonPlugin.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Enums;
@@ -47,8 +48,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void The_floor_plan_hook_deletes_and_renames_plans_and_the_server_keeps_them()
         {
             string question = null;
+            var kept = 0;
             Play(() => new AndonPlugin.ViewerPlugin().EditFloorPlan(Owner, new LatLng(35.17, 136.88), 15),
+                // answered No, the plan stays; then Yes
                 (Is<FloorPlanEditForm>(), f => Click(f, "btnRemove")),
+                (IsMessage, box => Find<Button>(box).Single(x => x.Text == "No").PerformClick()),
+                (Is<FloorPlanEditForm>(), f => { kept = Find<FloorPlanView>(f).Count(); Click(f, "btnRemove"); }),
                 (IsMessage, box => { question = MessageOf(box); ((IMsgBoxForm)box).ClickFirstButton(); }),
                 (Is<FloorPlanEditForm>(), f =>
                 {
@@ -56,6 +61,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     Click(f, "btnOk");
                 }));
 
+            Assert.Equal(2, kept);
             Assert.Equal("Delete the selected floor plan?", question);
             var plans = Service.GetFloorPlanInfos(true);
             Assert.Equal(new[] { ("fp-okazaki", "Okazaki press shop", 34.9501) }, plans.Select(x => (x.Id, x.Name, x.Center.Lat)));

@@ -140,7 +140,8 @@ namespace Ralvero.Common.Data
     {
         /// <summary>OK, or Yes of a Yes/No box (the callers ask YesNo boxes with IsOk)</summary>
         public static bool IsOk(this MsgBoxButtons result) => result == MsgBoxButtons.OK || result == MsgBoxButtons.Yes;
-        public static bool IsCancel(this MsgBoxButtons result) => result == MsgBoxButtons.Cancel;
+        /// <summary>Cancel, or No of a Yes/No box (the callers ask YesNo boxes with IsCancel too)</summary>
+        public static bool IsCancel(this MsgBoxButtons result) => result == MsgBoxButtons.Cancel || result == MsgBoxButtons.No;
         public static bool IsOk(this DialogResult result) => result == DialogResult.OK || result == DialogResult.Yes;
         public static bool IsNotOk(this DialogResult result) => !result.IsOk();
         public static bool IsCancel(this DialogResult result) => result == DialogResult.Cancel;
