@@ -42,7 +42,6 @@ namespace EvlaTix.AndonPlugin
             DashboardSeq = dashboardSeq ?? new AppDashboardSeq { GetAppConfig = () => ViewerPlugin.Config };
             DashboardSeq.CreateConfig(() => new Config());
             DashboardSeq.LoadConfigAct();
-            DashboardSeq.UpdateAction = DashboardUpdateAction;
             LoadMcs();
         }
 

@@ -15,11 +15,7 @@ namespace EvlaTix.AndonPlugin.Controls
     /// <summary>The selected machine's operating rate (running time over power-on time) of each of the last seven days</summary>
     internal class OperationRateView : AndonViewBase
     {
-        private readonly KmDataGridView dgv = new KmDataGridView
-        {
-            Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, RowHeadersVisible = false,
-            AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill,
-        };
+        private readonly KmDataGridView dgv = NewGrid();
 
         public OperationRateView()
         {
@@ -31,6 +27,13 @@ namespace EvlaTix.AndonPlugin.Controls
             dgv.Columns[0].HeaderText = ResStr(2);
             dgv.Columns[1].HeaderText = ResStr(3);
         }
+
+        /// <summary>The read-only grid the andon's day views list their rows in</summary>
+        internal static KmDataGridView NewGrid() => new KmDataGridView
+        {
+            Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, RowHeadersVisible = false,
+            AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill,
+        };
 
         [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
         public override string Name => ResStr(1);

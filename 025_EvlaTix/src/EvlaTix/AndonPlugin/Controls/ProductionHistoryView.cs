@@ -12,11 +12,7 @@ namespace EvlaTix.AndonPlugin.Controls
     /// <summary>The selected machine's production of each day of its plans read: planned, finished, NG and remaining counts and the progress</summary>
     internal class ProductionHistoryView : AndonViewBase
     {
-        private readonly KmDataGridView dgv = new KmDataGridView
-        {
-            Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, RowHeadersVisible = false,
-            AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill,
-        };
+        private readonly KmDataGridView dgv = OperationRateView.NewGrid();
 
         public ProductionHistoryView()
         {

@@ -15,11 +15,7 @@ namespace EvlaTix.AndonPlugin.Controls
     /// </summary>
     internal class ThermometerView : AndonViewBase
     {
-        private readonly KmDataGridView dgv = new KmDataGridView
-        {
-            Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, RowHeadersVisible = false,
-            AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill,
-        };
+        private readonly KmDataGridView dgv = OperationRateView.NewGrid();
         private readonly KmButton btnSetting = new KmButton { Dock = DockStyle.Top, Height = 28 };
 
         internal ThermometerViewConfig Config { get; } = new ThermometerViewConfig();
