@@ -1,3 +1,4 @@
+using Ralvero.Common.Data;
 using OpenCvSharp;
 using System;
 using System.Collections.Generic;

@@ -5,8 +5,6 @@ using System.Linq;
 using System.ComponentModel;
 using OpenCvSharp;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.Extensions;
-using Ralvero.Common.IO;
 namespace Ralvero.Common.IA
 {
     /// <summary>

@@ -9,6 +9,7 @@ using System.Drawing;
 
 namespace Ralvero.Common.IA
 {
+    using Interpolation = OpenCvSharp.Interpolation; // not Ralvero.Common's Interpolation class
     [TypeConverter(typeof(CommentPropertyConverter))]
     public class IAComplexPerspectiveTransformTaskConfig : IATaskConfigBase
     {

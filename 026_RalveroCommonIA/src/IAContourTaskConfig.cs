@@ -3,10 +3,7 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Linq;
 using Ralvero.Common.Data;
-using Ralvero.Common.Graphic;
-using DSLab.Core.Base;
 using Ralvero.Common.UI;
-using Ralvero.Common.Pln;
 
 using OpenCvSharp;
 

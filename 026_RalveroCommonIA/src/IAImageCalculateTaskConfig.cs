@@ -4,8 +4,6 @@ using System.Drawing;
 using System.ComponentModel;
 using OpenCvSharp;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.Extensions;
-using Ralvero.Common.IO;
 namespace Ralvero.Common.IA
 {
     [TypeConverter(typeof(Ralvero.Common.UI.CommentPropertyConverter))]

@@ -9,6 +9,7 @@ using OpenCvSharp.CPlusPlus;
 
 namespace Ralvero.Common.IA
 {
+    using Interpolation = OpenCvSharp.Interpolation; // not Ralvero.Common's Interpolation class
     [System.ComponentModel.TypeConverter(typeof(Ralvero.Common.UI.CommentPropertyConverter))]
     public class IAPasteTaskConfig : IATaskConfigBase
     {

@@ -93,7 +93,7 @@ namespace Ralvero.Common.IA
             List<byte> mapB = new List<byte>();
             // The colour map spans gray levels 0 to 255, so each index i in the loop below lands
             // on its own position on the map.
-            KeyValueList<double, Color> colorMap = Ralvero.Common.Data.ColorMixIn.GetColorMapTurbo(0, 255);
+            KeyValueList<double, Color> colorMap = System.Drawing.ColorMixIn.GetColorMapTurbo(0, 255);
 
             for (int i = 0; i < 256; ++i)
             {

@@ -1,4 +1,3 @@
-using DSLab.Core.prop;
 using Ralvero.Common.Data;
 using Ralvero.Common.IA;
 using Ralvero.Common.UI;

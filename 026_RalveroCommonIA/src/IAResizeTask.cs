@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using DSLab.Core;
 using OpenCvSharp;
 using System.Collections.Generic;
 using System.Drawing;
@@ -8,6 +7,7 @@ using System.Threading.Tasks;
 
 namespace Ralvero.Common.IA
 {
+	using Interpolation = OpenCvSharp.Interpolation; // not Ralvero.Common's Interpolation class
 	/// <summary>
 	/// Cuts the configured region out of a source image, optionally rotating it first or repeating
 	/// it as tiles; areas the source does not cover keep the outlier colour.

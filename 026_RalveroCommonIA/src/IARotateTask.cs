@@ -5,6 +5,7 @@ using System.Linq;
 
 namespace Ralvero.Common.IA
 {
+    using Interpolation = OpenCvSharp.Interpolation; // not Ralvero.Common's Interpolation class
     /// <summary>
     /// Rotates each keyed image, pairing images, centres and angles by a shared key.
     /// </summary>

@@ -8,6 +8,7 @@ using System.Linq;
 
 namespace Ralvero.Common.IA
 {
+    using Interpolation = OpenCvSharp.Interpolation; // not Ralvero.Common's Interpolation class
     /// <summary>
     /// Settings for rotation by any angle about a centre point; the centre and angle can come from
     /// earlier steps.

@@ -150,6 +150,10 @@ return this.IAResult.GetObject(tag);
 return this.IAResult.GetObject<T>(key);
 		}
 
+		protected object GetObjectByExpression(string expression) => GetObjectByExpression<object>(expression);
+
+		protected static string FormatStr(string format, params object[] args) => StringMixIn.FormatStr(format, args);
+
 		protected T GetObjectByExpression<T>(string expression)
 		{
 return this.IAResult.GetObjectByExpression<T>(expression);

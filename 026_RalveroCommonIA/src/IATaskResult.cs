@@ -3,7 +3,6 @@ using OpenCvSharp;
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using DSLab.Core;
 
 namespace Ralvero.Common.IA
 {

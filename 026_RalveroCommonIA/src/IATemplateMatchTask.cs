@@ -12,6 +12,7 @@ using Ralvero.Common.Data;
 
 namespace Ralvero.Common.IA
 {
+	using Interpolation = OpenCvSharp.Interpolation; // not Ralvero.Common's Interpolation class
 	/// <summary>
 	/// テンプレートマッチ画像処理タスク。
 	/// </summary>

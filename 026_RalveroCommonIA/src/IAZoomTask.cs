@@ -5,6 +5,7 @@ using System.Linq;
 
 namespace Ralvero.Common.IA
 {
+	using Interpolation = OpenCvSharp.Interpolation; // not Ralvero.Common's Interpolation class
 	/// <summary>
 	/// It type converter is CommentPropertyConverter, IATaskConfigBase object comment to property setting.
 	/// </summary>

@@ -7,6 +7,7 @@ using Ralvero.Common.Data;
 
 namespace Ralvero.Common.IA
 {
+    using Interpolation = OpenCvSharp.Interpolation; // not Ralvero.Common's Interpolation class
     /// <summary>
     /// Settings for unwrapping a circular area around CenterX, CenterY out to Radius into a
     /// rectangular strip.

@@ -1,4 +1,5 @@
 using Ralvero.Common.Data;
+using Err = Ralvero.Common.Data.Err;
 using OpenCvSharp;
 using System;
 using System.Collections.Generic;

@@ -44,6 +44,8 @@ namespace OpenCvSharp
             GalneLix.Initialize();
         }
 
+        public static IplImage CreateImage(this CvSize size, BitDepth depth, int channels) => Cv.CreateImage(size, depth, channels);
+
         public static CvPoint ToCvPoint(this System.Drawing.Point pt)
         {
             return new CvPoint(pt.X, pt.Y);
@@ -164,7 +166,7 @@ namespace OpenCvSharp
             return GetOffsetMatrix(offset.ToCvPoint());
         }
 
-        public static CvMat GetOffsetMatrix(CvPoint offset)
+        public static CvMat GetOffsetMatrix(this CvPoint offset)
         {
             Matrix mat = new Matrix();
             mat.Translate(offset.X, offset.Y);

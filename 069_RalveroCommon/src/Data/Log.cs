@@ -103,7 +103,8 @@ namespace Ralvero.Common.Data
             }
         }
 
-        public static void Add(string msg, bool err = false)
+        /// <summary>StartUp marks a message of the program's start; it is logged like any other</summary>
+        public static void Add(string msg, bool err = false, bool StartUp = false)
         {
             LogAdded?.Invoke(null, new LogAddedEventArgs(msg, err));
             List<Log> logs;

@@ -340,10 +340,13 @@ namespace Ralvero.Common.Data
 
 namespace Ralvero.Common.Data
 {
-    /// <summary>A list that callers may read but not change</summary>
+    /// <summary>A list of fixed length: callers may replace its items, not add or remove any</summary>
     public class FixedList<T> : System.Collections.ObjectModel.ReadOnlyCollection<T>
     {
         public FixedList(IList<T> list) : base(list) { }
+
+        /// <summary>An item; setting replaces it (the count stays fixed)</summary>
+        public new T this[int index] { get => Items[index]; set => Items[index] = value; }
     }
 
     /// <summary>A dictionary that callers may read but not change</summary>
