@@ -1,7 +1,7 @@
 using System;
 using System.Drawing;
+using System.Drawing.Imaging;
 using System.IO;
-using System.Linq;
 using OpenCvSharp;
 using Ralvero.Common.IA;
 using Xunit;
@@ -11,10 +11,13 @@ namespace Ralvero.Common.IA.Tests
     /// <summary>The pipeline run as its callers run it: new IASeq(config, input).Action() over a drawn image</summary>
     public class IASeqTests
     {
-        /// <summary>A 200×100 grey picture with a 40×20 bright rectangle, a bright disc of radius 15 and a faint square</summary>
+        /// <summary>
+        /// A 200×100 dark picture with a bright 40×20 rectangle at (20, 30), a bright disc of diameter 30 at
+        /// (120, 35) and a faint 10×10 square at (170, 10)
+        /// </summary>
         static Bitmap Drawn()
         {
-            var bmp = new Bitmap(200, 100);
+            var bmp = new Bitmap(200, 100, PixelFormat.Format24bppRgb);
             using (var g = Graphics.FromImage(bmp))
             {
                 g.Clear(Color.FromArgb(30, 30, 30));
@@ -25,23 +28,72 @@ namespace Ralvero.Common.IA.Tests
             return bmp;
         }
 
-        [Fact]
-        public void ThresholdThenContoursMeasureTheBrightShapes()
+        static IATaskResult Input()
         {
             var input = new IATaskResult();
             using (var bmp = Drawn()) input.Images.Add("", bmp.ToIplImage());
+            return input;
+        }
+
+        [Fact]
+        public void PngReadThresholdedAndContoursMeasured()
+        {
+            var png = Path.Combine(Path.GetTempPath(), "ia-seq-" + Guid.NewGuid().ToString("N") + ".png");
+            using (var bmp = Drawn()) bmp.Save(png, ImageFormat.Png);
+            try
+            {
+                var config = new IAConfig();
+                config.Tasks.Add(new IAFileReadTaskConfig { Key = "Read", FilePath = png });
+                config.Tasks.Add(new IAGrayTaskConfig { Key = "Gray", SrcImgKey = "Read" });
+                config.Tasks.Add(new IABinaryTaskConfig { Key = "Bin", SrcImgKey = "Gray", Threshold = new IAIntTag(128) });
+                config.Tasks.Add(new IAContourTaskConfig { Key = "Contour", SrcImgKey = "Bin", SortItem = ContourSortItem.Area, IsDescending = true });
+
+                var seq = new IASeq(config, new IATaskResult());
+                seq.Action();
+
+                Assert.Equal(20 * 40 + Math.PI * 15 * 15, seq.Result.GetImage("Bin").CountNonZero(), 30.0);
+                var contour = seq.Result["Contour"].Objects;
+                Assert.Equal(2, contour["Count"]);
+                // the rectangle first (the larger area), its contour running along its outer pixels
+                Assert.Equal(new object[] { 20, 30, 40, 20 }, new[] { contour["0.X"], contour["0.Y"], contour["0.Width"], contour["0.Height"] });
+                Assert.Equal(39.0 * 19.0, (double)contour["0.Area"], 1.0);
+                Assert.InRange((int)contour["1.X"], 119, 121);
+                Assert.InRange((int)contour["1.Width"], 29, 31);
+                Assert.Equal(Math.PI * 14.5 * 14.5, (double)contour["1.Area"], 30.0);
+            }
+            finally { File.Delete(png); }
+        }
+
+        [Fact]
+        public void BinaryOperationLeavesWhatOnlyTheLowerThresholdFinds()
+        {
             var config = new IAConfig();
             config.Tasks.Add(new IAGrayTaskConfig { Key = "Gray", SrcImgKey = "Input" });
-            config.Tasks.Add(new IABinaryTaskConfig { Key = "Bin", SrcImgKey = "Gray", Threshold = new IAIntTag(128) });
-            config.Tasks.Add(new IAContourTaskConfig { Key = "Contour", SrcImgKey = "Bin", SortItem = ContourSortItem.Area, IsDescending = true });
+            config.Tasks.Add(new IABinaryTaskConfig { Key = "High", SrcImgKey = "Gray", Threshold = new IAIntTag(128) });
+            config.Tasks.Add(new IABinaryTaskConfig { Key = "Low", SrcImgKey = "Gray", Threshold = new IAIntTag(60) });
+            config.Tasks.Add(new IABinaryOperationTaskConfig { Key = "Faint", SrcImg1Key = "Low", SrcImg2Key = "High", Type = BinaryOperationType.Sub });
+            config.Tasks.Add(new IAContourTaskConfig { Key = "Contour", SrcImgKey = "Faint" });
 
-            var seq = new IASeq(config, input);
+            var seq = new IASeq(config, Input());
             seq.Action();
 
-            var bin = seq.Result.GetImage("Bin");
-            Assert.Equal(20 * 40 + Math.PI * 15 * 15, bin.CountNonZero(), 30);
-            var objs = seq.Result["Contour"].Objects;
-            Assert.Equal(2, objs["Count"]);
+            Assert.Equal(100, seq.Result.GetImage("Faint").CountNonZero());
+            var contour = seq.Result["Contour"].Objects;
+            Assert.Equal(1, contour["Count"]);
+            Assert.Equal(new object[] { 170, 10, 10, 10 }, new[] { contour["0.X"], contour["0.Y"], contour["0.Width"], contour["0.Height"] });
+        }
+
+        [Fact]
+        public void TaskFedNoImageGivesItsError()
+        {
+            var config = new IAConfig();
+            config.Tasks.Add(new IABinaryTaskConfig { Key = "Bin", SrcImgKey = "Input.Missing", Threshold = new IAIntTag(128) });
+
+            var seq = new IASeq(config, Input());
+            var ex = Assert.ThrowsAny<Exception>(() => seq.Action());
+
+            Assert.Contains("[Bin]", ex.Message);
+            Assert.Empty(seq.Result["Bin"].Images);
         }
     }
 }
