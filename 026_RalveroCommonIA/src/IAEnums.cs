@@ -25,9 +25,10 @@ namespace Ralvero.Common.IA {
 
 	public enum GrayType { V, H, S, R, G, B, X, Y, Z }
 
+	/// <summary>The first ones carry OpenCV's threshold type values, since the binary task casts them to ThresholdType</summary>
 	public enum IAThresholdType {
-		Binary, BinaryInv, Truncate, ToZero, ToZeroInv, Otsu, OffsetOtsu, Center, Mask,
-		BinaryRange, BinaryInvRange, BinaryRange2, BinaryInvRange2,
+		Binary = 0, BinaryInv = 1, Truncate = 2, ToZero = 3, ToZeroInv = 4, Mask = 7, Otsu = 8,
+		OffsetOtsu = 100, Center, BinaryRange, BinaryInvRange, BinaryRange2, BinaryInvRange2,
 	}
 
 	public enum ContourSortItem { None, Area, Volume, Roundness }
