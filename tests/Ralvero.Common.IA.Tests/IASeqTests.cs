@@ -35,18 +35,23 @@ namespace Ralvero.Common.IA.Tests
             return input;
         }
 
+        /// <summary>The tasks written to a .db settings file and read back, as the plug-ins read theirs</summary>
         [Fact]
         public void PngReadThresholdedAndContoursMeasured()
         {
             var png = Path.Combine(Path.GetTempPath(), "ia-seq-" + Guid.NewGuid().ToString("N") + ".png");
+            var db = Path.ChangeExtension(png, ".db");
             using (var bmp = Drawn()) bmp.Save(png, ImageFormat.Png);
             try
             {
+                var written = new IAConfig();
+                written.Tasks.Add(new IAFileReadTaskConfig { Key = "Read", FilePath = png });
+                written.Tasks.Add(new IAGrayTaskConfig { Key = "Gray", SrcImgKey = "Read" });
+                written.Tasks.Add(new IABinaryTaskConfig { Key = "Bin", SrcImgKey = "Gray", Threshold = new IAIntTag(128) });
+                written.Tasks.Add(new IAContourTaskConfig { Key = "Contour", SrcImgKey = "Bin", SortItem = ContourSortItem.Area, IsDescending = true });
+                Assert.True(written.Write(db));
                 var config = new IAConfig();
-                config.Tasks.Add(new IAFileReadTaskConfig { Key = "Read", FilePath = png });
-                config.Tasks.Add(new IAGrayTaskConfig { Key = "Gray", SrcImgKey = "Read" });
-                config.Tasks.Add(new IABinaryTaskConfig { Key = "Bin", SrcImgKey = "Gray", Threshold = new IAIntTag(128) });
-                config.Tasks.Add(new IAContourTaskConfig { Key = "Contour", SrcImgKey = "Bin", SortItem = ContourSortItem.Area, IsDescending = true });
+                Assert.True(config.Read(db));
 
                 var seq = new IASeq(config, new IATaskResult());
                 seq.Action();
@@ -61,7 +66,7 @@ namespace Ralvero.Common.IA.Tests
                 Assert.InRange((int)contour["1.Width"], 29, 31);
                 Assert.Equal(Math.PI * 14.5 * 14.5, (double)contour["1.Area"], 30.0);
             }
-            finally { File.Delete(png); }
+            finally { File.Delete(png); File.Delete(db); }
         }
 
         [Fact]
