@@ -78,13 +78,24 @@ namespace Ralvero.Common.IA.Tests
             config.Tasks.Add(new IABinaryTaskConfig { Key = "Low", SrcImgKey = "Gray", Threshold = new IAIntTag(60) });
             config.Tasks.Add(new IABinaryOperationTaskConfig { Key = "Faint", SrcImg1Key = "Low", SrcImg2Key = "High", Type = BinaryOperationType.Sub });
             config.Tasks.Add(new IAContourTaskConfig { Key = "Contour", SrcImgKey = "Faint" });
+            // the values handed out, as the plug-ins read theirs: "Output.<item>"
+            var output = new IAResultCreateTaskConfig { Key = "Output" };
+            output.Item0.Enabled = true;
+            output.Item0.Type = ResultCreateItemType.Image;
+            output.Item0.Key = "FaintImg";
+            output.Item0.Value.Key = "Faint";
+            output.Item1.Enabled = true;
+            output.Item1.Type = ResultCreateItemType.Int;
+            output.Item1.Key = "Count";
+            output.Item1.Value.Key = "Contour.Count";
+            config.Tasks.Add(output);
 
             var seq = new IASeq(config, Input());
             seq.Action();
 
-            Assert.Equal(100, seq.Result.GetImage("Faint").CountNonZero());
+            Assert.Equal(100, seq.Result.GetImage("Output.FaintImg").CountNonZero());
+            Assert.Equal(1, seq.Result.GetObject<int>("Output.Count"));
             var contour = seq.Result["Contour"].Objects;
-            Assert.Equal(1, contour["Count"]);
             Assert.Equal(new object[] { 170, 10, 10, 10 }, new[] { contour["0.X"], contour["0.Y"], contour["0.Width"], contour["0.Height"] });
         }
 
