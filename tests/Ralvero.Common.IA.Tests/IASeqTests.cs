@@ -74,7 +74,8 @@ namespace Ralvero.Common.IA.Tests
         {
             var config = new IAConfig();
             config.Tasks.Add(new IAGrayTaskConfig { Key = "Gray", SrcImgKey = "Input" });
-            config.Tasks.Add(new IABinaryTaskConfig { Key = "High", SrcImgKey = "Gray", Threshold = new IAIntTag(128) });
+            // a threshold given as an expression of another result: {Input.Base} * 2 = 128
+            config.Tasks.Add(new IABinaryTaskConfig { Key = "High", SrcImgKey = "Gray", Threshold = new IAIntTag { Key = "{Input.Base} * 2" } });
             config.Tasks.Add(new IABinaryTaskConfig { Key = "Low", SrcImgKey = "Gray", Threshold = new IAIntTag(60) });
             config.Tasks.Add(new IABinaryOperationTaskConfig { Key = "Faint", SrcImg1Key = "Low", SrcImg2Key = "High", Type = BinaryOperationType.Sub });
             config.Tasks.Add(new IAContourTaskConfig { Key = "Contour", SrcImgKey = "Faint" });
@@ -90,7 +91,9 @@ namespace Ralvero.Common.IA.Tests
             output.Item1.Value.Key = "Contour.Count";
             config.Tasks.Add(output);
 
-            var seq = new IASeq(config, Input());
+            var input = Input();
+            input.Objects.Add("Base", 64);
+            var seq = new IASeq(config, input);
             seq.Action();
 
             Assert.Equal(100, seq.Result.GetImage("Output.FaintImg").CountNonZero());
