@@ -92,6 +92,8 @@ namespace GalleVio
     }
     public partial class EventHubInfo
     {
+        public bool EventHubEnabled { get; set; }
+        public System.Collections.Generic.List<string> TargetMcIds { get; set; }
     }
     public partial class FileInfoForReadMcAdditionalFiles
     {
@@ -281,6 +283,9 @@ namespace GalleVio
     }
     public partial class MachineMaker
     {
+        public string MakerCode { get; set; } = "";
+        public MakerNameText Names { get; set; } = new MakerNameText();
+        public SqlServerModel.CountryType Country { get; set; }
     }
     public partial class MachineryShareInfo
     {
@@ -312,6 +317,8 @@ namespace GalleVio
     public partial class McTypeInfo
     {
         public string McTypeName { get; set; }
+        /// <summary>The machine kinds the type is offered for</summary>
+        public System.Collections.Generic.List<MachineMajorType> MachineMajorTypes { get; set; } = new System.Collections.Generic.List<MachineMajorType>();
     }
     public partial class NotificationHistory
     {

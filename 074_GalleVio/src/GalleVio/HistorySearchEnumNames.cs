@@ -113,6 +113,11 @@ namespace EvlaTix.KML
     {
         public static List<CutEndType> GetAllNonSort() => Enum.GetValues(typeof(CutEndType)).Cast<CutEndType>().Distinct().ToList();
         public static string DetailName(this CutEndType type) => type.ToString();
+        /// <summary>Every kind the logger offers (the union's Unknown aside)</summary>
+        public static List<CutEndType> GetAll() => GetAllNonSort().Where(x => x != CutEndType.Unknown).ToList();
+        /// <summary>The cut ends at the program's end (its M02/M30)</summary>
+        public static bool IsPrgEnd(this CutEndType type) =>
+            type == CutEndType.PrgEnd || type == CutEndType.PrgEnd_M2 || type == CutEndType.PrgEnd_M30 || type == CutEndType.ProgramEnd;
     }
 }
 

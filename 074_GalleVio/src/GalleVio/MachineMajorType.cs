@@ -19,5 +19,7 @@ namespace GalleVio
         Ore_input = 11,
         LoggerLess = 12,
         All = 13,
+        /// <summary>The kind the logger's cut force invalidation is kept on for (CutForceInvalidConfig)</summary>
+        C1 = 14,
     }
 }

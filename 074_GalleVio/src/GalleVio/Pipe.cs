@@ -20,6 +20,8 @@ namespace GalleVio
         Torque_tMs,
         Hobbing_tMs,
         Hobbing_os,
+        /// <summary>The torque read from a PMC address</summary>
+        Pmc,
     }
 
     public enum CallbackNotifyType

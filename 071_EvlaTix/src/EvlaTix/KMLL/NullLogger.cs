@@ -60,6 +60,16 @@ namespace EvlaTix.KMLL
         {
         }
 
+        /// <summary>A config of default values, made once (its machine and link settings empty)</summary>
+        public Config Config { get; } = new Config();
+
+        public OperationType OperationType => OperationType.None;
+
+        public INcPath GetNcPath(int pathNo)
+        {
+            return null;
+        }
+
         #endregion
     }
 }

@@ -29,6 +29,8 @@ namespace EvlaTix.KMLib
         /// <summary>The local copy of the server's files (the viewer's)</summary>
         public static FileCache Cache => FileCache.Default;
 
+        public static void AddLog(string msg) => Log.Add(msg);
+
         public static void AddDetailLog(string msg)
         {
             if (DetailLogEnabled)

@@ -35,7 +35,7 @@ namespace EvlaTix.KMLib
     public static class MtTypeMixin
     {
         /// <summary>The focus type text of a type (its name); No gives ""</summary>
-        public static string MtTypeToStr(MtType type) => type == MtType.No ? "" : type.ToString();
+        public static string MtTypeToStr(this MtType type) => type == MtType.No ? "" : type.ToString();
 
         /// <summary>The type named by a focus type text (case ignored); unknown text gives No</summary>
         public static MtType StrToMtType(this string str)

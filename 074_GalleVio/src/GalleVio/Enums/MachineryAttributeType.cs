@@ -8,5 +8,7 @@ namespace GalleVio.Enums
         None = -1,
         OtherCompany = 0,
         General = 1,
+        /// <summary>A cutting machine (the logger's default)</summary>
+        Cutting = 2,
     }
 }

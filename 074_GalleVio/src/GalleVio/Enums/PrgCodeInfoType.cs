@@ -7,6 +7,7 @@ namespace GalleVio.Enums
     {
         PartsName = 0,
         PartsNumber = 1,
+        PartsNo = PartsNumber,
         ProcessName = 2,
         Material = 3,
         HeatTreatmentSymbol = 4,

@@ -16,6 +16,7 @@ namespace GalleVio.SqlServerModel
         [KeyValue("Tag", "JP")]
         [KeyValue("Name", 1)]
         JP = 0,
+        Japan = JP,
 
         /// <summary>
         /// ヨーロッパ

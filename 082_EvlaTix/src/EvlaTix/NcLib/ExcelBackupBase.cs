@@ -1,6 +1,5 @@
 using System.Windows.Forms;
 using OfficeOpenXml;
-using Ralvero.Common.StringRes;
 using Ralvero.Common.Data.EPPlus;
 using Ralvero.Common.Data;
 using System.Collections.Generic;

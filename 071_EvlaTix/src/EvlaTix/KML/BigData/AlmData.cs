@@ -4,6 +4,7 @@ using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using GalleVio;
 using GalleVio.AzureDb;
+using Mc = EvlaTix.KMLib.Mc;
 
 namespace EvlaTix.KML.BigData
 {

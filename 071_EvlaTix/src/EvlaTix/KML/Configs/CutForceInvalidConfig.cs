@@ -73,7 +73,7 @@ namespace EvlaTix.KML.Configs
         public override void Validate()
         {
             // The feature is only kept on for the C1 major type; a null Config also turns it off.
-            if (!(this.Config?.MajorType == MajorType.C1))
+            if (!(this.Config?.MajorType == GalleVio.MachineMajorType.C1))
             {
                 this.Use = false;
             }

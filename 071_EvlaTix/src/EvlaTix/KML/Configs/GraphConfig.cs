@@ -5,6 +5,7 @@ namespace EvlaTix.KML.Configs
     using System;
     using System.Collections.Generic;
     using System.Linq;
+    using GraphType = EvlaTix.KMLib.Enums.CutResultTrendType;
 
     /// <summary>
     /// Holds one Y-axis scale for every graph type, each stored in its own section.

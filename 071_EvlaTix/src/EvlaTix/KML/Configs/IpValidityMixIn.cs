@@ -1,6 +1,5 @@
 using System.Collections.Generic;
 using Ralvero.Common.Data;
-using EvlaTix.KMLL.Program;
 
 namespace EvlaTix.KML.Configs
 {

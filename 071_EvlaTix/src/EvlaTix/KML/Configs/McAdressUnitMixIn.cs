@@ -1,7 +1,6 @@
 using System.Collections.Generic;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
-using EvlaTix.KMLL.Program;
 
 namespace EvlaTix.KML.Configs
 {

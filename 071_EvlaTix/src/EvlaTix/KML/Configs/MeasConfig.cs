@@ -2,7 +2,6 @@ using System.ComponentModel;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KML;
-using EvlaTix.KML.BigData;
 using EvlaTix.KMLib;
 using GalleVio;
 

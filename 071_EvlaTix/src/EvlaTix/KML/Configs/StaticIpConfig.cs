@@ -6,7 +6,6 @@ using System.Net;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KML;
-using EvlaTix.KMLL.Program;
 using EvlaTix.NcLib;
 
 namespace EvlaTix.KML.Configs

@@ -66,7 +66,7 @@ namespace EvlaTix.KMLL.PrgDiffFuncs
             // Callers pass a zero-based path (0-3), but the record stores it one-based, so path 0
             // is sent as 1 and path 3 as 4.
             diffJobInfo.PathNo = dataTargetPathNo + 1;
-            var info = result.MainPrgInfoInProcess;
+            var info = result.MainPgInfo;
 
             var befoPartsNo = info.PartCode;
             var befoProcessName = info.ProcessName;
@@ -131,7 +131,7 @@ namespace EvlaTix.KMLL.PrgDiffFuncs
         private static McPrgCode SearchMainCode(CutResult result, PathPrgCodes currentCodes)
         {
             McPrgCode key = null;
-            var info = result.MainPrgInfoInProcess;
+            var info = result.MainPgInfo;
             var partsNo = info.PartCode;
             var processName = info.ProcessName;
             var pNumExist = partsNo.IsNullOrEmpty().Not();

@@ -2,9 +2,9 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data;
+using Ralvero.Common.Data.Err;
 using EvlaTix.KMLL.FanucRobot;
 using EvlaTix.NcLib;
-using GalleVio.Extensions;
 
 namespace EvlaTix.KMLL.TransferRobots
 {

@@ -83,12 +83,10 @@ namespace EvlaTix.KMLL.TransferRobots {
         System.Diagnostics.Stopwatch PingIntervalSw { get; } = new System.Diagnostics.Stopwatch();
 
         /// <summary>
-        /// PingのIP
-        /// 設定方法がわからないため、IPをproperties.resourcesから引っ張る事ができず、やはりハードコードとなる。
-        /// ネットワークセットアップが必要となるため、更新は行わないこと。
+        /// PingのIP: the robot controller's address of the config
         /// </summary>
         string PingIpAddr {
-            get => "";
+            get => Config.ConnectIp;
         }
 
         /// <summary>

@@ -9,7 +9,7 @@ namespace EvlaTix.KML {
 		/// Only 'M' is recognised; every other character, lowercase 'm' included, yields None
 		/// rather than an error.
 		/// </summary>
-		public static ApcAtcModalType CharToType(char typeChar) {
+		public static ApcAtcModalType CharToType(this char typeChar) {
 			switch (typeChar) {
 				case 'M':
 					return ApcAtcModalType.M;

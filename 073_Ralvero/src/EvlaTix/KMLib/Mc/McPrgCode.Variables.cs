@@ -83,6 +83,9 @@ namespace EvlaTix.KMLib.Mc
             Items = items ?? new Dictionary<string, McPrgCode>();
         }
 
+        /// <summary>The main program is among the changed programs</summary>
+        public bool MainUpdated { get; set; }
+
         public McPrgCode this[string prgName] => Items[prgName];
 
         public bool ContainsPgName(string prgName) => Items.ContainsKey(prgName);

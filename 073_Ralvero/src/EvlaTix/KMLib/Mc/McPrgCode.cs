@@ -43,7 +43,11 @@ namespace EvlaTix.KMLib.Mc
         public string PartsNum { get; set; } = "";
         public string Material { get; set; } = "";
         public string HeatTreatmentSymbol { get; set; } = "";
-        public bool PrgCodeInfoExists { get; set; }
+        /// <summary>Which of the part and process infos the program's comments gave</summary>
+        public Dictionary<GalleVio.Enums.PrgCodeInfoType, bool> PrgCodeInfoExists { get; } = new Dictionary<GalleVio.Enums.PrgCodeInfoType, bool>
+        {
+            { GalleVio.Enums.PrgCodeInfoType.PartsNumber, false }, { GalleVio.Enums.PrgCodeInfoType.ProcessName, false },
+        };
     }
 
     /// <summary>An alarm a machine raised during a cut</summary>

@@ -15,6 +15,8 @@ namespace EvlaTix.KMLib.ToolRelated
         public bool AngleHeadEnabled { get; set; }
         /// <summary>The tool maker's name as registered with the tool</summary>
         public string Maker { get; set; } = "";
+        /// <summary>The macro variable the tool's life is linked to (0: none)</summary>
+        public int ToolLifeMacroNo { get; set; }
         /// <summary>The wear record of the tool since its last change</summary>
         public double CutForceIntegralValue { get; set; }
         public double CutForceDistanceIntegralValue { get; set; }

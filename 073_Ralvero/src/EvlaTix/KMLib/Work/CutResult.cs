@@ -56,6 +56,8 @@ namespace EvlaTix.KMLib.Work
         public List<PathResult> PathResults { get; } = new List<PathResult>();
         public List<Dictionary<string, McPrgCode>> PrgCodes { get; } = new List<Dictionary<string, McPrgCode>>();
         public McPrgInfo MainPgInfo { get; set; } = new McPrgInfo();
+        /// <summary>The data attributes the process was given</summary>
+        public List<string> DataAttributeIds { get; set; } = new List<string>();
         public Tools Tools { get; set; } = new Tools();
         /// <summary>Programs the recording holds no text of (see CheckPrgNonShare)</summary>
         public List<string> NonSharePrgNames { get; } = new List<string>();

@@ -2,17 +2,15 @@ namespace EvlaTix.NcLib {
   using Ralvero.Common.Data;
   using EvlaTix.KMLib;
   using EvlaTix.KMLib.CutResults;
-  using EvlaTix.KMLib.Logger;
   using EvlaTix.KMLib.Mc;
   using EvlaTix.KMLib.Mc.MachineryDatas;
   using EvlaTix.KMLib.ToolRelated;
   using EvlaTix.KMLib.Work;
-  using EvlaTix.KMLL.FanucRobot;
+  using EvlaTix.KMLL;
   using EvlaTix.NcLib.Uis;
   using GalleVio;
   using GalleVio.AzureDb;
   using GalleVio.Enums;
-  using GalleVio.Loggers;
   using GalleVio.Remotes;
   using GalleVio.SqlServerModel;
   using System;
@@ -23,7 +21,7 @@ namespace EvlaTix.NcLib {
   using System.Windows.Forms;
   using static global::Ralvero.Common.Data.IDictionaryMixIn;
   using static global::Ralvero.Common.Data.ListMixIn;
-  using static global::Ralvero.Common.ObjectMixIn;
+  using static global::Ralvero.Common.Data.ObjectMixIn;
 
   /// <summary>
   /// ２系統以上処理できる様にしたい場合は PathNum を override して下さい。

@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Linq;
 using System.Text.RegularExpressions;
+using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KML;
 using EvlaTix.KMLib;

@@ -1,0 +1,54 @@
+using EvlaTix.KML.Configs;
+using EvlaTix.KMLib;
+using GalleVio;
+using Ralvero.Common.Data;
+
+namespace EvlaTix.KML
+{
+    /// <summary>
+    /// The data logger's config, one ini file (the logger reads it at its start; the server keeps a copy per
+    /// machine, which the viewer reads): the logger's kind and log setting, the machine's section ("MC") and the
+    /// measurement's (Meas).
+    /// </summary>
+    public class Config : ConfigBase
+    {
+        /// <summary>The kind of machine the logger watches</summary>
+        public MachineMajorType MajorType { get; set; }
+        /// <summary>Writes the detailed log</summary>
+        public bool DetailLog { get; set; }
+        public McConfig Mc { get; }
+        public MeasConfig Meas { get; }
+
+        public MachineInfo McInfo => Mc.McInfo;
+        public FanucConfig Fanuc => Mc.Fanuc;
+
+        public Config()
+        {
+            Mc = new McConfig(this);
+            Meas = new MeasConfig(this);
+            Clear();
+        }
+
+        private IniFlow<Config> Flow
+        {
+            get
+            {
+                var x = new IniFlow<Config>(this);
+                x.AddSection("Logger");
+                x.Add(c => c.MajorType, MachineMajorType.MachiningCenter);
+                x.Add(c => c.DetailLog, false);
+                x.AddConfig(Mc);
+                x.AddSection("Meas");
+                x.AddConfig(Meas);
+                return x;
+            }
+        }
+        protected override bool ReadInner(IniBase ini) { return Flow.Read(ini); }
+        protected override bool WriteInner(IniBase ini, bool all) { return Flow.Write(ini, all); }
+        public override void Validate()
+        {
+            Mc.Validate();
+            Meas.Validate();
+        }
+    }
+}

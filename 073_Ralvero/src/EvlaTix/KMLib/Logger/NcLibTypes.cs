@@ -1,0 +1,176 @@
+// The data logger's types that NcLibBase (082), the NC plug-ins and the logger configs (071) name in their
+// members. Declared here, in the viewer's library that all of them reach; each has the members its callers use.
+using System.Collections.Generic;
+
+namespace EvlaTix.KMLib
+{
+    /// <summary>How an NC program's blocks are written</summary>
+    public enum PrgBlockType { Hankaku }
+
+    /// <summary>The machine's run state as the NC reports it</summary>
+    public enum McRunState { Unknown, Stop, Start }
+
+    /// <summary>A PMC address of a machine</summary>
+    public interface IMcAddress { }
+
+    /// <summary>Macro variables read at a process end</summary>
+    public class ProcessEndMacroInfo { }
+
+    /// <summary>A tool's data for the automatic tool management</summary>
+    public class ToolAutoManageInfo { }
+
+    /// <summary>One kind of NC a plug-in offers (its name and its plug-in's GUID)</summary>
+    public class NcCategorizationInfo
+    {
+        public string Name { get; }
+        public string DllGuid { get; }
+        /// <summary>The machine maker and its controller screen this NC kind is for ("" for any)</summary>
+        public string MakerCode { get; set; } = "";
+        public string ControllerGuiCode { get; set; } = "";
+        public string ControllerGuiName { get; set; } = "";
+        public NcCategorizationInfo(string name, string dllGuid) { Name = name; DllGuid = dllGuid; }
+    }
+
+    /// <summary>An additional axis of the NC</summary>
+    public class AddAxisInfo { }
+
+    /// <summary>The NC's least input increment</summary>
+    public class NcMinUnitInfo { }
+
+    /// <summary>The NC's command multiplier of an axis</summary>
+    public class NcCommandMultiplyInfo { }
+
+    /// <summary>The torque characteristics an NC measures</summary>
+    public enum TorqueCharaType { }
+
+    /// <summary>The names the NC gives the cut result's trends</summary>
+    public class CutResultTrendTypeNameSet { }
+
+    /// <summary>A welder's firmware version</summary>
+    public class WelderVersion { }
+
+    /// <summary>A remote camera of the machine</summary>
+    public class RemoteCameraInfo { }
+
+    /// <summary>A remote camera's preview</summary>
+    public interface IRemoteCameraPreview { }
+
+    /// <summary>The positioner kinds of an IoT positioner</summary>
+    public enum IotPositionerType { }
+
+    /// <summary>The OPC server a plug-in serves</summary>
+    public interface IOpcServerConfig { }
+
+    /// <summary>The I/O kinds of a transfer robot's signals</summary>
+    public enum TransferRobotIoType { SDO, SDI, GO, GI }
+
+    /// <summary>A robot I/O (its kind and number)</summary>
+    public class RobotIoInfo
+    {
+        public TransferRobotIoType RobotIoType { get; set; }
+        public int RobotIoNo { get; set; }
+    }
+
+    /// <summary>A transfer robot's signal tested on the robot's I/O</summary>
+    public class TransferRobotSignalForRobot : RobotIoInfo
+    {
+        public int WriteVal { get; set; }
+    }
+}
+
+namespace EvlaTix.KMLib.Mc.MachineryDatas
+{
+    /// <summary>A welder's data read by the NC plug-in</summary>
+    public class WelderData { }
+    /// <summary>An IoT positioner's data</summary>
+    public class IotPositionerData { }
+    /// <summary>A CSV-logged machine's data</summary>
+    public class CsvData { }
+    /// <summary>A handling robot's world and user positions</summary>
+    public class HandlingRobotData { }
+    /// <summary>A transfer robot's status as the logger records it</summary>
+    public class TransferRobotData
+    {
+        public int IsCharging { get; set; }
+        public ushort SystemStatus { get; set; }
+        public ushort PositioningStatus { get; set; }
+        public ushort OperationStatus { get; set; }
+        public ushort CurrentStationNo { get; set; }
+        public ushort CurrentBatteryRatio { get; set; }
+        public ushort BatteryStatus { get; set; }
+    }
+}
+
+namespace CnWelderLib
+{
+    /// <summary>A welding job of a CN welder</summary>
+    public interface IJob { }
+}
+
+namespace EvlaTix.KMLib
+{
+    using Ralvero.Common.Data;
+
+    /// <summary>A point of a spindle's torque curve: the torque at a spindle rev</summary>
+    public class TorqueChara : ConfigBase
+    {
+        public int MainAxisRev { get; set; }
+        public double Torque { get; set; }
+
+        private IniFlow<TorqueChara> Flow
+        {
+            get
+            {
+                var x = new IniFlow<TorqueChara>(this);
+                x.Add(c => c.MainAxisRev, 0);
+                x.Add(c => c.Torque, 0.0);
+                return x;
+            }
+        }
+        protected override bool ReadInner(IniBase ini) { return Flow.Read(ini); }
+        protected override bool WriteInner(IniBase ini, bool all) { return Flow.Write(ini, all); }
+        public override void Validate()
+        {
+            MainAxisRev = System.Math.Max(0, MainAxisRev);
+            Torque = System.Math.Max(0, Torque);
+        }
+    }
+
+    /// <summary>A spindle's torque curve (its points sorted by rev)</summary>
+    public class AxisTorqueChara : ConfigBase
+    {
+        public bool Enabled { get; set; }
+        public string TargetAxisName { get; set; } = "";
+        public List<TorqueChara> Charas { get; set; } = new List<TorqueChara>();
+        public bool HasTorqueChara => Charas.Count > 0;
+
+        private IniFlow<AxisTorqueChara> Flow
+        {
+            get
+            {
+                var x = new IniFlow<AxisTorqueChara>(this);
+                x.Add(c => c.Enabled, false);
+                x.Add(c => c.TargetAxisName, "");
+                x.AddConfigList(() => Charas, "Chara");
+                return x;
+            }
+        }
+        protected override bool ReadInner(IniBase ini) { return Flow.Read(ini); }
+        protected override bool WriteInner(IniBase ini, bool all) { return Flow.Write(ini, all); }
+        public override void Validate()
+        {
+            Charas.Sort((a, b) => a.MainAxisRev.CompareTo(b.MainAxisRev));
+            Charas.ForEach(c => c.Validate());
+        }
+    }
+}
+
+namespace EvlaTix.KMLib
+{
+    public static class McAxisTypeMixIn
+    {
+        /// <summary>The linear axes X, Y, Z and the rotary axes A, B, C</summary>
+        public static List<McAxisType> GetAllWithABC() =>
+            new List<McAxisType> { McAxisType.X, McAxisType.Y, McAxisType.Z, McAxisType.A, McAxisType.B, McAxisType.C };
+    }
+}
