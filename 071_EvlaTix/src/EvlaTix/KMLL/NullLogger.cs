@@ -60,8 +60,9 @@ namespace EvlaTix.KMLL
         {
         }
 
-        /// <summary>A config of default values, made once (its machine and link settings empty)</summary>
-        public Config Config { get; } = new Config();
+        /// <summary>A config of default values, made at its first use (its machine and link settings empty)</summary>
+        public Config Config => config ?? (config = new Config());
+        private Config config;
 
         public OperationType OperationType => OperationType.None;
 
