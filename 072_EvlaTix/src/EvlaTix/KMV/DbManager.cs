@@ -46,6 +46,22 @@ namespace EvlaTix.KMV
             _ToolInfos = infos;
         }
 
+        /// <summary>
+        /// The machine's logger config as the server keeps it; false, with a config of defaults, when the server
+        /// has none for the machine
+        /// </summary>
+        public (bool Ret, KML.Config config) ReadLoggerConfig(string mcId)
+        {
+            var config = new KML.Config();
+            var bytes = Service.GetLoggerConfig(new GalleVio.EdgeDevices.GetLoggerConfigArgs { McId = mcId });
+            if (bytes == null || bytes.Length == 0)
+            {
+                return (false, config);
+            }
+            config.FromConfigBytes(bytes);
+            return (true, config);
+        }
+
         public List<WorkMaterial> WorkMaterials => _WorkMaterials ??= Service.GetAllWorkMaterial() ?? new List<WorkMaterial>();
         public List<WorkMaterialCategory> WorkMaterialCategorys => _WorkMaterialCategorys ??= Service.GetAllWorkCategory() ?? new List<WorkMaterialCategory>();
 

@@ -451,11 +451,11 @@ namespace EvlaTix.KMV
             return OperationRates.OperationRateThresholdForm.ShowDialog();
         }
 
-        // As IViewer: KML.Config is in EvlaTix.KML, which references KMLib:
-        // public(bool success, KML.Config config) ReadLoggerConfig(string mcid)
-        // {
-        //     return Program.DbManager.ReadLoggerConfig(mcid);
-        // }
+        // Not a member of IViewer: KML.Config is in EvlaTix.KML, which references KMLib
+        public(bool success, KML.Config config) ReadLoggerConfig(string mcid)
+        {
+            return Program.DbManager.ReadLoggerConfig(mcid);
+        }
 
         /// <summary>
         /// Shows a modal dialog owned by the main form and disposes the form when it closes. The
