@@ -43,7 +43,7 @@ namespace EvlaTix.KML.Tests
         }
 
         [Fact]
-        public void LinkReadsTheRobotsStatusAndMovesItToAStation()
+        public void LinkReadsTheRobotsStatusMovesItToAStationAndCannotOpenWithoutItsController()
         {
             var port = FreePort();
             var controller = StartController(port);
@@ -70,12 +70,17 @@ namespace EvlaTix.KML.Tests
                 Assert.True(robot.StartCharging());
                 Assert.True(robot.StatusInfo.IsCharging);
                 Assert.Equal(1, robot.CreateRobotData().IsCharging);
+
+                // With the controller gone the link cannot open again
+                controller.Kill();
+                controller.WaitForExit();
+                Assert.False(robot.Open());
+                Assert.False(robot.IsConnected);
             }
             finally
             {
                 robot.Term();
-                controller.Kill();
-                controller.WaitForExit();
+                if (!controller.HasExited) controller.Kill();
             }
         }
     }
