@@ -60,6 +60,17 @@ namespace EvlaTix.KMLL
         {
         }
 
+        /// <summary>A config of default values, made at its first use (its machine and link settings empty)</summary>
+        public Config Config => config ?? (config = new Config());
+        private Config config;
+
+        public OperationType OperationType => OperationType.None;
+
+        public INcPath GetNcPath(int pathNo)
+        {
+            return null;
+        }
+
         #endregion
     }
 }

@@ -84,6 +84,9 @@ namespace EvlaTix.KMLib.Mc
 
         public Dictionary<string, McPrgCode> Items => this;
 
+        /// <summary>The main program is among the changed programs</summary>
+        public bool MainUpdated { get; set; }
+
         public bool ContainsPgName(string prgName) => ContainsKey(prgName);
     }
 
