@@ -6,7 +6,7 @@ namespace GalleVio.AzureDb
 {
     /// <summary>A pause as the plug-ins read it (IProcessPause): the model editor matches it to its pause step by the
     /// running program and its row (NowPrgNo, PrgRow)</summary>
-    public partial class ProcessPause : Plugin.IProcessPause
+    public partial class ProcessPause : Plugin.IProcessPause, IMessageData
     {
         public MessageType MessageType { get; set; }
         public string Material { get; set; } = "";
@@ -54,7 +54,7 @@ namespace GalleVio.AzureDb
         public int? ToolNo { get; set; }
     }
 
-    public partial class Aggregate
+    public partial class Aggregate : IMessageData
     {
         public string McId { get; set; } = "";
         public string Country { get; set; } = "";
@@ -73,7 +73,7 @@ namespace GalleVio.AzureDb
         public double StopTime { get; set; }
     }
 
-    public partial class MeasStartEnd
+    public partial class MeasStartEnd : IMessageData
     {
         public MessageType MessageType { get; set; }
         public string McId { get; set; } = "";

@@ -25,8 +25,10 @@ namespace GalleVio.AzureDb
     /// <summary>
     /// One recorded value of a process run at a machine (what SearchDwhProcessRecord returns).
     /// </summary>
-    public partial class ProcessRecord
+    public partial class ProcessRecord : IMessageData
     {
+        /// <summary>The kind of record (a history export turns it into its columns by this)</summary>
+        public MessageType MessageType => MessageType.ProcessRecord;
         public string McId { get; set; } = "";
         public DateTime StartDate { get; set; }
         public DateTime EndDate { get; set; }

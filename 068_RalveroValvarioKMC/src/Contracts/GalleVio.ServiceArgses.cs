@@ -674,7 +674,7 @@ namespace GalleVio.ServiceArgses
     public partial class ToolsUnitedApiTestArgs
     {
     }
-    public partial class UnusualPcOffSearchCondition
+    public partial class UnusualPcOffSearchCondition : GalleVio.AzureDb.SearchConditions.HistorySearchConditionBase<UnusualPcOffSearchCondition>
     {
         public System.Collections.Generic.List<string> McIds { get; set; }
     }

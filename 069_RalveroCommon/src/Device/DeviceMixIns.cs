@@ -15,6 +15,12 @@ namespace Ralvero.Common.Data
         protected IDictionary<TKey, TValue> BaseDictionary => Dictionary;
     }
 
+    public static class ReadOnlyDictionaryMixIn
+    {
+        /// <summary>A read-only view of the dictionary (it shows the dictionary's later changes)</summary>
+        public static ReadOnlyDictionary<TKey, TValue> AsReadOnly<TKey, TValue>(this IDictionary<TKey, TValue> dictionary) => new ReadOnlyDictionary<TKey, TValue>(dictionary);
+    }
+
     public static class DeviceValueMixIn
     {
         /// <summary>"ON" or "OFF"</summary>

@@ -48,6 +48,11 @@ namespace EvlaTix.KMV
         internal static BackendWebLoadings.BackendWebLoading BackendWebLoading { get; } = new BackendWebLoadings.BackendWebLoading();
         /// <summary>The administrator functions: their menu items and the administrator password they ask for</summary>
         internal static AdminFuncs.AdminFunctionsSeq AdminFunctions { get; } = new AdminFuncs.AdminFunctionsSeq();
+        /// <summary>The history export's settings (AppData/HistoryExport.ini), its log (AppData/HistoryExport.db) and its periodic and manual exports</summary>
+        public static HistoryExports.HistoryExportConfig HistoryExportConfig { get; private set; }
+        public static HistoryExports.HistoryExportDb HistoryExportDb { get; private set; }
+        public static HistoryExports.HistoryExportSeq ExportSeq { get; } = new HistoryExports.HistoryExportSeq();
+        public static HistoryExports.HistoryExportCustomSeq ExportCustomSeq { get; } = new HistoryExports.HistoryExportCustomSeq();
         public static bool IsDesignMode => System.ComponentModel.LicenseManager.UsageMode == System.ComponentModel.LicenseUsageMode.Designtime;
 
         /// <summary>The menu ids the server disables for this user</summary>
@@ -129,6 +134,11 @@ namespace EvlaTix.KMV
             PluginMng.InitDevice();
             BackendWebLoading.Init();
             AdminFunctions.Init();
+            HistoryExportConfig = new HistoryExports.HistoryExportConfig();
+            HistoryExportConfig.Read();
+            HistoryExportDb = new HistoryExports.HistoryExportDb(Path.Combine(AppDataPath, "HistoryExport.db"));
+            ExportSeq.Init();
+            ExportCustomSeq.Init();
             FileAssocinationSeq.Start();
             return true;
         }
@@ -162,6 +172,8 @@ namespace EvlaTix.KMV
             {
                 BackendWebLoading.Term();
                 AdminFunctions.Term();
+                ExportCustomSeq.Term();
+                ExportSeq.Term();
                 PluginMng.Term();
             }
             if (Config != null && EditedConfig != null)

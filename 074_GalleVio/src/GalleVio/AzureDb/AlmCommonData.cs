@@ -435,6 +435,11 @@ namespace GalleVio.AzureDb
         [KeyValue("Name", 17)] PROCESS_START = ProcessStart,
         [KeyValue("Name", 5)] MEAS_START_END = MeasStartEnd,
         [KeyValue("Name", 7)] MeasEnd = McPowerOnOff,
+        // The history export's names of the measuring start and end
+        [KeyValue("Name", 5)] MeasurementStart = MeasStart,
+        [KeyValue("Name", 7)] MeasurementEnd = MeasEnd,
+        [KeyValue("Name", 5)] LoggerStart = MeasStart,
+        [KeyValue("Name", 7)] LoggerComplete = MeasEnd,
 
         // The history search files' other names of the kinds above
         [KeyValue("Name", 3)] RunningTimeRate = Aggregate,

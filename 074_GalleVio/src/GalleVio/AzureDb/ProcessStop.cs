@@ -7,8 +7,10 @@ namespace GalleVio.AzureDb
     /// Row of the ProcessStop table; its columns are the ones its query-builder map (ProcessStopTable.cs) names.
     /// </summary>
     [Table(Name = "ProcessStop")]
-    public partial class ProcessStop
+    public partial class ProcessStop : IMessageData
     {
+        /// <summary>The kind of record (a history export turns it into its columns by this)</summary>
+        public MessageType MessageType => MessageType.ProcessStop;
         [Column(DbType = "DateTime2 NOT NULL")]
         public DateTime StartDate { get; set; }
         [Column(DbType = "DateTime2 NOT NULL")]

@@ -316,7 +316,7 @@ namespace EvlaTix.KMV.Forms
         private void HistoryExportForm_Load(object sender, EventArgs e)
         {
             // On first display the controls are filled from Info.
-            editor.Update(onlyConfigToCtl: false);
+            editor.Update(false);
         }
 
         /// <summary>
@@ -348,7 +348,7 @@ namespace EvlaTix.KMV.Forms
             Info.OutputPath = path;
 
             // The controls are refreshed so the text box shows the chosen path.
-            editor.Update(onlyConfigToCtl: false);
+            editor.Update(false);
         }
         /// <summary>
         /// 指定したIDの文字列リソースを取得

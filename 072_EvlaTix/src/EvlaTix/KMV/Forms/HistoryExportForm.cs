@@ -12,6 +12,7 @@ using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib;
 using Ralvero.Common.Data;
 using System.Linq;
+using Action = System.Action;
 
 namespace EvlaTix.KMV.Forms
 {
@@ -21,8 +22,8 @@ namespace EvlaTix.KMV.Forms
         /// Log start and end dates earlier than this date are shown as empty cells.
         /// </summary>
         private readonly DateTime ValidDate = new DateTime(2016, 1, 1);
-        private readonly Bitmap ManualExportEnableImg = (Resources.Excel20).Invert();
-        private readonly Bitmap ManualExportDisableImg = (Resources.Excel20).ToDisabled(1);
+        private readonly Bitmap ManualExportEnableImg = (Properties.Resources.Excel20).Invert();
+        private readonly Bitmap ManualExportDisableImg = (Properties.Resources.Excel20).ToDisabled(1);
 
         [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), Browsable(false)]
         public HistoryExportConfig Config { get; set; } = new HistoryExportConfig();
@@ -63,6 +64,17 @@ namespace EvlaTix.KMV.Forms
             this.bolCustom.TrueText = ResStr(31);
 
             this.label2.Text = ResStr(32);
+        }
+
+        /// <summary>Edits a copy of the history export's settings; OK keeps the copy and writes it</summary>
+        public static void ShowConfig()
+        {
+            using (var form = new HistoryExportForm { Config = Program.HistoryExportConfig.CloneAndCast() })
+            {
+                if (form.ShowDialog(Program.MainForm) != DialogResult.OK) return;
+                Program.HistoryExportConfig.CopyFrom(form.Config);
+                Program.HistoryExportConfig.LockWrite();
+            }
         }
 
         private void btnCancel_Click(object sender, EventArgs e)
@@ -232,7 +244,7 @@ namespace EvlaTix.KMV.Forms
                 // and no folder is picked.
                 if (Program.ExportSeq.ManualExportItems.Keys.Any(type))
                 {
-                    if (MsgBox.Show(ResStr(23).FormatStr(type.Name()), ResStr(24), MsgBoxButtons.YesNo) == MsgBoxResult.Yes)
+                    if (MsgBox.Show(ResStr(23).FormatStr(type.Name()), ResStr(24), MsgBoxButtons.YesNo) == MsgBoxButtons.Yes)
                     {
                         Program.ExportSeq.RemoveManualExportItem(type);
                         Toast.Show(ResStr(25).FormatStr(type.Name()));

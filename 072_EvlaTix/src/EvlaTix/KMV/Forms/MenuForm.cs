@@ -37,6 +37,7 @@ namespace EvlaTix.KMV.Forms
             // The cut result screen with its search (the machine and the process begin)
             new MenuItem(Program.ResStr.Get(nameof(CutResultForm), 12), () => Program.AddChildForm(new CutResultForm { SearchEnabled = true }), Properties.Resources.ProcessData, 90, MenuCategory.Normal, Program.ResStr.Get(nameof(CutResultForm), 12), CutResultForm.GetMenuId()),
             new MenuItem(ResStr(2), () => Program.EditedConfig.Show(), null, 1000, MenuCategory.User, ResStr(3), "Config"),
+            new MenuItem(Program.ResStr.Get(nameof(HistoryExportForm), 11), HistoryExportForm.ShowConfig, null, 1010, MenuCategory.User, Program.ResStr.Get(nameof(HistoryExportForm), 11), "HistoryExport"),
             new MenuItem(LoadResultForms.LoadResultForm.ResStr(4), () => LoadResultForms.LoadResultFormSeq.Show(new[] { GalleVio.LoadViews.LoadGraphType.TimeChart }), null, 200, MenuCategory.Normal, LoadResultForms.LoadResultForm.ResStr(4), "TimeChart"),
             new MenuItem(LoadResultForms.LoadResultForm.ResStr(9), () => LoadResultForms.LoadResultFormSeq.Show(new[] { GalleVio.LoadViews.LoadGraphType.OperationAggeregate }), null, 205, MenuCategory.Normal, LoadResultForms.LoadResultForm.ResStr(9), "OperationAggregate"),
             new MenuItem(LoginAggregateForm.ResStr(43), () => Program.AddChildForm(new LoginAggregateForm()), null, 210, MenuCategory.Normal, LoginAggregateForm.ResStr(43), LoginAggregateForm.GetMenuId()),

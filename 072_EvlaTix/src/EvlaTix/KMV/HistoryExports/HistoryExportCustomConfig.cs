@@ -1,6 +1,5 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.Ixberia.Model.Report;
 using EvlaTix.KMV.Controls;
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.Properties;

@@ -5,6 +5,7 @@ namespace EvlaTix.KMV.HistoryExports
     using System.Drawing;
     using System.Linq;
     using System.Windows.Forms;
+    using Action = System.Action;
     using Ralvero.Common;
     using Ralvero.Common.Data;
     using Ralvero.Common.UI;

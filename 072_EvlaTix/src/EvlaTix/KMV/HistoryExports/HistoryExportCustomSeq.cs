@@ -8,6 +8,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.ManageEdgeDevices;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Enums;
 using GalleVio;
@@ -15,6 +16,7 @@ using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.ServiceArgses;
 using OfficeOpenXml;
+using static EvlaTix.KMV.MachineInfoView;
 
 namespace EvlaTix.KMV.HistoryExports
 {

@@ -18,6 +18,7 @@ using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Enums;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.ManageEdgeDevices;
 
 namespace EvlaTix.KMV.HistoryExports
 {

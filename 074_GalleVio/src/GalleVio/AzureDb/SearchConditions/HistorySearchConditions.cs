@@ -9,7 +9,7 @@ namespace GalleVio.AzureDb.SearchConditions
     /// The settings shared by the viewer's history searches (KMV.Config holds one per message type):
     /// date range, sort and machine selection, read and written like McIndicatorDataSearchCondition.
     /// </summary>
-    public abstract class HistorySearchConditionBase<T> : ConfigBase, IDateRangeCondition, ISortableCondition, IMcIdSelectableCondition
+    public abstract class HistorySearchConditionBase<T> : ConfigBase, IHistoryExportCondition
         where T : HistorySearchConditionBase<T>
     {
         protected IniFlow<T> Flow { get; }
@@ -48,6 +48,10 @@ namespace GalleVio.AzureDb.SearchConditions
         }
 
         protected override string DefaultFilePath => "";
+
+        /// <summary>The records begun in the period (ToDate's whole day) on the machines the user may see</summary>
+        public IList<string> GetWheres(Dictionary<SqlServerModel.DataAttributeKey, List<string>> mcIds)
+            => new List<string> { "StartDate >= @FromDate", "StartDate < DATEADD(day, 1, @ToDate)", DbHelper.CreateWhereStr("McId", "DataAttributeStr", mcIds) };
     }
 
     public partial class AggregateSearchCondition : HistorySearchConditionBase<AggregateSearchCondition> { public AggregateSearchCondition() : base("StartDate") { } }

@@ -1,0 +1,94 @@
+using System;
+using System.Diagnostics;
+using System.IO;
+using System.Linq;
+using System.Threading;
+using System.Windows.Forms;
+using EvlaTix.KMV.Enums;
+using EvlaTix.KMV.HistoryExports;
+using EvlaTix.KMV.DataSources;
+using OfficeOpenXml;
+using Ralvero.Common.Data;
+using Xunit;
+
+namespace EvlaTix.KMV.Tests
+{
+    /// <summary>
+    /// The history export: the periodic, manual and custom exports that the start's timers write from the
+    /// stand-in's alarms (two of mc-001 and one of mc-002 added yesterday), and their log
+    /// </summary>
+    public class HistoryExportTests : IClassFixture<ServerFixture>, IDisposable
+    {
+        readonly ServerFixture Fx;
+        readonly string Dir;
+
+        public HistoryExportTests(ServerFixture fx)
+        {
+            Fx = fx;
+            var day = DateTime.Today.AddDays(-1).ToString("yyyy-MM-dd");
+            var alarms = Path.Combine(Fx.Root, "server", "alarms.csv");
+            if (File.ReadAllText(alarms).Contains(day).Not())
+                File.AppendAllLines(alarms, new[]
+                {
+                    $"mc-001,{day}T08:00:00,{day}T08:01:00,3001,Coolant low,W-3001,P-30,Shaft,Rough,O3000",
+                    $"mc-001,{day}T09:00:00,{day}T09:02:00,3002,Tool broken,W-3002,P-30,Shaft,Finish,O3001",
+                    $"mc-002,{day}T10:00:00,{day}T10:05:00,3003,Air pressure low,W-3003,P-31,Gear,Rough,O3002",
+                });
+            Dir = Path.Combine(Fx.Root, "export-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(Dir);
+            Fx.Start();
+        }
+
+        public void Dispose()
+        {
+            Program.ExportSeq.Term();
+            Program.ExportCustomSeq.Term();
+        }
+
+        /// <summary>Waits (the timers tick every 5 s) until the condition holds</summary>
+        static void WaitFor(Func<bool> condition, int seconds = 12)
+        {
+            var watch = Stopwatch.StartNew();
+            while (condition().Not() && watch.Elapsed.TotalSeconds < seconds)
+            {
+                Application.DoEvents();
+                Thread.Sleep(100);
+            }
+            Assert.True(condition());
+        }
+
+        static string AlarmNoHeader => GridDisplayInfo.GetDisplayColumns(typeof(AlarmColumns)).First(x => x.DisplayProperty == nameof(AlarmColumns.AlarmNo)).Header;
+
+        static string[][] ReadSheet(string path)
+        {
+            using (var package = new ExcelPackage(new FileInfo(path)))
+            {
+                var ws = package.Workbook.Worksheets.First();
+                return Enumerable.Range(1, ws.Dimension.End.Row)
+                    .Select(r => Enumerable.Range(1, ws.Dimension.End.Column).Select(c => ws.Cells[r, c].Text).ToArray()).ToArray();
+            }
+        }
+
+        [Fact]
+        public void The_periodic_alarm_export_writes_the_alarms_when_its_time_comes_and_logs_it()
+        {
+            var config = Program.HistoryExportConfig;
+            config.OutputDirectory = Dir;
+            config.Custom.Enabled = false;
+            // Last written yesterday at midnight: due since today's, the search starts from then
+            config.Infos[HistoryExportType.Alarm].Enabled = true;
+            config.Infos[HistoryExportType.Alarm].OutPutTime = DateTime.Today.AddDays(-1);
+            var file = Path.Combine(Dir, "AlarmHistory.xlsx");
+
+            WaitFor(() => File.Exists(file) && Program.HistoryExportDb.GetAll().Any(x => x.OutputFileName == "AlarmHistory.xlsx"));
+            config.Infos[HistoryExportType.Alarm].Enabled = false;
+
+            var rows = ReadSheet(file);
+            var alarmNo = Array.IndexOf(rows[0], AlarmNoHeader);
+            Assert.Equal(new[] { "3001", "3002", "3003" }, rows.Skip(1).Select(x => x[alarmNo]).ToArray());
+            var log = Program.HistoryExportDb.GetAll().Last(x => x.OutputFileName == "AlarmHistory.xlsx");
+            Assert.Equal((0, 0, DateTime.Today), (log.IsManualOutput, log.NoneData, log.EndDate));
+            Assert.True(config.Infos[HistoryExportType.Alarm].OutPutTime > DateTime.Now.AddMinutes(-1));
+        }
+    }
+}
