@@ -90,5 +90,59 @@ namespace EvlaTix.KMV.Tests
             Assert.Equal((0, 0, DateTime.Today), (log.IsManualOutput, log.NoneData, log.EndDate));
             Assert.True(config.Infos[HistoryExportType.Alarm].OutPutTime > DateTime.Now.AddMinutes(-1));
         }
+
+        [Fact]
+        public void A_manual_export_writes_the_alarms_of_the_last_ten_days_to_the_folder_chosen()
+        {
+            Program.HistoryExportConfig.Custom.Enabled = false;
+            var file = Path.Combine(Dir, "AlarmHistory.xlsx");
+            Assert.True(Program.ExportSeq.AddManualExportItem(HistoryExportType.Alarm, Dir));
+
+            WaitFor(() => Program.ExportSeq.ManualExportItems.Count == 0 && File.Exists(file));
+
+            var rows = ReadSheet(file);
+            Assert.Equal(new[] { "3001", "3002", "3003" }, rows.Skip(1).Select(x => x[Array.IndexOf(rows[0], AlarmNoHeader)]).ToArray());
+            var log = Program.HistoryExportDb.GetAll().Last();
+            Assert.Equal((1, 0, DateTime.Today.AddDays(-10)), (log.IsManualOutput, log.NoneData, log.StartDate));
+        }
+
+        [Fact]
+        public void A_custom_export_writes_only_its_columns_under_its_headers()
+        {
+            var config = Program.HistoryExportConfig;
+            config.Infos[HistoryExportType.Alarm].OutPutTime = DateTime.Today.AddDays(-1);
+            var info = new ExportCustomInfo { Enabled = true, TargetType = HistoryExportType.Alarm, OutputPath = Path.Combine(Dir, "custom.xlsx"), OutPutTime = DateTime.Today.AddDays(-1) };
+            info.RefreshColumns(true);
+            foreach (var column in info.CustomColumns)
+                column.Value.Out = column.Key == nameof(AlarmColumns.AlarmNo) || column.Key == nameof(AlarmColumns.AlarmContent);
+            info.CustomColumns[nameof(AlarmColumns.AlarmNo)].OutHeaderName = "No.";
+            info.CheckValidate(config.Custom, false);
+            config.Custom.CustomInfos.Add(info);
+            config.Custom.Enabled = true;
+
+            WaitFor(() => File.Exists(info.OutputPath) && info.OutPutTime > DateTime.Today);
+            config.Custom.Enabled = false;
+            config.Custom.CustomInfos.Clear();
+
+            var rows = ReadSheet(info.OutputPath);
+            Assert.Equal(new[] { "Alarm Content", "No." }, rows[0]);
+            Assert.Equal(new[] { "Coolant low|3001", "Tool broken|3002", "Air pressure low|3003" }, rows.Skip(1).Select(x => string.Join("|", x)).ToArray());
+        }
+
+        [Fact]
+        public void A_manual_export_to_a_folder_that_does_not_exist_gives_its_message()
+        {
+            Program.HistoryExportConfig.Custom.Enabled = false;
+            Assert.True(Program.ExportSeq.AddManualExportItem(HistoryExportType.Alarm, Path.Combine(Dir, "missing")));
+
+            Form box = null;
+            WaitFor(() => (box = Application.OpenForms.OfType<Form>().FirstOrDefault(x => x is Ralvero.Common.UI.IMsgBoxForm && x.Visible)) != null);
+            var message = string.Join(" ", box.Controls.OfType<Label>().Select(x => x.Text));
+            box.Invoke((Action)box.Close);
+
+            Assert.Contains("The export of Alarm history failed.", message);
+            WaitFor(() => Program.ExportSeq.ManualExportItems.Count == 0);
+            Assert.False(Directory.Exists(Path.Combine(Dir, "missing")));
+        }
     }
 }
