@@ -43,6 +43,7 @@ namespace EvlaTix.KMV.Tests
         {
             Program.ExportSeq.Term();
             Program.ExportCustomSeq.Term();
+            UsageHistories.UsageHistorySeq.Term();
         }
 
         /// <summary>Waits (the timers tick every 5 s) until the condition holds</summary>
@@ -143,6 +144,20 @@ namespace EvlaTix.KMV.Tests
             Assert.Contains("The export of Alarm history failed.", message);
             WaitFor(() => Program.ExportSeq.ManualExportItems.Count == 0);
             Assert.False(Directory.Exists(Path.Combine(Dir, "missing")));
+        }
+
+        [Fact]
+        public void Closing_a_screen_adds_a_usage_history_row_that_is_uploaded_to_the_server()
+        {
+            var file = Path.Combine(Fx.Root, "server", "usage_histories.csv");
+            var before = File.Exists(file) ? File.ReadAllLines(file).Length : 0;
+            var form = new Forms.HistoryExportForm { Config = Program.HistoryExportConfig };
+            form.Show();
+            Application.DoEvents();
+            form.Close();
+
+            WaitFor(() => File.Exists(file) && File.ReadAllLines(file).Length == before + 1);
+            Assert.StartsWith("admin,", File.ReadAllLines(file).Last());
         }
     }
 }

@@ -719,7 +719,7 @@ namespace Ralvero.Common.Data
                 Monitor.Exit(lockObj);
             }
         }
-        public static void Lock(object lockObj, Action act)
+        public static void Lock(this object lockObj, Action act)
         {
             Lock(lockObj, () =>
             {

@@ -41,4 +41,19 @@ namespace GalleVio
         /// </summary>
         string UserMailAddress { get; set; }
     }
+
+    public static class PersonalInfoMixIn
+    {
+        /// <summary>Copies the user's company, place, department, group, division, name and mail address</summary>
+        public static void CopyPersonalInfoFrom(this IPersonalInfo to, IPersonalInfo from)
+        {
+            to.UserCompanyName = from.UserCompanyName;
+            to.Place = from.Place;
+            to.Department = from.Department;
+            to.Group = from.Group;
+            to.Division = from.Division;
+            to.PersonalName = from.PersonalName;
+            to.UserMailAddress = from.UserMailAddress;
+        }
+    }
 }

@@ -139,6 +139,7 @@ namespace EvlaTix.KMV
             HistoryExportDb = new HistoryExports.HistoryExportDb(Path.Combine(AppDataPath, "HistoryExport.db"));
             ExportSeq.Init();
             ExportCustomSeq.Init();
+            UsageHistories.UsageHistorySeq.Init();
             FileAssocinationSeq.Start();
             return true;
         }
@@ -172,6 +173,7 @@ namespace EvlaTix.KMV
             {
                 BackendWebLoading.Term();
                 AdminFunctions.Term();
+                UsageHistories.UsageHistorySeq.Term();
                 ExportCustomSeq.Term();
                 ExportSeq.Term();
                 PluginMng.Term();

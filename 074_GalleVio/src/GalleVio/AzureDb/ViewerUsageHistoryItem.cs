@@ -7,8 +7,16 @@ namespace GalleVio.AzureDb
     /// Row of the ViewerUsageHistory table; its columns are the ones its query-builder map (TableUtil.cs) names.
     /// </summary>
     [Table(Name = "ViewerUsageHistory")]
-    public partial class ViewerUsageHistoryItem
+    public partial class ViewerUsageHistoryItem : IPersonalInfo
     {
+        /// <summary>How long it was used (kept in Minutes)</summary>
+        public TimeSpan Span
+        {
+            get => TimeSpan.FromMinutes(double.TryParse(Minutes, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.InvariantCulture, out var m) ? m : 0);
+            set => Minutes = value.TotalMinutes.ToString("0.##", System.Globalization.CultureInfo.InvariantCulture);
+        }
+        /// <summary>The viewer's login user (TalvoLinLoginUser)</summary>
+        public string SelsarenMicsLoginUser { get => TalvoLinLoginUser; set => TalvoLinLoginUser = value; }
         [Column(DbType = "DateTime2 NOT NULL")]
         public DateTime BeginDate { get; set; }
         [Column(DbType = "DateTime2 NOT NULL")]

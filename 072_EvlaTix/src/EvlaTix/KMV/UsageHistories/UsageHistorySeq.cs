@@ -95,7 +95,7 @@ static class UsageHistorySeq
     private static void AddItem(DateTimeOffset beginDate, TimeSpan span, string formName)
     {
         var item = new ViewerUsageHistoryItem();
-        item.BeginDate = beginDate;
+        item.BeginDate = beginDate.LocalDateTime;
         // The end time is the moment the record is made, not a time supplied by the caller.
         item.EndDate = DateTime.Now;
         item.Span = span;
