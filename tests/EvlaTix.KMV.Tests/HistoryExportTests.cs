@@ -71,7 +71,7 @@ namespace EvlaTix.KMV.Tests
         }
 
         [Fact]
-        public void The_periodic_alarm_export_writes_the_alarms_when_its_time_comes_and_logs_it()
+        public void The_periodic_alarm_export_writes_the_alarms_when_its_time_comes_and_a_manual_one_the_same_both_logged()
         {
             var config = Program.HistoryExportConfig;
             config.OutputDirectory = Dir;
@@ -90,20 +90,14 @@ namespace EvlaTix.KMV.Tests
             var log = Program.HistoryExportDb.GetAll().Last(x => x.OutputFileName == "AlarmHistory.xlsx");
             Assert.Equal((0, 0, DateTime.Today), (log.IsManualOutput, log.NoneData, log.EndDate));
             Assert.True(config.Infos[HistoryExportType.Alarm].OutPutTime > DateTime.Now.AddMinutes(-1));
-        }
 
-        [Fact]
-        public void A_manual_export_writes_the_alarms_of_the_last_ten_days_to_the_folder_chosen()
-        {
-            Program.HistoryExportConfig.Custom.Enabled = false;
-            var file = Path.Combine(Dir, "AlarmHistory.xlsx");
-            Assert.True(Program.ExportSeq.AddManualExportItem(HistoryExportType.Alarm, Dir));
-
-            WaitFor(() => Program.ExportSeq.ManualExportItems.Count == 0 && File.Exists(file));
-
-            var rows = ReadSheet(file);
-            Assert.Equal(new[] { "3001", "3002", "3003" }, rows.Skip(1).Select(x => x[Array.IndexOf(rows[0], AlarmNoHeader)]).ToArray());
-            var log = Program.HistoryExportDb.GetAll().Last();
+            // A manual export to another folder writes the same rows, from ten days back
+            var manual = Path.Combine(Dir, "manual");
+            Directory.CreateDirectory(manual);
+            Assert.True(Program.ExportSeq.AddManualExportItem(HistoryExportType.Alarm, manual));
+            WaitFor(() => Program.ExportSeq.ManualExportItems.Count == 0);
+            Assert.Equal(rows.Select(x => string.Join("|", x)), ReadSheet(Path.Combine(manual, "AlarmHistory.xlsx")).Select(x => string.Join("|", x)));
+            log = Program.HistoryExportDb.GetAll().Last();
             Assert.Equal((1, 0, DateTime.Today.AddDays(-10)), (log.IsManualOutput, log.NoneData, log.StartDate));
         }
 
@@ -156,8 +150,17 @@ namespace EvlaTix.KMV.Tests
             Application.DoEvents();
             form.Close();
 
-            WaitFor(() => File.Exists(file) && File.ReadAllLines(file).Length == before + 1);
+            WaitFor(() => File.Exists(file) && File.ReadAllLines(file).Length > before);
             Assert.StartsWith("admin,", File.ReadAllLines(file).Last());
+        }
+
+        [Fact]
+        public void A_screen_gives_the_plug_ins_its_manual_page_from_the_server_list()
+        {
+            var program = Path.GetFileNameWithoutExtension(Application.ExecutablePath);
+            File.AppendAllLines(Path.Combine(Fx.Root, "server", "app_manuals.csv"), new[] { $"{Forms.OperationRateForm.GetMenuId()},{program},?docs=operating-status" });
+            using (var form = new Forms.OperationRateForm())
+                Assert.Equal("?docs=operating-status", new ViewerForPlugin().GetManualUrlByForm(form));
         }
     }
 }

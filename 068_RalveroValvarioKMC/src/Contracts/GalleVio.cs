@@ -22,6 +22,10 @@ namespace GalleVio
     }
     public partial class AppManual
     {
+        /// <summary>The menu whose screen the page explains, the program (its exe's name) and the page</summary>
+        public string MenuId { get; set; } = "";
+        public string SoftwareName { get; set; } = "";
+        public string ManualUrl { get; set; } = "";
     }
     public partial class AppMenu
     {

@@ -51,6 +51,8 @@ namespace EvlaTix.KMV
         /// <summary>The history export's settings (AppData/HistoryExport.ini), its log (AppData/HistoryExport.db) and its periodic and manual exports</summary>
         public static HistoryExports.HistoryExportConfig HistoryExportConfig { get; private set; }
         public static HistoryExports.HistoryExportDb HistoryExportDb { get; private set; }
+        /// <summary>The viewer's manual pages (their URLs from the server's manual list)</summary>
+        internal static Manuals.Manual Manual { get; } = new Manuals.Manual();
         public static HistoryExports.HistoryExportSeq ExportSeq { get; } = new HistoryExports.HistoryExportSeq();
         public static HistoryExports.HistoryExportCustomSeq ExportCustomSeq { get; } = new HistoryExports.HistoryExportCustomSeq();
         public static bool IsDesignMode => System.ComponentModel.LicenseManager.UsageMode == System.ComponentModel.LicenseUsageMode.Designtime;

@@ -493,8 +493,7 @@ namespace EvlaTix.KMV
         /// </summary>
         public bool MenuFormIsActive => Program.MainForm?.ActiveMdiChild is MenuForm;
 
-        // Next issue: the manuals (Manuals/Manual.cs: its ManualBase is declared nowhere yet); no url until then
-        public string GetManualUrlByForm(Form form) => ""; // => Program.Manual.GetUrlByForm(form);
+        public string GetManualUrlByForm(Form form) => Program.Manual.GetUrlByForm(form);
 
         public void ShowWeb(string url, string title) => Program.PluginMng.ShowWeb(url, title);
 
