@@ -44,6 +44,7 @@ namespace EvlaTix.KMV.Tests
             Program.ExportSeq.Term();
             Program.ExportCustomSeq.Term();
             UsageHistories.UsageHistorySeq.Term();
+            Program.WebApiHistory.Term();
         }
 
         /// <summary>Waits (the timers tick every 5 s) until the condition holds</summary>
@@ -141,10 +142,11 @@ namespace EvlaTix.KMV.Tests
         }
 
         [Fact]
-        public void Closing_a_screen_adds_a_usage_history_row_that_is_uploaded_to_the_server()
+        public void Closing_a_screen_adds_a_usage_history_row_and_a_server_call_a_web_api_history_row_both_uploaded()
         {
             var file = Path.Combine(Fx.Root, "server", "usage_histories.csv");
             var before = File.Exists(file) ? File.ReadAllLines(file).Length : 0;
+            Program.Service.SearchDwhAlarm(new GalleVio.AzureDb.SearchConditions.AlarmSearchCondition { McIdFilterEnabled = true, SelectedMcIdList = { "mc-002" } });
             var form = new Forms.HistoryExportForm { Config = Program.HistoryExportConfig };
             form.Show();
             Application.DoEvents();
@@ -152,6 +154,9 @@ namespace EvlaTix.KMV.Tests
 
             WaitFor(() => File.Exists(file) && File.ReadAllLines(file).Length > before);
             Assert.StartsWith("admin,", File.ReadAllLines(file).Last());
+            var calls = Path.Combine(Fx.Root, "server", "web_api_histories.csv");
+            WaitFor(() => File.Exists(calls) && File.ReadAllText(calls).Contains(",Viewer,SearchDwhAlarm,"));
+            Assert.Contains(File.ReadAllLines(calls), x => x.StartsWith("admin,Viewer,SearchDwhAlarm,") && x.Contains(",mc-002,True,"));
         }
 
         [Fact]

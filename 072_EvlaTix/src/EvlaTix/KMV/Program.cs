@@ -53,6 +53,8 @@ namespace EvlaTix.KMV
         public static HistoryExports.HistoryExportDb HistoryExportDb { get; private set; }
         /// <summary>The viewer's manual pages (their URLs from the server's manual list)</summary>
         internal static Manuals.Manual Manual { get; } = new Manuals.Manual();
+        /// <summary>Records the server calls and uploads them (the Web API history)</summary>
+        internal static WebApiHistories.WebApiHistorySeq WebApiHistory { get; } = new WebApiHistories.WebApiHistorySeq();
         public static HistoryExports.HistoryExportSeq ExportSeq { get; } = new HistoryExports.HistoryExportSeq();
         public static HistoryExports.HistoryExportCustomSeq ExportCustomSeq { get; } = new HistoryExports.HistoryExportCustomSeq();
         public static bool IsDesignMode => System.ComponentModel.LicenseManager.UsageMode == System.ComponentModel.LicenseUsageMode.Designtime;
@@ -142,6 +144,7 @@ namespace EvlaTix.KMV
             ExportSeq.Init();
             ExportCustomSeq.Init();
             UsageHistories.UsageHistorySeq.Init();
+            WebApiHistory.Init(Service);
             FileAssocinationSeq.Start();
             return true;
         }
@@ -175,6 +178,7 @@ namespace EvlaTix.KMV
             {
                 BackendWebLoading.Term();
                 AdminFunctions.Term();
+                WebApiHistory.Term();
                 UsageHistories.UsageHistorySeq.Term();
                 ExportCustomSeq.Term();
                 ExportSeq.Term();

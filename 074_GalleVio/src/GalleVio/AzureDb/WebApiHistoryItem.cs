@@ -7,7 +7,7 @@ namespace GalleVio.AzureDb
     /// Row of the WebApiHistory table; its columns are the ones its query-builder map (TableUtil.cs) names.
     /// </summary>
     [Table(Name = "WebApiHistory")]
-    public partial class WebApiHistoryItem
+    public partial class WebApiHistoryItem : IPersonalInfo
     {
         [Column(DbType = "DateTime2 NOT NULL")]
         public DateTime BeginDate { get; set; }

@@ -20,7 +20,7 @@ namespace EvlaTix.KMV.WebApiHistories
             return Program.MainForm?.ActiveMdiChild;
         }
 
-        protected override WebApiHistoryItem CreateHistoryItem(Valvario.KMC.WebServiceExecuteArgs args)
+        protected override WebApiHistoryItem CreateHistoryItem(Ralvero.Valvario.KMC.WebServiceExecuteArgs args)
         {
             // Viewer, Client　固有の項目のみ文字列で入力
             WebApiHistoryItem historyItem = base.CreateHistoryItem(args);
