@@ -226,7 +226,7 @@ namespace EvlaTix.KMV
                 return false;
             }
             var menuId = args.Select(x => x.Split(new[] { '=' }, 2)).Where(x => x.Length == 2 && x[0].Equals("/MenuId", StringComparison.OrdinalIgnoreCase)).Select(x => x[1]).FirstOrDefault();
-            var file = args.FirstOrDefault(x => x.StartsWith("/").Not());
+            var file = args.FirstOrDefault(x => x.StartsWith("/").Not() || File.Exists(x)); // a Linux path begins with "/" too
             if (file != null)
                 client.FileOpen(file);
             else
