@@ -131,8 +131,8 @@ namespace Ralvero.Common.UI
                         }
 
                         // RefreshEdit pushes the new value into an active editing control, so the
-                        // glyph shows the change straight away.
-                        this.DataGridView.RefreshEdit();
+                        // glyph shows the change straight away (Mono's throws when the grid has none).
+                        if (this.DataGridView.EditingControl != null) this.DataGridView.RefreshEdit();
                     }
                 }
             }
