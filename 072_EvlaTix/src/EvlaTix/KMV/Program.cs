@@ -48,6 +48,15 @@ namespace EvlaTix.KMV
         internal static BackendWebLoadings.BackendWebLoading BackendWebLoading { get; } = new BackendWebLoadings.BackendWebLoading();
         /// <summary>The administrator functions: their menu items and the administrator password they ask for</summary>
         internal static AdminFuncs.AdminFunctionsSeq AdminFunctions { get; } = new AdminFuncs.AdminFunctionsSeq();
+        /// <summary>The history export's settings (AppData/HistoryExport.ini), its log (AppData/HistoryExport.db) and its periodic and manual exports</summary>
+        public static HistoryExports.HistoryExportConfig HistoryExportConfig { get; private set; }
+        public static HistoryExports.HistoryExportDb HistoryExportDb { get; private set; }
+        /// <summary>The viewer's manual pages (their URLs from the server's manual list)</summary>
+        internal static Manuals.Manual Manual { get; } = new Manuals.Manual();
+        /// <summary>Records the server calls and uploads them (the Web API history)</summary>
+        internal static WebApiHistories.WebApiHistorySeq WebApiHistory { get; } = new WebApiHistories.WebApiHistorySeq();
+        public static HistoryExports.HistoryExportSeq ExportSeq { get; } = new HistoryExports.HistoryExportSeq();
+        public static HistoryExports.HistoryExportCustomSeq ExportCustomSeq { get; } = new HistoryExports.HistoryExportCustomSeq();
         public static bool IsDesignMode => System.ComponentModel.LicenseManager.UsageMode == System.ComponentModel.LicenseUsageMode.Designtime;
 
         /// <summary>The menu ids the server disables for this user</summary>
@@ -129,6 +138,13 @@ namespace EvlaTix.KMV
             PluginMng.InitDevice();
             BackendWebLoading.Init();
             AdminFunctions.Init();
+            HistoryExportConfig = new HistoryExports.HistoryExportConfig();
+            HistoryExportConfig.Read();
+            HistoryExportDb = new HistoryExports.HistoryExportDb(Path.Combine(AppDataPath, "HistoryExport.db"));
+            ExportSeq.Init();
+            ExportCustomSeq.Init();
+            UsageHistories.UsageHistorySeq.Init();
+            WebApiHistory.Init(Service);
             FileAssocinationSeq.Start();
             return true;
         }
@@ -162,6 +178,10 @@ namespace EvlaTix.KMV
             {
                 BackendWebLoading.Term();
                 AdminFunctions.Term();
+                WebApiHistory.Term();
+                UsageHistories.UsageHistorySeq.Term();
+                ExportCustomSeq.Term();
+                ExportSeq.Term();
                 PluginMng.Term();
             }
             if (Config != null && EditedConfig != null)
@@ -206,7 +226,7 @@ namespace EvlaTix.KMV
                 return false;
             }
             var menuId = args.Select(x => x.Split(new[] { '=' }, 2)).Where(x => x.Length == 2 && x[0].Equals("/MenuId", StringComparison.OrdinalIgnoreCase)).Select(x => x[1]).FirstOrDefault();
-            var file = args.FirstOrDefault(x => x.StartsWith("/").Not());
+            var file = args.FirstOrDefault(x => x.StartsWith("/").Not() || File.Exists(x)); // a Linux path begins with "/" too
             if (file != null)
                 client.FileOpen(file);
             else
