@@ -5,7 +5,7 @@ using EvlaTix.ViewerPluginBase;
 
 namespace EvlaTix.RemoteDesktopPlugin
 {
-    [TypeConverter(typeof(Common.UI.CommentPropertyConverter))]
+    [TypeConverter(typeof(Ralvero.Common.UI.CommentPropertyConverter))]
     class Config : ConfigBase
     {
         #region メンバー変数や関連プロパティ

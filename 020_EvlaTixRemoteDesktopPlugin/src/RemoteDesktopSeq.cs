@@ -2,6 +2,7 @@ using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.ViewerPluginBase;
+using GalleVio;
 using GalleVio.ServerConfigs;
 using System;
 using System.Collections.Generic;

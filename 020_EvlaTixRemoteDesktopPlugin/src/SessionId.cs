@@ -1,6 +1,7 @@
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.ViewerPluginBase;
+using GalleVio;
 using GalleVio.SqlServerModel;
 using System.Collections.Generic;
 using System.Linq;

@@ -35,7 +35,8 @@ namespace KmcServer
 
         public static ServiceHost Open(string address, DataStore store)
         {
-            var host = new ServiceHost(new MainService(store));
+            var service = new MainService(store) { Address = address };
+            var host = new ServiceHost(service);
             // Exact: the listener takes the address's own host (127.0.0.1), not every address of the machine
             var binding = new BasicHttpBinding { MaxReceivedMessageSize = int.MaxValue, MaxBufferSize = int.MaxValue, HostNameComparisonMode = HostNameComparisonMode.Exact };
             binding.ReaderQuotas = System.Xml.XmlDictionaryReaderQuotas.Max;
@@ -45,6 +46,8 @@ namespace KmcServer
                 host.Description.Behaviors.Add(debug = new ServiceDebugBehavior());
             debug.IncludeExceptionDetailInFaults = true;
             host.Open();
+            var pages = WebPages.Start(address, store, service);
+            host.Closed += (s, e) => pages.Close();
             return host;
         }
     }

@@ -1493,6 +1493,7 @@ namespace Ralvero.Valvario.KMC.Plugin
         /// WebApp のURLベースを取得する
         /// </summary>
         string GetWebAppUrlBase();
+        void AgreeHumanDetectTerms(HumanDetectTermsAgreementInfo info);
 
         /// <summary>
         /// かいぜん検討会結果を登録する

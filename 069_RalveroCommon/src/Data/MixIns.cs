@@ -468,6 +468,7 @@ namespace Ralvero.Common.Data
             foreach (var item in items) return item;
             return defaultValue;
         }
+        public static T LastOrDefault<T>(this IEnumerable<T> items, T defaultValue) => items.Reverse().FirstOrDefault(defaultValue);
         public static bool ContainsIgnoreCase(this IEnumerable<string> items, string value) => items.Any(x => x.EqualsIgnoreCase(value));
         /// <summary>Every pair of an item of the first sequence with one of the second</summary>
         public static IEnumerable<(T1, T2)> Product<T1, T2>(this IEnumerable<T1> a, IEnumerable<T2> b) =>

@@ -78,5 +78,9 @@ namespace EvlaTix.ViewerPluginBase
 
         /// <summary>Writes the detailed log when the viewer has it on (EvlaTix.KMLib.App)</summary>
         public static void AddDetailLog(string msg) => KMLib.App.AddDetailLog(msg);
+        public static void AddDetailLog(MethodInfoLite method, string msg)
+        {
+            if (KMLib.App.DetailLogEnabled) AddLog(method, msg);
+        }
     }
 }

@@ -5,12 +5,10 @@ using System.Windows.Forms;
 using Newtonsoft.Json;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.IO;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Shortcuts;
 using Microsoft.Web.WebView2.Core;
 
 namespace EvlaTix.KomMicsWebView2
@@ -251,6 +249,13 @@ namespace EvlaTix.KomMicsWebView2
                 return;
             this.IsNavigating = true;
             this.NavigateStopwatch.Restart();
+        }
+
+        private void webView_NavigationCompleted(object sender, CoreWebView2NavigationCompletedEventArgs e)
+        {
+            this.IsNavigating = false;
+            this.NavigateStopwatch.Reset();
+            this.Seq.OnDocumentCompleted(e);
         }
 
         private void WebBrowserForm_FormClosed(object sender, FormClosedEventArgs e)

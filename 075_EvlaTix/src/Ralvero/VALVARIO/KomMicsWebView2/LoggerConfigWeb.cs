@@ -1,8 +1,6 @@
 using Ralvero.Common.UI;
 using Ralvero.Valvario.KMC.Plugin;
 using GalleVio;
-using GalleVio.Json;
-using ShareLib;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel.Design;
@@ -11,7 +9,6 @@ using System.Windows.Forms;
 using EvlaTix.KomMicsWebView2.Properties;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using GalleVio.Dto;
 using Microsoft.Web.WebView2.Core;
 
 namespace EvlaTix.KomMicsWebView2
