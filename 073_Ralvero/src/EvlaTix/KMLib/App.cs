@@ -21,9 +21,6 @@ namespace EvlaTix.KMLib
         /// <summary>The folder of the files the viewer ships beside its exe (templates): Resources</summary>
         public static string ExeResourcesPath => System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources");
 
-        /// <summary>The server client (PluginHost's)</summary>
-        public static Ralvero.Valvario.KMC.Plugin.IWebService Service => Plugin.PluginHost.Service;
-
         public static void ThrowException(string msg) => Ralvero.Common.Data.Err.Common.ThrowException(msg);
 
         /// <summary>The viewer's document folder (set by the viewer at its start)</summary>
