@@ -1,12 +1,13 @@
 // Stand-in for Microsoft.Web.WebView2.WinForms.WebView2 (the WinForms browser control): it loads a page over HTTP(S)
 // or from a file, builds its document and runs its scripts with AngleSharp.Js (Jint), runs the callers' scripts in
 // that page and answers as WebView2 does (the result as JSON text), keeps the back and forward history, raises the
-// navigation events on the control's thread, and draws the page's title and text.
+// navigation events on the control's thread, and draws the page's title and text (its scripts left out).
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
 using System.IO;
+using System.Linq;
 using System.Net;
 using System.Text;
 using System.Threading;
@@ -217,7 +218,9 @@ namespace Microsoft.Web.WebView2.WinForms
             base.OnPaint(e);
             string text;
             lock (PageLock)
-                text = Document == null ? "" : DocumentTitle + Environment.NewLine + Environment.NewLine + Document.Body?.TextContent?.Trim();
+                text = Document?.Body == null ? "" : DocumentTitle + Environment.NewLine + Environment.NewLine + string.Join(Environment.NewLine,
+                    Document.Body.Descendants<IText>().Where(x => !(x.ParentElement is AngleSharp.Html.Dom.IHtmlScriptElement || x.ParentElement is AngleSharp.Html.Dom.IHtmlStyleElement))
+                        .Select(x => x.Data.Trim()).Where(x => x != ""));
             TextRenderer.DrawText(e.Graphics, text, Font, ClientRectangle, ForeColor, TextFormatFlags.WordBreak);
         }
 
