@@ -190,13 +190,14 @@ namespace Microsoft.Web.WebView2.WinForms
             }
         }
 
-        /// <summary>Runs the script in the page shown; its value as JSON text ("null" when it has none, or no page is shown)</summary>
+        /// <summary>Runs the script in the page shown; its value as JSON text ("null" when it has none, it throws, or no page is shown)</summary>
         public Task<string> ExecuteScriptAsync(string javaScript)
         {
             lock (PageLock)
             {
                 if (Document == null) return Task.FromResult("null");
-                var result = Js.EvaluateScript(Document, "(function(){ var r = (0, eval)(" + Quote(javaScript) + "); return r === undefined ? 'null' : JSON.stringify(r); })()", "", "");
+                // a script that throws answers "null", as WebView2 does
+                var result = Js.EvaluateScript(Document, "(function(){ try { var r = (0, eval)(" + Quote(javaScript) + "); return r === undefined ? 'null' : JSON.stringify(r); } catch (e) { return 'null'; } })()", "", "");
                 return Task.FromResult(result as string ?? "null");
             }
         }
