@@ -54,20 +54,6 @@ namespace Ralvero.Common.Data
         /// <summary>A copy in another pixel format</summary>
         public static Bitmap Copy(this Bitmap bmp, PixelFormat format) => bmp.Clone(new Rectangle(0, 0, bmp.Width, bmp.Height), format);
 
-        /// <summary>A WPF image of the bitmap (through PNG)</summary>
-        public static System.Windows.Media.ImageSource ToImageSource(this Bitmap bmp)
-        {
-            var stream = new MemoryStream();
-            bmp.Save(stream, ImageFormat.Png);
-            stream.Position = 0;
-            var image = new System.Windows.Media.Imaging.BitmapImage();
-            image.BeginInit();
-            image.CacheOption = System.Windows.Media.Imaging.BitmapCacheOption.OnLoad;
-            image.StreamSource = stream;
-            image.EndInit();
-            return image;
-        }
-
         /// <summary>
         /// The value of an expression in which {0}, {1}, … stand for the arguments (numbers, booleans,
         /// quoted texts): arithmetic, comparisons, AND/OR/NOT, IIF(c, a, b), as DataTable.Compute reads them.

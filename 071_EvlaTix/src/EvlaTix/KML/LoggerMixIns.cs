@@ -55,10 +55,6 @@ namespace Ralvero.Common.Data
         public static void Initialize<TKey, TValue>(this System.Collections.Generic.IDictionary<TKey, TValue> dic, System.Collections.Generic.IEnumerable<TKey> keys, TValue value) =>
             dic.Initialize(keys, _ => value);
 
-        /// <summary>A read-only view of the dictionary</summary>
-        public static ReadOnlyDictionary<TKey, TValue> AsReadOnly<TKey, TValue>(this System.Collections.Generic.IDictionary<TKey, TValue> dic) =>
-            new ReadOnlyDictionary<TKey, TValue>(dic);
-
         /// <summary>Rounded to the digits after the point, half away from zero (or to even when awayFromZero is false)</summary>
         public static double RoundByDigit(this double value, int digits, bool awayFromZero) =>
             Math.Round(value, digits, awayFromZero ? MidpointRounding.AwayFromZero : MidpointRounding.ToEven);

@@ -54,7 +54,6 @@ namespace EvlaTix.KMV.Properties
         public static Bitmap ArrowBottom14B => Blank();
         public static Bitmap Select20 => Blank();
         public static Bitmap Excel20 => Blank();
-        public static Bitmap Folder => Blank();
         public static Bitmap Edit20 => Blank();
         public static Bitmap WelderProductivity => Blank();
         public static Bitmap WattMeter => Blank();
