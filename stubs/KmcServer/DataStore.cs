@@ -65,6 +65,9 @@ namespace KmcServer
                 IsWrite = bool.Parse(r[2]),
                 Feature = (UsingMacroFeatureType)Enum.Parse(typeof(UsingMacroFeatureType), r[3], true),
             }).ToList());
+            // Each welder's information (welders.csv, rewritten by UpdateWelderInfos: see MainService.McInfos.cs)
+            foreach (var r in Rows(MainService.WeldersFile))
+                Machines.Where(m => m.McId == r[0]).ToList().ForEach(m => MainService.SetWelder(m, r));
             DisabledMenus = Rows("disabled_menus.csv").Select(r => new KeyValuePair<string, string>(r[0], r[1])).ToList();
             Records = Rows("process_records.csv").Select(ParseRecord).ToList();
             Settings = File.ReadAllLines(Path.Combine(dir, "settings.ini"))

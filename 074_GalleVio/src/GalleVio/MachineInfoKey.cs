@@ -27,6 +27,25 @@ namespace GalleVio
         public string Gas { get; set; } = "";
         public string ProtrudingLength { get; set; } = "";
 
+        /// <summary>A welder's power supply, wire name, torch name and the robot's serial number</summary>
+        public string WeldingPowerSupply { get; set; } = "";
+        public string WireName { get; set; } = "";
+        public string TorchName { get; set; } = "";
+        public string WelderSerialNo { get; set; } = "";
+
+        /// <summary>The names of the wire type and gas keys, as the welder edit lists them</summary>
+        public string WireTypeName { get => WireTypeMixIn.FromString(WireType).Name(); set => WireType = WireTypeMixIn.FromString(value).Key(); }
+        public string GasName { get => GasMixIn.FromString(Gas).Name(); set => Gas = GasMixIn.FromString(value).Key(); }
+
+        /// <summary>A welder's items may not be empty (the protruding length an arc welder's only)</summary>
+        public void ValidateWelder()
+        {
+            var items = new List<(string Value, int Res)> { (WeldingPowerSupply, 1), (WireName, 2), (WireDiameter, 3), (WireType, 4), (Gas, 5), (TorchName, 7) };
+            if (MajorType.IsArcWelder()) items.Insert(5, (ProtrudingLength, 6));
+            var empty = items.FirstOrDefault(x => string.IsNullOrWhiteSpace(x.Value));
+            if (empty.Res != 0) PipeApp.ThrowException(string.Format(PipeApp.ResStr.Get(nameof(MachineInfoKey), 8), PipeApp.ResStr.Get(nameof(MachineInfoKey), empty.Res)));
+        }
+
         /// <summary>The choices of these for the machine's kind: wire and protruding length for arc welders only</summary>
         public List<string> WireDiameters => MajorType.IsArcWelder() ? AllWireDiameters.Select(x => x.ToString()).ToList() : new List<string>();
         public List<string> WireTypeNames => MajorType.IsArcWelder() ? WireTypeMixIn.GetAll().Select(x => x.Name()).ToList() : new List<string>();
@@ -85,6 +104,14 @@ namespace GalleVio
                 flow.Add(x => x.FocusType, "");
                 flow.Add(x => x.EditUser, "");
                 flow.Add(x => x.ProcessCapacity, 0.0);
+                flow.Add(x => x.WeldingPowerSupply, "");
+                flow.Add(x => x.WireName, "");
+                flow.Add(x => x.WireDiameter, "");
+                flow.Add(x => x.WireType, "");
+                flow.Add(x => x.Gas, "");
+                flow.Add(x => x.ProtrudingLength, "");
+                flow.Add(x => x.TorchName, "");
+                flow.Add(x => x.WelderSerialNo, "");
                 flow.Add(x => x.OperationWriteTimeUtc, "OperationWriteTimeUtc", default(DateTime));
                 flow.AddRead(() => UsingMacroInfo = UsingMacroInfo.Parse(flow.Ini.GetValue(nameof(UsingMacroInfo), "")));
                 flow.AddWrite(() => flow.Ini.SetValue(nameof(UsingMacroInfo), UsingMacroInfo.ToString()));

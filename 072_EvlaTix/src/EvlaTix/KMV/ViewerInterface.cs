@@ -22,7 +22,7 @@ using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.HistoryDataSearches;
 // using EvlaTix.KMV.LoadResultForms; (its screens come with a later issue)
-// using EvlaTix.KMV.McInfoViews; (its screens come with a later issue)
+using EvlaTix.KMV.McInfoViews;
 // using EvlaTix.KMV.OperationRates; (its screens come with a later issue)
 // using EvlaTix.KMV.Remotes; (its screens come with a later issue)
 using EvlaTix.KMVL;
@@ -519,8 +519,8 @@ namespace EvlaTix.KMV
         /// </summary>
         // The history searches HistoryDataSearchSeq runs are its message type kinds (its New throws for the others)
         public IDataSearchSeq NewDataSearchSeq(DataSearchType type) => type.Switch()
-            // Next issue: the machine info and load result searches come with their screens:
-            // .Case<IDataSearchSeq>(DataSearchType.McAssignNotInvolvedRate, () => new McInfoDataSearchSeq())
+            .Case<IDataSearchSeq>(DataSearchType.McAssignNotInvolvedRate, () => new McInfoDataSearchSeq())
+            // Next issue: the load result searches come with their screen:
             // .Case(DataSearchType.EquipmentOperationRateDay,         () => LoadResultDataSearchSeq.New(type))
             // .Case(DataSearchType.EquipmentOperationRateWeek,        () => LoadResultDataSearchSeq.New(type))
             .Case<IDataSearchSeq>(x => x.EqualsAny(DataSearchType.MessageTypeAlarm, DataSearchType.MessageTypeProcessEnd, DataSearchType.MessageTypeProcessPause,
@@ -551,22 +551,21 @@ namespace EvlaTix.KMV
         public void ShowMcInfoForm(string mcId)
         {
             List<string> mcIdList = new List<string> { mcId };
-            // Next issue: the machine info screen (McInfoViews) is out of the build yet
-            // Program.MainForm.Invoke(new Action(() =>
-            // {
-            //     if (Program.MainForm.ActivateMdiChild<McInfoViewForm>())
-            //     {
-            //         Program.MainForm.GetMdiChild<McInfoViewForm>().Draw(mcIdList);
-            //     }
-            //     else
-            //     {
-            //         var result = new McInfoViewForm();
-            //
-            //         result.SetMcIdList(mcIdList);
-            //
-            //         Program.AddChildForm(result);
-            //     }
-            // }));
+            Program.MainForm.Invoke(new Action(() =>
+            {
+                if (Program.MainForm.ActivateMdiChild<McInfoViewForm>())
+                {
+                    Program.MainForm.GetMdiChild<McInfoViewForm>().Draw(mcIdList);
+                }
+                else
+                {
+                    var result = new McInfoViewForm();
+
+                    result.SetMcIdList(mcIdList);
+
+                    Program.AddChildForm(result);
+                }
+            }));
         }
 
         // Next issue: the remote view screen (Remotes) is out of the build yet

@@ -144,7 +144,7 @@ namespace EvlaTix.KMV.Forms
             btnOk.EnabledImage = null;
             btnOk.FillColor = Color.Transparent;
             btnOk.FillColor2 = Color.Transparent;
-            btnOk.Image = Resources.Ok15;
+            btnOk.Image = Properties.Resources.Ok15;
             btnOk.ImageAlign = ContentAlignment.MiddleRight;
             btnOk.Location = new Point(192, 2);
             btnOk.Name = "btnOk";
@@ -166,7 +166,7 @@ namespace EvlaTix.KMV.Forms
             btnCancel.EnabledImage = null;
             btnCancel.FillColor = Color.Transparent;
             btnCancel.FillColor2 = Color.Transparent;
-            btnCancel.Image = Resources.Cancel15;
+            btnCancel.Image = Properties.Resources.Cancel15;
             btnCancel.ImageAlign = ContentAlignment.MiddleRight;
             btnCancel.Location = new Point(332, 2);
             btnCancel.Name = "btnCancel";

@@ -8,6 +8,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
+using Action = System.Action;
 
 namespace EvlaTix.KMV.McInfoViews
 {
@@ -15,9 +16,9 @@ namespace EvlaTix.KMV.McInfoViews
     {
         public McInfoConfig Config { get; } = new McInfoConfig();
 
-        Common.Data.ConfigBase IDataSearchSeq.Config => Config;
+        Ralvero.Common.Data.ConfigBase IDataSearchSeq.Config => Config;
 
-        public Common.UI.ConfigCtlBase NewEditorControl() => new McInfoConfigEditor();
+        public Ralvero.Common.UI.ConfigCtlBase NewEditorControl() => new McInfoConfigEditor();
 
         public void ValidateAll() => Config.ValidateAll();
 
@@ -41,7 +42,7 @@ namespace EvlaTix.KMV.McInfoViews
                     form = new McInfoViewForm();
                     // The form has to be shown so that its view initializes. Moving it off screen
                     // keeps it out of the user's sight.
-                    Common.UI.FormMixIn.MoveOutScreen(form);
+                    Ralvero.Common.UI.FormMixIn.MoveOutScreen(form);
                     form.Show();
                     form.Draw(Config.McIds);
                 }));

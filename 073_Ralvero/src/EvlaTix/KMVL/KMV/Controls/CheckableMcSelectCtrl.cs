@@ -120,6 +120,14 @@ namespace EvlaTix.KMV.Controls
         }
         private List<MachineInfo> mcInfos = new List<MachineInfo>();
 
+        /// <summary>The ids of the chosen machines (set: those of the machines GetMcInfosFunc offers)</summary>
+        [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public List<string> McIds
+        {
+            get => mcInfos.Select(x => x.McId).ToList();
+            set => McInfos = (GetMcInfosFunc?.Invoke() ?? new List<MachineInfo>()).Where(x => (value ?? new List<string>()).Contains(x.McId)).ToList();
+        }
+
         /// <summary>Those of mcs that GetMcInfosFunc offers</summary>
         public List<MachineInfo> ValidateMcInfos(List<MachineInfo> mcs)
         {

@@ -1,0 +1,63 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.KMV.Forms;
+using Xunit;
+
+namespace EvlaTix.KMV.Tests
+{
+    /// <summary>The viewer's machine screens (issue 26) against the stand-in server</summary>
+    public class MachineScreensTests : IClassFixture<ServerFixture>
+    {
+        readonly ServerFixture Fx;
+
+        public MachineScreensTests(ServerFixture fx)
+        {
+            Fx = fx;
+        }
+
+        static T Find<T>(Control form, string name) where T : Control => (T)form.Controls.Find(name, true).Single();
+
+        [Fact]
+        public void The_machine_information_lists_the_machines_and_a_welder_edited_in_its_row_menu_is_stored()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            Ralvero.Common.Data.Skin.ProgressDisable(() => new MenuForm().GetMenuItems().Single(x => x.MenuId == "McInfoView").Action());
+            var form = Application.OpenForms.OfType<McInfoViewForm>().Last();
+            Application.DoEvents();
+            var grid = form.Controls.Find("dgv", true).OfType<DataGridView>().Single();
+            var rows = grid.Rows.Cast<DataGridViewRow>().ToList();
+            // The enabled machines of the company, with their details
+            Assert.Equal(new[] { "mc-001", "mc-002", "mc-003", "mc-005" }, rows.Select(x => (string)x.Cells["McId"].Value));
+            Assert.Equal("Welder 1", rows[2].Cells["Name"].Value);
+            Assert.Equal("Line W", rows[2].Cells["LineName"].Value);
+
+            // Plays the user in the welder dialog: an empty wire name gives its message, then a new one is taken
+            string refused = null;
+            var timer = new Timer { Interval = 100 };
+            timer.Tick += (s, e) =>
+            {
+                var dialog = Application.OpenForms.OfType<WelderInfoEditForm>().FirstOrDefault(x => x.Visible);
+                if (dialog == null) return;
+                timer.Stop();
+                Assert.Equal("YM-26", Find<TextBox>(dialog, "txtWireName").Text);
+                Find<TextBox>(dialog, "txtWireName").Text = "";
+                try { Find<Button>(dialog, "btnOk").PerformClick(); }
+                catch (Exception ex) { refused = ex.Message; }
+                Find<TextBox>(dialog, "txtWireName").Text = "YM-28";
+                Find<Button>(dialog, "btnOk").PerformClick();
+            };
+            timer.Start();
+            grid.CurrentCell = rows[2].Cells[0];
+            Ralvero.Common.Data.Skin.ProgressDisable(() => grid.ContextMenuStrip.Items["mnuWelder"].PerformClick());
+            timer.Dispose();
+            form.Close();
+
+            Assert.Contains(GalleVio.PipeApp.ResStr.Get("MachineInfoKey", 2), refused);
+            var stored = Program.Service.GetAllMcInfosAndFullAccessMcIds().myCompany.Single(x => x.McId == "mc-003");
+            Assert.Equal(("YM-28", "DP-400", "TR-350"), (stored.WireName, stored.WeldingPowerSupply, stored.TorchName));
+        }
+    }
+}
