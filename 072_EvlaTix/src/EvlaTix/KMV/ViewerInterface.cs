@@ -24,7 +24,7 @@ using EvlaTix.KMV.HistoryDataSearches;
 // using EvlaTix.KMV.LoadResultForms; (its screens come with a later issue)
 using EvlaTix.KMV.McInfoViews;
 // using EvlaTix.KMV.OperationRates; (its screens come with a later issue)
-// using EvlaTix.KMV.Remotes; (its screens come with a later issue)
+using EvlaTix.KMV.Remotes;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
 using EvlaTix.KMVL.KaizenApps;
@@ -568,8 +568,7 @@ namespace EvlaTix.KMV
             }));
         }
 
-        // Next issue: the remote view screen (Remotes) is out of the build yet
-        public void ShowRemoteView(string mcId = null) { } // => RemoteView.Show(mcId);
+        public void ShowRemoteView(string mcId = null) => RemoteView.Show(mcId);
         
 
         public void EditFloorPlan(IWin32Window owner, LatLng pos, double zoom)

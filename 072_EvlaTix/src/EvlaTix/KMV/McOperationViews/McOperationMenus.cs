@@ -2,7 +2,6 @@ using Ralvero.Common.Data;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMV.Forms;
-using EvlaTix.KMV.ProcessSupplements;
 using EvlaTix.KMV.Properties;
 using EvlaTix.KMVL.GoogleSearch;
 using GalleVio.SqlServerModel;

@@ -1,10 +1,8 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.Log;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.AppDashBoards;
 using EvlaTix.KMLib.ShareConfigs;
-using EvlaTix.SelsarenMicsViewerLib;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using System;
@@ -12,7 +10,6 @@ using System.Collections.Generic;
 using System.Collections.ObjectModel;
 using System.Linq;
 using System.Windows.Forms;
-using static EvlaTix.KMLib.AppDashBoards.UpdateHandleMixIn;
 
 namespace EvlaTix.KMV.McOperationViews
 {

@@ -93,6 +93,7 @@ namespace EvlaTix.KMV.Properties
         public static Icon StopInPrgIcon => BlankIcon();
         public static Icon WeldingConditionDbIcon => BlankIcon();
         public static Icon WeldingConditionIcon => BlankIcon();
+        public static Icon RemoteIcon => BlankIcon();
         public static Icon chipChangeForn => BlankIcon();
     }
 }

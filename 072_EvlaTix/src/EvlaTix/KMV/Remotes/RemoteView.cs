@@ -5,7 +5,7 @@ using EvlaTix.KMLib;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.ViewerPluginBase;
-using Ralvero.Common.Linq;
+using EvlaTix.ViewerPluginBase.FuncArgses;
 using System.IO.Ports;
 namespace EvlaTix.KMV.Remotes {
 	internal static class RemoteView {
