@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.KMV.Forms;
+using EvlaTix.KMV.ProcessSupplements;
 using Xunit;
 
 namespace EvlaTix.KMV.Tests
@@ -58,6 +59,29 @@ namespace EvlaTix.KMV.Tests
             Assert.Contains(GalleVio.PipeApp.ResStr.Get("MachineInfoKey", 2), refused);
             var stored = Program.Service.GetAllMcInfosAndFullAccessMcIds().myCompany.Single(x => x.McId == "mc-003");
             Assert.Equal(("YM-28", "DP-400", "TR-350"), (stored.WireName, stored.WeldingPowerSupply, stored.TorchName));
+        }
+
+        [Fact]
+        public void A_process_supplement_file_attached_on_the_server_is_listed_and_written_under_the_machine_and_start()
+        {
+            Fx.Start();
+            var begin = new DateTime(2026, 11, 2, 8, 0, 0);
+            var mc = KMLib.MachineInfo.FromInfoKey(Program.Service.GetAllMcInfosAndFullAccessMcIds().myCompany.Single(x => x.McId == "mc-001"));
+            // The file the logger attached to mc-001's process (the data folder's files/mc-001/20261102/Cut_20261102_080000/Supplement/)
+            Assert.Equal(new[] { "measurement.csv" }, ProcessSupplement.GetFiles("mc-001", begin).Select(x => x.Name));
+            Assert.False(ProcessSupplement.GetExist("mc-001", begin.AddHours(1)));
+
+            var dir = System.IO.Directory.CreateDirectory(System.IO.Path.Combine(Fx.Root, "supplements"));
+            // The summary message of the output closed as the user would
+            var timer = new Timer { Interval = 100 };
+            timer.Tick += (s, e) => Application.OpenForms.OfType<Form>().Where(x => x.Visible && x.Modal).ToList().ForEach(x => x.Close());
+            timer.Start();
+            Ralvero.Common.Data.Skin.ProgressDisable(() => new ProcessSupplementFiles().Output(dir, new List<(KMLib.MachineInfo, DateTime)> { (mc, begin) }));
+            timer.Dispose();
+
+            var written = dir.GetFiles().Single();
+            Assert.Equal("MC-1 Vertical center_20261102_080000000_measurement.csv", written.Name);
+            Assert.Contains("Bore diameter,25.012", System.IO.File.ReadAllText(written.FullName));
         }
     }
 }

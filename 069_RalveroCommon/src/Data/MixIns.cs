@@ -51,6 +51,7 @@ namespace Ralvero.Common.Data
         /// <summary>Every line break (CRLF, CR or LF) replaced by the text given</summary>
         public static string ReplaceCRLF(this string str, string replacement) => (str ?? "").Replace("\r\n", "\n").Replace("\r", "\n").Replace("\n", replacement);
         public static bool EqualsIgnoreCase(this string str, string other) => string.Equals(str, other, StringComparison.OrdinalIgnoreCase);
+        public static bool EndsWithIgnoreCase(this string str, string value) => (str ?? "").EndsWith(value ?? "", StringComparison.OrdinalIgnoreCase);
         /// <summary>Equal ignoring case and surrounding blanks</summary>
         public static bool NearlyEquals(this string str, string other) => (str ?? "").Trim().EqualsIgnoreCase((other ?? "").Trim());
         public static bool ContainsAny(this string str, params string[] values) => values.Any(x => (str ?? "").Contains(x));
@@ -337,6 +338,12 @@ namespace Ralvero.Common.Data
         /// <summary>The value as ini text (IniBase's conversion)</summary>
         public static string TToStr<T>(this T value) => IniBase.TToStr(value);
         public static T StrToT<T>(this string str) => IniBase.StrToT<T>(str);
+        /// <summary>The object, after the action has run on it</summary>
+        public static T Also<T>(this T obj, System.Action<T> action)
+        {
+            action(obj);
+            return obj;
+        }
         /// <summary>Runs the action, then disposes the object</summary>
         public static void DisposeAfter<T>(this T obj, System.Action action) where T : IDisposable
         {
@@ -612,6 +619,13 @@ namespace Ralvero.Common.Data
     /// <summary>Extensions of files</summary>
     public static class FileInfoMixIn
     {
+        /// <summary>The file renamed in its folder (an existing file of that name replaced)</summary>
+        public static void Rename(this FileInfo file, string newName)
+        {
+            var to = Path.Combine(file.DirectoryName, newName);
+            if (File.Exists(to)) File.Delete(to);
+            file.MoveTo(to);
+        }
         public static void WriteAllBytes(this FileInfo file, byte[] bytes) => File.WriteAllBytes(file.FullName, bytes);
         public static void WriteAllBytes(this FileInfo file, IEnumerable<byte> bytes) => File.WriteAllBytes(file.FullName, bytes.ToArray());
         /// <summary>The files the user picks in the open dialog, starting at this file's folder and name</summary>

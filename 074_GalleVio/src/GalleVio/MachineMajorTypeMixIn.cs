@@ -66,6 +66,12 @@ namespace GalleVio
         /// <summary>The kinds whose processes have supplement files (machine tools)</summary>
         public static bool ProcessSupplementSupport(this MachineMajorType type) => type.IsMc();
 
+        /// <summary>The machining centres' supplements: several files of a process, the user picks which to download</summary>
+        public static bool IsProcessSupplementType1(this MachineMajorType type) => type == MachineMajorType.MachiningCenter;
+
+        /// <summary>The other machine tools' supplement: one zip of a process, named after the machine and the start</summary>
+        public static bool IsProcessSupplementType2(this MachineMajorType type) => type == MachineMajorType.Machine;
+
         /// <summary>The kinds whose NC programs can be evaluated (machine tools)</summary>
         public static bool ProgramEvaluationSupport(this MachineMajorType type) => type.IsMc();
 

@@ -75,8 +75,8 @@ namespace GalleVio
             // 2020-01-02 03:04:05 gives "<mcId>\20200102\Cut_20200102_030405".
             return StringMixIn.FormatStr(@"{0}\Cut_{1}_{2}", 
                 McDay(mcId, beginDate),
-                beginDate.ToYYYYMMDD(),
-                beginDate.ToHHMMSS());
+                beginDate.ToYYYYMMDD(true),
+                beginDate.ToHHMMSS(true));
         }
 
         /// <summary>工程における高速サンプリング情報格納フォルダ</summary>

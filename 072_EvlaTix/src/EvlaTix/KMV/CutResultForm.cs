@@ -7,6 +7,7 @@ using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV.CutResultForms;
 using EvlaTix.KMV.Forms;
+using EvlaTix.KMV.ProcessSupplements;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
 using GalleVio;
@@ -587,9 +588,8 @@ namespace EvlaTix.KMV
       ExcelCheckSheetExist = exists[key];
 
       // GetExist is queried only for machine types that support supplements.
-      // Next issue: the process supplements (ProcessSupplements) are out of the build yet
-      // ProcessSupplementExist = (Seq.Result?.MachineMajorType.ProcessSupplementSupport() ?? false)
-      //   && ProcessSupplement.GetExist(Seq.Result.Mc.McId, Seq.Result.BeginDate);
+      ProcessSupplementExist = (Seq.Result?.MachineMajorType.ProcessSupplementSupport() ?? false)
+        && ProcessSupplement.GetExist(Seq.Result.Mc.McId, Seq.Result.BeginDate);
 
       graph.NotifyChangeToAttachedControls();
       graph.Draw(false);
@@ -813,9 +813,8 @@ namespace EvlaTix.KMV
 
     /// <summary> 補足データ </summary>
     private void tsmProcessSupplement_Click(object sender, EventArgs e) {
-      // Next issue: the process supplements (ProcessSupplements) are out of the build yet
-      // ProcessSupplement.Download(Seq.Result.Mc.McId, Seq.Result.Mc.MajorType, Seq.Result.BeginDate, Seq.Result.Mc.Name);
-      //
+      ProcessSupplement.Download(Seq.Result.Mc.McId, Seq.Result.Mc.MajorType, Seq.Result.BeginDate, Seq.Result.Mc.Name);
+
     }
 
     /// <summary> 同一工程検索 </summary>

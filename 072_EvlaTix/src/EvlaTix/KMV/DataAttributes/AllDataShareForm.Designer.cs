@@ -254,7 +254,7 @@ namespace EvlaTix.KMV.DataAttributes
         #endregion
         private KMLib.Controls.KmButton btnClose;
         private System.Windows.Forms.Panel panel1;
-        private Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
         private KMLib.Controls.KmButton btnDelete;
         private System.Windows.Forms.Panel panel2;
         private KMLib.Controls.KmButton btnAdd;

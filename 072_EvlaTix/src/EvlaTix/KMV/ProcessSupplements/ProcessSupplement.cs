@@ -80,7 +80,7 @@ namespace EvlaTix.KMV.ProcessSupplements
             {
                 Skin.Progress(ResStr(3 /* ダウンロードしています。*/), () =>
                 {
-                    Program.Service.ReadFiles(files.ToList(x => x.Path), dir.FullName);
+                    Program.Service.ReadFiles(files.ToList(x => x.Path), dir.FullName, true);
                     Rename(majorType, beginDate, mcName, dir, files);
 
                     Toast.Show(ResStr(4 /* ダウンロード完了しました*/));

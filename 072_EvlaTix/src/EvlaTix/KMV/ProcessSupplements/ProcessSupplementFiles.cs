@@ -109,7 +109,7 @@ namespace EvlaTix.KMV.ProcessSupplements
                 return 0;
             }
 
-            Program.Service.ReadFiles(files.ToList(x => x.Path), dir.FullName);
+            Program.Service.ReadFiles(files.ToList(x => x.Path), dir.FullName, true);
             ProcessSupplement.Rename(majorType, beginDate, mcName, dir, files);
             return files.Count;
         }

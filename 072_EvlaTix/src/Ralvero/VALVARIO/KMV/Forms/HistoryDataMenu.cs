@@ -20,6 +20,7 @@ using GalleVio.Ai;
 using EvlaTix.KMV.Columns;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Forms;
+using EvlaTix.KMV.ProcessSupplements;
 using EvlaTix.KMV.CutResultForms;
 using EvlaTix.KMV.HistoryDataSearches;
 using EvlaTix.KMVL;
@@ -273,16 +274,15 @@ namespace EvlaTix.KMV.Forms
 
                 ret.AddRange(Get3DActions());
 
-                // Next issue: the process supplements (ProcessSupplements) are out of the build yet
-                // if (McInfo?.MajorType.ProcessSupplementSupport() ?? false)
-                // {
-                //     // Support for supplements depends on the machine type, and the item appears
-                //     // only when a supplement exists for this machine and start time.
-                //     if (ProcessSupplement.GetExist(clm.McId, clm.StartDate))
-                //     {
-                //         ret.Add(ResStr(34), DownloadProcessSupplement, Properties.Resources.ProcessSupplement);
-                //     }
-                // }
+                if (McInfo?.MajorType.ProcessSupplementSupport() ?? false)
+                {
+                    // Support for supplements depends on the machine type, and the item appears
+                    // only when a supplement exists for this machine and start time.
+                    if (ProcessSupplement.GetExist(clm.McId, clm.StartDate))
+                    {
+                        ret.Add(ResStr(34), DownloadProcessSupplement, Properties.Resources.ProcessSupplement);
+                    }
+                }
                 if (McInfo?.MajorType.ProgramEvaluationSupport() ?? false)
                 {
                     ret.Add(ResStr(39), DisplayProgramEvaluation, Properties.Resources.ProgramEvaluation);
@@ -700,15 +700,14 @@ namespace EvlaTix.KMV.Forms
 
         private void DownloadProcessSupplement()
         {
-            // Next issue: the process supplements (ProcessSupplements) are out of the build yet
-            // if (TargetValue is ProcessEndColumns processEnd)
-            // {
-            //     // An unknown machine falls back to a default MachineInfo so the download still
-            //     // gets a major type.
-            //     var mcInfo = AllMcs.FirstOrDefault(x => x.McId == processEnd.McId) ?? new MachineInfo();
-            //
-            //     ProcessSupplement.Download(processEnd.McId, mcInfo.MajorType, processEnd.StartDate, processEnd.EquipmentName);
-            // }
+            if (TargetValue is ProcessEndColumns processEnd)
+            {
+                // An unknown machine falls back to a default MachineInfo so the download still
+                // gets a major type.
+                var mcInfo = AllMcs.FirstOrDefault(x => x.McId == processEnd.McId) ?? new MachineInfo();
+
+                ProcessSupplement.Download(processEnd.McId, mcInfo.MajorType, processEnd.StartDate, processEnd.EquipmentName);
+            }
         }
 
         /// <summary>
