@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
+using EvlaTix.KMV.DataAttributes;
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.ProcessSupplements;
 using Xunit;
@@ -82,6 +83,69 @@ namespace EvlaTix.KMV.Tests
             var written = dir.GetFiles().Single();
             Assert.Equal("MC-1 Vertical center_20261102_080000000_measurement.csv", written.Name);
             Assert.Contains("Bore diameter,25.012", System.IO.File.ReadAllText(written.FullName));
+        }
+
+        static IEnumerable<Control> All(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));
+
+        [Fact]
+        public void Data_attribution_adds_an_attribute_that_the_stand_in_stores_and_refuses_an_empty_name()
+        {
+            Fx.Start();
+            string refused = null;
+            var step = 0;
+            // Plays the user: the administrator password, «Add», OK with no name (its message), then a name and a comment
+            var timer = new Timer { Interval = 150 };
+            timer.Tick += (s, e) =>
+            {
+                var open = Application.OpenForms.OfType<Form>().Where(x => x.Visible).ToList();
+                var box = open.FirstOrDefault(x => x.GetType().Name == "InputBoxForm");
+                var message = open.FirstOrDefault(x => x.GetType().Name == "MsgBoxForm");
+                var edit = open.OfType<DataAttributeEditForm>().FirstOrDefault();
+                var list = open.OfType<DataAttributeForm>().FirstOrDefault();
+                if (box != null && step == 0)
+                {
+                    step = 1;
+                    All(box).OfType<TextBox>().First().Text = "admin123";
+                    All(box).OfType<Button>().First(x => x.Text == "OK").PerformClick();
+                }
+                else if (message != null)
+                {
+                    refused = string.Join(" ", All(message).OfType<Label>().Select(x => x.Text));
+                    message.Close();
+                }
+                else if (edit != null && step == 2)
+                {
+                    step = 3;
+                    edit.BeginInvoke(new Action(() => Find<Button>(edit, "btnOk").PerformClick()));
+                }
+                else if (edit != null && step == 3 && refused != null)
+                {
+                    step = 4;
+                    Find<Button>(edit, "btnAdd").PerformClick();
+                    Find<DataGridView>(edit, "dgv")[0, 0].Value = "SHOPC";
+                    var name = Find<TextBox>(edit, "txtAttributeName");
+                    name.Text = "ShopC";
+                    typeof(Control).GetMethod("OnValidated", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(name, new object[] { EventArgs.Empty });
+                    edit.BeginInvoke(new Action(() => Find<Button>(edit, "btnOk").PerformClick()));
+                }
+                else if (list != null && step == 1)
+                {
+                    step = 2;
+                    list.BeginInvoke(new Action(() => Find<Button>(list, "btnAdd").PerformClick()));
+                }
+                else if (list != null && step == 4)
+                {
+                    step = 5;
+                    list.Close();
+                }
+            };
+            timer.Start();
+            Ralvero.Common.Data.Skin.ProgressDisable(() => new MenuForm().GetMenuItems().Single(x => x.MenuId.EndsWith("DataAttribution")).Action());
+            timer.Dispose();
+
+            Assert.Equal(Program.ResStr.Get("DataAttributeEditForm", 3), refused);
+            var stored = Program.Service.GetDataAttributeInfos().Single(x => x.Name == "ShopC");
+            Assert.Equal(("SHOPC", "Sample Works", true), (stored.CommentInfos.Single().Comment, stored.CreateCompany, stored.IsMyAttribute));
         }
     }
 }

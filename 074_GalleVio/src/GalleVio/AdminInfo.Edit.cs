@@ -81,11 +81,7 @@ namespace GalleVio
         static List<string> SplitList(string str) =>
             (str ?? "").Split(',').Select(x => x.Trim()).Where(x => x.Length > 0).Distinct().ToList();
 
-        static bool IsMailAddress(string address)
-        {
-            var at = address.IndexOf('@');
-            return at > 0 && at == address.LastIndexOf('@') && at < address.Length - 1 && !address.Any(char.IsWhiteSpace);
-        }
+        static bool IsMailAddress(string address) => MailAddressHelper.IsMailAddressFormat(address);
 
         static string ResStr(int no) => PipeApp.ResStr.Get(nameof(AdminInfo), no);
     }

@@ -9,6 +9,11 @@ namespace GalleVio.SqlServerModel
     [Table(Name = "AllDataShareInfo")]
     public partial class AllDataShareInfo
     {
+        /// <summary>The companies of the two users (filled in by the server)</summary>
+        [GalleVio.AzureDb.NonDb]
+        public string User1Company { get; set; } = "";
+        [GalleVio.AzureDb.NonDb]
+        public string User2Company { get; set; } = "";
         [Column(DbType = "Int NOT NULL", IsPrimaryKey = true)]
         public int ID { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]

@@ -2,7 +2,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
-// using EvlaTix.KMV.DataAttributes; (Next issue: the data attribute screens are out of the build)
+using EvlaTix.KMV.DataAttributes;
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.Properties;
 using GalleVio;
@@ -224,8 +224,7 @@ namespace EvlaTix.KMV.AdminFuncs
     /// <summary>データ帰属</summary>
     private void ShowDataAttributeForm(Form owner)
     {
-      // Next issue: the data attribute screens (DataAttributes) are out of the build:
-      // new DataAttributeForm().ShowDialogAndDispose(owner);
+      new DataAttributeForm().ShowDialogAndDispose(owner);
     }
 
     /// <summary>建機データ共有</summary>

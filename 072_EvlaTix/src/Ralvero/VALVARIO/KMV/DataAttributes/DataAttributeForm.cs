@@ -89,7 +89,7 @@ namespace EvlaTix.KMV.DataAttributes
 			{
 				return;
 			}
-			Skin.Progress(ResStr(5), delegate
+			Skin.Progress(ResStr(5), () =>
 			{
 				Program.Service.DeleteDataAttribute(SelectedAttributeInfo);
 				RefreshInfos();
@@ -120,7 +120,7 @@ namespace EvlaTix.KMV.DataAttributes
 
 		private void btnListOut_Click(object sender, EventArgs e)
 		{
-			var valueStrings = dgv.GetValueStrings(withHeader: true, includeInvisible: false, includeRowHeader: true);
+			var valueStrings = dgv.GetValueStrings(withColumnHeader: true, withRowHeader: true, visibleOnly: true);
 			string text = KmSaveFileDialog.ShowAndOpen(this, "xlsx", Program.DocPath + "\\AttributeList" + DateTime.Now.ToYYMMDD_HHMM() + ".xlsx");
 			if (text.IsNullOrEmpty())
 			{
@@ -136,7 +136,8 @@ namespace EvlaTix.KMV.DataAttributes
 
 		private void btnShareConfig_Click(object sender, EventArgs e)
 		{
-			DataAttributeShareForm.Show(AllAttributeList, Program.Config.UserMailAddress);
+			// Next issue: the attributes' share dialog (DataAttributeShareForm) is declared nowhere yet:
+			// DataAttributeShareForm.Show(AllAttributeList, Program.Config.UserMailAddress);
 		}
 
 		private void DataAttributeForm_Load(object sender, EventArgs e)
@@ -210,7 +211,7 @@ namespace EvlaTix.KMV.DataAttributes
 
 		private void InfoUpdate(DataAttributeInfo info, List<PartsNoFormat> format)
 		{
-			Skin.Progress(ResStr(8), delegate
+			Skin.Progress(ResStr(8), () =>
 			{
 				DataAttributeInfo dataAttributeInfo = info;
 				if (info.IsAllData().Not())
