@@ -16,5 +16,9 @@ namespace Ralvero.Common.Wpf
                 ?? Colors.Transparent;
             return System.Drawing.Color.FromArgb(color.A, color.R, color.G, color.B);
         }
+
+        /// <summary>A WinForms colour as a WPF brush</summary>
+        public static SolidColorBrush ToSolidColorBrush(this System.Drawing.Color color) =>
+            new SolidColorBrush(Color.FromArgb(color.A, color.R, color.G, color.B));
     }
 }

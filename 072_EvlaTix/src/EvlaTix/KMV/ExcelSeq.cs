@@ -2,9 +2,9 @@ using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common.Data.EPPlus;
 
-namespace EvlaTix.KMLib
+namespace EvlaTix.KMV
 {
-    /// <summary>Plain Excel output</summary>
+    /// <summary>The viewer's plain Excel output</summary>
     public static class ExcelSeq
     {
         /// <summary>The texts, a row a list, into the first sheet of a new workbook (false: not written)</summary>
