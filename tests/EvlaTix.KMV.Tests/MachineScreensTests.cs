@@ -93,7 +93,7 @@ namespace EvlaTix.KMV.Tests
             Fx.Start();
             string refused = null;
             var step = 0;
-            // Plays the user: the administrator password, «Add», OK with no name (its message), then a name and a comment
+            // Plays the user: the administrator password (unless still kept), «Add», OK with no name (its message), then a name and a comment
             var timer = new Timer { Interval = 150 };
             timer.Tick += (s, e) =>
             {
@@ -128,7 +128,7 @@ namespace EvlaTix.KMV.Tests
                     typeof(Control).GetMethod("OnValidated", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(name, new object[] { EventArgs.Empty });
                     edit.BeginInvoke(new Action(() => Find<Button>(edit, "btnOk").PerformClick()));
                 }
-                else if (list != null && step == 1)
+                else if (list != null && step <= 1)
                 {
                     step = 2;
                     list.BeginInvoke(new Action(() => Find<Button>(list, "btnAdd").PerformClick()));

@@ -7,6 +7,8 @@ namespace GalleVio.LoadViews
     {
         Week = 0,
         Day = 1,
+        /// <summary>Per day: the name the operation tiles' menu gives it</summary>
+        Days = Day,
         Hour = 2,
         Tool = 3,
         Prg = 4,

@@ -13,6 +13,8 @@ namespace GalleVio.LoadViews
         /// <summary>The load result with both of its graphs to choose from (the time chart first)</summary>
         Both = 5,
         Timechart = TimeChart,
+        /// <summary>The time chart: the name the operation tiles' menu gives it</summary>
+        Time = TimeChart,
         /// <summary>The operation aggregate is drawn as bars: the name its view checks</summary>
         Bar = OperationAggeregate,
     }

@@ -40,6 +40,15 @@ namespace GalleVio.Mobile
 
         public OperationType OperationType() => (OperationType)OperationTypeValue;
 
+        /// <summary>The user may see the machine's state but not its work (its part, process, program and tool are not shown)</summary>
+        public bool IsNotViewableData { get; set; }
+
+        public string DisplayPartsNum() => IsNotViewableData ? "" : PartsNum;
+        public string DisplayProcessName() => IsNotViewableData ? "" : ProcessName;
+        public string DisplayProgramNo() => IsNotViewableData ? "" : ProgramNo;
+        public string DisplayToolNo() => IsNotViewableData ? "" : ToolNo;
+        public string DisplayToolName() => IsNotViewableData ? "" : ToolName;
+
         public OperationType DetOperationType() => (OperationType)DetOperationTypeValue;
 
         public bool IsPauseOrStop => OperationType() == EvlaTix.KMLib.OperationType.Pause || OperationType() == EvlaTix.KMLib.OperationType.Stop;

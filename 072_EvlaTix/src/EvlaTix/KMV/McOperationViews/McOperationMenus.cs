@@ -11,6 +11,8 @@ using System.Linq;
 
 namespace EvlaTix.KMV.McOperationViews
 {
+    using Resources = EvlaTix.KMV.Properties.Resources;
+
     public static class McOperationMenus
     {
         /// <summary>
@@ -151,11 +153,12 @@ namespace EvlaTix.KMV.McOperationViews
             }
 
             /// 工具管理フォームを表示します。
-            ToolsEditForm.ShowToolMngFrm(state.MachineInfo,
-                                         Program.AddChildForm,
-                                         Program.Config.App.EnableAutoDisplaySoftKey,
-                                         null,
-                                         openWeb);
+            // Next issue: the tool management screen (ToolsEditForm, KMLib's tool editor) is declared nowhere yet:
+            // ToolsEditForm.ShowToolMngFrm(state.MachineInfo,
+            //                              Program.AddChildForm,
+            //                              Program.Config.App.EnableAutoDisplaySoftKey,
+            //                              null,
+            //                              openWeb);
         }
 
         private static string ResStr(int no) => Program.ResStr.Get(nameof(McOperationMenus), no);

@@ -1,6 +1,7 @@
 using System;
 using System.Windows.Forms;
 using System.Windows.Forms.Integration;
+using Ralvero.Common.Data;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 

@@ -79,7 +79,7 @@ namespace EvlaTix.KMV.McOperationViews
                 // The flag reflects only the latest poll: cleared before the calls, set if either
                 // service call throws.
                 this.BefoIsErr = false;
-                var mcStates = Program.Service.GetMcStateDetailList(mcIds: McIds);
+                var mcStates = Program.Service.GetMcStateDetailList(mcIdList: McIds);
                 var elapsedTimeDic = Program.Service.GetCurrentElapsedTimes(mcIds: McIds);
                 foreach (var mcState in mcStates)
                 {

@@ -16,6 +16,6 @@ namespace EvlaTix.KMV.McOperationViews
         /// Built once at type load, so resources must be ready before first use.
         /// </summary>
         private static Ralvero.Common.Data.EnumInfo<McStateSortType> _info
-            = new Common.Data.EnumInfo<McStateSortType>(Program.ResStr, nameof(McStateSortType));
+            = new Ralvero.Common.Data.EnumInfo<McStateSortType>(Program.ResStr, nameof(McStateSortType));
     }
 }

@@ -19,6 +19,12 @@ namespace EvlaTix.KMV.Properties
         public static Bitmap ToolCatalogSetting => Blank();
         public static Bitmap PcAuthentication => Blank();
         public static Bitmap MachineryInfo => Blank();
+        // The operation tiles' menu images
+        public static Bitmap ToolLifeMonitor => Blank();
+        public static Bitmap AlternativeMachinerySearchMenu => Blank();
+        public static Bitmap RemoteDesktopt => Blank();
+        public static Bitmap LoggerConfig_Menu => Blank();
+        public static Bitmap Remote => Blank();
         public static Bitmap DataAttribution => Blank();
         public static Bitmap MachineDataSharing => Blank();
         public static Bitmap MesLinkMenu => Blank();

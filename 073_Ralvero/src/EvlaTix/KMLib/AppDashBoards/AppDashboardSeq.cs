@@ -19,6 +19,8 @@ namespace EvlaTix.KMLib.AppDashBoards
         public Action<UpdateActionArgs> UpdateAction { get; set; } = _ => { };
         /// <summary>Asks the dashboard to open a machine's time chart; false when no app of the dashboard did (the caller opens its own)</summary>
         public Func<OpenTimeChartActionArgs, bool> OpenTimeChartAction { get; set; } = _ => false;
+        /// <summary>Whether the app's form is the main window's active child</summary>
+        public Func<bool> CheckContainsActiveForm { get; set; } = () => false;
 
         /// <summary>
         /// Gives the app a config of its own type when the dashboard has none yet, and returns it.

@@ -1,3 +1,4 @@
+using System;
 using System.Collections.Generic;
 using System.Linq;
 using GalleVio;
@@ -54,6 +55,14 @@ namespace EvlaTix.KMLib
             var ret = new List<OperationType> { OperationType.Cut, OperationType.FastFeed, OperationType.Other, OperationType.Pause, OperationType.Stop, OperationType.PlanStop };
             if (withOff) ret.Add(OperationType.MachineOff);
             if (withNone) ret.Insert(0, OperationType.None);
+            return ret;
+        }
+
+        /// <summary>Every state in the order the operation tiles sort them: the aggregate's order, then the others</summary>
+        public static List<OperationType> GetAllOrderByOperationDisplay()
+        {
+            var ret = GetAll(true, true).ToList();
+            ret.AddRange(((OperationType[])Enum.GetValues(typeof(OperationType))).Distinct().Except(ret));
             return ret;
         }
 

@@ -6,6 +6,7 @@ using System.Windows.Media;
 using System.Windows;
 using System.Windows.Media.Imaging;
 
+using GalleVio;
 using GalleVio.Mobile;
 using EvlaTix.KMLib;
 using EvlaTix.KMV.Remotes;
@@ -232,7 +233,7 @@ namespace EvlaTix.KMV.McOperationViews
 			int itemNum = 5;
 			// At most five non-blank alarm lines are shown, joined by newlines.
 			string alarmText = string.Join("\n"
-				, detail.Alarms
+				, detail.Alarms.Split('\n')
 					.Where(x => x.IsNullOrWhiteSpace().Not())
 					.Take(itemNum));
 			Alarm = OperationType == OperationType.NoData ? "" : alarmText;
