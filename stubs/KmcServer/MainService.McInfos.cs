@@ -1,6 +1,7 @@
 // Stand-in for the server's welder information (UpdateWelderInfos): each welder's power supply, wire, gas, protruding
 // length, torch and serial number, kept in welders.csv (read into the machines at start) and rewritten with what an
-// update sends for the session user's machines.
+// update sends for the session user's machines; and the minutes each machine has been in its current state
+// (GetCurrentElapsedTimes, from the states of mc_states.csv), for the operation tiles.
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
@@ -13,6 +14,9 @@ namespace KmcServer
     {
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/UpdateWelderInfos", ReplyAction = MainServiceNs.Ns + "/IMainService/UpdateWelderInfosResponse")]
         void UpdateWelderInfos(string loginKey, List<MachineInfoKey> mcInfos);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetCurrentElapsedTimes", ReplyAction = MainServiceNs.Ns + "/IMainService/GetCurrentElapsedTimesResponse")]
+        Dictionary<string, int> GetCurrentElapsedTimes(string loginKey, List<string> mcIds);
     }
 
     public partial class MainService
@@ -44,6 +48,9 @@ namespace KmcServer
                 File.WriteAllLines(path, header.Concat(Store.Machines.Where(x => x.MajorType.IsWelderGroup()).Select(x => string.Join(",", WelderRow(x)))));
             }
         }
+
+        public Dictionary<string, int> GetCurrentElapsedTimes(string loginKey, List<string> mcIds) =>
+            GetMcStateDetailList(loginKey, mcIds ?? new List<string>()).GroupBy(x => x.McId).ToDictionary(x => x.Key, x => (int)x.First().ElapsedMinutesCurrentOperation);
 
         static string[] WelderRow(MachineInfoKey x) => new[] { x.McId, x.WeldingPowerSupply, x.WireName, x.WireDiameter, x.WireType, x.Gas, x.ProtrudingLength, x.TorchName, x.WelderSerialNo }
             .Select(v => (v ?? "").Replace(",", " ")).ToArray();
