@@ -1,4 +1,5 @@
 using System.Collections.Generic;
+using System.Linq;
 using System.Reflection;
 using GalleVio;
 using GalleVio.ServiceArgses;
@@ -15,6 +16,8 @@ namespace Ralvero.Valvario.KMC
         internal void Execute(Ralvero.Common.Action func, MethodBase method, string log = "") => Execute(func, method.Name, log);
         internal void Execute(bool forRelogin, bool canRetry, Ralvero.Common.Action func, MethodBase method) => Execute(forRelogin, canRetry, func, method.Name);
 
+        public Dictionary<string, EvlaTix.KMLib.OperationType> GetOperationTypes(List<string> mcIds, bool addWebApiHistory = true) =>
+            GetMcStateDetailList(mcIds).ToDictionary(x => x.McId, x => x.OperationType());
         public void AddObjectAiLearnProject(AddObjectAiLearnProjectArgs args) => Execute(() => MainService.AddObjectAiLearnProject(LoginKey, args), nameof(AddObjectAiLearnProject));
         public void UpdateObjectAiLearnProject(UpdateObjectAiLearnProjectArgs args) => Execute(() => MainService.UpdateObjectAiLearnProject(LoginKey, args), nameof(UpdateObjectAiLearnProject));
         public void DeleteObjectAiLearnProject(DeleteObjectAiLearnProjectArgs args) => Execute(() => MainService.DeleteObjectAiLearnProject(LoginKey, args), nameof(DeleteObjectAiLearnProject));

@@ -6,9 +6,11 @@ namespace GalleVio.ServiceArgses
 {
     public partial class AbortChipFragAutoTuneArgs
     {
+        public string Id { get; set; }
     }
     public partial class AbortChipFragAutoTuneResult
     {
+        public bool Success { get; set; }
     }
     public partial class AddChatMessageArgs
     {
@@ -487,9 +489,12 @@ namespace GalleVio.ServiceArgses
     }
     public partial class RetryChipFragAutoTuneArgs
     {
+        public string Id { get; set; }
     }
     public partial class RetryChipFragAutoTuneResult
     {
+        public bool Success { get; set; }
+        public GalleVio.ChipFragAutoTuneProgressInfo Info { get; set; }
     }
     public partial class RunTransferRobotMcIoTestArgs
     {
@@ -645,9 +650,12 @@ namespace GalleVio.ServiceArgses
     public partial class StartChipFragAutoTuneArgs
     {
         public GalleVio.ChipFragAutoTuneProgressInfo Info { get; set; }
+        public bool IsDeveloperDebug { get; set; }
     }
     public partial class StartChipFragAutoTuneResult
     {
+        public bool Success { get; set; }
+        public GalleVio.ChipFragAutoTuneProgressInfo Info { get; set; }
     }
     public partial class StartImageAiLearningArgs
     {

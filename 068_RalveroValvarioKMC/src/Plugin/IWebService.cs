@@ -910,6 +910,12 @@ namespace Ralvero.Valvario.KMC.Plugin
         /// </summary>
         List<McStateDetail> GetMcStateDetailList(List<string> mcIdList);
 
+        /// <summary>Each machine's current operation state (from its state detail)</summary>
+        Dictionary<string, OperationType> GetOperationTypes(List<string> mcIds, bool addWebApiHistory = true);
+
+        /// <summary>One machine's information; null when it is missing or disabled</summary>
+        MachineInfoKey GetMcInfo(string mcId);
+
         /// <summary>
         /// ロゴ使用国情報一覧を取得する
         /// </summary>

@@ -56,6 +56,8 @@ namespace GalleVio
         public DateTime OperationWriteTimeUtc { get; set; }
 
         public DateTime GetOperationWriteUtcDate() => OperationWriteTimeUtc;
+        /// <summary>OperationWriteTimeUtc as local time text</summary>
+        public string OperationWriteTime => OperationWriteTimeUtc.ToLocalTime().ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture);
 
         /// <summary>The macro variables the machine's logger functions use</summary>
         public UsingMacroInfo UsingMacroInfo { get; set; } = new UsingMacroInfo();

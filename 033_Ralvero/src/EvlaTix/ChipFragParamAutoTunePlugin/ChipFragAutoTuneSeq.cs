@@ -9,6 +9,7 @@ using EvlaTix.KMVL.ChipFragmentationPrgs;
 using EvlaTix.KMVL.ChipFragmentationPrgs.Ctrls;
 using EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
 using EvlaTix.ViewerPluginBase;
+using GalleVio;
 using GalleVio.ChipFragmentationPrgs;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;

@@ -13,6 +13,8 @@ namespace GalleVio.ChipFragmentationPrgs
         Machine = Rpm,
         [Ralvero.Common.Data.KeyValue("Name", 1)]
         S200 = Rpm,
+        [Ralvero.Common.Data.KeyValue("Name", 1)]
+        PerMin = Rpm,
 
         [Ralvero.Common.Data.KeyValue("Name", 2)]
         MPerMin = 1,
@@ -26,5 +28,7 @@ namespace GalleVio.ChipFragmentationPrgs
         Tool = MPerMin,
         [Ralvero.Common.Data.KeyValue("Name", 2)]
         CS = MPerMin,
+        [Ralvero.Common.Data.KeyValue("Name", 2)]
+        PerRev = MPerMin,
     }
 }

@@ -128,7 +128,7 @@ namespace EvlaTix.ChipFragParamAutoTunePlugin.Ctrls
         #endregion
 
         private System.Windows.Forms.Panel panel1;
-        private Common.UI.LinerPanel linerPanel2;
+        private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.Panel panel5;
         private System.Windows.Forms.Panel panel4;
         private KMLib.Controls.KmPictureBox kmPictureBox1;

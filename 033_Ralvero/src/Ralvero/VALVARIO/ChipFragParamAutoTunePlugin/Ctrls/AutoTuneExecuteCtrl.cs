@@ -2,14 +2,13 @@ using System;
 using System.Drawing;
 using System.Threading;
 using System.Windows.Forms;
+using GalleVio;
 using GalleVio.ChipFragmentationPrgs;
 using GalleVio.SqlServerModel;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.IO;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMVL.Entity;
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
 

@@ -10,7 +10,7 @@ using System.Drawing;
 using System.Linq;
 using System.Threading;
 using System.Windows.Forms;
-using ViewerPlugin;
+using CreateChipFrags = EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
 
 namespace EvlaTix.ChipFragParamAutoTunePlugin.Ctrls
 {
@@ -152,7 +152,7 @@ namespace EvlaTix.ChipFragParamAutoTunePlugin.Ctrls
                 {
                     Thread.Sleep(100);
 
-                    BeginInvoke(new Action(() =>
+                    BeginInvoke(new System.Action(() =>
                     {
                         int blockNo = CurrentResult.ChangeBlockNos.FirstOrDefault(x =>
                         x.PrgName.Equals(PrgName)).PrgBlock;
