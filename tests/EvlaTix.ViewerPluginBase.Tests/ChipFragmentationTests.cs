@@ -26,7 +26,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             public override StepCtrlBase GetNextPageAfterSelectMc(ProcessSearchConfig searchConfig) => null;
         }
 
-        static readonly DateTime T0 = new DateTime(2026, 1, 5, 8, 0, 0);
+        internal static readonly DateTime T0 = new DateTime(2026, 1, 5, 8, 0, 0);
 
         public ChipFragmentationTests()
         {
@@ -39,7 +39,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void Dispose() => KMVL.Program.Viewer = null;
 
         /// <summary>A 10 s cut of a FANUC machining centre (samples every 100 ms) whose block 2 of O0001 feeds X to 50 at F200 S600</summary>
-        static CutResult RecordedCut(MachineInfo mc)
+        internal static CutResult RecordedCut(MachineInfo mc)
         {
             var cut = new CutResult(mc) { BeginDate = T0, EndDate = T0.AddSeconds(10), TrendInterval = 100 };
             var path = new PathResult { Cut = cut };
