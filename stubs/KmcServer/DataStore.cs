@@ -53,6 +53,7 @@ namespace KmcServer
                 RatedLoad = r.Length > 12 ? r[12] : "",
                 EditUser = r.Length > 13 ? r[13] : "",
                 FocusType = r.Length > 14 ? r[14] : "",
+                FanucCustomMacroEnabled = r.Length > 15 && bool.Parse(r[15]),
             }).ToList();
             // Each machine's processing capacity in hours a day (process_capacities.csv: McId,ProcessCapacity)
             foreach (var r in Rows("process_capacities.csv"))

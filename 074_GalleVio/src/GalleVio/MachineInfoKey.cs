@@ -56,6 +56,8 @@ namespace GalleVio
         public DateTime OperationWriteTimeUtc { get; set; }
 
         public DateTime GetOperationWriteUtcDate() => OperationWriteTimeUtc;
+        /// <summary>Whether the machine's FANUC control has the custom macro option (MachineInfo reads it under the same name)</summary>
+        public bool FanucCustomMacroEnabled { get; set; }
         /// <summary>OperationWriteTimeUtc as local time text</summary>
         public string OperationWriteTime => OperationWriteTimeUtc.ToLocalTime().ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture);
 
@@ -88,6 +90,7 @@ namespace GalleVio
                 flow.Add(x => x.EditUser, "");
                 flow.Add(x => x.ProcessCapacity, 0.0);
                 flow.Add(x => x.OperationWriteTimeUtc, "OperationWriteTimeUtc", default(DateTime));
+                flow.Add(x => x.FanucCustomMacroEnabled, false);
                 flow.AddRead(() => UsingMacroInfo = UsingMacroInfo.Parse(flow.Ini.GetValue(nameof(UsingMacroInfo), "")));
                 flow.AddWrite(() => flow.Ini.SetValue(nameof(UsingMacroInfo), UsingMacroInfo.ToString()));
                 return flow;
