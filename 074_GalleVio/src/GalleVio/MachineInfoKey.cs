@@ -75,6 +75,10 @@ namespace GalleVio
         public DateTime OperationWriteTimeUtc { get; set; }
 
         public DateTime GetOperationWriteUtcDate() => OperationWriteTimeUtc;
+        /// <summary>Whether the machine's FANUC control has the custom macro option (MachineInfo reads it under the same name)</summary>
+        public bool FanucCustomMacroEnabled { get; set; }
+        /// <summary>OperationWriteTimeUtc as local time text</summary>
+        public string OperationWriteTime => OperationWriteTimeUtc.ToLocalTime().ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture);
 
         /// <summary>The macro variables the machine's logger functions use</summary>
         public UsingMacroInfo UsingMacroInfo { get; set; } = new UsingMacroInfo();
@@ -113,6 +117,7 @@ namespace GalleVio
                 flow.Add(x => x.TorchName, "");
                 flow.Add(x => x.WelderSerialNo, "");
                 flow.Add(x => x.OperationWriteTimeUtc, "OperationWriteTimeUtc", default(DateTime));
+                flow.Add(x => x.FanucCustomMacroEnabled, false);
                 flow.AddRead(() => UsingMacroInfo = UsingMacroInfo.Parse(flow.Ini.GetValue(nameof(UsingMacroInfo), "")));
                 flow.AddWrite(() => flow.Ini.SetValue(nameof(UsingMacroInfo), UsingMacroInfo.ToString()));
                 return flow;
