@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using EvlaTix.KMLib.KaizenApps;
 using GalleVio.AzureDb;
 using GalleVio.KaizenApps;
 using System;

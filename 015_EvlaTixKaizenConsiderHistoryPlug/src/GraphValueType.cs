@@ -13,12 +13,15 @@ namespace EvlaTix.KaizenConsiderHistoryPlugin
         #region GraphValueType
 
         /// <summary>List1_ConsiderDate</summary>
+        [KeyValue("Name", 1)]
         ConsiderDate,
 
         /// <summary>List1_ImpPerformance</summary>
+        [KeyValue("Name", 2)]
         ImpPerformance,
 
         /// <summary>List1_CumulativeImpPerformance</summary>
+        [KeyValue("Name", 3)]
         CumulativeImpPerformance,
 
         #endregion

@@ -7,15 +7,14 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KaizenConsiderHistoryPlugin.Forms;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Columns;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.ViewerPluginBase;
+using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
-using GalleVio.DataConditions;
 
 namespace EvlaTix.KaizenConsiderHistoryPlugin
 {
@@ -72,7 +71,7 @@ namespace EvlaTix.KaizenConsiderHistoryPlugin
             Skin.Progress(ResStr(1),()=>
             {
                 (Mcs, FullAccessMcIds) =
-                    (Program.Viewer.DbManager as IDbManager)!.GetAllMcInfosAndFullAccessMcIds(true, false);
+                    (Program.Viewer.DbManager as IViewerDbManager)!.GetAllMcInfosAndFullAccessMcIds(true, false);
             });
             // The shared config is validated before copying so this form starts from valid
             // settings.
