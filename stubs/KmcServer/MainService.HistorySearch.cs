@@ -102,7 +102,7 @@ namespace KmcServer
             SearchHistory<ProcessStart>(loginKey, "process_starts.csv", "StartDate", condition, limit, offset);
 
         public SearchResult<ProcessEnd> SearchDwhProcessEnd2(string loginKey, ProcessEndSearchCondition condition, int limit, int offset) =>
-            SearchHistory<ProcessEnd>(loginKey, "process_ends.csv|grouping_process_ends.csv", "StartDate", condition, limit, offset);
+            SearchHistory<ProcessEnd>(loginKey, "process_ends.csv|grouping_process_ends.csv|welder_process_ends.csv", "StartDate", condition, limit, offset);
 
         public SearchResult<ProcessPause> SearchDwhProcessPause2(string loginKey, ProcessPauseSearchCondition condition, int limit, int offset) =>
             SearchHistory<ProcessPause>(loginKey, "process_pauses.csv", "StartDate", condition, limit, offset);

@@ -20,6 +20,9 @@ namespace GalleVio
         /// <summary>No laser welder kind is registered among the kinds.</summary>
         public static bool IsLaserWelder(this MachineMajorType type) => false;
 
+        /// <summary>The kind's name, as the enum spells it</summary>
+        public static string Name(this MachineMajorType type) => type.ToString();
+
         public static bool IsWelderRobot(this MachineMajorType type) => type == MachineMajorType.溶接ロボット;
 
         public static bool IsWelderGroup(this MachineMajorType type) => type.IsArcWelder() || type.IsLaserWelder() || type.IsWelderRobot();

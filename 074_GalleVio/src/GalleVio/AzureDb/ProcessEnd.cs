@@ -245,8 +245,8 @@ namespace GalleVio.AzureDb
         [Column(DbType = "Int NOT NULL")]
         public int ProgramEvaluatioOfComment { get; set; }
 
-        /// <summary>The time spent in one operation type: its "{type}Time" member (CutTime, PauseTime, ...), 0 for a type without one</summary>
+        /// <summary>The time spent in one operation type: its "{type}Time" member (CutTime, PauseTime, ...; any case, since an alias such as move may name the type), 0 for a type without one</summary>
         public double GetTime(OperationType type) =>
-            GetType().GetProperty(type + "Time")?.GetValue(this) is double time ? time : 0;
+            GetType().GetProperty(type + "Time", System.Reflection.BindingFlags.Public | System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.IgnoreCase)?.GetValue(this) is double time ? time : 0;
     }
 }

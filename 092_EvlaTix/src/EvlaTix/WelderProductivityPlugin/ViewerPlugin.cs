@@ -2,7 +2,7 @@ namespace EvlaTix.WelderProductivityPlugin
 {
     using Ralvero.Common;
     using EvlaTix.KMLib;
-    using GalleVio.ReadCSV;
+    using Ralvero.Common.Data;
     using System;
     using System.Collections.Generic;
     using System.Linq;
@@ -10,7 +10,7 @@ namespace EvlaTix.WelderProductivityPlugin
     using EvlaTix.KMLib.DataSearchs;
     using EvlaTix.WelderProductivityPlugin.Properties;
 
-    public class ViewerPlugin : ViewerPluginBase.ViewerPluginBase
+    public class ViewerPlugin : EvlaTix.ViewerPluginBase.ViewerPluginBase
     {
         /// <summary>
         /// One static Config serves every plugin instance and is what GetConfig returns.

@@ -6,7 +6,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.DataSearchs;
-using EvlaTix.KMLib.GridView;
 using EvlaTix.ViewerPluginBase;
 using OfficeOpenXml;
 
@@ -104,6 +103,61 @@ namespace EvlaTix.WelderProductivityPlugin
 
         public WelderProductivityResult()
         {
+        }
+
+        /// <summary>
+        /// The result of one welder's part and process: its runs' average times (minutes) and figures, the totals of
+        /// the cycle times, the air cut, search and set current bands' shares of the running time and the potentials' medians
+        /// </summary>
+        public WelderProductivityResult(List<GalleVio.AzureDb.Plugin.IProcessEnd> items)
+        {
+            Items.AddRange(items);
+            var first = items.First();
+            (McId, Country, Company, Factory, Building, LineName) = (first.McId, first.Country, first.Company, first.Factory, first.Building, first.LineName);
+            (EquipmentName, PartsNo, ProcessName) = (first.EquipmentName, first.WorkPartsNo, first.ProcessName);
+            Count = items.Count;
+            foreach (var type in OperationTypeMixIn.PrgExecTypes)
+            {
+                OperationTimes[type] = items.Average(x => x.GetTime(type));
+            }
+            CycleTimeSum = items.Sum(x => OperationTypeMixIn.PrgExecTypes.Sum(x.GetTime));
+            PlanStopCount = items.Average(x => x.PlanStopCount);
+            PlanStopTime = items.Average(x => x.PlanStopTime);
+            AlarmCount = items.Average(x => x.AlarmCount);
+            AlarmTime = items.Average(x => x.ErrorStopTime);
+            WeldingAmount = items.Average(x => x.WeldingAmount);
+            ProductionEfficiency = items.Average(x => x.ProductionEfficiency);
+            WeldingEfficiency = items.Average(x => x.WeldingEfficiency);
+            CycleTimeExcessRate = items.Average(x => x.CycleTimeExcessRate);
+            AlarmFrequency = items.Average(x => x.AlarmFrequency);
+            ArcTimeRate = items.Average(x => x.ArcTimeRate);
+            RunningTime = items.Average(x => x.RunningTime);
+            var running = items.Sum(x => x.RunningTime);
+            double Share(Func<GalleVio.AzureDb.Plugin.IProcessEnd, double> time) => running > 0 ? items.Sum(time) / running : 0;
+            (AirCutF1Rate, AirCutF2Rate, AirCutF3Rate, AirCutF4Rate) = (Share(x => x.AirCutF1Time), Share(x => x.AirCutF2Time), Share(x => x.AirCutF3Time), Share(x => x.AirCutF4Time));
+            (Search0To20Rate, Search20To40Rate, Search40To60Rate, Search60Rate) = (Share(x => x.Search0To20Time), Share(x => x.Search20To40Time), Share(x => x.Search40To60Time), Share(x => x.Search60Time));
+            foreach (var band in SetCurrentTimes.Keys.ToList())
+            {
+                SetCurrentTimes[band] = items.Average(x => x.SetCurrentTimes.ValueOrDefault(band, 0));
+            }
+            (PotentialAirCut, PotentialAirCutMedian) = (items.Average(x => x.PotentialAirCut), Median(items.Select(x => x.PotentialAirCut)));
+            (PotentialSearch40, PotentialSearch40Median) = (items.Average(x => x.PotentialSearch40), Median(items.Select(x => x.PotentialSearch40)));
+            (PotentialSearch60, PotentialSearch60Median) = (items.Average(x => x.PotentialSearch60), Median(items.Select(x => x.PotentialSearch60)));
+            (PotentialPositionerParallel, PotentialPositionerParallelMedian) = (items.Average(x => x.PotentialPositionerParallel), Median(items.Select(x => x.PotentialPositionerParallel)));
+            (PotentialWelding, PotentialWeldingMedian) = (items.Average(x => x.PotentialWelding), Median(items.Select(x => x.PotentialWelding)));
+            (ImpPotential, ImpPotentialMedian) = (items.Average(x => x.ImpPotential), Median(items.Select(x => x.ImpPotential)));
+            ProgramEvaluatioMedianOfTotal = (int)Median(items.Select(x => (double)x.ProgramEvaluatioOfTotal));
+            ProgramEvaluatioMedianOfCycleTime = (int)Median(items.Select(x => (double)x.ProgramEvaluatioOfCycleTime));
+            ProgramEvaluatioMedianOfPrg = (int)Median(items.Select(x => (double)x.ProgramEvaluatioOfPrg));
+            ProgramEvaluatioMedianOfFeature = (int)Median(items.Select(x => (double)x.ProgramEvaluatioOfFeature));
+            ProgramEvaluatioMedianOfComment = (int)Median(items.Select(x => (double)x.ProgramEvaluatioOfComment));
+        }
+
+        /// <summary>The middle value (the mean of the two middle ones of an even count)</summary>
+        static double Median(IEnumerable<double> values)
+        {
+            var sorted = values.OrderBy(x => x).ToList();
+            return (sorted[(sorted.Count - 1) / 2] + sorted[sorted.Count / 2]) / 2;
         }
 
         /// <summary>

@@ -46,7 +46,7 @@ namespace EvlaTix.WelderProductivityPlugin
                 var sheet = book.Worksheets.First();
                 Seq.OutputExcel(sheet);
                 ret = CellInfo.FromSheet(sheet);
-            }, "", null, true);
+            }, "");
 
             return ret;
         }

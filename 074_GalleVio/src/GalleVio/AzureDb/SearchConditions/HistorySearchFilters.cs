@@ -14,6 +14,10 @@ namespace GalleVio.AzureDb.SearchConditions
         public List<string> SelectedAlarmContentList { get; set; } = new List<string>();
         public bool AbnormalityFilterEnabled { get; set; }
         public List<bool> SelectedAbnormalityList { get; set; } = new List<bool>();
+        public bool WorkPartsNoFilterEnabled { get; set; }
+        public List<string> SelectedWorkPartsNoList { get; set; } = new List<string>();
+        public bool ProcessNameFilterEnabled { get; set; }
+        public List<string> SelectedProcessNameList { get; set; } = new List<string>();
     }
 
     public partial class AiAlarmSearchCondition

@@ -1,7 +1,6 @@
 using System;
 using System.ComponentModel;
 using System.Linq;
-using ViewerPlugin;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
@@ -46,6 +45,7 @@ namespace EvlaTix.WelderProductivityPlugin
 
         public override void Init()
         {
+            Config = Seq.Config;
             // The lambda reads Seq.Mcs each time the control asks, so later changes to Seq are
             // seen.
             mcSelectCtrl.GetMcInfosFunc = () => Seq.Mcs;
