@@ -28,6 +28,8 @@ namespace GalleVio.LoadViews
         PauseReasonProgramName = 17,
         SubProcessPrgName = 18,
         SubProcessProcessName = 19,
+        /// <summary>No aggregation: the recorded samples</summary>
+        RawData = 20,
 
         /// <summary>The cut result's views: by program, by tool, by alarm</summary>
         CUTPGM = 20,

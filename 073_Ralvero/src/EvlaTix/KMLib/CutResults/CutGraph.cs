@@ -52,7 +52,7 @@ namespace EvlaTix.KMLib.CutResults
         /// <summary>The spans drawn as bands (DrawHighLight)</summary>
         public List<IDateTimeRange> HighLights { get; } = new List<IDateTimeRange>();
         /// <summary>The trends drawn, with their colors and visibility</summary>
-        public List<CutResultGraphDisplayItem> DisplayGraphItems { get; private set; } = new List<CutResultGraphDisplayItem>();
+        public List<CutResultGraphDisplayItem> DisplayGraphItems { get; set; } = new List<CutResultGraphDisplayItem>();
         public CutResultSeq Seq { get; private set; }
         /// <summary>The chart, for reading what is drawn</summary>
         public TChart Chart => chart;
@@ -149,6 +149,23 @@ namespace EvlaTix.KMLib.CutResults
             }
             DrawMax();
             DrawHighLight();
+        }
+
+        /// <summary>Draws another line over the trends (one of the same title replaced): each value at its minutes from the cut's begin</summary>
+        public void AddExtraLineGraph(List<double> minutes, List<float> values, Color color, string title)
+        {
+            foreach (var old in chart.Series.Cast<Series>().Where(x => x.Title == title).ToList())
+            {
+                chart.Series.Remove(old);
+            }
+            if (Seq == null) { return; }
+            var line = new Line { Title = title, Color = color };
+            for (int i = 0; i < Math.Min(minutes.Count, values.Count); i++)
+            {
+                line.Add(Seq.Result.BeginDate.AddMinutes(minutes[i]), values[i]);
+            }
+            chart.Series.Add(line);
+            chart.Invalidate();
         }
 
         /// <summary>Draws the max line at MaxValue (when MaxLineEnabled)</summary>

@@ -19,6 +19,16 @@ namespace EvlaTix.KMLib.Mc
         public string Text => string.Join("\n", Lines);
 
         public override string ToString() => Text;
+
+        /// <summary>The line without its comments ("(...)")</summary>
+        public static string RemoveCommentAll(string line) => System.Text.RegularExpressions.Regex.Replace(line ?? "", @"\(.*?\)", "");
+    }
+
+    public static class McPrgCodesMixIn
+    {
+        /// <summary>The programs of one path, by name (none for a path without programs)</summary>
+        public static Dictionary<string, McPrgCode> GetPathCodes(this List<Dictionary<string, McPrgCode>> codes, int pathNo)
+            => codes.ElementAtOrDefault(pathNo) ?? new Dictionary<string, McPrgCode>();
     }
 
     /// <summary>The program and part a cut ran (the cut result's main program)</summary>

@@ -47,7 +47,7 @@ namespace EvlaTix.KMLib.Work
     }
 
     /// <summary>The tool uses of a path in time order</summary>
-    public class ToolSpans : List<ToolSpan>
+    public partial class ToolSpans : List<ToolSpan>
     {
         /// <summary>One use per tool, holding the cut spans of all its uses, in the order of first use</summary>
         public ToolSpans Join()
