@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using EvlaTix.KMLib.App;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.ToolRelated;
@@ -41,9 +40,8 @@ namespace EvlaTix.NcProgramEditPlugin
             {
                 return this.PathResult.TrendInfos(this.Result).Where(x =>
                 {
-                    if (x.IsAbnormalValue.Not() &&
-                    x.TrendType.HasValue)
-                        return (x.TrendType.Value.IsCutLoad());
+                    if (x.IsAbnormalValue.Not())
+                        return (x.TrendType.IsCutLoad());
                     else
                         return false;
                 }).ToList();
@@ -529,7 +527,7 @@ namespace EvlaTix.NcProgramEditPlugin
                 tool = new Tool();
             }
             // タップの場合は「Dia」が「0」になるのでDiaが０になると常に0になる
-            var tc = DbManager.ToolInfos.FindCategory(tool.ToolCategory);
+            var tc = Program.Viewer.DbManager.ToolInfos.FindCategory(tool.ToolCategory);
             bool isLatch = (tc != null) && tc.IsLatch;
 
             if (this.ModalF <= 0 || this.ModalS <= 0)
@@ -590,7 +588,7 @@ namespace EvlaTix.NcProgramEditPlugin
         {
             if (this.Xs.Count <= 0)
             {
-                return ToolBase.DiaDefault;
+                return EvlaTix.KMLib.ToolRelated.ToolBase.DiaDefault;
             }
             return this.Xs.Min() * (this.XptIsRadius ? 2d : 1d);
         }

@@ -5,6 +5,8 @@ namespace GalleVio.SqlServerModel
     public partial class ToolCategory
     {
         public string GetName() => GetName(ResString.Language);
+        /// <summary>A lathe's (turning) tool</summary>
+        public bool IsLatch => EnglishStr.IndexOf("turning", System.StringComparison.OrdinalIgnoreCase) >= 0 || JapaneseStr.Contains("旋削") || JapaneseStr.Contains("バイト");
         public string GetName(string language) => language == "JP" ? JapaneseStr : EnglishStr;
         /// <summary>Whether name is this category's name in either language</summary>
         public bool NameEquals(string name) => !string.IsNullOrEmpty(name) && (name == JapaneseStr || name == EnglishStr);

@@ -12,7 +12,6 @@ namespace EvlaTix.NcProgramEditPlugin.Forms
     using EvlaTix.KMLib.ShareConfigs;
     using EvlaTix.KMLib.ToolRelated;
     using EvlaTix.KMLib.Work;
-    using EvlaTix.KMLib.WorkMaterials;
     using EvlaTix.NcProgramEditPlugin.Controls;
     using EvlaTix.ViewerPluginBase;
     using GalleVio;
@@ -325,7 +324,7 @@ namespace EvlaTix.NcProgramEditPlugin.Forms
             {
                 var spans = this.PathResult.GetPrgSpans(this.HighlightSeq.CurrentPrgName, pgkey.RowNo);
                 speedInfos.Add(this.AfterEditInfo.ProgramEditInfo[pgkey], spans
-                    .SelectMany(x => this.PathResult.GetIndexListFromSpan(item.TrendInfo.TrendType.GetValueOrDefault(), x))
+                    .SelectMany(x => this.PathResult.GetIndexListFromSpan(item.TrendInfo.TrendType, x))
                     .Distinct()
                     .ToList());
             }
@@ -387,7 +386,7 @@ namespace EvlaTix.NcProgramEditPlugin.Forms
         {
             using(var dis = new DisposableManager())
             {
-                Data.Skin.ExceptionMsg(() =>
+                Ralvero.Common.Data.Skin.ExceptionMsg(() =>
                 {
                     // 保存先決定
                     var filePath = Ralvero.Common.Utils.SelectWriteFile(this, "png", $"{Program.Viewer.DocPath}\\{DateTime.Now.ToYYMMDD(true)}_{DateTime.Now.ToHHMMSS(true)}.png");
@@ -905,7 +904,7 @@ namespace EvlaTix.NcProgramEditPlugin.Forms
             this.ValidateForCommentInfo(this.Result, outPgCommentInfo);
             if(result.Not()) return;
             // 保存
-            string directory = Common.Utils.SelectFolder2(this, Program.Viewer.DocPath);
+            string directory = Ralvero.Common.Utils.SelectFolder2(this, Program.Viewer.DocPath);
             // A cancelled folder dialog writes nothing.
             if(directory == null) return;
             foreach(var key in this.AfterEditInfo.PgStrs.Keys.ToList())

@@ -15,6 +15,9 @@ namespace EvlaTix.KMLib.Enums
     {
         public static List<CutResultTrendType> GetAll() => Enum.GetValues(typeof(CutResultTrendType)).Cast<CutResultTrendType>().Distinct().ToList();
 
+        /// <summary>A load of the cut: a spindle's cutting force or an axis' load meter</summary>
+        public static bool IsCutLoad(this CutResultTrendType type) => Regex.IsMatch(type.ToString(), @"^(CutForce\d*|LoadMeter.)$");
+
         /// <summary>The kinds whose member names match the pattern, in enum order</summary>
         static List<CutResultTrendType> Named(string pattern) => GetAll().Where(x => Regex.IsMatch(x.ToString(), pattern)).ToList();
 
