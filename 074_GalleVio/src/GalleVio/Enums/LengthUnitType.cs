@@ -14,6 +14,5 @@ namespace GalleVio.Enums
         Millimeter = Mill,
         Metric = Mill,
         MILLMETER = Mill,
-        Meter = Mill,
     }
 }

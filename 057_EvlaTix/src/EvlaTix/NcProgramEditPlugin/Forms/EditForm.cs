@@ -1181,7 +1181,7 @@ namespace EvlaTix.NcProgramEditPlugin.Forms
             this.graph.EnableTimeChartGraph = false;
             this.graph.Font = new System.Drawing.Font("MS UI Gothic", 12F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
             this.graph.GraphConfigEnabled = true;
-            this.graph.GraphLengthUnit = GalleVio.Enums.LengthUnitType.Meter;
+            this.graph.GraphLengthUnit = GalleVio.Enums.LengthUnitType.Mill;
             this.graph.IsMultiEqualize = false;
             this.graph.Location = new System.Drawing.Point(0, 30);
             this.graph.MaxLineEnabled = true;
