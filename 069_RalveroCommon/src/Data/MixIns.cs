@@ -268,8 +268,6 @@ namespace Ralvero.Common.Data
         public static bool NearlyEquals(this float value, float other, float tolerance) => Math.Abs(value - other) <= tolerance;
         /// <summary>The text without control characters (a line break, tab or other)</summary>
         public static string ReplaceNonValidStr(this string text) => new string(text.Where(c => char.IsControl(c).Not()).ToArray());
-        /// <summary>Writes the text to a file (UTF-8), replacing it</summary>
-        public static void WriteTextFile(this string text, string path) => System.IO.File.WriteAllText(path, text);
         public static double ToDbl(this float value) => value;
         public static float ToOver(this float value, float min) => Math.Max(value, min);
         public static float ToUnder(this float value, float max) => Math.Min(value, max);

@@ -40,8 +40,9 @@ namespace EvlaTix.NcProgramEditPlugin
             {
                 return this.PathResult.TrendInfos(this.Result).Where(x =>
                 {
-                    if (x.IsAbnormalValue.Not())
-                        return (x.TrendType.IsCutLoad());
+                    if (x.IsAbnormalValue.Not() &&
+                    x.TrendType.HasValue)
+                        return (x.TrendType.Value.IsCutLoad());
                     else
                         return false;
                 }).ToList();

@@ -324,7 +324,7 @@ namespace EvlaTix.NcProgramEditPlugin.Forms
             {
                 var spans = this.PathResult.GetPrgSpans(this.HighlightSeq.CurrentPrgName, pgkey.RowNo);
                 speedInfos.Add(this.AfterEditInfo.ProgramEditInfo[pgkey], spans
-                    .SelectMany(x => this.PathResult.GetIndexListFromSpan(item.TrendInfo.TrendType, x))
+                    .SelectMany(x => this.PathResult.GetIndexListFromSpan(item.TrendInfo.TrendType.GetValueOrDefault(), x))
                     .Distinct()
                     .ToList());
             }

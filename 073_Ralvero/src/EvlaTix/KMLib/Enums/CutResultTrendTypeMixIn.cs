@@ -15,9 +15,6 @@ namespace EvlaTix.KMLib.Enums
     {
         public static List<CutResultTrendType> GetAll() => Enum.GetValues(typeof(CutResultTrendType)).Cast<CutResultTrendType>().Distinct().ToList();
 
-        /// <summary>A load of the cut: a spindle's cutting force or an axis' load meter</summary>
-        public static bool IsCutLoad(this CutResultTrendType type) => Regex.IsMatch(type.ToString(), @"^(CutForce\d*|LoadMeter.)$");
-
         /// <summary>The kinds whose member names match the pattern, in enum order</summary>
         static List<CutResultTrendType> Named(string pattern) => GetAll().Where(x => Regex.IsMatch(x.ToString(), pattern)).ToList();
 
@@ -44,8 +41,9 @@ namespace EvlaTix.KMLib.Enums
         public static List<CutResultTrendType> CutForceTypes() => Named(@"^CutForce\d*$");
         public static List<CutResultTrendType> CutTorqueTypes() => Named(@"^CutTorque\d*$");
         public static List<CutResultTrendType> CutForceRawTypes() => Named(@"^CutForceRawData\d*$");
-        /// <summary>A load of the cut: a cutting force or torque, or the spindle's load</summary>
-        public static bool IsCutLoad(this CutResultTrendType type) => CutForceTypes().Concat(CutTorqueTypes()).Contains(type) || type.EqualsAny(CutResultTrendType.CuttingForce, CutResultTrendType.Load);
+        /// <summary>A load of the cut: a cutting force or torque, the spindle's load or an axis' load meter</summary>
+        public static bool IsCutLoad(this CutResultTrendType type) => CutForceTypes().Concat(CutTorqueTypes()).Contains(type)
+            || type.EqualsAny(CutResultTrendType.CuttingForce, CutResultTrendType.Load) || Regex.IsMatch(type.ToString(), @"^LoadMeter.$");
 
         /// <summary>A kind of one spindle: MainAxisRev2 is the second spindle's (No 2)</summary>
         public static bool IsSpindleData(this CutResultTrendType type)

@@ -11,10 +11,6 @@ namespace EvlaTix.KMLib.Work
     // executed blocks of a program line, the tool of a block
     public partial class PathResult
     {
-        /// <summary>The samples of a recorded trend within span (all without a span); an unrecorded trend gives an empty list</summary>
-        public List<float> GetTrend(CutResultTrendInfo info, IDateTimeRange span = null)
-            => Slice(ListTrends.ValueOrDefault(info) ?? new List<double>(), span).Select(x => (float)x).ToList();
-
         /// <summary>The minutes from the cut's begin of each sample of a trend</summary>
         public List<double> GetTrendMinutes(CutResultTrendInfo info)
             => Enumerable.Range(0, ListTrends.ValueOrDefault(info)?.Count ?? 0).Select(i => i * Interval / 60000).ToList();

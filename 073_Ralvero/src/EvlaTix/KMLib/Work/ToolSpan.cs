@@ -62,9 +62,6 @@ namespace EvlaTix.KMLib.Work
             return joined;
         }
 
-        /// <summary>The use in which the span begins, or null</summary>
-        public ToolSpan FindByCutSpan(IDateTimeRange span) => this.FirstOrDefault(x => x.BeginDate <= span.BeginDate && span.BeginDate < x.EndDate);
-
         /// <summary>Sorted by tool number</summary>
         public List<ToolSpan> SortByNo() => this.OrderBy(x => x.ToolNo).ToList();
     }

@@ -7,21 +7,6 @@ using EvlaTix.KMLib.Work;
 
 namespace EvlaTix.KMLib.Mc.PrgCommentInfos
 {
-    /// <summary>The comment naming the cut's part and process, to be written into the output main program</summary>
-    public class OutPgCommentInfo
-    {
-        public string OutPgName { get; set; } = "";
-        public string Comment { get; set; } = "";
-
-        /// <summary>The program with the comment under its first line (its name)</summary>
-        public List<string> EditPrg(List<string> lines)
-        {
-            var ret = lines.ToList();
-            ret.Insert(ret.Count == 0 ? 0 : 1, Comment);
-            return ret;
-        }
-    }
-
     /// <summary>The check of the programs written out</summary>
     public static class McPgCheckSeq
     {
@@ -42,7 +27,7 @@ namespace EvlaTix.KMLib.Mc.PrgCommentInfos
             var comment = $"({info.PartsNum},{info.ProcessName})";
             switch (MsgBox.Show(string.Format(App.ResStr.Get(nameof(McPgCheckSeq), 1), main, comment), "", MsgBoxButtons.YesNoCancel))
             {
-                case MsgBoxButtons.Yes: return (true, new OutPgCommentInfo { OutPgName = main, Comment = comment });
+                case MsgBoxButtons.Yes: return (true, new OutPgCommentInfo { OutPgName = main, Comments = { comment } });
                 case MsgBoxButtons.No: return (true, null);
                 default: return (false, null);
             }
