@@ -172,13 +172,6 @@ namespace EvlaTix.KMV
       prgView.Select(toolNo, blockNo);
     }
 
-    // Next issue: the cut result's share file (CutResultFormShareConfig) is declared nowhere yet
-    // /// <summary> 共有設定を設定する </summary>
-    // internal void SetShareConfig(CutResultFormShareConfig config) {
-    // graph.SetShareConfig(config);
-    // Seq.SetValueFromShareConfig(config);
-    // }
-
     /// <summary> メニュー項目を追加する </summary>
     private void AddCutResultMenuItem(MachineMajorType type) {
       // Plugin items are appended after the designer items, in ascending PriorityNo.
@@ -524,18 +517,16 @@ namespace EvlaTix.KMV
 
     /// <summary> ショートカットファイルを出力する </summary>
     private void outputShortcutFileCtrl1_OutputShortcut(object sender, EventArgs e) {
-      // Next issue: the cut result's share file (CutResultFormShareConfig) is declared nowhere yet
-      // var config = new CutResultFormShareConfig {
-      // TargetType = TargetFormType.CutResult,
-      // BeginDate = Seq.Result.BeginDate,
-      // McIds = Seq.GetMcIds(),
-      // ToolNo = Seq.ToolNo,
-      // GraphDisplayItems = graph.DisplayGraphItems.Select(x => x.CloneAndCast<CutResultGraphDisplayItem>()).ToList(),
-      // };
-      // if (ShareFileMngLib.OutputShareConfig(config).Not()) {
-      // Program.ShowErrMsgBox();
-      // }
-      //
+      // The graph's display items are not shared yet: CutResultGraphDisplayItem is no child config
+      var config = new DataShareFuncs.ShareConfigs.CutResultFormShareConfig {
+        TargetType = KMLib.ShareConfigs.TargetFormType.CutResult,
+        BeginDate = Seq.Result.BeginDate,
+        McIds = Seq.GetMcIds(),
+        ToolNo = Seq.ToolNo,
+      };
+      if (KMLib.ShareConfigs.ShareFileMngLib.OutputShareConfig(config).Not()) {
+        Program.ShowErrMsgBox();
+      }
     }
 
     /// <summary> プログラムビューの描画が変更されたときの処理 </summary>

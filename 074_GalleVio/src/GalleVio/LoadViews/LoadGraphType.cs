@@ -17,5 +17,7 @@ namespace GalleVio.LoadViews
         Time = TimeChart,
         /// <summary>The operation aggregate is drawn as bars: the name its view checks</summary>
         Bar = OperationAggeregate,
+        /// <summary>The time chart: the name a time chart's share file opens it with</summary>
+        Sequencial = TimeChart,
     }
 }

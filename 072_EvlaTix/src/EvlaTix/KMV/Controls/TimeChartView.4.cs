@@ -298,13 +298,12 @@ namespace EvlaTix.KMV.Controls {
 		}
 
 		private void OutputShortcut() {
-			// Next issue: the share files (DataShareFuncs/ShareConfigs, TimeChartShareConfig) are out of the build yet
-			// var config = new TimeChartShareConfig();
-			// config.TargetType = TargetFormType.TimeChart;
-			// config.LoadConfig.CopyFrom(Result.Config);
-			// // A failed share-config save shows the standard error box.
-			// if (!ShareFileMngLib.OutputShareConfig(config))
-			// 	Program.ShowErrMsgBox();
+			var config = new DataShareFuncs.ShareConfigs.TimeChartShareConfig();
+			config.TargetType = KMLib.ShareConfigs.TargetFormType.TimeChart;
+			config.LoadConfig.CopyFrom(Result.Config);
+			// A failed share-config save shows the standard error box.
+			if (!KMLib.ShareConfigs.ShareFileMngLib.OutputShareConfig(config))
+				Program.ShowErrMsgBox();
 		}
 
 		private void pnlPieChart_SizeChanged(object sender, EventArgs e) {

@@ -27,6 +27,10 @@ namespace EvlaTix.KMV.CutResultForms
             return form;
         }
 
+        /// <summary>Shows the cut of a share file (its first machine, time and tool)</summary>
+        internal static CutResultForm Show(CutResult result, DataShareFuncs.ShareConfigs.CutResultFormShareConfig config) =>
+            Show(result, config.BeginDate, config.ToolNo, config.McId);
+
         static string ResStr(int no, string cls = nameof(CutResultMixin)) => Program.ResStr.Get(cls, no);
     }
 }

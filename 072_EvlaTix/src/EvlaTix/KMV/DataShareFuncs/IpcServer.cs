@@ -22,9 +22,7 @@ namespace EvlaTix.KMV.DataShareFuncs
             // so the client does not wait for the UI.
             Program.AddLog(this.Method("FileOpen"), filePath, false);
             ActivateMainForm();
-            // Next issue: ShareFileMng (Ralvero/VALVARIO/KMV/DataShareFuncs) opens the share file with the cut result, load equalizing,
-            // time chart, history search and machine info screens, all out of the build yet:
-            // ShareFileMng.OpenForm(filePath);
+            ShareFileMng.OpenForm(filePath);
         }
         /// <summary>
         /// ShowByMenuIdコマンドを受け取る

@@ -8,6 +8,7 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV.DataShareFuncs.ShareConfigs;
+using EvlaTix.KMV.CutResultForms;
 using EvlaTix.KMV.Forms;
 
 namespace EvlaTix.KMV.DataShareFuncs
@@ -141,45 +142,48 @@ namespace EvlaTix.KMV.DataShareFuncs
 
         private static void OpenLoadEqualize(string filePath)
         {
-            var config = new LoadEqualizeShareConfig();
-            config.Read(filePath);
-            Program.MainForm.Invoke(new System.Action(() =>
-            {
-                var frm = new LoadEqualizeForm(config.PathIndex);
-                // Runs on the UI thread after the form is built; if the check throws, the form is
-                // never added.
-                McAccessCheck(config.McId);
-
-                var mc = dbMcList.FirstOrDefault(x => x.McId.Equals(config.McId));
-
-                // Loading stays true from here until the Shown handler finishes, covering config
-                // setup, highlighting and the optional recalculation.
-                frm.Loading = true;
-                frm.SetConfigFromShareConfig(config, mc);
-                // Highlighting and recalculation wait for Shown, so they run only once the form is
-                // actually displayed.
-                EventHandler es = (o, v) =>
-                {
-                    frm.SetHighLight(config);
-                    if (config.Calculated)
-                        frm.CalcProgram();
-                    frm.Loading = false;
-                };
-                frm.Shown += es;
-                Program.AddChildForm(frm);
-            }));
+            // Next issue: LoadEqualizeShareConfig (in CutResultFormShareConfig.cs of this folder, out of the build) reads
+            // CutResultGraphDisplayItem and PrgSpan as child configs, and LoadEqualizeForm has no SetConfigFromShareConfig/SetHighLight yet
+            ThrowNotSupported();
+            // var config = new LoadEqualizeShareConfig();
+            // config.Read(filePath);
+            // Program.MainForm.Invoke(new System.Action(() =>
+            // {
+            // var frm = new LoadEqualizeForm(config.PathIndex);
+            // // Runs on the UI thread after the form is built; if the check throws, the form is
+            // // never added.
+            // McAccessCheck(config.McId);
+            // var mc = dbMcList.FirstOrDefault(x => x.McId.Equals(config.McId));
+            // // Loading stays true from here until the Shown handler finishes, covering config
+            // // setup, highlighting and the optional recalculation.
+            // frm.Loading = true;
+            // frm.SetConfigFromShareConfig(config, mc);
+            // // Highlighting and recalculation wait for Shown, so they run only once the form is
+            // // actually displayed.
+            // EventHandler es = (o, v) =>
+            // {
+            // frm.SetHighLight(config);
+            // if (config.Calculated)
+            // frm.CalcProgram();
+            // frm.Loading = false;
+            // };
+            // frm.Shown += es;
+            // Program.AddChildForm(frm);
+            // }));
         }
 
         private static void OpenOverlayForm(string filePath)
         {
             // Overlay files need plugin support; without it the user gets the not-supported
             // message instead of a plugin error.
-            if (!Program.PluginMng.CutResultOverlaySupport)
-                ThrowNotSupported();
-            var config = new CutResultOverlayShareConfig();
-            config.Read(filePath);
-            McAccessCheck(config.Config.TargetMc.McId);
-            OpenPlugin(config);
+            // Next issue: CutResultOverlayShareConfig (CutResultFormShareConfig.cs, out of the build) reads CutResultOverlayConfig as a child config
+            ThrowNotSupported();
+            // if (!Program.PluginMng.CutResultOverlaySupport)
+            // ThrowNotSupported();
+            // var config = new CutResultOverlayShareConfig();
+            // config.Read(filePath);
+            // McAccessCheck(config.Config.TargetMc.McId);
+            // OpenPlugin(config);
         }
 
 
@@ -245,12 +249,12 @@ namespace EvlaTix.KMV.DataShareFuncs
                 // opening a second copy.
                 if (Program.MainForm.ActivateMdiChild<McInfoViewForm>())
                 {
-                    Program.MainForm.GetMdiChild<McInfoViewForm>().Draw(config);
+                    Program.MainForm.GetMdiChild<McInfoViewForm>().Draw(config.McIds);
                 }
                 else
                 {
                     var frm = new McInfoViewForm();
-                    frm.SetConfigFromShare(config);
+                    frm.SetMcIdList(config.McIds);
                     Program.AddChildForm(frm);
                 }
             }));
