@@ -75,7 +75,7 @@ namespace EvlaTix.KMV.Tests
     
 
         /// <summary>The cut graph's lines: their titles and the first line's values</summary>
-        static void AssertDrawsTheStandInsTrends(CutResultForm form)
+        internal static void AssertDrawsTheStandInsTrends(CutResultForm form)
         {
             var graph = Field<CutGraphViewer>(form, "graph");
             var lines = graph.Chart.Series.Cast<Line>().ToList();
