@@ -41,6 +41,8 @@ public class LoadResultForm : MdiChildFormBase
   private readonly ComboBox cboAggregateType = new() { Dock = DockStyle.Top, DropDownStyle = ComboBoxStyle.DropDownList, Name = "cboAggregateType" };
   private readonly KmButton btnDraw = new() { Dock = DockStyle.Top, Height = 40, Name = "btnDraw" };
   private readonly KmButton btnExcel = new() { Dock = DockStyle.Left, Width = 120, Name = "btnExcel" };
+  /// <summary>Writes the view's share file (the time chart's: its machines and days)</summary>
+  private readonly OutputShortcutFileCtrl ctrlShare = new() { Dock = DockStyle.Left, Name = "ctrlShare" };
 
   /// <summary>The graph types that have a view here</summary>
   private static readonly LoadGraphType[] ViewTypes = { LoadGraphType.TimeChart, LoadGraphType.OperationAggeregate };
@@ -63,6 +65,8 @@ public class LoadResultForm : MdiChildFormBase
     foreach (var ctl in new Control[] { btnDraw, cboAggregateType, cboGraphType, dtpEnd, dtpBegin, btnMc, lblMc })
       pnlConfig.Controls.Add(ctl);
     pnlTool.Controls.Add(btnExcel);
+    pnlTool.Controls.Add(ctrlShare);
+    ctrlShare.OutputShortcut += (s, e) => Skin.ExceptionMsg(() => View?.ShortcutOutputAct());
     btnMc.Click += (s, e) => Skin.ExceptionMsg(SelectMcs);
     btnDraw.Click += (s, e) => Skin.ExceptionMsg(() => { CtlToConfig(); DrawGraphCtrls(false, 0); });
     btnExcel.Click += (s, e) => Skin.ExceptionMsg(() => View?.ResultFileOut());
