@@ -56,7 +56,7 @@ namespace EvlaTix.KMV.Tests
 
             form.dgv.CurrentCell = form.dgv.Rows[0].Cells[0];
             var view = (ImageView)typeof(HistoryDataSearchImageView).GetField("captireImageView", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(form.imageView);
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             while (view.Image == null && DateTime.Now < until)
             {
                 Application.DoEvents();

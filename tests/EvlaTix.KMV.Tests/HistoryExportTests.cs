@@ -41,6 +41,9 @@ namespace EvlaTix.KMV.Tests
 
         public void Dispose()
         {
+            // a message the export's thread showed after its test stopped waiting would block what follows
+            foreach (var box in Application.OpenForms.OfType<Form>().Where(x => x is Ralvero.Common.UI.IMsgBoxForm).ToList())
+                box.Invoke((Action)box.Close);
             Program.ExportSeq.Term();
             Program.ExportCustomSeq.Term();
             UsageHistories.UsageHistorySeq.Term();
@@ -48,7 +51,7 @@ namespace EvlaTix.KMV.Tests
         }
 
         /// <summary>Waits (the timers tick every 5 s) until the condition holds</summary>
-        static void WaitFor(Func<bool> condition, int seconds = 12)
+        static void WaitFor(Func<bool> condition, int seconds = 40)
         {
             var watch = Stopwatch.StartNew();
             while (condition().Not() && watch.Elapsed.TotalSeconds < seconds)

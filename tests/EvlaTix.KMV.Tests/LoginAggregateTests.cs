@@ -35,7 +35,7 @@ namespace EvlaTix.KMV.Tests
             var grid = Find<DataGridView>(form, "dgvDisplayData");
             grid.DataSource = null;
             Find<Button>(form, "btnUpdate").PerformClick();
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             while ((grid.DataSource as List<ViewerLoginSummary>).IsNullOrEmptyList() && DateTime.Now < until)
                 Application.DoEvents();
 

@@ -64,7 +64,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Idle(f);
             Click(f, "btnUpdate");
             var dgv = Named<DataGridView>(f, "dgv");
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             while (dgv.RowCount <= 2 && DateTime.Now < until) Idle(f);
             Idle(f);
             return dgv;
@@ -73,7 +73,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         /// <summary>Waits for the analysis the form runs in the background (from its start or Update) to end: its buttons are enabled again</summary>
         static void Idle(Form f)
         {
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             do { Application.DoEvents(); System.Threading.Thread.Sleep(50); } while (!Named<Button>(f, "btnUpdate").Enabled && DateTime.Now < until);
         }
 

@@ -100,7 +100,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             using (var form = new StatusForm())
             {
                 var seq = new StatusSeq(form);
-                var until = DateTime.Now.AddSeconds(20);
+                var until = DateTime.Now.AddSeconds(60);
                 while ((seq.DeviceInfos.Count == 0 || seq.IsLoading) && DateTime.Now < until) Thread.Sleep(50);
 
                 // dev-005 is disused

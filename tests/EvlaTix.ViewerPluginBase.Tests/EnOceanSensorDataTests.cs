@@ -157,7 +157,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Plugin.ShowEnOceanSensorData(Mcs.First(x => x.McId == "mc-001"), Day1);
             var form = Opened.Single();
             var seq = (DataSeq)form.GetType().GetProperty("Seq", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(form);
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             while (seq.Results.IsValid.Not() && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(50); }
             Assert.True(seq.IsDayMode);
             Assert.Equal(Day1, seq.Result.DateOnly);

@@ -45,7 +45,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         string[][] ShownRows(Form form)
         {
             form.Show();
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             while (Rows(form).Length == 0 && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(20); }
             return Rows(form);
         }

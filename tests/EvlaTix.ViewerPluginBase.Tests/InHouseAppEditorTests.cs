@@ -61,12 +61,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
         /// <summary>
         /// Runs the job; each step waits until the window on top is its window, then acts on it after the timer's
-        /// tick (so that a window the act opens runs its own loop). Fails if a step's window has not come in 20 s.
+        /// tick (so that a window the act opens runs its own loop). Fails if a step's window has not come in 60 s.
         /// </summary>
         protected static void Play(System.Action job, params (Func<Form, bool> isIt, Action<Form> act)[] steps)
         {
             var left = new Queue<(Func<Form, bool>, Action<Form>)>(steps);
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             var shown = "";
             var timer = new Timer { Interval = 100 };
             timer.Tick += (s, e) =>

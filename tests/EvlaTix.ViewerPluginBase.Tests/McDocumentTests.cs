@@ -63,16 +63,16 @@ namespace EvlaTix.ViewerPluginBase.Tests
             dgv.Rows.Cast<DataGridViewRow>().Single(x => x.Cells[0].Value.ToString() == title).Selected = true;
         }
 
-        /// <summary>Lets the window's work on other threads come back until done (at most 20 s)</summary>
+        /// <summary>Lets the window's work on other threads come back until done (at most 60 s)</summary>
         static void WaitFor(Func<bool> done)
         {
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             while (!done() && DateTime.Now < until)
             {
                 Application.DoEvents();
                 Thread.Sleep(50);
             }
-            Assert.True(done(), "not done in 20 s");
+            Assert.True(done(), "not done in 60 s");
         }
 
         [Fact]

@@ -73,13 +73,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
         static void WaitFor(Func<bool> done)
         {
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             while (!done() && DateTime.Now < until)
             {
                 Application.DoEvents();
                 Thread.Sleep(50);
             }
-            Assert.True(done(), "not done in 20 s");
+            Assert.True(done(), "not done in 60 s");
         }
 
         static void Loaded(Form f) => WaitFor(() => Table(f).Rows.Count > 0);

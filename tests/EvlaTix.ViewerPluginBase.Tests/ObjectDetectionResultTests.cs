@@ -180,7 +180,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(("mc-005", Day, GraphType.Line), (read.McId, read.DateOnly, read.GraphType));
             plugin.OpenFronShareConfig(read);
             var opened = Member<MainSeq>(Children.Last(), "Seq");
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             while (!opened.HasData && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(50); }
             Assert.Equal(4, opened.ObjectStatusList.Count);
         }

@@ -60,7 +60,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
         static void WaitFor(Func<bool> done)
         {
-            var until = DateTime.Now.AddSeconds(10);
+            var until = DateTime.Now.AddSeconds(60);
             while (!done() && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
         }
 

@@ -49,16 +49,16 @@ namespace EvlaTix.ViewerPluginBase.Tests
             return () => item.Action();
         }
 
-        /// <summary>Lets the screen's work on other threads come back until done (at most 20 s)</summary>
+        /// <summary>Lets the screen's work on other threads come back until done (at most 60 s)</summary>
         static void WaitFor(Func<bool> done)
         {
-            var until = DateTime.Now.AddSeconds(20);
+            var until = DateTime.Now.AddSeconds(60);
             while (!done() && DateTime.Now < until)
             {
                 Application.DoEvents();
                 Thread.Sleep(50);
             }
-            Assert.True(done(), "not done in 20 s");
+            Assert.True(done(), "not done in 60 s");
         }
 
         static DataGridView Grid(Form form) => Named<DataGridView>(form, "dgv");

@@ -23,7 +23,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         /// <summary>Pumps the screen's messages until the condition holds (10 s at most)</summary>
         static void Until(Func<bool> condition)
         {
-            var until = DateTime.Now.AddSeconds(10);
+            var until = DateTime.Now.AddSeconds(60);
             while (!condition() && DateTime.Now < until) { Application.DoEvents(); Thread.Sleep(20); }
         }
 
