@@ -130,7 +130,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
                         if (new[] { "Country", "Total countNo.1" }.Contains(row.Cells["NameColumn"].Value)) row.Cells["CheckColumn"].Value = false;
                     Click(f, "btnOk");
                 }),
-                (Is<SearchForm>(), f =>
+                // once the dialog's OK has been applied (the form's handler goes on after the dialog has closed)
+                (f => f is SearchForm && Named<DataGridView>(f, "dgv").Columns["clmCountry"].Visible == false, f =>
                 {
                     foreach (DataGridViewColumn column in Named<DataGridView>(f, "dgv").Columns) visible[column.Name] = column.Visible;
                     f.Close();
