@@ -18,6 +18,9 @@ namespace Ralvero.Common.Data
         public static string FormatStr(this string format, params object[] args) => string.Format(format, args);
         /// <summary>Runs the function under the progress window with this message (Skin.Progress)</summary>
         public static TResult Progress<TResult>(this string msg, Func<TResult> func) => Skin.Progress(msg, func);
+
+        /// <summary>Runs the action under the progress window with this message (Skin.Progress)</summary>
+        public static void Progress(this string msg, Action act) => Skin.Progress(msg, act);
         public static bool IsNullOrEmpty(this string str) => string.IsNullOrEmpty(str);
         /// <summary>Splits at the first separator: ("a", "b,c") for "a,b,c"; the whole text and "" without one</summary>
         public static (string, string) SplitTwo(this string text, char separator)

@@ -27,6 +27,9 @@ namespace GalleVio
 
         public static bool IsWelderGroup(this MachineMajorType type) => type.IsArcWelder() || type.IsLaserWelder() || type.IsWelderRobot();
 
+        /// <summary>The kinds whose programs (NC programs, welder jobs) are recorded and their changes kept</summary>
+        public static bool ProgramSupport(this MachineMajorType type) => type.IsMc() || type.IsWelderGroup();
+
         public static bool IsTransferRobotsArm(this MachineMajorType type) => type == MachineMajorType.搬送ロボット;
 
         /// <summary>No handling robot, IoT positioner or CSV linkage kind is registered among the kinds.</summary>

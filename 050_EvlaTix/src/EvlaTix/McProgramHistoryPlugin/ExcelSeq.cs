@@ -2,6 +2,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.McPrgChangeFuncs;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb;

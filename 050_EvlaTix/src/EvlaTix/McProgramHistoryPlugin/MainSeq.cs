@@ -16,6 +16,7 @@ using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.KMLib.McPrgChangeFuncs;
 using OfficeOpenXml;
+using Action = System.Action;
 
 namespace EvlaTix.McProgramHistoryPlugin
 {

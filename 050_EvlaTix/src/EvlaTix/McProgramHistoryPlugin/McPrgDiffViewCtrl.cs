@@ -59,8 +59,9 @@ namespace EvlaTix.McProgramHistoryPlugin
                 _ => throw new ArgumentOutOfRangeException(nameof(type), type, null)
             };
 
-            // Callers pass one width for both number columns so the two sides stay aligned.
-            noClm.Width = noClmWidth;
+            // Callers pass one width for both number columns so the two sides stay aligned; a
+            // width below the column's minimum (a one-digit row number) is raised to it.
+            noClm.Width = Math.Max(noClmWidth, noClm.MinimumWidth);
 
             foreach (var (row, i) in rows.AndIndex())
             {

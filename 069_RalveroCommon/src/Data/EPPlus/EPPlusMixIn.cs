@@ -462,6 +462,12 @@ namespace Ralvero.Common.Data.EPPlus {
                 sheet.Cells[row + i, column].Value = ExcelEPPlus.CollectValue(value);
             });
         }
+
+        /// <summary>Names the sheet (sheetName, made unique in its book) and writes a program's rows down column 1, each as its text</summary>
+        public static void WriteProgram(this ExcelWorksheet sheet, string sheetName, IEnumerable<string> codes) {
+            sheet.SetName(sheetName);
+            codes.ToList().ForEach((i, code) => sheet.Cells[i + 1, 1].Value = code);
+        }
         #endregion
 
         //--------------------------------------------------

@@ -44,9 +44,9 @@ namespace GalleVio.AzureDb
         [Column(DbType = "Int NOT NULL")]
         public int ProcessEndType { get; set; }
         [Column(DbType = "DateTime2 NOT NULL")]
-        public DateTime ProcessStartDate { get; set; }
+        public DateTimeOffset ProcessStartDate { get; set; }
         [Column(DbType = "DateTime2 NOT NULL")]
-        public DateTime ProcessEndDate { get; set; }
+        public DateTimeOffset ProcessEndDate { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string MainPrgName { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]

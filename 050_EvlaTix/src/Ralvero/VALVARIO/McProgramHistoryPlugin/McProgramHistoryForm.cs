@@ -311,7 +311,7 @@ namespace EvlaTix.McProgramHistoryPlugin
         private void DrawPrgDiffCtrl()
         {
             // When the id has no entry, an empty McPrgChangeData is used instead of null.
-            var changeData = Seq.McPrgChangeDataList.ValueOrDefault(SelectedChangeInfo.Id) ?? new McPrgChangeFuncs.McPrgChangeData();
+            var changeData = Seq.McPrgChangeDataList.ValueOrDefault(SelectedChangeInfo.Id) ?? new KMLib.McPrgChangeFuncs.McPrgChangeData();
             PrgCtrlList.Resize(changeData.Infos.Count);
 
             // One width, measured in the grid font from the largest row number, is shared by all

@@ -42,4 +42,11 @@ namespace EvlaTix.KMV.Controls
 
         public List<string> GetItems() => items.ToList();
     }
+
+    public static class CheckableStringsSelectCtrlMixIn
+    {
+        /// <summary>Lets ctrl's "..." button pick the parts numbers (from: the search's start; onNonMainForm: placed on a dialog)</summary>
+        public static void SetSelectFunc(this CheckableStringsSelectCtrl ctrl, Func<DateTime> from, Func<bool> onNonMainForm)
+            => ctrl.SelectFunc = () => EvlaTix.KMLib.AnyClass.SelectItems<string>(ctrl.FindForm(), ctrl.Text, ctrl.GetItems(), null);
+    }
 }
