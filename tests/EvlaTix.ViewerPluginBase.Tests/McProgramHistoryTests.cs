@@ -135,6 +135,19 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_cut_result_item_of_a_change_opens_the_viewers_cut_result_of_its_process()
+        {
+            (string, DateTime, int) shown = default;
+            Viewer.Setup(x => x.ShowCutResultForm(It.IsAny<MachineInfo>(), It.IsAny<DateTime>(), It.IsAny<int>()))
+                .Callback<MachineInfo, DateTime, int>((mc, begin, tool) => shown = (mc.McId, begin, tool));
+            Play(OpenByMenu(),
+                (Is<McProgramHistoryForm>(), f => { Search(f); DoubleClickFirstRow(f); f.Close(); }),
+                (f => f.GetType().Name.StartsWith("KmSelectForm"), f => Pick(f, 0)));
+
+            Assert.Equal(("mc-001", new DateTime(2026, 12, 11, 8, 0, 0), -1), shown);
+        }
+
+        [Fact]
         public void Excel_output_of_a_change_writes_the_program_before_and_after_with_the_changed_rows_coloured()
         {
             var file = Path.Combine(DataDir, "change.xlsx");
