@@ -1,22 +1,19 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.KMLib.Commands;
-using EvlaTix.KMLib.Container;
 using EvlaTix.KMLib.CutResults;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Work;
 using GalleVio.SqlServerModel;
-using GalleVio.UseTools;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using GalleVio;
-using GalleVio.SqlServerViewModel;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.KMLib.Controls;
+using Action = System.Action;
 
 namespace EvlaTix.SensingToolPlugin
 {
@@ -135,7 +132,7 @@ namespace EvlaTix.SensingToolPlugin
             this.ctrlPrg.Init(res, res.TargetPathResult, res.TargetPathNo);
             graph.NotifyChangeToAttachedControls();
             //各コントロール描画
-            graph.Draw(draw: true);
+            graph.Draw(true);
 
 
             Draw();

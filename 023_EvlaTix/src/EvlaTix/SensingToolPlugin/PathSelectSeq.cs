@@ -1,6 +1,5 @@
 using System.Linq;
 using System.Collections.Generic;
-using EvlaTix.ViewerPlugin;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Work;
 using Ralvero.Common.Data;

@@ -7,7 +7,6 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMVL.Ctrls;
 using Ralvero.Common.Data;
-using EvlaTix.ViewerPlugin;
 using GalleVio.AzureDb;
 using GalleVio.SqlServerModel;
 

@@ -14,5 +14,6 @@ namespace GalleVio.Enums
         Millimeter = Mill,
         Metric = Mill,
         MILLMETER = Mill,
+        Mm = Mill,
     }
 }

@@ -26,7 +26,7 @@ namespace GalleVio.SqlServerModel
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string McId { get; set; } = "";
         [Column(DbType = "DateTime2")]
-        public DateTime? UpdateTime { get; set; }
+        public DateTime UpdateTime { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string SettingName { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]

@@ -116,7 +116,7 @@ namespace EvlaTix.SensingToolPlugin
         public void Delete(GalleVio.SqlServerModel.SensingToolSetting item)
         {
             // Deletion goes ahead only after the Yes/No prompt passes this check.
-            MsgBoxButtonsFunction.IfNotOkThenCancel(MsgBox.ShowTopMost(ResStr(2).FormatStr(item.SettingName), Program.Name, MsgBoxButtons.YesNo));
+            MsgBoxButtonsMixIn.IfNotOkThenCancel(MsgBox.ShowTopMost(ResStr(2).FormatStr(item.SettingName), Program.Name, MsgBoxButtons.YesNo));
 
             var args = new DeleteSensingToolSettingArgs(item.Id);
             Program.Viewer.Service.DeleteSensingToolSettings(args);

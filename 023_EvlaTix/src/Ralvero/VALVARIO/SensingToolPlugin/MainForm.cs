@@ -10,19 +10,11 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Mc;
-using EvlaTix.KMLib.Views;
 using EvlaTix.KMV.Controls;
 using EvlaTix.ViewerPluginBase;
-using EvlaTix.ViewerPluginBase.Util;
-using EvlaTix.ViewerPluginBase.Util.ExtProgram;
-using KomMics;
-using KomMics.Util;
-using KomMics.Util.Download;
-using KomMics.Util.Load;
 using GalleVio.SqlServerModel;
 using Action = Ralvero.Common.Action;
 using ProgressBarStyle = System.Windows.Forms.ProgressBarStyle;
-using Res = EvlaTix.KMV.Res;
 
 namespace EvlaTix.SensingToolPlugin
 {

@@ -137,6 +137,9 @@ namespace EvlaTix.KMLib.Work
 
         public string TrendName(CutResultTrendType type) => new CutResultTrendInfo(type).NameWithUnit;
 
+        /// <summary>The program texts of the target path</summary>
+        public PathPrgCodes TargetPathPrgCodes => PrgCodes.ElementAtOrDefault(TargetPathNo) ?? new PathPrgCodes();
+
         /// <summary>
         /// Notes the programs that the blocks of the target path name and whose text the recording
         /// does not hold (programs the machine did not share).
@@ -144,7 +147,7 @@ namespace EvlaTix.KMLib.Work
         public void CheckPrgNonShare()
         {
             NonSharePrgNames.Clear();
-            var codes = PrgCodes.ElementAtOrDefault(TargetPathNo) ?? new PathPrgCodes();
+            var codes = TargetPathPrgCodes;
             NonSharePrgNames.AddRange((TargetPathResult?.PrgSpans ?? new List<PrgSpan>())
                 .Select(x => x.PrgName).Distinct().Where(x => codes.ContainsKey(x).Not()));
         }
