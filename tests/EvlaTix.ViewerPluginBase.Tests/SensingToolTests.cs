@@ -29,14 +29,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
         public SensingToolTests() : base(dir =>
         {
-            // One setting on block 1 of O2000 with tool 1, as the edit saves it
+            // The only setting: block 1 of O2000 with tool 1, as the edit saves it
             var span = new PrgSpan { PrgName = "O2000", BlockNo = 1, BeginDate = Cut, EndDate = Cut.AddSeconds(30) };
             var detail = new SensingToolDetail
             {
                 Id = "st-1", McId = "mc-001", Name = "Rough end mill", ToolNo = 1, MainPrgNo = "2000", ProcessStartTime = Cut,
                 ProgramDetails = { new ProgramDetail(new List<PrgSpan> { span }, new List<PrgSpan> { span }, "O2000") },
             };
-            File.AppendAllText(Path.Combine(dir, "sensing_tool_settings.csv"),
+            var file = Path.Combine(dir, "sensing_tool_settings.csv");
+            File.WriteAllText(file, File.ReadAllLines(file)[0] + "\n" +
                 "st-1,Japan,Sample Works,Nagoya,B1,Line A,MC-1 Vertical center,mc-001,2026-12-01T10:00:00,Rough end mill,P-20,Finish,2000,1,True,"
                 + Convert.ToBase64String(detail.ToConfigBytes()) + "\n");
         })
@@ -119,7 +120,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.True(seq.PathSelectSeq.CheckCondition());
             seq.EditItem.Name = "Drill D8";
             seq.EditItem.ValidateAll();
-            seq.EndEdit();
+            var toast = "";
+            Play(seq.EndEdit, (Is<Toast>(), t => { toast = ((Toast)t).Message; t.Close(); }));
+
+            Assert.Equal("The setting was saved.", toast);
 
             Assert.False(seq.IsEditing);
             var saved = Stored().Single(x => x.SettingName == "Drill D8");
@@ -151,6 +155,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void Delete_asks_then_removes_the_selected_setting_from_the_list_and_the_server()
         {
             var question = "";
+            var toast = "";
             var rowsAfter = -1;
             Play(OpenByMenu(),
                 (Is<MainForm>(), f =>
@@ -160,14 +165,18 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     Click(f, "btnDelete");
                 }),
                 (IsMessage, box => { question = MessageOf(box); ((IMsgBoxForm)box).ClickFirstButton(); }),
-                (Is<MainForm>(), f =>
+                (Is<Toast>(), t =>
                 {
+                    toast = ((Toast)t).Message;
+                    t.Close();
+                    var f = Application.OpenForms.OfType<MainForm>().Single();
                     WaitFor(() => Grid(f).RowCount == 0);
                     rowsAfter = Grid(f).RowCount;
                     f.Close();
                 }));
 
             Assert.Contains("Rough end mill", question);
+            Assert.Equal("The setting was deleted.", toast);
             Assert.Equal(0, rowsAfter);
             Assert.Empty(Stored());
         }
