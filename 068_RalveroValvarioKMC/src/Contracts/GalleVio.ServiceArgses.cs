@@ -514,11 +514,35 @@ namespace GalleVio.ServiceArgses
     {
         public string McId { get; set; }
     }
-    public partial class SearchCycleTimeHistoryArgs
+    public partial class SearchCycleTimeHistoryArgs : Ralvero.Common.Data.ConfigBase
     {
         public System.Collections.Generic.List<string> TargetMcIdList { get; set; } = new System.Collections.Generic.List<string>();
         public System.DateTime SearchStart { get; set; }
         public System.DateTime SearchEnd { get; set; }
+
+        /// <summary>A period whose start is set and not after its end</summary>
+        public bool ValidDateTime() => SearchStart != default(DateTime) && SearchStart <= SearchEnd;
+
+        /// <summary>The twelve months up to this one (the rows' months are their first days)</summary>
+        public void SetInitialDateTimes()
+        {
+            SearchEnd = new DateTime(DateTime.Today.Year, DateTime.Today.Month, 1);
+            SearchStart = SearchEnd.AddMonths(-11);
+        }
+
+        private Ralvero.Common.Data.IniFlow<SearchCycleTimeHistoryArgs> Flow
+        {
+            get
+            {
+                var flow = new Ralvero.Common.Data.IniFlow<SearchCycleTimeHistoryArgs>(this);
+                flow.Add(x => x.TargetMcIdList, new System.Collections.Generic.List<string>());
+                flow.Add(x => x.SearchStart, default(DateTime));
+                flow.Add(x => x.SearchEnd, default(DateTime));
+                return flow;
+            }
+        }
+        protected override bool ReadInner(Ralvero.Common.Data.IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(Ralvero.Common.Data.IniBase ini, bool all) => Flow.Write(ini, all);
     }
     public partial class SearchDeviceInstallAppListArgs
     {

@@ -57,10 +57,10 @@ namespace GalleVio.AzureDb
         public DateTime AggregateMonth { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double VolumeCountSum { get; set; }
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string CycleTimeMedian { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string ProductionLoad { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double CycleTimeMedian { get; set; }
+        [Column(DbType = "Float NOT NULL")]
+        public double ProductionLoad { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double ToolPotentialSum { get; set; }
         [Column(DbType = "Float NOT NULL")]
@@ -83,12 +83,12 @@ namespace GalleVio.AzureDb
         public double AirCutPotentialMedian { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double PauseTimeSum { get; set; }
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string PauseTimeMedian { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double PauseTimeMedian { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double ChipRemovePauseTimeSum { get; set; }
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string ChipRemovePauseTimeMedian { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double ChipRemovePauseTimeMedian { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double PotentialPositionerParallelSum { get; set; }
         [Column(DbType = "Float NOT NULL")]

@@ -1,3 +1,4 @@
+using Common = Ralvero.Common;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;

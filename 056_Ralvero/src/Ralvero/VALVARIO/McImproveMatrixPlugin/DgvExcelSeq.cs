@@ -3,6 +3,7 @@ using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;

@@ -9,6 +9,7 @@ using GalleVio.AzureDb;
 using GalleVio.ServiceArgses;
 using System;
 using Ralvero.Common.Data;
+using Ralvero.Common.UI;
 
 namespace EvlaTix.McImproveMatrixPlugin
 {
