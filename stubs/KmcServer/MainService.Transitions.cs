@@ -1,5 +1,5 @@
 // Stand-in for the server's monthly cycle-time analysis history (SearchCycleTimeHistory), which the improvement-potential
-// trend (013) reads: the rows of cycle_time_history.csv (one a machine, month and process, the potentials in seconds)
+// trend (013) and the improvement matrix (056) read: the rows of cycle_time_history.csv (one a machine, month and process, the potentials in seconds)
 // of the asked machines that the session's user sees, whose month lies within the asked span.
 // The power trend (030) reads the monthly energies of power_aggregates.csv (besides aggregates.csv) through
 // SearchDwhAggregate2 (MainService.HistorySearch.cs).
@@ -26,7 +26,10 @@ namespace KmcServer
                 .Where(x => machines.ContainsKey(x.McId) && x.AggregateMonth >= args.SearchStart && x.AggregateMonth <= args.SearchEnd)
                 .ToList();
             foreach (var x in rows)
+            {
                 FillMachine(x, machines[x.McId]);
+                x.MachineryName = machines[x.McId].Name;
+            }
             return rows;
         }
     }

@@ -58,16 +58,17 @@ namespace EvlaTix.ViewerPluginBase.Tests
         [Fact]
         public void The_menu_item_opens_the_matrix_of_the_machines_months_newest_first()
         {
-            List<string> months = null, programs = null, loadEq = null, tapFast = null, chipFrag = null;
+            List<string> months = null, programs = null, machines = null, loadEq = null, tapFast = null, chipFrag = null;
             Play(OpenByMenu(), (Drawn, f =>
             {
-                (months, programs) = (Column(f, "clmAggDate"), Column(f, "clmProgram"));
+                (months, programs, machines) = (Column(f, "clmAggDate"), Column(f, "clmProgram"), Column(f, "clmMc"));
                 (loadEq, tapFast, chipFrag) = (Column(f, "clmLoadEqSum"), Column(f, "clmTapFastRewindSum"), Column(f, "clmChipFragPrgCount"));
                 f.Close();
             }));
 
             Assert.Equal(new[] { "2026/11", "2026/11", "2026/10", "2026/10", "2026/10", "2026/09" }, months);
             Assert.Equal(new[] { "O3000", "O3100", "O1000", "O2000", "O3000", "O1000" }, programs);
+            Assert.Equal(new[] { "MC-2 Horizontal center", "MC-1 Vertical center" }, machines.Distinct());
             // O2000 is load-equalized already (its count 2) and its tap fast rewind has no value (-99999)
             Assert.Equal(new[] { "50.0", "Applied" }, loadEq.Skip(2).Take(2));
             Assert.Equal("☓", tapFast[3]);
