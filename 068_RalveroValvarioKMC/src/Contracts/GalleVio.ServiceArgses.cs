@@ -315,7 +315,7 @@ namespace GalleVio.ServiceArgses
     public partial class GetProgramEvaluationFeatureConfigArgs
     {
         public string McId { get; set; }
-        public GalleVio.PipeProcessInfo ProcessInfo { get; set; }
+        public GalleVio.PipeProcessInfo ProcessInfo { get; set; } = new GalleVio.PipeProcessInfo();
     }
     public partial class GetProgramEvaluationFeatureConfigsArgs
     {
@@ -780,7 +780,8 @@ namespace GalleVio.ServiceArgses
     public partial class UpdateProgramEvaluationFeatureConfigArgs
     {
         public string McId { get; set; }
-        public GalleVio.PipeProcessInfo ProcessInfo { get; set; }
+        public GalleVio.PipeProcessInfo ProcessInfo { get; set; } = new GalleVio.PipeProcessInfo();
+        public GalleVio.ProgramEvaluationFeatureConfig Config { get; set; }
     }
     public partial class UpdateRoughCutTargetInfosArgs
     {

@@ -393,7 +393,8 @@ namespace GalleVio
     public partial class ProductionVolumeForProcessEnd
     {
     }
-    public partial class ProgramEvaluationFeatureConfig
+    /// <summary>A machine's feature settings for a process (the features confirmed as not usable on it)</summary>
+    public partial class ProgramEvaluationFeatureConfig : GalleVio.ProgramEvaluations.Configs.ProgramEvaluationFeatureConfigBase
     {
     }
     public partial class PublicLoginInfo

@@ -167,6 +167,8 @@ namespace Ralvero.Common.Data
         {
             if (!value) throw new Exception(msg);
         }
+        /// <summary>Cancels the work (Err.Common.ThrowCancel) when the value is false</summary>
+        public static void IfFalseThenCancel(this bool value) => (!value).IfTrueThenCancel();
         /// <summary>Cancels the work (Err.Common.ThrowCancel) when the value is true</summary>
         public static void IfTrueThenCancel(this bool value)
         {

@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using Ralvero.Common.Data;
 
 namespace GalleVio
@@ -24,6 +25,9 @@ namespace GalleVio
 
         /// <summary>Sort and selection text: part number, process name and program name</summary>
         public string ProcessKey => $"{PartsNum}_{ProcessName}_{PrgName}";
+
+        /// <summary>The text a screen shows of the process: part number, process name and program name ("-" without a program, as McPrgCode.InvalidPrgName)</summary>
+        public string ToStr() => string.Join(" ", new[] { PartsNum, ProcessName }.Where(x => !string.IsNullOrEmpty(x)).Concat(new[] { string.IsNullOrEmpty(PrgName) ? "-" : PrgName }));
 
         public PipeProcessInfoKey ToKey() => new PipeProcessInfoKey
         {

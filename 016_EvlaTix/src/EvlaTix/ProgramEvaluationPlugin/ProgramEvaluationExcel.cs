@@ -9,10 +9,10 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using System.Drawing;
 
-using ViewerPlugin;
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Work;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.ProgramEvaluations;

@@ -1,4 +1,3 @@
-using ExcelCreator;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Work;

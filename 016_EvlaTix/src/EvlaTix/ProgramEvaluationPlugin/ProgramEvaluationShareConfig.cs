@@ -22,7 +22,7 @@ namespace EvlaTix.ProgramEvaluationPlugin
         /// <summary>
         /// 共有用検索条件設定
         /// </summary>
-        public ProgramEvaluationSearchConfig SearchConfig { get; set; }
+        public ProgramEvaluationSearchConfig SearchConfig { get; set; } = new ProgramEvaluationSearchConfig();
 
         protected override TargetFormType DefaultTargetType { get { return TargetFormType.InspectionAnalysis; } }
 

@@ -1,6 +1,5 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using EvlaTix.Common;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Work;

@@ -13,7 +13,7 @@ namespace GalleVio.ProgramEvaluations
 
         /// <summary>NCプログラム</summary>
         [KeyValue("Name", 2)]
-        Prg = 1,
+        Program = 1,
 
         /// <summary>溶接機能</summary>
         [KeyValue("Name", 3)]

@@ -12,7 +12,6 @@ using Ralvero.Common.UI;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
-using GalleVio.KomMics.MachineObjects.D57.D57Objects;
 using GalleVio.ProgramEvaluations;
 using GalleVio.ProgramEvaluations.Configs;
 using Steema.TeeChart;

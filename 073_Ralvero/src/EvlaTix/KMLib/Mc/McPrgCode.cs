@@ -7,6 +7,9 @@ namespace EvlaTix.KMLib.Mc
     /// <summary>The text of one NC program as the machine ran it, line by line</summary>
     public partial class McPrgCode
     {
+        /// <summary>The program name shown for a process without a program</summary>
+        public const string InvalidPrgName = "-";
+
         public List<string> Lines { get; }
 
         public McPrgCode(List<string> lines)
