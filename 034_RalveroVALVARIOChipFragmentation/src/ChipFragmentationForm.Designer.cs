@@ -1,3 +1,4 @@
+using Common = Ralvero.Common;
 namespace EvlaTix.ChipFragmentationPrgPlugin
 {
 	partial class ChipFragmentationForm

@@ -3,6 +3,7 @@ using EvlaTix.KMVL.ChipFragmentationPrgs;
 using System;
 using System.Collections.Generic;
 using static EvlaTix.ViewerPluginBase.Program;
+using Program = EvlaTix.ChipFragmentationPrgPlugin;
 using Ralvero.Common.UI;
 using Ralvero.Common.Data;
 
@@ -124,5 +125,14 @@ namespace EvlaTix.ChipFragmentationPrgPlugin
 		}
 
 		#endregion 内部メソッド
+	}
+}
+
+namespace Ralvero.Common.UI
+{
+	/// <summary>The form's name of a button's background size (ButtonEx.BackgroundSize)</summary>
+	static class ButtonBackgroundSize
+	{
+		public const EnlargeSize AutoFit = EnlargeSize.Normal;
 	}
 }

@@ -19,6 +19,12 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
         ProgGroup = AutoTuneCustomMacro,
     }
 
+    public static class OutFormatTypeMixIn
+    {
+        /// <summary>The format's name (sub program, custom macro, auto-tune macro)</summary>
+        public static string Name(this OutFormatType type) => Program.ResStr.Get(nameof(OutFormatType), (int)type + 1);
+    }
+
     /// <summary>The macro program template written with a custom macro output</summary>
     public enum MacroTemplateType
     {

@@ -65,6 +65,11 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
     public virtual int StepNo { get { return 1; } }
 
     /// <summary>
+    /// ステップ名（画面のタイトルに付く）
+    /// </summary>
+    public virtual string StepName { get { return CtrlDetailMsg; } }
+
+    /// <summary>
     /// 移動時処理
     /// </summary>
     /// <param name="seq">シーケンス</param>

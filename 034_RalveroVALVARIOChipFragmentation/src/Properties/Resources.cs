@@ -1,0 +1,11 @@
+using System.Drawing;
+
+namespace EvlaTix.ChipFragmentationPrgPlugin.Properties
+{
+    /// <summary>The menu item's icon and the form's arrow picture: blank placeholders (the pictures are not in the tree)</summary>
+    internal static class Resources
+    {
+        internal static Bitmap ChipFlagmentForm => new Bitmap(1, 1);
+        internal static Bitmap ArrowBottom14B => new Bitmap(1, 1);
+    }
+}
