@@ -15,7 +15,7 @@ namespace EvlaTix.KMLib.Work
     /// Where the server keeps a cut's recording: one folder per machine and cut start,
     /// "CutResults/{mcId}/{yyyyMMdd}/{yyyyMMdd_HHmmss}/", holding
     /// General.ini (the cut, its main program, each path's program blocks as [Path{p}\Span{i}] and tools as [Path{p}\Tool{i}]),
-    /// Path{p}.csv (each path's trends: a header of trend keys, then one line of values per sample),
+    /// Path{p}.csv (each path's trends: a header of trend keys, then one line of values per sample, a list trend's values split by ';'),
     /// Prg/{p}_{program}.txt (program texts), Tools.ini (the machine's tool data), and the quality
     /// data Quality.xlsx.
     /// </summary>
@@ -188,18 +188,17 @@ namespace EvlaTix.KMLib.Work
                 return;
             }
             var infos = lines[0].Split(',').Select(ParseTrendKey).ToList();
-            var columns = infos.Select(x => new List<double>()).ToList();
-            foreach (var line in lines.Skip(1))
-            {
-                var cells = line.Split(',');
-                for (int c = 0; c < columns.Count; c++)
-                {
-                    columns[c].Add(c < cells.Length && double.TryParse(cells[c], NumberStyles.Float, CultureInfo.InvariantCulture, out var v) ? v : double.NaN);
-                }
-            }
+            var rows = lines.Skip(1).Select(x => x.Split(',')).ToList();
             for (int c = 0; c < infos.Count; c++)
             {
-                path.ListTrends[infos[c]] = columns[c];
+                var cells = rows.Select(x => c < x.Length ? x[c] : "").ToList();
+                // A column of values split by ';' is a trend of lists (e.g. the modal G codes of each sample)
+                if (cells.Any(x => x.Contains(';')))
+                {
+                    path.ListValueTrends[infos[c].TrendType.Value] = cells.Select(x => x.Split(';').Select(v => float.Parse(v, CultureInfo.InvariantCulture)).ToList()).ToList();
+                    continue;
+                }
+                path.ListTrends[infos[c]] = cells.Select(x => double.TryParse(x, NumberStyles.Float, CultureInfo.InvariantCulture, out var v) ? v : double.NaN).ToList();
             }
         }
 
@@ -209,8 +208,10 @@ namespace EvlaTix.KMLib.Work
             var named = cell.Split(':');
             var key = named[0];
             var parts = key.Trim().Split('_');
-            var info = new CutResultTrendInfo((CutResultTrendType)Enum.Parse(typeof(CutResultTrendType), parts[0], true));
-            if (parts.Length >= 3)
+            // A kind whose own name holds '_' (Modal_F_MPM) is taken whole
+            var whole = Enum.TryParse(key.Trim(), true, out CutResultTrendType type);
+            var info = new CutResultTrendInfo(whole ? type : (CutResultTrendType)Enum.Parse(typeof(CutResultTrendType), parts[0], true));
+            if (whole.Not() && parts.Length >= 3)
             {
                 info.AddAxisIndex = int.Parse(parts[1], CultureInfo.InvariantCulture);
                 info.PmcAddressIndex = int.Parse(parts[2], CultureInfo.InvariantCulture);
