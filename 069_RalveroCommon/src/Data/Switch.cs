@@ -135,6 +135,9 @@ namespace Ralvero.Common.Data
 
         public TResult Default(TResult result) => Matched ? Result : result;
 
+        /// <summary>The matched case's result, else the type's default</summary>
+        public TResult Default() => Matched ? Result : default(TResult);
+
         /// <summary>The matched case's result; throws when none matched</summary>
         public new TResult Exception()
         {

@@ -21,8 +21,8 @@ namespace Ralvero.Common.UI
         public Color FillColor2 { get; set; } = SystemColors.ControlLight;
 
         /// <summary>Size of the background image (Normal: as the layout says)</summary>
-        [DefaultValue(EnlargeSize.Normal)]
-        public EnlargeSize BackgroundSize { get; set; }
+        [DefaultValue(BackgroundSize.Normal)]
+        public BackgroundSize BackgroundSize { get; set; }
 
         public Image EnabledImage
         {
@@ -80,8 +80,9 @@ namespace Ralvero.Common.UI
     }
 
     /// <summary>How a button's background image is sized</summary>
-    public enum EnlargeSize
+    public enum BackgroundSize
     {
         Normal = 0,
+        AutoSize = 1,
     }
 }

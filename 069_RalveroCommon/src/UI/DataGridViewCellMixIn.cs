@@ -123,18 +123,19 @@ namespace Ralvero.Common.UI
         /// <param name="cell">합병할 영역의 시작 셀</param>
         /// <param name="colSpan">가로 영역의 크기</param>
         /// <param name="rowSpan">세로 영역의 크기</param>
-        public static void SetSpan(this DataGridViewCell cell, int colSpan, int rowSpan)
+        public static DataGridViewCell SetSpan(this DataGridViewCell cell, int colSpan, int rowSpan)
         {
-            cell.SetSpan(colSpan, rowSpan, ContentAlignment.MiddleCenter);
+            return cell.SetSpan(colSpan, rowSpan, ContentAlignment.MiddleCenter);
         }
 
-        public static void SetSpan(this DataGridViewCell cell, int colSpan, int rowSpan, ContentAlignment alignment)
+        public static DataGridViewCell SetSpan(this DataGridViewCell cell, int colSpan, int rowSpan, ContentAlignment alignment)
         {
             // Spans exist only on a DataGridViewEx. On any other grid the call silently does
-            // nothing.
+            // nothing. The cell is handed back, so its value can be set on.
             var dgv = cell.DataGridView as DataGridViewEx;
-            if (dgv == null) return;
+            if (dgv == null) return cell;
             dgv.SetCellSpan(cell, colSpan, rowSpan, alignment);
+            return cell;
         }
 
         internal static DataGridViewCellSpan GetSpan(this DataGridViewCell cell)

@@ -30,7 +30,7 @@ namespace Ralvero.Common.UI
         /// </summary>
         /// <param name="ctl">対象のコントロール</param>
         /// <param name="configGetAction">Configのプロパティ。例) () => Config.User.Password</param>
-        public void Add(TextBox ctl, Expression<Func<TConfig, string>> configGetAction)
+        public EditorFlow<TConfig> Add(TextBox ctl, Expression<Func<TConfig, string>> configGetAction)
         {
             // Writes the config string to the box unchanged; null is passed straight to
             // TextBox.Text.
@@ -38,6 +38,7 @@ namespace Ralvero.Common.UI
             Func<string> ctlGetAction = () => { return ctl.Text; };
 
             this.Add(ctlSetAction, ctlGetAction, configGetAction);
+            return this;
         }
 
         /// <summary>
@@ -161,9 +162,10 @@ namespace Ralvero.Common.UI
         /// <summary>
         /// The range function receives Config, so limits can come from the settings being edited.
         /// </summary>
-        public void Add<TValue>(NumericBox ctl, Expression<Func<TConfig, TValue>> configGetAction, Func<TConfig, Range<TValue>> getRange) where TValue : struct, IComparable<TValue>
+        public EditorFlow<TConfig> Add<TValue>(NumericBox ctl, Expression<Func<TConfig, TValue>> configGetAction, Func<TConfig, Range<TValue>> getRange) where TValue : struct, IComparable<TValue>
         {
             this.Add(ctl, configGetAction, () => getRange(Config));
+            return this;
         }
 
         /// <summary>
@@ -206,12 +208,13 @@ namespace Ralvero.Common.UI
         /// Configのプロパティ。
         /// 例) () => Config.User.Password
         /// </param>
-        public void Add(BoolBox ctl, Expression<Func<TConfig, bool>> configGetAction)
+        public EditorFlow<TConfig> Add(BoolBox ctl, Expression<Func<TConfig, bool>> configGetAction)
         {
             Action<bool> ctlSetAction = (value) => ctl.Value = value;
             Func<bool> ctlGetAction = () => ctl.Value;
 
             this.Add(ctlSetAction, ctlGetAction, configGetAction);
+            return this;
         }
 
 

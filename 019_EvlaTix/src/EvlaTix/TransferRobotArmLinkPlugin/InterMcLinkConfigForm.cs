@@ -7,7 +7,6 @@ using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.ViewerPluginBase;
 using Ralvero.Common.Data;
-using ViewerPlugin;
 using GalleVio.SqlServerModel;
 
 namespace EvlaTix.TransferRobotArmLinkPlugin

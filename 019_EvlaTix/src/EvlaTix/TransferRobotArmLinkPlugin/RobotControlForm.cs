@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
-using ViewerPlugin;
 using GalleVio.TransferRobots;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
@@ -56,7 +55,7 @@ namespace EvlaTix.TransferRobotArmLinkPlugin
             this.Text = ResStr(25);
         }
 
-        private static string ResStr(int no) => global::ViewerPlugin.ResStr.Get("RobotControlForm", no);
+        private static string ResStr(int no) => ViewerPlugin.ResStr.Get("RobotControlForm", no);
 
         private void btnClose_Click(object sender, EventArgs e)
         {
@@ -79,7 +78,7 @@ namespace EvlaTix.TransferRobotArmLinkPlugin
         /// </summary>
         private void SendTransferRobotAction(TransferRobotControlType actionType)
         {
-            Data.Skin.Progress(ResStr(3),() =>
+            Skin.Progress(ResStr(3),() =>
             {
                 var args = new SendTransferRobotActionArgs()
                 {

@@ -49,6 +49,9 @@ namespace GalleVio.Mobile
         public string DisplayToolNo() => IsNotViewableData ? "" : ToolNo;
         public string DisplayToolName() => IsNotViewableData ? "" : ToolName;
 
+        /// <summary>The state the machine's forecast goes on from: its current operation</summary>
+        public OperationType GetForecastOperationType() => OperationType();
+
         public OperationType DetOperationType() => (OperationType)DetOperationTypeValue;
 
         public bool IsPauseOrStop => OperationType() == EvlaTix.KMLib.OperationType.Pause || OperationType() == EvlaTix.KMLib.OperationType.Stop;

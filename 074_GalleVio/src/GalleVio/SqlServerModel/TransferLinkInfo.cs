@@ -17,8 +17,8 @@ namespace GalleVio.SqlServerModel
         public string TransferRobotId { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string TargetMcIdsStr { get; set; } = "";
-        [Column(DbType = "DateTime2 NOT NULL")]
-        public DateTime UpdateDate { get; set; }
+        [Column(DbType = "DateTimeOffset NOT NULL")]
+        public DateTimeOffset UpdateDate { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string EditedUser { get; set; } = "";
         [Column(DbType = "Bit NOT NULL")]

@@ -21,5 +21,7 @@ namespace GalleVio.SqlServerModel
         /// </summary>
         [KeyValue("Name", 6)]
         Write = 1,
+        RobotSignalIn = Read,
+        RobotSignalOut = Write,
     }
 }

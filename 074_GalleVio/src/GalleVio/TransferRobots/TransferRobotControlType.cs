@@ -19,5 +19,9 @@ namespace GalleVio.TransferRobots
         /// 工程中のスキップ要求対応
         /// </summary>
         SkipMcWhenProcess = 2,
+        // the names the viewer's robot control uses
+        LinkDisable = StopLink,
+        CurrentWorkSkip = Skip,
+        TargetMcSkip = SkipMcWhenProcess,
     }
 }

@@ -19,5 +19,7 @@ namespace GalleVio.TransferRobots
         /// エラー発生
         /// </summary>
         Error = 2,
+        Ok = Completed,
+        NG = Error,
     }
 }

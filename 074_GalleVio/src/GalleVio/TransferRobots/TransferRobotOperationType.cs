@@ -44,5 +44,8 @@ namespace GalleVio.TransferRobots
         /// タブレット電源OFF　→ タブレットと有線で接続中のみに検査用とする
         /// </summary>
         TabletPowerOff = 7,
+        /// <summary>The logger lost the robot's connection (or stopped)</summary>
+        ConnectionError = 8,
+        Offline = ConnectionError,
     }
 }

@@ -1,22 +1,18 @@
-using GalleVio.WebsocketMessages;
-using GalleVio.WebsocketMessages.MessageParts;
 using EvlaTix.ViewerPluginBase;
 using System;
 using System.Collections.Concurrent;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
-using static GalleVio.ResStrs;
 using GalleVio;
-using GalleVio.WebsocketMessages.MessageParts.Messages;
 using GalleVio.ServiceArgses;
 using EvlaTix.KMLib;
 using GalleVio.SqlServerModel;
 using GalleVio.TransferRobots;
 using KmTW = GalleVio.TransferRobots.TransferRobotOperationType;
 using Ralvero.Common.Data;
-using Ralvero.Common.EntityFramework;
 using Ralvero.Common.UI;
+using Ralvero.Common.Data.Err;
 
 namespace EvlaTix.TransferRobotArmLinkPlugin.Ctrls
 {

@@ -11,7 +11,6 @@ namespace EvlaTix.TransferRobotArmLinkPlugin.Ctrls {
     using EvlaTix.KMLib.Controls;
     using EvlaTix.ViewerPluginBase;
     using GalleVio.SqlServerModel;
-    using ViewerPlugin;
 
     /// <summary>
     /// Lists linked operations as grid rows. Rows 0 and 1 hold a two-row header; each later row is

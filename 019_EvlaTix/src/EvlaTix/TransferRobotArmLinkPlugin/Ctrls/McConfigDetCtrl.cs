@@ -1,6 +1,6 @@
 namespace EvlaTix.TransferRobotArmLinkPlugin.Ctrls
 {
-    using Common.Data;
+    using Ralvero.Common.Data;
     using KMLib.Controls;
     using GalleVio;
     using GalleVio.SqlServerModel;
@@ -20,9 +20,9 @@ namespace EvlaTix.TransferRobotArmLinkPlugin.Ctrls
             // resources.
             if (Program.IsDesignMode) return;
 
-            VALVARIO.KMLib.Controls.Gui.Init(this);
-            Common.UI.ControlMixIn.ChangeFont(this);
-            Common.UI.ControlMixIn.RefreshTabIndex(this);
+            KMLib.Controls.Gui.Init(this);
+            Ralvero.Common.UI.ControlMixIn.ChangeFont(this);
+            Ralvero.Common.UI.ControlMixIn.RefreshTabIndex(this);
 
             label6.Text = ResStr(4);
             label4.Text = ResStr(5);

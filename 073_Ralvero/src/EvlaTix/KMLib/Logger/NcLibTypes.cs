@@ -61,21 +61,8 @@ namespace EvlaTix.KMLib
     /// <summary>The OPC server a plug-in serves</summary>
     public interface IOpcServerConfig { }
 
-    /// <summary>The I/O kinds of a transfer robot's signals</summary>
-    public enum TransferRobotIoType { SDO, SDI, GO, GI }
-
-    /// <summary>A robot I/O (its kind and number)</summary>
-    public class RobotIoInfo
-    {
-        public TransferRobotIoType RobotIoType { get; set; }
-        public int RobotIoNo { get; set; }
-    }
-
-    /// <summary>A transfer robot's signal tested on the robot's I/O</summary>
-    public class TransferRobotSignalForRobot : RobotIoInfo
-    {
-        public int WriteVal { get; set; }
-    }
+    // The transfer robot's robot I/O signals (RobotIoInfo, TransferRobotSignalForRobot) and their kinds
+    // (TransferRobotIoType) are the link config's: GalleVio.SqlServerModel (TransferLinkInfoConfig.cs).
 }
 
 namespace EvlaTix.KMLib.Mc.MachineryDatas

@@ -11,7 +11,6 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Linq;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.TransferRobotArmLinkPlugin.Ctrls
 {

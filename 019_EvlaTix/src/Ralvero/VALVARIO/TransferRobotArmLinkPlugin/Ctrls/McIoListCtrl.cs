@@ -68,7 +68,7 @@ internal partial class McIoListCtrl : UserControl
         if (Program.IsDesignMode) return;
 
         Gui.Init(this);
-        RefreshTabIndex();
+        this.RefreshTabIndex();
 
         btnDel.Text = ResStr(19);
         btnAdd.Text = ResStr(20);
