@@ -21,8 +21,8 @@ namespace Ralvero.Common.UI
         public Color FillColor2 { get; set; } = SystemColors.ControlLight;
 
         /// <summary>Size of the background image (Normal: as the layout says)</summary>
-        [DefaultValue(BackgroundSize.Normal)]
-        public BackgroundSize BackgroundSize { get; set; }
+        [DefaultValue(EnlargeSize.Normal)]
+        public EnlargeSize BackgroundSize { get; set; }
 
         public Image EnabledImage
         {
@@ -80,9 +80,16 @@ namespace Ralvero.Common.UI
     }
 
     /// <summary>How a button's background image is sized</summary>
-    public enum BackgroundSize
+    public enum EnlargeSize
     {
         Normal = 0,
         AutoSize = 1,
+    }
+
+    /// <summary>The sizes under the name the designers of some forms give them</summary>
+    public static class BackgroundSize
+    {
+        public const EnlargeSize Normal = EnlargeSize.Normal;
+        public const EnlargeSize AutoSize = EnlargeSize.AutoSize;
     }
 }
