@@ -83,5 +83,13 @@ namespace Ralvero.Common.UI
     public enum EnlargeSize
     {
         Normal = 0,
+        AutoSize = 1,
+    }
+
+    /// <summary>The sizes under the name the designers of some forms give them</summary>
+    public static class BackgroundSize
+    {
+        public const EnlargeSize Normal = EnlargeSize.Normal;
+        public const EnlargeSize AutoSize = EnlargeSize.AutoSize;
     }
 }
