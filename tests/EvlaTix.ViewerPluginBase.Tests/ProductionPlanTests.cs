@@ -90,11 +90,16 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
         static System.Action OpenByHook() => UntilClosed(() => new ViewerPlugin().ShowProductionPlanForm("mc-001"));
 
-        /// <summary>The job that opens the screen, then runs the loop until the screen is closed</summary>
+        /// <summary>
+        /// The job that opens the screen, then runs the loop until the screen is closed (after 90 s it is closed,
+        /// as the steps have then failed)
+        /// </summary>
         static System.Action UntilClosed(System.Action open) => () =>
         {
             open();
-            while (Application.OpenForms.Cast<Form>().Any(IsPlanForm)) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
+            var until = DateTime.Now.AddSeconds(90);
+            while (Application.OpenForms.Cast<Form>().Any(IsPlanForm) && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(10); }
+            foreach (var f in Application.OpenForms.Cast<Form>().Where(IsPlanForm).ToList()) f.Close();
         };
 
         /// <summary>The screen's plans as they are before the screen is closed (closing clears them)</summary>
