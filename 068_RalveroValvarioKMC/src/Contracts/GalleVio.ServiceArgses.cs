@@ -536,6 +536,9 @@ namespace GalleVio.ServiceArgses
     }
     public partial class SearchKaizenAlarmInfoArgs
     {
+        public System.Collections.Generic.List<string> McIds { get; set; }
+        public DateTime StartDate { get; set; }
+        public DateTime EndDate { get; set; }
     }
     public partial class SearchLoggerStandardCCArgs
     {

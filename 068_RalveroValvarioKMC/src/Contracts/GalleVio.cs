@@ -186,17 +186,6 @@ namespace GalleVio
     public partial class InHouseAppInfo
     {
     }
-    public partial class KaizenAlarmInfos
-    {
-        public KaizenAlarmInfos()
-        {
-        }
-        public KaizenAlarmInfos(List<object> items)
-        {
-            Items = items ?? new List<object>();
-        }
-        public List<object> Items { get; set; } = new List<object>();
-    }
     public partial class KomMicsOption
     {
     }

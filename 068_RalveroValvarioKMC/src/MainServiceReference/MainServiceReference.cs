@@ -962,6 +962,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         System.Collections.Generic.List<GalleVio.ServerFileInfo> SearchFileInfos(string loginKey, string path, bool isRedirect, bool recursive);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/SearchHighSpeedSamplingSettings", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/SearchHighSpeedSamplingSettingsResponse")]
         System.Collections.Generic.List<GalleVio.SqlServerModel.HighSpeedSamplingSetting> SearchHighSpeedSamplingSettings(string loginKey, GalleVio.ServiceArgses.SearchHighSpeedSamplingSettingArgs args);
+        [ServiceKnownType(typeof(GalleVio.KaizenApps.KaizenAlarmInfo))]
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/SearchKaizenAlarmInfos", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/SearchKaizenAlarmInfosResponse")]
         System.Collections.Generic.List<object> SearchKaizenAlarmInfos(string loginKey, GalleVio.ServiceArgses.SearchKaizenAlarmInfoArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/SearchKaizenConsiderResultsForLogger", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/SearchKaizenConsiderResultsForLoggerResponse")]

@@ -211,42 +211,41 @@ namespace EvlaTix.KMV
         /// </summary>
         public void OutputDwhAlarmData(List<MachineInfo> mcs, List<IAlarm> alarms, List<IAggregate> aggregates, string savePath, KaizenAlarmInfos alarmInfos, AlarmSearchCondition cond)
         {
-            // Next issue: the alarm rows' columns (ColumnsBase, ToColumns), HistoryDataSearchForm.WriteExcel and the Kaizen app's Excel (ViewerPlugins) are out of the build yet:
-            // // The alarm rows are first written to a side file next to the target, so the final
-            // // report can be assembled from a template without touching savePath until the very
-            // // end.
-            // string resPath = savePath + ".tmp";
-            //
-            // List<ColumnsBase> data = alarms.Select(x => x.ToColumns()).Cast<ColumnsBase>().ToList();
-            // HistoryDataSearchForm.WriteExcel(resPath, data);
-            //
-            // //CSV → Excel 化
-            // using (var templete = new ExcelPackage(ExePath.ToDir().GetFile("Resources\\AlarmReportTemplate.xlsx")))
-            // {
-            //     var wb = templete.Workbook;
-            //     using(var pack = new ExcelPackage(new FileInfo(resPath)))
-            //     {
-            //         // Worksheets[1] is the first sheet of the temporary workbook, since EPPlus
-            //         // numbers worksheets from 1 by default. Add copies that sheet into the
-            //         // template, so the temporary package can be disposed right after.
-            //         wb.Worksheets.Add("AlarmHistory", pack.Workbook.Worksheets[1]);
-            //     }
-            //
-            //     // The report writer receives the same column data that went into the copied sheet,
-            //     // so any summary it builds matches the AlarmHistory rows.
-            //     ViewerPlugins.KaizenAppExcel.WriteAlarmReport(mcs, data, alarmInfos, aggregates, wb, cond);
-            //
-            //     // Selecting the first sheet makes the saved report open on the template's leading
-            //     // sheet, not on the newly appended AlarmHistory sheet.
-            //     wb.Worksheets[1].Select();
-            //     // The template is only read from the Resources folder; the result goes to
-            //     // savePath, so the template file itself is never changed.
-            //     templete.SaveAs(new FileInfo(savePath));
-            // }
-            //
-            // // If any earlier step throws, this line is not reached and the .tmp file is left
-            // // beside savePath.
-            // File.Delete(resPath);
+            // The alarm rows are first written to a side file next to the target, so the final
+            // report can be assembled from a template without touching savePath until the very
+            // end.
+            string resPath = savePath + ".tmp";
+
+            List<ColumnsBase> data = alarms.Select(x => x.ToColumns()).Cast<ColumnsBase>().ToList();
+            HistoryDataSearchForm.WriteExcel(resPath, data);
+
+            //CSV → Excel 化
+            using (var templete = new ExcelPackage(ExePath.ToDir().GetFile("Resources\\AlarmReportTemplate.xlsx")))
+            {
+                var wb = templete.Workbook;
+                using(var pack = new ExcelPackage(new FileInfo(resPath)))
+                {
+                    // Worksheets[1] is the first sheet of the temporary workbook, since EPPlus
+                    // numbers worksheets from 1 by default. Add copies that sheet into the
+                    // template, so the temporary package can be disposed right after.
+                    wb.Worksheets.Add("AlarmHistory", pack.Workbook.Worksheets[1]);
+                }
+
+                // The report writer receives the same column data that went into the copied sheet,
+                // so any summary it builds matches the AlarmHistory rows.
+                ViewerPlugins.KaizenAppExcel.WriteAlarmReport(mcs, data, alarmInfos, aggregates, wb, cond);
+
+                // Selecting the first sheet makes the saved report open on the template's leading
+                // sheet, not on the newly appended AlarmHistory sheet.
+                wb.Worksheets[1].Select();
+                // The template is only read from the Resources folder; the result goes to
+                // savePath, so the template file itself is never changed.
+                templete.SaveAs(new FileInfo(savePath));
+            }
+
+            // If any earlier step throws, this line is not reached and the .tmp file is left
+            // beside savePath.
+            File.Delete(resPath);
         }
         
 

@@ -104,7 +104,7 @@ namespace EvlaTix.KMV.DataSources
         {
             return source.Clone<WeldingConditionColumns>();
         }
-        public static AlarmColumns ToColumns(this Alarm source)
+        public static AlarmColumns ToColumns(this GalleVio.AzureDb.Plugin.IAlarm source)
         {
             return source.Clone<AlarmColumns>();
         }

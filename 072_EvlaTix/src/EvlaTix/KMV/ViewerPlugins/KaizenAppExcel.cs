@@ -9,6 +9,7 @@ using Ralvero.Common.Data.EPPlus;
 using EvlaTix.KMLib;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.ViewerPluginBase;
+using GalleVio;
 using GalleVio.KaizenApps;
 using GalleVio.AzureDb.Plugin;
 using GalleVio.AzureDb.SearchConditions;

@@ -15,6 +15,7 @@ using GalleVio.Ai;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.Plugin;
 using GalleVio.AzureDb.SearchConditions;
+using GalleVio.KaizenApps;
 using GalleVio.LoadViews;
 using GalleVio.OperationRates;
 using GalleVio.SqlServerModel;
