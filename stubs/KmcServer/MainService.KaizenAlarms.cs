@@ -12,14 +12,13 @@ namespace KmcServer
 {
     public partial interface IMainServiceContract
     {
-        [ServiceKnownType(typeof(KaizenAlarmInfo))]
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchKaizenAlarmInfos", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchKaizenAlarmInfosResponse")]
-        List<object> SearchKaizenAlarmInfos(string loginKey, SearchKaizenAlarmInfoArgs args);
+        List<KaizenAlarmInfo> SearchKaizenAlarmInfos(string loginKey, SearchKaizenAlarmInfoArgs args);
     }
 
     public partial class MainService
     {
-        public List<object> SearchKaizenAlarmInfos(string loginKey, SearchKaizenAlarmInfoArgs args)
+        public List<KaizenAlarmInfo> SearchKaizenAlarmInfos(string loginKey, SearchKaizenAlarmInfoArgs args)
         {
             var mcIds = Visible(Get(loginKey).User, false).Select(x => x.McId).Where(x => args.McIds?.Contains(x) == true).ToList();
             var alarms = ReadRecords<Alarm>("alarms.csv")
@@ -36,7 +35,7 @@ namespace KmcServer
                     days.TryGetValue(a.AlarmStartDate.Date, out var count);
                     days[a.AlarmStartDate.Date] = count + 1;
                 }
-                return (object)info;
+                return info;
             }).ToList();
         }
     }

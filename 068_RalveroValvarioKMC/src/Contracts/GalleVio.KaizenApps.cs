@@ -24,7 +24,7 @@ namespace GalleVio.KaizenApps
         public KaizenAlarmInfos()
         {
         }
-        public KaizenAlarmInfos(List<object> items)
+        public KaizenAlarmInfos(IEnumerable<object> items)
         {
             foreach (var info in (items ?? new List<object>()).OfType<KaizenAlarmInfo>())
                 this[info.McId] = info;

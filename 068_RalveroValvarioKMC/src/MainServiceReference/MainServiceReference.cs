@@ -964,7 +964,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         System.Collections.Generic.List<GalleVio.SqlServerModel.HighSpeedSamplingSetting> SearchHighSpeedSamplingSettings(string loginKey, GalleVio.ServiceArgses.SearchHighSpeedSamplingSettingArgs args);
         [ServiceKnownType(typeof(GalleVio.KaizenApps.KaizenAlarmInfo))]
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/SearchKaizenAlarmInfos", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/SearchKaizenAlarmInfosResponse")]
-        System.Collections.Generic.List<object> SearchKaizenAlarmInfos(string loginKey, GalleVio.ServiceArgses.SearchKaizenAlarmInfoArgs args);
+        System.Collections.Generic.List<GalleVio.KaizenApps.KaizenAlarmInfo> SearchKaizenAlarmInfos(string loginKey, GalleVio.ServiceArgses.SearchKaizenAlarmInfoArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/SearchKaizenConsiderResultsForLogger", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/SearchKaizenConsiderResultsForLoggerResponse")]
         System.Collections.Generic.List<GalleVio.AzureDb.KaizenConsiderResult> SearchKaizenConsiderResultsForLogger(string loginKey, GalleVio.AzureDb.SearchConditions.KaizenConsiderResultSearchCondition condition);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/SearchKaizenPotentialDataSet", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/SearchKaizenPotentialDataSetResponse")]
@@ -1886,7 +1886,7 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public System.Collections.Generic.List<GalleVio.AzureDb.ProcessEnd> SearchEndTimesNonProcessFilter(string loginKey, GalleVio.AzureDb.SearchConditions.ProcessEndSearchCondition condition) => base.Channel.SearchEndTimesNonProcessFilter(loginKey, condition);
         public System.Collections.Generic.List<GalleVio.ServerFileInfo> SearchFileInfos(string loginKey, string path, bool isRedirect, bool recursive) => base.Channel.SearchFileInfos(loginKey, path, isRedirect, recursive);
         public System.Collections.Generic.List<GalleVio.SqlServerModel.HighSpeedSamplingSetting> SearchHighSpeedSamplingSettings(string loginKey, GalleVio.ServiceArgses.SearchHighSpeedSamplingSettingArgs args) => base.Channel.SearchHighSpeedSamplingSettings(loginKey, args);
-        public System.Collections.Generic.List<object> SearchKaizenAlarmInfos(string loginKey, GalleVio.ServiceArgses.SearchKaizenAlarmInfoArgs args) => base.Channel.SearchKaizenAlarmInfos(loginKey, args);
+        public System.Collections.Generic.List<GalleVio.KaizenApps.KaizenAlarmInfo> SearchKaizenAlarmInfos(string loginKey, GalleVio.ServiceArgses.SearchKaizenAlarmInfoArgs args) => base.Channel.SearchKaizenAlarmInfos(loginKey, args);
         public System.Collections.Generic.List<GalleVio.AzureDb.KaizenConsiderResult> SearchKaizenConsiderResultsForLogger(string loginKey, GalleVio.AzureDb.SearchConditions.KaizenConsiderResultSearchCondition condition) => base.Channel.SearchKaizenConsiderResultsForLogger(loginKey, condition);
         public System.Collections.Generic.List<object> SearchKaizenPotentialDataSet(string loginKey, GalleVio.ServiceArgses.Search2BPotentialArgs args) => base.Channel.SearchKaizenPotentialDataSet(loginKey, args);
         public System.Collections.Generic.List<GalleVio.AzureDb.Alarm> SearchKindsOfAlarms(string loginKey, GalleVio.AzureDb.SearchConditions.AlarmSearchCondition condition) => base.Channel.SearchKindsOfAlarms(loginKey, condition);
