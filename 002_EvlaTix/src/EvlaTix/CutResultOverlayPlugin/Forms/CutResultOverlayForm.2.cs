@@ -7,8 +7,6 @@ using System.Text;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.IW;
-using Ralvero.IW.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.CutResults;
 using EvlaTix.KMLib.Enums;
@@ -16,20 +14,15 @@ using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.ToolRelated;
-using EvlaTix.KMLib.Web;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV;
 using EvlaTix.ViewerPluginBase;
-using EvlaTix.CutResultOverlayPlugin.MachineCondition;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
-using GalleVio.MachineCondition;
-using GalleVio.WebApi;
 using Steema.TeeChart;
 using Steema.TeeChart.Drawing;
 using Steema.TeeChart.Styles;
-using Ralvero.IW.Hardware;
 
 namespace EvlaTix.CutResultOverlayPlugin.Forms {
     /// <summary>

@@ -9,28 +9,17 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
 {
     using System.Diagnostics;
     using System.Drawing;
-    using Data;
     using Ralvero.Common.Data.EPPlus;
     using EvlaTix.KMLib;
     using EvlaTix.KMLib.Controls;
-    using EvlaTix.KMLib.Controls.Gps;
-    using EvlaTix.KMLib.Data.CutFile;
-    using EvlaTix.KMLib.Errors;
-    using EvlaTix.KMLib.Extensions;
     using EvlaTix.KMLib.Forms;
     using EvlaTix.KMLib.Operation;
     using EvlaTix.KMLib.ShareConfigs;
     using EvlaTix.KMLib.Work;
     using EvlaTix.KMV;
-    using EvlaTix.NhGraph;
     using EvlaTix.ViewerPluginBase;
     using GalleVio;
     using GalleVio.AzureDb;
-    using VALVARIO.DwhUtilLib;
-    using VALVARIO.KMLib.Collections;
-    using VALVARIO.KMLib.Facilities;
-    using VALVARIO.KMLib.Mc;
-    using VALVARIO.KMLib.Module;
     using Steema.TeeChart;
     using Steema.TeeChart.Styles;
     using Steema.TeeChart.Tools;

@@ -21,13 +21,10 @@ using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
-using GalleVio.XlsxParser;
-using GalleVio.XlsxParser.AzureParsers;
 using OfficeOpenXml;
 using OfficeOpenXml.Drawing.Chart;
 using MsgBox = Ralvero.Common.UI.MsgBox;
 using MsgButtons = Ralvero.Common.UI.MsgBoxButtons;
-using MsgIcon = Ralvero.Common.UI.MsgBoxIcon;
 using Skin = Ralvero.Common.Data.Skin;
 
 namespace EvlaTix.CutResultOverlayPlugin.Forms
@@ -49,7 +46,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
         private PrimaryButton btnRefreshGraph;
         private Editor editor;
         private TChartEx graph;
-        private PrgCodeViewCtrl ctrlPrgView;
+        private EvlaTix.KMV.Controls.PrgCodeViewCtrl ctrlPrgView;
         private LinerPanel panelEx2;
         private System.Windows.Forms.ComboBox cboValue;
         private System.Windows.Forms.Label label1;

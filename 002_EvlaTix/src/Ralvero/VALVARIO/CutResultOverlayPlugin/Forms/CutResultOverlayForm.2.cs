@@ -3,19 +3,15 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
-using EvlaTix.KMLib.Management;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMV;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Entity;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMCutV.Controls.CutViewControlCommon;
 using Steema.TeeChart;
 using Steema.TeeChart.Drawing;
 using Ralvero.Common.UI;
 
 using Ralvero.Common.Data;
-using EvlaTix.KMME;
 using System.Collections.Concurrent;
 
 

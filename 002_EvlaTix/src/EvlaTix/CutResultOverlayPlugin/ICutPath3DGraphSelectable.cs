@@ -1,0 +1,10 @@
+using System;
+
+namespace EvlaTix.CutResultOverlayPlugin
+{
+    /// <summary>A screen whose 3-D cut path graph selects the run of a picked time</summary>
+    public interface ICutPath3DGraphSelectable
+    {
+        void Select(DateTime date);
+    }
+}
