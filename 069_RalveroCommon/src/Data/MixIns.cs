@@ -533,6 +533,7 @@ namespace Ralvero.Common.Data
             list != null && index >= 0 && index < list.Count ? list[index] : defaultValue;
         public static bool ContainsIndex<T>(this IList<T> list, int index) => list != null && index >= 0 && index < list.Count;
         /// <summary>Sorts the list in place with a stable insertion sort</summary>
+        public static void InsertSort<T>(this IList<T> list) where T : IComparable<T> => list.InsertSort((x, y) => x.CompareTo(y));
         public static void InsertSort<T>(this IList<T> list, Comparison<T> comparison)
         {
             for (var i = 1; i < list.Count; i++)

@@ -1,4 +1,5 @@
 using System;
+using System.Linq;
 using Ralvero.Common.Data;
 
 namespace GalleVio
@@ -24,6 +25,12 @@ namespace GalleVio
 
         /// <summary>Sort and selection text: part number, process name and program name</summary>
         public string ProcessKey => $"{PartsNum}_{ProcessName}_{PrgName}";
+
+        /// <summary>No process is chosen</summary>
+        public bool IsDefault => PartsNum == "" && ProcessName == "" && PrgName == "";
+
+        /// <summary>Display text: part number, process name and program name</summary>
+        public string ToStr() => string.Join(" / ", new[] { PartsNum, ProcessName, PrgName }.Where(x => x != ""));
 
         public PipeProcessInfoKey ToKey() => new PipeProcessInfoKey
         {

@@ -17,6 +17,7 @@ using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV;
+using EvlaTix.ViewerPluginBase;
 using IF = Ralvero.Common.Utils;
 
 namespace EvlaTix.CutResultOverlayPlugin.Forms
@@ -115,7 +116,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
             Text = ResStr(6);
 
 
-            Graph.MainForm = Program.MainForm as IViewerMainForm;
+            Graph.MainForm = Program.Viewer.MainForm as IViewerMainForm;
             Graph.MovieModeSupport = false;
             Graph.IsSeparatedWindow = true;
             Graph.AttachCutPath3DGraphSelectable(this);
@@ -173,7 +174,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
         /// </summary>
         private void SelectProcess()
         {
-            _ = Skin.Progress(ResStr(1), () =>
+            Skin.Progress(ResStr(1), () =>
             {
                 if (SelectedProcess == null)
                 {
@@ -189,7 +190,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
                     // The sequence is rebuilt for every process. ToolNo keeps Tool.InvalidNo
                     // unless Init supplied another value.
                     Seq = new CutResultSeq(process, process.TargetPathNo, ToolNo.Value, true);
-                    Graph.Init(Seq, Program.Config.CutPathGraphConfig);
+                    Graph.Init(Seq, Program.Viewer.Config.CutPathGraphConfig);
 
                     // If the graph cannot be shown, no items are set and Draw is skipped. The
                     // finally block still shows the area, but the toolbar stays disabled.
@@ -337,7 +338,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
         /// </summary>
         private void btnSave_Click(object sender, EventArgs e)
         {
-            var defaultFile = $"{Program.DocPath}\\{DateTime.Now.ToYYMMDD(true)}_{DateTime.Now.ToHHMMSS(true)}.png";
+            var defaultFile = $"{Program.Viewer.DocPath}\\{DateTime.Now.ToYYMMDD(true)}_{DateTime.Now.ToHHMMSS(true)}.png";
             var saveFile = IF.SelectWriteFile(this, "png", defaultFile);
             // An empty result means the dialog was cancelled and nothing is written.
             if (saveFile.IsNullOrEmpty())

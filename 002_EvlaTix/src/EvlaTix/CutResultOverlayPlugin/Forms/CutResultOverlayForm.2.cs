@@ -288,9 +288,8 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
         /// </summary>
         private void DrawPrgView() {
             if (NewResult == null) { return; }
-            ctrlPrgView.Result.LoadResult = new LoadResult();
-            ctrlPrgView.Result.LoadResult.Config.CopyFrom(Program.Viewer.Config.LoadResultConfig);  // 加工ロード結果コンフィグ
-            ctrlPrgView.Result.LoadResult.Config.TargetMc = OverlayConfig.TargetMc;                 // 指定した機械を対象にする
+            NewResult.LoadResult.Config.CopyFrom(Program.Viewer.Config.LoadResultConfig);  // 加工ロード結果コンフィグ
+            NewResult.LoadResult.Config.TargetMc = OverlayConfig.TargetMc;                 // 指定した機械を対象にする
             ctrlPrgView.Init(new CutResultSeq(NewResult, NewResult.TargetPathNo, Tool.InvalidNo, false));  // 切断情報をセット
             ctrlPrgView.Draw();                                                                     // 描画
         }
@@ -346,7 +345,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
                 List<TimeValueGraphData> graphDatas = new List<TimeValueGraphData>();
                 foreach (Line series in graph.Series) {
                     var procBeginDate = series.TagOrDefault<DateTime>();
-                    var timeList = Ralvero.Common.UI.ValueListMixIn.ValueListMixIn.ToList(series.XValues);
+                    var timeList = series.XValues.ToList();
                     var ts = SelectedMSecForTimeValue;
                     // A run that ends before the chosen time contributes 0. Otherwise the value
                     // comes from the sample nearest to that time.
@@ -418,7 +417,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
             cboTools.Visible = ToolSupport && CutResultOverlayDataTypeMixIn.IsHighSampling(GetGraphDataConfig.DataType).Not();
             lblLogNo.Visible = OverlayConfig.TargetMc.MajorType.IsWelderRobot();
             cboLogNo.Visible = OverlayConfig.TargetMc.MajorType.IsWelderRobot();
-            cboDataType.Items.Set(CutResultOverlayDataTypeMixIn.GetAll(), x => x.Name());
+            cboDataType.Items.Set(CutResultOverlayDataTypeMixIn.GetAll().ToList(), x => x.Name());
             cboDataType.SelectItem(config.DataType);
             lblHighSamplingName.Text = (OverlayConfig.SelectedHighSpeedSampling.Id.IsNullOrEmpty() ? "" : OverlayConfig.SelectedHighSpeedSampling.SettingName);
             pnlHighSamplingConfig.Visible = config.DataType.IsHighSampling();
@@ -490,42 +489,13 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
         /// グラフデータを取得する
         /// </summary>
         private void GetGraphData(List<ProcessEnd> selectEnds) {
-            Skin.CancelableProgress("加工終了レコード解析中・・・", () => {
-                var client = Program.Viewer.Client;
-
-                // 切断インデックスリストの取得（対象工作物ごと）
+            // 加工終了レコードごとに切断結果を読む（サーバの切断記録から）
+            GraphResults.Clear();
+            Skin.CancelableProgress("加工終了レコード解析中・・・", _ => {
                 foreach (var end in selectEnds) {
-                    var sp = GetProcessSp(new Session(end));
-                    var logResults = client.AzureLog.Get(sp);
-                    // When the end-side session does not exist, the log is fetched again through
-                    // the process-start session with the transmit-target function types.
-                    if (logResults.IsEqual(Result.SessionNotExists)) {
-                        try {
-                            logResults = client.AzureLog.Get(new ProcessSearchCondition(GetProcessStartSp(new Session(end))) {
-                                FunctionTypes = AzureLogSettingInfo.CreateTransmitTargetFunctionTypes(),
-                                ToRecordNo = 0
-                            });
-                        }
-                        catch (WebApiException) {
-                            // 加工プログラムロード処理では30秒以上の処理が掛かる場合が存在する為、
-                            // 強制的にタイムアウトにして処理を続ける
-                            Console.WriteLine("ロード結果取得タイムアウト");
-                        }
-                    }
-                    CutResult res = logResults.Convert();
-                    // Runs that are invalid or have no mid-cut trigger time are left out of the
-                    // graph.
-                    if ((res.IsValid.Not()) || (res.MidCutPosTriggerTime == default(DateTime))) {
-                        // 加工前提条件を満たしていなければデータとしない
-                        continue;
-                    }
-                    // Each CutResult's index list is computed only once and then reused from the
-                    // cache.
-                    if (CutIndexes.ContainsKey(res) == false) {
-                        KmResultDsParam param = new KmResultDsParam(
-                            (int)(!CutResult.ClassifyGroup(res.MachineMajorType, out int kind) ? 28 : kind));
-                        CutIndexes[res] = res.PathResults[res.TargetPathNo].GetGraphValues2(param.LoadSpatterSampling, param.LoadSpatterPoints, param.LoadSpatterSiteResult).Keys;  // 選択した加法情報の切断インデックスリスト取得
-                    }
+                    var res = new CutResult(OverlayConfig.TargetMc);
+                    // 読めない加工はデータとしない
+                    if (new CutResultFileReader(end.StartDate).ReadAll(res, OverlayConfig.TargetMc.McId)) { GraphResults.Add(res); }
                 }
             });
         }
@@ -557,7 +527,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
             }
             // 溶接機ならば0.0の値は除く
             if (MachineMajorTypeMixIn.IsWelderGroup(res.MachineMajorType)) {
-                var values = path.Trends.ValueOrDefault(res.MachineMajorType.DefaultCutResultTrendType());
+                var values = path.Trends[res.MachineMajorType.DefaultCutResultTrendType()];
                 // For welder machines, samples whose default trend value is near zero are dropped.
                 // A missing value is read through ValueOrDefault.
                 validIndexes = validIndexes.Where(i => values.ValueOrDefault(i).Nearly0().Not()).ToList();

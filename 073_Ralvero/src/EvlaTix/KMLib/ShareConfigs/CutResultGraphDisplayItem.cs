@@ -1,4 +1,5 @@
 using System.Drawing;
+using System.Linq;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Work;
@@ -33,6 +34,15 @@ namespace EvlaTix.KMLib.ShareConfigs
 
         /// <summary>A copy with the same trend and display settings</summary>
         static readonly Color[] DefaultColors = { Color.Blue, Color.Red, Color.Green, Color.Orange, Color.Purple, Color.Brown, Color.Teal, Color.Magenta };
+
+        /// <summary>One item a trend, with the display settings of the same trend's item in src, else the default colours</summary>
+        public static System.Collections.Generic.List<CutResultGraphDisplayItem> CreateGraphDisplayItems(System.Collections.Generic.List<CutResultGraphDisplayItem> src, System.Collections.Generic.List<CutResultTrendInfo> infos)
+        {
+            var items = infos.Select(x => new CutResultGraphDisplayItem { TrendInfo = x }).ToList();
+            ApplyDefaultColor(items);
+            foreach (var item in items) item.CopyConfigProp(src.FirstOrDefault(x => x.TrendInfo.Equals(item.TrendInfo)));
+            return items;
+        }
 
         /// <summary>Gives the items the default colours in turn, in their order</summary>
         public static void ApplyDefaultColor(System.Collections.Generic.List<CutResultGraphDisplayItem> items)

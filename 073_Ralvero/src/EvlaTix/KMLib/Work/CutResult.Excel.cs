@@ -83,6 +83,13 @@ namespace EvlaTix.KMLib.Work
         /// <summary>The string trends are not recorded: empty</summary>
         public string GetTrendStr(GalleVio.CutResults.CutResultTrendStrType type, DateTime date) => "";
 
+        /// <summary>A trend's sample at date as text (empty where none)</summary>
+        public string GetTrendStr(CutResultTrendType type, DateTime date)
+        {
+            var v = GetTrend(new CutResultTrendInfo(type), date);
+            return double.IsNaN(v) ? "" : v.ToString("0.###");
+        }
+
         public ValueSpan GetWelderFuncJobCodeSpan(DateTime date) => WelderFuncJobCodeSpans.FirstOrDefault(x => x.BeginDate <= date && date < x.EndDate);
 
         /// <summary>The spindle's name (spindleIndex 0 is the first spindle)</summary>

@@ -19,6 +19,10 @@ namespace EvlaTix.KMLib.Work
         public List<PrgSpan> GetPrgSpans(string prgName, int blockNo)
             => PrgSpans.Where(x => x.PrgName == prgName && x.BlockNo == blockNo).OrderBy(x => x.BeginDate).ToList();
 
+        /// <summary>The span running at each date (an empty span where none runs)</summary>
+        public List<PrgSpan> GetPrgSpans(IEnumerable<DateTime> dates)
+            => dates.Select(d => PrgSpans.FirstOrDefault(x => x.BeginDate <= d && d <= x.EndDate) ?? new PrgSpan()).ToList();
+
         /// <summary>The indexes of a trend's samples within span</summary>
         public List<int> GetIndexListFromSpan(CutResultTrendType type, IDateTimeRange span)
         {

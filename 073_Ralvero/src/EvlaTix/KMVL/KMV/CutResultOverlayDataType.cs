@@ -21,7 +21,7 @@ namespace EvlaTix.KMV
             => (CutResultOverlayDataType[])System.Enum.GetValues(typeof(CutResultOverlayDataType));
 
         /// <summary>Whether the type reads high-resolution sampling data (it needs a sampling condition)</summary>
-        public static bool IsHighSampling(CutResultOverlayDataType type)
+        public static bool IsHighSampling(this CutResultOverlayDataType type)
             => type == CutResultOverlayDataType.HighResolutionSampling || type == CutResultOverlayDataType.Process;
 
         public static string Name(this CutResultOverlayDataType type)

@@ -79,6 +79,9 @@ namespace GalleVio.AzureDb.SearchConditions
 
     public partial class ProcessStartSearchCondition
     {
+        /// <summary>Only the runs of ProcessInfo (its part number, process and program)</summary>
+        public bool ProcessInfoEnabled { get; set; }
+        public PipeProcessInfo ProcessInfo { get; set; } = new PipeProcessInfo();
         public bool MainProgramFilterEnabled { get; set; }
         public List<string> SelectedMainProgramList { get; set; } = new List<string>();
         public bool ProcessNameFilterEnabled { get; set; }

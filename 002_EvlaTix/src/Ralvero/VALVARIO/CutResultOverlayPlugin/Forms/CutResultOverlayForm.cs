@@ -119,7 +119,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
 
             wCol++;
 
-            sheet.WriteCell(i, wCol, this.ResStr(Res.IX.CutApplication), false);
+            sheet.WriteCell(i, wCol, ResStr("CutApplication"), false);
 
             sheet.Column(wCol).AutoFit();
 
@@ -135,7 +135,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
 
                     var data = dataList[j];
 
-                    var toolNoHeaderStr = string.Format(this.ResStr(Res.IX.ToolNoFormat), data.ExcelHeaderStr);
+                    var toolNoHeaderStr = string.Format(ResStr("ToolNoFormat"), data.ExcelHeaderStr);
 
                     wCol++;
 
@@ -380,19 +380,20 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
 
         {
 
-            var (success, selected) = HighSamplingFuncs.SelectHighSamplingConfig(OverlayConfig);
+            // Next issue (high sampling): HighSamplingFuncs is declared nowhere yet, as the high sampling data of the viewer's CutResultForm
+            // var (success, selected) = HighSamplingFuncs.SelectHighSamplingConfig(OverlayConfig);
 
-            if (success.Not())
+            // if (success.Not())
 
-            {
+            // {
 
-                return;
+            // return;
 
-            }
+            // }
 
 
 
-            OverlayConfig.SelectedHighSpeedSampling = selected;
+            // OverlayConfig.SelectedHighSpeedSampling = selected;
 
 
 

@@ -42,6 +42,24 @@ namespace EvlaTix.KMLib.CutResults.CutPaths
         /// <summary>The toolbar the owner places: the selected block</summary>
         public Control ToolbarControl => lblSpan;
 
+        /// <summary>What the cut result overlay's path window sets: the trends drawn with their colour bar ranges, and its state</summary>
+        public bool MovieModeSupport { get; set; }
+        public bool IsMoveToOriginMode { get; set; }
+        public int DisplayGraphItemFixedSelectIndex { get; set; } = -1;
+        public List<(ShareConfigs.CutResultGraphDisplayItem Item, Range<double> ColorBarRange)> DisplayGraphItems { get; set; } = new List<(ShareConfigs.CutResultGraphDisplayItem, Range<double>)>();
+        public event EventHandler WorkEditingModeChanged;
+        /// <summary>A path is there to draw</summary>
+        public bool CanVisible => seq?.SelectedMc?.PathResult != null;
+        public bool ToolBarEnabled => CanVisible;
+        public bool CanSave => CanVisible && ShownViews.Count > 0;
+        public bool CanEditSetting => CanVisible;
+        public bool CanEditScale => false;
+        /// <summary>The window told of the run picked on the graph</summary>
+        public ICutPath3DGraphSelectable Selectable { get; private set; }
+        public void AttachCutPath3DGraphSelectable(ICutPath3DGraphSelectable selectable) => Selectable = selectable;
+        /// <summary>The blocks drawn thick: the first of them (none when empty)</summary>
+        public void SetSelectedSpans(List<PrgSpan> spans) => SelectedSpan = spans.FirstOrDefault();
+
         public CutPathGraphs()
         {
             DoubleBuffered = true;
