@@ -99,7 +99,8 @@ namespace KmcServer
             SearchHistory<Alarm>(loginKey, "alarms.csv", nameof(Alarm.AlarmStartDate), condition, limit, offset);
 
         public SearchResult<ProcessStart> SearchDwhProcessStart(string loginKey, ProcessStartSearchCondition condition, int limit, int offset) =>
-            SearchHistory<ProcessStart>(loginKey, "process_starts.csv", "StartDate", condition, limit, offset);
+            SearchHistory<ProcessStart>(loginKey, "process_starts.csv", "StartDate", condition, limit, offset,
+                where: x => !condition.ProcessInfoEnabled || OfProcess(condition.ProcessInfo, x.WorkPartsNo, x.ProcessName, x.MainPrgNo));
 
         public SearchResult<ProcessEnd> SearchDwhProcessEnd2(string loginKey, ProcessEndSearchCondition condition, int limit, int offset) =>
             SearchHistory<ProcessEnd>(loginKey, "process_ends.csv|grouping_process_ends.csv|welder_process_ends.csv", "StartDate", condition, limit, offset);
