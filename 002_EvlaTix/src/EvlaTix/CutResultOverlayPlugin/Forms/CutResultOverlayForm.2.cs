@@ -186,6 +186,12 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
         /// 描画補助
         /// </summary>
         private void DrawData() {
+            // 値の選択肢（トレンド）を新しい結果のトレンドで更新
+            if (cboValue.Items.Count != TrendInfos.Count) {
+                cboValue.Items.Set(TrendInfos.Indexes().ToList(), i => TrendInfos[i].NameWithUnit);
+                if (cboValue.Items.Count > 0) { cboValue.SelectedIndex = 0; }
+            }
+
             // まずはグラフ
             DrawGraph();
 
@@ -497,6 +503,8 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
                     // 読めない加工はデータとしない
                     if (new CutResultFileReader(end.StartDate).ReadAll(res, OverlayConfig.TargetMc.McId)) { GraphResults.Add(res); }
                 }
+                // 作業種別（有効なサンプルの判定）を読んだ加工の日について読む
+                RefreshOperations(GraphResults.Select(x => x.BeginDate).ToList());
             });
         }
 

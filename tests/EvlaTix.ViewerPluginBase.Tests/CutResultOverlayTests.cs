@@ -1,0 +1,81 @@
+using System;
+using System.Collections.Generic;
+using System.Collections.ObjectModel;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.CutResultOverlayPlugin;
+using EvlaTix.CutResultOverlayPlugin.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.KMV;
+using GalleVio;
+using Moq;
+using OfficeOpenXml;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The cut result overlay (part 002): the runs of mc-001's process P-10 / Rough / O1000 in November (process_ends.csv,
+    /// here with one more run on 20 November), each drawn from its recording under files/CutResults
+    /// </summary>
+    [Collection("Viewer")]
+    public class CutResultOverlayTests : PluginJobTest
+    {
+        public CutResultOverlayTests() : base(dir =>
+        {
+            File.AppendAllLines(Path.Combine(dir, "process_ends.csv"), new[] { "mc-001,2026-11-20T09:00:00,2026-11-20T09:04:00,W-1009,P-10,Bracket,Rough,O1000,S45C,240,200,0,0" });
+            // the 2 November run cuts all along (only the samples of a running program are drawn)
+            File.WriteAllLines(Path.Combine(dir, "files", "Operations", "mc-001", "20261102.csv"), new[] { "0,2026/11/02 08:00:00,2026/11/02 08:05:00,Cut,O1000,P-10,Rough" });
+        })
+        {
+            PluginHost.Service = Service;
+            PluginHost.Cache = new FileCache(Path.Combine(DataDir, "cache"));
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            Viewer.Setup(x => x.DisableAppMenuIds).Returns(new ReadOnlyCollection<string>(new List<string>()));
+            Viewer.Setup(x => x.DocPath).Returns(DataDir);
+            var config = new Mock<IViewerConfig>();
+            config.Setup(x => x.LoadResultConfig).Returns(new LoadResultConfig());
+            Viewer.Setup(x => x.Config).Returns(config.Object);
+            Viewer.Setup(x => x.DbManager.GetMcList(false, true, false, false)).Returns(() => Service.GetMcInfos(false, true, false, false).ToMachineInfos());
+            // The screen is an MDI child in the viewer; here it is shown modal until the test closes it
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+        }
+
+        public override void Dispose()
+        {
+            PluginHost.Service = null;
+            PluginHost.Cache = null;
+            base.Dispose();
+        }
+
+        static CutResultOverlayConfig November() => new CutResultOverlayConfig
+        {
+            TargetMc = new MachineInfo { McId = "mc-001" },
+            TargetProcess = new PipeProcessInfo { PartsNum = "P-10", ProcessName = "Rough", PrgName = "O1000" },
+            BeginDate = new DateTime(2026, 11, 1), EndDate = new DateTime(2026, 11, 30),
+            SelectedBeginDate = new DateTime(2026, 11, 30), MaxCount = 10,
+        };
+
+        static bool Drawn(Form f) => f is CutResultOverlayForm && Named<DataGridView>(f, "dgvProcessEnd").Rows.Count > 0 && Named<Steema.TeeChart.TChart>(f, "graph").Series.Cast<Steema.TeeChart.Styles.Series>().Any(x => x.Count > 0);
+
+        [Fact]
+        public void The_hook_overlays_the_runs_of_the_process_in_the_period()
+        {
+            List<string> runs = null;
+            int series = 0;
+            Play(() => new ViewerPlugin().ShowCutResultOverlay(November()),
+                (Drawn, f =>
+                {
+                    series = Named<Steema.TeeChart.TChart>(f, "graph").Series.Cast<Steema.TeeChart.Styles.Series>().Count(x => x.Count > 0);
+                    runs = Named<DataGridView>(f, "dgvProcessEnd").Rows.Cast<DataGridViewRow>().Select(r => ((DateTime)r.Cells[1].Value).ToString("MM-dd HH:mm")).ToList();
+                    f.Close();
+                }));
+
+            // newest first; the Finish run of 10 November is another process
+            Assert.Equal(new[] { "11-20 09:00", "11-02 08:00" }, runs);
+            Assert.Equal(2, series);
+        }
+    }
+}
