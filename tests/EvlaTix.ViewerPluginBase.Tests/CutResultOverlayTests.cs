@@ -77,5 +77,46 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new[] { "11-20 09:00", "11-02 08:00" }, runs);
             Assert.Equal(2, series);
         }
+
+        [Fact]
+        public void The_menu_item_opens_the_screen_for_the_last_month()
+        {
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            string from = null, to = null;
+            Play(() => item.Action(),
+                (Is<CutResultOverlayForm>(), f =>
+                {
+                    (from, to) = (Named<DateTimePicker>(f, "dtpStart").Value.ToString("yyyy-MM-dd"), Named<DateTimePicker>(f, "dtpEnd").Value.ToString("yyyy-MM-dd"));
+                    f.Close();
+                }));
+
+            Assert.Equal("SuperimposeData", item.MenuId);
+            Assert.Equal(DateTime.Today.AddMonths(-1).ToString("yyyy-MM-dd"), from);
+            Assert.Equal(DateTime.Today.ToString("yyyy-MM-dd"), to);
+        }
+
+        [Fact]
+        public void Excel_output_writes_the_overlaid_runs()
+        {
+            var file = Path.Combine(DataDir, "overlay.xlsx");
+            Play(() => new ViewerPlugin().ShowCutResultOverlay(November()),
+                (Drawn, f => Click(f, "btnExcelOut")),
+                (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+                }),
+                (Is<CutResultOverlayForm>(), f => f.Close()));
+
+            using (var book = new ExcelPackage(new FileInfo(file)))
+            {
+                var sheet = book.Workbook.Worksheets.Single();
+                // a column a run and trend, the newest run first; a row a sample, with its program block
+                Assert.Contains("2026/11/20", sheet.Cells[2, 4].Text);
+                Assert.Contains("CutForce", sheet.Cells[2, 4].Text);
+                Assert.Contains("2026/11/02", sheet.Cells[2, 5].Text);
+                Assert.Equal(new[] { "O2000", "1", "20" }, new[] { 1, 2, 4 }.Select(c => sheet.Cells[3, c].Text));
+            }
+        }
     }
 }

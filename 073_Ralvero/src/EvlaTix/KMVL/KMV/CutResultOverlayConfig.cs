@@ -9,8 +9,8 @@ namespace EvlaTix.KMV
     /// <summary>What the cutting result overlay screen draws: a machine's process, its period and how many results</summary>
     public class CutResultOverlayConfig : ConfigBase
     {
-        public MachineInfo TargetMc { get; set; }
-        public PipeProcessInfo TargetProcess { get; set; }
+        public MachineInfo TargetMc { get; set; } = new MachineInfo();
+        public PipeProcessInfo TargetProcess { get; set; } = new PipeProcessInfo();
         public DateTime BeginDate { get; set; }
         public DateTime EndDate { get; set; }
         /// <summary>The result selected first</summary>
