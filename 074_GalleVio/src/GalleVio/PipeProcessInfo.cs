@@ -29,6 +29,9 @@ namespace GalleVio
         /// <summary>The text a screen shows of the process: part number, process name and program name ("-" without a program, as McPrgCode.InvalidPrgName)</summary>
         public string ToStr() => string.Join(" ", new[] { PartsNum, ProcessName }.Where(x => !string.IsNullOrEmpty(x)).Concat(new[] { string.IsNullOrEmpty(PrgName) ? "-" : PrgName }));
 
+        /// <summary>No process is chosen</summary>
+        public bool IsDefault => PartsNum == "" && ProcessName == "" && PrgName == "";
+
         public PipeProcessInfoKey ToKey() => new PipeProcessInfoKey
         {
             PartsNum = PartsNum, PartsName = PartsName, ProcessName = ProcessName, PrgName = PrgName, Material = Material,

@@ -7,8 +7,6 @@ using System.Text;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.IW;
-using Ralvero.IW.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.CutResults;
 using EvlaTix.KMLib.Enums;
@@ -16,20 +14,15 @@ using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.ToolRelated;
-using EvlaTix.KMLib.Web;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV;
 using EvlaTix.ViewerPluginBase;
-using EvlaTix.CutResultOverlayPlugin.MachineCondition;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
-using GalleVio.MachineCondition;
-using GalleVio.WebApi;
 using Steema.TeeChart;
 using Steema.TeeChart.Drawing;
 using Steema.TeeChart.Styles;
-using Ralvero.IW.Hardware;
 
 namespace EvlaTix.CutResultOverlayPlugin.Forms {
     /// <summary>
@@ -193,6 +186,12 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
         /// 描画補助
         /// </summary>
         private void DrawData() {
+            // 値の選択肢（トレンド）を新しい結果のトレンドで更新
+            if (cboValue.Items.Count != TrendInfos.Count) {
+                cboValue.Items.Set(TrendInfos.Indexes().ToList(), i => TrendInfos[i].NameWithUnit);
+                if (cboValue.Items.Count > 0) { cboValue.SelectedIndex = 0; }
+            }
+
             // まずはグラフ
             DrawGraph();
 
@@ -295,9 +294,8 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
         /// </summary>
         private void DrawPrgView() {
             if (NewResult == null) { return; }
-            ctrlPrgView.Result.LoadResult = new LoadResult();
-            ctrlPrgView.Result.LoadResult.Config.CopyFrom(Program.Viewer.Config.LoadResultConfig);  // 加工ロード結果コンフィグ
-            ctrlPrgView.Result.LoadResult.Config.TargetMc = OverlayConfig.TargetMc;                 // 指定した機械を対象にする
+            NewResult.LoadResult.Config.CopyFrom(Program.Viewer.Config.LoadResultConfig);  // 加工ロード結果コンフィグ
+            NewResult.LoadResult.Config.TargetMc = OverlayConfig.TargetMc;                 // 指定した機械を対象にする
             ctrlPrgView.Init(new CutResultSeq(NewResult, NewResult.TargetPathNo, Tool.InvalidNo, false));  // 切断情報をセット
             ctrlPrgView.Draw();                                                                     // 描画
         }
@@ -353,7 +351,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
                 List<TimeValueGraphData> graphDatas = new List<TimeValueGraphData>();
                 foreach (Line series in graph.Series) {
                     var procBeginDate = series.TagOrDefault<DateTime>();
-                    var timeList = Ralvero.Common.UI.ValueListMixIn.ValueListMixIn.ToList(series.XValues);
+                    var timeList = series.XValues.ToList();
                     var ts = SelectedMSecForTimeValue;
                     // A run that ends before the chosen time contributes 0. Otherwise the value
                     // comes from the sample nearest to that time.
@@ -425,7 +423,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
             cboTools.Visible = ToolSupport && CutResultOverlayDataTypeMixIn.IsHighSampling(GetGraphDataConfig.DataType).Not();
             lblLogNo.Visible = OverlayConfig.TargetMc.MajorType.IsWelderRobot();
             cboLogNo.Visible = OverlayConfig.TargetMc.MajorType.IsWelderRobot();
-            cboDataType.Items.Set(CutResultOverlayDataTypeMixIn.GetAll(), x => x.Name());
+            cboDataType.Items.Set(CutResultOverlayDataTypeMixIn.GetAll().ToList(), x => x.Name());
             cboDataType.SelectItem(config.DataType);
             lblHighSamplingName.Text = (OverlayConfig.SelectedHighSpeedSampling.Id.IsNullOrEmpty() ? "" : OverlayConfig.SelectedHighSpeedSampling.SettingName);
             pnlHighSamplingConfig.Visible = config.DataType.IsHighSampling();
@@ -497,43 +495,16 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
         /// グラフデータを取得する
         /// </summary>
         private void GetGraphData(List<ProcessEnd> selectEnds) {
-            Skin.CancelableProgress("加工終了レコード解析中・・・", () => {
-                var client = Program.Viewer.Client;
-
-                // 切断インデックスリストの取得（対象工作物ごと）
+            // 加工終了レコードごとに切断結果を読む（サーバの切断記録から）
+            GraphResults.Clear();
+            Skin.CancelableProgress("加工終了レコード解析中・・・", _ => {
                 foreach (var end in selectEnds) {
-                    var sp = GetProcessSp(new Session(end));
-                    var logResults = client.AzureLog.Get(sp);
-                    // When the end-side session does not exist, the log is fetched again through
-                    // the process-start session with the transmit-target function types.
-                    if (logResults.IsEqual(Result.SessionNotExists)) {
-                        try {
-                            logResults = client.AzureLog.Get(new ProcessSearchCondition(GetProcessStartSp(new Session(end))) {
-                                FunctionTypes = AzureLogSettingInfo.CreateTransmitTargetFunctionTypes(),
-                                ToRecordNo = 0
-                            });
-                        }
-                        catch (WebApiException) {
-                            // 加工プログラムロード処理では30秒以上の処理が掛かる場合が存在する為、
-                            // 強制的にタイムアウトにして処理を続ける
-                            Console.WriteLine("ロード結果取得タイムアウト");
-                        }
-                    }
-                    CutResult res = logResults.Convert();
-                    // Runs that are invalid or have no mid-cut trigger time are left out of the
-                    // graph.
-                    if ((res.IsValid.Not()) || (res.MidCutPosTriggerTime == default(DateTime))) {
-                        // 加工前提条件を満たしていなければデータとしない
-                        continue;
-                    }
-                    // Each CutResult's index list is computed only once and then reused from the
-                    // cache.
-                    if (CutIndexes.ContainsKey(res) == false) {
-                        KmResultDsParam param = new KmResultDsParam(
-                            (int)(!CutResult.ClassifyGroup(res.MachineMajorType, out int kind) ? 28 : kind));
-                        CutIndexes[res] = res.PathResults[res.TargetPathNo].GetGraphValues2(param.LoadSpatterSampling, param.LoadSpatterPoints, param.LoadSpatterSiteResult).Keys;  // 選択した加法情報の切断インデックスリスト取得
-                    }
+                    var res = new CutResult(OverlayConfig.TargetMc);
+                    // 読めない加工はデータとしない
+                    if (new CutResultFileReader(end.StartDate).ReadAll(res, OverlayConfig.TargetMc.McId)) { GraphResults.Add(res); }
                 }
+                // 作業種別（有効なサンプルの判定）を読んだ加工の日について読む
+                RefreshOperations(GraphResults.Select(x => x.BeginDate).ToList());
             });
         }
 
@@ -564,7 +535,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
             }
             // 溶接機ならば0.0の値は除く
             if (MachineMajorTypeMixIn.IsWelderGroup(res.MachineMajorType)) {
-                var values = path.Trends.ValueOrDefault(res.MachineMajorType.DefaultCutResultTrendType());
+                var values = path.Trends[res.MachineMajorType.DefaultCutResultTrendType()];
                 // For welder machines, samples whose default trend value is near zero are dropped.
                 // A missing value is read through ValueOrDefault.
                 validIndexes = validIndexes.Where(i => values.ValueOrDefault(i).Nearly0().Not()).ToList();

@@ -21,13 +21,10 @@ using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
-using GalleVio.XlsxParser;
-using GalleVio.XlsxParser.AzureParsers;
 using OfficeOpenXml;
 using OfficeOpenXml.Drawing.Chart;
 using MsgBox = Ralvero.Common.UI.MsgBox;
 using MsgButtons = Ralvero.Common.UI.MsgBoxButtons;
-using MsgIcon = Ralvero.Common.UI.MsgBoxIcon;
 using Skin = Ralvero.Common.Data.Skin;
 
 namespace EvlaTix.CutResultOverlayPlugin.Forms
@@ -49,7 +46,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
         private PrimaryButton btnRefreshGraph;
         private Editor editor;
         private TChartEx graph;
-        private PrgCodeViewCtrl ctrlPrgView;
+        private EvlaTix.KMV.Controls.PrgCodeViewCtrl ctrlPrgView;
         private LinerPanel panelEx2;
         private System.Windows.Forms.ComboBox cboValue;
         private System.Windows.Forms.Label label1;
@@ -202,10 +199,11 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
                 // High-sampling data takes its trend list from the high-sampling result of the
                 // newest run's target path; other data types ask the path result for its trend
                 // list.
-                if (GetGraphDataConfig.DataType.IsHighSampling())
-                {
-                    return result.HighSamplingResult.CutResultTrendInfos.ToList();
-                }
+                // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
+                // if (GetGraphDataConfig.DataType.IsHighSampling())
+                // {
+                    // return result.HighSamplingResult.CutResultTrendInfos.ToList();
+                // }
                 return result.TrendInfos(NewResult);
             }
         }
@@ -274,10 +272,11 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
             {
                 return .0;
             }
-            if (GetGraphDataConfig.DataType.IsHighSampling())
-            {
-                return res.TargetPathResult.HighSamplingResult.Info.TrendInterval;
-            }
+            // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
+            // if (GetGraphDataConfig.DataType.IsHighSampling())
+            // {
+                // return res.TargetPathResult.HighSamplingResult.Info.TrendInterval;
+            // }
             return res.TrendInterval;
         }
         private List<ProcessEnd> SelectedEnds
@@ -497,10 +496,11 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
             // then to those that support this overlay.
             Skin.Progress(ResStr(60), () =>
             {
-                if (OverlayConfig.DataType == CutResultOverlayDataType.HighResolutionSampling)
-                {
-                    mcList = HighSamplingFuncs.FilterMcInfos(mcList);
-                }
+                // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
+                // if (OverlayConfig.DataType == CutResultOverlayDataType.HighResolutionSampling)
+                // {
+                    // mcList = HighSamplingFuncs.FilterMcInfos(mcList);
+                // }
                 mcList = mcList.Where(x => x.MajorType.CutResultOverlaySupport()).ToList();
             });
 
@@ -540,9 +540,10 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
                 outData.CutBeginDate = result.BeginDate;
                 outData.CutEndDate = result.EndDate;
                 var pathResult = result.PathResults[result.TargetPathNo];
-                var times = GetGraphDataConfig.DataType.IsHighSampling()
-                    ? result.TargetPathResult.HighSamplingResult.GetDates(GetTrendInterval(result))
-                    : result.GetDates(GetTrendInterval(result));
+                // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
+                var times = // GetGraphDataConfig.DataType.IsHighSampling()
+                    // ? result.TargetPathResult.HighSamplingResult.GetDates(GetTrendInterval(result))
+                    /* : */ result.GetDates(GetTrendInterval(result));
                 // Only indexes that pass the tool and log number checks are written, so tool
                 // numbers and every trend column line up on the same samples.
                 var validIndexes = GetValidIndexes(result, times, Tool.InvalidNo, PrgSpan.InvalidLogNo, pathResult);
