@@ -1,7 +1,6 @@
-// Stand-in for the server's side of the NC program evaluation (ProgramEvaluationPlugin): the process ends of a
-// machine's process in a period (SearchDwhProcessEndTimes, from the process end files), and each machine's feature
-// settings per process (Get/UpdateProgramEvaluationFeatureConfig), one row a machine and process key in
-// program_evaluation_features.csv: the features confirmed as not usable, by name, separated by spaces.
+// Stand-in for the server's side of the NC program evaluation (ProgramEvaluationPlugin): each machine's feature
+// settings per process (Get/UpdateProgramEvaluationFeatureConfig; the process ends come from SearchDwhProcessEndTimes,
+// MainService.CutResultOverlay.cs), one row a machine and process key in program_evaluation_features.csv: the features confirmed as not usable, by name, separated by spaces.
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -16,9 +15,6 @@ namespace KmcServer
 {
     public partial interface IMainServiceContract
     {
-        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SearchDwhProcessEndTimes", ReplyAction = MainServiceNs.Ns + "/IMainService/SearchDwhProcessEndTimesResponse")]
-        List<ProcessEnd> SearchDwhProcessEndTimes(string loginKey, ProcessEndSearchCondition condition, PipeProcessInfo processInfo);
-
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetProgramEvaluationFeatureConfig", ReplyAction = MainServiceNs.Ns + "/IMainService/GetProgramEvaluationFeatureConfigResponse")]
         ProgramEvaluationFeatureConfig GetProgramEvaluationFeatureConfig(string loginKey, GetProgramEvaluationFeatureConfigArgs args);
 
@@ -37,18 +33,6 @@ namespace KmcServer
     public partial class MainService
     {
         const string ProgramEvaluationFeaturesFile = "program_evaluation_features.csv";
-
-        /// <summary>The process ends of the selected machines in the period, of the process given (its filled fields), oldest first</summary>
-        public List<ProcessEnd> SearchDwhProcessEndTimes(string loginKey, ProcessEndSearchCondition condition, PipeProcessInfo processInfo)
-        {
-            var mcIds = condition.SelectedMcIdList ?? new List<string>();
-            var p = processInfo ?? new PipeProcessInfo();
-            bool Is(string filter, string value) => string.IsNullOrEmpty(filter) || filter == value;
-            return SearchDwhProcessEnd2(loginKey, condition, int.MaxValue, 0).ResultList
-                .Where(x => mcIds.Count == 0 || mcIds.Contains(x.McId))
-                .Where(x => Is(p.PartsNum, x.WorkPartsNo) && Is(p.ProcessName, x.ProcessName) && Is(p.PrgName, x.MainPrgNo))
-                .OrderBy(x => x.StartDate).ToList();
-        }
 
         public ProgramEvaluationFeatureConfig GetProgramEvaluationFeatureConfig(string loginKey, GetProgramEvaluationFeatureConfigArgs args)
         {

@@ -17,9 +17,6 @@ namespace EvlaTix.KMLib.Mc
             Lines = lines ?? new List<string>();
         }
 
-        /// <summary>The text shown for a program without name</summary>
-        public const string InvalidPrgName = "";
-
         public int Count => Lines.Count;
         public string this[int index] => Lines[index];
         public string Text => string.Join("\n", Lines);
