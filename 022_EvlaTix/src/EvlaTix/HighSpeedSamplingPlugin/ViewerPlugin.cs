@@ -4,9 +4,9 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.HighSpeedSamplingPlugin.Properties;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Log;
 using EvlaTix.KMVL;
 using EvlaTix.ViewerPluginBase;
+using EvlaTix.ViewerPluginBase.FuncArgses;
 using EvlaTix.HighSpeedSamplingPlugin.Services;
 using static EvlaTix.ViewerPluginBase.Program;
 

@@ -1,0 +1,40 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using Ralvero.Common;
+using EvlaTix.ViewerPluginBase;
+using GalleVio.ServiceArgses;
+using GalleVio.SqlServerModel;
+
+namespace EvlaTix.HighSpeedSamplingPlugin
+{
+    /// <summary>
+    /// The list of MainForm: the high-speed sampling settings of the machines chosen in Config, newest first per
+    /// machine.
+    /// </summary>
+    internal class MenuSeq
+    {
+        public event EventHandler Changed = (e, v) => { };
+
+        public List<HighSpeedSamplingSetting> Settings { get; private set; } = new List<HighSpeedSamplingSetting>();
+
+        Config Config => ViewerPlugin.Config;
+
+        public void Init()
+        {
+            // Machines that are no longer offered are dropped from the choice
+            var mcs = Services.Service.GetMachineInfos();
+            Config.McIds = Config.McIds.Where(x => mcs.Any(y => y.McId == x)).ToList();
+            Refresh();
+        }
+
+        public void Refresh()
+        {
+            Settings = Config.McIds.Any()
+                ? Program.Viewer.Service.SearchHighSpeedSamplingSettings(new SearchHighSpeedSamplingSettingArgs(Config.McIds.ToList()))
+                    .OrderBy(x => x.EquipmentName).ThenByDescending(x => x.UpdateTime).ToList()
+                : new List<HighSpeedSamplingSetting>();
+            Changed.Invoke(this, EventArgs.Empty);
+        }
+    }
+}
