@@ -18,7 +18,7 @@ namespace EvlaTix.HighSpeedSamplingPlugin
     internal class MainForm : KMLib.Forms.MdiChildFormBase
     {
         readonly CheckableMcSelectCtrl mcSelectCtrl = new CheckableMcSelectCtrl { Dock = DockStyle.Top };
-        readonly KmDataGridView dgv = new KmDataGridView { Dock = DockStyle.Fill, AllowUserToAddRows = false, ReadOnly = true, MultiSelect = false, SelectionMode = DataGridViewSelectionMode.FullRowSelect };
+        readonly KmDataGridView dgv = new KmDataGridView { Name = "dgv", Dock = DockStyle.Fill, AllowUserToAddRows = false, ReadOnly = true, MultiSelect = false, SelectionMode = DataGridViewSelectionMode.FullRowSelect };
         readonly DataGridViewTextBoxColumn clmMcName, clmSettingName, clmUpdateTime, clmWorkPartsNo, clmProcessName, clmMainPrgNo, clmIsEnabled, clmIsEnabledThreshold;
 
         internal MenuSeq MenuSeq { get; } = new MenuSeq();
