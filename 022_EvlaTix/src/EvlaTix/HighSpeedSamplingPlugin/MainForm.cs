@@ -21,7 +21,7 @@ namespace EvlaTix.HighSpeedSamplingPlugin
         readonly KmDataGridView dgv = new KmDataGridView { Name = "dgv", Dock = DockStyle.Fill, AllowUserToAddRows = false, ReadOnly = true, MultiSelect = false, SelectionMode = DataGridViewSelectionMode.FullRowSelect };
         readonly DataGridViewTextBoxColumn clmMcName, clmSettingName, clmUpdateTime, clmWorkPartsNo, clmProcessName, clmMainPrgNo, clmIsEnabled, clmIsEnabledThreshold;
 
-        internal MenuSeq MenuSeq { get; } = new MenuSeq();
+        internal Menu.MenuSeq MenuSeq { get; } = new Menu.MenuSeq();
 
         Config Config => ViewerPlugin.Config;
 

@@ -6,7 +6,7 @@ using EvlaTix.ViewerPluginBase;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
 
-namespace EvlaTix.HighSpeedSamplingPlugin
+namespace EvlaTix.HighSpeedSamplingPlugin.Menu
 {
     /// <summary>
     /// The list of MainForm: the high-speed sampling settings of the machines chosen in Config, newest first per
