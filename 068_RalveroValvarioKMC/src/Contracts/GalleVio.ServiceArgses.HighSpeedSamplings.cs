@@ -1,7 +1,6 @@
-// Data contracts of the high-speed sampling settings operations (Search/UpdateHighSpeedSamplingSettings),
+// Data contracts of the high-speed sampling settings operations (SearchHighSpeedSamplingSettings),
 // written from their use in EvlaTix.HighSpeedSamplingPlugin.
 using System.Collections.Generic;
-using GalleVio.SqlServerModel;
 
 namespace GalleVio.ServiceArgses
 {
@@ -15,11 +14,5 @@ namespace GalleVio.ServiceArgses
         }
 
         public SearchHighSpeedSamplingSettingArgs(List<string> mcIds) => McIds = mcIds;
-    }
-
-    public partial class UpdateHighSamplingSettingArgs
-    {
-        /// <summary>The settings to store, each replacing the one with its Id</summary>
-        public List<HighSpeedSamplingSetting> Settings { get; set; } = new List<HighSpeedSamplingSetting>();
     }
 }
