@@ -1,5 +1,5 @@
 // Data contracts of the high-speed sampling settings operations (SearchHighSpeedSamplingSettings),
-// written from their use in EvlaTix.HighSpeedSamplingPlugin.
+// written from their use in EvlaTix.HighSpeedSamplingPlugin, 037's MenuSeq and 001's LearningSeq.
 using System.Collections.Generic;
 
 namespace GalleVio.ServiceArgses
@@ -12,6 +12,8 @@ namespace GalleVio.ServiceArgses
         public SearchHighSpeedSamplingSettingArgs()
         {
         }
+
+        public SearchHighSpeedSamplingSettingArgs(string mcId) => McIds.Add(mcId);
 
         public SearchHighSpeedSamplingSettingArgs(List<string> mcIds) => McIds = mcIds;
     }
