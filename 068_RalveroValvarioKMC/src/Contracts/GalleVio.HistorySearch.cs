@@ -33,6 +33,8 @@ namespace GalleVio
         public string MaterialCode { get; set; } = "";
         /// <summary>The material's number (No), as the standard cutting conditions name it</summary>
         public int Id => No;
+        /// <summary>The material (Id) whose tool data this one shares</summary>
+        public int ToolsUnitedId { get; set; }
     }
 
     public static class WorkMaterialsMixin

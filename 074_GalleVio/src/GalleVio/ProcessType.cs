@@ -11,6 +11,7 @@ namespace GalleVio
         /// explicitly when no state applies.
         /// </summary>
         None = -1,
+        INVALID = None,
         Finishing = 0,
         SemiFinishing,
         Roughing,

@@ -17,6 +17,9 @@ namespace GalleVio
         Head = 3,
         /// <summary>The tool catalogue's name for None</summary>
         Undefined = None,
+        /// <summary>The hob calculator's name for None</summary>
+        NotUse = None,
+        キツ刃タイプ = None,
     }
 
     /// <summary>

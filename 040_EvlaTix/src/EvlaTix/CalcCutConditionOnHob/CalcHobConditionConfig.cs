@@ -2,7 +2,6 @@ using System;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib.Mc;
 using GalleVio.SqlServerModel;
-using Ralvero.Common.Math;
 using System.Linq.Expressions;
 
 namespace EvlaTix.CalcCutConditionOnHob

@@ -18,15 +18,12 @@ using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
-using ViewerPlugin;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.CalcCutConditionOnHob.Controls;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Plugin;
-using Ralvero.Common.Math;
 using Ralvero.Common.UI;
-using Ralvero.Common.Export;
 using Program = EvlaTix.ViewerPluginBase.Program;
 
 namespace EvlaTix.CalcCutConditionOnHob

@@ -1,6 +1,5 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.Chart;
 using GalleVio.SqlServerModel;
 using System.Collections.Generic;
 using System.Linq;

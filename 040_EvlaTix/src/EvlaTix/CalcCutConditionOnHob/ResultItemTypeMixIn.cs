@@ -1,7 +1,6 @@
 using Ralvero.Common.Data;
 using System;
 using System.Collections.Generic;
-using Ralvero.Common.Data.SpreadSheet;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.CalcCutConditionOnHob.Properties;
 

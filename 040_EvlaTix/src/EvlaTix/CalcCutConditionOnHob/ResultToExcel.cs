@@ -7,10 +7,10 @@ using OfficeOpenXml;
 using System.Drawing;
 using Ralvero.Common.Data.EPPlus;
 using OfficeOpenXml.Drawing;
-using Ralvero.Common.Data.FileIO;
 using System.Windows.Forms;
 using EvlaTix.ViewerPluginBase;
 using System.Linq;
+using GalleVio.SqlServerModel;
 using OfficeOpenXml.Style;
 
 namespace EvlaTix.CalcCutConditionOnHob {

@@ -52,8 +52,8 @@ namespace EvlaTix.CalcCutConditionOnHob {
                     ShowForm,
                     Properties.Resources.CalcCutConditionOnHob_Menu,
                     5000,
-                    itemId: MenuId,
-                    statusStripInfo:ResStr2(2))
+                    menuId: MenuId,
+                    tooltip:ResStr2(2))
             };
         }
         private void ShowForm() {

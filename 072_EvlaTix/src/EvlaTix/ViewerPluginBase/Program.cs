@@ -72,6 +72,7 @@ namespace EvlaTix.ViewerPluginBase
             else Ralvero.Common.Data.Log.Add(msg);
         }
         public static void AddLog(string category, string msg) => Ralvero.Common.Data.Log.Add(category, msg);
+        public static void AddLog(string category, string msg, bool isDetail) => AddLog(category, msg);
         public static void AddLog(MethodBase method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
         public static void AddLog(MethodInfoLite method, string msg = "") => Ralvero.Common.Data.Log.Add(method, msg);
         public static void AddLog(MethodInfoLite method, string msg, bool err) => Ralvero.Common.Data.Log.Add(method, msg, err);

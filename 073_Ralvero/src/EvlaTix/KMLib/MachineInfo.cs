@@ -154,7 +154,7 @@ namespace EvlaTix.KMLib
         public MtType GetMtType() => MtTypeMixin.StrToMtType(FocusType);
 
         /// <summary>The location and name joined by separator: country is left out</summary>
-        public string McStr(string separator) => new[] { Company, Factory, Building, LineName, Name }.JoinStr(separator);
+        public string McStr(string separator = " ") => new[] { Company, Factory, Building, LineName, Name }.JoinStr(separator);
 
         public string ToDisplayString() => McStr(" ");
 

@@ -15,5 +15,6 @@ namespace GalleVio.Enums
         Metric = Mill,
         MILLMETER = Mill,
         Mm = Mill,
+        mm = Mill,
     }
 }

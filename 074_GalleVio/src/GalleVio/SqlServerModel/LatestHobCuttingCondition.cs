@@ -12,9 +12,9 @@ namespace GalleVio.SqlServerModel
     {
         /// <summary>The part number (WorkPartsNo) by its process-info name</summary>
         [NonDb]
-        public string PartsNum => WorkPartsNo;
+        public string PartsNum { get => WorkPartsNo; set => WorkPartsNo = value; }
         [NonDb]
-        public string MainProgramName => MainPrgName;
+        public string MainProgramName { get => MainPrgName; set => MainPrgName = value; }
         string IProcessInfo.PartsCode { get => WorkPartsNo; set => WorkPartsNo = value; }
         string IProcessInfo.PartsName { get => WorkPartsName; set => WorkPartsName = value; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]

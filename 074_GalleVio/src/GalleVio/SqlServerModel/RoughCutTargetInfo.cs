@@ -15,7 +15,7 @@ namespace GalleVio.SqlServerModel
         public double ModuleMMin { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double ModuleMMax { get; set; }
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string RoughTargetAp { get; set; } = "";
+        [Column(DbType = "Float NOT NULL")]
+        public double RoughTargetAp { get; set; }
     }
 }

@@ -645,7 +645,7 @@ namespace EvlaTix.CalcCutConditionOnHob
         private System.Windows.Forms.Panel pnlStepBase;
         private Ralvero.Common.UI.LinerPanel linerPanel1;
         private System.Windows.Forms.Integration.ElementHost elementHost1;
-        private VALVARIO.KMLib.Controls.HStepLabels2 hStepLabels21;
+        private EvlaTix.KMLib.Controls.HStepLabels2 hStepLabels21;
         private System.Windows.Forms.Panel pnlProcessInfo;
         private System.Windows.Forms.Panel pnlProcessStr;
         private Ralvero.Common.UI.LinerPanel linerPanel3;
@@ -656,7 +656,7 @@ namespace EvlaTix.CalcCutConditionOnHob
         private System.Windows.Forms.Label lblEndDate;
         private System.Windows.Forms.Panel panel2;
         private Ralvero.Common.UI.LinerPanel linerPanel5;
-        private VALVARIO.KMLib.Controls.KmPictureBox kmPictureBox1;
+        private EvlaTix.KMLib.Controls.KmPictureBox kmPictureBox1;
         private System.Windows.Forms.Panel panel4;
         private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.Label lblStartDate;

@@ -5,6 +5,7 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.HobExpressions;
 using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Work;
 using GalleVio.SqlServerModel;
 
 namespace EvlaTix.CalcCutConditionOnHob {

@@ -57,6 +57,7 @@ namespace EvlaTix.KMLib.Controls
         public List<PrgSpan> SelectedSpans => dgv.SelectedRows.Cast<DataGridViewRow>().Select(x => rowSpans[x.Index]).OrderBy(x => x.BeginDate).ToList();
         /// <summary>The spans whose code is selected</summary>
         public List<PrgSpan> SelectedCodePrgSpan => SelectedSpans;
+        public PrgSpan SelectedSpan => SelectedSpans.FirstOrDefault();
         public List<PrgCodeHighlightInfo> SelectedHighlightInfos => SelectedSpans.Select(x => new PrgCodeHighlightInfo(x)).ToList();
 
         public PrgCodeViewCtrl()

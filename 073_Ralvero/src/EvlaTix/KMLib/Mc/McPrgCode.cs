@@ -35,8 +35,13 @@ namespace EvlaTix.KMLib.Mc
     }
 
     /// <summary>The program and part a cut ran (the cut result's main program)</summary>
-    public class McPrgInfo
+    public class McPrgInfo : GalleVio.IProcessInfo
     {
+        /// <summary>The process as the hob calculator names it</summary>
+        public string ProcessStr => ProcessName;
+        string GalleVio.IProcessInfo.MainPrgName { get => Name; set => Name = value; }
+        string GalleVio.IProcessInfo.PartsCode { get => PartCode; set => PartCode = value; }
+        string GalleVio.IProcessInfo.PartsName { get => PartName; set => PartName = value; }
         /// <summary>The processes a new part gets</summary>
         public static readonly List<string> DefaultProcessList = new List<string> { "OP10", "OP20", "OP30" };
 

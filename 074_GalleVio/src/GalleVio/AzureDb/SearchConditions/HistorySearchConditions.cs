@@ -68,7 +68,12 @@ namespace GalleVio.AzureDb.SearchConditions
     public partial class ToolingListSearchCondition : HistorySearchConditionBase<ToolingListSearchCondition> { public ToolingListSearchCondition() : base("StartDate") { } }
     /// <summary>The cutting conditions of other companies' machines, anonymized: the cutting-condition filters</summary>
     public partial class AnonymousCuttingConditionSearchCondition : CuttingConditionSearchCondition { }
-    public class HobSearchCondition : HistorySearchConditionBase<HobSearchCondition> { public HobSearchCondition() : base("StartDate") { } }
+    public class HobSearchCondition : HistorySearchConditionBase<HobSearchCondition>
+    {
+        public HobSearchCondition() : base("StartDate") { }
+        public bool WorkPartsNoFilterEnabled { get; set; }
+        public List<string> SelectedWorkPartsNoList { get; set; } = new List<string>();
+    }
 
     /// <summary>One class for the on/off and the measuring start/end searches: the message type tells them apart</summary>
     public partial class MeasStartEndSearchCondition : HistorySearchConditionBase<MeasStartEndSearchCondition>
