@@ -2,6 +2,8 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Windows.Forms;
+using Ralvero.Common.UI;
 using EvlaTix.CalcCutConditionOnHob;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.ShareConfigs;
@@ -40,26 +42,29 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
         /// <summary>
         /// The cut of mc-001 2026/11/25 10:00 (O3000, block 4 from 10:00:01 to 10:00:07, tool 1 of substrate 1,
-        /// material S45C); the hob's row of the measured conditions and its expression (Vc = 100 + 20 ap + 0.1 T) as the
-        /// server's lists would give them.
+        /// material S45C), the server's hob expression (Vc = 100 + 20 ap + 0.1 T) and the hob's row of measured conditions,
+        /// calculated as SetConditionCtrl's Next does
         /// </summary>
-        [Fact]
-        public void The_calculation_gives_the_before_values_of_the_measured_row_and_the_after_values_of_the_hob_expression()
+        static CalcHobConditionSeq Calculate(Ralvero.Valvario.KMC.WebService service)
         {
-            var seq = new CalcHobConditionSeq();
+            var seq = new CalcHobConditionSeq { HobExpressionInfos = service.GetAllHobExpressionInfos(), CutterTempInfos = service.GetAllTargetCutterTempInfos() };
             seq.SetCutResult(new DateTime(2026, 11, 25, 10, 0, 0), new MachineInfo { McId = "mc-001", FocusType = "Machining" });
             seq.HobConditions = new List<LatestHobCuttingCondition> { new LatestHobCuttingCondition {
                 MainPrgName = "O3000", SubPrgName = "O3000", PrgRow = 4, RoughCuttingCutterTemp = 550, FinishingCuttingCutterTemp = 450,
                 RoughCuttingDepthAp = 3, FinishingCuttingDepthAp = 1, MeasFeedRate = 2, MeasRoundFeedRate = 0.5, WorkAxisRev = 30, MeasCutRate = 80 } };
-            seq.HobExpressionInfos = new List<HobExpressionInfo> { new HobExpressionInfo { ToolSubstrate = 1, WorkMaterialsStr = "3", AfterImpVExp = "100 + 20 * ap + 0.1 * T" } };
             var path = seq.CurrentCutResult.TargetPathResult;
             // The work axis speed (30 min-1) a hob's cut records
             path.ListTrends[new EvlaTix.KMLib.Work.CutResultTrendInfo(EvlaTix.KMLib.Enums.CutResultTrendType.AxisRev)] = Enumerable.Repeat(30d, 29).ToList();
-            var span = path.PrgSpans[1];
-            var config = new CalcHobConditionConfig { TargetSpan = span, TargetTempInfoNo = 1, Module = 2, R_Ap = 4, R_TargetTemp = 500, F_TargetTemp = 400,
+            var config = new CalcHobConditionConfig { TargetSpan = path.PrgSpans[1], TargetTempInfoNo = 1, Module = 2, R_Ap = 4, R_TargetTemp = 500, F_TargetTemp = 400,
                 WorkToothNum = 40, CutterNum = 12, HobThreads = 2, HobOuter = 100 };
-
             seq.CalcResult(new List<CalcHobConditionConfig> { config });
+            return seq;
+        }
+
+        [Fact]
+        public void The_calculation_gives_the_before_values_of_the_measured_row_and_the_after_values_of_the_hob_expression()
+        {
+            var seq = Calculate(Service);
 
             var res = Assert.Single(seq.CalcResults);
             var before = res.BefoFinishChildRes;
@@ -73,6 +78,26 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(Math.Round(before.CutTime * 2 / (0.5 * 160000 / (Math.PI * 100) * 2 / 40), 6), Math.Round(after.CutTime, 6));
             // Roughing after: ap 4, T 500: Vc = 100 + 80 + 50 = 230 m/min; hob 230000 / (π 100) = 732.11 min-1
             Assert.Equal((500d, 4d, 230d, 732.11), (res.AftRoughChildRes.CuttingCutterTemp, res.AftRoughChildRes.CuttingDepthAp, res.AftRoughChildRes.CutRate, Math.Round(res.AftRoughChildRes.AxisRev, 2)));
+        }
+
+        /// <summary>The wizard's result step, shown in a navigation frame that hands it the sequence as the form's Navigating handler does</summary>
+        [Fact]
+        public void The_result_step_shows_the_rough_and_finishing_values_before_and_after()
+        {
+            var seq = Calculate(Service);
+            using (var host = new Form { Width = 1200, Height = 800 })
+            {
+                var frame = new NavigationFrame { Dock = DockStyle.Fill };
+                frame.Navigating += (s, e) => { if (e.Page is IHobCondStepCtrl step) { step.Seq = seq; step.Init(); step.Draw(); } };
+                host.Controls.Add(frame);
+                host.Show();
+                frame.Navigate(new EvlaTix.CalcCutConditionOnHob.Controls.ResultCtrl());
+                Application.DoEvents();
+                var page = Assert.IsType<EvlaTix.CalcCutConditionOnHob.Controls.ResultCtrl>(frame.CurrentPage);
+                var grid = Assert.IsType<DataGridView>(Named<Control>(page, "ctrlFinishResult").Controls[0]);
+                var speed = grid.Rows.Cast<DataGridViewRow>().Single(x => (string)x.Cells[0].Value == "Cutting speed [m/min]");
+                Assert.Equal(("80.0", "160.0"), ((string)speed.Cells[1].Value, (string)speed.Cells[2].Value));
+            }
         }
     }
 }

@@ -5,7 +5,7 @@ namespace EvlaTix.CalcCutConditionOnHob.Controls {
     /// <summary> One machining's result (rough or finishing): a row per ResultItemType, before and after the change. </summary>
     internal class CalcResultGridCtrl : UserControl {
         readonly DataGridView dgv = new DataGridView {
-            Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, RowHeadersVisible = false, ColumnCount = 3,
+            Width = 700, Anchor = AnchorStyles.Left | AnchorStyles.Top | AnchorStyles.Right, ReadOnly = true, AllowUserToAddRows = false, RowHeadersVisible = false, ColumnCount = 3,
         };
 
         public CalcResultGridCtrl() {
@@ -19,6 +19,8 @@ namespace EvlaTix.CalcCutConditionOnHob.Controls {
             dgv.Rows.Clear();
             foreach (var type in ResultItemTypeMixIn.GetAll())
                 dgv.Rows.Add(type.GetDisplayName(), before.GetValue(type).ToString(type.GetFormat()), after.GetValue(type).ToString(type.GetFormat()));
+            // The control sizes itself to its rows (its host lays it out with AutoSize)
+            dgv.Height = dgv.ColumnHeadersHeight + dgv.RowTemplate.Height * dgv.RowCount + 2;
         }
 
         private static string ResStr(int no) => ViewerPlugin.ResStr.Get(nameof(CalcResultGridCtrl), no);
