@@ -99,5 +99,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Assert.Equal(("80.0", "160.0"), ((string)speed.Cells[1].Value, (string)speed.Cells[2].Value));
             }
         }
+
+        /// <summary>SetConditionCtrl's Next with a condition left unset: ErrInfoFrm lists what is missing and nothing is calculated</summary>
+        [Fact]
+        public void A_condition_left_unset_is_refused_with_the_list_of_what_is_missing()
+        {
+            var seq = Calculate(Service);
+            var unset = new CalcHobConditionConfig { TargetSpan = seq.CurrentCutResult.TargetPathResult.PrgSpans[1] };
+            (bool Result, Dictionary<int, List<ConfigValueType>> TypeDic) check = default;
+            string text = null;
+            Play(() => check = seq.CheckCondition(new List<CalcHobConditionConfig> { unset }),
+                (f => f is ErrInfoFrm, f => { text = Named<RichTextBox>(f, "txtMsg").Text; f.Close(); }));
+            Assert.False(check.Result);
+            Assert.Contains(ConfigValueType.Module, check.TypeDic[0]);
+            Assert.Equal("Condition 1\n\tChoose a target cutter temperature.\n\tEnter the required values.", text.TrimEnd('\n'));
+        }
     }
 }
