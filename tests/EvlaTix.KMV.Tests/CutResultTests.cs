@@ -140,6 +140,33 @@ namespace EvlaTix.KMV.Tests
         }
 
         [Fact]
+        public void The_tools_item_opens_one_tools_window_listing_the_cuts_tools_and_writes_them_to_Excel()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            var form = CutResultMixin.Show(new CutResult(new MachineInfo { McId = "mc-001" }), Begin, -1, "mc-001");
+            var item = Field<ToolStripMenuItem>(form, "tsmShowTools");
+            item.PerformClick();
+            item.PerformClick();
+            var tools = Assert.Single(Application.OpenForms.OfType<ToolsViewForm>());
+            var grid = (DataGridView)tools.Controls.Find("dgvTools", true).Single();
+            Assert.Equal(new[] { "T1", "T2" }, grid.Rows.Cast<DataGridViewRow>().Select(x => x.Cells[0].Value.ToString()).ToArray());
+
+            var file = Path.Combine(Path.GetTempPath(), $"tools_{Guid.NewGuid():N}.xlsx");
+            tools.ToolExportDele(file, tools.DisplayTools, 0);
+            using (var package = new ExcelPackage(new FileInfo(file)))
+            {
+                var sheet = package.Workbook.Worksheets.First();
+                Assert.Equal(tools.McInfo.Name, sheet.Cells[1, 1].Text);
+                Assert.Equal(new[] { "1", "2" }, new[] { 3, 4 }.Select(r => sheet.Cells[r, 1].Text).ToArray());
+                Assert.Equal(grid.Rows[0].Cells[1].Value, sheet.Cells[3, 2].Text);
+            }
+            File.Delete(file);
+            tools.Close();
+            form.Close();
+        }
+
+        [Fact]
         public void A_process_without_a_cut_result_file_gives_its_message_and_opens_nothing()
         {
             Fx.Start();

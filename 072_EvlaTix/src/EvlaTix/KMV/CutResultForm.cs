@@ -41,9 +41,8 @@ namespace EvlaTix.KMV
     /// <summary> 共有検索条件 </summary>
     internal CutResultSearchConfig Config { get; set; } = new CutResultSearchConfig();
 
-    // Next issue: the tools window (Forms/ToolsViewForm) needs the tool editor ToolsEditor, declared nowhere yet
-    // /// <summary> ツール画面 </summary>
-    // private Forms.ToolsViewForm ToolsForm { get; set; }
+    /// <summary> ツール画面 </summary>
+    private Forms.ToolsViewForm ToolsForm { get; set; }
 
     /// <summary> 現在表示している位置情報 </summary>
     private CutResultSeq Seq { get; } = new CutResultSeq();
@@ -814,28 +813,26 @@ namespace EvlaTix.KMV
 
     /// <summary> 使用した登録工具一覧表示 </summary>
     private void tsmShowTools_Click(object sender, EventArgs e) {
-      // Next issue: the tools window (Forms/ToolsViewForm) needs the tool editor ToolsEditor, declared nowhere yet
-      // // Only one tools window is kept. A second click brings the existing one forward, and
-      // // FormClosed clears the reference.
-      // if (ToolsForm != null) {
-      // ToolsForm.Focus();
-      // ToolsForm.RestoreMinimizedWindow();
-      // return;
-      // }
-      //
-      // ToolsForm = new Forms.ToolsViewForm();
-      // ToolsForm.PathNo = Seq.PathIndex;
-      // // The window gets its own copy of the result's tools.
-      // ToolsForm.DisplayTools = new Tools();
-      // ToolsForm.DisplayTools.CopyFrom(Seq.Result.Tools);
-      // ToolsForm.McInfo = Seq.Result.Mc;
-      // ToolsForm.FormClosed += (_, _) => {
-      // ToolsForm = null;
-      // };
-      // ToolsForm.ToolInfos = Seq.ToolInfos.Value;
-      // ToolsForm.Initialize();
-      // ToolsForm.Show();
-      //
+      // Only one tools window is kept. A second click brings the existing one forward, and
+      // FormClosed clears the reference.
+      if (ToolsForm != null) {
+        ToolsForm.Focus();
+        ToolsForm.RestoreMinimizedWindow();
+        return;
+      }
+
+      ToolsForm = new Forms.ToolsViewForm();
+      ToolsForm.PathNo = Seq.PathIndex;
+      // The window gets its own copy of the result's tools.
+      ToolsForm.DisplayTools = new Tools();
+      ToolsForm.DisplayTools.CopyFrom(Seq.Result.Tools);
+      ToolsForm.McInfo = Seq.Result.Mc;
+      ToolsForm.FormClosed += (_, _) => {
+        ToolsForm = null;
+      };
+      ToolsForm.ToolInfos = Seq.ToolInfos.Value;
+      ToolsForm.Initialize();
+      ToolsForm.Show();
     }
 
     /// <summary> 工具リスト編集 </summary>

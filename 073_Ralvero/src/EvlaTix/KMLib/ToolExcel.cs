@@ -52,6 +52,24 @@ namespace EvlaTix.KMLib
             }
         }
 
+        /// <summary>Writes the path's tools (ExportToolInfo, with the machine's name) to a new workbook at filePath; false when it can't be written</summary>
+        public bool Export(string filePath, MachineInfo mc)
+        {
+            try
+            {
+                using (var package = new ExcelPackage())
+                {
+                    ExportToolInfo(package.Workbook.Worksheets.Add("Tools"), mc, true);
+                    package.SaveAs(new FileInfo(filePath));
+                }
+                return true;
+            }
+            catch (System.Exception ex) when (ex is IOException || ex is System.UnauthorizedAccessException || ex is System.InvalidOperationException)
+            {
+                return false;
+            }
+        }
+
         /// <summary>
         /// Writes the tools to a new workbook at path. isAllUser: tools of every user's machines, written without
         /// the machine; listItems: the same tools with their machines' names (null: none); withInfosSheet: adds the

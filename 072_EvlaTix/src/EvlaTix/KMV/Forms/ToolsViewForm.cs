@@ -1,5 +1,6 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
+using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
