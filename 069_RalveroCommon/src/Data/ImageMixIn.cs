@@ -8,7 +8,7 @@ using Ralvero.Common.Data;
 namespace Ralvero.Common.Data {
     public static class ImageMixIn {
         /// <summary>The bitmap as a WPF image (a frozen copy, usable from any thread)</summary>
-        public static System.Windows.Media.ImageSource ToImageSource(this Bitmap bmp) {
+        public static System.Windows.Media.ImageSource ToImageSource(this Image bmp) {
             using (var stream = new System.IO.MemoryStream()) {
                 bmp.Save(stream, ImageFormat.Png);
                 stream.Position = 0;

@@ -54,7 +54,7 @@ namespace Ralvero.Common.Data
         /// <summary>Runs the action under the lock named by the text (Skin.LockByStr)</summary>
         public static void LockByStr(this string str, Action act) => Skin.LockByStr(str, act);
         /// <summary>Every line break (CRLF, CR or LF) replaced by the text given</summary>
-        public static string ReplaceCRLF(this string str, string replacement) => (str ?? "").Replace("\r\n", "\n").Replace("\r", "\n").Replace("\n", replacement);
+        public static string ReplaceCRLF(this string str, string replacement = "") => (str ?? "").Replace("\r\n", "\n").Replace("\r", "\n").Replace("\n", replacement);
         public static bool EqualsIgnoreCase(this string str, string other) => string.Equals(str, other, StringComparison.OrdinalIgnoreCase);
         public static bool EndsWithIgnoreCase(this string str, string value) => (str ?? "").EndsWith(value ?? "", StringComparison.OrdinalIgnoreCase);
         /// <summary>Equal ignoring case and surrounding blanks</summary>
@@ -382,6 +382,7 @@ namespace Ralvero.Common.Data
             try { return func(); } catch { return defaultValue; }
         }
         public static bool EqualsAny<T>(this T value, params T[] values) => values.Any(x => Equals(x, value));
+        public static bool Eqs<T>(this T value, T other) => Equals(value, other);
         /// <summary>Equal by CompareTo when the value is IComparable (so 1.0 and 1.00m match as numbers), else by Equals</summary>
         public static bool EqualsPreferIComparable<T>(this T value, T other) =>
             value is IComparable c && other != null && c.GetType() == other.GetType() ? c.CompareTo(other) == 0 : Equals(value, other);

@@ -1,4 +1,5 @@
 using Ralvero.Common.Data;
+using EvlaTix.KMLib;
 using EvlaTix.KMVL.AppDashboards;
 using System;
 using System.Collections.Generic;

@@ -3,6 +3,7 @@ using EvlaTix.KMLib;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.AppDashboards;
 using EvlaTix.ViewerPluginBase;
+using Program = EvlaTix.ViewerPluginBase.Program;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;

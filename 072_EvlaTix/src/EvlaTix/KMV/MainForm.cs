@@ -76,10 +76,10 @@ namespace EvlaTix.KMV
         public List<MenuItem> GetMenuItems() => MenuForm?.GetMenuItems() ?? new List<MenuItem>();
 
         /// <summary>The menu's items of these menu ids</summary>
-        public List<MenuItem> GetMenuItems(IEnumerable<string> appIds)
+        public Dictionary<string, MenuItem> GetMenuItems(IEnumerable<string> appIds)
         {
             var ids = appIds.ToList();
-            return GetMenuItems().Where(x => ids.Contains(x.MenuId)).ToList();
+            return GetMenuItems().Where(x => ids.Contains(x.MenuId)).GroupBy(x => x.MenuId).ToDictionary(x => x.Key, x => x.First());
         }
 
         public void RefreshAppDashboardItems(List<MenuItem> menuItems)

@@ -12,6 +12,8 @@ namespace EvlaTix.KMLib
         T GetMdiChild<T>() where T : Form;
         /// <summary>Every item of the menu</summary>
         List<MenuItem> GetMenuItems();
+        /// <summary>The menu's items of these menu ids, by menu id</summary>
+        Dictionary<string, MenuItem> GetMenuItems(IEnumerable<string> appIds);
         /// <summary>Replaces the menu's dashboard apps</summary>
         void RefreshAppDashboardItems(List<MenuItem> menuItems);
         /// <summary>Takes the dashboard app off the favourites</summary>

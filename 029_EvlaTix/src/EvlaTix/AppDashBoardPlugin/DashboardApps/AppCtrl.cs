@@ -1,4 +1,3 @@
-using EvlaTix.AppDashBoardPlugin.DashboardMngs.Controls;
 using Ralvero.Common.UI;
 using System.Collections.Generic;
 using System.ComponentModel;

@@ -1,4 +1,5 @@
 using Ralvero.Common;
+using Ralvero.Common.Data;
 
 namespace EvlaTix.AppDashBoardPlugin.DashboardMngs
 {

@@ -8,7 +8,6 @@ using EvlaTix.KomMicsWebView2;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.AppDashBoardPlugin.WerBrowserFunc
 {

@@ -4,13 +4,10 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KomMicsWebView2;
 using Ralvero.Common.UI;
-using Ralvero.Common.AppConfig;
 using EvlaTix.ViewerPluginBase;
 using Microsoft.Web.WebView2.Core;
 using System;
 using System.Drawing;
-using Ralvero.Common.IO;
-using ViewerPlugin;
 
 namespace EvlaTix.AppDashBoardPlugin.WerBrowserFunc
 {

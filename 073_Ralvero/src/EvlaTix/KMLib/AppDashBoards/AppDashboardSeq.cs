@@ -21,6 +21,8 @@ namespace EvlaTix.KMLib.AppDashBoards
         public Func<OpenTimeChartActionArgs, bool> OpenTimeChartAction { get; set; } = _ => false;
         /// <summary>Whether the app's form is among those the user has active (its auto refresh runs only then)</summary>
         public Func<bool> CheckContainsActiveForm { get; set; } = () => true;
+        /// <summary>The page a web-browser app opens (its URL in the dashboard)</summary>
+        public string WebBrowserUrl { get; set; } = "";
 
         /// <summary>
         /// Gives the app a config of its own type when the dashboard has none yet, and returns it.

@@ -170,7 +170,7 @@ namespace EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits
         private void PositionCtrl_CtrlChange(object? sender, Ralvero.Common.EventArgs<bool> e)
         {
             // The event's bool decides whether the editor validates all controls.
-            editor.Update(isValidateAllControls: e.Value);
+            editor.Update(e.Value);
         }
         #endregion
         #region フォーム項目同期

@@ -7,12 +7,10 @@ using System.Windows.Media;
 using System.Windows.Controls.Primitives;
 using System.Windows.Input;
 using Ralvero.Common;
-using Ralvero.Common.Linq;
 using Ralvero.Common.Data;
 using Ralvero.Common.Wpf;
 using Ralvero.Common.UI;
 using KM = EvlaTix.KMLib.Controls;
-using VALVARIO.KMViewer.Subviewer;
 using EvlaTix.AppDashBoardPlugin.Properties;
 
 namespace EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits {

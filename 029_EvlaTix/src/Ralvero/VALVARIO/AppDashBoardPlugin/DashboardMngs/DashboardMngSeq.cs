@@ -127,10 +127,10 @@ public class DashboardMngSeq
     /// <summary>
     /// アプリの編集/新規登録作業を終了します。
     /// </summary>
-    /// <param name="isCancel">true: 編集内容を保存しない。</param>
-    public void EditEnd(bool isCancel)
+    /// <param name="closedByCancel">true: 編集内容を保存しない。</param>
+    public void EditEnd(bool closedByCancel)
     {
-        if (!isCancel)
+        if (!closedByCancel)
         {
             string appId = this.EditedConfig.DashboardId;
 
