@@ -154,7 +154,14 @@ namespace EvlaTix.AppDashBoardPlugin.DashboardApps
                 var form = Seq.GetAppForm(app);
                 if (form == null) continue;
                 if (!appCtrls.TryGetValue(app.AppId, out var ctrl))
+                {
                     appCtrls[app.AppId] = ctrl = new AppCtrl(app, form);
+                    // The app's form is shown minimized and hidden once so that its Load runs, as the manager does with its pages
+                    form.WindowState = FormWindowState.Minimized;
+                    form.Owner = this;
+                    form.Show();
+                    form.Visible = false;
+                }
                 pnlApps.Controls.Add(ctrl);
             }
             LayoutApps();
