@@ -24,5 +24,7 @@ namespace GalleVio
         public string Jp { get; set; } = "";
         public string En { get; set; } = "";
         public string Current => Ralvero.Common.ResString.Language == "JP" || En == "" ? Jp : En;
+        /// <summary>The maker's names (Japanese, English)</summary>
+        public System.Collections.Generic.List<string> ToList() => new System.Collections.Generic.List<string> { Jp, En };
     }
 }

@@ -213,8 +213,16 @@ namespace GalleVio
     {
         public string McId { get; set; }
     }
+    /// <summary>An edge device registered for a logger: its id, the PC it runs on and the machine kind it watches</summary>
     public partial class LoggerDeviceManagementInfo
     {
+        public string DeviceId { get; set; } = "";
+        public string PcName { get; set; } = "";
+        public MachineMajorType MajorType { get; set; }
+        /// <summary>The viewer's initialisation lets the user pick the machine kind</summary>
+        public bool MajorTypeSelectable { get; set; }
+        /// <summary>A device used only to manage loggers</summary>
+        public bool LoggerManagerUse { get; set; }
     }
     public partial class LoggerToolConfigChangeInfo
     {
@@ -279,6 +287,8 @@ namespace GalleVio
         public string MakerCode { get; set; } = "";
         public MakerNameText Names { get; set; } = new MakerNameText();
         public SqlServerModel.CountryType Country { get; set; }
+        /// <summary>The maker that stands for any maker not in the list</summary>
+        public bool IsOther { get; set; }
     }
     public partial class MachineryShareInfo
     {
@@ -309,6 +319,13 @@ namespace GalleVio
     }
     public partial class McTypeInfo
     {
+        public McTypeInfo() { }
+        public McTypeInfo(int? mcTypeId, string mcTypeName)
+        {
+            McTypeId = mcTypeId;
+            McTypeName = mcTypeName;
+        }
+        public int? McTypeId { get; set; }
         public string McTypeName { get; set; }
         /// <summary>The machine kinds the type is offered for</summary>
         public System.Collections.Generic.List<MachineMajorType> MachineMajorTypes { get; set; } = new System.Collections.Generic.List<MachineMajorType>();

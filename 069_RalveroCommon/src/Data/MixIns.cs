@@ -157,6 +157,7 @@ namespace Ralvero.Common.Data
     public static class BoolMixIn
     {
         public static bool Not(this bool value) => !value;
+        public static bool And(this bool value, bool other) => value && other;
         /// <summary>Not as a plain call (a using static of this class brings no extension method into a plain call)</summary>
         public static bool Not(bool? value) => value != true;
         /// <summary>"○" for true, "×" for false</summary>
@@ -663,6 +664,14 @@ namespace Ralvero.Common.Data
         /// <summary>The file the user picks in the open dialog (one of exts), starting at this file's folder and name; null when cancelled</summary>
         public static FileInfo SelectReadFile(this FileInfo file, System.Windows.Forms.IWin32Window owner, IList<string> exts, bool checkFileExists) =>
             Utils.SelectReadFile(owner, exts, file.FullName, checkFileExists) is var path && path != "" ? new FileInfo(path) : null;
+        public static FileInfo SelectReadFile(this FileInfo file, System.Windows.Forms.IWin32Window owner, string ext, bool checkFileExists) =>
+            file.SelectReadFile(owner, new[] { ext }, checkFileExists);
+        /// <summary>The value; a null (a dialog cancelled) ends the current job as cancelled</summary>
+        public static T IfNullThenCancel<T>(this T value) where T : class
+        {
+            if (value == null) Err.Common.ThrowCancel();
+            return value;
+        }
         public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
         public static string[] ReadAllLines(this FileInfo file) => File.ReadAllLines(file.FullName);
         public static void WriteAllText(this FileInfo file, string text, System.Text.Encoding encoding) => File.WriteAllText(file.FullName, text, encoding);

@@ -13,6 +13,13 @@ namespace GalleVio
         public static List<MachineMajorType> GetAll() =>
             Enum.GetValues(typeof(MachineMajorType)).Cast<MachineMajorType>().Where(x => x != MachineMajorType.All).ToList();
 
+        /// <summary>
+        /// The kinds the logger configuration page lets the user pick for an edge device: those a logger watches; for a
+        /// device used only to manage loggers, those watched over the network (IsRemote)
+        /// </summary>
+        public static List<MachineMajorType> GetAllViewerSelectable(bool forLoggerManagerUseDevice) =>
+            GetAll().Where(x => x >= MachineMajorType.MachiningCenter && x.LoggingSupport() && (!forLoggerManagerUseDevice || x.IsRemote())).ToList();
+
         /// <summary>Arc welders: the gas-shielded (GMAW) and the plain arc welder.</summary>
         public static bool IsArcWelder(this MachineMajorType type) =>
             type == MachineMajorType.GMAW || type == MachineMajorType.ARCWELDER;

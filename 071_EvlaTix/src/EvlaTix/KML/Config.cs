@@ -43,6 +43,14 @@ namespace EvlaTix.KML
                 return x;
             }
         }
+        /// <summary>What the server stores as the machine's logger config: this config's file, for its machine</summary>
+        public GalleVio.EdgeDevices.SetLoggerConfigArgs CreateSetLoggerConfigArgs() => new GalleVio.EdgeDevices.SetLoggerConfigArgs
+        {
+            ConfigBytes = ToConfigBytes(),
+            McId = McInfo.McId,
+            McType = McInfo.McType,
+        };
+
         protected override bool ReadInner(IniBase ini) { return Flow.Read(ini); }
         protected override bool WriteInner(IniBase ini, bool all) { return Flow.Write(ini, all); }
         public override void Validate()

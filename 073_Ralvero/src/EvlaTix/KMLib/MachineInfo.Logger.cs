@@ -56,6 +56,10 @@ namespace EvlaTix.KMLib
             return valid.Any() ? valid : makers.ToList();
         }
 
+        /// <summary>The makers a machine of the kind may have: any maker for a kind with no logger</summary>
+        public static List<MachineMaker> ValidMachineMakers(MachineMajorType type, IList<MachineMaker> makers) =>
+            type.LoggingSupport() ? ValidMachineMakers((MachineInfo)null, makers) : makers.ToList();
+
         /// <summary>The NC kinds of the machine's maker</summary>
         public static List<NcCategorizationInfo> NcCategorizationInfosByMaker(MachineInfo mc) =>
             NcCategorizationInfos.Where(x => x.MakerCode == mc.MachineMakerCode).ToList();

@@ -1,9 +1,9 @@
 using Ralvero.Common.Data;
+using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KomMicsWebView2;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
-using ShareLib;
 
 namespace EvlaTix.LoggerConfigManagePlugin
 {

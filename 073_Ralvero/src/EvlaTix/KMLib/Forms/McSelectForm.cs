@@ -88,6 +88,10 @@ namespace EvlaTix.KMLib
             return ret.IsSuccess ? ret.Value.FirstOrDefault() : null;
         }
 
+        /// <summary>The picker over these machines of the kind majorType; null when the user cancels</summary>
+        public static T SelectItem<T>(this IEnumerable<T> mcs, System.Windows.Forms.IWin32Window owner, GalleVio.MachineMajorType majorType) where T : MachineInfoKey
+            => mcs.SelectItem(owner, null, false, x => x.MajorType == majorType);
+
         /// <summary>
         /// The picker over these machines with several checked: selected preselected; empty when
         /// the user cancels. At most maxCount (amountInvalid: no limit); when unite, only the

@@ -4,7 +4,6 @@ using EvlaTix.KMLib.Controls;
 using GalleVio;
 using System;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.LoggerConfigManagePlugin.Controls
 {

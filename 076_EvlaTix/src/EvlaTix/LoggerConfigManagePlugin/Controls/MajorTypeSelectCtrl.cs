@@ -8,7 +8,6 @@ using System.Collections.Generic;
 using System;
 using System.Linq;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.LoggerConfigManagePlugin.Controls
 {
@@ -45,7 +44,7 @@ namespace EvlaTix.LoggerConfigManagePlugin.Controls
 
             dgvItems.RefreshRows(SelectableMajorTypes, (row, type) =>
             {
-                row.Cell(colIcon).Value = type.Icon();
+                row.Cell(colIcon).Value = type.Image();
                 row.Cell(colText).Value = type.Name();
                 row.Cell(colText).Selected = type == tmpType;
             });

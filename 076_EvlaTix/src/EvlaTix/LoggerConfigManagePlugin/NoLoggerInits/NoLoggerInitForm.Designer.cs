@@ -276,15 +276,15 @@ namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
         #endregion
 
         private System.Windows.Forms.Label label1;
-        private Common.UI.LinerPanel linerPanel1;
-        private Common.UI.LinerPanel linerPanel2;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.Panel panel2;
         private System.Windows.Forms.Panel panel1;
         private KMV.Controls.CheckablePanel checkablePanel1;
         private KMLib.Controls.KmButton btnAdd;
-        private Common.UI.Caption caption1;
+        private Ralvero.Common.UI.Caption caption1;
         private System.Windows.Forms.Panel panel3;
-        private Common.UI.LinerPanel linerPanel3;
+        private Ralvero.Common.UI.LinerPanel linerPanel3;
         private KMLib.Controls.KmButton btnExcelImport;
         private KMLib.Controls.KmButton btnExcelCreate;
     }

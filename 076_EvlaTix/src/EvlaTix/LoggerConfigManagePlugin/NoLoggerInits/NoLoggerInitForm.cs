@@ -4,7 +4,6 @@ using Ralvero.Common;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Logging;
 using EvlaTix.KMV.Controls;
 using EvlaTix.ViewerPluginBase;
 using static EvlaTix.LoggerConfigManagePlugin.NoLoggerInits.NoLoggerInitSeq;

@@ -4,7 +4,6 @@ using System.Drawing;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using ViewerPlugin;
 using KmButton = EvlaTix.KMLib.Controls.KmButton;
 
 namespace EvlaTix.LoggerConfigManagePlugin.Controls
@@ -300,20 +299,20 @@ namespace EvlaTix.LoggerConfigManagePlugin.Controls
             return list;
         }
 
-        public static ShareLib.LoggerSettingMode SettingMode(this SelectionConfigType type)
+        public static GalleVio.LoggerSettingMode SettingMode(this SelectionConfigType type)
         {
             switch (type)
             {
                 case SelectionConfigType.SelectMc:
                     {
-                        return ShareLib.LoggerSettingMode.Edit;
+                        return GalleVio.LoggerSettingMode.Edit;
                     }
                 // Both add choices give Add; only the SelectionConfigType itself tells a copy
                 // apart from a plain add.
                 case SelectionConfigType.AddMc:
                 case SelectionConfigType.AddMcAndCopy:
                     {
-                        return ShareLib.LoggerSettingMode.Add;
+                        return GalleVio.LoggerSettingMode.Add;
                     }
                 default:
                     {

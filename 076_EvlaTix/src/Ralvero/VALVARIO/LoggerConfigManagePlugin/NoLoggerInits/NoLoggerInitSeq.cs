@@ -10,7 +10,6 @@ using GalleVio.EdgeDevices;
 using GalleVio.MachineInfos;
 using GalleVio.SqlServerModel;
 using OfficeOpenXml;
-using ShareLib;
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -69,7 +68,7 @@ namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
 		List<MachineMaker> GetMachineMakers()
 		{
 			var makers = Program.Viewer.Service.GetMachineMakers();
-			var nologMakers = KMLib.MachineMajorTypeMixIn.ValidMachineMakers(MachineMajorType.LoggerLess, makers);
+			var nologMakers = KMLib.MachineInfoMixin.ValidMachineMakers(MachineMajorType.LoggerLess, makers);
 			return nologMakers;
 		}
 
@@ -183,7 +182,7 @@ namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
 						MaxMainAxisRevStr = cellRef.MaxMainAxisRev[i, 0].GetValue(""),
 						MaxMainAxisTorque = cellRef.MaxMainAxisTorque[i, 0].GetValue(""),
 						RatedMainAxisTorque = cellRef.RatedMainAxisTorque[i, 0].GetValue(""),
-						Importance = cellRef.Importance[i, 0].GetValue("").ToEnum(MachineImportance.Usually),
+						Importance = cellRef.Importance[i, 0].GetValue("").ParseOrDefault(MachineImportance.Usually),
 						CraneHoistModelType =
 							CraneHoistModelTypeMixIn.GetAll().ToDictionary(x => CraneHoistModelTypeMixIn.Name(x), x => x)
 								.ValueOrDefault(cellRef.CraneHoistModelType[i, 0].GetValue(""), CraneHoistModelType.None),
