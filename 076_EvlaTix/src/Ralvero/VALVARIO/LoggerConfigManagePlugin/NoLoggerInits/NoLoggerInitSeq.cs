@@ -46,7 +46,7 @@ namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
 			var file = new FileInfo(Path.Combine(SpecialFolderMixIn.Dir(Environment.SpecialFolder.Desktop).FullName, "UnconnectedMachines.xlsx"));
 			file = KmSaveFileDialogMixIn.SelectWriteFileAndOpen(file, Form, file.Extension)
 				.IfNullThenCancel();
-			var templateFile = new FileInfo(Path.Combine(Program.Viewer.ExePath.ToDir().FullName, "Resources\\UnconnectedMachinesTemplate.xlsx"));
+			var templateFile = Program.Viewer.ExePath.ToDir().GetFile("Resources\\UnconnectedMachinesTemplate.xlsx");
 			ExcelEPPlus.Write(file.FullName, templateFile.FullName, book =>
 			{
 				var cellRef = new ExcelCellReferences(book);
