@@ -666,12 +666,6 @@ namespace Ralvero.Common.Data
             Utils.SelectReadFile(owner, exts, file.FullName, checkFileExists) is var path && path != "" ? new FileInfo(path) : null;
         public static FileInfo SelectReadFile(this FileInfo file, System.Windows.Forms.IWin32Window owner, string ext, bool checkFileExists) =>
             file.SelectReadFile(owner, new[] { ext }, checkFileExists);
-        /// <summary>The value; a null (a dialog cancelled) ends the current job as cancelled</summary>
-        public static T IfNullThenCancel<T>(this T value) where T : class
-        {
-            if (value == null) Err.Common.ThrowCancel();
-            return value;
-        }
         public static byte[] ReadAllBytes(this FileInfo file) => File.ReadAllBytes(file.FullName);
         public static string[] ReadAllLines(this FileInfo file) => File.ReadAllLines(file.FullName);
         public static void WriteAllText(this FileInfo file, string text, System.Text.Encoding encoding) => File.WriteAllText(file.FullName, text, encoding);
