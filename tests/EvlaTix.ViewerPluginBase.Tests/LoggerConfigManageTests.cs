@@ -149,6 +149,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             {
                 form?.Close();
                 form?.Dispose();
+                // the «written» toast closes itself after 2 s
+                Application.OpenForms.OfType<Ralvero.Common.UI.Toast>().ToList().ForEach(x => x.Close());
             }
 
             Assert.Contains("Compressor 1", message);
