@@ -136,11 +136,14 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 using (var book = new ExcelPackage(new FileInfo(file)))
                 {
                     var lists = book.Workbook.Worksheets["Lists"];
-                    Assert.Equal(new object[] { "Compressor", "Overhead crane", null }, new[] { lists.Cells["A2"].Value, lists.Cells["A3"].Value, lists.Cells["A4"].Value });
+                    Assert.Equal(new object[] { "Compressor", "Crane", null }, new[] { lists.Cells["A2"].Value, lists.Cells["A3"].Value, lists.Cells["A4"].Value });
                     Assert.Equal("Sample Machine Works", lists.Cells["B2"].Value);
                     var sheet = book.Workbook.Worksheets["Machines"];
                     foreach (var (row, values) in new[] { (2, new[] { "Nagoya", "B3", "Line C", "Compressor 1", "Compressor", "", "Unknown maker" }), (3, new[] { "Nagoya", "", "Line C", "Compressor 2", "Compressor", "", "" }) })
                         for (var c = 0; c < values.Length; c++) sheet.Cells[row, c + 1].Value = values[c];
+                    // a crane: its items named as the crane kinds' names
+                    foreach (var (c, value) in new[] { (1, "Nagoya"), (2, "B3"), (3, "Line C"), (4, "Crane 1"), (5, "Crane"), (27, "Hoist"), (28, "Wire"), (29, "12"), (30, "20"), (31, "8"), (32, "Sample"), (33, "Wireless") })
+                        sheet.Cells[4, c].Value = value;
                     book.Save();
                 }
                 Play(() => Click(form, "btnExcelImport"), FileDialog(file, "Open"), Ok(x => message = x));
@@ -156,7 +159,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Contains("Compressor 1", message);
             Assert.Contains("The building is empty.", message);
             var added = Service.GetMcInfos(true, false).Where(x => x.MajorType == GalleVio.MachineMajorType.LoggerLess).ToList();
-            Assert.Equal(new[] { "Compressor 1" }, added.Select(x => x.Name));
+            Assert.Equal(new[] { "Compressor 1", "Crane 1" }, added.Select(x => x.Name));
             Assert.True(File.Exists(Path.Combine(DataDir, "logger_configs", added[0].McId + ".ini")));
         }
 
