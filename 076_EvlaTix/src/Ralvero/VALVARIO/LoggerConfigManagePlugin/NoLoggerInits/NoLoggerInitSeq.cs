@@ -10,7 +10,6 @@ using GalleVio.EdgeDevices;
 using GalleVio.MachineInfos;
 using GalleVio.SqlServerModel;
 using OfficeOpenXml;
-using ShareLib;
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -47,7 +46,7 @@ namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
 			var file = new FileInfo(Path.Combine(SpecialFolderMixIn.Dir(Environment.SpecialFolder.Desktop).FullName, "UnconnectedMachines.xlsx"));
 			file = KmSaveFileDialogMixIn.SelectWriteFileAndOpen(file, Form, file.Extension)
 				.IfNullThenCancel();
-			var templateFile = new FileInfo(Path.Combine(Program.Viewer.ExePath.ToDir().FullName, "Resources\\UnconnectedMachinesTemplate.xlsx"));
+			var templateFile = Program.Viewer.ExePath.ToDir().GetFile("Resources\\UnconnectedMachinesTemplate.xlsx");
 			ExcelEPPlus.Write(file.FullName, templateFile.FullName, book =>
 			{
 				var cellRef = new ExcelCellReferences(book);
@@ -69,7 +68,7 @@ namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
 		List<MachineMaker> GetMachineMakers()
 		{
 			var makers = Program.Viewer.Service.GetMachineMakers();
-			var nologMakers = KMLib.MachineMajorTypeMixIn.ValidMachineMakers(MachineMajorType.LoggerLess, makers);
+			var nologMakers = KMLib.MachineInfoMixin.ValidMachineMakers(MachineMajorType.LoggerLess, makers);
 			return nologMakers;
 		}
 
@@ -183,7 +182,7 @@ namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
 						MaxMainAxisRevStr = cellRef.MaxMainAxisRev[i, 0].GetValue(""),
 						MaxMainAxisTorque = cellRef.MaxMainAxisTorque[i, 0].GetValue(""),
 						RatedMainAxisTorque = cellRef.RatedMainAxisTorque[i, 0].GetValue(""),
-						Importance = cellRef.Importance[i, 0].GetValue("").ToEnum(MachineImportance.Usually),
+						Importance = cellRef.Importance[i, 0].GetValue("").ParseOrDefault(MachineImportance.Usually),
 						CraneHoistModelType =
 							CraneHoistModelTypeMixIn.GetAll().ToDictionary(x => CraneHoistModelTypeMixIn.Name(x), x => x)
 								.ValueOrDefault(cellRef.CraneHoistModelType[i, 0].GetValue(""), CraneHoistModelType.None),
