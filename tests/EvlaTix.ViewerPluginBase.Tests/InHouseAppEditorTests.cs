@@ -68,6 +68,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var left = new Queue<(Func<Form, bool>, Action<Form>)>(steps);
             var until = DateTime.Now.AddSeconds(60);
             var shown = "";
+            Exception failed = null;
             var timer = new Timer { Interval = 100 };
             timer.Tick += (s, e) =>
             {
@@ -81,12 +82,18 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 var top = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Visible);
                 if (left.Count == 0 || top == null || !left.Peek().Item1(top)) return;
                 var act = left.Dequeue().Item2;
-                top.BeginInvoke(new System.Action(() => act(top)));
+                // A failed check in a step fails the test (thrown in the window's loop, it would only reach the error box)
+                top.BeginInvoke(new System.Action(() =>
+                {
+                    try { act(top); }
+                    catch (Exception ex) { failed = failed ?? ex; }
+                }));
             };
             timer.Start();
             job();
             Application.DoEvents();
             timer.Stop();
+            if (failed != null) System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failed).Throw();
             Assert.True(left.Count == 0, left.Count + " step(s) not reached; shown: " + shown);
         }
 
