@@ -1,6 +1,6 @@
 // Stand-in for Microsoft.Web.WebView2.WinForms.WebView2 (the WinForms browser control): it loads a page over HTTP(S)
 // or from a file, builds its document and runs its scripts with AngleSharp.Js (Jint), runs the callers' scripts in
-// that page and answers as WebView2 does (the result as JSON text), keeps the back and forward history, raises the
+// that page and answers as WebView2 does (the result as JSON text), follows a page that sends itself elsewhere, keeps the back and forward history, raises the
 // navigation events on the control's thread, and draws the page's title and text (its scripts left out).
 using System;
 using System.Collections.Generic;
@@ -193,13 +193,23 @@ namespace Microsoft.Web.WebView2.WinForms
         /// <summary>Runs the script in the page shown; its value as JSON text ("null" when it has none, it throws, or no page is shown)</summary>
         public Task<string> ExecuteScriptAsync(string javaScript)
         {
+            string result, moved;
             lock (PageLock)
             {
                 if (Document == null) return Task.FromResult("null");
                 // a script that throws answers "null", as WebView2 does
-                var result = Js.EvaluateScript(Document, "(function(){ try { var r = (0, eval)(" + Quote(javaScript) + "); return r === undefined ? 'null' : JSON.stringify(r); } catch (e) { return 'null'; } })()", "", "");
-                return Task.FromResult(result as string ?? "null");
+                result = Js.EvaluateScript(Document, "(function(){ try { var r = (0, eval)(" + Quote(javaScript) + "); return r === undefined ? 'null' : JSON.stringify(r); } catch (e) { return 'null'; } })()", "", "") as string;
+                // the page sent itself elsewhere (location.href = …): the browser leaves it for that page
+                moved = Document.Location?.Href;
+                if (moved == null || Source == null || moved.Split('#')[0] == Source.AbsoluteUri.Split('#')[0]) moved = null;
+                else Document = null;
             }
+            if (moved != null)
+            {
+                if (InvokeRequired) BeginInvoke((Action)(() => NavigateTo(moved)));
+                else NavigateTo(moved);
+            }
+            return Task.FromResult(result ?? "null");
         }
 
         static string Quote(string s)

@@ -26,6 +26,12 @@ namespace GalleVio
         public static ToolManufacture GetNone() => new ToolManufacture { Id = -1 };
     }
 
+    public partial class ToolManufacture : IToolInfo
+    {
+        public bool IsValid() => Id >= 0;
+        public string GetNameWithTag(string langStr) => $"{GetName(langStr)} [{TagStr}]";
+    }
+
     public partial class WorkMaterial
     {
         public int No { get; set; }
@@ -48,6 +54,7 @@ namespace GalleVio
         public static string GetName(ToolSubcategory info) => info?.GetName() ?? "";
         public static string GetName(ToolSubstrate info) => info?.GetName() ?? "";
         public static string GetName(ToolManufacture info) => info?.GetName() ?? "";
+        public static string GetName(this IToolInfo info) => info?.GetName(ResString.Language) ?? "";
         /// <summary>The name with the tag in brackets ("Square [SQ]"), as the standard conditions' workbook holds it (empty for a missing entry)</summary>
         public static string GetNameWithTag(this ToolSubcategory info) => info == null ? "" : $"{info.GetName()} [{info.Tag}]";
         public static string GetNameWithTag(this ToolSubstrate info) => info == null ? "" : $"{info.GetName()} [{info.Tag}]";

@@ -79,8 +79,14 @@ namespace GalleVio
     public partial class Consumables
     {
     }
+    /// <summary>The outside tool catalog site: its home page, the page a session starts on, the search results' address, and the company's login there</summary>
     public partial class CuttingToolCatalogInfo
     {
+        public string HomeUrl { get; set; } = "";
+        public string StartUrl { get; set; } = "";
+        public string ResultBaseUrl { get; set; } = "";
+        public string Id { get; set; } = "";
+        public string Password { get; set; } = "";
     }
     public partial class DataDisclosureInfosToMaker
     {

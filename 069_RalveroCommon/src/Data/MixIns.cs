@@ -159,6 +159,8 @@ namespace Ralvero.Common.Data
         public static bool Not(this bool value) => !value;
         /// <summary>Not as a plain call (a using static of this class brings no extension method into a plain call)</summary>
         public static bool Not(bool? value) => value != true;
+        /// <summary>True for the text "true" (any case, quotes and spaces around it ignored, as a script's JSON answer gives it)</summary>
+        public static bool ToBool(this string value) => bool.TryParse((value ?? "").Trim().Trim('"'), out var b) && b;
         /// <summary>"○" for true, "×" for false</summary>
         public static string ToCircleOrCross(this bool value) => value ? "○" : "×";
         /// <summary>Throws the exception given (or a plain one) when the value is false</summary>

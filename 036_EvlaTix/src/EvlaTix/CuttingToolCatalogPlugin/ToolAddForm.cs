@@ -1,10 +1,12 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
+using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
+using ToolBase = EvlaTix.KMLib.ToolRelated.ToolBase;
 using GalleVio.SqlServerModel;
 using System;
 using System.Collections.Generic;

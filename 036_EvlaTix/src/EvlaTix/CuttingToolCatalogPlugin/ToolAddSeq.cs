@@ -5,6 +5,7 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
+using ToolBase = EvlaTix.KMLib.ToolRelated.ToolBase;
 using Newtonsoft.Json;
 using System;
 using System.Collections.Generic;

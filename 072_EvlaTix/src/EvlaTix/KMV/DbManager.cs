@@ -146,11 +146,19 @@ namespace EvlaTix.KMV
             return tools.Read(path);
         }
 
-        /// <summary>Sending tool data needs the server's tool file operations, which come with the tool screens</summary>
+        /// <summary>Sends the machine's edited tool data (the file root) into the machine's settings folder on the server; false (error set) when it fails</summary>
         public bool SendTools(string mcId, string root)
         {
-            Program.SetErr(ResStr(2).FormatStr(mcId));
-            return false;
+            try
+            {
+                Service.WriteFile(Path.GetFileName(root), Path.GetDirectoryName(root), GalleVio.RemoteFolders.Config(mcId));
+                return true;
+            }
+            catch (Exception ex)
+            {
+                Program.SetErr(ex);
+                return false;
+            }
         }
 
         private static string ResStr(int no) => Program.ResStr.Get(nameof(DbManager), no);

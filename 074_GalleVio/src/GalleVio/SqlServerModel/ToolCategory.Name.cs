@@ -20,6 +20,9 @@ namespace GalleVio.SqlServerModel
         public string GetName(string language) => language == "JP" ? JapaneseStr : EnglishStr;
         /// <summary>The entry that stands for no subcategory (number -1, no name)</summary>
         public static ToolSubcategory GetNone() => new ToolSubcategory { No = -1 };
+        /// <summary>The subcategory of that name (either language) or tag, any case; null when the list has none</summary>
+        public static ToolSubcategory GetFromList(System.Collections.Generic.IEnumerable<ToolSubcategory> list, string name)
+            => System.Linq.Enumerable.FirstOrDefault(list, x => !string.IsNullOrEmpty(name) && System.Linq.Enumerable.Any(new[] { x.JapaneseStr, x.EnglishStr, x.Tag }, n => string.Equals(n, name, System.StringComparison.OrdinalIgnoreCase)));
     }
 
     public partial class ToolSubstrate

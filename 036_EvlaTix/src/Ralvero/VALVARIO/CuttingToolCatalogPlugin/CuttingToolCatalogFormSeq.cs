@@ -5,6 +5,7 @@ using EvlaTix.KMLib.ToolsUnited;
 using EvlaTix.KomMicsWebView2;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
+using ToolBase = EvlaTix.KMLib.ToolRelated.ToolBase;
 using GalleVio.SqlServerModel;
 using Microsoft.Web.WebView2.Core;
 using System;

@@ -40,6 +40,9 @@ namespace EvlaTix.KMLib.ToolRelated
         public double LifeTime { get; set; }
         /// <summary>Tool life in cuts, 0 for none</summary>
         public int LifeCount { get; set; }
+        public GalleVio.ProcessType ProcessType { get; set; } = GalleVio.ProcessType.None;
+        public GalleVio.ToolHeadType ToolHeadType { get; set; } = GalleVio.ToolHeadType.None;
+        public bool AngleHeadEnabled { get; set; }
 
         public int ToolNo => No;
         public string ToolHeadStr => ToolHeadStrOf(IsH);
@@ -53,8 +56,8 @@ namespace EvlaTix.KMLib.ToolRelated
         /// <summary>"T12", "H3"; an invalid number gives ""</summary>
         public static string NoToStr(int no, bool isH) => no == InvalidNo ? "" : ToolHeadStrOf(isH) + no;
 
-        /// <summary>The text as the machine's NC takes it: ASCII letters, digits and - _ . only</summary>
-        public static string StrToMcValidStr(string str)
+        /// <summary>The text as the machine's NC takes it: ASCII letters, digits and - _ . only (each other character becomes replacement)</summary>
+        public static string StrToMcValidStr(string str, string replacement = "")
         {
             var chars = (str ?? "").Trim();
             var ret = new System.Text.StringBuilder();
@@ -63,6 +66,10 @@ namespace EvlaTix.KMLib.ToolRelated
                 if (c < 128 && (char.IsLetterOrDigit(c) || c == '-' || c == '_' || c == '.'))
                 {
                     ret.Append(char.ToUpperInvariant(c));
+                }
+                else
+                {
+                    ret.Append(replacement);
                 }
             }
             return ret.ToString();
@@ -92,6 +99,9 @@ namespace EvlaTix.KMLib.ToolRelated
                 f.Add(x => x.ModelNo4, "");
                 f.Add(x => x.LifeTime, 0d);
                 f.Add(x => x.LifeCount, 0);
+                f.Add(x => x.ProcessType, GalleVio.ProcessType.None);
+                f.Add(x => x.ToolHeadType, GalleVio.ToolHeadType.None);
+                f.Add(x => x.AngleHeadEnabled, false);
                 return f;
             }
         }

@@ -30,5 +30,14 @@ namespace EvlaTix.KMLib.ToolRelated
         public ToolSubcategory FindSubcategory(int no) => ToolSubcategories.FirstOrDefault(x => x.No == no);
         public ToolSubstrate FindSubstrate(int no) => ToolSubstrates.FirstOrDefault(x => x.No == no);
         public ToolManufacture FindManufacture(int no) => ToolManufacture.FirstOrDefault(x => x.Id == no);
+
+        /// <summary>The master of that kind and number, or null</summary>
+        public T Find<T>(int no) where T : IToolInfo
+        {
+            if (typeof(T) == typeof(ToolCategory)) return (T)(IToolInfo)FindCategory(no);
+            if (typeof(T) == typeof(ToolSubcategory)) return (T)(IToolInfo)FindSubcategory(no);
+            if (typeof(T) == typeof(ToolSubstrate)) return (T)(IToolInfo)FindSubstrate(no);
+            return (T)(IToolInfo)FindManufacture(no);
+        }
     }
 }

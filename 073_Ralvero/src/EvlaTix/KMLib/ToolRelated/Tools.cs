@@ -10,9 +10,6 @@ namespace EvlaTix.KMLib.ToolRelated
     /// <summary>A tool of a machine's tool data (the tool data file's entries)</summary>
     public class Tool : ToolBase
     {
-        public ProcessType ProcessType { get; set; } = ProcessType.None;
-        public ToolHeadType ToolHeadType { get; set; } = ToolHeadType.None;
-        public bool AngleHeadEnabled { get; set; }
         /// <summary>The tool maker's name as registered with the tool</summary>
         public string Maker { get; set; } = "";
         /// <summary>The macro variable the tool's life is linked to (0: none)</summary>
@@ -37,7 +34,7 @@ namespace EvlaTix.KMLib.ToolRelated
             => $"{NoToStr(No, isH)}{(withDia && Dia != DiaDefault ? $"(φ{Dia})" : "")} {Name}".Trim();
 
         /// <summary>Takes every value of src but keeps this tool's number</summary>
-        public void CopyPropertiesFrom(Tool src)
+        public void CopyPropertiesFrom(ToolBase src)
         {
             var no = No;
             var isH = IsH;
@@ -76,9 +73,6 @@ namespace EvlaTix.KMLib.ToolRelated
             get
             {
                 var f = new IniFlow<Tool>(this);
-                f.Add(x => x.ProcessType, ProcessType.None);
-                f.Add(x => x.ToolHeadType, ToolHeadType.None);
-                f.Add(x => x.AngleHeadEnabled, false);
                 f.Add(x => x.Maker, "");
                 f.Add(x => x.CutForceIntegralValue, 0d);
                 f.Add(x => x.CutForceDistanceIntegralValue, 0d);
@@ -110,6 +104,23 @@ namespace EvlaTix.KMLib.ToolRelated
         /// <summary>The tools by number</summary>
         public PathTools Items => this;
         public PathTools ToolNoKeyItems => this;
+        /// <summary>The tools of a program or process (a key other than the common one), by number</summary>
+        public Dictionary<ToolsKey, PathTools> OnumTools { get; } = new Dictionary<ToolsKey, PathTools>();
+
+        /// <summary>Whether the key's tools are held (the common tools always are)</summary>
+        public bool ContainsToolsKey(ToolsKey key) => key.KeyIsCommon() || OnumTools.ContainsKey(key);
+
+        /// <summary>Whether the key's tools hold that number</summary>
+        public bool Contains(ToolsKey key, int no)
+            => key.KeyIsCommon() ? Values.Any(x => x.No == no) : OnumTools.TryGetValue(key, out var tools) && tools.ContainsKey(no);
+
+        /// <summary>Makes the key's entry (empty when it had none), stored under this key with its save date</summary>
+        public void InitOnumToolsValue(ToolsKey key)
+        {
+            if (OnumTools.TryGetValue(key, out var tools).Not()) tools = new PathTools();
+            OnumTools.Remove(key);
+            OnumTools[key] = tools;
+        }
         public ToolExcel Excel(ToolInfos toolInfos) => new ToolExcel(this, toolInfos);
     }
 
@@ -159,6 +170,26 @@ namespace EvlaTix.KMLib.ToolRelated
                         }
                         tools[tool.No] = tool;
                     }
+                    var onumCount = ini.GetValue("OnumCount", 0);
+                    for (int k = 0; k < onumCount; k++)
+                    {
+                        var onum = new PathTools();
+                        ToolsKey key = null;
+                        var read = ini.DoChild($"Onum{k}", () =>
+                        {
+                            key = ToolsKey.Read(ini);
+                            var n = ini.GetValue("Count", 0);
+                            for (int i = 0; i < n; i++)
+                            {
+                                var tool = new Tool();
+                                if (tool.ReadChild(ini, $"Tool{i}").Not()) return false;
+                                onum[tool.No] = tool;
+                            }
+                            return true;
+                        });
+                        if (read.Not()) return false;
+                        tools.OnumTools[key] = onum;
+                    }
                     return true;
                 });
                 if (ok.Not())
@@ -182,6 +213,22 @@ namespace EvlaTix.KMLib.ToolRelated
                     foreach (var tool in path.Value.Values)
                     {
                         if (tool.WriteChild(ini, all, $"Tool{i++}").Not())
+                        {
+                            return false;
+                        }
+                    }
+                    ini.SetValue("OnumCount", path.Value.OnumTools.Count);
+                    var k = 0;
+                    foreach (var onum in path.Value.OnumTools)
+                    {
+                        var written = ini.DoChild($"Onum{k++}", () =>
+                        {
+                            onum.Key.Write(ini);
+                            ini.SetValue("Count", onum.Value.Count);
+                            var j = 0;
+                            return onum.Value.Values.All(tool => tool.WriteChild(ini, all, $"Tool{j++}"));
+                        });
+                        if (written.Not())
                         {
                             return false;
                         }

@@ -1,0 +1,127 @@
+using System;
+using System.IO;
+using System.Linq;
+using System.Threading;
+using System.Windows.Forms;
+using EvlaTix.CuttingToolCatalogPlugin;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KomMicsWebView2;
+using Moq;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The tool catalog (part 036) from its menu item: the stand-in server's catalog pages in the browser view, logged in
+    /// with the company's catalog login, and a catalog tool added to a machine's tool data
+    /// </summary>
+    [Collection("Viewer")]
+    public class CuttingToolCatalogTests : PluginJobTest
+    {
+        static readonly System.Reflection.PropertyInfo TempDir = typeof(KMV.Program).GetProperty("TempDir");
+
+        public CuttingToolCatalogTests()
+        {
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            var mcs = new MachineInfos { Service = Service };
+            mcs.Refresh(false);
+            Viewer.Setup(x => x.GetMachineInfos(true)).Returns(mcs);
+            // the viewer's own store of server data, keeping the edited tool data in its temporary folder
+            Viewer.Setup(x => x.DbManager).Returns((IViewerDbManager)Activator.CreateInstance(typeof(KMV.Program).Assembly.GetType("EvlaTix.KMV.DbManager"), Service));
+            TempDir.SetValue(null, Path.Combine(DataDir, "viewer-tmp"));
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+        }
+
+        public override void Dispose()
+        {
+            TempDir.SetValue(null, null);
+            base.Dispose();
+        }
+
+        static void Until(Func<bool> condition)
+        {
+            var until = DateTime.Now.AddSeconds(30);
+            while (!condition() && DateTime.Now < until) { Application.DoEvents(); Thread.Sleep(20); }
+        }
+
+        static WebBrowserFormSeqBase SeqOf(Form f) => (WebBrowserFormSeqBase)typeof(WebBrowserForm)
+            .GetProperty("Seq", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(f);
+
+        static System.Action OpenByMenu()
+        {
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            Assert.Equal("Catalog registration", item.Text);
+            return () => item.Action();
+        }
+
+        [Fact]
+        public void The_menu_item_logs_in_to_the_catalog_with_the_servers_login_and_shows_its_search_page()
+        {
+            Play(OpenByMenu(), (Is<WebBrowserForm>(), f =>
+            {
+                var seq = SeqOf(f);
+                Until(() => seq.WebBrowserVisible);
+                Assert.Equal("Tool catalog", f.Text);
+                Assert.EndsWith("/web/toolsunited_start.html", seq.Url.AbsoluteUri);
+                Assert.Equal("true", seq.ExecuteScriptAsync("$('#searchBtn').length>=1").Result);
+                f.Close();
+            }));
+        }
+
+        [Fact]
+        public void A_wrong_catalog_login_leaves_the_catalog_hidden_behind_its_message()
+        {
+            var admins = Path.Combine(DataDir, "admins.xml");
+            File.WriteAllText(admins, File.ReadAllText(admins).Replace(">catalog<", ">wrong<"));
+            Play(OpenByMenu(), (Is<WebBrowserForm>(), f =>
+            {
+                var error = Named<Label>(f, "lblError");
+                Until(() => error.Visible);
+                Assert.Contains("/web/toolsunited_account.html?Username=sample-tools", error.Text);
+                Assert.False(SeqOf(f).WebBrowserVisible);
+                f.Close();
+            }));
+        }
+
+        [Fact]
+        public void A_catalog_tool_is_added_to_the_chosen_machines_tool_data_on_the_server()
+        {
+            Play(OpenByMenu(), (Is<WebBrowserForm>(), f =>
+            {
+                var seq = SeqOf(f);
+                Until(() => seq.WebBrowserVisible);
+                seq.ExecuteScriptAsync("$('#searchBtn').click()").Wait();
+                var add = Named<Button>(f, "btnAddTool");
+                Until(() => add.Enabled);
+                add.PerformClick();
+            }), (Is<ToolAddForm>(), f =>
+            {
+                // the catalog's GTC data: 10 mm, 4 cutting edges, its order code and maker, a square end mill
+                Assert.Equal("10", Named<Control>(f, "nbxDiameter").Text);
+                Assert.Equal("4", Named<Control>(f, "nbxCutterCount").Text);
+                Assert.Equal("SEM-10", Named<TextBox>(f, "tbxModelNo").Text);
+                Assert.Equal("Mikawa Tool", Named<ComboBox>(f, "cbxToolChipMaker").Text);
+                Assert.Equal("End mill", Named<ComboBox>(f, "cbxCategory").Text);
+                Assert.Equal("Square", Named<ComboBox>(f, "cbxSubcategory").Text);
+                Click(f, "btnSelectMcInfo");
+                Type(f, "nbxToolNo", "12");
+                Type(f, "tbxToolName", "Square end mill 10");
+                Click(f, "btnAddTool");
+            }), (Is<McSelectForm>(), f =>
+            {
+                ((McSelectForm)f).View.SetSelectedValues(KMVL.Program.Viewer.GetMachineInfos(true).Where(x => x.McId == "mc-001"));
+                Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+            }), (IsMessage, f => Find<Button>(f).First(x => x.Text == "OK").PerformClick()),
+                (IsMessage, f => { Assert.Contains("The tool was added.", MessageOf(f)); Find<Button>(f).First().PerformClick(); }),
+                (Is<WebBrowserForm>(), f => f.Close()));
+
+            var tools = new Tools();
+            Assert.True(tools.Read(Path.Combine(DataDir, "files", "mc-001", "Config", "Tools.ini")));
+            var tool = tools.GetPathTools(0).Find(12);
+            Assert.Equal(("Square end mill 10", 10d, 4, "SEM-10", 2, 1, 1), (tool.Name, tool.Dia, tool.CutterCount, tool.ModelNo1, tool.Tool_ChipMaker, tool.ToolCategory, tool.ToolSubcategory));
+        }
+    }
+}
