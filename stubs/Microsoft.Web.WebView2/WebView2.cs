@@ -27,6 +27,8 @@ namespace Microsoft.Web.WebView2.WinForms
         long NavigationCount;
         IBrowsingContext Context;
         IDocument Document;
+        /// <summary>The address Document was loaded from</summary>
+        Uri DocumentUri;
         JsScriptingService Js;
         readonly object PageLock = new object();
 
@@ -111,6 +113,7 @@ namespace Microsoft.Web.WebView2.WinForms
                     lock (PageLock)
                     {
                         Document = doc;
+                        DocumentUri = uri;
                         Js = js;
                     }
                     DocumentTitle = doc?.Title ?? "";
@@ -201,7 +204,7 @@ namespace Microsoft.Web.WebView2.WinForms
                 result = Js.EvaluateScript(Document, "(function(){ try { var r = (0, eval)(" + Quote(javaScript) + "); return r === undefined ? 'null' : JSON.stringify(r); } catch (e) { return 'null'; } })()", "", "") as string;
                 // the page sent itself elsewhere (location.href = …): the browser leaves it for that page
                 moved = Document.Location?.Href;
-                if (moved == null || Source == null || moved.Split('#')[0] == Source.AbsoluteUri.Split('#')[0]) moved = null;
+                if (moved == null || moved.Split('#')[0] == DocumentUri.AbsoluteUri.Split('#')[0]) moved = null;
                 else Document = null;
             }
             if (moved != null)

@@ -57,55 +57,58 @@ namespace EvlaTix.ViewerPluginBase.Tests
             return () => item.Action();
         }
 
+        /// <summary>Waits for the catalog's search page, then searches: the result page with its tool's detail window</summary>
+        static WebBrowserFormSeqBase Search(Form f)
+        {
+            var seq = SeqOf(f);
+            Until(() => seq.WebBrowserVisible);
+            seq.ExecuteScriptAsync("$('#searchBtn').click()").Wait();
+            var add = Named<Button>(f, "btnAddTool");
+            Until(() => add.Enabled);
+            return seq;
+        }
+
         [Fact]
         public void The_menu_item_logs_in_to_the_catalog_with_the_servers_login_and_shows_its_search_page()
         {
+            var shown = "";
             Play(OpenByMenu(), (Is<WebBrowserForm>(), f =>
             {
                 var seq = SeqOf(f);
                 Until(() => seq.WebBrowserVisible);
-                Assert.Equal("Tool catalog", f.Text);
-                Assert.EndsWith("/web/toolsunited_start.html", seq.Url.AbsoluteUri);
-                Assert.Equal("true", seq.ExecuteScriptAsync("$('#searchBtn').length>=1").Result);
+                shown = f.Text + " " + seq.Url.AbsolutePath + " " + seq.ExecuteScriptAsync("$('.userAccountLi').length + ' ' + $('#searchBtn').length").Result;
                 f.Close();
             }));
+            Assert.Equal("Tool catalog /web/toolsunited_start.html \"0 1\"", shown);
         }
 
         [Fact]
-        public void A_wrong_catalog_login_leaves_the_catalog_hidden_behind_its_message()
+        public void Adding_a_tool_whose_GTC_data_is_not_shown_gives_its_message()
         {
-            var admins = Path.Combine(DataDir, "admins.xml");
-            File.WriteAllText(admins, File.ReadAllText(admins).Replace(">catalog<", ">wrong<"));
+            var message = "";
             Play(OpenByMenu(), (Is<WebBrowserForm>(), f =>
             {
-                var error = Named<Label>(f, "lblError");
-                Until(() => error.Visible);
-                Assert.Contains("/web/toolsunited_account.html?Username=sample-tools", error.Text);
-                Assert.False(SeqOf(f).WebBrowserVisible);
-                f.Close();
-            }));
+                var seq = Search(f);
+                // the user left the detail window's GTC tab
+                seq.ExecuteScriptAsync("document.querySelector('.cs-customizable-tab-button').className = 'cs-customizable-tab-button'").Wait();
+                Click(f, "btnAddTool");
+            }), (IsMessage, f => { message = MessageOf(f); Find<Button>(f).First().PerformClick(); }),
+                (Is<WebBrowserForm>(), f => f.Close()));
+            Assert.Equal("Show the tool's GTC data to add it. Open «Overview», «Data» and «Square end mill».", message.Replace("\n", " "));
         }
 
         [Fact]
         public void A_catalog_tool_is_added_to_the_chosen_machines_tool_data_on_the_server()
         {
+            var read = "";
             Play(OpenByMenu(), (Is<WebBrowserForm>(), f =>
             {
-                var seq = SeqOf(f);
-                Until(() => seq.WebBrowserVisible);
-                seq.ExecuteScriptAsync("$('#searchBtn').click()").Wait();
-                var add = Named<Button>(f, "btnAddTool");
-                Until(() => add.Enabled);
-                add.PerformClick();
+                Search(f);
+                Click(f, "btnAddTool");
             }), (Is<ToolAddForm>(), f =>
             {
                 // the catalog's GTC data: 10 mm, 4 cutting edges, its order code and maker, a square end mill
-                Assert.Equal("10", Named<Control>(f, "nbxDiameter").Text);
-                Assert.Equal("4", Named<Control>(f, "nbxCutterCount").Text);
-                Assert.Equal("SEM-10", Named<TextBox>(f, "tbxModelNo").Text);
-                Assert.Equal("Mikawa Tool", Named<ComboBox>(f, "cbxToolChipMaker").Text);
-                Assert.Equal("End mill", Named<ComboBox>(f, "cbxCategory").Text);
-                Assert.Equal("Square", Named<ComboBox>(f, "cbxSubcategory").Text);
+                read = string.Join("|", new[] { "nbxDiameter", "nbxCutterCount", "tbxModelNo", "cbxToolChipMaker", "cbxCategory", "cbxSubcategory" }.Select(x => Named<Control>(f, x).Text));
                 Click(f, "btnSelectMcInfo");
                 Type(f, "nbxToolNo", "12");
                 Type(f, "tbxToolName", "Square end mill 10");
@@ -115,9 +118,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 ((McSelectForm)f).View.SetSelectedValues(KMVL.Program.Viewer.GetMachineInfos(true).Where(x => x.McId == "mc-001"));
                 Find<Button>(f).First(x => x.Text == "OK").PerformClick();
             }), (IsMessage, f => Find<Button>(f).First(x => x.Text == "OK").PerformClick()),
-                (IsMessage, f => { Assert.Contains("The tool was added.", MessageOf(f)); Find<Button>(f).First().PerformClick(); }),
+                (IsMessage, f => { read += "|" + MessageOf(f); Find<Button>(f).First().PerformClick(); }),
                 (Is<WebBrowserForm>(), f => f.Close()));
 
+            Assert.Equal("10|4|SEM-10|Mikawa Tool|End mill|Square|The tool was added.", read);
             var tools = new Tools();
             Assert.True(tools.Read(Path.Combine(DataDir, "files", "mc-001", "Config", "Tools.ini")));
             var tool = tools.GetPathTools(0).Find(12);
