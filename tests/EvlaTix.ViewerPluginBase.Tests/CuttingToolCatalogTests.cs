@@ -127,5 +127,24 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var tool = tools.GetPathTools(0).Find(12);
             Assert.Equal(("Square end mill 10", 10d, 4, "SEM-10", 2, 1, 1), (tool.Name, tool.Dia, tool.CutterCount, tool.ModelNo1, tool.Tool_ChipMaker, tool.ToolCategory, tool.ToolSubcategory));
         }
+
+        [Fact]
+        public void A_tool_under_a_process_key_stands_apart_from_the_common_tool_of_its_number_and_is_written_with_the_tool_data()
+        {
+            var tools = new Tools();
+            tools.AddDefaultPath();
+            var key = new ToolsKey("", "OP10", "P-100", default(DateTime));
+            ToolAddSeq.AddToolForTools(tools.GetPathTools(0), new Tool { No = 5, Name = "common" }, ToolsKey.CreateCommonKey());
+            ToolAddSeq.AddToolForTools(tools.GetPathTools(0), new Tool { No = 5, Name = "op10" }, key);
+            var file = Path.Combine(DataDir, "Tools.ini");
+            Assert.True(tools.Write(file));
+
+            var read = new Tools();
+            Assert.True(read.Read(file));
+            var path = read.GetPathTools(0);
+            Assert.Equal(("common", "op10"), (path.Find(5).Name, path.OnumTools[new ToolsKey("", "OP10", "P-100", default(DateTime))][5].Name));
+            Assert.True(path.Contains(key, 5));
+            Assert.False(path.ContainsToolsKey(new ToolsKey("", "OP20", "P-100", default(DateTime))));
+        }
     }
 }
