@@ -1,6 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.Linq;
-using Ralvero.Common.Reflection;
 using Ralvero.Common.UI;
 using EvlaTix.AbnormalChipFragPrgPlugin.Edit;
 using EvlaTix.AbnormalChipFragPrgPlugin.Menu;
@@ -11,7 +9,6 @@ using GalleVio.SqlServerModel;
 using System;
 using System.Linq;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.AbnormalChipFragPrgPlugin
 {

@@ -1,11 +1,10 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KML;
-using EvlaTix.KML.KmService;
-using EvlaTix.KM_Model;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Mc;
+using EvlaTix.KMVL.ChipFragmentationPrgs.Ctrls;
 using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.ChipFragmentationPrgs;
@@ -13,7 +12,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.AbnormalChipFragPrgPlugin
 {

@@ -1,14 +1,11 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.KML.KmService;
-using EvlaTix.KM_Model;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
 using EvlaTix.ViewerPluginBase;
 using System;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.AbnormalChipFragPrgPlugin
 {

@@ -1,7 +1,5 @@
 using Ralvero.Common.Data;
 using EvlaTix.KML;
-using EvlaTix.KML.KmService;
-using EvlaTix.KM_Model;
 using EvlaTix.KMLib;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
 using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
@@ -27,7 +25,7 @@ namespace EvlaTix.AbnormalChipFragPrgPlugin
     /// <summary>
     /// Loggerコンフィグを取得
     /// </summary>
-    internal Config LoggerConfig => _editSeq.LoggerConfig;
+    internal KML.Config LoggerConfig => _editSeq.LoggerConfig;
 
     //=====================================================
     public ChipFragmentSeq( Edit.EditSeq editSeq)
@@ -40,6 +38,12 @@ namespace EvlaTix.AbnormalChipFragPrgPlugin
       IsAutoTuneEnable = false;
       IsNotChangeDefault = true;
     }
+
+    //----------------------------------------------
+    /// <summary>
+    /// 加工機選択後のページ (the wizard's ProcessSelectPage goes on to the program step)
+    /// </summary>
+    public override StepCtrlBase GetNextPageAfterSelectMc( ProcessSearchConfig searchConfig) => new ChipFlagPrgPage( _editSeq);
 
     #region マクロの生成
 

@@ -7,7 +7,6 @@ using EvlaTix.ViewerPluginBase;
 using System;
 using System.Collections.Generic;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.AbnormalChipFragPrgPlugin
 {

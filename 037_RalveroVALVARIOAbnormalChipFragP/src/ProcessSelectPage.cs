@@ -1,8 +1,6 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KML;
-using EvlaTix.KML.KmService;
-using EvlaTix.KM_Model;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMVL.Ctrls;

@@ -2,7 +2,6 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.AbnormalChipFragPrgPlugin.Properties;
 using EvlaTix.KMLib;
-using EvlaTix.ViewerExternalFormLib;
 using EvlaTix.ViewerPluginBase;
 using System.Collections.Generic;
 

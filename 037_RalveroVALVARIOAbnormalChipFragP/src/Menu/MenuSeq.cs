@@ -116,7 +116,7 @@ namespace EvlaTix.AbnormalChipFragPrgPlugin.Menu
             s.Add(ResStr(5).FormatStr(FeedUnitTypeMixIn.Name(abConfig.PrgCondition.FeedUnit)));
             s.Add(ResStr(6).FormatStr(RotationTypeMixIn.Name(abConfig.PrgCondition.RotationType)));
             s.Add(ResStr(7).FormatStr(abConfig.PrgCondition.AmpMultiplier));
-            s.Add(ResStr(8).FormatStr(FreqRateTypeMixin.ToDblValue(abConfig.PrgCondition.FreqRate)));
+            s.Add(ResStr(8).FormatStr(FreqRateTypeMixIn.ToDblValue(abConfig.PrgCondition.FreqRate)));
             s.Add(ResStr(9).FormatStr(abConfig.PrgCondition.PointsPerCycle));
 
             s.Add("*****");

@@ -18,6 +18,8 @@ namespace EvlaTix.KML
         public bool DetailLog { get; set; }
         public McConfig Mc { get; }
         public MeasConfig Meas { get; }
+        /// <summary>The high-speed measuring's macro variable (section "HighSampling")</summary>
+        public HighSamplingConfig HighSampling { get; } = new HighSamplingConfig();
 
         public MachineInfo McInfo => Mc.McInfo;
         public FanucConfig Fanuc => Mc.Fanuc;
@@ -40,6 +42,10 @@ namespace EvlaTix.KML
                 x.AddConfig(Mc);
                 x.AddSection("Meas");
                 x.AddConfig(Meas);
+                x.AddSection("HighSampling");
+                x.AddSetGet(v => HighSampling.HighSpeedMeasMacroWriteEnabled = v, () => HighSampling.HighSpeedMeasMacroWriteEnabled,
+                    nameof(HighSampling.HighSpeedMeasMacroWriteEnabled), () => false);
+                x.AddSetGet(v => HighSampling.HighSpeedMeasMacroNo = v, () => HighSampling.HighSpeedMeasMacroNo, nameof(HighSampling.HighSpeedMeasMacroNo), () => 0);
                 return x;
             }
         }

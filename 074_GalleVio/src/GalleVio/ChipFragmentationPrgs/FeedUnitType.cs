@@ -15,6 +15,8 @@ namespace GalleVio.ChipFragmentationPrgs
         mm_min = PerMin,
         [Ralvero.Common.Data.KeyValue("Name", "mm/min")]
         FeedPerMin = PerMin,
+        [Ralvero.Common.Data.KeyValue("Name", "mm/min")]
+        Miller = PerMin,
 
         [Ralvero.Common.Data.KeyValue("Name", "mm/rev")]
         PerRev = 1,
@@ -26,5 +28,7 @@ namespace GalleVio.ChipFragmentationPrgs
         mm_rev = PerRev,
         [Ralvero.Common.Data.KeyValue("Name", "mm/rev")]
         FeedPerSec = PerRev,
+        [Ralvero.Common.Data.KeyValue("Name", "mm/rev")]
+        Lathe = PerRev,
     }
 }

@@ -14,5 +14,7 @@ namespace GalleVio.ChipFragmentationPrgs
         V2_5 = 4,
         V0_125 = 5,
         V0_2 = 6,
+        X2 = 7,
+        X4 = 8,
     }
 }

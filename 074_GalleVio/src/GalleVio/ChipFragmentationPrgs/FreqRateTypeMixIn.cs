@@ -13,6 +13,8 @@ namespace GalleVio.ChipFragmentationPrgs
                 case FreqRateType.V2_5: return 2.5;
                 case FreqRateType.V0_125: return 0.125;
                 case FreqRateType.V0_2: return 0.2;
+                case FreqRateType.X2: return 2;
+                case FreqRateType.X4: return 4;
                 default: return 0.5;
             }
         }

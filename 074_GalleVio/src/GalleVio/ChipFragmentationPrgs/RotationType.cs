@@ -15,6 +15,8 @@ namespace GalleVio.ChipFragmentationPrgs
         S200 = Rpm,
         [Ralvero.Common.Data.KeyValue("Name", 1)]
         PerMin = Rpm,
+        [Ralvero.Common.Data.KeyValue("Name", 1)]
+        Fixed = Rpm,
 
         [Ralvero.Common.Data.KeyValue("Name", 2)]
         MPerMin = 1,
@@ -30,5 +32,7 @@ namespace GalleVio.ChipFragmentationPrgs
         CS = MPerMin,
         [Ralvero.Common.Data.KeyValue("Name", 2)]
         PerRev = MPerMin,
+        [Ralvero.Common.Data.KeyValue("Name", 2)]
+        Rotate = MPerMin,
     }
 }

@@ -19,6 +19,9 @@ namespace GalleVio.SqlServerModel
         [KeyValue("Name", 1)]
         Main = 1,
 
+        [KeyValue("Name", 1)]
+        Spindle = Main,
+
         /// <summary>
         /// X軸
         /// </summary>

@@ -30,5 +30,11 @@ namespace GalleVio.SqlServerModel
         /// </summary>
         [KeyValue("Name", "MQTT")]
         Mqtt = 3,
+
+        /// <summary>
+        /// SignalTap3
+        /// </summary>
+        [KeyValue("Name", "SignalTap3")]
+        SignalTap3 = 4,
     }
 }

@@ -68,7 +68,7 @@ namespace GalleVio.SqlServerModel
     /// The program blocks selected on one path: the spans the user chose, and the blocks the logger
     /// watches (the chosen ones with the valid blocks run up to two seconds before them), by program.
     /// </summary>
-    public class ProgramDetail : ConfigBase
+    public partial class ProgramDetail : ConfigBase
     {
         public List<EvlaTix.KMLib.Mc.PrgSpan> SelectedSpans { get; set; } = new List<EvlaTix.KMLib.Mc.PrgSpan>();
         public string MainPrgName { get; set; } = "";
@@ -99,6 +99,14 @@ namespace GalleVio.SqlServerModel
                 f.AddConfigList(() => SelectedSpans, nameof(SelectedSpans));
                 f.Add(x => x.MainPrgName, "");
                 f.AddDictionary(() => VerifiedPrgRowNoSet, nameof(VerifiedPrgRowNoSet));
+                f.Add(x => x.PrgName, "");
+                f.Add(x => x.ContainsMultiPrg, false);
+                f.Add(x => x.IsMainPrg, false);
+                f.Add(x => x.EstimatedTime, 0.0);
+                f.Add<List<int>>(x => x.PrgRowNoList, new List<int>());
+                f.Add(x => x.MainRowEndFlag, false);
+                f.Add(x => x.StartIsSub, false);
+                f.Add(x => x.StartPrgRowNo, 0);
                 return f;
             }
         }

@@ -9,7 +9,6 @@ using EvlaTix.KML;
 using EvlaTix.KMLib.Work;
 using System.Collections.Generic;
 using EvlaTix.KMVL.Ctrls;
-using ViewerPlugin;
 using GalleVio;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
@@ -20,6 +19,8 @@ using EvlaTix.KMVL;
 using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
 using EvlaTix.AbnormalChipFragPrgPlugin.Menu;
+using ProcessSearchConfig = EvlaTix.KMVL.Ctrls.ProcessSearchConfig;
+using Program = EvlaTix.ViewerPluginBase.Program;
 
 namespace EvlaTix.AbnormalChipFragPrgPlugin.Edit
 {
@@ -46,7 +47,7 @@ namespace EvlaTix.AbnormalChipFragPrgPlugin.Edit
     public MachineInfo CurrentMcInfo { get; set; }
     public ChipFragmentSeq ChipFragmentSeq { get; set; }
     public List<AbnormalChipFragPrgInfo> DbSettings { get; set; }
-    internal Config LoggerConfig { get; set; } = new Config();
+    internal KML.Config LoggerConfig { get; set; } = new KML.Config();
     public MainForm Form { get; set; }
     public bool IsEditing
     {

@@ -5,6 +5,7 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using GalleVio.ChipFragmentationPrgs;
+using EvlaTix.KMLib.Mc;
 using EvlaTix.KMVL.Ctrls;
 using EvlaTix.KMVL.ChipFragmentationPrgs.Seqs;
 
@@ -37,6 +38,18 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs.Ctrls
 
         List<PrgCondition> Conditions => new List<PrgCondition> { Condition };
 
+        /// <summary>The conditions edited (one)</summary>
+        public List<PrgCondition> GetConditions() => Conditions;
+
+        /// <summary>Picks the first of the spans as the target, as a pick on the graph does</summary>
+        public void SetSelectSpan(List<PrgSpan> spans)
+        {
+            if (spans.Count > 0) spanSelect.SelectTargetSpan(spans[0]);
+        }
+
+        /// <summary>The step after this one: the result</summary>
+        public virtual Control GetForwardPage() => new Seqs.ResultCtrl();
+
         public override void Init()
         {
             if (Condition != null) return;
@@ -61,7 +74,7 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs.Ctrls
                 if (Seq.CheckCondition(Conditions).Not()) return;
                 Skin.Progress(ResStr(2), () => Seq.CalcResult(Conditions));
                 if (Seq.ConfirmCondition(Conditions).Not()) return;
-                NavigationFrame.Navigate(new Seqs.ResultCtrl());
+                NavigationFrame.Navigate(GetForwardPage());
             }
             catch (Exception ex)
             {

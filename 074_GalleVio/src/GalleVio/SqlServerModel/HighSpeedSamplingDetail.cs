@@ -1,0 +1,80 @@
+using System;
+using System.Collections.Generic;
+using Ralvero.Common.Data;
+
+namespace GalleVio.SqlServerModel
+{
+    /// <summary>
+    /// The detail of a high-speed sampling setting (kept in its DetailsByte): the process, the programs and the
+    /// axes it measures, and what the logger does with the measured values.
+    /// </summary>
+    public class HighSpeedSamplingDetail : ConfigBase
+    {
+        public string Id { get; set; } = "";
+        public string McId { get; set; } = "";
+        public string Name { get; set; } = "";
+        public bool IsEnabled { get; set; } = true;
+        /// <summary>Set by an abnormal chip-fragmentation setting, which owns this detail</summary>
+        public bool IsChipFragmentConfig { get; set; }
+        public bool IsEnabledMacroValueFeedback { get; set; }
+        public HighSamplingMeasDevice MeasDevice { get; set; }
+        public int DataSaveSpanMsec { get; set; }
+        public DateTime ProcessStartTime { get; set; }
+        public string WorkPartsNo { get; set; } = "";
+        public string ProcessName { get; set; } = "";
+        public string MainPrgNo { get; set; } = "";
+        public List<ProgramDetail> ProgramDetails { get; set; } = new List<ProgramDetail>();
+        public List<AxisDetail> AxisDetails { get; set; } = new List<AxisDetail>();
+
+        IniFlow<HighSpeedSamplingDetail> Flow
+        {
+            get
+            {
+                var f = new IniFlow<HighSpeedSamplingDetail>(this);
+                f.Add(x => x.Id, "");
+                f.Add(x => x.McId, "");
+                f.Add(x => x.Name, "");
+                f.Add(x => x.IsEnabled, true);
+                f.Add(x => x.IsChipFragmentConfig, false);
+                f.Add(x => x.IsEnabledMacroValueFeedback, false);
+                f.Add(x => x.MeasDevice, HighSamplingMeasDevice.Focas);
+                f.Add(x => x.DataSaveSpanMsec, 0);
+                f.Add(x => x.ProcessStartTime, default(DateTime));
+                f.Add(x => x.WorkPartsNo, "");
+                f.Add(x => x.ProcessName, "");
+                f.Add(x => x.MainPrgNo, "");
+                f.AddConfigList(() => ProgramDetails, nameof(ProgramDetails));
+                f.AddConfigList(() => AxisDetails, nameof(AxisDetails));
+                return f;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    /// <summary>An axis a high-speed sampling setting measures, and the data it takes of it</summary>
+    public class AxisDetail : ConfigBase
+    {
+        public AxisType Axis { get; set; }
+        public int DataType { get; set; }
+        public bool IsEnabledThreshold { get; set; }
+        public int MainAxisNo { get; set; }
+
+        IniFlow<AxisDetail> Flow
+        {
+            get
+            {
+                var f = new IniFlow<AxisDetail>(this);
+                f.Add(x => x.Axis, AxisType.None);
+                f.Add(x => x.DataType, 0);
+                f.Add(x => x.IsEnabledThreshold, false);
+                f.Add(x => x.MainAxisNo, 0);
+                return f;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+}
