@@ -75,6 +75,8 @@ namespace GalleVio.ServiceArgses
         public string PhotoId { get; set; }
         /// <summary>The drive recorder's movie of the photo instead of the photo</summary>
         public bool IsDriveRecorder { get; set; }
+        /// <summary>The small preview instead of the photo</summary>
+        public bool IsPreview { get; set; }
     }
 
     public partial class GetPhotoFileResult

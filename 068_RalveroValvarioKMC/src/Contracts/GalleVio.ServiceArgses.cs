@@ -77,6 +77,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class DeleteChipDetectionConfigArgs
     {
+        public System.Collections.Generic.List<string> Ids { get; set; }
     }
     public partial class DeleteCycleTimeAnalysisDataArgs
     {
@@ -127,6 +128,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class DeleteToolWearConfigArgs
     {
+        public System.Collections.Generic.List<string> Ids { get; set; }
     }
     public partial class DeleteTransferLinkInfoArgs
     {
@@ -718,6 +720,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdateChipDetectionConfigArgs
     {
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.ChipDetectionConfig> Configs { get; set; }
     }
     public partial class UpdateDeviceInstallAppListArgs
     {
@@ -840,6 +843,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdateToolWearConfigArgs
     {
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.ToolWearConfig> Configs { get; set; }
     }
     public partial class UpdateTransferLinkInfoArgs
     {

@@ -391,6 +391,8 @@ namespace GalleVio
     }
     public partial class RemoteConfig
     {
+        /// <summary>The machine's remote cameras</summary>
+        public GalleVio.Remotes.RemoteCameraConfig CameraConfig { get; set; }
     }
     public partial class RemoteDesktopConfig
     {

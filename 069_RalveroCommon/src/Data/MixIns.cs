@@ -373,6 +373,11 @@ namespace Ralvero.Common.Data
         {
             try { action(); } finally { obj?.Dispose(); }
         }
+        /// <summary>Runs func (which sets the object's replacement), then disposes the object; func's value</summary>
+        public static T DisposeAfter<T>(this T obj, Func<T> func) where T : IDisposable
+        {
+            try { return func(); } finally { obj?.Dispose(); }
+        }
         /// <summary>"Name=Value, …" of the object's public properties, for logs</summary>
         public static string GetDump(this object obj) =>
             obj == null ? "null" : string.Join(", ", obj.GetType().GetProperties().Where(x => x.GetIndexParameters().Length == 0).Select(x => $"{x.Name}={x.GetValue(obj)}"));

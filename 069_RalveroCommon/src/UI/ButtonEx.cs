@@ -92,4 +92,10 @@ namespace Ralvero.Common.UI
         public const EnlargeSize Normal = EnlargeSize.Normal;
         public const EnlargeSize AutoSize = EnlargeSize.AutoSize;
     }
+
+    /// <summary>The sizes under another name some designers give them (Fit: the image fitted to the button)</summary>
+    public static class ButtonExBackgroundSize
+    {
+        public const EnlargeSize Fit = EnlargeSize.AutoSize;
+    }
 }

@@ -56,6 +56,13 @@ namespace Ralvero.Common.UI
 
         public void SetItems(IEnumerable<T> items) => SetItems(items, x => Convert.ToString(x));
 
+        /// <summary>The items listed (set as SetItems sets them)</summary>
+        public List<Nameable<T>> Items
+        {
+            get => _items;
+            set => SetItems(value);
+        }
+
         public void SetItems(IEnumerable<T> items, Func<T, string> nameConverter) =>
             SetItems(items.Select(x => new Nameable<T>(nameConverter(x), x)));
 

@@ -31,8 +31,8 @@ namespace GalleVio.AzureDb
         public string MainPrgNo { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string PrgNo { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string ToolNo { get; set; } = "";
+        [Column(DbType = "Int NOT NULL")]
+        public int ToolNo { get; set; } = -1;
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string ToolName { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]

@@ -37,5 +37,10 @@ namespace GalleVio.Remotes
         /// </summary>
         [KeyValue("Name", 11)]
         DataChanged = 5,
+        /// <summary>The names the photo search's timing filter uses</summary>
+        WhenMacroChanged = MacroChanged,
+        WhenProcessEnd = ProcessEnd,
+        WhenPause = Pause,
+        WhenDataChanged = DataChanged,
     }
 }

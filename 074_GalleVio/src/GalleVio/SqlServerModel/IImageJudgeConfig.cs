@@ -72,6 +72,11 @@ namespace GalleVio.SqlServerModel
         /// <summary>全ての値を検証して、必要ならば例外を送出します。</summary>
         void ValidateAll();
 
+        /// <summary>The machine, the tool (where the kind has one) and the camera are chosen, else an exception</summary>
+        void ValidateMcId();
+        void ValidateTool();
+        void ValidateCamera();
+
         /// <summary>マクロ指定値の許容値範囲を取得します。</summary>
         Range<int> MacroValueRange { get; }   
 

@@ -47,6 +47,8 @@ namespace GalleVio.SqlServerModel
         public double SamplingPer { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string SizeAttenuation { get; set; } = "";
+        /// <summary>The size attenuation as the config's details show it</summary>
+        public string SizeAttenuationStr => SizeAttenuation;
         [Column(DbType = "Float NOT NULL")]
         public double LearningRatio { get; set; }
         [Column(DbType = "Float NOT NULL")]
@@ -55,7 +57,7 @@ namespace GalleVio.SqlServerModel
         public double AbnormalPixelCountThreshold { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string RemoteMcId { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string InferOnEdge { get; set; } = "";
+        [Column(DbType = "Bit NOT NULL")]
+        public bool InferOnEdge { get; set; }
     }
 }

@@ -3,7 +3,6 @@ using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
 using GalleVio.SqlServerModel;
-using EvlaTix.KmCommon;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
@@ -137,7 +136,7 @@ namespace EvlaTix.RemoteCameraPlugin
 
         private static string ResStr(int no)
         {
-            return global::ViewerPlugin.ResStr.Get(nameof(AreaPtsPage), no);
+            return ViewerPlugin.ResStr.Get(nameof(AreaPtsPage), no);
         }
     }
 }

@@ -1,5 +1,6 @@
+using Common = Ralvero.Common;
 using System;
-using ViewerPlugin = EvlaTix.ViewerPluginBase.Plugin;
+using Ralvero.Common.Data;
 using VPCtrl = EvlaTix.KMLib.Controls;
 using SqlModel = GalleVio.SqlServerModel;
 

@@ -9,7 +9,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLL.Configs;
-using EvlaTix.KMLL.Skins;
 using EvlaTix.RemoteCameraPlugin.ChipDetections;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;

@@ -3,7 +3,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.ViewerPluginBase;
-using GalleVio.Views;
 
 namespace EvlaTix.RemoteCameraPlugin
 {

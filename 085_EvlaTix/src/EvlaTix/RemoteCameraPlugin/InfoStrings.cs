@@ -5,7 +5,6 @@ using EvlaTix.KMLL.Configs;
 using GalleVio;
 using GalleVio.Remotes;
 using GalleVio.SqlServerModel;
-using ViewerPlugin;
 
 namespace EvlaTix.RemoteCameraPlugin {
     static class InfoStrings {

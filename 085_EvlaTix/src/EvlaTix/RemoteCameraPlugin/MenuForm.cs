@@ -1,6 +1,5 @@
 using EvlaTix.KMLib.Forms;
 using System;
-using EvlaTix.RemoteCameraPlugin.AiAlarms;
 using Ralvero.Common.UI;
 using Viewer = EvlaTix.ViewerPluginBase.Program;
 
@@ -26,6 +25,7 @@ namespace EvlaTix.RemoteCameraPlugin
 			btnPhoto.Text = ResStr(3);
             btnChipDetection.Text = ResStr(4);
             btnAiAlarm.Text = ResStr(5);
+            btnAiAlarm.Enabled = false; // AiAlarms/ is not in the build yet
             Text = ResStr(6);
 		}
 
@@ -52,7 +52,7 @@ namespace EvlaTix.RemoteCameraPlugin
 
         private void btnAiAlarm_Click(object sender, EventArgs e)
         {
-            new AiAlarmSeq().ShowForm();
+            // The image anomaly AI (AiAlarms/) is not in the build yet: new AiAlarmSeq().ShowForm();
             Close();
         }
 

@@ -3,17 +3,15 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.IO;
+using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.RemoteCameraPlugin.ToolWears;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
-using GalleVio.ImageJudge.Archives;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
-using GalleVio.Views;
 
 namespace EvlaTix.RemoteCameraPlugin
 {

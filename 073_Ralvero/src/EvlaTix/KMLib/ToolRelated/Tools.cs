@@ -109,7 +109,7 @@ namespace EvlaTix.KMLib.ToolRelated
         public bool Contains(int no) => ContainsKey(no);
         /// <summary>The tools by number</summary>
         public PathTools Items => this;
-        public PathTools ToolNoKeyItems => this;
+        public SortedList<int, Tool> ToolNoKeyItems => new SortedList<int, Tool>(this);
         public ToolExcel Excel(ToolInfos toolInfos) => new ToolExcel(this, toolInfos);
     }
 
@@ -126,6 +126,9 @@ namespace EvlaTix.KMLib.ToolRelated
         public SortedDictionary<int, PathTools> Paths { get; } = new SortedDictionary<int, PathTools>();
 
         /// <summary>The tools of a path; a path not in the data gives an empty list</summary>
+        /// <summary>The first path's tools (an empty list when there is none)</summary>
+        public PathTools First => Paths.Values.FirstOrDefault() ?? new PathTools();
+
         public PathTools GetPathTools(int pathIndex) => Paths.TryGetValue(pathIndex, out var ret) ? ret : new PathTools();
 
         /// <summary>Whether the machine's tools are numbered as H (turret) tools</summary>

@@ -30,6 +30,14 @@ namespace GalleVio.AzureDb.SearchConditions
         public List<string> SelectedProcessNameList { get; set; } = new List<string>();
         public bool MainProgramFilterEnabled { get; set; }
         public List<string> SelectedMainProgramList { get; set; } = new List<string>();
+        public bool CameraNameFilterEnabled { get; set; }
+        public List<string> SelectedCameraNameList { get; set; } = new List<string>();
+        /// <summary>Only the photos taken at the timings turned on below</summary>
+        public bool TimingFilterEnabled { get; set; }
+        public bool WhenMacroChangedEnabled { get; set; }
+        public bool WhenProcessEndEnabled { get; set; }
+        public bool WhenPauseEnabled { get; set; }
+        public bool WhenDataChangedEnabled { get; set; }
 
         /// <summary>Reads and writes this class's keys; a derived condition adds its own after them</summary>
         protected IniFlow<PhotoSearchCondition> GetFlow()
@@ -55,6 +63,13 @@ namespace GalleVio.AzureDb.SearchConditions
             flow.Add(x => x.SelectedProcessNameList, new List<string>());
             flow.Add(x => x.MainProgramFilterEnabled, false);
             flow.Add(x => x.SelectedMainProgramList, new List<string>());
+            flow.Add(x => x.CameraNameFilterEnabled, false);
+            flow.Add(x => x.SelectedCameraNameList, new List<string>());
+            flow.Add(x => x.TimingFilterEnabled, false);
+            flow.Add(x => x.WhenMacroChangedEnabled, false);
+            flow.Add(x => x.WhenProcessEndEnabled, false);
+            flow.Add(x => x.WhenPauseEnabled, false);
+            flow.Add(x => x.WhenDataChangedEnabled, false);
             return flow;
         }
 

@@ -11,7 +11,6 @@ using GalleVio.SqlServerModel;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using Ralvero.Common.Logging;
 
 using EvlaTix.KMLib.Controls;
 

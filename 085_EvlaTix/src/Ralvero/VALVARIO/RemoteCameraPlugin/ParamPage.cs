@@ -9,7 +9,6 @@ using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.SqlServerModel;
-using ViewerPlugin;
 
 // 警告対策(Sonar)
 #pragma warning disable CS1591

@@ -8,7 +8,6 @@ using EvlaTix.ViewerPluginBase;
 using EvlaTix.KMLib;
 using EvlaTix.KMLL.Configs;
 using Ralvero.Common.UI;
-using ViewerPlugin;
 
 namespace EvlaTix.RemoteCameraPlugin
 {

@@ -9,6 +9,8 @@ namespace EvlaTix.KMLL.Configs
     {
         public static List<ImageJudgeType> GetAll() => Info.GetAll();
         public static string Name(this ImageJudgeType type) => Info[type].GetName();
+        public static bool ToolSupport(this ImageJudgeType type) => Info[type].GetValue<bool>("ToolSupport");
+        public static bool FilterSupport(this ImageJudgeType type) => Info[type].GetValue<bool>("FilterSupport");
 
         private static EnumInfo<ImageJudgeType> Info { get; } = new EnumInfo<ImageJudgeType>(PipeApp.ResStr, nameof(ImageJudgeType));
     }

@@ -40,7 +40,7 @@ namespace EvlaTix.RemoteCameraPlugin.ChipDetections {
 			Seq.Analyze();
 			editor.Update(false);
 			// Deferred so zooming happens after the page has its final size.
-			BeginInvoke(imageView.AdjustZoom);
+			BeginInvoke(new System.Action(imageView.AdjustZoom));
 		}
 
 		public override void GoForward() {

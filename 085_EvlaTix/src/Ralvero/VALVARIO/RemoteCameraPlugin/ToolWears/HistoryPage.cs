@@ -9,7 +9,6 @@ using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
 using OpenCvSharp.Extensions;
 using EvlaTix.KMLL.Configs;
-using GalleVio.Converters;
 
 namespace EvlaTix.RemoteCameraPlugin.ToolWears
 {
