@@ -55,6 +55,9 @@ namespace KmcServer
                 FocusType = r.Length > 14 ? r[14] : "",
                 FanucCustomMacroEnabled = r.Length > 15 && bool.Parse(r[15]),
             }).ToList();
+            // Machines with a remote camera (remote_cameras.csv: McId,Name of each camera)
+            foreach (var r in Rows("remote_cameras.csv"))
+                Machines.Where(m => m.McId == r[0]).ToList().ForEach(m => m.IsRemoteCameraEnabled = true);
             // Each machine's processing capacity in hours a day (process_capacities.csv: McId,ProcessCapacity)
             foreach (var r in Rows("process_capacities.csv"))
                 Machines.Where(m => m.McId == r[0]).ToList().ForEach(m => m.ProcessCapacity = double.Parse(r[1], CultureInfo.InvariantCulture));

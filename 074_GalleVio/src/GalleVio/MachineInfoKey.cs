@@ -77,6 +77,8 @@ namespace GalleVio
         public DateTime GetOperationWriteUtcDate() => OperationWriteTimeUtc;
         /// <summary>Whether the machine's FANUC control has the custom macro option (MachineInfo reads it under the same name)</summary>
         public bool FanucCustomMacroEnabled { get; set; }
+        /// <summary>Whether the machine has an in-machine camera (MachineInfo reads it under the same name)</summary>
+        public bool IsRemoteCameraEnabled { get; set; }
         /// <summary>OperationWriteTimeUtc as local time text</summary>
         public string OperationWriteTime => OperationWriteTimeUtc.ToLocalTime().ToString("yyyy/MM/dd HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture);
 
@@ -118,6 +120,7 @@ namespace GalleVio
                 flow.Add(x => x.WelderSerialNo, "");
                 flow.Add(x => x.OperationWriteTimeUtc, "OperationWriteTimeUtc", default(DateTime));
                 flow.Add(x => x.FanucCustomMacroEnabled, false);
+                flow.Add(x => x.IsRemoteCameraEnabled, false);
                 flow.AddRead(() => UsingMacroInfo = UsingMacroInfo.Parse(flow.Ini.GetValue(nameof(UsingMacroInfo), "")));
                 flow.AddWrite(() => flow.Ini.SetValue(nameof(UsingMacroInfo), UsingMacroInfo.ToString()));
                 return flow;

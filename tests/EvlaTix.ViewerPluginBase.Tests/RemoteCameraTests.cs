@@ -1,0 +1,116 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.RemoteCameraPlugin;
+using GalleVio.SqlServerModel;
+using Moq;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The in-machine camera (085): its menu's tool wear and chip detection lists of mc-001 (the machine with cameras
+    /// in remote_cameras.csv), from tool_wear_configs.xml ("End mill T3 wear": photo PH-3, the area around the tool
+    /// of PH-1/PH-3's dark square, threshold 128) and chip_detection_configs.xml ("Table chips": base PH-1, test PH-3);
+    /// PH-3 is PH-1 with a 6×4 bright wear mark on the tool and two bright chips beside it. The analyses run
+    /// Ralvero.Common.IA on Resources/ToolWear.db and ChipDetection.db.
+    /// </summary>
+    [Collection("Viewer")]
+    public class RemoteCameraTests : PluginJobTest
+    {
+        public RemoteCameraTests()
+        {
+            var mcs = new MachineInfos { Service = Service };
+            mcs.Refresh(false);
+            Viewer.Setup(x => x.GetMachineInfos(false)).Returns(mcs);
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            Viewer.Setup(x => x.ExePath).Returns(AppDomain.CurrentDomain.BaseDirectory);
+            Viewer.Setup(x => x.Config.DeveloperDebug).Returns(false);
+            ViewerPlugin.Config.McIds = new List<string> { "mc-001" };
+        }
+
+        public override void Dispose()
+        {
+            ViewerPlugin.Config.McIds = new List<string>();
+            base.Dispose();
+        }
+
+        static List<string[]> Rows(Form f) => Named<DataGridView>(f, "dgv").Rows.Cast<DataGridViewRow>()
+            .Select(r => r.Cells.Cast<DataGridViewCell>().Select(x => x.Value?.ToString() ?? "").ToArray()).ToList();
+
+        static void WaitFor(Func<bool> done)
+        {
+            var until = DateTime.Now.AddSeconds(5);
+            while (!done() && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(20); }
+        }
+
+        /// <summary>The menu item, then the menu's button: the list it opens (closed by the user) and its rows</summary>
+        List<string[]> ListOpenedBy(string button)
+        {
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            Assert.Equal("In-machine camera", item.Text);
+            List<string[]> rows = null;
+            Play(() => item.Action(),
+                (Is<MenuForm>(), f => Click(f, button)),
+                (Is<ConfigForm>(), f => { WaitFor(() => Rows(f).Count > 0); rows = Rows(f); f.Close(); }));
+            return rows;
+        }
+
+        [Fact]
+        public void The_menus_tool_wear_lists_the_configs_of_the_chosen_machine()
+        {
+            var rows = ListOpenedBy("btnToolWear");
+            Assert.Equal(new[] { "End mill T3 wear", "MC-1 Vertical center", "3", "Camera 1", "ProcessEnd", "ON" }, rows.Single().Take(6));
+        }
+
+        [Fact]
+        public void The_menus_chip_detection_lists_the_configs_of_the_chosen_machine()
+        {
+            var rows = ListOpenedBy("btnChipDetection");
+            Assert.Equal(new[] { "Table chips" }, rows.Select(r => r[0]));
+            Assert.Equal("OFF", rows[0][5]);
+        }
+
+        /// <summary>The binarization page of the config's edit: the worn pixels inside the area at the config's threshold and at Otsu's</summary>
+        [Fact]
+        public void The_tool_wear_analysis_counts_the_worn_pixels_inside_the_area()
+        {
+            var seq = new ToolWearSeq();
+            var config = Service.GetToolWearConfigs(new GalleVio.ServiceArgses.GetToolWearConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            // (Edit would open the wizard, whose step labels are WPF in an ElementHost: Mono cannot load it)
+            var edit = (ToolWearEditSeq)seq.EditSeq;
+            edit.Config = config;
+            edit.RefreshImage();
+            using (var form = new Form())
+            {
+                var page = new BinarizationPage { Tag = edit };
+                form.Controls.Add(page);
+                form.Show();
+                Assert.Equal(128, edit.Config.BinarizationThreshold);
+                Assert.Equal(24, edit.PixelCount);
+                Click(page, "btnBinarizationThresholdCalc");
+                // Otsu's threshold of the area's dark tool and bright mark replaces the config's
+                Assert.InRange(edit.Config.BinarizationThreshold, 0, 127);
+                Assert.Equal(24, edit.PixelCount);
+                Assert.Equal(64, edit.BinDestImage.Width);
+            }
+        }
+
+        /// <summary>The base and test photos' edges: the test photo's new edges (the wear mark and the chips) in the area</summary>
+        [Fact]
+        public void The_chip_detection_analysis_finds_the_new_edges_of_the_test_photo()
+        {
+            var seq = new ChipDetectionSeq();
+            var config = Service.GetChipDetectionConfigs(new GalleVio.ServiceArgses.GetChipDetectionConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            var edit = (ChipDetectionEditSeq)seq.EditSeq;
+            edit.Config = config;
+            edit.Analyze();
+            Assert.Equal(5, edit.AnalyzeImages.Count);
+            Assert.InRange(edit.NgCountPer, 1, 20);
+            Assert.True(edit.Config.BaseEdgeCounts.Single() > 0);
+        }
+    }
+}
