@@ -26,7 +26,9 @@ namespace EvlaTix.RemoteCameraPlugin
         readonly Label lblInfo = new Label { Name = "lblInfo", Dock = DockStyle.Right, Width = 260 };
         readonly FlowLayoutPanel pnlButtons = new FlowLayoutPanel { Dock = DockStyle.Top, Height = 36 };
         readonly Panel pnlList = new Panel { Dock = DockStyle.Fill };
-        ConfigEditer editer;
+        // A Control, not a ConfigEditer: its WPF step labels (an ElementHost) do not load under Mono, and a field of
+        // its type would keep this list from loading too
+        Control editer;
 
         public ConfigSeqBase Seq { get; }
 
