@@ -74,6 +74,35 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("OFF", rows[0][5]);
         }
 
+        /// <summary>Copy with no row selected gives its message; the selected row's copy is stored with judging off and listed</summary>
+        [Fact]
+        public void A_copied_config_is_stored_with_judging_off_and_listed()
+        {
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            string message = null;
+            List<string[]> rows = null;
+            Play(() => item.Action(),
+                (Is<MenuForm>(), f => Click(f, "btnToolWear")),
+                (Is<ConfigForm>(), f => { WaitFor(() => Rows(f).Count > 0); Click(f, "btnCopy"); }),
+                (IsMessage, box => { message = MessageOf(box); box.Close(); }),
+                (Is<ConfigForm>(), f =>
+                {
+                    Named<DataGridView>(f, "dgv").Rows[0].Selected = true;
+                    Click(f, "btnCopy");
+                    rows = Rows(f);
+                    f.Close();
+                }));
+
+            Assert.Equal("Select a setting in the list.", message.Trim());
+            Assert.Equal(new[] { "End mill T3 wear", "Copy of End mill T3 wear" }, rows.Select(r => r[0]));
+            Assert.Equal("OFF", rows[1][5]);
+            var stored = Service.GetToolWearConfigs(new GalleVio.ServiceArgses.GetToolWearConfigArgs { McIds = new List<string> { "mc-001" } });
+            var copy = stored.Single(x => x.Name == "Copy of End mill T3 wear");
+            Assert.NotEqual("TW-1", copy.Id);
+            Assert.Equal(stored.Single(x => x.Id == "TW-1").AreaPts, copy.AreaPts);
+        }
+
         /// <summary>The binarization page of the config's edit: the worn pixels inside the area at the config's threshold and at Otsu's</summary>
         [Fact]
         public void The_tool_wear_analysis_counts_the_worn_pixels_inside_the_area()
