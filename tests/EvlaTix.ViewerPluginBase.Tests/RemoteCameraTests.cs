@@ -128,7 +128,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             }
         }
 
-        /// <summary>The base and test photos' edges: the test photo's new edges (the wear mark and the chips) in the area</summary>
+        /// <summary>The base and test photos' edges: the share of the area's meshes with new edges (the wear mark and the chips) in the test photo</summary>
         [Fact]
         public void The_chip_detection_analysis_finds_the_new_edges_of_the_test_photo()
         {
@@ -138,7 +138,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             edit.Config = config;
             edit.Analyze();
             Assert.Equal(5, edit.AnalyzeImages.Count);
-            Assert.InRange(edit.NgCountPer, 1, 20);
+            // of the 4 × 4 meshes, those with a chip (top left, bottom right) or the wear mark have new edges over 3 %
+            Assert.InRange(edit.NgCountPer, 12, 25);
             Assert.True(edit.Config.BaseEdgeCounts.Single() > 0);
         }
     }
