@@ -414,6 +414,8 @@ namespace GalleVio
     }
     public partial class RemoteConfig
     {
+        /// <summary>The machine's remote cameras</summary>
+        public GalleVio.Remotes.RemoteCameraConfig CameraConfig { get; set; }
     }
     public partial class RemoteDesktopConfig
     {
