@@ -54,7 +54,7 @@ namespace Ralvero.Common.Data
         /// <summary>Runs the action under the lock named by the text (Skin.LockByStr)</summary>
         public static void LockByStr(this string str, Action act) => Skin.LockByStr(str, act);
         /// <summary>Every line break (CRLF, CR or LF) replaced by the text given</summary>
-        public static string ReplaceCRLF(this string str, string replacement) => (str ?? "").Replace("\r\n", "\n").Replace("\r", "\n").Replace("\n", replacement);
+        public static string ReplaceCRLF(this string str, string replacement = "") => (str ?? "").Replace("\r\n", "\n").Replace("\r", "\n").Replace("\n", replacement);
         public static bool EqualsIgnoreCase(this string str, string other) => string.Equals(str, other, StringComparison.OrdinalIgnoreCase);
         public static bool EndsWithIgnoreCase(this string str, string value) => (str ?? "").EndsWith(value ?? "", StringComparison.OrdinalIgnoreCase);
         /// <summary>Equal ignoring case and surrounding blanks</summary>

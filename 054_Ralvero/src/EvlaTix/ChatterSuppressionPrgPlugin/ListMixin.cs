@@ -19,6 +19,6 @@ public static class ListMixin
   /// Trims only when at least three items remain after it, so 2 items stay as 2.
   /// </summary>
   public static List<T> CutFirstAndLast<T>(this List<T> baseList)
-    => baseList.Count >= 3 ? baseList.Skip(1).SkipLast(1).ToList(): baseList.ToList();
+    => baseList.Count >= 3 ? baseList.Skip(1).Take(baseList.Count - 2).ToList(): baseList.ToList();
 
 }

@@ -52,7 +52,7 @@ namespace EvlaTix.ChatterSuppressionPrgPlugin {
           return string.Empty;
         }
 
-        var process = CurrentResult.MainPgInfo.ProcessStr;
+        var process = CurrentResult.MainPgInfo.ProcessName;
         return process.IsNullOrEmpty() ? CurrentResult.MainPrgNoStr : process;
       }
     }
@@ -364,7 +364,7 @@ namespace EvlaTix.ChatterSuppressionPrgPlugin {
     /// <param name="result">プログラム作成結果</param>
     /// <returns>マクロコード</returns>
     private List<string> GetFixedCycleMacro(PrgResult result) {
-      var code = Resources.M_FixedCycle.SplitCRLF().ToList();
+      var code = Properties.Resources.M_FixedCycle.SplitCRLF().ToList();
       // The template's second line holds the program number and is overwritten; the template must
       // have at least two lines.
       code[1] = result.FixedCycleMacroNo ?? "";
@@ -380,14 +380,14 @@ namespace EvlaTix.ChatterSuppressionPrgPlugin {
       // macro.
       if (result.IsLatch) {
         if (result.IsOm) {
-          src = Resources.T_Rev_Macro_OM;
+          src = Properties.Resources.T_Rev_Macro_OM;
         }
         else {
-          src = Resources.T_Rev_Macro;
+          src = Properties.Resources.T_Rev_Macro;
         }
       }
       else {
-        src = Resources.M_Rpm_Macro;
+        src = Properties.Resources.M_Rpm_Macro;
       }
 
       var code = src.SplitCRLF().ToList();

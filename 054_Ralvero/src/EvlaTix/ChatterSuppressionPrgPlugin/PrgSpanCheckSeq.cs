@@ -121,7 +121,7 @@ public class PrgSpanCheckSeq
       }
 
       foreach (var x in spanErrs)
-        Program.AddLog("MainSeq", "PrgSpanErrs " + x.LogStr(), false);
+        Program.AddLog("MainSeq", "PrgSpanErrs " + x.LogStr());
 
       if (ValidSpans.Any(x =>
       {
@@ -154,7 +154,7 @@ public class PrgSpanCheckSeq
     private bool IsTargetAxisValid(PrgSpan span)
     {
       var isSpeedTrendsOk = Skin.ExceptionResult(() => CalcPrgSeq.GetSpeedMcVar(span, Seq.CurrentResult));
-      var minCoeff = McMinUnitSeq.CalcMinCoeff(Mc, doRotation: false, doLinear: true);
+      var minCoeff = McMinUnitSeq.CalcMinCoeff(Mc, false, true);
       var isAxisTrendOk = Skin.ExceptionResult(() => CalcPrgSeq.GetTargetAxis(span, Seq.CurrentResult, minCoeff));
       return isSpeedTrendsOk && isAxisTrendOk;
     }

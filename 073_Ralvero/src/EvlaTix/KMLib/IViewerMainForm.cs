@@ -18,5 +18,9 @@ namespace EvlaTix.KMLib
         void RemoveFavoriteApp(string dashboardId);
         /// <summary>True while the pinned forms of the last session are being opened</summary>
         bool PinnedFormLoading { get; }
+        /// <summary>True once the window is closing</summary>
+        bool FormCloseFlag { get; }
+        /// <summary>The open child forms</summary>
+        List<Form> ActiveMdiChildren { get; }
     }
 }

@@ -412,23 +412,23 @@ namespace EvlaTix.ChatterSuppressionPrgPlugin.Ctrls
         private System.Windows.Forms.Panel panel3;
         private System.Windows.Forms.Label label2;
         private System.Windows.Forms.Panel panel6;
-        private Common.UI.LinerPanel linerPanel4;
+        private Ralvero.Common.UI.LinerPanel linerPanel4;
         private System.Windows.Forms.Label lblEndDate;
         private System.Windows.Forms.Panel panel2;
-        private Common.UI.LinerPanel linerPanel5;
+        private Ralvero.Common.UI.LinerPanel linerPanel5;
         private KMLib.Controls.KmPictureBox kmPictureBox1;
         private System.Windows.Forms.Panel panel4;
-        private Common.UI.LinerPanel linerPanel2;
+        private Ralvero.Common.UI.LinerPanel linerPanel2;
         private System.Windows.Forms.Label lblStartDate;
         private System.Windows.Forms.Panel panel1;
         private System.Windows.Forms.Label label1;
-        private Common.UI.Caption caption2;
+        private Ralvero.Common.UI.Caption caption2;
         private System.Windows.Forms.Panel panel5;
         private System.Windows.Forms.Label lblMcInfo;
-        private Common.UI.Caption caption1;
+        private Ralvero.Common.UI.Caption caption1;
         private System.Windows.Forms.Panel pnlOutFormat;
         private System.Windows.Forms.Label lblOutFormatStr;
-        private Common.UI.Caption caption3;
+        private Ralvero.Common.UI.Caption caption3;
         private System.Windows.Forms.Panel panel7;
     }
 }

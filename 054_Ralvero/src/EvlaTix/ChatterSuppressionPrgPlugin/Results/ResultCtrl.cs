@@ -8,6 +8,7 @@ using EvlaTix.ChatterSuppressionPrgPlugin.Ctrls;
 using EvlaTix.KMLib.Mc;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.ChipFragmentationPrgs.CreateChipFrags;
 
 namespace EvlaTix.ChatterSuppressionPrgPlugin.Results
 {

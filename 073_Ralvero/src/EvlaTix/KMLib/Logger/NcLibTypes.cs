@@ -159,5 +159,8 @@ namespace EvlaTix.KMLib
         /// <summary>The linear axes X, Y, Z and the rotary axes A, B, C</summary>
         public static List<McAxisType> GetAllWithABC() =>
             new List<McAxisType> { McAxisType.X, McAxisType.Y, McAxisType.Z, McAxisType.A, McAxisType.B, McAxisType.C };
+
+        /// <summary>The axis letter (as the NC writes it)</summary>
+        public static string Name(this McAxisType type) => type.ToString();
     }
 }

@@ -6,8 +6,6 @@ using System.Collections.Generic;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
-using EvlaTix.Common.Ctrls;
-using ViewerPlugin;
 
 namespace EvlaTix.ChatterSuppressionPrgPlugin.Ctrls
 {

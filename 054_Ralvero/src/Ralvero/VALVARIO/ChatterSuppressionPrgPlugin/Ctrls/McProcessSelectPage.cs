@@ -5,12 +5,10 @@ using System.Drawing;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.Common.Ctrls;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMVL.Ctrls;
 using GalleVio.AzureDb;
-using ViewerPlugin;
 
 namespace EvlaTix.ChatterSuppressionPrgPlugin.Ctrls
 {

@@ -135,7 +135,7 @@ namespace EvlaTix.ChatterSuppressionPrgPlugin.Forms
 
                 // Every condition gets a line, with each pair written as "nc-mc". For example, 12
                 // and 3 give "12-3".
-                txtMsg.SelectedText = Errs.Indexes().Select(ind => string.Format(ResStr(9), ind + 1, Errs[ind].ConfInfo.ExtendPrgNumbers.Select(x => $"{x.ncPrgNo}-{x.mcPrgNo}").JoinStr(","))).JoinStr("\n");
+                txtMsg.SelectedText = Errs.Indexes().Select(ind => string.Format(ResStr(9), ind + 1, Errs[ind].ConfInfo.ExtendPrgNumbers.Select(x => $"{x.orgNumber}-{x.newNumber}").JoinStr(","))).JoinStr("\n");
 
                 txtMsg.SelectedText = "\n";
             }

@@ -192,7 +192,7 @@ namespace EvlaTix.ChatterSuppressionPrgPlugin.Results {
 
     /// <summary>Gxxブロックに指定された値Gxxは固定サイクルか。</summary>
     public bool TargetIsFixedCycle {
-      get { return CalcPrgSeq.GxxStrMatch(GxxBlock, 81f); }
+      get { return KMVL.ChipFragmentationPrgs.CreateChipFrags.CalcPrgSeq.GxxStrMatch(GxxBlock, 81f); }
     }
 
     /// <summary>Sの変数名。文字列指令しない場合はstring.Empty。</summary>

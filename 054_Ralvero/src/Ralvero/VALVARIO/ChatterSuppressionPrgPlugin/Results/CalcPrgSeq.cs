@@ -39,7 +39,7 @@ namespace EvlaTix.ChatterSuppressionPrgPlugin.Results {
             }
 
             var ret = new List<CalcPrgConfig>();
-            var coeff = McMinUnitSeq.CalcMinCoeff(cutResult.Mc);
+            var coeff = McMinUnitSeq.CalcMinCoeff(cutResult.Mc, false, true);
             var targetPath = cutResult.TargetPathResult;
 
             foreach(var span in cond.ValidSpans) {
