@@ -31,7 +31,7 @@ namespace EvlaTix.VtDeviceLib {
         /// until the asynchronous unlock call returns, so Start and GetFft do nothing until then.
         /// </summary>
         public void Init(bool isDebug) {
-            Skin.Log(method: this.Method(), msg: new { isDebug }.GetDump(), action: () => {
+            Skin.Log(method: this.Method(), msg: new { isDebug }.GetDump(), act: () => {
                 Initializing = true;
                 MsgBoxCloser?.Term();
                 MsgBoxCloser = new();
@@ -44,7 +44,7 @@ namespace EvlaTix.VtDeviceLib {
                 LoggingWork = new();
                 LoggingWork.Start(DoLoggingWork);
                 Skin.Async(() => {
-                    Skin.Log(method: this.Method(), act: nameof(VtLib.Spa_Unlock), action: () => {
+                    Skin.Log(method: this.Method(), msg: nameof(VtLib.Spa_Unlock), act: () => {
                         VtLib.Spa_Unlock(0, 0, 0, 8);
                         Initialized = true;
                         Initializing = false;
@@ -59,7 +59,7 @@ namespace EvlaTix.VtDeviceLib {
         /// memory after it has been freed.
         /// </summary>
         public void Term() {
-            Skin.Log(method: this.Method(), msg: "", action: () => {
+            Skin.Log(method: this.Method(), msg: "", act: () => {
                 LoggingWork?.CancelAndWait(3.Sec());
                 LoggingWork = null;
                 Stop();
@@ -127,7 +127,7 @@ namespace EvlaTix.VtDeviceLib {
         /// device not found.
         /// </summary>
         public void Start(double samplingFreq, int chCount, int recordLength) {
-            Skin.Log(method: this.Method(), msg: new { samplingFreq, chCount, recordLength }.GetDump(), action: () => {
+            Skin.Log(method: this.Method(), msg: new { samplingFreq, chCount, recordLength }.GetDump(), act: () => {
                 if (Initialized.Not()) {
                     return;
                 }
@@ -151,7 +151,7 @@ namespace EvlaTix.VtDeviceLib {
         }
 
         public void Stop() {
-            Skin.Log(method: this.Method(), msg: "", action: () => {
+            Skin.Log(method: this.Method(), msg: "", act: () => {
                 if (Started) {
                     VtLib.Stop();
                 }
@@ -164,7 +164,7 @@ namespace EvlaTix.VtDeviceLib {
         /// Leaves one empty list per channel, keyed 1..SamplingChannels.
         /// </summary>
         void ClearAdValues() {
-            AdValues.Resize((int)SamplingParam.SamplingChannels, null);
+            AdValues.Resize((int)SamplingParam.SamplingChannels);
             foreach (int ch in AdValues.Keys.ToList()) {
                 AdValues[ch] = new();
             }
