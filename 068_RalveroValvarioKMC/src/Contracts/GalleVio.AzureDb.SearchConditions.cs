@@ -86,8 +86,19 @@ namespace GalleVio.AzureDb.SearchConditions
         protected override bool ReadInner(Ralvero.Common.Data.IniBase ini) => Flow.Read(ini);
         protected override bool WriteInner(Ralvero.Common.Data.IniBase ini, bool all) => Flow.Write(ini, all);
     }
-    public partial class VibrationAnalysisDataSearchCondition
+    public partial class VibrationAnalysisDataSearchCondition : Ralvero.Common.Data.ConfigBase
     {
-        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; }
+        public System.Collections.Generic.List<string> SelectedMcIdList { get; set; } = new System.Collections.Generic.List<string>();
+        private Ralvero.Common.Data.IniFlow<VibrationAnalysisDataSearchCondition> Flow
+        {
+            get
+            {
+                var flow = new Ralvero.Common.Data.IniFlow<VibrationAnalysisDataSearchCondition>(this);
+                flow.Add(x => x.SelectedMcIdList, new System.Collections.Generic.List<string>());
+                return flow;
+            }
+        }
+        protected override bool ReadInner(Ralvero.Common.Data.IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(Ralvero.Common.Data.IniBase ini, bool all) => Flow.Write(ini, all);
     }
 }

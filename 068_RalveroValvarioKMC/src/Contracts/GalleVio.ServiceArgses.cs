@@ -849,6 +849,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdateVibrationAnalysisDataArgs
     {
+        public GalleVio.SqlServerModel.VibrationAnalysisData AnalysisData { get; set; }
     }
     public partial class ViewerUsageHistorySearchCondition
     {

@@ -461,8 +461,19 @@ namespace GalleVio
         public string Path { get; set; }
         public byte[] Values { get; set; }
     }
+    /// <summary>Specific cutting force Kc [N/mm²] of some work materials, one value per feed (-999999: none)</summary>
     public partial class SpecificCutForceKcInfo
     {
+        /// <summary>The feeds [mm/tooth] the Kcs stand for</summary>
+        public static List<double> FeedSpeeds { get; } = new List<double> { 0.1, 0.2, 0.3, 0.4, 0.5 };
+        public List<int> WorkMaterialIds { get; set; } = new List<int>();
+        public List<double> Kcs { get; set; } = new List<double>();
+        /// <summary>The feeds and Kcs that have a value</summary>
+        public (List<double> feeds, List<double> kcs) GetValidKcs()
+        {
+            var valid = FeedSpeeds.Zip(Kcs, (f, k) => (f, k)).Where(x => Math.Abs(x.k - -999999d) > 1e-6).ToList();
+            return (valid.Select(x => x.f).ToList(), valid.Select(x => x.k).ToList());
+        }
     }
     /// <summary>
     /// Where a data attribute's standard cutting conditions come from: the users whose conditions apply, in
@@ -510,6 +521,7 @@ namespace GalleVio
     }
     public partial class UserUsageMaterial
     {
+        public int WorkMaterialId { get; set; }
     }
     public partial class ViewerLoginSummary
     {

@@ -591,11 +591,12 @@ namespace Ralvero.Common.Data
         public static TValue ValueOrDefault<TKey, TValue>(this IDictionary<TKey, TValue> dic, TKey key, TValue defaultValue = default(TValue)) =>
             key != null && dic.TryGetValue(key, out var value) ? value : defaultValue;
         /// <summary>Replaces the entries by one for each key, the value made from the key</summary>
-        public static void Initialize<TKey, TValue>(this IDictionary<TKey, TValue> dic, IEnumerable<TKey> keys, Func<TKey, TValue> valueOf)
+        public static IDictionary<TKey, TValue> Initialize<TKey, TValue>(this IDictionary<TKey, TValue> dic, IEnumerable<TKey> keys, Func<TKey, TValue> valueOf)
         {
             var list = keys.ToList();
             dic.Clear();
             foreach (var key in list) dic[key] = valueOf(key);
+            return dic;
         }
         public static TValue GetOrAdd<TKey, TValue>(this IDictionary<TKey, TValue> dic, TKey key, TValue value) => dic.GetOrAdd(key, _ => value);
         public static TValue GetOrAdd<TKey, TValue>(this IDictionary<TKey, TValue> dic, TKey key, Func<TKey, TValue> valueOf)

@@ -100,5 +100,6 @@ namespace EvlaTix.KMLib
         Ana = Analysis,
         Tools = Tool,
         Stydy = Study,
+        Other,
     }
 }

@@ -265,13 +265,13 @@ namespace EvlaTix.VibrationStabilityLimitLine.Forms
 
         #endregion
 
-        private Common.UI.LinerPanel linerPanel1;
+        private global::Ralvero.Common.UI.LinerPanel linerPanel1;
         private KmButton btnLimitLineView;
         private System.Windows.Forms.Panel panel2;
         private KmButton btnResultView;
         private System.Windows.Forms.Panel panel1;
         private KmButton btnNewMeas;
-        private VALVARIO.KMV.Controls.CheckableMcSelectCtrl ctrlMcSelect;
+        private global::EvlaTix.KMV.Controls.CheckableMcSelectCtrl ctrlMcSelect;
         private global::Ralvero.Common.UI.Editor editor;
         private KmDataGridView dgv;
     }

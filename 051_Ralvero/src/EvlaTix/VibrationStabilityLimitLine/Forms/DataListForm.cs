@@ -11,8 +11,8 @@ using EvlaTix.KMV.DataSources;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.ServiceArgses;
+using GalleVio.AzureDb.SearchConditions;
 using GalleVio.SqlServerModel;
-using static Ralvero.Common.Text.TextMixIn;
 
 namespace EvlaTix.VibrationStabilityLimitLine.Forms
 {
@@ -25,6 +25,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.Forms
         public DataListForm(MainSeq seq)
         {
             this.InitializeComponent();
+            Seq = seq;
 
             //以下、デザイナーモードでは実行しない。
             if (Program.IsDesignMode) { return; }

@@ -4,7 +4,6 @@ using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
 using Steema.TeeChart.Tools;
-using ViewerPlugin;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;

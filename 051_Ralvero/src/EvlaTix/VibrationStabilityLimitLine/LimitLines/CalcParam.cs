@@ -1,6 +1,5 @@
 using System;
 using System.Windows.Forms;
-using EvlaTix.KMLib.Data;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;

@@ -344,7 +344,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.LimitLines
         /// <param name="matrix"></param>
         /// <param name="convertFunc"></param>
         /// <returns></returns>
-        internal static TDst[,] Convert<TSrc, TDst>(this TSrc[,] matrix, Ralvero.Common.Func<TSrc, TDst> convertFunc)
+        internal static TDst[,] Convert<TSrc, TDst>(this TSrc[,] matrix, Func<TSrc, TDst> convertFunc)
         {
             var rowLen = matrix.GetLength(0);
             var colLen = matrix.GetLength(1);

@@ -4,10 +4,12 @@ using System.ComponentModel;
 using System.Drawing;
 using System.Linq;
 using System.Windows.Forms;
+using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
+using GalleVio;
 using GalleVio.SqlServerModel;
 
 namespace EvlaTix.VibrationStabilityLimitLine.LimitLines;

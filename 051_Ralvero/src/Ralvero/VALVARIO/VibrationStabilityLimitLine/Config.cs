@@ -2,6 +2,7 @@ using Ralvero.Common.Data;
 using EvlaTix.VibrationStabilityLimitLine.LimitLines;
 using JetBrains.Annotations;
 using GalleVio.ServiceArgses;
+using GalleVio.AzureDb.SearchConditions;
 
 namespace EvlaTix.VibrationStabilityLimitLine
 {

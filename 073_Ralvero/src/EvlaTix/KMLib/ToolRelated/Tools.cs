@@ -127,6 +127,8 @@ namespace EvlaTix.KMLib.ToolRelated
 
         /// <summary>The tools of a path; a path not in the data gives an empty list</summary>
         public PathTools GetPathTools(int pathIndex) => Paths.TryGetValue(pathIndex, out var ret) ? ret : new PathTools();
+        /// <summary>The tools of the first path</summary>
+        public PathTools First => Paths.Values.FirstOrDefault() ?? new PathTools();
 
         /// <summary>Whether the machine's tools are numbered as H (turret) tools</summary>
         public bool ToolIsH => Paths.Values.SelectMany(x => x.Values).Any(x => x.IsH);

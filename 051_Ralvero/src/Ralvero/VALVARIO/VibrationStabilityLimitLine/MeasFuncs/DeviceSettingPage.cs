@@ -91,7 +91,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
         public override void GoForward()
         {
             // センサ設定を反映して計測開始
-            Common.Data.Skin.Progress(ResStr(1), () =>
+            Ralvero.Common.Data.Skin.Progress(ResStr(1), () =>
             {
                 // The entered sensitivities are handed to logging before it opens, so logging
                 // starts with them.

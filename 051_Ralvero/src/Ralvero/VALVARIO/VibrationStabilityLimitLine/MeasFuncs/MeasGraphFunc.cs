@@ -25,7 +25,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
             graph.YAxis.Maximum = 180;
         }
 
-        internal static void DrawComplianceGraph(
+        internal static void DrawComplianceGraph(this
             TChartEx graph,
             List<double> freq,
             List<double> value

@@ -12,7 +12,7 @@ using Steema.TeeChart;
 using Steema.TeeChart.Drawing;
 using Steema.TeeChart.Styles;
 
-using ViewerPlugin = EvlaTix.VibrationStabilityLimitLine.Plugin;
+using ViewerPlugin = EvlaTix.VibrationStabilityLimitLine.ViewerPlugin;
 
 namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
 {

@@ -243,7 +243,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
             {
                 // 出力ファイルパス
                 var outFile = new FileInfo( ResStr(18).FormatStr( Viewer.DocPath,
-                                                                  DateTime.Now.ToYYMMDD_HHMMSS(addSymbol: true)));
+                                                                  DateTime.Now.ToYYMMDD_HHMMSS(withoutSeparator: true)));
 
                 // 「名前を付けて保存する」ダイアログを開く
                 var file = outFile.SelectWriteFileAndOpen(this, "xlsx");
@@ -265,7 +265,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
             {
                 // Errors from the dialog or the export are shown here, and the completion toast is
                 // skipped.
-                ex.ShowErrMsgBox();
+                ViewerPluginBase.Program.ShowErrMsgBox(ex);
             }
         }
 

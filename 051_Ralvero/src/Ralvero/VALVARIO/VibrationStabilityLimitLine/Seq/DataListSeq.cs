@@ -2,7 +2,6 @@ using Ralvero.Common.Data;
 using EvlaTix.VibrationStabilityLimitLine.Forms;
 using JetBrains.Annotations;
 using GalleVio;
-using GalleVio.ServiceArgses.HistorySearch;
 using GalleVio.SqlServerModel;
 
 namespace EvlaTix.VibrationStabilityLimitLine.Seq

@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 
-using ViewerPlugin;
 using Ralvero.Common.Data;
 using EvlaTix.VibrationStabilityLimitLine.MeasFuncs;
 using EvlaTix.VtLogger;
@@ -44,9 +43,9 @@ namespace EvlaTix.VibrationStabilityLimitLine.Seq
 
         internal bool HittingDataCalculated { get; set; }
 
-        internal static Common.Data.Range<double> CoherenceRange => new Common.Data.Range<double>(1000, 1500);
+        internal static Ralvero.Common.Data.Range<double> CoherenceRange => new Ralvero.Common.Data.Range<double>(1000, 1500);
 
-        internal static Common.Data.Range<double> FreqRange => new Common.Data.Range<double>(10, 2000);
+        internal static Ralvero.Common.Data.Range<double> FreqRange => new Ralvero.Common.Data.Range<double>(10, 2000);
 
         VtRemote.VtLoggerSeq VtLoggerSeq { get; } = new VtRemote.VtLoggerSeq();
 

@@ -10,7 +10,6 @@ using System.Windows;
 
 using Ralvero.Common.Data;
 using Ralvero.Common.Data.EPPlus;
-using Ralvero.Common.Data.WPF;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
@@ -19,7 +18,6 @@ using EvlaTix.ViewerPluginBase;
 using EvlaTix.VibrationStabilityLimitLine.LimitLines;
 using static Ralvero.Common.Data.IDictionaryMixIn;
 using static Ralvero.Common.Data.BoolMixIn;
-using ViewerPlugin;
 
 using OfficeOpenXml;
 
@@ -88,7 +86,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.Seq {
         public void SetMeasResult(string measDataId, string mcId) {
             // 測定結果情報の取得
 
-            var condition = new GalleVio.ServiceArgses.VibrationAnalysisDataSearchCondition() {
+            var condition = new GalleVio.AzureDb.SearchConditions.VibrationAnalysisDataSearchCondition() {
                 SelectedMcIdList = new List<string>() {
                     mcId
                 }

@@ -6,7 +6,6 @@ using System.Linq;
 using System.Runtime.CompilerServices;
 
 using Ralvero.Common.UI;
-using ViewerPlugin;
 
 using OfficeOpenXml;
 using OfficeOpenXml.Drawing;

@@ -7,8 +7,6 @@ using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.VibrationStabilityLimitLine.MeasFuncs;
 using GalleVio;
-using GalleVio.ReqArgses;
-using GalleVio.ResArgses;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
 using System;
@@ -230,6 +228,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.Seq
         {
             var analysisData = new VibrationAnalysisData
             {
+                Id = Guid.NewGuid().ToString(),
                 McId = TargetMc.McId,
                 ToolNo = TargetTool.ToolNoStr,
                 ToolName = TargetTool.Name,
