@@ -1,0 +1,109 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Threading;
+using System.Windows.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.VibrationStabilityLimitLine;
+using EvlaTix.VibrationStabilityLimitLine.MeasFuncs;
+using EvlaTix.VibrationStabilityLimitLine.Seq;
+using GalleVio;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The vibration stability limit line (051) against the stand-in server and VtLogger/VtLogger.exe (stubs/VtLogger,
+    /// measuring through 031's Vt in its debug mode): a hammer test on a tool whose sensors carry the signal of a
+    /// file this test writes (VTLOGGER_SIGNAL), its result saved, and the limit line computed from it.
+    /// </summary>
+    [Collection("Viewer")]
+    public class VibrationStabilityLimitLineTests : PluginJobTest
+    {
+        const double Resonance = 1200; // Hz, the tool's mode in the signal below
+
+        readonly string SignalFile = Path.Combine(Path.GetTempPath(), "vt-signal-" + Guid.NewGuid().ToString("N") + ".csv");
+
+        public VibrationStabilityLimitLineTests()
+        {
+            // The viewer's folder, where the plug-in looks for VtLogger\VtLogger.exe
+            var viewerDir = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../bin/Viewer"));
+            Viewer.Setup(x => x.ExePath).Returns(viewerDir);
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            ViewerPlugin.Config.SensorConfig.VtIsDebug = true;
+            Environment.SetEnvironmentVariable("VTLOGGER_SIGNAL", SignalFile);
+        }
+
+        public override void Dispose()
+        {
+            Environment.SetEnvironmentVariable("VTLOGGER_SIGNAL", null);
+            ViewerPlugin.Config.SensorConfig.VtIsDebug = false;
+            File.Delete(SignalFile);
+            base.Dispose();
+        }
+
+        /// <summary>
+        /// 16 kHz, volts: 0.2 s of silence, a 0.5 ms hammer pulse (0.01 V: 21 N at 2.125 mV/N) and the tool's answer,
+        /// the acceleration of a mode at 1200 Hz (2 % damping) rung by it
+        /// </summary>
+        void WriteHammerTest()
+        {
+            const int fs = 16000, hit = 3200, count = 40000;
+            double X(int i) => i < hit ? 0 : 4e-10 * Math.Exp(-2 * Math.PI * Resonance * 0.02 * (i - hit) / fs) * Math.Sin(2 * Math.PI * Resonance * (i - hit) / fs);
+            var lines = Enumerable.Range(0, count).Select(i =>
+            {
+                var hammer = i >= hit && i < hit + 8 ? 0.01 * Math.Sin(Math.PI * (i - hit) / 8) : 0;
+                var acc = (X(i + 1) - 2 * X(i) + X(i - 1)) * fs * fs;
+                return FormattableString.Invariant($"{acc:G9},{hammer:G9}");
+            });
+            File.WriteAllLines(SignalFile, lines);
+        }
+
+        [Fact]
+        public void A_hammer_test_through_VtLogger_finds_the_tools_mode_and_its_saved_result_gives_the_limit_line()
+        {
+            WriteHammerTest();
+            var logging = new DataLoggingSeq { SensorConfig = ViewerPlugin.Config.SensorConfig };
+            MeasResult result;
+            try
+            {
+                // As DeviceSettingPage starts the measurement page
+                logging.OpenAndStart();
+                var until = DateTime.Now.AddSeconds(10);
+                while (!logging.HittingDataComp && DateTime.Now < until) Thread.Sleep(20);
+                Assert.True(logging.HittingDataComp);
+                // As MeasPage's timer takes a completed hit
+                Assert.False(logging.DoubleHitCheck());
+                logging.CalcHittingData();
+                result = logging.CurrentMeasResult;
+            }
+            finally
+            {
+                logging.Term();
+            }
+            var peak = result.Frequency[result.Amp.IndexOf(result.Amp.Max())];
+            Assert.InRange(peak, Resonance - 10, Resonance + 10);
+
+            // As ResultCtrl saves it: the average of the hits, stored on the server
+            var resultSeq = new MeasResultSeq(new List<MeasResult> { result });
+            resultSeq.CreateResult();
+            var mc = new MainSeq();
+            var meas = new MeasSeq { MainSeq = mc, TargetMc = new MachineInfoKey { McId = "mc-001" }, TargetTool = new Tool { No = 3, Name = "End mill D10" } };
+            var id = meas.SaveMeasData(resultSeq.GetDataBaseResult());
+
+            // As LimitLineForm loads it and its Calculate button computes the line
+            var limitLine = new LimitLineSeq { MainSeq = mc };
+            limitLine.Init();
+            limitLine.SetMeasResult(id, "mc-001");
+            Assert.Equal("T3", limitLine.VibrationAnalysisData.ToolNo);
+            Assert.InRange(limitLine.MeasData.Freq[limitLine.MeasData.Amp.IndexOf(limitLine.MeasData.Amp.Max())], Resonance - 10, Resonance + 10);
+            limitLine.CalcGraphData();
+            var line = limitLine.GraphData;
+            Assert.NotEmpty(line.RpmList);
+            Assert.Equal(line.RpmList.Count, line.AlimList.Count);
+            Assert.Contains(line.AlimList, x => x > 0);
+        }
+    }
+}
