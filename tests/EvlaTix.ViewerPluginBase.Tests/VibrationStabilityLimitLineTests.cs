@@ -7,6 +7,8 @@ using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.VibrationStabilityLimitLine;
+using EvlaTix.VibrationStabilityLimitLine.Forms;
+using Moq;
 using EvlaTix.VibrationStabilityLimitLine.MeasFuncs;
 using EvlaTix.VibrationStabilityLimitLine.Seq;
 using GalleVio;
@@ -26,7 +28,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
         readonly string SignalFile = Path.Combine(Path.GetTempPath(), "vt-signal-" + Guid.NewGuid().ToString("N") + ".csv");
 
-        public VibrationStabilityLimitLineTests()
+        public VibrationStabilityLimitLineTests() : base(dir => File.AppendAllText(Path.Combine(dir, "vibration_analysis_data.csv"),
+            "va-1,mc-001,T3,End mill D10,0,0,2026-12-10T10:00:00\n"))
         {
             // The viewer's folder, where the plug-in looks for VtLogger\VtLogger.exe
             var viewerDir = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../bin/Viewer"));
@@ -34,12 +37,17 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
             ViewerPlugin.Config.SensorConfig.VtIsDebug = true;
             Environment.SetEnvironmentVariable("VTLOGGER_SIGNAL", SignalFile);
+            var (mcs, mcIds) = Service.GetAllMcInfosAndFullAccessMcIds();
+            Viewer.Setup(x => x.DbManager.GetAllMcInfosAndFullAccessMcIds(true, false)).Returns((mcs.ToMachineInfos(), mcIds));
+            Viewer.Setup(x => x.DbManager.ToolInfos).Returns(new ToolInfos());
+            Viewer.Setup(x => x.IMainForm.ActivateMdiChild<MainForm>()).Returns(false);
         }
 
         public override void Dispose()
         {
             Environment.SetEnvironmentVariable("VTLOGGER_SIGNAL", null);
             ViewerPlugin.Config.SensorConfig.VtIsDebug = false;
+            ViewerPlugin.Config.SearchCondition.SelectedMcIdList = new List<string>();
             File.Delete(SignalFile);
             base.Dispose();
         }
@@ -59,6 +67,28 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 return FormattableString.Invariant($"{acc:G9},{hammer:G9}");
             });
             File.WriteAllLines(SignalFile, lines);
+        }
+
+        [Fact]
+        public void The_menu_item_opens_the_data_list_with_the_chosen_machines_measurements()
+        {
+            ViewerPlugin.Config.SearchCondition.SelectedMcIdList = new List<string> { "mc-001" };
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            Assert.Equal((ViewerPlugin.MenuId, "Vibration stability limit line"), (item.MenuId, item.Text));
+            string[][] rows = null;
+            // MainForm shows the data list embedded: the list is the top form
+            Play(() => item.Action(), (Is<DataListForm>(), f =>
+            {
+                var dgv = Named<DataGridView>(f, "dgv");
+                var until = DateTime.Now.AddSeconds(5);
+                while (dgv.Rows.Count == 0 && DateTime.Now < until) { Application.DoEvents(); Thread.Sleep(20); }
+                rows = dgv.Rows.Cast<DataGridViewRow>().Select(r => r.Cells.Cast<DataGridViewCell>().Select(c => c.FormattedValue?.ToString() ?? "").ToArray()).ToArray();
+                f.Parent.FindForm().Close();
+            }));
+            var row = Assert.Single(rows);
+            Assert.Contains("T3", row);
+            Assert.Contains("End mill D10", row);
         }
 
         [Fact]
