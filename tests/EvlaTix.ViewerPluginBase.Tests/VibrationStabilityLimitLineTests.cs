@@ -28,8 +28,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
         readonly string SignalFile = Path.Combine(Path.GetTempPath(), "vt-signal-" + Guid.NewGuid().ToString("N") + ".csv");
 
-        public VibrationStabilityLimitLineTests() : base(dir => File.AppendAllText(Path.Combine(dir, "vibration_analysis_data.csv"),
-            "va-1,mc-001,T3,End mill D10,0,0,2026-12-10T10:00:00\n"))
+        public VibrationStabilityLimitLineTests() : base(SaveMeasurement)
         {
             // The viewer's folder, where the plug-in looks for VtLogger\VtLogger.exe
             var viewerDir = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../bin/Viewer"));
@@ -53,6 +52,29 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         /// <summary>
+        /// The stand-in's measurement va-1 of mc-001's T3: the compliance of one mode at 1200 Hz (2 % damping, 2e7 N/m)
+        /// </summary>
+        static void SaveMeasurement(string dir)
+        {
+            File.AppendAllText(Path.Combine(dir, "vibration_analysis_data.csv"), "va-1,mc-001,T3,End mill D10,0,0,2026-12-10T10:00:00\n");
+            var data = new VibrationAnalysisMeasData { SamplingFreq = 16000 };
+            for (var f = 10.25390625; f < 2000; f += 16000 / 32768.0)
+            {
+                var r = f / Resonance;
+                var frf = 1 / (2e7 * new System.Numerics.Complex(1 - r * r, 2 * 0.02 * r));
+                data.Freq.Add((float)f);
+                data.Amp.Add((float)frf.Magnitude);
+                data.Phase.Add((float)(frf.Phase * 180 / Math.PI));
+                data.Coherence.Add(1);
+            }
+            var analysis = new GalleVio.SqlServerModel.VibrationAnalysisData();
+            Directory.CreateDirectory(Path.Combine(dir, "vibration_analysis"));
+            using var writer = new StringWriter();
+            new System.Xml.Serialization.XmlSerializer(typeof(VibrationAnalysisMeasData)).Serialize(writer, data);
+            File.WriteAllText(Path.Combine(dir, "vibration_analysis", "va-1.xml"), writer.ToString());
+        }
+
+        /// <summary>
         /// 16 kHz, volts: 0.2 s of silence, a 0.5 ms hammer pulse (0.01 V: 21 N at 2.125 mV/N) and the tool's answer,
         /// the acceleration of a mode at 1200 Hz (2 % damping) rung by it
         /// </summary>
@@ -70,25 +92,36 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void The_menu_item_opens_the_data_list_with_the_chosen_machines_measurements()
+        public void The_menu_items_data_list_shows_the_measurement_whose_limit_line_Calculate_draws()
         {
             ViewerPlugin.Config.SearchCondition.SelectedMcIdList = new List<string> { "mc-001" };
+            var tools = new Tools();
+            tools.Paths[1] = new PathTools { { 3, new Tool { No = 3, Name = "End mill D10", CutterCount = 4 } } };
+            Viewer.Setup(x => x.DbManager.ReadTools("mc-001", out tools)).Returns(true);
             Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
             var item = new ViewerPlugin().GetMenuItems().Single();
             Assert.Equal((ViewerPlugin.MenuId, "Vibration stability limit line"), (item.MenuId, item.Text));
+            int points = 0;
             string[][] rows = null;
-            // MainForm shows the data list embedded: the list is the top form
+            // MainForm shows the data list embedded: the list is the top form, then the limit line
             Play(() => item.Action(), (Is<DataListForm>(), f =>
             {
                 var dgv = Named<DataGridView>(f, "dgv");
                 var until = DateTime.Now.AddSeconds(5);
                 while (dgv.Rows.Count == 0 && DateTime.Now < until) { Application.DoEvents(); Thread.Sleep(20); }
                 rows = dgv.Rows.Cast<DataGridViewRow>().Select(r => r.Cells.Cast<DataGridViewCell>().Select(c => c.FormattedValue?.ToString() ?? "").ToArray()).ToArray();
+                dgv.Rows[0].Selected = true;
+                Click(f, "btnLimitLineView");
+            }), (Is<LimitLineForm>(), f =>
+            {
+                Click(f, "btnCalcGraphData");
+                points = Named<Ralvero.Common.UI.TChartEx>(f, "gLimitLine").Series.Cast<Steema.TeeChart.Styles.Series>().Sum(x => x.Count);
                 f.Parent.FindForm().Close();
             }));
             var row = Assert.Single(rows);
             Assert.Contains("T3", row);
             Assert.Contains("End mill D10", row);
+            Assert.True(points > 0);
         }
 
         [Fact]

@@ -26,6 +26,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.Forms
         {
             this.InitializeComponent();
             Seq = seq;
+            DataListSeq.MainSeq = seq;
 
             //以下、デザイナーモードでは実行しない。
             if (Program.IsDesignMode) { return; }
