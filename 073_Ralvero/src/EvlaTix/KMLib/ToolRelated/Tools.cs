@@ -136,13 +136,11 @@ namespace EvlaTix.KMLib.ToolRelated
         /// <summary>Tools of each path, by path index (0 first)</summary>
         public SortedDictionary<int, PathTools> Paths { get; } = new SortedDictionary<int, PathTools>();
 
-        /// <summary>The tools of a path; a path not in the data gives an empty list</summary>
         /// <summary>The first path's tools (an empty list when there is none)</summary>
         public PathTools First => Paths.Values.FirstOrDefault() ?? new PathTools();
 
+        /// <summary>The tools of a path; a path not in the data gives an empty list</summary>
         public PathTools GetPathTools(int pathIndex) => Paths.TryGetValue(pathIndex, out var ret) ? ret : new PathTools();
-        /// <summary>The tools of the first path</summary>
-        public PathTools First => Paths.Values.FirstOrDefault() ?? new PathTools();
 
         /// <summary>Whether the machine's tools are numbered as H (turret) tools</summary>
         public bool ToolIsH => Paths.Values.SelectMany(x => x.Values).Any(x => x.IsH);
