@@ -1,6 +1,6 @@
-using Focas1;
+using static Focas1;
 using Ralvero.Common.Data;
-using EvlaTix.KMLib.Machining;
+using EvlaTix.KMLib;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.NcLib;
 using GalleVio;

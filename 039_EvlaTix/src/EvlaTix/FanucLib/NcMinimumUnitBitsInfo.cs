@@ -1,4 +1,5 @@
-using Focas1;
+using EvlaTix.KMLL;
+using static Focas1;
 using EvlaTix.NcLib;
 using GalleVio.Enums;
 using Ralvero.Common.Data;

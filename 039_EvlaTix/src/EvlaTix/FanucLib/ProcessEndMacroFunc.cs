@@ -1,10 +1,11 @@
+using EvlaTix.KMLL;
 using Ralvero.Common.Data;
+using EvlaTix.KMLib;
 using EvlaTix.KML.Configs;
 using EvlaTix.KMLib.Work;
 using EvlaTix.NcLib;
 using GalleVio.AzureDb;
 using GalleVio.Enums;
-using GalleVio.Reporting;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -24,7 +25,7 @@ namespace EvlaTix.FanucLib
 			try
 			{
 				// 加工終了マクロ変数群の取得
-				var dic = new Ralvero.Common.Func<Dictionary<int, double>>(() =>
+				var dic = new System.Func<Dictionary<int, double>>(() =>
 				{
 					var resultDic = new Dictionary<int, double>();
 

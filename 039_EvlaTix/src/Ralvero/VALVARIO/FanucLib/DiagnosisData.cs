@@ -2,7 +2,6 @@ namespace EvlaTix.FanucLib {
 	using System.Collections.Generic;
 
 	using EvlaTix.KMLib;
-	using static Ralvero.Common.MessageSend;
     using Ralvero.Common.Data;
     using Ralvero.Common;
 

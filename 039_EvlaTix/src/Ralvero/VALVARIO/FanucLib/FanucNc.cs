@@ -1,3 +1,4 @@
+using EvlaTix.KMLL;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -464,7 +465,7 @@ namespace EvlaTix.FanucLib
         }
 
         public static FanucConfig Config => Program.Logger?.Config?.Fanuc as FanucConfig;
-        private static EvlaTix.NcLib.IMcConfig McConfig => Program.Logger?.Config?.Mc;
+        private static EvlaTix.KML.Configs.IMcConfig McConfig => Program.Logger?.Config?.Mc;
 
         public override bool ToolManageFunctionEnabled => Config.ToolManageEnabled;
         public override List<AddAxisInfo> GetAddAxisInfos()
@@ -825,13 +826,13 @@ namespace EvlaTix.FanucLib
             }
         }
 
-        public override (bool success, bool enabled) GetCustomMacroEnabled()
+        public override (bool, bool) GetCustomMacroEnabled()
         {
             if (IsConnected.Not()) return (false, false);
             return (true, Focas.Info.CustomMacroEnabled);
         }
 
-        public override (bool success, bool value) GetCuttingSignalValue()
+        public override (bool, bool) GetCuttingSignalValue()
         {
             if (IsConnected.Not()) return (false, false);
             // Reported as a failed read when the status switch signal is disabled in config.
@@ -852,7 +853,7 @@ namespace EvlaTix.FanucLib
             return Focas.SetPmcValue(writeValue, address, false);
         }
 
-        public override (bool success, int value) ReadPmcVariableForMcLink(IMcAddress address)
+        public override (bool, int) ReadPmcVariableForMcLink(IMcAddress address)
         {
             // The caller's address is copied into a local McAdress, which is the type the Focas
             // read takes.

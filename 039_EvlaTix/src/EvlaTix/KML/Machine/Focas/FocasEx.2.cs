@@ -1,3 +1,4 @@
+using EvlaTix.KMLL;
 using System;
 using System.Threading;
 using System.Linq;
@@ -8,21 +9,16 @@ using EvlaTix.KMLib.Mc;
 using EvlaTix.NcLib;
 
 using static Ralvero.Common.Utils;
-using static Ralvero.Common.FormatXLib;
-using static Ralvero.Common.InvokePropertyXLib;
 
 using BitVal = System.Int16;
 using EvlaTix.KML.Configs;
-using EvlaTix.KML.Enums;
 using EvlaTix.KMLib.ToolRelated;
 using System.Runtime.InteropServices;
 using System.Text.RegularExpressions;
-using EvlaTix.FanucLib.DiagnosFuncs;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using GalleVio;
 using System.Diagnostics;
-using Ralvero.GanttV1;
 
 namespace EvlaTix.KML.Machine.Focas {
 	public partial class FocasEx : IFocasEx {

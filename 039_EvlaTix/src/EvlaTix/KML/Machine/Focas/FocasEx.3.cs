@@ -1,3 +1,4 @@
+using EvlaTix.KMLL;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -5,20 +6,14 @@ using System.Runtime.InteropServices;
 using static Focas1;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Log;
 using EvlaTix.KMLib;
 using EvlaTix.KML.Configs;
-using EvlaTix.KML.Constants;
-using EvlaTix.KML.Enums;
-using EvlaTix.KML.Interfaces;
 using EvlaTix.NcLib;
 using GalleVio.Enums;
 using GalleVio.SqlServerModel;
-using static EvlaTix.NcLib.Core;
 
 using FocasType = System.UInt16;
 using Ralvero.Common.UI;
-using Ralvero.Common.Net.KomMics;
 using EvlaTix.KMLib.ToolRelated;
 
 namespace EvlaTix.KML.Machine.Focas

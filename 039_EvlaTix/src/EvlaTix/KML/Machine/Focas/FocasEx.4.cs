@@ -1,28 +1,19 @@
+using EvlaTix.KMLL;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KML.Configs;
-using EvlaTix.KML.CrossDomain;
-using EvlaTix.KML.Machine.H_Source;
-using EvlaTix.KML.Machine.Utility;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Hardware;
-using EvlaTix.KMLib.Menu;
 using EvlaTix.KMLib.Mc;
-using EvlaTix.KMLib.Param;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.NcLib;
-using GalleVio.Command;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Runtime.InteropServices;
 using System.Text;
 using System.Windows.Forms;
-using static EvlaTix.KML.Machine.Focas.Focas1;
-using static EvlaTix.KML.Machine.Focas.IxberiaFanucIo;
-using static EvlaTix.KML.Machine.Focas.ToolManageSeq;
-using static EvlaTix.KML.Machine.FocasConfigConst;
+using static Focas1;
 using static EvlaTix.KMLib.AnyClass;
 using static EvlaTix.KMLib.Mc.McPrgFuncs;
 using static System.Math;
@@ -254,7 +245,7 @@ namespace EvlaTix.KML.Machine.Focas
         {
             // The JTEKT path is checked before EnableToolManage and the connection, so it returns
             // data even when those would give an empty result.
-            if (NcLib.Program.Logger.McInfo.IsFanucAndJTEKT)
+            if (EvlaTix.KMLL.Program.Logger.McInfo.IsFanucAndJTEKT)
             {
                 return GetToolAutoManageInfoForJTEKT();
             }
@@ -313,7 +304,7 @@ namespace EvlaTix.KML.Machine.Focas
 
             // For JTEKT makers the life data is read by JtektToolMngFunc, and the group-range read
             // is not done.
-            if (NcLib.Program.Logger.Config.McInfo.MachineMakerIsJTEKT)
+            if (EvlaTix.KMLL.Program.Logger.Config.McInfo.MachineMakerIsJTEKT)
             {
                 JtektToolMngFunc.ReadJtektToolLife(Hndl);
                 return;
@@ -398,12 +389,12 @@ namespace EvlaTix.KML.Machine.Focas
                 {
                     // A failed read throws, and the catch below records the error, so
                     // Info.MaxFeedRate keeps its previous value.
-                    if (!ReadCnc2WordParameter(1430, 0, out int param)) NcLib.Program.ThrowException();
+                    if (!ReadCnc2WordParameter(1430, 0, out int param)) EvlaTix.KMLL.Program.ThrowException();
                     value = param / axisCoe;
                 }
                 else
                 {
-                    if (!ReadCnc2WordParameter(1422, 0, out int param)) NcLib.Program.ThrowException();
+                    if (!ReadCnc2WordParameter(1422, 0, out int param)) EvlaTix.KMLL.Program.ThrowException();
                     // On the non-3x path an inch value is in tenths, so it is scaled by 0.1 before
                     // it is converted to millimetres.
                     value = param.ToDbl() * (isInch ? 0.1 : 1);
@@ -418,7 +409,7 @@ namespace EvlaTix.KML.Machine.Focas
             }
             catch (Exception ex)
             {
-                NcLib.Program.SetErr(ex);
+                EvlaTix.KMLL.Program.SetErr(ex);
             }
         }
         /// <summary>
@@ -433,17 +424,17 @@ namespace EvlaTix.KML.Machine.Focas
                     return;
                 }
 
-                if (!ReadCnc2WordParameter(3741, 0, out int param1)) NcLib.Program.ThrowException();
-                if (!ReadCnc2WordParameter(3742, 0, out int param2)) NcLib.Program.ThrowException();
-                if (!ReadCnc2WordParameter(3743, 0, out int param3)) NcLib.Program.ThrowException();
-                if (!ReadCnc2WordParameter(3744, 0, out int param4)) NcLib.Program.ThrowException();
+                if (!ReadCnc2WordParameter(3741, 0, out int param1)) EvlaTix.KMLL.Program.ThrowException();
+                if (!ReadCnc2WordParameter(3742, 0, out int param2)) EvlaTix.KMLL.Program.ThrowException();
+                if (!ReadCnc2WordParameter(3743, 0, out int param3)) EvlaTix.KMLL.Program.ThrowException();
+                if (!ReadCnc2WordParameter(3744, 0, out int param4)) EvlaTix.KMLL.Program.ThrowException();
                 // All four parameters must read successfully. The largest of them is taken as the
                 // spindle maximum.
                 Info.MaxMainAxisRev = new double[4] { param1, param2, param3, param4 }.Max();
             }
             catch (Exception ex)
             {
-                NcLib.Program.SetErr(ex);
+                EvlaTix.KMLL.Program.SetErr(ex);
             }
         }
         /// <summary>

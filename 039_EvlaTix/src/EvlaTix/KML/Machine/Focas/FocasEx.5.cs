@@ -4,10 +4,8 @@ namespace EvlaTix.KML.Machine.Focas {
     using Ralvero.Common.Data;
     using Ralvero.Common.UI;
     using EvlaTix.KMLib;
-    using EvlaTix.KMLib.Machine;
     using EvlaTix.KML.Configs;
     using EvlaTix.NcLib;
-    using EvlaTix.FanucLib.FanucApp;
     using System;
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
@@ -499,7 +497,7 @@ namespace EvlaTix.KML.Machine.Focas {
 
         private static string ResStr(int no) => EvlaTix.FanucLib.FanucApp.ResStr.Get("FocasEx", no);
 
-        private bool Retry(Ralvero.Common.Func<short> func, [CallerMemberName]string name = "") {
+        private bool Retry(System.Func<short> func, [CallerMemberName]string name = "") {
             return Retry(func, out var _, name);
         }
 
@@ -508,7 +506,7 @@ namespace EvlaTix.KML.Machine.Focas {
         /// to retryCount times, and ret is set in finally so the caller sees the last code even
         /// after every attempt fails.
         /// </summary>
-        private bool Retry(Ralvero.Common.Func<short> func, out short ret, [CallerMemberName]string name = "", int retryCount = 5, bool ignoreDebugCheck = false) {
+        private bool Retry(System.Func<short> func, out short ret, [CallerMemberName]string name = "", int retryCount = 5, bool ignoreDebugCheck = false) {
             CheckThread();
 
             short retInner = 0;
@@ -543,7 +541,7 @@ namespace EvlaTix.KML.Machine.Focas {
             }
         }
 
-        private bool Retry(Ralvero.Common.Action act) {
+        private bool Retry(System.Action act) {
             CheckThread();
 
             return Skin.ExceptionResult(() => {

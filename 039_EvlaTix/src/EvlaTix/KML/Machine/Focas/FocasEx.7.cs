@@ -1,3 +1,4 @@
+using EvlaTix.KMLL;
 using System;
 using System.Collections;
 using System.Collections.Generic;
@@ -5,14 +6,11 @@ using System.Drawing.Design;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Math;
 using Ralvero.Common.UI;
 using EvlaTix.KML;
 using EvlaTix.KML.Configs;
 using EvlaTix.KML.Machine;
-using EvlaTix.KML.Models;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Fanuc;
 using EvlaTix.NcLib;
 using GalleVio.SqlServerModel;
 using KOMMICS_LIB = GalleVio.SqlServerModel;
@@ -454,216 +452,6 @@ namespace EvlaTix.KML.Machine.Focas
 			PdfRdactptPath30i = path;
 		}
 
-		public bool SdtClearChannel()
-		{
-			if (Debug)
-			{
-				// デバッグ時は処理スキップ
-				return true;
-			}
-			var ret = (Focas1.focas_ret) Focas1.cnc_sdtclrchnl(Hndl);
-			AddLog($"{nameof(SdtClearChannel)} {new {ret}}");
-			return (ret == Focas1.focas_ret.EW_OK);
-		}
-
-		public bool SdtSetChannel(HighSpeedSamplingSetting setting, Dictionary<McAxisType, int> axisIndexes)
-		{
-			
-			sbyte ItemToAxisNo(KOMMICS_LIB.AxisDetail axisItem)
-			{
-				KOMMICS_LIB.AxisType type = axisItem.Axis;
-				int absoNo;
-				// Spindle axes are sent as negative axis numbers and feed axes as positive, which
-				// is how the channel setting tells the two apart.
-				if (type.IsMain())
-				{
-					absoNo = MainAxisIndexToAbsoNo(axisItem.MainAxisNo);
-				}
-				else
-				{
-					var axisIndex = type switch
-					{
-						KOMMICS_LIB.AxisType.INNER_NC_X => axisIndexes[McAxisType.X],
-						KOMMICS_LIB.AxisType.INNER_NC_Z => axisIndexes[McAxisType.Y],
-						KOMMICS_LIB.AxisType.INNER_NC_C => axisIndexes[McAxisType.C],
-						KOMMICS_LIB.AxisType.INNER_NC_B => axisIndexes[McAxisType.B],
-						KOMMICS_LIB.AxisType.INNER_NC_S => axisIndexes[McAxisType.Z],
-						KOMMICS_LIB.AxisType.INNER_NC_T => axisIndexes[McAxisType.A0],
-						_ => throw new ArgumentOutOfRangeException(nameof(type), type, null)
-					};
-					absoNo = FeedAxisIndexToAbsoNo(axisIndex);
-					// The feed axis index is zero-based, but the channel setting expects numbers
-					// that start at 1.
-					absoNo += 1;
-				}
-
-				return (sbyte) (absoNo * (type.IsMain() ? -1 : 1));
-			}
-
-			McAxisType ToMcAxisType(KOMMICS_LIB.AxisType type)
-			{
-				return type switch
-				{
-					KOMMICS_LIB.AxisType.INNER_NC_X => McAxisType.X,
-					KOMMICS_LIB.AxisType.INNER_NC_Z => McAxisType.Y,
-					KOMMICS_LIB.AxisType.INNER_NC_C => McAxisType.C,
-					KOMMICS_LIB.AxisType.INNER_NC_B => McAxisType.B,
-					KOMMICS_LIB.AxisType.INNER_NC_S => McAxisType.Z,
-					KOMMICS_LIB.AxisType.INNER_NC_T => McAxisType.A0,
-					_ => throw new ArgumentOutOfRangeException(nameof(type), type, null)
-				};
-			}
-
-			Focas1.IDBSDTCHAN CreateChConfig(KOMMICS_LIB.AxisDetail item, int chNo2)
-			{
-				return new Focas1.IDBSDTCHAN
-				{
-					chno = (sbyte) chNo2,
-					type = (short) item.DataType,
-					shift = 0,
-					axis = ItemToAxisNo(item),
-				};
-			}
-
-			int FeedAxisIndexToAbsoNo(int axisIndex)
-			{
-				if (FeedAxisSystemByteValues.Any().Not()) return axisIndex;
-				return FindCurrentSystemIndex(FeedAxisSystemByteValues).ValueOrDefault(axisIndex, defValue: axisIndex);
-			}
-
-			int MainAxisIndexToAbsoNo(int axisIndex)
-			{
-				if (MainAxisSystemByteValues.Any().Not()) return axisIndex;
-				// The spindle number is 1-based, so it is shifted down to look up the system byte
-				// table and shifted back up afterwards.
-				var idx = FindCurrentSystemIndex(MainAxisSystemByteValues).ValueOrDefault(axisIndex - 1, defValue: axisIndex - 1);
-				return idx + 1;
-			}
-
-			string SdtChnlToLog(List<Focas1.IDBSDTCHAN> list)
-			{
-				var lines = new List<string>();
-				foreach (var item in list)
-				{
-					lines.Add($"ChNo:{item.chno} Type:{item.type} Shift:{item.shift} Axis:{item.axis}");
-				}
-				return lines.Select(_ => _.AddBracket("[")).JoinStr(",");
-			}
-
-			var sdtchanList = new List<Focas1.IDBSDTCHAN>();
-			var chNo = 1;
-
-			var axisDetails = new KeyValueList<int, KOMMICS_LIB.AxisDetail>();
-
-			// 送り軸の処理
-			var axisDetail = setting.Detail.AxisDetails;
-			// Feed axes are placed on the low channel numbers first and spindles after them, so
-			// channel order follows this two-pass order.
-			for (var i = 0; i < axisDetail.Count; i++)
-			{
-				var item = axisDetail[i];
-				if (item.CheckValid(setting.Detail.MeasDevice).Not()) continue;
-				if (item.Axis.IsServo().Not()) continue;
-
-				// 各設定情報の取得
-				var mcAxisDetail = ToMcAxisType(item.Axis);
-				// An axis missing from axisIndexes is skipped and uses no channel number.
-				if (axisIndexes.ValueOrDefault(mcAxisDetail, -1) < 0)
-				{
-					// 軸がない
-					AddLog($"SdtSetChannel axisNotValid axis={mcAxisDetail}");
-					continue;
-				}
-
-				var chConf = CreateChConfig(item, chNo);
-				sdtchanList.Add(chConf);
-				axisDetails.Add(i, item);
-				chNo++;
-			}
-
-			// 主軸の処理
-			for (var i = 0; i < axisDetail.Count; i++)
-			{
-				var item = axisDetail[i];
-				if (item.CheckValid(setting.Detail.MeasDevice).Not()) continue;
-				if (item.Axis.IsMain().Not()) continue;
-
-				var chConf = CreateChConfig(item, chNo);
-				sdtchanList.Add(chConf);
-				axisDetails.Add(i, item);
-				chNo++;
-			}
-
-			// With no valid channels, the controller is not called and the previous sampling state
-			// is left as it was.
-			if (sdtchanList.Count <= 0)
-			{
-				AddLog($"{Current.MethodName} No measurement data");
-				return false;
-			}
-
-			Focas1.focas_ret ret;
-			if (Debug.Not())
-			{
-				ret = (Focas1.focas_ret) Focas1.cnc_sdtsetchnl(Hndl, sdtchanList.Count.ToShort(), -1,
-					sdtchanList.ToArray());
-			}
-			else
-			{
-				ret = Focas1.focas_ret.EW_OK;
-			}
-			// The per-channel state is reset to match the new channel count even when the
-			// controller call fails.
-			HighSamplingLastOffsets.Initialize(0, sdtchanList.Count);
-			HighSamplingLastValues.Initialize(-1, sdtchanList.Count);
-			HighSamplingChConfigs = axisDetails;
-			AddLog($"{Current.MethodName} result={ret} sdtchanList={SdtChnlToLog(sdtchanList)}");
-
-			AddLog($"{nameof (SdtSetChannel)} {new {ret, channelCount=sdtchanList.Count}}");
-
-			// エラー耐性最低限で出力する
-			if (ret == Focas1.focas_ret.EW_DATA)
-			{
-				var err = new Focas1.ODBERR();
-				var ret2 = (Focas1.focas_ret) Focas1.cnc_getdtailerr(Hndl, err);
-				AddLog($"cnc_getdtailerr ret={ret2} errNo={err.err_no} errDtNo={err.err_dtno}");
-			}
-
-			return (ret == Focas1.focas_ret.EW_OK);
-		}
-
-		private List<int> FindCurrentSystemIndex(List<byte> systemByteValue)
-		{
-			// With no target path set, entries for system bytes 0 and 1 both count as the current
-			// path; otherwise only the path number plus one is matched.
-			var systemFindNo = (DataTargetPathNo != 0)
-				? new List<byte> {(byte)(DataTargetPathNo + 1)}
-				: new List<byte> {0, 1};
-			var indexes = new List<int>();
-			for (var i = 0; i < systemByteValue.Count; i++)
-			{
-				if (systemFindNo.Contains(systemByteValue[i]))
-				{
-					indexes.Add(i);
-				}
-			}
-			return indexes;
-		}
-
-		public bool SdtStartSampling(short pathNo)
-		{
-			Focas1.focas_ret ret;
-			if (Debug.Not())
-			{
-				ret = (Focas1.focas_ret) Focas1.cnc_sdtstartsmpl(Hndl, pathNo, 0);
-			}
-			else
-			{
-				ret = Focas1.focas_ret.EW_OK;
-			}
-			AddLog($"{nameof (SdtStartSampling)} {new {ret, pathNo}}");
-			return (ret == Focas1.focas_ret.EW_OK);
-		}
 		#endregion
 	}
 }

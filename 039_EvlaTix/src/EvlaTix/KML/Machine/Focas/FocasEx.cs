@@ -1,6 +1,6 @@
+using EvlaTix.KMLL;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using EvlaTix.KML.Enums;
 using EvlaTix.KML.Machine.Focas.MAPPSVS;
 using EvlaTix.NcLib;
 using System;

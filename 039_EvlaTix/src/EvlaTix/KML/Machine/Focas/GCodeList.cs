@@ -1,10 +1,10 @@
+using EvlaTix.KMLL;
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.FanucLib.FanucApp;
 using EvlaTix.KML.Machine;
 using EvlaTix.KMLib;
 using EvlaTix.NcLib;

@@ -1,3 +1,4 @@
+using EvlaTix.KMLL;
 using System;
 using System.Collections.Generic;
 using System.Diagnostics;
@@ -10,20 +11,13 @@ using System.Text.RegularExpressions;
 using System.Windows;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Files;
-using EvlaTix.SYVEZA.Configs;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Configs;
-using EvlaTix.KMLib.FileTransfer;
 using EvlaTix.KMLib.Mc;
-using EvlaTix.KMLib.VarDevice;
 using EvlaTix.NcLib;
-using static EvlaTix.NcLib.Program;
-using EvlaTix.NcLib.SubFunctions.Peri;
-using EvlaTix.NcLib.UserControls.ControlPanel.Peri;
 using Ralvero.Common.UI;
 
-namespace EvlaTix.SYVEZA.Machine.Focas
+namespace EvlaTix.KML.Machine.Focas
 {
     public partial class FocasEx : IFocasEx
     {

@@ -1,8 +1,6 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.UserData;
 using EvlaTix.KML.Configs;
 using EvlaTix.KMLib;
-using Ralvero.Utility;
 using GalleVio.SqlServerModel;
 using System;
 using System.Collections.Generic;

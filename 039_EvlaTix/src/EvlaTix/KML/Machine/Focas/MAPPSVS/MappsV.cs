@@ -1,8 +1,8 @@
+using EvlaTix.KMLL;
 using System;
 using EvlaTix.NcLib;
 using System.IO;
 using System.Collections.Generic;
-using EvlaTix.KML.Config;
 using EvlaTix.KML.Configs;
 using System.Reflection;
 using System.Runtime.CompilerServices;
@@ -13,8 +13,6 @@ using System.Threading;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.FanucLib;
-using EvlaTix.KML.Log;
-using EvlaTix.KML.Utils;
 
 namespace EvlaTix.KML.Machine.Focas.MAPPSVS
 {
@@ -85,7 +83,7 @@ namespace EvlaTix.KML.Machine.Focas.MAPPSVS
             return info;
         }
 
-        private static void AddLog(string msg) => NcLib.Program.AddLog("MappsV", msg, false);
+        private static void AddLog(string msg) => EvlaTix.KMLL.Program.AddLog("MappsV", msg, false);
         private static void AddLog(MethodBase method, string msg) => AddLog(method.ImplementationName() + " " + msg);
         private static string DebugPgDir { get => Program.ExePath + @"\MappsDebugPg"; }
         private static bool Debug => Program.Logger.Config.Mc.Debug;

@@ -1,6 +1,6 @@
+using EvlaTix.KMLL;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using EvlaTix.FanucLib.FanucApp;
 using EvlaTix.KMLib;
 using EvlaTix.NcLib;
 using GalleVio.SqlServerModel;

@@ -1,3 +1,4 @@
+using EvlaTix.KMLL;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -5,15 +6,9 @@ using System.Runtime.InteropServices;
 using System.Text;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Sql;
-using Ralvero.Common.Win.Log;
 using Ralvero.Common.UI;
 using EvlaTix.NcLib;
 using EvlaTix.KMLib;
-using Ralvero.IXBERIA_1082641;
-using Ralvero.Kmol.Model.Common;
-using Ralvero.Kmol.Model.Makino;
-using Ralvero.Common.File;
 
 namespace EvlaTix.KML.Machine.Focas
 {

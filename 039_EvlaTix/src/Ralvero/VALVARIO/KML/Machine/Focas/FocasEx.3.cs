@@ -1,14 +1,11 @@
 #region Using Directives
 
+using EvlaTix.KMLL;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.FanucLib.ASFSA;
-using EvlaTix.FanucLib.DiagnosFuncs;
-using EvlaTix.FanucLib.ParamRelated;
 using EvlaTix.KML;
 using EvlaTix.KML.Configs;
-using EvlaTix.KML.Enums;
 using EvlaTix.KML.Machine.Focas;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Mc;

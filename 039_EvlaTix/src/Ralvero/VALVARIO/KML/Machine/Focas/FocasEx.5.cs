@@ -5,19 +5,10 @@
   using EvlaTix.KML.Configs;
   using System.Runtime.InteropServices;
   using Ralvero.Common.Data;
-  using EvlaTix.KMLib.Irg;
-  using EvlaTix.KML.Enums;
   using EvlaTix.NcLib;
-  using EvlaTix.NcLib.Focas;
   using Ralvero.Common;
-  using EvlaTix.KML.Collector.EH;
   using EvlaTix.KML.Machine.Focas;
-  using EvlaTix.KML.Machine.Focas.Mtcontrol;
-  using EvlaTix.KML.Machine.Focas.Teaching;
-  using EvlaTix.KML.Machine.Focas.Update;
-  using EvlaTix.KML.TcpOpe.Waiting;
   using EvlaTix.KMLib.Mc;
-  using EvlaTix.KMLib.WorkOffset;
   using GalleVio.Enums;
 namespace EvlaTix.KML.Machine.Focas
 {

@@ -1,3 +1,4 @@
+using EvlaTix.KMLL;
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
@@ -9,27 +10,15 @@ using System.Text;
 using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Extensions;
 using Ralvero.Common.UI;
-using Ralvero.Common.Win32;
 using GalleVio.SqlServerModel;
-using EvlaTix.ExDict;
 using EvlaTix.FanucLib;
-using EvlaTix.FanucLib.DiagnosFuncs;
-using EvlaTix.FanucLib.Participants;
 using EvlaTix.KML;
-using EvlaTix.KML.Message;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.FanucOpeHistoryFuncs;
-using EvlaTix.KMLib.FileMessageLogs;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KML.Configs;
-using EvlaTix.KML.Enums;
-using EvlaTix.CompVars;
 using EvlaTix.NcLib;
-using EvlaTix.FanucLib.Jtects;
-using EvlaTix.KMLib.Interfaces;
-using EvlaTix.KMLib.MachineConfigs;
 
 namespace EvlaTix.KML.Machine.Focas
 {
@@ -224,20 +213,6 @@ namespace EvlaTix.KML.Machine.Focas
 
         private FanucUserOpSpanInfo PrevUserOpInfo { get; set; } = new FanucUserOpSpanInfo();
 
-        /// <summary>
-        /// 高速サンプリング時に使用する変数
-        /// </summary>
-        private List<int> HighSamplingLastOffsets { get; set; } = new List<int>();
-
-        /// <summary>
-        /// 高速サンプリング時に使用する変数
-        /// </summary>
-        private List<int> HighSamplingLastValues { get; set; } = new List<int>();
-
-        /// <summary>
-        /// 高速サンプリング対象ch情報
-        /// </summary>
-        public Ralvero.Common.Data.KeyValueList<int, AxisDetail> HighSamplingChConfigs { get; set; } = new Ralvero.Common.Data.KeyValueList<int, AxisDetail>();
 
         public FocasEx()
         {

@@ -1,0 +1,45 @@
+// Stand-in for a FANUC CNC reached through FOCAS: the state a CNC holds (axes, alarms, programs, macro
+// variables, PMC, operation history), which the Focas1 stand-in answers from. One CNC a port on 127.0.0.1.
+using System;
+using System.Collections.Generic;
+
+namespace Focas1Sim
+{
+    public class FocasAxis
+    {
+        public string Name;
+        /// <summary>Positions in the CNC's least input increment (1/1000 mm).</summary>
+        public int Absolute, Machine, Relative, Distance;
+        public int Load;
+        public FocasAxis(string name) { Name = name; }
+    }
+
+    public class FocasAlarm
+    {
+        public int No;
+        public short Type, Axis;
+        public string Msg;
+    }
+
+    public class FocasCnc
+    {
+        /// <summary>The CNCs by port; a connection to 127.0.0.1 on another port finds none.</summary>
+        public static Dictionary<int, FocasCnc> ByPort { get; } = new Dictionary<int, FocasCnc>();
+
+        public string CncType = "31", MtType = " M", Series = "D4F1", Version = "30.0";
+        public short MaxAxis = 8, PathCount = 1;
+        public List<FocasAxis> Axes { get; } = new List<FocasAxis> { new FocasAxis("X"), new FocasAxis("Y"), new FocasAxis("Z") };
+        public List<FocasAlarm> Alarms { get; } = new List<FocasAlarm>();
+        /// <summary>Programs by number, their text as the CNC sends it ("%\nO1000\n...\n%").</summary>
+        public SortedDictionary<int, string> Programs { get; } = new SortedDictionary<int, string>();
+        public Dictionary<int, double> Macros { get; } = new Dictionary<int, double>();
+        /// <summary>PMC bytes by area type (0 G, 1 F, 2 Y, 3 X, 4 A, 5 R, 9 D ...) and address.</summary>
+        public Dictionary<(short type, int adr), byte> Pmc { get; } = new Dictionary<(short, int), byte>();
+        public int MainPrgNo, PrgNo, SeqNo, Run, Feed, Spindle;
+        public DateTime Clock = DateTime.Now;
+        public Dictionary<int, int> Params { get; } = new Dictionary<int, int>();
+
+        public byte GetPmc(short type, int adr) => Pmc.TryGetValue((type, adr), out var b) ? b : (byte)0;
+        public double GetMacro(int no) => Macros.TryGetValue(no, out var v) ? v : double.NaN;
+    }
+}
