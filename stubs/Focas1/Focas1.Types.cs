@@ -4,6 +4,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Runtime.InteropServices;
+using System.Text;
 
 public partial class Focas1
 {
@@ -47,8 +48,8 @@ public partial class Focas1
 
     public class ODBAXISNAME_data
     {
-        public char name, suff;
-        public string AxisName => (name.ToString() + suff).TrimEnd('\0', ' ');
+        public byte name, suff;
+        public string AxisName => Encoding.ASCII.GetString(new[] { name, suff }).TrimEnd('\0', ' ');
     }
 
     public class ODBAXISNAME
@@ -197,22 +198,32 @@ public partial class Focas1
     // ---- operation history
     public class ODBHIS_data
     {
-        public short rec_type, alm_grp, alm_no;
-        public byte axis_no, dummy;
-        public short year, month, day, hour, minute, second;
-        public short key_code, pw_flag, dsp_flag, dummy1;
-        public short data1, data2, data3, data4, data5, data6, data7, data8, data9, data10;
+        public short rec_type;
+        public short alm_alm_grp, alm_alm_no;
+        public byte alm_axis_no;
+        public byte mdi_key_code, mdi_pw_flag;
+        public short sgn_sig_name, sgn_sig_no;
+        public byte sgn_sig_old, sgn_sig_new;
+        public short date_year, date_month, date_day, date_pw_flag;
+        public short time_hour, time_minute, time_second, time_pw_flag;
+    }
+
+    public class ODBHIS_list
+    {
+        public ODBHIS_data data1 = new ODBHIS_data(), data2 = new ODBHIS_data(), data3 = new ODBHIS_data(), data4 = new ODBHIS_data(),
+            data5 = new ODBHIS_data(), data6 = new ODBHIS_data(), data7 = new ODBHIS_data(), data8 = new ODBHIS_data(),
+            data9 = new ODBHIS_data(), data10 = new ODBHIS_data();
     }
 
     public class ODBHIS
     {
         public ushort s_no, e_no;
-        public ODBHIS_data data = new ODBHIS_data();
+        public ODBHIS_list data = new ODBHIS_list();
     }
 
     public class REC_MDI4 { public byte key_code, pw_flag, pth_no, ex_flag; public short hour, minute, second; }
     public class REC_SGN4 { public short sig_name, sig_no; public byte sig_old, sig_new, pmc_no, pth_no; public short hour, minute, second; }
-    public class REC_DATE4 { public short year, month, day, hour, minute, second; }
+    public class REC_DATE4 { public short evnt_type, year, month, day, hour, minute, second; }
 
     public class REC4<T> where T : new()
     {
@@ -222,8 +233,11 @@ public partial class Focas1
 
     public class REC_OPM4 { }
 
+    public class REC_HEAD4 { public short rec_len, rec_type; }
+
     public class ODBOPHIS4
     {
+        public REC_HEAD4 rec_head = new REC_HEAD4();
         public REC4<REC_MDI4> rec_mdi = new REC4<REC_MDI4>();
         public REC4<REC_SGN4> rec_sgn = new REC4<REC_SGN4>();
         public REC4<REC_DATE4> rec_date = new REC4<REC_DATE4>();
@@ -327,7 +341,7 @@ public partial class Focas1
         public byte[] cdata = new byte[32];
         public MODAL_AUX aux = new MODAL_AUX();
         public MODAL_RAUX1 raux1 = new MODAL_RAUX1();
-        public short g_1shot;
+        public byte[] g_1shot = new byte[4];
         public byte[] g_rdata = new byte[32];
     }
 
@@ -344,7 +358,7 @@ public partial class Focas1
     }
 
     // ---- speeds and loads
-    public class LOADELM { public int data; public short dec, unit; public char name, suff1, suff2, suff; }
+    public class LOADELM { public int data; public short dec; public int unit; public byte name, suff1, suff2, suff; }
 
     public class ODBSPEED
     {
@@ -371,7 +385,11 @@ public partial class Focas1
     public class ODBACT { public short dummy1, dummy2; public int data; }
     public class ODBACT2 { public short datano, type; public int[] data = new int[8]; }
 
-    public class ODBSPDLNAME_data { public char name, suff1, suff2, suff3; }
+    public class ODBSPDLNAME_data
+    {
+        public byte name, suff1, suff2, suff3;
+        public string SpindleName => Encoding.ASCII.GetString(new[] { name, suff1, suff2 }).TrimEnd('\0', ' ');
+    }
 
     public class ODBSPDLNAME
     {
@@ -381,7 +399,7 @@ public partial class Focas1
     }
 
     public class IODBZOFS { public short datano, type; public int[] data = new int[32]; }
-    public class ODBERR { public int err_no, err_dtno; }
+    public class ODBERR { public short err_no, err_dtno; }
     public class PRGPNT { public int prog_no, blk_no; }
     public class ODBLOPDT { public short slct, pwr_mon, pwr_ofs, pwr_act, feed_act; }
 
@@ -394,7 +412,7 @@ public partial class Focas1
 
     public class ODBDIAGIF
     {
-        public short info_no, prev_no, next_no;
+        public ushort info_no; public short prev_no, next_no;
         public ODBDIAGIF_info info = new ODBDIAGIF_info();
         public short slct, pwr_mon, pwr_ofs, pwr_act, feed_act;
     }

@@ -119,8 +119,8 @@ public partial class Focas1
             n = (short)Math.Min(n, s.Cnc.Axes.Count);
             for (var i = 0; i < n; i++)
             {
-                a[i].name = s.Cnc.Axes[i].Name[0];
-                a[i].suff = s.Cnc.Axes[i].Name.Length > 1 ? s.Cnc.Axes[i].Name[1] : '\0';
+                a[i].name = (byte)s.Cnc.Axes[i].Name[0];
+                a[i].suff = (byte)(s.Cnc.Axes[i].Name.Length > 1 ? s.Cnc.Axes[i].Name[1] : 0);
             }
             return Ok;
         });
@@ -443,6 +443,7 @@ public partial class Focas1
     }
 
     public static short cnc_rdophistry(ushort h, ushort s_no, ushort e_no, ushort length, ODBHIS a) => With(h, s => { a.s_no = s_no; a.e_no = 0; return Ok; });
+    public static short cnc_rdophistry(ushort h, ushort s_no, ushort e_no, ushort length, ref ODBHIS a) => cnc_rdophistry(h, s_no, e_no, length, a);
     public static short cnc_rdophistry4(ushort h, ushort s_no, ref ushort e_no, ref ushort length, byte[] a)
     {
         length = 0;

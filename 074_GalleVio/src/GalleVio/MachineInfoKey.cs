@@ -22,6 +22,8 @@ namespace GalleVio
         public const string NoLoggerName = "NoLogger";
 
         /// <summary>A welder's wire diameter (mm), wire type key, gas key and protruding length (mm)</summary>
+        /// <summary>The machine's maker is JTEKT (MachineInfo knows the maker)</summary>
+        public virtual bool MachineMakerIsJTEKT => false;
         public string WireDiameter { get; set; } = "";
         public string WireType { get; set; } = "";
         public string Gas { get; set; } = "";

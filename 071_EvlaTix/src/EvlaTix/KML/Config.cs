@@ -20,6 +20,8 @@ namespace EvlaTix.KML
         public MeasConfig Meas { get; }
 
         public MachineInfo McInfo => Mc.McInfo;
+        /// <summary>The logger's options that the server turns on (each off until set)</summary>
+        public System.Collections.Generic.Dictionary<GalleVio.SqlServerModel.LoggerOptionType, bool> Options { get; } = new System.Collections.Generic.Dictionary<GalleVio.SqlServerModel.LoggerOptionType, bool>();
         public FanucConfig Fanuc => Mc.Fanuc;
 
         public Config()

@@ -71,6 +71,14 @@ namespace EvlaTix.KMLL
             return null;
         }
 
+        public Config EditedConfig => Config;
+        public MachineInfo McInfo => Config.McInfo;
+        public EvlaTix.KMLib.ToolRelated.ToolInfos ToolInfos { get; } = new EvlaTix.KMLib.ToolRelated.ToolInfos();
+        public string TempDir => System.IO.Path.GetTempPath();
+        public string ExeResourcesDir => System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Resources");
+        public NcPathDebug GetNcPathDebug(int pathNo = 0) => new NcPathDebug();
+        public (bool, bool) CheckMcMacAddress(string ipAdr, bool debug) => (true, true);
+
         #endregion
     }
 }

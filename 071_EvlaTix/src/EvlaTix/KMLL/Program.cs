@@ -24,11 +24,21 @@ namespace EvlaTix.KMLL
         public static ResString ResStr { get; } = new ResString(new ResourceManager("EvlaTix.KMLL.Resources.CommonResString", typeof(Program).Assembly));
 
         public static void ThrowException(string msg) => Ralvero.Common.Data.Err.Common.ThrowException(msg);
+        public static void ThrowException() => Ralvero.Common.Data.Err.Common.ThrowException("");
 
         public static void SetErr(Exception ex) => Ralvero.Common.Data.Err.Common.SetErr(ex);
         public static void SetErr(string msg) => Ralvero.Common.Data.Err.Common.SetErr(msg);
+        public static void SetErr(string category, string msg) => Ralvero.Common.Data.Err.Common.SetErr($"{category} {msg}");
+
+        /// <summary>The logger's exe folder</summary>
+        public static string ExePath => AppDomain.CurrentDomain.BaseDirectory.TrimEnd('\\', '/');
+
+        /// <summary>Shows an error to the operator without waiting (logged as an error here: the logger's own window is not in the tree)</summary>
+        public static void ShowErrMsgBoxAsync(string msg) => SetErr(msg);
 
         public static void AddLog(string msg) => Log.Add(msg);
+        public static void AddLog(string msg, bool isShowSplashMessage = true, bool addDatetime = true) => Log.Add(msg);
+        public static void AddLog(System.Reflection.MethodBase method, string msg, bool err = false) => Log.Add(method.Name, msg, err);
         public static void AddLog(string category, string msg, bool err = false) => Log.Add(category, msg, err);
         public static void AddLog(MethodInfoLite method, string msg, bool err = false) => Log.Add(method, msg, err);
 

@@ -11,6 +11,14 @@ namespace EvlaTix.KMLib
     {
         /// <summary>The country of the machine's maker</summary>
         public CountryType MachineMakerCountry { get; set; }
+        public override bool MachineMakerIsJTEKT => MachineMakerCode == "JTEKT";
+        /// <summary>A JTEKT machine, whose NC the FANUC plug-in reads</summary>
+        public bool IsFanucAndJTEKT => MachineMakerIsJTEKT;
+        /// <summary>The FANUC NC's tapping override settings, which the NC plug-in reads at its open</summary>
+        public bool TapOverrideEnabled { get; set; }
+        public int TapOutOverride { get; set; }
+        public bool TapOverrideType { get; set; }
+        public int TapReturnOverride { get; set; }
         /// <summary>The NC's programs are read through MAPPS</summary>
         public bool GetPgIsMapps { get; set; }
         /// <summary>The machine has a second spindle's torque curve</summary>

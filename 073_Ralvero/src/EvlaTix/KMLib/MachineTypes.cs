@@ -93,12 +93,24 @@ namespace EvlaTix.KMLib
 
     public static class CncTypeMixIn
     {
+        /// <summary>The series cnc_sysinfo's cnc_type names ("31", " 0", "15", "PD" ...); an unknown one gives S0</summary>
+        public static CncType FromStr(string str)
+        {
+            var s = (str ?? "").Trim();
+            return System.Enum.TryParse<CncType>(char.IsDigit(s.FirstOrDefault()) ? "S" + s : s, out var type) ? type : CncType.S0;
+        }
+        public static CncType FromStr(char[] chars) => FromStr(new string(chars ?? new char[0]));
+
         extension(CncType type)
         {
             /// <summary>Series 30i/31i/32i/35i</summary>
             public bool Is3x => type == CncType.S30 || type == CncType.S31 || type == CncType.S32 || type == CncType.S35;
             /// <summary>Series 0i</summary>
             public bool Is0i => type == CncType.S0;
+            public bool Is15 => type == CncType.S15;
+            public bool Is18 => type == CncType.S18;
+            /// <summary>The series as cnc_sysinfo's cnc_type gives it ("31", " 0", "15", "PD" ...)</summary>
+            public string Str => type.ToString().TrimStart('S').PadLeft(2);
         }
     }
 

@@ -16,5 +16,12 @@ namespace GalleVio.Enums
         IS_D = 4,
 
         IS_E = 5,
+
+        /// <summary>The FANUC NC's least input increments (its parameters' bits, NcMinimumUnitBitsInfo)</summary>
+        Step_0_001_mm,
+        Step_0_0001_mm,
+        Step_0_0001_inch,
+        Step_0_00005_inch_100,
+        Step_0_000005_inch_10,
     }
 }

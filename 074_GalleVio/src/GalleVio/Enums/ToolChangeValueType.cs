@@ -20,5 +20,10 @@ namespace GalleVio.Enums
         CutForce = 11,
         CutForceDist = 12,
         Part = 13,
+
+        /// <summary>The FANUC tool management's life kinds: counted by the modal T or by the offset number</summary>
+        ModalValue,
+        OffsetValue,
     }
+
 }

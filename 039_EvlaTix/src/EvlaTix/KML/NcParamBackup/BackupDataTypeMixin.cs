@@ -1,3 +1,4 @@
+using EvlaTix.KMLib;
 using System;
 using System.Collections.Generic;
 using Ralvero.Common.Data;

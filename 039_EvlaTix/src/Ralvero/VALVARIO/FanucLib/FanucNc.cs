@@ -465,7 +465,7 @@ namespace EvlaTix.FanucLib
         }
 
         public static FanucConfig Config => Program.Logger?.Config?.Fanuc as FanucConfig;
-        private static EvlaTix.KML.Configs.IMcConfig McConfig => Program.Logger?.Config?.Mc;
+        private static EvlaTix.KML.Configs.McConfig McConfig => Program.Logger?.Config?.Mc;
 
         public override bool ToolManageFunctionEnabled => Config.ToolManageEnabled;
         public override List<AddAxisInfo> GetAddAxisInfos()

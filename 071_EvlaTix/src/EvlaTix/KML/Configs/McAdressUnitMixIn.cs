@@ -9,6 +9,17 @@ namespace EvlaTix.KML.Configs
     /// </summary>
     public static class McAdressUnitMixIn
     {
+        /// <summary>pmc_rdpmcrng's data type of the unit: 0 byte, 1 word, 2 long, 4 float, 5 double</summary>
+        public static short GetDataType(this McAdressUnit type) =>
+            type == McAdressUnit.Word ? (short)1 : type == McAdressUnit.DWord ? (short)2 : type == McAdressUnit.Float ? (short)4 : type == McAdressUnit.Double ? (short)5 : (short)0;
+
+        /// <summary>The PMC record's length for one value of the unit: 8 header bytes and the value's</summary>
+        public static short GetLength(this McAdressUnit type)
+        {
+            var dataType = type.GetDataType();
+            return (short)(8 + (dataType == 0 ? 1 : dataType == 1 ? 2 : dataType == 5 ? 8 : 4));
+        }
+
         #region Static Members
 
         public static List<McAdressUnit> GetAll()

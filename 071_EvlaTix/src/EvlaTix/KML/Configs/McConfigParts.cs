@@ -3,6 +3,7 @@
 // with the members McConfig calls.
 using System;
 using System.Collections.Generic;
+using System.Linq;
 using EvlaTix.KMLib;
 using EvlaTix.KMLL;
 using Ralvero.Common.Data;
@@ -48,8 +49,27 @@ namespace EvlaTix.KML.Configs
     }
 
     /// <summary>A PMC address: its name, address, unit and bit</summary>
-    public class McAdress
+    public class McAdress : IMcAddress
     {
+        /// <summary>FOCAS's number of the PMC area the address's letter names (G, F, Y, X, A, R, T, K, C, D, ...)</summary>
+        public static short DeviceValueOf(string addressNo)
+        {
+            const string areas = "GFYXARTKCD";
+            var letter = string.IsNullOrEmpty(addressNo) ? ' ' : char.ToUpperInvariant(addressNo[0]);
+            var index = areas.IndexOf(letter);
+            return (short)(index >= 0 ? index : letter == 'E' ? 12 : -1);
+        }
+
+        /// <summary>The area of the address (pmc_rdpmcrng's adr_type)</summary>
+        public short DeviceValue => DeviceValueOf(AddressNo);
+        /// <summary>The address's number without its letter ("D0100" gives 100)</summary>
+        public ushort Value => ushort.TryParse(new string((AddressNo ?? "").Skip(1).TakeWhile(char.IsDigit).ToArray()), out var v) ? v : (ushort)0;
+
+        public static McAdress FromIMcAdr(IMcAddress adr) => adr as McAdress ?? new McAdress
+        {
+            Name = adr.Name, AddressNo = adr.AddressNo, Unit = adr.Unit, Bit = adr.Bit, BitEnabled = adr.BitEnabled
+        };
+
         public string Name { get; set; } = "";
         public string AddressNo { get; set; } = "";
         public McAdressUnit Unit { get; set; }
@@ -68,6 +88,25 @@ namespace EvlaTix.KML.Configs
     {
         /// <summary>The NC's programs are read through MAPPS (set from the machine info)</summary>
         public bool GetPgIsMapps { get; set; }
+        public string MappsIpAddress { get; set; } = "";
+        /// <summary>Ethernet (by the machine's address) or HSSB</summary>
+        public FocasConnectionType ConnectionType { get; set; }
+        public bool PrgNoIs8Digit { get; set; }
+        public bool AtcPrgEnabled { get; set; }
+        public bool AxisSpindlePowerEnabled { get; set; }
+        public bool TemperatureEnabled { get; set; }
+        public bool ResistanceEnabled { get; set; }
+        public bool ToolManageEnabled { get; set; }
+        public bool EnabledStatusSwitchSignal { get; set; }
+        public bool EnablePgDateFromPath_30i { get; set; }
+        public bool PrgDateZeroSkipDisabled { get; set; }
+        public bool ReadOpePanelHistoryEnabled { get; set; }
+        /// <summary>The macro variables sent with a process end</summary>
+        public List<ProcessEndMacroConfig> ProcessEndMacroInfos { get; set; } = new List<ProcessEndMacroConfig>();
+        public string DebugCncTypeStr { get; set; } = "31";
+        public string DebugMtTypeStr { get; set; } = " M";
+        public bool DebugTmdFeedSpeedOn { get; set; }
+        public bool DebugUpstart4Faild { get; set; }
         /// <summary>Sends the process end's macro variables</summary>
         public bool ProcessEndSendMacroEnabled { get; set; }
 
@@ -82,6 +121,23 @@ namespace EvlaTix.KML.Configs
         }
         protected override bool ReadInner(IniBase ini) { return Flow.Read(ini); }
         protected override bool WriteInner(IniBase ini, bool all) { return Flow.Write(ini, all); }
+    }
+
+    /// <summary>How the logger reaches a FANUC NC: Ethernet (by its address) or HSSB</summary>
+    public enum FocasConnectionType { Ether, HSSB }
+
+    public static class FocasConnectionTypeMixin
+    {
+        public static bool IsEther(this FocasConnectionType type) => type == FocasConnectionType.Ether;
+        public static bool IsHSSB(this FocasConnectionType type) => type == FocasConnectionType.HSSB;
+    }
+
+    /// <summary>A macro variable sent with a process end: its name and number</summary>
+    public class ProcessEndMacroConfig
+    {
+        public string MacroName { get; set; } = "";
+        public int MacroNum { get; set; }
+        public bool IsValid() => MacroNum > 0;
     }
 
     /// <summary>An NC plug-in's own settings, kept in the machine config as one string per plug-in</summary>
@@ -101,8 +157,25 @@ namespace EvlaTix.KML.Configs
     {
         public void Validate(McConfig mc) => Validate();
     }
-    public class PmcValueAlarmConfig : McSubConfig, IPmcValueAlarmConfig { }
-    public class PmcValueWorkIdConfig : McSubConfig, IPmcValueWorkIdConfig { }
+    /// <summary>The alarms a PMC area signals: each address (of the area Device) whose byte is not 0 raises its number and message</summary>
+    public class PmcValueAlarmConfig : McSubConfig, IPmcValueAlarmConfig
+    {
+        public bool IsEnabled { get; set; }
+        public string Device { get; set; } = "R";
+        public short DeviceValue => McAdress.DeviceValueOf(Device);
+        /// <summary>(address, alarm number, message)</summary>
+        public List<(ushort, int, string)> AlarmInfos { get; } = new List<(ushort, int, string)>();
+        public List<(ushort, int, string)> GetAlarmInfoList() => AlarmInfos.OrderBy(x => x.Item1).ToList();
+    }
+
+    /// <summary>The work id the PMC holds: AddrConfigNum addresses of the unit from StartAddr ("D100") on, read as ASCII</summary>
+    public class PmcValueWorkIdConfig : McSubConfig, IPmcValueWorkIdConfig
+    {
+        public bool IsEnabled { get; set; }
+        public string StartAddr { get; set; } = "";
+        public int AddrConfigNum { get; set; }
+        public McAdressUnit Unit { get; set; } = McAdressUnit.Byte;
+    }
     public class McMacroValuePartsNoConfig : McSubConfig { }
 
     /// <summary>The high sampling measurement's settings that the machine config checks against</summary>
@@ -126,4 +199,17 @@ namespace EvlaTix.KMLL
 {
     /// <summary>What McPowerConfig offers the logger's other parts</summary>
     public interface IMcPowerConfig { }
+}
+
+namespace EvlaTix.KMLib
+{
+    /// <summary>A PMC address as the NC plug-ins read and write it (McAdress)</summary>
+    public interface IMcAddress
+    {
+        string Name { get; }
+        string AddressNo { get; }
+        EvlaTix.KML.Configs.McAdressUnit Unit { get; }
+        int Bit { get; }
+        bool BitEnabled { get; }
+    }
 }

@@ -12,6 +12,11 @@ namespace EvlaTix.KMLib.FanucOpeHistoryFuncs
         public WorkerStateType UserOperationState { get; set; }
         public DateTime StartDate { get; set; }
         public DateTime EndDate { get; set; }
+        /// <summary>The NC's operation history is read (its settings allow it)</summary>
+        public bool IsRdopEnable { get; set; }
+        public TimeSpan RdopTimeStampInterval { get; set; }
+        /// <summary>The history's records were followed without a gap since the last read</summary>
+        public bool IsTrackingOk { get; set; }
     }
 
     /// <summary>A machine's FANUC operation history spans by day</summary>

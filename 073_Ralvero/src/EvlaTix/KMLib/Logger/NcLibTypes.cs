@@ -1,23 +1,43 @@
 // The data logger's types that NcLibBase (082), the NC plug-ins and the logger configs (071) name in their
 // members. Declared here, in the viewer's library that all of them reach; each has the members its callers use.
 using System.Collections.Generic;
+using System.Linq;
 
 namespace EvlaTix.KMLib
 {
     /// <summary>How an NC program's blocks are written</summary>
-    public enum PrgBlockType { Hankaku }
+    public enum PrgBlockType { Hankaku, Hankaku32 }
 
     /// <summary>The machine's run state as the NC reports it</summary>
     public enum McRunState { Unknown, Stop, Start }
 
-    /// <summary>A PMC address of a machine</summary>
-    public interface IMcAddress { }
 
     /// <summary>Macro variables read at a process end</summary>
-    public class ProcessEndMacroInfo { }
+    public class ProcessEndMacroInfo
+    {
+        public string MacroName { get; set; } = "";
+        public double Value { get; set; }
+        public int MacroNum { get; set; }
+        public ProcessEndMacroInfo() { }
+        public ProcessEndMacroInfo(string macroName, double value, int macroNum) { MacroName = macroName; Value = value; MacroNum = macroNum; }
+    }
 
     /// <summary>A tool's data for the automatic tool management</summary>
-    public class ToolAutoManageInfo { }
+    public class ToolAutoManageInfo
+    {
+        public bool Enabled { get; set; }
+        public GalleVio.Enums.ToolChangeValueType LifeValueType { get; set; }
+        public double ConfigLifeValue { get; set; }
+        public double RemainingLifeValue { get; set; }
+
+        public void CopyFrom(ToolAutoManageInfo other)
+        {
+            Enabled = other.Enabled;
+            LifeValueType = other.LifeValueType;
+            ConfigLifeValue = other.ConfigLifeValue;
+            RemainingLifeValue = other.RemainingLifeValue;
+        }
+    }
 
     /// <summary>One kind of NC a plug-in offers (its name and its plug-in's GUID)</summary>
     public class NcCategorizationInfo
@@ -29,16 +49,56 @@ namespace EvlaTix.KMLib
         public string ControllerGuiCode { get; set; } = "";
         public string ControllerGuiName { get; set; } = "";
         public NcCategorizationInfo(string name, string dllGuid) { Name = name; DllGuid = dllGuid; }
+
+        public const string DmgMoriMakerCode = "DMG-MORI";
+        public const string NtcMakerCode = "NTC";
+        public const string CelosControllerGuiCode = "CELOS";
+        public const string CelosControllerGuiName = "CELOS";
+        public const string OtherControllerGuiNameForDmgMori = "OTHER";
     }
 
     /// <summary>An additional axis of the NC</summary>
-    public class AddAxisInfo { }
+    public class AddAxisInfo
+    {
+        public string Key { get; }
+        /// <summary>A position of the axis (not a value the axis reads)</summary>
+        public bool IsAxisPt { get; set; }
+        public LanguageSet<string> Names { get; set; }
+        public LanguageSet<string> Units { get; set; }
+        public bool TrendGraphSupport { get; set; } = true;
+        /// <summary>The axis this item belongs to</summary>
+        public string OnlyAxisName { get; set; } = "";
+        public AddAxisInfo(string key) { Key = key; Names = new LanguageSet<string>(key); Units = new LanguageSet<string>(""); }
+    }
+
+    /// <summary>A value in Japanese and in English</summary>
+    public class LanguageSet<T>
+    {
+        public T Jp { get; }
+        public T En { get; }
+        public LanguageSet(T jp, T en) { Jp = jp; En = en; }
+        public LanguageSet(T both) : this(both, both) { }
+    }
 
     /// <summary>The NC's least input increment</summary>
-    public class NcMinUnitInfo { }
+    public class NcMinUnitInfo
+    {
+        public GalleVio.Enums.NcMinimumUnitType MinimumUnit { get; }
+        /// <summary>The NC's IPR/IESP and pocket-calculator (DPI) input settings</summary>
+        public bool IprIesp { get; }
+        public bool DpiFanuc { get; }
+        public NcMinUnitInfo() { }
+        public NcMinUnitInfo(GalleVio.Enums.NcMinimumUnitType minimumUnit, bool iprIesp, bool dpiFanuc) { MinimumUnit = minimumUnit; IprIesp = iprIesp; DpiFanuc = dpiFanuc; }
+    }
 
     /// <summary>The NC's command multiplier of an axis</summary>
-    public class NcCommandMultiplyInfo { }
+    public class NcCommandMultiplyInfo
+    {
+        /// <summary>The command multiplier (CMR) parameter's value</summary>
+        public int Value { get; }
+        public NcCommandMultiplyInfo() { }
+        public NcCommandMultiplyInfo(int value) { Value = value; }
+    }
 
     /// <summary>The torque characteristics an NC measures</summary>
     public enum TorqueCharaType { }
@@ -159,5 +219,20 @@ namespace EvlaTix.KMLib
         /// <summary>The linear axes X, Y, Z and the rotary axes A, B, C</summary>
         public static List<McAxisType> GetAllWithABC() =>
             new List<McAxisType> { McAxisType.X, McAxisType.Y, McAxisType.Z, McAxisType.A, McAxisType.B, McAxisType.C };
+        /// <summary>The axes in order, X to A0</summary>
+        public static List<McAxisType> GetAll() => GetAllWithABC().Concat(new[] { McAxisType.A0 }).ToList();
+        /// <summary>The rotary axes</summary>
+        public static List<McAxisType> Angles => new List<McAxisType> { McAxisType.A, McAxisType.B, McAxisType.C, McAxisType.A0 };
+        /// <summary>The axis's letter as the NC names it</summary>
+        public static string Name(this McAxisType type) => type == McAxisType.A0 ? "A" : type.ToString();
+    }
+}
+
+namespace EvlaTix.KMLib.Work
+{
+    public partial class CutResult
+    {
+        /// <summary>The macro variables' last values the logger read during the cut (by number)</summary>
+        public Dictionary<int, double> LastMacroValues { get; set; } = new Dictionary<int, double>();
     }
 }

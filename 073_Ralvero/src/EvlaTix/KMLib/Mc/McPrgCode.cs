@@ -18,6 +18,9 @@ namespace EvlaTix.KMLib.Mc
         }
 
         public int Count => Lines.Count;
+
+        /// <summary>The index of the block numbered N{seqNo} (-1 for none)</summary>
+        public int GetBlockNo(int seqNo) => Lines.FindIndex(x => GetSeqNo(x) is (true, var no) && no == seqNo);
         public string this[int index] => Lines[index];
         public string Text => string.Join("\n", Lines);
 

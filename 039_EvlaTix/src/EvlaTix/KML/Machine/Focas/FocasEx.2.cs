@@ -268,7 +268,7 @@ namespace EvlaTix.KML.Machine.Focas {
 			// With a bit address the result becomes 0 or 1 for that bit, while Raw in the log
 			// keeps the whole value.
 			if (adr.BitEnabled) {
-				value = this.GetBitValue(value.ToInt(), adr.Bit).To01();
+				value = GetBitValue(value.ToInt(), adr.Bit).To01();
 			}
 			var message = $"GetValue adr={adr.AddressNo} value={value} BitEnabled={adr.BitEnabled} BitNo={adr.Bit} Raw={raw}";
 			if (isDetailLog) {
@@ -302,9 +302,9 @@ namespace EvlaTix.KML.Machine.Focas {
 			var mcAddress = McAdress.FromIMcAdr(adr);
 
 			Focas1.IODBPMC0 f0 = new Focas1.IODBPMC0();
-			var length = this.GetLength();
+			var length = mcAddress.Unit.GetLength();
 			f0.type_a = (short)mcAddress.DeviceValue;
-			f0.type_d = this.GetDataType();
+			f0.type_d = mcAddress.Unit.GetDataType();
 			f0.datano_s = (short)mcAddress.Value;
 			f0.datano_e = (short)mcAddress.Value;
 			// Packs the low bytes of the value, least significant first, into a five-byte buffer;
@@ -404,7 +404,7 @@ namespace EvlaTix.KML.Machine.Focas {
 				this.AddLog($"Connect={this._isConnect.ToOnOff()}");
 			}
 		}
-		public string Name => (this.AddName.IsNullOrEmpty() ? "" : "(" + this.AddName + ")") + this.ResStr(EmulationName)
+		public string Name => (this.AddName.IsNullOrEmpty() ? "" : "(" + this.AddName + ")") + ResStr(EmulationName)
 			+ $"{this.PathNo}:{this.DataTargetPathNo}";
 
 
@@ -537,13 +537,13 @@ namespace EvlaTix.KML.Machine.Focas {
 					return;
 				}
 
-				var result = this.ReadCncParameter3ForByte(982, -1, out var dummy, showLog: false);
+				var result = this.ReadCncParameter3ForByte(982, -1, out var dummy, isDetailLog: true);
 				Program.AddLog($@"CheckAxisSystemParam3 ret={result} 982 {dummy.JoinStr(",")}", isShowSplashMessage:false);
 				if (result) {
 					this.MainAxisSystemByteValues.AddRange(dummy);
 				}
 
-				result = this.ReadCncParameter3ForByte(981, -1, out dummy, showLog: false);
+				result = this.ReadCncParameter3ForByte(981, -1, out dummy, isDetailLog: true);
 				Program.AddLog($@"CheckAxisSystemParam3 ret={result} 981 {dummy.JoinStr(",")}", isShowSplashMessage: false);
 				if (result) {
 					this.FeedAxisSystemByteValues.AddRange(dummy);
@@ -568,7 +568,7 @@ namespace EvlaTix.KML.Machine.Focas {
 			}
 			try {
 				if (this.CanUseDll) {
-					if (this.ReadCncBitParameter(3708, 0, 0, out var value, showLog: false).Not()) {
+					if (this.ReadCncBitParameter(3708, 0, 0, out var value, isDetailLog: true).Not()) {
 						Program.ThrowException();
 					}
 					this.Info.SAR_Enabled = (short)value.To01();
@@ -588,7 +588,7 @@ namespace EvlaTix.KML.Machine.Focas {
 				var result = false;
 				if (this.CanUseDll) {
 					var number = this.Info.CncType.Is15 ? 3015 : 4015;
-					if (this.ReadCncBitParameter(number.ToShort(), 1, 1, out result, showLog: false).Not()) {
+					if (this.ReadCncBitParameter(number.ToShort(), 1, 1, out result, isDetailLog: true).Not()) {
 						Program.ThrowException();
 					}
 				} else {

@@ -100,7 +100,7 @@ namespace EvlaTix.KML.Machine.Focas
         private void CheckStrokeConfig()
         {
             if (!IsConnect) return;
-            Skin.Log(nameof(CheckStrokeConfig), delegate
+            Skin.Log(nameof(CheckStrokeConfig), (Ralvero.Common.Action)delegate
             {
                 var type = Config.ConnectionType;
                 // Stroke settings are not read over HSSB or on 15-series controls.

@@ -255,11 +255,11 @@ namespace EvlaTix.KML.Machine.Focas
                 return new Dictionary<string, ToolAutoManageInfo>();
             }
             Dictionary<string, ToolAutoManageInfo> retSet = new Dictionary<string, ToolAutoManageInfo>();
-            foreach ((int grpNo, ToolAutoManageInfo autoManageInfo) in GrpManageInfoSet)
+            foreach ((int grpNo, ToolAutoManageInfo autoManageInfo) in ToolManageSeq.GrpManageInfoSet)
             {
                 // Groups with no tool list are skipped and produce no entries.
-                if (!ToolNoSet.ContainsKey(grpNo)) continue;
-                foreach (int toolNo in ToolNoSet[grpNo])
+                if (!ToolManageSeq.ToolNoSet.ContainsKey(grpNo)) continue;
+                foreach (int toolNo in ToolManageSeq.ToolNoSet[grpNo])
                 {
                     ToolAutoManageInfo newInfo = new ToolAutoManageInfo();
                     // Each tool gets its own copy of the group's info, so tools in the same group
@@ -315,7 +315,7 @@ namespace EvlaTix.KML.Machine.Focas
                 return;
             }
 
-            (int startToolNo, int endToolNo) = GetToolGrpRange();
+            (int startToolNo, int endToolNo) = ToolManageSeq.GetToolGrpRange();
             ReadToolMngInfo((short)startToolNo, (short)endToolNo);
         }
         /// <summary>

@@ -1,5 +1,6 @@
 namespace EvlaTix.KML.Machine.Focas {
 
+    using EvlaTix.KMLL;
     using Ralvero.Common;
     using Ralvero.Common.Data;
     using Ralvero.Common.UI;
@@ -506,7 +507,7 @@ namespace EvlaTix.KML.Machine.Focas {
         /// to retryCount times, and ret is set in finally so the caller sees the last code even
         /// after every attempt fails.
         /// </summary>
-        private bool Retry(System.Func<short> func, out short ret, [CallerMemberName]string name = "", int retryCount = 5, bool ignoreDebugCheck = false) {
+        private bool Retry(System.Func<short> func, out short ret, [CallerMemberName]string name = "", int retryCount = 5, bool ignoreDebugCheck = false, bool addLog = true) {
             CheckThread();
 
             short retInner = 0;
@@ -526,7 +527,7 @@ namespace EvlaTix.KML.Machine.Focas {
                             // still waits 50 ms before the next attempt when the controller
                             // reported EW_BUSY.
                             isBusy = (retInner == Focas1.focas_ret.EW_BUSY.ToInt());
-                            if (!ChkRet(retInner, name)) {
+                            if (!ChkRet(retInner, name, !addLog)) {
                                 Program.ThrowException();
                             }
                         } finally {

@@ -1,3 +1,4 @@
+using Common = Ralvero.Common;
 using EvlaTix.KMLL;
 using Ralvero.Common;
 using Ralvero.Common.Data;

@@ -433,7 +433,7 @@ namespace EvlaTix.KML.Machine.Focas
 					// 作業者記録を検索する
 					var item = RdopHistoryFindDescending(-1, _ => _.IsUserOperation,
 						diffRecNum);
-					PrevUserOpInfo.UserOperationState = item != null ? WorkerDataLinkages.WorkerStateType.Running : WorkerDataLinkages.WorkerStateType.NoActive;
+					PrevUserOpInfo.UserOperationState = item != null ? EvlaTix.KMLib.WorkerDataLinkages.WorkerStateType.Running : EvlaTix.KMLib.WorkerDataLinkages.WorkerStateType.NoActive;
 
 					PrevUserOpInfo.IsTrackingOk = result;
 				});

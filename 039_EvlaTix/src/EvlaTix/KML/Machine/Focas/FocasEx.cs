@@ -1,4 +1,6 @@
+using EvlaTix.KML.Configs;
 using EvlaTix.KMLL;
+using EvlaTix.KMLib;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KML.Machine.Focas.MAPPSVS;

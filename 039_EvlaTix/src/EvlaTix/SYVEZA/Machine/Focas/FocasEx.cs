@@ -1,3 +1,4 @@
+using static EvlaTix.KMLL.Program;
 using EvlaTix.KMLL;
 using System;
 using System.Collections.Generic;
@@ -662,7 +663,7 @@ namespace EvlaTix.KML.Machine.Focas
             if (CanUseDll)
             {
                 if (!Retry(() => { return Focas1.cnc_sysinfo(Hndl, sys); }, nameof(GetSysInfo))) return false;
-                Info.CncType = new(sys.cnc_type);
+                Info.CncType = CncTypeMixIn.FromStr(sys.cnc_type);
                 MaxAxis = sys.max_axis;
                 AddLog(new string(sys.mt_type));
                 Info.MtType = new string(sys.mt_type).Trim().StrToMtType();

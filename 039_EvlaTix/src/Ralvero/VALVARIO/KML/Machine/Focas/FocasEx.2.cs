@@ -184,7 +184,7 @@ namespace EvlaTix.KML.Machine.Focas
             return true;
         }
         
-        public bool GetMacroValues2(out List<double> values, int startNum, int endNum, out bool getSuccess, bool isDetailLog)
+        public bool GetMacroValues2(out List<double> values, int startNum, int endNum, out bool getSuccess, bool isDetailLog = false)
         {
             values = new List<double>();
             getSuccess = false;

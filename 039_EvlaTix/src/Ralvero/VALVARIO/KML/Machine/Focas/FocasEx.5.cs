@@ -548,7 +548,7 @@ namespace EvlaTix.KML.Machine.Focas
     /// The numeric codes run 0 to 4 in the order mm/min, inch/min, rpm, mm/rev, inch/rev. Any other
     /// number throws.
     /// </summary>
-    public static SpeedUnitType NumToType(int typeNum)
+    public static SpeedUnitType NumToType(this int typeNum)
     {
       switch (typeNum)
       {

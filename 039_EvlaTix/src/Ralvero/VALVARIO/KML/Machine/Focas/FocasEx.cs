@@ -239,7 +239,7 @@ namespace EvlaTix.KML.Machine.Focas
             IsBusyForDebug = false;
             // Config is read from the static logger; a missing Fanuc config makes this line throw
             // a NullReferenceException.
-            CncTypeForDebug = new CncType(Config.DebugCncTypeStr);
+            CncTypeForDebug = CncTypeMixIn.FromStr(Config.DebugCncTypeStr);
             MtTypeForDebug = MtTypeMixin.StrToMtType(Config.DebugMtTypeStr);
             AddinfoForDebug = new McAddInfo(1539);
             Info.GCodeType = GCodeType.EIA;
