@@ -67,7 +67,14 @@ public partial class Focas1
         return r;
     }
 
-    public static short cnc_modal(ushort h, short type, short block, ODBMDL a) => With(h, s => { a.datano = type; return Ok; });
+    public static short cnc_modal(ushort h, short type, short block, ODBMDL a) => With(h, s =>
+    {
+        a.datano = type;
+        // -1: every group's modal code; -4: the one-shot codes, of which none is commanded
+        if (type == -1) a.g_rdata = (byte[])s.Cnc.ModalG.Clone();
+        if (type == -4) a.g_1shot = new byte[4];
+        return Ok;
+    });
 
     public static short cnc_rdgcode(ushort h, short type, short block, ref short num, ODBGCD a)
     {

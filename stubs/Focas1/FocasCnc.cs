@@ -26,7 +26,7 @@ namespace Focas1Sim
         /// <summary>The CNCs by port; a connection to 127.0.0.1 on another port finds none.</summary>
         public static Dictionary<int, FocasCnc> ByPort { get; } = new Dictionary<int, FocasCnc>();
 
-        public string CncType = "31", MtType = " M", Series = "D4F1", Version = "30.0";
+        public string CncType = "31", MtType = "T16I", Series = "D4F1", Version = "30.0";
         public short MaxAxis = 8, PathCount = 1;
         public List<FocasAxis> Axes { get; } = new List<FocasAxis> { new FocasAxis("X"), new FocasAxis("Y"), new FocasAxis("Z") };
         public List<FocasAlarm> Alarms { get; } = new List<FocasAlarm>();
@@ -38,6 +38,8 @@ namespace Focas1Sim
         public int MainPrgNo, PrgNo, SeqNo, Run, Feed, Spindle;
         public DateTime Clock = DateTime.Now;
         public Dictionary<int, int> Params { get; } = new Dictionary<int, int>();
+        /// <summary>The modal G code of each group, as the number of the group's code (0: its first, G00, G17, G90 ... G54)</summary>
+        public byte[] ModalG { get; } = new byte[32];
 
         public byte GetPmc(short type, int adr) => Pmc.TryGetValue((type, adr), out var b) ? b : (byte)0;
         public double GetMacro(int no) => Macros.TryGetValue(no, out var v) ? v : double.NaN;

@@ -1,3 +1,4 @@
+using System.Linq;
 using EvlaTix.KML.Configs;
 using EvlaTix.KMLib;
 using GalleVio;
@@ -21,7 +22,8 @@ namespace EvlaTix.KML
 
         public MachineInfo McInfo => Mc.McInfo;
         /// <summary>The logger's options that the server turns on (each off until set)</summary>
-        public System.Collections.Generic.Dictionary<GalleVio.SqlServerModel.LoggerOptionType, bool> Options { get; } = new System.Collections.Generic.Dictionary<GalleVio.SqlServerModel.LoggerOptionType, bool>();
+        public System.Collections.Generic.Dictionary<GalleVio.SqlServerModel.LoggerOptionType, bool> Options { get; } =
+            EnumMixIn.GetAll<GalleVio.SqlServerModel.LoggerOptionType>().Distinct().ToDictionary(x => x, _ => false);
         public FanucConfig Fanuc => Mc.Fanuc;
 
         public Config()

@@ -29,7 +29,7 @@ namespace EvlaTix.FanucLib
     {
 
 
-        private IFocasEx Focas { get; }
+        private IFocasEx Focas { get; set; }
         private INcPathForFanuc NcPath { get; }
         /// <summary>
         /// Last G codes read by GetNowGCodes. GetWorkOffset picks the active offset from this list,
@@ -123,12 +123,17 @@ namespace EvlaTix.FanucLib
 
         public override bool GetAxisData(out Dictionary<McAxisType, double> absolute, out Dictionary<McAxisType, double> absolute2, out Dictionary<McAxisType, double> machine)
         {
-            throw new NotImplementedException();
+            var res = Focas.GetMcData(out _, out _, out _, out _, out absolute, out machine);
+            absolute2 = new Dictionary<McAxisType, double>(absolute);
+            return res;
         }
 
         public override bool GetCncAlarm(out List<string> alms)
         {
-            throw new NotImplementedException();
+            // Each read lists its alarms' abnormality anew (GetCncAlarmIsAbnormality)
+            Focas.ResetAlmAbnormalityInfo();
+            // Type -1: the alarms of every type
+            return Focas.GetCncAlmDetails(-1, out alms);
         }
 
         public override List<bool> GetCncAlarmIsAbnormality()
@@ -170,7 +175,11 @@ namespace EvlaTix.FanucLib
 
         public override bool GetNowPrgNo(out string mainPrgNo, out string prgNo)
         {
-            throw new NotImplementedException();
+            // Reading the running programs also lets GetPrg find their files on the CNC
+            var res = Focas.GetNowPrgNo(out int main, out int prg);
+            mainPrgNo = $"O{main}";
+            prgNo = $"O{prg}";
+            return res;
         }
 
         public override bool GetPmcAlarm(out List<string> alms)
@@ -227,7 +236,8 @@ namespace EvlaTix.FanucLib
 
         public override bool GetPrg(out string[] prgs, string prgName)
         {
-            throw new NotImplementedException();
+            // The program's name is its number, with or without the O ("O1000", "1000")
+            return Focas.GetPrg(out prgs, prgName.TrimStart('O', 'o').ToInt(), out _, true, out _, out _);
         }
 
         public override bool GetPrgDate(out DateTime date, string prgName)
@@ -259,7 +269,9 @@ namespace EvlaTix.FanucLib
 
         public override bool NcOpen()
         {
-            throw new NotImplementedException();
+            // The logger hands its FocasEx in; a plug-in that PluginMng made opens one of its own
+            Focas ??= new FocasEx();
+            return Focas.Open(McConfig.Debug, McConfig.IpAdr, McConfig.Port);
         }
 
         public override bool ReadAxisLoadmeter(out Dictionary<McAxisType, float> loadMeter)

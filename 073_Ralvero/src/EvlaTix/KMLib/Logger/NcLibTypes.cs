@@ -219,8 +219,8 @@ namespace EvlaTix.KMLib
         /// <summary>The linear axes X, Y, Z and the rotary axes A, B, C</summary>
         public static List<McAxisType> GetAllWithABC() =>
             new List<McAxisType> { McAxisType.X, McAxisType.Y, McAxisType.Z, McAxisType.A, McAxisType.B, McAxisType.C };
-        /// <summary>The axes in order, X to A0</summary>
-        public static List<McAxisType> GetAll() => GetAllWithABC().Concat(new[] { McAxisType.A0 }).ToList();
+        /// <summary>The axes in order, X to C</summary>
+        public static List<McAxisType> GetAll() => GetAllWithABC();
         /// <summary>The rotary axes</summary>
         public static List<McAxisType> Angles => new List<McAxisType> { McAxisType.A, McAxisType.B, McAxisType.C, McAxisType.A0 };
         /// <summary>The axis's letter as the NC names it</summary>

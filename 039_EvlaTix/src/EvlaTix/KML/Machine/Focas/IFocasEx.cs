@@ -26,7 +26,9 @@ namespace EvlaTix.KML.Machine.Focas
         bool ReadAxisSetting();
         bool GetMcData(out int almNo, out int mainPrgNo, out int prgNo, out int seqNo, out Dictionary<McAxisType, double> absolute, out Dictionary<McAxisType, double> machine);
         bool GetCncAlmDetails(short almType, out List<string> alms);
+        void ResetAlmAbnormalityInfo();
         bool GetPgNoList(out List<int> regNos);
+        bool GetNowPrgNo(out int mainPrgNo, out int prgNo);
         bool GetPrg(out string[] prgs, int prgNo, out bool isBusy, bool retryEnabled, out bool timeout, out bool nonePrgDir);
         bool GetAxisLoadmeter(out Dictionary<McAxisType, float> loadMeter, out Dictionary<string, float> addAxisValues);
         (bool result, bool isCutting) GetCuttingSignalValue();

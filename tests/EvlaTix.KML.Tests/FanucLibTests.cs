@@ -1,0 +1,88 @@
+using System;
+using System.IO;
+using System.Linq;
+using EvlaTix.FanucLib;
+using EvlaTix.KMLib;
+using EvlaTix.KMLL;
+using EvlaTix.NcLib;
+using Focas1Sim;
+using Ralvero.Common.Data;
+using Xunit;
+
+namespace EvlaTix.KML.Tests
+{
+    /// <summary>
+    /// The FANUC NC plug-in as the logger uses it: PluginMng loads FanucLib with the key "Nc", and its FanucNc reads
+    /// the CNC (the FOCAS stand-in's FocasCnc) that the machine config's address and port name.
+    /// </summary>
+    public class FanucLibTests : IDisposable
+    {
+        private const int Port = 18193;
+        private readonly FocasCnc Cnc = new FocasCnc();
+        private readonly PluginMng<NcLibBase> Mng = new PluginMng<NcLibBase>();
+
+        public FanucLibTests()
+        {
+            Cnc.Axes[0].Absolute = 12345;
+            Cnc.Axes[1].Absolute = -2500;
+            Cnc.Alarms.Add(new FocasAlarm { No = 1001, Type = 2, Msg = "SPINDLE OVERHEAT" });
+            Cnc.Programs[1000] = "%\nO1000(BRACKET)\nG90G0X0Y0\nM30\n%";
+            Cnc.Programs[2000] = "%\nO2000\nM99\n%";
+            Cnc.MainPrgNo = Cnc.PrgNo = 1000;
+            lock (FocasCnc.ByPort) FocasCnc.ByPort[Port] = Cnc;
+            Program.Logger.Config.Mc.IpAdr = "127.0.0.1";
+            Program.Logger.Config.Mc.Port = Port;
+        }
+
+        public void Dispose()
+        {
+            Mng.Term();
+            lock (FocasCnc.ByPort) FocasCnc.ByPort.Remove(Port);
+        }
+
+        private NcLibBase LoadFanuc()
+        {
+            Mng.Init(new FileInfo(typeof(FanucNc).Assembly.Location), "Nc");
+            return Mng.Plugins.Single(x => x.Name == "FANUC");
+        }
+
+        [Fact]
+        public void FanucNcReadsTheCncsAxesAlarmsAndProgramAndWritesAMacroVariable()
+        {
+            var nc = LoadFanuc();
+            Assert.True(nc.NcOpen());
+            Assert.True(nc.IsConnected);
+
+            Assert.True(nc.GetAxisData(out var absolute, out _, out _));
+            Assert.Equal(12.345, absolute[McAxisType.X], 3);
+            Assert.Equal(-2.5, absolute[McAxisType.Y], 3);
+
+            Assert.True(nc.GetCncAlarm(out var alarms));
+            Assert.Contains(alarms, x => x.Contains("1001"));
+
+            Assert.True(nc.GetNowPrgNo(out var mainPrg, out _));
+            Assert.Equal("O1000", mainPrg);
+            Assert.True(nc.GetPrg(out var prg, mainPrg));
+            Assert.Contains(prg, x => x.Contains("G90G0X0Y0"));
+
+            Assert.True(nc.SetMacroVariable(500, 42));
+            Assert.Equal(42, nc.GetMacroVariable(500).Value);
+            Assert.Equal(42, Cnc.Macros[500]);
+        }
+
+        [Fact]
+        public void AWrongAddressOrAClosedConnectionLeavesTheNcUnconnected()
+        {
+            Program.Logger.Config.Mc.IpAdr = "127.0.0.2";
+            var nc = LoadFanuc();
+            nc.NcOpen();
+            Assert.False(nc.IsConnected);
+
+            Program.Logger.Config.Mc.IpAdr = "127.0.0.1";
+            Assert.True(nc.NcOpen());
+            Assert.True(nc.IsConnected);
+            nc.NcClose();
+            Assert.False(nc.IsConnected);
+        }
+    }
+}
