@@ -65,6 +65,13 @@ namespace EvlaTix.KML.Tests
             Assert.True(nc.GetPrg(out var prg, mainPrg));
             Assert.Contains(prg, x => x.Contains("G90G0X0Y0"));
 
+            // The program list, which the logger reads through the FocasEx it hands FanucNc
+            var focas = new EvlaTix.KML.Machine.Focas.FocasEx();
+            Assert.True(focas.Open(false, "127.0.0.1", Port));
+            Assert.True(focas.GetPgNoList(out var prgNos));
+            Assert.Equal(new[] { 1000, 2000 }, prgNos);
+            focas.Close();
+
             Assert.True(nc.SetMacroVariable(500, 42));
             Assert.Equal(42, nc.GetMacroVariable(500).Value);
             Assert.Equal(42, Cnc.Macros[500]);
