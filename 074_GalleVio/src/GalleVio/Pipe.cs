@@ -22,9 +22,6 @@ namespace GalleVio
         Hobbing_os,
         /// <summary>The torque read from a PMC address</summary>
         Pmc,
-        /// <summary>The FANUC NC plug-in's names of Func and Pmc</summary>
-        FanucFunc = Func,
-        PmcTorqueAddr = Pmc,
     }
 
     public enum CallbackNotifyType

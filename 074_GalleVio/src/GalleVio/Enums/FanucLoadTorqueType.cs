@@ -15,9 +15,5 @@ namespace GalleVio.Enums
 
         [KeyValue("Name", 3)]
         FromCNC = 2,
-
-        /// <summary>The FANUC NC plug-in's names: the CNC's load torque function (M-head BGT), the PMC</summary>
-        MHeadBgt = FromCNC,
-        Pmc = FromPMC,
     }
 }

@@ -21,9 +21,6 @@ namespace GalleVio.SqlServerModel
         [KeyValue("Default", false)]
         Fanuc0iD_F_Warning = 1,
 
-        /// <summary>The FANUC plug-in's name of Fanuc0iD_F_Warning (its 0i-D/F warning shown)</summary>
-        NO_WARNING = Fanuc0iD_F_Warning,
-
         /// <summary>
         /// Fanucの強制バーコードリーダーロード警報
         /// </summary>

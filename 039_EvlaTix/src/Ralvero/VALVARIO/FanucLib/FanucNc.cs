@@ -669,13 +669,13 @@ namespace EvlaTix.FanucLib
             else
             {
                 McConfig.CutTorqueSrc.Switch()
-                    .Case(CutTorqueSrc.FanucFunc, ReadTorqueByFunc)
+                    .Case(CutTorqueSrc.Func, ReadTorqueByFunc)
                     .Case(CutTorqueSrc.MainAxisLoad, ReadMainAxisLoad)
-                    .Case(CutTorqueSrc.PmcTorqueAddr, ReadTorque);
+                    .Case(CutTorqueSrc.Pmc, ReadTorque);
 
                 McConfig.FanucLoadTorqueType.Switch()
-                    .Case(FanucLoadTorqueType.MHeadBgt, ReadTorqueByFunc)
-                    .Case(FanucLoadTorqueType.Pmc, ReadTorque);
+                    .Case(FanucLoadTorqueType.FromCNC, ReadTorqueByFunc)
+                    .Case(FanucLoadTorqueType.FromPMC, ReadTorque);
             }
         }
 
@@ -769,7 +769,7 @@ namespace EvlaTix.FanucLib
             else
             {
                 McConfig.CutTorqueSrc.Switch()
-                .Case(CutTorqueSrc.FanucFunc, () =>
+                .Case(CutTorqueSrc.Func, () =>
                 {
                     NcPath.RawCutForce = NcPath.TorqueByFunc;
                     toPercentEnabled = true;
@@ -780,7 +780,7 @@ namespace EvlaTix.FanucLib
                     NcPath.RawCutForce = NcPath.MainAxisLoad;
                     valueList = NcPath.MainAxisLoads;
                 })
-                .Case(CutTorqueSrc.PmcTorqueAddr, () =>
+                .Case(CutTorqueSrc.Pmc, () =>
                 {
                     NcPath.RawCutForce = NcPath.Torque;
                     toPercentEnabled = true;

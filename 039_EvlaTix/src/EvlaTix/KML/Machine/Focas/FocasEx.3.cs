@@ -46,7 +46,7 @@ namespace EvlaTix.KML.Machine.Focas
         {
             // Runs only when the NO_WARNING option is true; a false value returns before anything
             // is read.
-            if (Program.Logger.EditedConfig.Options[LoggerOptionType.NO_WARNING] == false) return;
+            if (Program.Logger.EditedConfig.Options[LoggerOptionType.Fanuc0iD_F_Warning] == false) return;
             try
             {
                 if (!IsConnect) return;
