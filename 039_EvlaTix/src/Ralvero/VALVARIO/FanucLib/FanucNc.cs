@@ -1,3 +1,4 @@
+using EvlaTix.KMLL;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -28,7 +29,7 @@ namespace EvlaTix.FanucLib
     {
 
 
-        private IFocasEx Focas { get; }
+        private IFocasEx Focas { get; set; }
         private INcPathForFanuc NcPath { get; }
         /// <summary>
         /// Last G codes read by GetNowGCodes. GetWorkOffset picks the active offset from this list,
@@ -122,12 +123,17 @@ namespace EvlaTix.FanucLib
 
         public override bool GetAxisData(out Dictionary<McAxisType, double> absolute, out Dictionary<McAxisType, double> absolute2, out Dictionary<McAxisType, double> machine)
         {
-            throw new NotImplementedException();
+            var res = Focas.GetMcData(out _, out _, out _, out _, out absolute, out machine);
+            absolute2 = new Dictionary<McAxisType, double>(absolute);
+            return res;
         }
 
         public override bool GetCncAlarm(out List<string> alms)
         {
-            throw new NotImplementedException();
+            // Each read lists its alarms' abnormality anew (GetCncAlarmIsAbnormality)
+            Focas.ResetAlmAbnormalityInfo();
+            // Type -1: the alarms of every type
+            return Focas.GetCncAlmDetails(-1, out alms);
         }
 
         public override List<bool> GetCncAlarmIsAbnormality()
@@ -169,7 +175,11 @@ namespace EvlaTix.FanucLib
 
         public override bool GetNowPrgNo(out string mainPrgNo, out string prgNo)
         {
-            throw new NotImplementedException();
+            // Reading the running programs also lets GetPrg find their files on the CNC
+            var res = Focas.GetNowPrgNo(out int main, out int prg);
+            mainPrgNo = $"O{main}";
+            prgNo = $"O{prg}";
+            return res;
         }
 
         public override bool GetPmcAlarm(out List<string> alms)
@@ -226,7 +236,8 @@ namespace EvlaTix.FanucLib
 
         public override bool GetPrg(out string[] prgs, string prgName)
         {
-            throw new NotImplementedException();
+            // The program's name is its number, with or without the O ("O1000", "1000")
+            return Focas.GetPrg(out prgs, prgName.TrimStart('O', 'o').ToInt(), out _, true, out _, out _);
         }
 
         public override bool GetPrgDate(out DateTime date, string prgName)
@@ -258,7 +269,9 @@ namespace EvlaTix.FanucLib
 
         public override bool NcOpen()
         {
-            throw new NotImplementedException();
+            // The logger hands its FocasEx in; a plug-in that PluginMng made opens one of its own
+            Focas ??= new FocasEx();
+            return Focas.Open(McConfig.Debug, McConfig.IpAdr, McConfig.Port);
         }
 
         public override bool ReadAxisLoadmeter(out Dictionary<McAxisType, float> loadMeter)
@@ -464,7 +477,7 @@ namespace EvlaTix.FanucLib
         }
 
         public static FanucConfig Config => Program.Logger?.Config?.Fanuc as FanucConfig;
-        private static EvlaTix.NcLib.IMcConfig McConfig => Program.Logger?.Config?.Mc;
+        private static EvlaTix.KML.Configs.McConfig McConfig => Program.Logger?.Config?.Mc;
 
         public override bool ToolManageFunctionEnabled => Config.ToolManageEnabled;
         public override List<AddAxisInfo> GetAddAxisInfos()
@@ -656,13 +669,13 @@ namespace EvlaTix.FanucLib
             else
             {
                 McConfig.CutTorqueSrc.Switch()
-                    .Case(CutTorqueSrc.FanucFunc, ReadTorqueByFunc)
+                    .Case(CutTorqueSrc.Func, ReadTorqueByFunc)
                     .Case(CutTorqueSrc.MainAxisLoad, ReadMainAxisLoad)
-                    .Case(CutTorqueSrc.PmcTorqueAddr, ReadTorque);
+                    .Case(CutTorqueSrc.Pmc, ReadTorque);
 
                 McConfig.FanucLoadTorqueType.Switch()
-                    .Case(FanucLoadTorqueType.MHeadBgt, ReadTorqueByFunc)
-                    .Case(FanucLoadTorqueType.Pmc, ReadTorque);
+                    .Case(FanucLoadTorqueType.FromCNC, ReadTorqueByFunc)
+                    .Case(FanucLoadTorqueType.FromPMC, ReadTorque);
             }
         }
 
@@ -756,7 +769,7 @@ namespace EvlaTix.FanucLib
             else
             {
                 McConfig.CutTorqueSrc.Switch()
-                .Case(CutTorqueSrc.FanucFunc, () =>
+                .Case(CutTorqueSrc.Func, () =>
                 {
                     NcPath.RawCutForce = NcPath.TorqueByFunc;
                     toPercentEnabled = true;
@@ -767,7 +780,7 @@ namespace EvlaTix.FanucLib
                     NcPath.RawCutForce = NcPath.MainAxisLoad;
                     valueList = NcPath.MainAxisLoads;
                 })
-                .Case(CutTorqueSrc.PmcTorqueAddr, () =>
+                .Case(CutTorqueSrc.Pmc, () =>
                 {
                     NcPath.RawCutForce = NcPath.Torque;
                     toPercentEnabled = true;
@@ -825,13 +838,13 @@ namespace EvlaTix.FanucLib
             }
         }
 
-        public override (bool success, bool enabled) GetCustomMacroEnabled()
+        public override (bool, bool) GetCustomMacroEnabled()
         {
             if (IsConnected.Not()) return (false, false);
             return (true, Focas.Info.CustomMacroEnabled);
         }
 
-        public override (bool success, bool value) GetCuttingSignalValue()
+        public override (bool, bool) GetCuttingSignalValue()
         {
             if (IsConnected.Not()) return (false, false);
             // Reported as a failed read when the status switch signal is disabled in config.
@@ -852,7 +865,7 @@ namespace EvlaTix.FanucLib
             return Focas.SetPmcValue(writeValue, address, false);
         }
 
-        public override (bool success, int value) ReadPmcVariableForMcLink(IMcAddress address)
+        public override (bool, int) ReadPmcVariableForMcLink(IMcAddress address)
         {
             // The caller's address is copied into a local McAdress, which is the type the Focas
             // read takes.

@@ -1,3 +1,4 @@
+using EvlaTix.KMLL;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -5,20 +6,14 @@ using System.Runtime.InteropServices;
 using static Focas1;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Log;
 using EvlaTix.KMLib;
 using EvlaTix.KML.Configs;
-using EvlaTix.KML.Constants;
-using EvlaTix.KML.Enums;
-using EvlaTix.KML.Interfaces;
 using EvlaTix.NcLib;
 using GalleVio.Enums;
 using GalleVio.SqlServerModel;
-using static EvlaTix.NcLib.Core;
 
 using FocasType = System.UInt16;
 using Ralvero.Common.UI;
-using Ralvero.Common.Net.KomMics;
 using EvlaTix.KMLib.ToolRelated;
 
 namespace EvlaTix.KML.Machine.Focas
@@ -51,7 +46,7 @@ namespace EvlaTix.KML.Machine.Focas
         {
             // Runs only when the NO_WARNING option is true; a false value returns before anything
             // is read.
-            if (Program.Logger.EditedConfig.Options[LoggerOptionType.NO_WARNING] == false) return;
+            if (Program.Logger.EditedConfig.Options[LoggerOptionType.Fanuc0iD_F_Warning] == false) return;
             try
             {
                 if (!IsConnect) return;
@@ -105,7 +100,7 @@ namespace EvlaTix.KML.Machine.Focas
         private void CheckStrokeConfig()
         {
             if (!IsConnect) return;
-            Skin.Log(nameof(CheckStrokeConfig), delegate
+            Skin.Log(nameof(CheckStrokeConfig), (Ralvero.Common.Action)delegate
             {
                 var type = Config.ConnectionType;
                 // Stroke settings are not read over HSSB or on 15-series controls.

@@ -1,13 +1,12 @@
 namespace EvlaTix.KML.Machine.Focas {
 
+    using EvlaTix.KMLL;
     using Ralvero.Common;
     using Ralvero.Common.Data;
     using Ralvero.Common.UI;
     using EvlaTix.KMLib;
-    using EvlaTix.KMLib.Machine;
     using EvlaTix.KML.Configs;
     using EvlaTix.NcLib;
-    using EvlaTix.FanucLib.FanucApp;
     using System;
     using System.Runtime.CompilerServices;
     using System.Runtime.InteropServices;
@@ -499,7 +498,7 @@ namespace EvlaTix.KML.Machine.Focas {
 
         private static string ResStr(int no) => EvlaTix.FanucLib.FanucApp.ResStr.Get("FocasEx", no);
 
-        private bool Retry(Ralvero.Common.Func<short> func, [CallerMemberName]string name = "") {
+        private bool Retry(System.Func<short> func, [CallerMemberName]string name = "") {
             return Retry(func, out var _, name);
         }
 
@@ -508,7 +507,7 @@ namespace EvlaTix.KML.Machine.Focas {
         /// to retryCount times, and ret is set in finally so the caller sees the last code even
         /// after every attempt fails.
         /// </summary>
-        private bool Retry(Ralvero.Common.Func<short> func, out short ret, [CallerMemberName]string name = "", int retryCount = 5, bool ignoreDebugCheck = false) {
+        private bool Retry(System.Func<short> func, out short ret, [CallerMemberName]string name = "", int retryCount = 5, bool ignoreDebugCheck = false, bool addLog = true) {
             CheckThread();
 
             short retInner = 0;
@@ -528,7 +527,7 @@ namespace EvlaTix.KML.Machine.Focas {
                             // still waits 50 ms before the next attempt when the controller
                             // reported EW_BUSY.
                             isBusy = (retInner == Focas1.focas_ret.EW_BUSY.ToInt());
-                            if (!ChkRet(retInner, name)) {
+                            if (!ChkRet(retInner, name, !addLog)) {
                                 Program.ThrowException();
                             }
                         } finally {
@@ -543,7 +542,7 @@ namespace EvlaTix.KML.Machine.Focas {
             }
         }
 
-        private bool Retry(Ralvero.Common.Action act) {
+        private bool Retry(System.Action act) {
             CheckThread();
 
             return Skin.ExceptionResult(() => {

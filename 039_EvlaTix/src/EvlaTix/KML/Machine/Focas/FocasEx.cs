@@ -1,6 +1,8 @@
+using EvlaTix.KML.Configs;
+using EvlaTix.KMLL;
+using EvlaTix.KMLib;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using EvlaTix.KML.Enums;
 using EvlaTix.KML.Machine.Focas.MAPPSVS;
 using EvlaTix.NcLib;
 using System;

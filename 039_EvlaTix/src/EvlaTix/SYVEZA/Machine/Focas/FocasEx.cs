@@ -1,3 +1,5 @@
+using static EvlaTix.KMLL.Program;
+using EvlaTix.KMLL;
 using System;
 using System.Collections.Generic;
 using System.Diagnostics;
@@ -10,20 +12,13 @@ using System.Text.RegularExpressions;
 using System.Windows;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Files;
-using EvlaTix.SYVEZA.Configs;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Configs;
-using EvlaTix.KMLib.FileTransfer;
 using EvlaTix.KMLib.Mc;
-using EvlaTix.KMLib.VarDevice;
 using EvlaTix.NcLib;
-using static EvlaTix.NcLib.Program;
-using EvlaTix.NcLib.SubFunctions.Peri;
-using EvlaTix.NcLib.UserControls.ControlPanel.Peri;
 using Ralvero.Common.UI;
 
-namespace EvlaTix.SYVEZA.Machine.Focas
+namespace EvlaTix.KML.Machine.Focas
 {
     public partial class FocasEx : IFocasEx
     {
@@ -668,7 +663,7 @@ namespace EvlaTix.SYVEZA.Machine.Focas
             if (CanUseDll)
             {
                 if (!Retry(() => { return Focas1.cnc_sysinfo(Hndl, sys); }, nameof(GetSysInfo))) return false;
-                Info.CncType = new(sys.cnc_type);
+                Info.CncType = CncTypeMixIn.FromStr(sys.cnc_type);
                 MaxAxis = sys.max_axis;
                 AddLog(new string(sys.mt_type));
                 Info.MtType = new string(sys.mt_type).Trim().StrToMtType();
