@@ -91,5 +91,6 @@ namespace Ralvero.Common.UI
     {
         public const EnlargeSize Normal = EnlargeSize.Normal;
         public const EnlargeSize AutoSize = EnlargeSize.AutoSize;
+        public const EnlargeSize Full = EnlargeSize.AutoSize;
     }
 }

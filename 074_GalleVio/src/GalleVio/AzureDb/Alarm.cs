@@ -111,5 +111,27 @@ namespace GalleVio.AzureDb
         public string OccurredPrgNo { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string OccurredRow { get; set; } = "";
+        // The axis positions at the alarm (absolute, machine and tool-offset machine coordinates, as IAlmCommonData
+        // names them) and the data attributes of its process (comma-separated ids), which the 3D alarm history draws
+        [Column(DbType = "Float NOT NULL")] public double AbsoluteX { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double AbsoluteY { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double AbsoluteZ { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double AbsoluteA { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double AbsoluteB { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double AbsoluteC { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double MachineX { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double MachineY { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double MachineZ { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double MachineA { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double MachineB { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double MachineC { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double TOffsetMachineX { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double TOffsetMachineY { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double TOffsetMachineZ { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double TOffsetMachineA { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double TOffsetMachineB { get; set; }
+        [Column(DbType = "Float NOT NULL")] public double TOffsetMachineC { get; set; }
+        [Column(DbType = "NVarChar(1024) NOT NULL")]
+        public string DataAttributeStr { get; set; } = "";
     }
 }

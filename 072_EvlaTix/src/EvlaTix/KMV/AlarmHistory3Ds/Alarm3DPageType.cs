@@ -16,6 +16,9 @@ namespace EvlaTix.KMV.AlarmHistory3Ds
         /// <summary>
         /// 3Dモデルのアラーム履歴表示画面
         /// </summary>
-        View3D
+        View3D,
+
+        // The same pages under the names the sequence and the form use
+        MachineSelect = McSelect, Alarm3dMcSelect = McSelect, Alarm3dConfigSelect = View3D
     }
 }

@@ -358,6 +358,7 @@ namespace EvlaTix.KMV.Forms
                 TargetValues = Rows,
                 SelectedMcInfos = editor.SelectedMcInfos,
                 AllMcs = editor.Mcs,
+                AlarmCondition = LastCondition as GalleVio.AzureDb.SearchConditions.AlarmSearchCondition,
                 McInfoSearchEnabled = editor.McInfoSearchEnabled,
                 SearchCondition = new HistorySearchCondition { BeginDate = range.Item1, EndDate = range.Item2 },
                 ExistMachine3DData = editor.ExistMachine3DData,

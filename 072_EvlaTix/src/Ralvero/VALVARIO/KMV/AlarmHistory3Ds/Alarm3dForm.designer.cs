@@ -89,7 +89,7 @@ namespace EvlaTix.KMV.AlarmHistory3Ds
 
         #endregion
 
-        private Common.UI.NavigationFrame navigationFrame;
-        private Common.UI.MarkdownView markdownView;
+        private Ralvero.Common.UI.NavigationFrame navigationFrame;
+        private Ralvero.Common.UI.MarkdownView markdownView;
     }
 }

@@ -9,8 +9,8 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using GalleVio;
-using EvlaTix.KMLib.Data;
 using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.OperationForecasts;
 
 
 namespace EvlaTix.KMV.AlarmHistory3Ds {
@@ -48,6 +48,8 @@ public class Alarm3dMcSelect : KmNavigationPage {
         caption2.Text = ResStr(8);
         btnSelectMc.Text = ResStr(9);
         caption1.Text = ResStr(10);
+        // The page offers no Next button (CanUseNextButton): a process row's double click goes on to the 3D page
+        dgv.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0) GoForward(); };
     }
 
     public Alarm3DPageType PageType {

@@ -50,6 +50,8 @@ namespace EvlaTix.KMV.Forms
         internal HistorySearchCondition SearchCondition { get; set; }
         internal List<MachineInfo> SelectedMcInfos { get; set; }
         internal List<MachineInfo> AllMcs { get; set; }
+        /// <summary>The alarm search's condition (alarm rows)</summary>
+        internal AlarmSearchCondition AlarmCondition { get; set; }
         public Dictionary<string, bool> ExistMachine3DData { get; set; } = new Dictionary<string, bool>();
         public Dictionary<string, bool> ExistParts3DData { get; set; } = new Dictionary<string, bool>();
         public Dictionary<QualityDataKey, bool> IsExistQualityDatas { get; set; } = new Dictionary<QualityDataKey, bool>();
@@ -111,6 +113,8 @@ namespace EvlaTix.KMV.Forms
                 .Case(MessageType.Alarm, () =>
                 {
                     ret.Add(ResStr(3), DisplayTimeChart, Properties.Resources.TimeChart);
+                    // The 3D alarm history of the search's rows (their machine with the most alarms first)
+                    ret.Add(ResStr(54), () => AlarmHistory3Ds.Alarm3dSeq.ShowAlarm3DForm(AlarmCondition, TargetValues.OfType<AlarmColumns>().ToList(), AllMcs), Properties.Resources.Machine3d);
                 })
                 .Case(MessageType.ProcessEnd, () =>
                 {
