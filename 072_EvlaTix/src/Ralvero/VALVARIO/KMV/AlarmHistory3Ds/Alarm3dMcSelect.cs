@@ -50,6 +50,8 @@ public class Alarm3dMcSelect : KmNavigationPage {
         caption1.Text = ResStr(10);
         // The page offers no Next button (CanUseNextButton): a process row's double click goes on to the 3D page
         dgv.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0) GoForward(); };
+        // The grid's first showing makes its first row current: the list is drawn again after it, keeping the chosen process current
+        dgv.HandleCreated += (s, e) => BeginInvoke(new Action(DrawProcessList));
     }
 
     public Alarm3DPageType PageType {
@@ -115,6 +117,7 @@ public class Alarm3dMcSelect : KmNavigationPage {
             dgv.Rows[i].Tag = processInfo;
             // Reselects the row matching the earlier choice, so it survives a redraw.
             if (Seq.TargetProcessInfo != null && Seq.TargetProcessInfo.EqualsProcessInfoForModel(processInfo)) {
+                dgv.CurrentCell = dgv.Rows[i].Cells[clmProcessInfo.Index];
                 dgv.Rows[i].Selected = true;
             }
         }
