@@ -91,6 +91,7 @@ namespace Ralvero.Common.UI
     {
         public const EnlargeSize Normal = EnlargeSize.Normal;
         public const EnlargeSize AutoSize = EnlargeSize.AutoSize;
+        public const EnlargeSize Full = EnlargeSize.AutoSize;
     }
 
     /// <summary>The sizes under another name some designers give them (Fit: the image fitted to the button)</summary>
