@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.Threading.Tasks;
 using System.Windows.Forms;
 using EvlaTix.AndonPlugin;
 using EvlaTix.AndonPlugin.Controls;
@@ -10,14 +11,15 @@ using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Plugin;
 using GalleVio;
 using Ralvero.Common.UI;
+using Moq;
 using Xunit;
 
 namespace EvlaTix.ViewerPluginBase.Tests
 {
     /// <summary>
-    /// The andon (part 025) against the stand-in server. Its board (Andon) keeps a WPF brush in each machine
-    /// (AndonMachine) for the WPF views of its AndonForm, which Mono cannot load: its menu item, its floor plan hook
-    /// and its settings dialogs are run here.
+    /// The andon (part 025) against the stand-in server. Its AndonForm holds WPF views in ElementHosts, which Mono cannot
+    /// load: its board (Andon, whose machines keep a WPF brush each, loaded here through the PresentationCore stand-in)
+    /// and the data of its views, its menu item, its floor plan hook and its settings dialogs are run here.
     /// </summary>
     [Collection("Viewer")]
     public class AndonPluginTests : PluginJobTest
@@ -113,6 +115,31 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new[] { true, false, false },
                 new[] { CutResultTrendType.Temperature1, CutResultTrendType.Temperature2, CutResultTrendType.Humidity1 }.Select(config.IsDisplayTrendType));
             Assert.Equal((false, 10d, 40d, "℃"), (config.IsAutoScale, config.YAxisMin, config.YAxisMax, config.Unit));
+        }
+
+        [Fact]
+        public void The_board_reads_its_machines_pins_and_operations_and_tells_its_views_of_a_change_and_a_selection()
+        {
+            Viewer.Setup(x => x.GetMachineInfosAndRefresh()).Returns(() => Service.GetMcInfos().ToMachineInfos());
+            var andon = new Andon();
+            var changes = 0;
+            andon.Change += (_, _) => changes++;
+
+            // off the test's WinForms context (its Owner form installed it), which has no message loop to resume on
+            void Refresh() => Task.Run(() => andon.RefreshMcsState()).Wait();
+            Refresh();
+            var mcs = andon.Mcs.Where(x => x.Info.McId == "mc-001" || x.Info.McId == "mc-002").ToList();
+            Assert.Equal(new[] { ("mc-001", "Nagoya B1 Line A", 35.1701, OperationType.Cut), ("mc-002", "Nagoya B1 Line A", 35.1702, OperationType.Stop) },
+                mcs.Select(x => (x.Info.McId, x.Pin.Name, x.Pin.Latitude, x.Operation)));
+            Assert.Equal((1, "mc-001"), (changes, andon.SelectedMc.Info.McId));
+            Refresh(); // nothing changed: no redraw
+            Assert.Equal(1, changes);
+
+            andon.SetSelectedMc(mcs[1]);
+            Assert.Equal((2, true), (changes, mcs[1].IsSelected(andon)));
+            // the operating rate view of the selected machine: running over power-on time a day, none without power
+            Assert.Equal(new double?[] { 360 / 28800d, null, null, null, null, null, null },
+                OperationRateView.GetRates("mc-001", new DateTime(2026, 12, 1)).Select(x => x.Value));
         }
     }
 }
