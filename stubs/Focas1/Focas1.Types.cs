@@ -484,5 +484,6 @@ public partial class Focas1
 
     // ---- high-speed sampling
     public class IDBSDTCHAN { public short chno, type, shift, axis; }
-    public class ODBSDStruct { public int count; public int[] chadata = new int[0]; }
+    /// <summary>One channel's read buffer: the caller's pinned sample array and sample count</summary>
+    public struct ODBSDStruct { public IntPtr chadata, count; }
 }

@@ -21,6 +21,8 @@ namespace Focas1Sim
         public string Msg;
     }
 
+    public enum SdtState { Idle, Sampling, Ended }
+
     public class FocasCnc
     {
         /// <summary>The CNCs by port; a connection to 127.0.0.1 on another port finds none.</summary>
@@ -40,6 +42,10 @@ namespace Focas1Sim
         public Dictionary<int, int> Params { get; } = new Dictionary<int, int>();
         /// <summary>The modal G code of each group, as the number of the group's code (0: its first, G00, G17, G90 ... G54)</summary>
         public byte[] ModalG { get; } = new byte[32];
+
+        /// <summary>The high-speed sampling channels set, and whether sampling runs</summary>
+        public List<Focas1.IDBSDTCHAN> SdtChannels { get; } = new List<Focas1.IDBSDTCHAN>();
+        public SdtState SdtState;
 
         public byte GetPmc(short type, int adr) => Pmc.TryGetValue((type, adr), out var b) ? b : (byte)0;
         public double GetMacro(int no) => Macros.TryGetValue(no, out var v) ? v : double.NaN;

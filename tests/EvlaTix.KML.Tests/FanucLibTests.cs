@@ -1,11 +1,14 @@
 using System;
 using System.IO;
 using System.Linq;
+using System.Collections.Generic;
 using EvlaTix.FanucLib;
+using EvlaTix.KML.Machine.Focas;
 using EvlaTix.KMLib;
 using EvlaTix.KMLL;
 using EvlaTix.NcLib;
 using Focas1Sim;
+using GalleVio.SqlServerModel;
 using Ralvero.Common.Data;
 using Xunit;
 
@@ -66,7 +69,7 @@ namespace EvlaTix.KML.Tests
             Assert.Contains(prg, x => x.Contains("G90G0X0Y0"));
 
             // The program list, which the logger reads through the FocasEx it hands FanucNc
-            var focas = new EvlaTix.KML.Machine.Focas.FocasEx();
+            var focas = new FocasEx();
             Assert.True(focas.Open(false, "127.0.0.1", Port));
             Assert.True(focas.GetPgNoList(out var prgNos));
             Assert.Equal(new[] { 1000, 2000 }, prgNos);
@@ -75,6 +78,44 @@ namespace EvlaTix.KML.Tests
             Assert.True(nc.SetMacroVariable(500, 42));
             Assert.Equal(42, nc.GetMacroVariable(500).Value);
             Assert.Equal(42, Cnc.Macros[500]);
+        }
+
+        [Fact]
+        public void HighSpeedSamplingSetOnTheCncReadsItsFeedAxisAndSpindle()
+        {
+            var focas = new FocasEx();
+            Assert.True(focas.Open(false, "127.0.0.1", Port));
+            var setting = new HighSpeedSamplingSetting
+            {
+                Detail = new HighSpeedSamplingDetail
+                {
+                    MeasDevice = HighSamplingMeasDevice.Focas,
+                    AxisDetails = new List<AxisDetail>
+                    {
+                        new AxisDetail { Axis = AxisType.Main, MainAxisNo = 1, DataType = 5 },
+                        new AxisDetail { Axis = AxisType.INNER_NC_X, DataType = 1 },
+                        new AxisDetail { Axis = AxisType.X, DataType = 1 },   // not the NC's own: no channel
+                    }
+                }
+            };
+            var axisIndexes = new Dictionary<McAxisType, int> { [McAxisType.X] = 0, [McAxisType.Y] = 1, [McAxisType.Z] = 2 };
+            Assert.True(focas.SdtClearChannel());
+            Assert.True(focas.SdtSetChannel(setting, axisIndexes));
+            Assert.Equal(new short[] { 1, -1 }, Cnc.SdtChannels.Select(x => x.axis));   // feed axes first, then spindles
+
+            Assert.Equal(FocasEx.ReadResult.ReadStatus.CncStandBy, focas.SdtReadSampling(4, 2).Status);
+            Assert.True(focas.SdtStartSampling(1));
+            Cnc.Axes[0].Load = 37;
+            Cnc.Spindle = 1200;
+            var read = focas.SdtReadSampling(4, 2);
+            Assert.True(read.IsSuccess);
+            Assert.Equal(FocasEx.ReadResult.ReadStatus.Continuation, read.Status);
+            Assert.Equal(new[] { 1200f, 1200f, 1200f, 1200f }, read[0]);   // by the setting's order: the spindle, X
+            Assert.Equal(new[] { 37f, 37f, 37f, 37f }, read[1]);
+
+            Assert.True(focas.SdtEndSampling());
+            Assert.Equal(FocasEx.ReadResult.ReadStatus.End, focas.SdtReadSampling(4, 2).Status);
+            focas.Close();
         }
 
         [Fact]

@@ -57,5 +57,30 @@ namespace GalleVio.SqlServerModel
         /// </summary>
         [KeyValue("Name", 7)]
         C = 7,
+
+        /// <summary>
+        /// The feed axes the NC itself samples (FOCAS high-speed sampling)
+        /// </summary>
+        [KeyValue("Name", "X")]
+        INNER_NC_X = 8,
+        [KeyValue("Name", "Z")]
+        INNER_NC_Z = 9,
+        [KeyValue("Name", "C")]
+        INNER_NC_C = 10,
+        [KeyValue("Name", "B")]
+        INNER_NC_B = 11,
+        [KeyValue("Name", "S")]
+        INNER_NC_S = 12,
+        [KeyValue("Name", "T")]
+        INNER_NC_T = 13,
+    }
+
+    public static class AxisTypeMixIn
+    {
+        /// <summary>A spindle</summary>
+        public static bool IsMain(this AxisType type) => type == AxisType.Main;
+
+        /// <summary>A feed axis the NC samples itself</summary>
+        public static bool IsServo(this AxisType type) => type >= AxisType.INNER_NC_X && type <= AxisType.INNER_NC_T;
     }
 }

@@ -61,6 +61,11 @@ namespace GalleVio.SqlServerModel
         public bool IsEnabledThreshold { get; set; }
         public int MainAxisNo { get; set; }
 
+        /// <summary>Whether this axis is measured through the device: any axis chosen, and on the NC's own sampling
+        /// (FOCAS) only its spindles and feed axes</summary>
+        public bool CheckValid(HighSamplingMeasDevice device) =>
+            Axis != AxisType.None && (device != HighSamplingMeasDevice.Focas || Axis.IsMain() || Axis.IsServo());
+
         IniFlow<AxisDetail> Flow
         {
             get

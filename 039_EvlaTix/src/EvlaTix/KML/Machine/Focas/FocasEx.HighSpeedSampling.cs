@@ -1,6 +1,5 @@
 // The high-speed sampling (FOCAS2 cnc_sdt*: channel setting, start, read, cancel, end) of FocasEx, moved here
-// from FocasEx.cs (Ralvero), FocasEx.4.cs (Ralvero) and FocasEx.7.cs (EvlaTix) as they stood. Out of the build:
-// GalleVio's sampling detail types it names (HighSpeedSamplingSetting.Detail, AxisDetail) are not written yet.
+// from FocasEx.cs (Ralvero), FocasEx.4.cs (Ralvero) and FocasEx.7.cs (EvlaTix) as they stood.
 using EvlaTix.FanucLib;
 using EvlaTix.KML.Configs;
 using EvlaTix.KML.Machine;
@@ -288,7 +287,7 @@ namespace EvlaTix.KML.Machine.Focas
 			int FeedAxisIndexToAbsoNo(int axisIndex)
 			{
 				if (FeedAxisSystemByteValues.Any().Not()) return axisIndex;
-				return FindCurrentSystemIndex(FeedAxisSystemByteValues).ValueOrDefault(axisIndex, defValue: axisIndex);
+				return FindCurrentSystemIndex(FeedAxisSystemByteValues).ValueOrDefault(axisIndex, defaultValue: axisIndex);
 			}
 
 			int MainAxisIndexToAbsoNo(int axisIndex)
@@ -296,7 +295,7 @@ namespace EvlaTix.KML.Machine.Focas
 				if (MainAxisSystemByteValues.Any().Not()) return axisIndex;
 				// The spindle number is 1-based, so it is shifted down to look up the system byte
 				// table and shifted back up afterwards.
-				var idx = FindCurrentSystemIndex(MainAxisSystemByteValues).ValueOrDefault(axisIndex - 1, defValue: axisIndex - 1);
+				var idx = FindCurrentSystemIndex(MainAxisSystemByteValues).ValueOrDefault(axisIndex - 1, defaultValue: axisIndex - 1);
 				return idx + 1;
 			}
 
