@@ -195,7 +195,8 @@ public partial class Focas1
         public ODBPMCALM_data this[int i] => items[i];
     }
 
-    // ---- operation history
+    // ---- operation history: ten records of the older series, laid out for Marshal.SizeOf
+    [StructLayout(LayoutKind.Sequential)]
     public class ODBHIS_data
     {
         public short rec_type;
@@ -208,6 +209,7 @@ public partial class Focas1
         public short time_hour, time_minute, time_second, time_pw_flag;
     }
 
+    [StructLayout(LayoutKind.Sequential)]
     public class ODBHIS_list
     {
         public ODBHIS_data data1 = new ODBHIS_data(), data2 = new ODBHIS_data(), data3 = new ODBHIS_data(), data4 = new ODBHIS_data(),
@@ -215,33 +217,33 @@ public partial class Focas1
             data9 = new ODBHIS_data(), data10 = new ODBHIS_data();
     }
 
+    [StructLayout(LayoutKind.Sequential)]
     public class ODBHIS
     {
         public ushort s_no, e_no;
         public ODBHIS_list data = new ODBHIS_list();
     }
 
-    public class REC_MDI4 { public byte key_code, pw_flag, pth_no, ex_flag; public short hour, minute, second; }
-    public class REC_SGN4 { public short sig_name, sig_no; public byte sig_old, sig_new, pmc_no, pth_no; public short hour, minute, second; }
-    public class REC_DATE4 { public short evnt_type, year, month, day, hour, minute, second; }
+    // the 30i series' records (cnc_rdophistry4): each as long as its kind (rec_len), read through the union ODBOPHIS4
+    public struct REC_MDI4 { public byte key_code, pw_flag, pth_no, ex_flag; public short hour, minute, second; }
+    public struct REC_SGN4 { public short sig_name, sig_no; public byte sig_old, sig_new, pmc_no, pth_no; public short hour, minute, second; }
+    public struct REC_DATE4 { public short evnt_type, year, month, day, hour, minute, second; }
+    public struct REC_OPM4 { }
 
-    public class REC4<T> where T : new()
-    {
-        public short rec_len, rec_type;
-        public T data = new T();
-    }
+    public struct REC_HEAD4 { public short rec_len, rec_type; }
+    public struct REC4_MDI { public short rec_len, rec_type; public REC_MDI4 data; }
+    public struct REC4_SGN { public short rec_len, rec_type; public REC_SGN4 data; }
+    public struct REC4_DATE { public short rec_len, rec_type; public REC_DATE4 data; }
+    public struct REC4_OPM { public short rec_len, rec_type; public REC_OPM4 data; }
 
-    public class REC_OPM4 { }
-
-    public class REC_HEAD4 { public short rec_len, rec_type; }
-
+    [StructLayout(LayoutKind.Explicit)]
     public class ODBOPHIS4
     {
-        public REC_HEAD4 rec_head = new REC_HEAD4();
-        public REC4<REC_MDI4> rec_mdi = new REC4<REC_MDI4>();
-        public REC4<REC_SGN4> rec_sgn = new REC4<REC_SGN4>();
-        public REC4<REC_DATE4> rec_date = new REC4<REC_DATE4>();
-        public REC4<REC_OPM4> rec_opm = new REC4<REC_OPM4>();
+        [FieldOffset(0)] public REC_HEAD4 rec_head;
+        [FieldOffset(0)] public REC4_MDI rec_mdi;
+        [FieldOffset(0)] public REC4_SGN rec_sgn;
+        [FieldOffset(0)] public REC4_DATE rec_date;
+        [FieldOffset(0)] public REC4_OPM rec_opm;
     }
 
     // ---- parameters and diagnoses: the value bytes of one parameter (a byte/word/long per axis)

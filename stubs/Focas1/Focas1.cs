@@ -218,6 +218,7 @@ public partial class Focas1
     public static short cnc_wrmacro(ushort h, short no, short length, int mcr, short dec) => With(h, s =>
     {
         s.Cnc.Macros[no] = mcr * Math.Pow(10, -dec);
+        s.Cnc.RecordOperation($"#{no}={s.Cnc.Macros[no].ToString(System.Globalization.CultureInfo.InvariantCulture)}");
         return Ok;
     });
 
@@ -360,8 +361,12 @@ public partial class Focas1
 
     public static short cnc_delete(ushort h, short prgNo) => With(h, s => s.Cnc.Programs.Remove(prgNo) ? Ok : Err(focas_ret.EW_DATA));
     public static short cnc_deleteo8(ushort h, int prgNo) => With(h, s => s.Cnc.Programs.Remove(prgNo) ? Ok : Err(focas_ret.EW_DATA));
-    public static short cnc_search(ushort h, short prgNo) => With(h, s => s.Cnc.Programs.ContainsKey(prgNo) ? Set(() => s.Cnc.MainPrgNo = s.Cnc.PrgNo = prgNo) : Err(focas_ret.EW_DATA));
-    public static short cnc_searcho8(ushort h, int prgNo) => With(h, s => s.Cnc.Programs.ContainsKey(prgNo) ? Set(() => s.Cnc.MainPrgNo = s.Cnc.PrgNo = prgNo) : Err(focas_ret.EW_DATA));
+    public static short cnc_search(ushort h, short prgNo) => cnc_searcho8(h, prgNo);
+    public static short cnc_searcho8(ushort h, int prgNo) => With(h, s => s.Cnc.Programs.ContainsKey(prgNo) ? Set(() =>
+    {
+        s.Cnc.MainPrgNo = s.Cnc.PrgNo = prgNo;
+        s.Cnc.RecordOperation($"O{prgNo}");
+    }) : Err(focas_ret.EW_DATA));
 
     private static short Set(Action a) { a(); return Ok; }
 
@@ -431,23 +436,103 @@ public partial class Focas1
     }
 
     // ---- operation history (records the CNC keeps while it is on)
-    public static short cnc_startophis(ushort h) => With(h, s => Ok);
-    public static short cnc_stopophis(ushort h) => With(h, s => Ok);
+    public static short cnc_startophis(ushort h) => With(h, s => { s.Cnc.OpHistoryStopped = false; return Ok; });
+    public static short cnc_stopophis(ushort h) => With(h, s => { s.Cnc.OpHistoryStopped = true; return Ok; });
 
     public static short cnc_rdophisno(ushort h, out ushort hisno)
     {
         ushort n = 0;
-        var r = With(h, s => { n = 0; return Ok; });
+        var r = With(h, s => { n = (ushort)s.Cnc.OpHistory.Count; return Ok; });
         hisno = n;
         return r;
     }
 
-    public static short cnc_rdophistry(ushort h, ushort s_no, ushort e_no, ushort length, ODBHIS a) => With(h, s => { a.s_no = s_no; a.e_no = 0; return Ok; });
+    /// <summary>The records s_no to e_no (numbered from 1, oldest first), at most ten, in the older series' form</summary>
+    public static short cnc_rdophistry(ushort h, ushort s_no, ushort e_no, ushort length, ODBHIS a) => With(h, s =>
+    {
+        var his = s.Cnc.OpHistory;
+        if (s_no < 1 || e_no < s_no || s_no > his.Count) return Err(focas_ret.EW_NUMBER);
+        var e = Math.Min(Math.Min(e_no, his.Count), s_no + 9);
+        var slots = new[] { a.data.data1, a.data.data2, a.data.data3, a.data.data4, a.data.data5, a.data.data6, a.data.data7, a.data.data8, a.data.data9, a.data.data10 };
+        for (var no = s_no; no <= e; no++)
+        {
+            var r = his[no - 1];
+            var d = slots[no - s_no];
+            // the date and time stand as a time record
+            d.rec_type = r.Type == 3 ? (short)4 : r.Type;
+            d.mdi_key_code = r.Key;
+            d.time_hour = (short)r.Time.Hour; d.time_minute = (short)r.Time.Minute; d.time_second = (short)r.Time.Second;
+            d.alm_alm_grp = r.Alarm?.Type ?? 0;
+            d.alm_alm_no = (short)(r.Alarm?.No ?? 0);
+            d.alm_axis_no = (byte)(r.Alarm?.Axis ?? 0);
+        }
+        a.s_no = s_no;
+        a.e_no = (ushort)e;
+        return Ok;
+    });
     public static short cnc_rdophistry(ushort h, ushort s_no, ushort e_no, ushort length, ref ODBHIS a) => cnc_rdophistry(h, s_no, e_no, length, a);
+
+    /// <summary>An alarm record of the 30i series</summary>
+    private struct REC4_ALM { public short rec_len, rec_type, alm_grp, alm_no, axis_no, hour, minute, second; }
+
+    private static byte[] RecBytes<T>(T rec) where T : struct
+    {
+        var n = Marshal.SizeOf(typeof(T));
+        var ptr = Marshal.AllocHGlobal(n);
+        try
+        {
+            Marshal.StructureToPtr(rec, ptr, false);
+            var bytes = new byte[n];
+            Marshal.Copy(ptr, bytes, 0, n);
+            return bytes;
+        }
+        finally { Marshal.FreeHGlobal(ptr); }
+    }
+
+    private static byte[] Rec4Bytes(FocasOpRecord r, short path)
+    {
+        short hh = (short)r.Time.Hour, mm = (short)r.Time.Minute, ss = (short)r.Time.Second;
+        switch (r.Type)
+        {
+            case 0:
+                return RecBytes(new REC4_MDI { rec_len = (short)Marshal.SizeOf(typeof(REC4_MDI)), rec_type = 0,
+                    data = new REC_MDI4 { key_code = r.Key, pth_no = (byte)path, hour = hh, minute = mm, second = ss } });
+            case 2:
+                return RecBytes(new REC4_ALM { rec_len = (short)Marshal.SizeOf(typeof(REC4_ALM)), rec_type = 2, alm_grp = r.Alarm.Type,
+                    alm_no = (short)r.Alarm.No, axis_no = r.Alarm.Axis, hour = hh, minute = mm, second = ss });
+            default:
+                return RecBytes(new REC4_DATE { rec_len = (short)Marshal.SizeOf(typeof(REC4_DATE)), rec_type = 3,
+                    data = new REC_DATE4 { year = (short)r.Time.Year, month = (short)r.Time.Month, day = (short)r.Time.Day, hour = hh, minute = mm, second = ss } });
+        }
+    }
+
+    /// <summary>
+    /// The records s_no to e_no (numbered from 1, oldest first) one after another into a, as many as length bytes
+    /// hold; e_no and length become the last record and the bytes given.
+    /// </summary>
     public static short cnc_rdophistry4(ushort h, ushort s_no, ref ushort e_no, ref ushort length, byte[] a)
     {
-        length = 0;
-        return With(h, s => Ok);
+        ushort e = e_no, len = length;
+        var r = With(h, s =>
+        {
+            var his = s.Cnc.OpHistory;
+            if (s_no < 1 || e < s_no || s_no > his.Count) return Err(focas_ret.EW_NUMBER);
+            var offset = 0;
+            var last = s_no - 1;
+            for (var no = s_no; no <= Math.Min(e, his.Count); no++)
+            {
+                var bytes = Rec4Bytes(his[no - 1], s.Path);
+                if (offset + bytes.Length > Math.Min(len, a.Length)) break;
+                Array.Copy(bytes, 0, a, offset, bytes.Length);
+                offset += bytes.Length;
+                last = no;
+            }
+            e = (ushort)last;
+            len = (ushort)offset;
+            return Ok;
+        });
+        e_no = e; length = len;
+        return r;
     }
 
     // ---- what this CNC does not have (no such option): EW_NOOPT, outputs left empty

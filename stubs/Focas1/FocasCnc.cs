@@ -2,6 +2,7 @@
 // variables, PMC, operation history), which the Focas1 stand-in answers from. One CNC a port on 127.0.0.1.
 using System;
 using System.Collections.Generic;
+using System.Linq;
 
 namespace Focas1Sim
 {
@@ -19,6 +20,15 @@ namespace Focas1Sim
         public int No;
         public short Type, Axis;
         public string Msg;
+    }
+
+    /// <summary>A record of the operation history: 0 a key pressed on the MDI panel, 2 an alarm, 3 the date and time</summary>
+    public class FocasOpRecord
+    {
+        public short Type;
+        public DateTime Time;
+        public byte Key;
+        public FocasAlarm Alarm;
     }
 
     public enum SdtState { Idle, Sampling, Ended }
@@ -46,6 +56,29 @@ namespace Focas1Sim
         /// <summary>The high-speed sampling channels set, and whether sampling runs</summary>
         public List<Focas1.IDBSDTCHAN> SdtChannels { get; } = new List<Focas1.IDBSDTCHAN>();
         public SdtState SdtState;
+
+        /// <summary>The operation history, oldest first; cnc_stopophis pauses its recording, cnc_startophis resumes it</summary>
+        public List<FocasOpRecord> OpHistory { get; } = new List<FocasOpRecord>();
+        public bool OpHistoryStopped;
+
+        /// <summary>Records an operation as it is keyed in on the MDI panel: the date and time, then each key</summary>
+        public void RecordOperation(string keys) =>
+            Record(keys.Select(k => new FocasOpRecord { Type = 0, Key = (byte)k }));
+
+        /// <summary>Raises an alarm, which the operation history records</summary>
+        public void RaiseAlarm(FocasAlarm alarm)
+        {
+            Alarms.Add(alarm);
+            Record(new[] { new FocasOpRecord { Type = 2, Alarm = alarm } });
+        }
+
+        private void Record(IEnumerable<FocasOpRecord> recs)
+        {
+            if (OpHistoryStopped) return;
+            var now = DateTime.Now;
+            OpHistory.Add(new FocasOpRecord { Type = 3, Time = now });
+            foreach (var r in recs) { r.Time = now; OpHistory.Add(r); }
+        }
 
         public byte GetPmc(short type, int adr) => Pmc.TryGetValue((type, adr), out var b) ? b : (byte)0;
         public double GetMacro(int no) => Macros.TryGetValue(no, out var v) ? v : double.NaN;

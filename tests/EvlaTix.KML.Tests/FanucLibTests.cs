@@ -5,6 +5,7 @@ using System.Collections.Generic;
 using EvlaTix.FanucLib;
 using EvlaTix.KML.Machine.Focas;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.WorkerDataLinkages;
 using EvlaTix.KMLL;
 using EvlaTix.NcLib;
 using Focas1Sim;
@@ -39,6 +40,7 @@ namespace EvlaTix.KML.Tests
 
         public void Dispose()
         {
+            Program.Logger.Config.Fanuc.ReadOpePanelHistoryEnabled = false;
             Mng.Term();
             lock (FocasCnc.ByPort) FocasCnc.ByPort.Remove(Port);
         }
@@ -115,6 +117,30 @@ namespace EvlaTix.KML.Tests
 
             Assert.True(focas.SdtEndSampling());
             Assert.Equal(FocasEx.ReadResult.ReadStatus.End, focas.SdtReadSampling(4, 2).Status);
+            focas.Close();
+        }
+
+        [Fact]
+        public void TheOperationHistoryShowsAnOperatorsMacroWriteButNotAnAlarm()
+        {
+            Program.Logger.Config.Fanuc.ReadOpePanelHistoryEnabled = true;
+            Cnc.RaiseAlarm(new FocasAlarm { No = 2002, Type = 2, Msg = "DOOR OPEN" });
+            var focas = new FocasEx();
+            Assert.True(focas.Open(false, "127.0.0.1", Port));
+            Assert.True(focas.Info.IsRdopEnabled);
+            // the first reading marks where the history stands
+            Assert.Equal(WorkerStateType.NoActive, focas.GetUserOpInfo(true).UserOperationState);
+
+            Assert.True(focas.SetMacroValue(42, 500));
+            var info = focas.GetUserOpInfo();
+            Assert.True(info.IsTrackingOk);
+            Assert.Equal(WorkerStateType.Running, info.UserOperationState);
+
+            Cnc.RaiseAlarm(new FocasAlarm { No = 2003, Type = 2, Msg = "AIR PRESSURE" });
+            info = focas.GetUserOpInfo();
+            Assert.True(info.IsTrackingOk);
+            Assert.Equal(WorkerStateType.NoActive, info.UserOperationState);
+            Assert.False(Cnc.OpHistoryStopped);
             focas.Close();
         }
 
