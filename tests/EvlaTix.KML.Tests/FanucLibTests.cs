@@ -41,6 +41,7 @@ namespace EvlaTix.KML.Tests
         public void Dispose()
         {
             Program.Logger.Config.Fanuc.ReadOpePanelHistoryEnabled = false;
+            Program.Logger.Config.Fanuc.GetPgIsMapps = false;
             Mng.Term();
             lock (FocasCnc.ByPort) FocasCnc.ByPort.Remove(Port);
         }
@@ -142,6 +143,36 @@ namespace EvlaTix.KML.Tests
             Assert.Equal(WorkerStateType.NoActive, info.UserOperationState);
             Assert.False(Cnc.OpHistoryStopped);
             focas.Close();
+        }
+
+        [Fact]
+        public void OnAMappsMachineTheProgramComesFromTheProgrammingPcsVpsFile()
+        {
+            var dir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "FanucLibTests-" + Guid.NewGuid())).FullName;
+            try
+            {
+                File.WriteAllText(Path.Combine(dir, "140.vps"), "O140(MAPPS)\nG0X10.\nM30\n");
+                File.WriteAllText(Path.Combine(dir, "SELECTED"), "140.vps");
+                Environment.SetEnvironmentVariable("MAPPSVS_DIR", dir);
+                Program.Logger.Config.Fanuc.GetPgIsMapps = true;
+                Program.Logger.Config.Fanuc.MappsIpAddress = "127.0.0.1";
+                var nc = LoadFanuc();
+                Assert.True(nc.NcOpen());
+                // Mono's marshaler copies MappsV's list of 20,000 VPS file entries (6 MB) on the calling thread's stack
+                string[] prg = null;
+                var read = false;
+                var thread = new System.Threading.Thread(() => read = nc.GetPrg(out prg, "O140"), 16 << 20);
+                thread.Start();
+                Assert.True(thread.Join(30000));
+                Assert.True(read);
+                Assert.Equal(new[] { "O140(MAPPS)", "G0X10.", "M30" }, prg);   // not the CNC's O1000
+            }
+            finally
+            {
+                Environment.SetEnvironmentVariable("MAPPSVS_DIR", null);
+                Directory.Delete(dir, true);
+                File.Delete(Path.Combine(Path.GetTempPath(), "MappsVPgs", "140.vps"));   // where MappsV's download lands
+            }
         }
 
         [Fact]
