@@ -16,14 +16,15 @@ public partial class Focas1
         return Ok;
     });
 
-    /// <summary>Sets num channels; an axis the CNC lacks or a channel number out of order is EW_DATA.</summary>
+    /// <summary>Sets num channels; an axis or spindle the CNC lacks or a channel number out of order is EW_DATA.</summary>
     public static short cnc_sdtsetchnl(ushort h, short num, int mode, IDBSDTCHAN[] chans) => With(h, s =>
     {
         var list = chans.Take(num).ToList();
         for (var i = 0; i < list.Count; i++)
         {
             var axis = list[i].axis;
-            if (list[i].chno != i + 1 || axis == 0 || axis > s.Cnc.Axes.Count) return Err(focas_ret.EW_DATA);
+            // feed axes by number from 1, the one spindle as -1
+            if (list[i].chno != i + 1 || axis == 0 || axis < -1 || axis > s.Cnc.Axes.Count) return Err(focas_ret.EW_DATA);
         }
         s.Cnc.SdtChannels.Clear();
         s.Cnc.SdtChannels.AddRange(list);
