@@ -34,4 +34,27 @@ namespace GalleVio.ServiceArgses
     {
         public string ReqId { get; set; }
     }
+    public partial class SetTransferRobotAlarmInfoArgs
+    {
+        public string TransferRobotId { get; set; }
+        public List<string> TransferAlarmInfoListJp { get; set; }
+        public List<string> TransferAlarmInfoListEn { get; set; }
+        public List<string> RobotArmAlarmInfoListJp { get; set; }
+        public List<string> RobotArmAlarmInfoListEn { get; set; }
+        public bool CurrentMcPowerOff { get; set; }
+    }
+}
+
+namespace GalleVio.Callbacks
+{
+    // What the server pushes to a robot's logger: its schedule with the link, and a robot control from the viewer
+    public partial class TransferRobotUpdateInfo
+    {
+        public TransferRobotScheduleInfos ScheduleInfos { get; set; }
+        public TransferLinkInfo LinkInfo { get; set; }
+    }
+    public partial class TransferRobotControlNotifyInfo
+    {
+        public TransferRobotControlType ActionType { get; set; }
+    }
 }

@@ -146,6 +146,8 @@ namespace Ralvero.Common.Data
         public static bool IsNotOk(this DialogResult result) => !result.IsOk();
         public static bool IsCancel(this DialogResult result) => result == DialogResult.Cancel;
         public static bool IsNotOk(this MsgBoxButtons result) => !result.IsOk();
+        /// <summary>One of the buttons given was pressed</summary>
+        public static bool Any(this MsgBoxButtons result, MsgBoxButtons buttons) => (result & buttons) != 0;
         /// <summary>Ends the current job as cancelled unless OK was pressed</summary>
         public static void IfNotOkThenCancel(this MsgBoxButtons result)
         {

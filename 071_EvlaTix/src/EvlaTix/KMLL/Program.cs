@@ -30,6 +30,9 @@ namespace EvlaTix.KMLL
         public static void SetErr(string msg) => Ralvero.Common.Data.Err.Common.SetErr(msg);
         public static void SetErr(string category, string msg) => Ralvero.Common.Data.Err.Common.SetErr($"{category} {msg}");
 
+        /// <summary>Whether the designer runs the code (a control's runtime set-up is skipped then)</summary>
+        public static bool IsDesignMode => System.ComponentModel.LicenseManager.UsageMode == System.ComponentModel.LicenseUsageMode.Designtime;
+
         /// <summary>The logger's exe folder</summary>
         public static string ExePath => AppDomain.CurrentDomain.BaseDirectory.TrimEnd('\\', '/');
 

@@ -114,6 +114,9 @@ namespace GalleVio.SqlServerModel
             RunOrderMcIdList = RunOrderMcIdList.Where(TargetMcIds.Contains).Distinct().Concat(TargetMcIds.Where(x => !RunOrderMcIdList.Contains(x))).ToList();
         }
 
+        /// <summary>The run order's machines that are linked (their machine config enabled)</summary>
+        public List<string> GetValidOrderMcIds() => RunOrderMcIdList.Where(x => McConfigs.TryGetValue(x, out var mc) && mc.IsEnable).ToList();
+
         /// <summary>Moves the machine by offset places in the run order (kept inside the list)</summary>
         public void MoveRunOrder(string mcId, int offset)
         {
@@ -241,6 +244,8 @@ namespace GalleVio.SqlServerModel
         public static bool IsStopOrder(this TransferRoboRunOrderType x) => x == TransferRoboRunOrderType.StopOrder;
         public static bool IsSpecifiedOrder(this TransferRoboRunOrderType x) => x == TransferRoboRunOrderType.SpecifiedOrder;
         /// <summary>The order of a bool box that says "in stop order"</summary>
+        public static string Name(this TransferRoboRunOrderType x) =>
+            KeyValueAttribute.GetDictionary(x).ValueOrDefault("Name") is int no ? PipeApp.ResStr.Get("TransferRoboRunOrderType", no) : x.ToString();
         public static TransferRoboRunOrderType FromBool(this bool isStopOrder) => isStopOrder ? TransferRoboRunOrderType.StopOrder : TransferRoboRunOrderType.SpecifiedOrder;
     }
 

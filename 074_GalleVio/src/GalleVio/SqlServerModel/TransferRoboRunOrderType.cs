@@ -18,5 +18,7 @@ namespace GalleVio.SqlServerModel
         /// </summary>
         [KeyValue("Name", 10)]
         SpecifiedOrder = 1,
+        // the logger's status screen's name of the stop order
+        OrderBySchedule = StopOrder,
     }
 }

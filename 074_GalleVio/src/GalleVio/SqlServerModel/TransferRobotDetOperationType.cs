@@ -58,5 +58,8 @@ namespace GalleVio.SqlServerModel
 
         /// <summary>(目標位置検知できなかった時の位置決め停止中)</summary>
         NotDetectTargetPosition = 16,
+
+        /// <summary>The logger's state sent when it closes: the robot counts as stopped (no controller value)</summary>
+        Emg = 100,
     }
 }

@@ -23,5 +23,8 @@ namespace GalleVio.TransferRobots
         LinkDisable = StopLink,
         CurrentWorkSkip = Skip,
         TargetMcSkip = SkipMcWhenProcess,
+        // the names the logger's link uses
+        ActionSkip = Skip,
+        ProcessSkip = SkipMcWhenProcess,
     }
 }

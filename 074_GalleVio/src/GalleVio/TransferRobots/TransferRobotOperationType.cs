@@ -47,5 +47,7 @@ namespace GalleVio.TransferRobots
         /// <summary>The logger lost the robot's connection (or stopped)</summary>
         ConnectionError = 8,
         Offline = ConnectionError,
+        /// <summary>The logger's link runs by hand (no link sequence of its own)</summary>
+        Manual = 9,
     }
 }

@@ -1,11 +1,6 @@
 using System;
 
 using Ralvero.Common.Data;
-using SelsarenMicsClient;
-using SelsarenMicsClient.DataBase;
-using GalleVio.Permanent;
-using GalleVio.Data;
-using GalleVio.Uti;
 using GalleVio.SqlServerModel;
 
 namespace EvlaTix.KMLL.TransferRobots

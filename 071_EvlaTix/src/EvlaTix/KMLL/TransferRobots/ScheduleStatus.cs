@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Threading.Tasks;
 using EvlaTix.KMLib;
-using EvlaTix.KMLL.FanucLib.Controller;
 using EvlaTix.NcLib;
 using GalleVio.SqlServerModel;
 using GalleVio.TransferRobots;

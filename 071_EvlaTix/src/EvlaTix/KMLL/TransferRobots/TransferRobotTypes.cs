@@ -16,6 +16,25 @@ namespace EvlaTix.KMLL.TransferRobots
         double CanOperationChargePercent { get; }
     }
 
+    /// <summary>The machine the link drives (the transfer robot, its arm): what LinkageSeq and ScheduleStatus call</summary>
+    public interface ITransferRobotNc
+    {
+        bool EnableTransferRobot { get; }
+        bool EnableRobotArm { get; }
+        /// <summary>The station the robot stands at, and the one it was last sent to</summary>
+        int CurrentStationNo { get; }
+        int MoveStationNo { get; }
+        void MoveToStation(int stationNo);
+        void StopRobot();
+        /// <summary>Sets the arm's style (program) or the robot's task and starts it; false when it could not</summary>
+        bool SetStyleNoAndStart(int styleNo);
+        bool SetTaskAndStart(int taskNo);
+        /// <summary>The robot's and the arm's alarms</summary>
+        (LinkageAlarmInfo transferAlm, LinkageAlarmInfo armAlm) GetAlarmList();
+        /// <summary>Where the link stood when the logger last ran</summary>
+        LastLinkageInfo GetLastLinkageInfo();
+    }
+
     /// <summary>The types of the robot's data items (ProcessDataList's second column)</summary>
     public enum TransferDataType { Unknown, Byte, Int16, Int32, UInt16, UInt32, Signed }
 

@@ -13,7 +13,7 @@ using System.Linq;
 
 namespace EvlaTix.KMLL.TransferRobots
 {
-    using Common.Data;
+    using Ralvero.Common.Data;
 
     public class LinkageSeq
     {
