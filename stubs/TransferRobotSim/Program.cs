@@ -8,6 +8,7 @@
 // status 7 while it moves, then the station and status 2), register 40097 runs a mission; its battery ratio
 // falls while it moves and rises while it charges.
 using System;
+using System.Linq;
 using System.Collections.Generic;
 using System.Net;
 using System.Net.Sockets;
@@ -60,8 +61,15 @@ namespace TransferRobotSim
                     {
                         var head = ReadExactly(stream, 6);
                         if (head == null) return;
-                        var body = ReadExactly(stream, (head[4] << 8) | head[5]);
-                        if (body == null || body.Length < 2) return;
+                        // A write of several registers is read by its own byte count: the link's mission write
+                        // sends the frame's whole length (17) in the length word
+                        var first = ReadExactly(stream, 2);
+                        if (first == null) return;
+                        var multi = first[1] == 10 || first[1] == 16;
+                        var rest = ReadExactly(stream, multi ? 5 : ((head[4] << 8) | head[5]) - 2);
+                        var tail = multi && rest != null ? ReadExactly(stream, rest[4]) : new byte[0];
+                        if (rest == null || tail == null) return;
+                        var body = first.Concat(rest).Concat(tail).ToArray();
                         var data = Handle(body[1], body);
                         var reply = new List<byte> { head[0], head[1], head[2], head[3] };
                         var len = 3 + data.Count;
@@ -166,9 +174,10 @@ namespace TransferRobotSim
                 Regs[CurrentStation] = 0;
                 Regs[SystemStatus] = 7;
             }
-            if (address == ExecMissionReg)
+            // The mission id: one register (function 6) or two, high word first (function 16, as its id reads back)
+            if (address == ExecMissionReg || address == ExecMissionReg + 1)
             {
-                Regs[MissionId] = value;
+                Regs[MissionId + address - ExecMissionReg] = value;
                 Regs[MissionState] = 3;
                 Regs[MissionResult] = 0;
             }

@@ -19,6 +19,7 @@ namespace GalleVio.SqlServerModel
         [KeyValue("Name", 10)]
         SpecifiedOrder = 1,
         // the logger's status screen's name of the stop order
+        [KeyValue("Name", 9)]
         OrderBySchedule = StopOrder,
     }
 }
