@@ -57,15 +57,6 @@ namespace EvlaTix.KML.Tests
             public (bool, bool) CheckMcMacAddress(string ipAdr, bool debug) => (true, true);
         }
 
-        private class RobotConfig : ITransferRobotConfig
-        {
-            public bool IsDebug => false;
-            public string ConnectIp => "127.0.0.1";
-            public int ConnectPort { get; set; }
-            public int ChargeStationNo => 9;
-            public double CanOperationChargePercent => 30;
-        }
-
         readonly string DataDir = Path.Combine(Path.GetTempPath(), "kmllink-" + Guid.NewGuid().ToString("N"));
         readonly System.ServiceModel.ServiceHost Host;
         readonly WebService Ws = new WebService();
@@ -75,15 +66,6 @@ namespace EvlaTix.KML.Tests
         readonly System.Collections.Concurrent.ConcurrentQueue<string> Written = new System.Collections.Concurrent.ConcurrentQueue<string>();
         readonly TransferRobotNc Nc = new TransferRobotNc();
         readonly TransferRobotLinkageSeq Seq;
-
-        private static int FreePort()
-        {
-            var l = new TcpListener(IPAddress.Loopback, 0);
-            l.Start();
-            var port = ((IPEndPoint)l.LocalEndpoint).Port;
-            l.Stop();
-            return port;
-        }
 
         public TransferLinkTests()
         {
@@ -95,7 +77,7 @@ namespace EvlaTix.KML.Tests
             schedules.Schedules.Add(1, new TransferRobotScheduleInfo { TargetMcId = "mc-001", StationNo = 3, TaskNo = 5, PauseDate = DateTimeOffset.Now.AddMinutes(-2) });
             schedules.Schedules.Add(2, new TransferRobotScheduleInfo { TargetMcId = "mc-002", StationNo = 6, TaskNo = 7, TimeToAction = 30 });
             File.WriteAllText(Path.Combine(DataDir, "transfer_robot_schedules.tsv"), "tr-01\t" + schedules.ToConfigString().Replace("\\", "\\\\").Replace("\r", "").Replace("\n", "\\n") + "\n");
-            var address = "http://127.0.0.1:" + FreePort();
+            var address = "http://127.0.0.1:" + TransferRobotTests.FreePort();
             Host = KmcServer.Program.Open(address, new KmcServer.DataStore(DataDir));
             Ws.Init("admin", "admin123", address);
 
@@ -111,14 +93,11 @@ namespace EvlaTix.KML.Tests
             logger.Config.Mc.McInfo.McId = "tr-01";
             Program.Logger = logger;
 
-            var port = FreePort();
-            var dir = AppDomain.CurrentDomain.BaseDirectory;
-            while (!File.Exists(Path.Combine(dir, "All.sln"))) dir = Path.GetDirectoryName(dir.TrimEnd('/'));
-            Controller = Process.Start(new ProcessStartInfo("mono", $"\"{Path.Combine(dir, "bin", "TransferRobotSim", "TransferRobotSim.exe")}\" {port}") { UseShellExecute = false, RedirectStandardOutput = true });
-            Controller.StandardOutput.ReadLine();
+            var port = TransferRobotTests.FreePort();
+            Controller = TransferRobotTests.StartController(port);
             // What it logs is read to its end, so that it never waits on a full pipe
             new Thread(() => { for (string line; (line = Controller.StandardOutput.ReadLine()) != null;) Written.Enqueue(line); }) { IsBackground = true }.Start();
-            Nc.Robot.Init(new RobotConfig { ConnectPort = port });
+            Nc.Robot.Init(new TransferRobotTests.RobotConfig { ConnectPort = port });
             Seq = new TransferRobotLinkageSeq(Nc);
         }
 
@@ -148,8 +127,8 @@ namespace EvlaTix.KML.Tests
             Seq.Init();
 
             // The paused machine comes first: the robot goes to its station and runs its task there; nothing else due, it goes to its charger
-            WaitFor(() => Written.Contains("register 40098 = 5") && Written.Last() == "register 40015 = 9");
-            var written = Written.ToList();
+            WaitFor(() => Written.Contains("register 40098 = 5") && Written.Last(x => x.StartsWith("register 40015")) == "register 40015 = 9");
+            var written = Written.Where(x => x.StartsWith("register 400")).ToList();
             Assert.True(written.IndexOf("register 40015 = 3") < written.IndexOf("register 40098 = 5"), string.Join(",", written));
             Assert.Equal("register 40015 = 9", written.Last());
             Assert.Equal(5u, Nc.Robot.StatusInfo.RunningMissionID);

@@ -13,7 +13,7 @@ namespace EvlaTix.KML.Tests
     public class TransferRobotTests
     {
         /// <summary>The robot's settings as the logger hands them to the link</summary>
-        private class RobotConfig : ITransferRobotConfig
+        internal class RobotConfig : ITransferRobotConfig
         {
             public bool IsDebug => false;
             public string ConnectIp => "127.0.0.1";
@@ -22,7 +22,7 @@ namespace EvlaTix.KML.Tests
             public double CanOperationChargePercent => 30;
         }
 
-        private static int FreePort()
+        internal static int FreePort()
         {
             var l = new TcpListener(IPAddress.Loopback, 0);
             l.Start();
@@ -31,7 +31,7 @@ namespace EvlaTix.KML.Tests
             return port;
         }
 
-        private static Process StartController(int port)
+        internal static Process StartController(int port)
         {
             var dir = AppDomain.CurrentDomain.BaseDirectory;
             while (!File.Exists(Path.Combine(dir, "All.sln"))) dir = Path.GetDirectoryName(dir.TrimEnd('/'));
