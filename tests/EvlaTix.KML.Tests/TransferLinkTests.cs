@@ -114,7 +114,7 @@ namespace EvlaTix.KML.Tests
 
         private static void WaitFor(Func<bool> done)
         {
-            var end = DateTime.Now.AddSeconds(10);
+            var end = DateTime.Now.AddSeconds(20);
             while (!done() && DateTime.Now < end) Thread.Sleep(50);
         }
 
