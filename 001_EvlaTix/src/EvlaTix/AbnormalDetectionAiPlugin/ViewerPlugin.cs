@@ -3,12 +3,12 @@ using Ralvero.Common.Data;
 using EvlaTix.AbnormalDetectionAiPlugin.Results;
 using EvlaTix.AbnormalDetectionAiPlugin.Results.Forms;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.AgsProc;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.Ai;
 using System.Collections.Generic;
 using System.Windows.Forms;
+using MenuItem = EvlaTix.KMLib.MenuItem;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin
 {
@@ -24,6 +24,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
             var items = new List<MenuItem>
             {
+#if LEARNING_WIZARD // Next: the learning wizard (LearningSeq) is out of the build yet
                 new MenuItem(
                     ResStr2(1),
                     ()=> { new LearningSeq().Show(); },
@@ -33,6 +34,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
                     ResStr2(3),
                     LearningMenuId
                     ),
+#endif
                 new MenuItem(
                     ResStr2(2),
                     ()=> { new ResultSeq().Show(); },
@@ -46,6 +48,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
             // Automated training is listed only for the master id or when developer debug is on;
             // everyone else gets just the first two entries.
+#if LEARNING_WIZARD // Next: auto learning (ActionSelectForm) is out of the build yet
             if (Program.Viewer.Service.IsMasterId()  || Program.Viewer.Config.DeveloperDebug)
             {
                 items.Add(new MenuItem(
@@ -58,6 +61,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
                     AutoLearningMenuId
                     ));
             }
+#endif
 
             return items;
         }
@@ -112,16 +116,18 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         {
             // The pattern match both rejects other config types and binds config, so config.Key is
             // only read when the cast succeeded.
-            if((shareConfig is ResultShareConfig config).Not()) { return; }
+            if(!(shareConfig is ResultShareConfig config)) { return; }
             new ResultSeq().Show(config.Key);
         }
 
+#if LEARNING_WIZARD // Next: the learning wizard (LearningSeq) is out of the build yet
         public override void ShowAbnormalDetectionAiLearningForm(SearchConfig searchConfig)
         {
             // StartFromProcessPage returns the sequence itself, which is why Show can be chained
             // straight onto it.
             new LearningSeq().StartFromProcessPage(searchConfig).Show();
         }
+#endif
 
     }
 }

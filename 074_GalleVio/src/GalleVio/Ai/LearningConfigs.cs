@@ -185,7 +185,7 @@ namespace GalleVio.Ai
     /// <summary>
     /// The outcome of one learning: its record, its settings and every item with its score.
     /// </summary>
-    public class LearningResult
+    public partial class LearningResult
     {
         public LearningResultInfo Info { get; set; } = new LearningResultInfo();
         public LearningConfig Config { get; set; } = new LearningConfig();

@@ -1,14 +1,12 @@
 namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {
-    using VALVARIO.KMLib.Controls;
+    using KMLib.Controls;
     using System;
     using System.Collections.Generic;
     using System.Windows.Forms;
 
     using Ralvero.Common;
     using Ralvero.Common.Data;
-
-    using ViewerPlugin;
     using GalleVio.Ai;
 	using AbnormalDetectionAiPlugin.Properties;
 

@@ -1,0 +1,60 @@
+using System;
+using System.Windows.Forms;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using EvlaTix.AbnormalDetectionAiPlugin.Pages;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+
+namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
+{
+    /// <summary>
+    /// The AI result viewer: «Select» picks a learning result; the page of its state fills the form (none picked:
+    /// EmptyPage, learning: RunningPage, failed: FailedPage).
+    /// </summary>
+    internal class ResultForm : MdiChildFormBase
+    {
+        ResultSeq Seq { get; }
+
+        readonly NavigationFrame navigationFrame = new NavigationFrame { Dock = DockStyle.Fill, Name = "navigationFrame" };
+        readonly KmButton btnSelect = new KmButton { Name = "btnSelect", Dock = DockStyle.Left, Width = 160 };
+        readonly Label lblName = new Label { Name = "lblName", Dock = DockStyle.Fill, TextAlign = System.Drawing.ContentAlignment.MiddleLeft };
+
+        public override string MenuId => ViewerPlugin.ResultMenuId;
+
+        public ResultForm(ResultSeq seq)
+        {
+            Seq = seq;
+            Text = ResStr(1);
+            btnSelect.Text = ResStr(2);
+            btnSelect.Click += (s, e) => Skin.ExceptionMsg(Seq.Select);
+            ConfigPanelVisible = false;
+            pnlTool.Controls.Add(lblName);
+            pnlTool.Controls.Add(btnSelect);
+            pnlMain.Controls.Add(navigationFrame);
+            Size = new System.Drawing.Size(1200, 800);
+            Gui.Init(this);
+        }
+
+        /// <summary>Shows the page of the result's state</summary>
+        public void Draw()
+        {
+            var result = Seq.Result;
+            lblName.Text = result.Valid ? $"  {result.Info.Name} {result.Info.No}  {result.Info.DisplayName}" : "";
+            ResultPageBase page =
+                result.Valid.Not() ? new EmptyPage() :
+                result.Info.IsFailed ? new FailedPage() :
+                result.Info.IsBusy ? new RunningPage() :
+                // Next: ResultPage (the threshold, confusion matrix and item grid) is out of the build yet
+                new EmptyPage();
+            page.Seq = Seq;
+            page.Dock = DockStyle.Fill;
+            var old = navigationFrame.CurrentPage;
+            navigationFrame.Navigate(page);
+            old?.Dispose();
+            page.Draw();
+        }
+
+        static string ResStr(int no) => ViewerPlugin.ResStr.Get(nameof(ResultForm), no);
+    }
+}

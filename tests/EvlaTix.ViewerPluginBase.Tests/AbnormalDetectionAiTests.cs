@@ -1,0 +1,104 @@
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.AbnormalDetectionAiPlugin;
+using EvlaTix.AbnormalDetectionAiPlugin.Pages;
+using EvlaTix.AbnormalDetectionAiPlugin.Results;
+using EvlaTix.AbnormalDetectionAiPlugin.Results.Forms;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using GalleVio.Ai;
+using Moq;
+using Xunit;
+using AiPlugin = EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The abnormal detection AI (part 001) against the stand-in server: the learnings of ai_learning_results.csv and
+    /// ai_learning_runs.csv (AI-S1, AI-F1 and AI-W1 done, AI-R2 running at epoch 12 of 40, AI-X3 failed), their items in ai_learning_items.csv.
+    /// </summary>
+    [Collection("Viewer")]
+    public class AbnormalDetectionAiTests : PluginJobTest
+    {
+        readonly List<Form> Opened = new List<Form>();
+
+        public AbnormalDetectionAiTests()
+        {
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            Viewer.Setup(x => x.MachineInfos).Returns(() =>
+            {
+                var mcs = new MachineInfos { Service = Service };
+                mcs.Refresh(false);
+                return mcs;
+            });
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { Opened.Add(f); f.Show(); });
+        }
+
+        public override void Dispose()
+        {
+            Opened.ForEach(x => x.Dispose());
+            base.Dispose();
+        }
+
+        ResultForm Form => (ResultForm)Opened.Single();
+
+        Control Page => Named<Ralvero.Common.UI.NavigationFrame>(Form, "navigationFrame").CurrentPage;
+
+        static LearningResultKey Key(string id) => new LearningResultKey("Spindle load model", 2, id);
+
+        [Fact]
+        public void The_results_menu_item_opens_the_viewer_whose_select_shows_the_learning_picked()
+        {
+            var item = new AiPlugin().GetMenuItems().Single(x => x.MenuId == AiPlugin.ResultMenuId);
+            Assert.Equal("AI results", item.Text);
+            item.Action();
+            Assert.IsType<EmptyPage>(Page);
+            Play(() => Click(Form, "btnSelect"),
+                (Is<KmSelectForm<LearningResultInfo>>(), f =>
+                {
+                    var select = (KmSelectForm<LearningResultInfo>)f;
+                    Assert.Equal(new[] { "AI-F1", "AI-R2", "AI-S1", "AI-W1", "AI-X3" }, select.Items.Select(x => x.Value.Id).OrderBy(x => x));
+                    select.SelectedValue = select.Items.Single(x => x.Value.Id == "AI-R2").Value;
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }));
+            var page = Assert.IsType<RunningPage>(Page);
+            Assert.Equal("12/40", Named<Label>(page, "lblEpoch").Text);
+            Assert.Equal(3, page.SubStepNo);
+        }
+
+        [Fact]
+        public void The_hook_shows_a_running_learning_whose_cancel_is_stored_and_shown_as_ended()
+        {
+            new AiPlugin().ShowAbnormalDetectionAiResultForm(Key("AI-R2"));
+            Assert.Equal("00:05:00", Named<Label>(Page, "lblElapsedTime").Text);
+            Click(Page, "btnCancel");
+            var page = Assert.IsType<FailedPage>(Page);
+            Assert.Contains("Canceled", File.ReadAllLines(Path.Combine(DataDir, "ai_learning_runs.csv")).Single(x => x.StartsWith("AI-R2")));
+            Assert.Equal("The learning ended: " + LearningStatus.CanceledText, Named<Label>(page, "lblFailed").Text);
+        }
+
+        [Fact]
+        public void A_share_file_opens_its_learning_a_failed_one_with_its_error()
+        {
+            var path = Path.Combine(DataDir, "shared.komv");
+            new ResultShareConfig { Key = Key("AI-X3") }.Write(path);
+            var plugin = new AiPlugin();
+            Assert.Null(plugin.ReadShareConfig("another-guid", path));
+            plugin.OpenFronShareConfig(plugin.ReadShareConfig(ResultShareConfig.GUID, path));
+            var page = Assert.IsType<FailedPage>(Page);
+            Assert.Contains("The learning data has no NG item.", Named<TextBox>(page, "txtInfo").Text);
+        }
+
+        [Fact]
+        public void A_learning_the_server_does_not_hold_gives_its_message()
+        {
+            var messages = new List<string>();
+            Play(() => new AiPlugin().ShowAbnormalDetectionAiResultForm(Key("AI-NONE")),
+                (IsMessage, box => { messages.Add(MessageOf(box)); Find<Button>(box).First().PerformClick(); }));
+            Assert.Contains("The AI learning result was not found.", messages.Single());
+            Assert.IsType<EmptyPage>(Page);
+        }
+    }
+}
