@@ -3,6 +3,7 @@ using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.AbnormalDetectionAiPlugin;
+using EvlaTix.AbnormalDetectionAiPlugin.Learnings;
 using EvlaTix.AbnormalDetectionAiPlugin.Pages;
 using EvlaTix.AbnormalDetectionAiPlugin.Results;
 using EvlaTix.AbnormalDetectionAiPlugin.Results.Forms;
@@ -99,6 +100,27 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 (IsMessage, box => { messages.Add(MessageOf(box)); Find<Button>(box).First().PerformClick(); }));
             Assert.Contains("The AI learning result was not found.", messages.Single());
             Assert.IsType<EmptyPage>(Page);
+        }
+
+        /// <summary>The user's press on the ratio bar (as 085's image anomaly AI offers it)</summary>
+        class PressedRatioView : LearningRatioView
+        {
+            public void Press(int x) => OnMouseDown(new MouseEventArgs(MouseButtons.Left, 1, x, 50, 0));
+        }
+
+        [Fact]
+        public void Pressing_the_ratio_bar_splits_the_ok_data_in_whole_percents_only_where_the_splitter_is_enabled()
+        {
+            using (var view = new PressedRatioView { Width = 620, OkCount = 101, NgCount = 10 })
+            {
+                var changed = 0;
+                view.RatioChanged += (s, e) => changed++;
+                view.Press(10 + 300);
+                Assert.Equal((75d, 0), (view.Ratio, changed));
+                view.SplitterEabled = true;
+                view.Press(10 + 301);
+                Assert.Equal((50d, 1, 51, 50), (view.Ratio, changed, view.LearningOkCount, view.InferenceOkCount));
+            }
         }
     }
 }
