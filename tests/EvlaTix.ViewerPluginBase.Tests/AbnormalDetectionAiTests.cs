@@ -9,6 +9,7 @@ using EvlaTix.AbnormalDetectionAiPlugin.Results;
 using EvlaTix.AbnormalDetectionAiPlugin.Results.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Plugin;
 using GalleVio.Ai;
 using Moq;
 using Xunit;
@@ -35,11 +36,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 return mcs;
             });
             Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { Opened.Add(f); f.Show(); });
+            // The share file's save dialog starts in the viewer's documents folder
+            Viewer.Setup(x => x.DocPath).Returns(DataDir);
+            PluginHost.Viewer = Viewer.Object;
         }
 
         public override void Dispose()
         {
             Opened.ForEach(x => x.Dispose());
+            PluginHost.Viewer = null;
             base.Dispose();
         }
 
@@ -81,10 +86,14 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void A_share_file_opens_its_learning_a_failed_one_with_its_error()
+        public void The_share_button_writes_the_learnings_share_file_which_opens_it_a_failed_one_with_its_error()
         {
-            var path = Path.Combine(DataDir, "shared.komv");
-            new ResultShareConfig { Key = Key("AI-X3") }.Write(path);
+            new AiPlugin().ShowAbnormalDetectionAiResultForm(Key("AI-X3"));
+            Play(() => Click(Form, "btnShare"),
+                (f => Find<Button>(f).Any(x => x.Text.Replace("&", "") == "Save"), f => Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick()));
+            var path = Directory.GetFiles(DataDir, "AI learning result_*.komv").Single();
+            Opened.ForEach(x => x.Dispose());
+            Opened.Clear();
             var plugin = new AiPlugin();
             Assert.Null(plugin.ReadShareConfig("another-guid", path));
             plugin.OpenFronShareConfig(plugin.ReadShareConfig(ResultShareConfig.GUID, path));

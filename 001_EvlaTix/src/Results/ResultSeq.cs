@@ -2,6 +2,7 @@ using System.Linq;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
+using EvlaTix.AbnormalDetectionAiPlugin.Results;
 using EvlaTix.AbnormalDetectionAiPlugin.Results.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
@@ -59,6 +60,13 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             if (Result.Valid.Not()) { Program.ThrowException(ResStr(4)); }
             Form?.Draw();
         }
+
+        /// <summary>The share file of the result shown (its key and machine)</summary>
+        public ResultShareConfig ShareConfig() => new ResultShareConfig
+        {
+            Key = new LearningResultKey(Result.Info.Name, Result.Info.No, Result.Info.Id),
+            McIds = { Result.Info.Mc.McId },
+        };
 
         /// <summary>Cancels the running learning shown, then reads its state again</summary>
         public void CancelLearning()

@@ -5,11 +5,12 @@ using Ralvero.Common.UI;
 using EvlaTix.AbnormalDetectionAiPlugin.Pages;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.ShareConfigs;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
 {
     /// <summary>
-    /// The AI result viewer: «Select» picks a learning result; the page of its state fills the form (none picked:
+    /// The AI result viewer: «Select» picks a learning result, «Share» writes its share file; the page of its state fills the form (none picked:
     /// EmptyPage, learning: RunningPage, failed: FailedPage).
     /// </summary>
     internal class ResultForm : MdiChildFormBase
@@ -18,6 +19,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
 
         readonly NavigationFrame navigationFrame = new NavigationFrame { Dock = DockStyle.Fill, Name = "navigationFrame" };
         readonly KmButton btnSelect = new KmButton { Name = "btnSelect", Dock = DockStyle.Left, Width = 160 };
+        readonly KmButton btnShare = new KmButton { Name = "btnShare", Dock = DockStyle.Right, Width = 160 };
         readonly Label lblName = new Label { Name = "lblName", Dock = DockStyle.Fill, TextAlign = System.Drawing.ContentAlignment.MiddleLeft };
 
         public override string MenuId => ViewerPlugin.ResultMenuId;
@@ -28,9 +30,12 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
             Text = ResStr(1);
             btnSelect.Text = ResStr(2);
             btnSelect.Click += (s, e) => Skin.ExceptionMsg(Seq.Select);
+            btnShare.Text = ResStr(3);
+            btnShare.Click += (s, e) => Skin.ExceptionMsg(() => Seq.ShareConfig().OutputShareConfig());
             ConfigPanelVisible = false;
             pnlTool.Controls.Add(lblName);
             pnlTool.Controls.Add(btnSelect);
+            pnlTool.Controls.Add(btnShare);
             pnlMain.Controls.Add(navigationFrame);
             Size = new System.Drawing.Size(1200, 800);
             Gui.Init(this);
@@ -40,6 +45,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
         public void Draw()
         {
             var result = Seq.Result;
+            btnShare.Enabled = result.Valid;
             lblName.Text = result.Valid ? $"  {result.Info.Name} {result.Info.No}  {result.Info.DisplayName}" : "";
             ResultPageBase page =
                 result.Valid.Not() ? new EmptyPage() :
