@@ -56,8 +56,10 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         /// <summary>Reads the result of the key from the server and shows the page of its state</summary>
         public void Read(LearningResultKey key)
         {
-            Result = Skin.Progress(ResStr(1), () => Program.Viewer.Service.GetAiLearningResult(key));
-            if (Result.Valid.Not()) { Program.ThrowException(ResStr(4)); }
+            var result = Skin.Progress(ResStr(1), () => Program.Viewer.Service.GetAiLearningResult(key));
+            // A result the server does not hold leaves the one shown as it is
+            if (result.Valid.Not()) { Program.ThrowException(ResStr(4)); }
+            Result = result;
             Form?.Draw();
         }
 
