@@ -114,16 +114,23 @@ namespace Ralvero.Common.Data
             while (Requests.TryDequeue(out var request)) request();
         }
 
-        /// <summary>Runs the action repeatedly, sleeping interval between runs, until cancelled</summary>
-        public void CancelableWhile(TimeSpan interval, Action action) =>
-            Start(() =>
+        /// <summary>Runs the action repeatedly, sleeping interval between runs, until cancelled: as the job, or, called
+        /// from the job's own thread, there (the job goes on after the loop)</summary>
+        public void CancelableWhile(TimeSpan interval, Action action)
+        {
+            void Loop()
             {
                 while (!CancellationPending)
                 {
                     action();
                     if (!CancellationPending) Thread.Sleep(interval);
                 }
-            });
+            }
+            if (Thread == Thread.CurrentThread) Loop();
+            else Start(Loop);
+        }
+
+        public void CancelableWhile(int intervalMsec, Action action) => CancelableWhile(TimeSpan.FromMilliseconds(intervalMsec), action);
 
         public void CancelableWhile(Action action) => CancelableWhile(TimeSpan.FromMilliseconds(1), action);
 

@@ -257,6 +257,9 @@ namespace EvlaTix.KMV
         public static MsgBoxButtons ShowErrMsgBox(Exception ex, MsgBoxButtons buttons = MsgBoxButtons.OK) => Ralvero.Common.Data.Err.Common.ShowErrMsgBox(ex, buttons);
         public static MsgBoxButtons ShowErrMsgBox(string msg, MsgBoxButtons buttons = MsgBoxButtons.OK) => Ralvero.Common.Data.Err.Common.ShowErrMsgBox(msg, buttons);
 
+        /// <summary>Shows the last error's message (Skin.ExceptionResult keeps it) without waiting</summary>
+        public static void ShowErrMsgBoxAsync() => ShowErrMsgBoxAsync(Ralvero.Common.Data.Err.Common.FullMsg);
+
         /// <summary>Shows the error's message without waiting (the error is logged)</summary>
         public static void ShowErrMsgBoxAsync(Exception ex)
         {

@@ -23,6 +23,7 @@ namespace EvlaTix.KMLib.Work
         /// <summary>Program texts of each path, by program name</summary>
         List<PathPrgCodes> PrgCodes { get; }
         McPrgInfo MainPgInfo { get; set; }
+        List<int> DataAttributeIds { get; }
         /// <summary>The load result view the cut was opened from</summary>
         LoadResult LoadResult { get; }
         PathResult FirstPath { get; }
@@ -60,7 +61,7 @@ namespace EvlaTix.KMLib.Work
         public List<PathPrgCodes> PrgCodes { get; } = new List<PathPrgCodes>();
         public McPrgInfo MainPgInfo { get; set; } = new McPrgInfo();
         /// <summary>The data attributes the process was given</summary>
-        public List<string> DataAttributeIds { get; set; } = new List<string>();
+        public List<int> DataAttributeIds { get; set; } = new List<int>();
         public Tools Tools { get; set; } = new Tools();
         /// <summary>Programs the recording holds no text of (see CheckPrgNonShare)</summary>
         public List<string> NonSharePrgNames { get; } = new List<string>();

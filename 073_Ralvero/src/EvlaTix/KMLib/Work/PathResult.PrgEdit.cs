@@ -15,6 +15,11 @@ namespace EvlaTix.KMLib.Work
         public List<double> GetTrendMinutes(CutResultTrendInfo info)
             => Enumerable.Range(0, ListTrends.ValueOrDefault(info)?.Count ?? 0).Select(i => i * Interval / 60000).ToList();
 
+        /// <summary>The minutes from the cut's begin of a trend's samples, those without a value (NaN) only with includeNoValue (the welder's 3D playback)</summary>
+        public List<double> GetTrendMinutes(CutResultTrendType type, bool includeNoValue)
+            => (ListTrends.ValueOrDefault(new CutResultTrendInfo(type)) ?? new List<double>()).Select((v, i) => (v, i))
+                .Where(x => includeNoValue || !double.IsNaN(x.v)).Select(x => x.i * Interval / 60000).ToList();
+
         /// <summary>The executed blocks (spans) of one line (block number) of a program, in time order</summary>
         public List<PrgSpan> GetPrgSpans(string prgName, int blockNo)
             => PrgSpans.Where(x => x.PrgName == prgName && x.BlockNo == blockNo).OrderBy(x => x.BeginDate).ToList();
