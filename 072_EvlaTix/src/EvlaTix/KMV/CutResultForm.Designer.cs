@@ -38,6 +38,7 @@ namespace EvlaTix.KMV {
       this.tsmFftOut = new System.Windows.Forms.ToolStripMenuItem();
       this.tsmLoadEqualize = new System.Windows.Forms.ToolStripMenuItem();
       this.tsmShowTools = new System.Windows.Forms.ToolStripMenuItem();
+      this.tsmWelder3D = new System.Windows.Forms.ToolStripMenuItem();
       this.tsmExcelCheckSheet = new System.Windows.Forms.ToolStripMenuItem();
       this.tsmSameProcessSearch = new System.Windows.Forms.ToolStripMenuItem();
       this.tsmProcessOverlap = new System.Windows.Forms.ToolStripMenuItem();
@@ -149,6 +150,7 @@ namespace EvlaTix.KMV {
             this.tsmFftOut,
             this.tsmLoadEqualize,
             this.tsmShowTools,
+            this.tsmWelder3D,
             this.tsmExcelCheckSheet,
             this.tsmSameProcessSearch,
             this.tsmProcessOverlap,
@@ -211,6 +213,12 @@ namespace EvlaTix.KMV {
       this.tsmShowTools.Size = new System.Drawing.Size(333, 24);
       this.tsmShowTools.Text = "||使用した登録工具一覧表示||";
       this.tsmShowTools.Click += new System.EventHandler(this.tsmShowTools_Click);
+      // 
+      // tsmWelder3D
+      // 
+      this.tsmWelder3D.Name = "tsmWelder3D";
+      this.tsmWelder3D.Size = new System.Drawing.Size(333, 24);
+      this.tsmWelder3D.Click += new System.EventHandler(this.tsmWelder3D_Click);
       // 
       // tsmExcelCheckSheet
       // 
@@ -675,6 +683,9 @@ namespace EvlaTix.KMV {
 
     /// <summary> メニュー項目 </summary>
     private ToolStripMenuItem tsmShowTools;
+
+    /// <summary> 溶接3D再生 </summary>
+    private ToolStripMenuItem tsmWelder3D;
 
     /// <summary> メニュー項目 </summary>
     private ToolStripMenuItem tsmFftOut;

@@ -108,6 +108,7 @@ namespace EvlaTix.KMV
       tsmOutputCutResult.Text = ResStr(9);
       tsmLoadEqualize.Text = ResStr(10);
       tsmShowTools.Text = ResStr(11);
+      tsmWelder3D.Text = ResStr(67);
       this.Text = ResStr(12);
       tsmFftOut.Text = ResStr(15);
       ConfigTitle = ResStr(26);
@@ -413,6 +414,7 @@ namespace EvlaTix.KMV
       tsmFftOut.Visible = false;
       tsmLoadEqualize.Visible = isMc;
       tsmShowTools.Visible = isMc;
+      tsmWelder3D.Visible = Seq.Result.MachineMajorType.IsWelderGroup();
       tsmExcelCheckSheet.Visible = ExcelCheckSheetExist;
       tsmProcessOverlap.Visible = Seq.Result.MachineMajorType.CutResultOverlaySupport() && Program.PluginMng.CutResultOverlaySupport;
       tsmNeckProcessSearch.Visible = isMc && Seq.Result.MainPgInfo.ProcessName.IsNullOrEmpty().Not() && Seq.Result.MainPgInfo.PartCode.IsNullOrEmpty().Not();
@@ -812,6 +814,11 @@ namespace EvlaTix.KMV
     }
 
     /// <summary> 使用した登録工具一覧表示 </summary>
+    /// <summary> 溶接経路を3D再生する（溶接機の結果） </summary>
+    private void tsmWelder3D_Click(object sender, EventArgs e) {
+      Program.AddChildForm(new Welder3D.Welder3DView(Seq));
+    }
+
     private void tsmShowTools_Click(object sender, EventArgs e) {
       // Only one tools window is kept. A second click brings the existing one forward, and
       // FormClosed clears the reference.

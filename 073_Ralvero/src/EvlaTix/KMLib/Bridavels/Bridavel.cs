@@ -49,7 +49,8 @@ namespace EvlaTix.KMLib.Bridavels
             {
                 try
                 {
-                    if (Client == null || !Client.Connected)
+                    // A receiver that closed the connection (Bridavel ended) is connected again
+                    if (Client == null || !Client.Connected || Client.Client.Poll(0, SelectMode.SelectRead) && Client.Available == 0)
                     {
                         Client?.Close();
                         Client = new TcpClient();
