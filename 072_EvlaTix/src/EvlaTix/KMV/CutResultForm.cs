@@ -813,12 +813,12 @@ namespace EvlaTix.KMV
       HistoryDataSearchForm.Show(CreateProcessStartCondition());
     }
 
-    /// <summary> 使用した登録工具一覧表示 </summary>
     /// <summary> 溶接経路を3D再生する（溶接機の結果） </summary>
     private void tsmWelder3D_Click(object sender, EventArgs e) {
       Program.AddChildForm(new Welder3D.Welder3DView(Seq));
     }
 
+    /// <summary> 使用した登録工具一覧表示 </summary>
     private void tsmShowTools_Click(object sender, EventArgs e) {
       // Only one tools window is kept. A second click brings the existing one forward, and
       // FormClosed clears the reference.
