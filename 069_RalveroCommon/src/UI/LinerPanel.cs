@@ -352,6 +352,12 @@ namespace Ralvero.Common.UI
                 e.Graphics.DrawLine(new Pen(UnderlineColor), new Point(0, this.Height - 1), new Point(this.Width - 1, this.Height - 1));
             }
         }
+        /// <summary>Whether the panel's width is worked out again on every layout (the designer's setting)</summary>
+        public bool AlwaysCalcHorizontalSize { get; set; }
+
+        /// <summary>Whether the panel's height is worked out again on every layout (the designer's setting)</summary>
+        public bool AlwaysCalcVerticalSize { get; set; }
+
         public bool UnderlineVisible
         {
             get

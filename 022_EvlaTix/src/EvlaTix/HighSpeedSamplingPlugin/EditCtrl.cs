@@ -7,7 +7,6 @@ namespace EvlaTix.HighSpeedSamplingPlugin
 
     using KMLib.Controls;
 
-    using ViewerPlugin;
     using ViewerPluginBase;
 
     using Edit;
@@ -103,6 +102,6 @@ namespace EvlaTix.HighSpeedSamplingPlugin
         }
 
         private static string ResStr(int no) =>
-            EvlaTix.ViewerPlugin.ResStr.Get(nameof(EditCtrl), no);
+            ViewerPlugin.ResStr.Get(nameof(EditCtrl), no);
     }
 }

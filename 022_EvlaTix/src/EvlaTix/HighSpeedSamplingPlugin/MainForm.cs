@@ -7,21 +7,32 @@ using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMV.Controls;
+using EvlaTix.HighSpeedSamplingPlugin.Edit;
 using EvlaTix.ViewerPluginBase.FuncArgses;
 using GalleVio.SqlServerModel;
 
 namespace EvlaTix.HighSpeedSamplingPlugin
 {
     /// <summary>
-    /// The high-speed sampling settings of the machines chosen on the left, one row each.
+    /// The high-speed sampling settings of the machines chosen on the left, one row each; the buttons create, edit
+    /// and switch on/off a setting. An edit shows the wizard (EditCtrl) in place of the list until it ends or is
+    /// cancelled.
     /// </summary>
     internal class MainForm : KMLib.Forms.MdiChildFormBase
     {
         readonly CheckableMcSelectCtrl mcSelectCtrl = new CheckableMcSelectCtrl { Dock = DockStyle.Top };
         readonly KmDataGridView dgv = new KmDataGridView { Name = "dgv", Dock = DockStyle.Fill, AllowUserToAddRows = false, ReadOnly = true, MultiSelect = false, SelectionMode = DataGridViewSelectionMode.FullRowSelect };
+        readonly Panel pnlEdit = new Panel { Dock = DockStyle.Fill, Visible = false };
+        readonly FlowLayoutPanel pnlButtons = new FlowLayoutPanel { Dock = DockStyle.Fill };
+        internal readonly KmButton btnCreate, btnEdit, btnEnabled, btnCancel;
         readonly DataGridViewTextBoxColumn clmMcName, clmSettingName, clmUpdateTime, clmWorkPartsNo, clmProcessName, clmMainPrgNo, clmIsEnabled, clmIsEnabledThreshold;
 
         internal Menu.MenuSeq MenuSeq { get; } = new Menu.MenuSeq();
+        internal EditSeq EditSeq { get; } = new EditSeq();
+
+        /// <summary>The setting on the selected row, or null</summary>
+        internal GalleVio.SqlServerModel.HighSpeedSamplingSetting SelectedItem =>
+            dgv.SelectedRows.Cast<DataGridViewRow>().FirstOrDefault()?.Tag as GalleVio.SqlServerModel.HighSpeedSamplingSetting;
 
         Config Config => ViewerPlugin.Config;
 
@@ -39,7 +50,31 @@ namespace EvlaTix.HighSpeedSamplingPlugin
             clmIsEnabled = Column(9);
             clmIsEnabledThreshold = Column(10);
             dgv.Columns.AddRange(clmMcName, clmSettingName, clmUpdateTime, clmWorkPartsNo, clmProcessName, clmMainPrgNo, clmIsEnabled, clmIsEnabledThreshold);
+            pnlMain.Controls.Add(pnlEdit);
             pnlMain.Controls.Add(dgv);
+            KmButton Button(int no, Ralvero.Common.Action click)
+            {
+                var b = new KmButton { Text = ResStr(no), Width = 170, Height = 36 };
+                b.Click += (_, __) => Skin.ExceptionMsg(click);
+                pnlButtons.Controls.Add(b);
+                return b;
+            }
+            pnlTool.Controls.Add(pnlButtons);
+            ToolPanelVisible = true;
+            btnCreate = Button(13, () => EditSeq.Create());
+            btnEdit = Button(14, () => EditSeq.Edit(SelectedItem));
+            btnEnabled = Button(15, () => EditSeq.EditEnable(SelectedItem, ViewerPluginBase.Program.Viewer.GetMachineInfo(SelectedItem.McId)));
+            btnCancel = Button(16, () => { EditSeq.Cancel(); });
+            EditSeq.Form = this;
+            EditSeq.Changed += (_, e) =>
+            {
+                pnlEdit.Controls.Clear();
+                if (!e.IsCancel) MenuSeq.Refresh();
+                Draw();
+            };
+            EditSeq.EditStart += (_, type) => EditStart(type);
+            dgv.SelectionChanged += (_, __) => Draw();
+            FormClosing += (_, e) => e.Cancel = !EditSeq.Cancel(true);
             pnlConfig.Controls.Add(mcSelectCtrl);
             mcSelectCtrl.Text = ResStr(2);
             mcSelectCtrl.CanMultiSelect = true;
@@ -51,6 +86,7 @@ namespace EvlaTix.HighSpeedSamplingPlugin
             Shown += (_, __) => Skin.Progress(ResStr(1), () =>
             {
                 MenuSeq.Init();
+                EditSeq.Init();
                 mcSelectCtrl.McInfos = Services.Service.GetMachineInfos().Where(x => Config.McIds.Contains(x.McId)).ToList();
             });
         }
@@ -78,6 +114,28 @@ namespace EvlaTix.HighSpeedSamplingPlugin
             MenuSeq.Refresh();
         }
 
+        /// <summary>The wizard, from the step the edit starts at</summary>
+        void EditStart(EditType type)
+        {
+            var c = new EditCtrl(EditSeq) { Dock = DockStyle.Fill };
+            pnlEdit.Controls.Clear();
+            pnlEdit.Controls.Add(c);
+            Draw();
+            c.Navigate(type);
+        }
+
+        /// <summary>The list or the wizard, and the buttons a selection allows</summary>
+        public void Draw()
+        {
+            var isEditing = EditSeq.IsEditing;
+            pnlEdit.Visible = isEditing;
+            dgv.Visible = !isEditing;
+            ConfigPanelVisible = !isEditing;
+            btnCreate.Enabled = !isEditing;
+            btnEdit.Enabled = btnEnabled.Enabled = SelectedItem != null && !isEditing;
+            btnCancel.Enabled = isEditing;
+        }
+
         void DrawDataGridView()
         {
             dgv.Rows.Clear();
@@ -87,6 +145,8 @@ namespace EvlaTix.HighSpeedSamplingPlugin
                     item.ProcessName, item.MainPrgNo, item.IsEnabled ? "○" : "", item.IsEnabledThreshold ? "○" : "");
                 dgv.Rows[i].Tag = item;
             }
+            dgv.ClearSelection();
+            Draw();
         }
     }
 }

@@ -36,5 +36,17 @@ namespace EvlaTix.HighSpeedSamplingPlugin.Menu
                 : new List<HighSpeedSamplingSetting>();
             Changed.Invoke(this, EventArgs.Empty);
         }
+
+        /// <summary>
+        /// The other enabled settings among dbSettings that measure a block the current one measures too (two
+        /// measurings of the same block clash); with the current one off, none clash
+        /// </summary>
+        internal static (bool isOk, List<HighSpeedSamplingSetting> tags) CheckOtherMeasSetting(HighSpeedSamplingSetting current, List<HighSpeedSamplingSetting> dbSettings)
+        {
+            if (!current.IsEnabled) return (true, new List<HighSpeedSamplingSetting>());
+            var tags = dbSettings.Where(x => x.IsEnabled && x.Id != current.Id
+                && x.Detail.ProgramDetails.Any(p => current.Detail.ProgramDetails.Any(p.HasSameBlockNo))).ToList();
+            return (!tags.Any(), tags);
+        }
     }
 }

@@ -15,6 +15,7 @@ namespace GalleVio.Enums
         Metric = Mill,
         MILLMETER = Mill,
         Mm = Mill,
+        M = Mill,
         mm = Mill,
     }
 }

@@ -17,6 +17,11 @@ namespace GalleVio.SqlServerModel
         /// <summary>Set by an abnormal chip-fragmentation setting, which owns this detail</summary>
         public bool IsChipFragmentConfig { get; set; }
         public bool IsEnabledMacroValueFeedback { get; set; }
+        /// <summary>The measured values are judged against the axes' thresholds</summary>
+        public bool IsEnabledThreshold { get; set; }
+        /// <summary>How the logger smooths the measured values, over NoiseFilterDataLength samples</summary>
+        public NoiseFilterType NoiseFilterType { get; set; }
+        public int NoiseFilterDataLength { get; set; } = 25;
         public HighSamplingMeasDevice MeasDevice { get; set; }
         public int DataSaveSpanMsec { get; set; }
         public DateTime ProcessStartTime { get; set; }
@@ -37,6 +42,9 @@ namespace GalleVio.SqlServerModel
                 f.Add(x => x.IsEnabled, true);
                 f.Add(x => x.IsChipFragmentConfig, false);
                 f.Add(x => x.IsEnabledMacroValueFeedback, false);
+                f.Add(x => x.IsEnabledThreshold, false);
+                f.Add(x => x.NoiseFilterType, NoiseFilterType.MovingAverage);
+                f.Add(x => x.NoiseFilterDataLength, 25);
                 f.Add(x => x.MeasDevice, HighSamplingMeasDevice.Focas);
                 f.Add(x => x.DataSaveSpanMsec, 0);
                 f.Add(x => x.ProcessStartTime, default(DateTime));
@@ -60,6 +68,8 @@ namespace GalleVio.SqlServerModel
         public int DataType { get; set; }
         public bool IsEnabledThreshold { get; set; }
         public int MainAxisNo { get; set; }
+        /// <summary>The value above which the measured value is judged abnormal</summary>
+        public double Threshold { get; set; }
 
         IniFlow<AxisDetail> Flow
         {
@@ -70,6 +80,7 @@ namespace GalleVio.SqlServerModel
                 f.Add(x => x.DataType, 0);
                 f.Add(x => x.IsEnabledThreshold, false);
                 f.Add(x => x.MainAxisNo, 0);
+                f.Add(x => x.Threshold, 0.0);
                 return f;
             }
         }

@@ -40,6 +40,32 @@ namespace GalleVio.SqlServerModel
             set => MeasDeviceTypeInt = ((int)value).ToString();
         }
 
+        /// <summary>The row of a detail on the machine named (its names copied from it)</summary>
+        public static HighSpeedSamplingSetting FromDetail(HighSpeedSamplingDetail detail, MachineInfoKey mcInfo)
+        {
+            var setting = new HighSpeedSamplingSetting
+            {
+                Id = detail.Id,
+                McId = detail.McId,
+                Country = mcInfo.Country,
+                Company = mcInfo.Company,
+                Factory = mcInfo.Factory,
+                Building = mcInfo.Building,
+                LineName = mcInfo.LineName,
+                EquipmentName = mcInfo.Name,
+                UpdateTime = System.DateTime.Now,
+                SettingName = detail.Name,
+                WorkPartsNo = detail.WorkPartsNo,
+                ProcessName = detail.ProcessName,
+                MainPrgNo = detail.MainPrgNo,
+                IsEnabled = detail.IsEnabled,
+                IsEnabledThreshold = detail.IsEnabledThreshold,
+                MeasDeviceType = detail.MeasDevice,
+            };
+            setting.Detail = detail;
+            return setting;
+        }
+
         IniFlow<HighSpeedSamplingSetting> Flow
         {
             get

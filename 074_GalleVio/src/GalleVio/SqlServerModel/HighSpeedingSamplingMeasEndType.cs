@@ -14,5 +14,7 @@ namespace GalleVio.SqlServerModel
         /// プログラム出力
         /// </summary>
         PgOut = 1,
+
+        PuOut = PgOut,
     }
 }

@@ -14,5 +14,9 @@ namespace GalleVio.SqlServerModel
         /// 評価対象の指定行目
         /// </summary>
         InnerRow = 1,
+
+        BeforeFirst = BeforeStartRow,
+
+        SettingRangeFirst = InnerRow,
     }
 }

@@ -23,5 +23,9 @@ namespace GalleVio.SqlServerModel
         /// <summary>サビツキーゴーレイ平滑フィルター</summary>
         [KeyValue("Name", 3)]
         SavitzkyGolay = 2,
+
+        Average = MovingAverage,
+
+        Median = MovingMedian,
     }
 }

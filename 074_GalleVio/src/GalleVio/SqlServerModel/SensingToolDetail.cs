@@ -107,6 +107,7 @@ namespace GalleVio.SqlServerModel
                 f.Add(x => x.MainRowEndFlag, false);
                 f.Add(x => x.StartIsSub, false);
                 f.Add(x => x.StartPrgRowNo, 0);
+                f.AddConfig(ChildConfig, nameof(ChildConfig));
                 return f;
             }
         }

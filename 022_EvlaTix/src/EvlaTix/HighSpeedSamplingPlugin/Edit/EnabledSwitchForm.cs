@@ -97,7 +97,7 @@ namespace EvlaTix.HighSpeedSamplingPlugin.Edit
             // on screen.
             this.editor.Update();
 
-            (bool isOk, var tags) = Menu.MenuSeq.CheckOtherMeasSetting(
+            (bool isOk, var tags) = HighSpeedSamplingPlugin.Menu.MenuSeq.CheckOtherMeasSetting(
                     HighSpeedSamplingSetting.FromDetail(this.EditItem.Detail, (MachineInfoKey)this.McInfo), this.Seq.DbSettings);
             
             if (!isOk)

@@ -6,5 +6,7 @@ namespace EvlaTix.HighSpeedSamplingPlugin.Properties
     internal static class Resources
     {
         internal static Bitmap HighSamplingMenuIcon => new Bitmap(16, 16);
+        internal static Bitmap Window => new Bitmap(16, 16);
+        internal static Bitmap WindowClose => new Bitmap(16, 16);
     }
 }

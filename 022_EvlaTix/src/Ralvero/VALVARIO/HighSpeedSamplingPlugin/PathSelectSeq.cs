@@ -13,7 +13,6 @@ using EvlaTix.HighSpeedSamplingPlugin;
 
 using GalleVio.SqlServerModel;
 
-using ViewerPlugin;
 
 using EvlaTix.HighSpeedSamplingPlugin.Edit;
 

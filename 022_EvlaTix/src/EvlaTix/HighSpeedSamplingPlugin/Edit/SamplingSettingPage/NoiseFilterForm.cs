@@ -10,7 +10,6 @@ using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.HighSamplings;
 using EvlaTix.KMLib.ShareConfigs;
 using GalleVio.SqlServerModel;
-using ViewerPlugin;
 
 namespace EvlaTix.HighSpeedSamplingPlugin.Edit.SamplingSettingPage
 {

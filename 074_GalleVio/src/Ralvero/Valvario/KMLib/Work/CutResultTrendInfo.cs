@@ -17,6 +17,10 @@ namespace EvlaTix.KMLib.Work
         /// <summary>Display name; empty gives the kind's name</summary>
         public string Name { get; set; } = "";
         public string Unit { get; set; } = "";
+        /// <summary>The index of the trend in a high-speed sampling's values (HighSamplingResult.Trends)</summary>
+        public int HighSamplingIndex { get; set; } = -1;
+        /// <summary>A trend the logger's noise filter made of a high-speed sampling's values, not a measured one</summary>
+        public bool IsHighSampNoiseFilter { get; set; }
 
         public CutResultTrendInfo()
         {

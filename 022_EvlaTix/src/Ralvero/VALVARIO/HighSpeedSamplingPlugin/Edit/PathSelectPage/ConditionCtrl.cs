@@ -7,8 +7,6 @@ namespace EvlaTix.HighSpeedSamplingPlugin.Edit.PathSelectPage
     using EvlaTix.KMLib.CutResults;
     using EvlaTix.KMLib.Mc;
     using EvlaTix.KMLib.Work;
-    using EvlaTix.TalvoLinViewerLib;
-    using EvlaTix.ViewerPlugin;
     using EvlaTix.ViewerPluginBase;
     using GalleVio.Enums;
     using GalleVio.SqlServerModel;
@@ -84,7 +82,7 @@ namespace EvlaTix.HighSpeedSamplingPlugin.Edit.PathSelectPage
 
             // In the designer, stop after the generated setup so Gui and resources are not
             // touched.
-            if (ViewerPluginBase.Program.IsDesignMode)
+            if (EvlaTix.ViewerPluginBase.Program.IsDesignMode)
             {
                 return;
             }
@@ -266,7 +264,7 @@ namespace EvlaTix.HighSpeedSamplingPlugin.Edit.PathSelectPage
         /// </summary>
         private void ConditionCtrl_Load(object sender, EventArgs e)
         {
-            if (ViewerPluginBase.Program.IsDesignMode)
+            if (EvlaTix.ViewerPluginBase.Program.IsDesignMode)
             {
                 return;
             }

@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.IO;
 using Ralvero.Common.UI;
 using EvlaTix.HighSpeedSamplingPlugin;
 using GalleVio.SqlServerModel;

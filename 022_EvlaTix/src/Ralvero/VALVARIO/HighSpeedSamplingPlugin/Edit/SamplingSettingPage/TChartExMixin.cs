@@ -1,7 +1,6 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
-using TeeChart;
 
 using Color = System.Windows.Media.Color;
 using DateTime = System.DateTime;

@@ -1,0 +1,77 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Forms;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMVL.Ctrls;
+using GalleVio.AzureDb;
+using GalleVio.SqlServerModel;
+
+namespace EvlaTix.HighSpeedSamplingPlugin.Edit.SamplingSettingPage
+{
+    /// <summary>The recorded run the noise filter test reads, among the runs of a period</summary>
+    internal class SelectSamplingConfig
+    {
+        public DateTime StartDate { get; set; } = DateTime.Today.AddDays(-30);
+        public DateTime EndDate { get; set; } = DateTime.Today.AddDays(1);
+        public ProcessStart SelectedMeasInfo { get; set; }
+    }
+
+    /// <summary>Lists the recorded runs of the edited setting's machine in the config's period; OK takes the selected one</summary>
+    internal class SelectSamplingMeasInfoForm : KmDialogBase
+    {
+        readonly DataGridView dgv = new DataGridView
+        {
+            Name = "dgv", Dock = DockStyle.Fill, AllowUserToAddRows = false, ReadOnly = true, MultiSelect = false, RowHeadersVisible = false,
+            SelectionMode = DataGridViewSelectionMode.FullRowSelect, AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill,
+        };
+
+        public SelectSamplingConfig CurrentConfig { get; private set; } = new SelectSamplingConfig();
+
+        public SelectSamplingMeasInfoForm()
+        {
+            var pnl = new FlowLayoutPanel { Dock = DockStyle.Bottom, Height = 44, FlowDirection = FlowDirection.RightToLeft };
+            var btnCancel = new Button { Name = "btnCancel", Text = ResStr(1), DialogResult = DialogResult.Cancel, Width = 120, Height = 32 };
+            var btnOk = new Button { Name = "btnOk", Text = ResStr(2), Width = 120, Height = 32 };
+            btnOk.Click += (_, __) =>
+            {
+                CurrentConfig.SelectedMeasInfo = dgv.SelectedRows.Cast<DataGridViewRow>().FirstOrDefault()?.Tag as ProcessStart;
+                if (CurrentConfig.SelectedMeasInfo == null)
+                {
+                    MsgBox.Show(ResStr(3), Text);
+                    return;
+                }
+                DialogResult = DialogResult.OK;
+            };
+            pnl.Controls.Add(btnCancel);
+            pnl.Controls.Add(btnOk);
+            dgv.Columns.Add("clmStartDate", ResStr(4));
+            Controls.Add(dgv);
+            Controls.Add(pnl);
+            Width = 500;
+            Height = 400;
+            Text = ResStr(5);
+            Gui.Init(this);
+        }
+
+        /// <summary>Lists the runs of mcInfo in the config's period, the one chosen before selected</summary>
+        public void Init(SelectSamplingConfig config, MachineInfo mcInfo, HighSpeedSamplingDetail editItem)
+        {
+            CurrentConfig = new SelectSamplingConfig { StartDate = config.StartDate, EndDate = config.EndDate, SelectedMeasInfo = config.SelectedMeasInfo };
+            var seq = new EditSeq();
+            var runs = seq.SearchProcessStart(new ProcessSearchConfig { McInfo = mcInfo, StartDate = config.StartDate, EndDate = config.EndDate });
+            foreach (var x in runs)
+            {
+                var i = dgv.Rows.Add(x.StartDate.ToString("yyyy/MM/dd HH:mm:ss"));
+                dgv.Rows[i].Tag = x;
+                dgv.Rows[i].Selected = x.StartDate == config.SelectedMeasInfo?.StartDate;
+            }
+        }
+
+        static string ResStr(int no) => ViewerPlugin.ResStr.Get(nameof(SelectSamplingMeasInfoForm), no);
+    }
+}

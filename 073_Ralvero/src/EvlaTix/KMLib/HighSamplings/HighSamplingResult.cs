@@ -1,0 +1,49 @@
+using System.Collections.Generic;
+using System.Linq;
+using Ralvero.Common.Data;
+using EvlaTix.KMLib.Work;
+using GalleVio.SqlServerModel;
+
+namespace EvlaTix.KMLib.HighSamplings
+{
+    /// <summary>
+    /// The high-speed samples of a path: one list of values per trend, by its HighSamplingIndex, taken every
+    /// Info.TrendInterval milliseconds from the path's begin.
+    /// </summary>
+    public class HighSamplingResult
+    {
+        public HighSamplingInfo Info { get; } = new HighSamplingInfo();
+
+        public Dictionary<int, List<float>> Trends { get; } = new Dictionary<int, List<float>>();
+
+        public List<CutResultTrendInfo> CutResultTrendInfos { get; } = new List<CutResultTrendInfo>();
+
+        /// <summary>Adds the values of a trend under the next index</summary>
+        public void Add(CutResultTrendInfo info, List<float> values)
+        {
+            info.HighSamplingIndex = Trends.Count;
+            Trends[info.HighSamplingIndex] = values;
+            CutResultTrendInfos.Add(info);
+        }
+    }
+
+    /// <summary>How the high-speed samples were taken</summary>
+    public class HighSamplingInfo
+    {
+        /// <summary>The time between two samples [ms]</summary>
+        public double TrendInterval { get; set; } = 1;
+    }
+
+    public static class NoiseFilterTypeMixin
+    {
+        /// <summary>The filters, each once (the enum's aliases left out)</summary>
+        public static List<NoiseFilterType> GetAll() => new List<NoiseFilterType> { NoiseFilterType.MovingAverage, NoiseFilterType.MovingMedian, NoiseFilterType.SavitzkyGolay };
+
+        /// <summary>The filter's name (its KeyValue "Name" number in the string table)</summary>
+        public static string Name(this NoiseFilterType type) => App.ResStr.Get(nameof(NoiseFilterType), (int)type + 1);
+
+        /// <summary>The number of samples a filter may use: the Savitzky-Golay filter an odd 5 to 31, the moving ones 1 to 100</summary>
+        public static Range<int> GetWindowSizeRange(this NoiseFilterType type) =>
+            type == NoiseFilterType.SavitzkyGolay ? new Range<int>(5, 31, 2) : new Range<int>(1, 100);
+    }
+}
