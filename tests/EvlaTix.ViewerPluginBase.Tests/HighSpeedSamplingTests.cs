@@ -1,9 +1,20 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.IO;
 using System.Windows.Forms;
 using EvlaTix.HighSpeedSamplingPlugin;
+using EvlaTix.HighSpeedSamplingPlugin.Edit;
+using EvlaTix.HighSpeedSamplingPlugin.Edit.SamplingSettingPage;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Enums;
+using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Plugin;
+using EvlaTix.KMLib.ShareConfigs;
+using EvlaTix.KMLib.Work;
+using GalleVio.AzureDb;
+using GalleVio.SqlServerModel;
+using Ralvero.Common.UI;
 using EvlaTix.ViewerPluginBase.FuncArgses;
 using Moq;
 using Xunit;
@@ -13,16 +24,24 @@ namespace EvlaTix.ViewerPluginBase.Tests
     /// <summary>
     /// The high-speed sampling settings (022): the list its menu item opens, and the viewer's hook that opens it
     /// for a machine, from the rows of high_speed_sampling_settings.csv (mc-001: "Feed axis 2 kHz" of 12/05,
-    /// "Spindle load 1 kHz" of 12/02)
+    /// "Spindle load 1 kHz" of 12/02); the settings wizard (its form holds a WPF step bar, which Mono cannot load)
+    /// followed through EditSeq and its pages on the recorded cut of mc-001 at 2026/11/20 09:00 (block 1, block 2 of
+    /// O2000; cut force 20, 21 … 31 every 5 s)
     /// </summary>
     [Collection("Viewer")]
     public class HighSpeedSamplingTests : PluginJobTest
     {
+        static readonly DateTime Cut = new DateTime(2026, 11, 20, 9, 0, 0);
+
         public HighSpeedSamplingTests()
         {
             var mcs = new MachineInfos { Service = Service };
             mcs.Refresh(false);
             Viewer.Setup(x => x.GetMachineInfos(false)).Returns(mcs);
+            Viewer.Setup(x => x.GetMachineInfo(It.IsAny<string>())).Returns<string>(id => mcs.First(x => x.McId == id));
+            Viewer.Setup(x => x.ConfigGraphItem()).Returns(new List<CutResultGraphDisplayItem>());
+            PluginHost.Service = Service;
+            PluginHost.Cache = new FileCache(Path.Combine(DataDir, "cache"));
             Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
             Viewer.Setup(x => x.IMainForm.ActivateMdiChild<MainForm>()).Returns(false);
         }
@@ -30,6 +49,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public override void Dispose()
         {
             ViewerPlugin.Config.McIds = new List<string>();
+            PluginHost.Service = null;
+            PluginHost.Cache = null;
             base.Dispose();
         }
 
@@ -78,6 +99,97 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 form?.Close();
                 form?.Dispose();
             }
+        }
+
+        /// <summary>The edit's sequence after its process step: a new setting on the recorded cut</summary>
+        EditSeq ProcessChosen()
+        {
+            var seq = new EditSeq();
+            seq.Create();
+            seq.EditItem.McId = "mc-001";
+            Assert.True(seq.SetCutResult(Cut, Viewer.Object.GetMachineInfo("mc-001")));
+            return seq;
+        }
+
+        [Fact]
+        public void A_new_setting_goes_through_path_sampling_and_threshold_and_is_listed()
+        {
+            var seq = ProcessChosen();
+            var block2 = seq.CurrentCutResult.TargetPathResult.PrgSpans.Single(x => x.BlockNo == 2);
+            seq.PathSelectSeq.SelectedSpans = new Dictionary<int, List<PrgSpan>> { [0] = new List<PrgSpan> { block2 } };
+            seq.PathSelectSeq.DetailChildConfigs = new List<ProgramDetailChildConfig> { new ProgramDetailChildConfig() };
+            Assert.True(seq.PathSelectSeq.CheckCondition());
+
+            using (var form = new Form())
+            {
+                var frame = new NavigationFrame { Dock = DockStyle.Fill };
+                form.Controls.Add(frame);
+                form.Show();
+                var sampling = new SamplingSettingPage(seq);
+                frame.Navigate(sampling);
+                Named<TextBox>(sampling, "txtName").Text = "Feed X 1 kHz";
+                Named<CheckedListBox>(sampling, "lstAxes").SetItemChecked(1, true);
+                sampling.GoForward();
+
+                var threshold = (ThresholdSettingPage)frame.CurrentPage;
+                var grid = Named<DataGridView>(threshold, "dgvThreshold");
+                grid.Rows[0].Cells[1].Value = true;
+                grid.Rows[0].Cells[2].Value = "500";
+                var message = "";
+                Play(threshold.GoForward, (IsMessage, box => { message = MessageOf(box); box.Close(); }));
+                Assert.Contains("The threshold of the X axis must be between 1 and 200.", message);
+                Assert.True(seq.IsEditing);
+
+                grid.Rows[0].Cells[2].Value = "150";
+                threshold.GoForward();
+            }
+
+            Assert.False(seq.IsEditing);
+            ViewerPlugin.Config.McIds = new List<string> { "mc-001" };
+            var list = new HighSpeedSamplingPlugin.Menu.MenuSeq();
+            list.Refresh();
+            var saved = list.Settings.Single(x => x.SettingName == "Feed X 1 kHz");
+            Assert.Equal(("MC-1 Vertical center", true, true), (saved.EquipmentName, saved.IsEnabled, saved.IsEnabledThreshold));
+            var axis = saved.Detail.AxisDetails.Single();
+            Assert.Equal((AxisType.X, true, 150.0), (axis.Axis, axis.IsEnabledThreshold, axis.Threshold));
+            var prg = saved.Detail.ProgramDetails.Single();
+            Assert.Equal(new[] { 2 }, prg.SelectedSpans.Select(x => x.BlockNo));
+            Assert.Equal(new[] { 1, 2 }, prg.VerifiedPrgRowNoSet["O2000"]);
+        }
+
+        [Fact]
+        public void The_noise_filter_test_smooths_the_recorded_run_with_Savitzky_Golay()
+        {
+            var seq = new EditSeq();
+            seq.Create();
+            seq.EditItem.McId = "mc-001";
+            var test = new NoiseFilterTestSeq(seq) { CurrentItem = seq.EditItem, NoiseFilterType = NoiseFilterType.SavitzkyGolay, NoiseFilterDataLength = 5 };
+            test.CurrentResultSeq = seq.ReadCutResult(new ProcessStart { McId = "mc-001", StartDate = Cut });
+            test.RefreshTrendList();
+
+            var force = test.GraphItems.Single(x => x.TrendInfo.TrendType == CutResultTrendType.CutForce);
+            Assert.Equal(Enumerable.Range(20, 12).Select(x => (float)x), test.BefoValues[force]);
+            // A quadratic fit over 5 samples of a straight line is the line: the 8 samples with a full window, 22 … 29
+            var smoothed = test.AftValues[force];
+            Assert.Equal(8, smoothed.Count);
+            Assert.All(smoothed.Select((v, i) => (v, i)), x => Assert.Equal(22 + x.i, x.v, 3));
+            Assert.Equal(TimeSpan.FromSeconds(55), test.GetValueSpans().Last());
+        }
+
+        [Fact]
+        public void A_path_without_blocks_is_refused_with_its_message()
+        {
+            var seq = ProcessChosen();
+            seq.PathSelectSeq.SelectedSpans = new Dictionary<int, List<PrgSpan>> { [0] = new List<PrgSpan>() };
+            seq.PathSelectSeq.DetailChildConfigs = new List<ProgramDetailChildConfig> { new ProgramDetailChildConfig() };
+            var message = "";
+            var ok = true;
+            Play(() => ok = seq.PathSelectSeq.CheckCondition(),
+                (Is<PathSelectPage.ErrInfoFrm>(), f => { message = ((PathSelectPage.ErrInfoFrm)f).Message; Click(f, "btnCancel"); }));
+
+            Assert.False(ok);
+            Assert.Contains("No block is selected.", message);
+            Assert.Empty(seq.EditItem.ProgramDetails);
         }
     }
 }
