@@ -7,6 +7,7 @@ using EvlaTix.HighSpeedSamplingPlugin;
 using EvlaTix.HighSpeedSamplingPlugin.Edit;
 using EvlaTix.HighSpeedSamplingPlugin.Edit.SamplingSettingPage;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Plugin;
@@ -33,7 +34,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
     {
         static readonly DateTime Cut = new DateTime(2026, 11, 20, 9, 0, 0);
 
-        public HighSpeedSamplingTests()
+        public HighSpeedSamplingTests() : base(dir =>
+            // the run of the recorded cut, for the process step's list
+            File.AppendAllText(Path.Combine(dir, "process_starts.csv"), "mc-001,2026-11-20T09:00:00,W-1006,P-20,Cover,Finish,O2000,A5052,Sato\n"))
         {
             var mcs = new MachineInfos { Service = Service };
             mcs.Refresh(false);
@@ -114,19 +117,32 @@ namespace EvlaTix.ViewerPluginBase.Tests
         [Fact]
         public void A_new_setting_goes_through_path_sampling_and_threshold_and_is_listed()
         {
-            var seq = ProcessChosen();
-            var block2 = seq.CurrentCutResult.TargetPathResult.PrgSpans.Single(x => x.BlockNo == 2);
-            seq.PathSelectSeq.SelectedSpans = new Dictionary<int, List<PrgSpan>> { [0] = new List<PrgSpan> { block2 } };
-            seq.PathSelectSeq.DetailChildConfigs = new List<ProgramDetailChildConfig> { new ProgramDetailChildConfig() };
-            Assert.True(seq.PathSelectSeq.CheckCondition());
-
-            using (var form = new Form())
+            var seq = new EditSeq();
+            seq.Create();
+            using (var form = new Form { Width = 1400, Height = 900 })
             {
                 var frame = new NavigationFrame { Dock = DockStyle.Fill };
                 form.Controls.Add(frame);
                 form.Show();
-                var sampling = new SamplingSettingPage(seq);
-                frame.Navigate(sampling);
+                // Process: the recorded run of mc-001, chosen in the page's list
+                var process = new ProcessSelectPage(seq, true);
+                process.Init(Viewer.Object.GetMachineInfo("mc-001"), Cut);
+                frame.Navigate(process);
+                Application.DoEvents();
+                var runs = Find<DataGridView>(process).Single();
+                runs.ClearSelection();
+                runs.Rows.Cast<DataGridViewRow>().Single(x => ((ProcessStart)x.Tag).StartDate == Cut).Selected = true;
+                process.GoForward();
+                var path = (PathSelectPage)frame.CurrentPage;
+                Application.DoEvents();
+                Assert.Equal(("mc-001", "P-20", "Finish"), (seq.EditItem.McId, seq.EditItem.WorkPartsNo, seq.EditItem.ProcessName));
+                // Path: block 2 chosen in the program list of the path's tab
+                var blocks = Find<DataGridView>(Find<PrgCodeViewCtrl>(path).Single()).Single();
+                blocks.ClearSelection();
+                blocks.Rows[1].Selected = true;
+                path.GoForward();
+
+                var sampling = (SamplingSettingPage)frame.CurrentPage;
                 Named<TextBox>(sampling, "txtName").Text = "Feed X 1 kHz";
                 Named<CheckedListBox>(sampling, "lstAxes").SetItemChecked(1, true);
                 sampling.GoForward();
