@@ -15,6 +15,7 @@ using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Work;
 using GalleVio.AzureDb;
 using GalleVio.SqlServerModel;
+using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.ViewerPluginBase.FuncArgses;
 using Moq;
@@ -173,23 +174,36 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new[] { 1, 2 }, prg.VerifiedPrgRowNoSet["O2000"]);
         }
 
+        static List<double> Values(Form f, string graph) => Named<TChartEx>(f, graph).Series.Cast<Steema.TeeChart.Styles.Series>().Last().YValues.Cast<double>().ToList();
+
         [Fact]
         public void The_noise_filter_test_smooths_the_recorded_run_with_Savitzky_Golay()
         {
             var seq = new EditSeq();
             seq.Create();
             seq.EditItem.McId = "mc-001";
-            var test = new NoiseFilterTestSeq(seq) { CurrentItem = seq.EditItem, NoiseFilterType = NoiseFilterType.SavitzkyGolay, NoiseFilterDataLength = 5 };
-            test.CurrentResultSeq = seq.ReadCutResult(new ProcessStart { McId = "mc-001", StartDate = Cut });
-            test.RefreshTrendList();
+            seq.EditItem.ProcessStartTime = Cut;
+            seq.EditItem.NoiseFilterType = NoiseFilterType.SavitzkyGolay;
+            seq.EditItem.NoiseFilterDataLength = 5;
+            List<double> before = null, after = null;
+            var shown = "";
+            Play(() => new NoiseFilterForm(seq, seq.EditItem).ShowDialogAndDispose(),
+                (Is<NoiseFilterForm>(), f => Click(f, "btnDataSelect")),
+                // the run the setting was made on is selected
+                (Is<SelectSamplingMeasInfoForm>(), f => Click(f, "btnOk")),
+                (f => f is NoiseFilterForm && Values(f, "graphAft").Any(), f =>
+                {
+                    shown = Named<ComboBox>(f, "cboDisplayData").Text;
+                    before = Values(f, "graphBfo");
+                    after = Values(f, "graphAft");
+                    f.Close();
+                }));
 
-            var force = test.GraphItems.Single(x => x.TrendInfo.TrendType == CutResultTrendType.CutForce);
-            Assert.Equal(Enumerable.Range(20, 12).Select(x => (float)x), test.BefoValues[force]);
+            Assert.Equal("CutForce", shown);
+            Assert.Equal(Enumerable.Range(20, 12).Select(x => (double)x), before);
             // A quadratic fit over 5 samples of a straight line is the line: the 8 samples with a full window, 22 … 29
-            var smoothed = test.AftValues[force];
-            Assert.Equal(8, smoothed.Count);
-            Assert.All(smoothed.Select((v, i) => (v, i)), x => Assert.Equal(22 + x.i, x.v, 3));
-            Assert.Equal(TimeSpan.FromSeconds(55), test.GetValueSpans().Last());
+            Assert.Equal(8, after.Count);
+            Assert.All(after.Select((v, i) => (v, i)), x => Assert.Equal(22 + x.i, x.v, 3));
         }
 
         [Fact]

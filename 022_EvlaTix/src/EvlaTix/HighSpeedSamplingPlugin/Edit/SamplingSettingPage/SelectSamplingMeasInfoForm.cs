@@ -58,18 +58,31 @@ namespace EvlaTix.HighSpeedSamplingPlugin.Edit.SamplingSettingPage
             Gui.Init(this);
         }
 
-        /// <summary>Lists the runs of mcInfo in the config's period, the one chosen before selected</summary>
+        /// <summary>
+        /// Lists the runs of mcInfo in the config's period, the one chosen before selected; before any choice, the
+        /// period is the 30 days up to the run the edited setting was made on, and that run is selected
+        /// </summary>
         public void Init(SelectSamplingConfig config, MachineInfo mcInfo, HighSpeedSamplingDetail editItem)
         {
             CurrentConfig = new SelectSamplingConfig { StartDate = config.StartDate, EndDate = config.EndDate, SelectedMeasInfo = config.SelectedMeasInfo };
-            var seq = new EditSeq();
-            var runs = seq.SearchProcessStart(new ProcessSearchConfig { McInfo = mcInfo, StartDate = config.StartDate, EndDate = config.EndDate });
+            var selected = config.SelectedMeasInfo?.StartDate ?? editItem.ProcessStartTime;
+            if (config.SelectedMeasInfo == null && selected != default)
+            {
+                CurrentConfig.StartDate = selected.Date.AddDays(-30);
+                CurrentConfig.EndDate = selected.Date.AddDays(1);
+            }
+            var runs = new EditSeq().SearchProcessStart(new ProcessSearchConfig { McInfo = mcInfo, StartDate = CurrentConfig.StartDate, EndDate = CurrentConfig.EndDate });
             foreach (var x in runs)
             {
                 var i = dgv.Rows.Add(x.StartDate.ToString("yyyy/MM/dd HH:mm:ss"));
                 dgv.Rows[i].Tag = x;
-                dgv.Rows[i].Selected = x.StartDate == config.SelectedMeasInfo?.StartDate;
             }
+            // A grid selects its rows once shown
+            Shown += (_, __) =>
+            {
+                dgv.ClearSelection();
+                dgv.Rows.Cast<DataGridViewRow>().Where(x => ((ProcessStart)x.Tag).StartDate == selected).ToList().ForEach(x => x.Selected = true);
+            };
         }
 
         static string ResStr(int no) => ViewerPlugin.ResStr.Get(nameof(SelectSamplingMeasInfoForm), no);
