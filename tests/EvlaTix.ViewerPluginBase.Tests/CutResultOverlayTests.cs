@@ -9,7 +9,9 @@ using EvlaTix.CutResultOverlayPlugin.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMV;
+using EvlaTix.KMV.DataShareFuncs.ShareConfigs;
 using GalleVio;
+using GalleVio.ServiceArgses;
 using Moq;
 using OfficeOpenXml;
 using Xunit;
@@ -57,6 +59,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
             BeginDate = new DateTime(2026, 11, 1), EndDate = new DateTime(2026, 11, 30),
             SelectedBeginDate = new DateTime(2026, 11, 30), MaxCount = 10,
         };
+
+        static List<string> Overlaid(Form f) => Named<DataGridView>(f, "dgvProcessEnd").Rows.Cast<DataGridViewRow>().Where(r => true.Equals(r.Cells[0].Value)).Select(r => ((DateTime)r.Cells[1].Value).ToString("MM-dd HH:mm")).ToList();
+
+        static List<Steema.TeeChart.Styles.Series> Lines(Form f) => Named<Steema.TeeChart.TChart>(f, "graph").Series.Cast<Steema.TeeChart.Styles.Series>().Where(x => x.Count > 0).ToList();
 
         static bool Drawn(Form f) => f is CutResultOverlayForm && Named<DataGridView>(f, "dgvProcessEnd").Rows.Count > 0 && Named<Steema.TeeChart.TChart>(f, "graph").Series.Cast<Steema.TeeChart.Styles.Series>().Any(x => x.Count > 0);
 
@@ -117,6 +123,84 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Assert.Contains("2026/11/02", sheet.Cells[2, 5].Text);
                 Assert.Equal(new[] { "O2000", "1", "20" }, new[] { 1, 2, 4 }.Select(c => sheet.Cells[3, c].Text));
             }
+        }
+
+        [Fact]
+        public void The_3D_button_opens_the_cut_paths_of_the_runs_and_saves_them_as_PNG()
+        {
+            var file = Path.Combine(DataDir, "paths.png");
+            List<string> processes = null;
+            // the machine as the viewer's screens hand it on (a machine tool: the 3-D view is for machine tools)
+            var config = November();
+            config.TargetMc = Service.GetMcInfos(false, true, false, false).ToMachineInfos().Single(x => x.McId == "mc-001");
+            Play(() => new ViewerPlugin().ShowCutResultOverlay(config),
+                (f => Drawn(f) && Named<Button>(f, "btnShowCutPathGraph").Enabled, f => Click(f, "btnShowCutPathGraph")),
+                (Is<CutPathGraphOverlayForm>(), f =>
+                {
+                    processes = Named<ComboBox>(f, "cboSelectProcess").Items.Cast<object>().Select(x => x.ToString()).ToList();
+                    Click(f, "btnSave");
+                }),
+                (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+                }),
+                (Is<CutPathGraphOverlayForm>(), f => f.Close()),
+                (Is<CutResultOverlayForm>(), f => f.Close()));
+
+            // the visible runs, newest first; one image a view, named after the file chosen
+            Assert.Equal(2, processes.Count);
+            var images = Directory.GetFiles(DataDir, "paths_*.png");
+            Assert.NotEmpty(images);
+            using (var image = System.Drawing.Image.FromFile(images[0])) Assert.True(image.Width > 0);
+        }
+
+        [Fact]
+        public void The_high_resolution_sampling_type_overlays_each_runs_recording_of_the_chosen_setting()
+        {
+            var config = November();
+            config.DataType = CutResultOverlayDataType.HighResolutionSampling;
+            config.SelectedHighSpeedSampling = Service.SearchHighSpeedSamplingSettings(new SearchHighSpeedSamplingSettingArgs("mc-001")).Single(x => x.Id == "hs-001");
+            List<double[]> lines = null;
+            string trend = null;
+            Play(() => new ViewerPlugin().ShowCutResultOverlay(config),
+                (Drawn, f =>
+                {
+                    lines = Lines(f).Select(x => Enumerable.Range(0, x.Count).Select(i => x.YValues[i]).ToArray()).ToList();
+                    trend = Named<ComboBox>(f, "cboValue").Text;
+                    f.Close();
+                }));
+
+            // the recordings of hs-001 (files/CutResults/.../HighSampling/hs-001.csv), newest run first
+            Assert.Equal("Spindle load 1 kHz[%]", trend);
+            Assert.Equal(new[] { new double[] { 50, 55, 60, 65, 70 }, new double[] { 20, 25, 30, 35, 40 } }, lines);
+        }
+
+        [Fact]
+        public void A_saved_share_file_opens_the_same_overlay_again()
+        {
+            var file = Path.Combine(DataDir, "overlay.komv");
+            List<string> runs = null, reopened = null;
+            Play(() => new ViewerPlugin().ShowCutResultOverlay(November()),
+                (Drawn, f =>
+                {
+                    runs = Overlaid(f);
+                    Find<Button>(Named<Control>(f, "outputShortcutFileCtrl1")).Single().PerformClick();
+                }),
+                (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+                }),
+                (Is<CutResultOverlayForm>(), f => f.Close()));
+
+            // as the viewer opens a share file of the overlay (ShareFileMng → PluginMng.OpenFromShareConfig)
+            var share = new CutResultOverlayShareConfig();
+            Assert.True(share.Read(file));
+            Assert.Equal(("mc-001", "O1000"), (share.Config.TargetMc.McId, share.Config.TargetProcess.PrgName));
+            Play(() => new ViewerPlugin().OpenFronShareConfig(share), (Drawn, f => { reopened = Overlaid(f); f.Close(); }));
+            Assert.Equal(new[] { "11-20 09:00", "11-02 08:00" }, runs);
+            Assert.Equal(runs, reopened);
         }
     }
 }

@@ -497,11 +497,15 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
         private void GetGraphData(List<ProcessEnd> selectEnds) {
             // 加工終了レコードごとに切断結果を読む（サーバの切断記録から）
             GraphResults.Clear();
+            // このデータの種別と計測設定で描く
+            GetGraphDataConfig.CopyFrom(OverlayConfig);
             Skin.CancelableProgress("加工終了レコード解析中・・・", _ => {
                 foreach (var end in selectEnds) {
-                    var res = new CutResult(OverlayConfig.TargetMc);
-                    // 読めない加工はデータとしない
-                    if (new CutResultFileReader(end.StartDate).ReadAll(res, OverlayConfig.TargetMc.McId)) { GraphResults.Add(res); }
+                    // 機械は写しを渡す（DrawPrgView が加工ロード結果コンフィグをこの機械へ読み込むため）
+                    var res = new CutResult((MachineInfo)OverlayConfig.TargetMc.Clone());
+                    var reader = new CutResultFileReader(end.StartDate);
+                    // 読めない加工（高サンプリングでは選んだ設定の計測のない加工）はデータとしない
+                    if (reader.ReadAll(res, OverlayConfig.TargetMc.McId) && (GetGraphDataConfig.DataType.IsHighSampling().Not() || HighSamplingFuncs.ReadHighSamplingData(reader, res, GetGraphDataConfig))) { GraphResults.Add(res); }
                 }
                 // 作業種別（有効なサンプルの判定）を読んだ加工の日について読む
                 RefreshOperations(GraphResults.Select(x => x.BeginDate).ToList());

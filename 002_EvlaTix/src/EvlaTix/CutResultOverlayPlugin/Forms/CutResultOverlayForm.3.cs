@@ -51,21 +51,20 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
             var selectedToolNo = KMLib.ToolRelated.Tool.InvalidNo;
             var selectedLogNo = PrgSpan.InvalidLogNo;
 
-            // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
-            // if (CutResultOverlayDataTypeMixIn.IsHighSampling(GetGraphDataConfig.DataType))
-            // {
-                // var selectedIndex = cboValue.SelectedItem<int>();
-                // var info = TrendInfos.ValueOrDefault(selectedIndex);
-                // if (info == null)
-                // {
-                    // return trends;
-                // }
+            if (CutResultOverlayDataTypeMixIn.IsHighSampling(GetGraphDataConfig.DataType))
+            {
+                var selectedIndex = cboValue.SelectedItem<int>();
+                var info = TrendInfos.ValueOrDefault(selectedIndex);
+                if (info == null)
+                {
+                    return trends;
+                }
 
-                // var ret = HighSamplingFuncs.GetValidValues(path, res, info);
-                // trends = ret.Item1;
-                // dtList = ret.Item2;
-            // }
-            // else
+                var ret = HighSamplingFuncs.GetValidValues(path, res, info);
+                trends = ret.Item1;
+                dtList = ret.Item2;
+            }
+            else
             {
                 var selectedIndex = cboValue.SelectedItem<int>();
                 if (cboTools.Items.Count > 0)
@@ -434,32 +433,28 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
             var ends = new List<ProcessEnd>();
             Skin.ForcedCancelableProgress(ResStr(34), _ =>
             {
-                // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
-                // if (OverlayConfig.DataType == CutResultOverlayDataType.Process)
-                // {
-                    // var config = OverlayConfig;
-                    // var pii = SearchProcessInfos();
-                    // HighSamplingFuncs.SetTargetProcess(config, pii);
-                    // if (OverlayConfig.TargetProcess.IsDefault)
-                    // {
-                        // MsgBox.Show(ResStr(62));
-                        // return;
-                    // }
-                // }
-                // This runs even when no target process was found above, because the return only
-                // leaves the progress callback.
+                if (OverlayConfig.DataType == CutResultOverlayDataType.Process)
+                {
+                    var config = OverlayConfig;
+                    var pii = SearchProcessInfos();
+                    HighSamplingFuncs.SetTargetProcess(config, pii);
+                    if (OverlayConfig.TargetProcess.IsDefault)
+                    {
+                        MsgBox.Show(ResStr(62));
+                        return;
+                    }
+                }
                 ends = SearchTargetProcesses();
 
-                // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
-                // if (OverlayConfig.DataType == CutResultOverlayDataType.Process)
-                // {
-                    // //高頻度サンプリング対象の工程は絞り込む
-                    // var ope = ReadOperations(OverlayConfig.BeginDate, OverlayConfig.EndDate);
-                    // var validProcessList = ope.HighSamplingMeasInfos.Where(x => x.CondId == OverlayConfig.SelectedHighSpeedSampling.Id).ToList();
-                    // // A run is kept only when its start lies within one second of the cut start of
-                    // // a measurement with the selected sampling condition.
-                    // ends = ends.Where(x => validProcessList.Any(y => y.CutBeginDate.NearlyEquals(x.StartDate, 1.Sec()))).ToList();
-                // }
+                if (OverlayConfig.DataType == CutResultOverlayDataType.Process)
+                {
+                    //高頻度サンプリング対象の工程は絞り込む
+                    var ope = ReadOperations(OverlayConfig.BeginDate, OverlayConfig.EndDate);
+                    var validProcessList = ope.HighSamplingMeasInfos.Where(x => x.CondId == OverlayConfig.SelectedHighSpeedSampling.Id).ToList();
+                    // A run is kept only when its start lies within one second of the cut start of
+                    // a measurement with the selected sampling condition.
+                    ends = ends.Where(x => validProcessList.Any(y => y.CutBeginDate.NearlyEquals(x.StartDate, 1.Sec()))).ToList();
+                }
             });
 
             ProcessEnds = ends;

@@ -199,11 +199,10 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
                 // High-sampling data takes its trend list from the high-sampling result of the
                 // newest run's target path; other data types ask the path result for its trend
                 // list.
-                // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
-                // if (GetGraphDataConfig.DataType.IsHighSampling())
-                // {
-                    // return result.HighSamplingResult.CutResultTrendInfos.ToList();
-                // }
+                if (GetGraphDataConfig.DataType.IsHighSampling())
+                {
+                    return result.HighSamplingResult.CutResultTrendInfos.ToList();
+                }
                 return result.TrendInfos(NewResult);
             }
         }
@@ -272,11 +271,10 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
             {
                 return .0;
             }
-            // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
-            // if (GetGraphDataConfig.DataType.IsHighSampling())
-            // {
-                // return res.TargetPathResult.HighSamplingResult.Info.TrendInterval;
-            // }
+            if (GetGraphDataConfig.DataType.IsHighSampling())
+            {
+                return res.TargetPathResult.HighSamplingResult.Info.TrendInterval;
+            }
             return res.TrendInterval;
         }
         private List<ProcessEnd> SelectedEnds
@@ -496,11 +494,10 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
             // then to those that support this overlay.
             Skin.Progress(ResStr(60), () =>
             {
-                // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
-                // if (OverlayConfig.DataType == CutResultOverlayDataType.HighResolutionSampling)
-                // {
-                    // mcList = HighSamplingFuncs.FilterMcInfos(mcList);
-                // }
+                if (OverlayConfig.DataType == CutResultOverlayDataType.HighResolutionSampling)
+                {
+                    mcList = HighSamplingFuncs.FilterMcInfos(mcList);
+                }
                 mcList = mcList.Where(x => x.MajorType.CutResultOverlaySupport()).ToList();
             });
 
@@ -540,10 +537,9 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
                 outData.CutBeginDate = result.BeginDate;
                 outData.CutEndDate = result.EndDate;
                 var pathResult = result.PathResults[result.TargetPathNo];
-                // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
-                var times = // GetGraphDataConfig.DataType.IsHighSampling()
-                    // ? result.TargetPathResult.HighSamplingResult.GetDates(GetTrendInterval(result))
-                    /* : */ result.GetDates(GetTrendInterval(result));
+                var times = GetGraphDataConfig.DataType.IsHighSampling()
+                    ? result.TargetPathResult.HighSamplingResult.GetDates(GetTrendInterval(result))
+                    : result.GetDates(GetTrendInterval(result));
                 // Only indexes that pass the tool and log number checks are written, so tool
                 // numbers and every trend column line up on the same samples.
                 var validIndexes = GetValidIndexes(result, times, Tool.InvalidNo, PrgSpan.InvalidLogNo, pathResult);

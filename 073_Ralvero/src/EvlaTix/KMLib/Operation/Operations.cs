@@ -78,7 +78,7 @@ namespace EvlaTix.KMLib.Operation
     /// optionally part name, work ids (separated by '|'), tool number, the running (sub) program, the work's
     /// material and heat treatment.
     /// </summary>
-    public class Operations
+    public partial class Operations
     {
         public const string DateFormat = "yyyy/MM/dd HH:mm:ss";
 
@@ -185,6 +185,7 @@ namespace EvlaTix.KMLib.Operation
             }
             SetCutBeginDates();
             ReadLinkages(cache, mc, dates.Select(x => x.Date).Distinct().ToList());
+            ReadHighSamplingMeasInfos(cache, mc, dates.Select(x => x.Date).Distinct().ToList());
         }
 
         List<Operation> GetDay(int pathIndex, DateTime date)

@@ -7,6 +7,7 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.ToolRelated;
 
 namespace EvlaTix.KMLib.Work
@@ -219,6 +220,26 @@ namespace EvlaTix.KMLib.Work
             info.Name = named.ElementAtOrDefault(1)?.Trim() ?? "";
             info.Unit = named.ElementAtOrDefault(2)?.Trim() ?? "";
             return info;
+        }
+
+        /// <summary>Reads the cut's recording of a high-speed sampling measurement ("HighSampling/{condition id}.csv", as Path{p}.csv) into its target path</summary>
+        public bool ReadHighSamplingData(CutResult result, HighSamplingMeasInfo measInfo)
+        {
+            var file = cache.GetFile(CutResultFile.GetRootDir(measInfo.McId, ProcessBeginDate) + $"/HighSampling/{measInfo.CondId}.csv");
+            if (file == null)
+            {
+                return Fail($"No high sampling data {measInfo.CondId} of {measInfo.McId} at {ProcessBeginDate:yyyy/MM/dd HH:mm:ss}");
+            }
+            var lines = File.ReadAllLines(file).Where(x => x.Trim() != "").ToList();
+            var hs = new HighSamplingResult { Info = measInfo };
+            var infos = lines[0].Split(',').Select(ParseTrendKey).ToList();
+            var rows = lines.Skip(1).Select(x => x.Split(',')).ToList();
+            for (int c = 0; c < infos.Count; c++)
+            {
+                hs.Trends[infos[c]] = rows.Select(x => c < x.Length && double.TryParse(x[c], NumberStyles.Float, CultureInfo.InvariantCulture, out var v) ? v : double.NaN).ToList();
+            }
+            result.TargetPathResult.HighSamplingResult = hs;
+            return true;
         }
 
         void ReadPrgCodes(string mcId, int pathIndex, ICutResult result)

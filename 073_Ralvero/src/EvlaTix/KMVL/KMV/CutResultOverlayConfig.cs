@@ -48,6 +48,10 @@ namespace EvlaTix.KMV
             MaxCount = ini.GetValue(nameof(MaxCount), 0);
             ToolNo = ini.GetValue(nameof(ToolNo), 0);
             DataType = (CutResultOverlayDataType)ini.GetValue(nameof(DataType), 0);
+            // the machine, process and sampling setting as child configs (a share file opens the same overlay)
+            TargetMc.ReadChild(ini, nameof(TargetMc));
+            TargetProcess.ReadChild(ini, nameof(TargetProcess));
+            SelectedHighSpeedSampling.ReadChild(ini, nameof(SelectedHighSpeedSampling));
             return true;
         }
 
@@ -59,7 +63,8 @@ namespace EvlaTix.KMV
             ini.SetValue(nameof(MaxCount), MaxCount);
             ini.SetValue(nameof(ToolNo), ToolNo);
             ini.SetValue(nameof(DataType), (int)DataType);
-            return true;
+            return TargetMc.WriteChild(ini, all, nameof(TargetMc)) && TargetProcess.WriteChild(ini, all, nameof(TargetProcess))
+                && SelectedHighSpeedSampling.WriteChild(ini, all, nameof(SelectedHighSpeedSampling));
         }
     }
 }

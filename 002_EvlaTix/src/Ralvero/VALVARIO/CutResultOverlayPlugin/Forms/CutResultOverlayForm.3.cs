@@ -29,10 +29,9 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
         {
             // High-rate results may return null, which becomes an empty list so callers can always
             // iterate; the normal-rate path is returned as is.
-            // Next issue (high sampling): PathResult.HighSamplingResult, Operations.HighSamplingMeasInfos and HighSamplingFuncs are declared nowhere yet, as in the viewer's CutResultForm
-            return // KM.CutResultOverlayDataTypeMixIn.IsHighSampling(GetGraphDataConfig.DataType)
-                // ? pathRes.HighSamplingResult.GetTrends(info) ?? new List<float>()
-                /* : */ pathRes.GetTrend(info)
+            return KM.CutResultOverlayDataTypeMixIn.IsHighSampling(GetGraphDataConfig.DataType)
+                ? pathRes.HighSamplingResult.GetTrends(info) ?? new List<float>()
+                : pathRes.GetTrend(info)
                 ;
         }
 

@@ -380,20 +380,19 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
 
         {
 
-            // Next issue (high sampling): HighSamplingFuncs is declared nowhere yet, as the high sampling data of the viewer's CutResultForm
-            // var (success, selected) = HighSamplingFuncs.SelectHighSamplingConfig(OverlayConfig);
+            var (success, selected) = HighSamplingFuncs.SelectHighSamplingConfig(OverlayConfig);
 
-            // if (success.Not())
+            if (success.Not())
 
-            // {
+            {
 
-            // return;
+            return;
 
-            // }
-
+            }
 
 
-            // OverlayConfig.SelectedHighSpeedSampling = selected;
+
+            OverlayConfig.SelectedHighSpeedSampling = selected;
 
 
 

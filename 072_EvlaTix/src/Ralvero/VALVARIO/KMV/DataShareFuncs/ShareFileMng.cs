@@ -40,6 +40,7 @@ namespace EvlaTix.KMV.DataShareFuncs
                         .Case(TargetFormType.LoadEqualize, () => OpenLoadEqualize(filePath))
                         .Case(TargetFormType.TimeChart, () => OpenTimeChart(filePath))
                         .Case(TargetFormType.ProcessEndOverlay, () => OpenOverlayForm(filePath))
+                        .Case(TargetFormType.CutResultOverlay, () => OpenOverlayForm(filePath))
                         .Case(TargetFormType.BbsInfoMaintenance, () => OpenBbs(filePath))
                         .Case(TargetFormType.CutResultVersusProcessEnd, () => { })
                         .Case(TargetFormType.MakerChat, () => OpenMakerChat(filePath))
@@ -176,14 +177,12 @@ namespace EvlaTix.KMV.DataShareFuncs
         {
             // Overlay files need plugin support; without it the user gets the not-supported
             // message instead of a plugin error.
-            // Next issue: CutResultOverlayShareConfig (CutResultFormShareConfig.cs, out of the build) reads CutResultOverlayConfig as a child config
-            ThrowNotSupported();
-            // if (!Program.PluginMng.CutResultOverlaySupport)
-            // ThrowNotSupported();
-            // var config = new CutResultOverlayShareConfig();
-            // config.Read(filePath);
-            // McAccessCheck(config.Config.TargetMc.McId);
-            // OpenPlugin(config);
+            if (!Program.PluginMng.CutResultOverlaySupport)
+                ThrowNotSupported();
+            var config = new CutResultOverlayShareConfig();
+            config.Read(filePath);
+            McAccessCheck(config.Config.TargetMc.McId);
+            OpenPlugin(config);
         }
 
 

@@ -1,0 +1,37 @@
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+using System.Linq;
+
+namespace EvlaTix.KMLib.Operation
+{
+    /// <summary>
+    /// A high-speed sampling measurement the logger made during a cut: its sampling setting (CondId), the cut's
+    /// begin, and the measured span and sample interval. The day's measurements are "HighSamplings/{mcId}/{yyyyMMdd}.csv"
+    /// (condition id, cut begin, begin, end, interval msec); each recording is the cut's "HighSampling/{condition id}.csv".
+    /// </summary>
+    public class HighSamplingMeasInfo
+    {
+        public string McId { get; set; } = "";
+        public string CondId { get; set; } = "";
+        public DateTime CutBeginDate { get; set; }
+        public DateTime BeginDate { get; set; }
+        public DateTime EndDate { get; set; }
+        public double TrendInterval { get; set; }
+    }
+
+    public partial class Operations
+    {
+        /// <summary>The high-speed sampling measurements of the days read</summary>
+        public List<HighSamplingMeasInfo> HighSamplingMeasInfos { get; } = new List<HighSamplingMeasInfo>();
+
+        void ReadHighSamplingMeasInfos(FileCache cache, MachineInfo mc, List<DateTime> dates)
+        {
+            HighSamplingMeasInfos.Clear();
+            HighSamplingMeasInfos.AddRange(dates.SelectMany(d => ReadRows(cache, $"HighSamplings/{mc.McId}/{d:yyyyMMdd}.csv")).Select(c => new HighSamplingMeasInfo
+            {
+                McId = mc.McId, CondId = c[0], CutBeginDate = ParseDate(c[1]), BeginDate = ParseDate(c[2]), EndDate = ParseDate(c[3]), TrendInterval = double.Parse(c[4], CultureInfo.InvariantCulture),
+            }));
+        }
+    }
+}
