@@ -135,7 +135,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             config.TargetMc = Service.GetMcInfos(false, true, false, false).ToMachineInfos().Single(x => x.McId == "mc-001");
             Play(() => new ViewerPlugin().ShowCutResultOverlay(config),
                 (f => Drawn(f) && Named<Button>(f, "btnShowCutPathGraph").Enabled, f => Click(f, "btnShowCutPathGraph")),
-                (Is<CutPathGraphOverlayForm>(), f =>
+                (f => f is CutPathGraphOverlayForm && Named<Button>(f, "btnSave").Enabled, f =>
                 {
                     processes = Named<ComboBox>(f, "cboSelectProcess").Items.Cast<object>().Select(x => x.ToString()).ToList();
                     Click(f, "btnSave");

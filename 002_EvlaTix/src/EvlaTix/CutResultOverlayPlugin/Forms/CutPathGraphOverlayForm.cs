@@ -355,8 +355,8 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
             foreach (var image in images)
             {
                 // One file is written per image, with the key added to the chosen name, e.g.
-                // C:\out\g.png with key A becomes C:\out\g_A.png.
-                var dstFileName = $"{Path.GetDirectoryName(saveFile)}\\{Path.GetFileNameWithoutExtension(saveFile)}_{image.Key}{Path.GetExtension(saveFile)}";
+                // C:\out\g.png with key A becomes C:\out\g_A.png (the folder's separator is the system's).
+                var dstFileName = Path.Combine(Path.GetDirectoryName(saveFile), $"{Path.GetFileNameWithoutExtension(saveFile)}_{image.Key}{Path.GetExtension(saveFile)}");
 
                 image.Value.Save(dstFileName);
             }

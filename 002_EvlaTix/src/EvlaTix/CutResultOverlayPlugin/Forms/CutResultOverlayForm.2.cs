@@ -319,7 +319,8 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
             // example 5..5 becomes 4..6, so the 3D colour scale has a non-zero span.
             int adjust = (min).NearlyEquals(max) ? 1 : 0;
             Range<double> event_validValueRange = new Range<double>(min - adjust, max + adjust);
-            var selectTool = cboTools.SelectedItem<Nameable<int>>();
+            // 工具の選択がなければ全工具（工具リストを埋めるコードはまだない）
+            var selectTool = cboTools.SelectedItem<Nameable<int>>() ?? new Nameable<int>(string.Empty, Tool.InvalidNo);
             CutPathGraphOverlayForm form = new CutPathGraphOverlayForm { Owner = this };
             form.Init(res, TrendInfo, event_validValueRange, ToolSupport, selectTool);
             Program.Viewer.AddChildForm(form);

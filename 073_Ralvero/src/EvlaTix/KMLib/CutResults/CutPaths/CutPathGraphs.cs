@@ -70,6 +70,8 @@ namespace EvlaTix.KMLib.CutResults.CutPaths
         {
             this.seq = seq;
             this.config = config ?? new CutPathGraphConfig();
+            // whether it can be shown and saved has changed: its owner updates its toolbar
+            StateChange?.Invoke(this, EventArgs.Empty);
         }
 
         /// <summary>Redraws when the cut graph's trends or range change</summary>
