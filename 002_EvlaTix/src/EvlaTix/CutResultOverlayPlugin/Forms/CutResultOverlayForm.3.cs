@@ -286,6 +286,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
 
                 //工程終了情報を取得
                 RefreshProcessEnds();
+                ProcessSearchDataType = OverlayConfig.DataType;
 
                 //最新の一覧から、表示対象を取得する
                 var targetEnds = new List<ProcessEnd>();
