@@ -22,16 +22,30 @@ namespace EvlaTix.KMLib.Operation
 
     public partial class Operations
     {
-        /// <summary>The high-speed sampling measurements of the days read</summary>
-        public List<HighSamplingMeasInfo> HighSamplingMeasInfos { get; } = new List<HighSamplingMeasInfo>();
+        List<HighSamplingMeasInfo> highSamplingMeasInfos = new List<HighSamplingMeasInfo>();
+        Func<List<HighSamplingMeasInfo>> readHighSamplingMeasInfos;
+
+        /// <summary>The high-speed sampling measurements of the days read (their files are read on first use)</summary>
+        public List<HighSamplingMeasInfo> HighSamplingMeasInfos
+        {
+            get
+            {
+                if (readHighSamplingMeasInfos != null)
+                {
+                    highSamplingMeasInfos = readHighSamplingMeasInfos();
+                    readHighSamplingMeasInfos = null;
+                }
+                return highSamplingMeasInfos;
+            }
+        }
 
         void ReadHighSamplingMeasInfos(FileCache cache, MachineInfo mc, List<DateTime> dates)
         {
-            HighSamplingMeasInfos.Clear();
-            HighSamplingMeasInfos.AddRange(dates.SelectMany(d => ReadRows(cache, $"HighSamplings/{mc.McId}/{d:yyyyMMdd}.csv")).Select(c => new HighSamplingMeasInfo
+            readHighSamplingMeasInfos = () => dates.SelectMany(d => ReadRows(cache, $"HighSamplings/{mc.McId}/{d:yyyyMMdd}.csv")).Select(c => new HighSamplingMeasInfo
             {
-                McId = mc.McId, CondId = c[0], CutBeginDate = ParseDate(c[1]), BeginDate = ParseDate(c[2]), EndDate = ParseDate(c[3]), TrendInterval = double.Parse(c[4], CultureInfo.InvariantCulture),
-            }));
+                McId = mc.McId, CondId = c[0], CutBeginDate = ParseDate(c[1]), BeginDate = ParseDate(c[2]), EndDate = ParseDate(c[3]),
+                TrendInterval = double.Parse(c[4], CultureInfo.InvariantCulture),
+            }).ToList();
         }
     }
 }
