@@ -30,6 +30,7 @@ namespace System.Data.SQLite
         protected override DbCommand CreateDbCommand() => new SQLiteCommand("", this);
         public new SQLiteCommand CreateCommand() => new SQLiteCommand("", this);
         public override DataTable GetSchema(string collectionName) => Inner.GetSchema(collectionName);
+        public override DataTable GetSchema(string collectionName, string[] restrictionValues) => Inner.GetSchema(collectionName, restrictionValues);
 
         protected override void Dispose(bool disposing)
         {

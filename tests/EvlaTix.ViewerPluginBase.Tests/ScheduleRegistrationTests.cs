@@ -154,6 +154,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 }),
                 (Is<ConfigForm>(), f => f.Close()));
             Assert.Equal(new[] { "plan.csv Success" }, history);
+            // the viewer's next start opens the history kept (its table's columns read back from the file)
+            new ViewerPlugin().Term();
+            new ViewerPlugin().InitDevice();
         }
 
         [Fact]

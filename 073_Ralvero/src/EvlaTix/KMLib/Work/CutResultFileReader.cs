@@ -236,7 +236,7 @@ namespace EvlaTix.KMLib.Work
             var rows = lines.Skip(1).Select(x => x.Split(',')).ToList();
             for (int c = 0; c < infos.Count; c++)
             {
-                hs.Trends[infos[c]] = rows.Select(x => c < x.Length && double.TryParse(x[c], NumberStyles.Float, CultureInfo.InvariantCulture, out var v) ? v : double.NaN).ToList();
+                hs.Add(infos[c], rows.Select(x => c < x.Length && float.TryParse(x[c], NumberStyles.Float, CultureInfo.InvariantCulture, out var v) ? v : float.NaN).ToList());
             }
             result.TargetPathResult.HighSamplingResult = hs;
             return true;

@@ -7,18 +7,30 @@ using EvlaTix.KMLib.Operation;
 namespace EvlaTix.KMLib.Work
 {
     /// <summary>
-    /// A path's high-speed sampling recording of one measurement (CutResultFileReader.ReadHighSamplingData):
-    /// the measurement it is, and each trend's samples, taken every Info.TrendInterval msec from Info.BeginDate
+    /// A path's high-speed samples: a measurement's recording (CutResultFileReader.ReadHighSamplingData) or the
+    /// values a run recorded. Each trend's samples are kept under its HighSamplingIndex, taken every
+    /// Info.TrendInterval msec from Info.BeginDate.
     /// </summary>
     public class HighSamplingResult
     {
         public HighSamplingMeasInfo Info { get; set; } = new HighSamplingMeasInfo();
-        public Dictionary<CutResultTrendInfo, List<double>> Trends { get; } = new Dictionary<CutResultTrendInfo, List<double>>();
+        public Dictionary<int, List<float>> Trends { get; } = new Dictionary<int, List<float>>();
+        public List<CutResultTrendInfo> CutResultTrendInfos { get; } = new List<CutResultTrendInfo>();
 
-        public IEnumerable<CutResultTrendInfo> CutResultTrendInfos => Trends.Keys;
+        /// <summary>Adds the values of a trend under the next index</summary>
+        public void Add(CutResultTrendInfo info, List<float> values)
+        {
+            info.HighSamplingIndex = Trends.Count;
+            Trends[info.HighSamplingIndex] = values;
+            CutResultTrendInfos.Add(info);
+        }
 
         /// <summary>The samples of a trend; null where the recording has none</summary>
-        public List<float> GetTrends(CutResultTrendInfo info) => Trends.ValueOrDefault(info)?.Select(x => (float)x).ToList();
+        public List<float> GetTrends(CutResultTrendInfo info)
+        {
+            var held = CutResultTrendInfos.FirstOrDefault(x => x.Equals(info));
+            return held == null ? null : Trends[held.HighSamplingIndex];
+        }
 
         /// <summary>The time of each sample, one every intervalMsec from the measurement's begin</summary>
         public List<DateTime> GetDates(double intervalMsec)
