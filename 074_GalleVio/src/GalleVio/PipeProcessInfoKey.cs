@@ -13,6 +13,8 @@ namespace GalleVio
         public string ProcessName { get; set; } = "";
         public string PrgName { get; set; } = "";
         public string Material { get; set; } = "";
+        /// <summary>A column that stays last whatever the order (the Kaizen app's totals)</summary>
+        public bool IsLastKey { get; set; }
 
         public string MainProgramName => PrgName;
 

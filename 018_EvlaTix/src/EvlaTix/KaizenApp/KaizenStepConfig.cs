@@ -14,7 +14,6 @@ using EvlaTix.KMVL.KaizenApps;
 
 using EvlaTix.KaizenApp.Controls;
 using EvlaTix.KaizenApp.Enums;
-using EvlaTix.KaizenApp.Plugins;
 using EvlaTix.KaizenApp.WorkerLink;
 using GalleVio.KaizenApps.Graph2Bs;
 using GalleVio;
@@ -42,6 +41,21 @@ namespace EvlaTix.KaizenApp
         public ToolingProcessKey ToolInfo { get; set; }
 
         protected override string DefaultFilePath => "";              //Will not be read or write from a file.
+
+        /// <summary>
+        /// The lines and the period are kept (the next wizard starts with them, a month ago by default); reading
+        /// resets the selections made in the steps.
+        /// </summary>
+        public KaizenStepConfig()
+        {
+            var lastMonth = DateTime.Today.AddMonths(-1).ToFirstDayOfMonth();
+            Flow = new IniFlow<KaizenStepConfig>(this);
+            Flow.Add(x => x.McIds, new List<string>());
+            Flow.Add(x => x.StartMonth, lastMonth);
+            Flow.Add(x => x.EndMonth, lastMonth);
+            Flow.AddRead(ClearInfos);
+            Clear();
+        }
 
         /// <summary>
         /// The range always covers whole months, from the first day of StartMonth to the last day

@@ -10,10 +10,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Data.Keys;
-using EvlaTix.KMLib.Data.Values;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.KaizenApps;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.ToolRelated;
@@ -29,7 +26,6 @@ using GalleVio.AzureDb.SearchConditions;
 using GalleVio.KaizenApps;
 using GalleVio.KaizenApps.Graph2Bs;
 using GalleVio.ServiceArgses;
-using static Ralvero.Common.ObjectMixIn;
 
 namespace EvlaTix.KaizenApp
 {
@@ -899,9 +895,9 @@ namespace EvlaTix.KaizenApp
             var listItems = new List<KmSelectFormItem<Action>>
             {
                 new KmSelectFormItem<Action>(ResStr(15), () => ShowKaizenConsiderResultSave(mc),
-                                             Resources.KaizenConsiderResultSave),
+                                             Properties.Resources.KaizenConsiderResultSave),
                 new KmSelectFormItem<Action>(ResStr(16), () => ShowKaizenConsiderHistory(mc),
-                                             Resources.KaizenConsiderHistory),
+                                             Properties.Resources.KaizenConsiderHistory),
             };
 
             var form = new KmSelectForm<Action> {Size = new Size(500, 500)};

@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using Ralvero.Common.Data;
-using ViewerPlugin;
 
 namespace EvlaTix.KaizenApp {
   /// <summary>

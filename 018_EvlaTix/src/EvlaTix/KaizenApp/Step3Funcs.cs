@@ -18,10 +18,10 @@ namespace EvlaTix.KaizenApp {
       foreach (var func in funcList) {
         var ft = func.Type;
         ret.Add(
-          new MenuItem(name: ft.Name(mt),
+          new MenuItem(text: ft.Name(mt),
                        action: () => func.Action(seq),
-                       bmp: Properties.Resources.kaizen_arrow,
-                       orderNo: ft.OrderNo(),
+                       icon: Properties.Resources.kaizen_arrow,
+                       positionIndex: ft.OrderNo(),
                        category: category));
       }
       return ret;

@@ -51,7 +51,7 @@ namespace EvlaTix.KaizenApp {
     }
 
     public List<CuttingCondition2> Conditions { get; set; } = new List<CuttingCondition2>();
-    List<WorkMaterial> WorkMaterials => Program.Viewer.DbManager.WorkMaterials;
+    List<GalleVio.WorkMaterial> WorkMaterials => Program.Viewer.DbManager.WorkMaterials;
     List<ToolCategory> ToolCategories => Program.Viewer.DbManager.ToolInfos.ToolCategories;
 
     public string GetWorkMaterial() {

@@ -23,8 +23,8 @@ namespace EvlaTix.KaizenApp
         public override IList<MenuItem> GetDefaultFavoriteMenuItems() => new List<MenuItem> { MenuItem };
 
         private MenuItem MenuItem
-            => new MenuItem(ResStr2(1), () => new KaizenStepSeq().Show(), Properties.Resources.KaizenApp, boundaryType: MenuCategory.None,
-                toolTipText: ResStr2(2), tag: MenuId);
+            => new MenuItem(ResStr2(1), () => new KaizenStepSeq().Show(), Properties.Resources.KaizenApp, category: MenuCategory.None,
+                tooltip: ResStr2(2), menuId: MenuId);
 
         internal static Config Config { get; } = new Config();
 

@@ -53,8 +53,12 @@ namespace EvlaTix.KMLib
         }
 
         /// <summary>Writes the path's tools (ExportToolInfo, with the machine's name) to a new workbook at filePath; false when it can't be written</summary>
+        /// <summary>Why the last Export failed ("" after a success)</summary>
+        public string ErrMsg { get; private set; } = "";
+
         public bool Export(string filePath, MachineInfo mc)
         {
+            ErrMsg = "";
             try
             {
                 using (var package = new ExcelPackage())
@@ -66,6 +70,7 @@ namespace EvlaTix.KMLib
             }
             catch (System.Exception ex) when (ex is IOException || ex is System.UnauthorizedAccessException || ex is System.InvalidOperationException)
             {
+                ErrMsg = ex.Message;
                 return false;
             }
         }

@@ -135,6 +135,8 @@ namespace GalleVio.AzureDb
         Week = Weekly,
         Month = Monthly,
         Day = Daily,
+        DailyReport = Daily,
+        IsNotOperating = Daily,
     }
 
     /// <summary>

@@ -14,8 +14,8 @@ namespace GalleVio.AzureDb
         public string Id { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string McId { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string AggregatedMonth { get; set; } = "";
+        [Column(DbType = "DateTime2 NOT NULL")]
+        public DateTime AggregatedMonth { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string PartsNum { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]

@@ -19,5 +19,16 @@ namespace GalleVio.KaizenApps
         [KeyValue("Name", 3)]
         [KeyValue("IsConsidered", true)]
         NotApplicable = 2,
+
+        // other names of a member above (the Kaizen app names them so)
+        [KeyValue("Name", 1)]
+        [KeyValue("IsConsidered", false)]
+        NotConsider = NotConsidered,
+        [KeyValue("Name", 1)]
+        [KeyValue("IsConsidered", false)]
+        CanNotConsider = NotConsidered,
+        [KeyValue("Name", 3)]
+        [KeyValue("IsConsidered", true)]
+        Validated = NotApplicable,
     }
 }

@@ -38,5 +38,7 @@ namespace GalleVio.KaizenApps
         All,
         /// <summary>A pause the machine made itself (an M code's stop)</summary>
         Auto,
+        // another name of a member above (the Kaizen app names it so)
+        Others = Other,
     }
 }

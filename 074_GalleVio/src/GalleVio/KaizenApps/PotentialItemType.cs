@@ -21,5 +21,17 @@ namespace GalleVio.KaizenApps
 
         [KeyValue("Name", 5)]
         ChipFragmentPotential = 4,
+
+        // other names of the members above (the Kaizen app names them so)
+        [KeyValue("Name", 1)]
+        Tool = ToolImpPotential,
+        [KeyValue("Name", 2)]
+        Tap = TapFastRewindPotential,
+        [KeyValue("Name", 3)]
+        Equalize = EqualizePotential,
+        [KeyValue("Name", 4)]
+        Chatter = ChatterControlPotential,
+        [KeyValue("Name", 5)]
+        ChipFragment = ChipFragmentPotential,
     }
 }

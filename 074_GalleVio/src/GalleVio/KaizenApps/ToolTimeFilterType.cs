@@ -7,5 +7,8 @@ namespace GalleVio.KaizenApps
     {
         ProcessName = 0,
         ProgramName = 1,
+        // other names of the members above (the Kaizen app names them so): by the process, by the program number
+        Process = ProcessName,
+        ByNo = ProgramName,
     }
 }

@@ -115,7 +115,7 @@ internal class ConsiderResultSaveForm : KmDialogBase {
         }
 
         DgvInit();
-        this.editor.Update(receiveData: false);
+        this.editor.Update(doCtlToConfig: false);
     }
 
     private void DgvInit() {
@@ -335,7 +335,7 @@ internal class ConsiderResultSaveForm : KmDialogBase {
         }
 
         this.Seq.ChangeEditedResultType(selectedResultType);
-        this.editor.Update(receiveData: false);
+        this.editor.Update(doCtlToConfig: false);
     }
 
     private void dgv_SortCompare(object sender, SWF.DataGridViewSortCompareEventArgs e) {

@@ -446,7 +446,7 @@ namespace EvlaTix.KaizenApp.Controls
             });
         }
 
-        public override (bool IsRight, string Message) MoveNextVerification() {
+        public override (bool, string) MoveNextVerification() {
 
             if (SelectedMc == null) {
                 return (false, ResStr(02));
@@ -545,7 +545,7 @@ namespace EvlaTix.KaizenApp.Controls
                     foreach (var dataClm in DataGraphClms) {
                         var da = dataClm.TagOrDefault<GraphDataType>();
                         var cell = dgv[dataClm, i].AsHBarChart();
-                        SetDgvHBarChartValue(cell, da.GraphColor(), dataDict[da], valueMax: valueMax);
+                        SetDgvHBarChartValue(cell, da.GraphColor(), dataDict[da], maxValue: valueMax);
                     }
 
                     var rateCell = dgv[clmPotentialRate, i].AsHBarChart();

@@ -15,7 +15,6 @@ using GalleVio;
 using Steema.TeeChart;
 using Steema.TeeChart.Drawing;
 using Steema.TeeChart.Styles;
-using KmResources = ViewerPlugin.ResStr;
 using ResString = Ralvero.Common.ResString;
 
 #region UsingStatement
@@ -448,7 +447,7 @@ namespace EvlaTix.KaizenApp.Controls
 
         private static string ResStr(int no)
         {
-            return KmResources.Get("Step2CCtrl", no);
+            return ViewerPlugin.ResStr.Get("Step2CCtrl", no);
         }
 
         private void SetConfig()

@@ -1,5 +1,4 @@
 using Ralvero.Common.UI;
-using EvlaTix.KaizenApp.MenuFunctions;
 using EvlaTix.KMLib.Controls;
 namespace EvlaTix.KaizenApp.Controls
 {

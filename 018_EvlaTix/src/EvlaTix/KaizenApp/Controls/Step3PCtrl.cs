@@ -1,8 +1,6 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KaizenApp.CalcSeqs;
-using EvlaTix.KaizenApp.CalcSeqs.FormulaParts;
-using EvlaTix.KaizenApp.MenuFunctions;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMVL.KaizenApps;
@@ -13,6 +11,8 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using static EvlaTix.KMLib.AnyClass;
+using static EvlaTix.KaizenApp.KaizenAppMixIns;
+using GalleVio;
 using KmL = EvlaTix.KMLib;
 using KPLib = EvlaTix.ViewerPluginBase.Program;
 using MicsDb = GalleVio.AzureDb;
@@ -52,7 +52,7 @@ namespace EvlaTix.KaizenApp.Controls
 		/// <summary>
 		///  被削材
 		/// </summary>
-		private List<MicsModel.WorkMaterial> WorkMaterials
+		private List<GalleVio.WorkMaterial> WorkMaterials
 		{
 			get { return KPLib.Viewer.DbManager.WorkMaterials; }
 		}
@@ -383,7 +383,7 @@ namespace EvlaTix.KaizenApp.Controls
 			// This runs after all header texts are set, so each "mm" in them becomes the account's
 			// length unit.
 			SetHeaderLengthText((dgvTool.Columns));
-			SetHeaderLengthText((dgvData.Cells));
+			SetHeaderLengthText((dgvData.Columns));
 			dgvTool.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells);
 			//セル高さ 自動調整
 			dgvTool.ResizeAutoHeight();

@@ -5,14 +5,10 @@ using System.Drawing;
 using System.Windows.Forms;
 
 using Ralvero.Common;
-using Ralvero.Common.CsvOutput;
 using Ralvero.Common.Data;
-using Ralvero.Common.StrMapping.Converters.Basic;
 using Ralvero.Common.UI;
-using EvlaTix.KaizenApp.Sequence;
 using EvlaTix.KaizenApp.ShareConfig;
 using EvlaTix.KMVL;
-using EvlaTix.KMVL.BasicObjectStructure;
 using EvlaTix.KMVL.KaizenApps;
 using Steema.TeeChart.Styles;
 

@@ -8,12 +8,9 @@ using System.Windows.Forms;
 using Drawing = System.Drawing;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Linq;
 using System.ComponentModel;
-using ViewerPlugin;
 using WorkerLink = EvlaTix.KaizenApp.WorkerLink;
 using EvlaTix.KMLib;
-using InfLib40;
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.KaizenApp.CalcSeqs;
 using EvlaTix.KMLib.Controls;
@@ -159,7 +156,7 @@ namespace EvlaTix.KaizenApp.Controls
 
         }
 
-        public override (bool isSuccess, string errMsg) MoveNextVerification()
+        public override (bool, string) MoveNextVerification()
         {
             // Hands the selection and the stop list from the last fetch to the next step. This
             // check always succeeds.

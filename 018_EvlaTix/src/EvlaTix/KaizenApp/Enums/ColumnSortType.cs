@@ -27,6 +27,12 @@ namespace EvlaTix.KaizenApp.Enums
         /// </summary>
         [ColumnSortType(ResNo = 3)]
         PauseTime = 3,
+
+        // other names of the members above (Step2BCtrl names them so)
+        [ColumnSortType(ResNo = 1)]
+        ProcessName = HeaderText,
+        [ColumnSortType(ResNo = 2)]
+        Time = ProcessTime,
     }
 
     internal sealed class ColumnSortTypeAttribute : Attribute
@@ -37,7 +43,9 @@ namespace EvlaTix.KaizenApp.Enums
 
 namespace EvlaTix.KaizenApp.Enums
 {
+    using System.Collections.Generic;
     using Ralvero.Common;
+    using Ralvero.Common.Data;
     using EvlaTix.KaizenApp.Enums;
     using EvlaTix.KMVL.KaizenApps;
 
@@ -47,7 +55,7 @@ namespace EvlaTix.KaizenApp.Enums
         /// Only the listed graph types have a default sort; any other value throws
         /// ArgumentOutOfRangeException.
         /// </summary>
-        public static ColumnSortType GetDefaultFromDataType(GraphDataType type)
+        public static ColumnSortType GetDefaultFromDataType(this GraphDataType type)
         {
             switch (type)
             {
@@ -77,6 +85,10 @@ namespace EvlaTix.KaizenApp.Enums
         /// <summary>
         /// Private and not called within this class.
         /// </summary>
+        /// <summary>The orders step 2B offers for the data type: by the header, and by the process or the pause time</summary>
+        public static List<ColumnSortType> GetAll(GraphDataType type)
+            => new List<ColumnSortType> { ColumnSortType.HeaderText, type.IsPauseType() ? ColumnSortType.PauseTime : ColumnSortType.ProcessTime };
+
         private static bool IsPauseType(this GraphDataType type)
         {
             return type.EqualsAny(GraphDataType.PauseTimeExceptChange, GraphDataType.PauseTimeChange) ||

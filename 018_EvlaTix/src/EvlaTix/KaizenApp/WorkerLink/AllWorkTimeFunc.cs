@@ -4,6 +4,7 @@ using Ralvero.Common.Data;
 using EvlaTix.KaizenApp.Controls;
 using GalleVio.KaizenApps;
 using GalleVio.KaizenApps.Graph2Bs;
+using GalleVio.ServiceArgses;
 using static EvlaTix.ViewerPluginBase.Program;
 
 namespace EvlaTix.KaizenApp.WorkerLink

@@ -4,10 +4,10 @@ namespace EvlaTix.KaizenApp
     using System.Collections.Generic;
     using System.Linq;
     using Ralvero.Common;
+    using Ralvero.Common.Data;
     using EvlaTix.KaizenApp.CalcSeqs;
     using EvlaTix.KaizenApp.WorkerLink;
     using EvlaTix.KMLib;
-    using EvlaTix.KMLib.KaizenApps;
     using EvlaTix.KMLib.ToolRelated;
     using EvlaTix.KMVL.KaizenApps;
     using EvlaTix.ViewerPluginBase;
@@ -592,7 +592,7 @@ namespace EvlaTix.KaizenApp
                 // CSV-group machines report sub-process times. All others report tool times, and
                 // only machining centres get tool names filled in.
                 var times = info.MajorType.IsCsvGroup().Not()
-                    ? SearchToolProcessTimes(
+                    ? (IEnumerable<IProcessTimes>)SearchToolProcessTimes(
                         config, config.SelectedFilterType, info.MajorType.IsMc())
                     : SearchSubProcessNetTimes(config, config.SelectedFilterType);
                 return new List<IProcessTimes>(times);
@@ -970,7 +970,7 @@ namespace EvlaTix.KaizenApp
                 {
                     var key = new KaizenPotentialInfoKey(type, mcid,
                         new ProcessAndToolInfoKey(process,
-                            ToolBase.NoToStr(toolInf.ToolNo, toolInf.ToolIsH)));
+                            EvlaTix.KMLib.ToolRelated.ToolBase.NoToStr(toolInf.ToolNo, toolInf.ToolIsH)));
                     if (PotentialIsConsider(seqPotentialHistData, key))
                     {
                         // The entry is set to zero, not removed, so the process still appears with

@@ -18,8 +18,9 @@ using GalleVio.AzureDb.Plugin;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.AzureDb.SearchConditions.Plugin;
 using GalleVio.SqlServerModel;
-using ViewerPlugin;
 using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMLib.Forms;
+using Program = EvlaTix.ViewerPluginBase.Program;
 
 namespace EvlaTix.KaizenApp
 {

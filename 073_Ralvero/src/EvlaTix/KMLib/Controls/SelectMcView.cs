@@ -123,6 +123,22 @@ namespace EvlaTix.KMLib.Controls
         public Color TreeForeColor { get => tvItems.ForeColor; set => tvItems.ForeColor = value; }
         public BorderStyle TreeBorderStyle { get => tvItems.BorderStyle; set => tvItems.BorderStyle = value; }
 
+        private CheckedTreeViewFilterConfig _baseFilter = new CheckedTreeViewFilterConfig();
+        /// <summary>The saved text filter: when on, only the machines whose name or line holds its text are shown</summary>
+        public CheckedTreeViewFilterConfig BaseFilterConfig
+        {
+            get => _baseFilter;
+            set
+            {
+                _baseFilter = value ?? new CheckedTreeViewFilterConfig();
+                SetFilter(x => !_baseFilter.Use || string.IsNullOrEmpty(_baseFilter.Text)
+                    || (x.Name ?? "").Contains(_baseFilter.Text) || (x.LineName ?? "").Contains(_baseFilter.Text));
+            }
+        }
+
+        /// <summary>The text filter in force (to save it for the next time)</summary>
+        public CheckedTreeViewFilterConfig GetFilter() => _baseFilter;
+
         /// <summary>Shows only the machines for which filter is true</summary>
         public void SetFilter(Func<MachineInfo, bool> filter)
         {

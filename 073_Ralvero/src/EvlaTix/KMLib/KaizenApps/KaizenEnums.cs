@@ -118,41 +118,72 @@ namespace EvlaTix.KMVL.KaizenApps
         EqualPotential = EqualizePotential,
     }
 
-    /// <summary>Step of the Kaizen (improvement) analysis</summary>
+    /// <summary>Step of the Kaizen (improvement) analysis; StepNo is its number in the step labels, DefaultNextStep
+    /// None where the step is the last (KaizenStepTypeMixIn reads both)</summary>
+    [Ralvero.Common.Data.KeyValue("StepNo", 0)]
+    [Ralvero.Common.Data.KeyValue("DefaultNextStep", None)]
     public enum KaizenStepType
     {
         None = 0,
+        [Ralvero.Common.Data.KeyValue("StepNo", 1), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step1)]
         Step0,
+        [Ralvero.Common.Data.KeyValue("StepNo", 1), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2A)]
         Step1,
-        Step1ImprovementPlan,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2B)]
         Step2A,
-        Step2A_ParameterDetail,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2C)]
         Step2B,
-        Step2B_P,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step3)]
         Step2C,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step3)]
         Step2_Potential,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2_StopWorkTimeDet)]
         Step2_StopWorkTime,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2)]
         Step2_StopWorkTimeDet,
+        [Ralvero.Common.Data.KeyValue("StepNo", 3)]
         Step3,
+        [Ralvero.Common.Data.KeyValue("StepNo", 3)]
         Step3P,
+        [Ralvero.Common.Data.KeyValue("StepNo", 3)]
         Step3_WelderAlarm,
-        GraphSelectionFor2B_LineDetail,
-        IncorrectLaneSelectionMC_InDevelopment,
-        LineSelectionFor2ADetail,
-        LineSelectionFor2B_WorkLinkDetail,
-        LineSelectionFor3,
-        LineSelectionFor3_InDevelopment,
-        LineSelectionForFirstStepOfMass,
-        LineSelectionForWorkerWorkDetail_InDevelopment,
         OperationSituation,
         ProcessCapability,
-        SelectLineFor2AOf2ConditionSelectionsForMass,
-        StopWorkTimeDetail,
-        StopWorkTimeSummry,
-        Welder_GraphSelection_InDevelopment,
-        WorkerWorkDetail_InDevelopment,
-        画面2_動作アラームの設定,
-        // other spellings of the members above
+        // other names of the members above (the Kaizen app's step sequence and controls name them so)
+        [Ralvero.Common.Data.KeyValue("StepNo", 1), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2A)]
+        Step1ImprovementPlan = Step1,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step3)]
+        Step2B_P = Step2_Potential,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step3)]
+        Step2A_ParameterDetail = Step2_Potential,
+        [Ralvero.Common.Data.KeyValue("StepNo", 3)]
         Step3WelderAlarm = Step3_WelderAlarm,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2_StopWorkTimeDet)]
+        StopWorkTimeSummry = Step2_StopWorkTime,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2)]
+        StopWorkTimeDetail = Step2_StopWorkTimeDet,
+        IncorrectLaneSelectionMC_InDevelopment = None,
+        [Ralvero.Common.Data.KeyValue("StepNo", 1), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step1)]
+        LineSelectionForFirstStepOfMass = Step0,
+        [Ralvero.Common.Data.KeyValue("StepNo", 1), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2A)]
+        SelectLineFor2AOf2ConditionSelectionsForMass = Step1,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2B)]
+        LineSelectionFor2ADetail = Step2A,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2B)]
+        画面2_動作アラームの設定 = Step2A,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2C)]
+        GraphSelectionFor2B_LineDetail = Step2B,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step3)]
+        LineSelectionFor2B_WorkLinkDetail = Step2C,
+        [Ralvero.Common.Data.KeyValue("StepNo", 3)]
+        LineSelectionFor3 = Step3,
+        [Ralvero.Common.Data.KeyValue("StepNo", 3)]
+        LineSelectionFor3_InDevelopment = Step3P,
+        [Ralvero.Common.Data.KeyValue("StepNo", 3)]
+        Welder_GraphSelection_InDevelopment = Step3_WelderAlarm,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2), Ralvero.Common.Data.KeyValue("DefaultNextStep", Step2_StopWorkTimeDet)]
+        LineSelectionForWorkerWorkDetail_InDevelopment = Step2_StopWorkTime,
+        [Ralvero.Common.Data.KeyValue("StepNo", 2)]
+        WorkerWorkDetail_InDevelopment = Step2_StopWorkTimeDet,
     }
 }

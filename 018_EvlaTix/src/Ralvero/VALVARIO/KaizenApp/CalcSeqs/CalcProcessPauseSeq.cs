@@ -1,14 +1,10 @@
-using EvlaTix.KaizenApp.Dialogs;
-using EvlaTix.KaizenApp.Graph2;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.KaizenApps;
 using EvlaTix.KMVL.KaizenApps;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.AzureDb.Plugin;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.KaizenApps;
-using GalleVio.KaizenApps.Graph2;
 using GalleVio.KaizenApps.Graph2Bs;
 using System;
 using System.Collections.Generic;

@@ -2,19 +2,15 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
-using EvlaTix.KaizenApp.Dialogs;
-using EvlaTix.KaizenApp.Graph2;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.KaizenApps;
-using EvlaTix.KMVL.MachineInfos;
 using EvlaTix.ViewerPluginBase;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using GalleVio.AzureDb;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.KaizenApps;
-using EvlaTix.KMLib.MachineInfos;
 using EvlaTix.KMVL;
+using Program = EvlaTix.ViewerPluginBase.Program;
 
 namespace EvlaTix.KaizenApp.ConsiderResultSaves
 {
@@ -93,7 +89,7 @@ namespace EvlaTix.KaizenApp.ConsiderResultSaves
         {
             // Ascending sort by considered date makes LastOrDefault below pick the most recently
             // considered stored result.
-            dbs.Sort(x => x.ConsideredDate);
+            dbs.Sort((x, y) => x.ConsideredDate.CompareTo(y.ConsideredDate));
             return locals.ToList(x =>
             {
                 var db = dbs.LastOrDefault(d => d.EqualsKey(x));

@@ -100,7 +100,7 @@ namespace EvlaTix.KaizenApp.Controls
             mcView.SetValueNameSelector<MachineInfo>(x => x.LineName);
         }
 
-        public override (bool Succeeded, string ErrorMessage) MoveNextVerification()
+        public override (bool, string) MoveNextVerification()
         {
             // Runs the same handling as a control edit before the checks below read Seq.Config.
             OnCtlChange(true);

@@ -9,15 +9,11 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMVL.API;
 using EvlaTix.KMVL.KaizenApps;
 using EvlaTix.KaizenApp;
 using EvlaTix.KaizenApp.Controls;
-using EvlaTix.KaizenApp.FilterController;
-using EvlaTix.KaizenApp.Model;
 using GalleVio;
 using GalleVio.KaizenApps;
-using ViewerPlugin;
 
 namespace EvlaTix.KaizenApp.Controls
 {

@@ -9,21 +9,16 @@ using static Ralvero.Common.Data.BoolMixIn;
 using static Ralvero.Common.Data.IDictionaryMixIn;
 using static Ralvero.Common.Data.DoubleMixIn;
 using static Ralvero.Common.Data.IEnumerableMixIn;
-using static Ralvero.Common.Data.IGroupingMixIn;
 using static Ralvero.Common.Data.IListMixIn;
 using static Ralvero.Common.Data.KeyValuePairMixIn;
-using static Ralvero.Common.Data.StringMixIn;
-using static Ralvero.Common.Data.ColorMixIn;
 using static Ralvero.Common.UI.ComboBoxMixIn;
 using static Ralvero.Common.UI.DataGridViewMixIn;
 using static Ralvero.Common.UI.DataGridViewCellMixIn;
-using static EvlaTix.KaizenApp.Controls.Step3Funcs;
+using static EvlaTix.KaizenApp.Step3Funcs;
 using static EvlaTix.KaizenApp.Controls.StepCtrlBase;
 using static EvlaTix.KaizenApp.Enums.KaizenFuncType;
 using static EvlaTix.KMLib.Controls.Gui;
 using static EvlaTix.KMVL.KaizenApps.GraphDataTypeMixin;
-using static GalleVio.Enums.AccountAttributeTypeMixin;
-using static ViewerPlugin.ResStr;
 using static EvlaTix.ViewerPluginBase.Program;
 
 namespace EvlaTix.KaizenApp.Controls
@@ -130,12 +125,12 @@ namespace EvlaTix.KaizenApp.Controls
                 dgv.Visible = false;
 
                 lblHeader1.Text = CurrentMc?.Name ?? "";
-                lblHeader2.Text = FormatStr(ResStr(1), Config.SelectedAlarmName);
+                lblHeader2.Text = ResStr(1).FormatStr(Config.SelectedAlarmName);
 
                 // These headers replace the constructor's text on every draw, and the total
                 // column's header names the current display item.
                 colStepNo.HeaderText = ResStr(2);
-                colJobNo.HeaderText = FormatStr(ResStr(3), _StepCtrlConfig.ToName(_StepCtrlConfig.DisplayItem));
+                colJobNo.HeaderText = ResStr(3).FormatStr(_StepCtrlConfig.ToName(_StepCtrlConfig.DisplayItem));
 
                 DataGridViewColumn sortCol;
                 SortOrder sortOrder;
@@ -254,14 +249,14 @@ namespace EvlaTix.KaizenApp.Controls
             var columns = dgv.Columns.ToList().Skip(2).ToDictionary(col => col.Name, col => col);
 
             // Counts are shown as whole numbers and minutes to one decimal place.
-            string SelectFormat() => _StepCtrlConfig.DisplayItem == ShareConfig.Step3WelderAlarmCtrlConfig.DisplayItemType.Count ? "0" : "0.0";
+            string SelectFormat() => _StepCtrlConfig.DisplayItem == ShareConfig.Step3WelderAlarmCtrlConfig.DisplayItemType.AlarmCount ? "0" : "0.0";
 
             dgv.Rows.Clear();
             // Row 0 holds totals and bar charts, and rows 1 to n hold one step each. With no
             // alarms only the totals row exists.
             dgv.RowCount = _Alarms.Steps.Count + 1;
 
-            dgv[colStepNo, 0].Value = FormatStr(ResStr(5), _StepCtrlConfig.ToName(_StepCtrlConfig.DisplayItem));
+            dgv[colStepNo, 0].Value = ResStr(5).FormatStr(_StepCtrlConfig.ToName(_StepCtrlConfig.DisplayItem));
 
             // Row 0 of this column is replaced with a plain 16pt text cell holding the grand
             // total, so it is not a horizontal bar cell. The bar loop below therefore starts at
@@ -290,7 +285,7 @@ namespace EvlaTix.KaizenApp.Controls
                         Alignment = DataGridViewContentAlignment.BottomCenter,
                     },
                     ChartValue = ev(_Alarms.JobSumValue(job)),
-                    ChartColor = GraphColor(KMVL.KaizenApps.GraphDataType.Job, KMLib.OperationType.Eng),
+                    ChartColor = KMVL.KaizenApps.GraphDataTypeMixin.GraphColor(KMVL.KaizenApps.GraphDataType.Job),
                     YAxisMax = ev(_Alarms.JobMaxValue) * 1.1,
                 };
             }
@@ -340,7 +335,7 @@ namespace EvlaTix.KaizenApp.Controls
         {
             // The conditional widens the int count to double, so both display modes put a boxed
             // double in the cell.
-            return _StepCtrlConfig.DisplayItem == ShareConfig.Step3WelderAlarmCtrlConfig.DisplayItemType.Count ? value.count : value.min;
+            return _StepCtrlConfig.DisplayItem == ShareConfig.Step3WelderAlarmCtrlConfig.DisplayItemType.AlarmCount ? value.count : value.min;
         }
 
         /// <summary>
@@ -365,7 +360,7 @@ namespace EvlaTix.KaizenApp.Controls
                 {
                     // For example, two alarms lasting 90 s and 30 s under the same step and job
                     // give (2, 2.0).
-                    _valueDic[key] = (value.Count, value.Sum(x => (x.x.AlarmEndDate - x.x.AlarmStartDate).TotalMinutes));
+                    _valueDic[key] = (value.Count(), value.Sum(x => (x.x.AlarmEndDate - x.x.AlarmStartDate).TotalMinutes));
                 }
 
                 // Steps and jobs are ordered as strings, not numbers, so "12" comes before "9".

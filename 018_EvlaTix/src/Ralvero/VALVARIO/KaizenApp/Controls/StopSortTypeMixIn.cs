@@ -4,22 +4,7 @@ using System.Collections.Generic;
 using System.Drawing;
 
 using Ralvero.Common.Data;
-using Ralvero.FW;
-using Ralvero.FW.CmnCtrl;
-using EvlaTix.KMVL.KaizenApp.Controls;
-using EvlaTix.KMVL.KaizenApp.Data;
-using EvlaTix.KMVL.KaizenApp.DataModel;
 using EvlaTix.KMVL.KaizenApps;
-using EvlaTix.KPA.KaizenApp.Controls;
-using EvlaTix.KPA.KaizenApp.Data;
-using EvlaTix.KPA.KaizenApp.DataModel;
-using EvlaTix.KPA.KaizenApp.Properties;
-using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.Client.Data;
-using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.Client.Exchange;
-using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.Client.Graph;
-using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.ViewerLib;
-using ViewerPlugin.Ctrl;
-using ViewerPlugin.Viewer;
 
 #if THREETIER
 using Ralvero.SDM.IXBERIA_153931300_KM.KomMics.ServerModelClient.TypedMessage;

@@ -16,12 +16,9 @@ using OfficeOpenXml.Drawing.Chart;
 using OfficeOpenXml.FormulaParsing.Excel.Functions;
 using OfficeOpenXml.Style;
 using OfficeOpenXml.Table;
-using ViewerPlugin;
-using static EvlaTix.KaizenApp.Seq;
-using static EvlaTix.KaizenApp.Enums;
-using static EvlaTix.KaizenApp.LogicOut;
-using static EvlaTix.KaizenApp.WorkerLink;
 using static EvlaTix.KaizenApp.CalcSeqs.CalcProcessStop;
+using EvlaTix.KaizenApp.WorkerLink;
+using EvlaTix.KMLib.Forms;
 
 namespace EvlaTix.KaizenApp.Controls
 {
@@ -317,7 +314,7 @@ namespace EvlaTix.KaizenApp.Controls
 
         public override void OutputExcel()
         {
-            var fileName = GetDefaultExcelPath();
+            var fileName = Seq.GetDefaultExcelPath();
             var ext = ".xlsx";
             var savePath = KmSaveFileDialog.ShowAndOpen(this, ext, fileName);
             if (savePath.IsNullOrEmpty())
