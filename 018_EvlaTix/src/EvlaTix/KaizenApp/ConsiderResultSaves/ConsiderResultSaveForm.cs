@@ -236,9 +236,9 @@ internal class ConsiderResultSaveForm : KmDialogBase {
         this.clmProcess.Width = dgv.Font.MaxPreferredWidth(this.Seq.EditedResults.Select(x => x.ProcessName))
                                 + 20 /*余白分*/;
         this.clmProcess.Width = Math.Min(this.clmProcess.Width, 400 /*MaxWidth*/);   
-        this.clmMainPrgNo.Width = dgv.Font.MaxPreferredWidth(this.Seq.EditedResults.Select(x => x.MainPrgName))
-                                + 20 /*余白分*/;
-        this.clmMainPrgNo.Width = Math.Min(this.clmMainPrgNo.Width, 400 /*MaxWidth*/);    
+        // Mono refuses a width below the column's minimum (Windows raises it to the minimum), so it is raised here
+        this.clmMainPrgNo.Width = Math.Max(this.clmMainPrgNo.MinimumWidth, Math.Min(dgv.Font.MaxPreferredWidth(this.Seq.EditedResults.Select(x => x.MainPrgName))
+                                + 20 /*余白分*/, 400 /*MaxWidth*/));
 
         this.clmPotentialItem.Width = dgv.Font
                                 .MaxPreferredWidth(this.Seq.EditedResults.Select(x => x.PotentialItemType
