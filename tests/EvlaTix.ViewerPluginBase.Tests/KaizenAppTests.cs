@@ -49,6 +49,11 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(item.Text, plugin.GetDefaultFavoriteMenuItems().Single().Text);
             // The share file of another plug-in is not this one's
             Assert.Null(plugin.ReadShareConfig("other-guid", "none"));
+            // The item starts the wizard (KaizenStepSeq → KaizenForm), whose step 3 controls hold WPF in ElementHosts,
+            // which Mono cannot load
+            Viewer.Setup(x => x.Config.App.CanShowDisposalMachine).Returns(false);
+            var e = Assert.ThrowsAny<TypeLoadException>(() => item.Action());
+            Assert.Contains("WindowsFormsIntegration", e.Message);
         }
 
         [Fact]
