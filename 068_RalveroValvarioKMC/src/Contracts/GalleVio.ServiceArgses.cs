@@ -836,7 +836,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdateToolConsultingInfoArgs
     {
-        public GalleVio.ToolConsultingInfo Info { get; set; }
+        public EvlaTix.KMLib.ToolConsultings.ToolConsultingInfo Info { get; set; }
     }
     public partial class UpdateToolConsultingInfoResult
     {

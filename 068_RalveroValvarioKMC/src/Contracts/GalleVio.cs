@@ -531,10 +531,6 @@ namespace GalleVio
     public partial class ToolBase
     {
     }
-    public partial class ToolConsultingInfo
-    {
-        public GalleVio.MachineInfoLite Mc { get; set; }
-    }
     public partial class ToolManageLockInfo
     {
     }

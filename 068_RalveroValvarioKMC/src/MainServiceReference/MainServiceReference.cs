@@ -681,9 +681,9 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetToolConsultingFile", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetToolConsultingFileResponse")]
         byte[] GetToolConsultingFile(string loginKey, GalleVio.ServiceArgses.GetToolConsultingFileArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetToolConsultingInfo", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetToolConsultingInfoResponse")]
-        GalleVio.ToolConsultingInfo GetToolConsultingInfo(string loginKey, string id);
+        EvlaTix.KMLib.ToolConsultings.ToolConsultingInfo GetToolConsultingInfo(string loginKey, string id);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetToolConsultingInfos", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetToolConsultingInfosResponse")]
-        System.Collections.Generic.List<GalleVio.ToolConsultingInfo> GetToolConsultingInfos(string loginKey);
+        System.Collections.Generic.List<EvlaTix.KMLib.ToolConsultings.ToolConsultingInfo> GetToolConsultingInfos(string loginKey);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetToolConsultingMakers", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetToolConsultingMakersResponse")]
         GalleVio.ServiceArgses.GetToolConsultingMakersResult GetToolConsultingMakers(string loginKey);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetToolConsultingRecipientInfo", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetToolConsultingRecipientInfoResponse")]
@@ -1745,8 +1745,8 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public GalleVio.RemoteTaskState<GalleVio.Ai.LearningResultKey> GetTaskStateForStartAiLearning(string loginKey, GalleVio.RemoteTaskId id) => base.Channel.GetTaskStateForStartAiLearning(loginKey, id);
         public System.Collections.Generic.List<GalleVio.SqlServerModel.ToolCategory> GetToolCategory(string loginKey) => base.Channel.GetToolCategory(loginKey);
         public byte[] GetToolConsultingFile(string loginKey, GalleVio.ServiceArgses.GetToolConsultingFileArgs args) => base.Channel.GetToolConsultingFile(loginKey, args);
-        public GalleVio.ToolConsultingInfo GetToolConsultingInfo(string loginKey, string id) => base.Channel.GetToolConsultingInfo(loginKey, id);
-        public System.Collections.Generic.List<GalleVio.ToolConsultingInfo> GetToolConsultingInfos(string loginKey) => base.Channel.GetToolConsultingInfos(loginKey);
+        public EvlaTix.KMLib.ToolConsultings.ToolConsultingInfo GetToolConsultingInfo(string loginKey, string id) => base.Channel.GetToolConsultingInfo(loginKey, id);
+        public System.Collections.Generic.List<EvlaTix.KMLib.ToolConsultings.ToolConsultingInfo> GetToolConsultingInfos(string loginKey) => base.Channel.GetToolConsultingInfos(loginKey);
         public GalleVio.ServiceArgses.GetToolConsultingMakersResult GetToolConsultingMakers(string loginKey) => base.Channel.GetToolConsultingMakers(loginKey);
         public EvlaTix.KMLib.ToolConsultings.ToolConsultingRecipientInfo GetToolConsultingRecipientInfo(string loginKey, string id) => base.Channel.GetToolConsultingRecipientInfo(loginKey, id);
         public System.Collections.Generic.List<GalleVio.SqlServerModel.ToolLife> GetToolLifeList(string loginKey, System.Collections.Generic.List<string> mcIds) => base.Channel.GetToolLifeList(loginKey, mcIds);

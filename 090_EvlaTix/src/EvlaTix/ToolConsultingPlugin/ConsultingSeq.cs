@@ -21,7 +21,6 @@ using EvlaTix.ToolConsultingPlugin.Pages;
 using EvlaTix.ToolConsultingPlugin.Guis;
 using EvlaTix.ViewerPluginBase;
 
-using ViewerPlugin;
 
 using GalleVio.SqlServerModel;
 using GalleVio.ServiceArgses;

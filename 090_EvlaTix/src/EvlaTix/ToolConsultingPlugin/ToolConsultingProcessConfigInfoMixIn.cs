@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using EvlaTix.KMLib.Extension;
 using EvlaTix.KMLib.ToolConsultings;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMLib;

@@ -4,18 +4,16 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Extension;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.ToolConsultings;
 using EvlaTix.KMLib.Work;
 using EvlaTix.ViewerPluginBase;
-using KOMICS_ViewerLib.Forms;
 
 namespace EvlaTix.ToolConsultingPlugin
 {
 	public class ViewerPlugin : ViewerPluginBase.ViewerPluginBase
 	{
-		public static Common.ResString ResStr { get; } = new Common.ResString(Resources.CommonResString.ResourceManager);
+		public static Ralvero.Common.ResString ResStr { get; } = new Ralvero.Common.ResString(Resources.CommonResString.ResourceManager);
 		internal static Config Config { get; } = new Config();
 
 		public override string Name => GetType().GetAssemblyName();

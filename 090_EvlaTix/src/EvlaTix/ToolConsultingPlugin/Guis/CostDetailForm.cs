@@ -3,7 +3,6 @@ using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.CAMs;
 using EvlaTix.KMLib.ToolConsultings;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;

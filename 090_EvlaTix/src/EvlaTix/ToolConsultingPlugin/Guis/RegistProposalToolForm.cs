@@ -7,7 +7,6 @@ namespace EvlaTix.ToolConsultingPlugin.Guis
     using KMLib.Controls;
     using KMLib.Forms;
     using KMLib.ToolConsultings;
-    using ViewerPlugin;
 
     using Info = KMLib.ToolConsultings.ToolConsultingToolInfo;
 

@@ -2,7 +2,6 @@ using System;
 using System.Windows.Forms;
 using OfficeOpenXml;
 using Ralvero.Common.Data;
-using Ralvero.Common.Extension.Png;
 using EvlaTix.KMLib.ToolConsultings;
 
 namespace EvlaTix.ToolConsultingPlugin.Pages

@@ -1,11 +1,8 @@
 using System;
 using System.Windows.Forms;
 using Ralvero.Common.UI;
-using Ralvero.Common.Utilities;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.TravelPaths;
 using EvlaTix.KMLib.ToolConsultings;
-using EvlaTix.KMLib.ViewData;
 using EvlaTix.ViewerPluginBase;
 
 

@@ -3,7 +3,6 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
-using ViewerPlugin;
 
 namespace EvlaTix.ToolConsultingPlugin.Pages {
 	// 展開共有情報

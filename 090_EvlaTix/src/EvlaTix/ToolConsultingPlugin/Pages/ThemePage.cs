@@ -7,7 +7,6 @@ namespace EvlaTix.ToolConsultingPlugin.Pages
 	using Ralvero.Common.Data;
 	using Ralvero.Common.UI;
 	using EvlaTix.KMLib.ToolConsultings;
-	using EvlaTix.Lib;
 	using EvlaTix.ToolConsultingPlugin.Guis;
 	using EvlaTix.ViewerPluginBase;
 

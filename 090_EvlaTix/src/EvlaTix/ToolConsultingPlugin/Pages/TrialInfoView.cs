@@ -7,7 +7,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.ToolConsultings;
-using EvlaTix.LoggerLib;
 using EvlaTix.ToolConsultingPlugin;
 using EvlaTix.ToolConsultingPlugin.Guis;
 using EvlaTix.ViewerPluginBase;

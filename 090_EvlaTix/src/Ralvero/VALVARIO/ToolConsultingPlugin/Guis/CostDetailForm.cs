@@ -6,7 +6,6 @@ using EvlaTix.KMLib.ToolConsultings;
 using EvlaTix.ToolConsultingPlugin.Pages;
 using System;
 using System.Linq;
-using ViewerPlugin;
 
 #nullable enable
 

@@ -4,16 +4,13 @@ using System.Linq;
 using System.Windows.Forms;
 
 using Ralvero.Common.Data;
-using Ralvero.Common.Result;
 using Ralvero.Common.UI;
 
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
-using EvlaTix.KMLib.Reports;
 using EvlaTix.KMLib.ToolConsultings;
 using EvlaTix.ToolConsultingPlugin.Pages;
 using EvlaTix.ToolConsultingPlugin.Properties;
-using EvlaTix.KMLib.Corps;
 
 namespace EvlaTix.ToolConsultingPlugin.Guis
 {

@@ -136,6 +136,6 @@ namespace EvlaTix.ToolConsultingPlugin.Guis
         #endregion
         private KMLib.Controls.KmButton btnCancel;
         private System.Windows.Forms.Panel pnlItems;
-        private Common.UI.PanelEx pnlScroll;
+        private Ralvero.Common.UI.PanelEx pnlScroll;
     }
 }

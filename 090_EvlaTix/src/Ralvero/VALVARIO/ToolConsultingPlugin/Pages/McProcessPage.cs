@@ -1,5 +1,4 @@
 using System.ComponentModel;
-using EvlaTix.ToolConsultingPlugin.Seqs;
 using EvlaTix.ViewerPluginBase;
 using EvlaTix.KMLib.ToolConsultings;
 using Ralvero.Common.UI;
@@ -636,27 +635,27 @@ namespace EvlaTix.ToolConsultingPlugin.Pages
 
         #endregion
 
-        private Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
         private System.Windows.Forms.Panel panel1;
-        private Common.UI.LinerPanel pnlMaterial;
+        private Ralvero.Common.UI.LinerPanel pnlMaterial;
         private System.Windows.Forms.TextBox txtMaterial;
-        private Common.UI.LinerPanel pnlProcessName;
+        private Ralvero.Common.UI.LinerPanel pnlProcessName;
         private System.Windows.Forms.TextBox txtProcessName;
-        private Common.UI.LinerPanel pnlWorkPartsName;
+        private Ralvero.Common.UI.LinerPanel pnlWorkPartsName;
         private System.Windows.Forms.TextBox txtWorkPartsName;
-        private Common.UI.LinerPanel pnlWorkPartsNo;
+        private Ralvero.Common.UI.LinerPanel pnlWorkPartsNo;
         private System.Windows.Forms.TextBox txtWorkPartsNo;
-        private Common.UI.LinerPanel pnlMainPrgNo;
+        private Ralvero.Common.UI.LinerPanel pnlMainPrgNo;
         private System.Windows.Forms.TextBox txtMainPrgNo;
-        private Common.UI.LinerPanel pnlProcess;
+        private Ralvero.Common.UI.LinerPanel pnlProcess;
         private KMLib.Controls.KmButton btnProcess;
-        private Common.UI.LinerPanel linerPanel5;
+        private Ralvero.Common.UI.LinerPanel linerPanel5;
         private KMLib.Controls.KmButton btnTorqueChara;
-        private Common.UI.LinerPanel pnlShankType;
+        private Ralvero.Common.UI.LinerPanel pnlShankType;
         private KMLib.Controls.KmButton btnShankType;
-        private Common.UI.LinerPanel pnlMc;
+        private Ralvero.Common.UI.LinerPanel pnlMc;
         private KMLib.Controls.KmButton btnMc;
-        private Common.UI.LinerPanel pnlToolMaker;
+        private Ralvero.Common.UI.LinerPanel pnlToolMaker;
         private KMLib.Controls.KmButton btnToolMaker;
         private System.Windows.Forms.Label label2;
         private System.Windows.Forms.Panel panel5;

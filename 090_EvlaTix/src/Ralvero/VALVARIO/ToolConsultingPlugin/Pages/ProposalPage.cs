@@ -5,7 +5,6 @@ using EvlaTix.ToolConsultingPlugin.Guis;
 using System;
 using System.Drawing;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.ToolConsultingPlugin.Pages
 {
