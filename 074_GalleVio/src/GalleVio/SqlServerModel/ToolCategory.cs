@@ -19,5 +19,7 @@ namespace GalleVio.SqlServerModel
         public string StandardFeedRateExpression { get; set; } = "";
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string StandardConditionPriorityExpression { get; set; } = "";
+        /// <summary>Whether a tool of this category needs its edge R (the tool consulting's tool check)</summary>
+        public bool IsRequireEdgeR { get; set; }
     }
 }

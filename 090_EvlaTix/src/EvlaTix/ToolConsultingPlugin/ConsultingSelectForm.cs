@@ -102,7 +102,7 @@ namespace EvlaTix.ToolConsultingPlugin
                 return;
             }
 
-            if (MsgBoxButtonsFunction.IsNotOk(MsgBox.Show(ResStr(1), App.Name, MsgBoxButtons.OKCancel))) return;
+            if (MsgBoxButtonsMixIn.IsNotOk(MsgBox.Show(ResStr(1), App.Name, MsgBoxButtons.OKCancel))) return;
 
             App.Service.DeleteToolConsultingInfo(SelectedItem.Id);
 
@@ -205,7 +205,7 @@ namespace EvlaTix.ToolConsultingPlugin
         {
             // Clearing only resets the conditions and their controls. The list stays as it is
             // until Update is pressed.
-            if (MsgBoxButtonsFunction.IsCancel(MsgBox.Show(ResStr(14), App.Name, MsgBoxButtons.OKCancel))) return;
+            if (MsgBoxButtonsMixIn.IsCancel(MsgBox.Show(ResStr(14), App.Name, MsgBoxButtons.OKCancel))) return;
 
             Seq.ClearCondition();
             ctlSearchCond.Draw();
@@ -296,7 +296,7 @@ namespace EvlaTix.ToolConsultingPlugin
             btnDelete.EnabledImage = null;
             btnDelete.FillColor = Color.Transparent;
             btnDelete.FillColor2 = Color.Transparent;
-            btnDelete.Image = Resources.Delete20;
+            btnDelete.Image = Properties.Resources.Delete20;
             btnDelete.ImageAlign = ContentAlignment.MiddleRight;
             btnDelete.Location = new Point(2, 2);
             btnDelete.Name = "btnDelete";
@@ -318,7 +318,7 @@ namespace EvlaTix.ToolConsultingPlugin
             btnOk.EnabledImage = null;
             btnOk.FillColor = Color.Transparent;
             btnOk.FillColor2 = Color.Transparent;
-            btnOk.Image = Resources.Ok20;
+            btnOk.Image = Properties.Resources.Ok20;
             btnOk.ImageAlign = ContentAlignment.MiddleRight;
             btnOk.Location = new Point(762, 2);
             btnOk.Name = "btnOk";
@@ -340,7 +340,7 @@ namespace EvlaTix.ToolConsultingPlugin
             btnCancel.EnabledImage = null;
             btnCancel.FillColor = Color.Transparent;
             btnCancel.FillColor2 = Color.Transparent;
-            btnCancel.Image = Resources.Cancel20;
+            btnCancel.Image = Properties.Resources.Cancel20;
             btnCancel.ImageAlign = ContentAlignment.MiddleRight;
             btnCancel.Location = new Point(922, 2);
             btnCancel.Name = "btnCancel";

@@ -22,6 +22,7 @@ using EvlaTix.ToolConsultingPlugin.Guis;
 using EvlaTix.ViewerPluginBase;
 
 
+using GalleVio;
 using GalleVio.SqlServerModel;
 using GalleVio.ServiceArgses;
 

@@ -39,12 +39,12 @@ namespace EvlaTix.ToolConsultingPlugin.Guis
 			lstMessages.Items.Clear();
 			lstMessages.Items.AddRange(lines.ToArray());
 			// A thread not yet opened by the server has no id: nothing can be sent to it
-			btnSend.Enabled = Seq.Info.ChatThreadId.IsNotEmpty();
+			btnSend.Enabled = !string.IsNullOrEmpty(Seq.Info.ChatThreadId);
 		}
 
 		void btnSend_Click(object sender, EventArgs e)
 		{
-			if (Seq.Info.ChatThreadId.IsNullOrEmpty())
+			if (string.IsNullOrEmpty(Seq.Info.ChatThreadId))
 			{
 				MsgBox.Show(ResStr(2));
 				return;

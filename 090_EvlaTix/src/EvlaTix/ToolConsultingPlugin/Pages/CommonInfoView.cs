@@ -1,7 +1,10 @@
 using System.Collections.Generic;
+using GalleVio;
 using System.Windows.Forms;
 using OfficeOpenXml;
+using Ralvero.Common.Data;
 using Ralvero.Common.UI;
+using EvlaTix.KMLib.Controls;
 
 namespace EvlaTix.ToolConsultingPlugin.Pages
 {

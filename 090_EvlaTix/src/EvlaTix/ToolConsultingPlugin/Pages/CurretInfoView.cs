@@ -2,7 +2,9 @@ using System.Collections.Generic;
 using System.Drawing;
 using System.Windows.Forms;
 using OfficeOpenXml;
+using Ralvero.Common.Data;
 using Ralvero.Common.UI;
+using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.ToolConsultings;
 
 namespace EvlaTix.ToolConsultingPlugin.Pages

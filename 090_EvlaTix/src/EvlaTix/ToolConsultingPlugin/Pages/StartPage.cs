@@ -16,7 +16,7 @@ namespace EvlaTix.ToolConsultingPlugin.Pages
 			btnNew.Text = ResStr(2);
 			btnOpen.Text = ResStr(3);
 			btnNew.Click += (s, e) => StartNew();
-			btnOpen.Click += (s, e) => Ralvero.Common.UI.Skin.ExceptionMsg(Open);
+			btnOpen.Click += (s, e) => Ralvero.Common.Data.Skin.ExceptionMsg(Open);
 		}
 
 		public override bool CanUsePrevButtonInner => false;

@@ -114,7 +114,7 @@ namespace EvlaTix.ToolConsultingPlugin
 
         public virtual int SubStepNo => 1;
 
-        protected virtual void OnCtlChange(bool doCtlToConfig)
+        protected virtual void OnCtlChange(bool doCtlToConfig = true)
         {
             Editor.Update(doCtlToConfig);
         }

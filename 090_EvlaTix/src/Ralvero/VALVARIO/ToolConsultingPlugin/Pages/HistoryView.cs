@@ -29,7 +29,7 @@ namespace EvlaTix.ToolConsultingPlugin.Pages
         {
             // Arrow and trial panel show and hide together; while the trial state is Unknown both
             // are hidden.
-            pnlArrow2.Visible = trialInfoView.Visible = History.Trial.State != TrialState.Unknown;
+            pnlArrow2.Visible = trialInfoView.Visible = History.Trial.State != ToolConsultingTrialState.None;
 
             capDate.Text = History.UpdateDateStr;
 
