@@ -230,6 +230,9 @@ namespace Ralvero.Common.Data
         /// <summary>value / divisor, 0 where the divisor is 0</summary>
         public static double Div(this double value, double divisor) => value.Div(divisor, 0);
 
+        /// <summary>value / divisor, 0 where the divisor is 0</summary>
+        public static float Div(this float value, float divisor) => divisor == 0 ? 0 : value / divisor;
+
         /// <summary>The value, NaN where it has none</summary>
         public static double ToDbl(this double? value) => value ?? double.NaN;
         public static double Abs(this double value) => Math.Abs(value);

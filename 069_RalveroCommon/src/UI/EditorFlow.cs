@@ -497,12 +497,13 @@ namespace Ralvero.Common.UI
         /// 2方向データバインドを登録する
         /// </summary>
         /// <param name="action"></param>
-        public void Add(Action<TConfig> action)
+        public EditorFlow<TConfig> Add(Action<TConfig> action)
         {
             // The same action serves both directions and gets Config each time.
             this.Add(
                 () => action(this.Config),
                 () => action(this.Config));
+            return this;
         }
 
         /// <summary>

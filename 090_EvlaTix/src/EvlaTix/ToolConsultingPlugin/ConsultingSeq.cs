@@ -640,7 +640,7 @@ namespace EvlaTix.ToolConsultingPlugin
 		{
 			ForceReloadTools();
 
-			var sameNoTool = Tools.First.Values.Exists(x => x.No == toolNo);
+			var sameNoTool = Tools.First.Values.Any(x => x.No == toolNo);
 			if (sameNoTool)
 			{
 				MsgBox.Show(ResStr(34), ResStr(35));

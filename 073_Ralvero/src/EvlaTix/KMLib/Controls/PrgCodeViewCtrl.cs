@@ -46,7 +46,8 @@ namespace EvlaTix.KMLib.Controls
         public bool EnableMultiSelect { get => dgv.MultiSelect; set => dgv.MultiSelect = value; }
         public bool EnableSkipSelect { get; set; }
         /// <summary>Which spans are listed (all when null)</summary>
-        public Func<PrgSpan, bool> GetSpanVisibleFunc { get; set; }
+        /// <summary>Whether a span is listed, given the tool span it starts in (null where none)</summary>
+        public Func<PrgSpan, ToolSpan, bool> GetSpanVisibleFunc { get; set; }
         public bool PgComboEnabled { get => cmbPrg.Visible; set => cmbPrg.Visible = value; }
         /// <summary>No SelectionChange is raised while set</summary>
         public bool SelectionChangedDisable { get; set; }
@@ -93,7 +94,8 @@ namespace EvlaTix.KMLib.Controls
             Draw();
         }
 
-        IEnumerable<PrgSpan> Spans() => (path?.PrgSpans ?? new List<PrgSpan>()).Where(x => GetSpanVisibleFunc?.Invoke(x) ?? true);
+        IEnumerable<PrgSpan> Spans() => (path?.PrgSpans ?? new List<PrgSpan>()).Where(x => GetSpanVisibleFunc?.Invoke(x,
+            path.ToolSpans.FirstOrDefault(t => t.BeginDate <= x.BeginDate && x.BeginDate <= t.EndDate)) ?? true);
 
         /// <summary>The text of a block: the line of its program that the block number names ("" when the cut holds no text of it)</summary>
         public string GetCode(PrgSpan span)

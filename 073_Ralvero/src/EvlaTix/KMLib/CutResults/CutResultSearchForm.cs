@@ -22,7 +22,9 @@ namespace EvlaTix.KMLib.CutResults
         readonly ListBox lst = new ListBox { Dock = DockStyle.Fill };
         List<ProcessStart> starts = new List<ProcessStart>();
 
-        public CutResultSearchConfig Config { get; } = new CutResultSearchConfig();
+        public CutResultSearchConfig Config { get; set; } = new CutResultSearchConfig();
+        /// <summary>The machines offered (the viewer's where null)</summary>
+        public List<MachineInfo> AllMcs { get; set; }
         /// <summary>The machine may be changed (off: Config's machine is searched)</summary>
         public bool McSelectable { get; set; } = true;
         public ProcessStart SelectedProcess => Config.LastSelectedProcess;
@@ -46,7 +48,7 @@ namespace EvlaTix.KMLib.CutResults
             btnSearch.Click += (s, e) => Search();
             Load += (s, e) =>
             {
-                cmbMc.Items.AddRange((PluginHost.Viewer?.MachineInfos?.ToList() ?? new List<MachineInfo>()).Cast<object>().ToArray());
+                cmbMc.Items.AddRange((AllMcs ?? PluginHost.Viewer?.MachineInfos?.ToList() ?? new List<MachineInfo>()).Cast<object>().ToArray());
                 cmbMc.SelectedIndex = cmbMc.Items.Cast<MachineInfo>().ToList().FindIndex(x => x.McId == Config.SelectedMachine?.McId);
                 cmbMc.Enabled = McSelectable;
                 dtpBegin.Value = Config.BeginDate;

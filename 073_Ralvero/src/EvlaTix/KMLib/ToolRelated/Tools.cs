@@ -122,6 +122,16 @@ namespace EvlaTix.KMLib.ToolRelated
             OnumTools[key] = tools;
         }
         public ToolExcel Excel(ToolInfos toolInfos) => new ToolExcel(this, toolInfos);
+
+        /// <summary>The path's number in its Tools.Paths</summary>
+        public int PathNo { get; set; }
+
+        /// <summary>Stores the tool under its number; with the life macro link its life macro is its place in the path</summary>
+        public void AddOrUpdateTool(int order, Tool tool, bool toolLifeMacroLinkEnable)
+        {
+            if (toolLifeMacroLinkEnable) tool.ToolLifeMacroNo = order;
+            this[tool.No] = tool;
+        }
     }
 
     /// <summary>
@@ -150,7 +160,7 @@ namespace EvlaTix.KMLib.ToolRelated
         {
             if (Paths.Any().Not())
             {
-                Paths.Add(0, new PathTools());
+                Paths.Add(0, new PathTools { PathNo = 0 });
             }
         }
 
@@ -199,6 +209,7 @@ namespace EvlaTix.KMLib.ToolRelated
                 {
                     return false;
                 }
+                tools.PathNo = p;
                 Paths.Add(p, tools);
             }
             return true;

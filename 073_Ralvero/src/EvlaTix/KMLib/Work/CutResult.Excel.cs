@@ -63,7 +63,7 @@ namespace EvlaTix.KMLib.Work
         }
 
         /// <summary>The kind's value at date, NaN where the path recorded none</summary>
-        public double GetTrend(CutResultTrendType type, DateTime date) => GetTrend(new CutResultTrendInfo(type), date);
+        public float GetTrend(CutResultTrendType type, DateTime date) => (float)GetTrend(new CutResultTrendInfo(type), date);
 
         public double GetTrend(CutResultTrendInfo info, DateTime date)
         {

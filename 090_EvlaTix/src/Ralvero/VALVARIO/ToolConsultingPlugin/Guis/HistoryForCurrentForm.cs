@@ -74,7 +74,7 @@ namespace EvlaTix.ToolConsultingPlugin.Guis
         {
             // One view per earlier current-state record, since Zip below pairs records with views
             // by position.
-            this.HistoryViews.Resize(Item.CurrentHistories.Count, null);
+            this.HistoryViews.Resize(Item.CurrentHistories.Count, (HistoryForCurrentView)null);
 
             foreach (var (by, id) in Item.CurrentHistories.Zip(this.HistoryViews))
             {

@@ -74,7 +74,7 @@ namespace EvlaTix.ToolConsultingPlugin.Guis
         {
             // One view per earlier proposal, since Zip below pairs proposals with views by
             // position.
-            this.HistoryViews.Resize(Item.Histories.Count, null);
+            this.HistoryViews.Resize(Item.Histories.Count, (HistoryView)null);
 
             foreach (var (by, id) in Item.Histories.Zip(this.HistoryViews))
             {

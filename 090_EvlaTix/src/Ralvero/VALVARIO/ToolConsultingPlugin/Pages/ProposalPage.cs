@@ -1,3 +1,4 @@
+using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.ToolConsultings;
