@@ -6,5 +6,6 @@ namespace EvlaTix.KMLib.ToolConsultings
 {
     public partial class ToolConsultingRecipientInfo
     {
+        public List<string> MailAddresses { get; set; } = new List<string>();
     }
 }

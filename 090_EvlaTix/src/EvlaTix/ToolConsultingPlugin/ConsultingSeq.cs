@@ -21,8 +21,8 @@ using EvlaTix.ToolConsultingPlugin.Pages;
 using EvlaTix.ToolConsultingPlugin.Guis;
 using EvlaTix.ViewerPluginBase;
 
-using ViewerPlugin;
 
+using GalleVio;
 using GalleVio.SqlServerModel;
 using GalleVio.ServiceArgses;
 
@@ -640,7 +640,7 @@ namespace EvlaTix.ToolConsultingPlugin
 		{
 			ForceReloadTools();
 
-			var sameNoTool = Tools.First.Values.Exists(x => x.No == toolNo);
+			var sameNoTool = Tools.First.Values.Any(x => x.No == toolNo);
 			if (sameNoTool)
 			{
 				MsgBox.Show(ResStr(34), ResStr(35));

@@ -1,3 +1,4 @@
+using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.ToolConsultings;
@@ -5,7 +6,6 @@ using EvlaTix.ToolConsultingPlugin.Guis;
 using System;
 using System.Drawing;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.ToolConsultingPlugin.Pages
 {
