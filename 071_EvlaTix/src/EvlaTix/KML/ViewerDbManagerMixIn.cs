@@ -18,5 +18,8 @@ namespace EvlaTix.KML
             config.FromConfigBytes(bytes);
             return (true, config);
         }
+
+        /// <summary>The machine's logger config, as the viewer's ReadLoggerConfig gives it</summary>
+        public static (bool Ret, Config config) ReadLoggerConfig(this IViewer viewer, string mcId) => viewer.DbManager.ReadLoggerConfig(mcId);
     }
 }

@@ -10,6 +10,7 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
+using EvlaTix.KML;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.CutResults;
 using EvlaTix.KMLib.Configs;

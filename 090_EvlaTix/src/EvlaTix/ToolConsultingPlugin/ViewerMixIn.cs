@@ -7,14 +7,11 @@ using EvlaTix.KMLib.Plugin;
 namespace EvlaTix.ToolConsultingPlugin
 {
 	/// <summary>
-	/// What the plug-in calls of the viewer that IViewer (KMLib) can't name: the logger's config sits in EvlaTix.KML, built
-	/// above KMLib, so the viewer's own public method is called by its name.
+	/// What the plug-in calls of the viewer that IViewer (KMLib) does not name: the viewer's own public method is called
+	/// by its name.
 	/// </summary>
 	static class ViewerMixIn
 	{
-		public static (bool success, KML.Config config) ReadLoggerConfig(this IViewer viewer, string mcId) =>
-			((bool, KML.Config))Call(viewer, nameof(ReadLoggerConfig), mcId);
-
 		/// <summary>The torque curve's form: the viewer has none yet, so this fails with its message</summary>
 		public static DialogResult ShowAxisTorqueCharaForm(this IViewer viewer, List<AxisTorqueChara> axisCharas, bool isEditMode = false) =>
 			(DialogResult)Call(viewer, nameof(ShowAxisTorqueCharaForm), axisCharas, isEditMode, true);
