@@ -22,6 +22,7 @@ namespace GalleVio
         Hobbing_os,
         /// <summary>The torque read from a PMC address</summary>
         Pmc,
+        All,
     }
 
     public enum CallbackNotifyType

@@ -13,8 +13,6 @@ using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMLL.Configs;
 using EvlaTix.ViewerPluginBase;
-using EvlaTix.ViewerPluginBase.RemoteApis;
-using KomMicsClient;
 using GalleVio;
 using GalleVio.Ai;
 using GalleVio.AutomaticProductionLoads;

@@ -462,7 +462,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         /// Repeat calls are ignored while a refresh is still running. The flag is reset in finally,
         /// so an exception or cancel cannot leave it stuck.
         /// </summary>
-        public void RefreshValueAsync(LearningSeq seq, Action drawAction)
+        public void RefreshValueAsync(LearningSeq seq, System.Action drawAction)
         {
             if (ValueRefreshing) { return; }
             ValueRefreshing = true;
@@ -482,7 +482,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             }));
         }
 
-        void RefreshValueInner(LearningSeq seq, Action drawAction, SkinCancelableProgressArgs progressArgs)
+        void RefreshValueInner(LearningSeq seq, System.Action drawAction, SkinCancelableProgressArgs progressArgs)
         {
             Validate(seq);
             var items = new object[]
@@ -538,7 +538,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             });
         }
 
-        void RefreshValueForCutResult(LearningSeq seq, Action drawAction, SkinCancelableProgressArgs progressArgs)
+        void RefreshValueForCutResult(LearningSeq seq, System.Action drawAction, SkinCancelableProgressArgs progressArgs)
         {
             var items1 = new object[]
             {

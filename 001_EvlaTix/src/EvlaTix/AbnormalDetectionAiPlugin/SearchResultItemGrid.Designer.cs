@@ -1,6 +1,5 @@
 namespace EvlaTix.AbnormalDetectionAiPlugin
 {
-    using ViewerPlugin;
 
     internal partial class SearchResultItemGrid
     {

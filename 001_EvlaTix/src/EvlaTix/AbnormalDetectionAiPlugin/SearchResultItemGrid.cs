@@ -7,9 +7,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
     using Ralvero.Common.Data;
     using Ralvero.Common.UI;
     using GalleVio;
-    using GalleVio.Log;
     using GalleVio.Ai;
-    using ViewerPlugin;
 
     internal partial class SearchResultItemGrid : UserControl
     {

@@ -7,7 +7,6 @@ using GalleVio.Enums;
 using System;
 using System.ComponentModel;
 using System.Windows.Forms;
-using ViewerPlugin;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin
 {

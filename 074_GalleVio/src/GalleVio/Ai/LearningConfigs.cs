@@ -135,7 +135,7 @@ namespace GalleVio.Ai
         /// <summary>Largest abnormality value the model gave this item</summary>
         public double MaxY { get; set; }
 
-        private IniFlow<LearningItem> Flow
+        protected virtual IniFlow<LearningItem> Flow
         {
             get
             {

@@ -4,7 +4,6 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
     using System.Windows.Forms;
     using Ralvero.Common.UI;
     using KMLib.Controls;
-    using ViewerPlugin;
 
     /// <summary>
     /// (AI) 学習プログラム選択ページ

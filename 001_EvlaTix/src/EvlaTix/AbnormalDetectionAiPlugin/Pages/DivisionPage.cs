@@ -9,11 +9,10 @@ using static EvlaTix.KMLib.Controls.Gui;
 using static GalleVio.Ai.SrcDataTypeMixIn;
 using static Ralvero.Common.Data.DoubleMixIn;
 using static Ralvero.Common.Data.IListMixIn;
-using static EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin.ResStr;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {
-    using Common.UI;
+    using Ralvero.Common.UI;
     using Ralvero.Common.Data;
     using System.Data;
     using System.Linq.Expressions;

@@ -1,5 +1,4 @@
 using Ralvero.Common.UI;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using EvlaTix.KMLib.Controls;
 using System;
 using System.Windows.Forms;

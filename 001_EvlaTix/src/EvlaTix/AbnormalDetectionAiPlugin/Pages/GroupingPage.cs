@@ -11,8 +11,6 @@ using GalleVio.Ai;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMLib.Controls;
 
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
-using EvlaTix.AbnormalDetectionAiPlugin.LearningPages;
 
 #pragma warning disable
 

@@ -3,7 +3,6 @@ using System.Drawing;
 using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using EvlaTix.KMLib.Controls;
 using Action = System.Action;
 

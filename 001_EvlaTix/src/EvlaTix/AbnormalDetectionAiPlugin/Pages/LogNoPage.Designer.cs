@@ -236,11 +236,11 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
         private System.Windows.Forms.Panel panel3;
         private System.Windows.Forms.Label label2;
         private System.Windows.Forms.Panel panel5;
-        private Common.UI.LinerPanel linerPanel1;
+        private Ralvero.Common.UI.LinerPanel linerPanel1;
         private System.Windows.Forms.Label label3;
-        private Common.UI.LinerPanel linerPanel4;
+        private Ralvero.Common.UI.LinerPanel linerPanel4;
         private System.Windows.Forms.Label lblLogNo;
         private KMLib.Controls.KmButton btnLogNo;
-        private Common.UI.PanelEx panelEx2;
+        private Ralvero.Common.UI.PanelEx panelEx2;
     }
 }

@@ -27,12 +27,12 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
             NavigateNext();
         }
 
-        protected override Common.UI.EditorFlow<LearningSeq> Flow
+        protected override Ralvero.Common.UI.EditorFlow<LearningSeq> Flow
         {
             get
             {
                 // A new flow is built on every read, so each run re-reads the current config.
-                var flow = new Common.UI.EditorFlow<LearningSeq>(this.Seq);
+                var flow = new Ralvero.Common.UI.EditorFlow<LearningSeq>(this.Seq);
 
                 flow.Add(() => { this.lblLogNo.Text = this.Seq.Config.LogNoStr; });
                 // The label still shows LogNoStr when picking is disabled.

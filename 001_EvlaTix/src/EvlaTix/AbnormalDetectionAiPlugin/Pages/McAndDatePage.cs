@@ -1,7 +1,6 @@
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using System;
 using System.ComponentModel;
 using System.Drawing;

@@ -1,7 +1,5 @@
 using Ralvero.Common.UI;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using System.Windows.Forms;
-using EvlaTix.KMLib.Controls.Log;
 using EvlaTix.KMLib.Controls;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin.Pages

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Windows.Forms;
 using System.Drawing;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using EvlaTix.AbnormalDetectionAiPlugin.Learnings;
 using Ralvero.Common.UI;
 using Ralvero.Common.Data;

@@ -1,22 +1,18 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Data.FileReaders;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Ais;
 using EvlaTix.KMLib.CutResults;
-using EvlaTix.KMLib.Entity.Skin;
 using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.Work;
 using EvlaTix.ViewerPluginBase;
 using GalleVio;
 using GalleVio.Ai;
-using GalleVio.Ai.GenericRuleAi;
 using GalleVio.Enums;
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using ViewerPlugin;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin
 {

@@ -1,5 +1,4 @@
 using System.Collections.Generic;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using EvlaTix.KMLib.Ais;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin.Learnings

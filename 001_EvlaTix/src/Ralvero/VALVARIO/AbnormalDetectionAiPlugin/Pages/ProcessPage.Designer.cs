@@ -502,7 +502,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages {
         private KMLib.Controls.KmDataGridView dgvProcess;
         private Ralvero.Common.UI.LinerPanel linerPanel12;
         private Ralvero.Common.UI.PanelEx panelEx1;
-        private Common.UI.DataGridViewCheckBoxExColumn colUse;
+        private Ralvero.Common.UI.DataGridViewCheckBoxExColumn colUse;
         private System.Windows.Forms.DataGridViewTextBoxColumn colBegin;
         private System.Windows.Forms.DataGridViewTextBoxColumn colEnd;
         private System.Windows.Forms.DataGridViewTextBoxColumn colSpan;
@@ -510,7 +510,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages {
         private System.Windows.Forms.Label lblCount;
         private System.Windows.Forms.Panel pnlCanDividByHour;
         private Ralvero.Common.UI.PanelEx panelEx2;
-        private Common.UI.BoolBox blnCanDividByHour;
+        private Ralvero.Common.UI.BoolBox blnCanDividByHour;
         private System.Windows.Forms.Label label4;
     }
 }

@@ -1,6 +1,5 @@
 using System.Windows.Forms;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using System;
 using System.Collections.Generic;
 using System.Linq;

@@ -181,9 +181,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 
 		private System.Windows.Forms.Panel panel1;
 		private System.Windows.Forms.Label label2;
-		private Common.UI.LinerPanel linerPanel1;
+		private Ralvero.Common.UI.LinerPanel linerPanel1;
 		private EvlaTix.KMLib.Controls.KmDataGridView dgv;
-		private Common.UI.DataGridViewCheckBoxExColumn colCheck;
+		private Ralvero.Common.UI.DataGridViewCheckBoxExColumn colCheck;
 		private System.Windows.Forms.Label lblName;
 	}
 }

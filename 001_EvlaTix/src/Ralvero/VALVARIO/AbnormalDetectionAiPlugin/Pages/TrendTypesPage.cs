@@ -1,4 +1,3 @@
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using Ralvero.Common.Data;
 using GalleVio.Ai;
 using System;

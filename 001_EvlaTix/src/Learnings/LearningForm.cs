@@ -1,0 +1,86 @@
+using System;
+using System.Linq;
+using System.Windows.Forms;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using EvlaTix.AbnormalDetectionAiPlugin.Pages;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
+
+namespace EvlaTix.AbnormalDetectionAiPlugin
+{
+    /// <summary>
+    /// The learning wizard: the page header's steps above, the page in the middle, «Back» / «Next» below. It starts on StartPage;
+    /// «Next» (or a page's own NavigateNext) goes to the sequence's next page that applies now, «Back» to the page before.
+    /// </summary>
+    internal class LearningForm : MdiChildFormBase
+    {
+        LearningSeq Seq { get; }
+
+        readonly PageHeader pageHeader = new PageHeader { Dock = DockStyle.Top, Name = "pageHeader" };
+        readonly NavigationFrame navigationFrame = new NavigationFrame { Dock = DockStyle.Fill, Name = "navigationFrame" };
+        readonly Panel pnlButtons = new Panel { Dock = DockStyle.Bottom, Height = 44, Name = "pnlButtons" };
+        readonly KmButton btnPrev = new KmButton { Name = "btnPrev", Dock = DockStyle.Left, Width = 160 };
+        readonly KmButton btnNext = new KmButton { Name = "btnNext", Dock = DockStyle.Right, Width = 160 };
+
+        public override string MenuId => ViewerPlugin.LearningMenuId;
+
+        public LearningForm(LearningSeq seq)
+        {
+            Seq = seq;
+            Text = ViewerPlugin.ResStr.Get(nameof(ViewerPlugin), 1);
+            btnPrev.Text = "<";
+            btnNext.Text = ">";
+            btnPrev.Click += (s, e) => Skin.ExceptionMsg(() => { (CurrentPage?.GoBack()).GetValueOrDefault(); Draw(); });
+            btnNext.Click += (s, e) => Skin.ExceptionMsg(() => CurrentPage?.GoForward());
+            ConfigPanelVisible = false;
+            pnlButtons.Controls.Add(btnPrev);
+            pnlButtons.Controls.Add(btnNext);
+            pnlMain.Controls.Add(navigationFrame);
+            pnlMain.Controls.Add(pageHeader);
+            pnlMain.Controls.Add(pnlButtons);
+            pageHeader.Init(false);
+            Size = new System.Drawing.Size(1200, 900);
+            Gui.Init(this);
+            Show(new StartPage());
+        }
+
+        public PageBase CurrentPage => navigationFrame.CurrentPage as PageBase;
+
+        /// <summary>Shows the process page straight away, as when the start page's «Process» was chosen</summary>
+        public void NavigateFromStartToProcess()
+        {
+            (CurrentPage as StartPage)?.NavigateToProcess();
+        }
+
+        /// <summary>Goes from page to the sequence's next page that applies now</summary>
+        public void NavigateNext(PageBase page)
+        {
+            var pages = ((ICommonLearningSeq)Seq).GetPages();
+            var next = pages.Skip(pages.IndexOf(page.GetType()) + 1)
+                .FirstOrDefault(x => ((ICommonLearningSeq)Seq).IsValidPage(x));
+            if (next == null) { return; }
+            Show((PageBase)Activator.CreateInstance(next));
+        }
+
+        void Show(PageBase page)
+        {
+            page.Dock = DockStyle.Fill;
+            if (page is LearningPageBase<LearningSeq> learningPage) { learningPage.OnNavigating(Seq); }
+            if (page is CommonLearningPageBase commonPage) { commonPage.OnNavigating(Seq); }
+            navigationFrame.Navigate(page);
+            Draw();
+        }
+
+        /// <summary>Draws the page header, the buttons and the page</summary>
+        public void Draw()
+        {
+            var page = CurrentPage;
+            if (page == null) { return; }
+            pageHeader.Draw(page);
+            btnPrev.Visible = page.CanUsePrevButton && navigationFrame.CanGoBack;
+            btnNext.Visible = page.CanUseNextButton;
+            page.Draw();
+        }
+    }
+}

@@ -1,0 +1,61 @@
+using System;
+using Ralvero.Common.UI;
+using GalleVio.Ai;
+
+namespace EvlaTix.AbnormalDetectionAiPlugin
+{
+    /// <summary>
+    /// A wizard page over its sequence: the form hands the sequence in before the page is shown (OnNavigating), the page's
+    /// Flow moves the settings to its controls and back (OnCtlChange), NavigateNext asks the form for the next page that applies.
+    /// </summary>
+    internal class LearningPageBase<TSeq> : PageBase where TSeq : class, ICommonLearningSeq
+    {
+        public TSeq Seq { get; private set; }
+
+        readonly Editor editor;
+
+        public LearningPageBase()
+        {
+            editor = new Editor(() => Flow.ConfigToCtl(), () => Flow.CtlToConfig(), () => Seq?.Validate());
+        }
+
+        protected virtual EditorFlow<TSeq> Flow => new EditorFlow<TSeq>(Seq);
+
+        /// <summary>Called by the form before the page is shown</summary>
+        public void OnNavigating(TSeq seq)
+        {
+            Seq = seq;
+            OnNavigatingInner();
+            editor.Update(false);
+        }
+
+        protected virtual void OnNavigatingInner()
+        {
+        }
+
+        protected virtual void OnCtlChange(bool doCtlToConfig = true)
+        {
+            editor.Update(doCtlToConfig);
+        }
+
+        protected void NavigateNext()
+        {
+            (ParentForm as LearningForm)?.NavigateNext(this);
+        }
+    }
+
+    /// <summary>A page of the wizard's own sequence</summary>
+    internal class LearningPageBase : LearningPageBase<LearningSeq>
+    {
+        public SearchConfig SearchConfig => Seq.SearchConfig;
+
+        public LearningConfig Config => Seq.Config;
+
+        public SearchResult Result => Seq.Result;
+    }
+
+    /// <summary>A page that the wizard, auto and multi-auto learning share</summary>
+    internal class CommonLearningPageBase : LearningPageBase<ICommonLearningSeq>
+    {
+    }
+}
