@@ -84,6 +84,7 @@ namespace GalleVio.Ai
         public bool ParamEvaluationEnabled { get; set; }
         /// <summary>Learnings the parameter evaluation takes</summary>
         public int ParamEvaluationLearnCount { get; set; }
+        public WaveMatchingConfig WaveMatching { get; set; } = new WaveMatchingConfig();
 
         private IniFlow<LearningConfig> Flow
         {
@@ -112,6 +113,7 @@ namespace GalleVio.Ai
                 flow.AddList(() => NgItemKeys, "NgItemKey");
                 flow.Add(x => x.ParamEvaluationEnabled, false);
                 flow.Add(x => x.ParamEvaluationLearnCount, 0);
+                flow.AddChildConfig(() => WaveMatching, "WaveMatching");
                 return flow;
             }
         }
