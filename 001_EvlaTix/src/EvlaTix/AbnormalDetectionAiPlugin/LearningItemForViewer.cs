@@ -120,6 +120,15 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             ProcessTrends.Initialize(trends);
         }
 
+        /// <summary>The item as the server's learning request carries it (its data as CSV text)</summary>
+        public StartAiLearningArgsItem ToStartAiLearningArgsItem(LearningConfig config)
+        {
+            var item = new StartAiLearningArgsItem { Key = Key, File = File, FileColCount = FileColCount, CsvText = DataCsvText };
+            item.ProcessEnd.CopyFrom(ProcessEnd);
+            item.TargetDateRange = TargetDateRange;
+            return item;
+        }
+
         #endregion Help functions
     }
 

@@ -114,6 +114,25 @@ namespace GalleVio.Ai
                 flow.Add(x => x.ParamEvaluationEnabled, false);
                 flow.Add(x => x.ParamEvaluationLearnCount, 0);
                 flow.AddChildConfig(() => WaveMatching, "WaveMatching");
+                flow.Add(x => x.IsTestOnly, false);
+                flow.Add(x => x.IsMachineDiagnosis, false);
+                flow.Add(x => x.PrevResultId, "");
+                flow.Add(x => x.CalculationName, "");
+                flow.AddList(() => CsvColIndexes, "CsvColIndex");
+                flow.AddList(() => CsvColNames, "CsvColName");
+                flow.Add(x => x.Division, 100);
+                flow.Add(x => x.ThinnedCount, 1);
+                flow.Add(x => x.ExcludeDelay, false);
+                flow.Add(x => x.IncludeAllOperationType2, false);
+                flow.Add(x => x.LogNo, InvalidLogNo);
+                flow.Add(x => x.HighSamplingSettingId, "");
+                flow.Add(x => x.HighSamplingSettingName, "");
+                flow.Add(x => x.HighSamplingInterval, TimeSpan.Zero);
+                flow.Add(x => x.SensingToolSettingId, "");
+                flow.AddChildConfig(() => SensingToolSetting, "SensingToolSetting");
+                flow.Add(x => x.PrgSpansItemKey, "");
+                flow.Add(x => x.PrgSpansUse, false);
+                flow.Add(x => x.ZeroCorrectionType, ZeroCorrectionType.None);
                 return flow;
             }
         }
@@ -136,6 +155,32 @@ namespace GalleVio.Ai
         public DateTimeRange TargetDateRange { get; set; } = new DateTimeRange();
         /// <summary>Largest abnormality value the model gave this item</summary>
         public double MaxY { get; set; }
+        /// <summary>The item's data: times in seconds from its start (Xs) and values (Ys)</summary>
+        public List<float> Xs { get; private set; } = new List<float>();
+        public List<float> Ys { get; private set; } = new List<float>();
+
+        public void SetXys(List<float> xs, List<float> ys)
+        {
+            Xs = xs.ToList();
+            Ys = ys.ToList();
+        }
+
+        public void ClearXys() => SetXys(new List<float>(), new List<float>());
+
+        /// <summary>The values from index start to end (both included, cut to the data)</summary>
+        public List<float> GetYs(int start, int end) =>
+            Ys.Skip(Math.Max(0, start)).Take(Math.Max(0, Math.Min(end, Ys.Count - 1) - Math.Max(0, start) + 1)).ToList();
+
+        public DateTime TargetStartDate => TargetDateRange.BeginDate != default ? TargetDateRange.BeginDate : ProcessEnd.StartDate;
+        public DateTime TargetEndDate => TargetDateRange.EndDate != default ? TargetDateRange.EndDate : ProcessEnd.EndDate;
+        public string TargetStartDateStr => File != null ? "" : TargetStartDate.ToString("yyyy/MM/dd HH:mm:ss");
+        public string TargetEndDateStr => File != null ? "" : TargetEndDate.ToString("yyyy/MM/dd HH:mm:ss");
+        public string TargetTimeStr => File != null ? "" : (TargetEndDate - TargetStartDate).ToString(@"hh\:mm\:ss");
+        /// <summary>The CSV file's name, else the start of the item's span</summary>
+        public string Name => File?.Name ?? TargetStartDateStr;
+
+        /// <summary>Whether a CSV row is a header (a column that is no number)</summary>
+        public bool IsHeaderCsvRow(IList<string> cols) => cols.Any(x => !double.TryParse(x, out _));
 
         protected virtual IniFlow<LearningItem> Flow
         {

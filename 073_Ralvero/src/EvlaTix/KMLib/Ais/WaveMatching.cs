@@ -6,12 +6,14 @@ using GalleVio.Ai;
 namespace EvlaTix.KMLib.Ais
 {
     /// <summary>
-    /// Where a learning's trigger wave lies in an item's trend: the match (correlation, 0 to 1) at each position, the best one,
-    /// and the trigger and AI spans at the first position that reaches the threshold (-1 where none does).
+    /// Where a learning's trigger wave lies in an item's trend: the match (correlation, 0 to 1) at every Interval-th position,
+    /// the best one, and the trigger and AI spans at the first position that reaches the threshold (-1 where none does).
     /// </summary>
     public class WaveMatchingResult
     {
-        public List<double> Matchs { get; } = new List<double>();
+        public List<float> Matchs { get; } = new List<float>();
+        /// <summary>The positions between two matches (2 for the light calculation)</summary>
+        public int Interval { get; set; } = 1;
         public double MaxMatch => Matchs.DefaultIfEmpty(0).Max();
         public int TriggerStartIndex { get; set; } = -1;
         public int TriggerEndIndex { get; set; } = -1;
@@ -24,18 +26,17 @@ namespace EvlaTix.KMLib.Ais
     {
         public static WaveMatchingResult Match(WaveMatchingConfig config, IList<float> ys)
         {
-            var result = new WaveMatchingResult();
+            var result = new WaveMatchingResult { Interval = config.IsLight ? 2 : 1 };
             var amp = config.DataAmpValue;
             var wave = config.TriggerWave.Select(x => Math.Round(x * amp)).ToArray();
             var data = ys.Select(x => Math.Round(x * amp)).ToArray();
             if (wave.Length < 2 || data.Length < wave.Length) { return result; }
 
-            var step = config.IsLight ? 2 : 1;
-            for (var i = 0; i + wave.Length <= data.Length; i++)
+            for (var i = 0; i + wave.Length <= data.Length; i += result.Interval)
             {
-                var match = i % step == 0 ? Correlation(wave, data, i) : result.Matchs.LastOrDefault();
+                var match = (float)Correlation(wave, data, i);
                 result.Matchs.Add(match);
-                if (result.TriggerStartIndex < 0 && i % step == 0 && match >= config.MatchThreshold)
+                if (result.TriggerStartIndex < 0 && match >= config.MatchThreshold)
                 {
                     result.TriggerStartIndex = i;
                     result.TriggerEndIndex = i + wave.Length - 1;
