@@ -17,11 +17,15 @@ namespace GalleVio.Ai
     {
         public string McId { get; set; } = "";
         public SrcDataType SrcDataType { get; set; } = SrcDataType.Process;
-        public DateTime BeginDate { get; set; }
-        public DateTime EndDate { get; set; }
+        public DateTime DateMin { get; set; }
+        public DateTime DateMax { get; set; }
         public int ToolNo { get; set; } = -1;
         public int LogNo { get; set; } = -1;
         public PipeProcessInfo ProcessInfo { get; set; } = new PipeProcessInfo();
+        /// <summary>The date keys of the process ends chosen for learning</summary>
+        public List<string> ProcessEndDateKeys { get; set; } = new List<string>();
+        /// <summary>Whether a long process end is cut into items of an hour each</summary>
+        public bool CanDividByHour { get; set; }
         public bool IncludeFastFeed { get; set; }
         public bool IncludeAllOperationType { get; set; }
         public List<string> OkItemKeys { get; set; } = new List<string>();
@@ -34,8 +38,8 @@ namespace GalleVio.Ai
                 var flow = new IniFlow<SearchConfig>(this);
                 flow.Add(x => x.McId, "");
                 flow.Add(x => x.SrcDataType, SrcDataType.Process);
-                flow.Add(x => x.BeginDate, "BeginDate", default(DateTime));
-                flow.Add(x => x.EndDate, "EndDate", default(DateTime));
+                flow.Add(x => x.DateMin, "BeginDate", default(DateTime));
+                flow.Add(x => x.DateMax, "EndDate", default(DateTime));
                 flow.Add(x => x.ToolNo, -1);
                 flow.Add(x => x.LogNo, -1);
                 flow.AddChildConfig(() => ProcessInfo, "ProcessInfo");
@@ -43,6 +47,8 @@ namespace GalleVio.Ai
                 flow.Add(x => x.IncludeAllOperationType, false);
                 flow.AddList(() => OkItemKeys, "OkItemKey");
                 flow.AddList(() => NgItemKeys, "NgItemKey");
+                flow.AddList(() => ProcessEndDateKeys, "ProcessEndDateKey");
+                flow.Add(x => x.CanDividByHour, false);
                 return flow;
             }
         }

@@ -17,6 +17,11 @@ namespace GalleVio.AzureDb
     {
         [NonDb]
         public MessageType MessageType => MessageType.ProcessEnd;
+        /// <summary>The process end's key among those of a machine: its start and end (yyyyMMddHHmmssfff-yyyyMMddHHmmssfff)</summary>
+        [NonDb]
+        public string DateKey => $"{StartDate:yyyyMMddHHmmssfff}-{EndDate:yyyyMMddHHmmssfff}";
+        [NonDb]
+        public TimeSpan Span => EndDate - StartDate;
         [Column(DbType = "DateTime2 NOT NULL")]
         public DateTime StartDate { get; set; }
         [Column(DbType = "DateTime2 NOT NULL")]
