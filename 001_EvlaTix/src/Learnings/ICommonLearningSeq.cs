@@ -43,6 +43,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         List<CutResultTrendInfo> GetValidTrendInfos();
 
         bool ModelEvaluationVisible { get; }
+
+        /// <summary>Starts the learning as it is set</summary>
+        void Learn();
     }
 
     internal static class ICommonLearningSeqMixIn

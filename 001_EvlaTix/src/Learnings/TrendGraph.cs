@@ -84,11 +84,11 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
         public event EventHandler LineDblClicked = delegate { };
 
-        /// <summary>Sets the items the graph shows (the OK or NG ones of the learning)</summary>
+        /// <summary>Sets the items the graph shows: those of the learning's OK keys, or of its NG keys</summary>
         public void Init(LearningConfig config, List<LearningItemForViewer> items, bool isOk)
         {
             IsOk = isOk;
-            SetItems(items.Where(x => config == null || config.IsOk(x) == isOk || items.Count < 2).ToList());
+            SetItems(items.Where(x => config.GetItemKeys(isOk).Contains(x.Key)).ToList());
         }
 
         public void SetItems(List<LearningItemForViewer> items)
@@ -168,17 +168,22 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             chart.Invalidate();
         }
 
-        /// <summary>Bands over the given spans (seconds from the start)</summary>
+        /// <summary>Bands over the given spans (seconds from the start); bands left over are hidden</summary>
         public void SetVBandsValue(List<TimeSpanRange> ranges)
         {
-            vBands.ForEach(x => chart.Tools.Remove(x));
-            vBands.Clear();
-            foreach (var range in ranges)
+            while (vBands.Count < ranges.Count)
             {
-                var band = new ColorBand { Axis = chart.Axes.Bottom, Start = range.Begin.TotalSeconds, End = range.End.TotalSeconds };
+                var band = new ColorBand { Axis = chart.Axes.Bottom };
                 band.Brush.Color = Color.FromArgb(40, Color.Gray);
                 vBands.Add(band);
                 chart.Tools.Add(band);
+            }
+            for (var i = 0; i < vBands.Count; i++)
+            {
+                vBands[i].Active = i < ranges.Count;
+                if (i >= ranges.Count) { continue; }
+                vBands[i].Start = ranges[i].BeginTime.TotalSeconds;
+                vBands[i].End = ranges[i].EndTime.TotalSeconds;
             }
             chart.Invalidate();
         }

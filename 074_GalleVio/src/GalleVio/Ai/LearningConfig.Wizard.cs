@@ -54,5 +54,13 @@ namespace GalleVio.Ai
         public ZeroCorrectionType ZeroCorrectionType { get; set; }
         public bool ZeroCorrectionTypeSupport => SrcDataType.IsHighSamplingGroup();
         public bool WaveMatchingLightSupport => SrcDataType.IsHighSampling();
+
+        public List<string> GetItemKeys(bool isOk) => isOk ? OkItemKeys : NgItemKeys;
+        public bool IsOkKey(string key) => OkItemKeys.Contains(key);
+        public bool IsNgKey(string key) => NgItemKeys.Contains(key);
+        /// <summary>An item neither OK nor NG is left out of the learning</summary>
+        public bool IsExceptKey(string key) => !IsOkKey(key) && !IsNgKey(key);
+        /// <summary>The items left out among itemCount items</summary>
+        public int GetExceptItemCount(int itemCount) => itemCount - OkItemKeys.Count - NgItemKeys.Count;
     }
 }

@@ -353,6 +353,9 @@ namespace GalleVio.Ai
     {
         public bool Enabled { get; set; }
         public AiSimulatedNgType Type { get; set; } = AiSimulatedNgType.None;
+        /// <summary>The simulated NG items made</summary>
+        public int CreationCount { get; set; } = 10;
+        public Range<int> CreationCountRange => new Range<int>(1, 1000);
 
         private IniFlow<SimulatedNgDataConfig> Flow
         {
@@ -361,6 +364,7 @@ namespace GalleVio.Ai
                 var flow = new IniFlow<SimulatedNgDataConfig>(this);
                 flow.Add(x => x.Enabled, false);
                 flow.Add(x => x.Type, AiSimulatedNgType.None);
+                flow.Add(x => x.CreationCount, 10);
                 return flow;
             }
         }
