@@ -519,7 +519,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 				this.Draw();
 			}
 
-			Action afterAction = () =>
+			System.Action afterAction = () =>
 			{
 				// The load may finish after the operator has left this page; its result is then
 				// not drawn here.
@@ -553,7 +553,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 		private void GroupingPage_Load(object sender, EventArgs e)
 		{
 			// Deferred until loading finishes, so the splitter is placed against the final layout.
-			this.BeginInvoke(new Action(() =>
+			this.BeginInvoke(new System.Action(() =>
 			{
 				this.splitter1.AdjustPosition();
 				OnCtlChange(true);

@@ -215,7 +215,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 
 		void RefreshValueAsync()
 		{
-			Action act = () =>
+			System.Action act = () =>
 			{
 				// フローを抜けている場合は何もしない
 				if (NavigationFrame?.CurrentPage != this)
@@ -273,7 +273,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 		private void RowPage_Load(object sender, EventArgs e)
 		{
 			// IsLoaded = false にしとく必要あり
-			this.BeginInvoke(new Action(() =>
+			this.BeginInvoke(new System.Action(() =>
 			{
 				IsLoaded = true;
 				// Fill the controls from Config first, so designer defaults such as the BoolBox
