@@ -13,6 +13,13 @@ namespace Ralvero.Common.Data
         /// <summary>The time without its milliseconds</summary>
         public static DateTime WithoutMsec(this DateTime date) => date.AddTicks(-(date.Ticks % TimeSpan.TicksPerSecond));
 
+        /// <summary>The items in a random order that the seed fixes (the same seed, the same order)</summary>
+        public static List<T> Shuffle<T>(this IEnumerable<T> items, int seed)
+        {
+            var random = new Random(seed);
+            return items.Select(x => (x, random.Next())).OrderBy(x => x.Item2).Select(x => x.Item1).ToList();
+        }
+
         /// <summary>Replaces the entries with those of items</summary>
         public static void Initialize<TKey, TValue>(this IDictionary<TKey, TValue> dic, IDictionary<TKey, TValue> items)
         {

@@ -30,6 +30,8 @@ namespace Ralvero.Common.Data
         }
         public static bool IsNullOrWhiteSpace(this string str) => string.IsNullOrWhiteSpace(str);
         public static bool IsNotEmpty(this string str) => !string.IsNullOrEmpty(str);
+        /// <summary>Empty, null or spaces only</summary>
+        public static bool IsEmptyWithTrim(this string str) => string.IsNullOrWhiteSpace(str);
         public static FileInfo ToFile(this string path) => string.IsNullOrEmpty(path) ? null : new FileInfo(path);
         public static DirectoryInfo ToDir(this string path) => string.IsNullOrEmpty(path) ? null : new DirectoryInfo(path);
         /// <summary>The first length characters (all of a shorter string)</summary>
@@ -283,6 +285,7 @@ namespace Ralvero.Common.Data
         /// <summary>Rounded (half away from zero) to the digits after the point</summary>
         public static float Round(this float value, int digits) => (float)Math.Round(value, digits, MidpointRounding.AwayFromZero);
         public static float Round(this float value) => value.Round(0);
+        public static TimeSpan Sec(this float value) => TimeSpan.FromSeconds(value);
         /// <summary>Rounded to the digits after the point (1.23456789 to 6 digits: 1.234568)</summary>
         public static float RoundByDigit(this float value, int digits) => value.Round(digits);
         public static float ToValue(this float value, float valueIfNaN) => float.IsNaN(value) ? valueIfNaN : value;
