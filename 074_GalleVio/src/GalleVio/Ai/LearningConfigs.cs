@@ -218,6 +218,14 @@ namespace GalleVio.Ai
         public DateTime StartDate { get; set; }
         public DateTime EndDate { get; set; }
 
+        /// <summary>Takes the machine and span of a process end of the server</summary>
+        public void CopyFrom(AzureDb.ProcessEnd processEnd)
+        {
+            McId = processEnd.McId;
+            StartDate = processEnd.StartDate;
+            EndDate = processEnd.EndDate;
+        }
+
         private IniFlow<LearningItemProcessEnd> Flow
         {
             get
