@@ -17,11 +17,15 @@ namespace GalleVio.Ai
     {
         public string McId { get; set; } = "";
         public SrcDataType SrcDataType { get; set; } = SrcDataType.Process;
-        public DateTime BeginDate { get; set; }
-        public DateTime EndDate { get; set; }
+        public DateTime DateMin { get; set; }
+        public DateTime DateMax { get; set; }
         public int ToolNo { get; set; } = -1;
         public int LogNo { get; set; } = -1;
         public PipeProcessInfo ProcessInfo { get; set; } = new PipeProcessInfo();
+        /// <summary>The date keys of the process ends chosen for learning</summary>
+        public List<string> ProcessEndDateKeys { get; set; } = new List<string>();
+        /// <summary>Whether a long process end is cut into items of an hour each</summary>
+        public bool CanDividByHour { get; set; }
         public bool IncludeFastFeed { get; set; }
         public bool IncludeAllOperationType { get; set; }
         public List<string> OkItemKeys { get; set; } = new List<string>();
@@ -34,8 +38,8 @@ namespace GalleVio.Ai
                 var flow = new IniFlow<SearchConfig>(this);
                 flow.Add(x => x.McId, "");
                 flow.Add(x => x.SrcDataType, SrcDataType.Process);
-                flow.Add(x => x.BeginDate, "BeginDate", default(DateTime));
-                flow.Add(x => x.EndDate, "EndDate", default(DateTime));
+                flow.Add(x => x.DateMin, "BeginDate", default(DateTime));
+                flow.Add(x => x.DateMax, "EndDate", default(DateTime));
                 flow.Add(x => x.ToolNo, -1);
                 flow.Add(x => x.LogNo, -1);
                 flow.AddChildConfig(() => ProcessInfo, "ProcessInfo");
@@ -43,6 +47,8 @@ namespace GalleVio.Ai
                 flow.Add(x => x.IncludeAllOperationType, false);
                 flow.AddList(() => OkItemKeys, "OkItemKey");
                 flow.AddList(() => NgItemKeys, "NgItemKey");
+                flow.AddList(() => ProcessEndDateKeys, "ProcessEndDateKey");
+                flow.Add(x => x.CanDividByHour, false);
                 return flow;
             }
         }
@@ -84,6 +90,7 @@ namespace GalleVio.Ai
         public bool ParamEvaluationEnabled { get; set; }
         /// <summary>Learnings the parameter evaluation takes</summary>
         public int ParamEvaluationLearnCount { get; set; }
+        public WaveMatchingConfig WaveMatching { get; set; } = new WaveMatchingConfig();
 
         private IniFlow<LearningConfig> Flow
         {
@@ -112,6 +119,26 @@ namespace GalleVio.Ai
                 flow.AddList(() => NgItemKeys, "NgItemKey");
                 flow.Add(x => x.ParamEvaluationEnabled, false);
                 flow.Add(x => x.ParamEvaluationLearnCount, 0);
+                flow.AddChildConfig(() => WaveMatching, "WaveMatching");
+                flow.Add(x => x.IsTestOnly, false);
+                flow.Add(x => x.IsMachineDiagnosis, false);
+                flow.Add(x => x.PrevResultId, "");
+                flow.Add(x => x.CalculationName, "");
+                flow.AddList(() => CsvColIndexes, "CsvColIndex");
+                flow.AddList(() => CsvColNames, "CsvColName");
+                flow.Add(x => x.Division, 100);
+                flow.Add(x => x.ThinnedCount, 1);
+                flow.Add(x => x.ExcludeDelay, false);
+                flow.Add(x => x.IncludeAllOperationType2, false);
+                flow.Add(x => x.LogNo, InvalidLogNo);
+                flow.Add(x => x.HighSamplingSettingId, "");
+                flow.Add(x => x.HighSamplingSettingName, "");
+                flow.Add(x => x.HighSamplingInterval, TimeSpan.Zero);
+                flow.Add(x => x.SensingToolSettingId, "");
+                flow.AddChildConfig(() => SensingToolSetting, "SensingToolSetting");
+                flow.Add(x => x.PrgSpansItemKey, "");
+                flow.Add(x => x.PrgSpansUse, false);
+                flow.Add(x => x.ZeroCorrectionType, ZeroCorrectionType.None);
                 return flow;
             }
         }
@@ -134,8 +161,34 @@ namespace GalleVio.Ai
         public DateTimeRange TargetDateRange { get; set; } = new DateTimeRange();
         /// <summary>Largest abnormality value the model gave this item</summary>
         public double MaxY { get; set; }
+        /// <summary>The item's data: times in seconds from its start (Xs) and values (Ys)</summary>
+        public List<float> Xs { get; private set; } = new List<float>();
+        public List<float> Ys { get; private set; } = new List<float>();
 
-        private IniFlow<LearningItem> Flow
+        public void SetXys(List<float> xs, List<float> ys)
+        {
+            Xs = xs.ToList();
+            Ys = ys.ToList();
+        }
+
+        public void ClearXys() => SetXys(new List<float>(), new List<float>());
+
+        /// <summary>The values from index start to end (both included, cut to the data)</summary>
+        public List<float> GetYs(int start, int end) =>
+            Ys.Skip(Math.Max(0, start)).Take(Math.Max(0, Math.Min(end, Ys.Count - 1) - Math.Max(0, start) + 1)).ToList();
+
+        public DateTime TargetStartDate => TargetDateRange.BeginDate != default ? TargetDateRange.BeginDate : ProcessEnd.StartDate;
+        public DateTime TargetEndDate => TargetDateRange.EndDate != default ? TargetDateRange.EndDate : ProcessEnd.EndDate;
+        public string TargetStartDateStr => File != null ? "" : TargetStartDate.ToString("yyyy/MM/dd HH:mm:ss");
+        public string TargetEndDateStr => File != null ? "" : TargetEndDate.ToString("yyyy/MM/dd HH:mm:ss");
+        public string TargetTimeStr => File != null ? "" : (TargetEndDate - TargetStartDate).ToString(@"hh\:mm\:ss");
+        /// <summary>The CSV file's name, else the start of the item's span</summary>
+        public string Name => File?.Name ?? TargetStartDateStr;
+
+        /// <summary>Whether a CSV row is a header (a column that is no number)</summary>
+        public bool IsHeaderCsvRow(IList<string> cols) => cols.Any(x => !double.TryParse(x, out _));
+
+        protected virtual IniFlow<LearningItem> Flow
         {
             get
             {
@@ -164,6 +217,14 @@ namespace GalleVio.Ai
         public string McId { get; set; } = "";
         public DateTime StartDate { get; set; }
         public DateTime EndDate { get; set; }
+
+        /// <summary>Takes the machine and span of a process end of the server</summary>
+        public void CopyFrom(AzureDb.ProcessEnd processEnd)
+        {
+            McId = processEnd.McId;
+            StartDate = processEnd.StartDate;
+            EndDate = processEnd.EndDate;
+        }
 
         private IniFlow<LearningItemProcessEnd> Flow
         {
@@ -300,6 +361,9 @@ namespace GalleVio.Ai
     {
         public bool Enabled { get; set; }
         public AiSimulatedNgType Type { get; set; } = AiSimulatedNgType.None;
+        /// <summary>The simulated NG items made</summary>
+        public int CreationCount { get; set; } = 10;
+        public Range<int> CreationCountRange => new Range<int>(1, 1000);
 
         private IniFlow<SimulatedNgDataConfig> Flow
         {
@@ -308,6 +372,7 @@ namespace GalleVio.Ai
                 var flow = new IniFlow<SimulatedNgDataConfig>(this);
                 flow.Add(x => x.Enabled, false);
                 flow.Add(x => x.Type, AiSimulatedNgType.None);
+                flow.Add(x => x.CreationCount, 10);
                 return flow;
             }
         }
