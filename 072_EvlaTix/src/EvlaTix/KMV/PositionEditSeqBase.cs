@@ -3,11 +3,14 @@ using System.Collections.Generic;
 using System.Windows.Forms;
 
 using EvlaTix.KMV.Forms;
+using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
+using EvlaTix.KMLib.Forms;
 
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
+using GalleVio;
 using GalleVio.Mobile;
 using GalleVio.ServiceArgses;
 using GalleVio.SqlServerModel;
@@ -90,10 +93,8 @@ namespace EvlaTix.KMV
         public override bool HasTarget => Mc.McStr(",").IsNullOrWhiteSpace().Not();
         public override void Select()
         {
-            var mcs = Program.DbManager.GetMcList(Unit: true, State: true, Device: false, OpeRate: false);
-            // none: true lets the user choose no machine; a null result cancels the sequence
-            // instead of clearing Mc.
-            Mc = mcs.ToList().SelectItem(Form, init: Mc, none: true).IfNullThenCancel();
+            var mcs = Program.DbManager.GetMcList(true, true, false, false);
+            Mc = mcs.SelectItem(Form, Mc).IfNullThenCancel();
         }
         public override void Register(LatLng latLng)
         {
@@ -126,7 +127,7 @@ namespace EvlaTix.KMV
         public override bool HasTarget => Info.RunningPcName.IsNullOrWhiteSpace().Not();
         public override void Select()
         {
-            var values = Program.Service.GetEdgeDeviceMngInfoList().Where(x => x.DeviceDisused.Not()).ToList().Select(new[] { Info }, Form, EdgeDeviceMngInfoMixIn.kindSelect).IfFailThenCancel();
+            var values = Program.Service.GetEdgeDeviceMngInfoList().Where(x => x.DeviceDisused.Not()).Exclude(new[] { Info }, Form, 1, x => x.RunningPcName).IfFailThenCancel();
             // An empty selection cancels, so Info always keeps a value.
             if (values.IsNullOrEmpty())
             {

@@ -159,8 +159,7 @@ namespace EvlaTix.KMV
 
         public void ShowMcPositionEditForm(IWin32Window owner, MachineInfo mc, double zoom, MapType mapType)
         {
-            // Next issue: the position editors (PositionEditSeqBase and its seqs) are out of the build yet
-            // new McPositionEditSeq(mc, zoom, mapType).Show(owner);
+            new McPositionEditSeq(mc, zoom, mapType).Show(owner);
         }
 
         /// <summary>
@@ -572,15 +571,13 @@ namespace EvlaTix.KMV
             => Program.PluginMng.EditFloorPlan(owner, pos, zoom);
 
         public void EditEdgeDevicePosition(Form owner, EdgeDeviceMngInfo info, double zoom, MapType mapType)
-            { } // Next issue: the position editors (PositionEditSeqBase and its seqs) are out of the build yet
-            // => new EdgeDevicePositionEditSeq(info, zoom, mapType).Show(owner);
+            => new EdgeDevicePositionEditSeq(info, zoom, mapType).Show(owner);
 
         public void ShowEdgeDeviceAndonForm(List<string> edgeDeviceIds)
             => Program.PluginMng.ShowEdgeDeviceAndonForm(edgeDeviceIds);
 
         public void EditEnOceanSensorPosition(Form owner, EnOceanSensorInfo info, double zoom, MapType mapType)
-            { } // Next issue: the position editors (PositionEditSeqBase and its seqs) are out of the build yet
-            // => new EnOceanSensorPositionEditSeq(info, zoom, mapType).Show(owner);
+            => new EnOceanSensorPositionEditSeq(info, zoom, mapType).Show(owner);
 
 
         #endregion

@@ -19,5 +19,10 @@ namespace GalleVio.ServiceArgses
         /// Edgeデバイス設定から手入力
         /// </summary>
         Manual,
+
+        /// <summary>
+        /// 稼働中のEdgePCの位置 (the viewer's position editor sets it)
+        /// </summary>
+        Running,
     }
 }
