@@ -29,7 +29,6 @@ namespace EvlaTix.KMV.Tests
         /// </summary>
         List<string> Edit(Action<IWin32Window> hook, params Action<Form>[] steps)
         {
-            Fx.Start();
             HistoryDataSearchTests.ShowMainForm();
             var messages = new List<string>();
             var queue = new Queue<Action<Form>>(steps);
@@ -69,6 +68,7 @@ namespace EvlaTix.KMV.Tests
         [Fact]
         public void A_machines_pin_is_registered_where_typed_read_back_and_deleted()
         {
+            Fx.Start();
             var mc = MachineInfo.FromInfoKey(Program.Service.GetAllMcInfosAndFullAccessMcIds().myCompany.Single(x => x.McId == "mc-003"));
             LatLng stored = null;
             string shownName = null;
