@@ -43,6 +43,7 @@ namespace OpenCvSharp.CPlusPlus
         internal readonly Cv4.Mat Inner = new Cv4.Mat();
         /// <summary>An IplImage of the frame (copied, or sharing its pixels when copyData is false)</summary>
         public IplImage ToIplImage(bool copyData = true) => new IplImage(copyData ? Inner.Clone() : Inner);
+        public bool Empty() => Inner.Empty();
         public void Dispose() => Inner.Dispose();
     }
 
@@ -50,6 +51,10 @@ namespace OpenCvSharp.CPlusPlus
     {
         readonly Cv4.VideoCapture Inner;
         public VideoCapture(string fileName) { Inner = new Cv4.VideoCapture(fileName); }
+        public bool IsOpened() => Inner.IsOpened();
+        public int FrameCount => Inner.FrameCount;
+        public double Fps => Inner.Fps;
+        public int PosFrames { get => Inner.PosFrames; set => Inner.PosFrames = value; }
         public double PosMsec { get => Inner.PosMsec; set => Inner.PosMsec = (int)value; }
         public bool Read(Mat image) => Inner.Read(image.Inner);
         public void Dispose() => Inner.Dispose();

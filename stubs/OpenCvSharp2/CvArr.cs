@@ -84,6 +84,13 @@ namespace OpenCvSharp
 
         /// <summary>A copy of the whole image (its ROI kept, as cvCloneImage does)</summary>
         public IplImage Clone() => new IplImage(Full.Clone()) { Roi = Roi };
+
+        /// <summary>Writes the image encoded as the extension says (".jpg", ".png", …)</summary>
+        public void ToStream(System.IO.Stream stream, string ext)
+        {
+            var bytes = Mat.ImEncode(ext);
+            stream.Write(bytes, 0, bytes.Length);
+        }
     }
 
     public class CvMat : CvArr

@@ -43,9 +43,21 @@ namespace GalleVio.ServiceArgses
     }
     public partial class AddObjectAiLearnImagesArgs
     {
+        public string ProjectId { get; set; } = "";
+        public DateTimeOffset UploadDate { get; set; }
+        public List<AddObjectAiLearnImagesArgsItem> Images { get; set; } = new List<AddObjectAiLearnImagesArgsItem>();
+    }
+    /// <summary>An image to add: the file it came from, its size, its JPEG and thumbnail bytes</summary>
+    public partial class AddObjectAiLearnImagesArgsItem
+    {
+        public string LocalFilePath { get; set; } = "";
+        public System.Drawing.Size ImageSize { get; set; }
+        public byte[] FileBytes { get; set; } = new byte[0];
+        public byte[] ThumbBytes { get; set; } = new byte[0];
     }
     public partial class AddObjectAiLearnProjectArgs
     {
+        public GalleVio.SqlServerModel.ObjectAiLearnProjectConfig Config { get; set; }
     }
     public partial class AddToolConsultingFileArgs
     {
@@ -116,9 +128,11 @@ namespace GalleVio.ServiceArgses
     }
     public partial class DeleteObjectAiLearnImagesArgs
     {
+        public List<string> ImageIds { get; set; } = new List<string>();
     }
     public partial class DeleteObjectAiLearnProjectArgs
     {
+        public string ProjectId { get; set; } = "";
     }
     public partial class DeleteSensingToolSettingArgs
     {
@@ -283,12 +297,16 @@ namespace GalleVio.ServiceArgses
     }
     public partial class GetObjectAiLearnImageConfigsArgs
     {
+        public string ProjectId { get; set; } = "";
     }
     public partial class GetObjectAiLearnProjectsArgs
     {
+        /// <summary>The projects asked for; empty: all</summary>
+        public List<string> ProjectIds { get; set; } = new List<string>();
     }
     public partial class GetObjectAiLearnResultsArgs
     {
+        public List<string> ProjectIds { get; set; } = new List<string>();
     }
     public partial class GetOperationManualInfoArgs
     {
@@ -420,9 +438,6 @@ namespace GalleVio.ServiceArgses
     public partial class NotifyTamperingDetectedArgs
     {
     }
-    public partial class ObjectAiLearnResult
-    {
-    }
     public partial class PotentialAggregateSearchArgs
     {
     }
@@ -446,15 +461,26 @@ namespace GalleVio.ServiceArgses
     }
     public partial class ReadObjectAiLearnImageFileResult
     {
+        public bool Exist { get; set; }
+        public byte[] Bytes { get; set; } = new byte[0];
     }
     public partial class ReadObjectAiLearnImageFilesArgs
     {
+        public string ProjectId { get; set; } = "";
+        public List<string> ImageIds { get; set; } = new List<string>();
+        /// <summary>The thumbnails instead of the images</summary>
+        public bool IsThumb { get; set; }
     }
     public partial class ReadObjectAiLearnModelFileArgs
     {
+        public string ProjectId { get; set; } = "";
+        public GalleVio.SqlServerModel.ObjectAiLearnModelFileType FileType { get; set; }
     }
     public partial class ReadObjectAiLearnModelFileResult
     {
+        public bool Exist { get; set; }
+        public string FileName { get; set; } = "";
+        public byte[] Bytes { get; set; } = new byte[0];
     }
     public partial class ReadServoViewerFilesArgs
     {
@@ -794,9 +820,13 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdateObjectAiLearnImageConfigsArgs
     {
+        public List<GalleVio.SqlServerModel.ObjectAiLearnImageConfig> Configs { get; set; } = new List<GalleVio.SqlServerModel.ObjectAiLearnImageConfig>();
     }
     public partial class UpdateObjectAiLearnProjectArgs
     {
+        public GalleVio.SqlServerModel.ObjectAiLearnProjectConfig Config { get; set; }
+        /// <summary>Store only the project's last annotated image</summary>
+        public bool OnlyLastAnnotatedImageId { get; set; }
     }
     public partial class UpdatePartsNumInfoArgs
     {

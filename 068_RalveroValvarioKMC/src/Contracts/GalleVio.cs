@@ -342,12 +342,6 @@ namespace GalleVio
     public partial class NotificationSetting
     {
     }
-    public partial class ObjectAiLearnImageConfig
-    {
-    }
-    public partial class ObjectAiLearnProjectConfig
-    {
-    }
     public partial class OperationTimes
     {
     }

@@ -565,11 +565,11 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetNotificationHistories", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetNotificationHistoriesResponse")]
         System.Collections.Generic.List<GalleVio.NotificationHistory> GetNotificationHistories(string loginKey, string idfv);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetObjectAiLearnImageConfigs", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetObjectAiLearnImageConfigsResponse")]
-        System.Collections.Generic.List<GalleVio.ObjectAiLearnImageConfig> GetObjectAiLearnImageConfigs(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnImageConfigsArgs args);
+        System.Collections.Generic.List<GalleVio.SqlServerModel.ObjectAiLearnImageConfig> GetObjectAiLearnImageConfigs(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnImageConfigsArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetObjectAiLearnProjcets", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetObjectAiLearnProjcetsResponse")]
-        System.Collections.Generic.List<GalleVio.ObjectAiLearnProjectConfig> GetObjectAiLearnProjcets(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnProjectsArgs args);
+        System.Collections.Generic.List<GalleVio.SqlServerModel.ObjectAiLearnProjectConfig> GetObjectAiLearnProjcets(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnProjectsArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetObjectAiLearnResults", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetObjectAiLearnResultsResponse")]
-        System.Collections.Generic.List<GalleVio.ServiceArgses.ObjectAiLearnResult> GetObjectAiLearnResults(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnResultsArgs args);
+        System.Collections.Generic.List<GalleVio.SqlServerModel.ObjectAiLearnResult> GetObjectAiLearnResults(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnResultsArgs args);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetOpcServerInstallerInfo", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetOpcServerInstallerInfoResponse")]
         GalleVio.ServerFileInfo GetOpcServerInstallerInfo(string loginKey);
         [OperationContract(Action = "http://Ralvero.Valvario.KMS/IMainService/GetOperationManual", ReplyAction = "http://Ralvero.Valvario.KMS/IMainService/GetOperationManualResponse")]
@@ -1687,9 +1687,9 @@ namespace Ralvero.Valvario.KMC.MainServiceReference
         public System.Collections.Generic.List<GalleVio.PartsNoFormat> GetMyPartsNoFormat(string loginKey) => base.Channel.GetMyPartsNoFormat(loginKey);
         public System.Collections.Generic.List<GalleVio.SqlServerModel.NcPrgTransferInfo> GetNcPrgTransferDatas(string loginKey, string mcid) => base.Channel.GetNcPrgTransferDatas(loginKey, mcid);
         public System.Collections.Generic.List<GalleVio.NotificationHistory> GetNotificationHistories(string loginKey, string idfv) => base.Channel.GetNotificationHistories(loginKey, idfv);
-        public System.Collections.Generic.List<GalleVio.ObjectAiLearnImageConfig> GetObjectAiLearnImageConfigs(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnImageConfigsArgs args) => base.Channel.GetObjectAiLearnImageConfigs(loginKey, args);
-        public System.Collections.Generic.List<GalleVio.ObjectAiLearnProjectConfig> GetObjectAiLearnProjcets(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnProjectsArgs args) => base.Channel.GetObjectAiLearnProjcets(loginKey, args);
-        public System.Collections.Generic.List<GalleVio.ServiceArgses.ObjectAiLearnResult> GetObjectAiLearnResults(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnResultsArgs args) => base.Channel.GetObjectAiLearnResults(loginKey, args);
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.ObjectAiLearnImageConfig> GetObjectAiLearnImageConfigs(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnImageConfigsArgs args) => base.Channel.GetObjectAiLearnImageConfigs(loginKey, args);
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.ObjectAiLearnProjectConfig> GetObjectAiLearnProjcets(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnProjectsArgs args) => base.Channel.GetObjectAiLearnProjcets(loginKey, args);
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.ObjectAiLearnResult> GetObjectAiLearnResults(string loginKey, GalleVio.ServiceArgses.GetObjectAiLearnResultsArgs args) => base.Channel.GetObjectAiLearnResults(loginKey, args);
         public GalleVio.ServerFileInfo GetOpcServerInstallerInfo(string loginKey) => base.Channel.GetOpcServerInstallerInfo(loginKey);
         public GalleVio.OperationManual GetOperationManual(string loginKey, string itemId) => base.Channel.GetOperationManual(loginKey, itemId);
         public System.Collections.Generic.List<GalleVio.SqlServerModel.OperationManualInfo> GetOperationManualInfos(string loginKey, GalleVio.ServiceArgses.GetOperationManualInfoArgs args) => base.Channel.GetOperationManualInfos(loginKey, args);

@@ -30,7 +30,7 @@ namespace EvlaTix.ObjectAiLearnPlugin
         public Config Config => ViewerPlugin.Config;
 
         /// <summary>ウェブサービス</summary>
-        public Valvario.KMC.Plugin.IWebService Service => Program.Viewer.Service;
+        public Ralvero.Valvario.KMC.Plugin.IWebService Service => Program.Viewer.Service;
 
         /// <summary>利用中のページリスト。ここに利用するページを宣言し、GetPageNameで対応する名前を返すこと</summary>
         /// <returns></returns>
@@ -131,7 +131,7 @@ namespace EvlaTix.ObjectAiLearnPlugin
 
             // Images are queued and sent in groups of up to 10. The items still queued are only
             // sent by EndUpload after the loop.
-            var chunkUploder = new ChunkUploader(Project, 10);
+            var chunkUploder = new ImageUploader(Project, 10);
 
             Skin.CancelableProgress("", args =>
             {
@@ -161,7 +161,7 @@ namespace EvlaTix.ObjectAiLearnPlugin
                                     var thumbBytes = pick.JpegBytes.GetThumbFromJpegBytesKeepAspect();
 
                                     var chunkArgs = new AddObjectAiLearnImagesArgsItem { LocalFilePath = file.FullName, ImageSize = pick.ImageSize, FileBytes = pick.JpegBytes, ThumbBytes = thumbBytes };
-                                    Program.AddLog(this.Method(), "mp4 pickup => " + new { JpegLength = pick.JpegBytes.Length, ThumbLength = thumbBytes.Length, pick.ImageSize, file.FullName, pick.FrameIndex, pick.Percentage }.GetDump());
+                                    Program.AddLog(this.Method(), "mp4 pickup => " + new { JpegLength = pick.JpegBytes.Length, ThumbLength = thumbBytes.Length, pick.ImageSize, file.FullName, pick.FrameIndex, pick.SecMid }.GetDump());
                                     chunkUploder.QueueOrUpload(chunkArgs);
 
                                     // Returning false asks Mp4ToJpegs to stop picking frames from

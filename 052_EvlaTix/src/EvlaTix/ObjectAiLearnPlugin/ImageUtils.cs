@@ -13,7 +13,7 @@ namespace EvlaTix.ObjectAiLearnPlugin
     {
         public static int ThumbnailSize => 64;
 
-        public static Size GetImageSizeFromJpegBytes(byte[] jpgBytes)
+        public static Size GetImageSizeFromJpegBytes(this byte[] jpgBytes)
         {
             // The image is read fully inside the using block because System.Drawing needs its
             // stream open while the Image is used.
@@ -28,7 +28,7 @@ namespace EvlaTix.ObjectAiLearnPlugin
         /// <para>5.2.1.4. 学習ボックスサムネイルについて</para>
         /// </summary>
         /// <param name="jpgBytes">キャプチャー静止画データ(JPEGフォーマット)</param>
-        public static byte[] GetThumbFromJpegBytesKeepAspect(byte[] jpgBytes)
+        public static byte[] GetThumbFromJpegBytesKeepAspect(this byte[] jpgBytes)
         {
             // JPEG ⇒ Bitmap
             using (var ms = new MemoryStream(jpgBytes))
@@ -69,7 +69,7 @@ namespace EvlaTix.ObjectAiLearnPlugin
         /// <param name="getNum">動画から静止画を取得する数。これから静止画を取得する動画上の位置を算出する。</param>
         /// <param name="getFunc">当メソッドが引数getNumで取得する指定枚数分を取得し終わる前に、終了しなければならなくなった場合、falseを返すように設定しているので、それに従う。つまり、falseの時、当メソッドをすぐ抜けて、それ以上の静止画の取得は行わない。→IC41.1.10.対応:3. 登録時の画像の取得枚数をプロパティファイルから取得できるように修正する。</param>
         /// <exception cref="PluginException"></exception>
-        public static void Mp4ToJpegs(FileInfo mp4File, int getNum, Func<(int idx, int no, double secMid, byte[] img, Size wh), bool> getFunc)
+        public static void Mp4ToJpegs(FileInfo mp4File, int getNum, Func<(int Index, int FrameIndex, double SecMid, byte[] JpegBytes, Size ImageSize), bool> getFunc)
         {
             using VideoCapture cap = new(mp4File.FullName);
             using Mat mat = new();

@@ -1,5 +1,4 @@
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Kom.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using System;

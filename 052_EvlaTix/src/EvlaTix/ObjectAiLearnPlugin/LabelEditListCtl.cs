@@ -6,7 +6,6 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.ViewerPluginBase;
-using ViewerPlugin;
 
 namespace EvlaTix.ObjectAiLearnPlugin
 {

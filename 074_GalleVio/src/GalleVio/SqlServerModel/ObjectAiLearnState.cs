@@ -32,5 +32,15 @@ namespace GalleVio.SqlServerModel
         /// <summary>学習時間超過</summary>
         [KeyValue("Name", 6)]
         StoppedTooLong = 5,
+
+        [KeyValue("Name", 2)]
+        Execute = Learning,
+
+        [KeyValue("Name", 3)]
+        Compete = Learned,
+
+        /// <summary>A cancel asked for and not yet done</summary>
+        [KeyValue("Name", 4)]
+        Cancelling = 6,
     }
 }

@@ -6,7 +6,6 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Linq;
 using static EvlaTix.KMLib.Controls.Gui;
-using static EvlaTix.ObjectAiLearnPlugin.ViewerPlugin.ResStr;
 using static EvlaTix.ViewerPluginBase.Program;
 using CTL = EvlaTix.ObjectAiLearnPlugin.Pages.AnnotationConfigPage;
 
@@ -37,7 +36,7 @@ namespace EvlaTix.ObjectAiLearnPlugin.Pages
         public AnnotationConfigPage()
         {
             InitializeComponent();
-            Init(this);
+            EvlaTix.KMLib.Controls.Gui.Init(this);
 
             //ステートリソース文字列取得
             lblBrightDesc.Text = ResStr(5);

@@ -1,6 +1,5 @@
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.ObjectAiLearnPlugin.Controls;
 
 namespace EvlaTix.ObjectAiLearnPlugin.Pages
 {

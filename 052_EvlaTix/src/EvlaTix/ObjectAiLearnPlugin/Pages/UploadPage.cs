@@ -1,5 +1,4 @@
 using Ralvero.Common;
-using Ralvero.Common.Config;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;

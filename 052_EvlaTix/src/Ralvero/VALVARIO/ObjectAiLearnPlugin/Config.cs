@@ -1,5 +1,4 @@
 using Ralvero.Common.Data;
-using Ralvero.Common.Reflection;
 
 namespace EvlaTix.ObjectAiLearnPlugin
 {
@@ -11,7 +10,18 @@ namespace EvlaTix.ObjectAiLearnPlugin
         /// <summary>
         /// A new IniFlow bound to this instance is built on each access.
         /// </summary>
-        IniFlow<Config> Flow => new IniFlow<Config>(this);
+        IniFlow<Config> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<Config>(this);
+                flow.AddChildConfig(AppValues, "AppValues");
+                return flow;
+            }
+        }
+
+        /// <summary>The screens' values (the annotation page's list sizes)</summary>
+        public AppValuesConfig AppValues { get; } = new AppValuesConfig();
 
         /// <summary>
         /// 設定ファイルを読んで必要なら、必要な処理を実行する。

@@ -67,7 +67,7 @@ namespace EvlaTix.ObjectAiLearnPlugin
         /// <summary>
         /// A date equal to DbDefault is shown as an empty string.
         /// </summary>
-        public static string DateStr(DateTimeOffset date)
+        public static string DateStr(this DateTimeOffset date)
         {
             if (date == ObjectAiLearnProjectConfig.DbDefault) return "";
             return date.ToYYMMDD_HHMMSS(false);

@@ -7,7 +7,6 @@ using EvlaTix.KMLib.Controls;
 using EvlaTix.ObjectAiLearnPlugin.Pages;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.SqlServerModel;
-using ViewerPlugin;
 
 namespace EvlaTix.ObjectAiLearnPlugin.Pages;
 
@@ -107,7 +106,7 @@ internal partial class LearnPage : PageBase
             return true;
         }
         // Only OK allows going back. The changes in Edit are then dropped without saving.
-        return MsgBoxButtonsFunction.IsOk(MsgBox.Show(ResStr(1), Program.Name, MsgBoxButtons.OKCancel, MessageBoxIcon.Warning));
+        return Ralvero.Common.Data.MsgBoxButtonsMixIn.IsOk(MsgBox.Show(ResStr(1), Program.Name, MsgBoxButtons.OKCancel, MessageBoxIcon.Warning));
     }
 
     /// <summary>
