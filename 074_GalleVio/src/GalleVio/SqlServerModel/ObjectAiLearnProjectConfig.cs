@@ -15,7 +15,8 @@ namespace GalleVio.SqlServerModel
         /// <summary>The date the database gives a column never set: shown blank</summary>
         public static DateTimeOffset DbDefault { get; } = DateTimeOffset.MinValue;
 
-        public string ProjectId { get; set; } = "";
+        /// <summary>Made by the client with the project, so that it finds the project it stored</summary>
+        public string ProjectId { get; set; } = Guid.NewGuid().ToString("N");
         public DateTimeOffset CreateDate { get; set; } = DbDefault;
         public DateTimeOffset UpdateDate { get; set; } = DbDefault;
         public string ProjectName { get; set; } = "";
@@ -25,8 +26,8 @@ namespace GalleVio.SqlServerModel
         /// <summary>The image the annotation page opens on</summary>
         public string LastAnnotatedImageId { get; set; } = "";
 
-        /// <summary>Whether the server holds the project (it gave the id)</summary>
-        public bool IsSaved => ProjectId.IsNullOrEmpty().Not();
+        /// <summary>Whether the server holds the project (it gave the creation date)</summary>
+        public bool IsSaved => CreateDate != DbDefault;
 
         public override void Validate() => LearnCond.Validate();
 

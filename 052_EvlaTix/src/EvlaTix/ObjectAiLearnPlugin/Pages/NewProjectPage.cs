@@ -11,7 +11,7 @@ namespace EvlaTix.ObjectAiLearnPlugin.Pages
     /// <summary>The new project's first page: its name; «Next» stores the project on the server and goes on to the upload</summary>
     internal class NewProjectPage : PageBase
     {
-        readonly TextBox txtProjectName = new TextBox { Left = 20, Top = 70, Width = 400 };
+        readonly TextBox txtProjectName = new TextBox { Name = "txtProjectName", Left = 20, Top = 70, Width = 400 };
 
         public NewProjectPage()
         {
