@@ -85,11 +85,14 @@ namespace OpenCvSharp
         /// <summary>A copy of the whole image (its ROI kept, as cvCloneImage does)</summary>
         public IplImage Clone() => new IplImage(Full.Clone()) { Roi = Roi };
 
-        /// <summary>Writes the image encoded as the extension says (".jpg", ".png", …)</summary>
+        /// <summary>Writes the image encoded as the extension says (".jpg" or ".jpeg" as JPEG, else PNG). OpenCV's own JPEG
+        /// encoder crashes a Mono process whose System.Drawing (libgdiplus) has loaded the system's libjpeg: the pixels go
+        /// out as PNG, which System.Drawing encodes as asked.</summary>
         public void ToStream(System.IO.Stream stream, string ext)
         {
-            var bytes = Mat.ImEncode(ext);
-            stream.Write(bytes, 0, bytes.Length);
+            using (var png = new System.IO.MemoryStream(Mat.ImEncode(".png")))
+            using (var image = System.Drawing.Image.FromStream(png))
+                image.Save(stream, ext.ToLowerInvariant().StartsWith(".jp") ? System.Drawing.Imaging.ImageFormat.Jpeg : System.Drawing.Imaging.ImageFormat.Png);
         }
     }
 
