@@ -93,6 +93,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class DeleteImageAiAlarmConfigArgs
     {
+        public System.Collections.Generic.List<string> Ids { get; set; }
     }
     public partial class DeleteMcAccident2StaffListArgs
     {
@@ -748,6 +749,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdateImageAiAlarmConfigArgs
     {
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.ImageAiAlarmConfig> Configs { get; set; }
     }
     public partial class UpdateMachineryScheduleArgs
     {

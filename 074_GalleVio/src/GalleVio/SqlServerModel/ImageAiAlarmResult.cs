@@ -29,5 +29,15 @@ namespace GalleVio.SqlServerModel
         public string ErrorBytes { get; set; } = "";
         [Column(DbType = "Float NOT NULL")]
         public double AnomalyMax { get; set; }
+        /// <summary>The learning's error (ErrorBytes holds it as its config text)</summary>
+        public Ai.ErrorInfo Error
+        {
+            get
+            {
+                var error = new Ai.ErrorInfo();
+                if (ErrorBytes != "") error.FromConfigString(ErrorBytes);
+                return error;
+            }
+        }
     }
 }

@@ -25,7 +25,6 @@ namespace EvlaTix.RemoteCameraPlugin
 			btnPhoto.Text = ResStr(3);
             btnChipDetection.Text = ResStr(4);
             btnAiAlarm.Text = ResStr(5);
-            btnAiAlarm.Enabled = false; // AiAlarms/ is not in the build yet
             Text = ResStr(6);
 		}
 
@@ -52,7 +51,7 @@ namespace EvlaTix.RemoteCameraPlugin
 
         private void btnAiAlarm_Click(object sender, EventArgs e)
         {
-            // The image anomaly AI (AiAlarms/) is not in the build yet: new AiAlarmSeq().ShowForm();
+            new AiAlarms.AiAlarmSeq().ShowForm();
             Close();
         }
 

@@ -1,6 +1,7 @@
 using Ralvero.Common;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMV;
 using EvlaTix.RemoteCameraPlugin.Commons;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.ServiceArgses;
@@ -74,9 +75,9 @@ namespace EvlaTix.RemoteCameraPlugin.AiAlarms
 			var (f,image,key)=RefreshImage(photoId,null,"");
 			return image;
 		}
-		public override List<(Type PageType, string Title)> GetPages()
+		public override List<(Type page, string name)> GetPages()
 		{
-			return new List<(Type PageType, string Title)>
+			return new List<(Type page, string name)>
 			{
 				(typeof(TargetPage),ResStr(1)),
 				(typeof(HistoryPage),ResStr(2)),

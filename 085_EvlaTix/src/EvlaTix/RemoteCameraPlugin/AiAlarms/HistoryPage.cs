@@ -13,6 +13,7 @@ using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 
 using EvlaTix.KMLib.Controls;
+using EvlaTix.KMV;
 
 namespace EvlaTix.RemoteCameraPlugin.AiAlarms
 {
@@ -143,7 +144,7 @@ namespace EvlaTix.RemoteCameraPlugin.AiAlarms
                         row.Cell(clmUse).Value = PhotoIds.Contains(photo.Id);
                         row.Cell(clmUse).AsCheckEx().AllSelectMenuUse = true;
 
-                        row.Cell(clmDate).Value = photo.Date.ToYYMMDD_HHMMSS(debug: false);
+                        row.Cell(clmDate).Value = photo.Date.ToYYMMDD_HHMMSS();
 
                         row.Cell(clmGain).Value = photo.Gain;
                         row.Cell(clmExposure).Value = photo.Exposure;

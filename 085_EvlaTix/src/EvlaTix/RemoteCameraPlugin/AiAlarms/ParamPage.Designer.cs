@@ -1,3 +1,4 @@
+using Common = Ralvero.Common;
 namespace EvlaTix.RemoteCameraPlugin.AiAlarms
 {
     partial class ParamPage

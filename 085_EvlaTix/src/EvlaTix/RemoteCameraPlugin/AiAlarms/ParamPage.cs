@@ -1,3 +1,4 @@
+using Common = Ralvero.Common;
 using System;
 using GalleVio.SqlServerModel;
 
@@ -74,10 +75,10 @@ namespace EvlaTix.RemoteCameraPlugin.AiAlarms
                 e.Add<double>(numSamplingPer, x => x.Config.SamplingPer, x => x.Config.SamplingPerRange);
                 // The combo items must be filled before the value binding below, so the configured
                 // size can be found and selected.
-                e.Add(new Action(() =>
+                e.Add(new Common.Action(() =>
                 {
                     Common.UI.ComboBoxMixIn.Set<int>(cboSizeAttenuation.Items, Seq.Config.SizeAttenuations,
-                        new Common.Func<int, string>(x => Seq.Config.GetSizeAttenuationStr(x)));
+                        new Func<int, string>(x => Seq.Config.GetSizeAttenuationStr(x)));
                 }));
                 e.Add<int>(cboSizeAttenuation, x => x.Config.SizeAttenuation);
                 // The ratio is only pushed from config to the view; the view writes back through

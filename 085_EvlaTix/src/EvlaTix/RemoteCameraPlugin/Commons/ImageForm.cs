@@ -3,10 +3,10 @@ using System.Windows.Forms;
 
 namespace EvlaTix.RemoteCameraPlugin
 {
-    /// <summary>Shows one photo, zoomed to the window</summary>
+    /// <summary>Shows one photo, zoomed to the window, with the frames drawn on it</summary>
     internal class ImageForm : Ralvero.Common.UI.FormEx
     {
-        private readonly PictureBox picture = new PictureBox { Dock = DockStyle.Fill, SizeMode = PictureBoxSizeMode.Zoom };
+        private readonly Ralvero.Common.UI.ImageView picture = new Ralvero.Common.UI.ImageView { Dock = DockStyle.Fill };
 
         public ImageForm()
         {
@@ -20,5 +20,7 @@ namespace EvlaTix.RemoteCameraPlugin
             get => picture.Image;
             set => picture.Image = value;
         }
+
+        public Ralvero.Common.UI.MovableFrames MovableFrames => picture.MovableFrames;
     }
 }
