@@ -4,6 +4,7 @@ using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.RemoteCameraPlugin;
+using EvlaTix.RemoteCameraPlugin.AiAlarms;
 using GalleVio.SqlServerModel;
 using Moq;
 using Xunit;
@@ -141,6 +142,80 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // of the 4 × 4 meshes, those with a chip (top left, bottom right) or the wear mark have new edges over 3 %
             Assert.InRange(edit.NgCountPer, 12, 25);
             Assert.True(edit.Config.BaseEdgeCounts.Single() > 0);
+        }
+
+        /// <summary>The image anomaly AI's configs on mc-001 (image_ai_alarm_configs.xml: "Bracket anomaly", learned from PH-1 and
+        /// tested on PH-3, and an ungrouped one), and the photo history of their camera the AI's pages list</summary>
+        [Fact]
+        public void The_menus_ai_alarm_lists_the_configs_and_their_photo_history()
+        {
+            var rows = ListOpenedBy("btnAiAlarm");
+            Assert.Equal(new[] { "Bracket anomaly", "Bracket anomaly (not grouped)" }, rows.Select(r => r[0]));
+            var edit = (AiAlarmEditSeq)new AiAlarmSeq().EditSeq;
+            edit.Config = AiConfigs().First();
+            edit.RefreshPhotos(true);
+            Assert.Equal(new[] { "PH-1", "PH-3" }, edit.Photos.Select(x => x.Id).OrderBy(x => x));
+        }
+
+        static List<ImageAiAlarmConfig> AiConfigs() => KMVL.Program.Viewer.Service.GetImageAiAlarmConfigs(
+            new GalleVio.ServiceArgses.GetImageAiAlarmConfigArgs { McIds = new List<string> { "mc-001" } });
+
+        /// <summary>Saving a grouped config starts its learning on the server (state read back Learning, then Cancel);
+        /// the learned config's result shows the anomaly of PH-3's wear mark against PH-1</summary>
+        [Fact]
+        public void A_saved_config_learns_on_the_server_and_its_result_is_shown()
+        {
+            var seq = new AiAlarmSeq();
+            var edit = (AiAlarmEditSeq)seq.EditSeq;
+            edit.Config = AiConfigs().Single(x => x.Id == "AI-2");
+            edit.Config.OkPhotoIds = new List<string> { "PH-1" };
+            edit.EndEdit();
+            var config = AiConfigs().Single(x => x.Id == "AI-2");
+            Assert.Equal(ImageAiAlarmLeanState.Learning, config.State);
+            seq.CancelLean(config);
+            Assert.Equal(ImageAiAlarmLeanState.Cancel, AiConfigs().Single(x => x.Id == "AI-2").State);
+
+            string[] anomaly = null;
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f =>
+            {
+                anomaly = f.Controls.OfType<ListView>().Single().Items.Cast<ListViewItem>().Last().SubItems.Cast<ListViewItem.ListViewSubItem>().Select(x => x.Text).ToArray();
+                f.Dispose();
+            });
+            seq.ShowLeanResult(AiConfigs().Single(x => x.Id == "AI-1"));
+            Assert.Equal("Largest anomaly", anomaly[0]);
+            Assert.InRange(double.Parse(anomaly[1], System.Globalization.CultureInfo.InvariantCulture), 0.01, 1);
+        }
+
+        /// <summary>The grouping page: an ungrouped config's photos all start normal; marking PH-3 abnormal groups it so</summary>
+        [Fact]
+        public void The_grouping_page_groups_the_photos_as_normal_and_abnormal()
+        {
+            var edit = (AiAlarmEditSeq)new AiAlarmSeq().EditSeq;
+            edit.Config = AiConfigs().Single(x => x.Id == "AI-2");
+            edit.RefreshPhotos(true);
+            using (var form = new Form())
+            {
+                var page = new GroupingPage { Tag = edit };
+                form.Controls.Add(page);
+                form.Show();
+                Assert.Equal(new[] { "PH-1", "PH-3" }, edit.Config.OkPhotoIds);
+                var tile = Named<FlowLayoutPanel>(page, "flowLayoutPanel").Controls.OfType<GroupingItemView>().Single(x => x.PhotoId == "PH-3");
+                Click(tile, "btnNg");
+                Assert.Equal(new[] { "PH-1" }, edit.Config.OkPhotoIds);
+                Assert.Equal(new[] { "PH-3" }, edit.Config.NgPhotoIds);
+                Assert.Equal("Normal: 1  Abnormal: 1  Excluded: 0", Named<Label>(page, "lblCount").Text);
+            }
+        }
+
+        /// <summary>Cancel on a learning that has finished gives its message, and the server's learning stays as it is</summary>
+        [Fact]
+        public void Cancelling_a_finished_learning_gives_its_message()
+        {
+            string message = null;
+            Play(() => new AiAlarmSeq().CancelLean(AiConfigs().Single(x => x.Id == "AI-1")),
+                (IsMessage, box => { message = MessageOf(box); box.Close(); }));
+            Assert.Equal("Only a learning in progress can be cancelled.", message.Trim());
+            Assert.Equal(ImageAiAlarmLeanState.Learned, AiConfigs().Single(x => x.Id == "AI-1").State);
         }
     }
 }
