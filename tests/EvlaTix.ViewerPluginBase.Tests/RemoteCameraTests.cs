@@ -207,13 +207,18 @@ namespace EvlaTix.ViewerPluginBase.Tests
             }
         }
 
-        /// <summary>Cancel on a learning that has finished gives its message, and the server's learning stays as it is</summary>
+        /// <summary>The list's «Cancel learning» on a learning that has finished (the first row) gives its message, and the server's learning stays as it is</summary>
         [Fact]
         public void Cancelling_a_finished_learning_gives_its_message()
         {
             string message = null;
-            Play(() => new AiAlarmSeq().CancelLean(AiConfigs().Single(x => x.Id == "AI-1")),
-                (IsMessage, box => { message = MessageOf(box); box.Close(); }));
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            Play(() => item.Action(),
+                (Is<MenuForm>(), f => Click(f, "btnAiAlarm")),
+                (Is<ConfigForm>(), f => { WaitFor(() => Rows(f).Count > 0); Named<DataGridView>(f, "dgv").Rows[0].Selected = true; Click(f, "btnCancelLean"); }),
+                (IsMessage, box => { message = MessageOf(box); box.Close(); }),
+                (Is<ConfigForm>(), f => f.Close()));
             Assert.Equal("Only a learning in progress can be cancelled.", message.Trim());
             Assert.Equal(ImageAiAlarmLeanState.Learned, AiConfigs().Single(x => x.Id == "AI-1").State);
         }

@@ -53,6 +53,12 @@ namespace EvlaTix.RemoteCameraPlugin
             AddButton("btnDelete", 14, () => { Seq.Delete(SelectedConfigOrCancel().Id); DrawConfigs(); });
             AddButton("btnEnabled", 15, () => { var id = SelectedConfigOrCancel().Id; Seq.EditEnabled(id); DrawConfigs(id); });
             AddButton("btnRefresh", 16, () => { Seq.RefreshConfigs(); DrawConfigs(); });
+            if (Seq.ImageJudgeType == ImageJudgeType.AiAlarm)
+            {
+                // the image anomaly AI learns on the server: its result and the cancel of a running learning
+                AddButton("btnLeanResult", 18, () => Seq.ShowLeanResult(SelectedConfigOrCancel()));
+                AddButton("btnCancelLean", 19, () => { Seq.CancelLean(SelectedConfigOrCancel()); Seq.RefreshConfigs(); DrawConfigs(); });
+            }
             pnlList.Controls.Add(dgv);
             pnlList.Controls.Add(lblInfo);
             pnlList.Controls.Add(pnlButtons);
