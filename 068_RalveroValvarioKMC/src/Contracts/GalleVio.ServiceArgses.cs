@@ -105,6 +105,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class DeleteImageAiAlarmConfigArgs
     {
+        public System.Collections.Generic.List<string> Ids { get; set; }
     }
     public partial class DeleteMcAccident2StaffListArgs
     {
@@ -774,6 +775,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class UpdateImageAiAlarmConfigArgs
     {
+        public System.Collections.Generic.List<GalleVio.SqlServerModel.ImageAiAlarmConfig> Configs { get; set; }
     }
     public partial class UpdateMachineryScheduleArgs
     {
