@@ -570,6 +570,9 @@ namespace GalleVio
         public double B { get; set; }
 
         public double MeltingRate(double current) => A * current + B * current * current;
+
+        /// <summary>The coefficients give a melting rate (none are zero rows of an unknown wire)</summary>
+        public bool Valid => A > 0 || B > 0;
     }
     public partial class WeldingCoefficientKey
     {

@@ -198,8 +198,9 @@ namespace Ralvero.Common.Data
         public static void Times(this int value, Action<int> action) { foreach (var i in value.Times()) action(i); }
         public static int ToBetween(this int value, int min, int max) => Math.Max(min, Math.Min(max, value));
         public static bool IsBetween(this int value, int min, int max) => min <= value && value <= max;
-        /// <summary>from, from + 1, … to</summary>
-        public static IEnumerable<int> To(this int from, int to) => Enumerable.Range(from, Math.Max(0, to - from + 1));
+        /// <summary>from, from + 1, … to; counting down when to is below from (100.To(0): 100, 99, … 0)</summary>
+        public static IEnumerable<int> To(this int from, int to) =>
+            from <= to ? Enumerable.Range(from, to - from + 1) : Enumerable.Range(to, from - to + 1).Reverse();
         /// <summary>Whole-number division; 0 when the divisor is 0</summary>
         public static int Div(this int value, int divisor) => divisor == 0 ? 0 : value / divisor;
         public static short ToShort(this int value) => (short)value;

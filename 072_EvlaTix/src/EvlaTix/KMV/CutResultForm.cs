@@ -645,14 +645,12 @@ namespace EvlaTix.KMV
 
     /// <summary> 工具管理画面を表示して編集する </summary>
     private void ShowToolMngFrmAndEdit(List<int> addNos) {
-      // Next issue: the tool data editor (ToolsEditForm) is declared nowhere yet
-      // Skin.Log(this.Method(nameof(ShowToolMngFrmAndEdit)), "", () => {
-      // // Only the first machine is used. With no machine, nothing is shown.
-      // var mc = Seq.Mcs.FirstOrDefault();
-      // if (mc == null) { return; }
-      // ToolsEditForm.ShowToolMngFrmAndEdit(mc.Result.Mc, mc.Result.TargetPathNo, Program.AddChildForm, Program.Config.App.EnableAutoDisplaySoftKey, addNos, null);
-      // });
-      //
+      Skin.Log(this.Method(nameof(ShowToolMngFrmAndEdit)), "", () => {
+      // Only the first machine is used. With no machine, nothing is shown.
+      var mc = Seq.Mcs.FirstOrDefault();
+      if (mc == null) { return; }
+      ToolsEditForm.ShowToolMngFrmAndEdit(mc.Result.Mc, mc.Result.TargetPathNo, Program.AddChildForm, Program.Config.App.EnableAutoDisplaySoftKey, addNos, null);
+      });
     }
 
     /// <summary> 未登録ツール情報を表示する </summary>

@@ -12,6 +12,7 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Welders;
 using EvlaTix.KMV.DataSources;
 using EvlaTix.KMV.Forms;
 using GalleVio.AzureDb;
@@ -252,8 +253,7 @@ namespace EvlaTix.KMV.Controls
             // This runs after the axes are refreshed because it reads graph.YAxis.Maximum to place
             // its sample points. It also runs before the highlight series are re-added, so its own
             // clear-and-restore never touches them.
-            // Next issue: the weld leg length lines need the welding amount calculation (WelderCalc, shared with part 055's plug-in)
-            // DrawLegLengthLine();
+            DrawLegLengthLine();
 
             _highlightSeries.ForEach(series =>
             {
@@ -453,103 +453,103 @@ namespace EvlaTix.KMV.Controls
             }
         }
 
-        // // 溶接のレグ長線を追加する
-        // private void DrawLegLengthLine()
-        // {
-        //     if (Config.GraphType != GraphType.Point)
-        //         return;
-        //
-        //     if (graph.Series.IsNullOrEmpty())
-        //         return;
-        //
-        //     // There is no parent search form, or no valid coefficient, so no lines are drawn.
-        //     var coefficient = Form?.WeldingCoefficient;
-        //     if (coefficient?.Valid != true)
-        //         return;
-        //
-        //     // Only the first Y item is checked. The lines appear only when X and Y are WeldSpeed
-        //     // and WeldCurrent, in either order.
-        //     var xName = Config.XInfo.ColumnName;
-        //     var yName = Config.YInfoList.FirstOrDefault().ColumnName;
-        //     if (xName == yName)
-        //         return;
-        //
-        //     var names = List.New(xName, yName);
-        //     if (!names.Any("WeldCurrent"))
-        //         return;
-        //
-        //     if (!names.Any("WeldSpeed"))
-        //         return;
-        //
-        //     var targetLegLength = 3.To(14);
-        //     // These are the Y sample values, running from the left axis maximum down to 0 in
-        //     // hundredths of it. A maximum of 200 gives 200, 198, … 0. The descending order matters
-        //     // for the break below.
-        //     var xAxisPos = 100.To(0)
-        //         .ToList(i => graph.YAxis.Maximum / 100 * i);
-        //
-        //     // チャートにプロットされているデータを一時避難
-        //     List<Series> seriesList = graph.Series.ToList();
-        //
-        //     // 3～14の線を引いていく
-        //     graph.Series.Clear();
-        //     foreach (int legLength in targetLegLength)
-        //     {
-        //         var area = WelderCalc.CalcArea(legLength);
-        //
-        //         List<double> xAxisValues = new List<double>();
-        //         List<double> yAxisValues = new List<double>();
-        //
-        //         if (xName == "WeldSpeed")
-        //         {
-        //             foreach (double pos in xAxisPos)
-        //             {
-        //                 double xAxis = WelderCalc.CalcSpeed(coefficient, pos, area);
-        //                 // The speed curve stops at the first value larger than the previous one,
-        //                 // so only the part that does not rise is drawn.
-        //                 if (xAxisValues.Any() && xAxisValues.Last() < xAxis)
-        //                     break;
-        //
-        //                 (xAxisValues, yAxisValues).Add(xAxis, pos);
-        //             }
-        //         }
-        //         else
-        //         {
-        //             foreach (double pos in xAxisPos)
-        //             {
-        //                 double xAxis = WelderCalc.CalcCurrent(coefficient, pos, area);
-        //                 // Current values that come out as NaN are dropped, not plotted.
-        //                 if (!xAxis.IsNaN())
-        //                     (xAxisValues, yAxisValues).Add(xAxis, pos);
-        //             }
-        //         }
-        //
-        //         var series =
-        //             graph.AddLineAndPointsSeries(
-        //                 xAxisValues,
-        //                 yAxisValues, Color.Green);
-        //         series.Pointer.Visible = false;
-        //
-        //         // A marker-less point at the first (topmost) sample carries the leg-length
-        //         // caption.
-        //         if (xAxisValues.Any())
-        //         {
-        //             var series2 =
-        //                 graph.AddPointSeries(
-        //                     xAxisValues.First(),
-        //                     yAxisValues.First(), Color.Green);
-        //             series2.Marks.Init();
-        //             series2.Pointer.Style = PointerStyles.Nothing;
-        //             series2.Title = string.Format(ResStr(25),
-        //                 legLength, legLength);
-        //             series2.Marks.Style = MarksStyles.SeriesTitle;
-        //             series2.Marks.Visible = true;
-        //         }
-        //     }
-        //     // プロットしたデータを戻す
-        //     foreach (var item in seriesList)
-        //         graph.Series.Add(item);
-        // }
+        // 溶接のレグ長線を追加する
+        private void DrawLegLengthLine()
+        {
+            if (Config.GraphType != GraphType.Point)
+                return;
+
+            if (graph.Series.IsNullOrEmpty())
+                return;
+
+            // There is no parent search form, or no valid coefficient, so no lines are drawn.
+            var coefficient = Form?.WeldingCoefficient;
+            if (coefficient?.Valid != true)
+                return;
+
+            // Only the first Y item is checked. The lines appear only when X and Y are WeldSpeed
+            // and WeldCurrent, in either order.
+            var xName = Config.XInfo.ColumnName;
+            var yName = Config.YInfoList.FirstOrDefault().ColumnName;
+            if (xName == yName)
+                return;
+
+            var names = List.New(xName, yName);
+            if (!names.Any("WeldCurrent"))
+                return;
+
+            if (!names.Any("WeldSpeed"))
+                return;
+
+            var targetLegLength = 3.To(14);
+            // These are the Y sample values, running from the left axis maximum down to 0 in
+            // hundredths of it. A maximum of 200 gives 200, 198, … 0. The descending order matters
+            // for the break below.
+            var xAxisPos = 100.To(0)
+                .ToList(i => graph.YAxis.Maximum / 100 * i);
+
+            // チャートにプロットされているデータを一時避難
+            List<Series> seriesList = graph.Series.ToList();
+
+            // 3～14の線を引いていく
+            graph.Series.Clear();
+            foreach (int legLength in targetLegLength)
+            {
+                var area = WelderCalc.CalcArea(legLength);
+
+                List<double> xAxisValues = new List<double>();
+                List<double> yAxisValues = new List<double>();
+
+                if (xName == "WeldSpeed")
+                {
+                    foreach (double pos in xAxisPos)
+                    {
+                        double xAxis = WelderCalc.CalcSpeed(coefficient, pos, area);
+                        // The speed curve stops at the first value larger than the previous one,
+                        // so only the part that does not rise is drawn.
+                        if (xAxisValues.Any() && xAxisValues.Last() < xAxis)
+                            break;
+
+                        (xAxisValues, yAxisValues).Add(xAxis, pos);
+                    }
+                }
+                else
+                {
+                    foreach (double pos in xAxisPos)
+                    {
+                        double xAxis = WelderCalc.CalcCurrent(coefficient, pos, area);
+                        // Current values that come out as NaN are dropped, not plotted.
+                        if (!xAxis.IsNaN())
+                            (xAxisValues, yAxisValues).Add(xAxis, pos);
+                    }
+                }
+
+                var series =
+                    graph.AddLineAndPointsSeries(
+                        xAxisValues,
+                        yAxisValues, Color.Green);
+                series.Pointer.Visible = false;
+
+                // A marker-less point at the first (topmost) sample carries the leg-length
+                // caption.
+                if (xAxisValues.Any())
+                {
+                    var series2 =
+                        graph.AddPointSeries(
+                            xAxisValues.First(),
+                            yAxisValues.First(), Color.Green);
+                    series2.Marks.Init();
+                    series2.Pointer.Style = PointerStyles.Nothing;
+                    series2.Title = string.Format(ResStr(25),
+                        legLength, legLength);
+                    series2.Marks.Style = MarksStyles.SeriesTitle;
+                    series2.Marks.Visible = true;
+                }
+            }
+            // プロットしたデータを戻す
+            foreach (var item in seriesList)
+                graph.Series.Add(item);
+        }
 
         private void DrawLineGraph()
         {

@@ -72,8 +72,8 @@ namespace EvlaTix.KMV.Forms
         /// <summary>The count of rows the last search found (all pages)</summary>
         public int TotalCount { get; private set; }
 
-        /// <summary>The welding amount coefficient the graph applies (none)</summary>
-        public double? WeldingCoefficient => null;
+        /// <summary>The searched welder's melting rate coefficient, for the graph's leg length lines (set by the editor's welding search; null: none)</summary>
+        public GalleVio.WeldingCoefficient WeldingCoefficient { get; internal set; }
 
         private ConfigBase LastCondition { get; set; }
 

@@ -153,12 +153,11 @@ namespace EvlaTix.KMV.McOperationViews
             }
 
             /// 工具管理フォームを表示します。
-            // Next issue: the tool management screen (ToolsEditForm, KMLib's tool editor) is declared nowhere yet:
-            // ToolsEditForm.ShowToolMngFrm(state.MachineInfo,
-            //                              Program.AddChildForm,
-            //                              Program.Config.App.EnableAutoDisplaySoftKey,
-            //                              null,
-            //                              openWeb);
+            ToolsEditForm.ShowToolMngFrm(state.MachineInfo,
+                                         Program.AddChildForm,
+                                         Program.Config.App.EnableAutoDisplaySoftKey,
+                                         null,
+                                         openWeb);
         }
 
         private static string ResStr(int no) => Program.ResStr.Get(nameof(McOperationMenus), no);

@@ -52,14 +52,18 @@ namespace EvlaTix.KMLib.ToolRelated
         public bool PathChangeEnabled { get; set; }
         public Func<DataGridViewCell, bool> ValidateCells { get; set; }
 
+        /// <summary>The tool of the grid's current row (null: none)</summary>
+        public Tool SelectedTool => dgvTools.CurrentRow?.Tag as Tool;
+
         /// <summary>Fills the grid with the path's tools, their categories named from the catalogue</summary>
         public void Initialize(ToolInfos toolInfos)
         {
             dgvTools.Rows.Clear();
             foreach (var tool in (CurrentTools ?? new Tools()).GetPathTools(PathNo).Values)
             {
-                dgvTools.Rows.Add(tool.ToolNoStr, tool.Name, toolInfos?.FindCategory(tool.ToolCategory)?.GetName() ?? "",
+                var row = dgvTools.Rows.Add(tool.ToolNoStr, tool.Name, toolInfos?.FindCategory(tool.ToolCategory)?.GetName() ?? "",
                     tool.Dia, tool.Length, tool.CutterCount, tool.ModelNo1);
+                dgvTools.Rows[row].Tag = tool;
             }
         }
 

@@ -146,7 +146,7 @@ namespace EvlaTix.KMV.Forms
                 })
                 .Case(MessageType.CuttingChipsChange, () =>
                 {
-                    // Next issue: DbManager.GetMcList's form it calls is declared nowhere yet: ret.Add(ResStr(1), DisplayCutResultForCuttingChipsChange, Properties.Resources.ProcessData);
+                    ret.Add(ResStr(1), DisplayCutResultForCuttingChipsChange, Properties.Resources.ProcessData);
                 })
                 .Case(MessageType.WattMeter, () =>
                 {
@@ -161,7 +161,7 @@ namespace EvlaTix.KMV.Forms
                 })
                 .Case(x => x.EqualsAny(MessageType.ConsumableChange, MessageType.TimeCheck), () =>
                 {
-                    // Next issue: DbManager.GetMcList's form it calls is declared nowhere yet: ret.Add(ResStr(40), DisplayCutResultForPhoto, Properties.Resources.ProcessData);
+                    ret.Add(ResStr(40), DisplayCutResultForPhoto, Properties.Resources.ProcessData);
                     ret.Add(ResStr(46), () => ShowPhoto(false), Properties.Resources.PhotoWin);
                     ret.Add(ResStr(41), () => DownloadPhotoFile(false), Properties.Resources.Photo);
 
@@ -353,66 +353,62 @@ namespace EvlaTix.KMV.Forms
 
         private void DisplayCutResultForCuttingChipsChange()
         {
-          // Next issue: DbManager.GetMcList in the form called here (includeVisible, includeUsing, includeLimit, withTitle, addDefaultMcInfo) is declared nowhere yet
-          // if (TargetValue is CuttingChipsChangeColumns condition)
-          // {
-          // if (condition.ProgramName.IsNullOrEmpty())
-          // {
-          // MsgBox.Show(string.Format(ResStr(27)), ResStr(28));
-          // return;
-          // }
-          //
-          // SearchResult<ProcessStart> processStarts = null;
-          // MachineInfo mc = null;
-          // Skin.Progress(ResStr(029), () =>
-          // {
-          // var c = new ProcessStartSearchCondition
-          // {
-          // SortColumn = "StartDate",
-          // Acending = true,
-          // FromDate = condition.Date.AddDays(-7),
-          // ToDate = condition.Date.AddDays(7),
-          // McIdFilterEnabled = true,
-          // SelectedMcIdList = new List<string> { condition.McId }
-          // };
-          // processStarts = Program.Service.SearchDwhProcessStart(c, int.MaxValue, 0);
-          //
-          // var mcList = Program.DbManager.GetMcList(includeVisible: false, includeUsing: true, includeLimit: false,
-          // withTitle: false, addDefaultMcInfo: true);
-          // mc = mcList.FirstOrDefault(x => x.McId.Equals(condition.McId));
-          // });
-          // // A null result, an unknown machine or an empty list all end in the same message.
-          // if (null == processStarts || null == mc || processStarts.Count <= 0)
-          // {
-          // MsgBox.Show(string.Format(ResStr(30), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(31));
-          // return;
-          // }
-          // ProcessStart processStart = null;
-          // var array = processStarts.ResultList;
-          // // The loop relies on the search being sorted ascending by StartDate; if every
-          // // start is before the change date nothing is chosen, even though the last start
-          // // would contain it.
-          // for (int i = 0; i < processStarts.Count; i++)
-          // {
-          // if (array[i].StartDate >= condition.Date)
-          // {
-          // // The matching process is the one before the first start at or after the
-          // // chip change time; when that first start is index 0, ValueOrDefault
-          // // yields null and the "not found" message is shown.
-          // processStart = array.ValueOrDefault(i - 1);
-          // break;
-          // }
-          // }
-          // if (null == processStart)
-          // {
-          // MsgBox.Show(string.Format(ResStr(32), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(33));
-          // return;
-          // }
-          //
-          // DisplayCutResult(mc, processStart.StartDate);
-          //
-          // }
-          //
+            if (TargetValue is CuttingChipsChangeColumns condition)
+            {
+                if (condition.ProgramName.IsNullOrEmpty())
+                {
+                    MsgBox.Show(string.Format(ResStr(27)), ResStr(28));
+                    return;
+                }
+
+                SearchResult<ProcessStart> processStarts = null;
+                MachineInfo mc = null;
+                Skin.Progress(ResStr(029), () =>
+                {
+                    var c = new ProcessStartSearchCondition
+                    {
+                        SortColumn = "StartDate",
+                        Acending = true,
+                        FromDate = condition.Date.AddDays(-7),
+                        ToDate = condition.Date.AddDays(7),
+                        McIdFilterEnabled = true,
+                        SelectedMcIdList = new List<string> { condition.McId }
+                    };
+                    processStarts = Program.Service.SearchDwhProcessStart(c, int.MaxValue, 0);
+
+                    var mcList = Program.DbManager.GetMcList(false, true, false, false, true);
+                    mc = mcList.FirstOrDefault(x => x.McId.Equals(condition.McId));
+                });
+                // A null result, an unknown machine or an empty list all end in the same message.
+                if (null == processStarts || null == mc || processStarts.Count <= 0)
+                {
+                    MsgBox.Show(string.Format(ResStr(30), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(31));
+                    return;
+                }
+                ProcessStart processStart = null;
+                var array = processStarts.ResultList;
+                // The loop relies on the search being sorted ascending by StartDate; if every
+                // start is before the change date nothing is chosen, even though the last start
+                // would contain it.
+                for (int i = 0; i < processStarts.Count; i++)
+                {
+                    if (array[i].StartDate >= condition.Date)
+                    {
+                        // The matching process is the one before the first start at or after the
+                        // chip change time; when that first start is index 0, ValueOrDefault
+                        // yields null and the "not found" message is shown.
+                        processStart = array.ValueOrDefault(i - 1);
+                        break;
+                    }
+                }
+                if (null == processStart)
+                {
+                    MsgBox.Show(string.Format(ResStr(32), condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(33));
+                    return;
+                }
+
+                DisplayCutResult(mc, processStart.StartDate);
+            }
         }
 
         private void DisplayCutResultForProcessPause()
@@ -457,49 +453,46 @@ namespace EvlaTix.KMV.Forms
 
         private void DisplayCutResultForPhoto()
         {
-          // Next issue: DbManager.GetMcList in the form called here (includeVisible, includeUsing, includeLimit, withTitle, addDefaultMcInfo) is declared nowhere yet
-          // if (!(TargetValue is IPhotoColumns condition))
-          // {
-          // return;
-          // }
-          //
-          // // DWHから工程開始を引く
-          // // 表示したい時間が含まれるものを引く
-          // // 画像の日付が含まれる工程開始の範囲を取る
-          // (SearchResult<ProcessStart> processStarts, MachineInfo mc)
-          // = Skin.Progress(ResStr(43), () =>
-          // {
-          // var searchCondition = new ProcessStartSearchCondition
-          // {
-          // SortColumn = "StartDate",
-          // Acending = true,
-          // FromDate = condition.Date.AddDays(-7),
-          // ToDate = condition.Date.AddDays(7),
-          // McIdFilterEnabled = true,
-          // SelectedMcIdList = new List<string> { condition.McId }
-          // };
-          // var starts = Program.Service.SearchDwhProcessStart(searchCondition, int.MaxValue, 0);
-          //
-          // var machine = Program.DbManager.GetMcList(includeVisible: false, includeUsing: true, includeLimit: false,
-          // withTitle: false, addDefaultMcInfo: true)
-          // .FirstOrDefault(x => x.McId.Equals(condition.McId));
-          //
-          // return (starts, machine);
-          // });
-          // // Because the list is sorted ascending, LastOrDefault gives the latest start at or
-          // // before the photo time, that is, the process running when the photo was taken.
-          // var processStart = processStarts?.ResultList
-          // .LastOrDefault(x => x.StartDate <= condition.Date);
-          // if (processStart is null || mc is null)
-          // {
-          // MsgBox.Show(ResStr(44).FormatStr(condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(45));
-          // return;
-          // }
-          //
-          // // The cut result opens for McInfo, the machine looked up from TargetValue, not for the
-          // // mc found inside the progress call; mc is only used for the null check.
-          // DisplayCutResult(processStart.StartDate);
-          //
+            if (!(TargetValue is IPhotoColumns condition))
+            {
+                return;
+            }
+
+            // DWHから工程開始を引く
+            // 表示したい時間が含まれるものを引く
+            // 画像の日付が含まれる工程開始の範囲を取る
+            (SearchResult<ProcessStart> processStarts, MachineInfo mc)
+            = Skin.Progress(ResStr(43), () =>
+            {
+                var searchCondition = new ProcessStartSearchCondition
+                {
+                    SortColumn = "StartDate",
+                    Acending = true,
+                    FromDate = condition.Date.AddDays(-7),
+                    ToDate = condition.Date.AddDays(7),
+                    McIdFilterEnabled = true,
+                    SelectedMcIdList = new List<string> { condition.McId }
+                };
+                var starts = Program.Service.SearchDwhProcessStart(searchCondition, int.MaxValue, 0);
+
+                var machine = Program.DbManager.GetMcList(false, true, false, false, true)
+                    .FirstOrDefault(x => x.McId.Equals(condition.McId));
+
+                return (starts, machine);
+            });
+            // Because the list is sorted ascending, LastOrDefault gives the latest start at or
+            // before the photo time, that is, the process running when the photo was taken.
+            var processStart = processStarts?.ResultList
+                .LastOrDefault(x => x.StartDate <= condition.Date);
+            if (processStart is null || mc is null)
+            {
+                MsgBox.Show(ResStr(44).FormatStr(condition.Date.ToYYYYMMDD_HHMMSS()), ResStr(45));
+                return;
+            }
+
+            // The cut result opens for McInfo, the machine looked up from TargetValue, not for the
+            // mc found inside the progress call; mc is only used for the null check.
+            DisplayCutResult(processStart.StartDate);
         }
 
         private void DisplayWeldingAmountCalc()

@@ -50,11 +50,45 @@ namespace EvlaTix.KMV.Forms
             // The service takes limit before offset, which is the reverse of this method's
             // parameter order.
             var res = Service.SearchDwhWeldingCondition(condition, limit, offset);
-            // Next issue: the weld leg length lines' coefficient (with the welding amount calculation, WelderCalc)
-            // RefreshWeldingCoefficient();
+            RefreshWeldingCoefficient();
 
             // The total comes from res.Count, not from the size of this page.
             return (res.ResultList.Select(s => s.ToColumns()).ToList(), res.Count, res.Message);
+        }
+        // The latest welding conditions' own loading and taking of the controls (the welding conditions use them):
+        // without them both would reach the editor's ConfigToCtl/CtlToConfig, which come back here.
+        void IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.ConfigToCtl()
+        {
+            var condition = LatestWelding.Config;
+            dateRangeCtrl.SetValue(condition.FromDate, condition.ToDate);
+            this.SetSortColumn<EvlaTix.IXNEVEL.DataSources.WeldingConditionColumns>(condition.SortColumn, condition.Acending);
+            pnlMcSearch.TitleChecked = condition.McIdFilterEnabled;
+            RefreshSelectedMcInfos(condition);
+        }
+        void IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.CtlToConfig()
+        {
+            var condition = LatestWelding.Config;
+            (condition.FromDate, condition.ToDate) = dateRangeCtrl.GetValue();
+            condition.SortColumn = sortColumnCtrl.PropertyName;
+            condition.Acending = sortColumnCtrl.Ascending;
+            condition.McIdFilterEnabled = pnlMcSearch.TitleChecked;
+            condition.SelectedMcIdList = GetSelectedMcIds();
+        }
+
+        /// <summary>
+        /// The search form's coefficient for the graph's leg length lines: the server's coefficient for
+        /// the wire of the one machine searched; none when no single machine is.
+        /// </summary>
+        private void RefreshWeldingCoefficient()
+        {
+            if (!(ParentForm is HistoryDataSearchForm form))
+                return;
+            var mcIds = Welding.Config.McIdFilterEnabled ? Welding.Config.SelectedMcIdList : new List<string>();
+            var mc = mcIds.Count == 1 ? Mcs.FirstOrDefault(x => x.McId == mcIds[0]) : null;
+            form.WeldingCoefficient = mc == null ? null : Service.GetWeldingCoefficient(new MachineInfoKey
+            {
+                WireDiameter = mc.WireDiameter, WireType = mc.WireType, Gas = mc.Gas, ProtrudingLength = mc.ProtrudingLength,
+            });
         }
         void IHistoryDataSearchConditionEditor<WeldingConditionSearchCondition>.SetConditionVisibility() => LatestWelding.SetConditionVisibility();
         // Reset clears only the LatestWelding config.
