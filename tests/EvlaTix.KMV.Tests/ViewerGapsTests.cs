@@ -59,8 +59,10 @@ namespace EvlaTix.KMV.Tests
             Assert.Equal((0.2, 0.0002), (form.WeldingCoefficient.A, form.WeldingCoefficient.B));
             var chart = (Steema.TeeChart.TChart)Member(form.graph, "graph");
             var series = chart.Series.Cast<Series>().ToList();
-            var labels = series.Where(x => x.Title?.StartsWith("Leg length") == true).ToList();
-            Assert.Equal(Enumerable.Range(3, 12).Select(x => $"Leg length {x}×{x}"), labels.Select(x => x.Title));
+            // One line a leg length of 3 to 14 mm, each captioned at its top
+            var captions = Enumerable.Range(3, 12).Select(x => string.Format(Program.ResStr.Get("CuttingCondGraphCtrl", 25), x, x)).ToList();
+            var labels = series.Where(x => captions.Contains(x.Title)).ToList();
+            Assert.Equal(captions, labels.Select(x => x.Title));
             // The 6 mm line: area 6 × 6 / 2 = 18 mm², so speed = melting rate / 0.00785 g/mm³ / (18 mm² × 10) = rate / 1.413,
             // from 200 A at 48 g/min: 33.97 cm/min
             var line = series[series.IndexOf(labels[3]) - 1];
