@@ -98,5 +98,24 @@ namespace EvlaTix.KMV.Tests
             form.Close();
             cut.Close();
         }
+    
+        [Fact]
+        public void A_chips_change_rows_menu_opens_the_cut_result_of_the_process_it_happened_in()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            // A chips change row of the history (the stand-in has no chips change search): the tool changed on mc-001 at 11/03 12:00
+            var row = new EvlaTix.KMVL.DataColumns.CuttingChipsChangeColumns { McId = "mc-001", Date = new DateTime(2026, 11, 3, 12, 0, 0), ProgramName = "O1000" };
+            var menu = new HistoryDataMenu { TargetMessage = MessageType.CuttingChipsChange, TargetValue = row, AllMcs = Program.DbManager.GetMcList(false, true, false, false, true) };
+            var items = (List<KmSelectFormItem<System.Action>>)typeof(HistoryDataMenu).GetMethod("MessageActions", BindingFlags.Instance | BindingFlags.NonPublic)
+                .Invoke(menu, new object[] { MessageType.CuttingChipsChange });
+            Ralvero.Common.Data.Skin.ProgressDisable(() => items.Single(x => x.Name == Program.ResStr.Get("HistoryDataMenu", 1)).Value());
+
+            // The change at 11/03 12:00 fell in the process begun 11/02 08:00 (the next began 11/10)
+            var cut = Application.OpenForms.OfType<CutResultForm>().Last();
+            var seq = (CutResultSeq)typeof(CutResultForm).GetProperty("Seq", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(cut);
+            Assert.Equal(("mc-001", new DateTime(2026, 11, 2, 8, 0, 0)), (seq.SelectedMc.McInfo.McId, ((CutResult)seq.SelectedMc.Result).BeginDate));
+            cut.Close();
+        }
     }
 }
