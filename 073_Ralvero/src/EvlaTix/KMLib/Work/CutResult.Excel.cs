@@ -58,7 +58,7 @@ namespace EvlaTix.KMLib.Work
         /// <summary>The kind's value at date, or null where the path recorded none</summary>
         public object GetTrendToObject(CutResultTrendType type, DateTime date, bool isAbnormalValue = false)
         {
-            var v = GetTrend(type, date);
+            var v = GetTrend(new CutResultTrendInfo(type), date);
             return double.IsNaN(v) ? null : (object)v;
         }
 
