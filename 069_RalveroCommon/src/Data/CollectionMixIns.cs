@@ -20,6 +20,10 @@ namespace Ralvero.Common.Data
             return items.Select(x => (x, random.Next())).OrderBy(x => x.Item2).Select(x => x.Item1).ToList();
         }
 
+        /// <summary>Sorts the list in place by the key, ascending</summary>
+        public static void Sort<T, TKey>(this List<T> list, Func<T, TKey> key) where TKey : IComparable<TKey> =>
+            list.Sort((x, y) => key(x).CompareTo(key(y)));
+
         /// <summary>Replaces the entries with those of items</summary>
         public static void Initialize<TKey, TValue>(this IDictionary<TKey, TValue> dic, IDictionary<TKey, TValue> items)
         {

@@ -804,14 +804,13 @@ namespace EvlaTix.KMV
 						// right after the first sheet.
 						if (i.Equals(0))
 						{
-							// Next issue: the high sampling data (HighSpeedSamplingResultExcel, PathResult.HighSamplingResult) are declared nowhere yet
-							// if (args?.HighSamplingOutEnabled == true)
-							// {
-							// 	var sheet = wb.Worksheets.Add("CutResult(highSampling-data)");
-							// 	wb.Worksheets.MoveAfter(sheet.Index, 1);
-							// 	var writer = new HighSpeedSamplingResultExcel();
-							// 	writer.OutputToSheet(res, sheet, res.TargetPathResult.HighSamplingResult);
-							// }
+							if (args?.HighSamplingOutEnabled == true)
+							{
+								var sheet = wb.Worksheets.Add("CutResult(highSampling-data)");
+								wb.Worksheets.MoveAfter(sheet.Index, 1);
+								var writer = new HighSpeedSamplingResultExcel();
+								writer.OutputToSheet(res, sheet, res.TargetPathResult.HighSamplingResult);
+							}
 						}
 					});
 					// A cancel ends the loop without reporting failure; the files written so far

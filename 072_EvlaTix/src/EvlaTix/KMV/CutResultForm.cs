@@ -25,6 +25,7 @@ using System.Windows.Forms;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.Work;
+using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.Mc;
 using EvlaTix.KMLib.ToolRelated;
 
@@ -239,15 +240,14 @@ namespace EvlaTix.KMV
     // }
     // }
 
-    // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
-    // /// <summary> 高サンプリングデータを読み込む </summary>
-    // private static void ReadHighSamplingData(ICutResult res, HighSamplingMeasInfo measInfo) {
-    // using (var reader = new CutResultFileReader(res.BeginDate)) {
-    // if ((reader.ReadHighSamplingData((CutResult)res, measInfo)).Not()) {
-    // Program.ThrowException();
-    // }
-    // }
-    // }
+    /// <summary> 高サンプリングデータを読み込む </summary>
+    private static void ReadHighSamplingData(ICutResult res, HighSamplingMeasInfo measInfo) {
+      using (var reader = new CutResultFileReader(res.BeginDate)) {
+        if ((reader.ReadHighSamplingData((CutResult)res, measInfo)).Not()) {
+          Program.ThrowException();
+        }
+      }
+    }
 
     /// <summary> コンテキストメニューを表示する。 </summary>
     private void btnMenu_Click(object sender, EventArgs e) {
@@ -443,11 +443,11 @@ namespace EvlaTix.KMV
         AutoCollapsed = false;
       }
 
-      // Next issue: the FFT and high sampling data (FftCsvEnabled, HighSamplingMeasInfos) are declared nowhere yet
+      // Next issue: the FFT data (FftCsvEnabled) is declared nowhere yet
       // btnFftExcelOut.Visible = Seq.Result.FftCsvEnabled;
       // btnFftData.Visible = Seq.Result.FftCsvEnabled;
-      // btnHighSampling.Visible = Seq.Result.HighSamplingMeasInfos.MeasInfos.Count > 0;
-      btnFftExcelOut.Visible = btnFftData.Visible = btnHighSampling.Visible = false;
+      btnFftExcelOut.Visible = btnFftData.Visible = false;
+      btnHighSampling.Visible = Seq.Result.HighSamplingMeasInfos.MeasInfos.Count > 0;
     }
 
     /// <summary> 設定値をコントロールへ反映する </summary>
@@ -899,87 +899,79 @@ namespace EvlaTix.KMV
 
     /// <summary> 高サンプリングデータ表示 </summary>
     private void tsmShowHighSampleData_Click(object sender, EventArgs e) {
-      // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
-      // var (cancel, selectInfo) = SelectHighSamplingMeasInfo();
-      // if (cancel) { return; }
-      //
-      // Skin.Progress(ResStr(52), () => {
-      // ReadHighSamplingData(Seq.Result, selectInfo);
-      // graph.DrawHighSamplingGraph();
-      // });
-      //
+      var (cancel, selectInfo) = SelectHighSamplingMeasInfo();
+      if (cancel) { return; }
+
+      Skin.Progress(ResStr(52), () => {
+        ReadHighSamplingData(Seq.Result, selectInfo);
+        graph.DrawHighSamplingGraph();
+      });
     }
 
-    // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
-    // /// <summary> 高サンプリング測定情報を選択する </summary>
-    // private (bool cancel, HighSamplingMeasInfo info) SelectHighSamplingMeasInfo(string msg = "") {
-    // var form = new KmSelectForm<HighSamplingMeasInfo>();
-    // form.Message = ResStr(53);
-    // if (msg.IsNullOrEmpty().Not()) {
-    // form.Message = msg;
-    // }
-    //
-    // var infos = Seq.Result.HighSamplingMeasInfos.MeasInfos.ToList();
-    // // The list is ordered oldest measurement first.
-    // infos.Sort(x => x.MeasStartDate);
-    // form.SetItems(infos, x => {
-    // var setting = Seq.Result.HighSamplingMeasInfos.GetSetting(x);
-    // // A measurement without a matching setting is listed with empty text.
-    // if (setting == null) { return ""; }
-    // var text = ResStr(54).FormatStr(setting.SettingName, x.MeasStartDate.ToYYYYMMDD_HHMMSS(false));
-    // if (x.ToolNo.IsNotEmpty()) {
-    // text = text + "  " + ResStr(65).FormatStr(x.ToolNo);
-    // }
-    // return text;
-    // });
-    //
-    // // The dialog is made at least half the width and 60% of the height of the working area on
-    // // the screen under the cursor. Example: a 1920×1040 area gives at least 960×624.
-    // var area = Screen.FromPoint(Cursor.Position).WorkingArea;
-    // form.Width = Math.Max(form.Width, (area.Width * 0.5).ToInt());
-    // form.Height = Math.Max(form.Height, (area.Height * 0.6).ToInt());
-    //
-    // if (form.ShowDialogAndDispose().IsNotOk()) {
-    // // On cancel, a placeholder info is returned; callers must check the cancel flag before
-    // // using it.
-    // return (true, new HighSamplingMeasInfo());
-    // }
-    // return (false, form.SelectedValue);
-    // }
+    /// <summary> 高サンプリング測定情報を選択する </summary>
+    private (bool cancel, HighSamplingMeasInfo info) SelectHighSamplingMeasInfo(string msg = "") {
+      var form = new KmSelectForm<HighSamplingMeasInfo>();
+      form.Message = ResStr(53);
+      if (msg.IsNullOrEmpty().Not()) {
+        form.Message = msg;
+      }
+
+      var infos = Seq.Result.HighSamplingMeasInfos.MeasInfos.ToList();
+      // The list is ordered oldest measurement first.
+      infos.Sort(x => x.MeasStartDate);
+      form.SetItems(infos, x => {
+        var setting = Seq.Result.HighSamplingMeasInfos.GetSetting(x);
+        // A measurement without a matching setting is listed with empty text.
+        if (setting == null) { return ""; }
+        var text = ResStr(54).FormatStr(setting.SettingName, x.MeasStartDate.ToYYYYMMDD_HHMMSS(false));
+        if (x.ToolNo.IsNotEmpty()) {
+          text = text + "  " + ResStr(65).FormatStr(x.ToolNo);
+        }
+        return text;
+      });
+
+      // The dialog is made at least half the width and 60% of the height of the working area on
+      // the screen under the cursor. Example: a 1920×1040 area gives at least 960×624.
+      var area = Screen.FromPoint(Cursor.Position).WorkingArea;
+      form.Width = Math.Max(form.Width, (area.Width * 0.5).ToInt());
+      form.Height = Math.Max(form.Height, (area.Height * 0.6).ToInt());
+
+      if (form.ShowDialogAndDispose().IsNotOk()) {
+        // On cancel, a placeholder info is returned; callers must check the cancel flag before
+        // using it.
+        return (true, new HighSamplingMeasInfo());
+      }
+      return (false, form.SelectedValue);
+    }
 
     /// <summary> 高サンプリングデータEXCEL出力 </summary>
     private void tsmHighSampleOutToExcel_Click(object sender, EventArgs e) {
-      // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
-      // HighSamplingOutToFile(new HighSpeedSamplingResultExcel());
-      //
+      HighSamplingOutToFile(new HighSpeedSamplingResultExcel());
     }
 
     /// <summary> 高サンプリングデータCSV出力 </summary>
     private void tsmHighSampleOutToCsv_Click(object sender, EventArgs e) {
-      // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
-      // HighSamplingOutToFile(new HighSpeedSamplingResultCsv());
-      //
+      HighSamplingOutToFile(new HighSpeedSamplingResultCsv());
     }
 
-    // Next issue: the high sampling data (HighSamplingMeasInfo(s), HighSpeedSamplingResultExcel/Csv, CutResultFileReader.ReadHighSamplingData) are declared nowhere yet
-    // /// <summary> 高サンプリングデータをファイルに出力する </summary>
-    // private void HighSamplingOutToFile(HighSpeedSamplingResultFile outputFile) {
-    // // This method reads no data itself, so an export works only once trends are present in
-    // // HighSamplingResult.
-    // if (Seq.Result.TargetPathResult.HighSamplingResult.TrendCount <= 0) {
-    // Program.ThrowException(ResStr(55));
-    // }
-    //
-    // // The default file name uses the current time, not the process start time.
-    // var file = ResStr(56).FormatStr(Program.DocPath, DateTime.Now.ToYYYYMMDD_HHMM(true), outputFile.Ext).ToFile();
-    // // A cancelled dialog yields null, which ends the export here.
-    // file = file.SelectWriteFileAndOpen(this, outputFile.Ext).IfNullThenCancel();
-    //
-    // Skin.Progress(ResStr(57), () => {
-    // outputFile.Output(Seq.Result, file);
-    // Toast.Show(ResStr(64));
-    // });
-    // }
+    /// <summary> 高サンプリングデータをファイルに出力する </summary>
+    private void HighSamplingOutToFile(HighSpeedSamplingResultFile outputFile) {
+      // This method reads no data itself, so an export works only once trends are present in
+      // HighSamplingResult.
+      if (Seq.Result.TargetPathResult.HighSamplingResult.TrendCount <= 0) {
+        Program.ThrowException(ResStr(55));
+      }
+
+      // The default file name uses the current time, not the process start time.
+      var file = ResStr(56).FormatStr(Program.DocPath, DateTime.Now.ToYYYYMMDD_HHMM(true), outputFile.Ext).ToFile();
+      // A cancelled dialog yields null, which ends the export here.
+      file = file.SelectWriteFileAndOpen(this, outputFile.Ext).IfNullThenCancel();
+
+      Skin.Progress(ResStr(57), () => {
+        outputFile.Output(Seq.Result, file);
+        Toast.Show(ResStr(64));
+      });
+    }
 
     /// <summary> 高サンプリング測定設定 </summary>
     private void tsmHighSamplingDataSetting_Click(object sender, EventArgs e) {

@@ -12,7 +12,7 @@ namespace EvlaTix.KMV
 {
     /// <summary>
     /// The cut result's Excel output (the cut result screen's measurement data and FFT data items, a process row's
-    /// process data Excel): the folder, the sample interval and the macro sheets; «Output» writes the workbook
+    /// process data Excel): the folder, the sample interval, the macro sheets and the high sampling sheet; «Output» writes the workbook
     /// through CutResultExcel.
     /// </summary>
     public class OutputCutResultForm : Form
@@ -20,10 +20,12 @@ namespace EvlaTix.KMV
         readonly ICutResult result;
         readonly bool fftMode;
         readonly int pathIndex;
+        readonly bool highSamplingRead;
         readonly TextBox txtSavePath = new TextBox { Location = new Point(150, 12), Width = 330 };
         readonly Button btnBrowse = new Button { Location = new Point(490, 10), Size = new Size(90, 26) };
         readonly NumericUpDown nudInterval = new NumericUpDown { Location = new Point(150, 48), Width = 100, DecimalPlaces = 1, Minimum = 0.1m, Maximum = 3600, Increment = 0.1m, Value = 1 };
         readonly CheckBox chkMacro = new CheckBox { Location = new Point(150, 82), AutoSize = true };
+        readonly CheckBox chkHighSampling = new CheckBox { Location = new Point(150, 104), AutoSize = true, Checked = true };
         readonly Button btnOutput = new Button { Location = new Point(380, 120), Size = new Size(95, 30) };
         readonly Button btnCancel = new Button { Location = new Point(485, 120), Size = new Size(95, 30), DialogResult = DialogResult.Cancel };
 
@@ -46,9 +48,12 @@ namespace EvlaTix.KMV
             chkMacro.Text = ResStr(5);
             // The FFT data has no program rows for the macro sheets
             chkMacro.Visible = fftMode.Not();
+            // The high sampling sheet holds the recording read for the cut (its screen's «Show high sampling data»)
+            chkHighSampling.Text = ResStr(16);
+            chkHighSampling.Visible = highSamplingRead = fftMode.Not() && result.TargetPathResult?.HighSamplingResult.TrendCount > 0;
             btnOutput.Text = ResStr(7);
             btnCancel.Text = ResStr(8);
-            Controls.AddRange(new Control[] { txtSavePath, btnBrowse, nudInterval, chkMacro, btnOutput, btnCancel });
+            Controls.AddRange(new Control[] { txtSavePath, btnBrowse, nudInterval, chkMacro, chkHighSampling, btnOutput, btnCancel });
             CancelButton = btnCancel;
             btnBrowse.Click += (_, _) =>
             {
@@ -71,7 +76,7 @@ namespace EvlaTix.KMV
                 MsgBox.Show(ResStr(9));
                 return;
             }
-            var args = new CutResultOutputArgs { SavePath = savePath, OutputSpan = (double)nudInterval.Value, MacroEnabled = chkMacro.Checked && fftMode.Not() };
+            var args = new CutResultOutputArgs { SavePath = savePath, OutputSpan = (double)nudInterval.Value, MacroEnabled = chkMacro.Checked && fftMode.Not(), HighSamplingOutEnabled = highSamplingRead && chkHighSampling.Checked };
             var ok = false;
             Skin.ExceptionMsg(() => Skin.CancelableProgress(ResStr(10), 0, progress =>
             {

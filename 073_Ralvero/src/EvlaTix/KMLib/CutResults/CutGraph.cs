@@ -168,6 +168,27 @@ namespace EvlaTix.KMLib.CutResults
             chart.Invalidate();
         }
 
+        /// <summary>Draws the high-speed samples read for the cut's target path (PathResult.HighSamplingResult) instead of its trends, over the measured span</summary>
+        public void DrawHighSamplingGraph()
+        {
+            chart.Series.Clear();
+            var hs = Seq?.Result?.TargetPathResult?.HighSamplingResult;
+            if (hs == null) { return; }
+            var dates = hs.GetDates(hs.Info.TrendInterval);
+            foreach (var (info, i) in hs.CutResultTrendInfos.Select((x, i) => (x, i)))
+            {
+                var line = new Line { Title = info.NameWithUnit, Color = Palette[i % Palette.Length] };
+                var values = hs.GetTrends(info);
+                for (int s = 0; s < values.Count; s++)
+                {
+                    if (float.IsNaN(values[s]).Not()) { line.Add(dates[s], values[s]); }
+                }
+                chart.Series.Add(line);
+            }
+            chart.Axes.Bottom.Automatic = true;
+            chart.Invalidate();
+        }
+
         /// <summary>Draws the max line at MaxValue (when MaxLineEnabled)</summary>
         public void DrawMax()
         {

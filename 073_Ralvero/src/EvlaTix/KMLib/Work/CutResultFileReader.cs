@@ -73,7 +73,7 @@ namespace EvlaTix.KMLib.Work
         /// </summary>
         public bool ReadGeneralOnly(ICutResult result, string mcId, bool checkPath = false) => Read(result, mcId, checkPath, false);
 
-        /// <summary>Reads all of the cut: the general part, each path's program blocks and trends, the programs and the tools</summary>
+        /// <summary>Reads all of the cut: the general part, each path's program blocks and trends, the programs, the tools and its high-speed sampling measurements</summary>
         public bool ReadAll(ICutResult result, string mcId, bool checkPath = false) => Read(result, mcId, checkPath, true);
 
         bool Read(ICutResult result, string mcId, bool checkPath, bool all)
@@ -126,6 +126,10 @@ namespace EvlaTix.KMLib.Work
                     {
                         ReadTrends(mcId, result.PathResults[p]);
                         ReadPrgCodes(mcId, p, result);
+                    }
+                    if (result is CutResult measured)
+                    {
+                        measured.HighSamplingMeasInfos = HighSamplingMeasInfos.Read(cache, mcId, result.BeginDate);
                     }
                     var toolsPath = cache.GetFile(CutResultFile.GetRootDir(mcId, ProcessBeginDate) + "/" + CutResultFile.ToolsFileName);
                     if (toolsPath != null && result is CutResult cut)

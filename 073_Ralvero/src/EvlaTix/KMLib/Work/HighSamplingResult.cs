@@ -9,13 +9,15 @@ namespace EvlaTix.KMLib.Work
     /// <summary>
     /// A path's high-speed samples: a measurement's recording (CutResultFileReader.ReadHighSamplingData) or the
     /// values a run recorded. Each trend's samples are kept under its HighSamplingIndex, taken every
-    /// Info.TrendInterval msec from Info.BeginDate.
+    /// Info.TrendInterval msec from Info.MeasStartDate.
     /// </summary>
     public class HighSamplingResult
     {
         public HighSamplingMeasInfo Info { get; set; } = new HighSamplingMeasInfo();
         public Dictionary<int, List<float>> Trends { get; } = new Dictionary<int, List<float>>();
         public List<CutResultTrendInfo> CutResultTrendInfos { get; } = new List<CutResultTrendInfo>();
+        /// <summary>The number of trends held (none until a recording is read)</summary>
+        public int TrendCount => Trends.Count;
 
         /// <summary>Adds the values of a trend under the next index</summary>
         public void Add(CutResultTrendInfo info, List<float> values)
@@ -36,7 +38,7 @@ namespace EvlaTix.KMLib.Work
         public List<DateTime> GetDates(double intervalMsec)
         {
             var count = Trends.Values.Select(x => x.Count).DefaultIfEmpty(0).Max();
-            return Enumerable.Range(0, count).Select(i => Info.BeginDate.AddMilliseconds(i * intervalMsec)).ToList();
+            return Enumerable.Range(0, count).Select(i => Info.MeasStartDate.AddMilliseconds(i * intervalMsec)).ToList();
         }
     }
 

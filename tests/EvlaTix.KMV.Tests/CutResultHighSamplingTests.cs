@@ -1,0 +1,144 @@
+using System;
+using System.Collections.Generic;
+using System.IO;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using OfficeOpenXml;
+using Ralvero.Common.Data;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Operation;
+using EvlaTix.KMLib.Work;
+using EvlaTix.KMV.CutResultForms;
+using Steema.TeeChart.Styles;
+using Xunit;
+using static EvlaTix.KMV.Tests.CutResultTests;
+
+namespace EvlaTix.KMV.Tests
+{
+    /// <summary>
+    /// The cut result screen's high sampling data: mc-001's cut of 2026/11/20 09:00 was measured by setting hs-001
+    /// («Spindle load 1 kHz», tool 1) from 09:00:12, a sample every 500 ms (SampleData/files/HighSamplings, the cut's HighSampling/hs-001.csv: 50 to 70)
+    /// </summary>
+    public class CutResultHighSamplingTests : IClassFixture<ServerFixture>
+    {
+        readonly ServerFixture Fx;
+        static readonly DateTime Begin20 = new DateTime(2026, 11, 20, 9, 0, 0);
+        static readonly DateTime MeasBegin = Begin20.AddSeconds(12);
+
+        public CutResultHighSamplingTests(ServerFixture fx)
+        {
+            Fx = fx;
+        }
+
+        /// <summary>Runs open; each modal window on top is handed to the next step that takes it</summary>
+        static void Answer(Action open, params (Func<Form, bool> isIt, Action<Form> act)[] steps)
+        {
+            var left = new Queue<(Func<Form, bool> isIt, Action<Form> act)>(steps);
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var top = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Visible && x.Modal);
+                if (left.Count == 0 || top == null || left.Peek().isIt(top) == false) return;
+                var act = left.Dequeue().act;
+                top.BeginInvoke((Action)(() => act(top)));
+            };
+            timer.Start();
+            open();
+            timer.Stop();
+            Assert.Empty(left);
+        }
+
+        static void Click(CutResultForm form, string handler) => typeof(CutResultForm).GetMethod(handler, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(form, new object[] { null, EventArgs.Empty });
+
+        static IEnumerable<T> Find<T>(Control c) => c.Controls.Cast<Control>().SelectMany(x => (x is T t ? new[] { t } : new T[0]).Concat(Find<T>(x)));
+
+        /// <summary>Mono's save dialog: the file's path typed as its name, then «Save»</summary>
+        static (Func<Form, bool>, Action<Form>) SaveAs(string file) => (x => x.GetType().Name == "DialogForm", f =>
+        {
+            Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+            Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+        });
+
+        /// <summary>Opens the cut, then «Show high sampling data», whose list's texts are given back (its only measurement picked)</summary>
+        static (CutResultForm, List<string>) OpenAndShowHighSampling()
+        {
+            HistoryDataSearchTests.ShowMainForm();
+            var mc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            var form = CutResultMixin.Show(new CutResult(mc), Begin20, -1, "mc-001");
+            Application.DoEvents();
+            Assert.True(Field<Control>(form, "btnHighSampling").Visible);
+            var listed = new List<string>();
+            Answer(() => Click(form, "tsmShowHighSampleData_Click"), (x => x is KmSelectForm<HighSamplingMeasInfo>, f =>
+            {
+                var list = Find<ListBox>(f).Single();
+                listed.AddRange(list.Items.Cast<object>().Select(x => x.ToString()));
+                list.SelectedIndex = 0;
+                typeof(Control).GetMethod("OnDoubleClick", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(list, new object[] { EventArgs.Empty });
+            }));
+            return (form, listed);
+        }
+
+        [Fact]
+        public void The_cut_with_a_measurement_draws_its_high_sampling_data_and_writes_it_to_CSV()
+        {
+            Fx.Start();
+            var (form, listed) = OpenAndShowHighSampling();
+
+            Assert.Equal(new[] { Program.ResStr.Get(nameof(CutResultForm), 54).FormatStr("Spindle load 1 kHz", "2026/11/20 09:00:12") + "  " + Program.ResStr.Get(nameof(CutResultForm), 65).FormatStr("1") }, listed);
+            var line = Assert.Single(Field<CutGraphViewer>(form, "graph").Chart.Series.Cast<Line>());
+            Assert.Equal(new[] { 50d, 55, 60, 65, 70 }, line.YValues.Value.Take(line.Count));
+            Assert.Equal(MeasBegin.AddSeconds(2).ToOADate(), line.XValues[4], 6);
+
+            var csv = Path.Combine(Fx.Root, "hs.csv");
+            Answer(() => Click(form, "tsmHighSampleOutToCsv_Click"), SaveAs(csv));
+            var rows = File.ReadAllLines(csv, SJis.Encoding);
+            Assert.Equal("MC-1 Vertical center,Spindle load 1 kHz,2026/11/20 09:00:12.000", rows[0]);
+            Assert.Equal(new[] { "2026/11/20 09:00:12.000,50", "2026/11/20 09:00:14.000,70" }, new[] { rows[2], rows[6] });
+            Assert.Equal(7, rows.Length);
+            form.Close();
+        }
+
+        [Fact]
+        public void The_high_sampling_data_goes_to_a_workbook_of_its_own_and_to_a_sheet_of_the_cut_results()
+        {
+            Fx.Start();
+            var (form, _) = OpenAndShowHighSampling();
+            var own = Path.Combine(Fx.Root, "hs.xlsx");
+            Answer(() => Click(form, "tsmHighSampleOutToExcel_Click"), SaveAs(own));
+            var dir = Path.Combine(Fx.Root, "hs-excel");
+            RunDialog<OutputCutResultForm>(() => Click(form, "tsmOutputCutResult_Click"), x =>
+            {
+                Field<TextBox>(x, "txtSavePath").Text = dir;
+                Field<NumericUpDown>(x, "nudInterval").Value = 5;
+            }, "btnOutput");
+            form.Close();
+
+            using (var book = new ExcelPackage(new FileInfo(own)))
+            using (var cut = new ExcelPackage(new FileInfo(Path.Combine(dir, "CutResult_20261120090000_MC-1 Vertical center_Path1.xlsx"))))
+            {
+                var sheet = cut.Workbook.Worksheets["CutResult(highSampling-data)"];
+                Assert.Equal(2, sheet.Index);
+                foreach (var s in new[] { book.Workbook.Worksheets.First(), sheet })
+                {
+                    Assert.Equal("Spindle load 1 kHz", s.Cells[1, 2].Text);
+                    Assert.Equal(MeasBegin.AddSeconds(1), s.Cells[5, 1].GetValue<DateTime>());
+                    Assert.Equal(new[] { 50d, 60, 70 }, new[] { 3, 5, 7 }.Select(r => s.Cells[r, 2].GetValue<double>()));
+                }
+            }
+        }
+
+        [Fact]
+        public void The_high_sampling_output_before_any_is_shown_says_to_show_it_first()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            var form = CutResultMixin.Show(new CutResult(new MachineInfo { McId = "mc-001" }), Begin20, -1, "mc-001");
+            var error = Assert.Throws<TargetInvocationException>(() => Click(form, "tsmHighSampleOutToCsv_Click"));
+            form.Close();
+
+            Assert.Contains(Program.ResStr.Get(nameof(CutResultForm), 55), error.InnerException.Message);
+        }
+    }
+}
