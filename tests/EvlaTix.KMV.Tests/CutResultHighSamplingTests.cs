@@ -140,5 +140,33 @@ namespace EvlaTix.KMV.Tests
 
             Assert.Contains(Program.ResStr.Get(nameof(CutResultForm), 55), error.InnerException.Message);
         }
+            [Fact]
+        public void The_cut_with_FFT_data_draws_its_spectra_and_writes_them_to_Excel()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            var mc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            var form = CutResultMixin.Show(new CutResult(mc), Begin20, -1, "mc-001");
+            Application.DoEvents();
+            Assert.True(Field<Control>(form, "btnFftData").Visible);
+
+            // The cut's Fft/FftCsv.csv: the frequencies 0 to 400 Hz, then three spectra
+            Click(form, "btnFftData_Click");
+            var lines = Field<CutGraphViewer>(form, "graph").Chart.Series.Cast<Line>().ToList();
+            Assert.Equal(new[] { "FFT1 #1", "FFT1 #2", "FFT1 #3" }, lines.Select(x => x.Title));
+            Assert.Equal(new[] { 0d, 100, 200, 300, 400 }, lines[1].XValues.Value.Take(5));
+            Assert.Equal(3, lines[1].YValues[1], 6);
+
+            var file = Path.Combine(Fx.Root, "fft.xlsx");
+            Answer(() => Click(form, "btnFftExcelOut_Click"), SaveAs(file));
+            form.Close();
+            using (var book = new ExcelPackage(new FileInfo(file)))
+            {
+                var sheet = book.Workbook.Worksheets["FFT1"];
+                Assert.Equal(new[] { "0Hz", "400Hz" }, new[] { 2, 6 }.Select(c => sheet.Cells[1, c].Text));
+                Assert.Equal(new[] { 0.1, 3, 0.1 }, new[] { (2, 2), (3, 3), (4, 6) }.Select(x => Math.Round(sheet.Cells[x.Item1, x.Item2].GetValue<double>(), 6)));
+                Assert.Equal(3, sheet.Cells[4, 1].GetValue<int>());
+            }
+        }
     }
 }

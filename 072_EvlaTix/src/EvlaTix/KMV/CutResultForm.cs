@@ -200,45 +200,42 @@ namespace EvlaTix.KMV
 
     /// <summary> FFTデータ取得ボタンをクリックしたときの処理 </summary>
     private void btnFftData_Click(object sender, EventArgs e) {
-      // Next issue: the FFT data (CsvFftData, CsvFftExcel, CutResultTrendTypeMixIn.FftCsvs, CutResultFileReader.ReadCsvFftData) are declared nowhere yet
-      // if (Seq.Result.IsNull) { return; }
-      //
-      // try {
-      // Skin.CancelableProgress(ResStr(43), (c) => {
-      // var res = Seq.Result;
-      // //FFTデータ読み込み
-      // ReadCsvFftData(res);
-      // // Cancellation is checked only after the file read. A cancel during the read still stops
-      // // the graph from being drawn.
-      // if (c.CancellationPending) { return; }
-      //
-      // //CSVファイル
-      // var trendTypes = CutResultTrendTypeMixIn.FftCsvs;
-      // // Builds one list per FFT trend type. Types with no data are dropped before drawing.
-      // var csvFft = trendTypes.ToList(x => res.TargetPathResult.ListTrends[x].ToList()) //全部
-      // .Where(x => x.Any()) //中身あり
-      // .ToList();
-      // graph.DrawFftGraph(new CsvFftData(csvFft));
-      // //格納されているトレンド情報をクリアする
-      // trendTypes.ForEach(x => res.TargetPathResult.ListTrends.ValueOrDefault(x)?.Clear());
-      // });
-      // } catch (Exception ex) {
-      // Program.ShowErrMsgBox(ex);
-      // }
-      //
+      if (Seq.Result.IsNull) { return; }
+
+      try {
+        Skin.CancelableProgress(ResStr(43), (c) => {
+          var res = Seq.Result;
+          //FFTデータ読み込み
+          ReadCsvFftData(res);
+          // Cancellation is checked only after the file read. A cancel during the read still stops
+          // the graph from being drawn.
+          if (c.CancellationPending) { return; }
+
+          //CSVファイル
+          var trendTypes = CutResultTrendTypeMixIn.FftCsvs;
+          // Builds one list per FFT trend type. Types with no data are dropped before drawing.
+          var csvFft = trendTypes.ToList(x => res.TargetPathResult.ListValueTrends[x].ToList()) //全部
+            .Where(x => x.Any()) //中身あり
+            .ToList();
+          graph.DrawFftGraph(new CsvFftData(csvFft));
+          //格納されているトレンド情報をクリアする
+          trendTypes.ForEach(x => res.TargetPathResult.ListValueTrends.ValueOrDefault(x)?.Clear());
+        });
+      } catch (Exception ex) {
+        Program.ShowErrMsgBox(ex);
+      }
     }
 
-    // Next issue: the FFT data (CsvFftData, CsvFftExcel, CutResultTrendTypeMixIn.FftCsvs, CutResultFileReader.ReadCsvFftData) are declared nowhere yet
-    // /// <summary> FFTデータ読み込み </summary>
-    // private static void ReadCsvFftData(ICutResult res) {
-    // using (var reader = new CutResultFileReader(res.BeginDate)) {
-    // // A false result from the reader is turned into an exception through
-    // // Program.ThrowException.
-    // if ((reader.ReadCsvFftData((CutResult)res, res.Mc.McId)).Not()) {
-    // Program.ThrowException();
-    // }
-    // }
-    // }
+    /// <summary> FFTデータ読み込み </summary>
+    private static void ReadCsvFftData(ICutResult res) {
+      using (var reader = new CutResultFileReader(res.BeginDate)) {
+        // A false result from the reader is turned into an exception through
+        // Program.ThrowException.
+        if ((reader.ReadCsvFftData((CutResult)res, res.Mc.McId)).Not()) {
+          Program.ThrowException();
+        }
+      }
+    }
 
     /// <summary> 高サンプリングデータを読み込む </summary>
     private static void ReadHighSamplingData(ICutResult res, HighSamplingMeasInfo measInfo) {
@@ -443,10 +440,8 @@ namespace EvlaTix.KMV
         AutoCollapsed = false;
       }
 
-      // Next issue: the FFT data (FftCsvEnabled) is declared nowhere yet
-      // btnFftExcelOut.Visible = Seq.Result.FftCsvEnabled;
-      // btnFftData.Visible = Seq.Result.FftCsvEnabled;
-      btnFftExcelOut.Visible = btnFftData.Visible = false;
+      btnFftExcelOut.Visible = Seq.Result.FftCsvEnabled;
+      btnFftData.Visible = Seq.Result.FftCsvEnabled;
       btnHighSampling.Visible = Seq.Result.HighSamplingMeasInfos.MeasInfos.Count > 0;
     }
 
@@ -855,27 +850,25 @@ namespace EvlaTix.KMV
 
     /// <summary> FFTデータをEXCEL出力する </summary>
     private void btnFftExcelOut_Click(object sender, EventArgs e) {
-      // Next issue: the FFT data (CsvFftData, CsvFftExcel, CutResultTrendTypeMixIn.FftCsvs, CutResultFileReader.ReadCsvFftData) are declared nowhere yet
-      // var res = Seq.Result;
-      // var defaultFile = Path.Combine(Program.DocPath, string.Format(ResStr(47), res.Mc.Name, res.BeginDate.ToYYYYMMDD_HHMM(true))).ToFile();
-      // var outFilePath = defaultFile.SelectWriteFileAndOpen(this, ".xlsx");
-      // // A null path means the user cancelled the file dialog.
-      // if (outFilePath == null) { return; }
-      //
-      // Skin.CancelableProgress(ResStr(48), (c) => {
-      // //FFTデータ読み込み
-      // ReadCsvFftData(res);
-      // if (c.CancellationPending) { return; }
-      //
-      // var trendTypes = CutResultTrendTypeMixIn.FftCsvs;
-      // var csvFft = trendTypes.ToList(x => res.TargetPathResult.ListTrends[x].ToList())
-      // .Where(x => x.Any())
-      // .ToList();
-      // CsvFftExcel.Out(outFilePath.FullName, res, new CsvFftData(csvFft));
-      // //格納されているトレンド情報をクリアする
-      // trendTypes.ForEach(x => res.TargetPathResult.ListTrends.ValueOrDefault(x)?.Clear());
-      // });
-      //
+      var res = Seq.Result;
+      var defaultFile = Path.Combine(Program.DocPath, string.Format(ResStr(47), res.Mc.Name, res.BeginDate.ToYYYYMMDD_HHMM(true))).ToFile();
+      var outFilePath = defaultFile.SelectWriteFileAndOpen(this, ".xlsx");
+      // A null path means the user cancelled the file dialog.
+      if (outFilePath == null) { return; }
+
+      Skin.CancelableProgress(ResStr(48), (c) => {
+        //FFTデータ読み込み
+        ReadCsvFftData(res);
+        if (c.CancellationPending) { return; }
+
+        var trendTypes = CutResultTrendTypeMixIn.FftCsvs;
+        var csvFft = trendTypes.ToList(x => res.TargetPathResult.ListValueTrends[x].ToList())
+          .Where(x => x.Any())
+          .ToList();
+        CsvFftExcel.Out(outFilePath.FullName, res, new CsvFftData(csvFft));
+        //格納されているトレンド情報をクリアする
+        trendTypes.ForEach(x => res.TargetPathResult.ListValueTrends.ValueOrDefault(x)?.Clear());
+      });
     }
 
     /// <summary> プログラム評価 </summary>

@@ -189,6 +189,26 @@ namespace EvlaTix.KMLib.CutResults
             chart.Invalidate();
         }
 
+        /// <summary>Draws each spectrum of the FFT csv data over its frequencies (Hz) instead of the trends</summary>
+        public void DrawFftGraph(CsvFftData data)
+        {
+            chart.Series.Clear();
+            foreach (var (csv, c) in data.Csvs.Select((x, c) => (x, c)))
+            {
+                foreach (var (spectrum, s) in csv.Spectra.Select((x, s) => (x, s)))
+                {
+                    var line = new Line { Title = $"FFT{c + 1} #{s + 1}", Color = Palette[(c + s) % Palette.Length] };
+                    for (int f = 0; f < Math.Min(csv.Freqs.Count, spectrum.Count); f++)
+                    {
+                        line.Add(csv.Freqs[f], spectrum[f]);
+                    }
+                    chart.Series.Add(line);
+                }
+            }
+            chart.Axes.Bottom.Automatic = true;
+            chart.Invalidate();
+        }
+
         /// <summary>Draws the max line at MaxValue (when MaxLineEnabled)</summary>
         public void DrawMax()
         {

@@ -33,6 +33,8 @@ namespace EvlaTix.KMLib.Enums
         public static List<CutResultTrendType> SensorVoltNs => Named(@"^SensorVolt\d+$");
         public static List<CutResultTrendType> SensorVoltConversionNs => Named(@"^SensorVoltConversion\d+$");
         public static List<CutResultTrendType> FftAggregateNs => Named(@"^FftAggregate\d+$");
+        /// <summary>The kinds of the FFT csv files (all frequency components; for AI analysis)</summary>
+        public static List<CutResultTrendType> FftCsvs => Named(@"^FftCsv\d*$");
         public static List<CutResultTrendType> AxisNAngles => Named(@"^Axis\d+Angle$");
         public static List<CutResultTrendType> AxisNTorques => Named(@"^Axis\w+Torque$");
 

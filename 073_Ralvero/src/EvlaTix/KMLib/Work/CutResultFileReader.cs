@@ -17,7 +17,7 @@ namespace EvlaTix.KMLib.Work
     /// "CutResults/{mcId}/{yyyyMMdd}/{yyyyMMdd_HHmmss}/", holding
     /// General.ini (the cut, its main program, each path's program blocks as [Path{p}\Span{i}] and tools as [Path{p}\Tool{i}]),
     /// Path{p}.csv (each path's trends: a header of trend keys, then one line of values per sample, a list trend's values split by ';'),
-    /// Prg/{p}_{program}.txt (program texts), Tools.ini (the machine's tool data), and the quality
+    /// Prg/{p}_{program}.txt (program texts), Tools.ini (the machine's tool data), Fft/{kind}.csv (FFT data), and the quality
     /// data Quality.xlsx.
     /// </summary>
     public static class CutResultFile
@@ -31,6 +31,9 @@ namespace EvlaTix.KMLib.Work
         public static string GetGeneralPath(string mcId, DateTime beginDate) => GetRootDir(mcId, beginDate) + "/" + GeneralFileName;
 
         public static string GetTrendPath(string mcId, DateTime beginDate, int pathIndex) => GetRootDir(mcId, beginDate) + $"/Path{pathIndex}.csv";
+
+        /// <summary>The cut's FFT csv file of the kind (FftCsv, FftCsv2)</summary>
+        public static string GetFftCsvPath(string mcId, DateTime beginDate, CutResultTrendType type) => GetRootDir(mcId, beginDate) + $"/Fft/{type}.csv";
 
         public static string GetPrgPath(string mcId, DateTime beginDate, int pathIndex, string prgName) => GetRootDir(mcId, beginDate) + $"/Prg/{pathIndex}_{prgName}.txt";
 
@@ -73,7 +76,7 @@ namespace EvlaTix.KMLib.Work
         /// </summary>
         public bool ReadGeneralOnly(ICutResult result, string mcId, bool checkPath = false) => Read(result, mcId, checkPath, false);
 
-        /// <summary>Reads all of the cut: the general part, each path's program blocks and trends, the programs, the tools and its high-speed sampling measurements</summary>
+        /// <summary>Reads all of the cut: the general part, each path's program blocks and trends, the programs, the tools, its high-speed sampling measurements and whether it holds FFT data</summary>
         public bool ReadAll(ICutResult result, string mcId, bool checkPath = false) => Read(result, mcId, checkPath, true);
 
         bool Read(ICutResult result, string mcId, bool checkPath, bool all)
@@ -130,6 +133,7 @@ namespace EvlaTix.KMLib.Work
                     if (result is CutResult measured)
                     {
                         measured.HighSamplingMeasInfos = HighSamplingMeasInfos.Read(cache, mcId, result.BeginDate);
+                        measured.SetFftCsvEnabled(() => CutResultTrendTypeMixIn.FftCsvs.Any(x => cache.GetFile(CutResultFile.GetFftCsvPath(mcId, ProcessBeginDate, x)) != null));
                     }
                     var toolsPath = cache.GetFile(CutResultFile.GetRootDir(mcId, ProcessBeginDate) + "/" + CutResultFile.ToolsFileName);
                     if (toolsPath != null && result is CutResult cut)
@@ -244,6 +248,24 @@ namespace EvlaTix.KMLib.Work
             }
             result.TargetPathResult.HighSamplingResult = hs;
             return true;
+        }
+
+        /// <summary>
+        /// Reads the cut's FFT csv files (CutResultFile.GetFftCsvPath) into its target path's list trends of their kinds:
+        /// each line of a file is a row of the trend, the first the frequencies (Hz), each other one spectrum. A kind
+        /// without a file gets no rows; a cut without any fails.
+        /// </summary>
+        public bool ReadCsvFftData(CutResult result, string mcId)
+        {
+            var read = false;
+            foreach (var type in CutResultTrendTypeMixIn.FftCsvs)
+            {
+                var file = cache.GetFile(CutResultFile.GetFftCsvPath(mcId, ProcessBeginDate, type));
+                result.TargetPathResult.ListValueTrends[type] = file == null ? new List<List<float>>() : File.ReadAllLines(file).Where(x => x.Trim() != "")
+                    .Select(x => x.Split(',').Select(v => float.Parse(v, CultureInfo.InvariantCulture)).ToList()).ToList();
+                read |= file != null;
+            }
+            return read || Fail($"No FFT data of {mcId} at {ProcessBeginDate:yyyy/MM/dd HH:mm:ss}");
         }
 
         void ReadPrgCodes(string mcId, int pathIndex, ICutResult result)
