@@ -11,6 +11,8 @@ using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMV.CutResultForms;
+using EvlaTix.KMV.Forms;
+using Ralvero.Common.UI;
 using Steema.TeeChart.Styles;
 using Xunit;
 using static EvlaTix.KMV.Tests.CutResultTests;
@@ -167,6 +169,46 @@ namespace EvlaTix.KMV.Tests
                 Assert.Equal(new[] { 0.1, 3, 0.1 }, new[] { (2, 2), (3, 3), (4, 6) }.Select(x => Math.Round(sheet.Cells[x.Item1, x.Item2].GetValue<double>(), 6)));
                 Assert.Equal(3, sheet.Cells[4, 1].GetValue<int>());
             }
+        }
+            [Fact]
+        public void The_time_charts_band_dialog_draws_the_bands_set_and_keeps_them_in_the_settings()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == "TimeChart").Action();
+            var chart = Application.OpenForms.OfType<KMV.LoadResultForms.LoadResultForm>().Last();
+            chart.Result.Config.TargetMc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            chart.Result.Config.BeginDate = chart.Result.Config.EndDate = Begin20.Date;
+            chart.DrawGraphCtrls(false, 0);
+            Application.DoEvents();
+            var graph = Field<Ralvero.Common.UI.TChartEx>(chart.View, "graph");
+            List<(double, double)> Bands() => graph.Tools.OfType<Steema.TeeChart.Tools.ColorBand>().Select(x => (Math.Round(x.Start * 24, 6), Math.Round(x.End * 24, 6))).ToList();
+            string message = null;
+            List<(double, double)> applied = null;
+
+            void Fill(Form f, string to)
+            {
+                var grid = Find<DataGridView>(f).Single();
+                grid.Rows.Clear();
+                grid.Rows.Add(true, "10:00", to);
+                Find<Button>(f).Single(x => x.Text == Program.ResStr.Get(nameof(TimeChartBandForm), 7)).PerformClick();
+            }
+            Answer(() => typeof(KMV.Controls.TimeChartView).GetMethod("btnBandEdit_Click", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(chart.View, new object[] { null, EventArgs.Empty }),
+                (x => x is TimeChartBandForm, f => Fill(f, "12:xx")),
+                (x => x is IMsgBoxForm, f => { message = string.Join(" ", Find<Label>(f).Select(x => x.Text)); f.Close(); }),
+                (x => x is TimeChartBandForm, f =>
+                {
+                    Fill(f, "12:30");
+                    applied = Bands();
+                    Find<Button>(f).Single(x => x.Text == Program.ResStr.Get(nameof(TimeChartBandForm), 8)).PerformClick();
+                }));
+
+            Assert.Equal(Program.ResStr.Get(nameof(TimeChartBandForm), 6), message);
+            Assert.Equal(new[] { (10d, 12.5) }, applied);
+            Assert.Equal(new[] { (10d, 12.5) }, Bands());
+            Assert.Contains("EndTime=750", File.ReadAllText(Path.Combine(Program.AppDataPath, "Config.ini")));
+            Program.EditedConfig.TimeChartBand.Items.Clear();
+            chart.Close();
         }
     }
 }

@@ -161,8 +161,7 @@ namespace EvlaTix.KMV.Controls
         {
             // ApplyAction redraws while the dialog is open. The call below redraws once more after
             // it closes.
-            // Next issue: the band dialog (TimeChartBandForm) is declared nowhere yet; the bands are read from the settings (TimeChart, Band)
-            // new TimeChartBandForm() { ApplyAction = () => DrawGraph(true) }.ShowDialogAndDispose(Program.MainForm).IfNotOkThenCancel();
+            new TimeChartBandForm() { ApplyAction = () => DrawGraph(true) }.ShowDialogAndDispose(Program.MainForm).IfNotOkThenCancel();
             DrawGraph(true);
         }
 
