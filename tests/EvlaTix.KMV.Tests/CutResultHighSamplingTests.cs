@@ -210,5 +210,38 @@ namespace EvlaTix.KMV.Tests
             Program.EditedConfig.TimeChartBand.Items.Clear();
             chart.Close();
         }
+            [Fact]
+        public void The_history_graphs_scale_dialog_fixes_the_vertical_axis()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            var c = (GalleVio.AzureDb.SearchConditions.ProcessEndSearchCondition)HistoryDataSearchForm.ConditionOf(GalleVio.AzureDb.MessageType.ProcessEnd);
+            (c.FromDate, c.ToDate, c.McIdFilterEnabled, c.SelectedMcIdList) = (new DateTime(2026, 11, 1), new DateTime(2026, 11, 30), true, new List<string> { "mc-001" });
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == HistoryDataSearchForm.MenuIdOf(GalleVio.AzureDb.MessageType.ProcessEnd)).Action();
+            var form = Application.OpenForms.OfType<HistoryDataSearchForm>().Last();
+            form.BeginSearch();
+            form.tab.SelectedIndex = 1;
+            Application.DoEvents();
+            var chart = Field<Steema.TeeChart.TChart>(form.graph, "graph");
+            string message = null;
+
+            void Fix(Form f, decimal min, decimal max)
+            {
+                var y = Find<CheckBox>(f).ElementAt(1);
+                y.Checked = false;
+                var nuds = Find<NumericUpDown>(f).ToList();
+                Assert.Equal(0, nuds[2].Minimum);
+                (nuds[2].Value, nuds[3].Value) = (min, max);
+                Find<Button>(f).Single(x => x.Text == Program.ResStr.Get(nameof(KMV.HistoryDataSearches.SelectFftGraphScaleForm), 10)).PerformClick();
+            }
+            Answer(() => typeof(KMV.Controls.HistoryDataSearchGraph).GetMethod("btnEdit_Click", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(form.graph, new object[] { null, EventArgs.Empty }),
+                (x => x is KMV.HistoryDataSearches.SelectFftGraphScaleForm, f => Fix(f, 500, 100)),
+                (x => x is IMsgBoxForm, f => { message = string.Join(" ", Find<Label>(f).Select(x => x.Text)); f.Close(); }),
+                (x => x is KMV.HistoryDataSearches.SelectFftGraphScaleForm, f => Fix(f, 100, 500)));
+            form.Close();
+
+            Assert.Equal(Program.ResStr.Get(nameof(KMV.HistoryDataSearches.SelectFftGraphScaleForm), 9), message);
+            Assert.Equal((false, 100d, 500d), (chart.Axes.Left.AutomaticMinimum, chart.Axes.Left.Minimum, chart.Axes.Left.Maximum));
+        }
     }
 }

@@ -337,27 +337,26 @@ namespace EvlaTix.KMV.Controls {
 
         /// <summary> 目盛設定を編集 </summary>
         public void EditScale(Form owner) {
-            // Next issue: the scale dialog (SelectFftGraphScaleForm) comes with the cut result graphs
-            // // The scale dialog gets clones, so cancelling leaves XScale and YScale as they were.
-            // using (var view = new SelectFftGraphScaleForm {
-            // IsCuttingCond2d = true,
-            // Items = new List<GraphScaleConfig> { XScale.Clone(), YScale.Clone() },
-            // ItemIsSupportedMinusScales = new List<bool> {
-            // XInfo.IsSupportedMinusScale,
-            // YInfoList.Any(x => x.IsSupportedMinusScale) || Y2Info.IsSupportedMinusScale
-            // }
-            // })
-            // if (view.ShowDialogAndDispose(owner).IsNotOk()) return;
-            // else {
-            // // Item 0 is the X scale and item 1 is the Y scale, the same order as the list
-            // // passed in.
-            // XScale = view.Items[0];
-            // YScale = view.Items[1];
-            // // The edited scales are also stored against the search config, so other views
-            // // of the same search can pick them up.
-            // Program.EditedConfig.HistoryGraphScales.SetX(SearchConfig, XScale);
-            // Program.EditedConfig.HistoryGraphScales.SetY(SearchConfig, YScale);
-            // }
+            // The scale dialog gets clones, so cancelling leaves XScale and YScale as they were.
+            using (var view = new SelectFftGraphScaleForm {
+                IsCuttingCond2d = true,
+                Items = new List<GraphScaleConfig> { XScale.Clone(), YScale.Clone() },
+                ItemIsSupportedMinusScales = new List<bool> {
+                    XInfo.IsSupportedMinusScale,
+                    YInfoList.Any(x => x.IsSupportedMinusScale) || Y2Info.IsSupportedMinusScale
+                }
+            })
+                if (view.ShowDialogAndDispose(owner).IsNotOk()) return;
+                else {
+                    // Item 0 is the X scale and item 1 is the Y scale, the same order as the list
+                    // passed in.
+                    XScale = view.Items[0];
+                    YScale = view.Items[1];
+                    // The edited scales are also stored against the search config, so other views
+                    // of the same search can pick them up.
+                    Program.EditedConfig.HistoryGraphScales.SetX(SearchConfig, XScale);
+                    Program.EditedConfig.HistoryGraphScales.SetY(SearchConfig, YScale);
+                }
         }
 
         /// <summary>
