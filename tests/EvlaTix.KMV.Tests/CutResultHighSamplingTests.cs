@@ -243,5 +243,35 @@ namespace EvlaTix.KMV.Tests
             Assert.Equal(Program.ResStr.Get(nameof(KMV.HistoryDataSearches.SelectFftGraphScaleForm), 9), message);
             Assert.Equal((false, 100d, 500d), (chart.Axes.Left.AutomaticMinimum, chart.Axes.Left.Minimum, chart.Axes.Left.Maximum));
         }
+            [Fact]
+        public void A_click_on_the_time_charts_sub_graph_opens_the_cut_result_of_the_program_run_clicked()
+        {
+            var Run = new DateTime(2026, 4, 6, 8, 0, 0);
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == "TimeChart").Action();
+            var chart = Application.OpenForms.OfType<KMV.LoadResultForms.LoadResultForm>().Last();
+            chart.Result.Config.TargetMc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            chart.Result.Config.BeginDate = chart.Result.Config.EndDate = Run.Date;
+            chart.DrawGraphCtrls(false, 0);
+            Application.DoEvents();
+            var view = (KMV.Controls.TimeChartView)chart.View;
+            var graph = Field<TChartEx>(view, "graph");
+            // The bar of the program run of 2026/04/06 08:00 to 12:00 (the day's operation log), clicked at its middle, shows the run in
+            // the sub graph; a click there opens its cut (the cut result file of that begin: the load 30 to 60 an hour)
+            var bar = graph.Series.OfType<Steema.TeeChart.Styles.Shape>().Single(x => x.Tag is KMV.Controls.TimeChartView.TimeChartOpeInfo i && i.Operation.Type.IsPrgExec(true));
+            var click = new MouseEventArgs(MouseButtons.Left, 1, bar.GetHorizAxis.CalcXPosValue((bar.X0 + bar.X1) / 2), bar.GetVertAxis.CalcYPosValue((bar.Y0 + bar.Y1) / 2), 0);
+            void Handle(string handler) => typeof(KMV.Controls.TimeChartView).GetMethod(handler, BindingFlags.Instance | BindingFlags.NonPublic).Invoke(view, new object[] { null, click });
+            Handle("graph_MouseClick");
+            Handle("subGraph_MouseClick");
+            chart.Close();
+
+            var form = Application.OpenForms.OfType<CutResultForm>().Last();
+            var cut = ((KMLib.CutResults.CutResultSeq)typeof(CutResultForm).GetProperty("Seq", BindingFlags.Instance | BindingFlags.NonPublic).GetValue(form)).Result;
+            Assert.Equal((Run, "mc-001"), (cut.BeginDate, cut.Mc.McId));
+            var line = Field<CutGraphViewer>(form, "graph").Chart.Series.Cast<Line>().Single(x => x.Title == "CutForce");
+            Assert.Equal(new[] { 30d, 45, 60, 50, 40 }, line.YValues.Value.Take(line.Count));
+            form.Close();
+        }
     }
 }

@@ -71,8 +71,7 @@ namespace EvlaTix.KMV.Controls
             if (SubOperations.IsNullOrEmpty()) return;                                                                      // 稼働データリストが空の場合は終了
             var result = Result.Clone2();                                                                                   // 切削結果データはクローンから作成する（別スレッドでフィルタ処理をした際にクローン作成するときに競合させないように）
             result.Config.TargetMc = SubGraphInfo.McInfo;                                                                   // 切削結果から作成する時系列グラフは対象MC以外不要なので対象MCだけに絞る（ビューを閉じたときにデータ保存してしまうのを抑制）
-            // Next issue: the cut result screen (CutResultForm, CutResults) is out of the build yet
-            // Skin.ExceptionMsg(() => new CutResult(result).Show(SubOperations.First().CutBeginDate, ToolRelated.Tool.InvalidNo, ((MachineInfoKey)SubGraphInfo.McInfo).McId, -1, SubGraphPathIndex));
+            Skin.ExceptionMsg(() => CutResultForms.CutResultMixin.Show(new CutResult(result) { TargetPathNo = SubGraphPathIndex }, SubOperations.First().CutBeginDate, ToolRelated.Tool.InvalidNo, ((MachineInfoKey)SubGraphInfo.McInfo).McId));
         }
 
         /// <summary>時系列グラフ画面のサイズ変更時の処理</summary>
