@@ -273,5 +273,26 @@ namespace EvlaTix.KMV.Tests
             Assert.Equal(new[] { 30d, 45, 60, 50, 40 }, line.YValues.Value.Take(line.Count));
             form.Close();
         }
+            [Fact]
+        public void The_cut_graph_draws_the_trends_the_settings_list_in_their_colours()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            // The settings file's cut result graph items (section CutResultGraph, Load): Z in red, the cutting force hidden
+            var items = Program.EditedConfig.CutResultGraphLoadConfig.ConfigItems;
+            items.Add(new KMLib.ShareConfigs.CutResultGraphDisplayItemConfig { TrendType = KMLib.Enums.CutResultTrendType.Z, ColorArgb = System.Drawing.Color.Red.ToArgb(), OrderNumber = 0 });
+            items.Add(new KMLib.ShareConfigs.CutResultGraphDisplayItemConfig { TrendType = KMLib.Enums.CutResultTrendType.CutForce, Visible = false, OrderNumber = 1 });
+            Program.EditedConfig.Write();
+            items.Clear();
+            Program.EditedConfig.Read();
+            var form = CutResultMixin.Show(new CutResult(new MachineInfo { McId = "mc-001" }), new DateTime(2026, 11, 2, 8, 0, 0), -1, "mc-001");
+            items.Clear();
+            Program.EditedConfig.Write();
+            Application.DoEvents();
+
+            var line = Assert.Single(Field<CutGraphViewer>(form, "graph").Chart.Series.Cast<Line>());
+            form.Close();
+            Assert.Equal(("Z", System.Drawing.Color.Red.ToArgb()), (line.Title, line.Color.ToArgb()));
+        }
     }
 }

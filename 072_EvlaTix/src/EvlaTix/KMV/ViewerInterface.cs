@@ -16,6 +16,7 @@ using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Work;
+using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMV.CutResultForms;
 using EvlaTix.KMV.DataSources;
 // using EvlaTix.KMV.DataSources.Plugin; (its screens come with a later issue)
@@ -405,14 +406,13 @@ namespace EvlaTix.KMV
         {
             var list = new List<KMLib.ShareConfigs.CutResultGraphDisplayItem>();
 
-            // Next issue: the cut result graph settings (CutResultGraphLoadConfig.ConfigItems) come with the cut result screen; no items until then
-            // foreach (CutResultGraphDisplayItemConfig config in Program.EditedConfig.CutResultGraphLoadConfig.ConfigItems)
-            // {
-            //     KMLib.ShareConfigs.CutResultGraphDisplayItem item = new KMLib.ShareConfigs.CutResultGraphDisplayItem();
-            //     item.TrendInfo = new CutResultTrendInfo(config.TrendType);
-            //     item.CopyFromConfigItem(config);
-            //     list.Add(item);
-            // }
+            foreach (CutResultGraphDisplayItemConfig config in Program.EditedConfig.CutResultGraphLoadConfig.ConfigItems)
+            {
+                KMLib.ShareConfigs.CutResultGraphDisplayItem item = new KMLib.ShareConfigs.CutResultGraphDisplayItem();
+                item.TrendInfo = new CutResultTrendInfo(config.TrendType);
+                item.CopyFromConfigItem(config);
+                list.Add(item);
+            }
 
             return list;
         }

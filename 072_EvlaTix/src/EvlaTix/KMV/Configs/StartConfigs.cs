@@ -53,7 +53,7 @@ namespace EvlaTix.KMV.Configs
     }
 
     // The settings of screens that are not in the build yet (cutting condition columns, time study, cut
-    // result graphs, high-sampling graph): the
+    // result FFT graph, high-sampling graph): the
     // settings file keeps their sections; their values come with those screens.
 
     /// <summary>Settings of a screen not in the build yet, read and written as an empty section</summary>
@@ -65,7 +65,24 @@ namespace EvlaTix.KMV.Configs
 
     public class TimeStudyConfig : ScreenConfigBase { }
     public class CuttingConditionColumnConfig : ScreenConfigBase { }
-    public class CutResultGraphLoadConfig : ScreenConfigBase { }
+    /// <summary>The cut result graph's trends (their display settings), which the viewer's graphs and the plug-ins' draw (ViewerForPlugin.ConfigGraphItem)</summary>
+    public class CutResultGraphLoadConfig : ConfigBase
+    {
+        public List<KMLib.ShareConfigs.CutResultGraphDisplayItemConfig> ConfigItems { get; } = new List<KMLib.ShareConfigs.CutResultGraphDisplayItemConfig>();
+
+        IniFlow<CutResultGraphLoadConfig> Flow
+        {
+            get
+            {
+                var f = new IniFlow<CutResultGraphLoadConfig>(this);
+                f.AddConfigList(ConfigItems, nameof(ConfigItems));
+                return f;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
     public class CutResultGraphFftConfig : ScreenConfigBase { }
     public class HighSamplingGraphConfig : ScreenConfigBase { }
 }
