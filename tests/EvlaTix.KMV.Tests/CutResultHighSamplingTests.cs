@@ -294,5 +294,32 @@ namespace EvlaTix.KMV.Tests
             form.Close();
             Assert.Equal(("Z", System.Drawing.Color.Red.ToArgb()), (line.Title, line.Color.ToArgb()));
         }
+            [Fact]
+        public void The_FFT_Excel_output_writes_the_acceleration_and_each_spectrum_at_its_part_of_the_cut()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            // mc-001's cut of 2026/04/06 08:00 to 12:00 recorded AccX and AccXFft (its first row the frequencies 0, 500, 1000 Hz, then four spectra)
+            var mc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            var form = CutResultMixin.Show(new CutResult(mc), new DateTime(2026, 4, 6, 8, 0, 0), -1, "mc-001");
+            Assert.True(Field<ToolStripMenuItem>(form, "tsmFftOut").Available);
+            var dir = Path.Combine(Fx.Root, "acc-fft");
+            RunDialog<OutputCutResultForm>(() => Click(form, "tsmFftOut_Click"), x =>
+            {
+                Field<TextBox>(x, "txtSavePath").Text = dir;
+                Field<NumericUpDown>(x, "nudInterval").Value = 3600;
+            }, "btnOutput");
+            form.Close();
+
+            using (var book = new ExcelPackage(new FileInfo(Path.Combine(dir, "CutResult_20260406080000_MC-1 Vertical center_Path1.xlsx"))))
+            {
+                var acc = book.Workbook.Worksheets.First();
+                Assert.Equal(new[] { "AccX", "0.8" }, new[] { acc.Cells[1, 2].Text, acc.Cells[3, 2].Text });
+                var fft = book.Workbook.Worksheets["AccXFft"];
+                Assert.Equal(new[] { "0Hz", "500Hz", "1000Hz" }, new[] { 2, 3, 4 }.Select(c => fft.Cells[1, c].Text));
+                Assert.Equal(new[] { "2026/04/06 08:00:00.000", "2026/04/06 09:00:00.000", "2026/04/06 11:00:00.000" }, new[] { 2, 3, 5 }.Select(r => fft.Cells[r, 1].Text));
+                Assert.Equal(1.4, fft.Cells[3, 3].GetValue<double>(), 6);
+            }
+        }
     }
 }

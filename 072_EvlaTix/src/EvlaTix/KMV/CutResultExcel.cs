@@ -943,44 +943,43 @@ namespace EvlaTix.KMV
 			var sheet = EPPlusMixIn.Add(wb.Worksheets, "");
 			sheet.Name = type.Name(CutTorqueSrc.Hobbing_os);
 
-			// Next issue: the acceleration spectra (PathResult's list trends by kind, TrendBeginDate, GetSecondsFromDataCount) are declared nowhere yet
-			// // Row 0 of the list trend holds the frequency axis, and each following row holds one
-			// // spectrum.
-			// var fftData = new List<List<float>>(resPathResult.ListTrends[type].GetRange(1, resPathResult.ListTrends[type].Count - 1));
-			// var freqs = new List<float>(resPathResult.ListTrends[type][0]);
-			// foreach (var i in freqs.Indexes())
-			// {
-			// 	sheet.WriteCell(1, 2 + i, $"{freqs[i]}Hz");
-			// }
-			// int dataCount = resPathResult.ListTrends[type].Count - 1;
-			// var secs = resPathResult.GetSecondsFromDataCount(dataCount);
-			// // Timestamps are counted from the trend's own begin date; when that is unset, the
-			// // result's begin date is used.
-			// var start = resPathResult.TrendBeginDate.IsDefault() ? res.BeginDate : resPathResult.TrendBeginDate;
-			// var data = new List<object[]>();
-			// foreach (var i in fftData.Indexes())
-			// {
-			// 	var row = new object[freqs.Count + 1];
-			// 	row[0] = start.AddSeconds(secs[i]).ToYYYYMMDD_HHMMSSFFF();
-			// 	foreach (var i2 in freqs.Indexes())
-			// 	{
-			// 		row[1 + i2] = fftData[i][i2];
-			// 	}
-			// 	data.Add(row);
-			// }
-			// object[,] wd = new object[data.Count, data[0].Length];
-			// for (int i1 = 0; i1 < wd.GetLength(0); ++i1)
-			// {
-			// 	for (int i2 = 0; i2 < wd.GetLength(1); ++i2)
-			// 	{
-			// 		wd[i1, i2] = data[i1][i2];
-			// 	}
-			// }
-			// sheet.WriteRange(2, 1, wd);
-			// sheet.Column(1).AutoFit();
-			// // The number format covers one row and one column past the data, which only formats
-			// // empty cells.
-			// sheet.Cells[2, 2, 2 + data.Count, 2 + data[0].Length].Style.Numberformat.Format = "0.000";
+			// Row 0 of the list trend holds the frequency axis, and each following row holds one
+			// spectrum.
+			var fftData = new List<List<float>>(resPathResult.ListValueTrends[type].GetRange(1, resPathResult.ListValueTrends[type].Count - 1));
+			var freqs = new List<float>(resPathResult.ListValueTrends[type][0]);
+			foreach (var i in freqs.Indexes())
+			{
+				sheet.WriteCell(1, 2 + i, $"{freqs[i]}Hz");
+			}
+			int dataCount = resPathResult.ListValueTrends[type].Count - 1;
+			var secs = resPathResult.GetSecondsFromDataCount(dataCount);
+			// Timestamps are counted from the trend's own begin date; when that is unset, the
+			// result's begin date is used.
+			var start = resPathResult.TrendBeginDate.IsDefault() ? res.BeginDate : resPathResult.TrendBeginDate;
+			var data = new List<object[]>();
+			foreach (var i in fftData.Indexes())
+			{
+				var row = new object[freqs.Count + 1];
+				row[0] = start.AddSeconds(secs[i]).ToYYYYMMDD_HHMMSSFFF();
+				foreach (var i2 in freqs.Indexes())
+				{
+					row[1 + i2] = fftData[i][i2];
+				}
+				data.Add(row);
+			}
+			object[,] wd = new object[data.Count, data[0].Length];
+			for (int i1 = 0; i1 < wd.GetLength(0); ++i1)
+			{
+				for (int i2 = 0; i2 < wd.GetLength(1); ++i2)
+				{
+					wd[i1, i2] = data[i1][i2];
+				}
+			}
+			sheet.WriteRange(2, 1, wd);
+			sheet.Column(1).AutoFit();
+			// The number format covers one row and one column past the data, which only formats
+			// empty cells.
+			sheet.Cells[2, 2, 2 + data.Count, 2 + data[0].Length].Style.Numberformat.Format = "0.000";
 		}
 
 		static void WriteCutResultAccFfts(ExcelWorkbook wb, ICutResult res, int pathIndex)

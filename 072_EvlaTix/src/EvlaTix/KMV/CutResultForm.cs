@@ -406,9 +406,7 @@ namespace EvlaTix.KMV
       tsmCompareTimeStudies.Visible = isMc;
       // The menu shows for a machine with acceleration data, or for any machine type that has
       // acceleration FFT data.
-      // Next issue: the acceleration and FFT data (PathResult.AccDataExists, AccFftDataExists) are declared nowhere yet
-      // tsmFftOut.Visible = (isMc && Seq.PathResult.AccDataExists.Any(x => x)) || Seq.PathResult.AccFftDataExists.Any(x => x);
-      tsmFftOut.Visible = false;
+      tsmFftOut.Visible = (isMc && Seq.PathResult.AccDataExists.Any(x => x)) || Seq.PathResult.AccFftDataExists.Any(x => x);
       tsmLoadEqualize.Visible = isMc;
       tsmShowTools.Visible = isMc;
       tsmWelder3D.Visible = Seq.Result.MachineMajorType.IsWelderGroup();
