@@ -1,7 +1,8 @@
 // Stand-in for the server's tool consulting (090): the consultings, one XML file each in tool_consultings/
 // (their contract form), listed to the client, the maker and the users of the machine's company; an update
 // stores what the screen sends, stamps its date and steps its state, and refuses (IsSuccesss false, the stored
-// one back) one based on an older copy; the makers of tool_consulting_makers.csv; a consulting's files in
+// one back) one based on an older copy; a requested one gets its chat thread in chat_threads.tsv (the maker chat's
+// file: client and maker post and read there); the makers of tool_consulting_makers.csv; a consulting's files in
 // tool_consulting_files/<machine>/<file id>; the mail addresses copied in tool_consulting_recipients/<id>.txt.
 using System;
 using System.Collections.Generic;
@@ -95,6 +96,14 @@ namespace KmcServer
                 if (stored != null && stored.UpdateDate != info.UpdateDate)
                     return new UpdateToolConsultingInfoResult { Info = stored, IsSuccesss = false };
                 if (info.Id == "") info.Id = Guid.NewGuid().ToString("N");
+                // A requested consulting gets its chat thread between the client and the maker (chat_threads.tsv)
+                if (info.Requested && info.ChatThreadId == "")
+                    lock (ChatThreadsFile)
+                    {
+                        info.ChatThreadId = "tc-" + info.Id;
+                        File.AppendAllText(Path.Combine(Store.Dir, ChatThreadsFile), string.Join("\t", info.ChatThreadId, info.Client.LoginId, info.Client.UserName,
+                            info.Client.MailAddress, "", info.Maker.LoginId, info.Mc.McId, "EstimationWait", DateTimeOffset.Now.ToString("o")) + Environment.NewLine);
+                    }
                 info.UpdateDate = DateTime.Now;
                 var item = args.ItemIndex >= 0 && args.ItemIndex < info.Items.Count ? info.Items[args.ItemIndex] : null;
                 if (args.ForProposal && item != null) { item.Proposal.UpdateDate = info.UpdateDate; item.Proposal.UpdateUser = user.Id; }

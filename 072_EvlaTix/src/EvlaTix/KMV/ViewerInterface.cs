@@ -458,12 +458,11 @@ namespace EvlaTix.KMV
         /// Shows a modal dialog owned by the main form and disposes the form when it closes. The
         /// dialog result is returned to the caller.
         /// </summary>
-        // As IViewer: AxisTorqueChara and its form are declared nowhere yet:
-        // public DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled=true)
-        // {
-        //     var form = new AxisTorqueCharaForm(axisCharas, isEditMode, saveImageFuncEnabled);
-        //     return form.ShowDialogAndDispose(Program.MainForm);
-        // }
+        public DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled=true)
+        {
+            var form = new AxisTorqueCharaForm(axisCharas, isEditMode, saveImageFuncEnabled);
+            return form.ShowDialogAndDispose(Program.MainForm);
+        }
 
         public void InitCutGraph(CutGraph graph)
         {

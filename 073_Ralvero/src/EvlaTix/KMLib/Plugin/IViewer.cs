@@ -93,8 +93,7 @@ namespace EvlaTix.KMLib.Plugin
         bool EditOperationRateThreshold();
         // KML.Config is in EvlaTix.KML, which references this assembly:
         // (bool success, KML.Config config) ReadLoggerConfig(string mcid);
-        // AxisTorqueChara is declared nowhere yet:
-        // DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled = true);
+        DialogResult ShowAxisTorqueCharaForm(List<AxisTorqueChara> axisCharas, bool isEditMode = false, bool saveImageFuncEnabled = true);
         void InitCutGraph(CutResults.CutGraph graph);
         void ShowManageEdgeDeviceForm();
         void ShowManageEdgeDeviceForm(string filterStr);
