@@ -1,38 +1,111 @@
 using System;
 using System.Collections.Generic;
+using System.Collections.ObjectModel;
+using System.Drawing;
 using System.IO;
 using System.Linq;
+using System.Reflection;
+using System.Runtime.Serialization;
+using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMLib.ToolConsultings;
+using EvlaTix.KMLib.ToolRelated;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Work;
 using EvlaTix.ToolConsultingPlugin;
+using EvlaTix.ToolConsultingPlugin.Guis;
+using EvlaTix.ToolConsultingPlugin.Pages;
+using GalleVio.SqlServerModel;
 using GalleVio.ServiceArgses;
+using Moq;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using Ralvero.Valvario.KMC;
 using Xunit;
 
 namespace EvlaTix.ViewerPluginBase.Tests
 {
     /// <summary>
-    /// The tool consulting (090) as the viewer joins it: its menu item and share file, and its consultings stored and
-    /// searched through the stand-in server. Its wizard (ConsultingForm) holds the WPF HStepLabels2 in an ElementHost,
-    /// which Mono can't load: ConsultingSeq, which makes that form, is not started here.
+    /// The tool consulting (090) as the viewer joins it: its menu item and share file, its consultings stored and
+    /// searched through the stand-in server, and the wizard's pages. The wizard (ConsultingForm) holds the WPF
+    /// HStepLabels2 in an ElementHost, which Mono can't load, and ConsultingSeq makes that form in its constructor:
+    /// the sequence is made here without it, and its pages are shown in a navigation frame that hands them the
+    /// sequence as ConsultingForm's does. mc-001's tools are those of its settings folder (Tools.ini: 1 End mill D10,
+    /// 2 Drill D8, 5 Face mill D50).
     /// </summary>
     [Collection("Viewer")]
-    public class ToolConsultingTests : IDisposable
+    public class ToolConsultingTests : PluginJobTest
     {
-        readonly StandInServer Server = new StandInServer();
+        static readonly PropertyInfo TempDir = typeof(KMV.Program).GetProperty("TempDir");
+        readonly List<Form> Forms = new List<Form>();
 
         public ToolConsultingTests()
         {
-            PluginHost.Service = Server.Service;
-            Server.Viewer.Setup(x => x.ServerInfo).Returns(new GalleVio.ServerInfo { AccessableMcExists = true });
+            PluginHost.Service = Service;
+            Viewer.Setup(x => x.ServerInfo).Returns(new GalleVio.ServerInfo { AccessableMcExists = true });
+            Viewer.Setup(x => x.DocPath).Returns(DataDir);
+            Viewer.Setup(x => x.Config.App.PersonalName).Returns("Sato Ichiro");
+            var mcs = new MachineInfos { Service = Service };
+            mcs.Refresh(false);
+            Viewer.Setup(x => x.GetMachineInfos(true)).Returns(mcs);
+            // the viewer's own store of server data, its edited tool data in its temporary folder
+            Viewer.Setup(x => x.DbManager).Returns((IViewerDbManager)Activator.CreateInstance(typeof(KMV.Program).Assembly.GetType("EvlaTix.KMV.DbManager"), Service));
+            TempDir.SetValue(null, Path.Combine(DataDir, "viewer-tmp"));
+            var tools = Directory.CreateDirectory(Path.Combine(DataDir, "viewer-tmp", "Tools", "mc-001")).FullName;
+            File.Copy(Path.Combine(DataDir, "files", "mc-001", "Config", "Tools.ini"), Path.Combine(tools, "Tools.ini"));
         }
 
-        public void Dispose()
+        public override void Dispose()
         {
+            foreach (var f in Forms.Concat(Application.OpenForms.OfType<Toast>()).ToList()) { f.Close(); f.Dispose(); }
+            TempDir.SetValue(null, null);
             PluginHost.Service = null;
-            Server.Dispose();
+            base.Dispose();
         }
+
+        /// <summary>The sequence as its constructor makes it, less its ConsultingForm</summary>
+        ConsultingSeq Seq()
+        {
+            var seq = (ConsultingSeq)FormatterServices.GetUninitializedObject(typeof(ConsultingSeq));
+            void Set(string name, object value) => typeof(ConsultingSeq).GetField($"<{name}>k__BackingField", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(seq, value);
+            Set("PreMcs", new Pre<List<MachineInfo>>(() => Viewer.Object.GetMachineInfos(true).ToList()));
+            Set("Info", new ToolConsultingInfo());
+            Set("_Tools", new Tools());
+            Set("ToolsMcId", "");
+            Set("Messages", new List<ChatMessage>().AsReadOnly());
+            var infos = new ToolInfos();
+            infos.GetFromServer(Service);
+            Set("ToolInfos", infos);
+            return seq;
+        }
+
+        /// <summary>The page in a navigation frame that hands it the sequence (ConsultingForm.navigationFrame_Navigating)</summary>
+        NavigationFrame Show(ConsultingSeq seq, PageBase first)
+        {
+            var frame = new NavigationFrame { Dock = DockStyle.Fill };
+            frame.Navigating += (s, e) => (e.Page as PageBase)?.OnNavigating(seq);
+            var form = new Form { Size = new Size(1300, 1000) };
+            form.Controls.Add(frame);
+            Forms.Add(form);
+            form.Show();
+            frame.Navigate(first);
+            Application.DoEvents();
+            return frame;
+        }
+
+        /// <summary>Another user's session on the stand-in server</summary>
+        WebService Login(string user, string password)
+        {
+            var host = (System.ServiceModel.ServiceHost)typeof(PluginJobTest).GetField("Host", BindingFlags.NonPublic | BindingFlags.Instance).GetValue(this);
+            var service = new WebService();
+            service.Init(user, password, ((KmcServer.MainService)host.SingletonInstance).Address);
+            return service;
+        }
+
+        static (Func<Form, bool>, Action<Form>) Answer(string button, Action<string> message = null) =>
+            (IsMessage, box => { message?.Invoke(MessageOf(box)); Find<Button>(box).First(x => x.Text == button).PerformClick(); });
 
         /// <summary>A consulting the client starts on a machine, stored as the wizard's request stores it</summary>
         ToolConsultingInfo Store(string mcId, string company, string maker)
@@ -47,9 +120,100 @@ namespace EvlaTix.ViewerPluginBase.Tests
             info.Items.Add(new ToolConsultingItemInfo());
             info.Items[0].Current.Theme = "Longer tool life";
             info.Requested = true;
-            var result = Server.Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = info });
+            var result = Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = info });
             Assert.True(result.IsSuccesss);
             return result.Info;
+        }
+
+        [Fact]
+        public void The_machine_pages_torque_curve_is_edited_in_the_viewers_dialog()
+        {
+            var viewer = (IViewer)Activator.CreateInstance(typeof(KMV.Program).Assembly.GetType("EvlaTix.KMV.ViewerForPlugin"), true);
+            Viewer.Setup(x => x.ShowAxisTorqueCharaForm(It.IsAny<List<AxisTorqueChara>>(), It.IsAny<bool>(), It.IsAny<bool>()))
+                .Returns<List<AxisTorqueChara>, bool, bool>((charas, edit, image) => viewer.ShowAxisTorqueCharaForm(charas, edit, image));
+            var seq = Seq();
+            seq.Info.Mc.McId = "mc-001";
+            var page = Show(seq, new McProcessPage()).CurrentPage;
+            var shown = new List<string>();
+            Play(() => Named<Button>(page, "btnTorqueChara").PerformClick(), (Is<KMV.Forms.AxisTorqueCharaForm>(), f =>
+            {
+                var grid = Named<DataGridView>(f, "dgv");
+                grid.Rows.Add("6000", "20.5");
+                grid.Rows.Add("1500", "80");
+                grid.Rows.Add("1500x", "80");
+                Click(f, "btnOk");
+            }), Answer("OK", shown.Add), (Is<KMV.Forms.AxisTorqueCharaForm>(), f =>
+            {
+                Named<DataGridView>(f, "dgv").Rows.RemoveAt(2);
+                Click(f, "btnOk");
+            }));
+
+            Assert.Equal("Enter the spindle rev as a whole number and the torque as a number.", shown.Last());
+            var chara = seq.Info.Mc.TorqueChara;
+            Assert.True(chara.Enabled);
+            Assert.Equal(new[] { (1500, 80.0), (6000, 20.5) }, chara.Charas.Select(x => (x.MainAxisRev, x.Torque)));
+        }
+
+        [Fact]
+        public void The_makers_chat_message_is_read_in_the_consultings_chat()
+        {
+            var stored = Store("mc-001", "Sample Works", "visitor");
+            Assert.NotEqual("", stored.ChatThreadId);
+            // the maker posts in the consulting's thread from his own session
+            using (var maker = Login("visitor", "visit"))
+                maker.AddChatMessage(new AddChatMessageArgs { ThreadId = stored.ChatThreadId, Text = "Please send a photo of the chipping.", CreaterName = "Tanaka" });
+
+            var seq = Seq();
+            seq.Show(stored.Id);
+            var chat = new ChatView { Dock = DockStyle.Fill };
+            chat.Init(seq);
+            chat.Draw();
+
+            Assert.Equal(new[] { "Tanaka: Please send a photo of the chipping." }, Named<ListBox>(chat, "lstMessages").Items.Cast<string>());
+            Assert.True(Named<Button>(chat, "btnSend").Enabled);
+        }
+
+        [Fact]
+        public void An_empty_chat_message_is_refused_with_its_message()
+        {
+            var seq = Seq();
+            seq.Show(Store("mc-001", "Sample Works", "visitor").Id);
+            var chat = new ChatView();
+            chat.Init(seq);
+            var ex = Assert.ThrowsAny<Exception>(() => Click(chat, "btnSend"));
+            Assert.Equal("Enter a message.", ex.Message);
+        }
+
+        [Fact]
+        public void A_tool_is_applied_to_the_machine_only_while_no_other_user_holds_its_tool_management()
+        {
+            var other = Login("operator", "op-pass");
+            other.StartToolManageLock("mc-001");
+            var seq = Seq();
+            seq.Info.Mc.McId = "mc-001";
+            // the tool chosen on the tool page (tool 2 of the machine's tools), then its name changed
+            var tool = new ToolConsultingToolInfo();
+            Play(() => seq.SelectTool(null, tool), (Is<KmSelectForm<Tool>>(), f =>
+            {
+                var select = (KmSelectForm<Tool>)f;
+                select.SelectedValue = select.Items.Single(x => x.Value.No == 2).Value;
+                Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+            }));
+            Assert.Equal((2, "Drill D8", 8.0), (tool.No, tool.Name, tool.Dia));
+            tool.Name = "Drill D8 coated";
+            var messages = new List<string>();
+            var applied = true;
+            Play(() => applied = seq.ApplyToolToMc(tool), Answer("Yes"), Answer("Cancel", messages.Add));
+            Assert.False(applied);
+            Assert.Equal("The tool management of this machine is being used by another user.", messages.Single());
+
+            other.EndToolManageLock("mc-001");
+            other.Dispose();
+            Play(() => applied = seq.ApplyToolToMc(tool), Answer("Yes"));
+            Assert.True(applied);
+            var sent = new Tools();
+            Assert.True(sent.Read(Path.Combine(DataDir, "files", "mc-001", "Config", "Tools.ini")));
+            Assert.Equal("Drill D8 coated", sent.First.Values.Single(x => x.No == 2).Name);
         }
 
         [Fact]
@@ -61,7 +225,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(ViewerPlugin.MenuId, item.MenuId);
 
             // The share file carries the consulting's id; a file of another plug-in is not read
-            var file = Path.Combine(Server.DataDir, "consulting.komv");
+            var file = Path.Combine(DataDir, "consulting.komv");
             new ToolConsultingShareConfig { Id = "c-1" }.Write(file);
             var read = Assert.IsType<ToolConsultingShareConfig>(plugin.ReadShareConfig(ToolConsultingShareConfig.Guid, file));
             Assert.Equal("c-1", read.Id);
@@ -74,12 +238,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var first = Store("mc-001", "Sample Works", "visitor");
             Store("mc-002", "Sample Works", "visitor");
             Assert.Equal(ToolConsultingState.ShareWait, first.State);
-            Assert.Equal("Longer tool life", Server.Service.GetToolConsultingInfo(first.Id).Items[0].Current.Theme);
+            Assert.Equal("Longer tool life", Service.GetToolConsultingInfo(first.Id).Items[0].Current.Theme);
 
             // An update made on an older copy is refused and the stored one comes back
-            var stale = Server.Service.GetToolConsultingInfo(first.Id);
-            Server.Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = Server.Service.GetToolConsultingInfo(first.Id), ForStarted = true });
-            var refused = Server.Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = stale, ForCompleted = true });
+            var stale = Service.GetToolConsultingInfo(first.Id);
+            Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = Service.GetToolConsultingInfo(first.Id), ForStarted = true });
+            var refused = Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = stale, ForCompleted = true });
             Assert.False(refused.IsSuccesss);
             Assert.Equal(ToolConsultingState.Consulting, refused.Info.State);
 
