@@ -14,6 +14,9 @@ using EvlaTix.KMLib.ToolConsultings;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Work;
+using EvlaTix.KMLib.CutResults;
+using EvlaTix.KMLib.Controls;
+
 using EvlaTix.ToolConsultingPlugin;
 using EvlaTix.ToolConsultingPlugin.Guis;
 using EvlaTix.ToolConsultingPlugin.Pages;
@@ -47,6 +50,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Viewer.Setup(x => x.ServerInfo).Returns(new GalleVio.ServerInfo { AccessableMcExists = true });
             Viewer.Setup(x => x.DocPath).Returns(DataDir);
             Viewer.Setup(x => x.Config.App.PersonalName).Returns("Sato Ichiro");
+            Viewer.Setup(x => x.Config.CutPathGraphConfig).Returns(new KMLib.CutResults.CutPaths.CutPathGraphConfig());
+            Viewer.Setup(x => x.ConfigGraphItem()).Returns(new List<CutResultGraphDisplayItem>());
+            PluginHost.Cache = new FileCache(Path.Combine(DataDir, "cache"));
             var mcs = new MachineInfos { Service = Service };
             mcs.Refresh(false);
             Viewer.Setup(x => x.GetMachineInfos(true)).Returns(mcs);
@@ -62,6 +68,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             foreach (var f in Forms.Concat(Application.OpenForms.OfType<Toast>()).ToList()) { f.Close(); f.Dispose(); }
             TempDir.SetValue(null, null);
             PluginHost.Service = null;
+            PluginHost.Cache = null;
             base.Dispose();
         }
 
@@ -123,6 +130,87 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var result = Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = info });
             Assert.True(result.IsSuccesss);
             return result.Info;
+        }
+
+        static (Func<Form, bool>, Action<Form>) Pick<T>(Func<T, bool> which) => (Is<KmSelectForm<T>>(), f =>
+        {
+            var select = (KmSelectForm<T>)f;
+            select.SelectedValue = select.Items.Single(x => which(x.Value)).Value;
+            Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+        });
+
+        /// <summary>
+        /// A new consulting through the wizard's pages: the maker, mc-001 and its cut of 2026/11/02 08:00 (O1000,
+        /// tools 1 and 2) on the machine page, tool 1 on the tool page, its program rows, then the theme with its
+        /// target cost and a file; stored, and found by the consultings search
+        /// </summary>
+        (ConsultingSeq seq, NavigationFrame frame) NewConsulting(string file = null)
+        {
+            var seq = Seq();
+            var frame = Show(seq, new StartPage());
+            Click(frame.CurrentPage, "btnNew");
+            var mcPage = Assert.IsType<McProcessPage>(frame.CurrentPage);
+            Play(() => Click(mcPage, "btnToolMaker"), Pick<GetToolConsultingMakersResultItem>(x => x.LoginId == "visitor"));
+            Play(() => Click(mcPage, "btnMc"), (Is<McSelectForm>(), f =>
+            {
+                ((McSelectForm)f).View.SetSelectedValues(Viewer.Object.GetMachineInfos(true).Where(x => x.McId == "mc-001"));
+                Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+            }));
+            Play(() => Click(mcPage, "btnShankType"), Pick<string>(x => x == "BT40"));
+            Play(() => Click(mcPage, "btnProcess"), (Is<CutResultSearchForm>(), f =>
+            {
+                foreach (var date in Find<DateTimePicker>(f)) date.Value = new DateTime(2026, 11, 2);
+                Find<Button>(f).First(x => x.DialogResult == DialogResult.None).PerformClick();
+                var runs = Find<ListBox>(f).Single();
+                runs.SelectedIndex = runs.Items.Cast<string>().ToList().FindIndex(x => x.StartsWith("2026/11/02 08:00:00"));
+                Find<Button>(f).First(x => x.DialogResult == DialogResult.OK).PerformClick();
+            }));
+            mcPage.GoForward();
+
+            var toolPage = Assert.IsType<ToolPage>(frame.CurrentPage);
+            Play(() => Click(toolPage, "btnNo"), Pick<Tool>(x => x.No == 1));
+            toolPage.GoForward();
+
+            var prgPage = Assert.IsType<PrgRowPage>(frame.CurrentPage);
+            Application.DoEvents();
+            var rows = Find<DataGridView>(Find<PrgCodeViewCtrl>(prgPage).Single()).Single();
+            rows.ClearSelection();
+            rows.Rows[0].Selected = true;
+            prgPage.GoForward();
+
+            var theme = Assert.IsType<ThemePage>(frame.CurrentPage);
+            Play(() => Click(theme, "btnCost"), (Is<CostDetailForm>(), f =>
+            {
+                Named<NumericBox>(f, "numTargetTotalCost").Value = 1200;
+                Named<NumericBox>(f, "numNumberOfAnnualProcessing").Value = 10000;
+                f.ValidateChildren();
+                Click(f, "btnOk");
+            }));
+            var summary = Find<Label>(theme).Single(x => x.Name == "lblITargetCost").Text.Split(new[] { Environment.NewLine }, StringSplitOptions.None);
+            Assert.Equal(new[] { "1,200", "10,000" }, summary.Take(2));
+            Type(theme.FindForm(), "txtTheme", "Longer tool life of the end mill");
+            if (file != null) Find<FileInfosView>(theme).Single().AddFile(file);
+            theme.GoForward();
+            return (seq, frame);
+        }
+
+        [Fact]
+        public void A_new_consulting_entered_through_the_pages_is_stored_and_found_by_the_search()
+        {
+            var (seq, frame) = NewConsulting();
+            Assert.IsType<ConsultingPage>(frame.CurrentPage);
+
+            var search = new ConsultingSearchSeq();
+            search.RefreshConsultingInfos();
+            var found = search.GetFilterdItems().Single();
+            Assert.Equal((seq.Info.Id, ToolConsultingState.Setting), (found.Id, found.State));
+            Assert.Equal(("visitor", "mc-001", "BT40"), (found.Maker.LoginId, found.Mc.McId, found.Mc.ShankType));
+            Assert.Equal((new DateTime(2026, 11, 2, 8, 0, 0), "O1000", "P-10", "Rough", "S45C"),
+                (found.Process.StartDate, found.Process.MainPrgNo, found.Process.WorkPartsNo, found.Process.ProcessName, found.Process.Material));
+            var current = found.Items.Single().Current;
+            Assert.Equal(("Longer tool life of the end mill", 1, "End mill D10", 10.0), (current.Theme, current.Tool.No, current.Tool.Name, current.Tool.Dia));
+            Assert.Equal((1200.0, 10000), (current.Cost.Basic.TargetTotalCost, current.Cost.Basic.NumberOfAnnualProcessing));
+            Assert.Equal(("", "1"), (current.ProcessConfig.ModalS, current.ProcessConfig.Time));
         }
 
         [Fact]

@@ -16,8 +16,7 @@ namespace GalleVio
         /// <summary>The catalogue's entry that stands for the makers it does not name</summary>
         public bool IsOther { get; set; }
 
-        /// <summary>The maker's name in the display language</summary>
-        public string GetName() => GetName(ResString.Language);
+        // The name in the display language: IToolInfoMixin.GetName, "" for a missing entry
         /// <summary>The maker's name in the language given ("JP" or another)</summary>
         public string GetName(string language) => language == "JP" ? JapaneseStr : EnglishStr;
         /// <summary>The maker's tag (its number), which the standard conditions' workbook puts in brackets</summary>

@@ -43,9 +43,20 @@ namespace Ralvero.Common.UI
         public bool Navigate(Control page)
         {
             if (page == null) throw new ArgumentNullException(nameof(page));
+            // The page is in the frame (hidden) while it is told of the navigation, so that it reaches its frame
+            var added = !Controls.Contains(page);
+            if (added)
+            {
+                page.Visible = false;
+                Controls.Add(page);
+            }
             var args = new NavigatingEventArgs(page);
             Navigating(this, args);
-            if (args.Cancel) return false;
+            if (args.Cancel)
+            {
+                if (added) Controls.Remove(page);
+                return false;
+            }
             if (CurrentPage != null)
             {
                 CurrentPage.Visible = false;

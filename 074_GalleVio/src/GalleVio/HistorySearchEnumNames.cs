@@ -131,12 +131,6 @@ namespace EvlaTix.KMLib
 
 namespace GalleVio.SqlServerModel
 {
-    public partial class ToolSubstrate
-    {
-        /// <summary>The substrate's name in the display language</summary>
-        public string GetName() => Ralvero.Common.ResString.Language == "JP" ? JapaneseStr : EnglishStr;
-    }
-
     public partial class LatestHobCuttingCondition
     {
         /// <summary>Whether a stored number is a value (not the "no value" marker: NaN, or a negative number)</summary>

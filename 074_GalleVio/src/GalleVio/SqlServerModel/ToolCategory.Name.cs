@@ -2,9 +2,9 @@ using Ralvero.Common;
 
 namespace GalleVio.SqlServerModel
 {
+    // The names in the display language: IToolInfoMixin.GetName (KMC), which gives "" for a missing entry
     public partial class ToolCategory
     {
-        public string GetName() => GetName(ResString.Language);
         /// <summary>A lathe's (turning) tool</summary>
         public bool IsLatch => EnglishStr.IndexOf("turning", System.StringComparison.OrdinalIgnoreCase) >= 0 || JapaneseStr.Contains("旋削") || JapaneseStr.Contains("バイト");
         public string GetName(string language) => language == "JP" ? JapaneseStr : EnglishStr;
@@ -16,7 +16,6 @@ namespace GalleVio.SqlServerModel
 
     public partial class ToolSubcategory
     {
-        public string GetName() => GetName(ResString.Language);
         public string GetName(string language) => language == "JP" ? JapaneseStr : EnglishStr;
         /// <summary>The entry that stands for no subcategory (number -1, no name)</summary>
         public static ToolSubcategory GetNone() => new ToolSubcategory { No = -1 };

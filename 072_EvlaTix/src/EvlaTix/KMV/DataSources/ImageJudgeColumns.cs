@@ -1,3 +1,4 @@
+using GalleVio;
 using EvlaTix.KMV.Enums;
 using Ralvero.Common.Data;
 using EvlaTix.KMLib;

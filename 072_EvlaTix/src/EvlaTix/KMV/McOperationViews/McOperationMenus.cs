@@ -4,6 +4,7 @@ using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.Properties;
 using EvlaTix.KMVL.GoogleSearch;
+using GalleVio;
 using GalleVio.SqlServerModel;
 using System;
 using System.Collections.Generic;

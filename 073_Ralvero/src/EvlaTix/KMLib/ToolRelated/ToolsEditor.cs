@@ -1,3 +1,4 @@
+using GalleVio;
 using System;
 using System.Collections.Generic;
 using System.Drawing;

@@ -1,3 +1,4 @@
+using GalleVio;
 using System;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMV.DataSources;
