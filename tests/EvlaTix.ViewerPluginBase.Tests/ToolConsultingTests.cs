@@ -214,6 +214,137 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_file_attached_on_the_theme_page_is_sent_and_read_back()
+        {
+            var path = Path.Combine(DataDir, "chipping.txt");
+            File.WriteAllText(path, "Chipping after 40 parts");
+            var (seq, _) = NewConsulting(path);
+            var file = Service.GetToolConsultingInfo(seq.Info.Id).Items.Single().Current.Files.Single();
+            Assert.Equal("chipping.txt", file.Name);
+
+            // opened from the consulting: fetched into the viewer's documents (ToolConsulting), then handed to the
+            // desktop's opener, which this machine lacks
+            Record.Exception(() => seq.OpenFile(file));
+            Assert.Equal("Chipping after 40 parts", File.ReadAllText(Path.Combine(DataDir, "ToolConsulting", "chipping.txt")));
+        }
+
+        /// <summary>
+        /// A page's action that ends in the sequence's redraw of its wizard (Seq.DrawForm): Mono can't load that form's
+        /// type (its WPF step bar), so the redraw, the action's last step, fails with that TypeLoadException (the first time)
+        /// </summary>
+        static void EndsInRedraw(System.Action act)
+        {
+            var ex = Record.Exception(act);
+            Assert.True(ex == null || ex is TypeLoadException && ex.Message.Contains("ConsultingForm"), ex?.ToString());
+        }
+
+        /// <summary>Double-clicks the grid (a cell of its row)</summary>
+        static void DoubleClick(DataGridView grid, int row = -1)
+        {
+            try
+            {
+                typeof(DataGridView).GetMethod(row < 0 ? "OnDoubleClick" : "OnCellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                    .Invoke(grid, new object[] { row < 0 ? EventArgs.Empty : (object)new DataGridViewCellEventArgs(1, row) });
+            }
+            catch (TargetInvocationException ex)
+            {
+                System.Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw();
+            }
+        }
+
+        /// <summary>Sets the machine time of a cost detail (minutes a workpiece) as the user types it</summary>
+        static (Func<Form, bool>, Action<Form>) MachineTime(decimal minutes) => (Is<CostDetailForm>(), f =>
+        {
+            Named<NumericBox>(f, "numMachineProcessTime").Value = minutes;
+            f.ValidateChildren();
+            Click(f, "btnOk");
+        });
+
+        /// <summary>
+        /// The maker's proposal and the client's trial of a requested consulting whose current cost is 1,000 a
+        /// workpiece (target; 12,000 a year) at a machine price of 6,000 an hour: the proposal's 3 min cost
+        /// 6,000 × 3 / 60 = 300 (30 % of the target), the trial's 2.5 min cost 250 (25 %)
+        /// </summary>
+        [Fact]
+        public void The_makers_proposal_and_the_clients_trial_are_stored_with_their_cost_against_the_target()
+        {
+            var info = new ToolConsultingInfo { Requested = true };
+            info.Client.LoginId = "operator";
+            info.Maker.LoginId = "admin";
+            info.Mc.McId = "mc-001";
+            info.Items.Add(new ToolConsultingItemInfo());
+            var current = info.Items[0].Current;
+            current.Theme = "Longer tool life";
+            current.Tool.No = 1;
+            current.Tool.Name = "End mill D10";
+            current.Tool.Category = 1;
+            current.Tool.Subcategory = 1;
+            current.Tool.CutterCount = 4;
+            current.Tool.Dia = 10;
+            current.Tool.Length = 60;
+            current.Cost.Enable = true;
+            current.Cost.Basic.TargetTotalCost = 1000;
+            current.Cost.Basic.NumberOfAnnualProcessing = 12000;
+            current.Cost.Basic.MachineCostEnable = true;
+            current.Cost.Basic.MachineUnitPrice = 6000;
+            // the proposal starts from the current setup, as the request makes it
+            info.CopyProposalBaseInfoFromCurrent();
+            var id = Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = info }).Info.Id;
+
+            // the maker (admin) writes the proposal in its page and completes it
+            var maker = Seq();
+            maker.Show(id);
+            var proposal = new ProposalInfoView { Dock = DockStyle.Fill };
+            var host = new Form { Size = new Size(1300, 700) };
+            host.Controls.Add(proposal);
+            Forms.Add(host);
+            host.Show();
+            proposal.Init(maker, maker.Info.Items[0]);
+            var improvement = "";
+            Play(() => EndsInRedraw(() => DoubleClick(Named<DataGridView>(proposal, "headerGrid"))), (Is<SinglePageForm>(), f =>
+            {
+                var page = ((SinglePageForm)f).Page;
+                Click(page, "btnCost");
+                improvement = Named<Label>(page, "lblImprovement").Text;
+                Named<TextBox>(page, "txtSummary").Text = "Coated end mill, 20 % higher feed";
+                Click(f, "btnOk");
+            }), MachineTime(3));
+            Assert.Equal("30%", improvement);
+            // the consulting page's redraw hands the view the stored item
+            proposal.Init(maker, maker.Info.Items[0]);
+            Play(() => EndsInRedraw(() => Click(proposal, "btnComplete")), Answer("OK"));
+
+            // the client (operator) enters the trial in its page
+            using (var client = Login("operator", "op-pass"))
+            {
+                Viewer.Setup(x => x.Service).Returns(client);
+                var seq = Seq();
+                seq.Show(id);
+                var trial = new TrialInfoView { Dock = DockStyle.Fill };
+                host.Controls.Add(trial);
+                trial.Init(seq, seq.Info.Items[0]);
+                Play(() => EndsInRedraw(() => DoubleClick(Named<DataGridView>(trial, "grid"), 0)), (Is<SinglePageForm>(), f =>
+                {
+                    var page = ((SinglePageForm)f).Page;
+                    Click(page, "btnState");
+                    Click(page, "btnCost");
+                    improvement = Named<Label>(page, "lblImprovement").Text;
+                    Click(f, "btnOk");
+                }), Pick<ToolConsultingTrialState>(x => x == ToolConsultingTrialState.Doing), MachineTime(2.5m));
+                Viewer.Setup(x => x.Service).Returns(Service);
+            }
+            Assert.Equal("25%", improvement);
+
+            var stored = Service.GetToolConsultingInfo(id);
+            var item = stored.Items.Single();
+            Assert.Equal(ToolConsultingState.Trial, stored.State);
+            Assert.Equal(("Coated end mill, 20 % higher feed", true, "admin"), (item.Proposal.Summary, item.Proposal.Completed, item.Proposal.UpdateUser));
+            var basic = item.Current.Cost.Basic;
+            Assert.Equal((300.0, 30.0, -8400000.0), (item.Proposal.Cost.ToCalc(basic).TotalCost, item.Proposal.Cost.ToCalc(basic).RatioToTarget, item.Proposal.Cost.ToCalc(basic).AnnualImproveAmount));
+            Assert.Equal((ToolConsultingTrialState.Doing, "operator", 250.0), (item.Trial.State, item.Trial.UpdateUser, item.Trial.Cost.ToCalc(basic).TotalCost));
+        }
+
+        [Fact]
         public void The_machine_pages_torque_curve_is_edited_in_the_viewers_dialog()
         {
             var viewer = (IViewer)Activator.CreateInstance(typeof(KMV.Program).Assembly.GetType("EvlaTix.KMV.ViewerForPlugin"), true);

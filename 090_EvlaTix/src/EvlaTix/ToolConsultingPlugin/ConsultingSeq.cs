@@ -968,6 +968,8 @@ namespace EvlaTix.ToolConsultingPlugin
 		static FileInfo GetDownloadFile(string name)
 		{
 			var dir = DownloadDir;
+			// The download folder is made on first use, as the other plug-ins' download folders are
+			dir.Create();
 			var file = dir.GetFile(Path.GetFileName(name ?? ""));
 
 			var dirPath = dir.FullName.TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar);
