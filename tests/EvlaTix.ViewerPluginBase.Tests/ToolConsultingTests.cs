@@ -198,7 +198,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void A_new_consulting_entered_through_the_pages_is_stored_and_found_by_the_search()
         {
             var (seq, frame) = NewConsulting();
-            Assert.IsType<ConsultingPage>(frame.CurrentPage);
+            var page = Assert.IsType<ConsultingPage>(frame.CurrentPage);
 
             var search = new ConsultingSearchSeq();
             search.RefreshConsultingInfos();
@@ -211,6 +211,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(("Longer tool life of the end mill", 1, "End mill D10", 10.0), (current.Theme, current.Tool.No, current.Tool.Name, current.Tool.Dia));
             Assert.Equal((1200.0, 10000), (current.Cost.Basic.TargetTotalCost, current.Cost.Basic.NumberOfAnnualProcessing));
             Assert.Equal(("", "1"), (current.ProcessConfig.ModalS, current.ProcessConfig.Time));
+
+            // the client requests it on the consulting page: stored as requested, with its chat thread to the maker
+            var messages = new List<string>();
+            Play(() => Click(page, "btnPrimary"), Answer("OK", messages.Add), Answer("OK", messages.Add));
+            Assert.Equal(new[] { "Request the consulting from the maker?", "The consulting was requested." }, messages);
+            var requested = Service.GetToolConsultingInfo(seq.Info.Id);
+            Assert.Equal((ToolConsultingState.Requested, "tc-" + requested.Id), (requested.State, requested.ChatThreadId));
         }
 
         [Fact]

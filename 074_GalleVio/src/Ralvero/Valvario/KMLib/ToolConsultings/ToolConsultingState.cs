@@ -61,17 +61,18 @@ namespace EvlaTix.KMLib.ToolConsultings
         Consulted = 11,
         [KeyValue("Name", "提案準備中")]
         提案準備中 = 12,
-        [KeyValue("Name", "Started")]
-        Started = 13,
-        [KeyValue("Name", "Approved")]
-        Approved = 14,
-        [KeyValue("Name", "Responded")]
-        Responded = 15,
-        [KeyValue("Name", "Shared")]
-        Shared = 16,
-        [KeyValue("Name", "Requested")]
-        Requested = 17,
-        [KeyValue("Name", "Unrequested")]
-        Unrequested = 18,
+        // The consulting page names the same seven states, last first: its names are aliases of them
+        [KeyValue("Name", 6)]
+        Started = Tried,
+        [KeyValue("Name", 5)]
+        Approved = Trial,
+        [KeyValue("Name", 4)]
+        Responded = Proposed,
+        [KeyValue("Name", 3)]
+        Shared = Consulting,
+        [KeyValue("Name", 2)]
+        Requested = ShareWait,
+        [KeyValue("Name", 1)]
+        Unrequested = Setting,
     }
 }
