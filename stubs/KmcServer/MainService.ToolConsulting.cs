@@ -1,9 +1,10 @@
 // Stand-in for the server's tool consulting (090): the consultings, one XML file each in tool_consultings/
 // (their contract form), listed to the client, the maker and the users of the machine's company; an update
-// stores what the screen sends, stamps its date and steps its state, and refuses (IsSuccesss false, the stored
-// one back) one based on an older copy; a requested one gets its chat thread in chat_threads.tsv (the maker chat's
-// file: client and maker post and read there); the makers of tool_consulting_makers.csv; a consulting's files in
-// tool_consulting_files/<machine>/<file id>; the mail addresses copied in tool_consulting_recipients/<id>.txt.
+// stores what the screen sends, stamps its date and steps its state (tried once every item's trial has its
+// result), and refuses (IsSuccesss false, the stored one back) one based on an older copy; a requested one gets
+// its chat thread in chat_threads.tsv (the maker chat's file: client and maker post and read there); the makers
+// of tool_consulting_makers.csv; a consulting's files in tool_consulting_files/<machine>/<file id>; the mail
+// addresses copied in tool_consulting_recipients/<id>.txt.
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -122,6 +123,7 @@ namespace KmcServer
                     item.CurrentHistories.Add(new ToolConsultingCurrentHistory { Current = item.Current, UpdateDate = info.UpdateDate });
                 info.State = args.ForCompleted ? ToolConsultingState.Completed
                     : args.ForStarted ? ToolConsultingState.Consulting
+                    : info.Items.Any() && info.Items.All(x => x.Trial.State.IsTried()) ? ToolConsultingState.Tried
                     : info.Items.Any(x => x.Trial.State != ToolConsultingTrialState.None) ? ToolConsultingState.Trial
                     : info.Items.Any(x => x.Proposal.Completed) ? ToolConsultingState.Proposed
                     : info.Requested ? ToolConsultingState.ShareWait

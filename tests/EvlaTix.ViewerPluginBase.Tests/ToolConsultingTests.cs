@@ -273,7 +273,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         /// 6,000 × 3 / 60 = 300 (30 % of the target), the trial's 2.5 min cost 250 (25 %)
         /// </summary>
         [Fact]
-        public void The_makers_proposal_and_the_clients_trial_are_stored_with_their_cost_against_the_target()
+        public void The_makers_proposal_and_the_clients_trial_are_stored_with_their_cost_against_the_target_and_completed()
         {
             var info = new ToolConsultingInfo { Requested = true };
             info.Client.LoginId = "operator";
@@ -337,18 +337,23 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     Click(page, "btnCost");
                     improvement = Named<Label>(page, "lblImprovement").Text;
                     Click(f, "btnOk");
-                }), Pick<ToolConsultingTrialState>(x => x == ToolConsultingTrialState.Doing), MachineTime(2.5m));
+                }), Pick<ToolConsultingTrialState>(x => x == ToolConsultingTrialState.Adopted), MachineTime(2.5m));
+                Assert.Equal(ToolConsultingState.Started, seq.Info.State);
+
+                // every trial has its result: the client completes the consulting on its page
+                var page = Show(seq, new ConsultingPage()).CurrentPage;
+                Play(() => Click(page, "btnPrimary"), Answer("OK"));
                 Viewer.Setup(x => x.Service).Returns(Service);
             }
             Assert.Equal("25%", improvement);
 
             var stored = Service.GetToolConsultingInfo(id);
             var item = stored.Items.Single();
-            Assert.Equal(ToolConsultingState.Trial, stored.State);
+            Assert.Equal(ToolConsultingState.Completed, stored.State);
             Assert.Equal(("Coated end mill, 20 % higher feed", true, "admin"), (item.Proposal.Summary, item.Proposal.Completed, item.Proposal.UpdateUser));
             var basic = item.Current.Cost.Basic;
             Assert.Equal((300.0, 30.0, -8400000.0), (item.Proposal.Cost.ToCalc(basic).TotalCost, item.Proposal.Cost.ToCalc(basic).RatioToTarget, item.Proposal.Cost.ToCalc(basic).AnnualImproveAmount));
-            Assert.Equal((ToolConsultingTrialState.Doing, "operator", 250.0), (item.Trial.State, item.Trial.UpdateUser, item.Trial.Cost.ToCalc(basic).TotalCost));
+            Assert.Equal((ToolConsultingTrialState.Adopted, "operator", 250.0), (item.Trial.State, item.Trial.UpdateUser, item.Trial.Cost.ToCalc(basic).TotalCost));
         }
 
         [Fact]
