@@ -405,6 +405,25 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_addresses_that_get_the_consultings_mails_are_stored_from_the_consulting_page()
+        {
+            var seq = Seq();
+            seq.Show(Store("mc-001", "Sample Works", "visitor").Id);
+            var page = Show(seq, new ConsultingPage()).CurrentPage;
+            Play(() => Click(page, "btnRecipientMails"), (Is<RecipientMailsForm>(), f =>
+            {
+                Named<TextBox>(f, "txtMails").Text = "sato@sample.example\r\n\r\n kato@sample.example \r\nsato@sample.example";
+                Click(f, "btnOk");
+            }));
+            Assert.Equal(new[] { "sato@sample.example", "kato@sample.example" }, Service.GetToolConsultingRecipientInfo(seq.Info.Id).MailAddresses);
+
+            // opened again, the form shows them
+            var shown = "";
+            Play(() => Click(page, "btnRecipientMails"), (Is<RecipientMailsForm>(), f => { shown = Named<TextBox>(f, "txtMails").Text; Click(f, "btnOk"); }));
+            Assert.Equal("sato@sample.example" + Environment.NewLine + "kato@sample.example", shown);
+        }
+
+        [Fact]
         public void An_empty_chat_message_is_refused_with_its_message()
         {
             var seq = Seq();
