@@ -1,13 +1,19 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Drawing;
 using System.Linq;
+using System.Reflection;
+using System.Runtime.Serialization;
 using System.Windows.Forms;
 using EvlaTix.KaizenApp;
 using EvlaTix.KaizenApp.CalcSeqs;
 using EvlaTix.KaizenApp.ConsiderResultSaves;
+using EvlaTix.KaizenApp.Controls;
 using EvlaTix.KaizenApp.WorkerLink;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.KaizenApps;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.KaizenApps;
 using GalleVio.ServiceArgses;
@@ -35,9 +41,72 @@ namespace EvlaTix.ViewerPluginBase.Tests
             mcs.Refresh(false);
             Viewer.Setup(x => x.MachineInfos).Returns(mcs);
             Viewer.Setup(x => x.ServerInfo).Returns(() => Service.ServerInfo);
+            Viewer.Setup(x => x.Config.App.CanShowDisposalMachine).Returns(false);
+        }
+
+        readonly List<Form> Forms = new List<Form>();
+
+        public override void Dispose()
+        {
+            foreach (var f in Forms) { f.Close(); f.Dispose(); }
+            base.Dispose();
         }
 
         MachineInfo Mc(string id) => Viewer.Object.MachineInfos.Cast<MachineInfo>().Single(x => x.McId == id);
+
+        /// <summary>
+        /// The sequence as its constructor makes it, less its KaizenForm: the form's step 3 controls hold WPF in
+        /// ElementHosts, which Mono cannot load, so the steps' controls are joined to the sequence here as the form joins them
+        /// </summary>
+        KaizenStepSeq Seq()
+        {
+            var seq = (KaizenStepSeq)FormatterServices.GetUninitializedObject(typeof(KaizenStepSeq));
+            void Set(string name, object value) => typeof(KaizenStepSeq).GetField($"<{name}>k__BackingField", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(seq, value);
+            var config = new KaizenStepConfig { McIds = new List<string>() };
+            config.ClearInfos();
+            Set(nameof(seq.Config), config);
+            Set("StepHistory", new Stack<StepHistoryInfo>());
+            seq.BefoConfig = new KaizenStepConfig { McIds = new List<string>() };
+            seq.BefoConfig.ClearInfos();
+            seq.PotentialAggData = new List<GalleVio.AzureDb.PotentialAggregate>();
+            seq.PotentialHistData = new Dictionary<KaizenPotentialInfoKey, GalleVio.AzureDb.KaizenConsiderResult>();
+            Set("Mcs", Viewer.Object.MachineInfos.Cast<MachineInfo>().Where(x => x.MajorType.KaizenSupport() && seq.EnableMc(x)).ToList());
+            return seq;
+        }
+
+        /// <summary>A step's control in a plain form, handed the sequence, loaded and drawn as KaizenForm does on that step</summary>
+        T Step<T>(KaizenStepSeq seq, KaizenStepType type) where T : StepCtrlBase, new()
+        {
+            seq.CurrentStep = type;
+            var c = new T { Seq = seq, Dock = DockStyle.Fill };
+            c.CtlChange += (s, e) => { if (e.DoCtlToConfig) c.CtlToConfig(); c.ConfigToCtl(); };
+            var form = new Form { Size = new Size(1400, 900) };
+            form.Controls.Add(c);
+            Forms.Add(form);
+            form.Show();
+            c.Init();
+            c.ConfigToCtl();
+            c.Draw(true);
+            Application.DoEvents();
+            return c;
+        }
+
+        /// <summary>The step the sequence goes on to from its current step (KaizenStepSeq.GoToNextView's choice)</summary>
+        static KaizenStepType Next(KaizenStepSeq seq) =>
+            (KaizenStepType)typeof(KaizenStepSeq).GetMethod("GetNextView", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(seq, null);
+
+        /// <summary>Step 1 with line A (mc-001, mc-002) and November 2026 chosen, gone on to step 2A</summary>
+        (KaizenStepSeq, DataGridView) Step2A()
+        {
+            var seq = Seq();
+            var step1 = Step<Step1Ctrl>(seq, KaizenStepType.Step1);
+            Named<SelectMcView>(step1, "mcView").SetSelectedValues(new[] { Mc("mc-001") });
+            Named<DateTimePicker>(step1, "dtpMonth").Value = Named<DateTimePicker>(step1, "dtpEnd").Value = new DateTime(2026, 11, 1);
+            Assert.Equal((true, ""), step1.MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2A, Next(seq));
+            var step2A = Step<Step2ACtrl>(seq, KaizenStepType.Step2A);
+            return (seq, Named<DataGridView>(step2A, "dgv"));
+        }
 
         [Fact]
         public void The_menu_lists_the_Kaizen_app_also_as_default_favourite_and_the_hook_is_offered()
@@ -51,7 +120,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Null(plugin.ReadShareConfig("other-guid", "none"));
             // The item starts the wizard (KaizenStepSeq → KaizenForm), whose step 3 controls hold WPF in ElementHosts,
             // which Mono cannot load
-            Viewer.Setup(x => x.Config.App.CanShowDisposalMachine).Returns(false);
             var e = Assert.ThrowsAny<TypeLoadException>(() => item.Action());
             Assert.Contains("WindowsFormsIntegration", e.Message);
         }
@@ -87,6 +155,25 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(("T01", PotentialItemType.ToolImpPotential, ConsiderResultType.Applied, 5.5, 3.2, "new end mill"),
                 (r.ToolNo, r.PotentialItemType, r.ConsiderResultType, r.ImpPotential, r.ImpPerformance, r.Remarks));
             Assert.Equal(("P-100", "OP10", "O1000", "Line A"), (r.PartsNum, r.ProcessName, r.MainPrgName, r.LineName));
+        }
+
+        [Fact]
+        public void Step_1_goes_on_to_step_2A_with_each_machine_of_the_chosen_line_and_its_figures_of_the_month()
+        {
+            var (seq, dgv) = Step2A();
+
+            Assert.Equal(new[] { "mc-001", "mc-002" }, seq.Config.CurrentMcIds);
+            Assert.Equal((new DateTime(2026, 11, 1), new DateTime(2026, 11, 30)), (seq.Config.FromDate, seq.Config.ToDate.Date));
+            // Sorted by the cut time, largest first: the day aggregates' cut, pause and stop minutes of November
+            // (aggregates.csv) in seconds, the alarms' seconds (alarms.csv) and the potential not yet considered
+            object Cell(int row, string clm) => dgv.Rows[row].Cells[clm].Value;
+            Assert.Equal(new object[] { "mc-002", 600 * 60.0, 60 * 60.0, 28080 * 60.0, 240.0 },
+                new[] { dgv.Rows[0].Tag, Cell(0, "colProcessWeld"), Cell(0, "colStopProgram"), Cell(0, "colStop"), Cell(0, "colAlarm") });
+            Assert.Equal(new object[] { "mc-001", (240 + 300) * 60.0, 30 * 60.0, (28500 + 28440) * 60.0, 90 + 40.0 },
+                new[] { dgv.Rows[1].Tag, Cell(1, "colProcessWeld"), Cell(1, "colStopProgram"), Cell(1, "colStop"), Cell(1, "colAlarm") });
+            Assert.Equal(("Line A", "MC-2 Horizontal center"), (Cell(0, "clmLineName"), Cell(0, "colMcName")));
+            // mc-001's T01 (5.5) was considered in October (kaizen_consider_results.csv): only its T03 (1.5) is left
+            Assert.Equal((2.0, 1.5), (Cell(0, "colImpPotential"), Cell(1, "colImpPotential")));
         }
 
         [Fact]

@@ -4,6 +4,7 @@ using EvlaTix.KMLib;
 using System;
 using System.Collections.Generic;
 using System.Drawing;
+using System.Linq;
 using static EvlaTix.KMVL.KaizenApps.GraphDataType;
 
 namespace EvlaTix.KMVL.KaizenApps
@@ -36,7 +37,9 @@ namespace EvlaTix.KMVL.KaizenApps
 			ans.Remove(GraphDataType.EqualizePotential);
 			ans.Remove(GraphDataType.ChatterSuppressPotential);
 			ans.Remove(GraphDataType.ChipFragmentPotential);
-			return ans;
+			// The enum also holds the kinds of the later steps' graphs and other names of these: only the figures that
+			// GetMagnification scales are calculated, each once
+			return ans.Where(IsZeroValueErrType).Distinct().ToList();
 		}
 		public static List<GraphDataType> GetAllWorkerData()
 		{
