@@ -10,6 +10,7 @@ using EvlaTix.KaizenApp;
 using EvlaTix.KaizenApp.CalcSeqs;
 using EvlaTix.KaizenApp.ConsiderResultSaves;
 using EvlaTix.KaizenApp.Controls;
+using EvlaTix.KaizenApp.Enums;
 using EvlaTix.KaizenApp.WorkerLink;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
@@ -174,6 +175,38 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(("Line A", "MC-2 Horizontal center"), (Cell(0, "clmLineName"), Cell(0, "colMcName")));
             // mc-001's T01 (5.5) was considered in October (kaizen_consider_results.csv): only its T03 (1.5) is left
             Assert.Equal((2.0, 1.5), (Cell(0, "colImpPotential"), Cell(1, "colImpPotential")));
+        }
+
+        [Fact]
+        public void Step_1_without_a_line_says_so_and_stays()
+        {
+            var seq = Seq();
+            var step1 = Step<Step1Ctrl>(seq, KaizenStepType.Step1);
+            Assert.Equal((false, "Select one or more lines."), step1.MoveNextVerification());
+            Assert.Empty(seq.Config.CurrentMcIds);
+        }
+
+        /// <summary>
+        /// Step 3's controls hold their function buttons (MenuButtonsPanel, WPF) in ElementHosts, which Mono cannot load:
+        /// the buttons' menu items are made here as Step3Ctrl.Draw makes them (KaizenFunc.GetFuncs, Step3Funcs)
+        /// </summary>
+        [Fact]
+        public void Step_3_of_a_stop_in_a_program_offers_its_functions_and_the_M0_one_opens_the_lines_time_chart_of_the_last_week()
+        {
+            var (seq, dgv) = Step2A();
+            // mc-001's «stop in a program» chosen on step 2A
+            dgv.CurrentCell = dgv.Rows[1].Cells["colStopProgram"];
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(("mc-001", GraphDataType.Stop_in_a_Program), (seq.Config.CurrentMcIds.Single(), seq.Config.SelectedGraphType));
+            Assert.Equal(KaizenStepType.Step2B, Next(seq));
+            seq.CurrentStep = KaizenStepType.Step3;
+
+            var funcs = KaizenFunc.GetFuncs(seq);
+            Assert.Equal(new[] { KaizenFuncType.M0Reduction, KaizenFuncType.OutChipFragmentPrg }, funcs.Select(x => x.Type).Take(2).ToArray());
+            var item = Step3Funcs.CreateMenuItems(seq, funcs, MenuCategory.Step3Row).First();
+            item.Action();
+            Viewer.Verify(x => x.OpenTimeChart(It.Is<MachineInfo>(m => m.McId == "mc-001"), It.Is<List<MachineInfo>>(l => l.Single().McId == "mc-002"),
+                It.Is<DateTime>(d => Math.Abs((DateTime.Now.AddDays(-7) - d).TotalMinutes) < 1), It.Is<DateTime>(d => Math.Abs((DateTime.Now - d).TotalMinutes) < 1)));
         }
 
         [Fact]

@@ -6,7 +6,6 @@ namespace EvlaTix.KMVL.KaizenApps
     public enum GraphDataType
     {
         None = 0,
-        ActivationRate,
         AdvanceInformationRate,
         Alarm,
         AlarmD200,
@@ -41,7 +40,6 @@ namespace EvlaTix.KMVL.KaizenApps
         LinkComment,
         LinkLeadTime,
         LoadRate,
-        M0,
         Maintenance,
         MassProductionComplete,
         OperatingRate,
@@ -69,7 +67,6 @@ namespace EvlaTix.KMVL.KaizenApps
         ProcessTimeByWorker,
         Process_Weld,
         ProcessingPartsNum,
-        Production,
         Stop,
         StopActivationRate,
         StopCountRate,
@@ -117,6 +114,10 @@ namespace EvlaTix.KMVL.KaizenApps
         StopWorkerOperationLoss = StopLossTime,
         StopWorkerWorkingTime = StopWorkTime,
         WorkerWorkTime = AllWorkTime,
+        // and step 3's functions (KaizenFunc) name them so
+        Production = Process_Weld,
+        M0 = Stop_in_a_Program,
+        ActivationRate = Stop,
     }
 
     /// <summary>Step of the Kaizen (improvement) analysis; StepNo is its number in the step labels, DefaultNextStep
