@@ -1,10 +1,17 @@
 // Stand-in for the server's alarm durations, which the Kaizen app's steps 2A (per machine) and 2C (per alarm) ask for:
 // the seconds of the alarms of alarms.csv started in the period (its last day included), for each machine asked that the
-// user sees (0 where it had none), summed as SearchKaizenAlarmInfos sums them.
+// user sees (0 where it had none), summed as SearchKaizenAlarmInfos sums them; and the pause times of step 2B
+// (GetPauseReasonTimes, GetPauseToolTimes): the seconds of the machine's pauses of process_pauses.csv started in the period,
+// by pause reason (the pause factor when it names one, else Others) or by tool, each by process (part, process name, or the
+// program alone when asked by program) and by program.
 using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.ServiceModel;
+using GalleVio;
+using GalleVio.AzureDb;
+using GalleVio.KaizenApps;
+using GalleVio.KaizenApps.Graph2Bs;
 using GalleVio.ServiceArgses;
 
 namespace KmcServer
@@ -16,6 +23,12 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetAlarmDurationFor2A", ReplyAction = MainServiceNs.Ns + "/IMainService/GetAlarmDurationFor2AResponse")]
         Dictionary<string, double> GetAlarmDurationFor2A(string loginKey, List<string> mcIds, DateTime start, DateTime end);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetPauseReasonTimes", ReplyAction = MainServiceNs.Ns + "/IMainService/GetPauseReasonTimesResponse")]
+        Dictionary<int, List<PauseReasonTimes>> GetPauseReasonTimes(string loginKey, GetReasonTimeArgs args);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetPauseToolTimes", ReplyAction = MainServiceNs.Ns + "/IMainService/GetPauseToolTimesResponse")]
+        Dictionary<int, List<PauseToolTimes>> GetPauseToolTimes(string loginKey, GetReasonTimeArgs args);
     }
 
     public partial class MainService
@@ -29,5 +42,40 @@ namespace KmcServer
 
         public Dictionary<string, double> GetAlarmDurationFor2A(string loginKey, List<string> mcIds, DateTime start, DateTime end) =>
             GetAlarmDuration(loginKey, mcIds, start, end).ToDictionary(x => x.Key, x => x.Value.Values.Sum());
+
+        public Dictionary<int, List<PauseReasonTimes>> GetPauseReasonTimes(string loginKey, GetReasonTimeArgs args) =>
+            PauseTimes(loginKey, args, p => new PauseReasonKey { Reason = Enum.TryParse(p.PauseFactor, out PauseReasons r) ? r : PauseReasons.Others },
+                k => new PauseReasonTimes { Key = k }, t => t.PrgInfoValues);
+
+        public Dictionary<int, List<PauseToolTimes>> GetPauseToolTimes(string loginKey, GetReasonTimeArgs args) =>
+            PauseTimes(loginKey, args, p => new ToolingProcessKey { ToolNo = p.ToolNo ?? ToolHelper.InvalidNo }, k => new PauseToolTimes { Key = k }, t => t.PrgInfoValues);
+
+        Dictionary<int, List<T>> PauseTimes<T, TKey>(string loginKey, GetReasonTimeArgs args, Func<ProcessPause, TKey> key, Func<TKey, T> create,
+            Func<T, Dictionary<PipeProcessInfoKey, Dictionary<PrgInfoKey, double>>> prgValues) where T : IProcessTimes
+        {
+            var mcs = Visible(Get(loginKey).User, false).Select(x => x.McId).ToList();
+            var pauses = ReadRecords<ProcessPause>("process_pauses.csv")
+                .Where(p => p.McId == args.McId && mcs.Contains(p.McId) && p.StartDate >= args.Start && p.StartDate <= args.End);
+            var list = new List<T>();
+            foreach (var g in pauses.GroupBy(key))
+            {
+                var times = create(g.Key);
+                foreach (var p in g)
+                {
+                    var process = args.FilterType == ToolTimeFilterType.ProgramName ? new PipeProcessInfoKey { PrgName = p.MainPrgNo }
+                        : new PipeProcessInfoKey { PartsNum = p.WorkPartsNo, PartsName = p.WorkPartsName, ProcessName = p.ProcessName };
+                    times.ProcessTimes.TryGetValue(process, out var sum);
+                    times.ProcessTimes[process] = sum + p.PauseTime;
+                    var prgs = prgValues(times);
+                    if (!prgs.TryGetValue(process, out var byPrg))
+                        prgs[process] = byPrg = new Dictionary<PrgInfoKey, double>();
+                    var prg = new PrgInfoKey { PrgName = p.MainPrgNo };
+                    byPrg.TryGetValue(prg, out var prgSum);
+                    byPrg[prg] = prgSum + p.PauseTime;
+                }
+                list.Add(times);
+            }
+            return new Dictionary<int, List<T>> { [0] = list };
+        }
     }
 }

@@ -17,6 +17,7 @@ using EvlaTix.KMLib.Controls;
 using EvlaTix.KMVL.KaizenApps;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.KaizenApps;
+using GalleVio.KaizenApps.Graph2Bs;
 using GalleVio.ServiceArgses;
 using Moq;
 using Ralvero.Common.UI;
@@ -29,14 +30,23 @@ namespace EvlaTix.ViewerPluginBase.Tests
     [Collection("Viewer")]
     public class KaizenAppTests : PluginJobTest
     {
-        public KaizenAppTests() : base(dir => File.WriteAllLines(Path.Combine(dir, "process_stops.csv"), new[]
+        public KaizenAppTests() : base(dir =>
         {
-            "# McId,StartDate,EndDate,StopTime,PrevWorkPartsNo,NextWorkPartsNo,WorkerLinkWorkingTime",
-            "mc-001,2026-11-02T08:00:00,2026-11-02T08:10:00,600,P-100,P-100,300",
-            "mc-001,2026-11-03T08:00:00,2026-11-03T08:30:00,1800,P-100,P-200,900",
-            "mc-001,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,500",
-            "mc-002,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,700",
-        }))
+                File.WriteAllLines(Path.Combine(dir, "process_stops.csv"), new[]
+            {
+                "# McId,StartDate,EndDate,StopTime,PrevWorkPartsNo,NextWorkPartsNo,WorkerLinkWorkingTime",
+                "mc-001,2026-11-02T08:00:00,2026-11-02T08:10:00,600,P-100,P-100,300",
+                "mc-001,2026-11-03T08:00:00,2026-11-03T08:30:00,1800,P-100,P-200,900",
+                "mc-001,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,500",
+                "mc-002,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,700",
+            });
+                File.AppendAllLines(Path.Combine(dir, "process_pauses.csv"), new[]
+            {
+                // two tool changes (Koukan) besides the sample's M00 pause of mc-001 in November
+                "mc-001,2026-11-03T09:00:00,2026-11-03T09:02:00,Koukan,120,W-1010,P-10,Bracket,Rough,O1000,3",
+                "mc-001,2026-11-04T09:00:00,2026-11-04T09:01:00,Koukan,60,W-1011,P-10,Bracket,Finish,O1001,4",
+            });
+        })
         {
             var mcs = new MachineInfos { Service = Service };
             mcs.Refresh(false);
@@ -88,7 +98,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
             c.Init();
             c.ConfigToCtl();
             c.Draw(true);
-            Application.DoEvents();
             return c;
         }
 
@@ -175,6 +184,33 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(("Line A", "MC-2 Horizontal center"), (Cell(0, "clmLineName"), Cell(0, "colMcName")));
             // mc-001's T01 (5.5) was considered in October (kaizen_consider_results.csv): only its T03 (1.5) is left
             Assert.Equal((2.0, 1.5), (Cell(0, "colImpPotential"), Cell(1, "colImpPotential")));
+        }
+
+        [Fact]
+        public void Step_2B_breaks_a_machines_stop_in_a_program_down_by_pause_reason_and_process()
+        {
+            var (seq, dgv) = Step2A();
+            dgv.CurrentCell = dgv.Rows[1].Cells["colStopProgram"];
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            // as step 2A's «sum by» dialog chooses for a machining centre
+            seq.Config.PauseAggregateType = PauseAggregateType.PauseReason;
+            Assert.Equal(KaizenStepType.Step2B, Next(seq));
+            var step2B = Step<Step2BCtrl>(seq, KaizenStepType.Step2B);
+            var grid = Named<DataGridView>(step2B, "dgv");
+            // Row 0 sums; then the reasons, largest first: the tool changes (120 s rough, 60 s finish), the M00 pause
+            // (others, 30 s rough); a column per program (the filter's default), the rough's O1000 and the finish's O1001
+            Assert.Equal(3, grid.RowCount);
+            Assert.Equal(210.0, grid.Rows[0].Cells["colProcessTime"].Value);
+            Assert.Equal((PauseReasons.Koukan, 180.0), (((PauseReasonKey)grid.Rows[1].Tag).Reason, grid.Rows[1].Cells["colProcessTime"].Value));
+            Assert.Equal((PauseReasons.Others, 30.0), (((PauseReasonKey)grid.Rows[2].Tag).Reason, grid.Rows[2].Cells["colProcessTime"].Value));
+            var o1000 = grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == "O1000");
+            Assert.Equal((120.0, 30.0), (grid.Rows[1].Cells[o1000.Index].Value, grid.Rows[2].Cells[o1000.Index].Value));
+
+            // The tool changes of O1000 chosen: step 2C follows, with that reason and program
+            grid.CurrentCell = grid.Rows[1].Cells[o1000.Index];
+            Assert.Equal((true, ""), step2B.MoveNextVerification());
+            Assert.Equal((PauseReasons.Koukan, "O1000"), (seq.Config.PauseReasonInfo.Reason, seq.Config.ProcessInfo.PrgName));
+            Assert.Equal(KaizenStepType.Step2C, Next(seq));
         }
 
         [Fact]
