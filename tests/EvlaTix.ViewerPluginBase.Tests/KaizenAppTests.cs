@@ -186,8 +186,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((2.0, 1.5), (Cell(0, "colImpPotential"), Cell(1, "colImpPotential")));
         }
 
-        [Fact]
-        public void Step_2B_breaks_a_machines_stop_in_a_program_down_by_pause_reason_and_process()
+        /// <summary>mc-001's «stop in a program» chosen on step 2A, summed by pause reason, gone on to step 2B</summary>
+        (KaizenStepSeq, Step2BCtrl, DataGridView) Step2BOfPauses()
         {
             var (seq, dgv) = Step2A();
             dgv.CurrentCell = dgv.Rows[1].Cells["colStopProgram"];
@@ -196,7 +196,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
             seq.Config.PauseAggregateType = PauseAggregateType.PauseReason;
             Assert.Equal(KaizenStepType.Step2B, Next(seq));
             var step2B = Step<Step2BCtrl>(seq, KaizenStepType.Step2B);
-            var grid = Named<DataGridView>(step2B, "dgv");
+            return (seq, step2B, Named<DataGridView>(step2B, "dgv"));
+        }
+
+        [Fact]
+        public void Step_2B_breaks_a_machines_stop_in_a_program_down_by_pause_reason_and_program()
+        {
+            var (seq, step2B, grid) = Step2BOfPauses();
             // Row 0 sums; then the reasons, largest first: the tool changes (120 s rough, 60 s finish), the M00 pause
             // (others, 30 s rough); a column per program (the filter's default), the rough's O1000 and the finish's O1001
             Assert.Equal(3, grid.RowCount);
@@ -211,6 +217,21 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((true, ""), step2B.MoveNextVerification());
             Assert.Equal((PauseReasons.Koukan, "O1000"), (seq.Config.PauseReasonInfo.Reason, seq.Config.ProcessInfo.PrgName));
             Assert.Equal(KaizenStepType.Step2C, Next(seq));
+        }
+
+        [Fact]
+        public void Step_2C_shows_the_chosen_reasons_time_in_the_chosen_program()
+        {
+            var (seq, step2B, grid) = Step2BOfPauses();
+            grid.CurrentCell = grid.Rows[1].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == "O1000").Index];
+            Assert.Equal((true, ""), step2B.MoveNextVerification());
+
+            var step2C = Step<Step2CCtrl>(seq, KaizenStepType.Step2C);
+            var dgv = Named<DataGridView>(step2C, "dgv");
+            // The tool changes of O1000 by program (FilterPauseReasonData on step 2B's data): its one program, 120 s
+            var row = dgv.Rows.Cast<DataGridViewRow>().Single();
+            Assert.Equal(("O1000_PO1000", 120.0), (row.Cells["colName"].Value, row.Cells["colTime"].Value));
+            Assert.Equal(PauseReasons.Koukan, ((GraphDataInfo)row.Tag).PauseReasonInfo.Reason);
         }
 
         [Fact]

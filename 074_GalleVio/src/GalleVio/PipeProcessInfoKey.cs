@@ -4,15 +4,16 @@ namespace GalleVio
 {
     /// <summary>
     /// Identifies a process (a part machined by one program): part number and name, process name,
-    /// program name and material. Equal keys group the same process.
+    /// program name and material. Equal keys group the same process. A value (its callers compare it with its default,
+    /// «no process»), an unset field counting as empty.
     /// </summary>
-    public class PipeProcessInfoKey
+    public struct PipeProcessInfoKey
     {
-        public string PartsNum { get; set; } = "";
-        public string PartsName { get; set; } = "";
-        public string ProcessName { get; set; } = "";
-        public string PrgName { get; set; } = "";
-        public string Material { get; set; } = "";
+        public string PartsNum { get; set; }
+        public string PartsName { get; set; }
+        public string ProcessName { get; set; }
+        public string PrgName { get; set; }
+        public string Material { get; set; }
         /// <summary>A column that stays last whatever the order (the Kaizen app's totals)</summary>
         public bool IsLastKey { get; set; }
 
@@ -26,10 +27,10 @@ namespace GalleVio
             string.IsNullOrEmpty(PartsNum) || string.IsNullOrEmpty(ProcessName) ? PrgName : "" }.Where(x => !string.IsNullOrEmpty(x)));
 
         public override bool Equals(object obj) => obj is PipeProcessInfoKey k
-            && k.PartsNum == PartsNum && k.PartsName == PartsName && k.ProcessName == ProcessName
-            && k.PrgName == PrgName && k.Material == Material;
+            && (k.PartsNum ?? "") == (PartsNum ?? "") && (k.PartsName ?? "") == (PartsName ?? "") && (k.ProcessName ?? "") == (ProcessName ?? "")
+            && (k.PrgName ?? "") == (PrgName ?? "") && (k.Material ?? "") == (Material ?? "");
 
-        public override int GetHashCode() => (PartsNum, PartsName, ProcessName, PrgName, Material).GetHashCode();
+        public override int GetHashCode() => (PartsNum ?? "", PartsName ?? "", ProcessName ?? "", PrgName ?? "", Material ?? "").GetHashCode();
 
         public override string ToString() => ProcessDisplayStr;
     }

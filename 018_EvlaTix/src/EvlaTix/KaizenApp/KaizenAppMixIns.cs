@@ -39,7 +39,7 @@ namespace EvlaTix.KaizenApp
 
         /// <summary>The same part (its number before a "-" or "_" split) and process</summary>
         public static bool EqualsSplitPartsNum(this PipeProcessInfoKey key, PipeProcessInfoKey other)
-            => other != null && SplitPartsNum(key.PartsNum) == SplitPartsNum(other.PartsNum) && key.ProcessName == other.ProcessName;
+            => SplitPartsNum(key.PartsNum) == SplitPartsNum(other.PartsNum) && (key.ProcessName ?? "") == (other.ProcessName ?? "");
 
         private static string SplitPartsNum(string partsNum) => (partsNum ?? "").Split('-', '_')[0];
 

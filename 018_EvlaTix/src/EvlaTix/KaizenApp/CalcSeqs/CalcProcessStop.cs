@@ -91,7 +91,7 @@ namespace EvlaTix.KaizenApp.CalcSeqs
                 if (config.StopPartsNum != null && config.StopPartsNum.IsInvalid.Not()
                     && GetPartsNumKey(stop, config.StopAggregateType) != config.StopPartsNum.PartsNum)
                     continue;
-                if (config.ProcessInfo != null && config.ProcessInfo.Equals(new PipeProcessInfoKey()).Not()
+                if (config.ProcessInfo.Equals(new PipeProcessInfoKey()).Not()
                     && NextProcessKey(stop).Equals(config.ProcessInfo).Not())
                     continue;
                 var key = new GraphDataInfo { StopPartsNum = GetNextPartsNum(stop) };
