@@ -46,6 +46,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 "mc-001,2026-11-03T09:00:00,2026-11-03T09:02:00,Koukan,120,W-1010,P-10,Bracket,Rough,O1000,3",
                 "mc-001,2026-11-04T09:00:00,2026-11-04T09:01:00,Koukan,60,W-1011,P-10,Bracket,Finish,O1001,4",
             });
+                // a welding robot on its own line, its arc start failure and wire stick
+                File.AppendAllLines(Path.Combine(dir, "machines.csv"), new[] { "mc-201,Robot 1,Japan,Sample Works,Nagoya,B2,Line R,溶接ロボット,Robot,false,,,,operator" });
+                File.AppendAllLines(Path.Combine(dir, "alarms.csv"), new[]
+            {
+                "mc-201,2026-11-09T10:00:00,2026-11-09T10:02:00,E662,Arc start failure,W-3002,P-30,Frame,Weld,J100" + string.Concat(Enumerable.Repeat(",0", 19)),
+                "mc-201,2026-11-10T10:00:00,2026-11-10T10:04:00,E300,Wire stick,W-3003,P-30,Frame,Weld,J101" + string.Concat(Enumerable.Repeat(",0", 19)),
+            });
         })
         {
             var mcs = new MachineInfos { Service = Service };
@@ -105,12 +112,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
         static KaizenStepType Next(KaizenStepSeq seq) =>
             (KaizenStepType)typeof(KaizenStepSeq).GetMethod("GetNextView", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(seq, null);
 
-        /// <summary>Step 1 with line A (mc-001, mc-002) and November 2026 chosen, gone on to step 2A</summary>
-        (KaizenStepSeq, DataGridView) Step2A()
+        /// <summary>Step 1 with the line of the machine (line A: mc-001, mc-002) and November 2026 chosen, gone on to step 2A</summary>
+        (KaizenStepSeq, DataGridView) Step2A(string mcId = "mc-001")
         {
             var seq = Seq();
             var step1 = Step<Step1Ctrl>(seq, KaizenStepType.Step1);
-            Named<SelectMcView>(step1, "mcView").SetSelectedValues(new[] { Mc("mc-001") });
+            Named<SelectMcView>(step1, "mcView").SetSelectedValues(new[] { Mc(mcId) });
             Named<DateTimePicker>(step1, "dtpMonth").Value = Named<DateTimePicker>(step1, "dtpEnd").Value = new DateTime(2026, 11, 1);
             Assert.Equal((true, ""), step1.MoveNextVerification());
             Assert.Equal(KaizenStepType.Step2A, Next(seq));
@@ -232,6 +239,36 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var row = dgv.Rows.Cast<DataGridViewRow>().Single();
             Assert.Equal(("O1000_PO1000", 120.0), (row.Cells["colName"].Value, row.Cells["colTime"].Value));
             Assert.Equal(PauseReasons.Koukan, ((GraphDataInfo)row.Tag).PauseReasonInfo.Reason);
+        }
+
+        /// <summary>
+        /// The welder alarm step's control (Step3WelderAlarmCtrl) holds its function buttons (MenuButtonsPanel, WPF) in
+        /// ElementHosts, which Mono cannot load: the sequence is followed to it, and its improvement button's menu item is
+        /// made as its Draw makes it
+        /// </summary>
+        [Fact]
+        public void A_welders_alarm_goes_by_step_2C_to_the_welder_alarm_step_whose_button_opens_the_improvement_page()
+        {
+            var (seq, dgv) = Step2A("mc-201");
+            dgv.CurrentCell = dgv.Rows[0].Cells["colAlarm"];
+            Assert.Equal(120 + 240.0, dgv.CurrentCell.Value);
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2C, Next(seq));
+
+            // Step 2C: the welder's alarms by name, their seconds and counts (SearchKaizenAlarmInfos)
+            var step2C = Step<Step2CCtrl>(seq, KaizenStepType.Step2C);
+            var grid = Named<DataGridView>(step2C, "dgv");
+            var rows = grid.Rows.Cast<DataGridViewRow>().ToDictionary(r => (string)r.Cells["colName"].Value);
+            Assert.Equal((240.0, 120.0), ((double)rows["Wire stick"].Cells["colTime"].Value, (double)rows["Arc start failure"].Cells["colTime"].Value));
+            grid.CurrentCell = rows["Arc start failure"].Cells["colName"];
+            Assert.Equal((true, ""), step2C.MoveNextVerification());
+            Assert.Equal("Arc start failure", seq.Config.SelectedAlarmName);
+            Assert.Equal(KaizenStepType.Step3WelderAlarm, Next(seq));
+
+            seq.CurrentStep = KaizenStepType.Step3WelderAlarm;
+            var item = Step3Funcs.CreateMenuItems(seq, new List<KaizenFunc> { new KaizenFunc { Type = KaizenFuncType.ImprovementWelderError } }, MenuCategory.Work).Single();
+            item.Action();
+            Viewer.Verify(x => x.ShowBbs(It.Is<string>(u => u.Contains("2021/12/09"))));
         }
 
         [Fact]

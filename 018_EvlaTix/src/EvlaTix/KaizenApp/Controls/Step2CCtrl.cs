@@ -450,6 +450,13 @@ namespace EvlaTix.KaizenApp.Controls
             return ViewerPlugin.ResStr.Get("Step2CCtrl", no);
         }
 
+        /// <summary>The selected row goes on to the next step</summary>
+        public override (bool, string) MoveNextVerification()
+        {
+            SetConfig();
+            return (true, "");
+        }
+
         private void SetConfig()
         {
             // Writes the selected item into Seq.Config for the next step. When the item carries no

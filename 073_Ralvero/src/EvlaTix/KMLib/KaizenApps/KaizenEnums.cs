@@ -13,14 +13,12 @@ namespace EvlaTix.KMVL.KaizenApps
         AllWorkTime,
         AllWorktimeInfo,
         ChatterControlPotential,
-        ChatterPotential,
         ChatterSuppressPotential,
         ChatterSuppression,
         ChatterSuppressionProg,
         ChipFragmentPotential,
         ChipFragmentationPrg,
         CountOfWeldError,
-        CutTimePerDeviceOfProcessingMachines,
         CycleTimeRanking,
         EqualizePotential,
         Equalize,
@@ -49,8 +47,6 @@ namespace EvlaTix.KMVL.KaizenApps
         UnconditionalStop,
         WeldTimeRanking,
         WelderPotential,
-        Welder_AllArcTimeLog_InDevelopment,
-        Welder_TargetArcTimePerShot_InDevelopment,
         Worker,
         // other spellings of the members above
         Null = None,
@@ -125,6 +121,12 @@ namespace EvlaTix.KMVL.KaizenApps
         StopActivationRate = Stop,
         StopTimeRate = StopLossTime,
         StopCountRate = StopWorkTime,
+        // and the step sequence's routing (KaizenStepSeq.GetNextView) and GraphDatas name them so: a welder's alarms go on to
+        // the welder alarm step, a machining centre's potentials to the potential step 3
+        Welder_AllArcTimeLog_InDevelopment = Alarm,
+        Welder_TargetArcTimePerShot_InDevelopment = ImpPotential,
+        CutTimePerDeviceOfProcessingMachines = ChatterSuppressPotential,
+        ChatterPotential = ChatterSuppressPotential,
     }
 
     /// <summary>Step of the Kaizen (improvement) analysis; StepNo is its number in the step labels, DefaultNextStep
