@@ -272,6 +272,23 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Step_2B_of_a_machining_centres_potential_breaks_it_down_by_program_and_kind()
+        {
+            var (seq, dgv) = Step2A();
+            dgv.CurrentCell = dgv.Rows[1].Cells["colImpPotential"];
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2B_P, Next(seq));
+
+            var step = Step<Step2B_PCtrl>(seq, KaizenStepType.Step2B_P);
+            var grid = Named<DataGridView>(step, "dgv");
+            // mc-001's November potentials not yet considered (potential_aggregates.csv), by program: O1000's tap fast
+            // rewind of T03 (1.5); its tool potential of T01 (5.5) was considered in October
+            var row = grid.Rows.Cast<DataGridViewRow>().Single();
+            Assert.Equal(new object[] { "O1000", 0.0, 1.5, 0.0, 1.5 },
+                new[] { "clmProcess", "clmImpPote", "clmTapPote", "clmEqPote", "clmPoteSum" }.Select(c => row.Cells[c].Value));
+        }
+
+        [Fact]
         public void Step_1_without_a_line_says_so_and_stays()
         {
             var seq = Seq();

@@ -88,7 +88,7 @@ namespace EvlaTix.KaizenApp
         }
 
         /// <summary>Keeps of the process key what the filter groups by: the process (part and process name) or the program</summary>
-        public static void ValidateFromFilterType(this PipeProcessInfoKey key, ToolTimeFilterType filterType)
+        public static void ValidateFromFilterType(ref this PipeProcessInfoKey key, ToolTimeFilterType filterType)
         {
             if (filterType == ToolTimeFilterType.ProcessName)
             {
