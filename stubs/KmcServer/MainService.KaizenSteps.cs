@@ -3,7 +3,8 @@
 // user sees (0 where it had none), summed as SearchKaizenAlarmInfos sums them; and the pause times of step 2B
 // (GetPauseReasonTimes, GetPauseToolTimes): the seconds of the machine's pauses of process_pauses.csv started in the period,
 // by pause reason (the pause factor when it names one, else Others) or by tool, each by process (part, process name, or the
-// program alone when asked by program) and by program.
+// program alone when asked by program) and by program; and the tools' cut seconds of step 2B (GetToolProcessTimes): the
+// real cut time of the machine's cutting conditions (cutting_conditions.csv) begun in the period, by tool and process.
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -29,6 +30,9 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetPauseToolTimes", ReplyAction = MainServiceNs.Ns + "/IMainService/GetPauseToolTimesResponse")]
         Dictionary<int, List<PauseToolTimes>> GetPauseToolTimes(string loginKey, GetReasonTimeArgs args);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetToolProcessTimes", ReplyAction = MainServiceNs.Ns + "/IMainService/GetToolProcessTimesResponse")]
+        Dictionary<int, List<ToolingProcessTimes>> GetToolProcessTimes(string loginKey, GetToolProcessTimesArgs args);
     }
 
     public partial class MainService
@@ -50,6 +54,31 @@ namespace KmcServer
         public Dictionary<int, List<PauseToolTimes>> GetPauseToolTimes(string loginKey, GetReasonTimeArgs args) =>
             PauseTimes(loginKey, args, p => new ToolingProcessKey { ToolNo = p.ToolNo ?? ToolHelper.InvalidNo }, k => new PauseToolTimes { Key = k }, t => t.PrgInfoValues);
 
+        public Dictionary<int, List<ToolingProcessTimes>> GetToolProcessTimes(string loginKey, GetToolProcessTimesArgs args)
+        {
+            var mcs = Visible(Get(loginKey).User, false).Select(x => x.McId).ToList();
+            var list = ReadRecords<CuttingCondition2>("cutting_conditions.csv")
+                .Where(c => c.McId == args.McId && mcs.Contains(c.McId) && c.ProcessBeginDate >= args.Start && c.ProcessBeginDate <= args.End)
+                .GroupBy(c => int.TryParse(c.ToolNo, out var no) ? no : ToolHelper.InvalidNo)
+                .Select(g =>
+                {
+                    var times = new ToolingProcessTimes { Key = new ToolingProcessKey { ToolNo = g.Key } };
+                    foreach (var c in g)
+                    {
+                        var process = ProcessKey(args.FilterType, c.WorkPartsNo, c.WorkPartsName, c.ProcessName, c.MainPrgName);
+                        times.ProcessTimes.TryGetValue(process, out var sum);
+                        times.ProcessTimes[process] = sum + c.RealCutTime;
+                    }
+                    return times;
+                }).ToList();
+            return new Dictionary<int, List<ToolingProcessTimes>> { [0] = list };
+        }
+
+        /// <summary>The process a time counts to: its part and process name, or its program alone when asked by program</summary>
+        static PipeProcessInfoKey ProcessKey(ToolTimeFilterType filter, string partsNum, string partsName, string processName, string prgName) =>
+            filter == ToolTimeFilterType.ProgramName ? new PipeProcessInfoKey { PrgName = prgName }
+                : new PipeProcessInfoKey { PartsNum = partsNum, PartsName = partsName, ProcessName = processName };
+
         Dictionary<int, List<T>> PauseTimes<T, TKey>(string loginKey, GetReasonTimeArgs args, Func<ProcessPause, TKey> key, Func<TKey, T> create,
             Func<T, Dictionary<PipeProcessInfoKey, Dictionary<PrgInfoKey, double>>> prgValues) where T : IProcessTimes
         {
@@ -62,8 +91,7 @@ namespace KmcServer
                 var times = create(g.Key);
                 foreach (var p in g)
                 {
-                    var process = args.FilterType == ToolTimeFilterType.ProgramName ? new PipeProcessInfoKey { PrgName = p.MainPrgNo }
-                        : new PipeProcessInfoKey { PartsNum = p.WorkPartsNo, PartsName = p.WorkPartsName, ProcessName = p.ProcessName };
+                    var process = ProcessKey(args.FilterType, p.WorkPartsNo, p.WorkPartsName, p.ProcessName, p.MainPrgNo);
                     times.ProcessTimes.TryGetValue(process, out var sum);
                     times.ProcessTimes[process] = sum + p.PauseTime;
                     var prgs = prgValues(times);

@@ -138,7 +138,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // The item starts the wizard (KaizenStepSeq → KaizenForm), whose step 3 controls hold WPF in ElementHosts,
             // which Mono cannot load
             var e = Assert.ThrowsAny<TypeLoadException>(() => item.Action());
-            Assert.Contains("WindowsFormsIntegration", e.Message);
+            // (Mono names the missing assembly, or the host type when an earlier test loaded it)
+            Assert.Matches("WindowsFormsIntegration|ElementHost", e.Message);
         }
 
         [Fact]
@@ -227,6 +228,23 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Step_2B_breaks_a_machines_cut_time_down_by_tool_and_program()
+        {
+            var (seq, dgv) = Step2A();
+            dgv.CurrentCell = dgv.Rows[1].Cells["colProcessWeld"];
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2B, Next(seq));
+
+            var grid = Named<DataGridView>(Step<Step2BCtrl>(seq, KaizenStepType.Step2B), "dgv");
+            // The tools' real cut seconds of mc-001's cutting conditions begun in November (cutting_conditions.csv), by
+            // program: T3 30 s in O1000 and 20 + 40 s in O1100, T5 none recorded
+            object Cell(int row, string header) => grid.Rows[row].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == header).Index].Value;
+            Assert.Equal(3, grid.RowCount);
+            Assert.Equal((3, 90.0, 30.0, 60.0), (((ToolingProcessKey)grid.Rows[1].Tag).ToolNo, grid.Rows[1].Cells["colProcessTime"].Value, Cell(1, "O1000"), Cell(1, "O1100")));
+            Assert.Equal((5, 0.0), (((ToolingProcessKey)grid.Rows[2].Tag).ToolNo, grid.Rows[2].Cells["colProcessTime"].Value));
+        }
+
+        [Fact]
         public void Step_2C_shows_the_chosen_reasons_time_in_the_chosen_program()
         {
             var (seq, step2B, grid) = Step2BOfPauses();
@@ -286,6 +304,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var row = grid.Rows.Cast<DataGridViewRow>().Single();
             Assert.Equal(new object[] { "O1000", 0.0, 1.5, 0.0, 1.5 },
                 new[] { "clmProcess", "clmImpPote", "clmTapPote", "clmEqPote", "clmPoteSum" }.Select(c => row.Cells[c].Value));
+
+            // O1000's tap fast rewind chosen: step 3 follows, for that program and kind
+            grid.CurrentCell = row.Cells["clmTapPote"];
+            Assert.Equal((true, ""), step.MoveNextVerification());
+            Assert.Equal(("O1000", GraphDataType.TapPotential), (seq.Config.ProcessInfo.PrgName, seq.Config.SelectedGraphType));
+            Assert.Equal(KaizenStepType.Step3, Next(seq));
         }
 
         [Fact]

@@ -215,6 +215,15 @@ namespace EvlaTix.KaizenApp.Controls
             }
         }
 
+        /// <summary>The selected process and potential kind go on to the next step, with the step 3 graph of its value</summary>
+        public override (bool, string) MoveNextVerification()
+        {
+            Seq.Config.ProcessInfo = SelectedProcessInfo;
+            Seq.Config.SelectedGraphType = SelectedGraphType;
+            Seq.Config.Step3Graph = MakeStep3GraphInfo();
+            return (true, "");
+        }
+
         private Step3GraphInfo MakeStep3GraphInfo()
         {
             var label = new KeyValuePair<string, string>(
