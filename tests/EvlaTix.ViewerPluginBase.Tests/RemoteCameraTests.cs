@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.KMLib;
@@ -41,9 +42,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
         static List<string[]> Rows(Form f) => Named<DataGridView>(f, "dgv").Rows.Cast<DataGridViewRow>()
             .Select(r => r.Cells.Cast<DataGridViewCell>().Select(x => x.Value?.ToString() ?? "").ToArray()).ToList();
 
-        static void WaitFor(Func<bool> done)
+        static void WaitFor(Func<bool> done, int seconds = 5)
         {
-            var until = DateTime.Now.AddSeconds(5);
+            var until = DateTime.Now.AddSeconds(seconds);
             while (!done() && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(20); }
         }
 
@@ -221,6 +222,66 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 (Is<ConfigForm>(), f => f.Close()));
             Assert.Equal("Only a learning in progress can be cancelled.", message.Trim());
             Assert.Equal(ImageAiAlarmLeanState.Learned, AiConfigs().Single(x => x.Id == "AI-1").State);
+        }
+    
+        /// <summary>The AI list reads the server again by itself: "Bracket anomaly (not grouped)"'s learning begun, then finished
+        /// there, shows in its row's state with no «Refresh», the row staying selected; its «Learning result» opens the result
+        /// of the run (PH-1 learned, PH-3 tested)</summary>
+        [Fact]
+        public void The_ai_list_follows_a_learning_on_the_server_and_opens_its_result()
+        {
+            var runs = Path.Combine(DataDir, "image_ai_alarm_runs.csv");
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            var states = new List<string>();
+            string State(Form f) => Rows(f).Single(r => r[0] == "Bracket anomaly (not grouped)")[7];
+            List<string> result = null;
+            Play(() => item.Action(),
+                (Is<MenuForm>(), f => Click(f, "btnAiAlarm")),
+                (Is<ConfigForm>(), f =>
+                {
+                    WaitFor(() => Rows(f).Count > 0);
+                    states.Add(State(f));
+                    File.AppendAllLines(runs, new[] { "AI-2,Learning,2026-12-10T09:00:00,PH-1,PH-3," });
+                    WaitFor(() => State(f) == "Learning", 12);
+                    states.Add(State(f));
+                    Named<DataGridView>(f, "dgv").Rows.Cast<DataGridViewRow>().Single(r => r.Cells[0].Value.Equals("Bracket anomaly (not grouped)")).Selected = true;
+                    File.WriteAllLines(runs, File.ReadAllLines(runs).Select(l => l.Replace("AI-2,Learning", "AI-2,Learned")));
+                    WaitFor(() => State(f) == "Learned", 12);
+                    states.Add(State(f));
+                    Click(f, "btnLeanResult");
+                }),
+                (Is<ResultForm>(), f =>
+                {
+                    result = f.Controls.OfType<ListView>().Single().Items.Cast<ListViewItem>().Select(x => x.SubItems[1].Text).ToList();
+                    f.Close();
+                }),
+                (Is<ConfigForm>(), f => f.Close()));
+            Assert.Equal(new[] { "", "Learning", "Learned" }, states);
+            Assert.Equal(new[] { "Bracket anomaly (not grouped)", "MC-1 Vertical center", "Camera 1", "2026/12/10 09:00:00", "1", "1" }, result.Take(6));
+        }
+
+        /// <summary>The tool wear's photo history page: the photos of the config's machine, camera and tool in its search range
+        /// (PH-1 and PH-3 of mc-001; PH-2 is another machine's); the row picked becomes the config's photo</summary>
+        [Fact]
+        public void The_tool_wear_photo_history_lists_the_cameras_photos_and_picks_one()
+        {
+            var edit = (ToolWearEditSeq)new ToolWearSeq().EditSeq;
+            edit.Config = Service.GetToolWearConfigs(new GalleVio.ServiceArgses.GetToolWearConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            using (var form = new Form())
+            {
+                var page = new RemoteCameraPlugin.ToolWears.HistoryPage { Tag = edit };
+                form.Controls.Add(page);
+                form.Show();
+                var grid = Find<DataGridView>(page).Single();
+                WaitFor(() => grid.Rows.Count > 0);
+                Assert.Equal(new[] { "PH-1", "PH-3" }, grid.Rows.Cast<DataGridViewRow>().Select(r => ((GalleVio.AzureDb.Photo)r.Tag).Id).OrderBy(x => x));
+                foreach (var id in new[] { "PH-1", "PH-3" })
+                {
+                    grid.Rows.Cast<DataGridViewRow>().Single(r => ((GalleVio.AzureDb.Photo)r.Tag).Id == id).Selected = true;
+                    Assert.Equal(id, edit.Config.PhotoId);
+                }
+            }
         }
     }
 }

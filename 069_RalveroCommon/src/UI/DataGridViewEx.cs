@@ -339,9 +339,11 @@ namespace Ralvero.Common.UI
         /// <summary>Makes one row for each item and fills it with the action</summary>
         public void RefreshRows<T>(IList<T> items, Action<DataGridViewRow, T> action) => RefreshRows(items, 0, action);
 
-        /// <summary>Keeps headerRowCount rows at the top, then one row for each item (its Tag), filled with the action</summary>
+        /// <summary>Keeps headerRowCount rows at the top, then one row for each item (its Tag), filled with the action;
+        /// no list (none read yet, as the camera plug-in's photo history before its first search) gives no rows</summary>
         public void RefreshRows<T>(IList<T> items, int headerRowCount, Action<DataGridViewRow, T> action)
         {
+            items = items ?? new T[0];
             RowCount = headerRowCount + items.Count;
             for (int i = 0; i < items.Count; i++)
             {

@@ -39,6 +39,8 @@ namespace GalleVio.SqlServerModel
 
         public override ImageJudgeType ImageJudgeType => ImageJudgeType.AiAlarm;
         public override void ResetState() => State = ImageAiAlarmLeanState.None;
+        /// <summary>The learning's state as the configs list shows it (none yet: empty, as its enum's name)</summary>
+        public override string StateText => State == ImageAiAlarmLeanState.None ? "" : State.ToString();
 
         public void ValidatePhotoIds()
         {

@@ -26,6 +26,8 @@ namespace EvlaTix.RemoteCameraPlugin
         readonly Label lblInfo = new Label { Name = "lblInfo", Dock = DockStyle.Right, Width = 260 };
         readonly FlowLayoutPanel pnlButtons = new FlowLayoutPanel { Dock = DockStyle.Top, Height = 36 };
         readonly Panel pnlList = new Panel { Dock = DockStyle.Fill };
+        // the kinds whose state moves on the server (the image anomaly AI's learning): the list reads it again every 5 s
+        readonly Timer refreshTimer = new Timer { Interval = 5000 };
         // A Control, not a ConfigEditer: its WPF step labels (an ElementHost) do not load under Mono, and a field of
         // its type would keep this list from loading too
         Control editer;
@@ -43,9 +45,10 @@ namespace EvlaTix.RemoteCameraPlugin
             mcSelectCtrl.McsSelectedFunc = SelectMachines;
             pnlConfig.Controls.Add(mcSelectCtrl);
 
-            foreach (var no in new[] { 4, 5, 6, 7, 8, 9, 10 })
+            foreach (var no in new[] { 4, 5, 6, 7, 8, 9, 10, 20 })
                 dgv.Columns.Add(new DataGridViewTextBoxColumn { HeaderText = ResStr(no), AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells });
             dgv.Columns[2].Visible = Seq.ToolSupport;
+            dgv.Columns[7].Visible = Seq.AutoRefreshConfigsEnabled;
             dgv.SelectionChanged += (_, __) => lblInfo.Text = SelectedConfig == null ? "" : InfoStrings.Create(SelectedConfig, Seq.GetMcInfo(SelectedConfig.McId));
             AddButton("btnNew", 11, () => Seq.EditSeq.Create());
             AddButton("btnEdit", 12, () => Seq.EditSeq.Edit(SelectedConfigOrCancel()));
@@ -72,6 +75,26 @@ namespace EvlaTix.RemoteCameraPlugin
                 Seq.RefreshConfigs();
                 DrawConfigs();
             });
+            if (Seq.AutoRefreshConfigsEnabled)
+            {
+                refreshTimer.Tick += (_, __) => AutoRefresh();
+                Shown += (_, __) => refreshTimer.Start();
+                FormClosed += (_, __) => refreshTimer.Dispose();
+            }
+        }
+
+        /// <summary>The configs read again, the selected one kept (RefreshConfigs leaves them while one is edited);
+        /// the timer waits while an error is shown</summary>
+        void AutoRefresh()
+        {
+            refreshTimer.Stop();
+            Skin.ExceptionMsg(() =>
+            {
+                var id = SelectedConfig?.Id;
+                Seq.RefreshConfigs();
+                DrawConfigs(id);
+            });
+            if (!IsDisposed) refreshTimer.Start();
         }
 
         public override string MenuId => ViewerPlugin.MenuId;
@@ -112,7 +135,7 @@ namespace EvlaTix.RemoteCameraPlugin
             foreach (var config in Seq.Configs)
             {
                 var i = dgv.Rows.Add(config.Name, Seq.GetMcInfo(config.McId)?.Name ?? config.McId, config.ToolNo < 0 ? "" : config.ToolNo.ToString(),
-                    config.CameraName, RemoteCameraTimingMixIn.Name(config.Timing), config.JudgeEnabled.ToOnOff(), config.UpdateDate.LocalDateTime.ToString("yy/MM/dd HH:mm"));
+                    config.CameraName, RemoteCameraTimingMixIn.Name(config.Timing), config.JudgeEnabled.ToOnOff(), config.UpdateDate.LocalDateTime.ToString("yy/MM/dd HH:mm"), config.StateText);
                 dgv.Rows[i].Tag = config;
                 dgv.Rows[i].Selected = config.Id == selectId;
             }
