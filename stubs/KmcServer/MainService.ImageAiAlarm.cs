@@ -2,7 +2,8 @@
 // ImageAiAlarmConfigs, kept in image_ai_alarm_configs.xml as the client's contract serializes them) and their
 // learning on the server. A started learning is a row of image_ai_alarm_runs.csv (ConfigId,State,StartDate,
 // LearnPhotoIds,TestPhotoIds,Error; ids ';'-separated): the config's OK photos split by its learning ratio into the
-// learned ones and the tested ones (with its NG photos). The state is read back as the row stands and moved on by
+// learned ones and the tested ones (with its NG photos). A config's state is its stored one until a learning of it has
+// a row; then it is read back as the row stands and moved on by
 // editing the row (Learning → Learned or Error), since the learning machine the real server commands is not rebuilt;
 // a cancel stores Cancel. A learned run's result is computed from the photos' files: the largest anomaly of a tested
 // photo is its mean grey difference (0–1) inside the area from the learned photos' mean.
@@ -40,13 +41,13 @@ namespace KmcServer
         const string ImageAiAlarmConfigsFile = "image_ai_alarm_configs.xml";
         string ImageAiRunsPath => Path.Combine(Store.Dir, "image_ai_alarm_runs.csv");
 
-        /// <summary>The configs the user sees, each with the state of its learning's row</summary>
+        /// <summary>The configs the user sees, each with the state of its learning's row (one never learned: its state as stored, the table's State column)</summary>
         public List<ImageAiAlarmConfig> GetImageAiAlarmConfigs(string loginKey, GetImageAiAlarmConfigArgs args)
         {
             var runs = CsvRows(ImageAiRunsPath).ToDictionary(r => r[0]);
             var configs = GetConfigs<ImageAiAlarmConfig>(loginKey, ImageAiAlarmConfigsFile, args.McIds);
             foreach (var config in configs)
-                config.State = runs.TryGetValue(config.Id, out var run) ? (ImageAiAlarmLeanState)Enum.Parse(typeof(ImageAiAlarmLeanState), run[1]) : ImageAiAlarmLeanState.None;
+                if (runs.TryGetValue(config.Id, out var run)) config.State = (ImageAiAlarmLeanState)Enum.Parse(typeof(ImageAiAlarmLeanState), run[1]);
             return configs;
         }
 

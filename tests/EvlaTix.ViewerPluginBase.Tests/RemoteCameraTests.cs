@@ -283,5 +283,28 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 }
             }
         }
+    
+        /// <summary>The AI list's «Copy» of the learned "Bracket anomaly": the copy starts with no learning (its state reset, stored
+        /// so), the original stays learned</summary>
+        [Fact]
+        public void A_copied_ai_config_starts_unlearned()
+        {
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            List<string[]> rows = null;
+            Play(() => item.Action(),
+                (Is<MenuForm>(), f => Click(f, "btnAiAlarm")),
+                (Is<ConfigForm>(), f =>
+                {
+                    WaitFor(() => Rows(f).Count > 0);
+                    Named<DataGridView>(f, "dgv").Rows[0].Selected = true;
+                    Click(f, "btnCopy");
+                    rows = Rows(f);
+                    f.Close();
+                }));
+            Assert.Equal(new[] { ("Bracket anomaly", "Learned"), ("Copy of Bracket anomaly", "") },
+                rows.Where(r => r[0].EndsWith("Bracket anomaly")).Select(r => (r[0], r[7])));
+            Assert.Equal(ImageAiAlarmLeanState.None, AiConfigs().Single(x => x.Name == "Copy of Bracket anomaly").State);
+        }
     }
 }
