@@ -306,5 +306,101 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 rows.Where(r => r[0].EndsWith("Bracket anomaly")).Select(r => (r[0], r[7])));
             Assert.Equal(ImageAiAlarmLeanState.None, AiConfigs().Single(x => x.Name == "Copy of Bracket anomaly").State);
         }
+    
+        /// <summary>The chip detection list's «Delete» asks with the config's name; OK removes it on the server and from the list</summary>
+        [Fact]
+        public void Delete_asks_with_the_configs_name_and_removes_it_on_the_server()
+        {
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            string asked = null;
+            List<string[]> rows = null;
+            Play(() => item.Action(),
+                (Is<MenuForm>(), f => Click(f, "btnChipDetection")),
+                (Is<ConfigForm>(), f => { WaitFor(() => Rows(f).Count > 0); Named<DataGridView>(f, "dgv").Rows[0].Selected = true; Click(f, "btnDelete"); }),
+                (IsMessage, box => { asked = MessageOf(box); ((Ralvero.Common.UI.IMsgBoxForm)box).ClickFirstButton(); }),
+                (Is<ConfigForm>(), f => { rows = Rows(f); f.Close(); }));
+            Assert.Equal("Delete the setting \"Table chips\"?", asked.Trim());
+            Assert.Empty(rows);
+            Assert.Empty(Service.GetChipDetectionConfigs(new GalleVio.ServiceArgses.GetChipDetectionConfigArgs { McIds = new List<string> { "mc-001" } }));
+        }
+
+        /// <summary>«Judge on/off» of the tool wear config (on) turned off in its dialog: stored and listed off. The image anomaly
+        /// AI's refuses a config not learned yet ("Bracket anomaly (not grouped)") with its message</summary>
+        [Fact]
+        public void Judge_off_is_stored_and_an_unlearned_ai_config_is_refused()
+        {
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            var item = new ViewerPlugin().GetMenuItems().Single();
+            string judge = null, refused = null;
+            Play(() => item.Action(),
+                (Is<MenuForm>(), f => Click(f, "btnToolWear")),
+                (Is<ConfigForm>(), f => { WaitFor(() => Rows(f).Count > 0); Named<DataGridView>(f, "dgv").Rows[0].Selected = true; Click(f, "btnEnabled"); }),
+                (Is<RemoteCameraPlugin.Commons.EnabledForm>(), f => { Named<RadioButton>(f, "rdoOff").Checked = true; Click(f, "btnOk"); }),
+                (Is<ConfigForm>(), f => { judge = Rows(f)[0][5]; f.Close(); }));
+            Play(() => new ViewerPlugin().GetMenuItems().Single().Action(),
+                (Is<MenuForm>(), f => Click(f, "btnAiAlarm")),
+                (Is<ConfigForm>(), f =>
+                {
+                    WaitFor(() => Rows(f).Count > 0);
+                    Named<DataGridView>(f, "dgv").Rows.Cast<DataGridViewRow>().Single(r => r.Cells[0].Value.Equals("Bracket anomaly (not grouped)")).Selected = true;
+                    Click(f, "btnEnabled");
+                }),
+                (IsMessage, box => { refused = MessageOf(box); box.Close(); }),
+                (Is<ConfigForm>(), f => f.Close()));
+            Assert.Equal("OFF", judge);
+            Assert.False(Service.GetToolWearConfigs(new GalleVio.ServiceArgses.GetToolWearConfigArgs { McIds = new List<string> { "mc-001" } }).Single().JudgeEnabled);
+            Assert.Equal("Judging can be turned on only after learning.", refused.Trim());
+        }
+
+        /// <summary>The wizard's last page saves the tool wear config: with no name it gives its message; with one it is stored
+        /// under its id and the list reads it again</summary>
+        [Fact]
+        public void The_param_page_saves_the_named_config()
+        {
+            var seq = new ToolWearSeq();
+            seq.Config.McIds = new List<string> { "mc-001" };
+            var edit = (ToolWearEditSeq)seq.EditSeq;
+            edit.Config = Service.GetToolWearConfigs(new GalleVio.ServiceArgses.GetToolWearConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            using (var form = new Form())
+            {
+                var page = new RemoteCameraPlugin.ParamPage { Tag = edit };
+                form.Controls.Add(page);
+                form.Show();
+                Named<TextBox>(page, "txtName").Text = "";
+                Assert.Equal("Enter a name.", Assert.ThrowsAny<Exception>(() => Click(page, "btnSave")).Message);
+                Named<TextBox>(page, "txtName").Text = "End mill T3 wear (new photo)";
+                Click(page, "btnSave");
+            }
+            Assert.False(edit.IsEditing);
+            Assert.Equal(new[] { ("TW-1", "End mill T3 wear (new photo)") }, seq.Configs.Select(x => (x.Id, x.Name)));
+            Assert.Equal("End mill T3 wear (new photo)", Service.GetToolWearConfigs(new GalleVio.ServiceArgses.GetToolWearConfigArgs { McIds = new List<string> { "mc-001" } }).Single().Name);
+        }
+
+        /// <summary>The wizard's first page: «Camera» lists mc-001's cameras (remote_cameras.csv) and the one picked is the config's</summary>
+        [Fact]
+        public void The_target_page_picks_a_camera_of_the_machine()
+        {
+            var edit = (ToolWearEditSeq)new ToolWearSeq().EditSeq;
+            edit.Config = Service.GetToolWearConfigs(new GalleVio.ServiceArgses.GetToolWearConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            List<string> listed = null;
+            using (var form = new Form())
+            {
+                var page = new RemoteCameraPlugin.TargetPage { Tag = edit };
+                form.Controls.Add(page);
+                form.Show();
+                Play(() => Click(page, "btnCamera"),
+                    (Is<KMLib.Forms.KmSelectForm<int>>(), f =>
+                    {
+                        var list = Find<ListBox>(f).Single();
+                        listed = list.Items.Cast<object>().Select(x => x.ToString()).ToList();
+                        list.SelectedIndex = 1;
+                        Find<Ralvero.Common.UI.MsgBoxButtonMenu>(f).Single().Buttons.First().PerformClick();
+                    }));
+                Assert.Equal("Camera 2", Named<Label>(page, "lblCamera").Text);
+            }
+            Assert.Equal(new[] { "Camera 1", "Camera 2" }, listed);
+            Assert.Equal(("Camera 2", 1), (edit.Config.CameraName, edit.Config.CameraIndex));
+        }
     }
 }
