@@ -45,10 +45,10 @@ namespace EvlaTix.RemoteCameraPlugin
             mcSelectCtrl.McsSelectedFunc = SelectMachines;
             pnlConfig.Controls.Add(mcSelectCtrl);
 
-            foreach (var no in new[] { 4, 5, 6, 7, 8, 9, 10, 20 })
+            // the state only for the kinds whose state moves on the server (a hidden last column keeps Mono from sizing the others)
+            foreach (var no in new[] { 4, 5, 6, 7, 8, 9, 10, 20 }.Take(Seq.AutoRefreshConfigsEnabled ? 8 : 7))
                 dgv.Columns.Add(new DataGridViewTextBoxColumn { HeaderText = ResStr(no), AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells });
             dgv.Columns[2].Visible = Seq.ToolSupport;
-            dgv.Columns[7].Visible = Seq.AutoRefreshConfigsEnabled;
             dgv.SelectionChanged += (_, __) => lblInfo.Text = SelectedConfig == null ? "" : InfoStrings.Create(SelectedConfig, Seq.GetMcInfo(SelectedConfig.McId));
             AddButton("btnNew", 11, () => Seq.EditSeq.Create());
             AddButton("btnEdit", 12, () => Seq.EditSeq.Edit(SelectedConfigOrCancel()));
@@ -134,8 +134,9 @@ namespace EvlaTix.RemoteCameraPlugin
             dgv.Rows.Clear();
             foreach (var config in Seq.Configs)
             {
-                var i = dgv.Rows.Add(config.Name, Seq.GetMcInfo(config.McId)?.Name ?? config.McId, config.ToolNo < 0 ? "" : config.ToolNo.ToString(),
-                    config.CameraName, RemoteCameraTimingMixIn.Name(config.Timing), config.JudgeEnabled.ToOnOff(), config.UpdateDate.LocalDateTime.ToString("yy/MM/dd HH:mm"), config.StateText);
+                var i = dgv.Rows.Add(new object[] { config.Name, Seq.GetMcInfo(config.McId)?.Name ?? config.McId, config.ToolNo < 0 ? "" : config.ToolNo.ToString(),
+                    config.CameraName, RemoteCameraTimingMixIn.Name(config.Timing), config.JudgeEnabled.ToOnOff(), config.UpdateDate.LocalDateTime.ToString("yy/MM/dd HH:mm"),
+                    config.StateText }.Take(dgv.ColumnCount).ToArray());
                 dgv.Rows[i].Tag = config;
                 dgv.Rows[i].Selected = config.Id == selectId;
             }
