@@ -402,5 +402,37 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new[] { "Camera 1", "Camera 2" }, listed);
             Assert.Equal(("Camera 2", 1), (edit.Config.CameraName, edit.Config.CameraIndex));
         }
+    
+        /// <summary>With no machine chosen yet the list is empty; mc-001 chosen in its machine picker brings its configs, and the
+        /// choice is kept in the plug-in's config when the list closes</summary>
+        [Fact]
+        public void The_machines_chosen_in_the_list_bring_their_configs_and_are_kept()
+        {
+            ViewerPlugin.Config.McIds = new List<string>();
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            List<string[]> before = null, after = null;
+            Play(() => new ViewerPlugin().GetMenuItems().Single().Action(),
+                (Is<MenuForm>(), f => Click(f, "btnToolWear")),
+                (Is<ConfigForm>(), f => { before = Rows(f); Find<Button>(f).Single(b => b.Text == "...").PerformClick(); }),
+                (Is<KMLib.Forms.KmListSelectForm<MachineInfo>>(), f =>
+                {
+                    var picker = (KMLib.Forms.KmListSelectForm<MachineInfo>)f;
+                    picker.SetSelectedValues(picker.Values);
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }),
+                (Is<ConfigForm>(), f => { after = Rows(f); f.Close(); }));
+            Assert.Empty(before);
+            Assert.Equal(new[] { "End mill T3 wear" }, after.Select(r => r[0]));
+            Assert.Equal(new[] { "mc-001" }, ViewerPlugin.Config.McIds);
+        }
+
+        /// <summary>The menu's «Photos» opens the viewer's remote view (the machine is picked there) and closes the menu</summary>
+        [Fact]
+        public void The_menus_photos_opens_the_viewers_remote_view()
+        {
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            Play(() => new ViewerPlugin().GetMenuItems().Single().Action(), (Is<MenuForm>(), f => Click(f, "btnPhoto")));
+            Viewer.Verify(x => x.ShowRemoteView(null), Times.Once());
+        }
     }
 }
