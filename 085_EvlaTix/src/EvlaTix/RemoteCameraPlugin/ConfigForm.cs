@@ -140,6 +140,8 @@ namespace EvlaTix.RemoteCameraPlugin
                 dgv.Rows[i].Tag = config;
                 dgv.Rows[i].Selected = config.Id == selectId;
             }
+            // (Mono sizes the columns to their texts only when asked)
+            dgv.AutoResizeColumns();
         }
 
         /// <summary>The wizard of the config being edited takes the list's place until it is saved or cancelled</summary>
