@@ -434,5 +434,26 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Play(() => new ViewerPlugin().GetMenuItems().Single().Action(), (Is<MenuForm>(), f => Click(f, "btnPhoto")));
             Viewer.Verify(x => x.ShowRemoteView(null), Times.Once());
         }
+    
+        /// <summary>The image anomaly AI's photo history page, on a config with no photos yet: the camera's photos found are all taken
+        /// (PH-1, PH-3); «All off» leaves none, and going on then gives its message</summary>
+        [Fact]
+        public void The_ai_photo_history_takes_the_photos_found_and_wants_one()
+        {
+            var edit = (AiAlarmEditSeq)new AiAlarmSeq().EditSeq;
+            edit.Config = AiConfigs().Single(x => x.Id == "AI-2");
+            edit.Config.PhotoIds = new List<string>();
+            using (var form = new Form())
+            {
+                var page = new RemoteCameraPlugin.AiAlarms.HistoryPage { Tag = edit };
+                form.Controls.Add(page);
+                form.Show();
+                WaitFor(() => edit.Config.PhotoIds.Count > 0);
+                Assert.Equal(new[] { "PH-1", "PH-3" }, edit.Config.PhotoIds.OrderBy(x => x));
+                Click(page, "btnAllOff");
+                Assert.Empty(edit.Config.PhotoIds);
+                Assert.Equal("Search and select the photos to learn.", Assert.ThrowsAny<Exception>(() => page.GoForward()).Message);
+            }
+        }
     }
 }
