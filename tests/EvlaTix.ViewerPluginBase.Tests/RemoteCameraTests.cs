@@ -455,5 +455,30 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Assert.Equal("Search and select the photos to learn.", Assert.ThrowsAny<Exception>(() => page.GoForward()).Message);
             }
         }
+    
+        /// <summary>The chip detection's analysis page: its share of meshes with chips on load; the division's slider dragged to
+        /// its left end (one mesh) analyses again in the background and shows the share of that one mesh (0 or 100 %)</summary>
+        [Fact]
+        public void The_chip_page_analyses_again_when_the_division_is_dragged()
+        {
+            var edit = (ChipDetectionEditSeq)new ChipDetectionSeq().EditSeq;
+            edit.Config = Service.GetChipDetectionConfigs(new GalleVio.ServiceArgses.GetChipDetectionConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            using (var form = new Form())
+            {
+                var page = new RemoteCameraPlugin.ChipDetections.ChipDetectionPage { Tag = edit };
+                form.Controls.Add(page);
+                form.Show();
+                var label = Named<Label>(page, "lblNgCount");
+                var before = label.Text;
+                Assert.Equal("Meshes with chips: " + edit.NgCountPer + "%", before);
+                var bar = Named<Ralvero.Common.UI.MultiTrackBar>(page, "DivisionTrackBar");
+                foreach (var name in new[] { "OnMouseDown", "OnMouseUp" })
+                    typeof(Ralvero.Common.UI.MultiTrackBar).GetMethod(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                        .Invoke(bar, new object[] { new MouseEventArgs(MouseButtons.Left, 1, 0, 5, 0) });
+                WaitFor(() => label.Text != before, 15);
+                Assert.Equal(1, edit.Config.Division);
+                Assert.Contains(label.Text, new[] { "Meshes with chips: 0%", "Meshes with chips: 100%" });
+            }
+        }
     }
 }
