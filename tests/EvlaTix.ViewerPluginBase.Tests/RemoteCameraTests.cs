@@ -480,5 +480,36 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Assert.Contains(label.Text, new[] { "Meshes with chips: 0%", "Meshes with chips: 100%" });
             }
         }
+    
+        /// <summary>The tool wear's area page in the wizard's frame: «Clear» then «Next» gives its message; three points clicked on
+        /// the photo become the config's area and «Next» goes on to the binarization page</summary>
+        [Fact]
+        public void The_area_page_takes_the_points_clicked_and_wants_three()
+        {
+            var edit = (ToolWearEditSeq)new ToolWearSeq().EditSeq;
+            edit.Config = Service.GetToolWearConfigs(new GalleVio.ServiceArgses.GetToolWearConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            using (var form = new Form { ClientSize = new System.Drawing.Size(800, 600) })
+            {
+                var frame = new Ralvero.Common.UI.NavigationFrame { Dock = DockStyle.Fill };
+                form.Controls.Add(frame);
+                form.Show();
+                var page = new AreaPtsPage { Tag = edit };
+                frame.Navigate(page);
+                WaitFor(() => false, 1);
+                Click(page, "btnClear");
+                Assert.Equal("Set at least 3 points of the area.", Assert.ThrowsAny<Exception>(() => page.GoForward()).Message);
+
+                var view = Named<Ralvero.Common.UI.ImageView>(page, "imageView");
+                var clicks = new[] { (0.4, 0.4), (0.6, 0.4), (0.5, 0.6) }.Select(x => new System.Drawing.Point((int)(view.Width * x.Item1), (int)(view.Height * x.Item2))).ToList();
+                foreach (var pt in clicks)
+                    foreach (var name in new[] { "OnMouseDown", "OnMouseUp" })
+                        typeof(Ralvero.Common.UI.ImageView).GetMethod(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                            .Invoke(view, new object[] { new MouseEventArgs(MouseButtons.Left, 1, pt.X, pt.Y, 0) });
+                page.GoForward();
+                Assert.Equal(clicks.Select(view.MousePointToImagePoint), edit.Config.AreaPts);
+                Assert.All(edit.Config.AreaPts, x => Assert.True(new System.Drawing.Rectangle(System.Drawing.Point.Empty, edit.PhotoImage.Size).Contains(x)));
+                Assert.IsType<BinarizationPage>(frame.CurrentPage);
+            }
+        }
     }
 }
