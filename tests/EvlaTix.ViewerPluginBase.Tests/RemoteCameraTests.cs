@@ -511,5 +511,35 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Assert.IsType<BinarizationPage>(frame.CurrentPage);
             }
         }
+    
+        /// <summary>The chip detection's area page in the wizard's frame: with no area «Next» gives its message; a drag over the middle
+        /// of the base photo becomes the config's area (inside the photo) and «Next» goes on to the analysis page</summary>
+        [Fact]
+        public void The_chip_area_page_takes_the_rectangle_dragged()
+        {
+            var edit = (ChipDetectionEditSeq)new ChipDetectionSeq().EditSeq;
+            edit.Config = Service.GetChipDetectionConfigs(new GalleVio.ServiceArgses.GetChipDetectionConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            edit.Config.AreaRect = System.Drawing.Rectangle.Empty;
+            using (var form = new Form { ClientSize = new System.Drawing.Size(800, 600) })
+            {
+                var frame = new Ralvero.Common.UI.NavigationFrame { Dock = DockStyle.Fill };
+                form.Controls.Add(frame);
+                form.Show();
+                var page = new RemoteCameraPlugin.ChipDetections.AreaRectPage { Tag = edit };
+                frame.Navigate(page);
+                WaitFor(() => false, 1);
+                Assert.Equal("Drag over the base photo to set the area to check for chips.", Assert.ThrowsAny<Exception>(() => page.GoForward()).Message);
+
+                var picture = Named<PictureBox>(page, "picture");
+                foreach (var (name, x, y) in new[] { ("OnMouseDown", 0.3, 0.3), ("OnMouseMove", 0.7, 0.7), ("OnMouseUp", 0.7, 0.7) })
+                    typeof(PictureBox).GetMethod(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                        .Invoke(picture, new object[] { new MouseEventArgs(MouseButtons.Left, 1, (int)(picture.Width * x), (int)(picture.Height * y), 0) });
+                var area = edit.Config.AreaRect;
+                Assert.True(area.Width > 0 && area.Height > 0);
+                Assert.True(new System.Drawing.Rectangle(System.Drawing.Point.Empty, picture.Image.Size).Contains(area));
+                page.GoForward();
+                Assert.IsType<RemoteCameraPlugin.ChipDetections.ChipDetectionPage>(frame.CurrentPage);
+            }
+        }
     }
 }
