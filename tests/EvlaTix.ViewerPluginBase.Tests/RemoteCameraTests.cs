@@ -541,5 +541,41 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Assert.IsType<RemoteCameraPlugin.ChipDetections.ChipDetectionPage>(frame.CurrentPage);
             }
         }
+    
+        /// <summary>The wizard's first page: «Tool» lists the machine's edited tool data (as the viewer's tool management leaves it in
+        /// its temporary folder: mc-001's tools 1, 2 and 5) and the one picked becomes the config's tool, number and name</summary>
+        [Fact]
+        public void The_target_page_picks_a_tool_of_the_machine()
+        {
+            var tempDir = typeof(KMV.Program).GetProperty("TempDir");
+            Viewer.Setup(x => x.DbManager).Returns((KMLib.Plugin.IViewerDbManager)Activator.CreateInstance(typeof(KMV.Program).Assembly.GetType("EvlaTix.KMV.DbManager"), Service));
+            tempDir.SetValue(null, Path.Combine(DataDir, "viewer-tmp"));
+            var edited = Path.Combine(DataDir, "viewer-tmp", "Tools", "mc-001", "Tools.ini");
+            Directory.CreateDirectory(Path.GetDirectoryName(edited));
+            File.Copy(Path.Combine(DataDir, "files", "mc-001", "Config", "Tools.ini"), edited);
+            var edit = (ToolWearEditSeq)new ToolWearSeq().EditSeq;
+            edit.Config = Service.GetToolWearConfigs(new GalleVio.ServiceArgses.GetToolWearConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            List<string> listed = null;
+            try
+            {
+                using (var form = new Form())
+                {
+                    var page = new RemoteCameraPlugin.TargetPage { Tag = edit };
+                    form.Controls.Add(page);
+                    form.Show();
+                    Play(() => Click(page, "btnTool"),
+                        (Is<KMLib.Forms.KmSelectForm<int>>(), f =>
+                        {
+                            var list = Find<ListBox>(f).Single();
+                            listed = list.Items.Cast<object>().Select(x => x.ToString()).ToList();
+                            list.SelectedIndex = 2;
+                            Find<Ralvero.Common.UI.MsgBoxButtonMenu>(f).Single().Buttons.First().PerformClick();
+                        }));
+                }
+            }
+            finally { tempDir.SetValue(null, null); }
+            Assert.Equal(3, listed.Count);
+            Assert.Equal((5, "Face mill D50"), (edit.Config.ToolNo, edit.Config.ToolName));
+        }
     }
 }
