@@ -262,7 +262,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         /// <summary>The tool wear's photo history page: the photos of the config's machine, camera and tool in its search range
-        /// (PH-1 and PH-3 of mc-001; PH-2 is another machine's); the row picked becomes the config's photo</summary>
+        /// (PH-1 and PH-3 of mc-001; PH-2 is another machine's); the row picked becomes the config's photo, shown on a double click</summary>
         [Fact]
         public void The_tool_wear_photo_history_lists_the_cameras_photos_and_picks_one()
         {
@@ -280,6 +280,18 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 {
                     grid.Rows.Cast<DataGridViewRow>().Single(r => ((GalleVio.AzureDb.Photo)r.Tag).Id == id).Selected = true;
                     Assert.Equal(id, edit.Config.PhotoId);
+                }
+                // a row double-clicked shows the config's photo (PH-3 as the server holds it) in ImageForm
+                var row = grid.SelectedRows.Cast<DataGridViewRow>().Single().Index;
+                System.Drawing.Bitmap shown = null;
+                Play(() => typeof(DataGridView).GetMethod("OnCellMouseDoubleClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                        .Invoke(grid, new object[] { new DataGridViewCellMouseEventArgs(0, row, 1, 1, new MouseEventArgs(MouseButtons.Left, 2, 1, 1, 0)) }),
+                    (Is<ImageForm>(), f => { shown = new System.Drawing.Bitmap(((ImageForm)f).Image); f.Close(); }));
+                var file = Service.GetPhotoFile(new GalleVio.ServiceArgses.GetPhotoFileArgs { McId = "mc-001", PhotoId = "PH-3" });
+                using (var photo = new System.Drawing.Bitmap(new MemoryStream(file.Bytes)))
+                {
+                    Assert.Equal(photo.Size, shown.Size);
+                    Assert.True(Enumerable.Range(0, photo.Width * photo.Height).All(i => photo.GetPixel(i % photo.Width, i / photo.Width) == shown.GetPixel(i % photo.Width, i / photo.Width)));
                 }
             }
         }
