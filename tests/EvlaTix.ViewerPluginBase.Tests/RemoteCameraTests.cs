@@ -589,5 +589,41 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(3, listed.Count);
             Assert.Equal((5, "Face mill D50"), (edit.Config.ToolNo, edit.Config.ToolName));
         }
+    
+        /// <summary>The wizard's first page for a new config of the tool wear list: «Machine» offers the list's machines with cameras;
+        /// mc-001 picked becomes the config's machine, shown on the page</summary>
+        [Fact]
+        public void The_target_page_picks_a_machine_of_the_list()
+        {
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            ConfigSeqBase seq = null;
+            string shown = null, mcId = null;
+            Play(() => new ViewerPlugin().GetMenuItems().Single().Action(),
+                (Is<MenuForm>(), f => Click(f, "btnToolWear")),
+                (Is<ConfigForm>(), f =>
+                {
+                    seq = ((ConfigForm)f).Seq;
+                    var edit = (ToolWearEditSeq)seq.EditSeq;
+                    edit.Config = new ToolWearConfig();
+                    using (var host = new Form())
+                    {
+                        var page = new RemoteCameraPlugin.TargetPage { Tag = edit };
+                        host.Controls.Add(page);
+                        host.Show();
+                        Click(page, "btnMc");
+                        shown = Named<Label>(page, "lblMc").Text;
+                    }
+                    mcId = edit.Config.McId;
+                    edit.Config = null;
+                    f.Close();
+                }),
+                (Is<KMLib.Forms.McSelectForm>(), f =>
+                {
+                    ((KMLib.Forms.McSelectForm)f).View.SetSelectedValues(seq.Mcs.Where(x => x.McId == "mc-001"));
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }));
+            Assert.Equal("mc-001", mcId);
+            Assert.Contains("MC-1 Vertical center", shown);
+        }
     }
 }
