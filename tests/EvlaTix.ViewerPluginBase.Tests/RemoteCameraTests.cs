@@ -625,5 +625,30 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("mc-001", mcId);
             Assert.Contains("MC-1 Vertical center", shown);
         }
+    
+        /// <summary>The AI wizard's last page: the learning ratio's split dragged to the middle of its bar (50 %) is saved with the
+        /// config, and the learning started on the server learns one of its two normal photos and tests the other</summary>
+        [Fact]
+        public void The_ai_param_page_saves_the_learning_ratio_dragged()
+        {
+            var edit = (AiAlarmEditSeq)new AiAlarmSeq().EditSeq;
+            edit.Config = AiConfigs().Single(x => x.Id == "AI-2");
+            edit.Config.OkPhotoIds = new List<string> { "PH-1", "PH-3" };
+            using (var form = new Form())
+            {
+                var page = new RemoteCameraPlugin.AiAlarms.ParamPage { Tag = edit };
+                form.Controls.Add(page);
+                form.Show();
+                var view = Named<AbnormalDetectionAiPlugin.Learnings.LearningRatioView>(page, "ratioView");
+                foreach (var name in new[] { "OnMouseDown", "OnMouseUp" })
+                    typeof(AbnormalDetectionAiPlugin.Learnings.LearningRatioView).GetMethod(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                        .Invoke(view, new object[] { new MouseEventArgs(MouseButtons.Left, 1, view.Width / 2, 50, 0) });
+                Click(page, "btnSave");
+            }
+            var stored = AiConfigs().Single(x => x.Id == "AI-2");
+            Assert.Equal((50.0, ImageAiAlarmLeanState.Learning), (stored.LearningRatio, stored.State));
+            var run = Service.GetImageAiAlarmResult("AI-2");
+            Assert.Equal(("PH-1", "PH-3"), (run.LearnPhotoIdsStr, run.TestPhotoIdsStr));
+        }
     }
 }
