@@ -45,7 +45,7 @@ namespace EvlaTix.RemoteCameraPlugin
             mcSelectCtrl.McsSelectedFunc = SelectMachines;
             pnlConfig.Controls.Add(mcSelectCtrl);
 
-            // the state only for the kinds whose state moves on the server (a hidden last column keeps Mono from sizing the others)
+            // the state column only for the kinds whose state moves on the server
             foreach (var no in new[] { 4, 5, 6, 7, 8, 9, 10, 20 }.Take(Seq.AutoRefreshConfigsEnabled ? 8 : 7))
                 dgv.Columns.Add(new DataGridViewTextBoxColumn { HeaderText = ResStr(no), AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCells });
             dgv.Columns[2].Visible = Seq.ToolSupport;
