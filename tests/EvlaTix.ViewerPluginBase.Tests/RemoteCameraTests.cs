@@ -262,7 +262,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         /// <summary>The tool wear's photo history page: the photos of the config's machine, camera and tool in its search range
-        /// (PH-1 and PH-3 of mc-001; PH-2 is another machine's); the row picked becomes the config's photo, shown on a double click</summary>
+        /// (PH-1 and PH-3 of mc-001; PH-2 is another machine's); the row picked becomes the config's photo, shown on a double click; with none «Next» gives its message</summary>
         [Fact]
         public void The_tool_wear_photo_history_lists_the_cameras_photos_and_picks_one()
         {
@@ -293,6 +293,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     Assert.Equal(photo.Size, shown.Size);
                     Assert.True(Enumerable.Range(0, photo.Width * photo.Height).All(i => photo.GetPixel(i % photo.Width, i / photo.Width) == shown.GetPixel(i % photo.Width, i / photo.Width)));
                 }
+                // no row picked: «Next» gives its message
+                grid.ClearSelection();
+                Assert.Equal("Select the photo of the tool.", Assert.ThrowsAny<Exception>(() => page.GoForward()).Message);
             }
         }
     
