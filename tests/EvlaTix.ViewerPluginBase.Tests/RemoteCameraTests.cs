@@ -392,7 +392,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("End mill T3 wear (new photo)", Service.GetToolWearConfigs(new GalleVio.ServiceArgses.GetToolWearConfigArgs { McIds = new List<string> { "mc-001" } }).Single().Name);
         }
 
-        /// <summary>The wizard's first page: «Camera» lists mc-001's cameras (remote_cameras.csv) and the one picked is the config's</summary>
+        /// <summary>The wizard's first page: with no camera «Next» gives its message; «Camera» lists mc-001's cameras (remote_cameras.csv)
+        /// and the one picked is the config's</summary>
         [Fact]
         public void The_target_page_picks_a_camera_of_the_machine()
         {
@@ -404,6 +405,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 var page = new RemoteCameraPlugin.TargetPage { Tag = edit };
                 form.Controls.Add(page);
                 form.Show();
+                edit.Config.CameraName = "";
+                Assert.Equal("Select a camera.", Assert.ThrowsAny<Exception>(() => page.GoForward()).Message);
                 Play(() => Click(page, "btnCamera"),
                     (Is<KMLib.Forms.KmSelectForm<int>>(), f =>
                     {
@@ -652,6 +655,22 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((50.0, ImageAiAlarmLeanState.Learning), (stored.LearningRatio, stored.State));
             var run = Service.GetImageAiAlarmResult("AI-2");
             Assert.Equal(("PH-1", "PH-3"), (run.LearnPhotoIdsStr, run.TestPhotoIdsStr));
+        }
+    
+        /// <summary>Closing the list while a config is being edited asks first; declined, the list stays open</summary>
+        [Fact]
+        public void Closing_the_list_during_an_edit_asks_first()
+        {
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            string asked = null;
+            var stayed = false;
+            Play(() => new ViewerPlugin().GetMenuItems().Single().Action(),
+                (Is<MenuForm>(), f => Click(f, "btnToolWear")),
+                (Is<ConfigForm>(), f => { ((ToolWearEditSeq)((ConfigForm)f).Seq.EditSeq).Config = new ToolWearConfig(); f.Close(); }),
+                (IsMessage, box => { asked = MessageOf(box); box.Close(); }),
+                (Is<ConfigForm>(), f => { stayed = f.Visible; ((ToolWearEditSeq)((ConfigForm)f).Seq.EditSeq).Config = null; f.Close(); }));
+            Assert.Equal("The setting being edited is not saved. Close anyway?", asked.Trim());
+            Assert.True(stayed);
         }
     }
 }
