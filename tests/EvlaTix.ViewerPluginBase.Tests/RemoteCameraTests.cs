@@ -454,23 +454,32 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
     
         /// <summary>The image anomaly AI's photo history page, on a config with no photos yet: the camera's photos found are all taken
-        /// (PH-1, PH-3); «All off» leaves none, and going on then gives its message</summary>
+        /// (PH-1, PH-3); «All off» leaves none, and going on then gives its message; «All on» and «Next» set the size attenuation
+        /// from the first photo and go on to the area page</summary>
         [Fact]
         public void The_ai_photo_history_takes_the_photos_found_and_wants_one()
         {
             var edit = (AiAlarmEditSeq)new AiAlarmSeq().EditSeq;
             edit.Config = AiConfigs().Single(x => x.Id == "AI-2");
             edit.Config.PhotoIds = new List<string>();
-            using (var form = new Form())
+            edit.Config.SizeAttenuation = 8;
+            using (var form = new Form { ClientSize = new System.Drawing.Size(800, 600) })
             {
-                var page = new RemoteCameraPlugin.AiAlarms.HistoryPage { Tag = edit };
-                form.Controls.Add(page);
+                var frame = new Ralvero.Common.UI.NavigationFrame { Dock = DockStyle.Fill };
+                form.Controls.Add(frame);
                 form.Show();
+                var page = new RemoteCameraPlugin.AiAlarms.HistoryPage { Tag = edit };
+                frame.Navigate(page);
                 WaitFor(() => edit.Config.PhotoIds.Count > 0);
                 Assert.Equal(new[] { "PH-1", "PH-3" }, edit.Config.PhotoIds.OrderBy(x => x));
                 Click(page, "btnAllOff");
                 Assert.Empty(edit.Config.PhotoIds);
                 Assert.Equal("Search and select the photos to learn.", Assert.ThrowsAny<Exception>(() => page.GoForward()).Message);
+                // all taken again, «Next» sets the size attenuation from the first photo's size (64 px: 1/1) and goes on to the area
+                Click(page, "btnAllOn");
+                page.GoForward();
+                Assert.Equal(1, edit.Config.SizeAttenuation);
+                Assert.IsType<RemoteCameraPlugin.AiAlarms.AreaRectPage>(frame.CurrentPage);
             }
         }
     
