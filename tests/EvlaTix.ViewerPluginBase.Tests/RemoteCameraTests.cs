@@ -681,5 +681,29 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("The setting being edited is not saved. Close anyway?", asked.Trim());
             Assert.True(stayed);
         }
+    
+        /// <summary>The chip detection wizard's last page saves the config with what its analysis counted: the base photo's edges
+        /// in the area are stored with it, beside the division set on the analysis page</summary>
+        [Fact]
+        public void The_chip_config_is_saved_with_its_base_edge_counts()
+        {
+            var seq = new ChipDetectionSeq();
+            var edit = (ChipDetectionEditSeq)seq.EditSeq;
+            edit.Config = Service.GetChipDetectionConfigs(new GalleVio.ServiceArgses.GetChipDetectionConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            edit.Config.Division = 8;
+            edit.Analyze();
+            var counted = edit.Config.BaseEdgeCounts.ToList();
+            using (var form = new Form())
+            {
+                var page = new RemoteCameraPlugin.ParamPage { Tag = edit };
+                form.Controls.Add(page);
+                form.Show();
+                Click(page, "btnSave");
+            }
+            var stored = Service.GetChipDetectionConfigs(new GalleVio.ServiceArgses.GetChipDetectionConfigArgs { McIds = new List<string> { "mc-001" } }).Single();
+            Assert.Equal(8, stored.Division);
+            Assert.Equal(counted, stored.BaseEdgeCounts);
+            Assert.True(counted.Single() > 0);
+        }
     }
 }
