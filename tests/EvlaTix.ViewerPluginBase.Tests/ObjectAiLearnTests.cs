@@ -173,30 +173,158 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(2, Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single().AnnotatedCount);
         }
 
+        /// <summary>
+        /// LearnPage's «Start learning» ends in CommonSeq.StartLearning: its start request, then the close of the
+        /// sequence's LearningForm, which Mono cannot make (its ElementHost), and which the first commit's code never
+        /// does without. The request is made here as StartLearning makes it.
+        /// </summary>
+        static void StartLearning(CommonSeq seq) => seq.Service.StartObjectAiLearning(seq.Project.ProjectId);
+
+        /// <summary>The server's learning moves on (it is not rebuilt): the project's row says so</summary>
+        void Learned(string projectId)
+        {
+            var rows = Path.Combine(DataDir, "object_ai_learnings.csv");
+            File.WriteAllLines(rows, File.ReadAllLines(rows).Select(x => x.StartsWith(projectId) ? string.Join(",", x.Split(',').Take(2)) + ",Learned,100,2026-12-15T09:00:00+00:00,2026-12-15T10:00:00+00:00,,yolox_sample" : x));
+        }
+
+        ObjectAiLearnResult Result(string projectId) => Assert.Single(Service.GetObjectAiLearnResults(new GetObjectAiLearnResultsArgs { ProjectIds = { projectId } }));
+
+        /// <summary>A value typed into a box of the page, as the user leaves it</summary>
+        static void Enter(Control page, string name, string text) => Type(page.FindForm(), name, text);
+
         [Fact]
-        public void Learning_starts_on_the_server_moves_on_as_its_row_says_and_the_learned_model_is_read()
+        public void Learning_with_too_few_images_to_validate_is_refused_and_started_on_the_server_the_learned_model_is_downloaded()
         {
             var (seq, frame) = Annotated();
-            // LearnPage's «Start learning»: the sequence starts it, then closes its LearningForm (not made under Mono)
-            Assert.IsType<NullReferenceException>(Record.Exception(() => Click(frame.CurrentPage, "btnLearn")));
-            Assert.True(seq.Project.LearnCond.IsLearnStarted);
-            var result = Assert.Single(Service.GetObjectAiLearnResults(new GetObjectAiLearnResultsArgs { ProjectIds = { seq.Project.ProjectId } }));
-            Assert.Equal((ObjectAiLearnState.Learning, 0), (result.State, result.EpochProgress));
+            var page = (LearnPage)frame.CurrentPage;
+            // 0.4 of the two images trains none
+            Enter(page, "numRatio", "0.4");
+            Assert.Equal("Both the training and the validation data need at least one annotated image.", Error(() => Click(page, "btnLearn")));
+            Assert.Empty(Service.GetObjectAiLearnResults(new GetObjectAiLearnResultsArgs { ProjectIds = { seq.Project.ProjectId } }));
+
+            Enter(page, "numRatio", "0.5");
+            page.GoForward();
+            Assert.Equal(0.5, Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single().LearnCond.TrainDataRatio);
+            StartLearning(seq);
+            Assert.Equal((ObjectAiLearnState.Learning, 0), (Result(seq.Project.ProjectId).State, Result(seq.Project.ProjectId).EpochProgress));
 
             ResultForm.Show(seq.Project.ProjectId);
             Assert.Equal("Learning...", Named<Label>(Forms.Last(), "lblPageTitle").Text);
 
-            // the server's learning ends: its row says so, with the learned model's files
-            var rows = Path.Combine(DataDir, "object_ai_learnings.csv");
-            File.WriteAllLines(rows, File.ReadAllLines(rows).Select(x => x.StartsWith(seq.Project.ProjectId) ? string.Join(",", x.Split(',').Take(2)) + ",Learned,100,2026-12-15T09:00:00+00:00,2026-12-15T10:00:00+00:00,,yolox_sample" : x));
+            Learned(seq.Project.ProjectId);
             ResultForm.Show(seq.Project.ProjectId);
             var form = (ResultForm)Forms.Last();
             Assert.Equal(("Learning completed", "Epoch 100 / 100"), (Named<Label>(form, "lblPageTitle").Text, Named<Label>(form, "lblEpochProgress").Text));
 
-            // «Download» (ONNX) asks where to save through Mono's file dialog, which takes minutes here: its read is checked
-            var model = Service.ReadObjectAiLearnModelFile(new ReadObjectAiLearnModelFileArgs { ProjectId = seq.Project.ProjectId, FileType = ObjectAiLearnModelFileType.Onnx });
-            Assert.Equal("Bolts.onnx", model.FileName);
-            Assert.Equal(File.ReadAllBytes(Path.Combine(DataDir, "object_ai", "models", "yolox_sample.onnx")), model.Bytes);
+            // «Download» (ONNX): the file dialog answered with a path of the document folder
+            var file = Path.Combine(DataDir, "model.onnx");
+            Play(() => Click(form, "btnDlOnnx"), FileDialog(file));
+            Assert.Equal(File.ReadAllBytes(Path.Combine(DataDir, "object_ai", "models", "yolox_sample.onnx")), File.ReadAllBytes(file));
+        }
+
+        /// <summary>The file dialog: the file's path typed as its name, then «Save»</summary>
+        static (Func<Form, bool>, Action<Form>) FileDialog(string file) => (x => x.GetType().Name == "DialogForm", f =>
+        {
+            Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+            Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+        });
+
+        /// <summary>The managed projects' page of a ManageProjectSeq, its list read from the server</summary>
+        (ManageProjectSeq seq, NavigationFrame frame, ManageProjectPage page, DataGridView dgv) Managed()
+        {
+            var seq = Seq<ManageProjectSeq>();
+            var frame = Show(seq, new ManageProjectPage());
+            var page = (ManageProjectPage)frame.CurrentPage;
+            return (seq, frame, page, Named<DataGridView>(page, "dgv"));
+        }
+
+        [Fact]
+        public void A_managed_project_is_found_by_name_given_an_image_re_annotated_and_learned_again()
+        {
+            var (learned, _) = Annotated();
+            StartLearning(learned);
+            Learned(learned.Project.ProjectId);
+            var firstLearning = Result(learned.Project.ProjectId).LearnId;
+
+            var (seq, frame, page, dgv) = Managed();
+            Enter(page, "txtSearchName", "nut");
+            Click(page, "btnSearch");
+            Assert.Equal(0, dgv.RowCount);
+            Enter(page, "txtSearchName", "bol");
+            Click(page, "btnSearch");
+            var row = Assert.Single(dgv.Rows.Cast<DataGridViewRow>());
+            Assert.Equal(("Bolts", 2, "100%", "Learned"), ((string)row.Cells["colProjectName"].Value, (int)row.Cells["colImageCount"].Value, (string)row.Cells["colAnnotated"].Value, (string)row.Cells["colState"].Value));
+
+            // «Edit project»: a third image uploaded on its upload page
+            row.Selected = true;
+            Click(page, "btnEdit");
+            var upload = Assert.IsType<UploadPage>(frame.CurrentPage);
+            var more = Directory.CreateDirectory(Path.Combine(DataDir, "more")).FullName;
+            File.Copy(Path.Combine(Folder, "a.jpg"), Path.Combine(more, "c.jpg"));
+            Enter(upload, "txtFolder", more);
+            Play(() => Click(upload, "btnUpload"), Ok());
+            Assert.Equal(3, seq.Project.ImageCount);
+            upload.GoForward();
+            ((AnnotationConfigPage)frame.CurrentPage).GoForward();
+
+            // on the annotation page a.jpg is marked as showing no object, the new image gets a box
+            var annotation = Assert.IsType<AnnotationPage>(frame.CurrentPage);
+            for (var i = 0; i < 100 && !Named<Button>(annotation, "btnDeleteFile").Enabled; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(20); }
+            string asked = null;
+            Play(() => Named<CheckBox>(annotation, "chkIsNoObject").Checked = true, Ok(x => asked = x));
+            Assert.Contains("Remove the boxes of this image", asked);
+            Click(annotation, "btnNextFile");
+            Click(annotation, "btnNextFile");
+            Assert.Equal("3 / 3 : c.jpg", Named<Label>(annotation, "lblInfo").Text);
+            Click(annotation, "btnAdd");
+            annotation.GoForward();
+            Assert.IsType<LearnPage>(frame.CurrentPage);
+            var images = Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = seq.Project.ProjectId }).ToDictionary(x => x.LocalFileName);
+            Assert.Equal((true, 0, 1, 1), (images["a.jpg"].AnnotInfo.IsNoObject, images["a.jpg"].AnnotInfo.Labels.Count, images["b.jpg"].AnnotInfo.Labels.Count, images["c.jpg"].AnnotInfo.Labels.Count));
+
+            // learned again: the server starts a new learning from epoch 0
+            StartLearning(seq);
+            var again = Result(seq.Project.ProjectId);
+            Assert.Equal((ObjectAiLearnState.Learning, 0, 3), (again.State, again.EpochProgress, again.AnnotatedCount));
+            Assert.NotEqual(firstLearning, again.LearnId);
+        }
+
+        [Fact]
+        public void A_managed_project_learning_opens_its_result_which_cancels_it_and_is_not_deleted_meanwhile()
+        {
+            var (learning, _) = Annotated();
+            StartLearning(learning);
+            var (_, _, page, dgv) = Managed();
+            dgv.Rows[0].Selected = true;
+            Assert.Equal("Learning", dgv.Rows[0].Cells["colState"].Value);
+            Assert.False(Named<Button>(page, "btnDelete").Enabled);
+
+            Click(page, "btnResult");
+            var form = Assert.IsType<ResultForm>(Forms.Last());
+            Assert.Equal("Learning...", Named<Label>(form, "lblPageTitle").Text);
+            string asked = null;
+            Play(() => Click(form, "btnCancel"), Ok(x => asked = x));
+            Assert.Contains("Cancel the learning?", asked);
+            Assert.Equal(ObjectAiLearnState.Cancelling, Result(learning.Project.ProjectId).State);
+            Assert.Equal("Cancelling the learning...", Named<Label>(form, "lblPageTitle").Text);
+
+            Click(page, "btnSearch");
+            dgv.Rows[0].Selected = true;
+            Assert.True(Named<Button>(page, "btnDelete").Enabled);
+        }
+
+        [Fact]
+        public void Deleting_a_managed_project_asks_with_its_name_and_removes_it_with_its_images()
+        {
+            var (made, _) = NewProjectWithImages();
+            var (_, _, page, dgv) = Managed();
+            dgv.Rows[0].Selected = true;
+            string asked = null;
+            Play(() => Click(page, "btnDelete"), Ok(x => asked = x));
+            Assert.Contains("Delete the project Bolts?", asked);
+            Assert.Equal(0, dgv.RowCount);
+            Assert.Empty(Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()));
+            Assert.False(Directory.Exists(Path.Combine(DataDir, "object_ai", "images", made.Project.ProjectId)));
         }
     }
 }

@@ -14,8 +14,8 @@ namespace GalleVio.SqlServerModel
         public List<ObjectAiLearnTagInfo> Tags { get; set; } = new List<ObjectAiLearnTagInfo>();
         public int EpochNum { get; set; } = 100;
         public int BatchSize { get; set; } = 16;
-        /// <summary>Share of the images used for training, in percent; the rest validate</summary>
-        public int TrainDataRatio { get; set; } = 80;
+        /// <summary>Share of the images used for training (0.8: the first 80 %); the rest validate</summary>
+        public double TrainDataRatio { get; set; } = 0.8;
         public bool UseShuffle { get; set; } = true;
         /// <summary>Brightness is learned as a tag of its own, kept first in Tags</summary>
         public bool UseBrightness
@@ -33,12 +33,12 @@ namespace GalleVio.SqlServerModel
         public ObjectAiLearnTagInfo BrightTag => Tags.FirstOrDefault(x => x.TagType.IsBright()) ?? new ObjectAiLearnTagInfo { Name = "Brightness", TagType = ObjectAiLearnTagType.Bright };
         public bool IsLearnStarted { get; set; }
 
-        public Range<int> TrainDataRatioRange => new Range<int>(1, 99);
+        public Range<double> TrainDataRatioRange => new Range<double>(0.01, 0.99);
         public Range<int> EpochNumRange => new Range<int>(1, 1000);
         public Range<int> BatchSizeRange => new Range<int>(1, 256);
 
-        /// <summary>How many of the annotated images train (the rest validate): 80 % of 10 is 8</summary>
-        public int CalcTrainCount(int annotatedCount) => annotatedCount * TrainDataRatio / 100;
+        /// <summary>How many of the annotated images train (the rest validate): 0.8 of 10 is 8</summary>
+        public int CalcTrainCount(int annotatedCount) => (int)(annotatedCount * (decimal)TrainDataRatio);
 
         public ObjectAiLearnTagInfo AddTag(string name)
         {
@@ -75,7 +75,7 @@ namespace GalleVio.SqlServerModel
                 flow.Add(x => x.Tags, new List<ObjectAiLearnTagInfo>());
                 flow.Add(x => x.EpochNum, 100);
                 flow.Add(x => x.BatchSize, 16);
-                flow.Add(x => x.TrainDataRatio, 80);
+                flow.Add(x => x.TrainDataRatio, 0.8);
                 flow.Add(x => x.UseShuffle, true);
                 flow.Add(x => x.IsLearnStarted, false);
                 return flow;

@@ -20,7 +20,7 @@ namespace EvlaTix.ObjectAiLearnPlugin.Pages
 
         public PageBase()
         {
-            Editor = new Editor(ConfigToCtl, CtlToConfig, () => { });
+            Editor = new Editor(ConfigToCtl, CtlToConfig, () => Seq?.Validate());
         }
 
         /// <summary>Called by LearningForm as the page is navigated to</summary>
