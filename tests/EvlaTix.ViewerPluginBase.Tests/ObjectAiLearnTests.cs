@@ -290,6 +290,26 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_managed_projects_images_not_annotated_are_picked_and_deleted_and_with_none_left_it_goes_no_further()
+        {
+            var (made, _) = NewProjectWithImages();
+            var (_, frame, page, dgv) = Managed();
+            dgv.Rows[0].Selected = true;
+            Click(page, "btnEdit");
+            var upload = Assert.IsType<UploadPage>(frame.CurrentPage);
+            var images = Named<DataGridView>(upload, "dgv");
+            Assert.Equal(2, images.RowCount);
+
+            images.ContextMenuStrip.Items.Find("menuSelectNotAnnotated", true).Single().PerformClick();
+            string asked = null;
+            Play(() => Click(upload, "btnDelete"), Ok(x => asked = x));
+            Assert.Contains("Delete 2 images?", asked);
+            Assert.Equal(0, images.RowCount);
+            Assert.Empty(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }));
+            Assert.Equal("Upload at least one image.", Error(upload.GoForward));
+        }
+
+        [Fact]
         public void A_managed_project_learning_opens_its_result_which_cancels_it_and_is_not_deleted_meanwhile()
         {
             var (learning, _) = Annotated();
