@@ -310,6 +310,36 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_managed_projects_label_named_twice_is_refused_and_a_label_in_use_removed_with_its_boxes()
+        {
+            var (made, _) = Annotated();
+            var (_, frame, page, dgv) = Managed();
+            dgv.Rows[0].Selected = true;
+            Click(page, "btnEdit");
+            ((UploadPage)frame.CurrentPage).GoForward();
+            var config = Assert.IsType<AnnotationConfigPage>(frame.CurrentPage);
+            var labels = Named<DataGridView>(config, "dgv");
+
+            Click(config, "btnAdd");
+            labels.Rows[1].Cells["colName"].Value = "bolt";
+            Assert.Equal("Each label needs a name, and no two labels may have the same name.", Error(config.GoForward));
+            // renamed, the cell left as the user leaves it
+            labels.CurrentCell = labels.Rows[1].Cells["colName"];
+            labels.CurrentCell.Value = "nut";
+            labels.CurrentCell = labels.Rows[0].Cells["colName"];
+
+            labels.Rows[0].Selected = true;
+            string asked = null;
+            Play(() => Click(config, "btnRemove"), Ok(x => asked = x));
+            Assert.Contains("The label bolt is used by annotated images", asked);
+            config.GoForward();
+            Assert.IsType<AnnotationPage>(frame.CurrentPage);
+            var project = Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single();
+            Assert.Equal(("nut", 0), (Assert.Single(project.LearnCond.Tags).Name, project.AnnotatedCount));
+            Assert.All(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }), x => Assert.Empty(x.AnnotInfo.Labels));
+        }
+
+        [Fact]
         public void A_managed_project_learning_opens_its_result_which_cancels_it_and_is_not_deleted_meanwhile()
         {
             var (learning, _) = Annotated();
