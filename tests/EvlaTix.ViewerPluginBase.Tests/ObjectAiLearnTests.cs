@@ -138,6 +138,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new Size(160, 120), frame.Size);
 
             Assert.Equal("No images or videos were found in the folder.", Error(() => seq.UploadFiles(new UploadConfig { FolderPath = Path.Combine(DataDir, "plugins") })));
+
+            // a second new project may not take its name
+            var second = (NewProjectPage)Show(Seq<NewProjectSeq>(), new NewProjectPage()).CurrentPage;
+            Named<TextBox>(second, "txtProjectName").Text = "Bolts";
+            Assert.Equal("A project named Bolts already exists.", Error(second.GoForward));
+            Assert.Single(Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()));
         }
 
         /// <summary>The new project's labels set (AnnotationConfigPage) and a box added on each image (AnnotationPage), on to the learning page</summary>
