@@ -7,6 +7,7 @@ using EvlaTix.AbnormalDetectionAiPlugin.Results.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
+using GalleVio;
 using GalleVio.Ai;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin
@@ -21,6 +22,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
         /// <summary>The learning result shown (empty until one is picked)</summary>
         public LearningResult Result { get; private set; } = new LearningResult();
+
+        /// <summary>The model of a finished result (whether its conversion for the machine failed)</summary>
+        public LearningModelInfo ModelInfo { get; private set; } = new LearningModelInfo();
 
         /// <summary>The machine of the result (null when the user does not see it)</summary>
         public MachineInfo Mc => Program.Viewer.MachineInfos.FirstOrDefault(x => x.McId == Result.Info.Mc?.McId);
@@ -60,8 +64,26 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             // A result the server does not hold leaves the one shown as it is
             if (result.Valid.Not()) { Program.ThrowException(ResStr(4)); }
             Result = result;
+            ReadModelInfo();
             Form?.Draw();
         }
+
+        void ReadModelInfo() =>
+            ModelInfo = Result.Info.IsBusy || Result.Info.IsFailed ? new LearningModelInfo() : Program.Viewer.Service.GetAiLearningModelInfo(Key);
+
+        LearningResultKey Key => new LearningResultKey(Result.Info.Name, Result.Info.No, Result.Info.Id);
+
+        /// <summary>Reads the result shown again from the server: its threshold and inference setting as stored</summary>
+        public void ResetResult()
+        {
+            var result = Program.Viewer.Service.GetAiLearningResult(Key);
+            if (result.Valid.Not()) { Program.ThrowException(ResStr(4)); }
+            Result = result;
+            ReadModelInfo();
+        }
+
+        /// <summary>Stores the threshold and the inference setting of the result shown on the server</summary>
+        public void UploadResult() => Program.Viewer.Service.UpdateAiLearningResult(Result);
 
         /// <summary>The share file of the result shown (its key and machine)</summary>
         public ResultShareConfig ShareConfig() => new ResultShareConfig

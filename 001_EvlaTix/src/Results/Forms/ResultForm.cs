@@ -11,7 +11,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
 {
     /// <summary>
     /// The AI result viewer: «Select» picks a learning result, «Share» writes its share file; the page of its state fills the form (none picked:
-    /// EmptyPage, learning: RunningPage, failed: FailedPage).
+    /// EmptyPage, learning: RunningPage, failed: FailedPage, finished: ResultPage).
     /// </summary>
     internal class ResultForm : MdiChildFormBase
     {
@@ -51,14 +51,20 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
                 result.Valid.Not() ? new EmptyPage() :
                 result.Info.IsFailed ? new FailedPage() :
                 result.Info.IsBusy ? new RunningPage() :
-                // Next: ResultPage (the threshold, confusion matrix and item grid) is out of the build yet
-                new EmptyPage();
+                new ResultPage();
             page.Seq = Seq;
             page.Dock = DockStyle.Fill;
             var old = navigationFrame.CurrentPage;
             navigationFrame.Navigate(page);
             old?.Dispose();
             page.Draw();
+        }
+
+        /// <summary>Enables the tool buttons (the result page disables them while it works)</summary>
+        public void SetChildControlsEnabled(bool enabled)
+        {
+            btnSelect.Enabled = enabled;
+            btnShare.Enabled = enabled && Seq.Result.Valid;
         }
 
         static string ResStr(int no) => ViewerPlugin.ResStr.Get(nameof(ResultForm), no);

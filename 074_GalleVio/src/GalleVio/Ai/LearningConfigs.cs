@@ -152,7 +152,7 @@ namespace GalleVio.Ai
     /// One learning input: a process end, or for CSV sources a file, with the period it covers and
     /// the abnormality score the model gave it.
     /// </summary>
-    public class LearningItem : ConfigBase
+    public partial class LearningItem : ConfigBase
     {
         public string Key { get; set; } = "";
         public LearningItemProcessEnd ProcessEnd { get; set; } = new LearningItemProcessEnd();

@@ -4,12 +4,8 @@ using System.Linq;
 using System.Windows.Forms;
 using Ralvero.Common;
 using Ralvero.Common.Data;
-using Ralvero.Common.Linq.Fluent;
 using Ralvero.Common.UI;
-using EvlaTix.AbnormalDetectionAiPlugin.ResultPages;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using EvlaTix.KMLib.Controls;
-using EvlaTix.KMLib.Extensions;
 using JetBrains.Annotations;
 using GalleVio.Ai;
 

@@ -6,6 +6,7 @@ using System.Windows.Forms;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.AbnormalDetectionAiPlugin.Results;
+using EvlaTix.AbnormalDetectionAiPlugin.Results.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
@@ -269,7 +270,8 @@ internal partial class ResultPage : ResultPageBase, IConfusionMatrixResult, ICon
 
 	private void btnWaveMatching_Click(object sender, EventArgs e) {
 		//波形合わせ設定
-		Seq.EditWaveMatching();
+		// Next issue: the wave matching edit comes with the wizard
+		// Seq.EditWaveMatching();
 		editor.Update(false);
 	}
 }

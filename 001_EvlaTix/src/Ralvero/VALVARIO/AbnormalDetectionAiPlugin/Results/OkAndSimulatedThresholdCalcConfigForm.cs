@@ -7,7 +7,6 @@ using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.Ai;
-using GalleVio.AiAlarms;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin.Results
 {

@@ -5,7 +5,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.Ai;
-using GalleVio.AiAlarms;
 using DockStyle = System.Windows.Forms.DockStyle;
 using Label = System.Windows.Forms.Label;
 using Panel = System.Windows.Forms.Panel;
