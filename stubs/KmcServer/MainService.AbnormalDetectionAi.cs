@@ -84,6 +84,7 @@ namespace KmcServer
                 result.RunningState.ElapsedTime = TimeSpan.FromSeconds(Num(5));
                 result.RunningState.ExpectedRemainingTime = TimeSpan.FromSeconds(Num(6));
             }
+            AddAiResultDetails(result);
             return result;
         }
 

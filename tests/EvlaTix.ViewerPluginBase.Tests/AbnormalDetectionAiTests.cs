@@ -111,6 +111,34 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.IsType<EmptyPage>(Page);
         }
 
+        /// <summary>Opens the viewer on a learning picked from «Select result», as the menu does</summary>
+        void SelectResult(string id)
+        {
+            new AiPlugin().GetMenuItems().Single(x => x.MenuId == AiPlugin.ResultMenuId).Action();
+            Play(() => Click(Form, "btnSelect"),
+                (Is<KmSelectForm<LearningResultInfo>>(), f =>
+                {
+                    var select = (KmSelectForm<LearningResultInfo>)f;
+                    select.SelectedValue = select.Items.Single(x => x.Value.Id == id).Value;
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }));
+        }
+
+        static string Cell(Control page, string name) => Named<Label>(page, name).Text.Replace("\n", " ");
+
+        [Fact]
+        public void A_finished_learning_selected_shows_its_confusion_matrix_at_its_threshold_and_its_items_judged()
+        {
+            SelectResult("AI-S1");
+            var page = Assert.IsType<ResultPage>(Page);
+            // threshold 0.5: OK items 0.21, 0.34, 0.55, 0.18 (one judged NG), NG items 0.92, 0.47 (one judged OK)
+            Assert.Equal(("3 (75.0%)", "1 (25.0%)", "1 (50.0%)", "1 (50.0%)"),
+                (Cell(page, "lblOkOk"), Cell(page, "lblOkNg"), Cell(page, "lblNgOk"), Cell(page, "lblNgNg")));
+            var grid = Named<DataGridView>(page, "grid");
+            Assert.Equal(new[] { "OK", "OK", "NG", "OK", "NG", "OK" }, grid.Rows.Cast<DataGridViewRow>().Take(6).Select(r => (string)r.Cells[4].Value));
+            Assert.Equal("AI driver not installed", Named<Label>(page, "lblInstall").Text);
+        }
+
         /// <summary>The user's press on the ratio bar (as 085's image anomaly AI offers it)</summary>
         class PressedRatioView : LearningRatioView
         {

@@ -129,7 +129,7 @@ namespace GalleVio.Ai
 
     public static class AiSimulatedNgTypeMixIn
     {
-        static EnumInfo<AiSimulatedNgType> Info { get; } = new EnumInfo<AiSimulatedNgType>(PipeApp.ResStr, nameof(AiSimulatedNgType));
+        static EnumInfo<AiSimulatedNgType> Info { get; } = new EnumInfo<AiSimulatedNgType>(PipeApp.ResStr, nameof(LearningItem));
 
         internal static readonly int[] ChangeLevelPers = { 10, 20, 50 };
 
