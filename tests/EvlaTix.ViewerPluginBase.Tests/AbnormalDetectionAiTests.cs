@@ -1,6 +1,9 @@
+using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Reflection;
+using System.Threading;
 using System.Windows.Forms;
 using EvlaTix.AbnormalDetectionAiPlugin;
 using EvlaTix.AbnormalDetectionAiPlugin.Learnings;
@@ -137,6 +140,40 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var grid = Named<DataGridView>(page, "grid");
             Assert.Equal(new[] { "OK", "OK", "NG", "OK", "NG", "OK" }, grid.Rows.Cast<DataGridViewRow>().Take(6).Select(r => (string)r.Cells[4].Value));
             Assert.Equal("AI driver not installed", Named<Label>(page, "lblInstall").Text);
+        }
+
+        /// <summary>Runs the opening of a page's menu (KmContextMenu), its item of the text picked, the windows it opens played by the steps</summary>
+        static void PickMenu(System.Action open, string text, params (Func<Form, bool> isIt, Action<Form> act)[] steps) =>
+            Play(() =>
+            {
+                open();
+                var end = DateTime.Now.AddSeconds(30);
+                do { Application.DoEvents(); Thread.Sleep(10); }
+                while (DateTime.Now < end && Application.OpenForms.OfType<Form>().Any(x => x.Visible && (x is KmContextMenu || x.Modal)));
+            }, new (Func<Form, bool>, Action<Form>)[] { (Is<KmContextMenu>(), m => ((KmContextMenu)m).Buttons.First(x => x.Text == text).PerformClick()) }.Concat(steps).ToArray());
+
+        [Fact]
+        public void An_items_detail_draws_its_trends_with_the_spans_over_the_threshold_in_the_order_chosen_and_back_returns()
+        {
+            SelectResult("AI-S1");
+            var grid = Named<DataGridView>(Page, "grid");
+            grid.CurrentCell = grid.Rows[4].Cells[0];
+            PickMenu(() => typeof(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(grid, new object[] { new DataGridViewCellEventArgs(0, 4) }), "Detail");
+            var page = Assert.IsType<DetailResultPage>(Page);
+            Assert.Equal(("2026/11/24 08:00:00", "00:52:00", "NG", "NG"),
+                (Named<Label>(page, "lblStartDate").Text, Named<Label>(page, "lblSpan").Text, Named<Label>(page, "lblGroup").Text, Named<Label>(page, "lblJudge").Text));
+            var trends = Find<LearningResultTrendGraph>(page).ToList();
+            // the whole item's abnormality 0.10 0.20 0.62 0.92 0.70 0.30 0.15 0.55 0.61 0.20 a second reaches 0.5 in seconds 2-4 and 7-8
+            var total = trends.Single(x => x.ChIndex < 0);
+            Assert.Equal(new[] { (2d, 4d), (7d, 8d) }, total.NgXRanges.Select(x => (x.Min, x.Max)));
+            Assert.All(trends, x => Assert.Equal(2, x.NgXRanges.Count));
+            // ascending by the largest abnormality: channel 1 (0.70), then the whole item and channel 0 (0.92 both)
+            var sort = Named<ComboBox>(page, "cboSort");
+            sort.SelectedIndex = sort.Items.Cast<object>().ToList().FindIndex(x => x.ToString() == "Abnormality ascending");
+            Assert.Equal(new[] { 1, -1, 0 }, Find<LearningResultTrendGraph>(page).Select(x => x.ChIndex));
+            Click(Form, "btnBack");
+            Assert.IsType<ResultPage>(Page);
         }
 
         /// <summary>The user's press on the ratio bar (as 085's image anomaly AI offers it)</summary>

@@ -10,7 +10,7 @@ using EvlaTix.KMLib.ShareConfigs;
 namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
 {
     /// <summary>
-    /// The AI result viewer: «Select» picks a learning result, «Share» writes its share file; the page of its state fills the form (none picked:
+    /// The AI result viewer: «Select» picks a learning result, «Share» writes its share file, «Back» leaves a page the shown one opened; the page of its state fills the form (none picked:
     /// EmptyPage, learning: RunningPage, failed: FailedPage, finished: ResultPage).
     /// </summary>
     internal class ResultForm : MdiChildFormBase
@@ -19,6 +19,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
 
         readonly NavigationFrame navigationFrame = new NavigationFrame { Dock = DockStyle.Fill, Name = "navigationFrame" };
         readonly KmButton btnSelect = new KmButton { Name = "btnSelect", Dock = DockStyle.Left, Width = 160 };
+        readonly KmButton btnBack = new KmButton { Name = "btnBack", Dock = DockStyle.Left, Width = 120, Visible = false };
         readonly KmButton btnShare = new KmButton { Name = "btnShare", Dock = DockStyle.Right, Width = 160 };
         readonly Label lblName = new Label { Name = "lblName", Dock = DockStyle.Fill, TextAlign = System.Drawing.ContentAlignment.MiddleLeft };
 
@@ -32,8 +33,18 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
             btnSelect.Click += (s, e) => Skin.ExceptionMsg(Seq.Select);
             btnShare.Text = ResStr(3);
             btnShare.Click += (s, e) => Skin.ExceptionMsg(() => Seq.ShareConfig().OutputShareConfig());
+            btnBack.Text = ResStr(4);
+            btnBack.Click += (s, e) => ((PageBase)navigationFrame.CurrentPage).GoBack();
+            navigationFrame.Navigated += (s, e) =>
+            {
+                var page = (PageBase)navigationFrame.CurrentPage;
+                btnBack.Visible = navigationFrame.CanGoBack && page.CanUsePrevButton;
+                // A page the shown one opens (an item's detail) shows the same learning
+                if (page is ResultPageBase { Seq: null } opened) { opened.Seq = Seq; opened.Draw(); }
+            };
             ConfigPanelVisible = false;
             pnlTool.Controls.Add(lblName);
+            pnlTool.Controls.Add(btnBack);
             pnlTool.Controls.Add(btnSelect);
             pnlTool.Controls.Add(btnShare);
             pnlMain.Controls.Add(navigationFrame);
@@ -54,9 +65,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Results.Forms
                 new ResultPage();
             page.Seq = Seq;
             page.Dock = DockStyle.Fill;
-            var old = navigationFrame.CurrentPage;
             navigationFrame.Navigate(page);
-            old?.Dispose();
+            navigationFrame.ClearBack();
+            btnBack.Visible = false;
             page.Draw();
         }
 
