@@ -10,6 +10,7 @@ using System.Linq;
 using System.ServiceModel;
 using GalleVio;
 using GalleVio.Ai;
+using GalleVio.ServerConfigs;
 
 namespace KmcServer
 {
@@ -29,6 +30,7 @@ namespace KmcServer
         /// <summary># Id,InferenceEnabled,ModelConvertError</summary>
         string[] AiModelRow(string id) => CsvRows(AiModelsPath).FirstOrDefault(r => r[0] == id);
 
+        /// <summary>The result's details; its evaluation values computed from its labelled items at its threshold</summary>
         void AddAiResultDetails(LearningResult result)
         {
             var id = result.Info.Id;
@@ -52,6 +54,21 @@ namespace KmcServer
                 item.Chs[ch].Ys = ys;
                 item.Chs[ch].MaxY = ys.Max();
             }
+            // The largest abnormality of the OK and NG items: median, sample deviation and variance, skewness and excess
+            // kurtosis (of the population's moments), and the F value of their judge at the threshold (NG the positives)
+            var values = result.Items.Where(x => !result.Config.IsExceptKey(x.Key)).Select(x => x.MaxY).OrderBy(x => x).ToList();
+            if (values.Count < 2) { return; }
+            int n = values.Count, tp = result.GetItemCount(false, false), fp = result.GetItemCount(true, false), fn = result.GetItemCount(false, true);
+            var mean = values.Average();
+            double Moment(int k) => values.Average(x => Math.Pow(x - mean, k));
+            var variance = Moment(2) * n / (n - 1);
+            var evaluation = result.Info.EvaluationValues;
+            evaluation[AiEvaluationValueType.Median] = n % 2 == 1 ? values[n / 2] : (values[n / 2 - 1] + values[n / 2]) / 2;
+            evaluation[AiEvaluationValueType.Variance] = variance;
+            evaluation[AiEvaluationValueType.Sd] = Math.Sqrt(variance);
+            evaluation[AiEvaluationValueType.Skewness] = Moment(3) / Math.Pow(Moment(2), 1.5);
+            evaluation[AiEvaluationValueType.Kurtosis] = Moment(4) / Math.Pow(Moment(2), 2) - 3;
+            evaluation[AiEvaluationValueType.FScore] = tp == 0 ? 0 : 2.0 * tp / (2 * tp + fp + fn);
         }
 
         public LearningModelInfo GetAiLearningModelInfo(string loginKey, LearningResultKey key)

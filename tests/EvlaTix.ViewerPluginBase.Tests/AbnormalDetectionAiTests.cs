@@ -143,14 +143,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         /// <summary>Runs the opening of a page's menu (KmContextMenu), its item of the text picked, the windows it opens played by the steps</summary>
-        static void PickMenu(System.Action open, string text, params (Func<Form, bool> isIt, Action<Form> act)[] steps) =>
+        static void PickMenu(System.Action open, string text, params (Func<Form, bool> isIt, Action<Form> act)[] steps)
+        {
+            var left = steps.Length + 1;
+            var all = new (Func<Form, bool> isIt, Action<Form> act)[] { (Is<KmContextMenu>(), m => m.BeginInvoke((System.Action)(() => ((KmContextMenu)m).Buttons.First(x => x.Text == text).PerformClick()))) }
+                .Concat(steps).Select(x => (x.isIt, (Action<Form>)(f => { left--; x.act(f); }))).ToArray();
             Play(() =>
             {
                 open();
                 var end = DateTime.Now.AddSeconds(30);
                 do { Application.DoEvents(); Thread.Sleep(10); }
-                while (DateTime.Now < end && Application.OpenForms.OfType<Form>().Any(x => x.Visible && (x is KmContextMenu || x.Modal)));
-            }, new (Func<Form, bool>, Action<Form>)[] { (Is<KmContextMenu>(), m => ((KmContextMenu)m).Buttons.First(x => x.Text == text).PerformClick()) }.Concat(steps).ToArray());
+                while (DateTime.Now < end && left > 0);
+                Application.DoEvents();
+            }, all);
+        }
 
         [Fact]
         public void An_items_detail_draws_its_trends_with_the_spans_over_the_threshold_in_the_order_chosen_and_back_returns()
@@ -174,6 +180,59 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new[] { 1, -1, 0 }, Find<LearningResultTrendGraph>(page).Select(x => x.ChIndex));
             Click(Form, "btnBack");
             Assert.IsType<ResultPage>(Page);
+        }
+
+        [Fact]
+        public void The_evaluation_values_show_the_models_statistics_of_its_items()
+        {
+            SelectResult("AI-S1");
+            Play(() => Click(Page, "btnEvaluationValueShow"), (Is<EvaluationValueForm>(), f =>
+            {
+                var rows = Named<DataGridView>(f, "grid").Rows.Cast<DataGridViewRow>().ToDictionary(r => (string)r.Cells[0].Value, r => ((string)r.Cells[1].Value, (string)r.Cells[3].Value));
+                // the items' 0.18 0.21 0.34 0.47 0.55 0.92: median (0.34 + 0.47) / 2; at 0.5 one NG item found, one missed, one OK item taken as NG
+                Assert.Equal(("0.405", "-"), rows["Median"]);
+                Assert.Equal(("0.500", "-"), rows["F value"]);
+                f.Close();
+            }));
+        }
+
+        const string OkAndSimulated = "Threshold from the OK and simulated NG data";
+
+        [Fact]
+        public void The_threshold_from_the_ok_and_simulated_items_of_the_levels_chosen_judges_again_and_is_saved()
+        {
+            SelectResult("AI-S1");
+            PickMenu(() => Click(Page, "btnThresholdCalc"), OkAndSimulated, (Is<OkAndSimulatedThresholdCalcConfigForm>(), f =>
+            {
+                var gain = Find<OkAndSimulatedThresholdCalcItemConfigEditor>(f).Single(x => x.Type == AiSimulatedNgType.Gain);
+                Named<CheckBox>(gain, "chkUse").Checked = true;
+                Named<Ralvero.Common.UI.MultiTrackBar>(gain, "trackChangeLevel").First.Value = 1;
+                Click(f, "btnOk");
+            }));
+            // Gain from level 1 on: the simulated 0.81 (not 0.52 of level 0); midway from the largest OK item 0.55
+            Assert.Equal(0.68, (double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, 6);
+            Assert.Equal(("4 (100.0%)", "1 (50.0%)"), (Cell(Page, "lblOkOk"), Cell(Page, "lblNgNg")));
+            Click(Page, "btnAbnormalThresholdSave");
+            var end = DateTime.Now.AddSeconds(30);
+            while (DateTime.Now < end && !File.ReadAllText(Path.Combine(DataDir, "ai_learning_runs.csv")).Contains("AI-S1,Completed,0.68,")) { Application.DoEvents(); Thread.Sleep(10); }
+            Assert.Contains("AI-S1,Completed,0.68,", File.ReadAllText(Path.Combine(DataDir, "ai_learning_runs.csv")));
+        }
+
+        [Fact]
+        public void The_ok_and_simulated_threshold_without_a_type_chosen_gives_its_message()
+        {
+            SelectResult("AI-S1");
+            var messages = new List<string>();
+            PickMenu(() => Click(Page, "btnThresholdCalc"), OkAndSimulated, (Is<OkAndSimulatedThresholdCalcConfigForm>(), f =>
+            {
+                // the error the OK button throws, whose message the viewer's error box shows; the dialog stays open
+                try { Click(f, "btnOk"); }
+                catch (Exception ex) { messages.Add(ex.Message); }
+                Assert.True(f.Visible);
+                Click(f, "btnCancel");
+            }));
+            Assert.Contains("Choose a simulated NG type to use.", messages.Single());
+            Assert.Equal(0.5, (double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, 6);
         }
 
         /// <summary>The user's press on the ratio bar (as 085's image anomaly AI offers it)</summary>

@@ -1,34 +1,45 @@
+using System.Linq;
 using System.Windows.Forms;
+using Ralvero.Common.Data;
 using EvlaTix.KMLib.Forms;
+using GalleVio.ServerConfigs;
 using GalleVio.Ai;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin
 {
     /// <summary>
-    /// The evaluation values of a learning result at its threshold, the NG items taken as the positives: accuracy,
-    /// precision, recall and the F value.
+    /// The evaluation values of a learning result's model, a row a kind: its value, the value of the model it was
+    /// recreated from and the change in percent ("-" where either is missing).
     /// </summary>
     internal class EvaluationValueForm : KmDialogBase
     {
         public LearningResult Result { get; set; }
 
-        readonly Label lblValues = new Label { Name = "lblValues", Dock = DockStyle.Fill, Padding = new Padding(20), Font = new System.Drawing.Font("MS UI Gothic", 12F) };
+        readonly DataGridView grid = new DataGridView
+        {
+            Name = "grid", Dock = DockStyle.Fill, ReadOnly = true, AllowUserToAddRows = false, RowHeadersVisible = false,
+            AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill,
+        };
 
         public EvaluationValueForm()
         {
             Text = ResStr(1);
-            Size = new System.Drawing.Size(400, 260);
-            pnlMain.Controls.Add(lblValues);
+            Size = new System.Drawing.Size(700, 360);
+            for (var i = 2; i <= 5; i++) { grid.Columns.Add("col" + i, ResStr(i)); }
+            pnlMain.Controls.Add(grid);
             Load += (s, e) => Draw();
         }
 
         void Draw()
         {
-            int tp = Result.GetItemCount(false, false), fn = Result.GetItemCount(false, true);
-            int tn = Result.GetItemCount(true, true), fp = Result.GetItemCount(true, false);
-            double Per(int a, int b) => b == 0 ? 0 : 100.0 * a / b;
-            lblValues.Text = $"{ResStr(2)}: {Per(tp + tn, tp + tn + fp + fn):0.0}%\n\n{ResStr(3)}: {Per(tp, tp + fp):0.0}%\n\n" +
-                             $"{ResStr(4)}: {Per(tp, tp + fn):0.0}%\n\n{ResStr(5)}: {Result.CalcF1():0.000}";
+            var info = Result.Info;
+            var rates = info.CalcChangeRates();
+            string Str(double v) => double.IsNaN(v) ? "-" : v.ToString("0.000");
+            foreach (var type in AiEvaluationValueTypeMixIn.GetAll())
+            {
+                grid.Rows.Add(type.Name(), Str(info.EvaluationValues.ValueOrDefault(type, double.NaN)),
+                    Str(info.RecreateOriginalEvaluationValues.ValueOrDefault(type, double.NaN)), Str(rates[type]));
+            }
         }
 
         static string ResStr(int no) => ViewerPlugin.ResStr.Get(nameof(EvaluationValueForm), no);
