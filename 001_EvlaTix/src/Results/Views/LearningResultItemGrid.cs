@@ -43,14 +43,15 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             Items = items;
         }
 
-        /// <summary>A row an item, its judge at the result's threshold</summary>
+        /// <summary>A row an item (a simulated NG item labelled with its fault and change), its judge at the result's threshold</summary>
         public void Draw()
         {
             Grid.Rows.Clear();
             if (Result == null) { return; }
             foreach (var item in Items)
             {
-                var label = Result.Config.IsOkKey(item.Key) ? "OK" : Result.Config.IsNgKey(item.Key) ? "NG" : ResStr(6);
+                var label = Result.Config.IsOkKey(item.Key) ? "OK" : Result.Config.IsNgKey(item.Key) ? "NG" :
+                    item.SimulatedNgType != AiSimulatedNgType.None ? $"{item.SimulatedNgType.Name()} {LearningItem.GetSimulatedChangeLevelStr(item.SimulatedNgType, item.SimulatedChangeLevel)}" : ResStr(6);
                 var judgeOk = item.Judge(Result);
                 var row = Grid.Rows[Grid.Rows.Add(item.Name, item.TargetEndDateStr, label, item.MaxY.ToString("0.000"), judgeOk ? "OK" : "NG")];
                 row.Tag = item;

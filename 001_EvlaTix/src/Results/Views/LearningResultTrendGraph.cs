@@ -32,6 +32,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
         public LearningResultTrendGraph()
         {
+            Chart.Legend.Visible = false;
             Chart.Series.Add(AbnormalSeries);
             Chart.Series.Add(DataSeries);
             Controls.Add(Chart);
