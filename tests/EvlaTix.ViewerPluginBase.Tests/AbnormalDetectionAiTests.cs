@@ -196,6 +196,31 @@ namespace EvlaTix.ViewerPluginBase.Tests
             }));
         }
 
+        [Fact]
+        public void Reset_after_a_threshold_calculated_shows_the_stored_threshold_again()
+        {
+            SelectResult("AI-S1");
+            PickMenu(() => Click(Page, "btnThresholdCalc"), "Threshold at the NG data's minimum");
+            // at the smallest NG item 0.47 both NG items are found
+            Assert.Equal((0.47, "2 (100.0%)"), ((double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, Cell(Page, "lblNgNg")));
+            Click(Page, "btnAbnormalThresholdReset");
+            // the reading runs aside; the page is drawn when it has ended
+            var end = DateTime.Now.AddSeconds(30);
+            while (DateTime.Now < end && Cell(Page, "lblNgNg") != "1 (50.0%)") { Application.DoEvents(); Thread.Sleep(10); }
+            Assert.Equal((0.5, "1 (50.0%)"), ((double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, Cell(Page, "lblNgNg")));
+        }
+
+        [Fact]
+        public void An_items_process_data_opens_the_viewers_cut_result_of_its_start()
+        {
+            SelectResult("AI-S1");
+            var grid = Named<DataGridView>(Page, "grid");
+            grid.CurrentCell = grid.Rows[1].Cells[0];
+            PickMenu(() => typeof(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(grid, new object[] { new DataGridViewCellEventArgs(0, 1) }), "Process data");
+            Viewer.Verify(x => x.ShowCutResultForm(It.Is<MachineInfo>(m => m.McId == "mc-001"), new DateTime(2026, 11, 21, 8, 0, 0), -1));
+        }
+
         const string OkAndSimulated = "Threshold from the OK and simulated NG data";
 
         [Fact]
