@@ -197,6 +197,27 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_click_on_the_histogram_moves_the_threshold_there_and_judges_again()
+        {
+            SelectResult("AI-S1");
+            var chart = Named<ConfusionHistogram>(Page, "Hist").Chart;
+            var x = chart.Axes.Bottom.CalcPosValue(0.6);
+            typeof(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(chart, new object[] { new MouseEventArgs(MouseButtons.Left, 1, x, chart.Height / 2, 0) });
+            // within a pixel of 0.6: the OK item 0.55 is judged OK now
+            Assert.InRange((double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, 0.59, 0.61);
+            Assert.Equal(("4 (100.0%)", "1 (50.0%)"), (Cell(Page, "lblOkOk"), Cell(Page, "lblNgNg")));
+        }
+
+        [Fact]
+        public void A_model_the_machine_could_not_take_shows_its_error()
+        {
+            SelectResult("AI-F1");
+            Assert.True(Named<Panel>(Page, "pnlErrorMsg").Visible);
+            Assert.Equal("The model could not be converted for the machine.", Named<Label>(Page, "lblErrorMsg").Text);
+        }
+
+        [Fact]
         public void Reset_after_a_threshold_calculated_shows_the_stored_threshold_again()
         {
             SelectResult("AI-S1");
@@ -237,10 +258,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // Gain from level 1 on: the simulated 0.81 (not 0.52 of level 0); midway from the largest OK item 0.55
             Assert.Equal(0.68, (double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, 6);
             Assert.Equal(("4 (100.0%)", "1 (50.0%)"), (Cell(Page, "lblOkOk"), Cell(Page, "lblNgNg")));
+            Named<CheckBox>(Page, "chkInferenceEnabled").Checked = false;
             Click(Page, "btnAbnormalThresholdSave");
             var end = DateTime.Now.AddSeconds(30);
             while (DateTime.Now < end && !File.ReadAllText(Path.Combine(DataDir, "ai_learning_runs.csv")).Contains("AI-S1,Completed,0.68,")) { Application.DoEvents(); Thread.Sleep(10); }
             Assert.Contains("AI-S1,Completed,0.68,", File.ReadAllText(Path.Combine(DataDir, "ai_learning_runs.csv")));
+            Assert.Contains("AI-S1,false,false", File.ReadAllLines(Path.Combine(DataDir, "ai_learning_models.csv")));
         }
 
         [Fact]
