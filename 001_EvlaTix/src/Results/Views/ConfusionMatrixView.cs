@@ -19,7 +19,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
     {
         public Func<IConfusionMatrixResult> GetResult { get; set; }
 
-        readonly TableLayoutPanel table = new TableLayoutPanel { Dock = DockStyle.Fill, ColumnCount = 3, RowCount = 3, CellBorderStyle = TableLayoutPanelCellBorderStyle.Single };
+        readonly TableLayoutPanel table = new TableLayoutPanel { ColumnCount = 3, RowCount = 3, CellBorderStyle = TableLayoutPanelCellBorderStyle.Single };
 
         public ConfusionMatrixView()
         {
@@ -37,6 +37,19 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
                 foreach (var resultOk in new[] { true, false })
                     Add(resultOk ? 1 : 2, answerOk ? 1 : 2, CellName(answerOk, resultOk), "");
             Controls.Add(table);
+        }
+
+        /// <summary>The table fills the view, within the part of its panel below it (Mono may leave the view lower than its panel placed it)</summary>
+        protected override void OnLayout(LayoutEventArgs e)
+        {
+            table.Bounds = new Rectangle(0, 0, Width, Parent == null ? Height : Math.Max(0, Math.Min(Height, Parent.ClientSize.Height - Top)));
+            base.OnLayout(e);
+        }
+
+        protected override void OnLocationChanged(EventArgs e)
+        {
+            base.OnLocationChanged(e);
+            PerformLayout();
         }
 
         /// <summary>The cell of an answer and judge: lblOkOk, lblOkNg (OK judged NG), lblNgOk, lblNgNg</summary>
