@@ -1,6 +1,9 @@
+using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using System.Reflection;
+using System.Threading;
 using System.Windows.Forms;
 using EvlaTix.AbnormalDetectionAiPlugin;
 using EvlaTix.AbnormalDetectionAiPlugin.Learnings;
@@ -109,6 +112,175 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 (IsMessage, box => { messages.Add(MessageOf(box)); Find<Button>(box).First().PerformClick(); }));
             Assert.Contains("The AI learning result was not found.", messages.Single());
             Assert.IsType<EmptyPage>(Page);
+        }
+
+        /// <summary>Opens the viewer on a learning picked from «Select result», as the menu does</summary>
+        void SelectResult(string id)
+        {
+            new AiPlugin().GetMenuItems().Single(x => x.MenuId == AiPlugin.ResultMenuId).Action();
+            Play(() => Click(Form, "btnSelect"),
+                (Is<KmSelectForm<LearningResultInfo>>(), f =>
+                {
+                    var select = (KmSelectForm<LearningResultInfo>)f;
+                    select.SelectedValue = select.Items.Single(x => x.Value.Id == id).Value;
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }));
+        }
+
+        static string Cell(Control page, string name) => Named<Label>(page, name).Text.Replace("\n", " ");
+
+        [Fact]
+        public void A_finished_learning_selected_shows_its_confusion_matrix_at_its_threshold_and_its_items_judged()
+        {
+            SelectResult("AI-S1");
+            var page = Assert.IsType<ResultPage>(Page);
+            // threshold 0.5: OK items 0.21, 0.34, 0.55, 0.18 (one judged NG), NG items 0.92, 0.47 (one judged OK)
+            Assert.Equal(("3 (75.0%)", "1 (25.0%)", "1 (50.0%)", "1 (50.0%)"),
+                (Cell(page, "lblOkOk"), Cell(page, "lblOkNg"), Cell(page, "lblNgOk"), Cell(page, "lblNgNg")));
+            var grid = Named<DataGridView>(page, "grid");
+            Assert.Equal(new[] { "OK", "OK", "NG", "OK", "NG", "OK" }, grid.Rows.Cast<DataGridViewRow>().Take(6).Select(r => (string)r.Cells[4].Value));
+            Assert.Equal("AI driver not installed", Named<Label>(page, "lblInstall").Text);
+        }
+
+        /// <summary>Runs the opening of a page's menu (KmContextMenu), its item of the text picked, the windows it opens played by the steps</summary>
+        static void PickMenu(System.Action open, string text, params (Func<Form, bool> isIt, Action<Form> act)[] steps)
+        {
+            var left = steps.Length + 1;
+            var all = new (Func<Form, bool> isIt, Action<Form> act)[] { (Is<KmContextMenu>(), m => m.BeginInvoke((System.Action)(() => ((KmContextMenu)m).Buttons.First(x => x.Text == text).PerformClick()))) }
+                .Concat(steps).Select(x => (x.isIt, (Action<Form>)(f => { left--; x.act(f); }))).ToArray();
+            Play(() =>
+            {
+                open();
+                var end = DateTime.Now.AddSeconds(30);
+                do { Application.DoEvents(); Thread.Sleep(10); }
+                while (DateTime.Now < end && left > 0);
+                Application.DoEvents();
+            }, all);
+        }
+
+        [Fact]
+        public void An_items_detail_draws_its_trends_with_the_spans_over_the_threshold_in_the_order_chosen_and_back_returns()
+        {
+            SelectResult("AI-S1");
+            var grid = Named<DataGridView>(Page, "grid");
+            grid.CurrentCell = grid.Rows[4].Cells[0];
+            PickMenu(() => typeof(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(grid, new object[] { new DataGridViewCellEventArgs(0, 4) }), "Detail");
+            var page = Assert.IsType<DetailResultPage>(Page);
+            Assert.Equal(("2026/11/24 08:00:00", "00:52:00", "NG", "NG"),
+                (Named<Label>(page, "lblStartDate").Text, Named<Label>(page, "lblSpan").Text, Named<Label>(page, "lblGroup").Text, Named<Label>(page, "lblJudge").Text));
+            var trends = Find<LearningResultTrendGraph>(page).ToList();
+            // the whole item's abnormality 0.10 0.20 0.62 0.92 0.70 0.30 0.15 0.55 0.61 0.20 a second reaches 0.5 in seconds 2-4 and 7-8
+            var total = trends.Single(x => x.ChIndex < 0);
+            Assert.Equal(new[] { (2d, 4d), (7d, 8d) }, total.NgXRanges.Select(x => (x.Min, x.Max)));
+            Assert.All(trends, x => Assert.Equal(2, x.NgXRanges.Count));
+            // ascending by the largest abnormality: channel 1 (0.70), then the whole item and channel 0 (0.92 both)
+            var sort = Named<ComboBox>(page, "cboSort");
+            sort.SelectedIndex = sort.Items.Cast<object>().ToList().FindIndex(x => x.ToString() == "Abnormality ascending");
+            Assert.Equal(new[] { 1, -1, 0 }, Find<LearningResultTrendGraph>(page).Select(x => x.ChIndex));
+            Click(Form, "btnBack");
+            Assert.IsType<ResultPage>(Page);
+        }
+
+        [Fact]
+        public void The_evaluation_values_show_the_models_statistics_of_its_items()
+        {
+            SelectResult("AI-S1");
+            Play(() => Click(Page, "btnEvaluationValueShow"), (Is<EvaluationValueForm>(), f =>
+            {
+                var rows = Named<DataGridView>(f, "grid").Rows.Cast<DataGridViewRow>().ToDictionary(r => (string)r.Cells[0].Value, r => ((string)r.Cells[1].Value, (string)r.Cells[3].Value));
+                // the items' 0.18 0.21 0.34 0.47 0.55 0.92: median (0.34 + 0.47) / 2; at 0.5 one NG item found, one missed, one OK item taken as NG
+                Assert.Equal(("0.405", "-"), rows["Median"]);
+                Assert.Equal(("0.500", "-"), rows["F value"]);
+                f.Close();
+            }));
+        }
+
+        [Fact]
+        public void A_click_on_the_histogram_moves_the_threshold_there_and_judges_again()
+        {
+            SelectResult("AI-S1");
+            var chart = Named<ConfusionHistogram>(Page, "Hist").Chart;
+            var x = chart.Axes.Bottom.CalcPosValue(0.6);
+            typeof(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(chart, new object[] { new MouseEventArgs(MouseButtons.Left, 1, x, chart.Height / 2, 0) });
+            // within a pixel of 0.6: the OK item 0.55 is judged OK now
+            Assert.InRange((double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, 0.59, 0.61);
+            Assert.Equal(("4 (100.0%)", "1 (50.0%)"), (Cell(Page, "lblOkOk"), Cell(Page, "lblNgNg")));
+        }
+
+        [Fact]
+        public void A_model_the_machine_could_not_take_shows_its_error()
+        {
+            SelectResult("AI-F1");
+            Assert.True(Named<Panel>(Page, "pnlErrorMsg").Visible);
+            Assert.Equal("The model could not be converted for the machine.", Named<Label>(Page, "lblErrorMsg").Text);
+        }
+
+        [Fact]
+        public void Reset_after_a_threshold_calculated_shows_the_stored_threshold_again()
+        {
+            SelectResult("AI-S1");
+            PickMenu(() => Click(Page, "btnThresholdCalc"), "Threshold at the NG data's minimum");
+            // at the smallest NG item 0.47 both NG items are found
+            Assert.Equal((0.47, "2 (100.0%)"), ((double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, Cell(Page, "lblNgNg")));
+            Click(Page, "btnAbnormalThresholdReset");
+            // the reading runs aside; the page is drawn when it has ended
+            var end = DateTime.Now.AddSeconds(30);
+            while (DateTime.Now < end && Cell(Page, "lblNgNg") != "1 (50.0%)") { Application.DoEvents(); Thread.Sleep(10); }
+            Assert.Equal((0.5, "1 (50.0%)"), ((double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, Cell(Page, "lblNgNg")));
+        }
+
+        [Fact]
+        public void An_items_process_data_opens_the_viewers_cut_result_of_its_start()
+        {
+            SelectResult("AI-S1");
+            var grid = Named<DataGridView>(Page, "grid");
+            grid.CurrentCell = grid.Rows[1].Cells[0];
+            PickMenu(() => typeof(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(grid, new object[] { new DataGridViewCellEventArgs(0, 1) }), "Process data");
+            Viewer.Verify(x => x.ShowCutResultForm(It.Is<MachineInfo>(m => m.McId == "mc-001"), new DateTime(2026, 11, 21, 8, 0, 0), -1));
+        }
+
+        const string OkAndSimulated = "Threshold from the OK and simulated NG data";
+
+        [Fact]
+        public void The_threshold_from_the_ok_and_simulated_items_of_the_levels_chosen_judges_again_and_is_saved()
+        {
+            SelectResult("AI-S1");
+            PickMenu(() => Click(Page, "btnThresholdCalc"), OkAndSimulated, (Is<OkAndSimulatedThresholdCalcConfigForm>(), f =>
+            {
+                var gain = Find<OkAndSimulatedThresholdCalcItemConfigEditor>(f).Single(x => x.Type == AiSimulatedNgType.Gain);
+                Named<CheckBox>(gain, "chkUse").Checked = true;
+                Named<Ralvero.Common.UI.MultiTrackBar>(gain, "trackChangeLevel").First.Value = 1;
+                Click(f, "btnOk");
+            }));
+            // Gain from level 1 on: the simulated 0.81 (not 0.52 of level 0); midway from the largest OK item 0.55
+            Assert.Equal(0.68, (double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, 6);
+            Assert.Equal(("4 (100.0%)", "1 (50.0%)"), (Cell(Page, "lblOkOk"), Cell(Page, "lblNgNg")));
+            Named<CheckBox>(Page, "chkInferenceEnabled").Checked = false;
+            Click(Page, "btnAbnormalThresholdSave");
+            var end = DateTime.Now.AddSeconds(30);
+            while (DateTime.Now < end && !File.ReadAllText(Path.Combine(DataDir, "ai_learning_runs.csv")).Contains("AI-S1,Completed,0.68,")) { Application.DoEvents(); Thread.Sleep(10); }
+            Assert.Contains("AI-S1,Completed,0.68,", File.ReadAllText(Path.Combine(DataDir, "ai_learning_runs.csv")));
+            Assert.Contains("AI-S1,false,false", File.ReadAllLines(Path.Combine(DataDir, "ai_learning_models.csv")));
+        }
+
+        [Fact]
+        public void The_ok_and_simulated_threshold_without_a_type_chosen_gives_its_message()
+        {
+            SelectResult("AI-S1");
+            var messages = new List<string>();
+            PickMenu(() => Click(Page, "btnThresholdCalc"), OkAndSimulated, (Is<OkAndSimulatedThresholdCalcConfigForm>(), f =>
+            {
+                // the error the OK button throws, whose message the viewer's error box shows; the dialog stays open
+                try { Click(f, "btnOk"); }
+                catch (Exception ex) { messages.Add(ex.Message); }
+                Assert.True(f.Visible);
+                Click(f, "btnCancel");
+            }));
+            Assert.Contains("Choose a simulated NG type to use.", messages.Single());
+            Assert.Equal(0.5, (double)Named<Ralvero.Common.UI.NumericBox>(Page, "numAbnormalThreshold").Value, 6);
         }
 
         /// <summary>The user's press on the ratio bar (as 085's image anomaly AI offers it)</summary>
