@@ -4,7 +4,9 @@
 // (GetPauseReasonTimes, GetPauseToolTimes): the seconds of the machine's pauses of process_pauses.csv started in the period,
 // by pause reason (the pause factor when it names one, else Others) or by tool, each by process (part, process name, or the
 // program alone when asked by program) and by program; and the tools' cut seconds of step 2B (GetToolProcessTimes): the
-// real cut time of the machine's cutting conditions (cutting_conditions.csv) begun in the period, by tool and process.
+// real cut time of the machine's cutting conditions (cutting_conditions.csv) begun in the period, by tool and process; and the
+// tools' potentials of step 2B (GetToolPotentialTimes): the machine's tool (or chatter) potentials of the period's months
+// (potential_aggregates.csv, as SearchPotentialAggregates reads them), summed by tool and process.
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -33,6 +35,9 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetToolProcessTimes", ReplyAction = MainServiceNs.Ns + "/IMainService/GetToolProcessTimesResponse")]
         Dictionary<int, List<ToolingProcessTimes>> GetToolProcessTimes(string loginKey, GetToolProcessTimesArgs args);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetToolPotentialTimes", ReplyAction = MainServiceNs.Ns + "/IMainService/GetToolPotentialTimesResponse")]
+        Dictionary<int, List<ToolingProcessTimes>> GetToolPotentialTimes(string loginKey, GetToolPotentialTimeArgs args);
     }
 
     public partial class MainService
@@ -68,6 +73,28 @@ namespace KmcServer
                         var process = ProcessKey(args.FilterType, c.WorkPartsNo, c.WorkPartsName, c.ProcessName, c.MainPrgName);
                         times.ProcessTimes.TryGetValue(process, out var sum);
                         times.ProcessTimes[process] = sum + c.RealCutTime;
+                    }
+                    return times;
+                }).ToList();
+            return new Dictionary<int, List<ToolingProcessTimes>> { [0] = list };
+        }
+
+        public Dictionary<int, List<ToolingProcessTimes>> GetToolPotentialTimes(string loginKey, GetToolPotentialTimeArgs args)
+        {
+            var mcs = Visible(Get(loginKey).User, false).Select(x => x.McId).ToList();
+            var type = args.IsChatterPotential ? PotentialItemType.ChatterControlPotential : PotentialItemType.ToolImpPotential;
+            var list = SearchPotentialAggregates(loginKey, new PotentialAggregateSearchArgs { McIdList = new List<string> { args.McId }, SearchStart = args.Start, SearchEnd = args.End })
+                .Where(p => mcs.Contains(p.McId) && p.PotentialItemType == type)
+                .GroupBy(p => (p.ToolNo ?? "").Trim().ToUpperInvariant())
+                .Select(g =>
+                {
+                    var no = g.Key.TrimStart('T', 'H');
+                    var times = new ToolingProcessTimes { Key = new ToolingProcessKey { ToolNo = int.TryParse(no, out var n) ? n : ToolHelper.InvalidNo, ToolIsH = g.Key.StartsWith("H") } };
+                    foreach (var p in g)
+                    {
+                        var process = ProcessKey(args.FilterType, p.PartsNum, p.PartsName, p.ProcessName, p.MainPrgName);
+                        times.ProcessTimes.TryGetValue(process, out var sum);
+                        times.ProcessTimes[process] = sum + p.ImpPotential;
                     }
                     return times;
                 }).ToList();

@@ -313,6 +313,37 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Step_2B_breaks_a_machining_centres_tool_potential_down_by_tool_and_program()
+        {
+            File.AppendAllLines(Path.Combine(DataDir, "potential_aggregates.csv"), new[]
+            {
+                "pa-21,mc-001,2026/11,P-100,Bracket,OP20,O1100,T02,ToolImpPotential,2.5",
+                "pa-22,mc-001,2026/11,P-100,Bracket,OP10,O1000,T02,ToolImpPotential,1.0",
+                "pa-23,mc-001,2026/10,P-100,Bracket,OP20,O1100,T02,ToolImpPotential,9.0",
+                "pa-24,mc-001,2026/11,P-100,Bracket,OP20,O1100,T02,ChatterControlPotential,7.0",
+            });
+            var (seq, dgv) = Step2A();
+            dgv.CurrentCell = dgv.Rows[1].Cells["colImpPotential"];
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2B_P, Next(seq));
+            // O1000's tool potential chosen on step 2B (potential): step 2B breaks the tool potential down by tool
+            var step = Step<Step2B_PCtrl>(seq, KaizenStepType.Step2B_P);
+            var pgrid = Named<DataGridView>(step, "dgv");
+            pgrid.CurrentCell = pgrid.Rows.Cast<DataGridViewRow>().Single(r => (string)r.Cells["clmProcess"].Value == "O1000").Cells["clmImpPote"];
+            Assert.Equal((true, ""), step.MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2B, Next(seq));
+
+            var grid = Named<DataGridView>(Step<Step2BCtrl>(seq, KaizenStepType.Step2B), "dgv");
+            // mc-001's November tool potentials (GetToolPotentialTimes) by tool and program: T02 1.0 in O1000 and 2.5 in
+            // O1100 (its October 9.0 and its chatter potential 7.0 left out); T01's 5.5 in O1000 (see 018.md)
+            object Cell(int row, string header) => grid.Rows[row].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == header).Index].Value;
+            var t2 = grid.Rows.Cast<DataGridViewRow>().Single(r => (r.Tag as ToolingProcessKey)?.ToolNo == 2).Index;
+            Assert.Equal(3, grid.RowCount);
+            Assert.Equal((3.5, 1.0, 2.5), (grid.Rows[t2].Cells["colProcessTime"].Value, Cell(t2, "O1000"), Cell(t2, "O1100")));
+            Assert.Equal(2.5, Cell(0, "O1100"));
+        }
+
+        [Fact]
         public void Step_1_without_a_line_says_so_and_stays()
         {
             var seq = Seq();

@@ -12,7 +12,6 @@ namespace EvlaTix.KMVL.KaizenApps
         AllAlarm23,
         AllWorkTime,
         AllWorktimeInfo,
-        ChatterControlPotential,
         ChatterSuppressPotential,
         ChatterSuppression,
         ChatterSuppressionProg,
@@ -22,7 +21,6 @@ namespace EvlaTix.KMVL.KaizenApps
         CycleTimeRanking,
         EqualizePotential,
         Equalize,
-        Graph0223,
         ImpPotential,
         Job,
         LoadRate,
@@ -41,13 +39,11 @@ namespace EvlaTix.KMVL.KaizenApps
         TapFastRewindPotential,
         TapPotential,
         ToolP,
-        ToolPotential,
         TotalProcessCycleTimeStatistics,
         TypeOfWeldError,
         UnconditionalStop,
         WeldTimeRanking,
         WelderPotential,
-        Worker,
         // other spellings of the members above
         Null = None,
         EqualPotential = EqualizePotential,
@@ -127,6 +123,13 @@ namespace EvlaTix.KMVL.KaizenApps
         Welder_TargetArcTimePerShot_InDevelopment = ImpPotential,
         CutTimePerDeviceOfProcessingMachines = ChatterSuppressPotential,
         ChatterPotential = ChatterSuppressPotential,
+        // and step 2B (potential)'s columns name the tool and chatter potentials so, which it hands on to step 2B by tool
+        ToolPotential = ImpPotential,
+        ChatterControlPotential = ChatterSuppressPotential,
+        // and step 2B's control (Step2BCtrl) names those two so, broken down by tool (the tool potential's consideration
+        // button on Worker)
+        Worker = ImpPotential,
+        Graph0223 = ChatterSuppressPotential,
     }
 
     /// <summary>Step of the Kaizen (improvement) analysis; StepNo is its number in the step labels, DefaultNextStep
