@@ -42,6 +42,8 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             pageHeader.Init(false);
             Size = new System.Drawing.Size(1200, 900);
             Gui.Init(this);
+            HandSeq(navigationFrame, seq);
+            navigationFrame.Navigated += (s, e) => Draw();
             Show(new StartPage());
         }
 
@@ -53,23 +55,19 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             (CurrentPage as StartPage)?.NavigateToProcess();
         }
 
-        /// <summary>Goes from page to the sequence's next page that applies now</summary>
-        public void NavigateNext(PageBase page)
+        /// <summary>Hands the sequence to each page the frame is about to show</summary>
+        public static void HandSeq(NavigationFrame frame, LearningSeq seq)
         {
-            var pages = ((ICommonLearningSeq)Seq).GetPages();
-            var next = pages.Skip(pages.IndexOf(page.GetType()) + 1)
-                .FirstOrDefault(x => ((ICommonLearningSeq)Seq).IsValidPage(x));
-            if (next == null) { return; }
-            Show((PageBase)Activator.CreateInstance(next));
+            frame.Navigating += (s, e) =>
+            {
+                if (e.Page is LearningPageBase<LearningSeq> learningPage) { learningPage.OnNavigating(seq); }
+                if (e.Page is CommonLearningPageBase commonPage) { commonPage.OnNavigating(seq); }
+            };
         }
 
         void Show(PageBase page)
         {
-            page.Dock = DockStyle.Fill;
-            if (page is LearningPageBase<LearningSeq> learningPage) { learningPage.OnNavigating(Seq); }
-            if (page is CommonLearningPageBase commonPage) { commonPage.OnNavigating(Seq); }
             navigationFrame.Navigate(page);
-            Draw();
         }
 
         /// <summary>Draws the page header, the buttons and the page</summary>

@@ -1,4 +1,6 @@
 using System;
+using System.Linq;
+using System.Windows.Forms;
 using Ralvero.Common.UI;
 using GalleVio.Ai;
 
@@ -38,9 +40,24 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             editor.Update(doCtlToConfig);
         }
 
+        /// <summary>The sequence's next page after this one that applies now (null at the end)</summary>
+        Type NextPageType
+        {
+            get
+            {
+                var pages = Seq.GetPages();
+                return pages.Skip(pages.IndexOf(GetType()) + 1).FirstOrDefault(x => Seq.IsValidPage(x));
+            }
+        }
+
+        protected bool ExistNextPage => NextPageType != null;
+
+        /// <summary>Shows the next page in this page's frame (the frame hands it the sequence)</summary>
         protected void NavigateNext()
         {
-            (ParentForm as LearningForm)?.NavigateNext(this);
+            var next = NextPageType;
+            if (next == null) { return; }
+            NavigationFrame?.Navigate((Control)Activator.CreateInstance(next));
         }
     }
 

@@ -15,7 +15,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
     /// The AI result viewer's sequence: the learning result picked (or handed in by a key), read from the server,
     /// shown in ResultForm on the page of its state.
     /// </summary>
-    internal class ResultSeq
+    internal partial class ResultSeq
     {
         public ResultForm Form { get; private set; }
 

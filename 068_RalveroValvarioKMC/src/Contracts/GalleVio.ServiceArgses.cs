@@ -232,7 +232,7 @@ namespace GalleVio.ServiceArgses
     }
     public partial class GetHighSamplingTrendsArgs
     {
-        public System.Collections.Generic.List<GalleVio.ServiceArgses.GetHighSamplingTrendsArgsItem> Items { get; set; }
+        public System.Collections.Generic.List<GalleVio.ServiceArgses.GetHighSamplingTrendsArgsItem> Items { get; set; } = new System.Collections.Generic.List<GalleVio.ServiceArgses.GetHighSamplingTrendsArgsItem>();
     }
     public partial class GetHumanDetectVideoArgs
     {

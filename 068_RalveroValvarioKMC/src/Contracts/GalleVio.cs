@@ -174,7 +174,7 @@ namespace GalleVio
     }
     public partial class GetProcessTrendsArgs
     {
-        public System.Collections.Generic.List<GalleVio.GetProcessTrendsArgsItem> Items { get; set; }
+        public System.Collections.Generic.List<GalleVio.GetProcessTrendsArgsItem> Items { get; set; } = new System.Collections.Generic.List<GalleVio.GetProcessTrendsArgsItem>();
     }
     public partial class GetToolProcessTimesArgs
     {

@@ -23,6 +23,8 @@ namespace GalleVio
         /// <summary>The torque read from a PMC address</summary>
         Pmc,
         All,
+        /// <summary>The target path's own (the AI learning's trends before one names its source)</summary>
+        TargetPath,
     }
 
     public enum CallbackNotifyType

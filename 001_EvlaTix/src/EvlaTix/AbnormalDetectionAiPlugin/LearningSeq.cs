@@ -6,9 +6,9 @@ using Ralvero.Common;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using EvlaTix.KMLib;
-using EvlaTix.KMLib.Ai;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Mc;
+using EvlaTix.KMLib.Operation;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.KMLib.Work;
 using EvlaTix.KMLL.Configs;
@@ -715,7 +715,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
             if (setting != null && setting.Id.IsNotEmpty())
             {
-                Config.ToolNo = setting.ToolNo;
+                Config.ToolNo = setting.ToolNo.ToInt(-1);
             }
 
             if (Config.SensingToolSettingId.IsNotEmpty())

@@ -24,7 +24,6 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
             var items = new List<MenuItem>
             {
-#if LEARNING_WIZARD // Next: the learning wizard (LearningSeq) is out of the build yet
                 new MenuItem(
                     ResStr2(1),
                     ()=> { new LearningSeq().Show(); },
@@ -34,7 +33,6 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
                     ResStr2(3),
                     LearningMenuId
                     ),
-#endif
                 new MenuItem(
                     ResStr2(2),
                     ()=> { new ResultSeq().Show(); },
@@ -120,14 +118,12 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             new ResultSeq().Show(config.Key);
         }
 
-#if LEARNING_WIZARD // Next: the learning wizard (LearningSeq) is out of the build yet
         public override void ShowAbnormalDetectionAiLearningForm(SearchConfig searchConfig)
         {
             // StartFromProcessPage returns the sequence itself, which is why Show can be chained
             // straight onto it.
             new LearningSeq().StartFromProcessPage(searchConfig).Show();
         }
-#endif
 
     }
 }

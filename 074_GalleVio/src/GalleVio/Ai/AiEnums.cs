@@ -84,6 +84,19 @@ namespace GalleVio.Ai
         HighSampling,
         [KeyValue("Name", 4)]
         HighSamplingCsv,
+        // The other names the wizard's pages give the kinds
+        [KeyValue("Name", 1)]
+        KM = Process,
+        [KeyValue("Name", 3)]
+        KmHighSampling = HighSampling,
+        [KeyValue("Name", 4)]
+        CsvHighSampling = HighSamplingCsv,
+        [KeyValue("Name", 1)]
+        Trim = Process,
+        [KeyValue("Name", 3)]
+        Grind = HighSampling,
+        [KeyValue("Name", 4)]
+        Cuts = HighSamplingCsv,
     }
 
 

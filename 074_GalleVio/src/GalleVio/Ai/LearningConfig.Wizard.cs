@@ -31,9 +31,10 @@ namespace GalleVio.Ai
         public int ThinnedCount { get; set; } = 1;
         public Range<int> ThinnedCountRange => new Range<int>(1, 100);
         public bool ThinnedCountSupport => SrcDataType.IsHighSamplingGroup();
-        public bool ExcludeDelay { get; set; }
+        /// <summary>Unset until the search takes the machine's setting</summary>
+        public bool? ExcludeDelay { get; set; }
         public bool ExcludeDelaySupport => SrcDataType.IsCutResult();
-        public bool ExcludeDelayValue => ExcludeDelaySupport && ExcludeDelay;
+        public bool ExcludeDelayValue { get => ExcludeDelaySupport && ExcludeDelay == true; set => ExcludeDelay = value; }
         public bool IncludeAllOperationType2 { get; set; }
         public bool OperationTypeSelectSupport => SrcDataType.IsProcess();
         public int LogNo { get; set; } = InvalidLogNo;

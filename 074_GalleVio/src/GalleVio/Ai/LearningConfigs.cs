@@ -30,6 +30,11 @@ namespace GalleVio.Ai
         public bool IncludeAllOperationType { get; set; }
         public List<string> OkItemKeys { get; set; } = new List<string>();
         public List<string> NgItemKeys { get; set; } = new List<string>();
+        /// <summary>The CSV source's folders of OK and NG files and its file of column names</summary>
+        public DirectoryInfo OkCsvDir { get; set; }
+        public DirectoryInfo NgCsvDir { get; set; }
+        public FileInfo CsvLabelFile { get; set; }
+        public List<DirectoryInfo> CsvTargetDirs => new List<DirectoryInfo> { OkCsvDir, NgCsvDir };
 
         private IniFlow<SearchConfig> Flow
         {
@@ -49,6 +54,9 @@ namespace GalleVio.Ai
                 flow.AddList(() => NgItemKeys, "NgItemKey");
                 flow.AddList(() => ProcessEndDateKeys, "ProcessEndDateKey");
                 flow.Add(x => x.CanDividByHour, false);
+                flow.AddSetGet(v => OkCsvDir = v == "" ? null : new DirectoryInfo(v), () => OkCsvDir?.FullName ?? "", "OkCsvDir", () => "");
+                flow.AddSetGet(v => NgCsvDir = v == "" ? null : new DirectoryInfo(v), () => NgCsvDir?.FullName ?? "", "NgCsvDir", () => "");
+                flow.AddSetGet(v => CsvLabelFile = v == "" ? null : new FileInfo(v), () => CsvLabelFile?.FullName ?? "", "CsvLabelFile", () => "");
                 return flow;
             }
         }
@@ -128,7 +136,7 @@ namespace GalleVio.Ai
                 flow.AddList(() => CsvColNames, "CsvColName");
                 flow.Add(x => x.Division, 100);
                 flow.Add(x => x.ThinnedCount, 1);
-                flow.Add(x => x.ExcludeDelay, false);
+                flow.AddSetGet(v => ExcludeDelay = v == "" ? (bool?)null : v == "True", () => ExcludeDelay?.ToString() ?? "", "ExcludeDelay", () => "");
                 flow.Add(x => x.IncludeAllOperationType2, false);
                 flow.Add(x => x.LogNo, InvalidLogNo);
                 flow.Add(x => x.HighSamplingSettingId, "");
@@ -139,6 +147,9 @@ namespace GalleVio.Ai
                 flow.Add(x => x.PrgSpansItemKey, "");
                 flow.Add(x => x.PrgSpansUse, false);
                 flow.Add(x => x.ZeroCorrectionType, ZeroCorrectionType.None);
+                flow.Add(x => x.MajorType, MachineMajorType.Unknown);
+                flow.AddChildConfigList(() => PrgSpans, "PrgSpan");
+                flow.AddDictionary(() => PrgCodes, nameof(PrgCodes));
                 return flow;
             }
         }
@@ -217,6 +228,8 @@ namespace GalleVio.Ai
         public string McId { get; set; } = "";
         public DateTime StartDate { get; set; }
         public DateTime EndDate { get; set; }
+        public double? AverageFeedOverride { get; set; }
+        public string AverageFeedOverrideStr => AverageFeedOverride?.ToString("0.000") ?? "";
 
         /// <summary>Takes the machine and span of a process end of the server</summary>
         public void CopyFrom(AzureDb.ProcessEnd processEnd)

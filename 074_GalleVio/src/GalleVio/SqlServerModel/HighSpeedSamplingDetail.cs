@@ -70,6 +70,12 @@ namespace GalleVio.SqlServerModel
         public int MainAxisNo { get; set; }
         /// <summary>The value above which the measured value is judged abnormal</summary>
         public double Threshold { get; set; }
+        /// <summary>Whether a noise-filtered copy of the axis' data is recorded beside it</summary>
+        public bool NoiseFilterEnabled { get; set; }
+
+        /// <summary>The axis' and its data's names as the learning shows them (spindle axes with their number)</summary>
+        public string DisplayName(HighSamplingMeasDevice device) => Axis.IsMain() && MainAxisNo > 0 ? $"{Axis}{MainAxisNo}" : Axis.ToString();
+        public string DisplayDataName(HighSamplingMeasDevice device) => $"Data{DataType}";
 
         /// <summary>Whether this axis is measured through the device: any axis chosen, and on the NC's own sampling
         /// (FOCAS) only its spindles and feed axes</summary>
@@ -86,6 +92,7 @@ namespace GalleVio.SqlServerModel
                 f.Add(x => x.IsEnabledThreshold, false);
                 f.Add(x => x.MainAxisNo, 0);
                 f.Add(x => x.Threshold, 0.0);
+                f.Add(x => x.NoiseFilterEnabled, false);
                 return f;
             }
         }

@@ -31,7 +31,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
         public DivisionPage()
         {
             InitializeComponent();
-            Init(this);
+            this.Init();
             label9.Text = ResStr(2);
             label2.Text = ResStr(3);
             lblTrendType.Text = ResStr(4);
@@ -243,9 +243,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
             VBandStartValue = graph.VBandStartValue;
 
             //データ分割幅を適用
-            Config.SetRealDivision(ToInt(
+            Config.SetRealDivision((
                 graph.VBandEndValue - 
-                graph.VBandStartValue));
+                graph.VBandStartValue).ToInt());
 
             OnCtlChange(false);
         }

@@ -69,7 +69,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 
                 editorFlow.AddConfigToCtl(() =>
                 {
-                    lblSetting.Text = Config.HighSamplingSettingName;
+                    lblSetting.Text = SettingName;
 
                     //----
 
@@ -92,7 +92,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 
                     //----
 
-                    dgvItem.Visible = Config.HighSamplingSettingName.IsNotEmpty();
+                    dgvItem.Visible = SettingName.IsNotEmpty();
                 });
 
                 editorFlow.AddCtlToConfig(() =>
@@ -125,9 +125,14 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 
         #region ...
         
+        /// <summary>The setting whose recordings are learned, and its pick</summary>
+        protected virtual string SettingName => Config.HighSamplingSettingName;
+
+        protected virtual void SelectSetting() => Seq.SelectHighSamplingSetting(this);
+
         private void btnSetting_Click(object sender, EventArgs e)
         {
-            Seq.SelectHighSamplingSetting(this);
+            SelectSetting();
             OnCtlChange(false);
         }
 

@@ -53,7 +53,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         /// <summary>
         /// 学習設定の分類サンプルキーを指定された検索結果に合わせて再構成します。
         /// </summary>        
-        public static void RefreshItemKeys(this LearningConfig config, SearchResult result, bool forced)
+        public static void RefreshItemKeys(this LearningConfig config, SearchResult result, bool forced = false)
         {
             var isReset = forced;
 
@@ -141,8 +141,8 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             var keys = new HashSet<string>(result.Items.Select(item => item.Key));
             // Keys for samples no longer in the result are dropped, so training only sees keys
             // that exist.
-            config.OkItemKeys = new HashSet<string>(config.OkItemKeys.Where(item => keys.Contains(item)));
-            config.NgItemKeys = new HashSet<string>(config.NgItemKeys.Where(item => keys.Contains(item)));
+            config.OkItemKeys = new HashSet<string>(config.OkItemKeys.Where(item => keys.Contains(item))).ToList();
+            config.NgItemKeys = new HashSet<string>(config.NgItemKeys.Where(item => keys.Contains(item))).ToList();
 
             // Column indexes past the result's column list get an empty name.
             config.CsvColNames = config.CsvColIndexes.ToList(i => result.ColNames.ValueOrDefault(i, ""));
@@ -370,7 +370,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         /// <summary>
         /// プログラムスパンのリストを取得します。
         /// </summary>
-        public static List<PrgSpan> GetPrgSpans(this LearningConfig config) => config.GetPrgSpans();
+        public static List<PrgSpan> GetPrgSpans(this LearningConfig config) => config.PrgSpans.ToList(x => x.ToPrgSpan());
 
         /// <summary>
         /// プログラムスパンのリストを設定します。

@@ -38,6 +38,10 @@ namespace EvlaTix.KMLib.Controls
         PathResult path;
         int pathIndex;
 
+        /// <summary>The cut and path shown (Init)</summary>
+        public ICutResult Result => result;
+        public PathResult Path => path;
+
         public event EventHandler SelectionChange;
         public event EventHandler HighLightChange;
 

@@ -62,6 +62,13 @@ namespace EvlaTix.KMLib.Enums
 
         public static string Name(this CutResultTrendType type, CutTorqueSrc src = default) => type.ToString();
 
+        /// <summary>The kinds a recording is read for (all)</summary>
+        public static List<CutResultTrendType> GetAllReadEnums() => GetAll();
+
+        /// <summary>The trend's unit, in brackets when withBracket (none when it has no unit)</summary>
+        public static string Unit(this CutResultTrendType type, bool withBracket, GalleVio.Enums.LengthUnitType unit)
+            => type.Unit() == "" || !withBracket ? type.Unit() : $"[{type.Unit()}]";
+
         public static string NameWithUnit(this CutResultTrendType type, CutTorqueSrc src, GalleVio.Enums.LengthUnitType unit)
             => type.Name(src) + (type.Unit() == "" ? "" : $"[{type.Unit()}]");
     }

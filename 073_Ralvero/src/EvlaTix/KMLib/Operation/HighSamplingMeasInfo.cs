@@ -10,7 +10,7 @@ namespace EvlaTix.KMLib.Operation
     /// begin, and the measured span and sample interval. The day's measurements are "HighSamplings/{mcId}/{yyyyMMdd}.csv"
     /// (condition id, cut begin, begin, end, interval msec); each recording is the cut's "HighSampling/{condition id}.csv".
     /// </summary>
-    public class HighSamplingMeasInfo
+    public partial class HighSamplingMeasInfo
     {
         public string McId { get; set; } = "";
         public string CondId { get; set; } = "";

@@ -84,8 +84,8 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
             (row, processEnd) =>
             {
               row.Cell(colBegin).Value = processEnd.StartDate.ToYYMMDD_HHMMSS();
-              row.Cell(colEnd).Value = processEnd.EndDate.IsDefault() ? "" : processEnd.EndDate.ToYYMMDD_HHMMSS();
-              row.Cell(colSpan).Value = processEnd.Span.IsDefault() ? "" : processEnd.Span.ToHHMMSS();
+              row.Cell(colEnd).Value = StructMixIn.IsDefault(processEnd.EndDate) ? "" : processEnd.EndDate.ToYYMMDD_HHMMSS();
+              row.Cell(colSpan).Value = StructMixIn.IsDefault(processEnd.Span) ? "" : processEnd.Span.ToHHMMSS();
               // A row is checked if its key is saved, or if its start or end matches a saved date
               // with milliseconds dropped.
               row.Cell(colUse).Value = keys.Contains(processEnd.DateKey) ||
