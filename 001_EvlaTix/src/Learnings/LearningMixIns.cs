@@ -28,7 +28,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
         public static string ToString(this float value, string format, string textIfNaN) => ((double)value).ToString(format, textIfNaN);
 
-        public static T ValidateValue<T>(this ICollection<T> items, T value) => items.ToList().ValidateValue(value);
+        public static T ValidateValue<T>(this ICollection<T> items, T value) => ListValidateMixIn.ValidateValue(items.ToList(), value);
 
         /// <summary>Every step-th item from the first</summary>
         public static IEnumerable<T> Interval<T>(this IEnumerable<T> items, int step) => items.Where((x, i) => i % System.Math.Max(1, step) == 0);

@@ -22,8 +22,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
     /// </summary>
     internal static class SearchConfigMixIn
     {
+        /// <summary>The machine chosen (an empty one, whose id is not valid, while none is)</summary>
         public static MachineInfo GetMc(this SearchConfig config, LearningSeq seq) =>
-            seq.Mcs.FirstOrDefault(x => x.McId == config.McId);
+            seq.Mcs.FirstOrDefault(x => x.McId == config.McId) ?? new MachineInfo();
 
         public static string ProcessText(this SearchConfig config) =>
             config.ProcessInfo.IsDefault ? "" : config.ProcessInfo.ToStr();
@@ -31,7 +32,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         /// <summary>A machine must be chosen among the wizard's machines</summary>
         public static void ValidateMcId(this SearchConfig config, LearningSeq seq)
         {
-            if (config.GetMc(seq) == null) { Program.ThrowException(ResStr(1)); }
+            if (config.GetMc(seq).ValidMcId.Not()) { Program.ThrowException(ResStr(1)); }
         }
 
         /// <summary>A process must be chosen</summary>
