@@ -51,7 +51,8 @@ namespace KmcServer
         public string GetAiComputeName(string loginKey, GetAiComputeNameArgs args)
         {
             Get(loginKey);
-            return AiPrograms.FirstOrDefault(r => r[1] == args.SrcDataType.ToString())?[2] ?? "";
+            // (compared as values: the kind has other names beside the file's)
+            return AiPrograms.FirstOrDefault(r => Enum.TryParse(r[1], out SrcDataType type) && type == args.SrcDataType)?[2] ?? "";
         }
 
         /// <summary>

@@ -96,8 +96,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Find<Button>(f).First(x => x.Text == "OK").PerformClick();
         });
 
-        static void L(string s) => File.AppendAllText("/tmp/001w.log", DateTime.Now.ToString("HH:mm:ss ") + s + "\n");
-
         [Fact]
         public void The_menu_lists_AI_learning_before_the_results()
         {
@@ -111,31 +109,70 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var seq = Seq();
             NavigationFrame frame = null;
             // Start: «Process»; the machine page opens the machine picker at once
-            L("start");
-            Play(() => { frame = Show(seq, new StartPage()); L("shown"); Click(frame.CurrentPage, "btnProcess"); L("clicked"); }, PickMc("mc-001"));
-            L("picked");
-            Application.DoEvents();
+            Play(() => { frame = Show(seq, new StartPage()); Click(frame.CurrentPage, "btnProcess"); }, PickMc("mc-001"));
             var mcPage = Assert.IsType<McAndDatePage>(frame.CurrentPage);
             Named<DateTimePicker>(mcPage, "dtmBegin").Value = new DateTime(2026, 11, 1);
             Named<DateTimePicker>(mcPage, "dtmEnd").Value = new DateTime(2026, 12, 31);
-            L("mcpage");
             mcPage.GoForward();
-            L("mcpage fwd");
             var processPage = Assert.IsType<ProcessPage>(frame.CurrentPage);
             Play(() => Click(processPage, "btnProcess"), Pick<GalleVio.PipeProcessInfo>(x => x.PartsNum == "P-10" && x.ProcessName == "Rough"));
             Assert.Equal(new[] { new DateTime(2026, 12, 1, 7, 30, 0), new DateTime(2026, 11, 2, 8, 0, 0) }, seq.ProcessEnds.Select(x => x.StartDate));
-            L("process picked");
             processPage.GoForward();
-            L("process fwd");
             return (seq, frame);
         }
+
+        static void ClickCell(DataGridView grid, int row, string column) =>
+            typeof(DataGridView).GetMethod("OnCellClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                .Invoke(grid, new object[] { new DataGridViewCellEventArgs(grid.Columns[column].Index, row) });
+
+        static string Groups(LearningConfig config) => $"OK {string.Join(",", config.OkItemKeys)} NG {string.Join(",", config.NgItemKeys)}";
+
+        static void Next(NavigationFrame frame) => ((PageBase)frame.CurrentPage).GoForward();
 
         [Fact]
         public void A_learning_of_a_machines_process_ends_is_set_up_through_the_pages_started_and_listed_as_running()
         {
             var (seq, frame) = ProcessChosen();
-            Assert.Equal(2, seq.Result.Items.Count);
+            // Trends: the cutting force of the recording, chosen by default
             Assert.IsType<TrendTypesPage>(frame.CurrentPage);
+            Assert.Equal(new[] { "CutForce" }, seq.Config.TrendInfos.Select(x => x.TrendType.ToString()));
+            Next(frame);
+            Assert.IsType<FilterPage>(frame.CurrentPage);
+            Next(frame);
+            Assert.IsType<LogNoPage>(frame.CurrentPage);
+            Next(frame);
+            Assert.IsType<SimulatedNgDataPage>(frame.CurrentPage);
+            // Grouping: all items' values read (the stand-in's trends of 60 and 72 samples of 5 s, the earlier run first); the December run marked NG
+            Play(() => Next(frame), Pick<bool>(x => !x));
+            var grouping = Assert.IsType<GroupingPage>(frame.CurrentPage);
+            Assert.Equal(new[] { 60, 72 }, seq.Result.Items.Select(x => x.Xs.Count));
+            var grid = Named<DataGridView>(grouping, "dgvItems");
+            ClickCell(grid, grid.Rows.Cast<DataGridViewRow>().Single(x => ((LearningItemForViewer)x.Tag).ProcessEnd.StartDate.Month == 12).Index, "colNg");
+            Assert.Equal("OK mc-001_20261102080000 NG mc-001_20261201073000", Groups(seq.Config));
+            Next(frame);
+            Assert.IsType<RowPage>(frame.CurrentPage);
+            Next(frame);
+            Assert.IsType<NormalizationParamPage>(frame.CurrentPage);
+            Next(frame);
+            Assert.IsType<DivisionPage>(frame.CurrentPage);
+            Next(frame);
+            Assert.IsType<LearningRatioPage>(frame.CurrentPage);
+            Next(frame);
+            // The AI program of the server's and the learning's name
+            Play(() => Click(frame.CurrentPage, "btnProgramName"), Pick<string>(x => x == "Spindle load model"));
+            Named<TextBox>(frame.CurrentPage, "txtName").Text = "Rough P-10 AI";
+            Next(frame);
+            Viewer.Setup(x => x.MainForm).Returns(frame.FindForm());
+            Play(() => Click(Assert.IsType<SettingEndPage>(frame.CurrentPage), "btnLearn"));
+
+            // The results viewer shows the new learning running, at the program's first of 40 epochs
+            var resultForm = Forms.OfType<EvlaTix.AbnormalDetectionAiPlugin.Results.Forms.ResultForm>().Single();
+            var running = Assert.IsType<RunningPage>(Named<NavigationFrame>(resultForm, "navigationFrame").CurrentPage);
+            Assert.Equal("0/40", Named<Label>(running, "lblEpoch").Text);
+            var info = Service.GetAiLearningResultInfos().Single(x => x.DisplayName == "Rough P-10 AI");
+            Assert.Equal(("Spindle load model", 4, "mc-001", "O1000", "Rough", LearningStatus.Running), (info.Name, info.No, info.Mc.McId, info.PrgName, info.ProcessName, info.Status));
+            var learned = Service.GetAiLearningResult(new LearningResultKey(info.Name, info.No, info.Id));
+            Assert.Equal("OK mc-001_20261102080000 NG mc-001_20261201073000", Groups(learned.Config));
         }
     }
 }

@@ -36,11 +36,15 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             ProcessEnd.CopyFrom(processEnd);
             File = null;
             TargetDateRange = targetDateRange;
+            // The machine and the begin of the span it learns: "mc-001_20261102080000"
+            Key = $"{ProcessEnd.McId}_{TargetStartDate:yyyyMMddHHmmss}";
         }
 
         public LearningItemForViewer(FileInfo file)
         {
             File = file;
+            // The file's name, as the server names the item's data (CsvFileName)
+            Key = Path.GetFileNameWithoutExtension(file.Name);
             using (var csv = new CsvStreamReader(File.FullName))
             {
                 // Column count comes from the first row only; an empty file gives 0.

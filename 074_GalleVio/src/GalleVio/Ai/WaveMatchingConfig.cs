@@ -14,9 +14,10 @@ namespace GalleVio.Ai
         public bool Enabled { get; set; }
         public int ColIndex { get; set; }
         public int TriggerStartIndex { get; set; }
-        public int TriggerEndIndex { get; set; }
-        public int AiStartIndex { get; set; }
-        public int AiEndIndex { get; set; }
+        /// <summary>By default a trigger of 10 points and the 100 points after it learned (the spans the wizard's check accepts)</summary>
+        public int TriggerEndIndex { get; set; } = 9;
+        public int AiStartIndex { get; set; } = 10;
+        public int AiEndIndex { get; set; } = 109;
         public List<float> TriggerWave { get; set; } = new List<float>();
         public double MatchThreshold { get; set; } = 0.5;
         public Range<double> MatchThresholdRange => new Range<double>(0, 1);
@@ -42,9 +43,9 @@ namespace GalleVio.Ai
                 flow.Add(x => x.Enabled, false);
                 flow.Add(x => x.ColIndex, 0);
                 flow.Add(x => x.TriggerStartIndex, 0);
-                flow.Add(x => x.TriggerEndIndex, 0);
-                flow.Add(x => x.AiStartIndex, 0);
-                flow.Add(x => x.AiEndIndex, 0);
+                flow.Add(x => x.TriggerEndIndex, 9);
+                flow.Add(x => x.AiStartIndex, 10);
+                flow.Add(x => x.AiEndIndex, 109);
                 flow.AddList(() => TriggerWave, "TriggerWave");
                 flow.Add(x => x.MatchThreshold, 0.5);
                 flow.Add(x => x.DataAmp, 0d);
