@@ -83,6 +83,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
             return frame;
         }
 
+        /// <summary>Runs the window's messages until done (the machine page opens its picker from another thread)</summary>
+        static void Pump(Func<bool> done)
+        {
+            for (var end = DateTime.Now.AddSeconds(30); !done() && DateTime.Now < end; System.Threading.Thread.Sleep(20)) { Application.DoEvents(); }
+        }
+
         static (Func<Form, bool>, Action<Form>) PickMc(string mcId) => (Is<McSelectForm>(), f =>
         {
             ((McSelectForm)f).View.SetSelectedValues(PluginHost.Viewer.MachineInfos.Where(x => x.McId == mcId));
@@ -108,8 +114,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             var seq = Seq();
             NavigationFrame frame = null;
-            // Start: «Process»; the machine page opens the machine picker at once
-            Play(() => { frame = Show(seq, new StartPage()); Click(frame.CurrentPage, "btnProcess"); }, PickMc("mc-001"));
+            // Start: «Process»; the machine page opens the machine picker once it is shown
+            Play(() => { frame = Show(seq, new StartPage()); Click(frame.CurrentPage, "btnProcess"); Pump(() => seq.SearchConfig.McId != ""); }, PickMc("mc-001"));
             var mcPage = Assert.IsType<McAndDatePage>(frame.CurrentPage);
             Named<DateTimePicker>(mcPage, "dtmBegin").Value = new DateTime(2026, 11, 1);
             Named<DateTimePicker>(mcPage, "dtmEnd").Value = new DateTime(2026, 12, 31);
@@ -173,6 +179,29 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(("Spindle load model", 4, "mc-001", "O1000", "Rough", LearningStatus.Running), (info.Name, info.No, info.Mc.McId, info.PrgName, info.ProcessName, info.Status));
             var learned = Service.GetAiLearningResult(new LearningResultKey(info.Name, info.No, info.Id));
             Assert.Equal("OK mc-001_20261102080000 NG mc-001_20261201073000", Groups(learned.Config));
+        }
+
+        [Fact]
+        public void Going_on_without_a_machine_gives_its_message_and_stays_on_the_machine_page()
+        {
+            var seq = Seq();
+            NavigationFrame frame = null;
+            // The picker the machine page opens is closed without a machine
+            var closed = false;
+            Play(() => { frame = Show(seq, new StartPage()); Click(frame.CurrentPage, "btnProcess"); Pump(() => closed); }, (Is<McSelectForm>(), f => { f.Close(); closed = true; }));
+            var page = Assert.IsType<McAndDatePage>(frame.CurrentPage);
+            Assert.Equal("Select a machine.", Assert.ThrowsAny<Exception>(page.GoForward).Message);
+            Assert.Same(page, frame.CurrentPage);
+        }
+
+        [Fact]
+        public void The_cut_results_AI_learning_entry_makes_the_wizard_on_its_machine_and_process()
+        {
+            var config = new SearchConfig { McId = "mc-001", ProcessInfo = new GalleVio.PipeProcessInfo { PartsNum = "P-10", ProcessName = "Rough", PrgName = "O1000" } };
+            // The viewer's PluginMng hands the cut's machine and process to the plug-in, which makes its wizard: the form's
+            // WPF step labels do not load under Mono
+            var error = Assert.ThrowsAny<Exception>(() => new AiPlugin().ShowAbnormalDetectionAiLearningForm(config));
+            Assert.Contains("WindowsFormsIntegration", error.ToString());
         }
     }
 }
