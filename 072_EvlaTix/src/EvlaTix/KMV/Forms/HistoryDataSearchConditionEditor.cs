@@ -125,20 +125,19 @@ namespace EvlaTix.KMV.Forms {
             // earlier selection these are null.
             var defaultMc = config.SelectedMcIdList?.FirstOrDefault();
             var defaultLearn = config.SelectedLearningResultNameList?.FirstOrDefault();
-            // Next issue: the AI learning result picker (LearningResultInfoMixIn, with the AI plug-ins) is out of the build yet
-            // // A null result means the dialog was cancelled, and the config is left unchanged.
-            // var res = LearningResultInfoMixIn.Select(ParentForm, defaultMc, defaultLearn, null, true);
-            // if (res == null) {
-            //     return;
-            // }
-            // // A learning result belongs to one machine, so choosing it replaces both the
-            // // learning-result list and the machine list with single entries.
-            // config.SelectedLearningResultNameList = new List<string> { res.DisplayName };
-            // config.SelectedMcIdList = new List<string> { res.Mc.McId };
-            // RefreshSelectedMcInfos(config);
-            // // The config was changed directly, so the controls are refreshed from it and the
-            // // change is reported.
-            // OnCtlChange(true);
+            // A null result means the dialog was cancelled, and the config is left unchanged.
+            var res = LearningResultInfoMixIn.Select(ParentForm, defaultMc, defaultLearn, null, true);
+            if (res == null) {
+                return;
+            }
+            // A learning result belongs to one machine, so choosing it replaces both the
+            // learning-result list and the machine list with single entries.
+            config.SelectedLearningResultNameList = new List<string> { res.DisplayName };
+            config.SelectedMcIdList = new List<string> { res.Mc.McId };
+            RefreshSelectedMcInfos(config);
+            // The config was changed directly, so the controls are refreshed from it and the
+            // change is reported.
+            OnCtlChange(true);
         }
         #endregion
 
