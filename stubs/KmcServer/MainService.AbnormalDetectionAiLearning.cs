@@ -1,6 +1,7 @@
 // Stand-in for the server's side of the abnormal detection AI's learning wizard: the AI programs and compute names
-// (ai_programs.csv), the trends of a process's cut (GetProcessTrends3, from the cut's recording
-// files/CutResults/<mcId>/<yyyyMMdd>/<yyyyMMdd_HHmmss>/: Path0.csv's columns, General.ini's program and tool spans),
+// (ai_programs.csv), the trends of a process's cut (GetProcessTrends3, GetHighSamplingTrends, from the cut's recordings
+// files/CutResults/<mcId>/<yyyyMMdd>/<yyyyMMdd_HHmmss>/: Path0.csv's columns with General.ini's program and tool spans,
+// and HighSampling/<setting id>.csv),
 // and a started learning (StartAiLearning), stored as a Running row of ai_learning_runs.csv with its OK and NG items in
 // ai_learning_items.csv, which the results viewer then lists. The learning itself runs on the maker's AI server, not
 // rebuilt: the row stands at epoch 0 of the program's epochs.
@@ -28,6 +29,9 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetProcessTrends3", ReplyAction = MainServiceNs.Ns + "/IMainService/GetProcessTrends3Response")]
         List<Dictionary<CutResultTrendInfo, List<ProcessTrend>>> GetProcessTrends3(string loginKey, GetProcessTrendsArgs args);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetHighSamplingTrends", ReplyAction = MainServiceNs.Ns + "/IMainService/GetHighSamplingTrendsResponse")]
+        List<Dictionary<int, List<ProcessTrend>>> GetHighSamplingTrends(string loginKey, GetHighSamplingTrendsArgs args);
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/StartAiLearning", ReplyAction = MainServiceNs.Ns + "/IMainService/StartAiLearningResponse")]
         RemoteTaskId StartAiLearning(string loginKey, StartAiLearningArgs args);
@@ -114,6 +118,36 @@ namespace KmcServer
                 ini.Section = $"Path0\\{kind}{i}";
                 var keys = new[] { "PrgName", "BlockNo", "LogNo", "ToolNo" }.ToDictionary(k => k, k => ini.GetValue(k, ""));
                 return (keys, new DateTimeRange(ini.GetValue("BeginDate", default(DateTime)), ini.GetValue("EndDate", default(DateTime))));
+            }).ToList();
+        }
+
+        /// <summary>
+        /// Per item, the columns asked for of the cut's recording of the sampling setting (HighSampling/&lt;setting id&gt;.csv),
+        /// each one trend at the request's interval, less the trimmed msec at its begin, thinned to MaxValueCount values
+        /// </summary>
+        public List<Dictionary<int, List<ProcessTrend>>> GetHighSamplingTrends(string loginKey, GetHighSamplingTrendsArgs args)
+        {
+            var machines = Visible(Get(loginKey).User, false).Select(x => x.McId).ToList();
+            return args.Items.Select(item =>
+            {
+                var result = new Dictionary<int, List<ProcessTrend>>();
+                var file = Path.Combine(Store.Dir, "files", "CutResults", item.McId, item.StartDate.ToString("yyyyMMdd"), item.StartDate.ToString("yyyyMMdd_HHmmss"), "HighSampling", item.SettingId + ".csv");
+                if (!machines.Contains(item.McId) || !File.Exists(file)) { return result; }
+                var rows = File.ReadAllLines(file).Skip(1).Where(x => x.Trim() != "").Select(x => x.Split(',')).ToList();
+                var skip = args.Interval > TimeSpan.Zero ? (int)(args.TrimmingCount / args.Interval.TotalMilliseconds) : 0;
+                foreach (var col in item.Indexes)
+                {
+                    var values = rows.Skip(skip).Select(r => col < r.Length && float.TryParse(r[col], NumberStyles.Float, CultureInfo.InvariantCulture, out var v) ? v : float.NaN).ToList();
+                    var step = Math.Max(1, (values.Count + args.MaxValueCount - 1) / Math.Max(1, args.MaxValueCount));
+                    var trend = new ProcessTrend
+                    {
+                        Values = values.Where((v, i) => i % step == 0).ToList(), Interval = TimeSpan.FromTicks(args.Interval.Ticks * step), ValueStep = step,
+                        ProcessBeginDate = item.StartDate, BeginDate = item.StartDate + TimeSpan.FromTicks(args.Interval.Ticks * skip),
+                    };
+                    trend.RefreshMinMax();
+                    result[col] = new List<ProcessTrend> { trend };
+                }
+                return result;
             }).ToList();
         }
 
