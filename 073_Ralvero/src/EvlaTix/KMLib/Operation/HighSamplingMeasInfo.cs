@@ -11,7 +11,7 @@ namespace EvlaTix.KMLib.Operation
     /// (condition id, cut begin, begin, end, interval msec, and the tool number where the setting measures one tool); each
     /// recording is the cut's "HighSampling/{condition id}.csv".
     /// </summary>
-    public class HighSamplingMeasInfo
+    public partial class HighSamplingMeasInfo
     {
         public string McId { get; set; } = "";
         public string CondId { get; set; } = "";
