@@ -7,7 +7,7 @@ using Ralvero.Common.Data;
 
 namespace EvlaTix.KMLib.Work
 {
-    // What the abnormal detection AI's learning wizard reads of a cut: its trends' names and its high sampling measurements
+    // What the abnormal detection AI's learning wizard reads of a cut: its trends' names
     public partial class CutResult
     {
         /// <summary>The names the target path's recording gives its trend kinds</summary>
@@ -24,23 +24,6 @@ namespace EvlaTix.KMLib.Work
                 return names;
             }
         }
-
-        CutHighSamplingMeasInfos highSamplingMeasInfos;
-
-        /// <summary>The high sampling measurements made in this cut (the machine's measurements of the cut's begin)</summary>
-        public CutHighSamplingMeasInfos HighSamplingMeasInfos => highSamplingMeasInfos ??= new CutHighSamplingMeasInfos
-        {
-            MeasInfos = GetOperations().HighSamplingMeasInfos.Where(x => x.CutBeginDate == BeginDate).ToList(),
-        };
-    }
-
-    /// <summary>A cut's high sampling measurements and the settings they were made under</summary>
-    public class CutHighSamplingMeasInfos
-    {
-        public List<HighSamplingMeasInfo> MeasInfos { get; set; } = new List<HighSamplingMeasInfo>();
-        public List<HighSpeedSamplingSetting> Settings { get; set; } = new List<HighSpeedSamplingSetting>();
-
-        public HighSpeedSamplingSetting GetSetting(string id) => Settings.FirstOrDefault(x => x.Id == id);
     }
 }
 
