@@ -1,15 +1,23 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Drawing;
 using System.Linq;
+using System.Reflection;
+using System.Runtime.Serialization;
 using System.Windows.Forms;
 using EvlaTix.KaizenApp;
 using EvlaTix.KaizenApp.CalcSeqs;
 using EvlaTix.KaizenApp.ConsiderResultSaves;
+using EvlaTix.KaizenApp.Controls;
+using EvlaTix.KaizenApp.Enums;
 using EvlaTix.KaizenApp.WorkerLink;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Controls;
+using EvlaTix.KMVL.KaizenApps;
 using GalleVio.AzureDb.SearchConditions;
 using GalleVio.KaizenApps;
+using GalleVio.KaizenApps.Graph2Bs;
 using GalleVio.ServiceArgses;
 using Moq;
 using Ralvero.Common.UI;
@@ -22,22 +30,100 @@ namespace EvlaTix.ViewerPluginBase.Tests
     [Collection("Viewer")]
     public class KaizenAppTests : PluginJobTest
     {
-        public KaizenAppTests() : base(dir => File.WriteAllLines(Path.Combine(dir, "process_stops.csv"), new[]
+        public KaizenAppTests() : base(dir =>
         {
-            "# McId,StartDate,EndDate,StopTime,PrevWorkPartsNo,NextWorkPartsNo,WorkerLinkWorkingTime",
-            "mc-001,2026-11-02T08:00:00,2026-11-02T08:10:00,600,P-100,P-100,300",
-            "mc-001,2026-11-03T08:00:00,2026-11-03T08:30:00,1800,P-100,P-200,900",
-            "mc-001,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,500",
-            "mc-002,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,700",
-        }))
+                File.WriteAllLines(Path.Combine(dir, "process_stops.csv"), new[]
+            {
+                "# McId,StartDate,EndDate,StopTime,PrevWorkPartsNo,NextWorkPartsNo,WorkerLinkWorkingTime",
+                "mc-001,2026-11-02T08:00:00,2026-11-02T08:10:00,600,P-100,P-100,300",
+                "mc-001,2026-11-03T08:00:00,2026-11-03T08:30:00,1800,P-100,P-200,900",
+                "mc-001,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,500",
+                "mc-002,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,700",
+            });
+                File.AppendAllLines(Path.Combine(dir, "process_pauses.csv"), new[]
+            {
+                // two tool changes (Koukan) besides the sample's M00 pause of mc-001 in November
+                "mc-001,2026-11-03T09:00:00,2026-11-03T09:02:00,Koukan,120,W-1010,P-10,Bracket,Rough,O1000,3",
+                "mc-001,2026-11-04T09:00:00,2026-11-04T09:01:00,Koukan,60,W-1011,P-10,Bracket,Finish,O1001,4",
+            });
+                // a welding robot on its own line, its arc start failure and wire stick
+                File.AppendAllLines(Path.Combine(dir, "machines.csv"), new[] { "mc-201,Robot 1,Japan,Sample Works,Nagoya,B2,Line R,溶接ロボット,Robot,false,,,,operator" });
+                File.AppendAllLines(Path.Combine(dir, "alarms.csv"), new[]
+            {
+                "mc-201,2026-11-09T10:00:00,2026-11-09T10:02:00,E662,Arc start failure,W-3002,P-30,Frame,Weld,J100" + string.Concat(Enumerable.Repeat(",0", 19)),
+                "mc-201,2026-11-10T10:00:00,2026-11-10T10:04:00,E300,Wire stick,W-3003,P-30,Frame,Weld,J101" + string.Concat(Enumerable.Repeat(",0", 19)),
+            });
+        })
         {
             var mcs = new MachineInfos { Service = Service };
             mcs.Refresh(false);
             Viewer.Setup(x => x.MachineInfos).Returns(mcs);
             Viewer.Setup(x => x.ServerInfo).Returns(() => Service.ServerInfo);
+            Viewer.Setup(x => x.Config.App.CanShowDisposalMachine).Returns(false);
+        }
+
+        readonly List<Form> Forms = new List<Form>();
+
+        public override void Dispose()
+        {
+            foreach (var f in Forms) { f.Close(); f.Dispose(); }
+            base.Dispose();
         }
 
         MachineInfo Mc(string id) => Viewer.Object.MachineInfos.Cast<MachineInfo>().Single(x => x.McId == id);
+
+        /// <summary>
+        /// The sequence as its constructor makes it, less its KaizenForm: the form's step 3 controls hold WPF in
+        /// ElementHosts, which Mono cannot load, so the steps' controls are joined to the sequence here as the form joins them
+        /// </summary>
+        KaizenStepSeq Seq()
+        {
+            var seq = (KaizenStepSeq)FormatterServices.GetUninitializedObject(typeof(KaizenStepSeq));
+            void Set(string name, object value) => typeof(KaizenStepSeq).GetField($"<{name}>k__BackingField", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(seq, value);
+            var config = new KaizenStepConfig { McIds = new List<string>() };
+            config.ClearInfos();
+            Set(nameof(seq.Config), config);
+            Set("StepHistory", new Stack<StepHistoryInfo>());
+            seq.BefoConfig = new KaizenStepConfig { McIds = new List<string>() };
+            seq.BefoConfig.ClearInfos();
+            seq.PotentialAggData = new List<GalleVio.AzureDb.PotentialAggregate>();
+            seq.PotentialHistData = new Dictionary<KaizenPotentialInfoKey, GalleVio.AzureDb.KaizenConsiderResult>();
+            Set("Mcs", Viewer.Object.MachineInfos.Cast<MachineInfo>().Where(x => x.MajorType.KaizenSupport() && seq.EnableMc(x)).ToList());
+            return seq;
+        }
+
+        /// <summary>A step's control in a plain form, handed the sequence, loaded and drawn as KaizenForm does on that step</summary>
+        T Step<T>(KaizenStepSeq seq, KaizenStepType type) where T : StepCtrlBase, new()
+        {
+            seq.CurrentStep = type;
+            var c = new T { Seq = seq, Dock = DockStyle.Fill };
+            c.CtlChange += (s, e) => { if (e.DoCtlToConfig) c.CtlToConfig(); c.ConfigToCtl(); };
+            var form = new Form { Size = new Size(1400, 900) };
+            form.Controls.Add(c);
+            Forms.Add(form);
+            form.Show();
+            c.Init();
+            c.ConfigToCtl();
+            c.Draw(true);
+            return c;
+        }
+
+        /// <summary>The step the sequence goes on to from its current step (KaizenStepSeq.GoToNextView's choice)</summary>
+        static KaizenStepType Next(KaizenStepSeq seq) =>
+            (KaizenStepType)typeof(KaizenStepSeq).GetMethod("GetNextView", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(seq, null);
+
+        /// <summary>Step 1 with the line of the machine (line A: mc-001, mc-002) and November 2026 chosen, gone on to step 2A</summary>
+        (KaizenStepSeq, DataGridView) Step2A(string mcId = "mc-001")
+        {
+            var seq = Seq();
+            var step1 = Step<Step1Ctrl>(seq, KaizenStepType.Step1);
+            Named<SelectMcView>(step1, "mcView").SetSelectedValues(new[] { Mc(mcId) });
+            Named<DateTimePicker>(step1, "dtpMonth").Value = Named<DateTimePicker>(step1, "dtpEnd").Value = new DateTime(2026, 11, 1);
+            Assert.Equal((true, ""), step1.MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2A, Next(seq));
+            var step2A = Step<Step2ACtrl>(seq, KaizenStepType.Step2A);
+            return (seq, Named<DataGridView>(step2A, "dgv"));
+        }
 
         [Fact]
         public void The_menu_lists_the_Kaizen_app_also_as_default_favourite_and_the_hook_is_offered()
@@ -51,9 +137,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Null(plugin.ReadShareConfig("other-guid", "none"));
             // The item starts the wizard (KaizenStepSeq → KaizenForm), whose step 3 controls hold WPF in ElementHosts,
             // which Mono cannot load
-            Viewer.Setup(x => x.Config.App.CanShowDisposalMachine).Returns(false);
             var e = Assert.ThrowsAny<TypeLoadException>(() => item.Action());
-            Assert.Contains("WindowsFormsIntegration", e.Message);
+            // (Mono names the missing assembly, or the host type when an earlier test loaded it)
+            Assert.Matches("WindowsFormsIntegration|ElementHost", e.Message);
         }
 
         [Fact]
@@ -87,6 +173,175 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(("T01", PotentialItemType.ToolImpPotential, ConsiderResultType.Applied, 5.5, 3.2, "new end mill"),
                 (r.ToolNo, r.PotentialItemType, r.ConsiderResultType, r.ImpPotential, r.ImpPerformance, r.Remarks));
             Assert.Equal(("P-100", "OP10", "O1000", "Line A"), (r.PartsNum, r.ProcessName, r.MainPrgName, r.LineName));
+        }
+
+        [Fact]
+        public void Step_1_goes_on_to_step_2A_with_each_machine_of_the_chosen_line_and_its_figures_of_the_month()
+        {
+            var (seq, dgv) = Step2A();
+
+            Assert.Equal(new[] { "mc-001", "mc-002" }, seq.Config.CurrentMcIds);
+            Assert.Equal((new DateTime(2026, 11, 1), new DateTime(2026, 11, 30)), (seq.Config.FromDate, seq.Config.ToDate.Date));
+            // Sorted by the cut time, largest first: the day aggregates' cut, pause and stop minutes of November
+            // (aggregates.csv) in seconds, the alarms' seconds (alarms.csv) and the potential not yet considered
+            object Cell(int row, string clm) => dgv.Rows[row].Cells[clm].Value;
+            Assert.Equal(new object[] { "mc-002", 600 * 60.0, 60 * 60.0, 28080 * 60.0, 240.0 },
+                new[] { dgv.Rows[0].Tag, Cell(0, "colProcessWeld"), Cell(0, "colStopProgram"), Cell(0, "colStop"), Cell(0, "colAlarm") });
+            Assert.Equal(new object[] { "mc-001", (240 + 300) * 60.0, 30 * 60.0, (28500 + 28440) * 60.0, 90 + 40.0 },
+                new[] { dgv.Rows[1].Tag, Cell(1, "colProcessWeld"), Cell(1, "colStopProgram"), Cell(1, "colStop"), Cell(1, "colAlarm") });
+            Assert.Equal(("Line A", "MC-2 Horizontal center"), (Cell(0, "clmLineName"), Cell(0, "colMcName")));
+            // mc-001's T01 (5.5) was considered in October (kaizen_consider_results.csv): only its T03 (1.5) is left
+            Assert.Equal((2.0, 1.5), (Cell(0, "colImpPotential"), Cell(1, "colImpPotential")));
+        }
+
+        /// <summary>mc-001's «stop in a program» chosen on step 2A, summed by pause reason, gone on to step 2B</summary>
+        (KaizenStepSeq, Step2BCtrl, DataGridView) Step2BOfPauses()
+        {
+            var (seq, dgv) = Step2A();
+            dgv.CurrentCell = dgv.Rows[1].Cells["colStopProgram"];
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            // as step 2A's «sum by» dialog chooses for a machining centre
+            seq.Config.PauseAggregateType = PauseAggregateType.PauseReason;
+            Assert.Equal(KaizenStepType.Step2B, Next(seq));
+            var step2B = Step<Step2BCtrl>(seq, KaizenStepType.Step2B);
+            return (seq, step2B, Named<DataGridView>(step2B, "dgv"));
+        }
+
+        [Fact]
+        public void Step_2B_breaks_a_machines_stop_in_a_program_down_by_pause_reason_and_program()
+        {
+            var (seq, step2B, grid) = Step2BOfPauses();
+            // Row 0 sums; then the reasons, largest first: the tool changes (120 s rough, 60 s finish), the M00 pause
+            // (others, 30 s rough); a column per program (the filter's default), the rough's O1000 and the finish's O1001
+            Assert.Equal(3, grid.RowCount);
+            Assert.Equal(210.0, grid.Rows[0].Cells["colProcessTime"].Value);
+            Assert.Equal((PauseReasons.Koukan, 180.0), (((PauseReasonKey)grid.Rows[1].Tag).Reason, grid.Rows[1].Cells["colProcessTime"].Value));
+            Assert.Equal((PauseReasons.Others, 30.0), (((PauseReasonKey)grid.Rows[2].Tag).Reason, grid.Rows[2].Cells["colProcessTime"].Value));
+            var o1000 = grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == "O1000");
+            Assert.Equal((120.0, 30.0), (grid.Rows[1].Cells[o1000.Index].Value, grid.Rows[2].Cells[o1000.Index].Value));
+
+            // The tool changes of O1000 chosen: step 2C follows, with that reason and program
+            grid.CurrentCell = grid.Rows[1].Cells[o1000.Index];
+            Assert.Equal((true, ""), step2B.MoveNextVerification());
+            Assert.Equal((PauseReasons.Koukan, "O1000"), (seq.Config.PauseReasonInfo.Reason, seq.Config.ProcessInfo.PrgName));
+            Assert.Equal(KaizenStepType.Step2C, Next(seq));
+        }
+
+        [Fact]
+        public void Step_2B_breaks_a_machines_cut_time_down_by_tool_and_program()
+        {
+            var (seq, dgv) = Step2A();
+            dgv.CurrentCell = dgv.Rows[1].Cells["colProcessWeld"];
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2B, Next(seq));
+
+            var grid = Named<DataGridView>(Step<Step2BCtrl>(seq, KaizenStepType.Step2B), "dgv");
+            // The tools' real cut seconds of mc-001's cutting conditions begun in November (cutting_conditions.csv), by
+            // program: T3 30 s in O1000 and 20 + 40 s in O1100, T5 none recorded
+            object Cell(int row, string header) => grid.Rows[row].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == header).Index].Value;
+            Assert.Equal(3, grid.RowCount);
+            Assert.Equal((3, 90.0, 30.0, 60.0), (((ToolingProcessKey)grid.Rows[1].Tag).ToolNo, grid.Rows[1].Cells["colProcessTime"].Value, Cell(1, "O1000"), Cell(1, "O1100")));
+            Assert.Equal((5, 0.0), (((ToolingProcessKey)grid.Rows[2].Tag).ToolNo, grid.Rows[2].Cells["colProcessTime"].Value));
+        }
+
+        [Fact]
+        public void Step_2C_shows_the_chosen_reasons_time_in_the_chosen_program()
+        {
+            var (seq, step2B, grid) = Step2BOfPauses();
+            grid.CurrentCell = grid.Rows[1].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == "O1000").Index];
+            Assert.Equal((true, ""), step2B.MoveNextVerification());
+
+            var step2C = Step<Step2CCtrl>(seq, KaizenStepType.Step2C);
+            var dgv = Named<DataGridView>(step2C, "dgv");
+            // The tool changes of O1000 by program (FilterPauseReasonData on step 2B's data): its one program, 120 s
+            var row = dgv.Rows.Cast<DataGridViewRow>().Single();
+            Assert.Equal(("O1000_PO1000", 120.0), (row.Cells["colName"].Value, row.Cells["colTime"].Value));
+            Assert.Equal(PauseReasons.Koukan, ((GraphDataInfo)row.Tag).PauseReasonInfo.Reason);
+        }
+
+        /// <summary>
+        /// The welder alarm step's control (Step3WelderAlarmCtrl) holds its function buttons (MenuButtonsPanel, WPF) in
+        /// ElementHosts, which Mono cannot load: the sequence is followed to it, and its improvement button's menu item is
+        /// made as its Draw makes it
+        /// </summary>
+        [Fact]
+        public void A_welders_alarm_goes_by_step_2C_to_the_welder_alarm_step_whose_button_opens_the_improvement_page()
+        {
+            var (seq, dgv) = Step2A("mc-201");
+            dgv.CurrentCell = dgv.Rows[0].Cells["colAlarm"];
+            Assert.Equal(120 + 240.0, dgv.CurrentCell.Value);
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2C, Next(seq));
+
+            // Step 2C: the welder's alarms by name, their seconds and counts (SearchKaizenAlarmInfos)
+            var step2C = Step<Step2CCtrl>(seq, KaizenStepType.Step2C);
+            var grid = Named<DataGridView>(step2C, "dgv");
+            var rows = grid.Rows.Cast<DataGridViewRow>().ToDictionary(r => (string)r.Cells["colName"].Value);
+            Assert.Equal((240.0, 120.0), ((double)rows["Wire stick"].Cells["colTime"].Value, (double)rows["Arc start failure"].Cells["colTime"].Value));
+            grid.CurrentCell = rows["Arc start failure"].Cells["colName"];
+            Assert.Equal((true, ""), step2C.MoveNextVerification());
+            Assert.Equal("Arc start failure", seq.Config.SelectedAlarmName);
+            Assert.Equal(KaizenStepType.Step3WelderAlarm, Next(seq));
+
+            seq.CurrentStep = KaizenStepType.Step3WelderAlarm;
+            var item = Step3Funcs.CreateMenuItems(seq, new List<KaizenFunc> { new KaizenFunc { Type = KaizenFuncType.ImprovementWelderError } }, MenuCategory.Work).Single();
+            item.Action();
+            Viewer.Verify(x => x.ShowBbs(It.Is<string>(u => u.Contains("2021/12/09"))));
+        }
+
+        [Fact]
+        public void Step_2B_of_a_machining_centres_potential_breaks_it_down_by_program_and_kind()
+        {
+            var (seq, dgv) = Step2A();
+            dgv.CurrentCell = dgv.Rows[1].Cells["colImpPotential"];
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2B_P, Next(seq));
+
+            var step = Step<Step2B_PCtrl>(seq, KaizenStepType.Step2B_P);
+            var grid = Named<DataGridView>(step, "dgv");
+            // mc-001's November potentials not yet considered (potential_aggregates.csv), by program: O1000's tap fast
+            // rewind of T03 (1.5); its tool potential of T01 (5.5) was considered in October
+            var row = grid.Rows.Cast<DataGridViewRow>().Single();
+            Assert.Equal(new object[] { "O1000", 0.0, 1.5, 0.0, 1.5 },
+                new[] { "clmProcess", "clmImpPote", "clmTapPote", "clmEqPote", "clmPoteSum" }.Select(c => row.Cells[c].Value));
+
+            // O1000's tap fast rewind chosen: step 3 follows, for that program and kind
+            grid.CurrentCell = row.Cells["clmTapPote"];
+            Assert.Equal((true, ""), step.MoveNextVerification());
+            Assert.Equal(("O1000", GraphDataType.TapPotential), (seq.Config.ProcessInfo.PrgName, seq.Config.SelectedGraphType));
+            Assert.Equal(KaizenStepType.Step3, Next(seq));
+        }
+
+        [Fact]
+        public void Step_1_without_a_line_says_so_and_stays()
+        {
+            var seq = Seq();
+            var step1 = Step<Step1Ctrl>(seq, KaizenStepType.Step1);
+            Assert.Equal((false, "Select one or more lines."), step1.MoveNextVerification());
+            Assert.Empty(seq.Config.CurrentMcIds);
+        }
+
+        /// <summary>
+        /// Step 3's controls hold their function buttons (MenuButtonsPanel, WPF) in ElementHosts, which Mono cannot load:
+        /// the buttons' menu items are made here as Step3Ctrl.Draw makes them (KaizenFunc.GetFuncs, Step3Funcs)
+        /// </summary>
+        [Fact]
+        public void Step_3_of_a_stop_in_a_program_offers_its_functions_and_the_M0_one_opens_the_lines_time_chart_of_the_last_week()
+        {
+            var (seq, dgv) = Step2A();
+            // mc-001's «stop in a program» chosen on step 2A
+            dgv.CurrentCell = dgv.Rows[1].Cells["colStopProgram"];
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(("mc-001", GraphDataType.Stop_in_a_Program), (seq.Config.CurrentMcIds.Single(), seq.Config.SelectedGraphType));
+            Assert.Equal(KaizenStepType.Step2B, Next(seq));
+            seq.CurrentStep = KaizenStepType.Step3;
+
+            var funcs = KaizenFunc.GetFuncs(seq);
+            Assert.Equal(new[] { KaizenFuncType.M0Reduction, KaizenFuncType.OutChipFragmentPrg }, funcs.Select(x => x.Type).Take(2).ToArray());
+            var item = Step3Funcs.CreateMenuItems(seq, funcs, MenuCategory.Step3Row).First();
+            item.Action();
+            Viewer.Verify(x => x.OpenTimeChart(It.Is<MachineInfo>(m => m.McId == "mc-001"), It.Is<List<MachineInfo>>(l => l.Single().McId == "mc-002"),
+                It.Is<DateTime>(d => Math.Abs((DateTime.Now.AddDays(-7) - d).TotalMinutes) < 1), It.Is<DateTime>(d => Math.Abs((DateTime.Now - d).TotalMinutes) < 1)));
         }
 
         [Fact]
