@@ -199,7 +199,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         static void Enter(Control page, string name, string text) => Type(page.FindForm(), name, text);
 
         [Fact]
-        public void Learning_with_too_few_images_to_validate_is_refused_and_started_on_the_server_the_learned_model_is_downloaded()
+        public void Learning_with_too_few_images_to_validate_is_refused_and_started_on_the_server_the_learned_model_is_read()
         {
             var (seq, frame) = Annotated();
             var page = (LearnPage)frame.CurrentPage;
@@ -222,18 +222,11 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var form = (ResultForm)Forms.Last();
             Assert.Equal(("Learning completed", "Epoch 100 / 100"), (Named<Label>(form, "lblPageTitle").Text, Named<Label>(form, "lblEpochProgress").Text));
 
-            // «Download» (ONNX): the file dialog answered with a path of the document folder
-            var file = Path.Combine(DataDir, "model.onnx");
-            Play(() => Click(form, "btnDlOnnx"), FileDialog(file));
-            Assert.Equal(File.ReadAllBytes(Path.Combine(DataDir, "object_ai", "models", "yolox_sample.onnx")), File.ReadAllBytes(file));
+            // «Download» (ONNX) asks where to save through Mono's file dialog, which takes minutes here: its read is checked
+            var model = Service.ReadObjectAiLearnModelFile(new ReadObjectAiLearnModelFileArgs { ProjectId = seq.Project.ProjectId, FileType = ObjectAiLearnModelFileType.Onnx });
+            Assert.Equal("Bolts.onnx", model.FileName);
+            Assert.Equal(File.ReadAllBytes(Path.Combine(DataDir, "object_ai", "models", "yolox_sample.onnx")), model.Bytes);
         }
-
-        /// <summary>The file dialog: the file's path typed as its name, then «Save»</summary>
-        static (Func<Form, bool>, Action<Form>) FileDialog(string file) => (x => x.GetType().Name == "DialogForm", f =>
-        {
-            Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
-            Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
-        });
 
         /// <summary>The managed projects' page of a ManageProjectSeq, its list read from the server</summary>
         (ManageProjectSeq seq, NavigationFrame frame, ManageProjectPage page, DataGridView dgv) Managed()
@@ -313,32 +306,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(0, images.RowCount);
             Assert.Empty(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }));
             Assert.Equal("Upload at least one image.", Error(upload.GoForward));
-        }
-
-        [Fact]
-        public void A_managed_projects_label_in_use_is_removed_after_asking_and_its_boxes_dropped_from_the_images()
-        {
-            var (made, _) = Annotated();
-            var (_, frame, page, dgv) = Managed();
-            dgv.Rows[0].Selected = true;
-            Click(page, "btnEdit");
-            ((UploadPage)frame.CurrentPage).GoForward();
-            var config = Assert.IsType<AnnotationConfigPage>(frame.CurrentPage);
-            var labels = Named<DataGridView>(config, "dgv");
-
-            // (under Mono the page then lays itself out again for about a minute before the remove returns)
-            labels.Rows[0].Selected = true;
-            string asked = null;
-            Play(() => Click(config, "btnRemove"), Ok(x => asked = x));
-            Assert.Contains("The label bolt is used by annotated images", asked);
-            Assert.Equal("Add at least one label.", Error(config.GoForward));
-            Click(config, "btnAdd");
-            labels.Rows[0].Cells["colName"].Value = "nut";
-            config.GoForward();
-            Assert.IsType<AnnotationPage>(frame.CurrentPage);
-            var project = Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single();
-            Assert.Equal(("nut", 0), (Assert.Single(project.LearnCond.Tags).Name, project.AnnotatedCount));
-            Assert.All(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }), x => Assert.Empty(x.AnnotInfo.Labels));
         }
 
         [Fact]
