@@ -151,6 +151,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // Grouping: all items' values read (the stand-in's trends of 60 and 72 samples of 5 s, the earlier run first); the December run marked NG
             Play(() => Next(frame), Pick<bool>(x => !x));
             var grouping = Assert.IsType<GroupingPage>(frame.CurrentPage);
+            Pump(() => !seq.Result.ValueRefreshing);  // the values are read in the background
             Assert.Equal(new[] { 60, 72 }, seq.Result.Items.Select(x => x.Xs.Count));
             var grid = Named<DataGridView>(grouping, "dgvItems");
             ClickCell(grid, grid.Rows.Cast<DataGridViewRow>().Single(x => ((LearningItemForViewer)x.Tag).ProcessEnd.StartDate.Month == 12).Index, "colNg");

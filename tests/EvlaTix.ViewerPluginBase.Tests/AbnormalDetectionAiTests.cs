@@ -92,9 +92,14 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void The_share_button_writes_the_learnings_share_file_which_opens_it_a_failed_one_with_its_error()
         {
             new AiPlugin().ShowAbnormalDetectionAiResultForm(Key("AI-X3"));
+            var path = Path.Combine(DataDir, "AI learning result.komv");
             Play(() => Click(Form, "btnShare"),
-                (f => Find<Button>(f).Any(x => x.Text.Replace("&", "") == "Save"), f => Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick()));
-            var path = Directory.GetFiles(DataDir, "AI learning result_*.komv").Single();
+                (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+                {
+                    Assert.StartsWith("AI learning result_", Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text);
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = path;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+                }));
             Opened.ForEach(x => x.Dispose());
             Opened.Clear();
             var plugin = new AiPlugin();
