@@ -114,9 +114,6 @@ namespace KmcServer
         public SearchResult<Aggregate> SearchDwhAggregate2(string loginKey, AggregateSearchCondition condition, int limit, int offset) =>
             SearchHistory<Aggregate>(loginKey, "aggregates.csv|power_aggregates.csv", "AggregateFrom", condition, limit, offset);
 
-        public SearchResult<AiAlarm> SearchDwhAiAlarm(string loginKey, AiAlarmSearchCondition condition, int limit, int offset) =>
-            SearchHistory<AiAlarm>(loginKey, "ai_alarms.csv", "StartDate", condition, limit, offset);
-
         /// <summary>The rows of the condition's message type: the measuring starts and ends, or the machines' power on and off.</summary>
         public SearchResult<MeasStartEnd> SearchDwhMeasStartEnd2(string loginKey, MeasStartEndSearchCondition condition, int limit, int offset) =>
             SearchHistory<MeasStartEnd>(loginKey, "meas_start_ends.csv", "StartDate", condition, limit, offset, where: x => x.MessageType == condition.MessageType);

@@ -13,7 +13,9 @@ namespace EvlaTix.KMV.Forms
     /// <summary>
     /// The condition editor's searches that its other parts leave out: each kind's condition, its check
     /// (none beyond the date range and machines the shared controls take) and the server's search of it,
-    /// a page of rows as their columns.
+    /// a page of rows as their columns. A kind without controls of its own shows and takes only the date range and
+    /// machines, and its Reset clears its own condition (else the class's own members, which come back here or are the
+    /// process start's, would run).
     /// </summary>
     public partial class HistoryDataSearchConditionEditor
     {
@@ -48,8 +50,12 @@ namespace EvlaTix.KMV.Forms
             ExistMachine3DData = new Dictionary<string, bool>();
             ExistParts3DData = new Dictionary<string, bool>();
             IsExistQualityDatas = new Dictionary<QualityDataKey, bool>();
-            // Next issue: the machines that have AI alarms (the AI plug-ins' learning results) for the breakdown search
-            AiAlarmMcInfosLazy = new Lazy<List<MachineInfoKey>>(() => new List<MachineInfoKey>());
+            // The machines that have AI alarms: those of the AI learning results (the breakdown search offers only them)
+            AiAlarmMcInfosLazy = new Lazy<List<MachineInfoKey>>(() =>
+            {
+                var mcIds = Program.Service.GetAiLearningResultInfos().Select(x => x.Mc?.McId).ToList();
+                return Program.Service.GetMcInfos().Where(x => mcIds.Contains(x.McId)).ToList();
+            });
             _dbToolType = new Lazy<List<string>>(() => Program.DbManager.GetToolTypeList(out var types) ? types : new List<string>());
             SelectedAlarmContents = new List<string>();
             SelectedAlarmNos = new List<string>();
@@ -89,6 +95,9 @@ namespace EvlaTix.KMV.Forms
 
         AggregateSearchCondition IHistoryDataSearchConditionEditor<AggregateSearchCondition>.Config { get; } = new AggregateSearchCondition();
         void IHistoryDataSearchConditionEditor<AggregateSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<AggregateSearchCondition>.ConfigToCtl() => RangeToCtl(Aggregate.Config);
+        void IHistoryDataSearchConditionEditor<AggregateSearchCondition>.CtlToConfig() => CtlToRange(Aggregate.Config);
+        void IHistoryDataSearchConditionEditor<AggregateSearchCondition>.Reset() => Aggregate.Config.Clear();
         (IList, int, string) IHistoryDataSearchConditionEditor<AggregateSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchDwhAggregate(Aggregate.Config, limit, offset), x => x.ToColumns());
 
@@ -96,11 +105,15 @@ namespace EvlaTix.KMV.Forms
 
         ConsumableChangeSearchCondition IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>.Config { get; } = new ConsumableChangeSearchCondition();
         void IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>.ConfigToCtl() => RangeToCtl(ConsumableChange.Config);
+        void IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>.CtlToConfig() => CtlToRange(ConsumableChange.Config);
+        void IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>.Reset() => ConsumableChange.Config.Clear();
         (IList, int, string) IHistoryDataSearchConditionEditor<ConsumableChangeSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchDwhConsumableChange(ConsumableChange.Config, limit, offset), x => x.ToColumns());
 
         CraneInspectionSearchCondition IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.Config { get; } = new CraneInspectionSearchCondition();
         void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.Reset() => CraneInspection.Config.Clear();
         // Only the date range and machines (else the class's own method would call itself)
         void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.ConfigToCtl() => RangeToCtl(CraneInspection.Config);
         void IHistoryDataSearchConditionEditor<CraneInspectionSearchCondition>.CtlToConfig() => CtlToRange(CraneInspection.Config);
@@ -109,11 +122,17 @@ namespace EvlaTix.KMV.Forms
 
         HobSearchCondition IHistoryDataSearchConditionEditor<HobSearchCondition>.Config { get; } = new HobSearchCondition();
         void IHistoryDataSearchConditionEditor<HobSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<HobSearchCondition>.ConfigToCtl() => RangeToCtl(Hob.Config);
+        void IHistoryDataSearchConditionEditor<HobSearchCondition>.CtlToConfig() => CtlToRange(Hob.Config);
+        void IHistoryDataSearchConditionEditor<HobSearchCondition>.Reset() => Hob.Config.Clear();
         (IList, int, string) IHistoryDataSearchConditionEditor<HobSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchLatestHobCuttingConditions(Hob.Config, limit, offset), x => x.ToColumns());
 
         McIndicatorDataSearchCondition IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.Config { get; } = new McIndicatorDataSearchCondition();
         void IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.ConfigToCtl() => RangeToCtl(McIndicatorData.Config);
+        void IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.CtlToConfig() => CtlToRange(McIndicatorData.Config);
+        void IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.Reset() => McIndicatorData.Config.Clear();
         (IList, int, string) IHistoryDataSearchConditionEditor<McIndicatorDataSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchDwhMcIndicatorData(McIndicatorData.Config, limit, offset), x => x.ToColumns());
 
@@ -133,6 +152,7 @@ namespace EvlaTix.KMV.Forms
 
         PhotoSearchCondition IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Config { get; } = new PhotoSearchCondition();
         void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.Reset() => Photo.Config.Clear();
         // Only the date range and machines (else the class's own method would call itself)
         void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.ConfigToCtl() => RangeToCtl(Photo.Config);
         void IHistoryDataSearchConditionEditor<PhotoSearchCondition>.CtlToConfig() => CtlToRange(Photo.Config);
@@ -140,6 +160,7 @@ namespace EvlaTix.KMV.Forms
             => ToPage(Program.Service.SearchDwhPhoto(Photo.Config, limit, offset), x => x.ToColumns());
 
         void IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.Reset() => ImageJudge.Config.Clear();
         void IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.ConfigToCtl() => RangeToCtl(ImageJudge.Config);
         void IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.CtlToConfig() => CtlToRange(ImageJudge.Config);
         (IList, int, string) IHistoryDataSearchConditionEditor<ImageJudgeSearchCondition>.GetData(int offset, int limit, bool forGrid)
@@ -161,16 +182,23 @@ namespace EvlaTix.KMV.Forms
         }
 
         void IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.ConfigToCtl() => RangeToCtl(LatestCuttingCondition.Config);
+        void IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.CtlToConfig() => CtlToRange(LatestCuttingCondition.Config);
+        void IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.Reset() => LatestCuttingCondition.Config.Clear();
         (IList, int, string) IHistoryDataSearchConditionEditor<LatestCuttingConditionSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchDwhLatestCuttingCondition3(LatestCuttingCondition.Config, limit, offset), x => x.ToColumns());
 
         LatestWeldingConditionSearchCondition IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.Config { get; } = new LatestWeldingConditionSearchCondition();
         void IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.Reset() => LatestWelding.Config.Clear();
         (IList, int, string) IHistoryDataSearchConditionEditor<LatestWeldingConditionSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchDwhLatestWeldingCondition(LatestWelding.Config, limit, offset), x => x.ToColumns());
 
         ProcessRecordSearchCondition IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.Config { get; } = new ProcessRecordSearchCondition();
         void IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.Validate() { }
+        void IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.ConfigToCtl() => RangeToCtl(ProcessRecord.Config);
+        void IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.CtlToConfig() => CtlToRange(ProcessRecord.Config);
+        void IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.Reset() => ProcessRecord.Config.Clear();
         (IList, int, string) IHistoryDataSearchConditionEditor<ProcessRecordSearchCondition>.GetData(int offset, int limit, bool forGrid)
             => ToPage(Program.Service.SearchDwhProcessRecord(ProcessRecord.Config, limit, offset), x => x.ToColumns());
     }

@@ -43,6 +43,30 @@ namespace EvlaTix.KMV.Forms {
         IHistoryDataSearchConditionEditor<WeldingConditionSearchCondition>
      {
         #region AiAlarm
+        // The AI alarm condition's own loading of the controls (without it the editor's ConfigToCtl comes back here)
+        void IHistoryDataSearchConditionEditor<AiAlarmSearchCondition>.ConfigToCtl() {
+            var config = AiAlarm.Config;
+            dateRangeCtrl.SetValue(config.FromDate, config.ToDate);
+            this.SetSortColumn<AiAlarmColumns>(config.SortColumn, config.Acending);
+            pnlLearningResultNameSelect.TitleChecked = config.LearningResultNameFilterEnabled;
+            lblLearningResultNameSelect.Text = config.SelectedLearningResultNameList?.JoinStr(", ") ?? "";
+            pnlMcSearch.TitleChecked = config.McIdFilterEnabled;
+            RefreshSelectedMcInfos(config);
+            chkWorkId.Checked = config.WorkIdFilterEnabled;
+            SelectedWorkIds = config.SelectedWorkIdList?.ToList() ?? new List<string>();
+            workPartsNoSelectCtrl.TitleChecked = config.WorkPartsNoFilterEnabled;
+            workPartsNoSelectCtrl.SetItems(config.SelectedWorkPartsNoList);
+            chkWorkPartsName.Checked = config.WorkPartsNameFilterEnabled;
+            SelectedWorkPartsNames = config.SelectedWorkPartsNameList?.ToList() ?? new List<string>();
+            processNameSelectCtrl.TitleChecked = config.ProcessNameFilterEnabled;
+            processNameSelectCtrl.SetItems(config.SelectedProcessNameList);
+            toolNoSelectCtrl.TitleChecked = config.ToolNoFilterEnabled;
+            toolNoSelectCtrl.SetItems(config.SelectedToolNoList?.Select(x => $"{x}"));
+            chkMainProgram.Checked = config.MainProgramFilterEnabled;
+            SelectedMainPrograms = config.SelectedMainProgramList?.ToList() ?? new List<string>();
+            aiAlarmResultPanel.TitleChecked = config.ResultEnabled;
+            aiAlarmResultBool.Value = config.SelectedResultList?.Count != 1;
+        }
         void IHistoryDataSearchConditionEditor<AiAlarmSearchCondition>.CtlToConfig() {
             var config = AiAlarm.Config;
             {

@@ -39,7 +39,7 @@ namespace EvlaTix.KMV.Forms
         public static List<MessageType> MessageTypes => new List<MessageType>
         {
             MessageType.Alarm, MessageType.ProcessEnd, MessageType.ProcessStart, MessageType.ProcessPause, MessageType.ProcessStop,
-            MessageType.Photo, MessageType.CraneInspection, MessageType.ToolingList,
+            MessageType.Photo, MessageType.CraneInspection, MessageType.ToolingList, MessageType.AiAlarm,
         };
 
         /// <summary>The menu id of the history search of a kind</summary>
@@ -136,6 +136,7 @@ namespace EvlaTix.KMV.Forms
             MessageType.Photo => Program.EditedConfig.PhotoSearch,
             MessageType.CraneInspection => Program.EditedConfig.CraneInspectionSearch,
             MessageType.ToolingList => Program.EditedConfig.ToolingListSearch,
+            MessageType.AiAlarm => Program.EditedConfig.AiAlarmSearch,
             _ => Program.EditedConfig.ProcessStopSearch,
         };
 

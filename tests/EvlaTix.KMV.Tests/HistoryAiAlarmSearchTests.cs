@@ -1,0 +1,100 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.KMV.Controls;
+using EvlaTix.KMV.DataSources;
+using EvlaTix.KMV.Forms;
+using GalleVio.Ai;
+using GalleVio.AzureDb;
+using GalleVio.AzureDb.SearchConditions;
+using Ralvero.Common.UI;
+using Xunit;
+
+namespace EvlaTix.KMV.Tests
+{
+    /// <summary>The history data search of the AI alarms (the menu's item): its condition, the learning picker and the search</summary>
+    public class HistoryAiAlarmSearchTests : IClassFixture<ServerFixture>
+    {
+        readonly ServerFixture Fx;
+
+        public HistoryAiAlarmSearchTests(ServerFixture fx) => Fx = fx;
+
+        /// <summary>Starts the viewer, sets the settings' AI alarm condition (November, the machines given) and opens the menu's item</summary>
+        HistoryDataSearchForm Open(params string[] mcIds)
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            var c = (AiAlarmSearchCondition)HistoryDataSearchForm.ConditionOf(MessageType.AiAlarm);
+            c.Clear();
+            c.FromDate = new DateTime(2026, 11, 1);
+            c.ToDate = new DateTime(2026, 12, 31);
+            c.McIdFilterEnabled = true;
+            c.SelectedMcIdList = mcIds.ToList();
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == HistoryDataSearchForm.MenuIdOf(MessageType.AiAlarm)).Action();
+            Application.DoEvents();
+            return Application.OpenForms.OfType<HistoryDataSearchForm>().Last();
+        }
+
+        static T Named<T>(Control c, string name) where T : Control => (T)c.Controls.Find(name, true).Single();
+
+        [Fact]
+        public void The_condition_shows_its_learning_filter_and_keeps_it_through_the_screen()
+        {
+            var form = Open("mc-001");
+            var cond = (AiAlarmSearchCondition)form.editor.GetCurrentCondition();
+            cond.LearningResultNameFilterEnabled = true;
+            cond.SelectedLearningResultNameList = new List<string> { "Spindle load AI" };
+            form.editor.ConfigToCtl();
+
+            Assert.True(Named<CheckablePanel>(form.editor, "pnlLearningResultNameSelect").TitleChecked);
+            Assert.Equal("Spindle load AI", Named<Label>(form.editor, "lblLearningResultNameSelect").Text);
+            // The search takes the controls back: the learning, the machines and the range stay
+            form.BeginSearch();
+            cond = (AiAlarmSearchCondition)form.editor.GetCurrentCondition();
+            Assert.Equal(new[] { "Spindle load AI" }, cond.SelectedLearningResultNameList);
+            Assert.Equal(new[] { "mc-001" }, cond.SelectedMcIdList);
+            Assert.Equal((new DateTime(2026, 11, 1), new DateTime(2026, 12, 31)), (cond.FromDate.Date, cond.ToDate.Date));
+            form.Close();
+        }
+
+        [Fact]
+        public void A_picked_learning_lists_its_AI_alarms()
+        {
+            var form = Open("mc-001", "mc-002");
+            Named<CheckablePanel>(form.editor, "pnlLearningResultNameSelect").TitleChecked = true;
+            // Plays the user: the picker's learning "Spindle load AI", then OK
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var dlg = Application.OpenForms.OfType<SelectForm<LearningResultInfo>>().FirstOrDefault(x => x.Visible);
+                if (dlg == null) return;
+                timer.Stop();
+                var list = dlg.Controls.OfType<ListBox>().Single();
+                list.SelectedIndex = list.Items.Cast<Ralvero.Common.Data.Nameable<LearningResultInfo>>().ToList().FindIndex(x => x.Value.DisplayName == "Spindle load AI");
+                AllButtons(dlg).First(x => x.Text == "OK").PerformClick();
+            };
+            timer.Start();
+            Named<Button>(form.editor, "btnLearningResultNameSelect").PerformClick();
+            timer.Stop();
+
+            form.BeginSearch();
+            // The learning AI-S1's alarms on mc-001 (not the other machine's learning)
+            Assert.Equal(new[] { ("mc-001", "W-1001"), ("mc-001", "W-1003") },
+                form.Rows.Cast<AiAlarmColumns>().Select(x => (x.McId, x.WorkId)).OrderBy(x => x).ToArray());
+            Assert.Equal("Spindle load AI", Named<Label>(form.editor, "lblLearningResultNameSelect").Text);
+            form.Close();
+        }
+
+        static IEnumerable<Button> AllButtons(Control c) => c.Controls.OfType<Button>().Concat(c.Controls.Cast<Control>().SelectMany(AllButtons));
+
+        [Fact]
+        public void The_machine_filter_with_no_machine_gives_its_message()
+        {
+            var form = Open();
+            var ex = Assert.ThrowsAny<Exception>(() => form.BeginSearch());
+            Assert.Equal(Program.ResStr.Get(nameof(HistoryDataSearchForm), 7), ex.Message);
+            form.Close();
+        }
+    }
+}
