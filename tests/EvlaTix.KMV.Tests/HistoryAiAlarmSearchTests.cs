@@ -79,14 +79,31 @@ namespace EvlaTix.KMV.Tests
             timer.Stop();
 
             form.BeginSearch();
-            // The learning AI-S1's alarms on mc-001 (not the other machine's learning)
-            Assert.Equal(new[] { ("mc-001", "W-1001"), ("mc-001", "W-1003") },
-                form.Rows.Cast<AiAlarmColumns>().Select(x => (x.McId, x.WorkId)).OrderBy(x => x).ToArray());
+            // The learning AI-S1's alarms on mc-001 (not the other machine's learning), with their result and tool
+            Assert.Equal(new[] { ("mc-001", "W-1001", AiAlarmResultType.Abnormal, "3"), ("mc-001", "W-1003", AiAlarmResultType.Normal, "3") },
+                form.Rows.Cast<AiAlarmColumns>().Select(x => (x.McId, x.WorkId, x.ResultType, x.ToolNoStr)).OrderBy(x => x.WorkId).ToArray());
             Assert.Equal("Spindle load AI", Named<Label>(form.editor, "lblLearningResultNameSelect").Text);
             form.Close();
         }
 
         static IEnumerable<Button> AllButtons(Control c) => c.Controls.OfType<Button>().Concat(c.Controls.Cast<Control>().SelectMany(AllButtons));
+
+        [Fact]
+        public void An_AI_alarm_rows_menu_offers_its_AI_result_and_opens_the_time_chart_of_its_machine_and_day()
+        {
+            var form = Open("mc-001");
+            form.BeginSearch();
+            var row = form.Rows.Cast<AiAlarmColumns>().Single(x => x.WorkId == "W-1001");
+            var items = (List<KMLib.Forms.KmSelectFormItem<System.Action>>)typeof(HistoryDataMenu).GetMethod("MessageActions", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
+                .Invoke(form.CreateMenu(row), new object[] { MessageType.AiAlarm });
+            Assert.Contains(Program.ResStr.Get("HistoryDataMenu", 35), items.Select(x => x.Name));
+            items.Single(x => x.Name == Program.ResStr.Get("HistoryDataMenu", 3)).Value();
+
+            var chart = Application.OpenForms.OfType<LoadResultForms.LoadResultForm>().Last();
+            Assert.Equal(("mc-001", new DateTime(2026, 11, 2)), (chart.Result.Config.TargetMc.McId, chart.Result.Config.BeginDate));
+            chart.Close();
+            form.Close();
+        }
 
         [Fact]
         public void The_machine_filter_with_no_machine_gives_its_message()

@@ -72,8 +72,8 @@ namespace GalleVio.AzureDb
         public int LearningResultNo { get; set; }
         [Column(DbType = "NVarChar(1024) NOT NULL")]
         public string LearningResultId { get; set; } = "";
-        [Column(DbType = "NVarChar(1024) NOT NULL")]
-        public string ToolNo { get; set; } = "";
+        [Column(DbType = "Int NOT NULL")]
+        public int ToolNo { get; set; }
         [Column(DbType = "Float NOT NULL")]
         public double AbnormalThreshold { get; set; }
         [Column(DbType = "Float NOT NULL")]
@@ -99,7 +99,7 @@ namespace GalleVio.AzureDb
         [Column(DbType = "DateTime2 NOT NULL")]
         public DateTime ProcessBeginDate { get; set; }
         [Column(DbType = "Int NOT NULL")]
-        public int ResultType { get; set; }
+        public AiAlarmResultType ResultType { get; set; }
         [Column(DbType = "Int NOT NULL")]
         public SrcDataType SrcDataType { get; set; }
         [Column(DbType = "Bit NOT NULL")]

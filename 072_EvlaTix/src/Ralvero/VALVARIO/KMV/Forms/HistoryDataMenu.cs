@@ -103,7 +103,7 @@ namespace EvlaTix.KMV.Forms
                         ret.Add(ResStr(36), DisplayWeldingAmountCalc, Properties.Resources.WeldingAmountCalc);
                     }
                 })
-                .Case(MessageType.WeldingStartEnd, () =>
+                .Case(MessageType.ProcessPause, () =>
                 {
                     if (McInfo?.MajorType.ResultSupport() ?? false)
                     {
@@ -134,7 +134,7 @@ namespace EvlaTix.KMV.Forms
                         ret.AddRange(MessageActionsForProcessEnd(target));
                     }
                 })
-                .Case(MessageType.ProcessPause, () =>
+                .Case(MessageType.AiAlarm, () =>
                 {
                     if(McInfo?.MajorType.ResultSupport() ?? false)
                     {
