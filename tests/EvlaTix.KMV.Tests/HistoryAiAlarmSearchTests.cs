@@ -20,7 +20,7 @@ namespace EvlaTix.KMV.Tests
 
         public HistoryAiAlarmSearchTests(ServerFixture fx) => Fx = fx;
 
-        /// <summary>Starts the viewer, sets the settings' AI alarm condition (November, the machines given) and opens the menu's item</summary>
+        /// <summary>Starts the viewer, sets the settings' AI alarm condition (November and December, the machines given) and opens the menu's item</summary>
         HistoryDataSearchForm Open(params string[] mcIds)
         {
             Fx.Start();
@@ -72,7 +72,7 @@ namespace EvlaTix.KMV.Tests
                 timer.Stop();
                 var list = dlg.Controls.OfType<ListBox>().Single();
                 list.SelectedIndex = list.Items.Cast<Ralvero.Common.Data.Nameable<LearningResultInfo>>().ToList().FindIndex(x => x.Value.DisplayName == "Spindle load AI");
-                AllButtons(dlg).First(x => x.Text == "OK").PerformClick();
+                All(dlg).OfType<Button>().First(x => x.Text == "OK").PerformClick();
             };
             timer.Start();
             Named<Button>(form.editor, "btnLearningResultNameSelect").PerformClick();
@@ -85,8 +85,6 @@ namespace EvlaTix.KMV.Tests
             Assert.Equal("Spindle load AI", Named<Label>(form.editor, "lblLearningResultNameSelect").Text);
             form.Close();
         }
-
-        static IEnumerable<Button> AllButtons(Control c) => c.Controls.OfType<Button>().Concat(c.Controls.Cast<Control>().SelectMany(AllButtons));
 
         [Fact]
         public void An_AI_alarm_rows_menu_offers_its_AI_result_and_opens_the_time_chart_of_its_machine_and_day()
@@ -104,6 +102,56 @@ namespace EvlaTix.KMV.Tests
             chart.Close();
             form.Close();
         }
+
+        [Fact]
+        public void A_fixed_graph_scale_comes_back_for_the_same_machine_and_learning_only()
+        {
+            Steema.TeeChart.TChart Search(HistoryDataSearchForm form, string learning, decimal? fixMin = null, decimal fixMax = 0)
+            {
+                var cond = (AiAlarmSearchCondition)form.editor.GetCurrentCondition();
+                (cond.LearningResultNameFilterEnabled, cond.SelectedLearningResultNameList) = (true, new List<string> { learning });
+                form.editor.ConfigToCtl();
+                form.BeginSearch();
+                form.tab.SelectedIndex = 1;
+                Application.DoEvents();
+                if (fixMin != null)
+                {
+                    // Plays the user on the scale dialog: the vertical axis fixed from fixMin to fixMax
+                    var timer = new Timer { Interval = 200 };
+                    timer.Tick += (s, e) =>
+                    {
+                        var f = Application.OpenForms.OfType<HistoryDataSearches.SelectFftGraphScaleForm>().FirstOrDefault(x => x.Visible);
+                        if (f == null) return;
+                        timer.Stop();
+                        All(f).OfType<CheckBox>().ElementAt(1).Checked = false;
+                        var nuds = All(f).OfType<NumericUpDown>().ToList();
+                        (nuds[2].Value, nuds[3].Value) = (fixMin.Value, fixMax);
+                        All(f).OfType<Button>().Single(x => x.Text == Program.ResStr.Get(nameof(HistoryDataSearches.SelectFftGraphScaleForm), 10)).PerformClick();
+                    };
+                    timer.Start();
+                    Named<Button>(form.graph, "btnEdit").PerformClick();
+                    timer.Stop();
+                }
+                var chart = (Steema.TeeChart.TChart)typeof(HistoryDataSearchGraph).GetField("graph", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).GetValue(form.graph);
+                form.Close();
+                return chart;
+            }
+
+            // The next searches of this start (a start reads the settings again)
+            HistoryDataSearchForm Reopen()
+            {
+                new MenuForm().GetMenuItems().Single(x => x.MenuId == HistoryDataSearchForm.MenuIdOf(MessageType.AiAlarm)).Action();
+                return Application.OpenForms.OfType<HistoryDataSearchForm>().Last();
+            }
+
+            Search(Open("mc-001"), "Spindle load AI", 100, 500);
+            var again = Search(Reopen(), "Spindle load AI").Axes.Left;
+            Assert.Equal((false, 100d, 500d), (again.AutomaticMinimum, again.Minimum, again.Maximum));
+            var other = Search(Reopen(), "Feed load AI").Axes.Left;
+            Assert.NotEqual((100d, 500d), (other.Minimum, other.Maximum));
+        }
+
+        static IEnumerable<Control> All(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));
 
         [Fact]
         public void The_machine_filter_with_no_machine_gives_its_message()
