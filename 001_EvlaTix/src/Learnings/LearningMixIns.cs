@@ -3,6 +3,7 @@ using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using GalleVio;
+using GalleVio.AzureDb;
 using Ralvero.Common;
 using Ralvero.Common.Data;
 
@@ -18,6 +19,16 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         public static bool SpeedOverrideSupport(this MachineMajorType type) => type.IsMc();
 
         public static string ReadAllText(this FileInfo file) => File.ReadAllText(file.FullName);
+
+        /// <summary>The format filled with the arguments</summary>
+        public static string Fmt(this string format, params object[] args) => format.FormatStr(args);
+
+        /// <summary>The process ends left after those with no span (no start, or an end before the start)</summary>
+        public static List<ProcessEnd> RemoveInvalidProcessEnd(this List<ProcessEnd> ends)
+        {
+            ends.RemoveAll(x => x.StartDate == default(System.DateTime) || x.EndDate < x.StartDate);
+            return ends;
+        }
 
         /// <summary>The file the user picks, starting at this one; null when cancelled</summary>
         public static FileInfo SelectReadFile(this FileInfo file, IWin32Window owner, string ext)

@@ -35,9 +35,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         {
         }
 
-        protected virtual void OnCtlChange(bool doCtlToConfig = true)
+        protected virtual void OnCtlChange(bool isValid = true)
         {
-            editor.Update(doCtlToConfig);
+            editor.Update(isValid);
         }
 
         /// <summary>The sequence's next page after this one that applies now (null at the end)</summary>
@@ -74,5 +74,11 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
     /// <summary>A page that the wizard, auto and multi-auto learning share</summary>
     internal class CommonLearningPageBase : LearningPageBase<ICommonLearningSeq>
     {
+    }
+
+    /// <summary>A page of a machine's auto learning</summary>
+    internal class AutoLearningPageBase : LearningPageBase<AutoLearningSeq>
+    {
+        public GalleVio.AutoLearningConfig Config => Seq.Config;
     }
 }

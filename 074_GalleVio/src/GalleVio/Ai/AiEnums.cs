@@ -32,7 +32,10 @@ namespace GalleVio.Ai
         Learning,
         [KeyValue("Name", 4)]
         Completed,
-
+        [KeyValue("Name", 5)]
+        CreateRequested,
+        [KeyValue("Name", 6)]
+        Creating,
     }
 
     /// <summary>
@@ -165,4 +168,14 @@ namespace GalleVio.Ai
         NoLoad,
     }
 
+}
+
+namespace GalleVio.Ai
+{
+    public static class AutoLearningStateMixIn
+    {
+        private static EnumInfo<AutoLearningState> Info { get; } = new EnumInfo<AutoLearningState>(PipeApp.ResStr, nameof(AutoLearningState));
+
+        public static string Name(this AutoLearningState state) => Info[state].GetName();
+    }
 }

@@ -8,7 +8,6 @@ using Ralvero.Common.UI;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.KMLib.Work;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {

@@ -1,0 +1,132 @@
+using System;
+using System.Collections.Generic;
+using System.Linq;
+using System.Windows.Forms;
+using EvlaTix.AbnormalDetectionAiPlugin;
+using EvlaTix.AbnormalDetectionAiPlugin.Pages;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Plugin;
+using Moq;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The abnormal detection AI's auto learning (part 001) against the stand-in server: a machine's auto learning setting
+    /// made through its pages (AutoLearningForm, WinForms only) and stored on the server. mc-001's process ends of
+    /// November and December are P-10 Rough (O1000, learned as AI-S1), P-10 Finish (O1001) and P30 Rough (O3000).
+    /// </summary>
+    [Collection("Viewer")]
+    public class AbnormalDetectionAiAutoTests : PluginJobTest
+    {
+        readonly List<Form> Forms = new List<Form>();
+        readonly Mock<IViewerConfig> ViewerConfig = new Mock<IViewerConfig>();
+
+        /// <summary>mc-001's newest process end (2026/12/01 08:00, P30 Rough O3000) recorded as its run of 07:30</summary>
+        public AbnormalDetectionAiAutoTests() : base(dir =>
+        {
+            var from = System.IO.Path.Combine(dir, "files", "CutResults", "mc-001", "20261201", "20261201_073000");
+            var to = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(from), "20261201_080000");
+            foreach (var f in System.IO.Directory.GetFiles(from, "*", System.IO.SearchOption.AllDirectories))
+            {
+                var copy = to + f.Substring(from.Length);
+                System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(copy));
+                System.IO.File.Copy(f, copy);
+            }
+        })
+        {
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            Viewer.Setup(x => x.MachineInfos).Returns(() =>
+            {
+                var mcs = new MachineInfos { Service = Service };
+                mcs.Refresh(false);
+                return mcs;
+            });
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { Forms.Add(f); f.Show(); });
+            Viewer.Setup(x => x.DocPath).Returns(DataDir);
+            Viewer.Setup(x => x.Config).Returns(ViewerConfig.Object);
+            Viewer.Setup(x => x.DbManager).Returns(new Mock<IViewerDbManager>().Object);
+            PluginHost.Viewer = Viewer.Object;
+        }
+
+        public override void Dispose()
+        {
+            foreach (var f in Forms.ToList()) { f.Close(); f.Dispose(); }
+            PluginHost.Viewer = null;
+            base.Dispose();
+        }
+
+        static void Pump(Func<bool> done)
+        {
+            for (var end = DateTime.Now.AddSeconds(30); !done() && DateTime.Now < end; System.Threading.Thread.Sleep(20)) { Application.DoEvents(); }
+        }
+
+        static (Func<Form, bool>, Action<Form>) PickMc(string mcId) => (Is<McSelectForm>(), f =>
+        {
+            ((McSelectForm)f).View.SetSelectedValues(PluginHost.Viewer.MachineInfos.Where(x => x.McId == mcId));
+            Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+        });
+
+        static (Func<Form, bool>, Action<Form>) Pick<T>(Func<T, bool> which) => (Is<KmSelectForm<T>>(), f =>
+        {
+            var select = (KmSelectForm<T>)f;
+            select.SelectedValue = select.Items.Select(x => x.Value).First(which);
+            Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+        });
+
+        static string message;
+        static (Func<Form, bool>, Action<Form>) Message() => (IsMessage, f => { message = MessageOf(f); f.Close(); });
+
+        /// <summary>The auto learning form as its sequence shows it, on mc-001 (its machine page opens the picker once shown)</summary>
+        AutoLearningForm OpenOnMc001()
+        {
+            Play(() => { new AutoLearningSeq().Show(); Pump(() => Forms.OfType<AutoLearningForm>().Any(x => x.CurrentPage is McPage p && p.Config.McId != "")); }, PickMc("mc-001"));
+            return Forms.OfType<AutoLearningForm>().Single();
+        }
+
+        static void Next(AutoLearningForm form) => form.CurrentPage.GoForward();
+
+        [Fact]
+        public void An_auto_learning_setting_made_through_its_pages_is_stored_and_its_state_read_back()
+        {
+            var form = OpenOnMc001();
+            Next(form);
+            var enabled = Assert.IsType<AutoLearningEnabledPage>(form.CurrentPage);
+            Named<BoolBox>(enabled, "blnEnabled").Value = true;
+            Next(form);
+            var date = Assert.IsType<DatePage>(form.CurrentPage);
+            Named<DateTimePicker>(date, "dtmBegin").Value = new DateTime(2026, 11, 1);
+            Named<DateTimePicker>(date, "dtmEnd").Value = new DateTime(2026, 12, 31);
+            Next(form);
+            Assert.IsType<TrendTypesForAutoPage>(form.CurrentPage);
+            Next(form);
+            var filter = Assert.IsType<FilterForAutoPage>(form.CurrentPage);
+            var tools = Named<CheckedListBox>(filter, "lstTools");
+            tools.SetItemChecked(0, true);
+            Next(form);
+            Assert.IsType<SimulatedNgDataPage>(form.CurrentPage);
+            Next(form);
+            Assert.IsType<NormalizationParamPage>(form.CurrentPage);
+            Next(form);
+            Assert.IsType<LearningRatioPage>(form.CurrentPage);
+            Next(form);
+            Play(() => Click(form.CurrentPage, "btnProgramName"), Pick<string>(x => x == "Spindle load model"));
+            Next(form);
+            Play(() => Click(Assert.IsType<SettingEndPage>(form.CurrentPage), "btnLearn"), Message());
+            Assert.StartsWith("The auto learning setting is stored.", message);
+
+            var stored = Service.GetAiAutoLearningConfig("mc-001");
+            Assert.Equal((true, new DateTime(2026, 11, 1), new DateTime(2026, 12, 31), "Spindle load model", "CutForce"),
+                (stored.Enabled, stored.DateMin.Date, stored.DateMax.Date, stored.ProgramName, string.Join(",", stored.TrendInfos.Select(x => x.TrendType))));
+            Assert.Equal(new[] { tools.Items.Cast<Nameable<int>>().First().Value }, stored.ToolNos);
+            // Read back by the machine page of a new sequence: of its three processes, P-10 Rough is learned
+            form.Close();
+            Forms.Remove(form);
+            var again = OpenOnMc001();
+            Assert.Equal("Creating (1/3 processes)", Named<Label>(again, "lblState").Text);
+        }
+    }
+}
