@@ -11,6 +11,7 @@ using Moq;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using Xunit;
+using AiPlugin = EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 
 namespace EvlaTix.ViewerPluginBase.Tests
 {
@@ -83,11 +84,68 @@ namespace EvlaTix.ViewerPluginBase.Tests
         /// <summary>The auto learning form as its sequence shows it, on mc-001 (its machine page opens the picker once shown)</summary>
         AutoLearningForm OpenOnMc001()
         {
-            Play(() => { new AutoLearningSeq().Show(); Pump(() => Forms.OfType<AutoLearningForm>().Any(x => x.CurrentPage is McPage p && p.Config.McId != "")); }, PickMc("mc-001"));
+            Play(() =>
+            {
+                AutoLearningMenuItem().Action();
+                Click(Forms.OfType<ActionSelectForm>().Last(), "AutoLearningButton");
+                Pump(() => Forms.OfType<AutoLearningForm>().Any(x => x.CurrentPage is McPage p && p.Config.McId != ""));
+            }, PickMc("mc-001"));
             return Forms.OfType<AutoLearningForm>().Single();
         }
 
         static void Next(AutoLearningForm form) => form.CurrentPage.GoForward();
+
+        static KMLib.MenuItem AutoLearningMenuItem() => new AiPlugin().GetMenuItems().SingleOrDefault(x => x.MenuId == AiPlugin.AutoLearningMenuId);
+
+        [Fact]
+        public void The_menu_lists_auto_learning_for_the_master_id_or_in_developer_debug_only()
+        {
+            Assert.Equal("AI auto learning", AutoLearningMenuItem().Text);
+            // Logged in as operator (not the master id): listed only in developer debug
+            var host = (System.ServiceModel.ServiceHost)typeof(PluginJobTest).GetField("Host", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(this);
+            using (var operatorService = new Ralvero.Valvario.KMC.WebService())
+            {
+                operatorService.Init("operator", "op-pass", host.Description.Endpoints[0].Address.Uri.GetLeftPart(UriPartial.Authority));
+                Viewer.Setup(x => x.Service).Returns(operatorService);
+                Assert.Null(AutoLearningMenuItem());
+                ViewerConfig.Setup(x => x.DeveloperDebug).Returns(true);
+                Assert.NotNull(AutoLearningMenuItem());
+            }
+            Viewer.Setup(x => x.Service).Returns(Service);
+        }
+
+        [Fact]
+        public void Switching_auto_learning_off_skips_its_learning_pages_and_stores_it_disabled()
+        {
+            var config = Service.GetAiAutoLearningConfig("mc-001");
+            config.Enabled = true;
+            Service.SetAiAutoLearningConfig(config);
+            var form = OpenOnMc001();
+            Assert.StartsWith("Creation requested", Named<Label>(form, "lblState").Text);
+            Next(form);
+            var enabled = Named<BoolBox>(form.CurrentPage, "blnEnabled");
+            Assert.True(enabled.Value);
+            enabled.Value = false;
+            Next(form);
+            Play(() => Click(Assert.IsType<SettingEndPage>(form.CurrentPage), "btnLearn"), Message());
+            Assert.Equal("The auto learning setting is stored.", message);
+            Assert.False(Service.GetAiAutoLearningConfig("mc-001").Enabled);
+            Assert.Equal(GalleVio.Ai.AutoLearningState.Disabled, Service.GetAiAutoLearningInfo("mc-001").State);
+        }
+
+        [Fact]
+        public void Going_on_from_the_filter_without_a_tool_gives_its_message()
+        {
+            var form = OpenOnMc001();
+            Next(form);
+            Named<BoolBox>(form.CurrentPage, "blnEnabled").Value = true;
+            Next(form);
+            Next(form);
+            Next(form);
+            var filter = Assert.IsType<FilterForAutoPage>(form.CurrentPage);
+            Assert.Equal("Select the tools.", Assert.ThrowsAny<Exception>(filter.GoForward).Message);
+            Assert.Same(filter, form.CurrentPage);
+        }
 
         [Fact]
         public void An_auto_learning_setting_made_through_its_pages_is_stored_and_its_state_read_back()

@@ -106,7 +106,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void The_menu_lists_AI_learning_before_the_results()
         {
             var items = new AiPlugin().GetMenuItems();
-            Assert.Equal(new[] { ("AI learning", AiPlugin.LearningMenuId), ("AI results", AiPlugin.ResultMenuId) }, items.Select(x => (x.Text, x.MenuId)));
+            Assert.Equal(new[] { ("AI learning", AiPlugin.LearningMenuId), ("AI results", AiPlugin.ResultMenuId) }, items.Take(2).Select(x => (x.Text, x.MenuId)));
         }
 
         /// <summary>A process learning of mc-001's P-10 Rough in November and December, up to its trend page</summary>

@@ -81,4 +81,10 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
     {
         public GalleVio.AutoLearningConfig Config => Seq.Config;
     }
+
+    /// <summary>A page of an auto learning of several machines</summary>
+    internal class MultiAutoLearningPageBase : LearningPageBase<MultiAutoLearningSeq>
+    {
+        public GalleVio.Ai.MultiAutoLearningConfig Config => Seq.Config;
+    }
 }

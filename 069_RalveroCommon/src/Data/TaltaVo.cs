@@ -16,7 +16,9 @@ namespace Ralvero.Common.Data {
 		And,
 		[KeyValue("Name", "or")]
 		[KeyValue("Symbol", "|")]
-		Or
+		Or,
+		/// <summary>The value filter's name for And</summary>
+		AndOperation = And,
 	}
 
 	/// <summary>

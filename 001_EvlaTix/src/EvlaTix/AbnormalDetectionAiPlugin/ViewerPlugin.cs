@@ -46,7 +46,6 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
             // Automated training is listed only for the master id or when developer debug is on;
             // everyone else gets just the first two entries.
-#if LEARNING_WIZARD // Next: auto learning (ActionSelectForm) is out of the build yet
             if (Program.Viewer.Service.IsMasterId()  || Program.Viewer.Config.DeveloperDebug)
             {
                 items.Add(new MenuItem(
@@ -59,7 +58,6 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
                     AutoLearningMenuId
                     ));
             }
-#endif
 
             return items;
         }

@@ -179,3 +179,22 @@ namespace GalleVio.Ai
         public static string Name(this AutoLearningState state) => Info[state].GetName();
     }
 }
+
+namespace GalleVio.Ai
+{
+    public static class LearningPriorityValueTypeMixIn
+    {
+        private static EnumInfo<LearningPriorityValueType> Info { get; } = new EnumInfo<LearningPriorityValueType>(PipeApp.ResStr, nameof(LearningPriorityValueType));
+
+        public static string Name(this LearningPriorityValueType type) => Info[type].GetName();
+    }
+
+    public static class LearningPriorityValueUnitMixIn
+    {
+        private static EnumInfo<LearningPriorityValueUnit> Info { get; } = new EnumInfo<LearningPriorityValueUnit>(PipeApp.ResStr, nameof(LearningPriorityValueUnit));
+
+        public static List<LearningPriorityValueUnit> GetAll() => Info.GetAll();
+
+        public static string Name(this LearningPriorityValueUnit unit) => Info[unit].GetName();
+    }
+}

@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.IO;
 using System.Linq;
+using EvlaTix.KMLib.Enums;
 using EvlaTix.KMLib.Work;
 using Ralvero.Common.Data;
 
@@ -282,23 +283,34 @@ namespace GalleVio.Ai
     }
 
     /// <summary>
-    /// Settings of an automatic learning run over several machines.
+    /// Settings of an automatic learning run over several machines of one kind: the learning settings (as the wizard's),
+    /// the machines, the period, which processes and tools come first and the limits of what is learned.
     /// </summary>
-    public class MultiAutoLearningConfig : ConfigBase
+    public class MultiAutoLearningConfig : LearningConfig
     {
         public string Id { get; set; } = "";
         public List<string> McIds { get; set; } = new List<string>();
         public List<string> LearningMcIds { get; set; } = new List<string>();
-        public List<CutResultTrendInfo> TrendInfos { get; set; } = new List<CutResultTrendInfo>();
         public DateTime DateMin { get; set; }
         public DateTime DateMax { get; set; }
-        public string ProgramName { get; set; } = "";
-        public string DisplayName { get; set; } = "";
-        public MachineMajorType MajorType { get; set; } = MachineMajorType.Unknown;
-        public bool DivisionAuto { get; set; }
-        public FileInfo NormalizationParamFile { get; set; }
+        public string NormalizationParamFileText { get; set; } = "";
+        public LearningPriorityConfig ProcessPriority { get; set; } = new LearningPriorityConfig { ValueType = LearningPriorityValueType.ProcessEndCount };
+        public LearningPriorityConfig ToolPriority { get; set; } = new LearningPriorityConfig { ValueType = LearningPriorityValueType.UseCount };
+        public List<LearningPriorityValueType> ProcessPriorityValueTypes => new List<LearningPriorityValueType> { LearningPriorityValueType.ProcessEndCount, LearningPriorityValueType.NetWorkTime };
+        public List<LearningPriorityValueType> ToolPriorityValueTypes => new List<LearningPriorityValueType> { LearningPriorityValueType.UseCount, LearningPriorityValueType.NetWorkTime };
+        /// <summary>The runs learned: those whose cycle time is within these percents of the process's median</summary>
+        public int CycleTimeMinPer { get; set; } = 50;
+        public int CycleTimeMaxPer { get; set; } = 150;
+        public Range<int> CycleTimeMinPerRange => new Range<int>(0, 100);
+        public Range<int> CycleTimeMaxPerRange => new Range<int>(100, 1000);
+        /// <summary>The process ends a process needs to be learned, and the most learned</summary>
+        public int ProcessCountMin { get; set; } = 10;
+        public int ProcessCountMax { get; set; } = 1000;
+        public Range<int> ProcessCountMinRange => new Range<int>(1, 10000);
+        public Range<int> ProcessCountMaxRange => new Range<int>(1, 10000);
+        public bool ValueFilterSupport => SrcDataType.IsProcess();
 
-        private IniFlow<MultiAutoLearningConfig> Flow
+        private IniFlow<MultiAutoLearningConfig> MultiFlow
         {
             get
             {
@@ -306,14 +318,47 @@ namespace GalleVio.Ai
                 flow.Add(x => x.Id, "");
                 flow.AddList(() => McIds, "McId");
                 flow.AddList(() => LearningMcIds, "LearningMcId");
-                flow.AddChildConfigList(() => TrendInfos, "TrendInfo");
                 flow.Add(x => x.DateMin, "DateMin", default(DateTime));
                 flow.Add(x => x.DateMax, "DateMax", default(DateTime));
-                flow.Add(x => x.ProgramName, "");
-                flow.Add(x => x.DisplayName, "");
-                flow.Add(x => x.MajorType, MachineMajorType.Unknown);
-                flow.Add(x => x.DivisionAuto, false);
-                flow.AddSetGet(v => NormalizationParamFile = v == "" ? null : new FileInfo(v), () => NormalizationParamFile?.FullName ?? "", "NormalizationParamFile", () => "");
+                flow.Add(x => x.NormalizationParamFileText, "");
+                flow.AddChildConfig(() => ProcessPriority, "ProcessPriority");
+                flow.AddChildConfig(() => ToolPriority, "ToolPriority");
+                flow.Add(x => x.CycleTimeMinPer, 50);
+                flow.Add(x => x.CycleTimeMaxPer, 150);
+                flow.Add(x => x.ProcessCountMin, 10);
+                flow.Add(x => x.ProcessCountMax, 1000);
+                return flow;
+            }
+        }
+
+        /// <summary>A new setting gets its Id (32 hex digits, as the server's records)</summary>
+        public override void Validate()
+        {
+            base.Validate();
+            if (Id == "") { Id = Guid.NewGuid().ToString("N"); }
+        }
+
+        protected override bool ReadInner(IniBase ini) => base.ReadInner(ini) & MultiFlow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => base.WriteInner(ini, all) & MultiFlow.Write(ini, all);
+    }
+
+    /// <summary>Which processes or tools are learned first: those above Value of ValueType (in percent of the total, or a count)</summary>
+    public class LearningPriorityConfig : ConfigBase
+    {
+        public LearningPriorityValueType ValueType { get; set; }
+        public int Value { get; set; } = 80;
+        public LearningPriorityValueUnit ValueUnit { get; set; } = LearningPriorityValueUnit.Per;
+        public Range<int> ValueRange => new Range<int>(1, ValueUnit == LearningPriorityValueUnit.Per ? 100 : 1000);
+
+        private IniFlow<LearningPriorityConfig> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<LearningPriorityConfig>(this);
+                flow.Add(x => x.ValueType, LearningPriorityValueType.ProcessEndCount);
+                flow.Add(x => x.Value, 80);
+                flow.Add(x => x.ValueUnit, LearningPriorityValueUnit.Per);
                 return flow;
             }
         }
@@ -395,11 +440,16 @@ namespace GalleVio.Ai
         protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
     }
 
-    /// <summary>Filter on the learned values, its conditions joined by LogicalOp</summary>
+    /// <summary>Filter on the learned values: two conditions on trends joined by LogicalOp</summary>
     public class ValueFilterConfig : ConfigBase
     {
         public bool Enabled { get; set; }
         public LogicalOperator LogicalOp { get; set; }
+        public List<LogicalOperator> LogicalOps => new List<LogicalOperator> { LogicalOperator.And, LogicalOperator.Or };
+        public ValueFilterItemConfig Item1 { get; set; } = new ValueFilterItemConfig();
+        public ValueFilterItemConfig Item2 { get; set; } = new ValueFilterItemConfig();
+        public List<CutResultTrendType> Item1TrendTypes => ValueFilterItemConfig.TrendTypes;
+        public List<CutResultTrendType> Item2TrendTypes => ValueFilterItemConfig.TrendTypes;
 
         private IniFlow<ValueFilterConfig> Flow
         {
@@ -408,6 +458,39 @@ namespace GalleVio.Ai
                 var flow = new IniFlow<ValueFilterConfig>(this);
                 flow.Add(x => x.Enabled, false);
                 flow.Add(x => x.LogicalOp, default(LogicalOperator));
+                flow.AddChildConfig(() => Item1, "Item1");
+                flow.AddChildConfig(() => Item2, "Item2");
+                return flow;
+            }
+        }
+
+        protected override bool ReadInner(IniBase ini) => Flow.Read(ini);
+
+        protected override bool WriteInner(IniBase ini, bool all) => Flow.Write(ini, all);
+    }
+
+    /// <summary>A condition of the value filter: Value1 ComparisonOp1 the trend ComparisonOp2 Value2</summary>
+    public class ValueFilterItemConfig : ConfigBase
+    {
+        public static List<CutResultTrendType> TrendTypes => new List<CutResultTrendType> { CutResultTrendType.CutForce, CutResultTrendType.Current1 };
+        public CutResultTrendType TrendType { get; set; } = CutResultTrendType.CutForce;
+        public double Value1 { get; set; }
+        public double Value2 { get; set; } = 100;
+        public ComparisonOperator ComparisonOp1 { get; set; } = ComparisonOperator.LessThanOrEqual;
+        public ComparisonOperator ComparisonOp2 { get; set; } = ComparisonOperator.LessThanOrEqual;
+        public List<ComparisonOperator> ComparisonOps => new List<ComparisonOperator> { ComparisonOperator.LessThan, ComparisonOperator.LessThanOrEqual };
+        public Range<double> ValueRange => new Range<double>(-1e6, 1e6);
+
+        private IniFlow<ValueFilterItemConfig> Flow
+        {
+            get
+            {
+                var flow = new IniFlow<ValueFilterItemConfig>(this);
+                flow.Add(x => x.TrendType, CutResultTrendType.CutForce);
+                flow.Add(x => x.Value1, 0d);
+                flow.Add(x => x.Value2, 100d);
+                flow.Add(x => x.ComparisonOp1, ComparisonOperator.LessThanOrEqual);
+                flow.Add(x => x.ComparisonOp2, ComparisonOperator.LessThanOrEqual);
                 return flow;
             }
         }

@@ -25,7 +25,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
         private KMLib.Controls.KmRadioButton rdoIncludeAll;
         private KMLib.Controls.KmRadioButton rdoIncludeFastFeed;
         private KMLib.Controls.KmRadioButton rdoCutOnly;
-        private Common.UI.PanelEx panelEx1;
+        private Ralvero.Common.UI.PanelEx panelEx1;
         private ValueFilterEditer valueFilterEditer;
         private System.Windows.Forms.Panel pnlValueFilter;
 
@@ -53,15 +53,15 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
             GalleVio.Ai.ValueFilterConfig valueFilterConfig1 = new GalleVio.Ai.ValueFilterConfig();
             this.panel1 = new System.Windows.Forms.Panel();
             this.pnlExcludeDelay = new System.Windows.Forms.Panel();
-            this.panelEx1 = new Common.UI.PanelEx();
+            this.panelEx1 = new Ralvero.Common.UI.PanelEx();
             this.valueFilterEditer = new EvlaTix.AbnormalDetectionAiPlugin.ValueFilterEditer();
-            this.panelEx3 = new Common.UI.PanelEx();
-            this.linerPanel3 = new Common.UI.LinerPanel();
-            this.blnExcludeDelay = new Common.UI.BoolBox();
+            this.panelEx3 = new Ralvero.Common.UI.PanelEx();
+            this.linerPanel3 = new Ralvero.Common.UI.LinerPanel();
+            this.blnExcludeDelay = new Ralvero.Common.UI.BoolBox();
             this.label4 = new System.Windows.Forms.Label();
             this.pnlOperationTypeSelect = new System.Windows.Forms.Panel();
-            this.panelEx2 = new Common.UI.PanelEx();
-            this.linerPanel2 = new Common.UI.LinerPanel();
+            this.panelEx2 = new Ralvero.Common.UI.PanelEx();
+            this.linerPanel2 = new Ralvero.Common.UI.LinerPanel();
             this.rdoIncludeAll = new EvlaTix.KMLib.Controls.KmRadioButton();
             this.rdoIncludeFastFeed = new EvlaTix.KMLib.Controls.KmRadioButton();
             this.rdoCutOnly = new EvlaTix.KMLib.Controls.KmRadioButton();
@@ -69,7 +69,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
             this.panel3 = new System.Windows.Forms.Panel();
             this.label2 = new System.Windows.Forms.Label();
             this.panel5 = new System.Windows.Forms.Panel();
-            this.linerPanel1 = new Common.UI.LinerPanel();
+            this.linerPanel1 = new Ralvero.Common.UI.LinerPanel();
             this.pnlValueFilter = new System.Windows.Forms.Panel();
             this.pnlMain.SuspendLayout();
             this.panel1.SuspendLayout();

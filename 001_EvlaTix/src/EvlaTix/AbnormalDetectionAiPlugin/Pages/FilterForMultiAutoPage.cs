@@ -74,11 +74,11 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 		/// <summary>
 		/// フローの取得
 		/// </summary>
-		protected override Common.UI.EditorFlow<AbnormalDetectionAiPlugin.MultiAutoLearningSeq> Flow
+		protected override Ralvero.Common.UI.EditorFlow<AbnormalDetectionAiPlugin.MultiAutoLearningSeq> Flow
 		{
 			get
 			{
-                var flow = new Common.UI.EditorFlow<AbnormalDetectionAiPlugin.MultiAutoLearningSeq>(Seq);
+                var flow = new Ralvero.Common.UI.EditorFlow<AbnormalDetectionAiPlugin.MultiAutoLearningSeq>(Seq);
 
                 flow.Add(() =>
                 {
@@ -106,7 +106,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
                 });
                 
                 //  除外するかどうか
-                flow.Add(this.blnExcludeDelay, x => x.Config.ExcludeDelay);
+                flow.Add(this.blnExcludeDelay, x => x.Config.ExcludeDelayValue);
 
 
                 //値でのフィルタ

@@ -1,7 +1,5 @@
 using System;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using EvlaTix.KMLib.Controls;
-using Ralvero.Common.Extension;
 
 namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
 {

@@ -1,9 +1,7 @@
 using System;
 using System.Windows.Forms;
-using EvlaTix.AbnormalDetectionAiPlugin.ViewerPlugin;
 using EvlaTix.KMLib.Controls;
 using EvlaTix.ViewerPluginBase;
-using Ralvero.Common.Extension;
 using Ralvero.Common.UI;
 using GalleVio;
 using GalleVio.Ai;

@@ -80,7 +80,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin {
             // A range ending today or later may include incomplete data; the user must confirm,
             // and Cancel aborts validation.
             if (config.DateMax >= DateTime.Now.Date) {
-                MsgBoxButtonsFunction.IfNotOkThenCancel(
+                MsgBoxButtonsMixIn.IfNotOkThenCancel(
                     MsgBox.Show(
                         string.Format(
                             ResStr(3),

@@ -71,7 +71,7 @@ namespace EvlaTix.KMLib.Enums
         public static string Unit(this CutResultTrendType type, bool withBracket, GalleVio.Enums.LengthUnitType unit)
             => type.Unit() == "" || !withBracket ? type.Unit() : $"[{type.Unit()}]";
 
-        public static string NameWithUnit(this CutResultTrendType type, CutTorqueSrc src, GalleVio.Enums.LengthUnitType unit)
+        public static string NameWithUnit(this CutResultTrendType type, CutTorqueSrc src = default, GalleVio.Enums.LengthUnitType unit = default)
             => type.Name(src) + (type.Unit() == "" ? "" : $"[{type.Unit()}]");
     }
 }
