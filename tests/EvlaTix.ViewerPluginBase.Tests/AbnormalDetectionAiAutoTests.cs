@@ -186,5 +186,56 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var again = OpenOnMc001();
             Assert.Equal("Creating (1/3 processes)", Named<Label>(again, "lblState").Text);
         }
+
+        static (Func<Form, bool>, Action<Form>) PickMcs(params string[] mcIds) => (Is<McSelectForm>(), f =>
+        {
+            ((McSelectForm)f).View.SetSelectedValues(PluginHost.Viewer.MachineInfos.Where(x => mcIds.Contains(x.McId)));
+            Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+        });
+
+        [Fact]
+        public void A_multi_auto_learning_set_through_its_pages_is_sent_and_opened_again()
+        {
+            var name = PluginHost.Viewer.MachineInfos.Single(x => x.McId == "mc-001").Name;
+            // New: machines mc-001 and mc-002, then the settings' pages in their dialog (the AI program picked on the last)
+            Play(() =>
+            {
+                AutoLearningMenuItem().Action();
+                Click(Forms.OfType<ActionSelectForm>().Last(), "MultiAutoLearningNewButton");
+                Pump(() => Forms.OfType<MultiAutoLearningForm>().Any(x => !Application.OpenForms.OfType<MultiAutoLearningConfigForm>().Any() && Named<CheckedListBox>(x, "lstMcs").Items.Count == 2));
+            }, PickMcs("mc-001", "mc-002"), (Is<MultiAutoLearningConfigForm>(), f =>
+            {
+                var frame = Named<NavigationFrame>(f, "navigationFrame");
+                foreach (var page in new[] { typeof(MultiAutoPage), typeof(TrendTypesForAutoPage), typeof(FilterForMultiAutoPage), typeof(SimulatedNgDataPage), typeof(NormalizationParamPage), typeof(LearningRatioPage) })
+                {
+                    Assert.IsType(page, frame.CurrentPage);
+                    ((PageBase)frame.CurrentPage).GoForward();
+                }
+                Assert.IsType<AiSelectPage>(frame.CurrentPage);
+                Click(frame.CurrentPage, "btnProgramName");
+                Named<TextBox>(frame.CurrentPage, "txtName").Text = "Line A AIs";
+                Click(f, "btnNext");
+            }), Pick<string>(x => x == "Spindle load model"));
+            var form = Forms.OfType<MultiAutoLearningForm>().Single();
+            // mc-001 learned: «Learn» asks, naming it as learned anew, and sends the setting
+            Named<CheckedListBox>(form, "lstMcs").SetItemChecked(0, true);
+            string question = null;
+            Play(() => Click(form, "btnLearn"), (IsMessage, f => { question = MessageOf(f); Find<Button>(f).First(x => x.Text == "OK").PerformClick(); }), Message());
+            Assert.Contains("Machines learned anew:\n" + name, question);
+            Assert.Equal("The learning setting is sent.", message);
+            var sent = Service.GetAiMultiAutoLearnings().Single().GetConfig();
+            Assert.Equal(("Line A AIs", "Spindle load model", "mc-001,mc-002", "mc-001"), (sent.DisplayName, sent.ProgramName, string.Join(",", sent.McIds), string.Join(",", sent.LearningMcIds)));
+            // Opened again: the server's setting with mc-001's finished learnings (AI-S1)
+            form.Close();
+            Forms.Remove(form);
+            Play(() =>
+            {
+                AutoLearningMenuItem().Action();
+                Click(Forms.OfType<ActionSelectForm>().Last(), "MultiAutoLearningOpenButton");
+            }, Pick<Ralvero.Valvario.KMS.LinqToSql.AiMultiAutoLearning>(x => x.GetConfig().DisplayName == "Line A AIs"));
+            var opened = Forms.OfType<MultiAutoLearningForm>().Single();
+            Assert.Contains("Learning results: 1", Named<Label>(opened, "lblInfo").Text);
+            Assert.Equal(new[] { true, false }, Enumerable.Range(0, 2).Select(Named<CheckedListBox>(opened, "lstMcs").GetItemChecked));
+        }
     }
 }

@@ -34,13 +34,18 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             AddButton("btnConfig", 3, () => Seq.EditConfig(this));
             AddButton("btnLearn", 4, Seq.Learn);
             AddButton("btnRefresh", 5, Seq.RefreshLearning);
-            lstMcs.ItemCheck += (s, e) => BeginInvoke(new System.Action(() =>
-                Seq.Config.LearningMcIds = lstMcs.CheckedItems.Cast<Nameable<string>>().Select(x => x.Value).ToList()));
+            lstMcs.ItemCheck += (s, e) =>
+            {
+                var mcId = ((Nameable<string>)lstMcs.Items[e.Index]).Value;
+                Seq.Config.LearningMcIds.Remove(mcId);
+                if (e.NewValue == CheckState.Checked) { Seq.Config.LearningMcIds.Add(mcId); }
+            };
             pnlMain.Controls.Add(lstMcs);
             pnlMain.Controls.Add(lblInfo);
             pnlMain.Controls.Add(pnlButtons);
             Size = new System.Drawing.Size(1000, 700);
             Gui.Init(this);
+            Load += (s, e) => Draw();
         }
 
         void AddButton(string name, int no, System.Action action)

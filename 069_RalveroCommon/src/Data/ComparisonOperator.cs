@@ -10,11 +10,17 @@ namespace Ralvero.Common.Data
     /// </summary>
     public enum ComparisonOperator
     {
+        [KeyValue("Symbol", "=")]
         Equal,
+        [KeyValue("Symbol", "<>")]
         NotEqual,
+        [KeyValue("Symbol", ">")]
         GreaterThan,
+        [KeyValue("Symbol", ">=")]
         GreaterThanOrEqual,
+        [KeyValue("Symbol", "<")]
         LessThan,
+        [KeyValue("Symbol", "<=")]
         LessThanOrEqual
     }
 

@@ -16,9 +16,7 @@ namespace Ralvero.Common.Data {
 		And,
 		[KeyValue("Name", "or")]
 		[KeyValue("Symbol", "|")]
-		Or,
-		/// <summary>The value filter's name for And</summary>
-		AndOperation = And,
+		Or
 	}
 
 	/// <summary>

@@ -159,7 +159,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
             this.valueFilterEditer.AutoSize = true;
             this.valueFilterEditer.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink;
             valueFilterConfig1.Enabled = false;
-            valueFilterConfig1.LogicalOp = Ralvero.Common.Data.LogicalOperator.AndOperation;
+            valueFilterConfig1.LogicalOp = Ralvero.Common.Data.LogicalOperator.And;
             this.valueFilterEditer.Config = valueFilterConfig1;
             this.valueFilterEditer.Dock = System.Windows.Forms.DockStyle.Top;
             this.valueFilterEditer.Font = new System.Drawing.Font("MS UI Gothic", 12F, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, ((byte)(128)));
