@@ -134,6 +134,21 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_machine_pages_refresh_reads_the_servers_state_again()
+        {
+            var form = OpenOnMc001();
+            Assert.Equal("Disabled", Named<Label>(form, "lblState").Text);
+            // Enabled on the server meanwhile (its default period: the year up to yesterday)
+            var config = Service.GetAiAutoLearningConfig("mc-001");
+            config.Enabled = true;
+            config.DateMax = new DateTime(2026, 12, 15);
+            config.DateMin = config.DateMax.AddYears(-1);
+            Service.SetAiAutoLearningConfig(config);
+            Click(form, "kmButton1");
+            Assert.Equal("Creating (1/3 processes)", Named<Label>(form, "lblState").Text);
+        }
+
+        [Fact]
         public void Going_on_from_the_filter_without_a_tool_gives_its_message()
         {
             var form = OpenOnMc001();
