@@ -32,7 +32,10 @@ namespace GalleVio.Ai
         Learning,
         [KeyValue("Name", 4)]
         Completed,
-
+        [KeyValue("Name", 5)]
+        CreateRequested,
+        [KeyValue("Name", 6)]
+        Creating,
     }
 
     /// <summary>
@@ -165,4 +168,33 @@ namespace GalleVio.Ai
         NoLoad,
     }
 
+}
+
+namespace GalleVio.Ai
+{
+    public static class AutoLearningStateMixIn
+    {
+        private static EnumInfo<AutoLearningState> Info { get; } = new EnumInfo<AutoLearningState>(PipeApp.ResStr, nameof(AutoLearningState));
+
+        public static string Name(this AutoLearningState state) => Info[state].GetName();
+    }
+}
+
+namespace GalleVio.Ai
+{
+    public static class LearningPriorityValueTypeMixIn
+    {
+        private static EnumInfo<LearningPriorityValueType> Info { get; } = new EnumInfo<LearningPriorityValueType>(PipeApp.ResStr, nameof(LearningPriorityValueType));
+
+        public static string Name(this LearningPriorityValueType type) => Info[type].GetName();
+    }
+
+    public static class LearningPriorityValueUnitMixIn
+    {
+        private static EnumInfo<LearningPriorityValueUnit> Info { get; } = new EnumInfo<LearningPriorityValueUnit>(PipeApp.ResStr, nameof(LearningPriorityValueUnit));
+
+        public static List<LearningPriorityValueUnit> GetAll() => Info.GetAll();
+
+        public static string Name(this LearningPriorityValueUnit unit) => Info[unit].GetName();
+    }
 }
