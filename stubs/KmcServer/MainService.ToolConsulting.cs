@@ -2,7 +2,9 @@
 // (their contract form), listed to the client, the maker and the users of the machine's company; an update
 // stores what the screen sends, stamps its date and steps its state (tried once every item's trial has its
 // result), and refuses (IsSuccesss false, the stored one back) one based on an older copy; a requested one gets
-// its chat thread in chat_threads.tsv (the maker chat's file: client and maker post and read there); the makers
+// its chat thread in chat_threads.tsv (the maker chat's file: client and maker post and read there) and one approval
+// token for each side in tool_consulting_approvals.tsv (token, id, side, login: what the server's approval mails carry);
+// ApproveToolConsultingInfo sets that side's Approved for its own user, which an update keeps (the server's alone); the makers
 // of tool_consulting_makers.csv; a consulting's files in tool_consulting_files/<machine>/<file id>; the mail
 // addresses copied in tool_consulting_recipients/<id>.txt.
 using System;
@@ -47,6 +49,9 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/UpdateToolConsultingRecipientInfo", ReplyAction = MainServiceNs.Ns + "/IMainService/UpdateToolConsultingRecipientInfoResponse")]
         void UpdateToolConsultingRecipientInfo(string loginKey, string id, ToolConsultingRecipientInfo info);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/ApproveToolConsultingInfo", ReplyAction = MainServiceNs.Ns + "/IMainService/ApproveToolConsultingInfoResponse")]
+        void ApproveToolConsultingInfo(string loginKey, string token);
     }
 
     public partial class MainService
@@ -97,13 +102,17 @@ namespace KmcServer
                 if (stored != null && stored.UpdateDate != info.UpdateDate)
                     return new UpdateToolConsultingInfoResult { Info = stored, IsSuccesss = false };
                 if (info.Id == "") info.Id = Guid.NewGuid().ToString("N");
-                // A requested consulting gets its chat thread between the client and the maker (chat_threads.tsv)
+                info.Client.Approved = stored?.Client.Approved ?? false;
+                info.Maker.Approved = stored?.Maker.Approved ?? false;
+                // A requested consulting gets its chat thread between the client and the maker (chat_threads.tsv) and the sides' approval tokens
                 if (info.Requested && info.ChatThreadId == "")
                     lock (ChatThreadsFile)
                     {
                         info.ChatThreadId = "tc-" + info.Id;
                         File.AppendAllText(Path.Combine(Store.Dir, ChatThreadsFile), string.Join("\t", info.ChatThreadId, info.Client.LoginId, info.Client.UserName,
                             info.Client.MailAddress, "", info.Maker.LoginId, info.Mc.McId, "EstimationWait", DateTimeOffset.Now.ToString("o")) + Environment.NewLine);
+                        File.AppendAllLines(ApprovalsPath, new[] { ("Client", info.Client.LoginId), ("Maker", info.Maker.LoginId) }
+                            .Select(x => string.Join("\t", Guid.NewGuid().ToString("N"), info.Id, x.Item1, x.Item2)));
                     }
                 info.UpdateDate = DateTime.Now;
                 var item = args.ItemIndex >= 0 && args.ItemIndex < info.Items.Count ? info.Items[args.ItemIndex] : null;
@@ -130,6 +139,23 @@ namespace KmcServer
                     : ToolConsultingState.Setting;
                 WriteToolConsulting(info);
                 return new UpdateToolConsultingInfoResult { Info = info, IsSuccesss = true };
+            }
+        }
+
+        string ApprovalsPath => Path.Combine(Store.Dir, "tool_consulting_approvals.tsv");
+
+        /// <summary>The side that the token was given to approves the sharing, by its own user</summary>
+        public void ApproveToolConsultingInfo(string loginKey, string token)
+        {
+            var user = Get(loginKey).User;
+            lock (ToolConsultingsDir)
+            {
+                var row = (File.Exists(ApprovalsPath) ? File.ReadAllLines(ApprovalsPath) : new string[0]).Select(l => l.Split('\t'))
+                    .FirstOrDefault(r => r[0] == token) ?? throw new FaultException("No such approval.");
+                if (!row[3].Equals(user.Id, StringComparison.OrdinalIgnoreCase)) throw new FaultException("The approval is another user's.");
+                var info = ReadToolConsultings().FirstOrDefault(x => x.Id == row[1]) ?? throw new FaultException("No such consulting.");
+                (row[2] == "Client" ? info.Client : info.Maker).Approved = true;
+                WriteToolConsulting(info);
             }
         }
 

@@ -507,5 +507,107 @@ namespace EvlaTix.ViewerPluginBase.Tests
             seq.Config.States = new List<ToolConsultingState> { ToolConsultingState.Consulting };
             Assert.Empty(seq.GetFilterdItems());
         }
+
+        /// <summary>Clicks the grid's cell as the user does (the mouse pressed and let go on it)</summary>
+        static void ClickCell(DataGridView grid, int row)
+        {
+            var cell = grid.GetCellDisplayRectangle(0, row, false);
+            foreach (var name in new[] { "OnMouseDown", "OnMouseUp" })
+                typeof(DataGridView).GetMethod(name, BindingFlags.NonPublic | BindingFlags.Instance)
+                    .Invoke(grid, new object[] { new MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0) });
+        }
+
+        [Fact]
+        public void A_consulting_is_opened_from_the_start_pages_list()
+        {
+            var wanted = Store("mc-002", "Sample Works", "visitor");
+            Store("mc-001", "Sample Works", "visitor");
+            var seq = Seq();
+            var frame = Show(seq, new StartPage());
+            Play(() => Click(frame.CurrentPage, "btnOpen"), (Is<ConsultingSelectForm>(), form =>
+            {
+                var grid = Named<DataGridView>(form, "dgv");
+                var until = DateTime.Now.AddSeconds(10);
+                while (grid.RowCount < 2 && DateTime.Now < until) Application.DoEvents();
+                var row = grid.Rows.Cast<DataGridViewRow>().Single(x => ((ToolConsultingInfo)x.Tag).Id == wanted.Id).Index;
+                ClickCell(grid, row);
+                Assert.Equal(wanted.Id, ((ConsultingSelectForm)form).SelectedItem.Id);
+                // a double-click on the row opens it as OK does
+                DoubleClick(grid, row);
+            }));
+            Assert.IsType<ConsultingPage>(frame.CurrentPage);
+            Assert.Equal((wanted.Id, "mc-002", ToolConsultingState.Requested), (seq.Info.Id, seq.Info.Mc.McId, seq.Info.State));
+        }
+
+        /// <summary>
+        /// A requested consulting waits for both sides to approve the sharing of its data: each approves with the token that
+        /// the server's approval mail carries (here its file), in its own session; the maker then starts it on the consulting page
+        /// </summary>
+        [Fact]
+        public void The_maker_starts_the_consulting_once_the_client_and_the_maker_approved_the_sharing()
+        {
+            var stored = Store("mc-001", "Sample Works", "visitor");
+            var tokens = File.ReadAllLines(Path.Combine(DataDir, "tool_consulting_approvals.tsv")).Select(x => x.Split('\t'))
+                .Where(x => x[1] == stored.Id).ToDictionary(x => x[2], x => x[0]);
+            using (var maker = Login("visitor", "visit"))
+            {
+                Viewer.Setup(x => x.Service).Returns(maker);
+                var seq = Seq();
+                seq.Show(stored.Id);
+                var page = Show(seq, new ConsultingPage()).CurrentPage;
+                Assert.Equal("Start the consulting", Named<Button>(page, "btnPrimary").Text);
+                var ex = Assert.ThrowsAny<Exception>(() => Click(page, "btnPrimary"));
+                Assert.Equal("Both the client and the maker must approve the sharing.", ex.Message);
+
+                // the client's token is the client's alone
+                Assert.ThrowsAny<Exception>(() => maker.ApproveToolConsultingInfo(tokens["Client"]));
+                Service.ApproveToolConsultingInfo(tokens["Client"]);
+                maker.ApproveToolConsultingInfo(tokens["Maker"]);
+
+                // opened again, the maker sees both approvals, enters his name and address and starts it
+                seq = Seq();
+                seq.Show(stored.Id);
+                page = Show(seq, new ConsultingPage()).CurrentPage;
+                var share = Named<DataGridView>(Find<ShareInfoView>(page).Single(), "grid");
+                Assert.Equal(("Approved", "Approved"), (share[3, 0].Value, share[3, 1].Value));
+                share[1, 2].Value = "Tanaka";
+                share[3, 2].Value = "tanaka@tools.example";
+                var messages = new List<string>();
+                Play(() => Click(page, "btnPrimary"), Answer("OK", messages.Add));
+                Assert.Equal("The consulting was started.", messages.Single());
+                Viewer.Setup(x => x.Service).Returns(Service);
+            }
+            var started = Service.GetToolConsultingInfo(stored.Id);
+            Assert.Equal((ToolConsultingState.Consulting, true, "Tanaka", "tanaka@tools.example"), (started.State, started.Started, started.Maker.UserName, started.Maker.MailAddress));
+            Assert.True(started.Client.Approved && started.Maker.Approved);
+        }
+
+        /// <summary>
+        /// The client's own post in the consulting's chat (ChatView, shown beside the wizard only): sent to the thread and read
+        /// back into the list; the post's last step, the wizard's redraw (Form.Draw), has no form here (Mono can't load it)
+        /// and gives its error box
+        /// </summary>
+        [Fact]
+        public void The_clients_own_chat_post_is_sent_and_listed()
+        {
+            var seq = Seq();
+            seq.Show(Store("mc-001", "Sample Works", "visitor").Id);
+            var chat = new ChatView();
+            chat.Init(seq);
+            Named<TextBox>(chat, "txtMessage").Text = "Photo attached";
+            var redrawError = "";
+            Play(() =>
+            {
+                Click(chat, "btnSend");
+                var until = DateTime.Now.AddSeconds(10);
+                while (redrawError == "" && DateTime.Now < until) Application.DoEvents();
+            }, (IsMessage, box => { redrawError = MessageOf(box); box.Close(); }));
+            Assert.Contains("Object reference", redrawError);
+            chat.Draw();
+            Assert.Equal(new[] { "Sato Ichiro: Photo attached" }, Named<ListBox>(chat, "lstMessages").Items.Cast<string>());
+            Assert.Equal("", Named<TextBox>(chat, "txtMessage").Text);
+            using (var maker = Login("visitor", "visit"))
+                Assert.Equal("Photo attached", maker.GetChatMessages(seq.Info.ChatThreadId).Messageses.Single().Text);
+        }
     }
 }

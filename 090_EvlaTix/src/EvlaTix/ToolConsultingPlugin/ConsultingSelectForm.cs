@@ -227,6 +227,8 @@ namespace EvlaTix.ToolConsultingPlugin
             {
                 components.Dispose();
             }
+            // Mono's grid clears its selection when it is disposed, raising SelectionChanged: the chosen item stays for the caller
+            dgv.SelectionChanged -= dgv_SelectionChanged;
             base.Dispose(disposing);
         }
 

@@ -55,6 +55,13 @@ namespace EvlaTix.KMLib.Forms
             set => pnlMenu.Visible = _menuPanelVisible = value;
         }
 
+        /// <summary>The menu row is shown as MenuPanelVisible says when the dialog loads (a designer may have hidden the panel itself)</summary>
+        protected override void OnLoad(System.EventArgs e)
+        {
+            pnlMenu.Visible = _menuPanelVisible;
+            base.OnLoad(e);
+        }
+
         /// <summary>OK and Cancel buttons on the given row: OK closes with OK when check (if any) passes, Cancel with Cancel</summary>
         /// <summary>Enables or disables everything on the dialog (e.g. while it works)</summary>
         public void SetChildControlsEnabled(bool enabled)
