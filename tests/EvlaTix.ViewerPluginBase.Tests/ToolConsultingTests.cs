@@ -23,6 +23,7 @@ using EvlaTix.ToolConsultingPlugin.Pages;
 using GalleVio.SqlServerModel;
 using GalleVio.ServiceArgses;
 using Moq;
+using OfficeOpenXml;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using Ralvero.Valvario.KMC;
@@ -608,6 +609,33 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("", Named<TextBox>(chat, "txtMessage").Text);
             using (var maker = Login("visitor", "visit"))
                 Assert.Equal("Photo attached", maker.GetChatMessages(seq.Info.ChatThreadId).Messageses.Single().Text);
+        }
+        /// <summary>The consulting page's Excel output, to the file chosen in the save dialog</summary>
+        [Fact]
+        public void The_consulting_page_writes_its_common_and_item_information_to_Excel()
+        {
+            var info = Store("mc-001", "Sample Works", "visitor");
+            info.Items[0].Current.Tool.No = 1;
+            info.Items[0].Current.Tool.Name = "End mill D10";
+            info = Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = info }).Info;
+            var seq = Seq();
+            seq.Show(info.Id);
+            var page = Show(seq, new ConsultingPage()).CurrentPage;
+            var file = Path.Combine(DataDir, "consulting.xlsx");
+            Play(() => Click(page, "btnExcelWrite"), (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+            {
+                Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+            }));
+            using (var book = new ExcelPackage(new FileInfo(file)))
+            {
+                var sheet = book.Workbook.Worksheets.Single();
+                var cells = Enumerable.Range(1, sheet.Dimension.End.Row).Select(r => sheet.Cells[r, 1].Text + "|" + sheet.Cells[r, 2].Text).ToList();
+                // one sheet an item (its tab's name): the common information, two rows apart, then the item's current state
+                Assert.StartsWith("Item 1", sheet.Name);
+                Assert.Equal(new[] { "Client|Sample Works Admin Test", "Tool maker|Other Tools " }, cells.Take(2));
+                Assert.Equal(new[] { "Tool|1 End mill D10", "Theme|Longer tool life" }, cells.Skip(10).Take(2));
+            }
         }
     }
 }
