@@ -637,5 +637,55 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Assert.Equal(new[] { "Tool|1 End mill D10", "Theme|Longer tool life" }, cells.Skip(10).Take(2));
             }
         }
+        /// <summary>
+        /// The client asks for a next proposal in the trial (its state «next proposal»): the maker's trial view offers
+        /// «Next proposal», which keeps the tried proposal in the item's histories and starts a new one from it; the
+        /// proposal view's «Histories (1)» lists it
+        /// </summary>
+        [Fact]
+        public void A_next_proposal_keeps_the_tried_one_in_the_items_histories()
+        {
+            var info = new ToolConsultingInfo { Requested = true };
+            info.Client.LoginId = "operator";
+            info.Maker.LoginId = "admin";
+            info.Mc.McId = "mc-001";
+            info.Items.Add(new ToolConsultingItemInfo());
+            var item = info.Items[0];
+            item.Current.Theme = "Longer tool life";
+            item.Proposal.Summary = "Coated end mill";
+            item.Proposal.Tool.Name = "End mill D10 coated";
+            item.Proposal.Completed = true;
+            item.Trial.State = ToolConsultingTrialState.NextProposal;
+            var id = Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = info }).Info.Id;
+
+            var maker = Seq();
+            maker.Show(id);
+            var trial = new TrialInfoView { Dock = DockStyle.Fill };
+            var host = new Form { Size = new Size(1300, 700) };
+            host.Controls.Add(trial);
+            Forms.Add(host);
+            host.Show();
+            trial.Init(maker, maker.Info.Items[0]);
+            Assert.True(Named<Button>(trial, "btnNextProposal").Visible);
+            // the wizard's redraw ends the click (see EndsInRedraw); a message box that follows it is closed
+            var closer = new Timer { Interval = 100 };
+            closer.Tick += (s, e) => Application.OpenForms.Cast<Form>().Where(IsMessage).ToList().ForEach(x => x.Close());
+            closer.Start();
+            EndsInRedraw(() => Click(trial, "btnNextProposal"));
+            closer.Stop();
+
+            var stored = Service.GetToolConsultingInfo(id).Items.Single();
+            var history = stored.Histories.Single();
+            Assert.Equal(("Coated end mill", ToolConsultingTrialState.NextProposal), (history.Proposal.Summary, history.Trial.State));
+            Assert.Equal(("End mill D10 coated", false, ToolConsultingTrialState.None), (stored.Proposal.Tool.Name, stored.Proposal.Completed, stored.Trial.State));
+
+            var proposal = new ProposalInfoView { Dock = DockStyle.Fill };
+            host.Controls.Add(proposal);
+            proposal.Init(maker, stored);
+            Assert.Equal("Histories (1)", Named<Button>(proposal, "btnHistories").Text);
+            var views = 0;
+            Play(() => Click(proposal, "btnHistories"), (Is<HistoryForm>(), f => { views = Find<HistoryView>(f).Count(); Click(f, "btnCancel"); }));
+            Assert.Equal(1, views);
+        }
     }
 }

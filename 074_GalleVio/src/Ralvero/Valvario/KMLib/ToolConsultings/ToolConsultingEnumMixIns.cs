@@ -35,7 +35,7 @@ namespace EvlaTix.KMLib.ToolConsultings
     {
         /// <summary>The states a trial can be given, None aside</summary>
         public static List<ToolConsultingTrialState> GetAll() => Enum.GetValues(typeof(ToolConsultingTrialState)).Cast<ToolConsultingTrialState>()
-            .Where(x => x != ToolConsultingTrialState.None).ToList();
+            .Distinct().Where(x => x != ToolConsultingTrialState.None).ToList();
 
         /// <summary>The states of a trial with its result</summary>
         public static List<ToolConsultingTrialState> GetTrieds() => GetAll().Where(x => x.IsTried()).ToList();

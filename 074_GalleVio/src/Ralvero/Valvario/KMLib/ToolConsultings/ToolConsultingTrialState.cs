@@ -59,10 +59,11 @@ namespace EvlaTix.KMLib.ToolConsultings
         [KeyValue("IsTrial", false)]
         [KeyValue("IsTried", false)]
         試作品 = 6,
-        [KeyValue("Name", "Proposed")]
-        [KeyValue("IsTrial", false)]
+        // The trial view's name of the client's request for a next proposal (its Next proposal button)
+        [KeyValue("Name", 3)]
+        [KeyValue("IsTrial", true)]
         [KeyValue("IsTried", false)]
-        Proposed = 7,
+        Proposed = NextProposal,
         [KeyValue("Name", "Decided")]
         [KeyValue("IsTrial", false)]
         [KeyValue("IsTried", false)]
