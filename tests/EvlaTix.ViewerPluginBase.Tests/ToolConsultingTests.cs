@@ -338,7 +338,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     Click(page, "btnCost");
                     improvement = Named<Label>(page, "lblImprovement").Text;
                     Click(f, "btnOk");
-                }), Pick<ToolConsultingTrialState>(x => x == ToolConsultingTrialState.Adopted), MachineTime(2.5m));
+                }), Pick<ToolConsultingTrialState>(x => x == ToolConsultingTrialState.Adopted), MachineTime(2.5m), (Is<RegistProposalToolForm>(), f =>
+                {
+                    // adopted: the proposed tool is registered to the machine's tools under a new number
+                    Named<NumericBox>(f, "numToolNo").Value = 7;
+                    f.ValidateChildren();
+                    Click(f, "btnOk");
+                }));
                 Assert.Equal(ToolConsultingState.Started, seq.Info.State);
 
                 // every trial has its result: the client completes the consulting on its page
@@ -355,6 +361,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var basic = item.Current.Cost.Basic;
             Assert.Equal((300.0, 30.0, -8400000.0), (item.Proposal.Cost.ToCalc(basic).TotalCost, item.Proposal.Cost.ToCalc(basic).RatioToTarget, item.Proposal.Cost.ToCalc(basic).AnnualImproveAmount));
             Assert.Equal((ToolConsultingTrialState.Adopted, "operator", 250.0), (item.Trial.State, item.Trial.UpdateUser, item.Trial.Cost.ToCalc(basic).TotalCost));
+            var tools = new Tools();
+            Assert.True(tools.Read(Path.Combine(DataDir, "files", "mc-001", "Config", "Tools.ini")));
+            Assert.Equal("End mill D10", tools.First.Values.Single(x => x.No == 7).Name);
         }
 
         [Fact]

@@ -64,10 +64,11 @@ namespace EvlaTix.KMLib.ToolConsultings
         [KeyValue("IsTrial", true)]
         [KeyValue("IsTried", false)]
         Proposed = NextProposal,
-        [KeyValue("Name", "Decided")]
+        // The trial view's name of the adopted trial (its proposed tool is then registered to the machine)
+        [KeyValue("Name", 5)]
         [KeyValue("IsTrial", false)]
-        [KeyValue("IsTried", false)]
-        Decided = 8,
+        [KeyValue("IsTried", true)]
+        Decided = Adopted,
         [KeyValue("Name", "Share2 Mc CD Logger S")]
         [KeyValue("IsTrial", false)]
         [KeyValue("IsTried", false)]
