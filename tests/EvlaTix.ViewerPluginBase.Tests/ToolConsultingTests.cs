@@ -696,5 +696,30 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Play(() => Click(proposal, "btnHistories"), (Is<HistoryForm>(), f => { views = Find<HistoryView>(f).Count(); Click(f, "btnCancel"); }));
             Assert.Equal(1, views);
         }
+        [Fact]
+        public void A_consulting_is_deleted_from_the_list_after_its_confirmation()
+        {
+            var deleted = Store("mc-002", "Sample Works", "visitor");
+            var kept = Store("mc-001", "Sample Works", "visitor");
+            var frame = Show(Seq(), new StartPage());
+            var messages = new List<string>();
+            var left = 0;
+            Play(() => Click(frame.CurrentPage, "btnOpen"), (Is<ConsultingSelectForm>(), form =>
+            {
+                var grid = Named<DataGridView>(form, "dgv");
+                var until = DateTime.Now.AddSeconds(10);
+                while (grid.RowCount < 2 && DateTime.Now < until) Application.DoEvents();
+                ClickCell(grid, grid.Rows.Cast<DataGridViewRow>().Single(x => ((ToolConsultingInfo)x.Tag).Id == deleted.Id).Index);
+                Click(form, "btnDelete");
+                until = DateTime.Now.AddSeconds(10);
+                while (grid.RowCount > 1 && DateTime.Now < until) Application.DoEvents();
+                left = grid.RowCount;
+                Click(form, "btnCancel");
+            }), Answer("OK", messages.Add));
+            Assert.Equal("Delete the selected consulting?", messages.Single());
+            Assert.Equal(1, left);
+            Assert.Equal(kept.Id, Service.GetToolConsultingInfos().Single().Id);
+            Assert.IsType<StartPage>(frame.CurrentPage);
+        }
     }
 }
