@@ -201,7 +201,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // The viewer's PluginMng hands the cut's machine and process to the plug-in, which makes its wizard: the form's
             // WPF step labels do not load under Mono
             var error = Assert.ThrowsAny<Exception>(() => new AiPlugin().ShowAbnormalDetectionAiLearningForm(config));
-            Assert.Contains("WindowsFormsIntegration", error.ToString());
+            // Mono names the missing assembly only at the first failed load of the WPF step labels (another plug-in's test may come first)
+            Assert.Matches("WindowsFormsIntegration|TypeLoadException", error.ToString());
         }
     }
 }
