@@ -23,6 +23,7 @@ using EvlaTix.ToolConsultingPlugin.Pages;
 using GalleVio.SqlServerModel;
 using GalleVio.ServiceArgses;
 using Moq;
+using OfficeOpenXml;
 using Ralvero.Common.Data;
 using Ralvero.Common.UI;
 using Ralvero.Valvario.KMC;
@@ -337,7 +338,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     Click(page, "btnCost");
                     improvement = Named<Label>(page, "lblImprovement").Text;
                     Click(f, "btnOk");
-                }), Pick<ToolConsultingTrialState>(x => x == ToolConsultingTrialState.Adopted), MachineTime(2.5m));
+                }), Pick<ToolConsultingTrialState>(x => x == ToolConsultingTrialState.Adopted), MachineTime(2.5m), (Is<RegistProposalToolForm>(), f =>
+                {
+                    // adopted: the proposed tool is registered to the machine's tools under a new number
+                    Named<NumericBox>(f, "numToolNo").Value = 7;
+                    f.ValidateChildren();
+                    Click(f, "btnOk");
+                }));
                 Assert.Equal(ToolConsultingState.Started, seq.Info.State);
 
                 // every trial has its result: the client completes the consulting on its page
@@ -354,6 +361,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var basic = item.Current.Cost.Basic;
             Assert.Equal((300.0, 30.0, -8400000.0), (item.Proposal.Cost.ToCalc(basic).TotalCost, item.Proposal.Cost.ToCalc(basic).RatioToTarget, item.Proposal.Cost.ToCalc(basic).AnnualImproveAmount));
             Assert.Equal((ToolConsultingTrialState.Adopted, "operator", 250.0), (item.Trial.State, item.Trial.UpdateUser, item.Trial.Cost.ToCalc(basic).TotalCost));
+            var tools = new Tools();
+            Assert.True(tools.Read(Path.Combine(DataDir, "files", "mc-001", "Config", "Tools.ini")));
+            Assert.Equal("End mill D10", tools.First.Values.Single(x => x.No == 7).Name);
         }
 
         [Fact]
@@ -506,6 +516,210 @@ namespace EvlaTix.ViewerPluginBase.Tests
             seq.Config.StateEnable = true;
             seq.Config.States = new List<ToolConsultingState> { ToolConsultingState.Consulting };
             Assert.Empty(seq.GetFilterdItems());
+        }
+
+        /// <summary>Clicks the grid's cell as the user does (the mouse pressed and let go on it)</summary>
+        static void ClickCell(DataGridView grid, int row)
+        {
+            var cell = grid.GetCellDisplayRectangle(0, row, false);
+            foreach (var name in new[] { "OnMouseDown", "OnMouseUp" })
+                typeof(DataGridView).GetMethod(name, BindingFlags.NonPublic | BindingFlags.Instance)
+                    .Invoke(grid, new object[] { new MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0) });
+        }
+
+        [Fact]
+        public void A_consulting_is_opened_from_the_start_pages_list()
+        {
+            var wanted = Store("mc-002", "Sample Works", "visitor");
+            Store("mc-001", "Sample Works", "visitor");
+            var seq = Seq();
+            var frame = Show(seq, new StartPage());
+            Play(() => Click(frame.CurrentPage, "btnOpen"), (Is<ConsultingSelectForm>(), form =>
+            {
+                var grid = Named<DataGridView>(form, "dgv");
+                var until = DateTime.Now.AddSeconds(10);
+                while (grid.RowCount < 2 && DateTime.Now < until) Application.DoEvents();
+                var row = grid.Rows.Cast<DataGridViewRow>().Single(x => ((ToolConsultingInfo)x.Tag).Id == wanted.Id).Index;
+                ClickCell(grid, row);
+                Assert.Equal(wanted.Id, ((ConsultingSelectForm)form).SelectedItem.Id);
+                // a double-click on the row opens it as OK does
+                DoubleClick(grid, row);
+            }));
+            Assert.IsType<ConsultingPage>(frame.CurrentPage);
+            Assert.Equal((wanted.Id, "mc-002", ToolConsultingState.Requested), (seq.Info.Id, seq.Info.Mc.McId, seq.Info.State));
+        }
+
+        /// <summary>
+        /// A requested consulting waits for both sides to approve the sharing of its data: each approves with the token that
+        /// the server's approval mail carries (here its file), in its own session; the maker then starts it on the consulting page
+        /// </summary>
+        [Fact]
+        public void The_maker_starts_the_consulting_once_the_client_and_the_maker_approved_the_sharing()
+        {
+            var stored = Store("mc-001", "Sample Works", "visitor");
+            var tokens = File.ReadAllLines(Path.Combine(DataDir, "tool_consulting_approvals.tsv")).Select(x => x.Split('\t'))
+                .Where(x => x[1] == stored.Id).ToDictionary(x => x[2], x => x[0]);
+            using (var maker = Login("visitor", "visit"))
+            {
+                Viewer.Setup(x => x.Service).Returns(maker);
+                var seq = Seq();
+                seq.Show(stored.Id);
+                var page = Show(seq, new ConsultingPage()).CurrentPage;
+                Assert.Equal("Start the consulting", Named<Button>(page, "btnPrimary").Text);
+                var ex = Assert.ThrowsAny<Exception>(() => Click(page, "btnPrimary"));
+                Assert.Equal("Both the client and the maker must approve the sharing.", ex.Message);
+
+                // the client's token is the client's alone
+                Assert.ThrowsAny<Exception>(() => maker.ApproveToolConsultingInfo(tokens["Client"]));
+                Service.ApproveToolConsultingInfo(tokens["Client"]);
+                maker.ApproveToolConsultingInfo(tokens["Maker"]);
+
+                // opened again, the maker sees both approvals, enters his name and address and starts it
+                seq = Seq();
+                seq.Show(stored.Id);
+                page = Show(seq, new ConsultingPage()).CurrentPage;
+                var share = Named<DataGridView>(Find<ShareInfoView>(page).Single(), "grid");
+                Assert.Equal(("Approved", "Approved"), (share[3, 0].Value, share[3, 1].Value));
+                share[1, 2].Value = "Tanaka";
+                share[3, 2].Value = "tanaka@tools.example";
+                var messages = new List<string>();
+                Play(() => Click(page, "btnPrimary"), Answer("OK", messages.Add));
+                Assert.Equal("The consulting was started.", messages.Single());
+                Viewer.Setup(x => x.Service).Returns(Service);
+            }
+            var started = Service.GetToolConsultingInfo(stored.Id);
+            Assert.Equal((ToolConsultingState.Consulting, true, "Tanaka", "tanaka@tools.example"), (started.State, started.Started, started.Maker.UserName, started.Maker.MailAddress));
+            Assert.True(started.Client.Approved && started.Maker.Approved);
+        }
+
+        /// <summary>
+        /// The client's own post in the consulting's chat (ChatView, shown beside the wizard only): sent to the thread and read
+        /// back into the list; the post's last step, the wizard's redraw (Form.Draw), has no form here (Mono can't load it)
+        /// and gives its error box
+        /// </summary>
+        [Fact]
+        public void The_clients_own_chat_post_is_sent_and_listed()
+        {
+            var seq = Seq();
+            seq.Show(Store("mc-001", "Sample Works", "visitor").Id);
+            var chat = new ChatView();
+            chat.Init(seq);
+            Named<TextBox>(chat, "txtMessage").Text = "Photo attached";
+            var redrawError = "";
+            Play(() =>
+            {
+                Click(chat, "btnSend");
+                var until = DateTime.Now.AddSeconds(10);
+                while (redrawError == "" && DateTime.Now < until) Application.DoEvents();
+            }, (IsMessage, box => { redrawError = MessageOf(box); box.Close(); }));
+            Assert.Contains("Object reference", redrawError);
+            chat.Draw();
+            Assert.Equal(new[] { "Sato Ichiro: Photo attached" }, Named<ListBox>(chat, "lstMessages").Items.Cast<string>());
+            Assert.Equal("", Named<TextBox>(chat, "txtMessage").Text);
+            using (var maker = Login("visitor", "visit"))
+                Assert.Equal("Photo attached", maker.GetChatMessages(seq.Info.ChatThreadId).Messageses.Single().Text);
+        }
+        /// <summary>The consulting page's Excel output, to the file chosen in the save dialog</summary>
+        [Fact]
+        public void The_consulting_page_writes_its_common_and_item_information_to_Excel()
+        {
+            var info = Store("mc-001", "Sample Works", "visitor");
+            info.Items[0].Current.Tool.No = 1;
+            info.Items[0].Current.Tool.Name = "End mill D10";
+            info = Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = info }).Info;
+            var seq = Seq();
+            seq.Show(info.Id);
+            var page = Show(seq, new ConsultingPage()).CurrentPage;
+            var file = Path.Combine(DataDir, "consulting.xlsx");
+            Play(() => Click(page, "btnExcelWrite"), (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+            {
+                Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+            }));
+            using (var book = new ExcelPackage(new FileInfo(file)))
+            {
+                var sheet = book.Workbook.Worksheets.Single();
+                var cells = Enumerable.Range(1, sheet.Dimension.End.Row).Select(r => sheet.Cells[r, 1].Text + "|" + sheet.Cells[r, 2].Text).ToList();
+                // one sheet an item (its tab's name): the common information, two rows apart, then the item's current state
+                Assert.StartsWith("Item 1", sheet.Name);
+                Assert.Equal(new[] { "Client|Sample Works Admin Test", "Tool maker|Other Tools " }, cells.Take(2));
+                Assert.Equal(new[] { "Tool|1 End mill D10", "Theme|Longer tool life" }, cells.Skip(10).Take(2));
+            }
+        }
+        /// <summary>
+        /// The client asks for a next proposal in the trial (its state «next proposal»): the maker's trial view offers
+        /// «Next proposal», which keeps the tried proposal in the item's histories and starts a new one from it; the
+        /// proposal view's «Histories (1)» lists it
+        /// </summary>
+        [Fact]
+        public void A_next_proposal_keeps_the_tried_one_in_the_items_histories()
+        {
+            var info = new ToolConsultingInfo { Requested = true };
+            info.Client.LoginId = "operator";
+            info.Maker.LoginId = "admin";
+            info.Mc.McId = "mc-001";
+            info.Items.Add(new ToolConsultingItemInfo());
+            var item = info.Items[0];
+            item.Current.Theme = "Longer tool life";
+            item.Proposal.Summary = "Coated end mill";
+            item.Proposal.Tool.Name = "End mill D10 coated";
+            item.Proposal.Completed = true;
+            item.Trial.State = ToolConsultingTrialState.NextProposal;
+            var id = Service.UpdateToolConsultingInfo(new UpdateToolConsultingInfoArgs { Info = info }).Info.Id;
+
+            var maker = Seq();
+            maker.Show(id);
+            var trial = new TrialInfoView { Dock = DockStyle.Fill };
+            var host = new Form { Size = new Size(1300, 700) };
+            host.Controls.Add(trial);
+            Forms.Add(host);
+            host.Show();
+            trial.Init(maker, maker.Info.Items[0]);
+            Assert.True(Named<Button>(trial, "btnNextProposal").Visible);
+            // the wizard's redraw ends the click (see EndsInRedraw); a message box that follows it is closed
+            var closer = new Timer { Interval = 100 };
+            closer.Tick += (s, e) => Application.OpenForms.Cast<Form>().Where(IsMessage).ToList().ForEach(x => x.Close());
+            closer.Start();
+            EndsInRedraw(() => Click(trial, "btnNextProposal"));
+            closer.Stop();
+
+            var stored = Service.GetToolConsultingInfo(id).Items.Single();
+            var history = stored.Histories.Single();
+            Assert.Equal(("Coated end mill", ToolConsultingTrialState.NextProposal), (history.Proposal.Summary, history.Trial.State));
+            Assert.Equal(("End mill D10 coated", false, ToolConsultingTrialState.None), (stored.Proposal.Tool.Name, stored.Proposal.Completed, stored.Trial.State));
+
+            var proposal = new ProposalInfoView { Dock = DockStyle.Fill };
+            host.Controls.Add(proposal);
+            proposal.Init(maker, stored);
+            Assert.Equal("Histories (1)", Named<Button>(proposal, "btnHistories").Text);
+            var views = 0;
+            Play(() => Click(proposal, "btnHistories"), (Is<HistoryForm>(), f => { views = Find<HistoryView>(f).Count(); Click(f, "btnCancel"); }));
+            Assert.Equal(1, views);
+        }
+        [Fact]
+        public void A_consulting_is_deleted_from_the_list_after_its_confirmation()
+        {
+            var deleted = Store("mc-002", "Sample Works", "visitor");
+            var kept = Store("mc-001", "Sample Works", "visitor");
+            var frame = Show(Seq(), new StartPage());
+            var messages = new List<string>();
+            var left = 0;
+            Play(() => Click(frame.CurrentPage, "btnOpen"), (Is<ConsultingSelectForm>(), form =>
+            {
+                var grid = Named<DataGridView>(form, "dgv");
+                var until = DateTime.Now.AddSeconds(10);
+                while (grid.RowCount < 2 && DateTime.Now < until) Application.DoEvents();
+                ClickCell(grid, grid.Rows.Cast<DataGridViewRow>().Single(x => ((ToolConsultingInfo)x.Tag).Id == deleted.Id).Index);
+                Click(form, "btnDelete");
+                until = DateTime.Now.AddSeconds(10);
+                while (grid.RowCount > 1 && DateTime.Now < until) Application.DoEvents();
+                left = grid.RowCount;
+                Click(form, "btnCancel");
+            }), Answer("OK", messages.Add));
+            Assert.Equal("Delete the selected consulting?", messages.Single());
+            Assert.Equal(1, left);
+            Assert.Equal(kept.Id, Service.GetToolConsultingInfos().Single().Id);
+            Assert.IsType<StartPage>(frame.CurrentPage);
         }
     }
 }

@@ -59,14 +59,16 @@ namespace EvlaTix.KMLib.ToolConsultings
         [KeyValue("IsTrial", false)]
         [KeyValue("IsTried", false)]
         試作品 = 6,
-        [KeyValue("Name", "Proposed")]
-        [KeyValue("IsTrial", false)]
+        // The trial view's name of the client's request for a next proposal (its Next proposal button)
+        [KeyValue("Name", 3)]
+        [KeyValue("IsTrial", true)]
         [KeyValue("IsTried", false)]
-        Proposed = 7,
-        [KeyValue("Name", "Decided")]
+        Proposed = NextProposal,
+        // The trial view's name of the adopted trial (its proposed tool is then registered to the machine)
+        [KeyValue("Name", 5)]
         [KeyValue("IsTrial", false)]
-        [KeyValue("IsTried", false)]
-        Decided = 8,
+        [KeyValue("IsTried", true)]
+        Decided = Adopted,
         [KeyValue("Name", "Share2 Mc CD Logger S")]
         [KeyValue("IsTrial", false)]
         [KeyValue("IsTried", false)]
