@@ -155,8 +155,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     (Is<ConsiderResultSaveForm>(), f =>
                     {
                         var dgv = Named<DataGridView>(f, "dgv");
-                        // The first potential (T01, its latest month's 5.5) applied with 3.2 min saved
-                        var row = dgv.Rows.Cast<DataGridViewRow>().Skip(2).Single(r => (string)r.Cells["clmTool"].Value == "T01");
+                        // The first potential (T1, its latest month's 5.5) applied with 3.2 min saved
+                        var row = dgv.Rows.Cast<DataGridViewRow>().Skip(2).Single(r => (string)r.Cells["clmTool"].Value == "T1");
                         row.Cells["clmResultApplied"].Value = true;
                         row.Cells["clmImpPerformance"].Value = "3.2";
                         row.Cells["clmRemarks"].Value = "new end mill";
@@ -170,7 +170,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 SelectedMcIdList = new List<string> { "mc-001" }, ConsideredFromDate = DateTime.Today, ConsideredToDate = DateTime.Now.AddMinutes(1),
             });
             var r = results.Single();
-            Assert.Equal(("T01", PotentialItemType.ToolImpPotential, ConsiderResultType.Applied, 5.5, 3.2, "new end mill"),
+            Assert.Equal(("T1", PotentialItemType.ToolImpPotential, ConsiderResultType.Applied, 5.5, 3.2, "new end mill"),
                 (r.ToolNo, r.PotentialItemType, r.ConsiderResultType, r.ImpPotential, r.ImpPerformance, r.Remarks));
             Assert.Equal(("P-100", "OP10", "O1000", "Line A"), (r.PartsNum, r.ProcessName, r.MainPrgName, r.LineName));
         }
@@ -190,7 +190,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new object[] { "mc-001", (240 + 300) * 60.0, 30 * 60.0, (28500 + 28440) * 60.0, 90 + 40.0 },
                 new[] { dgv.Rows[1].Tag, Cell(1, "colProcessWeld"), Cell(1, "colStopProgram"), Cell(1, "colStop"), Cell(1, "colAlarm") });
             Assert.Equal(("Line A", "MC-2 Horizontal center"), (Cell(0, "clmLineName"), Cell(0, "colMcName")));
-            // mc-001's T01 (5.5) was considered in October (kaizen_consider_results.csv): only its T03 (1.5) is left
+            // mc-001's T1 (5.5) was considered in October (kaizen_consider_results.csv): only its T3 (1.5) is left
             Assert.Equal((2.0, 1.5), (Cell(0, "colImpPotential"), Cell(1, "colImpPotential")));
         }
 
@@ -300,7 +300,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var step = Step<Step2B_PCtrl>(seq, KaizenStepType.Step2B_P);
             var grid = Named<DataGridView>(step, "dgv");
             // mc-001's November potentials not yet considered (potential_aggregates.csv), by program: O1000's tap fast
-            // rewind of T03 (1.5); its tool potential of T01 (5.5) was considered in October
+            // rewind of T3 (1.5); its tool potential of T1 (5.5) was considered in October
             var row = grid.Rows.Cast<DataGridViewRow>().Single();
             Assert.Equal(new object[] { "O1000", 0.0, 1.5, 0.0, 1.5 },
                 new[] { "clmProcess", "clmImpPote", "clmTapPote", "clmEqPote", "clmPoteSum" }.Select(c => row.Cells[c].Value));
@@ -317,10 +317,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             File.AppendAllLines(Path.Combine(DataDir, "potential_aggregates.csv"), new[]
             {
-                "pa-21,mc-001,2026/11,P-100,Bracket,OP20,O1100,T02,ToolImpPotential,2.5",
-                "pa-22,mc-001,2026/11,P-100,Bracket,OP10,O1000,T02,ToolImpPotential,1.0",
-                "pa-23,mc-001,2026/10,P-100,Bracket,OP20,O1100,T02,ToolImpPotential,9.0",
-                "pa-24,mc-001,2026/11,P-100,Bracket,OP20,O1100,T02,ChatterControlPotential,7.0",
+                "pa-21,mc-001,2026/11,P-100,Bracket,OP20,O1100,T2,ToolImpPotential,2.5",
+                "pa-22,mc-001,2026/11,P-100,Bracket,OP10,O1000,T2,ToolImpPotential,1.0",
+                "pa-23,mc-001,2026/10,P-100,Bracket,OP20,O1100,T2,ToolImpPotential,9.0",
+                "pa-24,mc-001,2026/11,P-100,Bracket,OP20,O1100,T2,ChatterControlPotential,7.0",
             });
             var (seq, dgv) = Step2A();
             dgv.CurrentCell = dgv.Rows[1].Cells["colImpPotential"];
@@ -334,13 +334,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(KaizenStepType.Step2B, Next(seq));
 
             var grid = Named<DataGridView>(Step<Step2BCtrl>(seq, KaizenStepType.Step2B), "dgv");
-            // mc-001's November tool potentials (GetToolPotentialTimes) by tool and program: T02 1.0 in O1000 and 2.5 in
-            // O1100 (its October 9.0 and its chatter potential 7.0 left out); T01's 5.5 in O1000 (see 018.md)
+            // mc-001's November tool potentials (GetToolPotentialTimes) by tool and program: T2 1.0 in O1000 and 2.5 in
+            // O1100 (its October 9.0 and its chatter potential 7.0 left out); T1's 5.5 in O1000 was considered in October
+            // (the consideration holds the whole process, the times the program alone): left at 0
             object Cell(int row, string header) => grid.Rows[row].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == header).Index].Value;
-            var t2 = grid.Rows.Cast<DataGridViewRow>().Single(r => (r.Tag as ToolingProcessKey)?.ToolNo == 2).Index;
+            int Row(int tool) => grid.Rows.Cast<DataGridViewRow>().Single(r => (r.Tag as ToolingProcessKey)?.ToolNo == tool).Index;
             Assert.Equal(3, grid.RowCount);
-            Assert.Equal((3.5, 1.0, 2.5), (grid.Rows[t2].Cells["colProcessTime"].Value, Cell(t2, "O1000"), Cell(t2, "O1100")));
-            Assert.Equal(2.5, Cell(0, "O1100"));
+            Assert.Equal((3.5, 1.0, 2.5), (grid.Rows[Row(2)].Cells["colProcessTime"].Value, Cell(Row(2), "O1000"), Cell(Row(2), "O1100")));
+            Assert.Equal((0.0, 0.0), (grid.Rows[Row(1)].Cells["colProcessTime"].Value, Cell(Row(1), "O1000")));
+            Assert.Equal((1.0, 2.5), (Cell(0, "O1000"), Cell(0, "O1100")));
         }
 
         [Fact]

@@ -19,8 +19,13 @@ namespace EvlaTix.KaizenApp
             ToolNo = toolNo ?? "";
         }
 
-        public override bool Equals(object obj) => obj is ProcessAndToolInfoKey k && Equals(k.ProcessInfoKey, ProcessInfoKey) && k.ToolNo == ToolNo;
-        public override int GetHashCode() => (ProcessInfoKey, ToolNo).GetHashCode();
+        /// <summary>The same tool in the same process: a process key reduced to a filter's level (the step 2B times' keys)
+        /// holds the fields that filter keeps, and only the fields both keys hold are compared</summary>
+        public override bool Equals(object obj) => obj is ProcessAndToolInfoKey k && k.ToolNo == ToolNo
+            && new[] { (k.ProcessInfoKey.PartsNum, ProcessInfoKey.PartsNum), (k.ProcessInfoKey.PartsName, ProcessInfoKey.PartsName),
+                (k.ProcessInfoKey.ProcessName, ProcessInfoKey.ProcessName), (k.ProcessInfoKey.PrgName, ProcessInfoKey.PrgName) }
+                .All(x => string.IsNullOrEmpty(x.Item1) || string.IsNullOrEmpty(x.Item2) || x.Item1 == x.Item2);
+        public override int GetHashCode() => ToolNo.GetHashCode();
     }
 
     /// <summary>A potential of a machine: its kind, the machine, the process and tool; equal keys are one potential
