@@ -290,6 +290,27 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Step_2C_breaks_a_welders_potential_down_by_process()
+        {
+            // mc-201's potential of a November day (its day aggregate) and of its two welds of J100 (their process ends)
+            var aggregates = Path.Combine(DataDir, "aggregates.csv");
+            var lines = File.ReadAllLines(aggregates);
+            lines[0] += ",ImpPotential";
+            File.WriteAllLines(aggregates, lines.Concat(new[] { "mc-201,2026-11-09T00:00:00,2026-11-10T00:00:00,600,28800,0,0,0,45" }));
+            File.AppendAllLines(Path.Combine(DataDir, "welder_process_ends.csv"), new[] { ("09", "10,30"), ("10", "5,15") }.Select(x =>
+                $"mc-201,2026-11-{x.Item1}T08:00:00,2026-11-{x.Item1}T08:10:00,W-3002,P-30,Frame,Weld,J100" + string.Concat(Enumerable.Repeat(",0", 19)) + "," + x.Item2));
+            var (seq, dgv) = Step2A("mc-201");
+            dgv.CurrentCell = dgv.Rows[0].Cells["colImpPotential"];
+            Assert.Equal(45.0, dgv.CurrentCell.Value);
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2C, Next(seq));
+
+            var grid = Named<DataGridView>(Step<Step2CCtrl>(seq, KaizenStepType.Step2C), "dgv");
+            var row = grid.Rows.Cast<DataGridViewRow>().Single();
+            Assert.Equal(new object[] { "P-30 / Frame / Weld", 15.0, 0.0, 0.0, 45.0 }, new[] { "colName", "colTime", "colValue2", "colValue3", "colVolume4" }.Select(c => row.Cells[c].Value));
+        }
+
+        [Fact]
         public void Step_2B_of_a_machining_centres_potential_breaks_it_down_by_program_and_kind()
         {
             var (seq, dgv) = Step2A();
@@ -378,20 +399,39 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void The_stop_work_time_is_summed_by_the_parts_before_and_after_each_stop()
+        public void The_stop_work_time_summary_shows_the_working_time_of_each_pair_of_parts_around_a_stop_and_hands_the_chosen_one_on()
         {
-            var seq = new KaizenStepConfig { McIds = new List<string> { "mc-001" } };
-            seq.ClearInfos();
-            seq.CurrentMcIds.Add("mc-001");
-            seq.StartMonth = seq.EndMonth = new DateTime(2026, 11, 1);
+            var seq = Seq();
+            seq.Config.CurrentMcIds.Add("mc-001");
+            seq.Config.StartMonth = seq.Config.EndMonth = new DateTime(2026, 11, 1);
+            seq.Config.SelectedGraphType = GraphDataType.StopWorkerWorkingTime;
+            seq.CurrentStep = KaizenStepType.Step2A;
+            Assert.Equal(KaizenStepType.StopWorkTimeSummry, Next(seq));
+            // The stop row's dialog (as step 2B's stop row asks it): summed by the part just before each stop
+            Play(() => { using (var f = new StopWorkTimeDataSelectForm()) if (f.ShowDialog() == DialogResult.OK) seq.Config.WorkTimeStopGraph = f.SelectedStopType; },
+                (Is<StopWorkTimeDataSelectForm>(), f => ((Button)f.AcceptButton).PerformClick()));
+            Assert.Equal(StopGraphType.PreviousNext, seq.Config.WorkTimeStopGraph);
 
-            var (data, stops) = CalcProcessStop.CalcWorkTimeData(seq);
+            var step = Step<StopWorkTimeCtrl>(seq, KaizenStepType.StopWorkTimeSummry);
+            var dgv = Named<DataGridView>(step, "dgv");
+            // mc-001's November stops (process_stops.csv): a column per part after the stop, the same part first, two rows
+            // per part before it (the working time's sum, then its median): P-100 → P-100 300 s; P-100 → P-200 900 + 500 s
+            Assert.Equal((3, 3), (dgv.RowCount, dgv.ColumnCount));
+            Assert.Equal(("P-100", "P-200", "P-100"), (dgv[1, 0].Value, dgv[2, 0].Value, dgv[0, 1].Value));
+            Assert.Equal((300.0, 300.0, 1400.0, 700.0), (dgv[1, 1].Value, dgv[1, 2].Value, dgv[2, 1].Value, dgv[2, 2].Value));
 
-            Assert.Equal(3, stops.Count);
-            Assert.Equal(300, data[new StopPartsNameKey("P-100", "P-100")].Sum());
-            var changeover = data[new StopPartsNameKey("P-100", "P-200")];
-            Assert.Equal((1400.0, 700.0), (changeover.Sum(), changeover.Median()));
-            Assert.Equal(EvlaTix.KaizenApp.Controls.StopSortType.Changeover, new StopPartsNameKey("P-100", "P-200").GetWorkTimeType());
+            // The changeover P-100 → P-200 chosen: the detail step follows, with that pair and the stops of the period
+            dgv.CurrentCell = dgv[2, 2];
+            Assert.Equal((true, ""), step.MoveNextVerification());
+            Assert.Equal((EvlaTix.KaizenApp.Controls.StopSortType.Changeover, "P-100", "P-200", 3), (seq.Config.StopDetGraphType, seq.Config.StopDetPNumKey.BefoPartsName,
+                seq.Config.StopDetPNumKey.AftPartsName, seq.StopWorkTimeBaseData.Count));
+            Assert.Equal(KaizenStepType.StopWorkTimeDetail, Next(seq));
+
+            // The detail: that pair's stops, one bar each in time order, and their count, average, median and total
+            var det = Step<StopWorkTimeDetCtrl>(seq, KaizenStepType.StopWorkTimeDetail);
+            var bars = Named<Ralvero.Common.UI.TChartEx>(det, "graph").Series.Cast<Steema.TeeChart.Styles.Series>().Single();
+            Assert.Equal(new[] { 900.0, 500.0 }, bars.YValues.ToArray());
+            Assert.Equal(new[] { "Stops: 2", "Average: 700.0 s", "Median: 700.0 s", "Total: 1400.0 s" }, det.GraphInfoTool.Text.Split('\n').Select(x => x.Trim()));
         }
     }
 }

@@ -128,8 +128,8 @@ namespace EvlaTix.KaizenApp.Controls
                         return IsCsvMachinery
                             ? string.Format(ResStr(44), CsvMcSubProcessHeader)
                             : ResStr(17);
-                    case GraphDataType.Worker:
-                    case GraphDataType.Graph0223:                        
+                    case GraphDataType.ImpPotential:
+                    case GraphDataType.ChatterSuppressPotential:                        
                         return ResStr(19);
                     case GraphDataType.Pause:
                         return IsCsvMachinery
@@ -158,8 +158,8 @@ namespace EvlaTix.KaizenApp.Controls
                 switch (SelectedGraphType)
                 {
                     case GraphDataType.Process:
-                    case GraphDataType.Worker:
-                    case GraphDataType.Graph0223:
+                    case GraphDataType.ImpPotential:
+                    case GraphDataType.ChatterSuppressPotential:
                         return IsCsvMachinery
                             ? CsvMcSubProcessHeader
                             : ResStr(16);
@@ -645,8 +645,8 @@ namespace EvlaTix.KaizenApp.Controls
             switch (SelectedGraphType)
             {
                 case GraphDataType.Process:
-                case GraphDataType.Worker:
-                case GraphDataType.Graph0223:
+                case GraphDataType.ImpPotential:
+                case GraphDataType.ChatterSuppressPotential:
                     return IsCsvMachinery ? string.Format(ResStr(46), FilterTypeStr)
                         : string.Format((GraphTypeIsProcess ? ResStr(8) : ResStr(22)), FilterTypeStr);
 
@@ -674,14 +674,14 @@ namespace EvlaTix.KaizenApp.Controls
             switch(SelectedGraphType)
             {
                 case GraphDataType.Process:
-                case GraphDataType.Worker:
+                case GraphDataType.ImpPotential:
                 case GraphDataType.Pause:                
                 case GraphDataType.LeadTime:
                 case GraphDataType.LinkLeadTime:
                 case GraphDataType.LinkAlert:
                 case GraphDataType.LinkComment:
                 case GraphDataType.ToleranceTime:
-                case GraphDataType.Graph0223:
+                case GraphDataType.ChatterSuppressPotential:
                     return "0.0";
 
                 case GraphDataType.Parts:
@@ -775,8 +775,8 @@ namespace EvlaTix.KaizenApp.Controls
                 graphColor = GraphDataType.Pause.GraphColor();
             }
 
-            if (SelectedGraphType == GraphDataType.Graph0223
-                || SelectedGraphType == GraphDataType.Worker)
+            if (SelectedGraphType == GraphDataType.ChatterSuppressPotential
+                || SelectedGraphType == GraphDataType.ImpPotential)
             {
                 graphTitle = new KeyValuePair<string, string>(
                     ResStr(6),
@@ -790,7 +790,7 @@ namespace EvlaTix.KaizenApp.Controls
 
                 graphData = data;
 
-                graphColor = GraphDataType.Worker.GraphColor();
+                graphColor = GraphDataType.ImpPotential.GraphColor();
             }
 
             //パーツ
@@ -1176,7 +1176,7 @@ namespace EvlaTix.KaizenApp.Controls
         /// <summary>
         /// The kaizen menu is offered only for the Worker graph type.
         /// </summary>
-        public override bool CanConsiderKaizenFromButton => SelectedGraphType == GraphDataType.Worker;
+        public override bool CanConsiderKaizenFromButton => SelectedGraphType == GraphDataType.ImpPotential;
 
         private void cboDispList_SelectionChangeCommitted(object sender, EventArgs e)
         {

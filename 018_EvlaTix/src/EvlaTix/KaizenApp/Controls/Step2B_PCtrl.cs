@@ -63,9 +63,9 @@ namespace EvlaTix.KaizenApp.Controls
             clmPoteSum.Tag = GraphDataType.Potential;
 
             clmEqPote.Tag = GraphDataType.EqualPotential;
-            clmImpPote.Tag = GraphDataType.ToolPotential;
+            clmImpPote.Tag = GraphDataType.ImpPotential;
             clmTapPote.Tag = GraphDataType.TapPotential;
-            clmChatterPotential.Tag = GraphDataType.ChatterControlPotential;
+            clmChatterPotential.Tag = GraphDataType.ChatterSuppressPotential;
             clmChipFragmentPotential.Tag = GraphDataType.ChipFragmentPotential;
         }
 
@@ -180,7 +180,7 @@ namespace EvlaTix.KaizenApp.Controls
             cell.ChartValue = value;
         }
 
-        private Color GraphColor => GraphDataType.ToolPotential.GraphColor(OperationType.All);
+        private Color GraphColor => GraphDataType.ImpPotential.GraphColor(OperationType.All);
 
         private void DgvClearSelection()
         {
@@ -200,13 +200,13 @@ namespace EvlaTix.KaizenApp.Controls
         {
             switch (type)
             {
-                case GraphDataType.ToolPotential:
+                case GraphDataType.ImpPotential:
                     return ResStr(3);
                 case GraphDataType.TapPotential:
                     return ResStr(4);
                 case GraphDataType.EqualPotential:
                     return ResStr(5);
-                case GraphDataType.ChatterControlPotential:
+                case GraphDataType.ChatterSuppressPotential:
                     return ResStr(15);
                 case GraphDataType.ChipFragmentPotential:
                     return ResStr(17);

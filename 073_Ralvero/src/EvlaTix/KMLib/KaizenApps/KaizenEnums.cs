@@ -12,7 +12,9 @@ namespace EvlaTix.KMVL.KaizenApps
         AllAlarm23,
         AllWorkTime,
         AllWorktimeInfo,
-        ChatterSuppressPotential,
+        // (the numbers that ChatterControlPotential, Graph0223, ToolPotential and Worker held before they became the names
+        // below stay unused: a share file stores the number)
+        ChatterSuppressPotential = 8,
         ChatterSuppression,
         ChatterSuppressionProg,
         ChipFragmentPotential,
@@ -21,7 +23,7 @@ namespace EvlaTix.KMVL.KaizenApps
         CycleTimeRanking,
         EqualizePotential,
         Equalize,
-        ImpPotential,
+        ImpPotential = 18,
         Job,
         LoadRate,
         Maintenance,
@@ -39,7 +41,7 @@ namespace EvlaTix.KMVL.KaizenApps
         TapFastRewindPotential,
         TapPotential,
         ToolP,
-        TotalProcessCycleTimeStatistics,
+        TotalProcessCycleTimeStatistics = 37,
         TypeOfWeldError,
         UnconditionalStop,
         WeldTimeRanking,
@@ -123,11 +125,11 @@ namespace EvlaTix.KMVL.KaizenApps
         Welder_TargetArcTimePerShot_InDevelopment = ImpPotential,
         CutTimePerDeviceOfProcessingMachines = ChatterSuppressPotential,
         ChatterPotential = ChatterSuppressPotential,
-        // and step 2B (potential)'s columns name the tool and chatter potentials so, which it hands on to step 2B by tool
+        // and the machining improvement matrix (056) names the tool potential so; step 2B (potential)'s columns and step
+        // 2B's control (Step2BCtrl) named the tool and chatter potentials so (their callers now name ImpPotential and
+        // ChatterSuppressPotential)
         ToolPotential = ImpPotential,
         ChatterControlPotential = ChatterSuppressPotential,
-        // and step 2B's control (Step2BCtrl) names those two so, broken down by tool (the tool potential's consideration
-        // button on Worker)
         Worker = ImpPotential,
         Graph0223 = ChatterSuppressPotential,
     }
