@@ -290,7 +290,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void Step_2C_breaks_a_welders_potential_down_by_process()
+        public void Step_2C_breaks_a_welders_potential_down_by_process_and_hands_its_rows_on_to_step_3()
         {
             // mc-201's potential of a November day (its day aggregate) and of its two welds of J100 (their process ends)
             var aggregates = Path.Combine(DataDir, "aggregates.csv");
@@ -305,9 +305,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
             Assert.Equal(KaizenStepType.Step2C, Next(seq));
 
-            var grid = Named<DataGridView>(Step<Step2CCtrl>(seq, KaizenStepType.Step2C), "dgv");
+            var step2C = Step<Step2CCtrl>(seq, KaizenStepType.Step2C);
+            var grid = Named<DataGridView>(step2C, "dgv");
+            // by process: the air cut's potential (10 + 5), the search's and the positioner's (none), the potential (30 + 15)
             var row = grid.Rows.Cast<DataGridViewRow>().Single();
             Assert.Equal(new object[] { "P-30 / Frame / Weld", 15.0, 0.0, 0.0, 45.0 }, new[] { "colName", "colTime", "colValue2", "colValue3", "colVolume4" }.Select(c => row.Cells[c].Value));
+
+            // The process chosen: step 3 follows, given the rows its table shows (Step3Ctrl, which holds WPF in ElementHosts,
+            // draws Step3Graph), the chosen one selected
+            grid.CurrentCell = row.Cells["colName"];
+            Assert.Equal((true, ""), step2C.MoveNextVerification());
+            Assert.Equal(("Weld", KaizenStepType.Step3), (seq.Config.ProcessInfo.ProcessName, Next(seq)));
+            var step3 = seq.Config.Step3Graph;
+            Assert.Equal((0, "P-30 / Frame / Weld"), (step3.SelectedIndex, step3.GraphData.Single().Key));
+            Assert.Equal(new[] { 15.0, 0, 0, 45 }, step3.GraphData.Single().Value);
         }
 
         [Fact]
@@ -334,7 +345,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void Step_2B_breaks_a_machining_centres_tool_potential_down_by_tool_and_program()
+        public void Step_2B_breaks_a_machining_centres_tool_potential_down_by_tool_and_program_and_step_3P_takes_the_chosen_tools_cuts()
         {
             File.AppendAllLines(Path.Combine(DataDir, "potential_aggregates.csv"), new[]
             {
@@ -342,6 +353,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 "pa-22,mc-001,2026/11,P-100,Bracket,OP10,O1000,T2,ToolImpPotential,1.0",
                 "pa-23,mc-001,2026/10,P-100,Bracket,OP20,O1100,T2,ToolImpPotential,9.0",
                 "pa-24,mc-001,2026/11,P-100,Bracket,OP20,O1100,T2,ChatterControlPotential,7.0",
+                "pa-25,mc-001,2026/11,P-10,Bracket,Rough,O1000,T3,ToolImpPotential,0.5",
             });
             var (seq, dgv) = Step2A();
             dgv.CurrentCell = dgv.Rows[1].Cells["colImpPotential"];
@@ -354,16 +366,27 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((true, ""), step.MoveNextVerification());
             Assert.Equal(KaizenStepType.Step2B, Next(seq));
 
-            var grid = Named<DataGridView>(Step<Step2BCtrl>(seq, KaizenStepType.Step2B), "dgv");
-            // mc-001's November tool potentials (GetToolPotentialTimes) by tool and program: T2 1.0 in O1000 and 2.5 in
+            var step2B = Step<Step2BCtrl>(seq, KaizenStepType.Step2B);
+            var grid = Named<DataGridView>(step2B, "dgv");
+            // mc-001's November tool potentials (GetToolPotentialTimes) by tool and program: T3 0.5 in O1000, T2 1.0 in O1000 and 2.5 in
             // O1100 (its October 9.0 and its chatter potential 7.0 left out); T1's 5.5 in O1000 was considered in October
             // (the consideration holds the whole process, the times the program alone): left at 0
             object Cell(int row, string header) => grid.Rows[row].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == header).Index].Value;
             int Row(int tool) => grid.Rows.Cast<DataGridViewRow>().Single(r => (r.Tag as ToolingProcessKey)?.ToolNo == tool).Index;
-            Assert.Equal(3, grid.RowCount);
+            Assert.Equal(4, grid.RowCount);
             Assert.Equal((3.5, 1.0, 2.5), (grid.Rows[Row(2)].Cells["colProcessTime"].Value, Cell(Row(2), "O1000"), Cell(Row(2), "O1100")));
             Assert.Equal((0.0, 0.0), (grid.Rows[Row(1)].Cells["colProcessTime"].Value, Cell(Row(1), "O1000")));
-            Assert.Equal((1.0, 2.5), (Cell(0, "O1000"), Cell(0, "O1100")));
+            Assert.Equal((1.5, 2.5), (Cell(0, "O1000"), Cell(0, "O1100")));
+
+            // T3's potential in O1000 chosen: step 3 (potential) follows, whose table Step3PCtrl fills (the control holds WPF
+            // in ElementHosts) from T3's cuts in O1000 in November (cutting_conditions.csv: the rough and the finish cut, one
+            // row at 120 m/min; December's cut, O1100's and T5's left out)
+            grid.CurrentCell = grid.Rows[Row(3)].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == "O1000").Index];
+            Assert.Equal((true, ""), step2B.MoveNextVerification());
+            Assert.Equal((3, "O1000", KaizenStepType.Step3P), (seq.Config.ToolInfo.ToolNo, seq.Config.ProcessInfo.PrgName, Next(seq)));
+            var potential = PotentialSeq.SearchPotentials(seq);
+            Assert.Equal(new[] { "Finish", "Rough" }, potential.Conditions.Select(x => x.ProcessName).OrderBy(x => x));
+            Assert.Equal(120.0, potential.GetDgvDatas().Single().CutSpeed);
         }
 
         [Fact]

@@ -1,6 +1,7 @@
 using System.Collections.Generic;
 using System.Linq;
 using EvlaTix.KMLib.ToolRelated;
+using Ralvero.Common.Data;
 using EvlaTix.ViewerPluginBase;
 using GalleVio.AzureDb.SearchConditions;
 
@@ -10,7 +11,7 @@ namespace EvlaTix.KaizenApp
     internal static class PotentialSeq
     {
         /// <summary>The first selected machine's cutting conditions in the period of the selected process (part, process,
-        /// main program) and tool</summary>
+        /// main program) and tool (a cutting condition holds its tool's number alone)</summary>
         public static Step3PotentialData SearchPotentials(KaizenStepSeq seq)
         {
             var config = seq.Config;
@@ -22,12 +23,11 @@ namespace EvlaTix.KaizenApp
                 ToDate = config.ToDate,
             };
             var process = config.ProcessInfo;
-            var toolNo = ToolBase.NoToStr(config.ToolInfo.ToolNo, config.ToolInfo.ToolIsH);
             var conditions = Program.Viewer.Service.SearchDwhCuttingCondition3(condition).ResultList
                 .Where(x => (string.IsNullOrEmpty(process.PartsNum) || x.WorkPartsNo == process.PartsNum)
                             && (string.IsNullOrEmpty(process.ProcessName) || x.ProcessName == process.ProcessName)
                             && (string.IsNullOrEmpty(process.PrgName) || x.MainPrgName == process.PrgName)
-                            && (config.ToolInfo.IsInvalid || x.ToolNo == toolNo))
+                            && (config.ToolInfo.IsInvalid || x.ToolNo.ToInt(ToolBase.InvalidNo) == config.ToolInfo.ToolNo))
                 .ToList();
             return new Step3PotentialData { Conditions = conditions };
         }

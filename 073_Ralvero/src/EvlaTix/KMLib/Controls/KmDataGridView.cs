@@ -121,6 +121,8 @@ namespace EvlaTix.KMLib.Controls
             var sorted = rows.OrderBy(x => x, Comparer<DataGridViewRow>.Create((r1, r2) => sign * CompareRows(dataGridViewColumn, r1, r2))).ToList();
             if (sorted.SequenceEqual(rows)) return;
             Rows.Clear();
+            // (Mono may leave a row the cells of columns removed since; a row is added back with one cell a column)
+            sorted.ForEach(x => { while (x.Cells.Count > Columns.Count) x.Cells.RemoveAt(x.Cells.Count - 1); });
             Rows.AddRange(sorted.ToArray());
         }
 
