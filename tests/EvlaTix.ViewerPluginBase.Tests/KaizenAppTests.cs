@@ -427,13 +427,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var seq = Seq();
             seq.Config.CurrentMcIds.Add("mc-001");
             seq.Config.StartMonth = seq.Config.EndMonth = new DateTime(2026, 11, 1);
-            seq.Config.SelectedGraphType = GraphDataType.StopWorkerWorkingTime;
-            seq.CurrentStep = KaizenStepType.Step2A;
-            Assert.Equal(KaizenStepType.StopWorkTimeSummry, Next(seq));
-            // The stop row's dialog (as step 2B's stop row asks it): summed by the part just before each stop
+            // The stop row of step 2B's workers' time chosen (as Step2BCtrl hands it on), its dialog answered: summed by the
+            // part just before each stop
+            seq.Config.SelectedGraphType = GraphDataType.ToleranceTime;
+            seq.Config.AllWorkTimeOpeType = OperationType.停止;
             Play(() => { using (var f = new StopWorkTimeDataSelectForm()) if (f.ShowDialog() == DialogResult.OK) seq.Config.WorkTimeStopGraph = f.SelectedStopType; },
                 (Is<StopWorkTimeDataSelectForm>(), f => ((Button)f.AcceptButton).PerformClick()));
             Assert.Equal(StopGraphType.PreviousNext, seq.Config.WorkTimeStopGraph);
+            seq.CurrentStep = KaizenStepType.Step2B;
+            Assert.Equal(KaizenStepType.StopWorkTimeSummry, Next(seq));
 
             var step = Step<StopWorkTimeCtrl>(seq, KaizenStepType.StopWorkTimeSummry);
             var dgv = Named<DataGridView>(step, "dgv");

@@ -11,9 +11,8 @@ namespace EvlaTix.KMVL.KaizenApps
         AlarmD200,
         AllAlarm23,
         AllWorkTime,
-        AllWorktimeInfo,
-        // (the numbers that ChatterControlPotential, Graph0223, ToolPotential and Worker held before they became the names
-        // below stay unused: a share file stores the number)
+        // (the numbers that AllWorktimeInfo, ChatterControlPotential, Graph0223, ToolPotential and Worker held before they
+        // became the names below stay unused: a share file stores the number)
         ChatterSuppressPotential = 8,
         ChatterSuppression,
         ChatterSuppressionProg,
@@ -62,6 +61,8 @@ namespace EvlaTix.KMVL.KaizenApps
         StopWorkerOperationLoss = StopLossTime,
         StopWorkerWorkingTime = StopWorkTime,
         WorkerWorkTime = AllWorkTime,
+        // (the step sequence's routing from step 2B's workers' time: its stop row goes on to the stop work time summary)
+        AllWorktimeInfo = AllWorkTime,
         // and step 3's functions (KaizenFunc) name them so
         Production = Process_Weld,
         M0 = Stop_in_a_Program,

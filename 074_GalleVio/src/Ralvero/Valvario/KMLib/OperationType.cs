@@ -234,8 +234,10 @@ namespace EvlaTix.KMLib
         Nothing = 37,
         [KeyValue("Name", "Multiple Operation")]
         MultipleOperation = 38,
-        [KeyValue("Name", "Alarm Work")]
-        AlarmWork = 39,
+        // (the Kaizen app's step sequence names the stop row of the workers' time (停止) so: it goes on to the stop work
+        // time summary, which reads what that row's dialog asks)
+        [KeyValue("Name", "停止")]
+        AlarmWork = 停止,
         [KeyValue("Name", "Auto Running")]
         AutoRunning = 40,
         [KeyValue("Name", "Stopped")]
