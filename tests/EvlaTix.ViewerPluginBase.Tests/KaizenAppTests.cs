@@ -340,7 +340,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // O1000's tap fast rewind chosen: step 3 follows, for that program and kind
             grid.CurrentCell = row.Cells["clmTapPote"];
             Assert.Equal((true, ""), step.MoveNextVerification());
-            Assert.Equal(("O1000", GraphDataType.TapPotential), (seq.Config.ProcessInfo.PrgName, seq.Config.SelectedGraphType));
+            Assert.Equal(("O1000", GraphDataType.TapFastRewindPotential), (seq.Config.ProcessInfo.PrgName, seq.Config.SelectedGraphType));
             Assert.Equal(KaizenStepType.Step3, Next(seq));
         }
 

@@ -64,7 +64,7 @@ namespace EvlaTix.KaizenApp.Controls
 
             clmEqPote.Tag = GraphDataType.EqualPotential;
             clmImpPote.Tag = GraphDataType.ImpPotential;
-            clmTapPote.Tag = GraphDataType.TapPotential;
+            clmTapPote.Tag = GraphDataType.TapFastRewindPotential;
             clmChatterPotential.Tag = GraphDataType.ChatterSuppressPotential;
             clmChipFragmentPotential.Tag = GraphDataType.ChipFragmentPotential;
         }
@@ -202,7 +202,7 @@ namespace EvlaTix.KaizenApp.Controls
             {
                 case GraphDataType.ImpPotential:
                     return ResStr(3);
-                case GraphDataType.TapPotential:
+                case GraphDataType.TapFastRewindPotential:
                     return ResStr(4);
                 case GraphDataType.EqualPotential:
                     return ResStr(5);

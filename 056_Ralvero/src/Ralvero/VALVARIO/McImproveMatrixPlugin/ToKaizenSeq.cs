@@ -50,9 +50,9 @@ namespace EvlaTix.McImproveMatrixPlugin
         {
             switch (type)
             {
-                case KaizenDataType.ToolPotential: return GraphDataType.ToolPotential;
+                case KaizenDataType.ToolPotential: return GraphDataType.ImpPotential;
                 case KaizenDataType.EqualizePotential: return GraphDataType.EqualizePotential;
-                case KaizenDataType.TapPotential: return GraphDataType.TapPotential;
+                case KaizenDataType.TapPotential: return GraphDataType.TapFastRewindPotential;
                 case KaizenDataType.PauseTime:
                 case KaizenDataType.ChipRemovePauseTime:
                     return GraphDataType.PauseTime;

@@ -11,8 +11,8 @@ namespace EvlaTix.KMVL.KaizenApps
         AlarmD200,
         AllAlarm23,
         AllWorkTime,
-        // (the numbers that AllWorktimeInfo, ChatterControlPotential, Graph0223, ToolPotential and Worker held before they
-        // became the names below stay unused: a share file stores the number)
+        // (the numbers that AllWorktimeInfo, ChatterControlPotential, Graph0223, TapPotential, ToolPotential and Worker held
+        // before they became the names below stay unused: a share file stores the number)
         ChatterSuppressPotential = 8,
         ChatterSuppression,
         ChatterSuppressionProg,
@@ -38,8 +38,7 @@ namespace EvlaTix.KMVL.KaizenApps
         Stop_in_a_Program,
         TapFastRewind,
         TapFastRewindPotential,
-        TapPotential,
-        ToolP,
+        ToolP = 35,
         TotalProcessCycleTimeStatistics = 37,
         TypeOfWeldError,
         UnconditionalStop,
@@ -126,10 +125,11 @@ namespace EvlaTix.KMVL.KaizenApps
         Welder_TargetArcTimePerShot_InDevelopment = ImpPotential,
         CutTimePerDeviceOfProcessingMachines = ChatterSuppressPotential,
         ChatterPotential = ChatterSuppressPotential,
-        // and the machining improvement matrix (056) names the tool potential so; step 2B (potential)'s columns and step
-        // 2B's control (Step2BCtrl) named the tool and chatter potentials so (their callers now name ImpPotential and
+        // step 2B (potential)'s columns, step 2B's control (Step2BCtrl) and the machining improvement matrix (056) named
+        // the tool, tap and chatter potentials so (their callers now name ImpPotential, TapFastRewindPotential and
         // ChatterSuppressPotential)
         ToolPotential = ImpPotential,
+        TapPotential = TapFastRewindPotential,
         ChatterControlPotential = ChatterSuppressPotential,
         Worker = ImpPotential,
         Graph0223 = ChatterSuppressPotential,
