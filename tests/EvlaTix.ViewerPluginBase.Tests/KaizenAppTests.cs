@@ -155,8 +155,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     (Is<ConsiderResultSaveForm>(), f =>
                     {
                         var dgv = Named<DataGridView>(f, "dgv");
-                        // The first potential (T01, its latest month's 5.5) applied with 3.2 min saved
-                        var row = dgv.Rows.Cast<DataGridViewRow>().Skip(2).Single(r => (string)r.Cells["clmTool"].Value == "T01");
+                        // The first potential (T1, its latest month's 5.5) applied with 3.2 min saved
+                        var row = dgv.Rows.Cast<DataGridViewRow>().Skip(2).Single(r => (string)r.Cells["clmTool"].Value == "T1");
                         row.Cells["clmResultApplied"].Value = true;
                         row.Cells["clmImpPerformance"].Value = "3.2";
                         row.Cells["clmRemarks"].Value = "new end mill";
@@ -170,7 +170,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 SelectedMcIdList = new List<string> { "mc-001" }, ConsideredFromDate = DateTime.Today, ConsideredToDate = DateTime.Now.AddMinutes(1),
             });
             var r = results.Single();
-            Assert.Equal(("T01", PotentialItemType.ToolImpPotential, ConsiderResultType.Applied, 5.5, 3.2, "new end mill"),
+            Assert.Equal(("T1", PotentialItemType.ToolImpPotential, ConsiderResultType.Applied, 5.5, 3.2, "new end mill"),
                 (r.ToolNo, r.PotentialItemType, r.ConsiderResultType, r.ImpPotential, r.ImpPerformance, r.Remarks));
             Assert.Equal(("P-100", "OP10", "O1000", "Line A"), (r.PartsNum, r.ProcessName, r.MainPrgName, r.LineName));
         }
@@ -190,7 +190,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new object[] { "mc-001", (240 + 300) * 60.0, 30 * 60.0, (28500 + 28440) * 60.0, 90 + 40.0 },
                 new[] { dgv.Rows[1].Tag, Cell(1, "colProcessWeld"), Cell(1, "colStopProgram"), Cell(1, "colStop"), Cell(1, "colAlarm") });
             Assert.Equal(("Line A", "MC-2 Horizontal center"), (Cell(0, "clmLineName"), Cell(0, "colMcName")));
-            // mc-001's T01 (5.5) was considered in October (kaizen_consider_results.csv): only its T03 (1.5) is left
+            // mc-001's T1 (5.5) was considered in October (kaizen_consider_results.csv): only its T3 (1.5) is left
             Assert.Equal((2.0, 1.5), (Cell(0, "colImpPotential"), Cell(1, "colImpPotential")));
         }
 
@@ -290,6 +290,38 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Step_2C_breaks_a_welders_potential_down_by_process_and_hands_its_rows_on_to_step_3()
+        {
+            // mc-201's potential of a November day (its day aggregate) and of its two welds of J100 (their process ends)
+            var aggregates = Path.Combine(DataDir, "aggregates.csv");
+            var lines = File.ReadAllLines(aggregates);
+            lines[0] += ",ImpPotential";
+            File.WriteAllLines(aggregates, lines.Concat(new[] { "mc-201,2026-11-09T00:00:00,2026-11-10T00:00:00,600,28800,0,0,0,45" }));
+            File.AppendAllLines(Path.Combine(DataDir, "welder_process_ends.csv"), new[] { ("09", "10,30"), ("10", "5,15") }.Select(x =>
+                $"mc-201,2026-11-{x.Item1}T08:00:00,2026-11-{x.Item1}T08:10:00,W-3002,P-30,Frame,Weld,J100" + string.Concat(Enumerable.Repeat(",0", 19)) + "," + x.Item2));
+            var (seq, dgv) = Step2A("mc-201");
+            dgv.CurrentCell = dgv.Rows[0].Cells["colImpPotential"];
+            Assert.Equal(45.0, dgv.CurrentCell.Value);
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+            Assert.Equal(KaizenStepType.Step2C, Next(seq));
+
+            var step2C = Step<Step2CCtrl>(seq, KaizenStepType.Step2C);
+            var grid = Named<DataGridView>(step2C, "dgv");
+            // by process: the air cut's potential (10 + 5), the search's and the positioner's (none), the potential (30 + 15)
+            var row = grid.Rows.Cast<DataGridViewRow>().Single();
+            Assert.Equal(new object[] { "P-30 / Frame / Weld", 15.0, 0.0, 0.0, 45.0 }, new[] { "colName", "colTime", "colValue2", "colValue3", "colVolume4" }.Select(c => row.Cells[c].Value));
+
+            // The process chosen: step 3 follows, given the rows its table shows (Step3Ctrl, which holds WPF in ElementHosts,
+            // draws Step3Graph), the chosen one selected
+            grid.CurrentCell = row.Cells["colName"];
+            Assert.Equal((true, ""), step2C.MoveNextVerification());
+            Assert.Equal(("Weld", KaizenStepType.Step3), (seq.Config.ProcessInfo.ProcessName, Next(seq)));
+            var step3 = seq.Config.Step3Graph;
+            Assert.Equal((0, "P-30 / Frame / Weld"), (step3.SelectedIndex, step3.GraphData.Single().Key));
+            Assert.Equal(new[] { 15.0, 0, 0, 45 }, step3.GraphData.Single().Value);
+        }
+
+        [Fact]
         public void Step_2B_of_a_machining_centres_potential_breaks_it_down_by_program_and_kind()
         {
             var (seq, dgv) = Step2A();
@@ -300,7 +332,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var step = Step<Step2B_PCtrl>(seq, KaizenStepType.Step2B_P);
             var grid = Named<DataGridView>(step, "dgv");
             // mc-001's November potentials not yet considered (potential_aggregates.csv), by program: O1000's tap fast
-            // rewind of T03 (1.5); its tool potential of T01 (5.5) was considered in October
+            // rewind of T3 (1.5); its tool potential of T1 (5.5) was considered in October
             var row = grid.Rows.Cast<DataGridViewRow>().Single();
             Assert.Equal(new object[] { "O1000", 0.0, 1.5, 0.0, 1.5 },
                 new[] { "clmProcess", "clmImpPote", "clmTapPote", "clmEqPote", "clmPoteSum" }.Select(c => row.Cells[c].Value));
@@ -308,19 +340,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // O1000's tap fast rewind chosen: step 3 follows, for that program and kind
             grid.CurrentCell = row.Cells["clmTapPote"];
             Assert.Equal((true, ""), step.MoveNextVerification());
-            Assert.Equal(("O1000", GraphDataType.TapPotential), (seq.Config.ProcessInfo.PrgName, seq.Config.SelectedGraphType));
+            Assert.Equal(("O1000", GraphDataType.TapFastRewindPotential), (seq.Config.ProcessInfo.PrgName, seq.Config.SelectedGraphType));
             Assert.Equal(KaizenStepType.Step3, Next(seq));
         }
 
         [Fact]
-        public void Step_2B_breaks_a_machining_centres_tool_potential_down_by_tool_and_program()
+        public void Step_2B_breaks_a_machining_centres_tool_potential_down_by_tool_and_program_and_step_3P_takes_the_chosen_tools_cuts()
         {
             File.AppendAllLines(Path.Combine(DataDir, "potential_aggregates.csv"), new[]
             {
-                "pa-21,mc-001,2026/11,P-100,Bracket,OP20,O1100,T02,ToolImpPotential,2.5",
-                "pa-22,mc-001,2026/11,P-100,Bracket,OP10,O1000,T02,ToolImpPotential,1.0",
-                "pa-23,mc-001,2026/10,P-100,Bracket,OP20,O1100,T02,ToolImpPotential,9.0",
-                "pa-24,mc-001,2026/11,P-100,Bracket,OP20,O1100,T02,ChatterControlPotential,7.0",
+                "pa-21,mc-001,2026/11,P-100,Bracket,OP20,O1100,T2,ToolImpPotential,2.5",
+                "pa-22,mc-001,2026/11,P-100,Bracket,OP10,O1000,T2,ToolImpPotential,1.0",
+                "pa-23,mc-001,2026/10,P-100,Bracket,OP20,O1100,T2,ToolImpPotential,9.0",
+                "pa-24,mc-001,2026/11,P-100,Bracket,OP20,O1100,T2,ChatterControlPotential,7.0",
+                "pa-25,mc-001,2026/11,P-10,Bracket,Rough,O1000,T3,ToolImpPotential,0.5",
             });
             var (seq, dgv) = Step2A();
             dgv.CurrentCell = dgv.Rows[1].Cells["colImpPotential"];
@@ -333,14 +366,27 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((true, ""), step.MoveNextVerification());
             Assert.Equal(KaizenStepType.Step2B, Next(seq));
 
-            var grid = Named<DataGridView>(Step<Step2BCtrl>(seq, KaizenStepType.Step2B), "dgv");
-            // mc-001's November tool potentials (GetToolPotentialTimes) by tool and program: T02 1.0 in O1000 and 2.5 in
-            // O1100 (its October 9.0 and its chatter potential 7.0 left out); T01's 5.5 in O1000 (see 018.md)
+            var step2B = Step<Step2BCtrl>(seq, KaizenStepType.Step2B);
+            var grid = Named<DataGridView>(step2B, "dgv");
+            // mc-001's November tool potentials (GetToolPotentialTimes) by tool and program: T3 0.5 in O1000, T2 1.0 in O1000 and 2.5 in
+            // O1100 (its October 9.0 and its chatter potential 7.0 left out); T1's 5.5 in O1000 was considered in October
+            // (the consideration holds the whole process, the times the program alone): left at 0
             object Cell(int row, string header) => grid.Rows[row].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == header).Index].Value;
-            var t2 = grid.Rows.Cast<DataGridViewRow>().Single(r => (r.Tag as ToolingProcessKey)?.ToolNo == 2).Index;
-            Assert.Equal(3, grid.RowCount);
-            Assert.Equal((3.5, 1.0, 2.5), (grid.Rows[t2].Cells["colProcessTime"].Value, Cell(t2, "O1000"), Cell(t2, "O1100")));
-            Assert.Equal(2.5, Cell(0, "O1100"));
+            int Row(int tool) => grid.Rows.Cast<DataGridViewRow>().Single(r => (r.Tag as ToolingProcessKey)?.ToolNo == tool).Index;
+            Assert.Equal(4, grid.RowCount);
+            Assert.Equal((3.5, 1.0, 2.5), (grid.Rows[Row(2)].Cells["colProcessTime"].Value, Cell(Row(2), "O1000"), Cell(Row(2), "O1100")));
+            Assert.Equal((0.0, 0.0), (grid.Rows[Row(1)].Cells["colProcessTime"].Value, Cell(Row(1), "O1000")));
+            Assert.Equal((1.5, 2.5), (Cell(0, "O1000"), Cell(0, "O1100")));
+
+            // T3's potential in O1000 chosen: step 3 (potential) follows, whose table Step3PCtrl fills (the control holds WPF
+            // in ElementHosts) from T3's cuts in O1000 in November (cutting_conditions.csv: the rough and the finish cut, one
+            // row at 120 m/min; December's cut, O1100's and T5's left out)
+            grid.CurrentCell = grid.Rows[Row(3)].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == "O1000").Index];
+            Assert.Equal((true, ""), step2B.MoveNextVerification());
+            Assert.Equal((3, "O1000", KaizenStepType.Step3P), (seq.Config.ToolInfo.ToolNo, seq.Config.ProcessInfo.PrgName, Next(seq)));
+            var potential = PotentialSeq.SearchPotentials(seq);
+            Assert.Equal(new[] { "Finish", "Rough" }, potential.Conditions.Select(x => x.ProcessName).OrderBy(x => x));
+            Assert.Equal(120.0, potential.GetDgvDatas().Single().CutSpeed);
         }
 
         [Fact]
@@ -376,20 +422,41 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void The_stop_work_time_is_summed_by_the_parts_before_and_after_each_stop()
+        public void The_stop_work_time_summary_shows_the_working_time_of_each_pair_of_parts_around_a_stop_and_hands_the_chosen_one_on()
         {
-            var seq = new KaizenStepConfig { McIds = new List<string> { "mc-001" } };
-            seq.ClearInfos();
-            seq.CurrentMcIds.Add("mc-001");
-            seq.StartMonth = seq.EndMonth = new DateTime(2026, 11, 1);
+            var seq = Seq();
+            seq.Config.CurrentMcIds.Add("mc-001");
+            seq.Config.StartMonth = seq.Config.EndMonth = new DateTime(2026, 11, 1);
+            // The stop row of step 2B's workers' time chosen (as Step2BCtrl hands it on), its dialog answered: summed by the
+            // part just before each stop
+            seq.Config.SelectedGraphType = GraphDataType.ToleranceTime;
+            seq.Config.AllWorkTimeOpeType = OperationType.停止;
+            Play(() => { using (var f = new StopWorkTimeDataSelectForm()) if (f.ShowDialog() == DialogResult.OK) seq.Config.WorkTimeStopGraph = f.SelectedStopType; },
+                (Is<StopWorkTimeDataSelectForm>(), f => ((Button)f.AcceptButton).PerformClick()));
+            Assert.Equal(StopGraphType.PreviousNext, seq.Config.WorkTimeStopGraph);
+            seq.CurrentStep = KaizenStepType.Step2B;
+            Assert.Equal(KaizenStepType.StopWorkTimeSummry, Next(seq));
 
-            var (data, stops) = CalcProcessStop.CalcWorkTimeData(seq);
+            var step = Step<StopWorkTimeCtrl>(seq, KaizenStepType.StopWorkTimeSummry);
+            var dgv = Named<DataGridView>(step, "dgv");
+            // mc-001's November stops (process_stops.csv): a column per part after the stop, the same part first, two rows
+            // per part before it (the working time's sum, then its median): P-100 → P-100 300 s; P-100 → P-200 900 + 500 s
+            Assert.Equal((3, 3), (dgv.RowCount, dgv.ColumnCount));
+            Assert.Equal(("P-100", "P-200", "P-100"), (dgv[1, 0].Value, dgv[2, 0].Value, dgv[0, 1].Value));
+            Assert.Equal((300.0, 300.0, 1400.0, 700.0), (dgv[1, 1].Value, dgv[1, 2].Value, dgv[2, 1].Value, dgv[2, 2].Value));
 
-            Assert.Equal(3, stops.Count);
-            Assert.Equal(300, data[new StopPartsNameKey("P-100", "P-100")].Sum());
-            var changeover = data[new StopPartsNameKey("P-100", "P-200")];
-            Assert.Equal((1400.0, 700.0), (changeover.Sum(), changeover.Median()));
-            Assert.Equal(EvlaTix.KaizenApp.Controls.StopSortType.Changeover, new StopPartsNameKey("P-100", "P-200").GetWorkTimeType());
+            // The changeover P-100 → P-200 chosen: the detail step follows, with that pair and the stops of the period
+            dgv.CurrentCell = dgv[2, 2];
+            Assert.Equal((true, ""), step.MoveNextVerification());
+            Assert.Equal((EvlaTix.KaizenApp.Controls.StopSortType.Changeover, "P-100", "P-200", 3), (seq.Config.StopDetGraphType, seq.Config.StopDetPNumKey.BefoPartsName,
+                seq.Config.StopDetPNumKey.AftPartsName, seq.StopWorkTimeBaseData.Count));
+            Assert.Equal(KaizenStepType.StopWorkTimeDetail, Next(seq));
+
+            // The detail: that pair's stops, one bar each in time order, and their count, average, median and total
+            var det = Step<StopWorkTimeDetCtrl>(seq, KaizenStepType.StopWorkTimeDetail);
+            var bars = Named<Ralvero.Common.UI.TChartEx>(det, "graph").Series.Cast<Steema.TeeChart.Styles.Series>().Single();
+            Assert.Equal(new[] { 900.0, 500.0 }, bars.YValues.ToArray());
+            Assert.Equal(new[] { "Stops: 2", "Average: 700.0 s", "Median: 700.0 s", "Total: 1400.0 s" }, det.GraphInfoTool.Text.Split('\n').Select(x => x.Trim()));
         }
     }
 }

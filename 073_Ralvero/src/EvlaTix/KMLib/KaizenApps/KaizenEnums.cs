@@ -11,8 +11,9 @@ namespace EvlaTix.KMVL.KaizenApps
         AlarmD200,
         AllAlarm23,
         AllWorkTime,
-        AllWorktimeInfo,
-        ChatterSuppressPotential,
+        // (the numbers that AllWorktimeInfo, ChatterControlPotential, Graph0223, TapPotential, ToolPotential and Worker held
+        // before they became the names below stay unused: a share file stores the number)
+        ChatterSuppressPotential = 8,
         ChatterSuppression,
         ChatterSuppressionProg,
         ChipFragmentPotential,
@@ -21,7 +22,7 @@ namespace EvlaTix.KMVL.KaizenApps
         CycleTimeRanking,
         EqualizePotential,
         Equalize,
-        ImpPotential,
+        ImpPotential = 18,
         Job,
         LoadRate,
         Maintenance,
@@ -37,9 +38,8 @@ namespace EvlaTix.KMVL.KaizenApps
         Stop_in_a_Program,
         TapFastRewind,
         TapFastRewindPotential,
-        TapPotential,
-        ToolP,
-        TotalProcessCycleTimeStatistics,
+        ToolP = 35,
+        TotalProcessCycleTimeStatistics = 37,
         TypeOfWeldError,
         UnconditionalStop,
         WeldTimeRanking,
@@ -60,6 +60,8 @@ namespace EvlaTix.KMVL.KaizenApps
         StopWorkerOperationLoss = StopLossTime,
         StopWorkerWorkingTime = StopWorkTime,
         WorkerWorkTime = AllWorkTime,
+        // (the step sequence's routing from step 2B's workers' time: its stop row goes on to the stop work time summary)
+        AllWorktimeInfo = AllWorkTime,
         // and step 3's functions (KaizenFunc) name them so
         Production = Process_Weld,
         M0 = Stop_in_a_Program,
@@ -123,11 +125,12 @@ namespace EvlaTix.KMVL.KaizenApps
         Welder_TargetArcTimePerShot_InDevelopment = ImpPotential,
         CutTimePerDeviceOfProcessingMachines = ChatterSuppressPotential,
         ChatterPotential = ChatterSuppressPotential,
-        // and step 2B (potential)'s columns name the tool and chatter potentials so, which it hands on to step 2B by tool
+        // step 2B (potential)'s columns, step 2B's control (Step2BCtrl) and the machining improvement matrix (056) named
+        // the tool, tap and chatter potentials so (their callers now name ImpPotential, TapFastRewindPotential and
+        // ChatterSuppressPotential)
         ToolPotential = ImpPotential,
+        TapPotential = TapFastRewindPotential,
         ChatterControlPotential = ChatterSuppressPotential,
-        // and step 2B's control (Step2BCtrl) names those two so, broken down by tool (the tool potential's consideration
-        // button on Worker)
         Worker = ImpPotential,
         Graph0223 = ChatterSuppressPotential,
     }
