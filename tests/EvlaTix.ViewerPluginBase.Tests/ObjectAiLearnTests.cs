@@ -309,6 +309,39 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_managed_projects_label_in_use_is_removed_after_asking_and_its_boxes_dropped_from_the_images()
+        {
+            var (made, _) = Annotated();
+            var (_, frame, page, dgv) = Managed();
+            dgv.Rows[0].Selected = true;
+            Click(page, "btnEdit");
+            ((UploadPage)frame.CurrentPage).GoForward();
+            var config = Assert.IsType<AnnotationConfigPage>(frame.CurrentPage);
+            var labels = Named<DataGridView>(config, "dgv");
+
+            // Under Mono a label page left on screen while messages are handled lays itself out again and again
+            // (its AutoSize panels: LinerPanel fills them to 480 wide, Mono's AutoSize shrinks them to their docked
+            // children's width of 0, and each X configure event brings the other size back): the page's steps run in
+            // one job, and messages are handled (after the job) once the page is left.
+            labels.Rows[0].Selected = true;
+            string asked = null, none = null;
+            Play(() =>
+            {
+                Click(config, "btnRemove");
+                none = Error(config.GoForward);
+                Click(config, "btnAdd");
+                labels.Rows[0].Cells["colName"].Value = "nut";
+                config.GoForward();
+            }, Ok(x => asked = x));
+            Assert.Contains("The label bolt is used by annotated images", asked);
+            Assert.Equal("Add at least one label.", none);
+            Assert.IsType<AnnotationPage>(frame.CurrentPage);
+            var project = Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single();
+            Assert.Equal(("nut", 0), (Assert.Single(project.LearnCond.Tags).Name, project.AnnotatedCount));
+            Assert.All(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }), x => Assert.Empty(x.AnnotInfo.Labels));
+        }
+
+        [Fact]
         public void A_managed_project_learning_opens_its_result_which_cancels_it_and_is_not_deleted_meanwhile()
         {
             var (learning, _) = Annotated();
