@@ -199,7 +199,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         static void Enter(Control page, string name, string text) => Type(page.FindForm(), name, text);
 
         [Fact]
-        public void Learning_with_too_few_images_to_validate_is_refused_and_started_on_the_server_the_learned_model_is_read()
+        public void Learning_with_too_few_images_to_validate_is_refused_and_started_on_the_server_the_learned_model_is_downloaded()
         {
             var (seq, frame) = Annotated();
             var page = (LearnPage)frame.CurrentPage;
@@ -222,11 +222,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var form = (ResultForm)Forms.Last();
             Assert.Equal(("Learning completed", "Epoch 100 / 100"), (Named<Label>(form, "lblPageTitle").Text, Named<Label>(form, "lblEpochProgress").Text));
 
-            // «Download» (ONNX) asks where to save through Mono's file dialog, which takes minutes here: its read is checked
-            var model = Service.ReadObjectAiLearnModelFile(new ReadObjectAiLearnModelFileArgs { ProjectId = seq.Project.ProjectId, FileType = ObjectAiLearnModelFileType.Onnx });
-            Assert.Equal("Bolts.onnx", model.FileName);
-            Assert.Equal(File.ReadAllBytes(Path.Combine(DataDir, "object_ai", "models", "yolox_sample.onnx")), model.Bytes);
+            // «Download» (ONNX): the file dialog answered with a path of the document folder. Under Mono the form,
+            // left on screen while messages are handled, lays itself out again for 38 s to minutes (as the label page does):
+            // it is closed in the same job, as the user closes it after the download.
+            var file = Path.Combine(DataDir, "model.onnx");
+            Play(() => { Click(form, "btnDlOnnx"); form.Close(); }, FileDialog(file));
+            Assert.Equal(File.ReadAllBytes(Path.Combine(DataDir, "object_ai", "models", "yolox_sample.onnx")), File.ReadAllBytes(file));
         }
+
+        /// <summary>The file dialog: the file's path typed as its name, then «Save»</summary>
+        static (Func<Form, bool>, Action<Form>) FileDialog(string file) => (x => x.GetType().Name == "DialogForm", f =>
+        {
+            Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+            Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+        });
 
         /// <summary>The managed projects' page of a ManageProjectSeq, its list read from the server</summary>
         (ManageProjectSeq seq, NavigationFrame frame, ManageProjectPage page, DataGridView dgv) Managed()
