@@ -318,7 +318,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void A_managed_projects_label_in_use_is_removed_after_asking_and_its_boxes_dropped_from_the_images()
+        public void A_managed_projects_label_named_twice_is_refused_and_a_label_in_use_removed_after_asking_its_boxes_dropped()
         {
             var (made, _) = Annotated();
             var (_, frame, page, dgv) = Managed();
@@ -332,18 +332,22 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // (its AutoSize panels: LinerPanel fills them to 480 wide, Mono's AutoSize shrinks them to their docked
             // children's width of 0, and each X configure event brings the other size back): the page's steps run in
             // one job, and messages are handled (after the job) once the page is left.
-            labels.Rows[0].Selected = true;
-            string asked = null, none = null;
+            string twice = null, asked = null;
             Play(() =>
             {
-                Click(config, "btnRemove");
-                none = Error(config.GoForward);
                 Click(config, "btnAdd");
-                labels.Rows[0].Cells["colName"].Value = "nut";
+                labels.Rows[1].Cells["colName"].Value = "bolt";
+                twice = Error(config.GoForward);
+                // renamed, the cell left as the user leaves it
+                labels.CurrentCell = labels.Rows[1].Cells["colName"];
+                labels.CurrentCell.Value = "nut";
+                labels.CurrentCell = labels.Rows[0].Cells["colName"];
+                labels.Rows[0].Selected = true;
+                Click(config, "btnRemove");
                 config.GoForward();
             }, Ok(x => asked = x));
+            Assert.Equal("Each label needs a name, and no two labels may have the same name.", twice);
             Assert.Contains("The label bolt is used by annotated images", asked);
-            Assert.Equal("Add at least one label.", none);
             Assert.IsType<AnnotationPage>(frame.CurrentPage);
             var project = Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single();
             Assert.Equal(("nut", 0), (Assert.Single(project.LearnCond.Tags).Name, project.AnnotatedCount));
