@@ -179,6 +179,26 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(2, Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single().AnnotatedCount);
         }
 
+        [Fact]
+        public void Brightness_detection_switched_on_puts_its_label_first_as_number_0()
+        {
+            var (_, frame) = NewProjectWithImages();
+            ((UploadPage)frame.CurrentPage).GoForward();
+            var config = Assert.IsType<AnnotationConfigPage>(frame.CurrentPage);
+            var labels = Named<DataGridView>(config, "dgv");
+            Named<BoolBox>(config, "bolUseBright").Value = true;
+            Click(config, "btnAdd");
+            labels.Rows[1].Cells["colName"].Value = "bolt";
+            Assert.Equal(("Brightness", 0, true, 1), ((string)labels.Rows[0].Cells["colName"].Value, (int)labels.Rows[0].Cells["colNo"].Value, labels.Rows[0].ReadOnly, (int)labels.Rows[1].Cells["colNo"].Value));
+            // the brightness label can't be removed
+            labels.Rows[0].Selected = true;
+            Assert.False(Named<Button>(config, "btnRemove").Enabled);
+
+            config.GoForward();
+            var tags = Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single().LearnCond.Tags;
+            Assert.Equal(new[] { (ObjectAiLearnTagType.Bright, "Brightness"), (ObjectAiLearnTagType.Normal, "bolt") }, tags.Select(x => (x.TagType, x.Name)));
+        }
+
         /// <summary>
         /// LearnPage's «Start learning» ends in CommonSeq.StartLearning: its start request, then the close of the
         /// sequence's LearningForm, which Mono cannot make (its ElementHost), and which the first commit's code never
