@@ -180,9 +180,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void Brightness_detection_switched_on_puts_its_label_first_as_number_0()
+        public void Brightness_detection_switched_on_puts_its_label_first_and_switched_off_while_in_use_asks_and_drops_its_boxes()
         {
-            var (_, frame) = NewProjectWithImages();
+            var (made, frame) = NewProjectWithImages();
             ((UploadPage)frame.CurrentPage).GoForward();
             var config = Assert.IsType<AnnotationConfigPage>(frame.CurrentPage);
             var labels = Named<DataGridView>(config, "dgv");
@@ -193,10 +193,30 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // the brightness label can't be removed
             labels.Rows[0].Selected = true;
             Assert.False(Named<Button>(config, "btnRemove").Enabled);
-
             config.GoForward();
             var tags = Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single().LearnCond.Tags;
             Assert.Equal(new[] { (ObjectAiLearnTagType.Bright, "Brightness"), (ObjectAiLearnTagType.Normal, "bolt") }, tags.Select(x => (x.TagType, x.Name)));
+
+            // a box on each image takes the first label, the brightness label
+            var annotation = Assert.IsType<AnnotationPage>(frame.CurrentPage);
+            for (var i = 0; i < 100 && !Named<Button>(annotation, "btnDeleteFile").Enabled; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(20); }
+            Click(annotation, "btnAdd");
+            Click(annotation, "btnNextFile");
+            Click(annotation, "btnAdd");
+            annotation.GoForward();
+            Assert.All(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }), x => Assert.Equal(tags[0].TagId, Assert.Single(x.AnnotInfo.Labels).TagId));
+
+            // switched off on the managed project's label page (its steps in one job, as in the label removal test)
+            var (_, managed, page, dgv) = Managed();
+            dgv.Rows[0].Selected = true;
+            Click(page, "btnEdit");
+            ((UploadPage)managed.CurrentPage).GoForward();
+            var again = Assert.IsType<AnnotationConfigPage>(managed.CurrentPage);
+            string asked = null;
+            Play(() => { Named<BoolBox>(again, "bolUseBright").Value = false; again.GoForward(); }, Ok(x => asked = x));
+            Assert.Contains("The brightness label is used by annotated images", asked);
+            Assert.Equal("bolt", Assert.Single(Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single().LearnCond.Tags).Name);
+            Assert.All(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }), x => Assert.Empty(x.AnnotInfo.Labels));
         }
 
         /// <summary>
