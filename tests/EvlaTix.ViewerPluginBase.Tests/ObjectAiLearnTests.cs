@@ -212,8 +212,19 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Click(page, "btnEdit");
             ((UploadPage)managed.CurrentPage).GoForward();
             var again = Assert.IsType<AnnotationConfigPage>(managed.CurrentPage);
+            // «OFF» clicked as the user clicks it: the first question cancelled keeps it on, the second answered OK
+            var useBright = Named<BoolBox>(again, "bolUseBright");
+            var off = Find<RadioButton>(useBright).Single(x => x.Text == "OFF");
             string asked = null;
-            Play(() => { Named<BoolBox>(again, "bolUseBright").Value = false; again.GoForward(); }, Ok(x => asked = x));
+            var keptOnCancel = false;
+            Play(() =>
+            {
+                off.PerformClick();
+                keptOnCancel = useBright.Value;
+                off.PerformClick();
+                again.GoForward();
+            }, (IsMessage, box => Find<Button>(box).First(x => x.Text == "Cancel").PerformClick()), Ok(x => asked = x));
+            Assert.True(keptOnCancel);
             Assert.Contains("The brightness label is used by annotated images", asked);
             Assert.Equal("bolt", Assert.Single(Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single().LearnCond.Tags).Name);
             Assert.All(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }), x => Assert.Empty(x.AnnotInfo.Labels));
