@@ -179,6 +179,57 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(2, Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single().AnnotatedCount);
         }
 
+        [Fact]
+        public void Brightness_detection_switched_on_puts_its_label_first_and_switched_off_while_in_use_asks_and_drops_its_boxes()
+        {
+            var (made, frame) = NewProjectWithImages();
+            ((UploadPage)frame.CurrentPage).GoForward();
+            var config = Assert.IsType<AnnotationConfigPage>(frame.CurrentPage);
+            var labels = Named<DataGridView>(config, "dgv");
+            Named<BoolBox>(config, "bolUseBright").Value = true;
+            Click(config, "btnAdd");
+            labels.Rows[1].Cells["colName"].Value = "bolt";
+            Assert.Equal(("Brightness", 0, true, 1), ((string)labels.Rows[0].Cells["colName"].Value, (int)labels.Rows[0].Cells["colNo"].Value, labels.Rows[0].ReadOnly, (int)labels.Rows[1].Cells["colNo"].Value));
+            // the brightness label can't be removed
+            labels.Rows[0].Selected = true;
+            Assert.False(Named<Button>(config, "btnRemove").Enabled);
+            config.GoForward();
+            var tags = Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single().LearnCond.Tags;
+            Assert.Equal(new[] { (ObjectAiLearnTagType.Bright, "Brightness"), (ObjectAiLearnTagType.Normal, "bolt") }, tags.Select(x => (x.TagType, x.Name)));
+
+            // a box on each image takes the first label, the brightness label
+            var annotation = Assert.IsType<AnnotationPage>(frame.CurrentPage);
+            for (var i = 0; i < 100 && !Named<Button>(annotation, "btnDeleteFile").Enabled; i++) { Application.DoEvents(); System.Threading.Thread.Sleep(20); }
+            Click(annotation, "btnAdd");
+            Click(annotation, "btnNextFile");
+            Click(annotation, "btnAdd");
+            annotation.GoForward();
+            Assert.All(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }), x => Assert.Equal(tags[0].TagId, Assert.Single(x.AnnotInfo.Labels).TagId));
+
+            // switched off on the managed project's label page (its steps in one job, as in the label removal test)
+            var (_, managed, page, dgv) = Managed();
+            dgv.Rows[0].Selected = true;
+            Click(page, "btnEdit");
+            ((UploadPage)managed.CurrentPage).GoForward();
+            var again = Assert.IsType<AnnotationConfigPage>(managed.CurrentPage);
+            // «OFF» clicked as the user clicks it: the first question cancelled keeps it on, the second answered OK
+            var useBright = Named<BoolBox>(again, "bolUseBright");
+            var off = Find<RadioButton>(useBright).Single(x => x.Text == "OFF");
+            string asked = null;
+            var keptOnCancel = false;
+            Play(() =>
+            {
+                off.PerformClick();
+                keptOnCancel = useBright.Value;
+                off.PerformClick();
+                again.GoForward();
+            }, (IsMessage, box => Find<Button>(box).First(x => x.Text == "Cancel").PerformClick()), Ok(x => asked = x));
+            Assert.True(keptOnCancel);
+            Assert.Contains("The brightness label is used by annotated images", asked);
+            Assert.Equal("bolt", Assert.Single(Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single().LearnCond.Tags).Name);
+            Assert.All(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }), x => Assert.Empty(x.AnnotInfo.Labels));
+        }
+
         /// <summary>
         /// LearnPage's «Start learning» ends in CommonSeq.StartLearning: its start request, then the close of the
         /// sequence's LearningForm, which Mono cannot make (its ElementHost), and which the first commit's code never
@@ -199,7 +250,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         static void Enter(Control page, string name, string text) => Type(page.FindForm(), name, text);
 
         [Fact]
-        public void Learning_with_too_few_images_to_validate_is_refused_and_started_on_the_server_the_learned_model_is_read()
+        public void Learning_with_too_few_images_to_validate_is_refused_and_started_on_the_server_the_learned_model_is_downloaded()
         {
             var (seq, frame) = Annotated();
             var page = (LearnPage)frame.CurrentPage;
@@ -222,11 +273,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var form = (ResultForm)Forms.Last();
             Assert.Equal(("Learning completed", "Epoch 100 / 100"), (Named<Label>(form, "lblPageTitle").Text, Named<Label>(form, "lblEpochProgress").Text));
 
-            // «Download» (ONNX) asks where to save through Mono's file dialog, which takes minutes here: its read is checked
-            var model = Service.ReadObjectAiLearnModelFile(new ReadObjectAiLearnModelFileArgs { ProjectId = seq.Project.ProjectId, FileType = ObjectAiLearnModelFileType.Onnx });
-            Assert.Equal("Bolts.onnx", model.FileName);
-            Assert.Equal(File.ReadAllBytes(Path.Combine(DataDir, "object_ai", "models", "yolox_sample.onnx")), model.Bytes);
+            // «Download» (ONNX): the file dialog answered with a path of the document folder. Under Mono the form,
+            // left on screen while messages are handled, lays itself out again for 38 s to minutes (as the label page does):
+            // it is closed in the same job, as the user closes it after the download.
+            var file = Path.Combine(DataDir, "model.onnx");
+            Play(() => { Click(form, "btnDlOnnx"); form.Close(); }, FileDialog(file));
+            Assert.Equal(File.ReadAllBytes(Path.Combine(DataDir, "object_ai", "models", "yolox_sample.onnx")), File.ReadAllBytes(file));
         }
+
+        /// <summary>The file dialog: the file's path typed as its name, then «Save»</summary>
+        static (Func<Form, bool>, Action<Form>) FileDialog(string file) => (x => x.GetType().Name == "DialogForm", f =>
+        {
+            Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+            Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+        });
 
         /// <summary>The managed projects' page of a ManageProjectSeq, its list read from the server</summary>
         (ManageProjectSeq seq, NavigationFrame frame, ManageProjectPage page, DataGridView dgv) Managed()
@@ -306,6 +366,43 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(0, images.RowCount);
             Assert.Empty(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }));
             Assert.Equal("Upload at least one image.", Error(upload.GoForward));
+        }
+
+        [Fact]
+        public void A_managed_projects_label_named_twice_is_refused_and_a_label_in_use_removed_after_asking_its_boxes_dropped()
+        {
+            var (made, _) = Annotated();
+            var (_, frame, page, dgv) = Managed();
+            dgv.Rows[0].Selected = true;
+            Click(page, "btnEdit");
+            ((UploadPage)frame.CurrentPage).GoForward();
+            var config = Assert.IsType<AnnotationConfigPage>(frame.CurrentPage);
+            var labels = Named<DataGridView>(config, "dgv");
+
+            // Under Mono a label page left on screen while messages are handled lays itself out again and again
+            // (its AutoSize panels: LinerPanel fills them to 480 wide, Mono's AutoSize shrinks them to their docked
+            // children's width of 0, and each X configure event brings the other size back): the page's steps run in
+            // one job, and messages are handled (after the job) once the page is left.
+            string twice = null, asked = null;
+            Play(() =>
+            {
+                Click(config, "btnAdd");
+                labels.Rows[1].Cells["colName"].Value = "bolt";
+                twice = Error(config.GoForward);
+                // renamed, the cell left as the user leaves it
+                labels.CurrentCell = labels.Rows[1].Cells["colName"];
+                labels.CurrentCell.Value = "nut";
+                labels.CurrentCell = labels.Rows[0].Cells["colName"];
+                labels.Rows[0].Selected = true;
+                Click(config, "btnRemove");
+                config.GoForward();
+            }, Ok(x => asked = x));
+            Assert.Equal("Each label needs a name, and no two labels may have the same name.", twice);
+            Assert.Contains("The label bolt is used by annotated images", asked);
+            Assert.IsType<AnnotationPage>(frame.CurrentPage);
+            var project = Service.GetObjectAiLearnProjcets(new GetObjectAiLearnProjectsArgs()).Single();
+            Assert.Equal(("nut", 0), (Assert.Single(project.LearnCond.Tags).Name, project.AnnotatedCount));
+            Assert.All(Service.GetObjectAiLearnImageConfigs(new GetObjectAiLearnImageConfigsArgs { ProjectId = made.Project.ProjectId }), x => Assert.Empty(x.AnnotInfo.Labels));
         }
 
         [Fact]
