@@ -48,6 +48,7 @@ namespace KmcServer
                 info.PrgName = r[5];
                 info.ProcessName = r[6];
                 if (run != null && run[7].Length > 0) { info.Error.Message = run[7].Replace(';', ','); }
+                ReadAiLearningConfigs(info);
                 return (info, run);
             }).ToList();
         }
@@ -61,6 +62,7 @@ namespace KmcServer
             var (info, run) = AiLearnings(loginKey).FirstOrDefault(x => x.Info.Id == key.Id);
             if (info == null) { return new LearningResult(); }
             var result = new LearningResult { Info = info };
+            CopyAiLearningConfig(result);
             result.Config.DisplayName = info.DisplayName;
             result.Config.ProgramName = info.PrgName;
             result.Config.ToolNo = info.ToolNo;

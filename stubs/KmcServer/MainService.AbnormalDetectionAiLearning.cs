@@ -3,7 +3,7 @@
 // files/CutResults/<mcId>/<yyyyMMdd>/<yyyyMMdd_HHmmss>/: Path0.csv's columns with General.ini's program and tool spans,
 // and HighSampling/<setting id>.csv),
 // and a started learning (StartAiLearning), stored as a Running row of ai_learning_runs.csv with its OK and NG items in
-// ai_learning_items.csv, which the results viewer then lists. The learning itself runs on the maker's AI server, not
+// ai_learning_items.csv and its settings in ai_learning_configs/, which the results viewer then lists. The learning itself runs on the maker's AI server, not
 // rebuilt: the row stands at epoch 0 of the program's epochs.
 using System;
 using System.Collections.Generic;
@@ -191,6 +191,7 @@ namespace KmcServer
                     File.AppendAllLines(Path.Combine(Store.Dir, "ai_learning_items.csv"), items.Select(x => string.Join(",", learningId, x.Key,
                         config.IsOkKey(x.Key) ? "OK" : config.IsNgKey(x.Key) ? "NG" : "",
                         x.ProcessEnd.StartDate.ToString("yyyy-MM-dd HH:mm:ss"), x.ProcessEnd.EndDate.ToString("yyyy-MM-dd HH:mm:ss"), 0)));
+                    StoreAiLearningConfigs(learningId, config.ToConfigBytes(), args.SearchConfigBytes);
                     state.IsCompleted = true;
                     state.Result = new LearningResultKey(config.ProgramName, no, learningId);
                 }

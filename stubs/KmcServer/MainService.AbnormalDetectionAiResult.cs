@@ -1,7 +1,7 @@
 // Stand-in for the server's finished AI learning results (the abnormal detection AI plug-in's result page): the items'
 // abnormality over time, the whole item's and each channel's (ai_learning_trends.csv), the simulated NG items (a label
 // "Type/level" in ai_learning_items.csv), the model's inference setting and conversion error (ai_learning_models.csv);
-// an update stores the threshold (ai_learning_runs.csv) and the inference setting.
+// an update stores the threshold (ai_learning_runs.csv), the inference setting and the wave matching (ai_learning_configs/).
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -88,6 +88,7 @@ namespace KmcServer
             var convertError = AiModelRow(id)?[2] ?? "false";
             ReplaceAiRow(AiModelsPath, id, cols => cols[1] = result.InferenceEnabled ? "true" : "false",
                 new[] { id, result.InferenceEnabled ? "true" : "false", convertError });
+            StoreAiWaveMatching(result);
         }
 
         /// <summary>Edits the row of the id in place, or appends the new row</summary>

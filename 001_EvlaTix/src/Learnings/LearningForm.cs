@@ -17,7 +17,8 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
     {
         LearningSeq Seq { get; }
 
-        readonly PageHeader pageHeader = new PageHeader { Dock = DockStyle.Top, Name = "pageHeader" };
+        /// <summary>Made when the form loads: its WPF step labels (an ElementHost) are not needed by a sequence that is never shown</summary>
+        PageHeader pageHeader;
         readonly NavigationFrame navigationFrame = new NavigationFrame { Dock = DockStyle.Fill, Name = "navigationFrame" };
         readonly Panel pnlButtons = new Panel { Dock = DockStyle.Bottom, Height = 44, Name = "pnlButtons" };
         readonly KmButton btnPrev = new KmButton { Name = "btnPrev", Dock = DockStyle.Left, Width = 160 };
@@ -37,14 +38,21 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             pnlButtons.Controls.Add(btnPrev);
             pnlButtons.Controls.Add(btnNext);
             pnlMain.Controls.Add(navigationFrame);
-            pnlMain.Controls.Add(pageHeader);
             pnlMain.Controls.Add(pnlButtons);
-            pageHeader.Init(false);
             Size = new System.Drawing.Size(1200, 900);
             Gui.Init(this);
             HandSeq(navigationFrame, seq);
             navigationFrame.Navigated += (s, e) => Draw();
             Show(new StartPage());
+        }
+
+        protected override void OnLoad(EventArgs e)
+        {
+            pageHeader = new PageHeader { Dock = DockStyle.Top, Name = "pageHeader" };
+            pnlMain.Controls.Add(pageHeader);
+            pageHeader.Init(false);
+            base.OnLoad(e);
+            Draw();
         }
 
         public PageBase CurrentPage => navigationFrame.CurrentPage as PageBase;
@@ -70,12 +78,14 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             navigationFrame.Navigate(page);
         }
 
+        void DrawHeader(PageBase page) => pageHeader.Draw(page);
+
         /// <summary>Draws the page header, the buttons and the page</summary>
         public void Draw()
         {
             var page = CurrentPage;
             if (page == null) { return; }
-            pageHeader.Draw(page);
+            if (pageHeader != null) { DrawHeader(page); }
             btnPrev.Visible = page.CanUsePrevButton && navigationFrame.CanGoBack;
             btnNext.Visible = page.CanUseNextButton;
             page.Draw();

@@ -17,6 +17,17 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         /// <summary>Whether the machine's process ends carry a feed override (machining centers)</summary>
         public static bool SpeedOverrideSupport(this MachineMajorType type) => type.IsMc();
 
+        /// <summary>The object's public properties for the log, each named "prefix.Name"</summary>
+        public static KeyValueList<string, string> GetDumpKeyValueList(this object obj, string keyPrefix)
+        {
+            var list = new KeyValueList<string, string>();
+            foreach (var p in obj.GetType().GetProperties().Where(x => x.GetIndexParameters().Length == 0))
+            {
+                list.Add($"{keyPrefix}.{p.Name}", $"{p.GetValue(obj)}");
+            }
+            return list;
+        }
+
         public static string ReadAllText(this FileInfo file) => File.ReadAllText(file.FullName);
 
         /// <summary>The file the user picks, starting at this one; null when cancelled</summary>

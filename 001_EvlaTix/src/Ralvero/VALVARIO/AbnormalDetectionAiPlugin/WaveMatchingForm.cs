@@ -5,12 +5,10 @@ using System.Windows.Forms;
 namespace EvlaTix.AbnormalDetectionAiPlugin
 {
     using Ralvero.Common.Data;
-    using Ralvero.Common.Diagnostics;
     using Ralvero.Common.UI;
     using EvlaTix.AbnormalDetectionAiPlugin.Pages;
     using EvlaTix.KMLib.Controls;
     using EvlaTix.KMLib.Forms;
-    using EvlaTix.ViewerPlugin;
     using EvlaTix.ViewerPluginBase;
     using GalleVio.Ai;
 
@@ -102,7 +100,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         /// </summary>
         private void navigationFrame_Navigating(object sender, NavigationFrame.NavigatingEventArgs e)
         {
-            (e.Page as CommonLearningPageBase)?.OnNavigating(Seq);
+            (e.Page as LearningPageBase)?.OnNavigating(Seq);
         }
 
         #endregion

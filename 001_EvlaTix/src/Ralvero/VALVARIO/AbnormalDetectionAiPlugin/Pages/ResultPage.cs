@@ -270,8 +270,7 @@ internal partial class ResultPage : ResultPageBase, IConfusionMatrixResult, ICon
 
 	private void btnWaveMatching_Click(object sender, EventArgs e) {
 		//波形合わせ設定
-		// Next issue: the wave matching edit comes with the wizard
-		// Seq.EditWaveMatching();
+		Seq.EditWaveMatching();
 		editor.Update(false);
 	}
 }
