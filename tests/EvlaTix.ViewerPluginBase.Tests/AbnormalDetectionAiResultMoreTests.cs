@@ -87,5 +87,24 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((0.8, false, 1, 2), (stored.MatchThreshold, stored.IsLight, stored.TriggerEndIndex, stored.AiStartIndex));
             Assert.Equal(0.8, Assert.IsType<ResultPage>(Page).Seq.Result.Config.WaveMatching.MatchThreshold);
         }
+
+        [Fact]
+        public void The_cut_results_AI_learning_entry_opens_the_wizard_on_its_machine_whose_WPF_header_gives_the_load_error()
+        {
+            var errors = new List<Exception>();
+            System.Threading.ThreadExceptionEventHandler handler = (o, e) => errors.Add(e.Exception);
+            Application.ThreadException += handler;
+            try
+            {
+                Viewer.Setup(x => x.ActiveMdiChildren).Returns(new List<Form>());
+                var config = new SearchConfig { McId = "mc-001", ProcessInfo = new PipeProcessInfo { PartsNum = "P-10", ProcessName = "Rough", PrgName = "O1000" } };
+                new AiPlugin().ShowAbnormalDetectionAiLearningForm(config);
+                Application.DoEvents();
+            }
+            finally { Application.ThreadException -= handler; }
+            var form = Assert.IsType<LearningForm>(Opened.Single());
+            Assert.IsType<McAndDatePage>(Named<NavigationFrame>(form, "navigationFrame").CurrentPage);
+            Assert.Contains("WindowsFormsIntegration", errors.Single().ToString());
+        }
     }
 }

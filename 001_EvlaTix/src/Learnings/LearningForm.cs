@@ -48,10 +48,10 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
         protected override void OnLoad(EventArgs e)
         {
+            base.OnLoad(e);
             pageHeader = new PageHeader { Dock = DockStyle.Top, Name = "pageHeader" };
             pnlMain.Controls.Add(pageHeader);
             pageHeader.Init(false);
-            base.OnLoad(e);
             Draw();
         }
 
