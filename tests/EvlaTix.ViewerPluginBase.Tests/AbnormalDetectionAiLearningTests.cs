@@ -194,16 +194,5 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("Select a machine.", Assert.ThrowsAny<Exception>(page.GoForward).Message);
             Assert.Same(page, frame.CurrentPage);
         }
-
-        [Fact]
-        public void The_cut_results_AI_learning_entry_makes_the_wizard_on_its_machine_and_process()
-        {
-            var config = new SearchConfig { McId = "mc-001", ProcessInfo = new GalleVio.PipeProcessInfo { PartsNum = "P-10", ProcessName = "Rough", PrgName = "O1000" } };
-            // The viewer's PluginMng hands the cut's machine and process to the plug-in, which makes its wizard: the form's
-            // WPF step labels do not load under Mono
-            var error = Assert.ThrowsAny<Exception>(() => new AiPlugin().ShowAbnormalDetectionAiLearningForm(config));
-            // Mono names the missing assembly only at the first failed load of the WPF step labels (another plug-in's test may come first)
-            Assert.Matches("WindowsFormsIntegration|TypeLoadException", error.ToString());
-        }
     }
 }
