@@ -487,7 +487,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             Validate(seq);
             var items = new object[]
             {
-                SelectedTrendInfo.Key,
+                SelectedTrendInfo?.Key,
                 SelectedColIndex,
                 seq.Config.ToolNo,
                 IsLimitsValueDownloads.ToString(),
@@ -753,7 +753,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
 
             var itemsForKey = new object[]
             {
-                SelectedTrendInfo.Key,
+                SelectedTrendInfo?.Key,
                 SelectedColIndex,
                 seq.Config.ToolNo,
                 seq.Config.OkItemKeys.JoinStr(","),

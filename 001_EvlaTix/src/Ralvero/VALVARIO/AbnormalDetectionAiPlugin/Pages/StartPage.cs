@@ -102,6 +102,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
             SearchConfig.SrcDataType = srcDataType;
             Config.IsTestOnly = isTestOnly;
             Config.IsMachineDiagnosis = isMachineDiagnosis;
+            OnCtlChange();
             NavigateNext();
         }
 

@@ -1,0 +1,122 @@
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+using System.IO;
+using System.Linq;
+using System.Runtime.Serialization;
+using System.Windows.Forms;
+using EvlaTix.AbnormalDetectionAiPlugin;
+using EvlaTix.AbnormalDetectionAiPlugin.Pages;
+using EvlaTix.KMLib;
+using EvlaTix.KMLib.Forms;
+using EvlaTix.KMLib.Plugin;
+using GalleVio.Ai;
+using GalleVio.AzureDb;
+using Moq;
+using Ralvero.Common.Data;
+using Ralvero.Common.UI;
+using Xunit;
+
+namespace EvlaTix.ViewerPluginBase.Tests
+{
+    /// <summary>
+    /// The abnormal detection AI's learning wizard (part 001) on its CSV source: the test data's folders OK (cut01, cut02) and
+    /// NG (cut03) of recordings with two columns, and the label file naming them. The pages are shown in a navigation frame that
+    /// hands them the sequence as LearningForm's does (its WPF header does not load under Mono).
+    /// </summary>
+    [Collection("Viewer")]
+    public class AbnormalDetectionAiCsvTests : PluginJobTest
+    {
+        readonly List<Form> Forms = new List<Form>();
+
+        static readonly string CsvData = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AbnormalDetectionAiCsv");
+
+        public AbnormalDetectionAiCsvTests()
+        {
+            Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
+            Viewer.Setup(x => x.MachineInfos).Returns(() =>
+            {
+                var mcs = new MachineInfos { Service = Service };
+                mcs.Refresh(false);
+                return mcs;
+            });
+            Viewer.Setup(x => x.DocPath).Returns(DataDir);
+            Viewer.Setup(x => x.Config).Returns(new Mock<IViewerConfig>().Object);
+            PluginHost.Viewer = Viewer.Object;
+        }
+
+        public override void Dispose()
+        {
+            foreach (var f in Forms.ToList()) { f.Close(); f.Dispose(); }
+            PluginHost.Viewer = null;
+            base.Dispose();
+        }
+
+        /// <summary>The sequence as its constructor makes it, less its LearningForm</summary>
+        static LearningSeq Seq()
+        {
+            var seq = (LearningSeq)FormatterServices.GetUninitializedObject(typeof(LearningSeq));
+            void Set(string name, object value) => typeof(LearningSeq).GetField($"<{name}>k__BackingField", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).SetValue(seq, value);
+            Set(nameof(LearningSeq.SearchConfig), new SearchConfig());
+            Set(nameof(LearningSeq.Result), new SearchResult());
+            Set(nameof(LearningSeq.Config), new LearningConfig());
+            Set(nameof(LearningSeq.ProcessEnds), new List<ProcessEnd>());
+            Set("ProcessEndDateKeysRefreshKey", "");
+            Set("PreMcs", new Pre<List<MachineInfo>>(() => PluginHost.Viewer.MachineInfos.ToList()));
+            seq.ClearConfig();
+            return seq;
+        }
+
+        /// <summary>The start page in a frame, «CSV» clicked: the folder page</summary>
+        (LearningSeq, NavigationFrame) CsvChosen()
+        {
+            var seq = Seq();
+            var frame = new NavigationFrame { Dock = DockStyle.Fill };
+            frame.Navigating += (s, e) => (e.Page as LearningPageBase<LearningSeq>)?.OnNavigating(seq);
+            frame.Navigating += (s, e) => (e.Page as CommonLearningPageBase)?.OnNavigating(seq);
+            var form = new Form { Size = new Size(1200, 900) };
+            form.Controls.Add(frame);
+            Forms.Add(form);
+            Play(() => { form.Show(); frame.Navigate(new StartPage()); Click(frame.CurrentPage, "btnCsv"); });
+            Assert.IsType<CsvDirPage>(frame.CurrentPage);
+            return (seq, frame);
+        }
+
+        static void Next(NavigationFrame frame) => ((PageBase)frame.CurrentPage).GoForward();
+
+        [Fact]
+        public void A_learning_from_CSV_folders_reads_the_label_files_columns_and_groups_the_files_by_folder()
+        {
+            var (seq, frame) = CsvChosen();
+            // The folders as the page's buttons set them
+            seq.SearchConfig.OkCsvDir = new DirectoryInfo(Path.Combine(CsvData, "OK"));
+            seq.SearchConfig.NgCsvDir = new DirectoryInfo(Path.Combine(CsvData, "NG"));
+            seq.SearchConfig.CsvLabelFile = new FileInfo(Path.Combine(CsvData, "labels.csv"));
+            Play(() => Next(frame));
+            Assert.IsType<TrendTypesPage>(frame.CurrentPage);
+            Assert.Equal(new[] { "Spindle load", "Vibration" }, seq.Result.ColNames);
+            Assert.Equal(new[] { 0, 1 }, seq.Config.CsvColIndexes);
+            // Grouping: all items' values read (not only the first OK and NG ones)
+            Play(() => Next(frame), (Is<KmSelectForm<bool>>(), f =>
+            {
+                ((KmSelectForm<bool>)f).SelectedValue = false;
+                Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+            }));
+            Assert.IsType<GroupingPage>(frame.CurrentPage);
+            for (var end = DateTime.Now.AddSeconds(20); seq.Result.ValueRefreshing && DateTime.Now < end; System.Threading.Thread.Sleep(20)) { Application.DoEvents(); }
+            // The first column of each file, by row number; grouped by the folder it lies in
+            Assert.Equal(new[] { "cut01 10,12,14,12", "cut02 11,13,15,13", "cut03 30,45,60,45,38" },
+                seq.Result.Items.OrderBy(x => x.Key).Select(x => $"{x.Key} {string.Join(",", x.Ys)}"));
+            Assert.Equal(("cut01,cut02", "cut03"), (string.Join(",", seq.Config.OkItemKeys), string.Join(",", seq.Config.NgItemKeys)));
+        }
+
+        [Fact]
+        public void Going_on_without_the_folders_gives_its_message_and_stays_on_the_folder_page()
+        {
+            var (_, frame) = CsvChosen();
+            var page = frame.CurrentPage;
+            Assert.Equal("Choose the folders of OK and NG files.", Assert.ThrowsAny<Exception>(() => Next(frame)).Message);
+            Assert.Same(page, frame.CurrentPage);
+        }
+    }
+}
