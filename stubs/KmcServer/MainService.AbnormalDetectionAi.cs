@@ -1,5 +1,5 @@
 // Stand-in for the server's AI learning results (the abnormal detection AI plug-in's result viewer): the learnings the
-// session's user sees (ai_learning_results.csv, the applied ones, and ai_learning_runs.csv, their state and those not
+// session's user sees (a CSV learning, of no machine, is seen by all) (ai_learning_results.csv, the applied ones, and ai_learning_runs.csv, their state and those not
 // applied: running or failed), each with its items (ai_learning_items.csv); a cancel stores the learning as canceled.
 using System;
 using System.Collections.Generic;
@@ -36,12 +36,12 @@ namespace KmcServer
             var applied = CsvRows(Path.Combine(Store.Dir, "ai_learning_results.csv")).ToDictionary(r => r[0]);
             // # Id,Name,No,DisplayName,McId,PrgName,ProcessName,ToolNo,ToolName,LogNo (runs: the same from column 8 on)
             var rows = applied.Values.Concat(runs.Values.Where(r => !applied.ContainsKey(r[0])).Select(r => new[] { r[0] }.Concat(r.Skip(8)).ToArray()));
-            return rows.Where(r => machines.ContainsKey(r[4])).Select(r =>
+            return rows.Where(r => machines.ContainsKey(r[4]) || r[4] == "").Select(r =>
             {
                 runs.TryGetValue(r[0], out var run);
                 var info = new LearningResultInfo
                 {
-                    Id = r[0], Name = r[1], No = int.Parse(r[2]), DisplayName = r[3], Mc = new ModelMcInfo(machines[r[4]]),
+                    Id = r[0], Name = r[1], No = int.Parse(r[2]), DisplayName = r[3], Mc = new ModelMcInfo(machines.TryGetValue(r[4], out var mc) ? mc : null),
                     ToolNo = int.Parse(r[7]), ToolName = r[8], LogNo = int.Parse(r[9]),
                     Status = run?[1] ?? LearningStatus.Completed,
                 };

@@ -2,7 +2,7 @@
 // (ai_programs.csv), the trends of a process's cut (GetProcessTrends3, GetHighSamplingTrends, from the cut's recordings
 // files/CutResults/<mcId>/<yyyyMMdd>/<yyyyMMdd_HHmmss>/: Path0.csv's columns with General.ini's program and tool spans,
 // and HighSampling/<setting id>.csv),
-// and a started learning (StartAiLearning), stored as a Running row of ai_learning_runs.csv with its OK and NG items in
+// and a started learning (StartAiLearning; a CSV learning on no machine), stored as a Running row of ai_learning_runs.csv with its OK and NG items in
 // ai_learning_items.csv and its settings in ai_learning_configs/, which the results viewer then lists. The learning itself runs on the maker's AI server, not
 // rebuilt: the row stands at epoch 0 of the program's epochs.
 using System;
@@ -172,7 +172,7 @@ namespace KmcServer
                 var state = new RemoteTaskState<LearningResultKey>();
                 var config = args.Config;
                 var program = AiPrograms.FirstOrDefault(r => r[0] == config.ProgramName);
-                if (!Visible(user, false).Any(x => x.McId == args.McId) || program == null)
+                if ((!config.SrcDataType.IsCsv() && !Visible(user, false).Any(x => x.McId == args.McId)) || program == null)
                 {
                     state.IsFaulted = true;
                     state.ExceptionMessage = program == null ? "The AI program is not on the server: " + config.ProgramName : "The machine is not found: " + args.McId;

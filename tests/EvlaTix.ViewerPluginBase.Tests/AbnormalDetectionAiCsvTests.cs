@@ -40,6 +40,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 mcs.Refresh(false);
                 return mcs;
             });
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { Forms.Add(f); f.Show(); });
             Viewer.Setup(x => x.DocPath).Returns(DataDir);
             Viewer.Setup(x => x.Config).Returns(new Mock<IViewerConfig>().Object);
             PluginHost.Viewer = Viewer.Object;
@@ -85,7 +86,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         static void Next(NavigationFrame frame) => ((PageBase)frame.CurrentPage).GoForward();
 
         [Fact]
-        public void A_learning_from_CSV_folders_reads_the_label_files_columns_and_groups_the_files_by_folder()
+        public void A_learning_from_CSV_folders_reads_the_label_files_columns_groups_the_files_by_folder_and_is_started_on_the_server()
         {
             var (seq, frame) = CsvChosen();
             // The folders as the page's buttons set them
@@ -108,6 +109,30 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new[] { "cut01 10,12,14,12", "cut02 11,13,15,13", "cut03 30,45,60,45,38" },
                 seq.Result.Items.OrderBy(x => x.Key).Select(x => $"{x.Key} {string.Join(",", x.Ys)}"));
             Assert.Equal(("cut01,cut02", "cut03"), (string.Join(",", seq.Config.OkItemKeys), string.Join(",", seq.Config.NgItemKeys)));
+            // Normalization, division, learning ratio; then the server's CSV program and the name
+            foreach (var page in new[] { typeof(NormalizationParamPage), typeof(DivisionPage), typeof(LearningRatioPage), typeof(AiSelectPage) })
+            {
+                Next(frame);
+                Assert.IsType(page, frame.CurrentPage);
+            }
+            Play(() => Click(frame.CurrentPage, "btnProgramName"), (Is<KmSelectForm<string>>(), f =>
+            {
+                ((KmSelectForm<string>)f).SelectedValue = "CSV model";
+                Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+            }));
+            Named<TextBox>(frame.CurrentPage, "txtName").Text = "Spindle CSV AI";
+            Next(frame);
+            Viewer.Setup(x => x.MainForm).Returns(frame.FindForm());
+            Play(() => Click(Assert.IsType<SettingEndPage>(frame.CurrentPage), "btnLearn"));
+
+            // The results viewer shows the learning running, of no machine, with the files as its OK and NG items
+            var resultForm = Forms.OfType<EvlaTix.AbnormalDetectionAiPlugin.Results.Forms.ResultForm>().Single();
+            var running = Assert.IsType<RunningPage>(Named<NavigationFrame>(resultForm, "navigationFrame").CurrentPage);
+            Assert.Equal("0/30", Named<Label>(running, "lblEpoch").Text);
+            var info = Service.GetAiLearningResultInfos().Single(x => x.DisplayName == "Spindle CSV AI");
+            Assert.Equal(("CSV model", "", LearningStatus.Running), (info.Name, info.Mc.McId, info.Status));
+            var learned = Service.GetAiLearningResult(new LearningResultKey(info.Name, info.No, info.Id));
+            Assert.Equal(("cut01,cut02", "cut03", SrcDataType.Csv), (string.Join(",", learned.Config.OkItemKeys), string.Join(",", learned.Config.NgItemKeys), learned.Config.SrcDataType));
         }
 
         [Fact]
