@@ -10,6 +10,7 @@ using EvlaTix.AbnormalDetectionAiPlugin.Pages;
 using EvlaTix.KMLib;
 using EvlaTix.KMLib.Forms;
 using EvlaTix.KMLib.Plugin;
+using EvlaTix.KMLL.Configs;
 using GalleVio.Ai;
 using GalleVio.AzureDb;
 using Moq;
@@ -93,37 +94,42 @@ namespace EvlaTix.ViewerPluginBase.Tests
             seq.SearchConfig.OkCsvDir = new DirectoryInfo(Path.Combine(CsvData, "OK"));
             seq.SearchConfig.NgCsvDir = new DirectoryInfo(Path.Combine(CsvData, "NG"));
             seq.SearchConfig.CsvLabelFile = new FileInfo(Path.Combine(CsvData, "labels.csv"));
-            Play(() => Next(frame));
-            Assert.IsType<TrendTypesPage>(frame.CurrentPage);
-            Assert.Equal(new[] { "Spindle load", "Vibration" }, seq.Result.ColNames);
-            Assert.Equal(new[] { 0, 1 }, seq.Config.CsvColIndexes);
-            // Grouping: all items' values read (not only the first OK and NG ones)
-            Play(() => Next(frame), (Is<KmSelectForm<bool>>(), f =>
+            // The pages are walked in one job (Mono lays out a shown page again while messages are handled, see Play);
+            // the grouping page asks for all items' values or only the first OK and NG ones (all), the AI page for the program
+            Viewer.Setup(x => x.MainForm).Returns(frame.FindForm());
+            Play(() =>
+            {
+                Next(frame);
+                Assert.IsType<TrendTypesPage>(frame.CurrentPage);
+                Assert.Equal(new[] { "Spindle load", "Vibration" }, seq.Result.ColNames);
+                Assert.Equal(new[] { 0, 1 }, seq.Config.CsvColIndexes);
+                Next(frame);
+                Assert.IsType<GroupingPage>(frame.CurrentPage);
+                for (var end = DateTime.Now.AddSeconds(20); seq.Result.ValueRefreshing && DateTime.Now < end; System.Threading.Thread.Sleep(20)) { Application.DoEvents(); }
+                // The first column of each file, by row number; grouped by the folder it lies in
+                Assert.Equal(new[] { "cut01 10,12,14,12", "cut02 11,13,15,13", "cut03 30,45,60,45,38" },
+                    seq.Result.Items.OrderBy(x => x.Key).Select(x => $"{x.Key} {string.Join(",", x.Ys)}"));
+                Assert.Equal(("cut01,cut02", "cut03"), (string.Join(",", seq.Config.OkItemKeys), string.Join(",", seq.Config.NgItemKeys)));
+                // Normalization, division, learning ratio; then the server's CSV program and the name
+                foreach (var page in new[] { typeof(NormalizationParamPage), typeof(DivisionPage), typeof(LearningRatioPage), typeof(AiSelectPage) })
+                {
+                    Next(frame);
+                    Assert.IsType(page, frame.CurrentPage);
+                }
+                Click(frame.CurrentPage, "btnProgramName");
+                Named<TextBox>(frame.CurrentPage, "txtName").Text = "Spindle CSV AI";
+                Next(frame);
+                Click(Assert.IsType<SettingEndPage>(frame.CurrentPage), "btnLearn");
+                frame.FindForm().Close();
+            }, (Is<KmSelectForm<bool>>(), f =>
             {
                 ((KmSelectForm<bool>)f).SelectedValue = false;
                 Find<Button>(f).First(x => x.Text == "OK").PerformClick();
-            }));
-            Assert.IsType<GroupingPage>(frame.CurrentPage);
-            for (var end = DateTime.Now.AddSeconds(20); seq.Result.ValueRefreshing && DateTime.Now < end; System.Threading.Thread.Sleep(20)) { Application.DoEvents(); }
-            // The first column of each file, by row number; grouped by the folder it lies in
-            Assert.Equal(new[] { "cut01 10,12,14,12", "cut02 11,13,15,13", "cut03 30,45,60,45,38" },
-                seq.Result.Items.OrderBy(x => x.Key).Select(x => $"{x.Key} {string.Join(",", x.Ys)}"));
-            Assert.Equal(("cut01,cut02", "cut03"), (string.Join(",", seq.Config.OkItemKeys), string.Join(",", seq.Config.NgItemKeys)));
-            // Normalization, division, learning ratio; then the server's CSV program and the name
-            foreach (var page in new[] { typeof(NormalizationParamPage), typeof(DivisionPage), typeof(LearningRatioPage), typeof(AiSelectPage) })
-            {
-                Next(frame);
-                Assert.IsType(page, frame.CurrentPage);
-            }
-            Play(() => Click(frame.CurrentPage, "btnProgramName"), (Is<KmSelectForm<string>>(), f =>
+            }), (Is<KmSelectForm<string>>(), f =>
             {
                 ((KmSelectForm<string>)f).SelectedValue = "CSV model";
                 Find<Button>(f).First(x => x.Text == "OK").PerformClick();
             }));
-            Named<TextBox>(frame.CurrentPage, "txtName").Text = "Spindle CSV AI";
-            Next(frame);
-            Viewer.Setup(x => x.MainForm).Returns(frame.FindForm());
-            Play(() => Click(Assert.IsType<SettingEndPage>(frame.CurrentPage), "btnLearn"));
 
             // The results viewer shows the learning running, of no machine, with the files as its OK and NG items
             var resultForm = Forms.OfType<EvlaTix.AbnormalDetectionAiPlugin.Results.Forms.ResultForm>().Single();
@@ -142,6 +148,56 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var page = frame.CurrentPage;
             Assert.Equal("Choose the folders of OK and NG files.", Assert.ThrowsAny<Exception>(() => Next(frame)).Message);
             Assert.Same(page, frame.CurrentPage);
+        }
+
+        [Fact]
+        public void The_high_sampling_CSV_source_reads_the_columns_of_the_CSV_imports_recording_in_the_process_ends_cut()
+        {
+            // mc-001's cut of P-10 Rough of 2026/11/02 08:00 holds a recording of the CSV folder import's setting
+            var id = HighSamplingCsvDevice.CsvDir.SettingId();
+            var settings = Path.Combine(DataDir, "high_speed_sampling_settings.csv");
+            File.AppendAllLines(settings, new[] { id + File.ReadAllLines(settings).First(x => x.StartsWith("hs-001,")).Substring(6) });
+            File.AppendAllLines(Path.Combine(DataDir, "files", "HighSamplings", "mc-001", "20261102.csv"), new[] { id + ",2026/11/02 08:00:00,2026/11/02 08:01:00,2026/11/02 08:01:02,500" });
+            var cut = Path.Combine(DataDir, "files", "CutResults", "mc-001", "20261102", "20261102_080000", "HighSampling");
+            File.Copy(Path.Combine(cut, "hs-001.csv"), Path.Combine(cut, id + ".csv"));
+
+            var seq = Seq();
+            var frame = new NavigationFrame { Dock = DockStyle.Fill };
+            frame.Navigating += (s, e) => (e.Page as LearningPageBase<LearningSeq>)?.OnNavigating(seq);
+            var form = new Form { Size = new Size(1200, 900) };
+            form.Controls.Add(frame);
+            Forms.Add(form);
+            // The pages are walked in one job and the form closed in it (Mono lays out a shown page again while messages are
+            // handled); the machine page opens its picker once shown
+            var (colNames, interval) = ("", 0.0);
+            Play(() =>
+            {
+                form.Show();
+                frame.Navigate(new StartPage());
+                Click(frame.CurrentPage, "btnHighSamplingCsv");
+                for (var end = DateTime.Now.AddSeconds(20); seq.SearchConfig.McId == "" && DateTime.Now < end; System.Threading.Thread.Sleep(20)) { Application.DoEvents(); }
+                var mcPage = Assert.IsType<McAndDatePage>(frame.CurrentPage);
+                Named<DateTimePicker>(mcPage, "dtmBegin").Value = new DateTime(2026, 11, 1);
+                Named<DateTimePicker>(mcPage, "dtmEnd").Value = new DateTime(2026, 12, 31);
+                mcPage.GoForward();
+                Click(Assert.IsType<ProcessPage>(frame.CurrentPage), "btnProcess");
+                Next(frame);
+                // No sensing tool setting of the process: the blank one
+                Click(Assert.IsType<HighSamplingCsvPage>(frame.CurrentPage), "btnSetting");
+                (colNames, interval) = (string.Join(",", seq.Result.ColNames), seq.Config.HighSamplingInterval.TotalMilliseconds);
+                form.Close();
+            }, (Is<McSelectForm>(), f =>
+            {
+                ((McSelectForm)f).View.SetSelectedValues(PluginHost.Viewer.MachineInfos.Where(x => x.McId == "mc-001"));
+                Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+            }), (Is<KmSelectForm<GalleVio.PipeProcessInfo>>(), f =>
+            {
+                var select = (KmSelectForm<GalleVio.PipeProcessInfo>)f;
+                select.SelectedValue = select.Items.Select(x => x.Value).First(x => x.PartsNum == "P-10" && x.ProcessName == "Rough");
+                Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+            }), (Is<KmSelectForm<GalleVio.SqlServerModel.SensingToolSetting>>(), f => Find<Button>(f).First(x => x.Text == "OK").PerformClick()));
+            // The setting's one axis (spindle 1, data 0) named as a column; the interval that of the cut's measurement
+            Assert.Equal(("Main1 Data0", 500.0), (colNames, interval));
         }
     }
 }

@@ -21,9 +21,10 @@ namespace EvlaTix.KMLL.Configs
         [KeyValue("Name", "センシングツール")]
         [KeyValue("SettingId", "109F92FF-3D7B-4F45-9255-ABE8FDFC4015")]
         SensingTool,
-        // Members the callers name (declared as their union).
+        // The CSV folder import: the setting its measurements are recorded under, which the AI wizard's high sampling CSV
+        // source looks for in a cut (a fixed id like the devices' above)
         [KeyValue("Name", "Csv Dir")]
-        [KeyValue("SettingId", "")]
+        [KeyValue("SettingId", "5E0C3A8B-2D47-4C19-9F6A-7B1E8D2C4A60")]
         CsvDir = 4,
     }
 }
