@@ -34,11 +34,11 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
                 File.WriteAllLines(Path.Combine(dir, "process_stops.csv"), new[]
             {
-                "# McId,StartDate,EndDate,StopTime,PrevWorkPartsNo,NextWorkPartsNo,WorkerLinkWorkingTime",
-                "mc-001,2026-11-02T08:00:00,2026-11-02T08:10:00,600,P-100,P-100,300",
-                "mc-001,2026-11-03T08:00:00,2026-11-03T08:30:00,1800,P-100,P-200,900",
-                "mc-001,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,500",
-                "mc-002,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,700",
+                "# McId,StartDate,EndDate,StopTime,PrevWorkPartsNo,NextWorkPartsNo,WorkerLinkWorkingTime,NextMainPrgNo",
+                "mc-001,2026-11-02T08:00:00,2026-11-02T08:10:00,600,P-100,P-100,300,O1000",
+                "mc-001,2026-11-03T08:00:00,2026-11-03T08:30:00,1800,P-100,P-200,900,O2000",
+                "mc-001,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,500,O2000",
+                "mc-002,2026-11-04T08:00:00,2026-11-04T08:20:00,1200,P-100,P-200,700,O2000",
             });
                 File.AppendAllLines(Path.Combine(dir, "process_pauses.csv"), new[]
             {
@@ -422,19 +422,29 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void The_stop_work_time_summary_shows_the_working_time_of_each_pair_of_parts_around_a_stop_and_hands_the_chosen_one_on()
+        public void Step_2B_shows_the_workers_time_at_a_stop_by_program_and_its_stop_row_leads_on_to_the_stop_work_time_summary_and_detail()
         {
             var seq = Seq();
             seq.Config.CurrentMcIds.Add("mc-001");
             seq.Config.StartMonth = seq.Config.EndMonth = new DateTime(2026, 11, 1);
-            // The stop row of step 2B's workers' time chosen (as Step2BCtrl hands it on), its dialog answered: summed by the
-            // part just before each stop
-            seq.Config.SelectedGraphType = GraphDataType.ToleranceTime;
-            seq.Config.AllWorkTimeOpeType = OperationType.停止;
-            Play(() => { using (var f = new StopWorkTimeDataSelectForm()) if (f.ShowDialog() == DialogResult.OK) seq.Config.WorkTimeStopGraph = f.SelectedStopType; },
+            // step 2A's workers' time column chosen (shown for machines with worker detection)
+            seq.Config.SelectedGraphType = GraphDataType.WorkerWorkTime;
+            var step2B = Step<Step2BCtrl>(seq, KaizenStepType.Step2B);
+            var grid = Named<DataGridView>(step2B, "dgv");
+            // GetAllWorkTimes: the workers' time of mc-001's November stops (process_stops.csv), by the program begun after
+            // each stop: O1000 300 s, O2000 900 + 500 s; its pauses hold none
+            object Cell(int row, string header) => grid.Rows[row].Cells[grid.Columns.Cast<DataGridViewColumn>().Single(c => c.HeaderText == header).Index].Value;
+            Assert.Equal(2, grid.RowCount);
+            Assert.Equal((OperationType.停止, 1700.0, 300.0, 1400.0), (((WorkTimeOpeKey)grid.Rows[1].Tag).OperationType,
+                grid.Rows[1].Cells["colProcessTime"].Value, Cell(1, "O1000"), Cell(1, "O2000")));
+
+            // The stop row's total double-clicked, its dialog answered: summed by the part just before and after each stop
+            grid.CurrentCell = grid.Rows[1].Cells["colProcessTime"];
+            Play(() => typeof(Step2BCtrl).GetMethod("dgv_CellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                    .Invoke(step2B, new object[] { grid, new DataGridViewCellEventArgs(grid.CurrentCell.ColumnIndex, 1) }),
                 (Is<StopWorkTimeDataSelectForm>(), f => ((Button)f.AcceptButton).PerformClick()));
-            Assert.Equal(StopGraphType.PreviousNext, seq.Config.WorkTimeStopGraph);
-            seq.CurrentStep = KaizenStepType.Step2B;
+            Assert.Equal((true, ""), step2B.MoveNextVerification());
+            Assert.Equal((OperationType.停止, StopGraphType.PreviousNext), (seq.Config.AllWorkTimeOpeType, seq.Config.WorkTimeStopGraph));
             Assert.Equal(KaizenStepType.StopWorkTimeSummry, Next(seq));
 
             var step = Step<StopWorkTimeCtrl>(seq, KaizenStepType.StopWorkTimeSummry);
