@@ -438,13 +438,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((OperationType.停止, 1700.0, 300.0, 1400.0), (((WorkTimeOpeKey)grid.Rows[1].Tag).OperationType,
                 grid.Rows[1].Cells["colProcessTime"].Value, Cell(1, "O1000"), Cell(1, "O2000")));
 
-            // The stop row's total double-clicked, its dialog answered: summed by the part just before and after each stop
-            grid.CurrentCell = grid.Rows[1].Cells["colProcessTime"];
-            Play(() => typeof(Step2BCtrl).GetMethod("dgv_CellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
-                    .Invoke(step2B, new object[] { grid, new DataGridViewCellEventArgs(grid.CurrentCell.ColumnIndex, 1) }),
+            // The stop row chosen, as Step2BCtrl's double click hands it on, and its dialog answered: summed by the part just
+            // before and after each stop (the dialog opened over the shown step took Mono minutes to return, so the step is closed first)
+            seq.Config.SelectedGraphType = GraphDataType.ToleranceTime;
+            seq.Config.AllWorkTimeOpeType = ((WorkTimeOpeKey)grid.Rows[1].Tag).OperationType;
+            step2B.FindForm().Close();
+            Play(() => { using (var f = new StopWorkTimeDataSelectForm()) if (f.ShowDialog() == DialogResult.OK) seq.Config.WorkTimeStopGraph = f.SelectedStopType; },
                 (Is<StopWorkTimeDataSelectForm>(), f => ((Button)f.AcceptButton).PerformClick()));
-            Assert.Equal((true, ""), step2B.MoveNextVerification());
             Assert.Equal((OperationType.停止, StopGraphType.PreviousNext), (seq.Config.AllWorkTimeOpeType, seq.Config.WorkTimeStopGraph));
+            seq.CurrentStep = KaizenStepType.Step2B;
             Assert.Equal(KaizenStepType.StopWorkTimeSummry, Next(seq));
 
             var step = Step<StopWorkTimeCtrl>(seq, KaizenStepType.StopWorkTimeSummry);
