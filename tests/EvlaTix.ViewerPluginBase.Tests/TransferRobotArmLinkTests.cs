@@ -79,15 +79,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
         [Fact]
         public void A_robot_action_from_the_robot_control_is_sent_to_the_robots_logger()
         {
-            string robot = null;
+            string robot = null, title = null;
             Play(OpenByMenu(),
                 (Listed, f => { SelectFirst(f); Click(f, "btnRobotControl"); }),
-                (Is<RobotControlForm>(), f => { robot = Named<Label>(f, "lblName").Text; Click(f, "btnLinkDisable"); }),
+                (Is<RobotControlForm>(), f => { (robot, title) = (Named<Label>(f, "lblName").Text, f.Text); Click(f, "btnLinkDisable"); }),
                 (IsMessage, f => ((IMsgBoxForm)f).ClickFirstButton()),
                 (Is<RobotControlForm>(), f => f.Close()),
                 (Is<MainForm>(), f => f.Close()));
 
-            Assert.Equal("Transfer robot 1", robot);
+            Assert.Equal(("Transfer robot 1", "Transfer robot control"), (robot, title));
             var sent = File.ReadAllLines(Path.Combine(DataDir, "transfer_robot_actions.csv")).Single().Split(',');
             Assert.Equal(("tr-01", "admin"), (sent[1], sent[3]));
             Assert.Equal(TransferRobotControlType.LinkDisable, (TransferRobotControlType)System.Enum.Parse(typeof(TransferRobotControlType), sent[2]));
