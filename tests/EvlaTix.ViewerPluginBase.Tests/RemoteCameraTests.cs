@@ -253,7 +253,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 }),
                 (Is<ResultForm>(), f =>
                 {
-                    result = f.Controls.OfType<ListView>().Single().Items.Cast<ListViewItem>().Select(x => x.SubItems[1].Text).ToList();
+                    result = Named<Panel>(f, "pnlMain").Controls.OfType<ListView>().Single().Items.Cast<ListViewItem>().Select(x => x.SubItems[1].Text).ToList();
                     f.Close();
                 }),
                 (Is<ConfigForm>(), f => f.Close()));

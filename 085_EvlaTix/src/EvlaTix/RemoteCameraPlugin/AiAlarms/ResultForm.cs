@@ -17,7 +17,7 @@ namespace EvlaTix.RemoteCameraPlugin.AiAlarms
             Text = ResStr(1).FormatStr(seq.Config.Name);
             list.Columns.Add(ResStr(2), 200);
             list.Columns.Add(ResStr(3), 300);
-            Controls.Add(list);
+            pnlMain.Controls.Add(list);
             var result = seq.Result;
             Add(4, seq.Config.Name);
             Add(5, seq.McInfo?.Name ?? seq.Config.McId);
