@@ -156,6 +156,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
             var lives = Lives(form);
             Assert.Equal(new[] { "MC-1 Vertical center", "MC-2 Horizontal center" }, lives.Select(x => x.Mc));
+            // the sort switches show «life», descending
+            Assert.Equal((true, false), (Ctl<Ralvero.Common.UI.BoolBox>(form, "blnIsSortedByLife").Value, Ctl<Ralvero.Common.UI.BoolBox>(form, "blnIsAscOrder").Value));
             // used 36600 of 36000 s, 930 of 1000, 200 of 800, 120 of 500
             Assert.Equal(new[] { "3", "2", "4", "1" }, lives[0].Tools.Select(x => x.ToolNo));
             Assert.Equal(new[] { 101.7, 93, 25, 24 }, lives[0].Tools.Select(x => Math.Round(x.DisplayLifePercent, 1)));

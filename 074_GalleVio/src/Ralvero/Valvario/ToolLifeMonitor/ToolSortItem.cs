@@ -14,9 +14,9 @@ namespace EvlaTix.ToolLifeMonitor
         /// 消耗工具番号
         /// </summary>
         ToolNo = 1,
-        // Members the callers name (declared as their union).
+        // Members the callers name (declared as their union); Life is their other name of ToolLife.
         Remain = 2,
-        Life = 3,
+        Life = ToolLife,
     }
 
     /// <summary>
@@ -33,9 +33,9 @@ namespace EvlaTix.ToolLifeMonitor
         /// 降順
         /// </summary>
         Descending = 1,
-        // Members the callers name (declared as their union).
-        ASC = 2,
-        Desc = 3,
+        // The callers' other names of the two orders.
+        ASC = Ascending,
+        Desc = Descending,
         Asc = ASC,
     }
 }
