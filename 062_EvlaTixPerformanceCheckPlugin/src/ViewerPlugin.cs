@@ -35,9 +35,17 @@ namespace EvlaTix.PerformanceCheckPlugin
         void ShowForm()
         {
             var seq = new MainSeq();
-            seq.Start();
-            using (var form = new ResultForm(seq.ResultTexts))
-                form.ShowDialog(Viewer?.MainForm);
+            try
+            {
+                seq.Start();
+            }
+            finally
+            {
+                // A check the server reported errors in throws after its report: the result shows them first.
+                if (seq.IsCompleted)
+                    using (var form = new ResultForm(seq.ResultTexts))
+                        form.ShowDialog(Viewer?.MainForm);
+            }
         }
     }
 }

@@ -26,8 +26,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Server.Dispose();
         }
 
-        /// <summary>Runs the menu item; the lines its result window shows (null when none opened)</summary>
-        static string[] Run()
+        /// <summary>Runs the menu item; the lines its result window shows (null when none opened), also handed to onShown</summary>
+        static string[] Run(Action<string[]> onShown = null)
         {
             string[] lines = null;
             var timer = new Timer { Interval = 100 };
@@ -37,6 +37,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 if (form == null) return;
                 timer.Stop();
                 lines = ((TextBox)form.Controls.Find("txtResult", true).Single()).Lines;
+                onShown?.Invoke(lines);
                 form.BeginInvoke(new System.Action(form.Close));
             };
             timer.Start();
@@ -71,13 +72,16 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
-        public void Server_errors_are_logged_with_the_report_and_then_given_as_the_checks_message()
+        public void Server_errors_are_logged_with_the_report_shown_in_the_result_and_then_given_as_the_checks_message()
         {
             File.Delete(Path.Combine(DataDir, "machines.csv"));
+            string[] lines = null;
 
-            var ex = Assert.ThrowsAny<Exception>(() => Run());
+            var ex = Assert.ThrowsAny<Exception>(() => lines = Run(shown => lines = shown));
 
-            Assert.Contains("The server reported errors during the check.", ex.Message);
+            Assert.Contains("The server reported errors during the check. See the result.", ex.Message);
+            Assert.Contains("Server errors : ", lines);
+            Assert.Contains(lines, x => x.StartsWith("  DB: "));
             Assert.Contains("Server errors : ", Log);
             Assert.Contains("  DB: ", Log);
         }
