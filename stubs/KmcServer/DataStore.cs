@@ -54,6 +54,7 @@ namespace KmcServer
                 EditUser = r.Length > 13 ? r[13] : "",
                 FocusType = r.Length > 14 ? r[14] : "",
                 FanucCustomMacroEnabled = r.Length > 15 && bool.Parse(r[15]),
+                CncTypeForFanuc = r.Length > 16 && r[16] != "" ? (EvlaTix.KMLib.CncType)Enum.Parse(typeof(EvlaTix.KMLib.CncType), r[16], true) : default,
             }).ToList();
             // Machines with a remote camera (remote_cameras.csv: McId,Name of each camera)
             foreach (var r in Rows("remote_cameras.csv"))

@@ -19,7 +19,7 @@ using Xunit;
 namespace EvlaTix.ViewerPluginBase.Tests
 {
     /// <summary>
-    /// The abnormal chip-fragmentation programs (037) against the stand-in server: mc-001 (here a FANUC 31i) has the setting
+    /// The abnormal chip-fragmentation programs (037) against the stand-in server: mc-001 (a FANUC 31i in the stand-in's machines) has the setting
     /// "Slot chips watch" of abnormal_chip_frag_prgs.csv and the cut of 2026/10/20 08:00 (O4000, block 2 "G01 X50. F200
     /// S600"); its logger config is given the AI alarm variable #620 and the high-speed measuring variable #610. The
     /// wizard's EditCtrl holds the WPF step labels in an ElementHost, which Mono cannot load: its pages are shown in a
@@ -45,7 +45,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             Mcs = new MachineInfos { Service = Service };
             Mcs.Refresh(false);
-            Mcs.Single(x => x.McId == "mc-001").CncTypeForFanuc = CncType.S31;
             Viewer.Setup(x => x.GetMachineInfos(false)).Returns(Mcs);
             Viewer.Setup(x => x.GetMachineInfo(It.IsAny<string>())).Returns<string>(id => Mcs.First(x => x.McId == id));
             Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);

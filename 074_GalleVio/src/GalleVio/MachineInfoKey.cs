@@ -60,6 +60,9 @@ namespace GalleVio
         /// <summary>Kind of machine tool the machine is focused on (its catalogue type text)</summary>
         public string FocusType { get; set; } = "";
 
+        /// <summary>FANUC CNC series (for NcIsFanuc machines)</summary>
+        public EvlaTix.KMLib.CncType CncTypeForFanuc { get; set; }
+
         /// <summary>The user (login id) who registered or last edited the machine</summary>
         public string EditUser { get; set; } = "";
         public string RunningPcName { get; set; } = "";
@@ -110,6 +113,7 @@ namespace GalleVio
                 flow.AddAction(() => base.ReadInner(flow.Ini), () => base.WriteInner(flow.Ini, flow.All));
                 flow.Add(x => x.McType, "");
                 flow.Add(x => x.FocusType, "");
+                flow.Add(x => x.CncTypeForFanuc, EvlaTix.KMLib.CncType.S0);
                 flow.Add(x => x.EditUser, "");
                 flow.Add(x => x.ProcessCapacity, 0.0);
                 flow.Add(x => x.WeldingPowerSupply, "");

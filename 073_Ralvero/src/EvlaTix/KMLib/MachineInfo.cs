@@ -41,8 +41,7 @@ namespace EvlaTix.KMLib
         public bool ToolLifeMacroLinkEnable { get; set; }
         /// <summary>Maker of the machine's CNC</summary>
         public string MachineMaker { get; set; } = "";
-        /// <summary>FANUC CNC series (for NcIsFanuc machines) and model ("MODEL D")</summary>
-        public CncType CncTypeForFanuc { get; set; }
+        /// <summary>FANUC CNC model ("MODEL D"; the series is the key's CncTypeForFanuc)</summary>
         public string CncModel { get; set; } = "";
         /// <summary>Version of the logger that records the machine ("1.2.3.4")</summary>
         public string LoggerVersion { get; set; } = "0.0";
@@ -203,7 +202,6 @@ namespace EvlaTix.KMLib
                 flow.Add(x => x.TransferRobotId, "");
                 flow.Add(x => x.ToolLifeMacroLinkEnable, false);
                 flow.Add(x => x.MachineMaker, "");
-                flow.Add(x => x.CncTypeForFanuc, CncType.S0);
                 flow.Add(x => x.CncModel, "");
                 flow.Add(x => x.LoggerVersion, "0.0");
                 flow.Add(x => x.SameWorkProcessMc, false);

@@ -74,23 +74,6 @@ namespace EvlaTix.KMLib
         A0,
     }
 
-    /// <summary>FANUC CNC series</summary>
-    public enum CncType
-    {
-        S0,
-        S15,
-        S16,
-        S18,
-        S21,
-        S30,
-        S31,
-        S32,
-        S35,
-        PD,
-        PH,
-        PM,
-    }
-
     public static class CncTypeMixIn
     {
         /// <summary>The series cnc_sysinfo's cnc_type names ("31", " 0", "15", "PD" ...); an unknown one gives S0</summary>
