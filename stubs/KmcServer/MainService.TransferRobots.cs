@@ -1,7 +1,8 @@
 // Stand-in for the server's transfer robot links (part 019, the logger's 071): the robot-to-machine link rows of
 // transfer_links.tsv (a link's config string with its line breaks as \n), the robots' states of transfer_states.tsv
 // (as the logger sends them), and the robot actions sent to a robot's logger, kept in transfer_robot_actions.csv,
-// where the robot's logger would take them up (the server does not drive the robot itself).
+// whence the robot's logger takes them up as its callback's robot controls when it polls (the server does not
+// drive the robot itself).
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -28,6 +29,9 @@ namespace KmcServer
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/UpdateTransferState", ReplyAction = MainServiceNs.Ns + "/IMainService/UpdateTransferStateResponse")]
         void UpdateTransferState(string loginKey, UpdateTransferStateArgs args);
+
+        [OperationContract(Action = MainServiceNs.Ns + "/IMainService/GetCallbackNotifications2", ReplyAction = MainServiceNs.Ns + "/IMainService/GetCallbackNotifications2Response")]
+        List<byte[]> GetCallbackNotifications2(string loginKey, GalleVio.GetCallbackNotificationsArgs args);
 
         [OperationContract(Action = MainServiceNs.Ns + "/IMainService/SendTransferRobotAction", ReplyAction = MainServiceNs.Ns + "/IMainService/SendTransferRobotActionResponse")]
         void SendTransferRobotAction(string loginKey, SendTransferRobotActionArgs args);
@@ -125,6 +129,29 @@ namespace KmcServer
             lock (TransferActionsFile)
                 File.AppendAllLines(Path.Combine(Store.Dir, TransferActionsFile),
                     new[] { string.Join(",", DateTime.Now.ToString("s"), args.TransferRobotId, args.ActionType, user) });
+        }
+
+        /// <summary>
+        /// The callback notifications of the polling session's machine: the robot actions kept for it and not yet taken
+        /// (each then marked "sent" in a fifth column), as robot controls
+        /// </summary>
+        public List<byte[]> GetCallbackNotifications2(string loginKey, GalleVio.GetCallbackNotificationsArgs args)
+        {
+            Get(loginKey);
+            var path = Path.Combine(Store.Dir, TransferActionsFile);
+            lock (TransferActionsFile)
+            {
+                var rows = File.Exists(path) ? File.ReadAllLines(path).Select(x => x.Split(',')).ToList() : new List<string[]>();
+                var due = rows.Where(r => r.Length == 4 && r[1] == args.McId).ToList();
+                if (due.Count > 0) File.WriteAllLines(path, rows.Select(r => string.Join(",", due.Contains(r) ? r.Concat(new[] { "sent" }) : r)));
+                return due.Select(r =>
+                {
+                    var ini = new Ralvero.Common.Data.IniOnMemory();
+                    new GalleVio.Callbacks.CallbackNotifyInfo { McId = r[1], Type = GalleVio.CallbackNotifyType.TransferRobotControl, CallbackId = "", EdgeDeviceId = "" }.Write(ini, true);
+                    new GalleVio.Callbacks.TransferRobotControlNotifyInfo { ActionType = (GalleVio.TransferRobots.TransferRobotControlType)Enum.Parse(typeof(GalleVio.TransferRobots.TransferRobotControlType), r[2]) }.Write(ini, true);
+                    return ini.ToBytes();
+                }).ToList();
+            }
         }
     }
 }

@@ -59,7 +59,9 @@ namespace EvlaTix.KML.Tests
 
         readonly string DataDir = Path.Combine(Path.GetTempPath(), "kmllink-" + Guid.NewGuid().ToString("N"));
         readonly System.ServiceModel.ServiceHost Host;
-        readonly WebService Ws = new WebService();
+        /// <summary>The robot's logger's server client, which polls its callback's notifications (a transfer robot: every 5 s)</summary>
+        readonly WebService Ws = new WebService(callbackSupport: true, mcId: "tr-01", majorType: MachineMajorType.搬送ロボット);
+        readonly string Address = "http://127.0.0.1:" + TransferRobotTests.FreePort();
         readonly ILogger OldLogger = Program.Logger;
         readonly Process Controller;
         /// <summary>What the controller was written, as it logs it</summary>
@@ -77,9 +79,8 @@ namespace EvlaTix.KML.Tests
             schedules.Schedules.Add(1, new TransferRobotScheduleInfo { TargetMcId = "mc-001", StationNo = 3, TaskNo = 5, PauseDate = DateTimeOffset.Now.AddMinutes(-2) });
             schedules.Schedules.Add(2, new TransferRobotScheduleInfo { TargetMcId = "mc-002", StationNo = 6, TaskNo = 7, TimeToAction = 30 });
             File.WriteAllText(Path.Combine(DataDir, "transfer_robot_schedules.tsv"), "tr-01\t" + schedules.ToConfigString().Replace("\\", "\\\\").Replace("\r", "").Replace("\n", "\\n") + "\n");
-            var address = "http://127.0.0.1:" + TransferRobotTests.FreePort();
-            Host = KmcServer.Program.Open(address, new KmcServer.DataStore(DataDir));
-            Ws.Init("admin", "admin123", address);
+            Host = KmcServer.Program.Open(Address, new KmcServer.DataStore(DataDir));
+            Ws.Init("admin", "admin123", Address);
 
             // The link of tr-01 in stop order: mc-001 waits at station 2, mc-002 at 4
             var link = new TransferLinkInfoConfig { InfoName = "Cell A", IsEnabled = true, TransferRobotId = "tr-01", TargetMcIds = { "mc-001", "mc-002" }, PreMovementMinForStop = 5 };
@@ -153,6 +154,27 @@ namespace EvlaTix.KML.Tests
                 ctrl.Draw();
                 Assert.False(Field<Panel>(ctrl, "pnlLinkInfo").Visible);
             }
+        }
+
+        [Fact]
+        public void TheViewersLinkDisableReachesTheLinkAsItsCallbackAndStopsTheRobot()
+        {
+            Seq.SetLinkEnabled(true);
+            Seq.Init();
+            WaitFor(() => Nc.Robot.IsConnected);
+            Assert.DoesNotContain("coil 3 ON", Written);
+
+            // The robot control's «Link disable», sent as RobotControlForm sends it
+            using (var viewer = new WebService())
+            {
+                viewer.Init("admin", "admin123", Address);
+                viewer.SendTransferRobotAction(new SendTransferRobotActionArgs { TransferRobotId = "tr-01", ActionType = TransferRobotControlType.LinkDisable });
+            }
+
+            // The robot's stand-in is told to stop moving
+            WaitFor(() => Written.Contains("coil 3 ON"));
+            Assert.Contains("coil 3 ON", Written);
+            Assert.False(Seq.LinkEnabled);
         }
     }
 }

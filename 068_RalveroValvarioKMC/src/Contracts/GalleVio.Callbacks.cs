@@ -162,6 +162,7 @@ namespace GalleVio.Callbacks
             get
             {
                 var flow = new Ralvero.Common.Data.IniFlow<TransferRobotControlNotifyInfo>(this);
+                flow.Add(x => x.ActionType, default(GalleVio.TransferRobots.TransferRobotControlType));
                 return flow;
             }
         }

@@ -45,7 +45,8 @@ namespace EvlaTix.KMLL.TransferRobots
     /// <summary>
     /// The link sequence of a transfer robot: each <see cref="LinkageSeq.ScheduleActionSpan"/> it reads the robot
     /// (opening it again when the connection is lost), checks its alarms, and while the link is on runs the server's
-    /// schedule on it (move to the stopped machine's station, start its task, back to standby, to the charger).
+    /// schedule on it (move to the stopped machine's station, start its task, back to standby, to the charger), and
+    /// takes the viewer's robot actions.
     /// </summary>
     public class TransferRobotLinkageSeq : LinkageSeq
     {
@@ -54,6 +55,8 @@ namespace EvlaTix.KMLL.TransferRobots
         public TransferRobotLinkageSeq(TransferRobotNc nc) : base(nc)
         {
             Robot = nc.Robot;
+            // The robot actions the viewer sends come to the robot's logger as its server callback's robot controls
+            Program.Service.Callback.TransferRobotControl += (s, e) => RobotAction(e);
         }
 
         protected override void ScheduleAction()
