@@ -34,7 +34,8 @@ namespace EvlaTix.AbnormalChipFragPrgPlugin
     /// <summary>The setting on the selected row, or null</summary>
     internal AbnormalChipFragPrgInfo SelectedItem => dgv.SelectedRows.Cast<DataGridViewRow>().FirstOrDefault()?.Tag as AbnormalChipFragPrgInfo;
 
-    Config Config => ViewerPlugin.Config;
+    /// <summary>The list's settings (MenuSeq's copy, kept in the plug-in's config when the form closes)</summary>
+    Config Config => MenuSeq.Config;
 
     static string ResStr(int no) => ViewerPlugin.ResStr.Get(nameof(MainForm), no);
 

@@ -53,7 +53,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Viewer.Setup(x => x.DocPath).Returns(DocDir);
             Viewer.Setup(x => x.ConfigGraphItem()).Returns(new List<CutResultGraphDisplayItem>());
             Viewer.Setup(x => x.Config).Returns(new Mock<EvlaTix.KMLib.Plugin.IViewerConfig>().Object);
-            ViewerPlugin.Config.McIds = new List<string> { "mc-001" };
         }
 
         public override void Dispose()
@@ -73,7 +72,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             while (!done() && DateTime.Now < until) { Application.DoEvents(); System.Threading.Thread.Sleep(20); }
         }
 
-        /// <summary>The menu item's form, shown, with its list read</summary>
+        /// <summary>The menu item's form, shown, with mc-001 picked in its machine chooser and its list read</summary>
         MainForm OpenMainForm()
         {
             MainForm form = null;
@@ -82,6 +81,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((ViewerPlugin.MenuId, "Abnormal chip fragmentation program"), (item.MenuId, item.Text));
             item.Action();
             Host = form;
+            // mc-001 picked in the machine condition's chooser
+            Play(() => Find<Button>(form).Single(b => b.Text == "...").PerformClick(), (Is<KMLib.Forms.KmListSelectForm<MachineInfo>>(), f =>
+            {
+                var picker = (KMLib.Forms.KmListSelectForm<MachineInfo>)f;
+                picker.SetSelectedValues(picker.Values.Where(x => x.McId == "mc-001"));
+                Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+            }));
             WaitFor(() => form.Rows.Any());
             return form;
         }
