@@ -98,8 +98,8 @@ namespace EvlaTix.KMLib.ToolRelated
         /// <summary>The tool numbers in order</summary>
         public List<int> SortedNos => Keys.ToList();
 
-        /// <summary>The tool of that number, or null</summary>
-        public Tool Find(int no) => TryGetValue(no, out var tool) ? tool : null;
+        /// <summary>The tool of that number; a number not registered gives an empty tool of that number</summary>
+        public Tool Find(int no) => TryGetValue(no, out var tool) ? tool : new Tool { No = no };
         public bool Contains(int no) => ContainsKey(no);
         /// <summary>The tools by number</summary>
         public PathTools Items => this;
