@@ -321,6 +321,10 @@ namespace EvlaTix.KMV
         Seq.RefreshCutResult(e.Start.StartDate, Config.SelectedMachine, Program.EditedConfig.LoadResultConfig);
         RefreshCutResult();
       });
+      // A begin with no cut-result file leaves the screen empty and says why, as a history row's process data does
+      if (Seq.Result.IsNull) {
+        MsgBox.Show(Program.ResStr.Get(nameof(CutResultMixin), 1).FormatStr(Seq.LastErrMsg), ResStr(12), MsgBoxButtons.OK, MessageBoxIcon.Exclamation);
+      }
     }
 
     /// <summary> グラフの表示値が変更されたときの処理 </summary>

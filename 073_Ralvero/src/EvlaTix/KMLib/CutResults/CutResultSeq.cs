@@ -60,21 +60,30 @@ namespace EvlaTix.KMLib.CutResults
             selectedIndex = 0;
         }
 
-        /// <summary>Reads the cut of the machine that began at the time and shows it (an empty cut when there is none)</summary>
+        /// <summary>Why the last RefreshCutResult read no cut ("" when it read one)</summary>
+        public string LastErrMsg { get; private set; } = "";
+
+        /// <summary>
+        /// Reads the cut of the machine that began at the time and shows it; when there is none the cut is
+        /// empty (IsNull, no machine's path for the views) and LastErrMsg says why
+        /// </summary>
         public void RefreshCutResult(DateTime beginDate, MachineInfo mc, LoadResultConfig config)
         {
             var load = new LoadResult();
             load.Config.CopyFrom(config);
             load.Config.TargetMc = mc;
             var result = new CutResult(load) { TargetPathNo = PathIndex };
+            LastErrMsg = "";
             using (var reader = new CutResultFileReader(beginDate))
             {
                 if (reader.ReadAll(result, mc.McId).Not())
                 {
+                    LastErrMsg = reader.LastErrMsg;
                     result = new CutResult(mc);
                 }
             }
             SetResult(result);
+            if (result.IsNull) { return; }
             SelectedMcChanged?.Invoke(this, EventArgs.Empty);
         }
 
