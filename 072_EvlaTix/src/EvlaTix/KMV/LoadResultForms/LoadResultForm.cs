@@ -19,7 +19,7 @@ namespace EvlaTix.KMV.LoadResultForms;
 /// <summary>
 /// The load result screen: the target machine (and the machines drawn with it), the period and the
 /// graph type on the left; the view of the graph type (time chart, operation aggregate) on the
-/// right, drawn by «Draw»; «Excel» writes the view's result file.
+/// right, drawn by «Draw»; «Excel» offers the view's file output menu (writes its result file when it has none).
 /// </summary>
 public class LoadResultForm : MdiChildFormBase
 {
@@ -69,7 +69,8 @@ public class LoadResultForm : MdiChildFormBase
     ctrlShare.OutputShortcut += (s, e) => Skin.ExceptionMsg(() => View?.ShortcutOutputAct());
     btnMc.Click += (s, e) => Skin.ExceptionMsg(SelectMcs);
     btnDraw.Click += (s, e) => Skin.ExceptionMsg(() => { CtlToConfig(); DrawGraphCtrls(false, 0); });
-    btnExcel.Click += (s, e) => Skin.ExceptionMsg(() => View?.ResultFileOut());
+    // the view's file output menu (the time chart's: its Excel, the batch output of its cuts, its sensor data and image) where it has one
+    btnExcel.Click += (s, e) => Skin.ExceptionMsg(() => { if (View?.FileOutputMenu is { } menu) menu.Show(btnExcel, 0, btnExcel.Height); else View?.ResultFileOut(); });
     cboGraphType.SelectedIndexChanged += (s, e) => cboAggregateType.Visible = cboGraphType.SelectedItem<LoadGraphType>() == LoadGraphType.OperationAggeregate;
     Load += (s, e) => ConfigToCtl();
   }
