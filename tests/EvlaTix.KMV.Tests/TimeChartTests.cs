@@ -43,10 +43,15 @@ namespace EvlaTix.KMV.Tests
             form.Result.Config.AddMcList = new List<MachineInfo> { mcs.Single(x => x.McId == "mc-002") };
             form.Result.Config.BeginDate = Day;
             form.Result.Config.EndDate = Day;
-            // The detailed mode: each state as its log gives it (the simple mode joins a program's pauses into its work)
-            form.Result.Config.AppValues.Set(typeof(TimeChartView), "UseSimple", false);
             form.DrawGraphCtrls(false, 0);
             Application.DoEvents();
+            // The detailed mode, clicked on the «Simple | Detail» switch (it lies inside each of its parents): each state
+            // as its log gives it (the simple mode joins a program's pauses into its work)
+            var detail = (RadioButton)form.View.Controls.Find("bolUseSimple", true).Single().Controls.Find("rbFalse", true).Single();
+            for (Control c = detail; c != form.View; c = c.Parent)
+                Assert.True(c.Parent.ClientRectangle.Contains(c.Bounds), c.Name);
+            detail.PerformClick();
+            Assert.False(((Ralvero.Common.UI.BoolBox)detail.Parent.Parent).Value);
 
             var file = Path.Combine(Path.GetTempPath(), $"timechart-{Guid.NewGuid():N}.xlsx");
             Assert.True(form.View.ResultOutput(file));

@@ -93,8 +93,9 @@ namespace EvlaTix.KMV.Controls
             if (EvlaTix.KMV.Program.IsDesignMode) return;
 
             // Under Mono the auto-sized tool row (a LinerPanel) and its auto-sized, height-filling buttons
-            // resize each other without end: the row and its buttons keep their designed sizes
-            foreach (var ctl in new Control[] { panel5, lpPrgNo, lpUseSimple, btnBandEdit, btnDateSelect })
+            // resize each other without end, and the «Simple | Detail» switch (a BoolBox whose panel fills it)
+            // sizes itself to no width: the row, its buttons and the switch keep their designed sizes
+            foreach (var ctl in new Control[] { panel5, lpPrgNo, lpUseSimple, bolUseSimple, btnBandEdit, btnDateSelect })
                 ctl.AutoSize = false;
 
             //コントロールの初期化
