@@ -71,6 +71,37 @@ namespace EvlaTix.KMV.Tests
             form.Close();
         }
 
+        [Fact]
+        public void The_operating_status_sorted_by_machine_ascending_and_refreshed_keeps_its_day_headers_on_top()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            Program.EditedConfig.RunningTimeRateReportSearchConfig.SelectedMcIdList = new List<string> { "mc-001", "mc-002" };
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == OperationRateForm.GetMenuId()).Action();
+            var form = Application.OpenForms.OfType<OperationRateForm>().Last();
+            var grid = Find<DataGridView>(form, "dgvReport");
+            Pump(() => grid.Rows.Count > 2);
+            // «Sort»'s list picks the machine column, then «Ascending» and «Refresh»
+            var timer = new Timer { Interval = 200 };
+            timer.Tick += (s, e) =>
+            {
+                var dialog = Application.OpenForms.OfType<KMLib.Forms.KmSelectForm<string>>().FirstOrDefault(x => x.Visible);
+                if (dialog == null) return;
+                timer.Stop();
+                dialog.SelectedValue = OperationRateForm.ResStr(9);
+                AllButtons(dialog).Single(x => x.Text == "OK").PerformClick();
+            };
+            timer.Start();
+            Find<Button>(form, "btnSortSelect").PerformClick();
+            Find<RadioButton>(form, "radioSortAsc").PerformClick();
+            Find<Button>(form, "btnRefresh").PerformClick();
+            Application.DoEvents();
+
+            var names = grid.Rows.Cast<DataGridViewRow>().Select(x => x.Cells[5].Value?.ToString() ?? "").ToArray();
+            Assert.Equal(new[] { OperationRateForm.ResStr(9), "", "MC-1 Vertical center", "MC-2 Horizontal center" }, names);
+            form.Close();
+        }
+
         static IEnumerable<Button> AllButtons(Control c) => c.Controls.OfType<Button>().Concat(c.Controls.Cast<Control>().SelectMany(AllButtons));
 
         /// <summary>The first day's cell of the machine's row (the rows carry their machine in Tag)</summary>

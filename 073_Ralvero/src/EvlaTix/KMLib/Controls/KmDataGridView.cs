@@ -110,20 +110,28 @@ namespace EvlaTix.KMLib.Controls
         /// Sorts by the column. Mono's grid sorts without raising SortCompare, so there the rows
         /// are put in the order that SortCompare (and with it SortOption) gives, the tied rows
         /// keeping their order (Mono's own sort fails on an empty cell: the order below stands then).
+        /// SortCompare's handlers read the rows by their indices before the sort (rows kept on top by
+        /// index, as the operating status's day headers), so Mono's order is undone before they compare.
         /// </summary>
         public override void Sort(DataGridViewColumn dataGridViewColumn, ListSortDirection direction)
         {
+            var rows = Rows.Cast<DataGridViewRow>().Where(x => !x.IsNewRow).ToList();
             try { base.Sort(dataGridViewColumn, direction); }
             catch (InvalidOperationException) when (Type.GetType("Mono.Runtime") != null && DataSource == null && !VirtualMode) { }
             if (Type.GetType("Mono.Runtime") == null || DataSource != null || VirtualMode) return;
             int sign = direction == ListSortDirection.Ascending ? 1 : -1;
-            var rows = Rows.Cast<DataGridViewRow>().Where(x => !x.IsNewRow).ToList();
-            var sorted = rows.OrderBy(x => x, Comparer<DataGridViewRow>.Create((r1, r2) => sign * CompareRows(dataGridViewColumn, r1, r2))).ToList();
-            if (sorted.SequenceEqual(rows)) return;
+            SetRows(rows);
+            SetRows(rows.OrderBy(x => x, Comparer<DataGridViewRow>.Create((r1, r2) => sign * CompareRows(dataGridViewColumn, r1, r2))).ToList());
+        }
+
+        /// <summary>Puts the rows in the grid in that order</summary>
+        private void SetRows(List<DataGridViewRow> rows)
+        {
+            if (rows.SequenceEqual(Rows.Cast<DataGridViewRow>().Where(x => !x.IsNewRow))) return;
             Rows.Clear();
             // (Mono may leave a row the cells of columns removed since; a row is added back with one cell a column)
-            sorted.ForEach(x => { while (x.Cells.Count > Columns.Count) x.Cells.RemoveAt(x.Cells.Count - 1); });
-            Rows.AddRange(sorted.ToArray());
+            rows.ForEach(x => { while (x.Cells.Count > Columns.Count) x.Cells.RemoveAt(x.Cells.Count - 1); });
+            Rows.AddRange(rows.ToArray());
         }
 
         private int CompareRows(DataGridViewColumn column, DataGridViewRow row1, DataGridViewRow row2)
