@@ -136,6 +136,33 @@ namespace EvlaTix.KMV.Tests
             Application.DoEvents();
 
             AssertDrawsTheStandInsTrends(form);
+
+            // A begin with no cut-result file: the history row's message, and no cut shown
+            Field<DateTimePicker>(ctrl, "dtpBegin").Value = Begin.AddDays(1);
+            var messages = RunDialog<OutputCutResultForm>(() => Field<Button>(ctrl, "btnSearch").PerformClick(), null, null);
+            Assert.Equal(string.Format(Program.ResStr.Get(nameof(CutResultMixin), 1), "No cut result of mc-001 at 2026/11/03 08:00:00"), Assert.Single(messages));
+            Assert.Equal((Program.ResStr.Get(nameof(CutResultForm), 28), false), (form.Text, Field<Panel>(form, "pnlMain").Visible));
+            form.Close();
+        }
+
+        [Fact]
+        public void A_cut_whose_tool_is_not_registered_lists_it_by_its_number_and_draws_its_graph()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            // mc-001's cut of 2026/11/25 10:00 with its tool data without T1
+            var file = Path.Combine(Fx.Root, "server", "files", "CutResults", "mc-001", "20261125", "20261125_100000", "Tools.ini");
+            File.WriteAllText(file, File.ReadAllText(file).Replace("No=1", "No=3"));
+            var mc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            var form = CutResultMixin.Show(new CutResult(mc), new DateTime(2026, 11, 25, 10, 0, 0), -1, "mc-001");
+            Application.DoEvents();
+
+            var lines = Field<CutGraphViewer>(form, "graph").Chart.Series.Cast<Line>().ToList();
+            Assert.NotEmpty(lines);
+            Assert.All(lines, x => Assert.Equal(29, x.Count));
+            var tools = (DataGridView)Field<CutToolView>(form, "toolView").Controls.Find("dgvSpan", true).Single();
+            Assert.Equal(new[] { "1 " }, tools.Rows.Cast<DataGridViewRow>().Select(x => $"{x.Cells[0].Value} {x.Cells[1].Value}").ToArray());
+            Assert.Equal(string.Format(Program.ResStr.Get(nameof(CutResultForm), 2), "T1"), Field<Label>(form, "lblUnregisterdToolsInfo").Text);
             form.Close();
         }
 
@@ -314,8 +341,13 @@ namespace EvlaTix.KMV.Tests
             Application.DoEvents();
             var dir = Path.Combine(Fx.Root, "batch");
 
-            var messages = RunDialog<BatchOutputCutResultForm>(() => typeof(KMV.Controls.TimeChartView).GetMethod("tsmOutputCutResult_Click", BindingFlags.Instance | BindingFlags.NonPublic)
-                .Invoke(chart.View, new object[] { null, EventArgs.Empty }), x =>
+            // The form's «Excel» offers the view's file output menu, whose «measurement data Excel batch output» opens the dialog
+            var messages = RunDialog<BatchOutputCutResultForm>(() =>
+                {
+                    ((Button)chart.Controls.Find("btnExcel", true).Single()).PerformClick();
+                    Assert.True(chart.View.FileOutputMenu.Visible);
+                    chart.View.FileOutputMenu.Items.Cast<ToolStripItem>().Single(x => x.Text == Program.ResStr.Get("TimeChartView", 15)).PerformClick();
+                }, x =>
                 {
                     Field<TextBox>(x, "txtSavePath").Text = dir;
                     Field<NumericUpDown>(x, "nudInterval").Value = 5;
