@@ -141,7 +141,7 @@ namespace EvlaTix.KMV.Tests
             Field<DateTimePicker>(ctrl, "dtpBegin").Value = Begin.AddDays(1);
             var messages = RunDialog<OutputCutResultForm>(() => Field<Button>(ctrl, "btnSearch").PerformClick(), null, null);
             Assert.Equal(string.Format(Program.ResStr.Get(nameof(CutResultMixin), 1), "No cut result of mc-001 at 2026/11/03 08:00:00"), Assert.Single(messages));
-            Assert.Equal((Program.ResStr.Get(nameof(CutResultForm), 28), false), (form.Text, Field<Panel>(form, "pnlMain").Visible));
+            Assert.Equal((Program.ResStr.Get(nameof(CutResultForm), 28), "", false), (form.Text, Field<Label>(ctrl, "lblInfo").Text, Field<Panel>(form, "pnlMain").Visible));
             form.Close();
         }
 

@@ -503,6 +503,7 @@ namespace EvlaTix.KMV
       }
       ctrlSearch.InfoDrawSwitch(SearchEnabled);
       pnlMain.Visible = resultExists;
+      btnHighSampling.Visible &= resultExists;
       btnMenu.Enabled = resultExists;
       outputShortcutFileCtrl1.Enabled = resultExists;
     }

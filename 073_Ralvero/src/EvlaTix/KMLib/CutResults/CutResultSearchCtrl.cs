@@ -130,13 +130,14 @@ namespace EvlaTix.KMLib.CutResults
             if (i >= 0) { cmbMc.SelectedIndex = i; }
         }
 
-        /// <summary>Shows the search (SearchEnabled) or only what is shown</summary>
+        /// <summary>Shows the search (SearchEnabled) or only what is shown, under the heading of the cut shown (none: empty)</summary>
         public void InfoDrawSwitch(bool searchEnabled)
         {
             SearchEnabled = searchEnabled;
             dtpBegin.Visible = searchEnabled;
             cmbMc.Visible = searchEnabled;
             btnSearch.Visible = searchEnabled;
+            Draw();
         }
 
         /// <summary>Shows the machine, the process begin and the main program of the cut</summary>
