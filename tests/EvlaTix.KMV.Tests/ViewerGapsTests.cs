@@ -78,7 +78,7 @@ namespace EvlaTix.KMV.Tests
         }
 
         [Fact]
-        public void The_cut_results_tool_list_item_opens_the_tool_management_screen_with_the_machines_tools()
+        public void The_cut_results_tool_list_item_opens_the_tool_management_screen_with_the_machines_tools_and_sends_a_renamed_tool()
         {
             Fx.Start();
             HistoryDataSearchTests.ShowMainForm();
@@ -95,6 +95,15 @@ namespace EvlaTix.KMV.Tests
             Assert.Equal(new[] { "End mill D10", "Drill D8", "Face mill D50" }, grid.Rows.Cast<DataGridViewRow>().Select(x => (string)x.Cells[1].Value));
             Assert.True(Program.DbManager.ReadTools("mc-001", out var tools));
             Assert.Equal(new[] { 1, 2, 5 }, tools.GetPathTools(0).Keys);
+            // T2 renamed in its cell as the user types it, then «Save and send»: the server's tool data holds the name
+            grid.CurrentCell = grid[1, 1];
+            grid.BeginEdit(true);
+            grid.EditingControl.Text = "Drill D8 long";
+            grid.EndEdit();
+            form.btnSave.PerformClick();
+            var server = new EvlaTix.KMLib.ToolRelated.Tools();
+            Assert.True(server.Read(System.IO.Path.Combine(Fx.Root, "server", "files", "mc-001", "Config", "Tools.ini")));
+            Assert.Equal(new[] { "End mill D10", "Drill D8 long", "Face mill D50" }, server.GetPathTools(0).Values.Select(x => x.Name));
             form.Close();
             cut.Close();
         }

@@ -133,12 +133,13 @@ namespace EvlaTix.KMV
 
         public bool ReadTools(string mcId) => ReadTools(mcId, out _);
 
-        /// <summary>Reads the machine's edited tool data; false (error set) when there is none</summary>
+        /// <summary>Reads the machine's edited tool data, else its tool data in its settings folder on the server; false (error set) when there is neither</summary>
         public bool ReadTools(string mcId, out Tools tools)
         {
             tools = new Tools();
             var path = EditedToolsPath(mcId);
-            if (File.Exists(path).Not())
+            if (File.Exists(path).Not()) path = FileCache.Default.GetFile(GalleVio.RemoteFolders.Config(mcId) + "/" + KMLib.Work.CutResultFile.ToolsFileName);
+            if (path == null)
             {
                 Program.SetErr(ResStr(2).FormatStr(mcId));
                 return false;

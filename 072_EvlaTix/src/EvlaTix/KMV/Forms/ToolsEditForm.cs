@@ -41,7 +41,7 @@ namespace EvlaTix.KMV.Forms
             btnWeb.Click += (s, e) => { if (toolsEditor.SelectedTool != null) openWeb((toolInfos, toolsEditor.SelectedTool)); };
 
             toolInfos.GetFromServer(Program.Service);
-            var tools = ReadTools(mc.McId);
+            var tools = Program.DbManager.ReadTools(mc.McId, out var read) ? read : new Tools();
             tools.AddDefaultPath();
             var pathTools = tools.Paths.TryGetValue(pathNo, out var found) ? found : tools.Paths[pathNo] = new PathTools();
             foreach (var no in (addNos ?? new List<int>()).Where(x => pathTools.Contains(x).Not()))
@@ -51,22 +51,6 @@ namespace EvlaTix.KMV.Forms
             toolsEditor.CurrentTools = tools;
             toolsEditor.ToolExportDelegate = (file, t, path) => t.GetPathTools(path).Excel(toolInfos).Export(file, mc);
             toolsEditor.Initialize(toolInfos);
-        }
-
-        /// <summary>The machine's edited tool data, taken from its settings folder on the server when there is none here yet</summary>
-        static Tools ReadTools(string mcId)
-        {
-            var edited = Program.DbManager.EditedToolsPath(mcId);
-            if (File.Exists(edited).Not())
-            {
-                var server = FileCache.Default.GetFile(GalleVio.RemoteFolders.Config(mcId) + "/" + CutResultFile.ToolsFileName);
-                if (server != null)
-                {
-                    Directory.CreateDirectory(Path.GetDirectoryName(edited));
-                    File.Copy(server, edited);
-                }
-            }
-            return Program.DbManager.ReadTools(mcId, out var tools) ? tools : new Tools();
         }
 
         /// <summary>Writes the tool data to the edited file and sends it to the machine's settings folder</summary>

@@ -27,8 +27,25 @@ namespace EvlaTix.KMLib.ToolRelated
             menu.Items.Add(export);
             foreach (var title in new[] { "No.", "Name", "Category", "Diameter", "Length", "Cutting edges", "Model" })
                 dgvTools.Columns.Add(title, title);
+            dgvTools.CellValueChanged += (s, e) => CellToTool(e.RowIndex, e.ColumnIndex);
             Controls.Add(dgvTools);
             Controls.Add(menu);
+        }
+
+        /// <summary>Writes an edited cell back to its row's tool (the number and the category are not taken from the text, nor a size that is no number)</summary>
+        void CellToTool(int row, int col)
+        {
+            if (row < 0 || !(dgvTools.Rows[row].Tag is Tool tool)) return;
+            var text = dgvTools[col, row].Value?.ToString() ?? "";
+            var number = double.TryParse(text, out var value);
+            switch (col)
+            {
+                case 1: tool.Name = text; break;
+                case 3 when number: tool.Dia = value; break;
+                case 4 when number: tool.Length = value; break;
+                case 5 when number: tool.CutterCount = (int)value; break;
+                case 6: tool.ModelNo1 = text; break;
+            }
         }
 
         /// <summary>The tools shown</summary>
