@@ -65,6 +65,8 @@ namespace EvlaTix.KMV.Tests
                 Assert.Equal(new[] { "2026/11/01", "2026/11/30" }, new[] { Cell("BackDataAlarmDate"), Cell("BackDataAlarmDate", 29) });
                 Assert.Equal(new[] { "Spindle overload", "0", "1" }, new[] { Cell("BackDataAlarmDateSeries"), Cell("BackDataAlarmDateSeries", 1), Cell("BackDataAlarmDateSeries", 2) });
                 Assert.Equal(2, book.Worksheets["AlarmHistory"].Cells.Count(c => c.Text == "Spindle overload" || c.Text == "Door open"));
+                // the machine kind's picture beside the title (a bitmap of Mono's 0 dpi until the report gives it 96)
+                Assert.Contains("McImage", book.Worksheets.SelectMany(x => x.Drawings).Select(x => x.Name));
             }
         }
     }

@@ -82,7 +82,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
         /// <summary>The wizard's result step, shown in a navigation frame that hands it the sequence as the form's Navigating handler does</summary>
         [Fact]
-        public void The_result_step_shows_the_rough_and_finishing_values_before_and_after()
+        public void The_result_step_shows_the_rough_and_finishing_values_before_and_after_and_writes_its_graph_to_Excel()
         {
             var seq = Calculate(Service);
             using (var host = new Form { Width = 1200, Height = 800 })
@@ -97,6 +97,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 var grid = Assert.IsType<DataGridView>(Named<Control>(page, "ctrlFinishResult").Controls[0]);
                 var speed = grid.Rows.Cast<DataGridViewRow>().Single(x => (string)x.Cells[0].Value == "Cutting speed [m/min]");
                 Assert.Equal(("80.0", "160.0"), ((string)speed.Cells[1].Value, (string)speed.Cells[2].Value));
+                // «Output result»: the workbook holds the step's graph on the condition's sheet
+                var file = Path.Combine(DataDir, "hob.xlsx");
+                Play(() => Click(page, "btnOutResult"), (x => x.GetType().Name == "DialogForm", f =>
+                {
+                    Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                    Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+                }));
+                using var book = new OfficeOpenXml.ExcelPackage(new FileInfo(file));
+                Assert.Equal("Chart", Assert.Single(book.Workbook.Worksheets.Single().Drawings).Name);
             }
         }
 

@@ -120,19 +120,11 @@ namespace GalleVio
         /// <summary>The kinds whose logs name the part beside its code (machine tools and welders)</summary>
         public static bool PartsNameSupport(this MachineMajorType type) => type.ResultSupport();
 
-        /// <summary>
-        /// The kind's picture (a new copy, read back as PNG: EPPlus' AddPicture hangs under Mono on an in-memory
-        /// bitmap), shown where a machine has no photo of its own.
-        /// </summary>
-        public static System.Drawing.Bitmap Image(this MachineMajorType type)
-        {
-            var stream = new System.IO.MemoryStream();
-            (type.IsWelderGroup() ? Properties.Resources.WelderIcon
-                : type.IsTransferRobotsArm() ? Properties.Resources.TransferRobotsArm
-                : type == MachineMajorType.LoggerLess ? Properties.Resources.NoLogger
-                : Properties.Resources.McIcon).Save(stream, System.Drawing.Imaging.ImageFormat.Png);
-            stream.Position = 0;
-            return new System.Drawing.Bitmap(stream);
-        }
+        /// <summary>The kind's picture (a new copy), shown where a machine has no photo of its own.</summary>
+        public static System.Drawing.Bitmap Image(this MachineMajorType type) => new System.Drawing.Bitmap(
+            type.IsWelderGroup() ? Properties.Resources.WelderIcon
+            : type.IsTransferRobotsArm() ? Properties.Resources.TransferRobotsArm
+            : type == MachineMajorType.LoggerLess ? Properties.Resources.NoLogger
+            : Properties.Resources.McIcon);
     }
 }

@@ -143,6 +143,8 @@ namespace EvlaTix.CalcCutConditionOnHob {
 
         private void WriteGraph(ExcelWorksheet sheet, int index) {
             var image = Seq.ResultCtrl.GetGraphImage(index);
+            // Mono's bitmaps have no resolution (0 dpi), on which EPPlus never finishes placing a picture
+            if (image.HorizontalResolution <= 0) image.SetResolution(96, 96);
 
             ExcelPicture pic = sheet.Drawings.AddPicture("Chart", image);
             pic.From.Row = 1; //行は２から

@@ -35,6 +35,8 @@ namespace EvlaTix.CalcCutConditionOnHob.Controls {
     /// Seq must be set and hold at least one result, since CurrentResult reads index 0.
     /// </summary>
     public void Init() {
+      // The result step is the one whose graphs ResultToExcel draws into the workbook
+      Seq.ResultCtrl = this;
       this.CurrentCalcResultIndex = 0;
       // Items hold zero-based indexes but are shown one-based, so index 0 is listed as 1.
       cboTargetConfig.Items.Set(Seq.CalcResults.Indexes().ToList(), x => StringMixIn.FormatStr(ResStr(1), x + 1));

@@ -102,6 +102,8 @@ internal static class KaizenAppExcel
         if (img is not null)
         {
             var pos = refs.ReportMcImage.Cell;
+            // Mono's bitmaps have no resolution (0 dpi), on which EPPlus never finishes placing a picture
+            if (img.HorizontalResolution <= 0) img.SetResolution(96, 96);
             var pic = pos.Worksheet.Drawings.AddPicture("McImage", img);
             // The -20 pixel offsets move the picture up and left of the anchor cell. Its size is
             // then fixed at 100 x 100.

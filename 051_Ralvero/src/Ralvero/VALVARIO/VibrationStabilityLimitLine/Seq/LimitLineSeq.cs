@@ -363,6 +363,8 @@ namespace EvlaTix.VibrationStabilityLimitLine.Seq {
         private void DrawGraphImg(TChartEx gLimitLine, TChartEx gCompliance, ExcelWorkbook book) {
             Bitmap liminLineImg = gLimitLine.CreateBitmapForPrint();
             Bitmap complianceImg = gCompliance.CreateBitmapForPrint();
+            // Mono's bitmaps have no resolution (0 dpi), on which EPPlus never finishes placing a picture
+            foreach (var img in new[] { liminLineImg, complianceImg }.Where(x => x.HorizontalResolution <= 0)) img.SetResolution(96, 96);
 
             // Moves a picture down by the image height divided by 30 pixels per row, plus one row,
             // times its index. This keeps the charts stacked without overlap. For example, a 600

@@ -171,6 +171,8 @@ namespace EvlaTix.VibrationStabilityLimitLine.Seq {
             Bitmap topology = gTopology.CreateBitmapForPrint();
             Bitmap compliance = gCompliance.CreateBitmapForPrint();
             Bitmap coherence = gCoherence.CreateBitmapForPrint();
+            // Mono's bitmaps have no resolution (0 dpi), on which EPPlus never finishes placing a picture
+            foreach (var img in new[] { topology, compliance, coherence }.Where(x => x.HorizontalResolution <= 0)) img.SetResolution(96, 96);
             // Uses 20 pixels per row here. Index 0, 1 and 2 stack the three charts one below
             // another.
             void SetOffset(ExcelPicture pic, Bitmap baseImg, int index) {
