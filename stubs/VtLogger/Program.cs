@@ -2,7 +2,8 @@
 // It connects back to the viewer's VtLoggerRemoteServer, opens 031's Vt as the viewer asks (its debug mode is the
 // only one these machines can run: no DAQ driver), sends each record Vt gives, and answers the spectra.
 // The sensors: Vt's debug records are flat, so the signal on the sensors (volts, one line "ch1,ch2" a sample) is read
-// from the CSV file that VTLOGGER_SIGNAL names, and played once from the start onto the records.
+// from the CSV file that VTLOGGER_SIGNAL names, and played from the start onto the records, again from the start at
+// its end (as a hammer test's hits come one after another).
 using System;
 using System.Collections.Generic;
 using System.IO;
@@ -31,7 +32,8 @@ namespace EvlaTix.VtLogger
     {
         public ManualResetEvent Exited { get; } = new ManualResetEvent(false);
         Vt Vt { get; set; }
-        Queue<double[]> Signal { get; set; } = new Queue<double[]>();
+        List<double[]> Signal { get; set; } = new List<double[]>();
+        int played;
 
         public override VtOpenResult OpenAndStartVt(VtOpenConfig config)
         {
@@ -43,6 +45,7 @@ namespace EvlaTix.VtLogger
                 for (int i = 0; i < 300 && !Vt.Initialized; i++) Thread.Sleep(10);
                 if (!Vt.Initialized) return new VtOpenResult { ErrMsg = "DAQ device not found" };
                 Signal = ReadSignal(config.ChCount);
+                played = 0;
                 Vt.AdValueRefresh += Vt_AdValueRefresh;
                 Vt.Start(config.SamplingFreq, config.ChCount, (int)(config.SamplingFreq / 10));
                 Server.AddLog($"VtLogger started: {config.SamplingFreq} Hz, {config.ChCount} ch, debug={config.IsDebug}");
@@ -54,12 +57,12 @@ namespace EvlaTix.VtLogger
             }
         }
 
-        static Queue<double[]> ReadSignal(int chCount)
+        static List<double[]> ReadSignal(int chCount)
         {
             var path = Environment.GetEnvironmentVariable("VTLOGGER_SIGNAL");
-            if (string.IsNullOrEmpty(path) || !File.Exists(path)) return new Queue<double[]>();
-            return new Queue<double[]>(File.ReadLines(path).Where(x => x.Trim() != "")
-                .Select(x => x.Split(',').Take(chCount).Select(double.Parse).ToArray()));
+            if (string.IsNullOrEmpty(path) || !File.Exists(path)) return new List<double[]>();
+            return File.ReadLines(path).Where(x => x.Trim() != "")
+                .Select(x => x.Split(',').Take(chCount).Select(double.Parse).ToArray()).ToList();
         }
 
         void Vt_AdValueRefresh(object sender, EventArgs e)
@@ -70,7 +73,7 @@ namespace EvlaTix.VtLogger
             {
                 for (int i = 0; i < count && Signal.Count > 0; i++)
                 {
-                    var sample = Signal.Dequeue();
+                    var sample = Signal[played++ % Signal.Count];
                     for (int ch = 1; ch <= sample.Length; ch++)
                         if (values.TryGetValue(ch, out var list)) list[i] += sample[ch - 1];
                 }

@@ -5,6 +5,7 @@ using System.Linq;
 using System.Threading;
 using System.Windows.Forms;
 using EvlaTix.KMLib;
+using EvlaTix.KMLib.Plugin;
 using EvlaTix.KMLib.ToolRelated;
 using EvlaTix.VibrationStabilityLimitLine;
 using EvlaTix.VibrationStabilityLimitLine.Forms;
@@ -19,12 +20,14 @@ namespace EvlaTix.ViewerPluginBase.Tests
     /// <summary>
     /// The vibration stability limit line (051) against the stand-in server and VtLogger/VtLogger.exe (stubs/VtLogger,
     /// measuring through 031's Vt in its debug mode): a hammer test on a tool whose sensors carry the signal of a
-    /// file this test writes (VTLOGGER_SIGNAL), its result saved, and the limit line computed from it.
+    /// file this test writes (VTLOGGER_SIGNAL), its result saved, and the limit line computed from it. The tool data
+    /// is the machine's on the server, read by the viewer's own DbManager on a fresh viewer (no edited copy).
     /// </summary>
     [Collection("Viewer")]
     public class VibrationStabilityLimitLineTests : PluginJobTest
     {
         const double Resonance = 1200; // Hz, the tool's mode in the signal below
+        static readonly System.Reflection.PropertyInfo TempDir = typeof(KMV.Program).GetProperty("TempDir");
 
         readonly string SignalFile = Path.Combine(Path.GetTempPath(), "vt-signal-" + Guid.NewGuid().ToString("N") + ".csv");
 
@@ -36,15 +39,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Viewer.Setup(x => x.ServerInfo).Returns(Service.ServerInfo);
             ViewerPlugin.Config.SensorConfig.VtIsDebug = true;
             Environment.SetEnvironmentVariable("VTLOGGER_SIGNAL", SignalFile);
-            var (mcs, mcIds) = Service.GetAllMcInfosAndFullAccessMcIds();
-            Viewer.Setup(x => x.DbManager.GetAllMcInfosAndFullAccessMcIds(true, false)).Returns((mcs.ToMachineInfos(), mcIds));
-            Viewer.Setup(x => x.DbManager.ToolInfos).Returns(new ToolInfos());
+            Viewer.Setup(x => x.DbManager).Returns((IViewerDbManager)Activator.CreateInstance(typeof(KMV.Program).Assembly.GetType("EvlaTix.KMV.DbManager"), Service));
+            TempDir.SetValue(null, Path.Combine(DataDir, "viewer-tmp"));
+            Viewer.Setup(x => x.Cache).Returns(new FileCache(Path.Combine(DataDir, "viewer-tmp", "Cache"), Service));
+            var machines = new MachineInfos { Service = Service };
+            machines.Refresh(false);
+            Viewer.Setup(x => x.GetMachineInfos(false)).Returns(machines);
+            Viewer.Setup(x => x.DocPath).Returns(DataDir);
             Viewer.Setup(x => x.IMainForm.ActivateMdiChild<MainForm>()).Returns(false);
         }
 
         public override void Dispose()
         {
             Environment.SetEnvironmentVariable("VTLOGGER_SIGNAL", null);
+            TempDir.SetValue(null, null);
             ViewerPlugin.Config.SensorConfig.VtIsDebug = false;
             ViewerPlugin.Config.SearchCondition.SelectedMcIdList = new List<string>();
             File.Delete(SignalFile);
@@ -52,11 +60,11 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         /// <summary>
-        /// The stand-in's measurement va-1 of mc-001's T3: the compliance of one mode at 1200 Hz (2 % damping, 2e7 N/m)
+        /// The stand-in's measurement va-1 of mc-001's T1: the compliance of one mode at 1200 Hz (2 % damping, 2e7 N/m)
         /// </summary>
         static void SaveMeasurement(string dir)
         {
-            File.AppendAllText(Path.Combine(dir, "vibration_analysis_data.csv"), "va-1,mc-001,T3,End mill D10,0,0,2026-12-10T10:00:00\n");
+            File.AppendAllText(Path.Combine(dir, "vibration_analysis_data.csv"), "va-1,mc-001,T1,End mill D10,0,0,2026-12-10T10:00:00\n");
             var data = new VibrationAnalysisMeasData { SamplingFreq = 16000 };
             for (var f = 10.25390625; f < 2000; f += 16000 / 32768.0)
             {
@@ -91,20 +99,36 @@ namespace EvlaTix.ViewerPluginBase.Tests
             File.WriteAllLines(SignalFile, lines);
         }
 
-        [Fact]
-        public void The_menu_items_data_list_shows_the_measurement_whose_limit_line_Calculate_draws()
+        /// <summary>The file dialog: the file's path typed as its name, then «Save»</summary>
+        static (Func<Form, bool>, Action<Form>) FileDialog(string file) => (x => x.GetType().Name == "DialogForm", f =>
         {
-            ViewerPlugin.Config.SearchCondition.SelectedMcIdList = new List<string> { "mc-001" };
-            var tools = new Tools();
-            tools.Paths[1] = new PathTools { { 3, new Tool { No = 3, Name = "End mill D10", CutterCount = 4 } } };
-            Viewer.Setup(x => x.DbManager.ReadTools("mc-001", out tools)).Returns(true);
-            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+            Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+        });
+
+        static (Func<Form, bool>, Action<Form>) Ok => (IsMessage, f => Find<Button>(f).First(x => x.Text == "OK").PerformClick());
+
+        /// <summary>The plug-in's window showing the wizard's page T (when ready says so)</summary>
+        static Func<Form, bool> OnPage<T>(Func<T, bool> ready = null) where T : Control =>
+            f => f is MainForm && Find<T>(f).Any(x => x.Visible && (ready == null || ready(x)));
+
+        static System.Action OpenByMenu()
+        {
             var item = new ViewerPlugin().GetMenuItems().Single();
             Assert.Equal((ViewerPlugin.MenuId, "Vibration stability limit line"), (item.MenuId, item.Text));
+            return () => item.Action();
+        }
+
+        [Fact]
+        public void The_menu_items_data_list_shows_the_measurement_whose_limit_line_Calculate_draws_and_writes_to_Excel()
+        {
+            ViewerPlugin.Config.SearchCondition.SelectedMcIdList = new List<string> { "mc-001" };
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            var file = Path.Combine(DataDir, "limit-line.xlsx");
             int points = 0;
             string[][] rows = null;
             // MainForm shows the data list embedded: the list is the top form, then the limit line
-            Play(() => item.Action(), (Is<DataListForm>(), f =>
+            Play(OpenByMenu(), (Is<DataListForm>(), f =>
             {
                 var dgv = Named<DataGridView>(f, "dgv");
                 var until = DateTime.Now.AddSeconds(5);
@@ -116,57 +140,59 @@ namespace EvlaTix.ViewerPluginBase.Tests
             {
                 Click(f, "btnCalcGraphData");
                 points = Named<Ralvero.Common.UI.TChartEx>(f, "gLimitLine").Series.Cast<Steema.TeeChart.Styles.Series>().Sum(x => x.Count);
-                f.Parent.FindForm().Close();
-            }));
+                Click(f, "btnCalcResultExport");
+            }), FileDialog(file), (f => f is LimitLineForm && File.Exists(file), f => f.Parent.FindForm().Close()));
             var row = Assert.Single(rows);
-            Assert.Contains("T3", row);
+            Assert.Contains("T1", row);
             Assert.Contains("End mill D10", row);
             Assert.True(points > 0);
+            using var book = new OfficeOpenXml.ExcelPackage(new FileInfo(file));
+            Assert.Equal(new[] { "Compliance", "LimitLine" }, book.Workbook.Worksheets.First().Drawings.Select(x => x.Name));
         }
 
         [Fact]
-        public void A_hammer_test_through_VtLogger_finds_the_tools_mode_and_its_saved_result_gives_the_limit_line()
+        public void A_new_measurement_from_the_menu_goes_through_the_wizards_pages_to_its_result_written_to_Excel_and_saved()
         {
             WriteHammerTest();
-            var logging = new DataLoggingSeq { SensorConfig = ViewerPlugin.Config.SensorConfig };
-            MeasResult result;
-            try
-            {
-                // As DeviceSettingPage starts the measurement page
-                logging.OpenAndStart();
-                var until = DateTime.Now.AddSeconds(10);
-                while (!logging.HittingDataComp && DateTime.Now < until) Thread.Sleep(20);
-                Assert.True(logging.HittingDataComp);
-                // As MeasPage's timer takes a completed hit
-                Assert.False(logging.DoubleHitCheck());
-                logging.CalcHittingData();
-                result = logging.CurrentMeasResult;
-            }
-            finally
-            {
-                logging.Term();
-            }
-            var peak = result.Frequency[result.Amp.IndexOf(result.Amp.Max())];
+            ViewerPlugin.Config.SearchCondition.SelectedMcIdList = new List<string> { "mc-001" };
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            var file = Path.Combine(DataDir, "result.xlsx");
+            double peak = 0;
+            // Each hit k, once computed, saved with «Save» (its confirmation answered), five in all
+            Button Save(Control page) => Find<Button>(page).Single(x => x.Text == ViewerPlugin.ResStr.Get(nameof(MeasPage), 25));
+            var hits = Enumerable.Range(1, 5).SelectMany(k => new[] { (OnPage<MeasPage>(p => Save(p).Enabled
+                && Find<Label>(p).Any(x => x.Text == string.Format(ViewerPlugin.ResStr.Get(nameof(MeasPage), 1), 5, k, 5))),
+                (Action<Form>)(f => Save(Find<MeasPage>(f).Single(x => x.Visible)).PerformClick())), Ok });
+            Play(OpenByMenu(), new (Func<Form, bool>, Action<Form>)[] { (Is<DataListForm>(), f => Click(f, "btnNewMeas")),
+                (OnPage<ToolSelectPage>(), f => Click(f, "btnSelectMc")),
+                (Is<KMLib.Forms.McSelectForm>(), f =>
+                {
+                    ((KMLib.Forms.McSelectForm)f).View.SetSelectedValues(MainSeq.GetMachineInfos().Where(x => x.McId == "mc-001"));
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }),
+                (OnPage<ToolSelectPage>(p => Named<DataGridView>(p, "dgvTool").Rows.Count == 3), f =>
+                {
+                    // T1 End mill D10 of the machine's tool data on the server, then Next to the sensors' page and Next to start
+                    var dgv = Named<DataGridView>(f, "dgvTool");
+                    Assert.Equal(new[] { "T1", "T2", "T5" }, dgv.Rows.Cast<DataGridViewRow>().Select(x => x.Cells[0].Value));
+                    dgv.Rows[0].Selected = true;
+                    Click(f, "btnNext");
+                }),
+                (OnPage<DeviceSettingPage>(), f => Click(f, "btnNext")),
+            }.Concat(hits).Concat(new (Func<Form, bool>, Action<Form>)[] {
+                (OnPage<ResultCtrl>(), f =>
+                {
+                    var compliance = Named<Ralvero.Common.UI.TChartEx>(Find<ResultCtrl>(f).Single(x => x.Visible), "gCompliance").Series.Cast<Steema.TeeChart.Styles.Series>().Single(x => x.Count > 0);
+                    peak = compliance.XValues[Enumerable.Range(0, compliance.Count).OrderBy(i => -compliance.YValues[i]).First()];
+                    Click(f, "btnResultExport");
+                }), FileDialog(file),
+                (f => OnPage<ResultCtrl>()(f) && File.Exists(file), f => Click(f, "btnSaveAndEnd")), Ok,
+                (Is<DataListForm>(), f => f.Parent.FindForm().Close()) }).ToArray());
             Assert.InRange(peak, Resonance - 10, Resonance + 10);
-
-            // As ResultCtrl saves it: the average of the hits, stored on the server
-            var resultSeq = new MeasResultSeq(new List<MeasResult> { result });
-            resultSeq.CreateResult();
-            var mc = new MainSeq();
-            var meas = new MeasSeq { MainSeq = mc, TargetMc = new MachineInfoKey { McId = "mc-001" }, TargetTool = new Tool { No = 3, Name = "End mill D10" } };
-            var id = meas.SaveMeasData(resultSeq.GetDataBaseResult());
-
-            // As LimitLineForm loads it and its Calculate button computes the line
-            var limitLine = new LimitLineSeq { MainSeq = mc };
-            limitLine.Init();
-            limitLine.SetMeasResult(id, "mc-001");
-            Assert.Equal("T3", limitLine.VibrationAnalysisData.ToolNo);
-            Assert.InRange(limitLine.MeasData.Freq[limitLine.MeasData.Amp.IndexOf(limitLine.MeasData.Amp.Max())], Resonance - 10, Resonance + 10);
-            limitLine.CalcGraphData();
-            var line = limitLine.GraphData;
-            Assert.NotEmpty(line.RpmList);
-            Assert.Equal(line.RpmList.Count, line.AlimList.Count);
-            Assert.Contains(line.AlimList, x => x > 0);
+            using var book = new OfficeOpenXml.ExcelPackage(new FileInfo(file));
+            Assert.Equal(new[] { "Topology", "Compliance", "Coherence" }, book.Workbook.Worksheets.First().Drawings.Select(x => x.Name));
+            // Saved on the server: the stand-in's measurement and this one, of T1
+            Assert.Equal(new[] { "T1", "T1" }, Service.SearchVibrationAnalysisData(ViewerPlugin.Config.SearchCondition).Select(x => x.ToolNo));
         }
     }
 }

@@ -22,7 +22,7 @@ namespace EvlaTix.KMLib.Controls
         public virtual bool CanUsePrevButton => true;
 
         /// <summary>Whether the host's Next button may be used on this page</summary>
-        public virtual bool CanUseNextButton => false;
+        public virtual bool CanUseNextButton => true;
 
         /// <summary>Whether the page takes the host's whole area (no sub-step header)</summary>
         public virtual bool IsLargeArea => false;
