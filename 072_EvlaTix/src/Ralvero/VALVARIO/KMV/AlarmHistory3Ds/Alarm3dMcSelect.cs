@@ -48,7 +48,7 @@ public class Alarm3dMcSelect : KmNavigationPage {
         caption2.Text = ResStr(8);
         btnSelectMc.Text = ResStr(9);
         caption1.Text = ResStr(10);
-        // The page offers no Next button (CanUseNextButton): a process row's double click goes on to the 3D page
+        // Its host offers no Next button: a process row's double click goes on to the 3D page
         dgv.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0) GoForward(); };
         // The grid's first showing makes its first row current: the list is drawn again after it, keeping the chosen process current
         dgv.HandleCreated += (s, e) => BeginInvoke(new Action(DrawProcessList));
