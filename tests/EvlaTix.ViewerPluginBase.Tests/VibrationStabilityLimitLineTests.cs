@@ -186,7 +186,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     peak = compliance.XValues[Enumerable.Range(0, compliance.Count).OrderBy(i => -compliance.YValues[i]).First()];
                     Click(f, "btnResultExport");
                 }), FileDialog(file),
-                (f => OnPage<ResultCtrl>()(f) && File.Exists(file), f => Click(f, "btnSaveAndEnd")), Ok,
+                // the workbook written (its toast may still stand over the window), «Save and close»
+                (f => File.Exists(file) && (f is Ralvero.Common.UI.Toast || OnPage<ResultCtrl>()(f)), f => Click(Application.OpenForms.OfType<MainForm>().Single(), "btnSaveAndEnd")), Ok,
                 (Is<DataListForm>(), f => f.Parent.FindForm().Close()) }).ToArray());
             Assert.InRange(peak, Resonance - 10, Resonance + 10);
             using var book = new OfficeOpenXml.ExcelPackage(new FileInfo(file));
