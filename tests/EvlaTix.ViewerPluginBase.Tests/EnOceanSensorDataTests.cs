@@ -126,16 +126,18 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var day1 = seq.Results.Items[0];
             Assert.Equal(new[] { "Temperature1", "Humidity1" }, seq.Results.TrendTypes.Select(x => x.ToString()));
             Assert.Equal("Room temperature[℃]", day1.Items[CutResultTrendType.Temperature1].NameAndUnit);
-            // no operation before 07:00; 07-10 takes the reading of 08:00, 10-14 that of 12:00, 14-18 that of 16:00
+            // no operation before 07:00; each step of the operations 07-10, 10-14 and 14-18 takes the last reading up to
+            // its own time: none at 07:00, that of 08:00 until 12:00, then those of 12:00 and 16:00
             Assert.True(float.IsNaN(At(day1, CutResultTrendType.Temperature1, 6)));
-            Assert.Equal(new[] { 20.5f, 23f, 22f }, new[] { 8, 12, 16 }.Select(h => At(day1, CutResultTrendType.Temperature1, h)));
+            Assert.True(float.IsNaN(At(day1, CutResultTrendType.Temperature1, 7)));
+            Assert.Equal(new[] { 20.5f, 20.5f, 23f, 22f }, new[] { 8, 11, 12, 16 }.Select(h => At(day1, CutResultTrendType.Temperature1, h)));
             // 16:00 has no humidity: 14-18 keeps that of 12:00
             Assert.Equal(45f, At(day1, CutResultTrendType.Humidity1, 16));
             // the next day's 06-08, before its first reading, carries the day before's last humidity
             var day2 = seq.Results.Items[1];
             Assert.Equal(45f, At(day2, CutResultTrendType.Humidity1, 7));
             Assert.Equal(50f, At(day2, CutResultTrendType.Humidity1, 10));
-            Assert.Equal((45f + 50f) / 2, seq.Results.Average.Items[CutResultTrendType.Humidity1].Values[10 * 360]);
+            Assert.Equal((40f + 50f) / 2, seq.Results.Average.Items[CutResultTrendType.Humidity1].Values[10 * 360]);
             // the first trend is switched on for the graph
             Assert.Equal(CutResultTrendType.Temperature1, seq.VisibleGraphItemConfigs.Single().TrendType);
         }

@@ -76,18 +76,29 @@ namespace EvlaTix.KMLib.Operation
 
         /// <summary>
         /// One value per operation (NaN for a missing one): the trend's last reading up to the operation's end on
-        /// its day; before the day's first reading, the last one of prev (the day before). Also the trend's name,
-        /// its unit and where the reading got to (prev's trends, with this one's last reading).
+        /// its day; before the day's first reading, the last one of prev (the day before). A day's steps (one entry a
+        /// step from 0:00 to 24:00, an operation standing in each step it spans, as the sensor plug-ins hand them)
+        /// take the last reading up to the step's own time. Also the trend's name, its unit and where the reading
+        /// got to (prev's trends, with this one's last reading).
         /// </summary>
         public static (List<float> Values, string Name, string Unit, OperationTrendIndexes Indexes) GetValuesAndName(this List<Operation> ops, CutResultTrendType type, OperationTrendIndexes prev = null)
         {
             var days = Days(ops);
             var carried = prev != null && prev.LastValues.TryGetValue(type, out var p) ? p : float.NaN;
-            var values = ops.Select(op =>
+            var steps = ops.Count > 1 && ops.Zip(ops.Skip(1), (a, b) => a != null && a == b).Any(x => x);
+            var values = ops.Select((op, i) =>
             {
                 if (op == null) return float.NaN;
                 var readings = days[(op.McId, op.BeginDate.Date)].Readings.ValueOrDefault(type);
-                var index = readings?.FindLastIndex(x => x.Time <= op.EndDate) ?? -1;
+                var time = op.EndDate;
+                if (steps)
+                {
+                    // the step's time on the operation's day (its end's day for one begun the day before)
+                    var step = TimeSpan.FromDays(1).Ticks / (ops.Count - 1) * i;
+                    time = op.BeginDate.Date.AddTicks(step);
+                    if (time < op.BeginDate) time = op.EndDate.Date.AddTicks(step);
+                }
+                var index = readings?.FindLastIndex(x => x.Time <= time) ?? -1;
                 return index >= 0 ? readings[index].Value : carried;
             }).ToList();
             var indexes = new OperationTrendIndexes();
