@@ -231,13 +231,16 @@ namespace Steema.TeeChart
             var ret = new List<Tuple<double, string>>();
             double lo = Minimum, hi = Maximum;
             if (lo > hi) { var t = lo; lo = hi; hi = t; }
-            var labelled = SeriesOn().FirstOrDefault(s => Horizontal != (s is HorizBar) && s.Labels.Any(l => !string.IsNullOrEmpty(l)));
-            if (Labels.Style == AxisLabelStyle.Text || (Labels.Style == AxisLabelStyle.Auto && labelled != null))
+            var labelled = SeriesOn().Where(s => Horizontal != (s is HorizBar) && s.Labels.Any(l => !string.IsNullOrEmpty(l))).ToList();
+            if (Labels.Style == AxisLabelStyle.Text || (Labels.Style == AxisLabelStyle.Auto && labelled.Count > 0))
             {
-                if (labelled == null) return ret;
-                var vl = Horizontal ? labelled.XValues : labelled.YValues;
-                for (int i = 0; i < labelled.Count && i < labelled.Labels.Count; ++i)
-                    if (vl[i] >= lo && vl[i] <= hi) ret.Add(Tuple.Create(vl[i], Chart.AxisLabelText(this, labelled, i, labelled.Labels[i])));
+                // Each position takes the first label a series gives it (016's total and category bars each label their own)
+                var points = labelled.SelectMany(s => Enumerable.Range(0, Math.Min(s.Count, s.Labels.Count)).Select(i => new { s, i, v = (Horizontal ? s.XValues : s.YValues)[i] }));
+                foreach (var at in points.Where(p => p.v >= lo && p.v <= hi).GroupBy(p => p.v))
+                {
+                    var p = at.FirstOrDefault(x => !string.IsNullOrEmpty(x.s.Labels[x.i])) ?? at.First();
+                    ret.Add(Tuple.Create(p.v, Chart.AxisLabelText(this, p.s, p.i, p.s.Labels[p.i])));
+                }
                 return ret;
             }
             if (Log)

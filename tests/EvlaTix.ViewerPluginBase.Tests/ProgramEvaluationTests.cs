@@ -62,17 +62,24 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             string[] scores = null;
             double[] bars = null;
+            var labels = new System.Collections.Generic.List<string>();
             Play(() => Plugin.ShowProgramEvaluation(Mc, new PipeProcessInfo { PartsNum = "P-10", ProcessName = "Finish", PrgName = "O1001" }, Begin),
                 (Scored, f =>
                 {
                     scores = Scores(f);
                     var graph = Find<Steema.TeeChart.TChart>(f).Single();
                     bars = graph.Series.Cast<Steema.TeeChart.Styles.Series>().SelectMany(s => Enumerable.Range(0, s.Count).Select(i => s.XValues[i])).ToArray();
+                    // the axes' labels as the chart draws them
+                    graph.GetAxisLabel += (s, e) => labels.Add(e.LabelText);
+                    graph.Bitmap(graph.Width, graph.Height).Dispose();
                     f.Close();
                 }));
 
             Assert.Equal(new[] { "51", "75", "100", "0", "29" }, scores);
             Assert.Equal(new double[] { 51, 0, 0, 0, 0, 0, 75, 100, 0, 29 }, bars);
+            // each bar labelled on the left axis (the total's series labels its bar, the categories' series theirs), the
+            // bottom axis running to 100
+            Assert.Equal(new[] { "Total", "Cycle Time", "Prg", "Feature", "Comment", "0", "100" }, new[] { "Total", "Cycle Time", "Prg", "Feature", "Comment", "0", "100" }.Intersect(labels));
         }
 
         [Fact]
