@@ -187,6 +187,34 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_details_check_box_is_hosted_in_the_grids_header_and_switches_the_detail_columns_on()
+        {
+            System.Drawing.Rectangle box = default, header = default;
+            (bool, bool) comment = default;
+            Play(OpenByHook(), (IsPlanForm, Safe(f =>
+            {
+                Refresh(f);
+                var grid = Find<DataGridView>(f).Single();
+                var check = Named<CheckBox>(f, "chkDetailVisible");
+                // the pointer on the header (rows 0 to 4 of the left columns) brings its panel over the grid
+                header = System.Drawing.Rectangle.FromLTRB(0, 0, grid.ClientSize.Width, grid.GetRowDisplayRectangle(5, false).Top);
+                Cursor.Position = grid.PointToScreen(new System.Drawing.Point(5, 5));
+                grid.Refresh();
+                WaitFor(() => grid.RectangleToClient(check.RectangleToScreen(check.ClientRectangle)).IntersectsWith(grid.ClientRectangle));
+                box = grid.RectangleToClient(check.RectangleToScreen(check.ClientRectangle));
+                comment.Item1 = grid.Columns["colComment"].Visible;
+                typeof(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(check, new object[] { EventArgs.Empty });
+                WaitFor(() => grid.Columns["colComment"].Visible);
+                comment.Item2 = grid.Columns["colComment"].Visible;
+                f.Close();
+            })));
+            Assert.Null(Failure);
+
+            Assert.True(header.Contains(box), $"{box} outside {header}");
+            Assert.Equal((false, true), comment);
+        }
+
+        [Fact]
         public void The_plan_workbook_is_written_from_the_template_and_read_back()
         {
             var file = Path.Combine(DataDir, "plans.xlsm");

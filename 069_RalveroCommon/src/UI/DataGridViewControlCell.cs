@@ -154,7 +154,8 @@ namespace Ralvero.Common.UI
 
             var mouseOn = false;
 
-            if (this.DataGridView is not null && this.Displayed)
+            // Mono's Displayed stays false for a cell whose painting the grid does itself (a merged one): its row's and column's are asked
+            if (this.DataGridView is not null && this.OwningRow.Displayed && this.OwningColumn.Displayed)
             {
                 var pos = this.DataGridView.PointToClient(Control.MousePosition);
                 mouseOn = panelBounds.Contains(pos);

@@ -232,6 +232,15 @@ namespace Ralvero.Common.UI
                 e.Graphics.DrawLine(pen, bounds.Left, bounds.Bottom - 1, bounds.Right - 1, bounds.Bottom - 1);
                 e.Graphics.DrawLine(pen, bounds.Right - 1, bounds.Top, bounds.Right - 1, bounds.Bottom - 1);
             }
+            // A control cell's control (084's header panel) is drawn and hosted over the whole area, not written as text
+            if (baseCell is DataGridViewControlCell controlCell)
+            {
+                e.Graphics.SetClip(Rectangle.Intersect(bounds, DisplayRectangle));
+                controlCell.PaintContent(e.Graphics, bounds, style, selected);
+                e.Graphics.Restore(state);
+                e.Handled = true;
+                return;
+            }
             var text = baseCell.FormattedValue?.ToString() ?? "";
             var flags = span.Alignment.ToTextFormatFlags(RightToLeft == RightToLeft.Yes, style.WrapMode);
             var textRect = new Rectangle(bounds.X + style.Padding.Left + 2, bounds.Y + style.Padding.Top + 1, bounds.Width - style.Padding.Horizontal - 4, bounds.Height - style.Padding.Vertical - 2);
