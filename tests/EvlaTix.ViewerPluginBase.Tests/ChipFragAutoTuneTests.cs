@@ -144,6 +144,99 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(ChipFragAutoTuneState.Ready, seq.CloneTuneProgress().State);
         }
 
+        /// <summary>
+        /// The wizard opened from its menu item on its machine step, mc-001 picked and its processes of October 2026 searched
+        /// (the sample's cut of 2026/10/20 08:00)
+        /// </summary>
+        (EvlaTix.ChipFragParamAutoTunePlugin.Forms.ChipFragAutoTuneForm form, Control mcStep) OpenedFromMenuOnMcOnesProcesses()
+        {
+            EvlaTix.ChipFragParamAutoTunePlugin.Forms.ChipFragAutoTuneForm form = null;
+            Viewer.Setup(x => x.AddChildForm(Moq.It.IsAny<Form>())).Callback<Form>(f => { form = (EvlaTix.ChipFragParamAutoTunePlugin.Forms.ChipFragAutoTuneForm)f; f.Size = new System.Drawing.Size(1000, 760); f.Show(); });
+            Viewer.Setup(x => x.DisableAppMenuIds).Returns(new List<string>().AsReadOnly());
+            Viewer.Setup(x => x.ServerInfo).Returns(new ServerInfo { AccessableMcExists = true });
+            Viewer.Setup(x => x.DocPath).Returns(DataDir);
+            Viewer.Setup(x => x.DbManager.GetMcList(false, true, false, false)).Returns(() => Service.GetMcInfos(false, true, false, false).ToMachineInfos());
+            new ViewerPlugin().GetMenuItems().Single().Action();
+            Application.DoEvents();
+            var mcStep = Find<EvlaTix.KMVL.ChipFragmentationPrgs.Ctrls.McSelectCtrlForChip>(form).Single();
+            Play(() => Click(mcStep, "btnSelectMc"), (Is<EvlaTix.KMLib.Forms.McSelectForm>(), f =>
+            {
+                ((EvlaTix.KMLib.Forms.McSelectForm)f).View.SetSelectedValues(Service.GetMcInfos(false, true, false, false).ToMachineInfos().Where(x => x.McId == "mc-001"));
+                Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+            }));
+            Named<DateTimePicker>(mcStep, "dtpStart").Value = new DateTime(2026, 10, 1);
+            Named<DateTimePicker>(mcStep, "dtpEnd").Value = new DateTime(2026, 10, 31);
+            mcStep.ValidateChildren();
+            Click(mcStep, "btnSearchProcessList");
+            Application.DoEvents();
+            return (form, mcStep);
+        }
+
+        [Fact]
+        public void The_machine_steps_process_list_is_painted_with_its_processes()
+        {
+            var (form, mcStep) = OpenedFromMenuOnMcOnesProcesses();
+            using (form)
+            {
+                var grid = Named<DataGridView>(mcStep, "dgvProcessList");
+                grid.Refresh();
+                // the row's cells as the screen shows them: the part name's has dark text pixels on its light background
+                var cell = grid.GetCellDisplayRectangle(grid.Columns["clmPartsName"].Index, 0, false);
+                using (var shown = new System.Drawing.Bitmap(cell.Width, cell.Height))
+                {
+                    using (var g = System.Drawing.Graphics.FromImage(shown)) g.CopyFromScreen(grid.PointToScreen(cell.Location), System.Drawing.Point.Empty, cell.Size);
+                    Assert.Equal("Rail", grid.Rows[0].Cells["clmPartsName"].Value);
+                    Assert.Contains(Enumerable.Range(2, cell.Height - 4), y => Enumerable.Range(2, cell.Width - 4).Any(x => shown.GetPixel(x, y).GetBrightness() < 0.4f));
+                }
+                form.Close();
+            }
+        }
+
+        [Fact]
+        public void From_the_menu_a_process_and_a_condition_picked_give_the_result_and_a_tune_started_on_the_server()
+        {
+            var (form, mcStep) = OpenedFromMenuOnMcOnesProcesses();
+            var messages = new List<string>();
+            using (form)
+            using (var answer = new System.Windows.Forms.Timer { Interval = 200 })
+            {
+                // the message boxes on the way are answered with their first button (OK)
+                answer.Tick += (s, e) => { foreach (var box in Application.OpenForms.OfType<Ralvero.Common.UI.IMsgBoxForm>().ToList()) { messages.Add(MessageOf((Form)box)); box.ClickFirstButton(); } };
+                answer.Start();
+                var frame = Named<Ralvero.Common.UI.NavigationFrame>(form, "navigationFrame");
+                Control Page() => frame.CurrentPage;
+                void Next()
+                {
+                    var page = Page();
+                    Click(form, "btnNext");
+                    var until = DateTime.Now.AddSeconds(20);
+                    while (Page() == page && DateTime.Now < until) { Application.DoEvents(); Thread.Sleep(20); }
+                    Assert.True(Page() != page, string.Join(" / ", messages));
+                }
+                Named<DataGridView>(mcStep, "dgvProcessList").Rows[0].Selected = true;
+                Next();
+                var condStep = Assert.IsType<EvlaTix.ChipFragParamAutoTunePlugin.Ctrls.SetConditionCtrl>(Page());
+                // the user picks block 2 (G01 X50. F200) on the cut's program and sets the tune's condition in its grid
+                Named<EvlaTix.KMVL.Ctrls.PrgSpanSelectCtrl>(condStep, "spanSelect").SelectTargetSpan(form.Seq.CurrentResult.TargetPathResult.PrgSpans[1]);
+                var cond = condStep.Condition;
+                (cond.FeedUnit, cond.RotationType, cond.FreqRate, cond.PointsPerCycle, cond.TuneMacroNo, cond.AutoTuneMacroVarNo1ForEndTune, cond.AutoTuneMacroVarNo2ForEndWait, cond.AirSwingWidth)
+                    = (FeedUnitType.PerMin, RotationType.Rpm, FreqRateType.V1_5, 7, 12, 600, 601, 0.05);
+                Next();
+                Assert.IsType<EvlaTix.ChipFragParamAutoTunePlugin.Ctrls.ResultCtrl>(Page());
+                Next();
+                Next();
+                var tuneStep = Assert.IsType<EvlaTix.ChipFragParamAutoTunePlugin.Ctrls.AutoTuneExecuteCtrl>(Page());
+                Click(tuneStep, "btnStart");
+                Application.DoEvents();
+                var started = form.Seq.CloneTuneProgress();
+                Assert.Equal(ChipFragAutoTuneState.StartWaiting, started.State);
+                Assert.Equal(("mc-001", 0.05), (Service.GetChipFragAutoTuneProgressInfo(started.Id).McId, Service.GetChipFragAutoTuneProgressInfo(started.Id).TargetAirSwingWidth));
+                Seq = form.Seq;
+                Seq.AbortTune();
+                form.Close();
+            }
+        }
+
         [Fact]
         public void The_viewers_hook_opens_the_wizard_on_its_machine_step()
         {

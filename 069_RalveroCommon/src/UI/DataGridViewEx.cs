@@ -202,8 +202,8 @@ namespace Ralvero.Common.UI
                     PaintSpan(e, key.Value, _spans[key.Value]);
                     return;
                 }
-                // Mono draws no text in a cell lower than its font's line and 4 pixels (and sizes no row to that): such a text cell's text is drawn here.
-                if (Type.GetType("Mono.Runtime") != null && this[e.ColumnIndex, e.RowIndex] is DataGridViewTextBoxCell && e.CellBounds.Height < e.CellStyle.Font.Height + 4)
+                // Mono draws no text in a cell lower than its font's line and 5 pixels (its AutoResizeRows sizes a row to the line and 4, as 033's process list): such a text cell's text is drawn here.
+                if (Type.GetType("Mono.Runtime") != null && this[e.ColumnIndex, e.RowIndex] is DataGridViewTextBoxCell && e.CellBounds.Height < e.CellStyle.Font.Height + 5)
                 {
                     bool selected = (e.State & DataGridViewElementStates.Selected) != 0;
                     e.Paint(e.ClipBounds, e.PaintParts & ~DataGridViewPaintParts.ContentForeground);
