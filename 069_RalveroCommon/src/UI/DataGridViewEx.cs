@@ -202,8 +202,8 @@ namespace Ralvero.Common.UI
                     PaintSpan(e, key.Value, _spans[key.Value]);
                     return;
                 }
-                // Mono draws no text in a cell lower than its font's line and 4 pixels (and sizes no row to that): such a text cell's text is drawn here.
-                if (Type.GetType("Mono.Runtime") != null && this[e.ColumnIndex, e.RowIndex] is DataGridViewTextBoxCell && e.CellBounds.Height < e.CellStyle.Font.Height + 4)
+                // Mono draws no text in a cell lower than its font's line and 5 pixels (its AutoResizeRows sizes a row to the line and 4, as 033's process list): such a text cell's text is drawn here.
+                if (Type.GetType("Mono.Runtime") != null && this[e.ColumnIndex, e.RowIndex] is DataGridViewTextBoxCell && e.CellBounds.Height < e.CellStyle.Font.Height + 5)
                 {
                     bool selected = (e.State & DataGridViewElementStates.Selected) != 0;
                     e.Paint(e.ClipBounds, e.PaintParts & ~DataGridViewPaintParts.ContentForeground);
@@ -231,6 +231,15 @@ namespace Ralvero.Common.UI
             {
                 e.Graphics.DrawLine(pen, bounds.Left, bounds.Bottom - 1, bounds.Right - 1, bounds.Bottom - 1);
                 e.Graphics.DrawLine(pen, bounds.Right - 1, bounds.Top, bounds.Right - 1, bounds.Bottom - 1);
+            }
+            // A control cell's control (084's header panel) is drawn and hosted over the whole area, not written as text
+            if (baseCell is DataGridViewControlCell controlCell)
+            {
+                e.Graphics.SetClip(Rectangle.Intersect(bounds, DisplayRectangle));
+                controlCell.PaintContent(e.Graphics, bounds, style, selected);
+                e.Graphics.Restore(state);
+                e.Handled = true;
+                return;
             }
             var text = baseCell.FormattedValue?.ToString() ?? "";
             var flags = span.Alignment.ToTextFormatFlags(RightToLeft == RightToLeft.Yes, style.WrapMode);
