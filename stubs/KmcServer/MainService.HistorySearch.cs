@@ -180,7 +180,7 @@ namespace KmcServer
         };
 
         /// <summary>
-        /// The rows of file (records of T) within the condition's date range on dateProperty (none: every date) whose
+        /// The rows of file (records of T) within the condition's date range on dateProperty (its last day whole; none: every date) whose
         /// machine the session's user sees (every machine when allMachines), filtered (also by where), sorted and paged
         /// as the type comment says.
         /// </summary>
@@ -196,7 +196,7 @@ namespace KmcServer
                 var from = (DateTime)Member(condition, "FromDate");
                 var to = (DateTime)Member(condition, "ToDate");
                 var dateProp = Property(typeof(T), dateProperty, file);
-                q = q.Where(x => DateOf(dateProp.GetValue(x)) is DateTime d && d >= from && d <= to);
+                q = q.Where(x => DateOf(dateProp.GetValue(x)) is DateTime d && d >= from && d < to.Date.AddDays(1));
             }
             q = q.Where(x => Passes(condition, x) && (where == null || where(x)));
             var sortProp = typeof(T).GetProperty((string)Member(condition, "SortColumn") ?? "") ?? (dateProperty == null ? null : typeof(T).GetProperty(dateProperty));

@@ -90,6 +90,31 @@ namespace EvlaTix.KMV.Tests
         }
 
         [Fact]
+        public void The_graph_tab_switches_to_Pareto_and_keeps_a_chosen_Y()
+        {
+            var form = OpenFromMenu(MessageType.Alarm);
+            form.BeginSearch();
+            form.tab.SelectedIndex = 1;
+            Application.DoEvents();
+            ComboBox Combo(string name) => (ComboBox)form.graph.Controls.Find(name, true).Single();
+            void Pick(ComboBox cbo, string text) { cbo.SelectedIndex = cbo.Items.Cast<object>().ToList().FindIndex(x => x.ToString() == text); Application.DoEvents(); }
+            var chart = (Steema.TeeChart.TChart)typeof(HistoryDataSearchGraph).GetField("graph", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).GetValue(form.graph);
+
+            // Pareto: the alarms counted per number (1001 twice, 2005 once)
+            Pick(Combo("cboGraphType"), GraphType.Pareto.Name());
+            Assert.Equal(Program.ResStr.Get("CuttingCondGraphCtrl", 17), Combo("cboDataY").Text);
+            Assert.Contains(chart.Series.Cast<Steema.TeeChart.Styles.Series>(), x => x.Count == 2);
+
+            // Scatter, then a Y other than the first: it stays chosen and names the axis
+            Pick(Combo("cboGraphType"), GraphType.Point.Name());
+            var y = Combo("cboDataY").Items.Cast<object>().Last().ToString();
+            Pick(Combo("cboDataY"), y);
+            Assert.Equal(y, Combo("cboDataY").Text);
+            Assert.StartsWith(y, chart.Axes.Left.Title.Text);
+            form.Close();
+        }
+
+        [Fact]
         public void The_column_visibility_dialog_hides_a_column_and_the_next_start_keeps_it_hidden()
         {
             var form = OpenFromMenu(MessageType.Alarm);
@@ -242,6 +267,33 @@ namespace EvlaTix.KMV.Tests
             var cells = seq.CreateData();
             Assert.Equal(4, cells.Max(x => x.Row));
             Assert.Contains(cells, x => Equals(x.Value, "W-2001"));
+        }
+    }
+
+    /// <summary>The history data search of a fresh viewer: its default range, today to today</summary>
+    public class HistoryDataSearchDefaultRangeTests : IClassFixture<ServerFixture>
+    {
+        readonly ServerFixture Fx;
+
+        public HistoryDataSearchDefaultRangeTests(ServerFixture fx)
+        {
+            Fx = fx;
+        }
+
+        [Fact]
+        public void The_default_range_finds_an_alarm_of_today_after_midnight()
+        {
+            var at = DateTime.Today.AddMinutes(30);
+            File.AppendAllText(Path.Combine(Fx.Root, "server", "alarms.csv"),
+                $"mc-001,{at:yyyy-MM-ddTHH:mm:ss},{at.AddMinutes(1):yyyy-MM-ddTHH:mm:ss},3003,Tool breakage,W-1009,P-10,Bracket,Rough,O1000{string.Concat(Enumerable.Repeat(",0", 19))}\n");
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == HistoryDataSearchForm.MenuIdOf(MessageType.Alarm)).Action();
+            var form = Application.OpenForms.OfType<HistoryDataSearchForm>().Last();
+            form.BeginSearch();
+
+            Assert.Equal(new[] { at }, form.Rows.Cast<AlarmColumns>().Select(x => x.AlarmStartDate).ToArray());
+            form.Close();
         }
     }
 }

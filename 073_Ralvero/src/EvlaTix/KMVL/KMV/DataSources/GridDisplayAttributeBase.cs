@@ -70,7 +70,7 @@ namespace EvlaTix.KMV.DataSources
         public virtual void Dispose() { }
     }
 
-    /// <summary>A column a graph of grid rows draws</summary>
+    /// <summary>A column a graph of grid rows draws; two items are equal when their settings values are</summary>
     public class GraphItemInfo
     {
         public string ColumnName { get; set; } = "";
@@ -87,6 +87,9 @@ namespace EvlaTix.KMV.DataSources
 
         /// <summary>The item as a settings value (column name, text, unit, order, tab-separated)</summary>
         public string GetSerializedStr() => string.Join("\t", ColumnName ?? "", Text ?? "", Unit ?? "", Order.ToString(), Type?.AssemblyQualifiedName ?? "");
+
+        public override bool Equals(object obj) => obj is GraphItemInfo other && other.GetSerializedStr() == GetSerializedStr();
+        public override int GetHashCode() => GetSerializedStr().GetHashCode();
 
         /// <summary>The item a settings value holds</summary>
         public static GraphItemInfo Parse(string str)
