@@ -85,6 +85,24 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_range_of_one_day_lists_its_run_with_its_running_time()
+        {
+            var config = November();
+            config.BeginDate = config.EndDate = new DateTime(2026, 11, 2);
+            config.SelectedBeginDate = new DateTime(2026, 11, 2, 8, 0, 0);
+            List<(string, string)> rows = null;
+            Play(() => new ViewerPlugin().ShowCutResultOverlay(config),
+                (Drawn, f =>
+                {
+                    rows = Named<DataGridView>(f, "dgvProcessEnd").Rows.Cast<DataGridViewRow>().Select(r => (((DateTime)r.Cells[1].Value).ToString("MM-dd HH:mm"), r.Cells[3].FormattedValue.ToString())).ToList();
+                    f.Close();
+                }));
+
+            // the run of 2 November: 5 minutes, 30 seconds of them paused
+            Assert.Equal(new[] { ("11-02 08:00", "4.500") }, rows);
+        }
+
+        [Fact]
         public void The_menu_item_opens_the_screen_for_the_last_month()
         {
             var item = new ViewerPlugin().GetMenuItems().Single();
