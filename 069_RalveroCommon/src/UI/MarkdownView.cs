@@ -44,8 +44,8 @@ namespace Ralvero.Common.UI
                 base.Text = value;
                 // A new converter is made on each change; AutoNewLines turns single line breaks in
                 // the text into HTML line breaks.
-                var md = new MarkdownSharp.Markdown();
-                md.AutoNewLines = true;
+                // (MarkdownSharp 1.13.0 takes its options when it is made.)
+                var md = new MarkdownSharp.Markdown(new MarkdownSharp.MarkdownOptions { AutoNewLines = true });
                 HtmlText = md.Transform(value);
                 Draw();
             }
