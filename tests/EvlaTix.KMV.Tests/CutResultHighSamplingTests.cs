@@ -35,7 +35,7 @@ namespace EvlaTix.KMV.Tests
         }
 
         /// <summary>Runs open; each modal window on top is handed to the next step that takes it</summary>
-        static void Answer(Action open, params (Func<Form, bool> isIt, Action<Form> act)[] steps)
+        internal static void Answer(Action open, params (Func<Form, bool> isIt, Action<Form> act)[] steps)
         {
             var left = new Queue<(Func<Form, bool> isIt, Action<Form> act)>(steps);
             var timer = new Timer { Interval = 200 };
@@ -57,7 +57,7 @@ namespace EvlaTix.KMV.Tests
         static IEnumerable<T> Find<T>(Control c) => c.Controls.Cast<Control>().SelectMany(x => (x is T t ? new[] { t } : new T[0]).Concat(Find<T>(x)));
 
         /// <summary>Mono's save dialog: the file's path typed as its name, then «Save»</summary>
-        static (Func<Form, bool>, Action<Form>) SaveAs(string file) => (x => x.GetType().Name == "DialogForm", f =>
+        internal static (Func<Form, bool>, Action<Form>) SaveAs(string file) => (x => x.GetType().Name == "DialogForm", f =>
         {
             Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
             Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();

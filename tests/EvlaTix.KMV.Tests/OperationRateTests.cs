@@ -1,12 +1,14 @@
 using System;
 using System.Collections.Generic;
 using System.Drawing;
+using System.IO;
 using System.Linq;
 using System.Windows.Forms;
 using EvlaTix.KMLib;
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.OperationRates;
 using GalleVio.AzureDb;
+using OfficeOpenXml;
 using Xunit;
 
 namespace EvlaTix.KMV.Tests
@@ -68,6 +70,28 @@ namespace EvlaTix.KMV.Tests
             Assert.Equal((0.3, 0.5), (stored.Lower, stored.Upper));
             Assert.Equal(Color.FromArgb(255, 120, 120), OperationRateThresholdMixIn.GetThreshold(OperationRateValueType.RunningTimeRate).GetColor(7 / 24d, OperationRateValueType.RunningTimeRate, false));
             Assert.Equal(Color.FromArgb(146, 208, 80), OperationRateThresholdMixIn.GetThreshold(OperationRateValueType.RunningTimeRate).GetColor(13 / 24d, OperationRateValueType.RunningTimeRate, false));
+            form.Close();
+        }
+
+        [Fact]
+        public void The_operating_status_Excel_writes_a_named_sheet_per_value_type_with_the_energy_and_PM1_sheets()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            Program.EditedConfig.RunningTimeRateReportSearchConfig.SelectedMcIdList = new List<string> { "mc-001", "mc-002" };
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == OperationRateForm.GetMenuId()).Action();
+            var form = Application.OpenForms.OfType<OperationRateForm>().Last();
+            var grid = Find<DataGridView>(form, "dgvReport");
+            Pump(() => grid.Rows.Count > 2);
+            var file = Path.Combine(Path.GetTempPath(), $"OperatingRatio{Guid.NewGuid():N}.xlsx");
+            CutResultHighSamplingTests.Answer(() => Find<Button>(form, "btnExcelOut").PerformClick(), CutResultHighSamplingTests.SaveAs(file));
+            using (var book = new ExcelPackage(new FileInfo(file)))
+            {
+                var sheets = book.Workbook.Worksheets.Select(x => x.Name).ToList();
+                Assert.Contains(OperationRateValueType.SumEnergy.Name(), sheets);
+                Assert.Contains(OperationRateValueType.StagnationPm1Avg.Name(), sheets);
+                Assert.Equal(Find<ComboBox>(form, "cboValueType").Items.Count, sheets.Count);
+            }
             form.Close();
         }
 
