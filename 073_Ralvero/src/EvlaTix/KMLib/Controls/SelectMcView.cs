@@ -21,7 +21,7 @@ namespace EvlaTix.KMLib.Controls
     {
         private readonly TreeView tvItems = new TreeView { Dock = DockStyle.Fill, HideSelection = false };
         private readonly ComboBox cboMajor = new ComboBox { Dock = DockStyle.Top, DropDownStyle = ComboBoxStyle.DropDownList };
-        private readonly CheckBox chkAll = new CheckBox { Dock = DockStyle.Top, Text = "すべて選択", Height = 24 };
+        private readonly CheckBox chkAll = new CheckBox { Dock = DockStyle.Top, Text = Ralvero.Common.ResString.GetStr("DataGridViewEx", 5), Height = 24 };
         private readonly Label lblCount = new Label { Dock = DockStyle.Bottom, Height = 20, TextAlign = ContentAlignment.MiddleRight };
         private List<MachineInfo> _mcs = new List<MachineInfo>();
         private object _items;
