@@ -44,9 +44,11 @@ namespace EvlaTix.KMV.Tests
             search.BeginSearch();
             var items = (List<KmSelectFormItem<System.Action>>)typeof(HistoryDataMenu).GetMethod("MessageActions", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic)
                 .Invoke(search.CreateMenu(search.Rows.First()), new object[] { MessageType.Alarm });
+            Assert.All(items, x => Assert.NotEmpty(x.Name));
             items.Single(x => x.Name == Program.ResStr.Get("HistoryDataMenu", 54)).Value();
             var form = Application.OpenForms.OfType<Alarm3dForm>().Last();
             Application.DoEvents();
+            Assert.Equal(Program.ResStr.Get("HistoryDataMenu", 54), form.Text);
             return (search, form);
         }
 

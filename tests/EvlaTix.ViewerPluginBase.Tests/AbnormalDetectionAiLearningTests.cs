@@ -117,6 +117,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // Start: «Process»; the machine page opens the machine picker once it is shown
             Play(() => { frame = Show(seq, new StartPage()); Click(frame.CurrentPage, "btnProcess"); Pump(() => seq.SearchConfig.McId != ""); }, PickMc("mc-001"));
             var mcPage = Assert.IsType<McAndDatePage>(frame.CurrentPage);
+            Assert.Equal(new[] { "Machine", "Period", "~" }, new[] { "label1", "label3", "label5" }.Select(x => Named<Control>(mcPage, x).Text));
             Named<DateTimePicker>(mcPage, "dtmBegin").Value = new DateTime(2026, 11, 1);
             Named<DateTimePicker>(mcPage, "dtmEnd").Value = new DateTime(2026, 12, 31);
             mcPage.GoForward();
@@ -154,6 +155,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Pump(() => !seq.Result.ValueRefreshing);  // the values are read in the background
             Assert.Equal(new[] { 60, 72 }, seq.Result.Items.Select(x => x.Xs.Count));
             var grid = Named<DataGridView>(grouping, "dgvItems");
+            Assert.StartsWith("Normal (", grid.Columns["colOk"].HeaderText);
             ClickCell(grid, grid.Rows.Cast<DataGridViewRow>().Single(x => ((LearningItemForViewer)x.Tag).ProcessEnd.StartDate.Month == 12).Index, "colNg");
             Assert.Equal("OK mc-001_20261102080000 NG mc-001_20261201073000", Groups(seq.Config));
             Next(frame);

@@ -114,6 +114,8 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Click(f, "btnLimitLineView");
             }), (Is<LimitLineForm>(), f =>
             {
+                // Each condition's label over its own box (label5 over Kc, label6 over Kr)
+                Assert.Equal(("Specific cutting force [MPa]", "Min division"), (Named<Control>(f, "label5").Text, Named<Control>(f, "label4").Text));
                 Click(f, "btnCalcGraphData");
                 points = Named<Ralvero.Common.UI.TChartEx>(f, "gLimitLine").Series.Cast<Steema.TeeChart.Styles.Series>().Sum(x => x.Count);
                 f.Parent.FindForm().Close();
