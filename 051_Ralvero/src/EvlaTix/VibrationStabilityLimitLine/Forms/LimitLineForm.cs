@@ -143,15 +143,15 @@ namespace EvlaTix.VibrationStabilityLimitLine.Forms
             // リソース系
             btnCancel.Text = ResStr(13); //キャンセル
             btnCalcGraphData.Text = ResStr(14); //計算
-            label6.Text = ResStr(15); //（SpecificCuttingForce）比切削抵抗
+            label6.Text = ResStr(15); //接線方向切削抵抗に対する半径方向の比
             btnSelectSpCutForce.Text = ResStr(16); //選択
-            label5.Text = ResStr(17); //（MinDivision）最小分割数
-            label4.Text = ResStr(18); //（MaxTimes）最大反復回数
-            label3.Text = ResStr(19); //（CutterCount）切り刃数
-            label2.Text = ResStr(20); //（CutEndAngle）切り終わり角
-            label1.Text = ResStr(21); //（CutStartAngle）切り始め角
-            label12.Text = ResStr(22); //（ComplianceRangeMax）コンプライアンスの範囲（Max）
-            label10.Text = ResStr(23); //（ComplianceRangeMin）コンプライアンスの範囲（MIN）
+            label5.Text = ResStr(17); //比切削抵抗[MPa]
+            label4.Text = ResStr(18); //最小分割数
+            label3.Text = ResStr(19); //最大次数
+            label2.Text = ResStr(20); //刃数
+            label1.Text = ResStr(21); //切削終了角度[rad]
+            label12.Text = ResStr(22); //切削開始角度[rad]
+            label10.Text = ResStr(23); //コンプライアンス解析範囲[Hz]
             caption2.Text = ResStr(24); //条件
 
             clmProcessName.HeaderText = ResStr(25); //工程名
