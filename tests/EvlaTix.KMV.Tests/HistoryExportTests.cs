@@ -81,8 +81,29 @@ namespace EvlaTix.KMV.Tests
             config.OutputDirectory = Dir;
             config.Custom.Enabled = false;
             // Last written yesterday at midnight: due since today's, the search starts from then
-            config.Infos[HistoryExportType.Alarm].Enabled = true;
             config.Infos[HistoryExportType.Alarm].OutPutTime = DateTime.Today.AddDays(-1);
+            // Plays the user: «Alarm history» ticked with the mouse in the dialog of the menu's item, then OK
+            var timer = new System.Windows.Forms.Timer { Interval = 100 };
+            timer.Tick += (s, e) =>
+            {
+                var dialog = Application.OpenForms.OfType<Forms.HistoryExportForm>().FirstOrDefault(x => x.Visible);
+                if (dialog == null) return;
+                timer.Stop();
+                var grid = (DataGridView)dialog.Controls.Find("pnlNormalExport", true).Single().Controls.Find("dgvData", true).Single();
+                var at = grid.GetCellDisplayRectangle(0, HistoryExportTypeMixin.GetAll().IndexOf(HistoryExportType.Alarm), false);
+                var click = new MouseEventArgs(MouseButtons.Left, 1, at.X + at.Width / 2, at.Y + at.Height / 2, 0);
+                grid.Focus();
+                foreach (var name in new[] { "OnMouseDown", "OnClick", "OnMouseClick", "OnMouseUp" })
+                    typeof(Control).GetMethod(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(grid, new object[] { click });
+                // OK clicked takes the focus from the grid first
+                var ok = (Button)dialog.Controls.Find("btnOk", true).Single();
+                ok.Focus();
+                ok.PerformClick();
+            };
+            timer.Start();
+            new Forms.MenuForm().GetMenuItems().Single(x => x.MenuId == "HistoryExport").Action();
+            timer.Dispose();
+            Assert.Contains("Enabled=1", File.ReadAllText(Path.Combine(Program.AppDataPath, "HistoryExport.ini")));
             var file = Path.Combine(Dir, "AlarmHistory.xlsx");
 
             WaitFor(() => File.Exists(file) && Program.HistoryExportDb.GetAll().Any(x => x.OutputFileName == "AlarmHistory.xlsx"));
@@ -150,8 +171,9 @@ namespace EvlaTix.KMV.Tests
             var file = Path.Combine(Fx.Root, "server", "usage_histories.csv");
             var before = File.Exists(file) ? File.ReadAllLines(file).Length : 0;
             Program.Service.SearchDwhAlarm(new GalleVio.AzureDb.SearchConditions.AlarmSearchCondition { McIdFilterEnabled = true, SelectedMcIdList = { "mc-002" } });
-            var form = new Forms.HistoryExportForm { Config = Program.HistoryExportConfig };
-            form.Show();
+            HistoryDataSearchTests.ShowMainForm();
+            Skin.ProgressDisable(() => new Forms.MenuForm().GetMenuItems().Single(x => x.MenuId == "McInfoView").Action());
+            var form = Application.OpenForms.OfType<Forms.McInfoViewForm>().Last();
             Application.DoEvents();
             form.Close();
 

@@ -132,7 +132,10 @@ namespace Ralvero.Common.UI
 
                         // RefreshEdit pushes the new value into an active editing control, so the
                         // glyph shows the change straight away (Mono's throws when the grid has none).
+                        // Mono's edit of this cell, begun by the mouse, would put its old value back
+                        // when the grid is left: its editing value takes the new one.
                         if (this.DataGridView.EditingControl != null) this.DataGridView.RefreshEdit();
+                        else if (this.IsInEditMode) this.EditingCellFormattedValue = this.Value;
                     }
                 }
             }
