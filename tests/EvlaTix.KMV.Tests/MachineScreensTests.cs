@@ -38,12 +38,16 @@ namespace EvlaTix.KMV.Tests
 
             // Plays the user in the welder dialog: an empty wire name gives its message, then a new one is taken
             string refused = null;
+            var okShown = false;
             var timer = new Timer { Interval = 100 };
             timer.Tick += (s, e) =>
             {
                 var dialog = Application.OpenForms.OfType<WelderInfoEditForm>().FirstOrDefault(x => x.Visible);
                 if (dialog == null) return;
                 timer.Stop();
+                // The dialog opens at its size: its OK lies within it
+                var ok = Find<Button>(dialog, "btnOk");
+                okShown = ok.Width > 0 && dialog.ClientRectangle.Contains(dialog.RectangleToClient(ok.RectangleToScreen(ok.ClientRectangle)));
                 Assert.Equal("YM-26", Find<TextBox>(dialog, "txtWireName").Text);
                 Find<TextBox>(dialog, "txtWireName").Text = "";
                 try { Find<Button>(dialog, "btnOk").PerformClick(); }
@@ -57,6 +61,7 @@ namespace EvlaTix.KMV.Tests
             timer.Dispose();
             form.Close();
 
+            Assert.True(okShown);
             Assert.Contains(GalleVio.PipeApp.ResStr.Get("MachineInfoKey", 2), refused);
             var stored = Program.Service.GetAllMcInfosAndFullAccessMcIds().myCompany.Single(x => x.McId == "mc-003");
             Assert.Equal(("YM-28", "DP-400", "TR-350"), (stored.WireName, stored.WeldingPowerSupply, stored.TorchName));
