@@ -33,7 +33,8 @@ namespace EvlaTix.KMLib.Forms
 
         protected MdiChildFormBase()
         {
-            ExInfo = new FormExtensionInfo(this);
+            // Every screen's use is recorded (the screens set only their Japanese title)
+            ExInfo = new FormExtensionInfo(this) { UsageHistorySupport = true };
             SuspendLayout();
             pnlMain = new Panel { Dock = DockStyle.Fill, Name = "pnlMain" };
             pnlBottom = new Panel { Dock = DockStyle.Bottom, Name = "pnlBottom", Height = 0 };
