@@ -105,6 +105,8 @@ namespace EvlaTix.KMV.Tests
 
             Fx.Start();
             Assert.True(Program.Service.IsConnected);
+            // The plug-ins get the login id in the first session too
+            Assert.Equal("admin", new ViewerForPlugin().LoginId);
             var ids = new MenuForm().GetMenuItems().Select(x => x.MenuId).ToList();
             Assert.Contains("EdgeDeviceStatusPlugin", ids);
             Assert.Contains("Config", ids);

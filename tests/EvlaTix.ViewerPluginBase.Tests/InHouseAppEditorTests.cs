@@ -46,14 +46,24 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Host = KmcServer.Program.Open(address, new DataStore(DataDir));
             Service.Init("admin", "admin123", address);
             Viewer.Setup(x => x.Service).Returns(Service);
-            Viewer.Setup(x => x.LoginId).Returns("admin");
+            LogInViewer(Viewer, DataDir, address);
             KMVL.Program.Viewer = Viewer.Object;
             ResString.Language = "EN";
+        }
+
+        /// <summary>The viewer's start as far as its login, as its login dialog logs in; the mock's LoginId is the viewer's own</summary>
+        internal static void LogInViewer(Mock<IViewer> viewer, string root, string address)
+        {
+            KMV.Program.SetPaths(root);
+            Assert.False(KMV.Program.Start(() => { KMV.Program.Login("admin", "admin123", address); return false; }));
+            var own = new KMV.ViewerForPlugin();
+            viewer.Setup(x => x.LoginId).Returns(() => own.LoginId);
         }
 
         public virtual void Dispose()
         {
             KMVL.Program.Viewer = null;
+            KMV.Program.Service.Dispose();
             Service.Dispose();
             Host.Close();
             Directory.Delete(DataDir, true);

@@ -19,6 +19,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public readonly string DataDir = Path.Combine(Path.GetTempPath(), "vpb-" + Guid.NewGuid().ToString("N"));
         public readonly WebService Service = new WebService();
         public readonly Mock<IViewer> Viewer = new Mock<IViewer>();
+        public readonly string Address;
         readonly System.ServiceModel.ServiceHost Host;
 
         public StandInServer()
@@ -28,7 +29,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 File.Copy(f, Path.Combine(DataDir, Path.GetFileName(f)));
             var listener = new TcpListener(IPAddress.Loopback, 0);
             listener.Start();
-            var address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;
+            var address = Address = "http://127.0.0.1:" + ((IPEndPoint)listener.LocalEndpoint).Port;
             listener.Stop();
             Host = KmcServer.Program.Open(address, new DataStore(DataDir));
             Service.Init("admin", "admin123", address);

@@ -30,7 +30,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var viewer = new Mock<IViewer>();
             viewer.Setup(x => x.Service).Returns(Service);
             viewer.Setup(x => x.ServerInfo).Returns(() => Service.ServerInfo);
-            viewer.Setup(x => x.LoginId).Returns("admin");
+            PluginJobTest.LogInViewer(viewer, DataDir, Server.Address);
             viewer.Setup(x => x.GetMachineInfos(false)).Returns(() =>
             {
                 var mcs = new MachineInfos { Service = Service };
@@ -44,6 +44,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
         public void Dispose()
         {
             KMVL.Program.Viewer = null;
+            KMV.Program.Service.Dispose();
             Server.Dispose();
         }
 

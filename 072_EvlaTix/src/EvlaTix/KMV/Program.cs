@@ -167,7 +167,8 @@ namespace EvlaTix.KMV
                 Division = app.Division, PersonalName = app.PersonalName, UserMailAddress = app.UserMailAddress,
             };
             Service.Init(user, password, address, "", info, EditedConfig.ViewerId);
-            EditedConfig.App.LastLoginId = user;
+            // LoginId reads the settings as read at the start, so the id is set there as well as in the edited copy
+            Config.App.LastLoginId = EditedConfig.App.LastLoginId = user;
             EditedConfig.App.SetPasswd(password);
         }
 
