@@ -56,6 +56,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
         {
             KMV.Program.SetPaths(root);
             Assert.False(KMV.Program.Start(() => { KMV.Program.Login("admin", "admin123", address); return false; }));
+            // (without the start's error box for a window's exception: the tests take those themselves)
+            Application.ThreadException -= (System.Threading.ThreadExceptionEventHandler)Delegate.CreateDelegate(typeof(System.Threading.ThreadExceptionEventHandler),
+                typeof(KMV.Program).GetMethod("ShowThreadException", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Static));
             var own = new KMV.ViewerForPlugin();
             viewer.Setup(x => x.LoginId).Returns(() => own.LoginId);
         }
