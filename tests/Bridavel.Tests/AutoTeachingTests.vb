@@ -48,6 +48,8 @@ Public Class AutoTeachingTests
                                                        With frmAutoJobList.Instance
                                                            .Show()
                                                            .txtFolder.Text = jobs
+                                                           ' as the folder choice does: the list (kept by the form between tests) read from this folder
+                                                           .RenewGrid()
                                                            .AddUnder.PerformClick()
                                                            For Each row As DataGridViewRow In .VSFlexGrid1.Rows
                                                                gridRows.Add(row.Cells(1).Value & " " & row.Cells(2).Value)

@@ -59,6 +59,8 @@ Public Class KrotsFileTests
                                                        With frmAutoJobList.Instance
                                                            .Show()
                                                            .txtFolder.Text = jobs
+                                                           ' as the folder choice does: the list (kept by the form between tests) read from this folder
+                                                           .RenewGrid()
                                                            .AddUnder.PerformClick()
                                                            ' Mono leaves the windows that the job name dialog's modal loop disabled disabled.
                                                            For Each f As Form In Application.OpenForms
