@@ -150,6 +150,17 @@ namespace EvlaTix.KMV.Tests
         static IEnumerable<Control> AllControls(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(AllControls(x)));
 
         [Fact]
+        public void The_condition_editor_shows_its_captions_from_the_string_table_without_the_designers_marks()
+        {
+            var form = OpenFromMenu(MessageType.Alarm);
+            var captions = AllControls(form.editor).Where(x => x.Visible).Select(x => x.Text).ToList();
+            Assert.Contains("期間", captions);
+            Assert.Contains("アラーム種別", captions);
+            Assert.DoesNotContain(captions, x => x.Contains("||"));
+            form.Close();
+        }
+
+        [Fact]
         public void Excel_output_writes_the_rows_with_their_headers()
         {
             var form = OpenFromMenu(MessageType.ProcessEnd);

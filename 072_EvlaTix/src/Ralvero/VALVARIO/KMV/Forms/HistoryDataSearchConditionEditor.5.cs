@@ -82,6 +82,21 @@ namespace EvlaTix.KMV.Forms
             rbWeekly.Text = ResStr(nameof(rbWeekly));
             rbMonthly.Text = ResStr(nameof(rbMonthly));
 
+            // The other captions still holding the designer's "||…||" text come the same way
+            // (a parent before its children, so a panel's own title box follows it).
+            aiAlarmResultBool.FalseText = ResStr("aiAlarmResultBool_FalseText");
+            aiAlarmResultBool.TrueText = ResStr("aiAlarmResultBool_TrueText");
+            robotBaseBRangeCtrl.UnitStr = ResStr("robotBaseBRangeCtrl_UnitStr");
+            void SetCaptions(Control parent)
+            {
+                foreach (Control ctl in parent.Controls)
+                {
+                    if (ctl.Text.StartsWith("||")) ctl.Text = ResStr(ctl.Name);
+                    SetCaptions(ctl);
+                }
+            }
+            SetCaptions(this);
+
             // The latest-cutting-condition type gets its own labels and lists, and returns before
             // the wire, gas, protruding-length and welding lists are filled, so those lists stay
             // as they were for this type.
