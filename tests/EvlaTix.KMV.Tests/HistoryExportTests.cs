@@ -175,10 +175,11 @@ namespace EvlaTix.KMV.Tests
             Skin.ProgressDisable(() => new Forms.MenuForm().GetMenuItems().Single(x => x.MenuId == "McInfoView").Action());
             var form = Application.OpenForms.OfType<Forms.McInfoViewForm>().Last();
             Application.DoEvents();
+            var title = form.Text;
             form.Close();
 
             WaitFor(() => File.Exists(file) && File.ReadAllLines(file).Length > before);
-            Assert.StartsWith("admin,", File.ReadAllLines(file).Last());
+            Assert.StartsWith("admin," + title + ",", File.ReadAllLines(file).Last());
             var calls = Path.Combine(Fx.Root, "server", "web_api_histories.csv");
             WaitFor(() => File.Exists(calls) && File.ReadAllText(calls).Contains(",Viewer,SearchDwhAlarm,"));
             Assert.Contains(File.ReadAllLines(calls), x => x.StartsWith("admin,Viewer,SearchDwhAlarm,") && x.Contains(",mc-002,True,"));

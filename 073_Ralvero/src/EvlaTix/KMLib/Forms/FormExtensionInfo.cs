@@ -34,8 +34,9 @@ namespace EvlaTix.KMLib.Forms
         /// <summary>Whether the usage history records this form</summary>
         public bool UsageHistorySupport { get; set; }
 
-        /// <summary>The form's title in Japanese (the name under which its use is recorded)</summary>
-        public string TextJp { get; set; } = "";
+        /// <summary>The form's title in Japanese (the name under which its use is recorded); the form's own title when none is set</summary>
+        public string TextJp { get => string.IsNullOrEmpty(_textJp) ? Form.Text : _textJp; set => _textJp = value; }
+        private string _textJp;
 
         public DateTimeOffset LoadDate { get; private set; } = DateTimeOffset.Now;
 
