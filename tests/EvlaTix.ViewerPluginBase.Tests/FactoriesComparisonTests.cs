@@ -70,19 +70,21 @@ namespace EvlaTix.ViewerPluginBase.Tests
         [Fact]
         public void A_click_on_a_factorys_bar_drills_down_to_the_group_picked()
         {
+            // the pick of the group under the factory: its machines. Started before Run's timer, which closes the dialogs it
+            // finds: Mono ticks the timers due together in the order they were started, so a dialog that took longer than
+            // Run's tick to come up (a busy machine) is still answered here, not cancelled there
+            var pick = new Timer { Interval = 30 };
+            pick.Tick += (s, e) =>
+            {
+                var select = Application.OpenForms.OfType<KMLib.Forms.KmSelectForm<GroupType>>().FirstOrDefault(x => x.Visible);
+                if (select == null) return;
+                pick.Stop();
+                select.SelectedValue = GroupType.Machine;
+                typeof(Ralvero.Common.UI.SelectForm<GroupType>).GetMethod("Close", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance, null, new[] { typeof(bool) }, null).Invoke(select, new object[] { true });
+            };
+            pick.Start();
             var shown = Run(new FactoriesComparisonForm(), false, Dialogs, Server.DataDir, form =>
             {
-                // the pick of the group under the factory: its machines
-                var pick = new Timer { Interval = 30 };
-                pick.Tick += (s, e) =>
-                {
-                    var select = Application.OpenForms.OfType<KMLib.Forms.KmSelectForm<GroupType>>().FirstOrDefault(x => x.Visible);
-                    if (select == null) return;
-                    pick.Stop();
-                    select.SelectedValue = GroupType.Machine;
-                    typeof(Ralvero.Common.UI.SelectForm<GroupType>).GetMethod("Close", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance, null, new[] { typeof(bool) }, null).Invoke(select, new object[] { true });
-                };
-                pick.Start();
                 var graph = (Ralvero.Common.UI.TChartEx)form.Controls.Find("graph", true).Single();
                 form.GetType().GetMethod("graph_ClickSeries", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
                     .Invoke(form, new object[] { graph, graph.Series[0], 0, new MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0) });
