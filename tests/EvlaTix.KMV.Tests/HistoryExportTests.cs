@@ -145,7 +145,7 @@ namespace EvlaTix.KMV.Tests
             config.Custom.CustomInfos.Clear();
 
             var rows = ReadSheet(info.OutputPath);
-            Assert.Equal(new[] { "Alarm Content", "No." }, rows[0]);
+            Assert.Equal(new[] { GridDisplayInfo.GetDisplayColumns(typeof(AlarmColumns)).First(x => x.DisplayProperty == nameof(AlarmColumns.AlarmContent)).Header, "No." }, rows[0]);
             Assert.Equal(new[] { "Coolant low|3001", "Tool broken|3002", "Air pressure low|3003" }, rows.Skip(1).Select(x => string.Join("|", x)).ToArray());
         }
 
@@ -160,7 +160,7 @@ namespace EvlaTix.KMV.Tests
             var message = string.Join(" ", box.Controls.OfType<Label>().Select(x => x.Text));
             box.Invoke((Action)box.Close);
 
-            Assert.Contains("The export of Alarm history failed.", message);
+            Assert.Contains(Program.ResStr.Get("HistoryExportSeq", 1).FormatStr(HistoryExportType.Alarm.Name()), message);
             WaitFor(() => Program.ExportSeq.ManualExportItems.Count == 0);
             Assert.False(Directory.Exists(Path.Combine(Dir, "missing")));
         }
