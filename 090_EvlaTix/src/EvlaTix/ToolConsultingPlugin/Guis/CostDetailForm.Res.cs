@@ -6,7 +6,7 @@ namespace EvlaTix.ToolConsultingPlugin.Guis
 		public const int Btn_Add = 1;
 		public const int Btn_Cancel = 2;
 		public const int Btn_Remove = 3;
-		public const int Btn_SetPower = 4;
+		public const int Btn_SetPower = 46;  // 4 is the read-only form's close button (CostDetailForm.cs)
 		public const int Btn_SetProcessTime = 5;
 		public const int Gui_CurrentCostDetail = 6;
 		public const int Gui_ProposalCostDetail = 7;
