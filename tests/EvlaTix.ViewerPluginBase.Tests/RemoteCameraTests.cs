@@ -179,7 +179,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             string[] anomaly = null;
             Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f =>
             {
-                anomaly = f.Controls.OfType<ListView>().Single().Items.Cast<ListViewItem>().Last().SubItems.Cast<ListViewItem.ListViewSubItem>().Select(x => x.Text).ToArray();
+                anomaly = Named<Control>(f, "pnlMain").Controls.OfType<ListView>().Single().Items.Cast<ListViewItem>().Last().SubItems.Cast<ListViewItem.ListViewSubItem>().Select(x => x.Text).ToArray();
                 f.Dispose();
             });
             seq.ShowLeanResult(AiConfigs().Single(x => x.Id == "AI-1"));
