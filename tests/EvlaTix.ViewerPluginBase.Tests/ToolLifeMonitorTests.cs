@@ -255,6 +255,21 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_life_display_settings_button_opens_its_dialog_as_wide_as_its_grid()
+        {
+            var form = Show(() => new ViewerPlugin().GetMenuItems().Single().Action());
+            var shown = (Width: 0, Grid: 0, Columns: 0);
+            PlayDialogs(() => Click(form, "btnLifeColorConfig"), dialog =>
+            {
+                var dgv = Ctl<DataGridView>(dialog, "dgv");
+                shown = (dialog.Width, dgv.ClientSize.Width, dgv.Columns.GetColumnsWidth(DataGridViewElementStates.Visible));
+                dialog.DialogResult = DialogResult.Cancel;
+            });
+            // the designer's width (minimum 780), with every column of the grid inside it
+            Assert.True(shown.Width >= 780 && shown.Columns <= shown.Grid && shown.Grid > 700, shown.ToString());
+        }
+
+        [Fact]
         public void A_tool_the_machine_manages_itself_is_not_reset_with_its_message()
         {
             var form = Show(() => new ViewerPlugin().GetMenuItems().Single().Action());
