@@ -178,8 +178,8 @@ namespace EvlaTix.KMV.Tests
             var title = form.Text;
             form.Close();
 
-            WaitFor(() => File.Exists(file) && File.ReadAllLines(file).Length > before);
-            Assert.StartsWith("admin," + title + ",", File.ReadAllLines(file).Last());
+            // the rows of the screens other tests closed may be uploaded with it
+            WaitFor(() => File.Exists(file) && File.ReadAllLines(file).Skip(before).Any(x => x.StartsWith("admin," + title + ",")));
             var calls = Path.Combine(Fx.Root, "server", "web_api_histories.csv");
             WaitFor(() => File.Exists(calls) && File.ReadAllText(calls).Contains(",Viewer,SearchDwhAlarm,"));
             Assert.Contains(File.ReadAllLines(calls), x => x.StartsWith("admin,Viewer,SearchDwhAlarm,") && x.Contains(",mc-002,True,"));
