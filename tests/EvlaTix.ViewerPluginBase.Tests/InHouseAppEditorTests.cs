@@ -81,6 +81,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var left = new Queue<(Func<Form, bool>, Action<Form>)>(steps);
             var until = DateTime.Now.AddSeconds(60);
             var shown = "";
+            Form seen = null;
             Exception failed = null;
             var timer = new Timer { Interval = 100 };
             timer.Tick += (s, e) =>
@@ -93,6 +94,9 @@ namespace EvlaTix.ViewerPluginBase.Tests
                     return;
                 }
                 var top = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Visible);
+                // A window is acted on from the tick after the one it is first seen on: under Mono a window hidden
+                // while it is still being shown waits for ever for its unmap (a dialog's OK clicked in its ShowDialog)
+                if (top != seen) { seen = top; return; }
                 if (left.Count == 0 || top == null || !left.Peek().Item1(top)) return;
                 var act = left.Dequeue().Item2;
                 // A failed check in a step fails the test (thrown in the window's loop, it would only reach the error box)

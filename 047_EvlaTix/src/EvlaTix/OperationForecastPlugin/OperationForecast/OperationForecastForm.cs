@@ -155,8 +155,10 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             // -------------------------------------------------------
             void ClearCtrls()
             {
-                // Controls.Clear only detaches the rows, so each one is disposed explicitly below.
+                // Controls.Clear only detaches the rows (the designer's sample rows too), so each one is disposed
+                var rows = pnlMcStateCtls.Controls.Cast<Control>().ToList();
                 pnlMcStateCtls.Controls.Clear();
+                rows.ForEach(x => x.Dispose());
                 _mcStateCtls.ForEach(x => x.Dispose());
                 _mcStateCtls.Clear();
                 _mcStateCompactCtrls.ForEach(x => x.Dispose());
