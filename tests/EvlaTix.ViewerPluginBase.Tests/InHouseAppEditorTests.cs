@@ -70,6 +70,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Service.Dispose();
             Host.Close();
             Directory.Delete(DataDir, true);
+            // The fonts that the screens left are finalized here, while no screen is drawn: libgdiplus has aborted the
+            // host (a double free in fontconfig) when the finalizer thread deleted fonts as the screens made new ones
+            GC.Collect();
+            GC.WaitForPendingFinalizers();
         }
 
         /// <summary>
