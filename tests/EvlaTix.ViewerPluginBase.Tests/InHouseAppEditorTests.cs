@@ -71,7 +71,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Host.Close();
             Directory.Delete(DataDir, true);
             // The fonts that the screens left are finalized here, while no screen is drawn: libgdiplus has aborted the
-            // host (a double free in fontconfig) when the finalizer thread deleted fonts as the screens made new ones
+            // host deleting a font (a double free in fontconfig), as when the finalizer thread deletes one beside the screens
             GC.Collect();
             GC.WaitForPendingFinalizers();
         }

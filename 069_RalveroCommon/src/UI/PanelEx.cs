@@ -117,8 +117,9 @@ namespace Ralvero.Common.UI
 
             // IsUnderCursor checks screen coordinates against the whole bounds, so hovering over a
             // child control still counts. The pressed colour overrides the hover colour, and an
-            // Empty colour falls back to the resting BackColor.
-            if (IsUnderCursor)
+            // Empty colour falls back to the resting BackColor. With neither colour set the cursor is not asked (two
+            // round trips to the X server per panel and tick under Mono, which starved the screens' message loop).
+            if ((MouseOverBackColor.IsEmpty.Not() || MouseDownBackColor.IsEmpty.Not()) && IsUnderCursor)
             {
                 if (MouseOverBackColor.IsEmpty.Not())
                     newBackColor = MouseOverBackColor;
