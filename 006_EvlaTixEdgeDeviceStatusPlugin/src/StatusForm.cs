@@ -37,7 +37,7 @@ namespace EvlaTix.EdgeDeviceStatusPlugin
             ConfigPanelVisible = false;
             clmState.HeaderText = ResStr(9);
             clmLast.HeaderText = "Last data (UTC)";
-            btnExclude.Text = ViewerPlugin.ResStr.Get("StatusSeq", 1);
+            btnExclude.Text = ResStr(17);
             btnExcel.Image = Properties.Resources.Excel20;
             dgv.Columns.AddRange(clmNo, clmPc, clmMc, clmState, clmLast);
             pnlTool.Controls.AddRange(new Control[] { txtFilter, btnExclude, btnExcel, lblCount });

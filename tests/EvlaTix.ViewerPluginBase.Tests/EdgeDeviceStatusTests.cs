@@ -91,6 +91,22 @@ namespace EvlaTix.ViewerPluginBase.Tests
             }
         }
 
+        /// <summary>The screen the menu item opens names its exclusion button after the common exclusions its count label names, not the row menu's time chart</summary>
+        [Fact]
+        public void The_menu_items_screen_labels_its_exclusion_button_with_the_common_exclusions()
+        {
+            Ralvero.Common.ResString.Language = "EN";
+            System.Windows.Forms.Form form = null;
+            Mock.Get(KMVL.Program.Viewer).Setup(x => x.AddChildForm(It.IsAny<System.Windows.Forms.Form>())).Callback<System.Windows.Forms.Form>(f => { form = f; f.Show(); });
+            new ViewerPlugin().GetMenuItems().Single().Action();
+            using (form)
+            {
+                var texts = Descendants(form).OfType<EvlaTix.KMLib.Controls.KmButton>().Select(x => x.Text).ToList();
+                Assert.Contains("Common exclusions", texts);
+                Assert.DoesNotContain("Time chart", texts);
+            }
+        }
+
         static IEnumerable<System.Windows.Forms.Control> Descendants(System.Windows.Forms.Control c) =>
             new[] { c }.Concat(c.Controls.Cast<System.Windows.Forms.Control>().SelectMany(Descendants));
 
