@@ -63,10 +63,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
         [Fact]
         public void Disabling_a_link_saves_it_and_the_list_reads_it_back()
         {
-            string before = null, after = null;
+            string before = null, after = null, asked = null;
             Play(OpenByMenu(),
                 (Listed, f => { before = Row(f, "clmConfigEnabled")[0]; SelectFirst(f); Click(f, "btnConfigEnable"); }),
-                (IsMessage, f => ((IMsgBoxForm)f).ClickFirstButton()),
+                (IsMessage, f => { asked = MessageOf(f); ((IMsgBoxForm)f).ClickFirstButton(); }),
                 (f => Listed(f) && Row(f, "clmConfigEnabled")[0] != before, f => { after = Row(f, "clmConfigEnabled")[0]; f.Close(); }));
 
             var stored = Service.SearchTransferLinkInfo(new SearchTransferLinkInfoArgs { McIds = new List<string> { "tr-01" } }).Single();
@@ -74,6 +74,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.False(stored.GetConfig().IsEnabled);
             Assert.Equal("Cell A link", stored.GetConfig().InfoName);
             Assert.NotEqual(before, after);
+            Assert.Equal("Do you want to disable the link \"Cell A link\"?", asked.Trim());
         }
 
         [Fact]
