@@ -125,7 +125,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             ViewerPlugin.Config.SearchCondition.SelectedMcIdList = new List<string> { "mc-001" };
             Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
             var file = Path.Combine(DataDir, "limit-line.xlsx");
-            int points = 0;
+            Steema.TeeChart.Styles.Series compliance = null, limitLine = null;
             string[][] rows = null;
             // MainForm shows the data list embedded: the list is the top form, then the limit line
             Play(OpenByMenu(), (Is<DataListForm>(), f =>
@@ -141,15 +141,30 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 // Each condition's label over its own box (label5 over Kc, label6 over Kr)
                 Assert.Equal(("Specific cutting force [MPa]", "Min division"), (Named<Control>(f, "label5").Text, Named<Control>(f, "label4").Text));
                 Click(f, "btnCalcGraphData");
-                points = Named<Ralvero.Common.UI.TChartEx>(f, "gLimitLine").Series.Cast<Steema.TeeChart.Styles.Series>().Sum(x => x.Count);
+                compliance = Named<Ralvero.Common.UI.TChartEx>(f, "gCompliance").Series.Cast<Steema.TeeChart.Styles.Series>().Single();
+                limitLine = Named<Ralvero.Common.UI.TChartEx>(f, "gLimitLine").Series.Cast<Steema.TeeChart.Styles.Series>().Single();
                 Click(f, "btnCalcResultExport");
             }), FileDialog(file), (f => f is LimitLineForm && File.Exists(file), f => f.Parent.FindForm().Close()));
             var row = Assert.Single(rows);
             Assert.Contains("T1", row);
             Assert.Contains("End mill D10", row);
-            Assert.True(points > 0);
+            Assert.True(limitLine.Count > 0);
             using var book = new OfficeOpenXml.ExcelPackage(new FileInfo(file));
             Assert.Equal(new[] { "Compliance", "LimitLine" }, book.Workbook.Worksheets.First().Drawings.Select(x => x.Name));
+            // The data sheet: each heading over what its column, or its row of the MKC block, holds
+            var sheet = book.Workbook.Worksheets["Limit line"];
+            Assert.Equal(new[] { "Frequency [Hz]", "Compliance [m/N]", "Axial depth limit [mm]", "Spindle speed [rpm]", "ΔΩ (half-power bandwidth) [Hz]", "Ω (peak frequency) [Hz]" },
+                new[] { sheet.Cells["A1"], sheet.Cells["B1"], sheet.Cells["D1"], sheet.Cells["E1"], sheet.Cells["G6"], sheet.Cells["G7"] }.Select(x => x.Text));
+            double[] Column(int c) => Enumerable.Range(2, sheet.Dimension.End.Row - 1).Select(r => sheet.Cells[r, c].Value).TakeWhile(x => x != null).Select(Convert.ToDouble).ToArray();
+            // A and B: the compliance graph's curve; D and E: the limit line graph's points (the depths not below 0, by speed)
+            Assert.Equal(compliance.XValues.Select(x => (float)x), Column(1).Select(x => (float)x));
+            Assert.Equal(compliance.YValues.Select(x => (float)x), Column(2).Select(x => (float)x));
+            Assert.Equal(limitLine.XValues.Zip(limitLine.YValues, (rpm, alim) => (rpm, alim)),
+                Column(5).Zip(Column(4), (rpm, alim) => (rpm, alim)).Where(x => x.alim >= 0).OrderBy(x => x.rpm),
+                (x, y) => Math.Abs(x.rpm - y.rpm) <= 1e-12 * x.rpm && Math.Abs(x.alim - y.alim) <= 1e-12 * x.alim);
+            // ΔΩ: the peak's half-power bandwidth (2 × 2 % of 1200 Hz, to the samples either side); Ω: the frequency of the compliance graph's peak
+            Assert.InRange((double)sheet.Cells["H6"].Value, 47, 50);
+            Assert.Equal((float)compliance.XValues[Enumerable.Range(0, compliance.Count).OrderBy(i => -compliance.YValues[i]).First()], (float)(double)sheet.Cells["H7"].Value);
         }
 
         [Fact]
