@@ -105,7 +105,9 @@ namespace Microsoft.Web.WebView2.WinForms
             var context = SynchronizationContext.Current;
             Task.Run(() => Open(uri)).ContinueWith(t =>
             {
-                var (doc, js, status, code) = t.Result;
+                // A page that could not be built ends its navigation as failed, as the browser ends it
+                var (doc, js, status, code) = t.IsFaulted
+                    ? ((IDocument)null, (JsScriptingService)null, (CoreWebView2WebErrorStatus?)CoreWebView2WebErrorStatus.Unknown, 0) : t.Result;
                 SendOrPostCallback done = _ =>
                 {
                     // A later navigation has started meanwhile: this one is dropped, as the browser drops it

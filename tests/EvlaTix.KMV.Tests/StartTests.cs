@@ -3,6 +3,7 @@ using System.IO;
 using System.Linq;
 using System.Net;
 using System.Net.Sockets;
+using System.Reflection;
 using System.ServiceModel;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMV.Forms;
@@ -153,6 +154,27 @@ namespace EvlaTix.KMV.Tests
             var komv = Path.Combine(registry, "ClassesRoot", ".komv", "values.xml");
             for (var i = 0; i < 300 && !File.Exists(komv); i++) System.Threading.Thread.Sleep(100);
             Assert.Contains("KMV.0", File.ReadAllText(komv));
+        }
+    }
+
+    /// <summary>The viewer's own folder, bin/Viewer, into which every project of the viewer copies its package assemblies</summary>
+    public class ViewerFolderTests
+    {
+        [Fact]
+        public void Each_assembly_the_viewer_folder_holds_finds_there_a_version_at_least_as_new_as_it_asks_for()
+        {
+            var root = AppDomain.CurrentDomain.BaseDirectory;
+            while (!File.Exists(Path.Combine(root, "All.sln"))) root = Path.GetDirectoryName(root.TrimEnd('/'));
+            var folder = Path.Combine(root, "bin", "Viewer");
+            var assemblies = Directory.GetFiles(folder, "*.dll").Concat(Directory.GetFiles(folder, "*.exe"))
+                .Select(f => { try { return Assembly.ReflectionOnlyLoadFrom(f); } catch (BadImageFormatException) { return null; } })
+                .Where(x => x != null).ToList();
+            var held = assemblies.ToDictionary(x => x.GetName().Name, x => x.GetName().Version);
+            var older = from a in assemblies
+                        from r in a.GetReferencedAssemblies()
+                        where held.ContainsKey(r.Name) && held[r.Name] < r.Version
+                        select $"{a.GetName().Name} asks for {r.Name} {r.Version}, the folder holds {held[r.Name]}";
+            Assert.Empty(older);
         }
     }
 }
