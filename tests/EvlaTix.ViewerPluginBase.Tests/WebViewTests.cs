@@ -55,14 +55,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
         [Fact]
         public void A_page_that_cannot_be_read_shows_its_message_instead_of_the_page()
         {
-            var missing = new Uri(Path.Combine(DataDir, "missing.html")).AbsoluteUri;
-            Show(missing, f =>
-            {
-                var error = Named<Label>(f, "lblError");
-                Until(() => error.Visible);
-                Assert.Equal("The page " + missing + " could not be opened.", error.Text);
-                Assert.False(Named<Control>(f, "webView").Visible);
-            });
+            // A file that is not there, and an address whose page the browser cannot build (no reader for its scheme)
+            foreach (var missing in new[] { new Uri(Path.Combine(DataDir, "missing.html")).AbsoluteUri, "mailto:viewer@localhost" })
+                Show(missing, f =>
+                {
+                    var error = Named<Label>(f, "lblError");
+                    Until(() => error.Visible);
+                    Assert.Equal("The page " + missing + " could not be opened.", error.Text);
+                    Assert.False(Named<Control>(f, "webView").Visible);
+                });
         }
     }
 }
