@@ -41,6 +41,7 @@ namespace EvlaTix.KMV.Tests
         public void The_remote_view_opens_the_stand_ins_page_of_the_machine_with_its_cameras()
         {
             Fx.Start();
+            ResString.Language = "EN";
             HistoryDataSearchTests.ShowMainForm();
             // As the plug-ins' hook (the remote camera plug-in's photos button, a tile's remote operation) opens it
             KMVL.Program.Viewer.ShowRemoteView("mc-001");
@@ -55,6 +56,9 @@ namespace EvlaTix.KMV.Tests
                 Assert.Equal("\"MC-1 Vertical center: Camera 1, Camera 2\"", seq.ExecuteScriptAsync("(function(){var l=document.querySelectorAll('#cameras li'),r=[];" +
                     "for(var i=0;i<l.length;i++)r.push(l[i].textContent);return document.getElementById('mc').textContent+': '+r.join(', ');})()").Result);
                 Assert.Equal("mc-001", AllControls(form).OfType<Remotes.ToolBar>().Single().McId);
+                // The machine choice's caption is shown whole on its button
+                var select = AllControls(form).Single(x => x.Name == "btnMcSelect");
+                Assert.True(TextRenderer.MeasureText(select.Text, select.Font).Width <= select.ClientSize.Width, select.Text);
             }
             finally { form.Close(); }
         }
