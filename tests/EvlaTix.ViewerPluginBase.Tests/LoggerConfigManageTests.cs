@@ -128,6 +128,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { form = (NoLoggerInitForm)f; f.Show(); });
             var file = Path.Combine(DataDir, "UnconnectedMachines.xlsx");
             string message = null;
+            // The screen's dialogs start at the desktop: one that is there. Without it, Mono's dialog shows the folder it kept
+            // from an earlier dialog (~/.mono/mwf_config), or Desktop:// once that is deleted, and refuses the path typed
+            var desktop = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR");
+            Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", AppDomain.CurrentDomain.BaseDirectory);
             try
             {
                 Item("Unconnected machine initial setup").Action();
@@ -150,6 +154,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
             }
             finally
             {
+                Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desktop);
                 form?.Close();
                 form?.Dispose();
                 // the «written» toast closes itself after 2 s
