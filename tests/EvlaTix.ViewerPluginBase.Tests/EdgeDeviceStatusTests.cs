@@ -91,22 +91,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
             }
         }
 
-        /// <summary>The screen the menu item opens names its exclusion button after the common exclusions its count label names, not the row menu's time chart</summary>
-        [Fact]
-        public void The_menu_items_screen_labels_its_exclusion_button_with_the_common_exclusions()
-        {
-            Ralvero.Common.ResString.Language = "EN";
-            System.Windows.Forms.Form form = null;
-            Mock.Get(KMVL.Program.Viewer).Setup(x => x.AddChildForm(It.IsAny<System.Windows.Forms.Form>())).Callback<System.Windows.Forms.Form>(f => { form = f; f.Show(); });
-            new ViewerPlugin().GetMenuItems().Single().Action();
-            using (form)
-            {
-                var texts = Descendants(form).OfType<EvlaTix.KMLib.Controls.KmButton>().Select(x => x.Text).ToList();
-                Assert.Contains("Common exclusions", texts);
-                Assert.DoesNotContain("Time chart", texts);
-            }
-        }
-
         static IEnumerable<System.Windows.Forms.Control> Descendants(System.Windows.Forms.Control c) =>
             new[] { c }.Concat(c.Controls.Cast<System.Windows.Forms.Control>().SelectMany(Descendants));
 
@@ -130,5 +114,34 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 Assert.Equal("dev-004", seq.FilteredDeviceInfos.Single().Id);
             }
         }
+    }
+
+    /// <summary>The device status screen as its menu item opens it</summary>
+    [Collection("Viewer")]
+    public class EdgeDeviceStatusScreenTests : PluginJobTest
+    {
+        /// <summary>Its exclusion button reads the common exclusions (not the row menu's «Time chart») and opens them: a device checked there leaves the count</summary>
+        [Fact]
+        public void The_common_exclusions_button_opens_the_exclusions_and_the_device_checked_there_leaves_the_count()
+        {
+            System.Windows.Forms.Form form = null;
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<System.Windows.Forms.Form>())).Callback<System.Windows.Forms.Form>(f => { form = f; f.Show(); });
+            new ViewerPlugin().GetMenuItems().Single().Action();
+            using (form)
+            {
+                var button = Find<EvlaTix.KMLib.Controls.KmButton>(form).Single(x => x.Text == "Common exclusions");
+                // (the devices are read on the screen's reload thread)
+                for (var end = DateTime.Now.AddSeconds(30); !Count(form).EndsWith("/ 4 in all") && DateTime.Now < end; Thread.Sleep(20))
+                    System.Windows.Forms.Application.DoEvents();
+                Play(() => button.PerformClick(), (Is<EvlaTix.KMLib.Forms.ExcludeSelectForm>(), f =>
+                {
+                    Find<EvlaTix.KMLib.Controls.KmCheckBox>(f).First(x => x.Text == "PAD-NGY-001").Checked = true;
+                    Find<EvlaTix.KMLib.Controls.KmButton>(f).First(x => x.Text == "OK").PerformClick();
+                }));
+                Assert.Equal("3 devices without the common exclusions / 4 in all", Count(form));
+            }
+        }
+
+        static string Count(System.Windows.Forms.Form form) => Find<System.Windows.Forms.Label>(form).Select(x => x.Text).FirstOrDefault(x => x.Contains(" in all")) ?? "";
     }
 }
