@@ -61,10 +61,10 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
         public void ClearConfig()
         {
             SearchConfig.Clear();
-            // DateMax is today's midnight, while DateMin keeps the current time of day one year
-            // ago. The two bounds are not aligned to each other.
+            // DateMax is today's midnight, and DateMin is midnight one year
+            // ago. The two bounds are aligned to each other.
             SearchConfig.DateMax = DateTime.Now.Date;
-            SearchConfig.DateMin = DateTime.Now.AddYears(-1);
+            SearchConfig.DateMin = DateTime.Now.Date.AddYears(-1);
             SearchConfig.ProcessEndDateKeys.Clear();
             SearchConfig.Validate();
 
