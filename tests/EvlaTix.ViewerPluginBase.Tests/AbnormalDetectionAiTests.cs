@@ -184,6 +184,22 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void An_items_detail_of_more_than_100_trends_shows_the_first_100_in_the_order_chosen_and_the_whole_items_trend()
+        {
+            // channels 2 to 101 of the item, less abnormal than the whole item
+            File.AppendAllLines(Path.Combine(DataDir, "ai_learning_trends.csv"), Enumerable.Range(2, 100).Select(ch => $"AI-S1,mc-001_20261124080000,{ch},0.10;0.20"));
+            SelectResult("AI-S1");
+            var grid = Named<DataGridView>(Page, "grid");
+            grid.CurrentCell = grid.Rows[4].Cells[0];
+            PickMenu(() => typeof(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic | BindingFlags.Instance)
+                .Invoke(grid, new object[] { new DataGridViewCellEventArgs(0, 4) }), "Detail");
+            var page = Assert.IsType<DetailResultPage>(Page);
+            var sort = Named<ComboBox>(page, "cboSort");
+            sort.SelectedIndex = sort.Items.Cast<object>().ToList().FindIndex(x => x.ToString() == "Abnormality ascending");
+            Assert.Equal(Enumerable.Range(2, 100).Concat(new[] { -1 }), Find<LearningResultTrendGraph>(page).Select(x => x.ChIndex));
+        }
+
+        [Fact]
         public void The_evaluation_values_show_the_models_statistics_of_its_items()
         {
             SelectResult("AI-S1");

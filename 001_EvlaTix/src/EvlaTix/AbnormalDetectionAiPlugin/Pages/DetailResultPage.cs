@@ -73,7 +73,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages {
                 // total trend, which uses channel index -1.
                 Trends.Resize(Item.Chs.Count.ToUnder(MaxCount) + 1);
 
-                foreach (var (ch, i) in Trends.Zip(GetSortedChIndexes())) {
+                var sortedChIndexes = GetSortedChIndexes();
+                var shownChIndexes = new HashSet<int>(sortedChIndexes.Where(x => x >= 0).Take(MaxCount));
+                foreach (var (ch, i) in Trends.Zip(sortedChIndexes.Where(x => x < 0 || shownChIndexes.Contains(x)).ToList())) {
                     ch.Set(Result, Item, i, dataCsv);
                 }
 
