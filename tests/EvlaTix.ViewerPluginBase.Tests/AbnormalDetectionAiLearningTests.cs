@@ -185,6 +185,33 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Manual_normalization_reads_the_trends_min_and_max_from_a_CSV_file()
+        {
+            var (seq, frame) = ProcessChosen();
+            Next(frame);
+            Next(frame);
+            Next(frame);
+            Play(() => Next(frame), Pick<bool>(x => !x));
+            Pump(() => !seq.Result.ValueRefreshing);
+            var grid = Named<DataGridView>(frame.CurrentPage, "dgvItems");
+            ClickCell(grid, grid.Rows.Cast<DataGridViewRow>().Single(x => ((LearningItemForViewer)x.Tag).ProcessEnd.StartDate.Month == 12).Index, "colNg");
+            Next(frame);
+            Next(frame);
+            var page = Assert.IsType<NormalizationParamPage>(frame.CurrentPage);
+            // The maximum in the first row, the minimum in the second
+            var file = Path.Combine(DataDir, "NormalizationParam.csv");
+            File.WriteAllLines(file, new[] { "200", "-5" });
+            Named<BoolBox>(page, "blnNormalizationManualMode").Value = true;
+            Play(() => Click(page, "btnFileRead"), (x => x.GetType().Name == "DialogForm", f =>
+            {
+                Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = file;
+                Find<Button>(f).First(x => x.Text.Replace("&", "") == "Open").PerformClick();
+            }));
+            var row = Named<DataGridView>(page, "dgvParam").Rows[0];
+            Assert.Equal("-5..200", $"{row.Cells["colParamMin"].Value}..{row.Cells["colParamMax"].Value}");
+        }
+
+        [Fact]
         public void Going_on_without_a_machine_gives_its_message_and_stays_on_the_machine_page()
         {
             var seq = Seq();

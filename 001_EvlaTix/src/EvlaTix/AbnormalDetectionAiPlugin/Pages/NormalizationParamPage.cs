@@ -228,9 +228,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
                         // Validate runs before each row is stored, so if it throws, the rows above
                         // it have already been written to the config.
                         param.Validate();
-                        this.Seq.CommonConfig.NormalizationParams.TrySet(
+                        if (!this.Seq.CommonConfig.NormalizationParams.TrySet(
                             row.Index,
-                           param);
+                           param)) { this.Seq.CommonConfig.NormalizationParams.Add(param); }
                     }
                 });
 
@@ -276,8 +276,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
                 // data column. A missing row leaves that side unchanged.
                 foreach (var i in yList.Indexes())
                 {
-                    (this.Seq.CommonConfig.NormalizationParams.ValueOrDefault(i) ?? new NormalizationParam()).Max =
-                        yList[i].ToDbl();
+                    var param = this.Seq.CommonConfig.NormalizationParams.ValueOrDefault(i) ?? new NormalizationParam();
+                    param.Max = yList[i].ToDbl();
+                    if (!this.Seq.CommonConfig.NormalizationParams.TrySet(i, param)) { this.Seq.CommonConfig.NormalizationParams.Add(param); }
                 }
             }
 
@@ -286,8 +287,9 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages
             {
                 foreach (var i in zList.Indexes())
                 {
-                    (this.Seq.CommonConfig.NormalizationParams.ValueOrDefault(i) ?? new NormalizationParam()).Min =
-                        zList[i].ToDbl();
+                    var param = this.Seq.CommonConfig.NormalizationParams.ValueOrDefault(i) ?? new NormalizationParam();
+                    param.Min = zList[i].ToDbl();
+                    if (!this.Seq.CommonConfig.NormalizationParams.TrySet(i, param)) { this.Seq.CommonConfig.NormalizationParams.Add(param); }
                 }
             }
             this.OnCtlChange(false);
