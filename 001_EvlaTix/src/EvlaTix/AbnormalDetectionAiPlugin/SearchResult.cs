@@ -527,12 +527,14 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
                         RefreshValueForCsv();
                     }
                     seq.Config.ExceptNoValue(this);
+                    if (progressArgs.CancellationPending.Not())
+                    {
+                        ItemsValueRefreshKey = key;
+                    }
                 }
                 finally
                 {
-                    // It is stored even after an exception or cancel, and the view is redrawn
-                    // either way.
-                    ItemsValueRefreshKey = key;
+                    // The view is redrawn even after an exception or cancel.
                     drawAction();
                 }
             });
@@ -782,10 +784,11 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
                 SplitItemsRefreshWork.Cancel();
             }
 
-            SplitItemsRefreshWork = new AsyncWork();
+            var work = new AsyncWork();
+            SplitItemsRefreshWork = work;
             SplitItemsRefreshWork.Start(() =>
             {
-                RefreshSplitItemsInner(seq, SplitItemsRefreshWork);
+                RefreshSplitItemsInner(seq, work);
             });
 
             return SplitItemsRefreshWork.ToTask();
