@@ -398,7 +398,6 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             this.numValue22.Text = "0";
             this.numValue22.Value = new decimal(new int[] { 0, 0, 0, 0 });
             this.linerPanel2.SetVerticalDock(this.numValue22, Ralvero.Common.UI.LinerPanelVerticalDock.Center);
-            this.numValue22.TextChanged += new System.EventHandler(this.ctl_CtlChange);
             this.numValue22.Validated += new System.EventHandler(this.ctl_CtlChange);
             // 
             // panel4
