@@ -258,10 +258,10 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
                             FirstSeries = series;
                         }
 
-                        // minY is overwritten on every pass rather than accumulated, so after the
-                        // loop it holds min(last run's minimum, 0). The X range uses the largest
+                        // minY is accumulated across passes, so after the loop it holds
+                        // min(every run's minimum, 0). The X range uses the largest
                         // of the per-run maximums.
-                        minXs.Add(dtList.MinOrDefault()); maxXs.Add(dtList.MaxOrDefault()); minY = Math.Min(values.MinOrDefault(), 0);
+                        minXs.Add(dtList.MinOrDefault()); maxXs.Add(dtList.MaxOrDefault()); minY = Math.Min(minY, Math.Min(values.MinOrDefault(), 0));
                         if (series.Visible) {
                             visibleList.Add(series);
                         }
