@@ -543,9 +543,9 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms
                 // Only indexes that pass the tool and log number checks are written, so tool
                 // numbers and every trend column line up on the same samples.
                 var validIndexes = GetValidIndexes(result, times, Tool.InvalidNo, PrgSpan.InvalidLogNo, pathResult);
-                // Tool numbers are read with the newest result's target path number but the times
+                // Tool numbers are read with this result's target path number and the times
                 // of this result.
-                var toolNoList = result.PathResults[NewResult.TargetPathNo].GetToolNos(times);
+                var toolNoList = result.PathResults[result.TargetPathNo].GetToolNos(times);
                 // Indexes beyond the end of a list are dropped, so a list shorter than the times
                 // gives a shorter column and no out-of-range read.
                 outData.ToolNos = validIndexes.Where(x => x <= toolNoList.Count - 1).Select(x => toolNoList[x]).ToList();
