@@ -654,11 +654,14 @@ internal sealed class BlockGroup : ItemBase {
                         singleBuildinga.Contours.Add(meshGroup);
                     }
                 }
-                // This registers the group under partName a second time. If the label turns out
-                // the same, the InitializeBlock check throws.
+                // Handles register the group only when no group exists yet for this depth within
+                // this call.
                 if (handles.Count > 0) {
-                    resultingDeepNames.Add(singleBuildinga);
-                    BlockGroup.InitializeBlock(singleBuildinga, degree, partName, linearUnitsType, angularUnitsType, foundPartNameCounts, partNamesNodesReferences, node.id);
+                    if (!tempPartNamesNodesReferences.Contains(degree)) {
+                        resultingDeepNames.Add(singleBuildinga);
+                        tempPartNamesNodesReferences.Add(degree, singleBuildinga);
+                        BlockGroup.InitializeBlock(singleBuildinga, degree, partName, linearUnitsType, angularUnitsType, foundPartNameCounts, partNamesNodesReferences, node.id);
+                    }
                 }
                 if (extrusions.Count > 0) {
                     foreach (Extrusion extrusion in extrusions) {
@@ -741,6 +744,7 @@ internal sealed class BlockGroup : ItemBase {
                     if (syncLayer != null) {
                         singleBuildinga = syncLayer;
                     } else {
+                        singleBuildinga = new BlockGroup();
                         resultingDeepNames.Add(singleBuildinga);
                         BlockGroup.InitializeBlock(singleBuildinga, degree, partName, linearUnitsType, angularUnitsType, foundPartNameCounts, partNamesNodesReferences, node.id);
                     }
@@ -915,7 +919,7 @@ internal sealed class BlockGroup : ItemBase {
                     }
                     tempList.Add(tempLinea);
                 }
-            } else if (mesh.epb is WeightedEntity || mesh.epb is FjsSource) {
+            } else if ((mesh.epb is WeightedEntity || mesh.epb is FjsSource) && !layer.Elements.Contains(mesh)) {
                 layer.AddElement(mesh);
             }
             mesh.epc.Add(tempList);
