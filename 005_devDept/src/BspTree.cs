@@ -370,9 +370,9 @@ internal sealed partial class BspTree
 	public void AddPointNormalUvTriangle(PointNormalUv p0, PointNormalUv p1, PointNormalUv p2, ViewportLayout.GfxAttributesEnvironment attributes, Entity entity, bool highlighted)
 	{
 		Vector3D normal = new Vector3D(p0, p1, p2);
-		AddVertexTriangle(new Vertex2((float)p0.X, (float)p0.Y, (float)p0.Z),
-						  new Vertex2((float)p1.X, (float)p1.Y, (float)p1.Z),
-						  new Vertex2((float)p2.X, (float)p2.Y, (float)p2.Z),
+		AddVertexTriangle(new Vertex2(p0),
+						  new Vertex2(p1),
+						  new Vertex2(p2),
 						  attributes, new Plane2(p0, normal), entity, highlighted);
 	}
 
@@ -769,7 +769,7 @@ internal sealed partial class BspTree
 			material.Environment = outputEnvironmentIntensity;
 			environment = env;
 			if (renderContext.CurrentShaderTechnique != null)
-				((IShader)renderContext.CurrentShaderTechnique).SetEnvironmentIntensity(environmentIntensity);
+				((IShader)renderContext.CurrentShaderTechnique).SetEnvironmentIntensity(outputEnvironmentIntensity);
 			EnvironmentIntensity = outputEnvironmentIntensity;
 			renderContext.GLBeginDrawTriangles();
 		}
