@@ -95,6 +95,7 @@ internal sealed class ChildGroup : ItemBase {
 		vectorLabel = label;
 		if (children != null) {
 			foreach (Face2 face in children) {
+				if (face == null) continue;
 				foreach (int id in face.GetFragmentIds()) {
 					ItemBase item = itemTable[id] as ItemBase;
 					if (item != null) {
@@ -119,6 +120,7 @@ internal sealed class ChildGroup : ItemBase {
 	internal void PropagateUnits(DrawingItem drawingItem) {
 		if (children != null) {
 			foreach (Face2 face in children) {
+				if (face == null) continue;
 				foreach (int id in face.GetFragmentIds()) {
 					ItemBase item = itemTable[id] as ItemBase;
 					if (item != null) {
