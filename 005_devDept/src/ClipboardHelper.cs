@@ -51,6 +51,8 @@ internal sealed class ClipboardHelper
                         CloseClipboard();
                     }
                 }
+                if (!r)
+                    DeleteEnhMetaFile(hEMF);
             }
             // The handle from GetHenhmetafile is deleted here whether or not the copy reached the
             // clipboard.
