@@ -370,6 +370,7 @@ internal sealed class PointStringParser : ItemBase
 			// Only raw text is parsed. In any other state the existing coordinates stay unchanged.
 			if (currentState != ParseState.Raw)
 			{
+				isResolved = currentState == ParseState.Resolved;
 				return;
 			}
 			// Trim removes parentheses and spaces only at the ends. Spaces inside each piece are
