@@ -149,6 +149,9 @@ internal sealed class FileExporter
 		{
 			WriteBlockGroups(linearUnits, angularUnits, instance, bw, workerEvent);
 		}
+		WriteCarrierGroups();
+		CollectHandles(linearUnits, angularUnits);
+		WriteElements(linearUnits, angularUnits, instance, bw, workerEvent);
 		WriteDrawingItems(linearUnits, angularUnits, instance, bw, workerEvent);
 	}
 
@@ -446,7 +449,9 @@ internal sealed class FileExporter
 		{
 			// The report is written before the type test. An entity of an unhandled type still
 			// leaves this report in the file but gets no link and no id.
-			int reportId = ReportWriter.WriteScaledVectorReport(entity.vector, 0.5);
+			int reportId = -1;
+			if (entity.vector[0] != -1d)
+				reportId = ReportWriter.WriteScaledVectorReport(entity.vector, 0.5);
 
 			if (entity is CoordinateVector)
 			{
@@ -503,7 +508,8 @@ internal sealed class FileExporter
 				continue;
 			}
 
-			LinkVector(reportId, id);
+			if (entity.vector[0] != -1d)
+				LinkVector(reportId, id);
 			ids.Add(id);
 		}
 
