@@ -62,7 +62,7 @@ internal sealed class GroupEntity : ItemBase
 
 	/// <summary>
 	/// Each call advances one stage: Parse fills the ids and moves to Link; Link fills the typed
-	/// lists. Link never sets Done here, so isResolved stays false after linking.
+	/// lists and moves to Done, where the next call sets isResolved.
 	/// </summary>
 	internal override void ResetResolved()
 	{
@@ -186,6 +186,7 @@ internal sealed class GroupEntity : ItemBase
 				}
 
 				owner = FindById(ownerId, itemTable) as OwnerRecord;
+				state = ParseState.Done;
 				return;
 
 			case ParseState.Done:
