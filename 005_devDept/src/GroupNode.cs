@@ -275,9 +275,9 @@ internal class IntersectionCounter
 
                 normal.Normalize();
 
-                // Uses the segment vector without normalising it, so the 0.001 threshold depends
+                // Uses the normalised segment direction, so the 0.001 threshold does not depend
                 // on the segment's length.
-                if(System.Math.Abs(new Vector3D(segment.P0, segment.P1) * normal) < 0.001)
+                if(System.Math.Abs(direction * normal) < 0.001)
                     return -1;
 
                 if (Lines != null)
