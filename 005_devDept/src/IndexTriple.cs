@@ -24,7 +24,7 @@ internal sealed class IndexTriple
     }
 
     /// <summary>
-    /// GetHashCode is not overridden, so equal triples can still hash differently in hashed
+    /// GetHashCode is overridden below, so equal triples hash alike in hashed
     /// collections.
     /// </summary>
     public override bool Equals(object obj)
@@ -36,6 +36,18 @@ internal sealed class IndexTriple
         if (!(obj is IndexTriple))
             return false;
         return IsSameAs((IndexTriple)obj);
+    }
+
+    public override int GetHashCode()
+    {
+        unchecked
+        {
+            int hash = 17;
+            hash = hash * 31 + this.first;
+            hash = hash * 31 + this.second;
+            hash = hash * 31 + this.third;
+            return hash;
+        }
     }
 
     public bool IsSameAs(IndexTriple other)
