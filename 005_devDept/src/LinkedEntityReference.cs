@@ -58,7 +58,7 @@ internal sealed class LinkedEntityReference : ItemBase
 				// parsed; a field that fails to parse leaves the pointer at -1.
 				TokenReader.NextToken(ref info, ref table);
 				table = table.Trim();
-				table = table.Remove(0, 1);
+				if (table.Length > 0) table = table.Remove(0, 1);
 				int format;
 				if (!int.TryParse(table, out format))
 					sourcePointer = -1;
@@ -67,7 +67,7 @@ internal sealed class LinkedEntityReference : ItemBase
 
 				TokenReader.NextToken(ref info, ref table);
 				table = table.Trim();
-				table = table.Remove(0, 1);
+				if (table.Length > 0) table = table.Remove(0, 1);
 				if (!int.TryParse(table, out format))
 					targetPointer = -1;
 				else
