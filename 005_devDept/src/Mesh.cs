@@ -849,8 +849,8 @@ using devDept.Geometry;namespace devDept.Eyeshot.Entities{    /// <summary>Conta
             {
                 intersection=segment.P0+ratio*vector3D;return IntersectionKind.Inside;
             }
-            if(ratio<=tolerance) {return IntersectionKind.Start;}
-            if(ratio>=1-tolerance) {return IntersectionKind.End;}
+            if(Math.Abs(ratio)<=tolerance) {return IntersectionKind.Start;}
+            if(Math.Abs(ratio-1)<=tolerance) {return IntersectionKind.End;}
             return IntersectionKind.None;
         }
         /// <summary>
