@@ -176,7 +176,8 @@ internal sealed class OctreeCollisionChecker
 			if (item.IntersectWith(triangleB[0], triangleB[1], triangleB[2], out commonPoint))
 			{
 				//check not a closed triangle
-				if (Point3D.AreEqual(commonPoint, item.PointAt(item.ClosestPointTo(commonPoint)), item.Length) == false &&
+				if (Point3D.AreEqual(commonPoint, item.P0, item.Length) == false &&
+					 Point3D.AreEqual(commonPoint, item.P1, item.Length) == false &&
 					 Point3D.AreEqual(commonPoint, triBSegm[0].PointAt(triBSegm[0].ClosestPointTo(commonPoint)), triBSegm[0].Length) == false &&
 					 Point3D.AreEqual(commonPoint, triBSegm[1].PointAt(triBSegm[1].ClosestPointTo(commonPoint)), triBSegm[1].Length) == false &&
 					 Point3D.AreEqual(commonPoint, triBSegm[2].PointAt(triBSegm[2].ClosestPointTo(commonPoint)), triBSegm[2].Length) == false)
@@ -250,7 +251,12 @@ internal sealed class OctreeCollisionChecker
 					{
 						// The curve is on the left here, so a swapped task is built to pass the
 						// mesh as the left node that CurveQuadIntersection expects.
-						if (CurveQuadIntersection(new QuadNodePairTask(task.GetRightBounds(), task.GetRightNode(), task.GetLeftBounds(), task.GetLeftNode(), task.GetDepth(), task.GetAllowSplit(), task.GetWorkUnit(), task.GetWorker(), task.GetWorkArgs()), stepWeight))
+						QuadNodePairTask swappedTask = new QuadNodePairTask(task.GetRightBounds(), task.GetRightNode(), task.GetLeftBounds(), task.GetLeftNode(), task.GetDepth(), task.GetAllowSplit(), task.GetWorkUnit(), task.GetWorker(), task.GetWorkArgs());
+						bool swappedHit = CurveQuadIntersection(swappedTask, stepWeight);
+						task.SetDepth(swappedTask.GetDepth());
+						if (swappedTask.IsCompleted())
+							task.SetCompleted(true);
+						if (swappedHit)
 							return !task.IsCompleted();
 					}
 					else if (leftIsMesh)
