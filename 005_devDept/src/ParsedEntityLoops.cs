@@ -127,7 +127,7 @@ internal sealed class ParsedEntityLoops : ItemBase
 
                 DecodeID = string.Empty;
                 int i = -1;
-                while (sVertexId.Length > 0)
+                while (sVertexId.IndexOf("(") >= 0)
                 {
                     StartV1 = sVertexId.IndexOf("(");
                     int TempEndV1 = sVertexId.IndexOf(");");
@@ -228,15 +228,14 @@ internal sealed class ParsedEntityLoops : ItemBase
         string localVertexReferenceIDs = System.Convert.ToString(lineFont) + StringTable.Decode(-510142168) + System.Convert.ToString(lineThickness) + StringTable.Decode(-510142168);
         localEntityData = string.Empty;
         List<List<int>> localVertexReferenceIDMatrix = new List<List<int>>();
-        // Every loop is written with the length of the first loop. A longer loop is cut short and
-        // a shorter one throws, and an empty outer list throws here.
+        // Every loop is written with its own length. An empty outer list throws here.
         int vx1Vertices_Count = vx1LocalVertices.Count; int iVertexIDList_Count = vx1LocalVertices[0].Count;
         int iEntityID;
         for (i = 0; i < vx1Vertices_Count; i++)
         {
             List<int> localVertexRefList = new List<int>();
 
-            for (j = 0; j < iVertexIDList_Count; j++)
+            for (j = 0; j < vx1LocalVertices[i].Count; j++)
             {
                 iEntityID = CoordinateVector.GetIndex(vx1LocalVertices[i][j].GetHandle());
                 localVertexRefList.Add(iEntityID);
