@@ -71,7 +71,7 @@ internal sealed class PictureLoader : VolumeRenderingBase<UInt16>
 	/// </summary>
 	static byte[,] DoSquare16( string dicomFile, int imageHeight, int imageWidth )
 	{
-		FileStream fileStream = new FileStream( dicomFile, FileMode.Open );
+		FileStream fileStream = new FileStream( dicomFile, FileMode.Open, FileAccess.Read );
 		byte[,] image16 = new byte[imageHeight, imageWidth * 2];
 
 		for( int r = 0; r < imageHeight; r++ )
@@ -96,8 +96,8 @@ internal sealed class PictureLoader : VolumeRenderingBase<UInt16>
 		byte[,] image16 = DoSquare16( dicomFile, imageHeight, imageWidth );
 		Bitmap bitmap = new Bitmap( imageWidth, imageHeight, PixelFormat.Format24bppRgb );
 		BitmapData bitmapData = bitmap.LockBits( new Rectangle( 0, 0, imageWidth, imageHeight ), ImageLockMode.WriteOnly, PixelFormat.Format24bppRgb );
-		// The loop below overwrites every entry of this array, so the windowed values from
-		// ToGrayscaleBytes never reach the bitmap.
+		// The loop below writes every entry of this array again with the same windowed values
+		// that ToGrayscaleBytes produces.
 		byte[] array = ToGrayscaleBytes( image16, windowCenter, windowWidth );
 		int i = 0;
 
@@ -110,11 +110,12 @@ internal sealed class PictureLoader : VolumeRenderingBase<UInt16>
 			{
 				UInt16 pixel = (UInt16)( ( image16[r, p++] << 8 ) | ( image16[r, p++] << 0 ) );
 
-				// The cast keeps only the low byte of the 16-bit value, so 0x0102 shows as 2. The
-				// same byte goes into all three channels to give gray.
-				array[i++] = (byte)pixel;
-				array[i++] = (byte)pixel;
-				array[i++] = (byte)pixel;
+				// The 16-bit value is mapped through the window. The same byte goes into all three
+				// channels to give gray.
+				byte gray = CtSliceInfo.FromValue( pixel, windowCenter - windowWidth / 2, windowWidth );
+				array[i++] = gray;
+				array[i++] = gray;
+				array[i++] = gray;
 			}
 		}
 
