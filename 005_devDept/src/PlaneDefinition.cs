@@ -92,19 +92,18 @@ internal sealed class PlaneDefinition : IgesEntity
         planeB = Utility.DoubleParse(stringaSplit[2]);
         planeC = Utility.DoubleParse(stringaSplit[3]);
         planeD = Utility.DoubleParse(stringaSplit[4]);
-        // Fields after D are optional. When field 5 exists, fields 6 to 9 are also read, so a
-        // record with 6 to 9 fields throws.
+        // Fields after D are optional, and each is read only when the record contains it.
         if (stringaSplit.Length > 5)
         {
             if (!string.IsNullOrEmpty(stringaSplit[5]))
             {
                 boundaryPointer = ReadIGES.khv(stringaSplit[5]);
             }
-            if (!string.IsNullOrEmpty(stringaSplit[6]))
+            if (stringaSplit.Length > 8 && !string.IsNullOrEmpty(stringaSplit[6]))
             {
                 origin = new Point3D(Utility.DoubleParse(stringaSplit[6]), Utility.DoubleParse(stringaSplit[7]), Utility.DoubleParse(stringaSplit[8]));
             }
-            if (!string.IsNullOrEmpty(stringaSplit[9]))
+            if (stringaSplit.Length > 9 && !string.IsNullOrEmpty(stringaSplit[9]))
             {
                 symbolSize = (float)Utility.DoubleParse(stringaSplit[9]);
             }
