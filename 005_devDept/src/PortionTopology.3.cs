@@ -408,8 +408,8 @@ internal sealed partial class PortionTopology {
 				firstp1=portion.edgeDatas[psaux].EndVertex;
 				for (dso=1;dso<=portion.edgeCount;dso++)	{
 					if (portion.edgeDatas[dso].BeginVertex==firstp1 &&
-						(portion.edgeDatas[dso].NextEdge<=0) &&
-						(portion.edgeDatas[dso].NextEdge>=0))	{
+						((portion.edgeDatas[dso].Type & 4096)<=0) &&
+						((portion.edgeDatas[dso].Type & 4096)>=0))	{
 						portion.edgeDatas[psaux].NextEdge=dso;
 						portion.edgeDatas[dso].Type |= 4096;  
 						psaux=dso;
@@ -499,7 +499,8 @@ internal sealed partial class PortionTopology {
 		if (TransformationUtilities.AreEqualWithin(coordsnn[0],coordsnn[1],TransformationUtilities.Tolerance) || TransformationUtilities.AreEqualWithin(coordsnn[1],coordsnn[2],TransformationUtilities.Tolerance) || TransformationUtilities.AreEqualWithin(coordsnn[2],coordsnn[0],TransformationUtilities.Tolerance)) return;
 		
 		for (int j=0; j<mf.triangles.Count; j++)	{	
-			IndexedTriangle d=mf.triangles[j];
+			IndexedTriangle d=new IndexedTriangle();
+			d.CopyFrom(mf.triangles[j]);
 			nncoords[0]=mf.vertices[d.indices[0]];
 			nncoords[1]=mf.vertices[d.indices[1]];
 			nncoords[2]=mf.vertices[d.indices[2]];
@@ -567,6 +568,8 @@ internal sealed partial class PortionTopology {
 								aux.indices[1]=d.indices[j1];
 								aux.indices[2]=auxr.indices[2];
 								SplitTriangleAgainstList(mf,aux);
+								aux=new IndexedTriangle();
+								aux.Reset();
 								aux.indices[0]=d.indices[j1];
 								aux.indices[1]=auxr.indices[1];
 								aux.indices[2]=auxr.indices[2];
@@ -579,6 +582,8 @@ internal sealed partial class PortionTopology {
 								aux.indices[1]=auxr.indices[1];
 								aux.indices[2]=d.indices[j1];
 								SplitTriangleAgainstList(mf,aux);
+								aux=new IndexedTriangle();
+								aux.Reset();
 								aux.indices[0]=auxr.indices[0];
 								aux.indices[1]=d.indices[j1];
 								aux.indices[2]=auxr.indices[2];
@@ -591,6 +596,8 @@ internal sealed partial class PortionTopology {
 								aux.indices[1]=auxr.indices[2];
 								aux.indices[2]=d.indices[j1];
 								SplitTriangleAgainstList(mf,aux);
+								aux=new IndexedTriangle();
+								aux.Reset();
 								aux.indices[0]=auxr.indices[1];
 								aux.indices[1]=d.indices[j1];
 								aux.indices[2]=auxr.indices[0];
