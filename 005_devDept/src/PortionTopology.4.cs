@@ -65,9 +65,9 @@ internal sealed partial class PortionTopology
             mid++;
 
         // Shifting the run one array position toward the start opens the logical slot mid for the
-        // new entry. Example: with count 4 and mid 2, the three array elements starting at
+        // new entry. Example: with count 4 and mid 2, the two array elements starting at
         // MaxSegments - 4 move down by one, freeing MaxSegments - 3.
-        Array.Copy(sortedIndices, TransformationUtilities.MaxSegments - count, sortedIndices, TransformationUtilities.MaxSegments - count - 1, count - mid + 1);
+        Array.Copy(sortedIndices, TransformationUtilities.MaxSegments - count, sortedIndices, TransformationUtilities.MaxSegments - count - 1, count - mid);
         // The new vertex gets index count, which equals its position in vertices once it is added
         // on the next line; this only holds while count and vertices.Count stay equal.
         sortedIndices[TransformationUtilities.MaxSegments - mid - 1] = count;
