@@ -150,7 +150,7 @@ internal sealed partial class PortionTopology
         int ver = firstVertex;
         // The loop builds vertexCount - 1 edges, each joining a vertex to the next one; the edge
         // written after the loop closes the loop back to firstVertex + 1.
-        for (int i = 0; i < vertexCount - 2; i++)
+        for (int i = 0; i < vertexCount - 1; i++)
         {
             por.edgeDatas[++edge].BeginVertex = ++ver;
             por.edgeDatas[edge].EndVertex = ver + 1;
