@@ -95,6 +95,7 @@ internal sealed partial class PortionTopology
         for (int face = 1; (face <= portion.faceCount); face++)
         {
             ((Vector3D)portion.planes[face]).Negate();
+            portion.planes[face].D = -portion.planes[face].D;
         }
     }
     
@@ -629,13 +630,16 @@ internal sealed partial class PortionTopology
             {
                 return count;
             }
-            // A closed body with negative accumulated volume is inside out. It is flipped, but
-            // only the first count entries of solid.portions are touched.
+            // A closed body with negative accumulated volume is inside out. It is flipped, and
+            // only the portions marked lab 1 in this body are touched.
             if (((body == default(brepType)) && (volume < 0)))
             {
-                for (int flipIndex = 0; (flipIndex < count); flipIndex++)
+                for (int flipIndex = 0; (flipIndex < solid.portions.Count); flipIndex++)
                 {
-                    FlipPortionOrientation(solid.portions[flipIndex], SolidTestMode.Surfacing, true);
+                    if ((solid.NpStrList[flipIndex].lab == 1))
+                    {
+                        FlipPortionOrientation(solid.portions[(solid.NpStrList[flipIndex].hnp - 1)], SolidTestMode.Surfacing, true);
+                    }
                 }
             }
             bodyTypes.Add(body);
