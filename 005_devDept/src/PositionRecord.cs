@@ -35,7 +35,7 @@ internal sealed class PositionRecord : ItemBase
                     string line = text;
                     int index = line.IndexOf("\"");
                     while (index > -1) {
-                        line = line.Remove(0, 1);
+                        line = line.Remove(index, 1);
                         index = line.IndexOf("\"");
                     }
                     index = line.IndexOf("'");

@@ -27,7 +27,7 @@ internal sealed class ReferenceRecord : ItemBase
                     string line = text;
                     int index = line.IndexOf("\"");
                     while (index > -1) {
-                        line = line.Remove(0, 1);
+                        line = line.Remove(index, 1);
                         index = line.IndexOf("\"");
                     }
                     index = line.IndexOf("'");

@@ -40,10 +40,8 @@ internal sealed class VectorRecord : ItemBase
                 {
                     string line = text;
                     int index = line.IndexOf("\"");
-                    // Removes the first character once per double quote found, not the quote
-                    // itself.
                     while (index > -1) {
-                        line = line.Remove(0, 1);
+                        line = line.Remove(index, 1);
                         index = line.IndexOf("\"");
                     }
                     index = line.IndexOf("'");
