@@ -54,7 +54,7 @@ internal sealed class RangeSpecifier : ItemBase
 			string token = string.Empty;
 			// Each token has its first character removed before it is parsed; a token that fails
 			// to parse adds 0, so the list length always equals the token count.
-			for (int i = -1; idList.Length > 0; TokenReader.bwe(ref idList, out token), token = token.Trim(), token = token.Remove(0, 1), int.TryParse(token, out i), referenceIds.Add(i))
+			for (int i = -1; idList.Length > 0; TokenReader.bwe(ref idList, ref token), token = token.Trim(), token = token.Remove(0, 1), int.TryParse(token, out i), referenceIds.Add(i))
 			{
 			}
 			// Only lists of one or three ids fill the single references; any other count leaves
