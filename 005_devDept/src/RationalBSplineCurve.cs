@@ -161,7 +161,17 @@ internal sealed class RationalBSplineCurve : IgesEntity
 				bool removed = RemoveDuplicateKnots(controlPoints, out points, out newKnots);
 
 				if (points.Count == 1)
-					return new Point(points[0]);
+				{
+					Point single = new Point(points[0]);
+
+					if (segmentType != -1)
+					{
+						EntityTransformData pointTransform = (EntityTransformData)entities[segmentType / 2];
+						single.TransformBy(pointTransform.GetTransformation());
+					}
+
+					return single;
+				}
 
 				if (removed)
 					curve = new Curve(degree, newKnots.ToArray(), points.ToArray(), true);
