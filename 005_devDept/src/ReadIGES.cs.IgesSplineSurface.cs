@@ -116,7 +116,7 @@ internal sealed class IgesSplineSurface : IgesEntity
 				surfV[v].V.Offset(vKnots[v]);
 			}
 
-			if (surfV[0] != null)
+			if (surfV.Length > 0 && surfV[0] != null)
 				surfU[u] = Surface.composeInV(surfV);
 		}
 
