@@ -143,6 +143,8 @@ internal sealed class ShapeSymbolConverter
 						IEnumerable<Entity> subEntities;
 						ShapeSymbolConverter.ConvertSymbol(subSymbol, new Point3D(currentX, currentY), scale, out subEntities, out currentX, out currentY, out minPoint, out maxPoint);
 						list.AddRange(subEntities);
+						lastX = currentX;
+						lastY = currentY;
 					}
 					break;
 				}
@@ -180,8 +182,8 @@ internal sealed class ShapeSymbolConverter
 					// 35 gives start octant 2 (90°) and count 3 (135°), so the arc ends at 225°.
 					int packed = (int)withParams.Params[1];
 					int direction = (packed >= 0) ? 1 : -1;
-					byte startOctant = (byte)((packed & 112) >> 4);
-					byte octantCount = (byte)(packed & 15);
+					byte startOctant = (byte)((Math.Abs(packed) & 112) >> 4);
+					byte octantCount = (byte)(Math.Abs(packed) & 15);
 					double startAngle = Utility.DegToRad((double)(45 * (int)startOctant));
 					double sweep = Utility.DegToRad((double)(45 * (int)octantCount));
 					// A count of 0 means a full circle.
@@ -200,6 +202,8 @@ internal sealed class ShapeSymbolConverter
 					}
 					currentX = arc.EndPoint.X;
 					currentY = arc.EndPoint.Y;
+					lastX = currentX;
+					lastY = currentY;
 					break;
 				}
 				case SymbolCommand.FractionalArc:
@@ -212,9 +216,9 @@ internal sealed class ShapeSymbolConverter
 					double radius = ((double)withParams.Params[3] + 256.0 * radiusHigh) * factor * scale;
 					int packed = (int)withParams.Params[4];
 					int direction = (packed >= 0) ? 1 : -1;
-					byte startOctant = (byte)((packed & 112) >> 4);
-					byte octantCount = (byte)(packed & 15);
-					double startAngle = (double)(direction * 45 * (int)startOctant);
+					byte startOctant = (byte)((Math.Abs(packed) & 112) >> 4);
+					byte octantCount = (byte)(Math.Abs(packed) & 15);
+					double startAngle = (double)(45 * (int)startOctant);
 					int count = (int)octantCount;
 					// A non-zero end offset replaces the last whole octant with a partial one, so
 					// the count drops by one.
@@ -233,6 +237,8 @@ internal sealed class ShapeSymbolConverter
 					}
 					currentX = arc.EndPoint.X;
 					currentY = arc.EndPoint.Y;
+					lastX = currentX;
+					lastY = currentY;
 					break;
 				}
 				case SymbolCommand.BulgeArc:
@@ -241,7 +247,7 @@ internal sealed class ShapeSymbolConverter
 					lastY = currentY + (double)withParams.Params[1] * factor * scale;
 					// The bulge is stored in units of 1/127; 127 (1.0) puts the middle point half
 					// a chord length off the chord, which gives a semicircle.
-					double bulge = (double)withParams.Params[2] * factor / 127.0;
+					double bulge = (double)withParams.Params[2] / 127.0;
 					Vector3D chord = new Vector3D(lastX - currentX, lastY - currentY);
 					// chord × Z is perpendicular to the chord, with the same length as the chord;
 					// it is used to offset the chord midpoint and give the arc's third point.
@@ -263,7 +269,7 @@ internal sealed class ShapeSymbolConverter
 					{
 						lastX = currentX + (double)withParams.Params[j] * factor * scale;
 						lastY = currentY + (double)withParams.Params[j + 1] * factor * scale;
-						double bulge = (double)withParams.Params[j + 2] * factor / 127.0;
+						double bulge = (double)withParams.Params[j + 2] / 127.0;
 						Vector3D chord = new Vector3D(lastX - currentX, lastY - currentY);
 						Vector3D normal = Vector3D.Cross(chord, Vector3D.AxisZ);
 						if (penDown)
