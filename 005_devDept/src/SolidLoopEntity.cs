@@ -26,14 +26,18 @@ internal sealed class SolidLoopEntity : IgesEntity {
     internal SolidLoopEntity(int a, int b) : base(a, 0, 0, 0, true, false, b) { }
 
     /// <summary>
-    /// Writes the segment count, then five fields per segment. Segments must be non-empty, because
-    /// the last segment is written after the loop and ends the record with ';'.
+    /// Writes the segment count, then five fields per segment. With no segments the count ends the
+    /// record with ';'; otherwise the last segment is written after the loop and ends it with ';'.
     /// </summary>
     public override void __n049bafe87a59e1efaf1d3e47(Dictionary<string, int> b) {
 
         base.__n049bafe87a59e1efaf1d3e47(b);
 
         int count = Segments.Length;
+        if (count == 0) {
+            AddInt(count, ';');
+            return;
+        }
         AddInt(count, ',');
         int i;
         for (i = 0; i < count - 1; i++) {
