@@ -95,18 +95,18 @@ sealed class TransformationUtilities : UtilityEx
 	
         double d;
 	    // A point on the Z axis has no defined azimuth, so PI is used in its place.
-	    if((d=Hypot(a.X, a.Y))< SmallValueTolerance) 
+	    if((d=Hypot(g.X, g.Y))< SmallValueTolerance) 
         {
 		    c=Math.PI;
 	    } 
         else 
         {
-		    c=-Math.PI*0.5-ComputeAngle(a.X, a.Y);
+		    c=-Math.PI*0.5-ComputeAngle(g.X, g.Y);
     	} 
 
         // The polar term uses the XY distance d, so it works even when the azimuth branch was
         // skipped.
-        b=Math.PI*0.5-ComputeAngle(-d, a.Z);
+        b=Math.PI*0.5-ComputeAngle(-d, g.Z);
 
         return true;
 
@@ -493,7 +493,7 @@ sealed class TransformationUtilities : UtilityEx
             }
 	    }
 
-	    Tolerance=e*1e-6;
+	    if(e<double.MaxValue) Tolerance=e*1e-6;
     }
 
 
