@@ -20,6 +20,7 @@ internal sealed class TrimmedSurface : IgesEntity
 	private int fractionLeft;
 	private int fractionRight;
 	private int[] trimCurveIndices;
+	private int[] trimBoundaries;
 	private int[] curveSenses;
 	private int[] curveIndices;
 
@@ -160,6 +161,7 @@ internal sealed class TrimmedSurface : IgesEntity
 		curveIndices = new int[amount];
 		curveSenses = new int[amount];
 		List<int> trimIndices = new List<int>();
+		List<int> trimBoundaryList = new List<int>();
 		int j = 5;
 		for (i = 0; i < amount; i++)
 		{
@@ -177,9 +179,10 @@ internal sealed class TrimmedSurface : IgesEntity
 			for (int k = 0; k < CurvesNum; k++)
 			{
 				n = ReadIGES.ParseInt(strFields[j]);
-				// Trim indices from every boundary go into one flat list, so boundary i and
-				// trimCurveIndices[i] line up only when each boundary has exactly one trim curve.
+				// Trim indices from every boundary go into one flat list, and trimBoundaries
+				// records which boundary each trim curve belongs to.
 				trimIndices.Add(n);
+				trimBoundaryList.Add(i);
 				MarkChildVisible(n, anIGSEntities);
 				j++;
 			}
@@ -187,6 +190,7 @@ internal sealed class TrimmedSurface : IgesEntity
 			MarkChildVisible(curveIndices[i], anIGSEntities);
 		}
 		trimCurveIndices = trimIndices.ToArray();
+		trimBoundaries = trimBoundaryList.ToArray();
 	}
 
 	#endregion //read
@@ -224,8 +228,8 @@ internal sealed class TrimmedSurface : IgesEntity
 		{
 			this.MarkChildVisible(this.EntityIndex, data);
 			n2 = this.trimCurveIndices.Length;
-			// ToEntity indexes curveIndices and curveSenses by trim index, so it needs at least as
-			// many boundaries as trim curves.
+			// ToEntity finds curveIndices and curveSenses for each trim curve through the boundary
+			// recorded in trimBoundaries.
 			if (n2 > 0)
 			{
 				ICurve[] bndry = new ICurve[n2];
@@ -233,7 +237,8 @@ internal sealed class TrimmedSurface : IgesEntity
 				for (n = 0; n < n2; n++)
 				{
 					int b4 = trimCurveIndices[n] / 2;
-					int b1 = curveIndices[n] / 2;
+					int bi = trimBoundaries[n];
+					int b1 = curveIndices[bi] / 2;
 					Curve trimEdge = IgesCurveReader.ReadCurve(b4, data, blocks, ignoreBlockReferences).GetNurbsForm();
 					axis = IgesCurveReader.ReadCurve(b1, data, blocks, ignoreBlockReferences);
 					// When the model-space curve cannot be read, it is rebuilt by lifting the trim
@@ -243,9 +248,9 @@ internal sealed class TrimmedSurface : IgesEntity
 						axis = surfOfRev.LiftCurve(trimEdge, bbox.Diagonal * 1e-3);
 					}
 
-					// A sense of 1 means the model-space curve runs opposite to the trim curve, so
+					// A sense of 2 means the model-space curve runs opposite to the trim curve, so
 					// it is reversed before the pair is joined.
-					if (curveSenses[n] == 1)
+					if (curveSenses[bi] == 2)
 						axis.Reverse();
 					TrimCurve curTrim = trimEdge.CreateTrimCurve(axis);
 					bndry[n] = curTrim;
