@@ -198,7 +198,7 @@ namespace devDept.Eyeshot
 			{
 				foreach( Entities.BlockReference br in ViewportLayout.Entities.Parents )
 				{
-					if( name == br.BlockName )
+					if( AreEqualStrings( name, br.BlockName ) )
 						throw new EyeshotException( "The block is currently contained in " + br.BlockName + "." );
 				}
 			}
@@ -231,7 +231,7 @@ namespace devDept.Eyeshot
 				if( ent is Entities.BlockReference )
 				{
 					Entities.BlockReference br = (Entities.BlockReference)ent;
-					if( br.BlockName == blockName )
+					if( AreEqualStrings( br.BlockName, blockName ) )
 					{
 						if( disposeBlockReferences && DisposeItems )
 							br.Dispose();
