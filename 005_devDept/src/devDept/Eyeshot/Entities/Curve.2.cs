@@ -1271,7 +1271,7 @@ namespace devDept.Eyeshot.Entities
 				// middle original point must match the interpolation of its neighbours.
 				if (l - j < tr)
 				{
-					if (Point4D.Distance(fout[ii - 1], fout[li - 1]) <= tol)
+					if (Point4D.Distance(fout[ii - 1], fout[li + 1]) <= tol)
 					{
 						remflag = true;
 					}
