@@ -480,7 +480,7 @@ namespace devDept.Eyeshot.Entities
 			for (i = 0; i < n; i++)
 				pw[i] = new Point4D(Qw[i, 0], Qw[i, 1], Qw[i, 2]);
 
-			return new Curve (deg, Uk, pw, true);
+			return new Curve (deg, uIdd, pw, true);
 		}
 
         internal static Curve CreateFromPoints3D(IList<Point4D> Q, double[] Uk, double[] uIdd, int deg)
@@ -531,7 +531,7 @@ namespace devDept.Eyeshot.Entities
             for (i = 0; i < n; i++)
                 pw[i] = new Point4D(Qw[i, 0], Qw[i, 1], Qw[i, 2], Qw[i, 3]);
 
-            return new Curve(deg, Uk, pw, true);
+            return new Curve(deg, uIdd, pw, true);
         }
 
         internal bool InterpolateWithTangents(IList<Point3D> pointsP, IList<Vector3D> tangentsP, int iitP, bool isUnitLengthP, double unitLengthP)        
@@ -603,6 +603,7 @@ namespace devDept.Eyeshot.Entities
                         uk[2 * i + 1] = (tmpCoefficients[i] + tmpCoefficients[i + 1]) / 2;
                     }
 
+                    uk[uk.Length - 1] = tmpCoefficients[tmpCoefficients.Length - 1];
                     uk[uk.Length - 2] = (uk[uk.Length - 1] + uk[uk.Length - 3]) / 2;
 
                     ijb(uk, iit, ref iiu);
