@@ -227,7 +227,7 @@ namespace devDept.Eyeshot.Entities
                 Vector3D fromG = new Vector3D(pointG, pointF);
                 double deltaS, deltaU, determinant;
                 // Any result other than 2 from Solve2x2 is treated as no usable Newton step.
-                if (devDept.Geometry.Utility.Solve2x2(secondG * fromF + firstG * firstG, -(firstG * pointF), -(pointF * firstG), secondF * fromG + firstF * firstF, -(firstG * fromF), -(firstF * fromG), out deltaS, out deltaU, out determinant) != 2)
+                if (devDept.Geometry.Utility.Solve2x2(secondG * fromF + firstG * firstG, -(firstG * firstF), -(firstF * firstG), secondF * fromG + firstF * firstF, -(firstG * fromF), -(firstF * fromG), out deltaS, out deltaU, out determinant) != 2)
                 {
                     return false;
                 }
