@@ -951,7 +951,7 @@ namespace devDept.Eyeshot.Entities
             // Draft angles beyond a right angle cannot form a tapered wall and are rejected.
             if (Math.Abs(draftAngleInRadians) > 1.5707963257948965) throw new EyeshotException(EyeshotException.DraftAngleExceeded);
 
-            if (Utility.AreEqual(0, draftAngleInRadians, Utility.TwoPI))
+            if (draftAngleInRadians == 0)
             {
                 return ToTabulatedSurfaces(amount);
             }
@@ -1005,7 +1005,7 @@ namespace devDept.Eyeshot.Entities
             if (Math.Abs(draftAngleInRadians) > 1.5707963257948965) throw new EyeshotException(EyeshotException.DraftAngleExceeded);
 
             // A zero draft angle is a plain extrusion and uses the general solid builder.
-            if (Utility.AreEqual(0, draftAngleInRadians, Utility.TwoPI))
+            if (draftAngleInRadians == 0)
             {
                 return Solid3D.ExtrudeCurves(this, null, amount, false, false, tolerance);
             }
