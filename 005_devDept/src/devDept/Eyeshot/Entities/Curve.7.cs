@@ -436,7 +436,7 @@ namespace devDept.Eyeshot.Entities
 			ln = null;
 			if (iit == 1 && ControlPoints2.Length == 2)
 			{
-				ln = new Line(ControlPoints2[0], ControlPoints2[1]);
+				ln = new Line(ControlPoints2[0].Euclid, ControlPoints2[1].Euclid);
 				return true;
 			}
 			return false;
@@ -567,7 +567,7 @@ namespace devDept.Eyeshot.Entities
 				else if (System.Math.Abs(angle) - 0.17453292519943295 < System.Math.PI && System.Math.Abs(angle) + 0.17453292519943295 > System.Math.PI)
 				{
 				}
-				else if (System.Math.Abs(angle) - 0.17453292519943295 < 3 * System.Math.PI / 4 && System.Math.Abs(angle) + 0.17453292519943295 > 3 * System.Math.PI / 4)
+				else if (System.Math.Abs(angle) - 0.17453292519943295 < 3 * System.Math.PI / 2 && System.Math.Abs(angle) + 0.17453292519943295 > 3 * System.Math.PI / 2)
 				{
 				}
 				else if (angle > 3 * System.Math.PI / 2)
