@@ -79,10 +79,10 @@ namespace devDept.Eyeshot.Entities
 					u = (startU[k] + startU[k + 1]) / 2;
 					tmp = PointAt(u);
 
-					points[k] = Point3D.Distance(tmp, (Q[k] + Q[k + 1]) / 2.0);
+					double midError = Point3D.Distance(tmp, (Q[k] + Q[k + 1]) / 2.0);
 					// The midpoint check uses ten times the tolerance, since the chord midpoint of
 					// the data is not itself on the ideal curve.
-					if (points[k] > maxError * 10)
+					if (midError > maxError * 10)
 					{
 						return false;
 					}
@@ -484,7 +484,7 @@ namespace devDept.Eyeshot.Entities
 				// A removal changes the curve only over about Degree spans either side of knot t,
 				// bounding the points that need checking.
 				int first = Math.Max(t - Degree, Degree + 1);
-				int last = Math.Min(t + Degree - knotMult[t + Degree] + 1, idm());
+				int last = Math.Min(t + Degree - knotMult[t] + 1, idm());
 				first = min[first];
 				last = max[last];
 
