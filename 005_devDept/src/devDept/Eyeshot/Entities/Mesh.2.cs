@@ -131,7 +131,7 @@ namespace devDept.Eyeshot.Entities
         }
 
         if (meshCap != null && !UtilityEx.IsFacingDirection(meshCap._triangles, meshCap.Vertices, curves[pos].StartTangent))
-          UtilityEx.IsClosedCircularChain(mesh._triangles);
+          mesh.FlipNormal();
       }
 
       return mesh;
