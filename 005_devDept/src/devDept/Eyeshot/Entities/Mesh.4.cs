@@ -133,10 +133,10 @@ namespace devDept.Eyeshot.Entities
             // That edge now borders the clone instead of the original triangle.
             ReplaceNeighborTriangle(edge, iTriangle, pos);
       
-            // This adds the internal edge between thirdVer and iSource that now separates the two
+            // This adds the internal edge between thirdVer and insertedId that now separates the two
             // halves. Its Mum is the original triangle and its Dad is the clone.
             SharedEdge newEdge = new SharedEdge();
-            newEdge.V2 = iSource;
+            newEdge.V2 = insertedId;
             newEdge.Mum = iTriangle;
             newEdge.Dad = pos;
             verticesLinkedEdges[thirdVer].AddLast(newEdge);
@@ -538,7 +538,7 @@ namespace devDept.Eyeshot.Entities
             // base.SetShader, so the next entity sees the original values.
             ShaderParameters sp = data.ShaderParams;
             bool tex2DTemp = false;
-            bool withNormalsTemp = false;
+            bool withNormalsTemp = sp.withNormals;
 
             // Unselected, non-gray colored meshes switch to the configurable multicolor shader
             // with normals and without 2D texturing.
@@ -581,8 +581,7 @@ namespace devDept.Eyeshot.Entities
             if (changeShader)
             {
                 // MulticolorMode is reset to Default rather than to a saved value. When only the
-                // selection branch ran, withNormalsTemp still holds false, so withNormals is also
-                // set to false.
+                // selection branch ran, withNormalsTemp still holds the original withNormals value.
                 sp.MulticolorMode = multiColorType.Default;
                 sp.Texture2D = tex2DTemp;
                 sp.Selected = selectedTemp;
