@@ -210,10 +210,10 @@ namespace devDept.Eyeshot.Entities
             int ncoords = 0;
             int nvrt = _triangles.Length;
 
-            // In the flat branch this axis, taken from _normals[1], is used for every triangle, so
-            // at least two normals must exist; the smooth branch overwrites it per triangle with
-            // the sum of the three corner normals.
-            Vector3D ax = rot * _normals[1];
+            // In the flat branch this axis, taken from _normals[1] (or _normals[0] when only one
+            // normal exists), is used for every triangle; the smooth branch overwrites it per
+            // triangle with the sum of the three corner normals.
+            Vector3D ax = rot * (_normals.Length > 1 ? _normals[1] : _normals[0]);
 
             if (_meshNature == natureType.RichSmooth)
             {
@@ -556,9 +556,9 @@ namespace devDept.Eyeshot.Entities
             set
             {
                 _smoothingAngle = value;
-                // Zero or negative angles are replaced by 30 degrees, so a value of 0 cannot be
-                // stored here.
-                if (_smoothingAngle <= 0)
+                // Negative angles are replaced by 30 degrees; a value of 0 is kept and means no
+                // smoothing.
+                if (_smoothingAngle < 0)
                     _smoothingAngle = Utility.DegToRad(30);
 
                 this.RegenMode = regenType.RegenAndCompile;
