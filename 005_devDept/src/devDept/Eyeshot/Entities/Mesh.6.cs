@@ -1002,6 +1002,7 @@ namespace devDept.Eyeshot.Entities
             // Edges are cleared so that Regen recomputes them from the welded triangles. The old
             // edges point into the old vertex indices.
             this._edges = null;
+            this.edgesWithoutDuplicates = null;
             this.RegenMode = regenType.RegenAndCompile;
         }
 
@@ -1013,6 +1014,7 @@ namespace devDept.Eyeshot.Entities
         {
             WeldVertices(ref this.PointArray, ref this._triangles, maxGap);
             this._edges = null;
+            this.edgesWithoutDuplicates = null;
             this.RegenMode = regenType.RegenAndCompile;
         }
 
