@@ -554,9 +554,8 @@ namespace devDept.Eyeshot.Entities
                     case natureType.Smooth:
                     case natureType.MulticolorSmooth:
                     case natureType.RichSmooth:
-                        // Smooth meshes read _normals by triangle index here, not through N1 to
-                        // N3.
-                        n = _normals[i];
+                        // Smooth meshes average their corner normals through N1 to N3.
+                        n = ComputeTriangleNormal(i);
                         break;
                     default:
                         // Other natures compute the facet normal from the three vertices, in
