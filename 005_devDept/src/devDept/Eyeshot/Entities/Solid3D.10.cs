@@ -299,12 +299,12 @@ namespace devDept.Eyeshot.Entities
                 {
                     pointsToCut2.Add(curve21.StartPoint);
 
-                    if (ipc1End.mbd && (object)ipc1End.startPointCurveOwner == trimCurve22.originalSurface)
+                    if (ipc1Start.mbd && (object)ipc1Start.startPointCurveOwner == trimCurve22.originalSurface)
                         paramTrim1 = new Point3D(ipc1Start.u, ipc1Start.v);
                     else
                         trimCurve22.originalSurface.PointInversion(curve21.StartPoint, userTol, out paramTrim1);
 
-                    if (!ipc1End.mbd && (object)ipc1End.startPointCurveOwner == trimCurve23.originalSurface)
+                    if (!ipc1Start.mbd && (object)ipc1Start.startPointCurveOwner == trimCurve23.originalSurface)
                         paramTrim2 = new Point3D(ipc1Start.s, ipc1Start.t);
                     else
                         trimCurve23.originalSurface.PointInversion(curve21.StartPoint, userTol, out paramTrim2);
@@ -478,12 +478,12 @@ namespace devDept.Eyeshot.Entities
                         {
                             pointsToCut2.Add(curve21.StartPoint);
 
-                            if (ipc1End.mbd && (object)ipc1End.startPointCurveOwner == trimCurve22.originalSurface)
+                            if (ipc1Start.mbd && (object)ipc1Start.startPointCurveOwner == trimCurve22.originalSurface)
                                 paramTrim1 = new Point3D(ipc1Start.u, ipc1Start.v);
                             else
                                 trimCurve22.originalSurface.PointInversion(curve21.StartPoint, userTol, out paramTrim1);
 
-                            if (!ipc1End.mbd && (object)ipc1End.startPointCurveOwner == trimCurve23.originalSurface)
+                            if (!ipc1Start.mbd && (object)ipc1Start.startPointCurveOwner == trimCurve23.originalSurface)
                                 paramTrim2 = new Point3D(ipc1Start.s, ipc1Start.t);
                             else
                                 trimCurve23.originalSurface.PointInversion(curve21.StartPoint, userTol, out paramTrim2);
