@@ -211,12 +211,12 @@ namespace devDept.Eyeshot.Entities
                             TrimCurve temp = (TrimCurve)ownTrimCurves[i];
                             TrimCurve temp1 = (TrimCurve)otherTrimCurves[i];
 
-                            // The 3D edge is cloned before the trim curves are transformed. The
-                            // clone is what is returned as the intersection curve.
-                            ICurve clonedEdge = (ICurve)((Entity)temp.Edge).Clone();
-
                             if (temp != null && temp1 != null)
                             {
+                                // The 3D edge is cloned before the trim curves are transformed. The
+                                // clone is what is returned as the intersection curve.
+                                ICurve clonedEdge = (ICurve)((Entity)temp.Edge).Clone();
+
                                 if (makeBorderedSurfacesA != null)
                                 {
                                     temp.TransformBy(makeBorderedSurfacesA);
@@ -765,9 +765,9 @@ namespace devDept.Eyeshot.Entities
                                     Vertex sPoint = (Vertex)Vertices[edge.StartPointIndex];
                                     Vertex ePoint = (Vertex)Vertices[edge.EndPointIndex];
 
-                                    // The swap tolerance is spt times 1E+06, which is far wider
-                                    // than spt itself.
-                                    double swapTolerance = spt * 1E+06;
+                                    // The swap tolerance is spt times 1E-06, a small fraction
+                                    // of spt itself.
+                                    double swapTolerance = spt * 1E-06;
 
                                     // A crossing at an edge end is flagged as on a coplanar edge
                                     // when another edge at that vertex is coplanar with the own
