@@ -353,7 +353,7 @@ namespace devDept.Eyeshot.Entities
                     revolvedOrientedEdges[m].CurveIndex = newEndIndices[revolvedOrientedEdges[m].CurveIndex - edgeSum];
                 }
 
-                if (faceEdges.Count < 3 && faceEdges.Count >= 2 && newEdges[faceEdges[0].CurveIndex].Curve is Line && newEdges[faceEdges[1].CurveIndex].Curve is Line)
+                if (faceEdges.Count < 3 && faceEdges.Count >= 2 && newEdges[faceEdges[0].CurveIndex - edgeSum].Curve is Line && newEdges[faceEdges[1].CurveIndex - edgeSum].Curve is Line)
                     continue;
                 else
                 {
