@@ -280,9 +280,9 @@ namespace devDept.Eyeshot.Entities
                                     // the same way as A's. A closed edge starts and ends at one
                                     // point, so the start tangents are compared instead.
                                     if (!b.Edges[orientedEdge.CurveIndex].Curve.IsClosed)
-                                        sense = orientedEdge.Sense == (a.Edges[avboEIdx[orientedEdge.CurveIndex]].Curve.StartPoint == b.Edges[orientedEdge.CurveIndex].Curve.StartPoint);
+                                        sense = orientedEdge.Sense == (a.Edges[edgeMap[orientedEdge.CurveIndex]].Curve.StartPoint == b.Edges[orientedEdge.CurveIndex].Curve.StartPoint);
                                     else
-                                        sense = orientedEdge.Sense == Vector3D.AreParallel(a.Edges[avboEIdx[orientedEdge.CurveIndex]].Curve.StartTangent, b.Edges[orientedEdge.CurveIndex].Curve.StartTangent);
+                                        sense = orientedEdge.Sense == Vector3D.AreCoincident(a.Edges[edgeMap[orientedEdge.CurveIndex]].Curve.StartTangent, b.Edges[orientedEdge.CurveIndex].Curve.StartTangent);
                                 }
                                 face.Loops[j].Segments[k] = new OrientedEdge(avboEIdx[orientedEdge.CurveIndex], sense);
                             }
@@ -340,7 +340,10 @@ namespace devDept.Eyeshot.Entities
                                         var edgeB = b.Edges[segment.CurveIndex];
                                         var edgeA = a.Edges[edgeBIndex];
                                         if (edgeB.Curve.IsClosed)
-                                            si.Add(edgeB.StartPointIndex, edgeA.StartPointIndex);
+                                        {
+                                            if (!si.ContainsKey(edgeB.StartPointIndex))
+                                                si.Add(edgeB.StartPointIndex, edgeA.StartPointIndex);
+                                        }
                                         else
                                         {
                                             // Equal start vertices mean the edges share a
