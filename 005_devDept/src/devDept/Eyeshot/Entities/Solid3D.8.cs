@@ -449,7 +449,7 @@ namespace devDept.Eyeshot.Entities
 						num = num1;
 						break;
 					}
-					else if (num == num1 || num1 != (int)flagArray.Length - 1) {
+					else if (num1 != (int)flagArray.Length - 1) {
 						continue;
 					}
 					num = solid.Faces.Length;
