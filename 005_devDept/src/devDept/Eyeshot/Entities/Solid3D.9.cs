@@ -98,11 +98,11 @@ namespace devDept.Eyeshot.Entities
 							mergedCurve = new Circle(tmp.Plane, tmp.Center, tmp.Radius);
 
 							// Circle created starting with the same startpoint
-							if (mergedCurve.StartPoint.Equals(StarPoints[startPointIdx2]))
+							if (!mergedCurve.StartPoint.Equals(StarPoints[startPointIdx2]))
 							{
-								// A full circle that starts exactly at the old shared point cannot
-								// be given the wanted seam, so the whole merge is abandoned with
-								// -1 and the merges already done are left in place.
+								// A full circle that does not start exactly at the old shared point
+								// cannot be given the wanted seam, so the whole merge is abandoned
+								// with -1 and the merges already done are left in place.
 								return -1;
 							}
 						}
@@ -121,7 +121,7 @@ namespace devDept.Eyeshot.Entities
 							mergedCurve = new Ellipse(tmp.Plane, tmp.Center, tmp.RadiusX, tmp.RadiusY);
 
 							// Ellipse created starting with the same startpoint
-							if (mergedCurve.StartPoint.Equals(StarPoints[startPointIdx2]))
+							if (!mergedCurve.StartPoint.Equals(StarPoints[startPointIdx2]))
 							{
 								// Same early exit as the circle case; edges merged before this
 								// point stay merged.
@@ -516,7 +516,7 @@ namespace devDept.Eyeshot.Entities
 				}
 				else
 				{
-					parentCurves.Insert(count + 1, trimmedCurveBList[i]);
+					parentCurves.Insert(count + i, trimmedCurveBList[i]);
 				}
 			}
 			#endregion
@@ -1055,7 +1055,7 @@ namespace devDept.Eyeshot.Entities
 					}
 				}
 
-				if (Utility.AreEqual(tc.StartPoint.X, tc.EndPoint.Y, periodic.DomainV.Length))
+				if (Utility.AreEqual(tc.StartPoint.X, tc.EndPoint.X, periodic.DomainV.Length))
 				{
 					if (Utility.AreEqual(tc.StartPoint.Y, periodic.DomainU.Low, periodic.DomainU.Length) && Utility.AreEqual(tc.EndPoint.Y, periodic.DomainU.High, periodic.DomainU.Length)
 					|| Utility.AreEqual(tc.EndPoint.Y, periodic.DomainU.Low, periodic.DomainU.Length) && Utility.AreEqual(tc.StartPoint.Y, periodic.DomainU.High, periodic.DomainU.Length))
@@ -1089,7 +1089,7 @@ namespace devDept.Eyeshot.Entities
 					}
 				}
 
-				if (Utility.AreEqual(tc.StartPoint.X, tc.EndPoint.Y, periodic.DomainU.Length))
+				if (Utility.AreEqual(tc.StartPoint.X, tc.EndPoint.X, periodic.DomainU.Length))
 				{
 					if (Utility.AreEqual(tc.StartPoint.Y, periodic.DomainV.Low, periodic.DomainV.Length) && Utility.AreEqual(tc.EndPoint.Y, periodic.DomainV.High, periodic.DomainV.Length)
 					|| Utility.AreEqual(tc.EndPoint.Y, periodic.DomainV.Low, periodic.DomainV.Length) && Utility.AreEqual(tc.StartPoint.Y, periodic.DomainV.High, periodic.DomainV.Length))
