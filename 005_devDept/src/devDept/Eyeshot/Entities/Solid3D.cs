@@ -633,7 +633,7 @@ namespace devDept.Eyeshot.Entities
 
 		public bool RevolveRemove(Region reg, double angle, Vector3D axis, Point3D center)
 		{
-			Solid3D remove = reg.RevolveAsSolid3D(0, angle, axis, center, 0.001);
+			Solid3D remove = reg.RevolveAsSolid3D(0, angle, axis, center, _rebuildTol);
 
 			Solid3D[] results = Difference(this, remove);
 
@@ -652,7 +652,7 @@ namespace devDept.Eyeshot.Entities
 		}
 		public bool RevolveRemove(Region reg, double startAngle, double deltaAngle, Vector3D axis, Point3D center)
 		{
-			Solid3D remove = reg.RevolveAsSolid3D(startAngle, deltaAngle, axis, center, 0.001);
+			Solid3D remove = reg.RevolveAsSolid3D(startAngle, deltaAngle, axis, center, _rebuildTol);
 
 			Solid3D[] results = Difference(this, remove);
 
