@@ -532,7 +532,7 @@ namespace devDept.Eyeshot.Entities
                 {
                     // Lines are handled in closed form; for any other pair the NURBS path below
                     // runs.
-                    if (Line.TryIntersectLines(c1, c2, intersections, 0)) break;
+                    if (Line.TryIntersectLines(c1, c2, intersections, 0)) continue;
 
                     //  Step 1. Live only control polygons that insists in overlapping bboxes.
                     ICurve[] nurbsSList1 = new ICurve[1];
