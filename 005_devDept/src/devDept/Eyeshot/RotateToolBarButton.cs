@@ -41,7 +41,7 @@ namespace devDept.Eyeshot
 
                 default:
                     // Any other theme chooses the icon from the background's IsDark flag.
-                    if (isDark) DrawImage(g, ImageResources.RotateBlack(), x, y, width, height); else DrawImage(g, ImageResources.RotateWhite(), x, y, width, height);
+                    if (isDark) DrawImage(g, ImageResources.RotateWhite(), x, y, width, height); else DrawImage(g, ImageResources.RotateBlack(), x, y, width, height);
                     break;
             }
         }
