@@ -464,7 +464,7 @@ namespace devDept.Eyeshot.Translators
 			int pi = -1;
 			string buffer = string.Empty;
 
-			if (isComposite)
+			if (isComposite && curves != null)
 			{
 				string marker = "&123&";
 	
