@@ -208,7 +208,7 @@ namespace devDept.Eyeshot.Translators
 		{
 			if (contours != null)
 			{
-				list = contours;
+				list.AddRange(contours);
 				return;
 			}
 			// Keys are copied into a list first so the Hashtable is not enumerated directly while
@@ -1089,11 +1089,11 @@ namespace devDept.Eyeshot.Translators
 						info.Id = target.id;
 						info.Order = order;
 						info.SetDescription(target.prefix);
-						// An empty prefix is replaced by a name from RegisterLabel, which gives
-						// the empty description a numbered suffix or throws. A non-empty prefix is
-						// used as it is and is not registered.
+						// An empty prefix is replaced by the owner label, which RegisterLabel then
+						// makes unique. A non-empty prefix is used as it is and is not registered.
 						if (info.GetDescription().Trim() == string.Empty)
 						{
+							info.SetDescription(info.Text);
 							info.SetDescription(RegisterLabel(ref info));
 						}
 						double[] origin = handle.dwu.fph.dkh();
