@@ -642,13 +642,13 @@ namespace devDept.Eyeshot.Translators
                         name = readString(x);
                         break;
                     case ChunkType.MAT_AMBIENT:
-                        ambient = readColor(x);
+                        ambient = readColorChunk(x, newLength);
                         break;
                     case ChunkType.MAT_DIFFUSE:
-                        diffuse = readColor(x);
+                        diffuse = readColorChunk(x, newLength);
                         break;
                     case ChunkType.MAT_SPECULAR:
-                        specular = readColor(x);
+                        specular = readColorChunk(x, newLength);
                         break;
                     case ChunkType.MAT_SHININESS:
                         shinestr = (readPercent(x) / 100f);
@@ -661,7 +661,7 @@ namespace devDept.Eyeshot.Translators
                         break;
                     case ChunkType.MAT_ALPHA:
                         // Transparency is stored as a percentage and turned into alpha as 255
-                        // minus the value, e.g. 40 gives alpha 215.
+                        // minus the value scaled to 0..255, e.g. 40 gives alpha 153.
                         diffuse = Color.FromArgb(readPercent_i(x), diffuse);
                         break;
                     default:
@@ -714,6 +714,14 @@ namespace devDept.Eyeshot.Translators
             }
         }
 
+        private Color readColorChunk(BinaryReader x, int len)
+        {
+            long start = x.BaseStream.Position;
+            Color c = readColor(x);
+            internalReadBytesIgnored(x, len - 6 - (int)(x.BaseStream.Position - start));
+            return c;
+        }
+
         private Color readColor(BinaryReader x)
         {
             ChunkType t = readChunk(x);
@@ -732,9 +740,9 @@ namespace devDept.Eyeshot.Translators
             }
             else
             {
-                // Unknown colour sub-chunks skip len bytes, which includes the 6 header bytes
-                // already read, so 6 bytes too many are consumed.
-                internalReadBytesIgnored(x, len);
+                // Unknown colour sub-chunks skip their body, the 6 header bytes being already
+                // read.
+                internalReadBytesIgnored(x, len - 6);
             }
             return Color.Transparent;
         }
@@ -745,9 +753,12 @@ namespace devDept.Eyeshot.Translators
             int i = 255;
             if (t == ChunkType.INT_PERCENTAGE || t == ChunkType.FLOAT_PERCENTAGE)
             {
-                // Both percentage kinds are read as a 16-bit integer, including the float form.
-                i = x.ReadUInt16();
-                i = 255 - i;
+                // The integer form is a 16-bit value and the float form a 4-byte float.
+                if (t == ChunkType.FLOAT_PERCENTAGE)
+                    i = (int)x.ReadSingle();
+                else
+                    i = x.ReadUInt16();
+                i = 255 - i * 255 / 100;
             }
             else
             {
@@ -762,7 +773,10 @@ namespace devDept.Eyeshot.Translators
             int i = 100;
             if (t == ChunkType.INT_PERCENTAGE || t == ChunkType.FLOAT_PERCENTAGE)
             {
-                i = x.ReadUInt16();
+                if (t == ChunkType.FLOAT_PERCENTAGE)
+                    i = (int)x.ReadSingle();
+                else
+                    i = x.ReadUInt16();
             }
             else
             {
