@@ -105,7 +105,7 @@ namespace devDept.Eyeshot.Translators
                             {
                                 // The layout is decided only from the first data line; later lines
                                 // are assumed to match it.
-                                try { Convert.ToSingle(split[3]); }
+                                try { Convert.ToSingle(split[3], System.Globalization.CultureInfo.InvariantCulture); }
                                 catch (Exception ex)
                                 {
                                     errorLog.AppendLine(ex.Message);
