@@ -170,7 +170,7 @@ namespace devDept.Eyeshot.Translators
 							}
 
 							var importedBlocks = new ConcurrentDictionary<string, Block>();
-							isSuccessful = FetchShellsInParallel(readSTEP, groups, importedBlocks, isAssembly, worker, doWorkEventArgs);
+							var fetched = FetchShellsInParallel(readSTEP, groups, importedBlocks, isAssembly, worker, doWorkEventArgs);
 							// Block names are matched case-insensitively using the current
 							// culture.
 							Blocks = new BlockKeyedCollection(importedBlocks.Values.ToList(), StringComparer.CurrentCultureIgnoreCase);
@@ -220,8 +220,8 @@ namespace devDept.Eyeshot.Translators
 								}
 							}
 
-							// This success flag overrides the value returned by the parallel pass.
-							isSuccessful = true;
+							// The success flag is the value returned by the parallel pass.
+							isSuccessful = fetched;
 						}
 						else
 						{
@@ -460,8 +460,14 @@ namespace devDept.Eyeshot.Translators
 			if (color != null && color[0] != -1)
 			{
 				// Colour components are fractions scaled to 0-255. A first component of -1 means
-				// no colour. There is no clamping here, unlike GetColor.
-				entity.Color = System.Drawing.Color.FromArgb((int)(color[0] * 255), (int)(color[1] * 255), (int)(color[2] * 255));
+				// no colour. Components are clamped, as in GetColor.
+				int red = (int)(color[0] * 255);
+				int green = (int)(color[1] * 255);
+				int blue = (int)(color[2] * 255);
+				Utility.LimitRange(0, ref red, 255);
+				Utility.LimitRange(0, ref green, 255);
+				Utility.LimitRange(0, ref blue, 255);
+				entity.Color = System.Drawing.Color.FromArgb(red, green, blue);
 			}
 		}
 
@@ -749,6 +755,7 @@ namespace devDept.Eyeshot.Translators
 
 					var loops = new List<List<Carrier>>();
 					int outerIndex = element.GetLoops(ref loops);
+					int rawOuterIndex = outerIndex;
 					int loopCount = loops.Count;
 					var faceLoops = new List<Solid3D.Loop>(loopCount);
 
@@ -756,10 +763,10 @@ namespace devDept.Eyeshot.Translators
 					{
 						if (loops[j].Count == 0)
 						{
-							// Empty loops add no Solid3D.Loop, so each one lowers outerIndex by
-							// one. This lets outerIndex point into faceLoops, which holds no empty
-							// loops.
-							outerIndex--;
+							// Empty loops add no Solid3D.Loop, so each one before the outer loop
+							// lowers outerIndex by one. This lets outerIndex point into faceLoops,
+							// which holds no empty loops.
+							if (j < rawOuterIndex) outerIndex--;
 						}
 						else
 						{
@@ -857,7 +864,7 @@ namespace devDept.Eyeshot.Translators
 
 				FetchFace(results, 0, angularUnits, element, color);
 
-				foreach (Entity entity in results[0])
+				foreach (Entity entity in results[0] ?? new Entity[0])
 				{
 					if (entity != null)
 					{
@@ -936,7 +943,7 @@ namespace devDept.Eyeshot.Translators
 
 				FetchFace(results, 0, angularUnits, element, System.Drawing.Color.Beige);
 
-				foreach (Entity entity in results[0])
+				foreach (Entity entity in results[0] ?? new Entity[0])
 				{
 					if (entity != null)
 					{
@@ -1015,7 +1022,8 @@ namespace devDept.Eyeshot.Translators
 			// thread scheduling.
 			for (int i = 0; i < context.FaceCount; i++)
 			{
-				entities.AddRange(context.EntityResults[i]);
+				if (context.EntityResults[i] != null)
+					entities.AddRange(context.EntityResults[i]);
 			}
 
 			if (context.Succeeded)
