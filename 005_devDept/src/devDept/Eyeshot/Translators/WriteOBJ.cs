@@ -64,18 +64,21 @@ namespace devDept.Eyeshot.Translators
 
 		[Obsolete("Use the constructor that accepts the WriteParams instead.")]
 		public WriteOBJ(IList<Entity> entList, IEnumerable<Layer> layerList, IDictionary<string, Block> blockDict, IDictionary<string, Material> matDict, string fileName, linearUnitsType units, bool selectedOnly=false) : base(entList, layerList, blockDict, fileName, units) {
+			materials=new MaterialKeyedCollection();
 			SetMaterials(matDict);
 			this.selectedOnly=selectedOnly;
 		}
 
 		[Obsolete("Use the constructor that accepts the WriteParams instead.")]
 		public WriteOBJ(IList<Entity> entList, IEnumerable<Layer> layerList, IDictionary<string, Block> blockDict, IDictionary<string, Material> matDict, Stream stream, linearUnitsType units, bool selectedOnly=false) : base(entList, layerList, blockDict, stream, units) {
+			materials=new MaterialKeyedCollection();
 			SetMaterials(matDict);
 			this.selectedOnly=selectedOnly;
 		}
 
 		[Obsolete("Use the constructor that accepts the WriteParams instead.")]
 		public WriteOBJ(IList<Entity> entList, IEnumerable<Layer> layerList, IDictionary<string, Block> blockDict, IDictionary<string, Material> matDict, string fileName, double deviation, linearUnitsType units, bool selectedOnly=false) : base(entList, layerList, blockDict, fileName, units) {
+			materials=new MaterialKeyedCollection();
 			SetMaterials(matDict);
 			this.selectedOnly=selectedOnly;
 			Deviation=deviation;
@@ -83,6 +86,7 @@ namespace devDept.Eyeshot.Translators
 
 		[Obsolete("Use the constructor that accepts the WriteParams instead.")]
 		public WriteOBJ(IList<Entity> entList, IEnumerable<Layer> layerList, IDictionary<string, Block> blockDict, IDictionary<string, Material> matDict, Stream stream, double deviation, linearUnitsType units, bool selectedOnly=false) : base(entList, layerList, blockDict, stream, units) {
+			materials=new MaterialKeyedCollection();
 			SetMaterials(matDict);
 			this.selectedOnly=selectedOnly;
 			Deviation=deviation;
