@@ -420,7 +420,7 @@ namespace devDept.Eyeshot.Translators
 				else
 				{
 					// This only logs a message. The entity is still converted below.
-					if (ent.ColorMethod != colorMethodType.byLayer)
+					if (ent.ColorMethod != colorMethodType.byLayer && ent.ColorMethod != colorMethodType.byEntity)
 						errorLog.AppendLine("can only translate color byEntity for non structured entity, which is not block reference.");
 
 					if (ent is Solid3D)
