@@ -293,9 +293,9 @@ namespace devDept.Eyeshot.Translators
 
 			int numTriangles = allTriangles.GetLength(0);
 
-			// Writes only 12 chars as the header. ASCII chars become one byte each, and the 4-byte
+			// Writes 80 chars as the header. ASCII chars become one byte each, and the 4-byte
 			// count follows right after.
-			bw.Write("header      ".ToCharArray());
+			bw.Write("header      ".PadRight(80).ToCharArray());
 			// The triangle count is written as a 32-bit int, and every triangle after it is
 			// written as float values.
 			bw.Write(numTriangles);
