@@ -440,9 +440,9 @@ namespace devDept.Eyeshot.Translators
 
 		public bool IsNear(Vector3D direction)
 		{
-			// AngleBetween is at most pi, so the left side is never positive and this returns true
-			// for any non-negative elevation.
-			if (Vector3D.AngleBetween(this.direction, direction) - 3.141592653589793 < this.elevation)
+			// Tests the direction against both the axis and its opposite, as IsWithin does.
+			double angle = Vector3D.AngleBetween(this.direction, direction);
+			if (angle < this.elevation || 3.141592653589793 - angle < this.elevation)
 			{
 				return true;
 			}
@@ -1034,9 +1034,9 @@ namespace devDept.Eyeshot.Translators
 				{
 					int strDim = ReadIGES.ParseInteger(vals[i].Substring(0, d));
 					strbasic = IgesEntity.SkipHollerithPrefix(vals[i]);
-					// This compares the raw field length with the declared text length, so a split
+					// This compares the text length with the declared text length, so a split
 					// shows up as a field shorter than its count.
-					if (vals[i].Length < strDim)
+					if (strbasic.Length < strDim)
 					{
 						i++;
 						while (strbasic.Length < strDim && i < vals.Length)
@@ -1054,8 +1054,12 @@ namespace devDept.Eyeshot.Translators
 		private static string SkipHollerithPrefix(string str)
 		{
 			int lastNumDigit = 0;
-			// Skips the leading digits and any H, so text starting with a digit or H is also cut.
-			while (lastNumDigit < str.Length && (char.IsDigit(str[lastNumDigit]) || str[lastNumDigit] == 'H'))
+			// Skips the leading digits and the single H that ends the length prefix.
+			while (lastNumDigit < str.Length && char.IsDigit(str[lastNumDigit]))
+			{
+				lastNumDigit++;
+			}
+			if (lastNumDigit < str.Length && str[lastNumDigit] == 'H')
 			{
 				lastNumDigit++;
 			}
