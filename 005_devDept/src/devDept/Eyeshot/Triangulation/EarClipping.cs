@@ -876,7 +876,7 @@ namespace devDept.Eyeshot.Triangulation
         {
             // The layout is: a root, the outer loop of points each with x and y children, then a
             // container with one loop per hole.
-            XmlTextWriter writer = new XmlTextWriter(fileName, null);
+            using XmlTextWriter writer = new XmlTextWriter(fileName, null);
             writer.WriteStartDocument(true);
             writer.Formatting = System.Xml.Formatting.Indented;
             writer.Indentation = 2;
@@ -894,7 +894,7 @@ namespace devDept.Eyeshot.Triangulation
 
         public void WriteXML(string fileName, List<ClipperLib.IntPoint> outer, List<List<ClipperLib.IntPoint>> inners)
         {
-            XmlTextWriter writer = new XmlTextWriter(fileName, null);
+            using XmlTextWriter writer = new XmlTextWriter(fileName, null);
             writer.WriteStartDocument(true);
             writer.Formatting = System.Xml.Formatting.Indented;
             writer.Indentation = 2;
