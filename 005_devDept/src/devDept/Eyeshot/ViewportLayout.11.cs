@@ -680,6 +680,7 @@ namespace devDept.Eyeshot
 			protected ColorLayerAttributesBase( ColorLayerAttributesBase typed )
 				: base( typed )
 			{
+				MaterialKey = typed.MaterialKey;
 			}
 
 			public ColorLayerAttributesBase( Color col, Color sel, string materialName, LayerKeyedCollection layers )
