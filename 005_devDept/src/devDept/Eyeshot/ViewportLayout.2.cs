@@ -500,7 +500,7 @@ namespace devDept.Eyeshot
             try
             {
                 FileInfo file = new FileInfo(fileName);
-                fs = file.OpenWrite();
+                fs = file.Create();
                 WriteToStream(fs);
             }
             catch (Exception ex)
@@ -611,7 +611,7 @@ namespace devDept.Eyeshot
             try
             {
                 FileInfo file = new FileInfo(fileName);
-                fs = file.OpenWrite();
+                fs = file.Create();
                 SaveSceneToStream(fs);
             }
             catch (Exception ex)
