@@ -264,11 +264,11 @@ namespace devDept.Eyeshot
             get { return selectionColor; }
             set
             {
-                this.selectionColor = value;
-
                 // Only fully opaque colours pass; any alpha below 255 throws EyeshotException.
-                if (this.selectionColor.A < 255)
+                if (value.A < 255)
                     throw new EyeshotException("SelectionColor cannot have an alpha lower than 255 (opaque)");
+
+                this.selectionColor = value;
             }
         }
 
@@ -300,11 +300,11 @@ namespace devDept.Eyeshot
             get { return this.lls; }
             set
             {
-                this.lls = value;
-
                 // Same rule as SelectionColor: any alpha below 255 throws EyeshotException.
-                if (this.lls.A < 255)
+                if (value.A < 255)
                     throw new EyeshotException("SelectionColorDynamic cannot have an alpha lower than 255 (opaque)");
+
+                this.lls = value;
             }
         }
 
@@ -331,11 +331,11 @@ namespace devDept.Eyeshot
             get { return this.llt; }
             set
             {
-                this.llt = value;
-
                 // A factor of zero or below throws EyeshotException.
                 if (value <= 0)
                     throw new EyeshotException("SelectionLineWeightScaleFactor canno't be zero or negative");
+
+                this.llt = value;
             }
         }
 
@@ -588,7 +588,7 @@ namespace devDept.Eyeshot
                         PrepareViewportShaders();
                 }
 
-                if (IsDesignMode())
+                if (IsDesignMode() && orientationChanged)
                 {
                     devDept.Geometry.Quaternion rot;
                     // At design time each camera turns with the new up axis: +90° about X for
