@@ -79,6 +79,7 @@ namespace devDept.Eyeshot
 
                         // The active viewport is skipped here and drawn last, after the others.
                         // Whatever it leaves in the render state or on screen then wins.
+                        Viewport previousViewport = p.Viewport;
                         for (int viewportIndex = 0; viewportIndex < Viewports.Count; viewportIndex++)
                         {
                             if (viewportIndex != ActiveViewport)
@@ -89,6 +90,7 @@ namespace devDept.Eyeshot
                         }
                         p.Viewport = Viewports[ActiveViewport];
                         DrawViewport(p);
+                        p.Viewport = previousViewport;
                     }
                 }
                 //we are drawing only one viewport
