@@ -529,7 +529,7 @@ namespace devDept.Eyeshot
 		private void ApplyShadedColor(ShaderParameters shaderParams, DrawParams drawParams, entityNatureType nature, System.Drawing.Color color, Material material, bool selected, System.Drawing.Color selectionColor, bool updateInside)
 		{
 			this.SetCameraSelection(drawParams.Viewport.Camera, selected);
-			SetColorShaded(this.renderContext, nature, selected ? selectionColor : color, selected, this.Backface);
+			SetColorShaded(this.renderContext, nature, selected ? System.Drawing.Color.FromArgb((int)color.A, selectionColor) : color, selected, this.Backface);
 			// A non-short-circuit &, so both sides are always evaluated. The inside colors are
 			// updated only when selected and updateInside are both true.
 			if (selected & updateInside)
@@ -621,7 +621,7 @@ namespace devDept.Eyeshot
 			Material material = selected ? renderParams.SelectionMaterial : renderParams.hqrData.Material;
 			if (updateInside)
 			{
-				renderParams.InsideSelectionMaterial = material;
+				renderParams.InsideSelectionMaterial = renderParams.SelectionMaterial;
 				renderParams.InsideMaterial = renderParams.hqrData.Material;
 				renderParams.ColorMode = colorType.Rendered;
 			}
