@@ -436,10 +436,10 @@ namespace devDept.Eyeshot
             Point2D[] v = new Point2D[outerLoop.Count];
             for (j = 0; j < outerLoop.Count; j++)
             {
-                // Each vertex is cast to Point2D and only X and Y are used, so any Z coordinate is
-                // dropped before the rotation.
-                var tmpOuterLoop = ((Point2D)vertexList[outerLoop[j]]).ToArray();
-                v[j] = hlrWorldPlaneToPlan * new Point3D(tmpOuterLoop[0], tmpOuterLoop[1]);
+                // Each vertex is rotated with all three coordinates, and only X and Y of the
+                // result are kept.
+                var tmpOuterLoop = vertexList[outerLoop[j]];
+                v[j] = hlrWorldPlaneToPlan * tmpOuterLoop;
             }
             IList<IList<Point2D>> res = null;
 
@@ -454,8 +454,8 @@ namespace devDept.Eyeshot
 
                     for (n = 0; n < innerLoops[i].Count; n++)
                     {
-                        var tmpInnerLoops = ((Point2D)vertexList[innerLoops[i][n]]).ToArray();
-                        res[i][n] = hlrWorldPlaneToPlan * new Point2D(tmpInnerLoops[0], tmpInnerLoops[1]);
+                        var tmpInnerLoops = vertexList[innerLoops[i][n]];
+                        res[i][n] = hlrWorldPlaneToPlan * tmpInnerLoops;
                     }
                 }
             }
