@@ -864,7 +864,7 @@ namespace devDept.Eyeshot
             // remove existing groups
             for (int c2 = entIndices.Count - 1; c2 >= 0; c2--)
             {
-                RemoveGroup(entIndices[c2]);
+                Ungroup(entIndices[c2]);
                 groupIndex--;
             }
 
