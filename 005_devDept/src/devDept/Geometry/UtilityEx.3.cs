@@ -155,9 +155,9 @@ namespace devDept.Geometry
 			double d;
 
 			// This loop looks only at each curve's start compared with the previous end. The first
-			// curve is compared with its own end, which can flag a one-curve chain as reversed.
+			// curve has no previous end, so the loop starts from the second curve.
 			// The last curve is checked separately against the wrap-around below.
-			for (i = 0; i < n - 1; i++)
+			for (i = 1; i < n - 1; i++)
 			{
 				crv = curves[i];
 				d = Point3D.DistanceSquared(crv.StartPoint, ep);
@@ -785,7 +785,7 @@ namespace devDept.Geometry
 				Array.Copy(item.Parents, edge.Parents, length);
 				solid.ResizeEdges(solid.Edges.Length + 1);
 				solid.Edges[solid.Edges.Length - 1] = edge;
-				((Solid3D.Vertex)solid.vertexArray[num1]).Parents[1] = solid.Edges.Length - 1;
+				((Solid3D.Vertex)solid.vertexArray[num1 + l]).Parents[1] = solid.Edges.Length - 1;
 				List<OrientedEdge> oe = new List<OrientedEdge>(parent.Loops[loopIndex].Segments);
 				// A reversed occurrence walks the edge from end to start, so each new piece goes
 				// before the current one in the loop. A forward occurrence puts each new piece
