@@ -344,7 +344,7 @@ namespace devDept.Geometry
                 // Index 0 holds the fan centre at the origin, and the ring starts at index 1.
                 points = new Point3D[numVertices + 1];
                 points[0] = new Point3D(0, 0, 0);
-                AddCircleVertices(devDept.Eyeshot.Entities.Mesh.natureType.Plain, radius1, 0, slices, sinValues, cosValues, 1, points);
+                AddCircleVertices(devDept.Eyeshot.Entities.Mesh.natureType.Plain, radius2, 0, slices, sinValues, cosValues, 1, points);
                 renderContext.DrawTrianglesFan(points, normal);
                 return;
             }
@@ -464,7 +464,7 @@ namespace devDept.Geometry
 
                 if (remaining.Count > 0)
                 {
-                    if (!SplitCurveRecursive(first, remaining, pieces)) pieces.Add(first); else pieces.Add(second);
+                    if (!SplitCurveRecursive(first, remaining, pieces)) pieces.Add(first); pieces.Add(second);
                 }
                 else
                 {
