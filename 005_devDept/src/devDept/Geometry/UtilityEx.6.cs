@@ -431,13 +431,13 @@ namespace devDept.Geometry {
                             ism = new Segment3D(secondVertices[(secondTriangles[i]).V3], secondVertices[(secondTriangles[i]).V1]);
 
                             // In overlap-only mode, a hit is ignored when the intersection point
-                            // lies on the probing edge or on any edge of the struck triangle. Only
-                            // a crossing strictly inside both shapes counts. The tolerance passed
-                            // is each segment's own length, so the test is loose for long edges.
-                            if (Point3D.AreEqual(ipi, isi.PointAt(isi.ClosestPointTo(ipi)), isi.Length) ||
-                                Point3D.AreEqual(ipi, isk.PointAt(isk.ClosestPointTo(ipi)), isk.Length) ||
-                                Point3D.AreEqual(ipi, isl.PointAt(isl.ClosestPointTo(ipi)), isl.Length) ||
-                                Point3D.AreEqual(ipi, ism.PointAt(ism.ClosestPointTo(ipi)), ism.Length)) {
+                            // lies at an end of the probing edge or on any edge of the struck
+                            // triangle. Only a crossing strictly inside both shapes counts. The
+                            // tolerance passed is one millionth of each segment's own length.
+                            if (Point3D.AreEqual(ipi, isi.P0, isi.Length * 0.000001) || Point3D.AreEqual(ipi, isi.P1, isi.Length * 0.000001) ||
+                                Point3D.AreEqual(ipi, isk.PointAt(isk.ClosestPointTo(ipi)), isk.Length * 0.000001) ||
+                                Point3D.AreEqual(ipi, isl.PointAt(isl.ClosestPointTo(ipi)), isl.Length * 0.000001) ||
+                                Point3D.AreEqual(ipi, ism.PointAt(ism.ClosestPointTo(ipi)), ism.Length * 0.000001)) {
                                 continue;
                             }
                         }
@@ -463,10 +463,10 @@ namespace devDept.Geometry {
 
                             // This is the same edge-contact exclusion as in the first pass, with
                             // the roles of the two meshes swapped.
-                            if (Point3D.AreEqual(ipj, isj.PointAt(isj.ClosestPointTo(ipj)), isj.Length) ||
-                                Point3D.AreEqual(ipj, isn.PointAt(isn.ClosestPointTo(ipj)), isn.Length) ||
-                                Point3D.AreEqual(ipj, iso.PointAt(iso.ClosestPointTo(ipj)), iso.Length) ||
-                                Point3D.AreEqual(ipj, isp.PointAt(isp.ClosestPointTo(ipj)), isp.Length)) {
+                            if (Point3D.AreEqual(ipj, isj.P0, isj.Length * 0.000001) || Point3D.AreEqual(ipj, isj.P1, isj.Length * 0.000001) ||
+                                Point3D.AreEqual(ipj, isn.PointAt(isn.ClosestPointTo(ipj)), isn.Length * 0.000001) ||
+                                Point3D.AreEqual(ipj, iso.PointAt(iso.ClosestPointTo(ipj)), iso.Length * 0.000001) ||
+                                Point3D.AreEqual(ipj, isp.PointAt(isp.ClosestPointTo(ipj)), isp.Length * 0.000001)) {
                                 continue;
                             }
                         }
@@ -561,7 +561,7 @@ namespace devDept.Geometry {
                         c1 = (Eyeshot.Entities.Curve)first;
                         c2 = (Eyeshot.Entities.Curve)second;
 
-                        if (c1.idl() == c2.idl() && c1.KnotVector.Length == c2.KnotVector.Length && c1.Degree == c2.Degree) {
+                        if (!added && c1.idl() == c2.idl() && c1.KnotVector.Length == c2.KnotVector.Length && c1.Degree == c2.Degree) {
                             added = true;
                             // Control points are compared first in the same order, then in reverse
                             // order. This way, a curve and its reversed copy are both treated as
