@@ -291,12 +291,12 @@ namespace devDept.Geometry
                     string layerString = string.Format("\"{0}\", color({1})", layer.Name, layer.Color);
 
                     if (!string.IsNullOrEmpty(layer.MaterialName))
-                        layerString += ", material(\"" + layer.MaterialName;
+                        layerString += ", material(\"" + layer.MaterialName + "\")";
 
                     if (!string.IsNullOrEmpty(layer.LineTypeName))
-                        layerString += ", line type(\"" + layer.LineTypeName;
+                        layerString += ", line type(\"" + layer.LineTypeName + "\")";
 
-                    layerString = string.Format("{0}, , line weight ({1})", layerString, layer.LineWeight);
+                    layerString = string.Format("{0}, line weight ({1})", layerString, layer.LineWeight);
                     sb.AppendLine(layerString);
                 }
 
