@@ -201,13 +201,21 @@ sealed class GroupRecord : ItemBase
         List<int> b = new List<int>();
         int c = -1;
         int d = this.Children.Count;
-        // Children are looked up again by index rather than taken from Children. A child whose
-        // type is not listed adds no pointer, so the pointer count can be smaller than
-        // ChildIndices.Count.
-        for (int e = 0; e < this.ChildIndices.Count; e++)
+        // Children are looked up again by index when ChildIndices is set, and otherwise taken
+        // from Children. A child whose type is not listed adds no pointer, so the pointer count
+        // can be smaller than Children.Count.
+        for (int e = 0; e < d; e++)
         {
-            c = this.ChildIndices[e];
-            ItemBase f = base.FindById(c, base.itemTable);
+            ItemBase f;
+            if (this.ChildIndices != null)
+            {
+                c = this.ChildIndices[e];
+                f = base.FindById(c, base.itemTable);
+            }
+            else
+            {
+                f = this.Children[e];
+            }
 
             if (f is PatternEntity)
             {
