@@ -174,7 +174,8 @@ namespace EvlaTix.EdgeDeviceStatusPlugin.Andons {
 
 				// いったん表示しておく
 				Draw();
-			} catch {
+			} catch (Exception ex) {
+				Program.SetErr(ex);
 			}
 		}
 
