@@ -97,8 +97,8 @@ namespace EvlaTix.EdgeDeviceStatusPlugin
             var mc = Mcs.ValueOrDefault(info.McId);
             var items = new List<KmSelectFormItem<Action>>
             {
-                new KmSelectFormItem<Action>(ResStr(1), () => Viewer.OpenTimeChart(mc.ToMachineInfo(), new List<MachineInfo>(), DateTime.Now.AddDays(-7),  DateTime.Now), Properties.Resources.TimeChart),
-                new KmSelectFormItem<Action>(ResStr(2), () => Viewer.ShowManageEdgeDeviceForm(mc.RunningPcName), Properties.Resources.ManageEdgeDevice),
+                new KmSelectFormItem<Action>(ResStr(1), () => { if (mc != null) Viewer.OpenTimeChart(mc.ToMachineInfo(), new List<MachineInfo>(), DateTime.Now.AddDays(-7),  DateTime.Now); }, Properties.Resources.TimeChart),
+                new KmSelectFormItem<Action>(ResStr(2), () => { if (mc != null) Viewer.ShowManageEdgeDeviceForm(mc.RunningPcName); }, Properties.Resources.ManageEdgeDevice),
                 new KmSelectFormItem<Action>(ResStr(5), () => ShowAndon(info), KMLib.Properties.Resources.Andon),
             };
             new KmContextMenu(items).ShowDropDown(true);
