@@ -112,6 +112,7 @@ namespace EvlaTix.EnOceanSensorDataPlugin
             if (Form != null)
             {
                 Form.FormClosed -= Form_FormClosed;
+                Form = null;
             }
             // Closing the form writes this window's settings back into the plugin-wide config.
             ViewerPlugin.Config.Data.CopyFrom(Config);
