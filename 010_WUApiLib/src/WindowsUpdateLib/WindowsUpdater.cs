@@ -94,8 +94,7 @@ namespace WindowsUpdateLib {
 
             // インストール可能ファイルチェック
             bool is_install_item = false;
-            // Numbering starts at 1, so the check below stops after 99 updates when MaxInstallNum
-            // is 100.
+            // Numbering starts at 1, so the check below stops after MaxInstallNum updates.
             int index = 1;
             foreach (IUpdate update in result.Updates) {
 
@@ -114,7 +113,7 @@ namespace WindowsUpdateLib {
                 index++;
 
                 // 一定数以上でストップ
-                if (index >= MaxInstallNum) {
+                if (index > MaxInstallNum) {
 
                     AddLog("Windows Update Install Over Max " + MaxInstallNum);
                     break;
@@ -146,6 +145,7 @@ namespace WindowsUpdateLib {
             // 未更新ファイルがなければ処理を抜ける
             if (result.Updates.Count == 0) {
                 AddLog("Windows Update No Download");
+                SearchedCollection = new UpdateCollection();
                 return false;
             }
 
