@@ -179,5 +179,24 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // a dashboard app starts with no machines; then mc-003 alone: October 3600 / 14400, November 7200 / 14400
             Assert.Equal(new[] { 25.0, 50 }, shown.Last().Single().Where(x => x > 0));
         }
+
+        [Fact]
+        public void A_dashboard_machine_with_no_data_leaves_the_empty_chart()
+        {
+            var dashboard = new AppDashboardSeq();
+            var form = (SearchForm)SearchForm.GetFormFunc()(dashboard);
+            Exception error = null;
+            var series = -1;
+            Run(form, true, f =>
+            {
+                // mc-004 is disabled: the search gives no group to draw
+                try { ((SearchForm)f).UpdateAction(new UpdateActionArgs(UpdateActionType.SelectMc, new List<string> { "mc-004" }, dashboard)); }
+                catch (Exception ex) { error = ex; }
+                series = ((TChartEx)f.Controls.Find("graph", true).Single()).Series.Count;
+                f.Close();
+            });
+            Assert.Null(error);
+            Assert.Equal(1, series);
+        }
     }
 }

@@ -295,7 +295,7 @@ namespace EvlaTix.OperatingRateHistoryPlugin.Forms
             }
 
             // 横軸はCurrentGraphDataの最初の要素をコピーして作る
-            var xGraphIndex = CurrentGraphData.FirstOrDefault().Value.Keys().ToList()
+            var xGraphIndex = CurrentGraphData.Take(1).SelectMany(d => d.Value.Keys())
                 .Select(x => SearchedCondition.RateAggregateType.Equals(RateAggregateType.Month)
                                  ? x.ToYYYYMM()
                                  : x.ToYYYY()).ToList();
@@ -740,6 +740,11 @@ namespace EvlaTix.OperatingRateHistoryPlugin.Forms
             if (!IsDashboardApp)
             {
                 // ダッシュボードでは無い場合は終了
+                return;
+            }
+
+            if (!IsValidSearchedCondition)
+            {
                 return;
             }
 
