@@ -157,14 +157,16 @@ namespace EvlaTix.OperatingRateHistoryPlugin
 
 		/// <summary>
 		/// Returns period start dates from the start day, stepping by one month or one year while
-		/// not past SpanEnd. For 2023-01-01 to 2023-03-31 monthly: Jan 1, Feb 1, Mar 1. An end
+		/// not past the month or year of SpanEnd. For 2023-01-01 to 2023-03-31 monthly: Jan 1, Feb 1, Mar 1. An end
 		/// before the start gives an empty list.
 		/// </summary>
 		private static List<DateTime> GetAggDateList(RateSearchCondition cond)
 		{
 			List<DateTime> dates = new List<DateTime>();
 			DateTime dateTime = cond.SpanStart.Date;
-			while (cond.SpanEnd >= dateTime)
+			while (cond.SpanEnd >= cond.SpanStart.Date && (cond.RateAggregateType.Equals(RateAggregateType.Month)
+				? (dateTime.Year * 12 + dateTime.Month <= cond.SpanEnd.Year * 12 + cond.SpanEnd.Month)
+				: (dateTime.Year <= cond.SpanEnd.Year)))
 			{
 				dates.Add(dateTime);
 				if (cond.RateAggregateType.Equals(RateAggregateType.Month))
