@@ -74,7 +74,7 @@ internal class GraphView: UserControl {
 
 	void DrawTimeChart() {
 		foreach (var st in StatusList) {
-			var item = st.Items.First();
+			var item = st.Items.FirstOrDefault();
 			if (item == null) continue;
 
 			var orangeBegin = GetTime(st.BeginDate).ToDblForTChart();
