@@ -43,8 +43,8 @@ namespace EvlaTix.ScheduleRegistrationPlugin
         {
             var e = Viewer.DbManager.GetAllMcInfosAndFullAccessMcIds(true, false);
             Mcs = e.Item1;
-            // FullAccessMcIds is built from every returned machine, so it is the same list as Mcs.
-            FullAccessMcIds = Mcs.Select(x => x.McId).ToList();
+            // FullAccessMcIds holds only the machines the user has full access to.
+            FullAccessMcIds = e.Item2.ToList();
         }
 
         private void ValidateConfig()

@@ -44,10 +44,11 @@ namespace EvlaTix.ScheduleRegistrationPlugin
 			Directory.CreateDirectory(ImportConfig.TargetFolder);
 			Directory.CreateDirectory(ErrCsvDir);
 			Directory.CreateDirectory(CompCsvDir);
-			Mcs = Plugin.Viewer.DbManager.GetAllMcInfosAndFullAccessMcIds(true, false).Item1;
-			// Only the machine IDs returned here can be uploaded; CsvToDbData drops rows for any
-			// other machine.
-			FullAccessMcIds = Mcs.Select(x => x.McId).ToList();
+			var e = Plugin.Viewer.DbManager.GetAllMcInfosAndFullAccessMcIds(true, false);
+			Mcs = e.Item1;
+			// Only the machines the user has full access to can be uploaded; CsvToDbData drops rows
+			// for any other machine.
+			FullAccessMcIds = e.Item2.ToList();
 			ImportConfig.ValidateMcConfig(FullAccessMcIds);
 		}
 
