@@ -39,7 +39,7 @@ namespace EvlaTix.KaizenApp
             graph.XAxis.Automatic = true;
             graph.YAxis.Automatic = true;
             graph.XAxis.Labels.DateTimeFormat = "yy/MM/dd"; //表示する形変更
-            graph.XAxis.Increment = TimeSpan.FromSeconds(1).ToDblForTChart();
+            graph.XAxis.Increment = TimeSpan.FromDays(1).ToDblForTChart();
             graph.XAxis.Title.Font.SizeFloat = 10 * ControlMixIn.ForcedFontSizeRate;
             graph.XAxis.Labels.Font.SizeFloat = 10 * ControlMixIn.ForcedFontSizeRate;
             graph.YAxis.Title.Text = ResStr(1);
