@@ -412,13 +412,6 @@ namespace EvlaTix.KaizenApp.Controls
             Seq.RefreshSelectedCondition();
             Seq.Step2BIsCutAndMc = CurrentIsCutAndMc;
             Seq.Step2BProcessCount = ProcessCount;
-
-            // ToleranceTime with 待機 and no process column is redirected to LinkLeadTime.
-            if (Seq.Config.SelectedGraphType == GraphDataType.ToleranceTime && Seq.Config.AllWorkTimeOpeType == OperationType.待機)
-            {
-                if (SelectedProcessInfo.Equals(default(PipeProcessInfoKey)))
-                    Seq.Config.SelectedGraphType = GraphDataType.LinkLeadTime;
-            }
                 
             if (SelectedKey is ToolingProcessKey toolKey)
                 Seq.Config.ToolInfo.CopyFrom(toolKey);
@@ -430,6 +423,13 @@ namespace EvlaTix.KaizenApp.Controls
                 Seq.Config.SubProcessKey.CopyFrom(subProccesKey);
             if (SelectedKey is WorkTimeOpeKey workTimeOpe)
                 Seq.Config.AllWorkTimeOpeType = workTimeOpe.OperationType;
+
+            // ToleranceTime with 待機 and no process column is redirected to LinkLeadTime.
+            if (Seq.Config.SelectedGraphType == GraphDataType.ToleranceTime && Seq.Config.AllWorkTimeOpeType == OperationType.待機)
+            {
+                if (SelectedProcessInfo.Equals(default(PipeProcessInfoKey)))
+                    Seq.Config.SelectedGraphType = GraphDataType.LinkLeadTime;
+            }
 
             //Step3Graphの設定
             if (Seq.Config.SelectedGraphType != GraphDataType.ToleranceTime)
