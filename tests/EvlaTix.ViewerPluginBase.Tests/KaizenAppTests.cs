@@ -322,6 +322,21 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Step_2C_of_a_welders_potential_without_welds_in_the_period_shows_an_empty_table()
+        {
+            // mc-201's potential of a November day (its day aggregate), but no weld of it recorded
+            var aggregates = Path.Combine(DataDir, "aggregates.csv");
+            var lines = File.ReadAllLines(aggregates);
+            lines[0] += ",ImpPotential";
+            File.WriteAllLines(aggregates, lines.Concat(new[] { "mc-201,2026-11-09T00:00:00,2026-11-10T00:00:00,600,28800,0,0,0,45" }));
+            var (seq, dgv) = Step2A("mc-201");
+            dgv.CurrentCell = dgv.Rows[0].Cells["colImpPotential"];
+            Assert.Equal((true, ""), ((StepCtrlBase)dgv.Parent).MoveNextVerification());
+
+            Assert.Equal(0, Named<DataGridView>(Step<Step2CCtrl>(seq, KaizenStepType.Step2C), "dgv").RowCount);
+        }
+
+        [Fact]
         public void Step_2B_of_a_machining_centres_potential_breaks_it_down_by_program_and_kind()
         {
             var (seq, dgv) = Step2A();

@@ -320,12 +320,12 @@ namespace EvlaTix.KaizenApp.Controls
                                          colTime.FillWeight = ValueClmList.Count(x => x.Visible) > 1 ? 50 : 100;
 
                                          // Maximum per value position over all items; for example,
-                                         // {A:[3,5], B:[7,2]} gives [7,5]. First throws when
-                                         // CurrentValues is empty, and every value list must be at
+                                         // {A:[3,5], B:[7,2]} gives [7,5]. An empty CurrentValues
+                                         // gives an empty list, and every value list must be at
                                          // least as long as the first one.
                                          var valueMaxList =
-                                             CurrentValues.First()
-                                                          .Value.Indexes()
+                                             (CurrentValues.Any() ? CurrentValues.First().Value : new List<double>())
+                                                          .Indexes()
                                                           .Select(index =>
                                                                   {
                                                                       return CurrentValues.Max(x => x.Value[index]);
@@ -404,10 +404,10 @@ namespace EvlaTix.KaizenApp.Controls
         {
             // The three extra columns are shown only for welder potential alarms. The loop then
             // shows the first N columns, N being the longest value list, so a count alarm with two
-            // values shows colTime and colValue2. Max throws when CurrentValues is empty.
+            // values shows colTime and colValue2. An empty CurrentValues shows no further columns.
             AddValueClmList.ForEach(x => x.Visible = IsWelderPotential);
 
-            var heightestMaxColumnNum = CurrentValues.Max(x => x.Value.Count);
+            var heightestMaxColumnNum = CurrentValues.Any() ? CurrentValues.Max(x => x.Value.Count) : 0;
 
             for (var i = 0; i < heightestMaxColumnNum; i++)
             {
