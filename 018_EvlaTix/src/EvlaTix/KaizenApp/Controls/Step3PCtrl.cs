@@ -203,8 +203,10 @@ namespace EvlaTix.KaizenApp.Controls
 			// カットの情報がnullならリターン
 			if (cond == null)
 			{
-				// With no condition, dgvStTool, dgvTool and their column widths are not touched in
-				// this pass.
+				// With no condition, dgvStTool and dgvTool are emptied and their column widths are
+				// not touched in this pass.
+				dgvStTool.Rows.Clear();
+				dgvTool.Rows.Clear();
 				return;
 			}
 
