@@ -148,6 +148,7 @@ namespace EvlaTix.KaizenApp
             SelectedGraphType = src.SelectedGraphType;
             ToolInfo.CopyFrom(src.ToolInfo);
             PauseReasonInfo.CopyFrom(src.PauseReasonInfo);
+            PauseAggregateType = src.PauseAggregateType;
             ProcessInfo = src.ProcessInfo;
             SelectedFilterType = src.SelectedFilterType;
             SelectedAlarmName = src.SelectedAlarmName;
