@@ -136,13 +136,12 @@ namespace EvlaTix.KaizenApp
             {
                 var saveName = selPath;
                 // The first path is written to the chosen name; each further path gets "Path{key}"
-                // before the extension. Path.GetFileNameWithoutExtension drops the folder, so
-                // those files are written relative to the working directory, not beside the chosen
+                // before the extension. Those files are written beside the chosen
                 // file.
                 if (ts.Paths.First().Key != key)
                 {
                     var ext = Path.GetExtension(selPath);
-                    saveName = Path.GetFileNameWithoutExtension(selPath) + $"Path{key}{ext}";
+                    saveName = Path.Combine(Path.GetDirectoryName(selPath), Path.GetFileNameWithoutExtension(selPath) + $"Path{key}{ext}");
                 }
 
                 var te = new ToolExcel(ts.Paths[key], Program.Viewer.DbManager.ToolInfos);
@@ -579,10 +578,12 @@ namespace EvlaTix.KaizenApp
             var path = SelectWriteFile(dgv.FindForm(), ext);
             if (path.IsNullOrWhiteSpace()) return;
 
-            // TrimEnd removes trailing characters that are in the set ".png", not the suffix; for
-            // "plan.png" the result is "pla". The table image is then saved as path +
-            // "_Table.png".
-            path = path.TrimEnd(ext.ToArray());
+            // A trailing ".png" suffix is removed from the chosen name. The table image is then
+            // saved as path + "_Table.png".
+            if (path.EndsWith(ext, StringComparison.OrdinalIgnoreCase))
+            {
+                path = path.Substring(0, path.Length - ext.Length);
+            }
             // A negative width skips the table image but the success toast is still shown.
             if (dgv != null && dataGridWidth >= 0)
             {
