@@ -93,5 +93,19 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(("tr-01", "admin"), (sent[1], sent[3]));
             Assert.Equal(TransferRobotControlType.LinkDisable, (TransferRobotControlType)System.Enum.Parse(typeof(TransferRobotControlType), sent[2]));
         }
+
+        [Fact]
+        public void The_robot_control_opens_for_a_robot_of_which_the_server_has_no_state_yet()
+        {
+            var states = Path.Combine(DataDir, "transfer_states.tsv");
+            File.WriteAllLines(states, File.ReadAllLines(states).Take(1));
+            string robot = null;
+            Play(OpenByMenu(),
+                (Listed, f => { SelectFirst(f); Click(f, "btnRobotControl"); }),
+                (Is<RobotControlForm>(), f => { robot = Named<Label>(f, "lblName").Text; f.Close(); }),
+                (Is<MainForm>(), f => f.Close()));
+
+            Assert.Equal("Transfer robot 1", robot);
+        }
     }
 }

@@ -129,7 +129,7 @@ namespace EvlaTix.TransferRobotArmLinkPlugin
             {
                 // 搬送ロボット情報
                 this.lblName.Text = Robot.Name;
-                var stateInfo = this.Seq.StateInfos.FirstOrDefault(x => x.McId == Robot.McId);
+                var stateInfo = this.Seq.StateInfos.FirstOrDefault(x => x.McId == Robot.McId) ?? new GalleVio.SqlServerModel.TransferRobotArmStateInfo();
                 this.lblRobotState.Text = stateInfo.TransferRobotOperationType.DisplayStr();
 
                 var detail = stateInfo.GetDetail();

@@ -253,7 +253,7 @@ namespace EvlaTix.TransferRobotArmLinkPlugin.Ctrls
             var state = Seq.StateInfos.FirstOrDefault(x => x.McId == config.TransferRobotId);
 
             // A robot in connection error cannot be controlled, so the dialog is not opened.
-            if (state.TransferRobotOperationType == KmTW.ConnectionError)
+            if (state?.TransferRobotOperationType == KmTW.ConnectionError)
             {
                 ViewerPluginBase.Program.ShowErrMsgBox(ResStr(9));
                 return;
