@@ -812,7 +812,7 @@ namespace EvlaTix.FactoriesComparisonPlugin.Forms
                             dgvLabel[stockRow, row].SetSpan(spanCnt, 1);
                             // The text is wrapped again for the merged width. This takes the first
                             // column's width times the span.
-                            cell.Value = ToDgvString(result, spanCnt * cell.OwningColumn.Width, cell.Style.Font);
+                            cell.Value = ToDgvString(result, spanCnt * cell.OwningColumn.Width, this.dgvLabel.Font);
                         }
                         befStr = cellStr;
                         stockRow = clm;
