@@ -228,7 +228,9 @@ namespace EvlaTix.SensingToolPlugin
         void EditStart()
         {
             var c = new EditCtrl(EditSeq);
+            var oldCtrls = pnlEdit.Controls.Cast<Control>().ToList();
             pnlEdit.Controls.Clear();
+            oldCtrls.ForEach(x => x.Dispose());
             pnlEdit.Controls.Add(c);
             c.Dock = DockStyle.Fill;
 
