@@ -201,7 +201,7 @@ namespace EvlaTix.AndonPlugin.Controls
             var allOpTypes = drawTarget.SelectMany(x => x.Value.Keys).Distinct().ToList();
 
             //棒グラフ作成
-            var stackGraph = new StackedBarWithCenterText(graph, Config.IsAutoScale || Config.IsPercentView.Not());
+            var stackGraph = new StackedBarWithCenterText(graph, Config.IsAutoScale && Config.IsPercentView.Not());
 
             foreach (var opType in allOpTypes)
             {
