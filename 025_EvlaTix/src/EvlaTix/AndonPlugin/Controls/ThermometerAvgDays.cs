@@ -56,8 +56,7 @@ namespace EvlaTix.AndonPlugin.Controls
         public void UpdateAllDays()
         {
             var nowDate = DateTime.Now.Date;
-            // Dates are built oldest first, so the last key inserted is today; UpdateLastDay
-            // relies on the last key being the newest date.
+            // Dates are built oldest first, so the last key inserted is today.
             var targetDates = Enumerable.Range(0, Days).Select(x => nowDate.AddDays(-x)).Reverse().ToList();
 
             TimesList = targetDates.Select(x => x.Date).ToDictionary(x => x, _ => new ThermometerAvgOneDay());
@@ -74,7 +73,7 @@ namespace EvlaTix.AndonPlugin.Controls
 
             // The newest stored day is read again because it may have been partial, then every
             // missing day up to today is added.
-            var targetDates = new List<DateTime>() { TimesList.Keys.Last() };
+            var targetDates = new List<DateTime>() { TimesList.Keys.Max() };
             while(targetDates.Last() < now)
                 targetDates.Add(targetDates.Last().AddDays(1));
 
@@ -85,6 +84,8 @@ namespace EvlaTix.AndonPlugin.Controls
             var trimCount = TimesList.Count - Days;
             foreach (var date in TimesList.Keys.OrderBy(x => x).Take(trimCount).ToList())
                 TimesList.Remove(date);
+
+            TimesList = TimesList.OrderBy(x => x.Key).ToDictionary(x => x.Key, x => x.Value);
         }
 
         private void UpdateDays(List<DateTime> dates)
