@@ -85,14 +85,14 @@ namespace EvlaTix.AndonPlugin.Controls
                         rect = new Rectangle(6, 53, 51, 4);
 
                     // Background
-                    g.FillRectangle(new SolidBrush(System.Drawing.Color.Black.ChangeA(128)), rect);
+                    g.FillRectangle(dis.Add(new SolidBrush(System.Drawing.Color.Black.ChangeA(128))), rect);
 
                     // Forground
                     color = GalleVio.AzureDb.ProductionPlan.GetProgressColor((double)Progress);
                     // Progress is already a multiple of ten, so on the 32 pixel bar 70 gives 32 *
                     // 70 / 100 = 22 pixels in integer division.
                     rect = new Rectangle(rect.X, rect.Y, rect.Width * Progress / 100, rect.Height);
-                    g.FillRectangle(new SolidBrush(color), rect);
+                    g.FillRectangle(dis.Add(new SolidBrush(color)), rect);
                 }
 
                 // Zero or a negative number leaves the label out.
