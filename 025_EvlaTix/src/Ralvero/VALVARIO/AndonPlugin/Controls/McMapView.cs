@@ -60,7 +60,9 @@ namespace EvlaTix.AndonPlugin.Controls {
                     map.Map.AddButton("fas fa-industry", ResStr(1), EditFloorPlan);
                     await DrawInner();
                 }));
-            } catch { }
+            } catch {
+                throw;
+            }
         }
         private void EditFloorPlan() {
             new FloorPlanEditSeq().Show(ParentForm, map.Map);
