@@ -47,6 +47,9 @@ namespace EvlaTix.AndonPlugin.Controls {
                     // The service call runs off the UI thread; the await resumes on it before
                     // drawing.
                     var info = await Task.Run(() => ViewerPluginBase.Program.Viewer.Service.GetMcStateDetails(selectedMc.mc.Info.McId, false));
+                    if (Andon.SelectedMc.Info.McId != selectedMc.mc.Info.McId) {
+                        return;
+                    }
                     SelectedMcView.Draw(selectedMc.index, selectedMc.mc, info);
                 }
             }
