@@ -105,11 +105,15 @@ namespace Ralvero.Common.IA
             {
                 List<string> ret = base.UsedTaskKeys;
                 ret.AddRange(UsedImageTaskKeys);
-                // Only the source coordinates are added as dependencies here. Dest coordinate tags
-                // that are bound to keys are not listed.
+                // Source and dest coordinate tags that are bound to keys are added as dependencies
+                // here.
                 foreach (var x in SrcXs)
                     if (x.Key.Any()) ret.AddRange(x.TaskKeys);
                 foreach (var y in SrcYs)
+                    if (y.Key.Any()) ret.AddRange(y.TaskKeys);
+                foreach (var x in DestXs)
+                    if (x.Key.Any()) ret.AddRange(x.TaskKeys);
+                foreach (var y in DestYs)
                     if (y.Key.Any()) ret.AddRange(y.TaskKeys);
                 return ret;
             }
