@@ -17,7 +17,14 @@ namespace Ralvero.Common.IA
             var config = configBase as IACharMatchTaskConfig;
 
             var charImgs = GetCharImages(config, taskResult);
-            MatchChars(config, taskResult, charImgs);
+            try
+            {
+                MatchChars(config, taskResult, charImgs);
+            }
+            finally
+            {
+                foreach (var charImg in charImgs) charImg.Dispose();
+            }
         }
 
         #region 文字切り出し
