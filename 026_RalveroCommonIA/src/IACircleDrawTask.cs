@@ -157,11 +157,13 @@ namespace Ralvero.Common.IA
                 // passes the count check but fails here.
                 if (ys.ContainsKey(idx).Not())
                 {
+                    dstImg.Dispose();
                     throw new Exception("Y index error");
                 }
 
                 if (radiuses.ContainsKey(idx).Not())
                 {
+                    dstImg.Dispose();
                     throw new Exception("Radius index error");
                 }
 
