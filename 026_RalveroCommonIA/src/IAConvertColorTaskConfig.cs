@@ -21,10 +21,10 @@ namespace Ralvero.Common.IA
 			if (base.ReadInner (ini).Not ())
 				return false;
 			SrcImgKey = ini.GetValue <string> ("SrcImgKey", "");
-			// Without stored values the task converts BGR to grey into a 3-channel image, so
+			// Without stored values the task converts BGR to grey into a 1-channel image, so
 			// DestChCount must match the chosen conversion.
 			Code = ini.GetValue <ColorConversion> ("Code", ColorConversion.BgrToGray);
-			DestChCount = ini.GetValue <int> ("DestChCount", 3);
+			DestChCount = ini.GetValue <int> ("DestChCount", 1);
 			return true;
 		}
 
