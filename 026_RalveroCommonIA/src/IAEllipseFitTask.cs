@@ -60,8 +60,8 @@ namespace Ralvero.Common.IA
             // pick values by index.
             GetObjects<CvSeq<CvPoint>>(config.ContourKey).ForEach((index, contour) =>
                 {
-                    // FitEllipse2 needs at least five points, so a smaller contour makes the step
-                    // fail.
+                    // FitEllipse2 needs at least five points, so a smaller contour is skipped.
+                    if (contour.Total < 5) return;
                     CvBox2D ell = Cv.FitEllipse2(contour);
                     taskResult.Objects.Add(string.Format("{0}.Center.X", index), ell.Center.X);
                     taskResult.Objects.Add(string.Format("{0}.Center.Y", index), ell.Center.Y);
