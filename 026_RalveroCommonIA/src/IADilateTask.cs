@@ -109,7 +109,15 @@ namespace Ralvero.Common.IA
 				var dilationImg = Cv.CreateImage(srcImg.Size, srcImg.Depth, srcImg.NChannels);
 				// Iteration repeats the dilation, so 2 passes with a 3x3 rect grow shapes by 2
 				// pixels per side.
-				Cv.Dilate(srcImg, dilationImg, kernel, config.Iteration);
+				try
+				{
+					Cv.Dilate(srcImg, dilationImg, kernel, config.Iteration);
+				}
+				catch
+				{
+					dilationImg.Dispose();
+					throw;
+				}
 				taskResult.Images.Add("", dilationImg);
 			}
 		}

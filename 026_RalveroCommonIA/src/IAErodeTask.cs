@@ -97,15 +97,26 @@ namespace Ralvero.Common.IA
             // The anchor sits at the element centre; for example, a 3x3 element has its anchor at
             // (1,1). With even sizes the anchor rounds toward the top-left, so 4 gives 1.
             IplConvKernel element = Cv.CreateStructuringElementEx(cols, rows, (cols - 1) / 2, (rows - 1) / 2, config.ElementShape);
-            IplImage srcImg = GetImage(config.SrcImgKey);
-            IplImage dstImg = Cv.CreateImage(srcImg.Size, srcImg.Depth, srcImg.ElemChannels);
-            // Sizes of zero or less make element creation or erosion fail; nothing here clamps
-            // them.
-            Cv.Erode(srcImg, dstImg, element, config.Iteration);
-            taskResult.Images.Add("", dstImg);
-            // The element is released only after a normal finish; if Erode throws, it is left for
-            // the finalizer.
-            element.Dispose();
+            IplImage dstImg = null;
+            try
+            {
+                IplImage srcImg = GetImage(config.SrcImgKey);
+                dstImg = Cv.CreateImage(srcImg.Size, srcImg.Depth, srcImg.ElemChannels);
+                // Sizes of zero or less make element creation or erosion fail; nothing here clamps
+                // them.
+                Cv.Erode(srcImg, dstImg, element, config.Iteration);
+                taskResult.Images.Add("", dstImg);
+            }
+            catch
+            {
+                if (dstImg != null) dstImg.Dispose();
+                throw;
+            }
+            finally
+            {
+                // The element is released whether or not erosion succeeds.
+                element.Dispose();
+            }
         }
     }
 }

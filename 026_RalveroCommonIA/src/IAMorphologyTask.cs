@@ -198,8 +198,17 @@ namespace Ralvero.Common.IA
       IplImage dstImg=Cv.CreateImage(srcImg.Size,srcImg.Depth,srcImg.ElemChannels);
       // The source is also passed as the temp buffer, so the caller should expect srcImg to be
       // usable as scratch space by MorphologyEx.
-      Cv.MorphologyEx(srcImg,dstImg,srcImg,kernel,operation,iteration);
-      kernel.Dispose();
+      try
+      {
+        Cv.MorphologyEx(srcImg,dstImg,srcImg,kernel,operation,iteration);
+      }catch
+      {
+        dstImg.Dispose();
+        throw;
+      }finally
+      {
+        kernel.Dispose();
+      }
       return dstImg;
     }
 
