@@ -127,6 +127,12 @@ namespace Ralvero.Common.IA
                 }
             );
 
+            if (maskedPixels.Count == 0)
+            {
+                count = 0;
+                return 0;
+            }
+
             // The selected pixels are packed into a one-row 8-bit image. Their order from the
             // parallel bag does not matter, because Otsu only uses the histogram.
             using (IplImage maskedVectorImg = OpenCvSharp.OpenCvSharpMixIn.ToIplImage(maskedPixels.ToArray(), maskedPixels.Count, 1, BitDepth.U8, 1))

@@ -102,6 +102,22 @@ namespace Ralvero.Common.IA.Tests
             Assert.Equal(new object[] { 170, 10, 10, 10 }, new[] { contour["0.X"], contour["0.Y"], contour["0.Width"], contour["0.Height"] });
         }
 
+        /// <summary>Otsu's threshold inside a mask that selects no pixel, as the tool-wear analysis runs it on an empty area</summary>
+        [Fact]
+        public void OtsuInsideAnEmptyMaskGivesThresholdZero()
+        {
+            var config = new IAConfig();
+            config.Tasks.Add(new IAGrayTaskConfig { Key = "Gray", SrcImgKey = "Input" });
+            config.Tasks.Add(new IABinaryTaskConfig { Key = "Blank", SrcImgKey = "Gray", Threshold = new IAIntTag(255) });
+            config.Tasks.Add(new IAOtsuCalcTaskConfig { Key = "Otsu", SrcImgKey = "Gray", MaskImgKey = "Blank" });
+
+            var seq = new IASeq(config, Input());
+            seq.Action();
+
+            Assert.Equal(0, seq.Result.GetObject<int>("Otsu.Threshold"));
+            Assert.Equal(0, seq.Result.GetObject<int>("Otsu.Count"));
+        }
+
         [Fact]
         public void TaskFedNoImageGivesItsError()
         {
