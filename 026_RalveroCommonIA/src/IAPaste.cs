@@ -203,11 +203,11 @@ namespace Ralvero.Common.IA
             // copied at the same position through its mask.
             if (maskImgs == null)
             {
-                destImg = Action(srcImg, pasteImgs.Values, locations, angles.Values);
+                destImg = Action(srcImg, noList.Select(no => pasteImgs[no]).ToList(), locations, noList.Select(no => angles[no]).ToList());
             }
             else
             {
-                destImg = Action(srcImg, pasteImgs.Values, maskImgs.Values);
+                destImg = Action(srcImg, noList.Select(no => pasteImgs[no]).ToList(), noList.Select(no => maskImgs[no]).ToList());
             }
             taskResult.Images.Add("", destImg);
         }
@@ -234,15 +234,20 @@ namespace Ralvero.Common.IA
 
             foreach (var no in pasteImgs.Indexes())
             {
-                var matrix = new System.Drawing.Drawing2D.Matrix();
-                // RotateAt prepends by default, so the rotation about the paste centre is applied
-                // first and the translation second.
-                matrix.Translate(locations[no].X, locations[no].Y);
-                // The angle is negated: in y-down image coordinates a positive Matrix rotation
-                // turns clockwise, so positive angles here turn counterclockwise.
-                matrix.RotateAt(angles[no].ToFloat() * -1, pasteImgs[no].Size.Center().ToPoint());
-                // Nearest neighbour keeps pixel values exact, with no blended edge values.
-                Cv.WarpAffine(pasteImgs[no], dstImg, matrix.ToCvMat(), Interpolation.NearestNeighbor);
+                using (var matrix = new System.Drawing.Drawing2D.Matrix())
+                {
+                    // RotateAt prepends by default, so the rotation about the paste centre is applied
+                    // first and the translation second.
+                    matrix.Translate(locations[no].X, locations[no].Y);
+                    // The angle is negated: in y-down image coordinates a positive Matrix rotation
+                    // turns clockwise, so positive angles here turn counterclockwise.
+                    matrix.RotateAt(angles[no].ToFloat() * -1, pasteImgs[no].Size.Center().ToPoint());
+                    // Nearest neighbour keeps pixel values exact, with no blended edge values.
+                    using (var cvMat = matrix.ToCvMat())
+                    {
+                        Cv.WarpAffine(pasteImgs[no], dstImg, cvMat, Interpolation.NearestNeighbor);
+                    }
+                }
             }
 
             return dstImg;
