@@ -91,7 +91,7 @@ namespace Ralvero.Common.IA
 
             IplImage N;
 
-            if (keys.Any())
+            if (XValues.Any() && YValues.Any())
             {
                 foreach (var key in keys)
                 {
