@@ -117,6 +117,9 @@ namespace Ralvero.Common.IA
             // The channels are merged in B, G, R order, which is OpenCV's channel order, so the
             // red table ends up in the third channel.
             ret.Merge(bImg, gImg, rImg, null);
+            rImg.Dispose();
+            gImg.Dispose();
+            bImg.Dispose();
             return ret;
         }
     }
