@@ -69,6 +69,7 @@ namespace Ralvero.Common.IA
 				// 画像を outlierColor で塗りつぶしておく
 				dest.Rectangle ( new OpenCvSharp.CvRect ( 0, 0, srcImg.Width, srcImg.Height ), new OpenCvSharp.CvScalar { Val0 = outlierColor.B, Val1 = outlierColor.G, Val2 = outlierColor.R }, -1 );
 				Cv.WarpAffine ( srcImg, dest, matrix.ToCvMat(), Interpolation.NearestNeighbor );
+				matrix.Dispose ();
 				srcImg = dest;
 			}
 
