@@ -462,7 +462,9 @@ namespace Ralvero.Common.IA
 						if ((!(obj is Color)) && (typeof(T) == typeof(Color)))
 							return Ralvero.Common.Data.IniBase.StrToT<T>(Ralvero.Common.Data.IniBase.TToStr(obj));
 						else
-							if ((!(obj.GetType().IsEnum)) && (typeof(T).IsEnum))
+							if (obj == null)
+								return default(T);
+							else if ((!(obj.GetType().IsEnum)) && (typeof(T).IsEnum))
 								return Ralvero.Common.Data.IniBase.StrToT<T>(Ralvero.Common.Data.IniBase.TToStr(obj));
 				else if (obj is IConvertible)
 					return (T)Convert.ChangeType(obj, typeof(T));
