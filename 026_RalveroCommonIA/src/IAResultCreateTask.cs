@@ -250,9 +250,8 @@ namespace Ralvero.Common.IA
                                     break;
                                 case ResultCreateItemType.Double:
                                     // The double and bool defaults come from ToString, so the text
-                                    // follows the current culture and the usual .NET casing
-                                    // ("False"). The configured bool value is lower-cased, but
-                                    // this default is not.
+                                    // follows the current culture. The bool default and the
+                                    // configured bool value are both lower-cased.
                                     strValue = 0.0.ToString();
                                     if (item.Value.KeyIsEmpty)
                                     {
@@ -261,7 +260,7 @@ namespace Ralvero.Common.IA
                                     strType = "double";
                                     break;
                                 case ResultCreateItemType.Bool:
-                                    strValue = false.ToString();
+                                    strValue = false.ToString().ToLower();
                                     if (item.Value.KeyIsEmpty)
                                     {
                                         strValue = IniBase.StrToT<bool>(item.Value.Value).ToString().ToLower();
