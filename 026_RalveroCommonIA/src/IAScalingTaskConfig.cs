@@ -43,11 +43,11 @@ namespace Ralvero.Common.IA
             flow.AddRead(() => base.ReadInner(flow.Ini));
             flow.AddWrite(() => base.WriteInner(flow.Ini, flow.All));
             flow.Add(x => x.SrcImgKey, "");
-            // Both source values default to 0 and both destination values to 1, so a fresh setting
-            // has equal source points.
+            // The values default to an identity mapping (0 to 0, 1 to 1), so a fresh setting
+            // has distinct source points.
             flow.Add(x => x.SrcValue1, new IADoubleTag(0));
-            flow.Add(x => x.SrcValue2, new IADoubleTag(0));
-            flow.Add(x => x.DestValue1, new IADoubleTag(1));
+            flow.Add(x => x.SrcValue2, new IADoubleTag(1));
+            flow.Add(x => x.DestValue1, new IADoubleTag(0));
             flow.Add(x => x.DestValue2, new IADoubleTag(1));
             // Number of parts the image is split into for parallel processing; defaults to 1.
             flow.Add(x => x.ParallelCount, 1);
