@@ -174,6 +174,8 @@ namespace Ralvero.Common.IA {
 		void DisposeWastedTasks() {
 			if(CanDisposeWastedTasks.Not())
 				return;
+			var disposed=false;
+			lock(TaskStates) {
 			var usedKeys=new List<String>();
 			//未完のタスクの依存関係を取る
 			foreach(var t in Config.Tasks)
@@ -195,7 +197,6 @@ namespace Ralvero.Common.IA {
 							if(!usedKeys.Contains(t.Key))
 								disposableKeys.Add(t.Key);
 					}
-			var disposed=false;
 			foreach(var k in disposableKeys) {
 				var r=Result[k];
 				if(r.Disposed==true)//もともと開放済みならば
@@ -204,6 +205,7 @@ namespace Ralvero.Common.IA {
 					continue;
 				r.Dispose(true);
 				disposed=true;
+			}
 			}
 			// Forces a collection only when an image was actually freed, since native image memory
 			// does not press the managed heap.
