@@ -222,7 +222,9 @@ namespace Ralvero.Common.IA {
 						}
 					}
 				}
-				IAResult.FailedKeys.AddRange(seq.Result.FailedKeys);
+				lock(IAResult.FailedKeys) {
+					IAResult.FailedKeys.AddRange(seq.Result.FailedKeys);
+				}
 			} finally {
 				// SeqResult is added even on failure so the partial sub-results can still be
 				// inspected.
