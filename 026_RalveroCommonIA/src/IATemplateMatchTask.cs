@@ -357,7 +357,10 @@ namespace Ralvero.Common.IA
 
 			if(this.Config.CanCreateDebugImg)
 			{
-				this.TaskResult.Images[string.Format("Rotate{0}", angle)] = rotateSrcImg.Clone();
+				lock (this.TaskResult)
+				{
+					this.TaskResult.Images[string.Format("Rotate{0}", angle)] = rotateSrcImg.Clone();
+				}
 			}
 
 			//結果を返却
