@@ -276,6 +276,11 @@ namespace Ralvero.Common.IA
                     keys.AddRange(Threshold.TaskKeys);
                 }
 
+                if (VarianceRateMin.Key.Any())
+                {
+                    keys.AddRange(VarianceRateMin.TaskKeys);
+                }
+
                 return keys;
             }
         }
