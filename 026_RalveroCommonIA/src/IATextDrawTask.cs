@@ -214,12 +214,14 @@ namespace Ralvero.Common.IA
                 IplImage dstImg;
                 if (config.IsDotNetRendering)
                 {
-                    var stringFormat = new StringFormat();
-                    stringFormat.Alignment = config.Alignment;
-                    stringFormat.LineAlignment = config.LineAlignment;
-                    // Thickness of 2 or more turns into a bold font here; otherwise the exact
-                    // width is not used.
-                    dstImg = ActionForDotNetRendering(srcImg, _texts, _points, _colors, size, config.Thickness >= 2, offset, _backColors, stringFormat);
+                    using (var stringFormat = new StringFormat())
+                    {
+                        stringFormat.Alignment = config.Alignment;
+                        stringFormat.LineAlignment = config.LineAlignment;
+                        // Thickness of 2 or more turns into a bold font here; otherwise the exact
+                        // width is not used.
+                        dstImg = ActionForDotNetRendering(srcImg, _texts, _points, _colors, size, config.Thickness >= 2, offset, _backColors, stringFormat);
+                    }
                 }
                 else
                 {
@@ -290,8 +292,8 @@ namespace Ralvero.Common.IA
         }
         internal static void ActionForDotNetRendering(System.Drawing.Bitmap bmp, IList<string> texts, IList<Point> points, IList<System.Drawing.Color> foreColors, double size = 1, bool bold = false, Point offset = default(Point), IList<System.Drawing.Color> backColors = null, StringFormat stringFormat = null)
         {
-            var graph = System.Drawing.Graphics.FromImage(bmp);
             var style = bold ? FontStyle.Bold : FontStyle.Regular;
+            using (var graph = System.Drawing.Graphics.FromImage(bmp))
             // Size 1.0 maps to a 25-point font; for example, 0.6 gives 15 points.
             using (var font = new Font(ResString.FixFontName, (float)size * 25, style))
             {
