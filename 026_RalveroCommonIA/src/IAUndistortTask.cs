@@ -130,6 +130,8 @@ namespace Ralvero.Common.IA
             Cv.SetReal1D(distCoeffs, 3, config.Distorition4);
             // The output keeps the source size, depth and channel count.
             Cv.Undistort2(img, dstImg, cameraMatrix, distCoeffs);
+            cameraMatrix.Dispose();
+            distCoeffs.Dispose();
             taskResult.Images.Add("", dstImg);
         }
     }
