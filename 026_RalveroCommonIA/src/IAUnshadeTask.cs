@@ -262,8 +262,8 @@ namespace Ralvero.Common.IA
             int sizeMin, int sizeMax,
             out IplImage smoothMinImg, out IplImage smoothMaxImg)
         {
-            smoothMinImg = IASmooth2Task.Action(srcImg, sizeMin, 1, SmoothType.Blur);
-            smoothMaxImg = IASmooth2Task.Action(srcImg, sizeMax, 1, SmoothType.Blur);
+            smoothMinImg = dis.Add(IASmooth2Task.Action(srcImg, sizeMin, 1, SmoothType.Blur));
+            smoothMaxImg = dis.Add(IASmooth2Task.Action(srcImg, sizeMax, 1, SmoothType.Blur));
         }
     }
 }
