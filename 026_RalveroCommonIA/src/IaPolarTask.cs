@@ -78,6 +78,7 @@ namespace Ralvero.Common.IA
                 if (CenterX.Key.Any()) ret.AddRange(CenterX.TaskKeys);
                 if (CenterY.Key.Any()) ret.AddRange(CenterY.TaskKeys);
                 if (Radius.Key.Any()) ret.AddRange(Radius.TaskKeys);
+                if (OverlapAngle.Key.Any()) ret.AddRange(OverlapAngle.TaskKeys);
                 return ret;
             }
         }
