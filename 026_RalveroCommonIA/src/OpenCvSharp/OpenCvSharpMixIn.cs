@@ -29,10 +29,12 @@ namespace OpenCvSharp
         /// </summary>
         public static CvRect ToBetween(this CvRect rect, CvRect range)
         {
+            int right = rect.Right;
+            int bottom = rect.Bottom;
             rect.X = rect.X.ToBetween(range.X, range.Width);
             rect.Y = rect.Y.ToBetween(range.Y, range.Height);
-            int r = rect.Right.ToBetween(rect.X, range.Width - 1);
-            int b = rect.Bottom.ToBetween(rect.Y, range.Height - 1);
+            int r = right.ToBetween(rect.X, range.Width - 1);
+            int b = bottom.ToBetween(rect.Y, range.Height - 1);
             return new CvRect(rect.X, rect.Y, r - rect.X + 1, b - rect.Y + 1);
         }
 
@@ -510,6 +512,9 @@ namespace OpenCvSharp
                 GC.Collect();
                 var ret = Cv.CreateImage(b.Size, b.Depth, 3);
                 ret.Merge(r, g, b, null);
+                r.Dispose();
+                g.Dispose();
+                b.Dispose();
                 ipl = ret;
             }
             return ipl;
@@ -624,8 +629,8 @@ namespace OpenCvSharp
             byte* dPtr = ret.ImageDataPtr;
             if (ret.ImageSize < bytes.Length)
             {
-                ret.Dispose();
                 Log.Add($"ToIplImage Image Size Error  img.ImageSize={ret.ImageSize} bytes.Length={bytes.Length}", true);
+                ret.Dispose();
                 return null;
             }
             System.Runtime.InteropServices.Marshal.Copy(bytes, 0, (IntPtr)dPtr, bytes.Length);
@@ -792,6 +797,7 @@ namespace OpenCvSharp
             System.Drawing.Drawing2D.Matrix mat = new System.Drawing.Drawing2D.Matrix();
             mat.RotateAt(angle.ToFloat() * -1f, center.ToPoint());
             pts = pts.ToArray(x => x.Transform(mat));
+            mat.Dispose();
             image.DrawOrFillPolyLine(new CvPoint[][] { pts }, isClosed: true, color: color, thickness: lineWidth, lineType: LineType.Link8, shift: 0);
         }
 

@@ -34,10 +34,11 @@ namespace Ralvero.Common.Data
     /// </summary>
     public static Rectangle ToBetween(this Rectangle rect, Rectangle range)
     {
+      int right = rect.Right, bottom = rect.Bottom;
       rect.X = rect.X.ToBetween(range.X, range.Width);
       rect.Y = rect.Y.ToBetween(range.Y, range.Height);
-      rect.Width = rect.Right.ToBetween(rect.X, range.Width) - rect.X;
-      rect.Height = rect.Bottom.ToBetween(rect.Y, range.Height) - rect.Y;
+      rect.Width = right.ToBetween(rect.X, range.Width) - rect.X;
+      rect.Height = bottom.ToBetween(rect.Y, range.Height) - rect.Y;
       return rect;
     }
     public static double Diagonal(this Rectangle rect)
