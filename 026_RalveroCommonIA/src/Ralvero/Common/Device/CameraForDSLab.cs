@@ -366,7 +366,7 @@ namespace Ralvero.Common.Device
                         {
                             // The clone is taken under the lock because the callback may dispose
                             // the current LiveBmp at any moment.
-                            bmp = (Bitmap)LiveBmp.Clone();
+                            bmp = list.Add((Bitmap)LiveBmp.Clone());
                         }
                     }
 
@@ -435,7 +435,7 @@ namespace Ralvero.Common.Device
 
             // GetProperty and SetProperty go through CameraControl, which is set only by Connect;
             // they are meant for use after a successful Init.
-            ComObjectCreater.Invoke(() => CameraControl.Get(property, ref value2, ref flagInt));
+            ComObjectCreater.Invoke(() => Axi.CheckHResult(CameraControl.Get(property, ref value2, ref flagInt)));
 
             value = value2;
             flag = (CameraControlFlags)flagInt;
