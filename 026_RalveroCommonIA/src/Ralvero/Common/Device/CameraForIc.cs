@@ -94,6 +94,8 @@ namespace Ralvero.Common.Device
                 // The control is disposed here, so this instance cannot be initialised again after
                 // Term.
                 Ic.Dispose();
+
+                Application.ExitThread();
             }));
 
             return true;
@@ -167,7 +169,9 @@ namespace Ralvero.Common.Device
                 Skin.ExceptionIgnore(() => Ic.LoadDeviceState(deviceSetting, true));
 
             Ic.ShowDeviceSettingsDialog();
-            return Ic.DeviceState;
+            var state = Ic.DeviceState;
+            Ic.Dispose();
+            return state;
         }
         #endregion
     }
