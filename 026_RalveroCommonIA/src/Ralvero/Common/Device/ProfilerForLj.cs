@@ -213,7 +213,19 @@ namespace Ralvero.Common.Device
                             AddLog("LJV7IF_HighSpeedDataUsbCommunicationInitalize");
                             // DeviceId is passed as the user value, which comes back as the user
                             // argument of ReceiveData.
-                            ExecDll(() => Keyence.LJV7.LJV7IF_HighSpeedDataUsbCommunicationInitalize(DeviceId, Callback, 1, (uint)DeviceId));
+                            try
+                            {
+                                ExecDll(() => Keyence.LJV7.LJV7IF_HighSpeedDataUsbCommunicationInitalize(DeviceId, Callback, 1, (uint)DeviceId));
+                            }
+                            catch
+                            {
+                                new Action(() =>
+                                {
+                                    AddLog("LJV7IF_CommClose");
+                                    ExecDll(() => Keyence.LJV7.LJV7IF_CommClose(DeviceId));
+                                }).ExceptionIgnore();
+                                throw;
+                            }
                             break;
                         case ProfilerLjCommType.Lan:
                             var lanConfig = new Keyence.LJV7IF_ETHERNET_CONFIG();
