@@ -167,7 +167,7 @@ namespace Ralvero.Common.Device
 
         public void CreateImg(float minValue, float maxValue, BitDepth depth = BitDepth.U8)
         {
-            Log.Add(Profiler.Name, "CreateImg");
+            Log.Add(Profiler?.Name ?? nameof(ProfilerHead), "CreateImg");
 
             if (!depth.EqualsAny(BitDepth.U8, BitDepth.U16))
             {
@@ -222,15 +222,20 @@ namespace Ralvero.Common.Device
             unsafe
             {
                 var ptr = Img.ImageDataPtr;
-                // If the byte count does not fill the image exactly, the image is dropped and Img
-                // stays null instead of copying a partial buffer.
-                if (Img.ImageSize != pixels.Count)
+                // If the byte count does not match the image rows exactly, the image is dropped and
+                // Img stays null instead of copying a partial buffer.
+                var rowBytes = Values[0].Count * (depth == BitDepth.U16 ? 2 : 1);
+                if (rowBytes * Values.Count != pixels.Count || Img.WidthStep < rowBytes)
                 {
                     Img.Dispose();
                     Img = null;
                     return;
                 }
-                System.Runtime.InteropServices.Marshal.Copy(pixels.ToArray(), 0, new IntPtr(ptr), pixels.Count);
+                var array = pixels.ToArray();
+                for (int row = 0; row < Values.Count; row++)
+                {
+                    System.Runtime.InteropServices.Marshal.Copy(array, row * rowBytes, IntPtr.Add(new IntPtr(ptr), row * Img.WidthStep), rowBytes);
+                }
             }
         }
 
@@ -247,7 +252,7 @@ namespace Ralvero.Common.Device
         /// <param name="skipCount"></param>
         public void CreateImg(int skipCount)
         {
-            Log.Add(Profiler.Name, $"CreateImg skipCount={skipCount}");
+            Log.Add(Profiler?.Name ?? nameof(ProfilerHead), $"CreateImg skipCount={skipCount}");
 
             Img = null;
             if (!Use) return;
