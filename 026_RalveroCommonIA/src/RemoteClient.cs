@@ -47,13 +47,14 @@ namespace Ralvero.Common.IA
 
         public ExecSeqResult ExecSeq(ExecSeqArgs args)
         {
+            IASeq seq = null;
             try
             {
                 // Releases the output mappings kept from the previous call; they stay open until
                 // now so the server can read them after the call returns.
                 this.DisposableManager.Dispose();
 
-                IASeq seq = new IASeq();
+                seq = new IASeq();
                 using (var ini = new IniOnMemory())
                 {
                     ini.FromStrings(args.ConfigStr.SplitCRLF());
@@ -130,6 +131,7 @@ namespace Ralvero.Common.IA
             catch (Exception ex)
             {
                 Err.Common.SetErr(ex);
+                seq?.Result.Dispose();
                 // Rethrows with a formatted message, so only the text crosses the process
                 // boundary, not the original exception type.
                 throw new Exception(ex.FormattedMessage());
