@@ -357,12 +357,12 @@ namespace EvlaTix.AiStatusPlugin {
 			}
 			try {
 				// The trend chart column is hidden only while the workbook is written; finally
-				// shows it again even when WriteExcel throws.
+				// restores its saved visibility even when WriteExcel throws.
 				this.colOkRateTrend.Visible = false;
 				this.Seq.WriteExcel(file, this.dgv);
 				Toast.Show(ResStr(32));
 			} finally {
-				this.colOkRateTrend.Visible = true;
+				this.colOkRateTrend.Visible = this.IsColVisible(this.colOkRateTrend);
 			}
 		}
 	}

@@ -164,6 +164,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_Excel_output_leaves_a_trend_column_the_user_hid_hidden()
+        {
+            var (_, form, dgv) = Refreshed();
+            Answering(() => ((Button)form.Controls.Find("btnClmVisibleSelect", true).Single()).PerformClick(), dialog =>
+            {
+                var chooser = (KmListSelectForm<DataGridViewColumn>)dialog;
+                chooser.SetSelectedValues(chooser.Values.Where(x => x.Name != "colOkRateTrend"));
+                chooser.DialogResult = DialogResult.OK;
+            });
+            Answering(() => ((Button)form.Controls.Find("btnExcelOutput", true).Single()).PerformClick());
+            Assert.False(dgv.Columns["colOkRateTrend"].Visible);
+        }
+
+        [Fact]
         public void A_refresh_without_a_line_says_so()
         {
             var seq = new AiStatusSeq();
