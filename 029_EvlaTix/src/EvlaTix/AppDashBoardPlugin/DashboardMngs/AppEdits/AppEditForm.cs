@@ -94,7 +94,7 @@ namespace EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits
         {
             // ForeColor is derived from the already blended BackColor, so these two lines must
             // stay in this order.
-            clm.CellTemplate.Style.BackColor = clm.CellTemplate.Style.BackColor.BackToFore().Blend(Color.Black, backBlendBlackRatio);
+            clm.CellTemplate.Style.BackColor = clm.CellTemplate.Style.BackColor.Blend(Color.Black, backBlendBlackRatio);
             clm.CellTemplate.Style.ForeColor = clm.CellTemplate.Style.BackColor.BackToFore();
         }
 
