@@ -179,6 +179,7 @@ namespace EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits {
 
         //	アプリ一覧設定を再計算して返す
       CalcAndUpdatePosition(new System.Drawing.Point(leftPosition, topPosition), new System.Drawing.Size(rowSpan, columnSpan), localId);
+      CtrlChange(this, new Ralvero.Common.EventArgs<bool>(false));
 
       } finally {
         // Runs even when a bounds check returns early: Draw then resets the tile to its stored
@@ -330,10 +331,13 @@ namespace EvlaTix.AppDashBoardPlugin.DashboardMngs.AppEdits {
       // Uses the unrounded double cell size, while OneCellSize truncates to int.
       var moveY = (distPoint.Y / (AppCanvas.ActualHeight / GridRowCount)).ToInt();
 
-      if (!moveX.IsBetween(0, GridColumnCount - 1)) return;
-      if (!moveY.IsBetween(0, GridRowCount - 1)) return;
-      if (!(moveX + app.AppPosition.Width).IsBetween(1, GridColumnCount)) return;
-      if (!(moveY + app.AppPosition.Height).IsBetween(1, GridRowCount)) return;
+      if (!moveX.IsBetween(0, GridColumnCount - 1) || !moveY.IsBetween(0, GridRowCount - 1)
+        || !(moveX + app.AppPosition.Width).IsBetween(1, GridColumnCount)
+        || !(moveY + app.AppPosition.Height).IsBetween(1, GridRowCount)) {
+        Panel.SetZIndex((AppPositionCtrl)sender, 0);
+        Draw();
+        return;
+      }
 
       var newLocation = new System.Drawing.Point(moveX, moveY);
       //	現在選択中のアプリがドロップされた時点でのサイズ
