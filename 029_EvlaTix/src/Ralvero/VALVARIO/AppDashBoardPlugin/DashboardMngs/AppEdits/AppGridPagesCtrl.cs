@@ -145,7 +145,7 @@ public partial class AppGridPagesCtrl : UserControl {
 		p.ChildGrid = new AppGridCtrl(this.Seq, config.TabId);
 		// The grid's changes are forwarded to this control's listeners. Close removes this link
 		// again.
-		p.ChildGrid.CtrlChange += this.CtrlChange;
+		p.ChildGrid.CtrlChange += this.ForwardCtrlChange;
 		p.ParentHost.Child = p.ChildGrid;
 	}
 
@@ -158,8 +158,17 @@ public partial class AppGridPagesCtrl : UserControl {
 		// beforehand, because ChildGrid is dereferenced here.
 		this.SetVisible(p, false);
 		p.ParentHost.Child = null;
-		p.ChildGrid!.CtrlChange -= this.CtrlChange;
+		p.ChildGrid!.CtrlChange -= this.ForwardCtrlChange;
 		p.ChildGrid = null;
+	}
+
+	/// <summary>
+	///     子グリッドの変更を転送
+	/// </summary>
+	/// <param name="sender">イベント処理側</param>
+	/// <param name="e">イベント引数</param>
+	private void ForwardCtrlChange(object? sender, EventArgs<bool> e) {
+		this.CtrlChange?.Invoke(sender, e);
 	}
 
 	#endregion
