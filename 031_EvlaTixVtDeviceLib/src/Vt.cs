@@ -101,8 +101,10 @@ namespace EvlaTix.VtDeviceLib {
                         // and 2 channels, channel 1 is elements 0..1023 and channel 2 is
                         // 1024..2047. Keys are one-based, hence ch - 1.
                         var adValues = Pointer.ToList<double>(Data.pCalibratedData, (int)SamplingParam.RecordLength * SamplingParam.SamplingChannels);
-                        foreach (int ch in AdValues.Keys.ToList()) {
-                            AdValues[ch] = adValues.GetRange((int)SamplingParam.RecordLength * (ch - 1), (int)SamplingParam.RecordLength);
+                        lock (this) {
+                            foreach (int ch in AdValues.Keys.ToList()) {
+                                AdValues[ch] = adValues.GetRange((int)SamplingParam.RecordLength * (ch - 1), (int)SamplingParam.RecordLength);
+                            }
                         }
                         VtLib.Acknowledge(RecordBufferNum: i);
                         OnAdValueRefresh();
@@ -164,9 +166,11 @@ namespace EvlaTix.VtDeviceLib {
         /// Leaves one empty list per channel, keyed 1..SamplingChannels.
         /// </summary>
         void ClearAdValues() {
-            AdValues.Resize((int)SamplingParam.SamplingChannels);
-            foreach (int ch in AdValues.Keys.ToList()) {
-                AdValues[ch] = new();
+            lock (this) {
+                AdValues.Resize((int)SamplingParam.SamplingChannels);
+                foreach (int ch in AdValues.Keys.ToList()) {
+                    AdValues[ch] = new();
+                }
             }
         }
 
