@@ -117,6 +117,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Codes_loaded_in_the_servers_order_count_as_unchanged()
+        {
+            // the server keeps V-200 before V-100; the rows show them sorted
+            Assert.False(Loaded().IsChanged());
+        }
+
+        [Fact]
         public void The_excel_output_is_read_back_with_the_level_taken_from_the_factory_and_another_sheet_is_refused()
         {
             var vm = Loaded();

@@ -50,10 +50,9 @@ namespace EvlaTix.VenderCodePlugin.ViewModels
             VenderCodeMng.Sort(nameof(VenderCodeInfo.VenderCode));
             VenderCodeMng.AccessibleMcs = accessibleMcs;
             VenderCodeMng.Validate();
-            // Kept in server order while the rows are sorted by vendor code, so IsChanged reports
-            // a change right after loading if the server did not already return them in that
-            // order.
-            _initialVenderCodeInfos = venderCodeInfos;
+            // Kept in the same sorted order as the rows, as clones so edits never touch it.
+            _initialVenderCodeInfos = Enumerable.Range(0, VenderCodeMng.Count)
+                .Select(i => VenderCodeMng[i].Value.Clone()).ToList();
         }
 
 
