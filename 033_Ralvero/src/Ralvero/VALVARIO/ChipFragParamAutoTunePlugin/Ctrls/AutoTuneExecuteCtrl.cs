@@ -213,7 +213,11 @@ namespace EvlaTix.ChipFragParamAutoTunePlugin.Ctrls
                 lblAmpMultiplier.Text = progress.CurrentAmpMultiplier.Round(2).ToString();
                 SetColors(lblAmpMultiplier, ToColorOrDefault(progress.State.GetProgressColor()));
                 lblCurrentAirSwing.Text = progress.CurrentAirSwingWidth.Round(4).ToString();
-                SetColors(lblCurrentAirSwing, ToColorOrDefault(progress.State.GetProgressColor()));
+                var airSwingColor = ToColorOrDefault(progress.State.GetProgressColor());
+                pnlAirSwing.BackColor = airSwingColor;
+                lblCurrentAirSwing.ForeColor = airSwingColor.BackToFore();
+                lblAirSwingArrow.ForeColor = airSwingColor.BackToFore();
+                lblTargetAirSwing.ForeColor = airSwingColor.BackToFore();
                 lblTargetAirSwing.Text = progress.TargetAirSwingWidth.ToString();
                 // ステータス表示
                 lblStatus.Text = progress.State.GetStatusMsg();
