@@ -126,6 +126,8 @@ namespace EvlaTix.ChipFragParamAutoTunePlugin.Ctrls
                 // again even if the program lookup throws.
                 dgvBasePrg.Visible = false;
 
+                if (CurrentResult == null || string.IsNullOrEmpty(PrgName)) return;
+
                 KMLib.Mc.McPrgCode prg = CurrentResult.AfterCodes[PrgName];
 
                 dgvBasePrg.RowCount = prg.Count;
