@@ -172,9 +172,9 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Controls
 
                 // ★ 隙間がなくくっつける
                 cell.MultiBarStyle = MultiBars.Stacked;
-                // Each warning adds 1, so the axis ends one short of the count. For example, 5
-                // warnings give a sum of 5 and an axis max of 4.
-                cell.XAxisMax = values.Sum() - 1;
+                // Each warning adds 1, so the axis ends at the count. For example, 5
+                // warnings give a sum of 5 and an axis max of 5.
+                cell.XAxisMax = values.Sum();
             }
 
             //ソート状態保存
