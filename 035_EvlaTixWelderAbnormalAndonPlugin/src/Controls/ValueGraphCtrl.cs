@@ -296,7 +296,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Controls
             bool useDate = TrendType.Equals(CutResultTrendType.CctDate) ||
                                GraphValueType.Equals(GraphVariableValueType.Date);
             var xMax = Math.Max(CurrentGraphData.LvValues.MaxOrDefault(x => x.Value.XValues.MaxOrDefault()), CurrentGraphData.NewestLvValues.MaxOrDefault(x => x.Value.XValues.MaxOrDefault()));
-            var xMin = Math.Max(CurrentGraphData.LvValues.MinOrDefault(x => x.Value.XValues.MinOrDefault()), CurrentGraphData.NewestLvValues.MinOrDefault(x => x.Value.XValues.MinOrDefault()));
+            var xMin = Math.Min(CurrentGraphData.LvValues.MinOrDefault(x => x.Value.XValues.MinOrDefault()), CurrentGraphData.NewestLvValues.MinOrDefault(x => x.Value.XValues.MinOrDefault()));
             var xDis = xMax - xMin;
             if (useDate)
             {
@@ -324,7 +324,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Controls
             graph1.YAxis.AutomaticMinimum = false;
 
             var yMax = Math.Max(CurrentGraphData.LvValues.MaxOrDefault(x => x.Value.YValues.MaxOrDefault()), CurrentGraphData.NewestLvValues.MaxOrDefault(x => x.Value.YValues.MaxOrDefault()));
-            var yMin = Math.Max(CurrentGraphData.LvValues.MinOrDefault(x => x.Value.YValues.MinOrDefault()), CurrentGraphData.NewestLvValues.MinOrDefault(x => x.Value.YValues.MinOrDefault()));
+            var yMin = Math.Min(CurrentGraphData.LvValues.MinOrDefault(x => x.Value.YValues.MinOrDefault()), CurrentGraphData.NewestLvValues.MinOrDefault(x => x.Value.YValues.MinOrDefault()));
             var yDis = yMax - yMin;
 
             // Same padding as X: 10% above, 1% below.
