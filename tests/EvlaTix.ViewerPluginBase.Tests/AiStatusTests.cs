@@ -174,6 +174,7 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 chooser.DialogResult = DialogResult.OK;
             });
             Answering(() => ((Button)form.Controls.Find("btnExcelOutput", true).Single()).PerformClick());
+            Assert.Single(Directory.GetFiles(Server.DataDir, "*.xlsx"));
             Assert.False(dgv.Columns["colOkRateTrend"].Visible);
         }
 
