@@ -229,5 +229,22 @@ namespace EvlaTix.ViewerPluginBase.Tests
 
             Assert.Contains("Select the machines to show.", message);
         }
+
+        [Fact]
+        public void Switching_to_the_status_list_without_a_machine_shows_it_empty()
+        {
+            (bool, int) list = default;
+            Play(OpenByMenu(),
+                (Is<AndonForm>(), f =>
+                {
+                    WaitFor(() => f.Enabled);
+                    Click(f, "btnSwitchCtrl");
+                    var grid = Named<DataGridView>(f, "dgv");
+                    list = (grid.Visible, grid.RowCount);
+                    f.Close();
+                }));
+
+            Assert.Equal((true, 0), list);
+        }
     }
 }

@@ -331,6 +331,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Dashboards {
     public bool ToNextMc(bool toNext) {
       var oldMc = Config.CurrentMcId;
       var mcs = GetSelectedMcInfos();
+      if (mcs.Count <= 0) return false;
       var currentMcIndex = mcs.FindIndex(x => x.McId == Config.CurrentMcId);
       // Steps one place and wraps around both ends. If the current id is not in the list,
       // FindIndex gives -1, so "next" goes to 0 and "previous" to the last entry.
@@ -341,7 +342,6 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Dashboards {
       if (mcs.ContainsIndex(nextIndex).Not()) {
         nextIndex = 0;
       }
-      // With an empty selection this index access throws.
       var nextMcId = mcs[nextIndex].McId;
       // Returns false when only one machine is selected, since stepping lands on the same one.
       if (nextMcId == oldMc) return false;

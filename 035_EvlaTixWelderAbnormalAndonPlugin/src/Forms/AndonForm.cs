@@ -181,7 +181,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Forms
         /// </summary>
         private void AutoUpdate()
         {   //如果不能自动更新
-            if (Seq.CanAutoUpdate().Not())
+            if (AutoRefreshEnabled.Not() || Seq.CanAutoUpdate().Not())
             {
                 return;
             }
@@ -385,8 +385,8 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Forms
             if (Config.CurrentMcId.IsNullOrEmpty() || Config.McIds.Contains(Config.CurrentMcId).Not())
             {
                 // If the current machine is unset or no longer selected, the first selected
-                // machine is used. McIds must hold at least one id at this point.
-                Config.CurrentMcId = Config.McIds.First();
+                // machine is used. With no machines selected, it is left unset.
+                Config.CurrentMcId = Config.McIds.FirstOrDefault();
             }
 
             //グラフが描画できない場合は処理しない
