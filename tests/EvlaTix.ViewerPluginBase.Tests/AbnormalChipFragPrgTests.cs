@@ -123,6 +123,34 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("", Rows(form).Single()[6]);
         }
 
+        /// <summary>
+        /// A setting watching O4000 block 2 through its macro O9000, switched on twice: each time it is checked against
+        /// hs-001 (enabled on mc-001), and its sampling is stored with its macro's rows only
+        /// </summary>
+        [Fact]
+        public void Switching_a_setting_on_stores_its_sampling_as_it_was()
+        {
+            var info = Service.SearchAbnormalChipFragPrgInfoDbs(new GalleVio.ServiceArgses.SearchAbnormalChipFragArgs("mc-001")).Single();
+            var config = info.GetAbnormalChipFragConfig();
+            config.OutMacroPrgName = "O9000";
+            config.PrgCondition.TargetSpans.Add(new PrgSpan { PrgName = "O4000", BlockNo = 2 });
+            info.SetAbnormalChipFragConfig(config);
+            var sampling = info.GetHighSpeedConfig();
+            sampling.Detail.ProgramDetails = new List<ProgramDetail> { new ProgramDetail { PrgName = "O9000", VerifiedPrgRowNoSet = { ["O9000"] = new List<int> { 1, 2, 3 } } } };
+            info.SetHighSpeedConfig(sampling);
+            Service.UpdateAbnormalChipFragPrgInfoDbs(new GalleVio.ServiceArgses.UpdateAbnormalChipFragArgs { Infos = { info } });
+
+            var form = OpenMainForm();
+            for (var i = 0; i < 2; i++)
+            {
+                form.Rows.Single().Selected = true;
+                Play(() => form.btnEnabled.PerformClick(), (Is<EnabledSwitchForm>(), f => ((EnabledSwitchForm)f).btnSave.PerformClick()));
+            }
+            var stored = Service.SearchAbnormalChipFragPrgInfoDbs(new GalleVio.ServiceArgses.SearchAbnormalChipFragArgs("mc-001")).Single();
+            Assert.True(stored.IsEnabled);
+            Assert.Equal(new[] { "O9000" }, stored.GetHighSpeedConfig().Detail.ProgramDetails.Single().VerifiedPrgRowNoSet.Keys);
+        }
+
         [Fact]
         public void Deleting_a_setting_asks_and_removes_it_from_the_server_and_the_list()
         {

@@ -176,12 +176,17 @@ namespace EvlaTix.AbnormalChipFragPrgPlugin.Menu
             // Rows already verified for the sampling setting being edited are reused, so the block
             // check covers both those rows and the edited target block.
             prgDet.VerifiedPrgRowNoSet = currentItem.HighSpeedSampling.Detail.ProgramDetails.FirstOrDefault()?.VerifiedPrgRowNoSet
+                                                    ?.ToDictionary(x => x.Key, x => x.Value.ToList())
                                          ?? new Dictionary<string, List<int>>();
 
             var target = currentItem.DbInfo.GetAbnormalChipFragConfig().PrgCondition.TargetSpans.FirstOrDefault();
-            // Dictionary.Add throws if the program name is already a key in the reused row set, so
-            // a target program that is already listed there fails here.
-            if (target != null) prgDet.VerifiedPrgRowNoSet.Add(target.PrgName, new List<int> { target.BlockNo });
+            // A target program that is already a key in the copied row set gets the block number
+            // appended to its rows.
+            if (target != null)
+            {
+                if (prgDet.VerifiedPrgRowNoSet.TryGetValue(target.PrgName, out var rows)) rows.Add(target.BlockNo);
+                else prgDet.VerifiedPrgRowNoSet.Add(target.PrgName, new List<int> { target.BlockNo });
+            }
 
             // 高速収集の検証対象プログラムに同じプログラムもしくは同じブロック番号が設定されているかチェックする
             var enableStampingData = enableHighSampSettings.Where(x
