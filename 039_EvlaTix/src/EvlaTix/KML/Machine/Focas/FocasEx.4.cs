@@ -161,7 +161,7 @@ namespace EvlaTix.KML.Machine.Focas
             if (!Debug)
             {
                 PinnedArray<double> arr = new PinnedArray<double>(varCount);
-                if (!Retry(() => cnc_rdmacror2(Hndl, varRange.Min, ref varCount, arr.ArrayPtr), $"cnc_rdmacror2 range[{varRange.Min},{varRange.Max}]")) return false;
+                if (!Retry(() => cnc_rdmacror2(Hndl, varRange.Min, ref varCount, arr.ArrayPtr), $"cnc_rdmacror2 range[{varRange.Min},{varRange.Max}]")) { arr.Dispose(); return false; }
                 valueList = arr.ToList();
                 arr.Dispose();
             }
@@ -326,8 +326,8 @@ namespace EvlaTix.KML.Machine.Focas
         private void ReadToolMngInfo(short start, short end)
         {
             short currentStart = start;
-            // When start equals end, nothing is read and ToolManageSeq is not updated.
-            while (currentStart < end)
+            // When start equals end, that single tool is read.
+            while (currentStart <= end)
             {
                 // Reads in chunks of at most 1000 tools. The end is inclusive and the next chunk
                 // starts at end2, so a boundary tool is read twice. Example: start 1, end 2500
@@ -364,6 +364,7 @@ namespace EvlaTix.KML.Machine.Focas
                 List<string> logs = values.Select(x => x.ToStr()).ToList();
                 ToolManageSeq.SetToolManageInfo(currentStart, end2, values);
                 AddDetailLog($"cnc_rdtoolrng s={odb.datano_s} e={odb.datano_e} {logs.JoinStr(",")}");
+                if (end2 >= end) break;
                 currentStart = end2;
             }
         }
