@@ -35,9 +35,9 @@ namespace EvlaTix.KML.Machine.Focas {
                     return false;
                 }
             } else {
-                // The simulated value is cast to byte, so debug mode only yields 0 to 255 even
-                // though ldata holds a full int.
-                data.ldata = (byte)Utils.GetRandom(0, 999999);
+                // The simulated value is cast to int, so debug mode yields 0 to 999999 in the
+                // full int held by ldata.
+                data.ldata = (int)Utils.GetRandom(0, 999999);
             }
 
             // BitArray over one int gives all 32 bits for the log, lowest bit first.
