@@ -636,7 +636,7 @@ namespace EvlaTix.KML.Machine.Focas
                     }
                     else
                     {
-                        string sTmp = SJis.Encoding.GetString(byteArray).DeleteNullBack();
+                        string sTmp = SJis.Encoding.GetString(byteArray, 0, length).DeleteNullBack();
                         sb.Append(sTmp);
                         AddLog(StringMixIn.FormatStr("cnc_upload3 partValue={0}", sTmp));
 
