@@ -303,7 +303,7 @@ namespace EvlaTix.KML.Machine.Focas
 			diffRecNum = 0;
 			var capturedRecord = CapturedRecord;
 			ushort totalCount;
-			Rdophisno(out totalCount);
+			if (Rdophisno(out totalCount).Not()) return false;
 
 			// A total smaller than the one last captured can only mean the history was cleared on
 			// the controller.
