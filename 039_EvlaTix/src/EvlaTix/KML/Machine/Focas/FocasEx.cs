@@ -306,6 +306,7 @@ namespace EvlaTix.KML.Machine.Focas
                 data.type = Utils.GetRandom(short.MinValue, short.MaxValue);
                 data.blck_del = (short) (Utils.GetRandom(1, 100)%2 == 0 ? 1 : 0);
             }
+            isOptionalStop = data.blck_del != 0;
             AddDetailLog(string.Format("cnc_rdopnlsgnl type={0} blck_del={1}", data.type, data.blck_del));
             return true;
         }
@@ -396,7 +397,7 @@ namespace EvlaTix.KML.Machine.Focas
                     // batch just added.
                     if (exist != 1)
                     {
-                        return true;
+                        break;
                     }
                     // The next batch starts right after the last one read: start 1 with 10
                     // returned gives 11.
