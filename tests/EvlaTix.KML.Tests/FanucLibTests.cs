@@ -84,6 +84,19 @@ namespace EvlaTix.KML.Tests
         }
 
         [Fact]
+        public void AProgramLongerThanOneUploadBufferIsReadWhole()
+        {
+            // about 3000 bytes: the CNC hands it over in several parts, the last one shorter
+            Cnc.Programs[3000] = "%\nO3000(PLATE)\n" + string.Join("", Enumerable.Range(1, 150).Select(i => $"G01X{i}.Y-{i}.F300\n")) + "M30\n%";
+            Cnc.MainPrgNo = Cnc.PrgNo = 3000;
+            var nc = LoadFanuc();
+            Assert.True(nc.NcOpen());
+            Assert.True(nc.GetNowPrgNo(out var mainPrg, out _));
+            Assert.True(nc.GetPrg(out var prg, mainPrg));
+            Assert.Equal(Cnc.Programs[3000].Split('\n'), prg);
+        }
+
+        [Fact]
         public void HighSpeedSamplingSetOnTheCncReadsItsFeedAxisAndSpindle()
         {
             var focas = new FocasEx();

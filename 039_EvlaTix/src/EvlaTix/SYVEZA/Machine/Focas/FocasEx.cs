@@ -397,7 +397,7 @@ namespace EvlaTix.KML.Machine.Focas
                     }
                     else
                     {
-                        var tmpPrg = SJis.Encoding.GetString(prgData).DeleteNullBack();
+                        var tmpPrg = SJis.Encoding.GetString(prgData, 0, length).DeleteNullBack();
                         prg += tmpPrg;
                         Program.AddLog($"cnc_upload4 partPrg={tmpPrg}", false);
                         // The final chunk of a program ends with '%', so a '%' at the last byte
@@ -512,7 +512,7 @@ namespace EvlaTix.KML.Machine.Focas
                     }
                     else
                     {
-                        var tmpPrg = new string(odbup.data);
+                        var tmpPrg = new string(odbup.data, 0, length);
                         prg += tmpPrg;
                         Program.AddLog($"cnc_upload partPrg={tmpPrg}", false);
                         // Here length is a ushort, so when it is 0, length - 1 becomes -1 as an
