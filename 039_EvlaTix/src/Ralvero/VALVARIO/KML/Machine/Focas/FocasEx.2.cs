@@ -144,7 +144,7 @@ namespace EvlaTix.KML.Machine.Focas
             }
             else
             {
-                odbm.mcr_val = -999999.GetRandom(999999);
+                odbm.mcr_val = (-999999).GetRandom(999999);
                 odbm.dec_val = ((short)0).GetRandom((short)10);
 
                 // The simulated variables 700, 701 and 702 follow the clock's second, minute and
@@ -494,7 +494,7 @@ namespace EvlaTix.KML.Machine.Focas
                 maxPath = 2;
             }
 
-            AddLog("cnc_getpath path_no={0} maxpath={1}".FormatStr(currentPath, maxPath2));
+            AddLog("cnc_getpath path_no={0} maxpath={1}".FormatStr(currentPath, maxPath));
             return true;
         }
 
