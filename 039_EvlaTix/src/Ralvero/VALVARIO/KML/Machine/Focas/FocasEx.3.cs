@@ -645,7 +645,7 @@ namespace EvlaTix.KML.Machine.Focas
                 // The value is scaled to an integer mantissa with dec decimal places, and the cast
                 // truncates toward zero. For example, 12.345 with dec=2 becomes 1234. The length
                 // argument is passed as 10 on every call.
-                int res = (int)(value * Math.Pow(10, dec));
+                int res = (int)((decimal)value * (decimal)Math.Pow(10, dec));
 
                 if (!Retry(
                         () => Focas1.cnc_wrmacro(Hndl, no.ToShort(), 10, res, dec),
@@ -713,7 +713,7 @@ namespace EvlaTix.KML.Machine.Focas
 
             try
             {
-                int sendPrgLen = prg.Length;
+                int sendPrgLen = SJis.Encoding.GetByteCount(prg);
                 int sendedLen = 0;
 
                 // The program is sent as Shift-JIS bytes. The remaining bytes are rebuilt as a new
@@ -796,6 +796,11 @@ namespace EvlaTix.KML.Machine.Focas
                         List<byte> workSendPrgList = sendPrg.ToList();
                         workSendPrgList.RemoveRange(0, sendCount);
                         sendPrg = workSendPrgList.ToArray();
+                    }
+                    else
+                    {
+                        Program.SetErr("cnc_download3 ret={0}".FormatStr(ret));
+                        return false;
                     }
                     Program.AddLog("cnc_download3 SentCount={0}".FormatStr(sendedLen));
                 } while ((sendPrgLen - sendedLen >= 1) &&
