@@ -502,17 +502,18 @@ namespace EvlaTix.KML.Machine.Focas
     /// </summary>
     public static bool IsInchType(this SpeedUnitType type)
     {
-      // rpm is neither inch nor mm, so it falls through and throws instead of returning false.
+      // rpm is neither inch nor mm, so it returns false like the mm types.
       switch (type)
       {
         case SpeedUnitType.mm_min:
         case SpeedUnitType.mm_rev:
+        case SpeedUnitType.rpm:
           return false;
         case SpeedUnitType.inch_min:
         case SpeedUnitType.inch_rev:
           return true;
       }
-      // This is reached for rpm and for any undefined enum value.
+      // This is reached for any undefined enum value.
       throw new ArgumentOutOfRangeException(nameof(type), type, null);
     }
     /// <summary>
