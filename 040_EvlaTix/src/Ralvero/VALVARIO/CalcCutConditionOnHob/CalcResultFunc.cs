@@ -201,6 +201,8 @@ namespace EvlaTix.CalcCutConditionOnHob {
             if (tool == null)
                 return 0;
             var vc = Seq.CurrentCutResult.TargetPathResult.GetTrend(CutResultTrendType.AxisRev, span);
+            if (!vc.Any())
+                return -1;
             return tool.Dia * Math.PI * vc.Average() / 1000;
         }
         double ValidateValue(double condValue, double calcValue) {
