@@ -229,9 +229,8 @@ namespace EvlaTix.StandardCuttingConditionPlugin
 
                         string material = CellReferences.KM_WorkMaterial.Offset(i, 0).GetValue("");
                         // An empty material cell gives -1. A code that is filled in but unknown
-                        // falls back to the first WorkMaterials entry, not to -1, so a mistyped
-                        // code imports silently as that material.
-                        condition.WorkMaterial = material.IsNullOrEmpty().Not() ? WorkMaterials.FirstOrDefault(x => x.MaterialCode == material)?.Id ?? WorkMaterials[0].Id : -1;
+                        // also gives -1, so it is treated as missing rather than as another material.
+                        condition.WorkMaterial = material.IsNullOrEmpty().Not() ? WorkMaterials.FirstOrDefault(x => x.MaterialCode == material)?.Id ?? -1 : -1;
 
                         // Blank or unreadable numeric cells become -1, which RequiredItemCheck can
                         // then report as missing.

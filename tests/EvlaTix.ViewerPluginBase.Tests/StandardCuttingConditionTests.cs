@@ -212,6 +212,31 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void An_imported_row_with_an_unknown_work_material_is_refused_with_its_row_and_nothing_is_saved()
+        {
+            var exported = Path.Combine(Server.DataDir, "conditions.xlsx");
+            RunScreen<StandardCCEditForm>(ViewerPlugin.StandardCuttingConditionMenuId, form =>
+            {
+                Click(form, "btnUpdate");
+                FilePath = exported;
+                Invoke(form, "tsmExcelExport_Click", EventArgs.Empty);
+                // the second condition's material mistyped
+                using (var p = new ExcelPackage(new FileInfo(exported)))
+                {
+                    p.Workbook.Worksheets["ToolingList"].Cells[6, 3].Value = "S45D";
+                    p.Save();
+                }
+                Click(form, "btnEdit");
+                FilePath = exported;
+                Invoke(form, "tsmExcelImport_Click", EventArgs.Empty);
+                Click(form, "btnEditEnd");
+            });
+
+            Assert.Contains("Row 6: required items are missing. [WorkMaterial]", Messages.Single());
+            Assert.Equal(new[] { "scc-001", "scc-002" }, Stored().Keys.OrderBy(x => x));
+        }
+
+        [Fact]
         public void An_apply_info_edited_and_saved_is_read_back()
         {
             var shown = new List<string>();
