@@ -105,6 +105,7 @@ namespace EvlaTix.AlternativeMachinerySearch.Forms
 			if (Seq.SrcMcInfo == null) return;
 
 			if (refreshMc) RefreshMc();
+			Draw();
 
 			var srcDatas = new List<MachineInfoView.VisibleData>()
 			{
