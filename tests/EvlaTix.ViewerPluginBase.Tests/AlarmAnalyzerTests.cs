@@ -116,6 +116,25 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_legend_by_total_count_puts_the_alarm_raised_most_first()
+        {
+            List<string> titles = null;
+            Play(OpenByMenu(),
+                (Is<SearchForm>(), f => { Idle(f); Click(f, "btnMcSelect"); }),
+                PickMachines(),
+                (Is<SearchForm>(), f =>
+                {
+                    RowOf(Analyze(f), "mc-001").Selected = true;
+                    Named<BoolBox>(f, "boolLegendOrder").Value = false;
+                    titles = Named<TChartEx>(f, "graph").Series.Cast<Steema.TeeChart.Styles.Series>().Select(x => x.Title).ToList();
+                    f.Close();
+                }));
+
+            // mc-001: 2005 twice (10 Nov, 1 Dec), 1001 once, though on 2 Nov, the earlier
+            Assert.Equal(new[] { "2005. Door open", "1001. Spindle overload" }, titles);
+        }
+
+        [Fact]
         public void Columns_unticked_in_the_column_dialog_are_hidden_and_the_others_stay()
         {
             var visible = new Dictionary<string, bool>();

@@ -195,7 +195,7 @@ namespace EvlaTix.AlarmAnalyzerPlugin
                 case AlarmLegendOrderType.TotalCount:
                     returnDatas =
                        summary.Select(x => ToGraphData(key: x.Key, alarmSummary: x.Value))
-                       .OrderByDescending(x => x.Item3.Sum())
+                       .OrderByDescending(x => x.Item3.LastOrDefault())
                        .ThenBy(x => x.Item1.AlarmNo.ToInt())
                        .ThenBy(x => x.Item1.AlarmMsg ?? "").ToList();
                     break;
