@@ -145,6 +145,7 @@ namespace EvlaTix.AlarmAnalyzerPlugin.Forms {
 			this.dgvVisibles.UseEditMenu = false;
 			this.dgvVisibles.VisualStyle = EvlaTix.KMLib.Controls.DataGridViewVisualStyle.Linear;
 			this.dgvVisibles.CellClick += new System.Windows.Forms.DataGridViewCellEventHandler(this.dgvVisibles_CellClick);
+			this.dgvVisibles.CellContentClick += new System.Windows.Forms.DataGridViewCellEventHandler(this.dgvVisibles_CellContentClick);
 			// 
 			// CheckColumn
 			// 

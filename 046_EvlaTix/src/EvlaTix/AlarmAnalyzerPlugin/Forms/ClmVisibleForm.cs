@@ -112,6 +112,18 @@ namespace EvlaTix.AlarmAnalyzerPlugin.Forms {
 		}
 
 		/// <summary>
+		/// 列チェッククリック時．
+		/// </summary>
+		void dgvVisibles_CellContentClick( object sender, DataGridViewCellEventArgs e) {
+			// The checkbox toggles after CellClick, as an uncommitted edit: committed here so Draw
+			// counts it.
+			if ( e.RowIndex >= 0 && e.ColumnIndex == CheckColumn.Index) {
+				dgvVisibles.CommitEdit( DataGridViewDataErrorContexts.Commit);
+				Draw();
+			}
+		}
+
+		/// <summary>
 		/// キャンセルボタンクリック．
 		/// </summary>
 		void btnCancel_Click( object sender, EventArgs e) {
