@@ -539,8 +539,8 @@ namespace EvlaTix.AlarmAnalyzerPlugin.Forms
             {
                 // The "-" placeholder is mapped to NaN so invalid cells are grouped at one end
                 // instead of being compared as text against numbers.
-                object val1 = row1.Cell(i).Value.Equals(InvalidValueStr) ? double.NaN : row1.Cell(i).Value;
-                object val2 = row2.Cell(i).Value.Equals(InvalidValueStr) ? double.NaN : row2.Cell(i).Value;
+                object val1 = (row1.Cell(i).Value ?? string.Empty).Equals(InvalidValueStr) ? double.NaN : row1.Cell(i).Value ?? string.Empty;
+                object val2 = (row2.Cell(i).Value ?? string.Empty).Equals(InvalidValueStr) ? double.NaN : row2.Cell(i).Value ?? string.Empty;
 
                 // When both are NaN, result stays 0 and the next column decides. Result is always
                 // 0 on entry because any non-zero value ends the loop.
