@@ -23,7 +23,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
                 // machine starts a fresh, empty process so a process from one machine is never
                 // kept under another.
                 Process = (_Mc.McId == value.McId) ? Process : new PipeProcessInfo();
-                _Mc = value;
+                _Mc.CopyFrom(value);
             }
         }
         public PipeProcessInfo Process { get; set; }  = new PipeProcessInfo();
