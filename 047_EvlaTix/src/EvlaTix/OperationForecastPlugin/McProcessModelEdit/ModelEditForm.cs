@@ -398,7 +398,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         this.ResStr(30)
       };
       List<string> contentList = new List<string>() { mcProcessModelInfo.PrgNo };
-      contentList.Add((object) mcProcessModelInfo.BlockNo);
+      contentList.Add("{0}".FormatStr((object) mcProcessModelInfo.BlockNo));
       contentList.Add(this.ResStr(31).FormatStr((object) mcProcessModelInfo.GetTargetTime()));
       if (!mcProcessModelInfo.IsPauseData)
       {
