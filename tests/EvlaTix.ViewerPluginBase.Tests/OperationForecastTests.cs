@@ -261,6 +261,24 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_model_gone_from_the_server_since_it_was_chosen_reads_as_an_empty_model()
+        {
+            string duration = null;
+            Play(OpenByMenu(1, "Machining model editor"), ChooseModel("MC-1", PickTheModel(),
+                (ModelChosen, f =>
+                {
+                    // the machine's model made anew meanwhile: the chosen one's steps are gone
+                    var models = Path.Combine(DataDir, "mc_process_models.csv");
+                    File.WriteAllLines(models, File.ReadLines(models).Take(1).ToList());
+                    Click(f, "btnRefresh");
+                    duration = Text(f, "lblProcessDuration");
+                    f.Close();
+                })));
+
+            Assert.Equal("0.0 min", duration);
+        }
+
+        [Fact]
         public void A_pause_steps_history_lists_and_counts_the_pauses_at_its_program_row()
         {
             string Day(int days) => DateTime.Today.AddDays(-days).AddHours(9).ToString("yyyy-MM-ddTHH:mm:ss");

@@ -240,7 +240,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
 			}
 
 			ViewModel.MachineInfo = _selectedMc;
-			ViewModel.ProcessModel = _targetModel;
+			ViewModel.ProcessModel = _targetModel ?? new McProcessModel();
 
 			ViewModel.ProcessPauseDic = CreateProcessPauseDic();
 			// An empty info is used when there is no manual, so the view model never gets null.
