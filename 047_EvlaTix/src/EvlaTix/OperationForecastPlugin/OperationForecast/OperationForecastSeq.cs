@@ -624,7 +624,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             {
                 return Task.Delay(0);
             }
-            _openManualTask = Skin.Async(() =>
+            Task task = Skin.Async(() =>
             {
                 Skin.Progress(ResStr(1), (args) =>
                 {
@@ -655,7 +655,15 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
                     }
                 });
             });
-            return _openManualTask;
+            _openManualTask = task;
+            task.ContinueWith(t =>
+            {
+                if (_openManualTask == t)
+                {
+                    _openManualTask = null;
+                }
+            });
+            return task;
         }
 
         /// <summary>
