@@ -101,6 +101,7 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
                 // Clears the highlight left on this row by an earlier Draw, since the current
                 // entry moves down as time passes.
                 row.Cell(clmDate).Style.BackColor = Color.Empty; // 現在時刻の強調があるかもしれないので
+                row.Cell(clmDate).Style.ForeColor = Color.Empty;
 
                 row.Cell(clmContent).Value = item.WorkType.Name();
                 row.Cell(clmContent).Style.BackColor
