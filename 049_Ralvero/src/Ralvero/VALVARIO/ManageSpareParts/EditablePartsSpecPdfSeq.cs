@@ -34,12 +34,13 @@ namespace EvlaTix.ManageSpareParts
             // the service.
             if(SpecPdfFile?.Exists ?? false) { StartFile(SpecPdfFile); return; }
             // A registered file that is gone from disk is unregistered and the part's file id and
-            // name are cleared before the download is tried.
+            // name are cleared, and nothing is opened.
             if(IsRegistered)
             {
                 Delete(item);
                 Program.ShowErrMsgBox(ResStr(1), MsgBoxButtons.Ok);
                 drawAct();
+                return;
             }
             Skin.Progress(ResStr(2), () =>
             {
