@@ -55,8 +55,8 @@ namespace EvlaTix.VibrationStabilityLimitLine.LimitLines
                 f.Add(x => x.CutterCount, 2);
                 f.Add(x => x.MaxTimes, 10);
                 f.Add(x => x.MinDivisions, 200);
-                f.Add(x => x.SpecificCutForce, 1.3E+09);
-                f.Add(x => x.Kr, 0.3);
+                f.Add(x => x.SpecificCutForce, 1300.0);
+                f.Add(x => x.Kr, 0.4);
                 return f;
             }
         }
