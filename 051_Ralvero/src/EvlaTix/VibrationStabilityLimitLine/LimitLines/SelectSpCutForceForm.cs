@@ -62,13 +62,6 @@ public class SelectSpCutForceForm : KmDialogBase
     {
         var usageMatIds = Seq.MaterialUsageList.Select(x => x.WorkMaterialId).ToList();
         var ret = SpCutForceList.Where(x => x.WorkMaterialIds.Any(y => usageMatIds.Contains(y))).ToList();
-        foreach (var item in ret)
-        {
-            // Narrows each entry's WorkMaterialIds to the user's materials, so a row names only
-            // the materials in use. This reassigns the property on the entries taken from
-            // Seq.SpecificCutForceList.
-            item.WorkMaterialIds = item.WorkMaterialIds.Intersect(usageMatIds).ToList();
-        }
         return ret;
     }
 
@@ -186,12 +179,14 @@ public class SelectSpCutForceForm : KmDialogBase
     private void DgvDraw()
     {
         var list = GetUsageSpCutForceList();
+        // A row names only the materials in use, without changing the shared entries.
+        var usageMatIds = Seq.MaterialUsageList.Select(x => x.WorkMaterialId).ToList();
         dgv.RowCount = HeaderRowCount + list.Count;
         for (int i = 0; i < list.Count; i++)
         {
             var sp = list[i];
             var rowIndex = i + HeaderRowCount;
-            dgv[clmWorkMaterials, rowIndex].Value = GetKcMaterialNames(sp).JoinStr(",");
+            dgv[clmWorkMaterials, rowIndex].Value = sp.WorkMaterialIds.Intersect(usageMatIds).Select(GetMaterialName).ToList().JoinStr(",");
             // Zip stops at the shorter sequence, so extra Kcs or extra columns are skipped.
             foreach (var (column, kc) in KcColumns.Zip(sp.Kcs))
             {
