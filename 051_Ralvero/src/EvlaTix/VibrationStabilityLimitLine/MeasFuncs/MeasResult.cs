@@ -18,7 +18,8 @@ namespace EvlaTix.VibrationStabilityLimitLine.MeasFuncs
         {
             var trueMin = Frequency.Indexes().First(x => this.Frequency[x] >= range.Min);
             // This holds a count, not an index: the end bin minus the start bin.
-            var trueMax = Frequency.Indexes().First(x => this.Frequency[x] >= range.Max) - trueMin;
+            var trueEnd = this.Frequency.FindIndex(x => x >= range.Max);
+            var trueMax = (trueEnd < 0 ? this.Frequency.Count : trueEnd) - trueMin;
             // Coherence, Amp and Phase are sliced with the same start and count, so they must have
             // at least as many entries as Frequency.
             this.Frequency = this.Frequency.GetRange(trueMin, trueMax);
