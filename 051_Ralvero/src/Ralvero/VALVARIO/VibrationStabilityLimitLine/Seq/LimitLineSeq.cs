@@ -389,6 +389,9 @@ namespace EvlaTix.VibrationStabilityLimitLine.Seq {
                 sheet.Drawings.AddPicture("LimitLine", liminLineImg),
                 liminLineImg,
                 1);
+
+            liminLineImg.Dispose();
+            complianceImg.Dispose();
         }
         #endregion
 
