@@ -200,6 +200,10 @@ namespace EvlaTix.VibrationStabilityLimitLine.Seq {
                 sheet.Drawings.AddPicture("Coherence", coherence),
                 coherence,
                 2);
+
+            topology.Dispose();
+            compliance.Dispose();
+            coherence.Dispose();
         }
 
         /// <summary>
