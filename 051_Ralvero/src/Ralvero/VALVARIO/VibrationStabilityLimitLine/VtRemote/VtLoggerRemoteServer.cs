@@ -51,7 +51,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.VtRemote
             {
                 WindowStyle = ProcessWindowStyle.Minimized,
             };
-            Process.Start(info);
+            Process.Start(info)?.Dispose();
         }
 
         /// <summary>
