@@ -39,11 +39,11 @@ namespace EvlaTix.ObjectAiLearnPlugin
                 // The smaller scale factor fits both sides within ThumbnailSize: a 640x480 image
                 // gives min(0.1, 0.133) = 0.1, so the thumbnail is 64x48.
                 double ratio = Math.Min((double)ThumbnailSize / orgWidth, (double)ThumbnailSize / orgHeight); // 縦、横で小さくなる方の倍率を採用
-                // Truncation to int can make a side 0 for a very thin image, which the Bitmap
-                // constructor rejects.
-                int resizedWidth = (int)(orgWidth * ratio);
-                int resizedHeight = (int)(orgHeight * ratio);
-                Bitmap resizedBmp = new Bitmap(resizedWidth, resizedHeight); // 出力画像の枠を作る
+                // Truncation to int is kept at least 1 pixel, so a very thin image still gives a
+                // side the Bitmap constructor takes.
+                int resizedWidth = Math.Max(1, (int)(orgWidth * ratio));
+                int resizedHeight = Math.Max(1, (int)(orgHeight * ratio));
+                using Bitmap resizedBmp = new Bitmap(resizedWidth, resizedHeight); // 出力画像の枠を作る
                 // リサイズして縮小画像を一旦メモリへ
                 using (Graphics g = Graphics.FromImage(resizedBmp))
                 {
