@@ -198,6 +198,9 @@ namespace EvlaTix.ObjectAiLearnPlugin {
                     });
                 });
                 Program.AddLog(this.Method(nameof(DownloadModelFile)), $"info:{new { data.FileName, data.Bytes.Length, data.Exist }.GetDump()}");
+                if (!data.Exist) {
+                    Program.ThrowCancel();
+                }
                 Skin.Log(this.Method(nameof(DownloadModelFile)), $"write:{new { file.FullName }.GetDump()}", () => {
                     file.WriteAllBytes(data.Bytes);
                 });
