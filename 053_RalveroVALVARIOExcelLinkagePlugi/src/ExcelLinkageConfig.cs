@@ -99,8 +99,10 @@ namespace EvlaTix.ExcelLinkagePlugin
 
 			using (var seq = NewSeq())
 			{
-				var form = new DataSearchEditForm(seq);
-				form.ShowDialog().IfNotOkThenCancel();
+				using (var form = new DataSearchEditForm(seq))
+				{
+					form.ShowDialog().IfNotOkThenCancel();
+				}
 				ConfigStr = seq.Config.ToConfigString();
 			}
 		}
