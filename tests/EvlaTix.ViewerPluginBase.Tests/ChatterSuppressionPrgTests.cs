@@ -141,5 +141,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Play(() => Assert.False(seq.CheckCondition(new List<PrgCondition> { cond })), (Is<ErrInfoFrm>(), f => { message = Named<System.Windows.Forms.RichTextBox>(f, "txtMsg").Text; f.Close(); }));
             Assert.Contains("Pick the target blocks", message);
         }
+
+        /// <summary>The cut's M30 ran for 50 ms between two samples (100 ms apart): picked, it has no data, and the check says so</summary>
+        [Fact]
+        public void A_block_run_between_two_samples_gives_the_no_data_message()
+        {
+            var ini = Path.Combine(DataDir, "files", "CutResults", "mc-001", "20260921", "20260921_090000", "General.ini");
+            File.WriteAllText(ini, File.ReadAllText(ini).Replace("BeginDate=2026/09/21 09:00:09\nEndDate=2026/09/21 09:00:10\nBlockNo=4",
+                "BeginDate=2026/09/21 09:00:09.930\nEndDate=2026/09/21 09:00:09.980\nBlockNo=4"));
+            // (the viewer's own cache, not the copy of the sample cut other tests left in the shared one)
+            Viewer.Setup(x => x.Cache).Returns(new FileCache(Path.Combine(DataDir, "cache"), Service));
+            var seq = Opened(4);
+            string message = null;
+            Play(() => Assert.False(seq.CheckCondition(new List<PrgCondition> { Condition(seq, FeedUnitType.PerMin) })), (Is<ErrInfoFrm>(), f => { message = Named<System.Windows.Forms.RichTextBox>(f, "txtMsg").Text; f.Close(); }));
+            Assert.Contains("There is no data to machine.", message);
+        }
     }
 }

@@ -56,8 +56,8 @@ public class PrgSpanCheckSeq
         spanErrs.Add(err);
         var trims1 = TargetResult.GetListTrend(CutResultTrendType.CompensActIP001, sp);
         // The middle sample stands for the block's G codes; with fewer than three samples the
-        // block is flagged NonData just below, but this index still needs at least one sample.
-        var trimsGCode1 = trims1[trims1.Count / 2];
+        // block is flagged NonData just below, and with no samples an empty G-code list is used.
+        var trimsGCode1 = trims1.Count > 0 ? trims1[trims1.Count / 2] : new List<float>();
         var vars1 = prg1.VariableValues[sp.BlockNo];
         CheckBlockVar(vars1, err, Cond, Mc, trimsGCode1, blockPrg1);
 

@@ -354,10 +354,9 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
 
                     var modalFTrends = tr.GetListTrend(CutResultTrendType.ModalF, sp);
                     // Takes the middle sample of the modal G-code trend for the span as its
-                    // representative set, e.g. 7 samples gives index 3. This indexing runs before
-                    // the count check below, so an empty trend list throws here rather than
-                    // setting NonData.
-                    var modalGCodes = modalFTrends[modalFTrends.Count / 2];
+                    // representative set, e.g. 7 samples gives index 3; an empty trend list gives
+                    // no G codes, and the count check below sets NonData.
+                    var modalGCodes = modalFTrends.Count > 0 ? modalFTrends[modalFTrends.Count / 2] : new List<float>();
                     var blockVars = pc.VariableValues[sp.BlockNo];
                     CheckBlockVar(blockVars, errs, cond, modalGCodes, blockPrg);
                     var rpm = tr.GetTrend(CutResultTrendType.Rpm, sp).CutFirstAndLast().MaxOrDefault(-1);
