@@ -134,8 +134,11 @@ namespace EvlaTix.ChatterSuppressionPrgPlugin.Results
 
 		public void SetPgDgvFont() 
 		{
-			dgvBasePrg.Font = new Font(Ralvero.Common.ResString.FixFontName, 12f * ControlMixIn.ForcedFontSizeRate);
-			dgvSubPg.Font = new Font(Ralvero.Common.ResString.FixFontName, 12f * ControlMixIn.ForcedFontSizeRate);
+			float size = 12f * ControlMixIn.ForcedFontSizeRate;
+			if (dgvBasePrg.Font.OriginalFontName != Ralvero.Common.ResString.FixFontName || dgvBasePrg.Font.Size != size)
+				dgvBasePrg.Font = new Font(Ralvero.Common.ResString.FixFontName, size);
+			if (dgvSubPg.Font.OriginalFontName != Ralvero.Common.ResString.FixFontName || dgvSubPg.Font.Size != size)
+				dgvSubPg.Font = new Font(Ralvero.Common.ResString.FixFontName, size);
 
 		}
 
@@ -242,7 +245,7 @@ namespace EvlaTix.ChatterSuppressionPrgPlugin.Results
 			// The program list belongs to the condition, so a new condition starts at its first
 			// program.
 			if (num != SelectedConditionNo)
-				PrgName = PrgNames.First();
+				PrgName = PrgNames.FirstOrDefault() ?? "";
 		}
 
 		private void ctrl_Change(object sender, EventArgs e)
