@@ -112,11 +112,10 @@ class PrgSpanErrs
     /// <returns></returns>
     public string LogStr()
     {
-        // Only a log string; some labels differ from property names, and HasNonXyzAxisInMachining
-        // appears twice while Has2AxisInMachining does not appear.
+        // Only a log string; some labels differ from property names.
         var str = $"NonData={NonData} NonG01={NonG01} " +
             $"NonG01G73G81G83={NonG01G81} NonValidRpm={NonValidRpm} ";
-        str += $"HasNonXyzAxisInMachining={HasNonXyzAxisInMachining} " +
+        str += $"Has2AxisInMachining={Has2AxisInMachining} " +
             $"HasNonXyzAxisInMachining={HasNonXyzAxisInMachining} " +
             $"HasNonXzAxisInLathe={HasNonXzAxisInLathe} ";
         str += $"HasCommandVariable={HasCommandVariable} ";
