@@ -319,10 +319,10 @@ namespace EvlaTix.NcProgramEditPlugin.Forms
             // 編集プログラムを網羅した速度情報リスト
             var speedInfos = new KeyValueList<SpeedInfo, List<int>>();
             // Builds one entry per edited program row. Its value lists the distinct trend sample
-            // indexes that fall inside any executed span of that row in the current program.
+            // indexes that fall inside any executed span of that row in its own program.
             foreach(var pgkey in this.AfterEditInfo.ProgramEditInfo.Keys.ToList())
             {
-                var spans = this.PathResult.GetPrgSpans(this.HighlightSeq.CurrentPrgName, pgkey.RowNo);
+                var spans = this.PathResult.GetPrgSpans(pgkey.PgName, pgkey.RowNo);
                 speedInfos.Add(this.AfterEditInfo.ProgramEditInfo[pgkey], spans
                     .SelectMany(x => this.PathResult.GetIndexListFromSpan(item.TrendInfo.TrendType.GetValueOrDefault(), x))
                     .Distinct()
@@ -912,8 +912,8 @@ namespace EvlaTix.NcProgramEditPlugin.Forms
                 // プログラム名のみ取り出しePGNAME(パス有無問題)
                 string befoPath = string.Format(ResStr(24), key);
                 string afterPath = string.Format(ResStr(25), key);
-                this.Result.PrgCodes[this.Result.TargetPathNo][key].JoinStr("\n").WriteTextFile(Path.Combine(directory, afterPath));
-                this.AfterEditInfo.PgStrs[key].JoinStr("\n").WriteTextFile(Path.Combine(directory, befoPath));
+                this.Result.PrgCodes[this.Result.TargetPathNo][key].JoinStr("\n").WriteTextFile(Path.Combine(directory, befoPath));
+                this.AfterEditInfo.PgStrs[key].JoinStr("\n").WriteTextFile(Path.Combine(directory, afterPath));
             }
         }
 
