@@ -75,7 +75,7 @@ namespace EvlaTix.NcProgramEditPlugin
                 ModalS = PathResult.GetTrend(CutResultTrendType.ModalS, SelectedSpan).MostDetectValue(),
                 ModalF = PathResult.GetTrend(CutResultTrendType.ModalF, SelectedSpan).MostDetectValue(),
                 ModalFIsMin = PathResult.GetTrend(CutResultTrendType.ModalFIsMin, SelectedSpan).MostDetectValue() >= 1.0,
-                ModalSIsRpm = PathResult.GetTrend(CutResultTrendType.ModalSIsRpm, SelectedSpan).MostDetectValue() <= 0,
+                ModalSIsRpm = PathResult.GetTrend(CutResultTrendType.ModalSIsRpm, SelectedSpan).MostDetectValue() >= 1.0,
                 Xs = PathResult.GetTrend(CutResultTrendType.X, SelectedSpan),
                 IsInch = Result.IsInchInput,
                 XptIsRadius = Result.XPtIsRadius,
