@@ -263,10 +263,10 @@ namespace EvlaTix.NcProgramEditPlugin
             else
             {
                 var modalS = info.ModalSRpm(CurrentTool);
-                // Per-revolution limit = feed limit / rpm, floored to a whole number; for example
-                // 5000 / 1500 = 3.33 gives 3.
+                // Per-revolution limit = feed limit / rpm, floored to the three decimals the
+                // program is written with; for example 1000 / 1500 = 0.6667 gives 0.666.
                 var value = limitPerm / modalS;
-                info.ModalF = Math.Floor(value).ToFloat();
+                info.ModalF = (Math.Floor(value * 1000) / 1000).ToFloat();
             }
         }
     }
@@ -480,6 +480,7 @@ namespace EvlaTix.NcProgramEditPlugin
             this.BeforeModalF = src.BeforeModalF;
             this.BeforeModalS = src.BeforeModalS;
             this.IsInch = src.IsInch;
+            this.MachineIsT = src.MachineIsT;
             this.XptIsRadius = src.XptIsRadius;
         }
 
