@@ -192,9 +192,9 @@ namespace Ralvero.Common.UI
 
             popup.Items.Add(host);
 
-            // Closing the popup closes and disposes the form, so a form can be shown as a
+            // Closing the popup closes and disposes the form and itself, so a form can be shown as a
             // drop-down only once. Closing the form closes the popup.
-            popup.Closed += (s, e) => { frm.Close(); frm.Dispose(); host.Dispose(); };
+            popup.Closed += (s, e) => { frm.Close(); frm.Dispose(); host.Dispose(); popup.Dispose(); };
             frm.Closed += (s, e) => { popup.Close(); };
             frm.Resize += (s, e) => { host.Size = frm.Size; };
 

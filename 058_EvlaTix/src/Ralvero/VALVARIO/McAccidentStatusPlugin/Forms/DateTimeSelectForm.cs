@@ -226,12 +226,13 @@ namespace EvlaTix.McAccidentStatusPlugin.Forms
             // Cancels auto-close while either combo's list is open, so picking an hour or minute
             // from its list does not close the whole popup.
             popup.Closing += (_, e) => { e.Cancel = frm.CanClose.Not(); };
-            // The popup owns the form and host from here on and disposes both once it has closed.
+            // The popup owns the form and host from here on and disposes them and itself once it has closed.
             popup.Closed += (_, e) =>
             {
                 frm.Close();
                 frm.Dispose();
                 host.Dispose();
+                popup.Dispose();
             };
 
             // Closing the form from OK or Now also closes the popup that hosts it.
