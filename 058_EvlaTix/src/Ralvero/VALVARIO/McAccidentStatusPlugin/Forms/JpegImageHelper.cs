@@ -71,9 +71,9 @@ namespace EvlaTix.McAccidentStatusPlugin.Forms
 			// Uses the smaller ratio so both sides fit within size; for example, 4000x3000 with
 			// size 1000 gives scale 0.25, which yields 1000x750.
 			var scale = ValueTupleMixIn.Min<double>(((double)size / w, (double)size / h));
-			// The cast truncates, so a very thin image can round a side down to 0.
-			var nw = (int)(w * scale);
-			var nh = (int)(h * scale);
+			// The cast truncates, so each side is kept at least 1 pixel for a very thin image.
+			var nw = System.Math.Max(1, (int)(w * scale));
+			var nh = System.Math.Max(1, (int)(h * scale));
 
 			var dst = new System.Drawing.Bitmap(nw, nh);
 			using (var g = Graphics.FromImage(dst))
