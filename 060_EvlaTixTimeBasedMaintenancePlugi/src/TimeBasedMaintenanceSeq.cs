@@ -371,7 +371,7 @@ namespace EvlaTix.TimeBasedMaintenancePlugin
             if (this.DisplayMc == null) { return; }
 
             var form = new McMaintenanceAddForm();
-            form.Init(this.DisplayMc, this.DisplayMcImg.Clone() as Bitmap);
+            form.Init(this.DisplayMc, this.DisplayMcImg?.Clone() as Bitmap);
             if (form.ShowDialogAndDispose(this.Form).IsOk().Not()) { return; }
 
             // Default (unset) dates are ignored, and the range is widened to cover the new item's
