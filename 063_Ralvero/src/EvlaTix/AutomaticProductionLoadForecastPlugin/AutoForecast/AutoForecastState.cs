@@ -158,6 +158,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
 			if(Factory != other.Factory) { return false; }
 			if(Building != other.Building) { return false; }
 			if(LineName != other.LineName) { return false; }
+			if(Mc != other.Mc) { return false; }
 			if(GraphType != other.GraphType) { return false; }
 			if(FilterType != other.FilterType) { return false; }
 			return true;
