@@ -271,6 +271,31 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void The_folder_picked_with_the_upload_settings_folder_button_is_kept()
+        {
+            var folder = Directory.CreateDirectory(Path.Combine(DataDir, "picked")).FullName;
+            Play(OpenByMenu(0, "Automatic production load forecast"),
+                (Is<AutoForecastForm>(), f => Field<ToolStripMenuItem>(f, "tsmAutoUploadConfig").PerformClick()),
+                (f => f.GetType().Name == "AutoUploadConfigForm", f => Click(f, "btnSaveFolder")),
+                (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+                {
+                    // the folder browser: from My Computer down the folders to the one picked, OK
+                    var tree = Find<TreeView>(f).Single();
+                    var node = tree.Nodes[0].Nodes.Cast<TreeNode>().Single(x => x.Text == "My Computer");
+                    while ((string)node.Tag != folder)
+                    {
+                        node.Expand();
+                        node = node.Nodes.Cast<TreeNode>().First(x => (folder + "/").StartsWith(((string)x.Tag).TrimEnd('/') + "/"));
+                    }
+                    tree.SelectedNode = node;
+                    Find<Button>(f).Single(x => x.Text == "OK").PerformClick();
+                }),
+                (f => f.GetType().Name == "AutoUploadConfigForm", f => Click(f, "btnOK")),
+                (Is<AutoForecastForm>(), f => f.Close()));
+            Assert.Equal(folder, ViewerPlugin.Config.CsvAutoUploadConfig.TargetFolder);
+        }
+
+        [Fact]
         public void Update_without_machines_says_to_select_them()
         {
             ViewerPlugin.Config.AutoForecast.SelectedMcIdList = new List<string>();

@@ -81,7 +81,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.CsvAutoUploadFunc {
             Config.TargetFolder = path;
             // Config was set directly here, so the editor is updated to carry the new folder to
             // the controls.
-            editor.Update();
+            editor.Update(false);
         }
 
         /// <summary>
