@@ -96,6 +96,8 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.CsvAutoUploadFunc
                 // AddProductionScheduleCsv can submit the same file again.
                 Skin.Retry(3, () =>
                 {
+                    // A stop ends the retries without submitting the file again.
+                    if (Work.CancellationPending) Program.ThrowException("Canceled");
                     processFile = file.FullName;
                     Program.AddLog(MethodInfoLiteMixIn.Method<CsvAutoUploadSeq>(this, nameof(SendToServer)), $"FileName={file.Name} Size={file.Length}");
                     
@@ -137,6 +139,11 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.CsvAutoUploadFunc
             }
             catch (Exception e)
             {
+                if (Work.CancellationPending)
+                {
+                    // Stopped while waiting; the file stays in place for a later run.
+                    return;
+                }
                 Program.SetErr(e);
                 fileComp = false;
             }
@@ -192,13 +199,13 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.CsvAutoUploadFunc
                     return;
                 }
 
-                // On shutdown the remote task is canceled and the method returns normally, so the
-                // caller treats the file as completed.
+                // On shutdown the remote task is canceled and an exception is thrown, so the
+                // caller leaves the file in place.
                 if (Work.CancellationPending)
                 {
                     //ペンディングだったらキャンセルして戻る
                     Program.Viewer.Service.CancelRemoteTask(id);
-                    return;
+                    Program.ThrowException("Canceled");
                 }
                 
                 Thread.Sleep(5000);
