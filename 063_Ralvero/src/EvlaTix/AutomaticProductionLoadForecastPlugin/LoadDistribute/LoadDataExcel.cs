@@ -121,11 +121,12 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
                 dateString = dateString.Trim();
                 // A blank header cell ends the scan, so columns to its right are ignored.
                 if (dateString.IsNullOrEmpty()) { break; }
-                if (Regex.Match(dateString, DateHeaderFormat).Success.Not())
+                Match dateMatch = Regex.Match(dateString, DateHeaderFormat);
+                if (dateMatch.Success.Not())
                 {
                     continue;
                 }
-                string[] dateSplit = dateString.Split('/');
+                string[] dateSplit = dateMatch.Value.Split('/');
                 int year = dateSplit[0].ToInt();
                 int month = dateSplit[1].ToInt();
                 // Throws if the month part is outside 1 to 12.
