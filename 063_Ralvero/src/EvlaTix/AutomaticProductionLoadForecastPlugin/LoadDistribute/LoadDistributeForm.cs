@@ -309,6 +309,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
             // The child controls stay disabled while the sequence initialises, and finally
             // re-enables them on failure too.
             SetChildControlsEnabled(false);
+            var initialized = false;
             try
             {
                 await Skin.Async(() =>
@@ -327,12 +328,13 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
                 });
 
                 editor.Update(false);
+                initialized = true;
             }
             finally
             {
                 SetChildControlsEnabled(true);
-                // This is in finally, so a requested search still runs if initialisation threw.
-                if (DoLoadSearch)
+                // A requested search runs only after initialisation has completed.
+                if (initialized && DoLoadSearch)
                 {
                     Search();
                 }
