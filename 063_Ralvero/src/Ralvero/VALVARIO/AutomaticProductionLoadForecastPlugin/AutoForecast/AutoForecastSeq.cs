@@ -161,9 +161,11 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
         var thisMonth = new YearMonth(DateTime.Today);
         var scheduled = new ScheduleDataList();
         var produced = new ScheduleDataList();
-        AutoForecastGridSource gridSource = new AutoForecastGridSource(_thisMonth.AddMonths(-1 * AppValue.PastMonthsSize),
+        AutoForecastGridSource gridSource = new AutoForecastGridSource(thisMonth.AddMonths(-1 * AppValue.PastMonthsSize),
           AppValue.PastMonthsSize + AppValue.PlanMonthsSize);
         AutoForecastGraphSource graphSource = new AutoForecastGraphSource(thisMonth, SelectedMcInfos);
+        var sync = new object();
+        var cancelled = false;
 
         var task = Skin.Async(() =>
         {
@@ -190,18 +192,25 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
           AddToGraphSource(graphSource, processPeriodDicList);
 
           // Vendor codes are replaced only after every earlier query has succeeded.
-          VenderCodeDic = _serverSeq.GetVenderCodeInfos();
+          var venderCodeDic = _serverSeq.GetVenderCodeInfos();
 
-          _thisMonth = thisMonth;
-          _scheduleCsvInfo = csvInfo;
-          _schedule = scheduled;
+          lock (sync)
+          {
+            if (cancelled)
+              return;
+            VenderCodeDic = venderCodeDic;
 
-          GridSource = gridSource;
-          GraphSource = graphSource;
-          // A fresh graph state resets any drill-down, because the previous state may refer to
-          // machines or months that are not in the new results.
-          GraphState = new AutoForecastGraphState();
-          UpdateGraphSource();
+            _thisMonth = thisMonth;
+            _scheduleCsvInfo = csvInfo;
+            _schedule = scheduled;
+
+            GridSource = gridSource;
+            GraphSource = graphSource;
+            // A fresh graph state resets any drill-down, because the previous state may refer to
+            // machines or months that are not in the new results.
+            GraphState = new AutoForecastGraphState();
+            UpdateGraphSource();
+          }
         });
         // Polls every 100 ms so the progress dialog can react to a cancel request while the query
         // runs on another thread.
@@ -209,6 +218,8 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
         {
           if (args.cancellationPending)
           {
+            lock (sync)
+              cancelled = true;
             MsgBox.Show(ResStr(9));
             break;
           }
