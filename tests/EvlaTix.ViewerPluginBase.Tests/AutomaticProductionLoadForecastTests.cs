@@ -123,6 +123,25 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new[] { 50 * 12 / 60.0, 20 * 30 / 60.0 }, load);
         }
 
+        [Fact]
+        public void Last_months_bar_holds_the_machining_hours_of_each_of_its_days()
+        {
+            // mc-001 machined 1 h on the first and 2 h on the last day of last month
+            var last = NextMonth.AddMonths(-2);
+            File.WriteAllLines(Path.Combine(DataDir, "aggregates.csv"), new[] { "# McId,AggregateFrom,AggregateTo,RunningTime,PowerOnTime,CutTime,PauseTime,StopTime",
+                $"mc-001,{last:yyyy-MM-dd}T00:00:00,{last.AddDays(1):yyyy-MM-dd}T00:00:00,3600,28800,3600,0,25200",
+                $"mc-001,{last.AddMonths(1).AddDays(-1):yyyy-MM-dd}T00:00:00,{last.AddMonths(1):yyyy-MM-dd}T00:00:00,7200,28800,7200,0,21600" });
+            double hours = 0;
+            Play(OpenByMenu(0, "Automatic production load forecast"), Forecast(f =>
+            {
+                var bar = Named<TChartEx>(f, "chart").Series[0];
+                hours = bar.YValues[Enumerable.Range(0, bar.Count).Single(i => bar.Labels[i] == last.ToString("yyyy\nMM"))];
+                f.Close();
+            }));
+            Assert.True(Error == null, Error);
+            Assert.Equal(3.0, hours);
+        }
+
         static T Field<T>(object o, string name) =>
             (T)o.GetType().GetField(name, System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).GetValue(o);
 

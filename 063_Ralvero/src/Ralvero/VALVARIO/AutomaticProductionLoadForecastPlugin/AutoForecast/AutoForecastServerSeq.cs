@@ -148,7 +148,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
             var conditionPrev = new AggregateSearchCondition()
             {
                 FromDate = new DateTime(now.Year, now.Month, 1).AddMonths(-1),
-                ToDate = new DateTime(now.Year, now.Month, 1).AddDays(-1).AddMilliseconds(-1),
+                ToDate = new DateTime(now.Year, now.Month, 1).AddMilliseconds(-1),
                 McIdFilterEnabled = true,
                 SelectedMcIdList = new(_Seq.SelectedMcIdList),
                 SelectedAggregateType = AggregateType.Daily,
