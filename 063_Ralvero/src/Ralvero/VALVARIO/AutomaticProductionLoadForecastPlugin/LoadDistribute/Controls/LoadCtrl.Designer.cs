@@ -128,6 +128,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute.Controls
             // 
             this.clmBuilding.HeaderText = "||建屋名||";
             this.clmBuilding.Name = "clmBuilding";
+            this.clmBuilding.ReadOnly = true;
             // 
             // clmLineName
             // 
