@@ -210,7 +210,7 @@ namespace EvlaTix.WorkerLinkagePlugin
 				this.WorkerCircleGraphs[date] = MakeTChart();
 				// This is a provisional height taken before the graphs are drawn.
 				// ResizeCircleGraph resets it to CalcRateGraphSize after each Draw.
-				this.WorkerCircleGraphs[date].Height = this.CalcRateGraphSize(date) - RateGraphLineHeight;
+				this.WorkerCircleGraphs[date].Height = this.CalcRateGraphSize(date);
 				this.WorkerCircleGraphs[date].Dock = DockStyle.Top;
 
 				this.pnlPieChartScroll.Controls.Add(this.WorkerCircleGraphs[date]);
@@ -333,6 +333,7 @@ namespace EvlaTix.WorkerLinkagePlugin
 			{
 				chart.Height = CalcRateGraphSize(date);
 			}
+			this.pnlPieChartScroll.Height = this.WorkerCircleGraphs.Sum(x => x.Value.Height) + this.pnlPieChartScroll.Controls.Cast<Control>().Count(x => x.GetType() == typeof(Panel)) * RateGraphLineHeight;
 		}
 
 		int CalcRateGraphSize(DateTime date)
