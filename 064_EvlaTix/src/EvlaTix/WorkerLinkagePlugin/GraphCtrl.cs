@@ -207,7 +207,7 @@ namespace EvlaTix.WorkerLinkagePlugin
 		public void DrawLinkageGraph(TimeSpan closingTime = default(TimeSpan))
 		{
 			// Clear all linkageinfo graph
-			foreach (var shape in graph.Series.Cast<Series>().Where(x => x.Tag is LinkageInfo)
+			foreach (var shape in graph.Series.Cast<Series>().Where(x => x.Tag is LinkageInfo || x.Tag is FanucUserOpSpanInfo)
 				.ToList())
 			{
 				graph.Series.Remove(shape);
@@ -327,7 +327,7 @@ namespace EvlaTix.WorkerLinkagePlugin
 
 			if (FanucOperationGraphEnabled)
 			{
-				max = DrawFanucGraph(i, max);
+				max = DrawFanucGraph(areaTypes.Count - 1, max);
 			}
 			
 			//下端位置缩减
@@ -356,10 +356,8 @@ namespace EvlaTix.WorkerLinkagePlugin
 			TimeSpan blankEndTime = new TimeSpan();
 			blankEndTime = default(TimeSpan);
 			double max = baseYMin;
-			if (lastIndex > 0)
-			{
-				lastIndex++;
-			}
+			// The Fanuc row comes after the last area's row, where its label sits.
+			lastIndex++;
 
 			foreach (var state in FanucInfos)
 			{
@@ -494,19 +492,22 @@ namespace EvlaTix.WorkerLinkagePlugin
 
 		private string GetLabelWidth(string baseLbl)
 		{
-			var font = new Font(new FontFamily(graph.YAxis.Labels.Font.Name),
-				(float) graph.YAxis.Labels.Font.Size);
-			//余白10(Text)+10(Line)+余裕10
-			var mustWidth = LabelWidth - 30;
-			var s = baseLbl;
-			while (true)
+			using (var fontFamily = new FontFamily(graph.YAxis.Labels.Font.Name))
+			using (var font = new Font(fontFamily,
+				(float) graph.YAxis.Labels.Font.Size))
 			{
-				if (FontMixIn.PreferredWidth(font, s) < mustWidth)
+				//余白10(Text)+10(Line)+余裕10
+				var mustWidth = LabelWidth - 30;
+				var s = baseLbl;
+				while (true)
 				{
-					return s + (s.Length == baseLbl.Length ? "" : ResStr(2));
-				}
+					if (FontMixIn.PreferredWidth(font, s) < mustWidth)
+					{
+						return s + (s.Length == baseLbl.Length ? "" : ResStr(2));
+					}
 
-				s = s.Left(s.Length - 1);
+					s = s.Left(s.Length - 1);
+				}
 			}
 		}
 
