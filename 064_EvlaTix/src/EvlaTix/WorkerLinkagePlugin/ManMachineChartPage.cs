@@ -217,7 +217,8 @@ namespace EvlaTix.WorkerLinkagePlugin
             #region グラフの更新
             UpdateAxes(true);
             graph.Refresh();
-            UpdateLegend(0);
+            _latestLegendIndex = 0;
+            UpdateLegend(_latestLegendIndex);
             #endregion
         }
 
@@ -230,11 +231,11 @@ namespace EvlaTix.WorkerLinkagePlugin
             if (changeBarWidth)
             {
                 // The maximum grows with chart width so each machine keeps a similar pixel width:
-                // 800 px gives a maximum of 2.0. Scrolling passes false so panning keeps the
+                // 800 px gives a maximum of 2.0 before panning. Scrolling passes false so panning keeps the
                 // visible range.
                 const int div = 400;
                 double step = graph.Size.Width.ToDbl() / div;
-                graph.XAxis.Maximum = step;
+                graph.XAxis.Maximum = step + graph.XAxis.Minimum + BarWidth + _graphSpace;
             }
             #endregion
 
