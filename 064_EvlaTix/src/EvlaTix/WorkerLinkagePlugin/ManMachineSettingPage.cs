@@ -59,7 +59,7 @@ namespace EvlaTix.WorkerLinkagePlugin {
         dgvMc.Rows[i].Tag = item;
         dgvMc.Rows[i].Height = 40;
       }
-      dgvMc.CurrentCell = dgvMc[0, 0];
+      if (dgvMc.RowCount > 0) dgvMc.CurrentCell = dgvMc[0, 0];
       pnlGraph.Init(_seq.WorkerLinkDataSeq);
     }
 
