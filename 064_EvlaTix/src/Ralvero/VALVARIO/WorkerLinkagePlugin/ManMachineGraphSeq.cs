@@ -112,9 +112,8 @@ namespace EvlaTix.WorkerLinkagePlugin {
                     .Sum(e => e.Duration);
                 var maskTimes = graphData.Multi.SelectMany(x => x.Items);
                 // Unknown stop time is laid out after the end of the last process period, so it
-                // never overlaps process time. Process is never empty because a process item is
-                // always added just above.
-                var unknownStart = graphData.Process.First().Items.Last().End;
+                // never overlaps process time; with no process period it starts at zero.
+                var unknownStart = graphData.Process.First().Items.LastOrDefault()?.End ?? TimeSpan.Zero;
                 var periods = CreateTimePeriods(manStopUnknownTime, maskTimes.ToList(), unknownStart)
                     .Where(x => x.Duration > TimeSpan.Zero).ToArray();
                 graphData.Unknown.Add(new ManMachineGraphItem(default,
