@@ -34,6 +34,7 @@ namespace LoggerAdminFuncs
             p.Start();
             p.WaitForExit();
             Program.AddLog(Current.Method, $"End ExitCode={p.ExitCode}");
+            p.Dispose();
         }
     }
 }

@@ -57,6 +57,7 @@ namespace LoggerAdminFuncs
             {
                 Thread.Sleep(1);
             }
+            p.Dispose();
             Program.AddLog("WindowsFeatureSeq", $@"{featureName} End");
         }
         private void ProcessWatchWork()
