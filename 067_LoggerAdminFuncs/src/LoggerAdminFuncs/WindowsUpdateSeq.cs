@@ -50,6 +50,7 @@ namespace LoggerAdminFuncs
         {
             // Reset so a previous run's cancel or restart request does not carry over.
             CancelPending = false;
+            UpdateComplete = false;
             WindowsUpdater.IsNeedRestart = false;
             var act = new AsyncWork();
             act.Start(WindowsUpdateTabletAction);
