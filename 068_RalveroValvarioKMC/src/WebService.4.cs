@@ -573,11 +573,11 @@ namespace Ralvero.Valvario.KMC
                 if (!result.IsMatch)
                 {
                     // The SHA-512 provider is created once for each result that needs checking,
-                    // and nothing here disposes it.
-                    var sha512 = new System.Security.Cryptography.SHA512CryptoServiceProvider();
+                    // and is disposed once the hash is computed.
+                    byte[] hash;
                     // Hashes the bytes the server returned, so they can be compared with the hash
                     // recorded in the file's info.
-                    var hash = sha512.ComputeHash(result.Values);
+                    using (var sha512 = new System.Security.Cryptography.SHA512CryptoServiceProvider()) hash = sha512.ComputeHash(result.Values);
 
                     // The hash is only checked when the info carries an Sha512 value. When there
                     // is no expected hash, IsHashError is false and the file is written without
