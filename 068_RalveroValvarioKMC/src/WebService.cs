@@ -494,7 +494,10 @@ namespace Ralvero.Valvario.KMC {
         private string? GetRedirectRemoteAddress(string remoteAddress) {
             var ret = Skin.ExceptionIgnore("", () => {
                 HttpWebRequest wr = (WebRequest.Create(remoteAddress) as HttpWebRequest)!;
-                Skin.ExceptionIgnore(wr.GetResponse);
+                Skin.ExceptionIgnore(false, () => {
+                    wr.GetResponse().Dispose();
+                    return true;
+                });
                 var ret = wr.Address.ToString().Trim('/');
                 if (remoteAddress != ret) {
                     return ret;
@@ -544,6 +547,7 @@ namespace Ralvero.Valvario.KMC {
 
             // Only the user name goes into the WCF client credentials. The password is sent
             // separately as an argument to LoginWithPassword.
+            MainService?.Abort();
             MainService = new MainServiceClient("MainService_EndPoint", remoteAddress + "/Ralvero.Valvario.KMS.MainService.svc");
             MainService.ClientCredentials.UserName.UserName = userName;
             MainService.ClientCredentials.UserName.Password = "";
