@@ -304,17 +304,16 @@ namespace CdioCs
         // 入出力指定(0-31 bit)(非推奨)
 		public int SetIoDirection( Int16 Id, UInt32 dwDir)
 		{
-            // This forwards to the Ex entry point, not DioSetIoDirection, so it behaves the same
-            // as SetIoDirectionEx.
-            return DioSetIoDirectionEx(Id, dwDir);
+            // This forwards to DioSetIoDirection, which uses the plain 0-31 bit layout.
+            return DioSetIoDirection(Id, dwDir);
         }
 
         // 入出力指定(0-31 bit)(非推奨)
 		public int GetIoDirection( Int16 Id, out UInt32 dwDir)
 		{
 			dwDir = 0;
-			// This reads through the Ex entry point, to match SetIoDirection above.
-			return DioGetIoDirectionEx(Id, ref dwDir);
+			// This reads through DioGetIoDirection, to match SetIoDirection above.
+			return DioGetIoDirection(Id, ref dwDir);
 		}
 
         // 8255の制御ワードの設定
