@@ -117,14 +117,14 @@ namespace Ralvero.Common.Data
                 array = bytes.ToArray();
             }
 
-            using (var ms = new MemoryStream(array))
+            var ms = new MemoryStream(array);
             {
                 image = new Bitmap(ms);
 
-                // A bitmap built on a stream needs that stream for its whole life, and ms is
-                // closed when the using block ends. Copying into a new Bitmap detaches the
+                // A bitmap built on a stream needs that stream for its whole life, so ms is
+                // left open here. Copying into a new Bitmap detaches the
                 // returned image from ms; the original is disposed after the copy. Other formats
-                // are returned still bound to the closed stream.
+                // are returned still bound to the open stream.
                 if (image.RawFormat.Equals(ImageFormat.Jpeg) &&
                     image.PixelFormat == PixelFormat.Format24bppRgb)
                 {
