@@ -349,7 +349,10 @@ namespace Ralvero.Common.Data
             ini.FromBytes(bytes);
             ini.RestoreValueCRLF();
             ini.Section = "";
-            Read(ini);
+            if (!Read(ini))
+            {
+                Err.Common.ThrowException();
+            }
         }
         /// <summary>
         /// 設定をテキストデータに変換します。
@@ -372,7 +375,10 @@ namespace Ralvero.Common.Data
             ini.FromStrings(str?.Split('\n') ?? new string[0]);
             ini.RestoreValueCRLF();
             ini.Section = "";
-            Read(ini);
+            if (!Read(ini))
+            {
+                Err.Common.ThrowException();
+            }
         }
         public virtual KeyValueList<string, string> GetNameAndValues()
         {
