@@ -57,7 +57,7 @@ namespace Ralvero.Common.Data
           if (m.Success)
           {
             fieldNames.Add(m.Groups[1].Value.Trim());
-            commands.Add(m.Groups[2].Value.Replace(",", "").Trim());
+            commands.Add(m.Groups[2].Value.Trim().TrimEnd(',').Trim());
           }
         }
 
