@@ -283,9 +283,9 @@ namespace Ralvero.Common.Data
             foreach (var (cell, span) in dgv.CellSpans)
             {
                 int r = cell.RowIndex + colInsertHeaderRow + 1 + OffsetRow;
-                // Merges use ColumnIndex, not DisplayIndex, unlike the cells above. A span width
+                // Merges use DisplayIndex, like the cells above. A span width
                 // of 1 merges a single cell.
-                int c = cell.ColumnIndex + 1 + OffsetCol;
+                int c = dgv.Columns[cell.ColumnIndex].DisplayIndex + 1 + OffsetCol;
                 var rg = sheet.Cells[r, c, r + (span.RowSpan - 1),
                     c + (span.ColSpan - 1)];
                 rg.Merge = true;
