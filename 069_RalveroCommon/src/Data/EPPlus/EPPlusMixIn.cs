@@ -177,7 +177,7 @@ namespace Ralvero.Common.Data.EPPlus {
 
         #region 有効化
         public static void Activate(this ExcelWorksheet sheet) {
-            sheet.Workbook.View.ActiveTab = sheet.Index;
+            sheet.Workbook.View.ActiveTab = sheet.Index - 1;
         }
         #endregion
 
@@ -214,7 +214,7 @@ namespace Ralvero.Common.Data.EPPlus {
 
         #region 次シート
         public static ExcelWorksheet Next(this ExcelWorksheet sheet) {
-            if(sheet.Index >= sheet.Workbook.Worksheets.Count - 1) {
+            if(sheet.Index >= sheet.Workbook.Worksheets.Count) {
                 return null;
             }
             return sheet.Workbook.Worksheets[sheet.Index + 1];
@@ -577,7 +577,7 @@ namespace Ralvero.Common.Data.EPPlus {
         }
         /// <summary>
         /// Works only on the first series of the plot area. It reuses the c:dPt whose c:idx equals
-        /// index, otherwise appends a new one at the end of the series.
+        /// index, otherwise adds a new one after the series' other c:dPt, before its labels and data.
         /// </summary>
         private static XmlNode GetPointNode(this ExcelPieChart chart, int index) {
             var nsMgr = chart.WorkSheet.Drawings.NameSpaceManager;
@@ -591,6 +591,10 @@ namespace Ralvero.Common.Data.EPPlus {
                 }
             }
             XmlNode node2 = node.AppendChild("dPt", nsURI_C);
+            XmlNode follower = node.SelectSingleNode("c:dLbls|c:trendline|c:errBars|c:cat|c:val|c:extLst", nsMgr);
+            if(follower != null) {
+                node.InsertBefore(node2, follower);
+            }
             node2.GetOrAppendChild("idx", nsURI_C).GetOrAppendAttribute("val").Value = index.ToString();
             return node2;
         }
