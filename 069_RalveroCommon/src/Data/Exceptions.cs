@@ -17,13 +17,9 @@ namespace Ralvero.Common.Data {
 		/// </summary>
 		public static Exception ArgumentInvalid(string description) { return new ArgumentException("{0}\n{1}".FormatStr(ArgumentInvalid().Message, description)); }
 		public static Exception ArgumentNull() { return new ArgumentNullException(); }
-		/// <summary>
-		/// ArgumentNullException(string) takes a parameter name, so here the combined text lands in
-		/// ParamName and the message is built from it.
-		/// </summary>
-		public static Exception ArgumentNull(string description) { return new ArgumentNullException("{0}\n{1}".FormatStr(ArgumentNull().Message, description)); }
+		public static Exception ArgumentNull(string description) { return new ArgumentNullException(null, "{0}\n{1}".FormatStr(ArgumentNull().Message, description)); }
 		public static Exception ArgumentOutOfRange() { return new ArgumentOutOfRangeException(); }
-		public static Exception ArgumentOutOfRange(string description) { return new ArgumentOutOfRangeException("{0}\n{1}".FormatStr(ArgumentOutOfRange().Message, description)); }
+		public static Exception ArgumentOutOfRange(string description) { return new ArgumentOutOfRangeException(null, "{0}\n{1}".FormatStr(ArgumentOutOfRange().Message, description)); }
 		/// <summary>
 		/// Localized messages come from the "Exceptions" resource table by number; the number picks
 		/// the text, so changing it changes what users read.
