@@ -94,14 +94,14 @@ namespace Ralvero.Common.Data {
 			return (target, value) => {
 				var lastTarget = getLastTarget(target);
 				var prop = lastTarget.GetType().GetProperty(name,
-					BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public);
+					BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public) ?? member.Member as PropertyInfo;
 				if (prop != null) {
 					// GetSetMethod(true) includes non-public setters; a get-only property returns
 					// null here and Invoke then fails.
 					prop.GetSetMethod(true).Invoke(lastTarget, [value]);
 				} else {
-					lastTarget.GetType().GetField(name,
-						BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).SetValue(lastTarget, value);
+					(lastTarget.GetType().GetField(name,
+						BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public) ?? (FieldInfo)member.Member).SetValue(lastTarget, value);
 				}
 			};
 		}
@@ -110,41 +110,39 @@ namespace Ralvero.Common.Data {
 		/// captured variables do not move the index.
 		/// </summary>
 		static Action<TTarget, TValue> GetSetterForIndexer<TTarget, TValue>(this Expression<Func<TTarget, TValue>> e, MethodCallExpression method, List<object> args) {
-			Func<object> getLastTarget = null;
+			Func<TTarget, object> getLastTarget = null;
 			return (target, value) => {
-				// The owner getter is cached on first call and bound to that first target; later
-				// calls with another target still reach the first one.
+				// The owner getter is cached on first call and applied to the target of each call.
 				if (getLastTarget == null) {
-					GetGetter(method.Object, target, out getLastTarget);
+					GetGetter(method.Object, out getLastTarget);
 				}
 				if (getLastTarget == null) {
 					var lastTargetExpression = Expression.Lambda<Func<TTarget, object>>(method.Object, e.Parameters);
-					var lastTargetFunc = lastTargetExpression.Compile();
-					getLastTarget = () => lastTargetFunc(target);
+					getLastTarget = lastTargetExpression.Compile();
 				}
-				var lastTarget = getLastTarget();
+				var lastTarget = getLastTarget(target);
 				// Relies on the get_/set_ accessor names of an indexer; the value goes after the
 				// index arguments, as set_Item expects.
 				var setMethodName = method.Method.Name.Replace("get_", "set_");
+				var setParamTypes = method.Method.GetParameters().Select(p => p.ParameterType).Concat(new[] { method.Method.ReturnType }).ToArray();
 				lastTarget.GetType().GetMethod(setMethodName,
-					BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public).Invoke(lastTarget, [.. args, value]);
+					BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.Public, null, setParamTypes, null).Invoke(lastTarget, [.. args, value]);
 			};
 		}
 		/// <summary>
 		/// The index is fixed when the setter is built, just like indexer arguments.
 		/// </summary>
 		static Action<TTarget, TValue> GetSetterForArrayIndex<TTarget, TValue>(this Expression<Func<TTarget, TValue>> e, BinaryExpression method, int index) {
-			Func<object> getLastTarget = null;
+			Func<TTarget, object> getLastTarget = null;
 			return (target, value) => {
 				if (getLastTarget == null) {
-					GetGetter(method.Left, target, out getLastTarget);
+					GetGetter(method.Left, out getLastTarget);
 				}
 				if (getLastTarget == null) {
 					var lastTargetExpression = Expression.Lambda<Func<TTarget, object>>(method.Left, e.Parameters);
-					var lastTargetFunc = lastTargetExpression.Compile();
-					getLastTarget = () => lastTargetFunc(target);
+					getLastTarget = lastTargetExpression.Compile();
 				}
-				var lastTarget = getLastTarget();
+				var lastTarget = getLastTarget(target);
 				(lastTarget as Array).SetValue(value, index);
 			};
 		}
