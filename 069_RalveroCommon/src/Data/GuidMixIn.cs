@@ -28,11 +28,11 @@ namespace Ralvero.Common.Data
 			for (int i = 15; i >= 0; i--)
 			{
 				int val = bs[i] + offset;
-				bs2[i] = (byte)(val % 256);
+				bs2[i] = (byte)(val & 0xFF);
 				// The carry out of byte 0 is dropped, so the value wraps.
 				if (i > 0)
 				{
-					offset = val / 256;
+					offset = val >> 8;
 				}
 			}
 			return new System.Guid(bs2);
