@@ -89,6 +89,9 @@ namespace Ralvero.Common.Data
                     // ログ追加します。
                     Log.Add(new { request.HttpMethod, request.Url }.GetDump(), false);
 
+                    // レスポンスを閉じます。
+                    context.Response.Close();
+
                     // 終了します。
                     return;
                 }
@@ -97,19 +100,32 @@ namespace Ralvero.Common.Data
 
                 // POSTの場合、
 
-                // ボディ部分を取得します。
-                string str = request.InputStream.ReadAll().DecodeToStr();
+                try
+                {
+                    // ボディ部分を取得します。
+                    string str = request.InputStream.ReadAll().DecodeToStr();
 
-                var argsMethod = new RpcMethodArgs<object, object>();
-                argsMethod.FromConfigString(str);
+                    var argsMethod = new RpcMethodArgs<object, object>();
+                    argsMethod.FromConfigString(str);
 
-                // メソッドを呼び出してバイト配列を取得します。
-                byte[] bytes = Invoke(argsMethod.MethodName, str).EncodeToBytes();
+                    // メソッドを呼び出してバイト配列を取得します。
+                    byte[] bytes = Invoke(argsMethod.MethodName, str).EncodeToBytes();
 
-                // メソッド結果を送信します。
-                response.ContentLength64 = bytes.Length;
-                response.OutputStream.Write(bytes, 0, bytes.Length);
-                response.OutputStream.Close();
+                    // メソッド結果を送信します。
+                    response.ContentLength64 = bytes.Length;
+                    response.OutputStream.Write(bytes, 0, bytes.Length);
+                    response.OutputStream.Close();
+                }
+                catch
+                {
+                    response.StatusCode = 500;
+                    throw;
+                }
+                finally
+                {
+                    // レスポンスを閉じます。
+                    response.Close();
+                }
             });
         }
 
