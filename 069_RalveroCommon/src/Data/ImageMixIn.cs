@@ -61,7 +61,7 @@ namespace Ralvero.Common.Data {
         /// matrix, so row 4 holds constant offsets.
         /// </summary>
         private static Bitmap Convert(this Image img, ColorMatrix matrix) {
-            ImageAttributes ia = new ImageAttributes();
+            using (ImageAttributes ia = new ImageAttributes()) {
             ia.SetColorMatrix(matrix);
 
             int w = img.Width;
@@ -71,6 +71,7 @@ namespace Ralvero.Common.Data {
                 g.DrawImage(img, new Rectangle(0, 0, w, h), 0, 0, w, h, GraphicsUnit.Pixel, ia);
             }
             return b;
+            }
         }
 
 
