@@ -283,12 +283,13 @@ namespace Ralvero.Common.Data {
 			} else if(tType == typeof(PointF)) {
 				return (value) => {
 					var p = (PointF)Convert.ChangeType(value, typeof(PointF));
-					return "" + p.X + ", " + p.Y;
+					return "" + p.X.ToString(System.Globalization.CultureInfo.InvariantCulture) + ", " + p.Y.ToString(System.Globalization.CultureInfo.InvariantCulture);
 				};
 			} else if(tType == typeof(RectangleF)) {
 				return (value) => {
 					var rect = (RectangleF)Convert.ChangeType(value, typeof(RectangleF));
-					return "" + rect.X + ", " + rect.Y + ", " + rect.Width + ", " + rect.Height;
+					var inv = System.Globalization.CultureInfo.InvariantCulture;
+					return "" + rect.X.ToString(inv) + ", " + rect.Y.ToString(inv) + ", " + rect.Width.ToString(inv) + ", " + rect.Height.ToString(inv);
 				};
 			} else if(tType.IsEnum == true) {
 				var underlyingType = Enum.GetUnderlyingType(tType);
@@ -587,10 +588,10 @@ namespace Ralvero.Common.Data {
 			} else if(tType == typeof(string)) {
 				return (str) => Convert.ChangeType(str, tType);
 			} else if(tType == typeof(PointF)) {
-				// The comma-separated parts are parsed with the current culture.
-				return (str) => Convert.ChangeType(new PointF() { X = float.Parse(str.Split(',')[0]), Y = float.Parse(str.Split(',')[1]) }, tType);
+				// The comma-separated parts are parsed with the invariant culture.
+				return (str) => Convert.ChangeType(new PointF() { X = float.Parse(str.Split(',')[0], System.Globalization.CultureInfo.InvariantCulture), Y = float.Parse(str.Split(',')[1], System.Globalization.CultureInfo.InvariantCulture) }, tType);
 			} else if(tType == typeof(RectangleF)) {
-				return (str) => Convert.ChangeType(new RectangleF() { X = float.Parse(str.Split(',')[0]), Y = float.Parse(str.Split(',')[1]), Width = float.Parse(str.Split(',')[2]), Height = float.Parse(str.Split(',')[3]) }, tType);
+				return (str) => Convert.ChangeType(new RectangleF() { X = float.Parse(str.Split(',')[0], System.Globalization.CultureInfo.InvariantCulture), Y = float.Parse(str.Split(',')[1], System.Globalization.CultureInfo.InvariantCulture), Width = float.Parse(str.Split(',')[2], System.Globalization.CultureInfo.InvariantCulture), Height = float.Parse(str.Split(',')[3], System.Globalization.CultureInfo.InvariantCulture) }, tType);
 			} else if(tType.IsEnum == true) {
 				return (str) => Enum.Parse(tType, str);
 			} else if (tType.IsArray == true //byte[]
@@ -637,8 +638,9 @@ namespace Ralvero.Common.Data {
 					if (bList.Count <= 0) {
 						return null;
 					}
-					using (var ms = new MemoryStream(bList.ToArray())) {
-						return (Bitmap)new Bitmap(ms);
+					using (var ms = new MemoryStream(bList.ToArray()))
+					using (var tmp = new Bitmap(ms)) {
+						return (Bitmap)new Bitmap(tmp);
 					}
 				};
 			} else if(tType == typeof(FileInfo)) {
@@ -794,7 +796,7 @@ namespace Ralvero.Common.Data {
 			foreach (var k in this.GetItems().Keys) {
 				list.Add(k.ToUpper());
 			}
-			return list.Contains(key.ToUpper());
+			return list.Contains(this.GetFullKey(key).ToUpper());
 		}
 		/// <summary>
 		/// Copies every key of every section from ini2 into ini1. With ini1Priority, keys that ini1
