@@ -77,7 +77,7 @@ namespace Ralvero.Common.Data
 
       using (var reader = GetTable(key))
       {
-        if (reader == null || !reader.HasRows)
+        if (reader == null || !reader.Read())
           return;
 
         value = reader[0].ToString();
@@ -91,7 +91,7 @@ namespace Ralvero.Common.Data
       Open(false);
       using (var reader = GetTableWithCreate(key))
       {
-        if (reader.HasRows)
+        if (reader.Read())
         {
           if (value != reader[0].ToString())
           {
