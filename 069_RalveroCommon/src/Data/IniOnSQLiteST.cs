@@ -84,7 +84,7 @@ namespace Ralvero.Common.Data
             {
                 if (reader != null)
                 {
-                    if (reader.HasRows == true)
+                    if (reader.Read())
                     {
                         value = reader[0].ToString();
                     }
@@ -100,7 +100,7 @@ namespace Ralvero.Common.Data
             Open(false);
             using (var reader = GetTableWithCreate(key))
             {
-                if (reader.HasRows)
+                if (reader.Read())
                 {
                     // Equal values are not written again, which keeps the transaction free of
                     // no-op updates.
@@ -149,9 +149,9 @@ namespace Ralvero.Common.Data
 
             if (SQLite == null) return items;
 
-            // LIKE is used, so % or _ in a section name act as wildcards. A null section matches
+            // The section is matched exactly. A null section matches
             // only an empty Section.
-            var cmd = "SELECT Key, Value FROM [" + TableName + "] WHERE Section LIKE ?";
+            var cmd = "SELECT Key, Value FROM [" + TableName + "] WHERE Section=?";
 
             using (var command = SQLite.CreateCommand(cmd))
             {
@@ -166,8 +166,7 @@ namespace Ralvero.Common.Data
                     {
                         foreach (System.Data.IDataRecord rd in reader)
                         {
-                            // Add throws on a duplicate key. That can happen when a wildcard
-                            // section matches rows from several sections.
+                            // Add throws on a duplicate key within the section.
                             items.Add(rd["Key"].ToString(), rd["Value"].ToString());
                         }
                     }
