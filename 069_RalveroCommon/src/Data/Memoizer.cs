@@ -42,6 +42,8 @@ namespace Ralvero.Common.Data
 				{
 					if (CreatingKeys.Any(key).Not())
 					{
+						// キーが作成中であることを自身で登録
+						CreatingKeys.Add(key);
 						break;
 					}
 				}
@@ -59,18 +61,17 @@ namespace Ralvero.Common.Data
 				// Add trims the list.
 				if (item != null && item.Stopwatch.Elapsed <= this.MaxTime)
 				{
+					lock (this.CreatingKeys)
+					{
+						// キーが作成中であることを解除する
+						CreatingKeys.RemoveAll(x => x.Equals(key));
+					}
 					if (LogEnabled) Log.Add("Memoizer", string.Format("{0} GetOnly [Key={1} Count={2}]", "Get", key, Items.Count), false);
 					return item.Value;
 				}
 			}
 
-			// Waiting and registering are separate lock steps, so two threads can both pass the
-			// wait before either one registers.
-			lock (this.CreatingKeys)
-			{
-				// キーが作成中であることを自身で登録
-				CreatingKeys.Add(key);
-			}
+			// The key was registered in the same lock step as the wait above.
 			try
 			{
 				// キャッシュになかったら作る
