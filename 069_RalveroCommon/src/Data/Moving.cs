@@ -213,6 +213,7 @@ namespace Ralvero.Common.Data
 			// The window is the whole input, so the result is the statistic over all values; for
 			// example MovingAvg of 1, 2 and 3 gives 2.
 			movingCalc.Count = values.Count;
+			movingCalc.Clear();
 
 			// An empty list gives 0.
 			var result = 0.0;  // 戻り値
@@ -234,6 +235,7 @@ namespace Ralvero.Common.Data
 		{
 			var movingCalc = new T();
 			movingCalc.Count = count;
+			movingCalc.Clear();
 			return movingCalc.CalcRange(values);
 		}
 
@@ -257,6 +259,7 @@ namespace Ralvero.Common.Data
 			// 移動平均計算オブジェクトをnewする。
 			var movingCalc = new T();
 			movingCalc.Count = count;
+			movingCalc.Clear();
 			return movingCalc.CalcRange(values);
 		}
 
@@ -572,15 +575,21 @@ namespace Ralvero.Common.Data
 			}
 		}
 
+		public override void Clear()
+		{
+			base.Clear();
+			this.CoeA = this.Count >= 1 ? 1.0 / this.Count : 1.0;
+		}
+
 		/// <summary>
 		/// フィルタ値を計算する。
 		/// </summary>
 		protected override double Calc()
 		{
 			// 最初に計算するときはX_0を直接返す
-			if (this.SrcValues.Count <= 2)
+			if (this.SrcValues.Count <= 1)
 			{
-				// While two or fewer values are queued, the oldest one is returned as the starting
+				// While only one value is queued, it is returned as the starting
 				// filter value.
 				return this.SrcValues.First();
 			}
