@@ -82,7 +82,7 @@ public class PID
             Integral += (diff + PrevDiff) / 2.0 * diffTime;
 
             //P 제어
-            double pVal = Kp * diff * diffTime;
+            double pVal = Kp * diff;
 
             //I 제어
             double iVal = Ki * Integral;
