@@ -126,16 +126,25 @@ public class PluginMng<TPlugin> : PluginMng where TPlugin : PluginBase {
   public override void Init(string folder, string authenticationKey) {
     base.Init(folder, authenticationKey);
     // Keeps only plugins of type TPlugin, so the typed Plugins cast cannot fail.
+    foreach (var plugin in _Plugins.Where(x => x is not TPlugin)) plugin.Term();
     _Plugins.Initialize(_Plugins.Where(x => x is TPlugin).ToList());
   }
 
   public override void Init(string folder, string authenticationKey, FileInfo hintFile) {
     base.Init(folder, authenticationKey, hintFile);
+    foreach (var plugin in _Plugins.Where(x => x is not TPlugin)) plugin.Term();
     _Plugins.Initialize(_Plugins.Where(x => x is TPlugin).ToList());
   }
 
   public override void Init(FileInfo file, string authenticationKey) {
     base.Init(file, authenticationKey);
+    foreach (var plugin in _Plugins.Where(x => x is not TPlugin)) plugin.Term();
+    _Plugins.Initialize(_Plugins.Where(x => x is TPlugin).ToList());
+  }
+
+  public override void Init(IEnumerable<FileInfo> files, string authenticationKey) {
+    base.Init(files, authenticationKey);
+    foreach (var plugin in _Plugins.Where(x => x is not TPlugin)) plugin.Term();
     _Plugins.Initialize(_Plugins.Where(x => x is TPlugin).ToList());
   }
 }
