@@ -62,7 +62,7 @@ public static class PointFMixIn
     /// <returns></returns>
     public static PointF GetAngleOffset(this PointF pt, float angle, float radius)
     {
-        Matrix mat = new Matrix();
+        using Matrix mat = new Matrix();
         mat.RotateAt(angle, pt);
         return (new PointF(pt.X + (float)radius, pt.Y)).Transform(mat);
     }
