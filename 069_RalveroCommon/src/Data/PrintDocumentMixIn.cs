@@ -60,6 +60,7 @@ public static class PrintDocumentMixIn
                     using (Graphics g = Graphics.FromImage(image))
                     {
                         g.DrawImage(meta, image.GetRect());
+                        meta.Dispose();
                         // Returning inside the using disposes only the Graphics; the bitmap goes
                         // to the caller, who must dispose it.
                         return image;
