@@ -53,13 +53,20 @@ public static class ProcessMixIn {
       query = $"SELECT * FROM Win32_Process WHERE Name = '{StringMixIn.Escape(fileName)}'";
     }
 
-    var ms = new ManagementObjectSearcher(query);
-    var mos = ms.Get().Cast<ManagementBaseObject>();
+    using var ms = new ManagementObjectSearcher(query);
+    using var moc = ms.Get();
+    var mos = moc.Cast<ManagementBaseObject>();
     var ls = new List<Process>();
     foreach (var mo in mos) {
       var pid = StringMixIn.ToInt(mo?["ProcessId"]?.ToString() ?? "", -1);
       // Rows without a readable ProcessId give -1 and are skipped.
-      if (pid != -1) ls.Add(Process.GetProcessById(pid));
+      if (pid != -1) {
+        try {
+          ls.Add(Process.GetProcessById(pid));
+        } catch (ArgumentException) {
+          // The process exited after the query; skip it.
+        }
+      }
     }
 
     return ls.ToArray();
