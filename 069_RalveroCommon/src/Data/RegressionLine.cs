@@ -54,6 +54,9 @@ namespace Ralvero.Common.Data
       temp.AddRange(ret2);
       // The correlation coefficient, found as the mean product of deviations divided by the
       // product of the population standard deviations.
+      // All x equal or all y equal give a flat line at the mean y instead of dividing by zero.
+      if (ave.Sdp == 0 || ate.Sdp == 0)
+        return new FirstOrderCoe(0, ate.Ave);
       double kyusaGyaku = temp.Ave / (ave.Sdp * ate.Sdp);
       // 有効数字誤差を少なくするため、propertyにセットせず直接計算する。
       var ret = new FirstOrderCoe();
