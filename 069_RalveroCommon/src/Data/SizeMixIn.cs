@@ -124,8 +124,8 @@ namespace Ralvero.Common.Data {
 			);
 		}
 		public static double Area( this Size size ) {
-			// Multiplied as int before widening, so a large width and height can overflow.
-			return size.Width * size.Height;
+			// Widened to double before multiplying, so a large width and height do not overflow.
+			return (double)size.Width * size.Height;
 		}
 		public static bool Contains( this Size size, PointF pt ) {
 			// Tests against a rectangle anchored at the origin with the same width and height.
