@@ -382,10 +382,12 @@ namespace Ralvero.Common.Data
                     addEndLog();
                     throw;
                 }
-                task = task.ContinueWith(_ =>
+                task = task.ContinueWith(t =>
                 {
+                    if (t.IsFaulted) Err.Common.SetErr(t.Exception.InnerException);
                     addEndLog();
-                });
+                    return t;
+                }).Unwrap();
                 return (TResult)(object)task;
             }
             else
@@ -1271,11 +1273,12 @@ namespace Ralvero.Common.Data
                     work.CancelAndWait(false, 500);
                     throw;
                 }
-                task = task.ContinueWith(_ =>
+                task = task.ContinueWith(t =>
                 {
                     ProgressCounter.Down();
                     work.CancelAndWait(false, 500);
-                });
+                    return t;
+                }).Unwrap();
 
                 return (TResult)(object)task;
             }
