@@ -139,9 +139,9 @@ namespace Ralvero.Common.Data
 				this.OldName = newName;
 			}
 
-			// A change of name is treated as a different job, so the stored log and error are
-			// cleared.
-			if (isNewName)
+			// A change of name on a live thread is treated as a different job, so the stored log
+			// and error are cleared.
+			if (isNewName && (this.Thread != null))
 			{
 				this.LastLog = "";
 				this.LastErrMsg = "";
