@@ -175,9 +175,10 @@ namespace Ralvero.Common.Data
 			}
 			else
 			{
-				// A descending range is built ascending and then reversed, so its values start at
-				// min.
-				return Range.New(max, min, step).GetValues().AsEnumerable().Reverse().ToList();
+				// A descending range is built ascending from a lower bound aligned to min and then
+				// reversed, so its values start at min.
+				int offset = step == 0 ? 0 : (int)(((long)min - max) % step);
+				return Range.New(max + offset, min, step).GetValues().AsEnumerable().Reverse().ToList();
 			}
 		}
 
