@@ -104,6 +104,7 @@ namespace Ralvero.Common.Device
                     // すべてのチャンネルの出力値を初期化する
                     if (!ResetAll())
                     {
+                        Term();
                         return false;
                     }
 
