@@ -495,10 +495,10 @@ namespace Ralvero.Common.Device {
 			CaioConst value;
 			switch (range) {
 				case AioRangeType.PM10:
-					value = CaioConst.AIO_AIF_CLOCK;
+					value = CaioConst.PM10;
 					break;
 				case AioRangeType.PM5:
-					value = CaioConst.AIO_AIF_START;
+					value = CaioConst.PM5;
 					break;
 				case AioRangeType.P10:
 					value = CaioConst.P10;
@@ -537,8 +537,8 @@ namespace Ralvero.Common.Device {
 			if (Not(ChkRet(_Aio.GetAiStatus(_ID.Value, out status)))) {
 				return false;
 			}
-			// Input counts as busy only when every bit of AIO_AIF_START is set in the status.
-			isBusy = status.AllBitOn(CaioConst.AIO_AIF_START.ToInt());
+			// Input counts as busy only when every bit of AIS_BUSY is set in the status.
+			isBusy = status.AllBitOn(CaioConst.AIS_BUSY.ToInt());
 			return true;
 		}
 
