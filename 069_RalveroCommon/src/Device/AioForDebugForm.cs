@@ -273,8 +273,8 @@ namespace Ralvero.Common.Device {
 				if (!IsDebug) {
 					for (int i = 0; i < count; i++) {
 						// This is the sample time in ms. With a 1000 usec clock, InputedCount 5
-						// and i 0, it is StartDate + 4 ms.
-						DateTime time = StartDate.AddMilliseconds(_InSamplingClock.ToDbl() / 1000 * (InputedCount - 1 + i));
+						// and i 0, it is StartDate + 5 ms.
+						DateTime time = StartDate.AddMilliseconds(_InSamplingClock.ToDbl() / 1000 * (InputedCount + i));
 						values[c][i] = Frm.GetValue(c, time);
 					}
 				}
