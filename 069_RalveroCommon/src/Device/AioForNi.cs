@@ -36,6 +36,7 @@ namespace Ralvero.Common.Device {
 				DeviceName = deviceName;
 				// The task starts with no channels. Add*Ch must be called before StartIn.
 				Task = new Task();
+				ChCount = 0;
 				return true;
 			} catch (Exception ex) {
 				LastErrMsg = ex.Message;
