@@ -73,6 +73,7 @@ namespace Ralvero.Common.Device
 				{
 					Id = "";
 					EnteredStopwatch.Reset();
+					KeyboardHook.KeyDown -= KeyboardHook_KeyDown;
 					KeyboardHook.KeyDown += KeyboardHook_KeyDown;
 					KeyboardHook.Start();
 					RefreshKeyInputDisabled();
