@@ -63,7 +63,12 @@ namespace Ralvero.Common.Device {
                 }
 
                 if (!this.Comm.Recv(out id, true)) {
-                    this.Comm.ThrowException();
+                    try {
+                        this.Comm.ThrowException();
+                    }
+                    finally {
+                        this.Reset();
+                    }
                 }
 
                 // In debug mode no bytes arrive, so a time-based id stands in for the reply.
