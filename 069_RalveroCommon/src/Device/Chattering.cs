@@ -28,6 +28,7 @@ namespace Ralvero.Common.Device {
                 RefreshDestValue();
 
                 mSrcValue = value;
+                RefreshDestValue();
             }
         }
 
@@ -48,8 +49,8 @@ namespace Ralvero.Common.Device {
                 return;
             }
 
-            // The stopwatch starts on the first refresh after a change is seen, so the delay
-            // counts from a later read of DestValue, not from the set.
+            // The stopwatch starts on the first refresh after a change is seen, which the setter
+            // performs, so the delay counts from the set.
             if (!mStopwatch.IsRunning) {
                 if (GetDelay(mSrcValue) <= 0) {
                     mDestValue = mSrcValue;
