@@ -296,6 +296,7 @@ namespace Ralvero.Common.Device {
                 try {
                     // ReadLine stops at this NewLine and drops it, so the returned text holds no
                     // terminator.
+                    this.mComm.Encoding = SJis.Encoding;
                     this.mComm.NewLine = this.NewLine;
                     this.mComm.WriteTimeout = this.Timeout;
                     this.mComm.ReadTimeout = this.Timeout;
@@ -453,11 +454,16 @@ namespace Ralvero.Common.Device {
         private static List<string> GetDeviceNames() {
             var ll = new List<string>();
 
-            foreach (var device in new ManagementClass("Win32_PnPEntity").GetInstances()) {
-                var name = device.GetPropertyValue("Name")?.ToString() ?? "";
+            using (var mc = new ManagementClass("Win32_PnPEntity"))
+            using (var instances = mc.GetInstances()) {
+                foreach (var device in instances) {
+                    using (device) {
+                        var name = device.GetPropertyValue("Name")?.ToString() ?? "";
 
-                if (PortNameInDeviceNameRegex.IsMatch(name)) {
-                    ll.Add(name);
+                        if (PortNameInDeviceNameRegex.IsMatch(name)) {
+                            ll.Add(name);
+                        }
+                    }
                 }
             }
 
