@@ -111,7 +111,7 @@ namespace Ralvero.Common.Device
 		{
 			AddDumpLog(new
 			{
-				FirstAxis.No,
+				No = FirstAxis?.No,
 				num,
 			});
 
@@ -139,7 +139,7 @@ namespace Ralvero.Common.Device
 
 			AddDumpLog(new
 			{
-				FirstAxis.No,
+				No = FirstAxis?.No,
 				type,
 				bankPattern,
 			});
@@ -185,11 +185,11 @@ namespace Ralvero.Common.Device
 				// In simulation, speeds are scaled so all axes finish together. The longest move
 				// gets TargetSpeed, and the others get it in proportion to their distance. For
 				// example, with distances 1000 and 250 at 400 PPS, the axes run at 400 and 100.
-				// With a zero maximum distance the division is by zero.
+				// With a zero maximum distance every axis gets speed 0.
 				var maxDistance = Axes.Max(x => (x.StopPositionForDebug - x.OutPulseForDebug).Abs());
 				Axes.ForEach(x =>
 				{
-					x.TargetSpeedForDebug = TargetSpeedForDebug / maxDistance * (x.StopPositionForDebug - x.OutPulseForDebug).Abs();
+					x.TargetSpeedForDebug = maxDistance == 0 ? 0 : TargetSpeedForDebug / maxDistance * (x.StopPositionForDebug - x.OutPulseForDebug).Abs();
 
 					x.MotionTypeForDebug = MotorMotionType.Ptp;
 					x.PulseStatusTypeForDebug = MotorPulseStatusType.FhConstantSpeedMove;
