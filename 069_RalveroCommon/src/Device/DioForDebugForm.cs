@@ -389,11 +389,12 @@ namespace Ralvero.Common.Device
         /// <param name="e">Timerイベント引数</param>
         private void _Timer_Elapsed(object sender, System.Timers.ElapsedEventArgs e)
         {
+            System.Timers.Timer timer = (System.Timers.Timer)sender;
             try
             {
                 // Paused while the handler runs so ticks do not overlap. The finally block
-                // restarts it on every exit path.
-                _Timer.Enabled = false;
+                // restarts it on every exit path unless Close has released it.
+                timer.Enabled = false;
 
                 // Frmが開いていないなら実施しない
                 if(ChkOpen().Not())
@@ -418,7 +419,10 @@ namespace Ralvero.Common.Device
                         // 現在の値を取得する
                         bool on;
                         // Read without logging so the 10 ms poll does not flood the log.
-                        InputBit(bit, out on, false);
+                        if (InputBit(bit, out on, false).Not())
+                        {
+                            continue;
+                        }
 
                         // 立ち上がりでOn
                         if ((data.Mode & DioInterruptMode.Rise) != DioInterruptMode.None
@@ -448,7 +452,16 @@ namespace Ralvero.Common.Device
             }
             finally
             {
-                _Timer.Enabled = true;
+                if (timer == _Timer)
+                {
+                    try
+                    {
+                        timer.Enabled = true;
+                    }
+                    catch (ObjectDisposedException)
+                    {
+                    }
+                }
             }
         }
 
