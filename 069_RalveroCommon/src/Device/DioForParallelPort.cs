@@ -253,11 +253,12 @@ namespace Ralvero.Common.Device
         }
         void _Timer_Elapsed(object sender, System.Timers.ElapsedEventArgs e)
         {
+            System.Timers.Timer timer = (System.Timers.Timer)sender;
             try
             {
                 // Stopped while the handler runs so a slow poll cannot overlap the next tick; the
-                // finally block restarts it.
-                _Timer.Enabled = false;
+                // finally block restarts it unless Close has released it.
+                timer.Enabled = false;
 
                 if (!ChkOpen())
                 {
@@ -303,7 +304,16 @@ namespace Ralvero.Common.Device
             }
             finally
             {
-                _Timer.Enabled = true;
+                if (timer == _Timer)
+                {
+                    try
+                    {
+                        timer.Enabled = true;
+                    }
+                    catch (ObjectDisposedException)
+                    {
+                    }
+                }
             }
         }
 
