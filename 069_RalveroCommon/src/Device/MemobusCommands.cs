@@ -142,9 +142,9 @@ namespace Ralvero.Common.Device
         /// <returns>求める長さ</returns>
         public override int GetAddLength()
         {
-            // Integer division: 16 bits give 2, and 10 bits give 1, so any remainder of bits is
-            // dropped from this length.
-            return this.Num / 8;
+            // Rounded up: 16 bits give 2, and 10 bits give 2, so a remainder of bits counts as
+            // one more byte in this length.
+            return (this.Num + 7) / 8;
         }
 
 		/// <summary>
