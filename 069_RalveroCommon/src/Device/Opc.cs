@@ -141,6 +141,7 @@ namespace Ralvero.Common.Device
                         return false;
                     }
                 }
+                else this.SetDebugValue(adr, value);
                 return true;
             }
             catch (Exception e)
