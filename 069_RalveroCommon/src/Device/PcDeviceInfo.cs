@@ -32,7 +32,8 @@ namespace Ralvero.Common.Device
         /// </summary>
         public static IEnumerable<PcDeviceInfo> GetAll()
         {
-            using (var objs = new System.Management.ManagementClass("Win32_PnPEntity").GetInstances())
+            using (var cls = new System.Management.ManagementClass("Win32_PnPEntity"))
+            using (var objs = cls.GetInstances())
             {
                 foreach (var obj in objs)
                 {
