@@ -113,9 +113,9 @@ namespace Ralvero.Common.Device
         }
 
         internal void SetValue(string key, bool value)
-            => this.BitValues[key] = value;
+        { lock (this.BitValues) this.BitValues[key] = value; }
         internal void SetValue(string key, short value)
-            => this.WordValues[key] = value;
+        { lock (this.WordValues) this.WordValues[key] = value; }
 
         /// <summary>
         /// Converts the typed value to device values and writes them as a block of one address.
