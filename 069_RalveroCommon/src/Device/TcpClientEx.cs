@@ -114,11 +114,12 @@ namespace Ralvero.Common.Device {
         }
 
         /// <summary>
-        /// Does nothing and reports success when already disconnected, so Dispose and repeated
-        /// Close calls are harmless.
+        /// Only releases the client and reports success when already disconnected, so Dispose and
+        /// repeated Close calls are harmless.
         /// </summary>
         public bool Close() {
             if (BoolMixIn.Not(Connected)) {
+                Client?.Close();
                 return true;
             }
 
