@@ -88,6 +88,7 @@ namespace Ralvero.Common.Device
                 if (this.IsDebug)
                 {
                     this.ConnectedForDebug = false;
+                    this.Client.Close();
                 }
                 else
                 {
