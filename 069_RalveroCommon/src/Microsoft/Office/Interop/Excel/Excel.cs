@@ -99,7 +99,7 @@ namespace Microsoft.Office.Interop.Excel
                 // Excel ブックを文書ファイルに保存する
                 //-- [Excel] VB.NETからExcelのファイル名を付けて保存する記述
                 book.SaveAs(filePath,
-                    Path.GetExtension(filePath) == ".xls"
+                    string.Equals(Path.GetExtension(filePath), ".xls", StringComparison.OrdinalIgnoreCase)
                         ? XlFileFormat.xlWorkbookNormal
                         : XlFileFormat.xlOpenXMLWorkbook,
                     Type.Missing, Type.Missing,
