@@ -73,7 +73,7 @@ namespace System.Drawing
         }
         public static SuccessAnd<Color> Select(this Color color, IWin32Window owner)
         {
-            ColorDialog dlg = new ColorDialog();
+            using ColorDialog dlg = new ColorDialog();
             dlg.Color = color;
             dlg.FullOpen = true;
             dlg.CustomColors = CustomColors;
