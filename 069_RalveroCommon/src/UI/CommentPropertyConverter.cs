@@ -123,7 +123,7 @@ namespace Ralvero.Common.UI
                     {
                         s[i] = s[i].Trim();
                     }
-                    s.Remove("");
+                    s.RemoveAll(x => x.Length == 0);
                     comment = s.JoinStr("\n");
                     // A later entry with the same name replaces an earlier one instead of
                     // throwing.
