@@ -297,7 +297,13 @@ namespace Ralvero.Common.UI
         public TCtl this[int index]
         {
             get {return Items[index];}
-            set {Items[index] = value;}
+            set
+            {
+                if (ReferenceEquals(Items[index], value)) {return;}
+                TermCtl(Items[index]);
+                InitCtl(ref value);
+                Items[index] = value;
+            }
         }
         #endregion
         #region - ICollection<TCtl> -
@@ -357,6 +363,7 @@ namespace Ralvero.Common.UI
 
         bool ICollection<TCtl>.Remove(TCtl item)
         {
+            if (!Items.Contains(item)) {return false;}
             TermCtl(item);
             return Items.Remove(item);
         }
