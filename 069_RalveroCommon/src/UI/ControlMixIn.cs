@@ -553,7 +553,7 @@ namespace Ralvero.Common.UI
       // A Task result finishes later, so the count is released in a continuation instead of on
       // return; if func throws before a task exists, it is released at once and the exception
       // rethrown.
-      if (typeof(TResult) == typeof(System.Threading.Tasks.Task)) {
+      if (typeof(System.Threading.Tasks.Task).IsAssignableFrom(typeof(TResult))) {
         System.Threading.Tasks.Task ret;
         try {
           ret = func() as System.Threading.Tasks.Task;
@@ -561,10 +561,10 @@ namespace Ralvero.Common.UI
           termAction();
           throw;
         }
-        ret = ret.ContinueWith(x => {
+        var cont = ret.ContinueWith(x => {
           termAction();
         });
-        return (TResult)(object)ret;
+        return (TResult)(object)(typeof(TResult) == typeof(System.Threading.Tasks.Task) ? cont : ret);
       } else {
         try {
           return func();
