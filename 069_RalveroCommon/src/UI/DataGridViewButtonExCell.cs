@@ -108,8 +108,8 @@ namespace Ralvero.Common.UI
 
             contentBounds.X += borderWidth.X;
             contentBounds.Y += borderWidth.Y;
-            contentBounds.Height -= borderWidth.Height;
-            contentBounds.Width -= borderWidth.Width;
+            contentBounds.Height -= borderWidth.Y + borderWidth.Height;
+            contentBounds.Width -= borderWidth.X + borderWidth.Width;
 
             if ((paintParts & DataGridViewPaintParts.Background) == DataGridViewPaintParts.Background)
             {
@@ -155,10 +155,10 @@ namespace Ralvero.Common.UI
             }
 
             // Content is always painted, even when paintParts leaves out ContentForeground.
-            this.PaintContent(graphics, contentBounds, cellStyle, elementState.AllBitOn(DataGridViewElementStates.Selected));
+            this.PaintContent(graphics, contentBounds, cellStyle, elementState.AllBitOn(DataGridViewElementStates.Selected), formattedValue);
         }
 
-        internal void PaintContent(Graphics graphics, Rectangle bounds, DataGridViewCellStyle style, bool selected)
+        internal void PaintContent(Graphics graphics, Rectangle bounds, DataGridViewCellStyle style, bool selected, object? formattedValue)
         {
             var font = style.Font ?? this.DataGridView.Font;
 
@@ -196,7 +196,7 @@ namespace Ralvero.Common.UI
 
             #region テキスト描画。
 
-            if (this.FormattedValue is string text)
+            if (formattedValue is string text)
             {
                 if (this.FlatStyle != FlatStyle.Flat)
                 {
@@ -250,6 +250,11 @@ namespace Ralvero.Common.UI
                 var rect = new Rectangle(bounds.GetCenter().GetDif(w / 2, h / 2), new Size(w, h));
 
                 graphics.DrawImage(image, rect);
+
+                if (!ReferenceEquals(image, this.Image))
+                {
+                    image.Dispose();
+                }
             }
 
             #endregion
