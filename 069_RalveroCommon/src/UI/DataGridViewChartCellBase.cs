@@ -102,11 +102,11 @@ namespace Ralvero.Common.UI
             // Reset after chart drawing so the text is rendered with default settings.
             graphics.SmoothingMode = SmoothingMode.None;
             graphics.TextRenderingHint = TextRenderingHint.SystemDefault;
-            if (FormattedValue is String)
+            if (formattedValue is String)
             {
-                var color = Selected ? cellStyle.SelectionForeColor : cellStyle.ForeColor;
+                var color = (elementState & DataGridViewElementStates.Selected) != 0 ? cellStyle.SelectionForeColor : cellStyle.ForeColor;
                 var f = cellStyle.Alignment.ToTextFormatFlags(false, cellStyle.WrapMode, IsMultiLineText);
-                TextRenderer.DrawText(graphics, (string)FormattedValue, font, cb, color, f);
+                TextRenderer.DrawText(graphics, (string)formattedValue, font, cb, color, f);
             }
         }
 
