@@ -70,7 +70,7 @@ namespace Ralvero.Common.UI
         {
             this.RefreshCtl();
 
-            if (ValueCtl is not null)
+            if (ValueCtl is not null && this.Panel is not null)
             {
                 this.Panel.BackColor = selected ? style.SelectionBackColor : style.BackColor;
                 this.Panel.ForeColor = selected ? style.SelectionForeColor : style.ForeColor;
