@@ -142,6 +142,8 @@ namespace Ralvero.Common.UI {
       CanDraw = true;
       // The form is disposed afterward, so each instance draws only once.
       this.ShowDialogAndDispose();
+      // Drawing failed and the error was already reported, so there is nothing to draw.
+      if (Image == null) return;
       g.DrawImage(Image, rect);
       // Image is released here. CreateBitmap instead hands it to the caller.
       Image.Dispose();
