@@ -158,10 +158,15 @@ namespace Ralvero.Common.UI
         {
             var inputbox= new InputBox();
             inputbox.Message = message; ;
-            // Unlike Show<T>, a null title is assigned as is, and CheckTextFunc stays the
-            // accept-all default, so unparsable text reaches StrToT<T> below.
+            // Unlike Show<T>, a null title is assigned as is.
             inputbox.Title = title;
             inputbox.TopMost = true;
+            inputbox.CheckTextFunc = text =>
+            {
+                bool isCorrect = Skin.ExceptionResult(() => IniBase.StrToT<T>(text));
+                if (BoolMixIn.Not(isCorrect)) MsgBox.ShowTopMost("入力内容に問題があります。");
+                return isCorrect;
+            };
             string txt = IniBase.TToStr(defaultValue);
             inputbox.Show(ref txt).IfNotOkThenCancel();
             return IniBase.StrToT<T>(txt);
