@@ -501,6 +501,7 @@ namespace Ralvero.Common.UI
                         // Name columns stay NotSet so AutoResizeColumn splits the leftover width
                         // equally among them.
                         name.OwningColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.NotSet;
+                        name.OwningColumn.Visible = true;
                         name.OwningColumn.DefaultCellStyle.WrapMode = this.WordWrap ? DataGridViewTriState.True : DataGridViewTriState.False;
                         name.Value = x.Name;
                         name.Style.SetForeColors(GetForeColor(x, fColor));
@@ -542,6 +543,7 @@ namespace Ralvero.Common.UI
                         name.OwningColumn.AutoSizeMode = DataGridViewAutoSizeColumnMode.None;
                         // With the default widths the name column gets 100 - 20 = 80.
                         name.OwningColumn.Width = (this.ItemWidth - MarkWidth).ToOver(0);
+                        name.OwningColumn.Visible = true;
                         name.OwningColumn.DefaultCellStyle.WrapMode = this.WordWrap ? DataGridViewTriState.True : DataGridViewTriState.False;
                         name.Value = x.Name;
                         name.Style.SetForeColors(GetForeColor(x, fColor));
