@@ -53,6 +53,10 @@ namespace Ralvero.Common.UI
                 {
                     return;
                 }
+                if (_Header != null)
+                {
+                    _Header.PropertyChanged -= Header_PropertyChanged;
+                }
                 // Null is replaced by a fresh header so Draw can always read Header without a null
                 // check.
                 _Header = value ?? new LinerPanelHeader();
@@ -349,7 +353,10 @@ namespace Ralvero.Common.UI
             base.OnPaint(e);
             if (UnderlineVisible)
             {
-                e.Graphics.DrawLine(new Pen(UnderlineColor), new Point(0, this.Height - 1), new Point(this.Width - 1, this.Height - 1));
+                using (Pen pen = new Pen(UnderlineColor))
+                {
+                    e.Graphics.DrawLine(pen, new Point(0, this.Height - 1), new Point(this.Width - 1, this.Height - 1));
+                }
             }
         }
         /// <summary>Whether the panel's width is worked out again on every layout (the designer's setting)</summary>
