@@ -257,7 +257,7 @@ namespace Ralvero.Common.UI
         public double GetZoom()
         {
             var value = this.webBrowser.Document.InvokeScript("getZoom");
-            return (double)value;
+            return Convert.ToDouble(value);
         }
 
         public MapIcon CreateIcon(string filePath, System.Drawing.Size iconSize, System.Drawing.Point anchor)
