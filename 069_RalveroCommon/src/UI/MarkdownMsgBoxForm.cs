@@ -36,11 +36,10 @@ namespace Ralvero.Common.UI
             // Size is set before centring because centring uses it; the Manual start position
             // leaves placement to this code.
             this.Size = MsgBox.Size;
-            if(this.Parent == null)
-            {
-                this.MoveCenterToMainScreen();
-            }
-            else
+            // Centred on the main screen, then on the window it is shown over (Mono's CenterToParent
+            // moves a box with no Owner nowhere).
+            this.MoveCenterToMainScreen();
+            if(this.Owner != null || this.Modal)
             {
                 this.CenterToParent();
             }
