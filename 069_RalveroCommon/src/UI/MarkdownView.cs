@@ -188,8 +188,8 @@ namespace Ralvero.Common.UI
                     return;
                 }
                 webBrowser.ScrollBarsEnabled = value;
-                // Refresh reloads the page, which raises DocumentCompleted again.
-                webBrowser.Refresh();
+                // Draw rebuilds the page, which raises DocumentCompleted again.
+                Draw();
             }
         }
 
@@ -217,7 +217,7 @@ namespace Ralvero.Common.UI
                 }
                 _Zoom = value;
                 // The reload is what applies the new value, through DocumentCompleted.
-                webBrowser.Refresh();
+                Draw();
             }
         }
         private int _Zoom { get; set; } = 100;
