@@ -31,6 +31,10 @@ namespace Ralvero.Common.UI
         [DllImport("shell32.dll", EntryPoint = "SHGetStockIconInfo")]
         static extern Int32 SHGetStockIconInfo(UInt32 siid, UInt32 uFlags, ref SHSTOCKICONINFO sii);
 
+        [DllImport("user32.dll", SetLastError = true)]
+        [return: MarshalAs(UnmanagedType.Bool)]
+        private static extern Boolean DestroyIcon(IntPtr hIcon);
+
         public static Icon Icon(this MessageBoxIcon icon)
         {
             try
@@ -73,7 +77,15 @@ namespace Ralvero.Common.UI
                 if (SHGetStockIconInfo(id, SHGSI_ICON, ref sii) != 0)
                     return icon.SystemIcon();
 
-                return System.Drawing.Icon.FromHandle(sii.hIcon);
+                try
+                {
+                    using (Icon shellIcon = System.Drawing.Icon.FromHandle(sii.hIcon))
+                        return (Icon)shellIcon.Clone();
+                }
+                finally
+                {
+                    DestroyIcon(sii.hIcon);
+                }
             }
             catch
             {
