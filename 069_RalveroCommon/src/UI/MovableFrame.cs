@@ -165,34 +165,48 @@ namespace Ralvero.Common.UI
             // The path is built in real coordinates and only then moved into draw space, which
             // brings in the rotation too.
             TransformRealToDraw(path);
-            Pen polyPen = new Pen(FinalLineColor, width);
-            gra.DrawPath(polyPen, path);
+            using (path)
+            using (Pen polyPen = new Pen(FinalLineColor, width))
+            {
+                gra.DrawPath(polyPen, path);
+            }
         }
         private void FillPathForReal(Graphics gra, GraphicsPath path)
         {
             TransformRealToDraw(path);
-            Brush brush = new SolidBrush(FinalFillColor);
-            gra.FillPath(brush, path);
+            using (path)
+            using (Brush brush = new SolidBrush(FinalFillColor))
+            {
+                gra.FillPath(brush, path);
+            }
         }
         private void DrawRectangle(Graphics gra, RectangleF rect, int width = 1)
         {
-            Pen pen = new Pen(FinalLineColor, width);
-            gra.DrawRectangle(pen, rect.X, rect.Y, rect.Width, rect.Height);
+            using (Pen pen = new Pen(FinalLineColor, width))
+            {
+                gra.DrawRectangle(pen, rect.X, rect.Y, rect.Width, rect.Height);
+            }
         }
         private void FillRectangle(Graphics gra, RectangleF rect)
         {
-            Brush brush = new SolidBrush(FinalFillColor);
-            gra.FillRectangle(brush, rect.X, rect.Y, rect.Width, rect.Height);
+            using (Brush brush = new SolidBrush(FinalFillColor))
+            {
+                gra.FillRectangle(brush, rect.X, rect.Y, rect.Width, rect.Height);
+            }
         }
         private void DrawEllipse(Graphics gra, RectangleF rect, int width = 1)
         {
-            Pen pen = new Pen(FinalLineColor, width);
-            gra.DrawEllipse(pen, rect.X, rect.Y, rect.Width, rect.Height);
+            using (Pen pen = new Pen(FinalLineColor, width))
+            {
+                gra.DrawEllipse(pen, rect.X, rect.Y, rect.Width, rect.Height);
+            }
         }
         private void FillEllipse(Graphics gra, RectangleF rect)
         {
-            Brush brush = new SolidBrush(FinalFillColor);
-            gra.FillEllipse(brush, rect.X, rect.Y, rect.Width, rect.Height);
+            using (Brush brush = new SolidBrush(FinalFillColor))
+            {
+                gra.FillEllipse(brush, rect.X, rect.Y, rect.Width, rect.Height);
+            }
         }
         /// <summary>
         /// 유효범위(RealRect) 내부 기준 - 손잡이 모양 결정용
@@ -302,12 +316,14 @@ namespace Ralvero.Common.UI
         }
         internal override bool IsHit(Point pt)
         {
-            GraphicsPath drawPath = new GraphicsPath();
-            drawPath.AddRectangle(_Rect);
-            // Hit testing uses the transformed path, so it follows the frame's rotation rather
-            // than its upright bounds.
-            TransformRealToDraw(drawPath);
-            return drawPath.IsVisible(pt) || IsHitImage(pt);
+            using (GraphicsPath drawPath = new GraphicsPath())
+            {
+                drawPath.AddRectangle(_Rect);
+                // Hit testing uses the transformed path, so it follows the frame's rotation rather
+                // than its upright bounds.
+                TransformRealToDraw(drawPath);
+                return drawPath.IsVisible(pt) || IsHitImage(pt);
+            }
         }
         private Cursor GetSizeCursor(double angle)
         {
