@@ -241,20 +241,24 @@ namespace Ralvero.Common.UI
             {
                 // The begin grip is drawn as a square and the end grip as a circle so the two ends
                 // can be told apart.
-                var pen = new Pen(FinalLineColor, 1);
-                var brush = new SolidBrush(FinalFillColor);
-                gra.FillRectangle(brush, BeginGripRect);
-                gra.DrawRectangle(pen, BeginGripRect);
-                gra.FillEllipse(brush, EndGripRect);
-                gra.DrawEllipse(pen, EndGripRect);
+                using (var pen = new Pen(FinalLineColor, 1))
+                using (var brush = new SolidBrush(FinalFillColor))
+                {
+                    gra.FillRectangle(brush, BeginGripRect);
+                    gra.DrawRectangle(pen, BeginGripRect);
+                    gra.FillEllipse(brush, EndGripRect);
+                    gra.DrawEllipse(pen, EndGripRect);
+                }
             }
 
             PaintName(gra);
         }
         private void PaintLine(Graphics gra, int inflation = 0)
         {
-            var pen = new Pen(FinalLineColor, Width + inflation);
-            gra.DrawLine(pen, BeginPtForDraw, EndPtForDraw);
+            using (var pen = new Pen(FinalLineColor, Width + inflation))
+            {
+                gra.DrawLine(pen, BeginPtForDraw, EndPtForDraw);
+            }
         }
 
         internal override bool IsHit(Point pt)
@@ -288,19 +292,21 @@ namespace Ralvero.Common.UI
             // 50 pixels of padding on each side so the thick pen and round-offs are not cut off at
             // the bitmap edge.
             var margin = 100;
-            var hitBmp = new Bitmap(validRect.Width + margin, validRect.Height + margin);
-            var hitGra = Graphics.FromImage(hitBmp);
-            hitGra.TranslateTransform(-validRect.Left + IntMixIn.Div(margin, 2), -validRect.Top + IntMixIn.Div(margin, 2));
-            var hitPt = new Point(pt.X + (int)hitGra.Transform.OffsetX, pt.Y + (int)hitGra.Transform.OffsetY);
-            // Points outside the scratch bitmap cannot be on the line, and GetPixel would throw
-            // for them.
-            if (!new Rectangle(0, 0, hitBmp.Width, hitBmp.Height).Contains(hitPt))
+            using (var hitBmp = new Bitmap(validRect.Width + margin, validRect.Height + margin))
+            using (var hitGra = Graphics.FromImage(hitBmp))
             {
-                return false;
-            }
+                hitGra.TranslateTransform(-validRect.Left + IntMixIn.Div(margin, 2), -validRect.Top + IntMixIn.Div(margin, 2));
+                var hitPt = new Point(pt.X + (int)hitGra.Transform.OffsetX, pt.Y + (int)hitGra.Transform.OffsetY);
+                // Points outside the scratch bitmap cannot be on the line, and GetPixel would throw
+                // for them.
+                if (!new Rectangle(0, 0, hitBmp.Width, hitBmp.Height).Contains(hitPt))
+                {
+                    return false;
+                }
 
-            PaintLine(hitGra, 4);
-            return hitBmp.GetPixel(hitPt.X, hitPt.Y).A != 0;
+                PaintLine(hitGra, 4);
+                return hitBmp.GetPixel(hitPt.X, hitPt.Y).A != 0;
+            }
         }
 
         public override void OnMoved()
