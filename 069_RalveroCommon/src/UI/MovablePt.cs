@@ -144,6 +144,8 @@ namespace Ralvero.Common.UI
             {
                 gra.DrawLine(pen, rect.Left, pt.Y, rect.Right, pt.Y);
             }
+            pen.Dispose();
+            brush.Dispose();
             PaintName(gra);
         }
         private RectangleF RectForPtr
