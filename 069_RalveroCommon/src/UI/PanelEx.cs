@@ -277,6 +277,8 @@ namespace Ralvero.Common.UI
 
                         pe.Graphics.SmoothingMode = oldMode;
                     }
+
+                path.Dispose();
             }
         }
 
