@@ -215,7 +215,9 @@ namespace Ralvero.Common.UI {
     }
 
     private void RefreshBackgroundImage() {
+      var oldImage = this.ArrowImage;
       this.ArrowImage = CanExpand ? GetArrowImage() : null;
+      if (oldImage != null) { oldImage.Dispose(); }
       Invalidate();
     }
 
@@ -224,7 +226,9 @@ namespace Ralvero.Common.UI {
         // The hover colour shows only when the splitter can be dragged or double-clicked.
         if (IsSplitterFixed.Not() || CanExpand) {
           if (MouseOverSplitterColor.IsEmpty.Not()) {
-            e.Graphics.FillRectangle(new SolidBrush(MouseOverSplitterColor), this.SplitterRectangle);
+            using (var brush = new SolidBrush(MouseOverSplitterColor)) {
+              e.Graphics.FillRectangle(brush, this.SplitterRectangle);
+            }
           }
         }
       }
