@@ -18,6 +18,7 @@ namespace Ralvero.Common.UI
 
 		private Color _BackColor = Color.Transparent;
 		private Color _MouseOverBackColor = Color.Empty;
+		private Image _ArrowImage;
 
 		//--------
 		private int ExpandTargetSize { get; set; }
@@ -231,7 +232,13 @@ namespace Ralvero.Common.UI
 		{
 			this.BackgroundImageLayout = ImageLayout.Zoom;
 
-			this.BackgroundImage = this.CanExpand ? GetArrowImage() : null;
+			var oldArrow = _ArrowImage;
+			_ArrowImage = this.CanExpand ? GetArrowImage() : null;
+			this.BackgroundImage = _ArrowImage;
+			if (oldArrow != null && !ReferenceEquals(oldArrow, _ArrowImage))
+			{
+				oldArrow.Dispose();
+			}
 		}
 		private Image GetArrowImage()
 		{
