@@ -73,12 +73,13 @@ namespace Ralvero.Common.UI {
             var ax = axes == null ? null : axes.CastOrToList();
             if (ax.IsNullOrEmpty()) { return; }
 
-            // The computed minimum is discarded. Max starts at 0, so an all-negative data set
-            // still ends at 0 or above before the margin.
-            double dummy = 0D, max = 0D;
+            // The computed minimum is discarded. Outside view mode max starts at 0, so an
+            // all-negative data set still ends at 0 or above before the margin.
+            double dummy = 0D, max = inView ? double.NaN : 0D;
             foreach (var ax1 in ax) {
                 if (inView) {
-                    max = MaxInView(ax1);
+                    double maxV = MaxInView(ax1);
+                    if (maxV.IsValue()) { max = max.IsValue() ? maxV.ToOver(max) : maxV; }
                 } else {
                     ax1.Automatic = true;
                     double max1 = 0D;
@@ -248,6 +249,7 @@ namespace Ralvero.Common.UI {
         /// other axis keeps its full current range.
         /// </summary>
         public static void Zoom(this Steema.TeeChart.Axis axis, double min, double max) {
+            if (axis.GetTChartEx() == null) { return; }
             int minI, maxI, minD, maxD;
             if (axis.Horizontal) {
                 Steema.TeeChart.Axis axisV = axis.GetTChartEx().YAxis;
