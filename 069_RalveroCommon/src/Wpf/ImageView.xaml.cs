@@ -51,10 +51,10 @@ namespace Ralvero.Common.Wpf
 
         void ImageView_Unloaded(object sender, RoutedEventArgs e)
         {
-            // Detached first so the wrapper is disposed only on the first unload, even if it is
-            // loaded and unloaded again.
+            // Detached first so disposal is scheduled only on the first unload. The view may be
+            // loaded again, so disposal waits until the dispatcher shuts down.
             Unloaded -= ImageView_Unloaded;
-            Dispose();
+            Dispatcher.ShutdownStarted += (s, args) => Dispose();
         }
 
         #region Events
