@@ -42,13 +42,10 @@ namespace Ralvero.Common.Wpf
         }
         private void TChartEx_Unloaded(object sender, RoutedEventArgs e)
         {
-            // Unhooks first so a repeated Unloaded does not schedule a second dispose.
+            // Unhooks first so a repeated Unloaded does not schedule a second dispose. The view may
+            // be loaded again (a tab shown again), so disposal waits until the dispatcher shuts down.
             Unloaded -= TChartEx_Unloaded;
-            // Disposal waits five seconds and runs on the continuation thread, not the UI thread.
-            Data.TimeSpanMixIn.Delay(Data.IntMixIn.Sec(5)).ContinueWith(_ =>
-            {
-                this.Dispose();
-            });
+            Dispatcher.ShutdownStarted += (s, args) => Dispose();
             return;
         }
         void UserControl_Loaded(object sender, RoutedEventArgs e)
