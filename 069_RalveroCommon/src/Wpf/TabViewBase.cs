@@ -67,6 +67,10 @@ namespace Ralvero.Common.Wpf
                 return;
             }
 
+            // Ignore selection changes bubbled up from controls inside the tab content.
+            if (!ReferenceEquals(e.OriginalSource, sender))
+                return;
+
             // SelectedContent is null when no tab is selected.
             if (window.SelectedContent == null)
                 return;
