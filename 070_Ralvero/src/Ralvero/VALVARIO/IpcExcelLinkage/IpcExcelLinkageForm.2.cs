@@ -255,6 +255,8 @@ namespace EvlaTix.IpcExcelLinkage
             config.SelectedPartsNameList = null;
             config.ProgramNameFilterEnabled = false;
             config.SelectedProgramNameList = null;
+            config.SelectedMajorCategoryList = new GalleVio.WcfClass.SearchConditionInfo<List<int>>();
+            config.SelectedMinorCategoryList = new GalleVio.WcfClass.SearchConditionInfo<List<int>>();
         }
         void IIpcExcelLinkageForm<CuttingChipsChangeSearchCondition>.Validate()
         {
