@@ -37,7 +37,9 @@ namespace EvlaTix.IpcExcelLinkage
                     using (var receivePipe = new NamedPipeServerStream(ReceiveSearchConditionPipeName, PipeDirection.In))
                     {
                         receivePipe.WaitForConnection();
-                        var bytes = receivePipe.Read(byteList, 0, byteList.Length);
+                        var bytes = 0;
+                        int read;
+                        while (bytes < byteList.Length && (read = receivePipe.Read(byteList, bytes, byteList.Length - bytes)) > 0) bytes += read;
                         // Each chunk is decoded on its own, so the sender must not split a
                         // Shift_JIS character across two chunks.
                         receiveText += Encoding.GetEncoding(CharacterEncoding).GetString(byteList, 0, bytes);
