@@ -62,14 +62,18 @@ namespace EvlaTix.KML.Configs
         }
 
         /// <summary>
-        /// Addresses are compared after parsing, not as strings. IPAddress.Parse throws on an empty
-        /// or badly formed IpAddr.
+        /// Addresses are compared after parsing, not as strings. Two configs that are both not
+        /// enabled are equal.
         /// </summary>
         public bool EqualsIp(StaticIpConfig config)
         {
             if (Enabled != config.Enabled)
             {
                 return false;
+            }
+            if (!Enabled)
+            {
+                return true;
             }
             var ip1 = IPAddress.Parse(IpAddr);
             var ip2 = IPAddress.Parse(config.IpAddr);
