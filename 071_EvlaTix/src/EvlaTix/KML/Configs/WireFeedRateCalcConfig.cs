@@ -34,8 +34,9 @@ namespace EvlaTix.KML.Configs
                 {
                     // The item keys are built from the index, e.g. "Current.0" and
                     // "WireFeedRate.0".
-                    Flow.Add(x => this[i].Current, $"{nameof(WireFeedRateCalcItemConfig.Current)}.{i}", 0.0);
-                    Flow.Add(x => this[i].WireFeedRate, $"{nameof(WireFeedRateCalcItemConfig.WireFeedRate)}.{i}", 0.0);
+                    var index = i;
+                    Flow.Add(x => this[index].Current, $"{nameof(WireFeedRateCalcItemConfig.Current)}.{i}", 0.0);
+                    Flow.Add(x => this[index].WireFeedRate, $"{nameof(WireFeedRateCalcItemConfig.WireFeedRate)}.{i}", 0.0);
                 }
             });
         }
