@@ -73,7 +73,13 @@ namespace EvlaTix.KMLL.FanucRobot
         {
             // A failed ping returns false without touching the device, so an earlier connection is
             // left as it was.
-            if (!IsPingCompleted()) return false;
+            try {
+                if (!IsPingCompleted()) return false;
+            }
+            catch (Exception e) {
+                Program.SetErr(e);
+                return false;
+            }
 
             return Skin.ExceptionResult(() =>
             {
