@@ -665,6 +665,7 @@ namespace EvlaTix.KMLL.TransferRobots
                     CurrentScheduleStatus.TargetSchedule = new TransferRobotScheduleInfo();
                     AddLog($"CalcSchedule ScheduleReset notEqStopInfo");
                     AddLog($"CalcSchedule notEqStopInfo dest={curInfo.GetStopLog()} cur={target.GetStopLog()}");
+                    return;
                 }
 
                 if (curInfo.TimeToAction > target.TimeToAction)
@@ -797,7 +798,7 @@ namespace EvlaTix.KMLL.TransferRobots
             if (BackStationSchedule.IsDefaultSchedule) return true;
             if (CurrentIsExecStation(BackStationSchedule) || NextIsExecStation(BackStationSchedule))
             {
-                var mcConfig = linkInfoConfig.McConfigs.ValueOrDefault(CurrentScheduleStatus.TargetSchedule.TargetMcId);
+                var mcConfig = linkInfoConfig.McConfigs.ValueOrDefault(BackStationSchedule.TargetMcId);
                 Nc.MoveToStation(mcConfig.StandbyStationNo);
                 CurrentScheduleStatus.TargetActionType = StationActionType.Wait;
                 return false;
