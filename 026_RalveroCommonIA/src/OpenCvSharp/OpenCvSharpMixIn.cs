@@ -31,10 +31,10 @@ namespace OpenCvSharp
         {
             int right = rect.Right;
             int bottom = rect.Bottom;
-            rect.X = rect.X.ToBetween(range.X, range.Width);
-            rect.Y = rect.Y.ToBetween(range.Y, range.Height);
-            int r = right.ToBetween(rect.X, range.Width - 1);
-            int b = bottom.ToBetween(rect.Y, range.Height - 1);
+            rect.X = rect.X.ToBetween(range.X, range.X + range.Width);
+            rect.Y = rect.Y.ToBetween(range.Y, range.Y + range.Height);
+            int r = right.ToBetween(rect.X, range.X + range.Width - 1);
+            int b = bottom.ToBetween(rect.Y, range.Y + range.Height - 1);
             return new CvRect(rect.X, rect.Y, r - rect.X + 1, b - rect.Y + 1);
         }
 

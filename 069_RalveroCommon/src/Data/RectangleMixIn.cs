@@ -35,10 +35,10 @@ namespace Ralvero.Common.Data
     public static Rectangle ToBetween(this Rectangle rect, Rectangle range)
     {
       int right = rect.Right, bottom = rect.Bottom;
-      rect.X = rect.X.ToBetween(range.X, range.Width);
-      rect.Y = rect.Y.ToBetween(range.Y, range.Height);
-      rect.Width = right.ToBetween(rect.X, range.Width) - rect.X;
-      rect.Height = bottom.ToBetween(rect.Y, range.Height) - rect.Y;
+      rect.X = rect.X.ToBetween(range.X, range.Right);
+      rect.Y = rect.Y.ToBetween(range.Y, range.Bottom);
+      rect.Width = right.ToBetween(rect.X, range.Right) - rect.X;
+      rect.Height = bottom.ToBetween(rect.Y, range.Bottom) - rect.Y;
       return rect;
     }
     public static double Diagonal(this Rectangle rect)
