@@ -61,8 +61,7 @@ namespace TransferRobotSim
                     {
                         var head = ReadExactly(stream, 6);
                         if (head == null) return;
-                        // A write of several registers is read by its own byte count: the link's mission write
-                        // sends the frame's whole length (17) in the length word
+                        // A write of several registers is read by its own byte count
                         var first = ReadExactly(stream, 2);
                         if (first == null) return;
                         var multi = first[1] == 10 || first[1] == 16;

@@ -398,7 +398,7 @@ namespace EvlaTix.KMLL.TransferRobots {
             List<byte> tcpCmd = new List<byte>();
             tcpCmd.AddRange(TcpHeader);
 
-            List<byte> cmd = CreateReadCmd(info);
+            List<byte> cmd = CreateReadCmd(info, addressCount);
             tcpCmd.AddRange(BitConverter.GetBytes((ushort)cmd.Count).Reverse());
             tcpCmd.AddRange(cmd);
 
@@ -546,9 +546,9 @@ namespace EvlaTix.KMLL.TransferRobots {
             try {
                 AddLog($"{info.NameJp}:SendWriteCommand start value={writeValue}");
                 var tcpCmd = new List<byte>();
-                // 17 is the length word of this header. The body built by CreateWriteCmd2 is 11
+                // 11 is the length word of this header. The body built by CreateWriteCmd2 is 11
                 // bytes: slave, function, 2-byte address, 0 2 4, then a 4-byte value.
-                var tcpHeader = new List<byte> { 1, 2, 0, 0, 0, 17 };
+                var tcpHeader = new List<byte> { 1, 2, 0, 0, 0, 11 };
                 tcpCmd.AddRange(tcpHeader);
 
                 var cmd = CreateWriteCmd2(info, writeValue);
