@@ -938,7 +938,6 @@ namespace EvlaTix.KML.Configs
                 if (ncLib == null)
                 {
                     KMLL.Program.AddLog(MethodInfoLiteMixIn.Method(this), $"ncLib == null  {nameof(NcLibGuid)}={NcLibGuid}", true);
-                    return;
                 }
                 else
                 {
@@ -1052,9 +1051,8 @@ namespace EvlaTix.KML.Configs
             {
                 chara.Validate();
             }
-            // The results of these RemoveOverlap calls are not assigned back.
-            ApcTypes.RemoveOverlap();
-            AtcTypes.RemoveOverlap();
+            ApcTypes = ApcTypes.RemoveOverlap();
+            AtcTypes = AtcTypes.RemoveOverlap();
             if (McInfo?.MajorType != MachineMajorType.MachiningCenter)
             {
                 PmcDataEnabled = false;
@@ -1089,7 +1087,6 @@ namespace EvlaTix.KML.Configs
                     AtcPrograms[i] = name;
                 }
             }
-            // Note: the calls from here on run only on the NcLib path.
             McPower.Validate();
             if (McInfo?.MajorType.IsCsvGroup() == true)
             {
@@ -1163,8 +1160,8 @@ namespace EvlaTix.KML.Configs
 
         public void AddAtcProgramName(string programName)
         {
-            // The duplicate check runs before Trim, so " A" and "A" can both be added.
-            if (programName.IsNullOrWhiteSpace() || AtcPrograms.Contains(programName))
+            // The duplicate check uses the trimmed name, so " A" is not added when "A" exists.
+            if (programName.IsNullOrWhiteSpace() || AtcPrograms.Contains(programName.Trim()))
             {
                 return;
             }
