@@ -355,7 +355,7 @@ namespace EvlaTix.KMLL.TransferRobots
             {
                 if (transferAlm.EqualsAlarm(DestTransferAlarm).Not() || armAlm.EqualsAlarm(DestRobotArmAlarm).Not())
                 {
-                    NotificationAlarm(transferAlm, armAlm, false);
+                    NotificationAlarm(transferAlm, armAlm, ScheduleStatus.CurrentMcPowerOff);
                 }
                 if (DestCurrentMcPowerOff != ScheduleStatus.CurrentMcPowerOff)
                 {
@@ -369,6 +369,10 @@ namespace EvlaTix.KMLL.TransferRobots
                     ScheduleStatus.TargetScheduleReset();
                     Program.AddLog($"LinkDisable Alarm Transfer={transferAlm.AlarmListJp.JoinStr(",")} Arm={armAlm.AlarmListJp.JoinStr(",")}");
                 }
+            }
+            else if (DestTransferAlarm.HasAlarm || DestRobotArmAlarm.HasAlarm || DestCurrentMcPowerOff)
+            {
+                NotificationAlarm(transferAlm, armAlm, false);
             }
             // The previous values are stored on every call, including alarm-free ones. A cleared
             // alarm that comes back is therefore reported again.
@@ -643,9 +647,8 @@ namespace EvlaTix.KMLL.TransferRobots
                         // TimeToAction is in minutes. For example, 10 minutes with 7 minutes
                         // elapsed since creation leaves 3, which prompts when
                         // PreMovementMinForStop is 3 or more. The elapsed time here is counted
-                        // from the local ScheduleInfos.CreateDate, while isPauseOrNext counts from
-                        // the fetched infos.
-                        if (item.TimeToAction - (now - ScheduleInfos.CreateDate).TotalMinutes <= LinkInfoConfig.PreMovementMinForStop)
+                        // from the fetched infos, as in isPauseOrNext.
+                        if (item.TimeToAction - (now - infos.CreateDate).TotalMinutes <= LinkInfoConfig.PreMovementMinForStop)
                         {
                             var mc4 = TargetMcs.FirstOrDefault(m => m.McId == item.TargetMcId);
                             return MsgBox.Show(ResStr(13).FormatStr(mc4?.Name ?? ""), ResStr(14), MsgBoxButtons.OK | MsgBoxButtons.Cancel);
