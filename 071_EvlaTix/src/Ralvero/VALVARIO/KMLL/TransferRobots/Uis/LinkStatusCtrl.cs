@@ -104,6 +104,8 @@ namespace EvlaTix.KMLL.TransferRobots.Uis
                     var info = targetMcs.FirstOrDefault(x => x.McId == schedule.TargetMcId);
                     row.Cell(clmMcName).Value = info?.Name ?? "";
                     row.Cell(clmStopMin).Value = GetPauseInfoStr(schedule);
+                    row.DefaultCellStyle.BackColor = Color.Empty;
+                    row.DefaultCellStyle.ForeColor = Color.Empty;
                 }
             }
             else
