@@ -146,8 +146,10 @@ namespace EvlaTix.KMV.Controls
                     if (!(series.Tag is int no))
                         continue;
 
-                    // Unselected points return to Aqua and the selected record turns Orange.
-                    Color c = Color.Aqua;
+                    // Unselected points return to their axis colour and the selected record turns Orange.
+                    Color c = Config.IsMultiSelected
+                        ? graph.GetStandardColor(_customYAxes.IndexOf(series.CustomVertAxis))
+                        : Color.Aqua;
                     if (no == index)
                         c = Color.Orange;
                     series.Color = c;
