@@ -35,13 +35,13 @@ namespace EvlaTix.KMV.Controls
         public void ResetSort()
         {
             this.Initialize(Source);
+            this.UpdateIndexes();
         }
 
         public void Sort(GraphItemInfo info)
         {
             this.Initialize(this.OrderBy(info));
-            // SortedIndexes is only rebuilt here; after ResetSort it keeps the last sorted
-            // mapping.
+            // SortedIndexes is rebuilt here and in ResetSort.
             this.UpdateIndexes();
         }
 
@@ -69,7 +69,7 @@ namespace EvlaTix.KMV.Controls
             {
                 // Takes the first run of sign, digit and dot characters, so "12.5 mm" gives 12.5.
                 // A value with no such run becomes NaN.
-                var matchedValue = val.ToString().Match("[+-\\.0-9]+");
+                var matchedValue = (val?.ToString() ?? "").Match("[+-\\.0-9]+");
                 if (!matchedValue.Success)
                 {
                     xs.Add(double.NaN);
