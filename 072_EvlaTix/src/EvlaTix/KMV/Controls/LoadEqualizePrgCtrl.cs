@@ -59,6 +59,9 @@ namespace EvlaTix.KMV.Controls
 
       // Default dates count as unset and are skipped. For example, spans 10:00–10:05 and
       // 10:03–10:09 highlight 10:00–10:09.
+      // Without a set begin date and a set end date there is no range to highlight.
+      if (!this.SelectedSpans.Any(x => x.BeginDate.IsDefault().Not()) || !this.SelectedSpans.Any(x => x.EndDate.IsDefault().Not()))
+        return;
       DateTime min = this.SelectedSpans.Where(x => x.BeginDate.IsDefault().Not()).Min(x => x.BeginDate);
       DateTime max = this.SelectedSpans.Where(x => x.EndDate.IsDefault().Not()).Max(x => x.EndDate);
 
