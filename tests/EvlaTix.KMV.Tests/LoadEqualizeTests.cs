@@ -129,6 +129,43 @@ namespace EvlaTix.KMV.Tests
         }
 
         [Fact]
+        public void Closing_a_condition_before_the_selected_one_keeps_the_selected_condition_shown()
+        {
+            ReadCut();
+            HistoryDataSearchTests.ShowMainForm();
+            var mc = Program.DbManager.GetMcList(false, false, false, false).Single(x => x.McId == "mc-001");
+            var cutForm = CutResultMixin.Show(new CutResult(mc), Begin, -1, "mc-001");
+            typeof(CutResultForm).GetMethod("tsmLoadEqualize_Click", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(cutForm, new object[] { null, EventArgs.Empty });
+            var form = Application.OpenForms.OfType<LoadEqualizeForm>().Last();
+            try
+            {
+                Application.DoEvents();
+                var tab = CutResultTests.Field<LoadEqualizeTab>(form, "tab");
+                // The tab buttons take no focus, so their clicks are raised as the mouse raises them
+                void Click(Control c) => typeof(Control).GetMethod("OnClick", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(c, new object[] { EventArgs.Empty });
+                Control TabButton(int no) => CutResultTests.Field<Panel>(tab, "pnlTabButtons").Controls.Cast<Control>().Single(x => (int)x.Tag == no);
+                for (int i = 0; i < 3; i++)
+                {
+                    Click(CutResultTests.Field<Button>(tab, "btnAddCondition"));
+                    Application.RaiseIdle(EventArgs.Empty);
+                }
+                var conditions = tab.ConditionCtrls;
+                Assert.Equal(4, conditions.Count);
+
+                // The third condition picked, the second closed: the third stays shown
+                Click(TabButton(3));
+                Click(TabButton(2).Controls.Find(TabPageContorlPair.CloseBtnName, false).Single());
+                Assert.Equal(new[] { conditions[0], conditions[2], conditions[3] }, tab.ConditionCtrls);
+                Assert.Same(conditions[2], tab.ConditionCtrls.Single(x => x.Visible));
+            }
+            finally
+            {
+                form.Close();
+                cutForm.Close();
+            }
+        }
+
+        [Fact]
         public void A_selection_without_a_feed_move_gives_its_message()
         {
             var cut = ReadCut();

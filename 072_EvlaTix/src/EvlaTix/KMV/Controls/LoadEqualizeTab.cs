@@ -198,8 +198,13 @@ namespace EvlaTix.KMV.Controls
             SetConditionNo();
             TabCountChanged(this, EventArgs.Empty);
 
-            // Reselects the same position, which now holds the tab that followed the closed one.
+            // Keeps the selected tab; if it was the closed one, its position now holds the tab
+            // that followed it.
+            bool closedBeforeSelected = index - 1 < this.SelectedTabIndex;
+            if (closedBeforeSelected) this.SelectedTabIndex--;
             SelectTab(this.SelectedTabIndex + 1);
+            if (closedBeforeSelected)
+                OnConfigNoChange(new LoadEqualizeConditionNoEventArgs { ConfigNo = this.SelectedTabIndex });
         }
 
         private void SetConditionNo()
