@@ -154,6 +154,7 @@ namespace EvlaTix.KMV.Controls
             graph.Tools.Clear();
             if (opeRate <= 0)
             {
+                DrawnOpeRate = opeRate;
                 return;
             }
 
@@ -306,7 +307,7 @@ namespace EvlaTix.KMV.Controls
                 this.graph.XAxis.SetLimitMin(graph.XAxis.Minimum);
                 if (WidthIsUnderThreshold)
                 {
-                    graph.Panning.Allow = ScrollModes.Vertical;
+                    graph.Panning.Allow = ScrollModes.Horizontal;
                     graph.Panning.MouseButton = MouseButtons.Left;
                     // With fixed 25 px bars, only as many slots as fit are shown and panning
                     // reveals the rest. For example, floor(640 / 25) = 25 slots.
@@ -368,7 +369,7 @@ namespace EvlaTix.KMV.Controls
                 {
                     labels.Add(StringMixIn.FormatStr("{0}-", date.ToYYMMDD(false)));
                 }
-                if (this.Result.Config.EnableDayNightShiftTime)
+                else if (this.Result.Config.EnableDayNightShiftTime)
                 {
                     labels.Add(StringMixIn.FormatStr(ResStr(11),date.ToYYMMDD(false), date.ToString(ResStr(12))));
                 }
