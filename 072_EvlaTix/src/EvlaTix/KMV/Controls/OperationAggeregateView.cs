@@ -643,6 +643,9 @@ namespace EvlaTix.KMV.Controls
         private void DrawPrgNoAndDayCutOnlyGraph(OperationSpans spans, out int count)
         {
             var dates = this.Result.Config.GetDates();
+            // The spans begin at the day-shift start when shifts are on
+            if (this.Result.Config.EnableDayNightShiftTime)
+                dates = dates.Select(d => d.Add(this.Result.Config.DayShiftBeginTime)).ToList();
             var aggregateType = this.Result.Config.AggregateType;
             var cutTypes = Seq.GetOperationTypeValuePairs(spans, OperationType.Cut)
                 .ToDictionary(x => x.Key, x => x.Value);

@@ -90,7 +90,7 @@ namespace EvlaTix.KMV.Controls
             // 稼働率集計に使用する稼働系の動作種別を特定
             List<OperationType> sumOpTypes = OperationTypeMixIn.GetAll(false, true).Where(x =>
                 OperationTypeMixIn.IsOperation(x)).ToList();
-            if (IsCustomOccupancy)
+            if (IsCustomOccupancy && CustomOccupancySupport)
             {
                 sumOpTypes = CustomOccupancyOpTypes;
             }
@@ -482,6 +482,10 @@ namespace EvlaTix.KMV.Controls
             {
                 OperationSpans spans = spansXlsGraphData;
                 List<DateTime> dates = Result.Config.GetDates();
+                if (Result.Config.EnableDayNightShiftTime)
+                {
+                    dates = dates.Select(d => d.Add(Result.Config.DayShiftBeginTime)).ToList();
+                }
                 Dictionary<string, OperationSpans> dictionary =
                     GetOperationTypeValuePairs(spans, OperationType.Cut).ToDictionary(x => x.Key, x => x.Value);
                 LoadAggregateType LoadType = Result.Config.AggregateType;
