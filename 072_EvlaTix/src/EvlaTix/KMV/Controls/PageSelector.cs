@@ -26,7 +26,7 @@ namespace EvlaTix.KMV.Controls
         /// <summary>
         /// 最大表示ボタン数
         /// </summary>
-        [DefaultValue(false)]
+        [DefaultValue(0)]
         public int MaxDisplayPageNum { get; set; }
 
         /// <summary>現在ページ</summary>
@@ -101,7 +101,12 @@ namespace EvlaTix.KMV.Controls
                 PageButtonList.Add(button);
             }
 
+            Control[] oldControls = this.pnlPageButtons.Controls.Cast<Control>().ToArray();
             this.pnlPageButtons.Controls.Clear();
+            foreach (Control oldControl in oldControls)
+            {
+                oldControl.Dispose();
+            }
             this.pnlPageButtons.Controls.AddRange(PageButtonList.ToArray());
             // The page buttons did not exist when Gui.Init ran in the constructor, so it is
             // applied again to the rebuilt panel.
