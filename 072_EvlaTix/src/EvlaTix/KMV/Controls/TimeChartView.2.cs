@@ -92,11 +92,12 @@ namespace EvlaTix.KMV.Controls
 					bool yVal = index.IsBetween(DestMainYmin, DestMainYMax);
 					bool xVal = sp.MinXValue().IsBetween(DestMainXmin, DestMainXMax);
 					bool xValB = sp.MaxXValue().IsBetween(DestMainXmin, DestMainXMax);
+					bool xSpan = sp.MinXValue() <= DestMainXmin && sp.MaxXValue() >= DestMainXMax;
 
 					// Bars outside the target view are hidden and inactive. A bar that spans the
-					// whole target range with neither end inside it is hidden too.
-					sp.Visible = yVal && (xVal || xValB);
-					sp.Active = yVal && (xVal || xValB);
+					// whole target range with neither end inside it is shown too.
+					sp.Visible = yVal && (xVal || xValB || xSpan);
+					sp.Active = yVal && (xVal || xValB || xSpan);
 				}
 			}
 

@@ -511,15 +511,16 @@ namespace EvlaTix.KMV.Controls
                     {
                         var s = line[j];
 						// A series is shown only if its row is inside the visible Y range and at
-						// least one of its X ends falls in the visible X range; a bar wider than
-						// the whole window on both sides is hidden.
+						// least one of its X ends falls in the visible X range, or it spans the
+						// whole window.
 						bool vis1 = i.IsBetween(destMainYmin, destMainYMax);
 						bool vis2 = s.MinXValue().IsBetween(DestMainXmin, DestMainXMax);
 						bool vis3 = s.MaxXValue().IsBetween(DestMainXmin, DestMainXMax);
-                        s.Visible = vis1 && (vis2 || vis3);
+						bool vis4 = s.MinXValue() <= DestMainXmin && s.MaxXValue() >= DestMainXMax;
+                        s.Visible = vis1 && (vis2 || vis3 || vis4);
 						// Active is set with Visible so that hidden series are also left out of
 						// the chart's own processing.
-						s.Active = vis1 && (vis2 || vis3);
+						s.Active = vis1 && (vis2 || vis3 || vis4);
                     }
                 }
             }
