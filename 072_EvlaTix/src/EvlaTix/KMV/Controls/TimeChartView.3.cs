@@ -86,10 +86,10 @@ namespace EvlaTix.KMV.Controls {
 				foreach (var date in DateConcurrentStopPieCharts.Keys) {
 					// 図の描画が完了できなかった時の問題が発生するため待機
 					var pieChart = DateConcurrentStopPieCharts[date];
-					// Loops until the chart reports its preferred size; the condition uses &&, so
-					// it stops as soon as either width or height matches. Scrolling the panel to
+					// Loops until the chart reports its preferred size; the condition uses ||, so
+					// it continues until both width and height match. Scrolling the panel to
 					// the chart brings it on screen so Refresh can lay it out.
-					while (pieChart.Chart.Width != pieChart.PreferredSize.Width && pieChart.Chart.Height != pieChart.PreferredSize.Height) {
+					while (pieChart.Chart.Width != pieChart.PreferredSize.Width || pieChart.Chart.Height != pieChart.PreferredSize.Height) {
 						pnlPieChartScroll.Top = -pieChart.Top;
 						pieChart.Refresh();
 						Thread.Sleep(1);
@@ -240,6 +240,7 @@ namespace EvlaTix.KMV.Controls {
 								if (graph.Series.Count > 10000) {
 									// 1万件を超える系列数のとき価値無しとみなし、出力不可能と判断する
 									Rezoom(bakMinimum, bakMaximum);
+									allImage.Dispose();
 									return null;
 								}
 							
