@@ -284,16 +284,16 @@ namespace EvlaTix.KMV.Controls {
 			foreach (var info in graphInfos) {
 				var ops = TargetOperations[info.McInfo.McId].PathItems[info.PathIndex][info.Date]
 					.Where(x => x.Type.IsPrgExec(true))
-					.Where(x => timeRange.Contains(x.BeginDate - info.Date) || timeRange.Contains(x.EndDate - info.Date))
+					.Where(x => timeRange.Contains(x.BeginDate - info.Date) || timeRange.Contains(x.EndDate - info.Date) || (x.BeginDate - info.Date <= startTime && x.EndDate - info.Date >= endTime))
 					.ToList();
 				Targets.AddRange(ops.Select(x => (info.McInfo, info.PathIndex, x.CutBeginDate)));
 			}
 
 			// Only targets that have detail operations in OperationsDic are exported.
 			Targets = Targets.Where(x => !OperationsDic[x.Item1.McId].GetPart(x.Item3, x.Item2).IsNullOrEmpty()).ToList();
-			// Targets count as the same when path index and cut start match to the second; machine
-			// is not compared, and the first of each group is kept.
-			Targets = Targets.Distinct((x, y) => x.Item2 == y.Item2 && x.Item3.EqualsWithoutMsec(y.Item3)).ToList();
+			// Targets count as the same when machine, path index and cut start match to the second;
+			// the first of each group is kept.
+			Targets = Targets.Distinct((x, y) => x.Item1.McId == y.Item1.McId && x.Item2 == y.Item2 && x.Item3.EqualsWithoutMsec(y.Item3)).ToList();
 			CutResultExcels.Write(path, interval, Targets);
 		}
 
