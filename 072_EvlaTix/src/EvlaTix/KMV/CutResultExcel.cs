@@ -393,12 +393,15 @@ namespace EvlaTix.KMV
 					cols.Add(new ColumnInfo(CutResultTrendType.RbServoLoad11, res));
 					cols.Add(new ColumnInfo(CutResultTrendType.RbServoLoad12, res));
 				}
-				foreach (var item in res.TargetPathResult.TrendInfosOfAddAxis(res))
+				if (!res.MachineMajorType.IsTransferRobotsArm())
 				{
-					var col = new ColumnInfo(item.Name, (x) => {
-						return x.PathResult.GetTrend(item, x.Date);
-					});
-					cols.Add(col);
+					foreach (var item in res.TargetPathResult.TrendInfosOfAddAxis(res))
+					{
+						var col = new ColumnInfo(item.Name, (x) => {
+							return x.PathResult.GetTrend(item, x.Date);
+						});
+						cols.Add(col);
+					}
 				}
 			}
 
@@ -920,7 +923,11 @@ namespace EvlaTix.KMV
 				data.Add(row);
 			}
 
-			// data[0] assumes that at least one sample was taken, because the range is not empty.
+			// An empty range takes no samples, so only the titles are written.
+			if (data.Count == 0)
+			{
+				return;
+			}
 			object[,] wd = new object[data.Count, data[0].Length];
 			for (int i1 = 0; i1 < wd.GetLength(0); ++i1)
 			{
