@@ -81,6 +81,7 @@ namespace EvlaTix.KMV.DataAttributes
                     Program.Service.AddAllDataShareInfo(value);
                 });
                 Toast.Show(ResStr(2));
+                this.UpdateShareList();
             }
             catch (Exception ex)
             {
