@@ -124,7 +124,8 @@ namespace EvlaTix.KMV.DataAttributes
         private void btnCancel_Click(object sender, EventArgs e)
         {
             // 何かが変更されていたら変更していいか確認
-            if (EditedAttribute.InfoEquals(SrcAttributeInfo).Not())
+            if (EditedAttribute.InfoEquals(SrcAttributeInfo).Not()
+                || CurrentFormatList.Select(x => x.NoFormat).SequenceEqual(SrcFormatList.Select(x => x.NoFormat)).Not())
             {
                 // Any answer other than OK keeps the dialog open with its edits.
                 if (MsgBox.Show(ResStr(1), ResStr(2), MsgBoxButtons.OKCancel).IsNotOk())
@@ -471,6 +472,7 @@ namespace EvlaTix.KMV.DataAttributes
             if (dgvPartsFormat.SelectedRows.Count <= 0)
             {
                 SelectedFormat = null;
+                Draw();
                 return;
             }
             SelectedFormat = dgvPartsFormat.SelectedRows[0].TagOrDefault<PartsNoFormat>();
