@@ -67,10 +67,10 @@ namespace EvlaTix.KMV.DataSources {
 		public int WorkTeethNum { get; set; }
 
 		/// <summary>
-		/// The Format "0.000" applies to an int here. Whether the value shows decimals depends on
-		/// how the grid applies the format to a boxed int.
+		/// No Format is set here, since the teeth count is an int and is shown as a whole
+		/// number.
 		/// </summary>
-		[GridDisplay(IsDetail = false, Resource = ER.cc_G_D_NumberTeeth2, ColumnOrder = 1000, IsDisplay = true, IsSortEnable = false, Format = "0.000")]
+		[GridDisplay(IsDetail = false, Resource = ER.cc_G_D_NumberTeeth2, ColumnOrder = 1000, IsDisplay = true, IsSortEnable = false)]
 		public object WorkTeethNumStr { get { return this.GetDisplayValue(this.WorkTeethNum); } }
 
 		[GridDisplay(IsDetail = false, Resource = ER.cc_G_D_ToothWidth1, ColumnOrder = 1000, IsDisplay = false, IsSortEnable = true, Format="0.000")]
