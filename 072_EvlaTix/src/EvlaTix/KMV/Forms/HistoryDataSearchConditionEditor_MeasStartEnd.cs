@@ -30,8 +30,8 @@ namespace EvlaTix.KMV.Forms
 
         #region IHistoryDataSearchConditionEditor<MeasStartEndSearchCondition> members
         /// <summary>
-        /// Get-only auto property with no initializer; it must be assigned in a constructor of this
-        /// partial class, or ConfigToCtl, CtlToConfig and Reset will see null.
+        /// Get-only auto property initialized with a new condition, so ConfigToCtl, CtlToConfig and
+        /// Reset never see null.
         /// </summary>
         MeasStartEndSearchCondition IHistoryDataSearchConditionEditor<MeasStartEndSearchCondition>.Config { get; } = new MeasStartEndSearchCondition(MessageType.MeasStartEnd);
         MessageType IHistoryDataSearchConditionEditor<MeasStartEndSearchCondition>.Type => MessageType.MEAS_START_END;
