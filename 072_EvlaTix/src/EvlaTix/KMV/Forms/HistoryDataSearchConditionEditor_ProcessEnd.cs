@@ -28,8 +28,8 @@ namespace EvlaTix.KMV.Forms
 
         #region IHistoryDataSearchConditionEditor<ProcessEndSearchCondition> members
         /// <summary>
-        /// Get-only and never set in this file; it must be assigned in a constructor before any
-        /// member below runs.
+        /// Get-only and initialised here with a new condition, so it is set before any member
+        /// below runs.
         /// </summary>
         ProcessEndSearchCondition IHistoryDataSearchConditionEditor<ProcessEndSearchCondition>.Config { get; } = new ProcessEndSearchCondition();
         MessageType IHistoryDataSearchConditionEditor<ProcessEndSearchCondition>.Type => MessageType.PROCESS_END;
