@@ -325,15 +325,15 @@ namespace EvlaTix.KMV.Forms
             // 選択日分のデータを用意する
             foreach (var x in source)
             {
-                // A null field on an existing row matches any value. Rows filled in for earlier
+                // A null field on an existing row matches only a null field. Rows filled in for earlier
                 // entries are also counted, so later entries with the same keys find every date
                 // present and add nothing.
                 var exits = addsource.Where(y =>
-                    (y.CompanyName?.Equals(x.CompanyName) ?? true) &&
-                    (y.Place?.Equals(x.Place) ?? true) &&
-                    (y.Department?.Equals(x.Department) ?? true) &&
-                    (y.Group?.Equals(x.Group) ?? true) &&
-                    (y.Division?.Equals(x.Division) ?? true)
+                    string.Equals(y.CompanyName, x.CompanyName) &&
+                    string.Equals(y.Place, x.Place) &&
+                    string.Equals(y.Department, x.Department) &&
+                    string.Equals(y.Group, x.Group) &&
+                    string.Equals(y.Division, x.Division)
                 ).ToList();
                 // Zero rows are added for each date the key lacks, so the daily grid has one row
                 // per key per day.
