@@ -110,7 +110,7 @@ namespace EvlaTix.KMV.Forms
 		{
 			dgvInputData.Focus();
 			// Puts the cursor on the last row so typing continues after the existing names.
-			dgvInputData[0, dgvInputData.RowCount - 1].Selected = true;
+			dgvInputData.CurrentCell = dgvInputData[0, dgvInputData.RowCount - 1];
 			// Opens the editor without selecting the cell's text.
 			dgvInputData.BeginEdit(false);
 		}
