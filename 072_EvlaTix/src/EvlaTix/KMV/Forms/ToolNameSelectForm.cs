@@ -29,10 +29,10 @@ namespace EvlaTix.KMV.Forms
         /// <param name="selected"></param>
         public ToolNameSelectForm(List<string> selected)
         {
-            // When selected is null the constructor stops here, so the font, Gui.Init and resource
-            // captions are skipped and the grid stays empty.
+            // When selected is null the grid stays empty, but the font, Gui.Init and resource
+            // captions are still applied.
             InitializeComponent();
-            if (null == selected) return;
+            if (null == selected) selected = new List<string>();
             
             Gui.Init(this);
             this.ChangeFont();
@@ -77,7 +77,8 @@ namespace EvlaTix.KMV.Forms
         /// </summary>
         public static List<string> Show(IWin32Window owner, List<string> selected)
         {
-            var frm = new ToolNameSelectForm(selected);
+            using (var frm = new ToolNameSelectForm(selected))
+            {
             frm.ShowDialog(owner);
 
             // btnOk carries DialogResult.OK, so btnOk_Click has already filled ToolNames before
@@ -85,6 +86,7 @@ namespace EvlaTix.KMV.Forms
             if (frm.DialogResult != DialogResult.OK) return null;
 
             return frm.ToolNames;
+            }
         }
 
         #region Windows フォーム デザイナによって生成されたコード
