@@ -123,7 +123,7 @@ namespace EvlaTix.KMV.HistoryExports
                         return;
                     }
 
-                    var cond = CreateDwhSearchCond(type, manualOutput);
+                    var cond = CreateDwhSearchCond(type, manualOutput, info.OutPutTime);
                     logInfo.StartDate = cond.FromDate;
                     logInfo.EndDate = cond.ToDate;
 
@@ -223,17 +223,17 @@ namespace EvlaTix.KMV.HistoryExports
             return info.ConvertDataFromColumnsBaseList(datas.ToList());
         }
 
-        private IHistoryExportCondition CreateDwhSearchCond(HistoryExportType type, bool manualOutput)
+        private IHistoryExportCondition CreateDwhSearchCond(HistoryExportType type, bool manualOutput, DateTime lastOutputDate)
         {
             var cond = type.CreateCondition();
 
-            // Scheduled runs start at the later of the day-span window start and the last output
-            // time, so a recent run is not exported again; manual runs always take the full
+            // Scheduled runs start at the later of the day-span window start and midnight of the
+            // custom item's last output day, where its previous search ended, so a recent run is
+            // not exported again; manual runs always take the full
             // window. ToDate is today at midnight, so today's records are left out. Example: a
             // span of 7 with the last output two days ago starts the window two days ago, not
             // seven.
-            var lastOutputDate = Program.HistoryExportConfig.Infos[type].OutPutTime;
-            (cond.FromDate, cond.ToDate) = (manualOutput ? DateTime.Now.Date.AddDays(-type.DaySpan()) : new DateTime(Math.Max(DateTime.Now.Date.AddDays(-type.DaySpan()).Ticks, lastOutputDate.Ticks)), DateTime.Now.Date);
+            (cond.FromDate, cond.ToDate) = (manualOutput ? DateTime.Now.Date.AddDays(-type.DaySpan()) : new DateTime(Math.Max(DateTime.Now.Date.AddDays(-type.DaySpan()).Ticks, lastOutputDate.Date.Ticks)), DateTime.Now.Date);
 
             cond.McIdFilterEnabled = true;
             cond.SortColumn = type.SortClmName();
