@@ -127,6 +127,33 @@ namespace EvlaTix.KMV.Tests
         }
 
         [Fact]
+        public void The_periodic_export_writes_the_alarms_of_its_last_output_day_before_that_output()
+        {
+            var alarms = Path.Combine(Fx.Root, "server", "alarms.csv");
+            var before = File.ReadAllText(alarms);
+            var day = DateTime.Today.AddDays(-2).ToString("yyyy-MM-dd");
+            File.AppendAllLines(alarms, new[] { $"mc-001,{day}T08:00:00,{day}T08:01:00,3004,Door open,W-3004,P-30,Shaft,Rough,O3000" });
+            try
+            {
+                var config = Program.HistoryExportConfig;
+                config.OutputDirectory = Dir;
+                config.Custom.Enabled = false;
+                // Last written two days ago at noon, by a search that ended at that day's midnight
+                config.Infos[HistoryExportType.Alarm].OutPutTime = DateTime.Today.AddDays(-2).AddHours(12);
+                config.Infos[HistoryExportType.Alarm].Enabled = true;
+                WaitFor(() => config.Infos[HistoryExportType.Alarm].OutPutTime > DateTime.Today);
+                config.Infos[HistoryExportType.Alarm].Enabled = false;
+                config.LockWrite();
+                var rows = ReadSheet(Path.Combine(Dir, "AlarmHistory.xlsx"));
+                Assert.Equal(new[] { "3004", "3001", "3002", "3003" }, rows.Skip(1).Select(x => x[Array.IndexOf(rows[0], AlarmNoHeader)]).ToArray());
+            }
+            finally
+            {
+                File.WriteAllText(alarms, before);
+            }
+        }
+
+        [Fact]
         public void A_custom_export_writes_only_its_columns_under_its_headers()
         {
             var config = Program.HistoryExportConfig;

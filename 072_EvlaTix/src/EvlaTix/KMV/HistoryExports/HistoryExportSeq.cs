@@ -369,12 +369,13 @@ namespace EvlaTix.KMV.HistoryExports
             var searchStart = current.AddDays(-type.DaySpan());
 
             // A scheduled run starts at whichever is later: the start of the day-span window or
-            // the last successful output time. This avoids exporting the same records twice. A
+            // midnight of the day of the last successful output, where the previous search ended.
+            // This avoids exporting the same records twice. A
             // manual run always covers the whole window. For example, with a span of 7 and today
             // at 00:00 on the 10th, the window starts at 00:00 on the 3rd. If the last output was
-            // at 14:00 on the 5th, the scheduled search starts from then instead.
+            // at 14:00 on the 5th, the scheduled search starts from 00:00 on the 5th instead.
             searchCond.FromDate = manualOutput ? 
-                searchStart : new DateTime(Math.Max(searchStart.Ticks, lastOutTime.Ticks));
+                searchStart : new DateTime(Math.Max(searchStart.Ticks, lastOutTime.Date.Ticks));
 
             // The end is midnight at the start of today, not the current time.
             searchCond.ToDate = current;
