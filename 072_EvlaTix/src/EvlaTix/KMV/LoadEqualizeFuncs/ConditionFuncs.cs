@@ -316,7 +316,7 @@ namespace EvlaTix.KMV.LoadEqualizeFuncs
         /// </summary>
         public static bool IsPointMacro(string code)
         {
-            var codeVal = code.ToUpper().ReplaceByRegex(@"\(.*\)", "");
+            var codeVal = code.ToUpper().ReplaceByRegex(@"\([^)]*\)", "");
             var regex = new Regex(@"[XYZUVW]\s*[^A-Z]*");
             var matches = regex.Matches(codeVal);
             if (matches.Count == 0)
