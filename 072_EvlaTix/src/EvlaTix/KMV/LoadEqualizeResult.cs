@@ -564,7 +564,7 @@ public class LoadEqualizeResult
             var containsPrgCodeInfo = temporaryMcCode.PrgCodeInfoRows.Any(x => x.Value == i);
             // Program-info rows within the comment range are dropped; other info rows are kept as
             // blank lines so line alignment with the before list holds.
-            if (containsPrgCodeInfo.Not() || i.IsBetween(prgStartLine + 1, prgInfoComments.Count - 1).Not())
+            if (containsPrgCodeInfo.Not() || i.IsBetween(prgStartLine + 1, prgStartLine + prgInfoComments.Count - 1).Not())
             {
                 newAfterPg.Add(containsPrgCodeInfo ? "" : afterPrgList[i]);
                 // beforePgForCompare must be at least as long as the temporary program, or
