@@ -43,7 +43,7 @@ namespace EvlaTix.KMV.LoadResultOutputFuncs {
             // above is not restored here.
             c.RefreshForPrint(() => {
                 c.Refresh();
-                c.CreateBitmap(1.0, 1.0).Save(savePath, System.Drawing.Imaging.ImageFormat.Png);
+                using (var bmp = c.CreateBitmap(1.0, 1.0)) bmp.Save(savePath, System.Drawing.Imaging.ImageFormat.Png);
                 c.XAxis.Minimum = range.Min;
                 c.XAxis.Maximum = range.Max;
                 c.Dock = befoDoc;
