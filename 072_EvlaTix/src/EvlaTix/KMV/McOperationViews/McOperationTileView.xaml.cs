@@ -60,7 +60,7 @@ namespace EvlaTix.KMV.McOperationViews
                     var vm = view.DataContext as McState;
                     vms.Add(vm);
 
-                    var isFullAccess = this.Seq.FullAccessMcIds.Contains(vm.McId);
+                    var isFullAccess = this.Seq.FullAccessMcIds.Contains(mcStates[i].McId);
                     ((McView)view).IsFullAccess = isFullAccess;
 
                     if (WrapPanel.Children.Count <= i)
