@@ -62,13 +62,16 @@ namespace EvlaTix.KMV.McOperationViews
         {
             // One default image per machine type is built and shared by every machine of that
             // type.
-            if (this.DefaultImageCache.ContainsKey(type).Not() == true)
+            lock (this.DefaultImageCache)
             {
-                var image = type.SmallImage().TryConvertFrom();
-                this.DefaultImageCache[type] = image;
-            }
+                if (this.DefaultImageCache.ContainsKey(type).Not() == true)
+                {
+                    var image = type.SmallImage().TryConvertFrom();
+                    this.DefaultImageCache[type] = image;
+                }
 
-            return this.DefaultImageCache[type];
+                return this.DefaultImageCache[type];
+            }
         }
 
         public void UpdateState()
@@ -104,13 +107,24 @@ namespace EvlaTix.KMV.McOperationViews
             // already shown.
             var mcids = this.Items.Where(x => x.Image == null).ToList();
 
-            var images = new McImage().GetImages(mcIds: mcids.Select(x => x.McId).ToList(), useReadCache: false);
-            foreach (var mc in mcids)
+            try
             {
-                var image = images[mc.McId].TryConvertFrom();
-                // When conversion yields null, the shared default image for the machine's major
-                // type is used.
-                mc.Image = image ?? GetDefaultImage(mc.MachineInfo.MajorType);
+                var images = new McImage().GetImages(mcIds: mcids.Select(x => x.McId).ToList(), useReadCache: false);
+                foreach (var mc in mcids)
+                {
+                    var image = images[mc.McId].TryConvertFrom();
+                    // When conversion yields null, the shared default image for the machine's major
+                    // type is used.
+                    mc.Image = image ?? GetDefaultImage(mc.MachineInfo.MajorType);
+                }
+            }
+            catch
+            {
+                // When retrieval fails, machines still without an image get the default image.
+                foreach (var mc in mcids.Where(x => x.Image == null))
+                {
+                    mc.Image = GetDefaultImage(mc.MachineInfo.MajorType);
+                }
             }
         }
 
