@@ -47,8 +47,8 @@ namespace EvlaTix.KMV.Remotes {
 			var url = Program.Service.GetWebAppUrlBase();
 			url += ResString.Language;
 			url += "/RealtimeOperatingStatus/RemoteOperationIndex";
-			url += "?McId=" + mcId;
-			url += "&LoginId=" + Program.Service.OperationUserName;
+			url += "?McId=" + System.Uri.EscapeDataString(mcId ?? "");
+			url += "&LoginId=" + System.Uri.EscapeDataString(Program.Service.OperationUserName ?? "");
 			// The login key goes in the query string as hex text of its encoded bytes.
 			url += "&LoginKey=" + Program.Service.LoginKey.EncodeToBytes().ToHexStr();
 			url += "&ForMobile=false";
