@@ -69,14 +69,16 @@ namespace EvlaTix.KMV.Controls
 						}
 					});
 
-				// Rows are ordered by date, then by the machine's position in McInfos; rows with
-				// the same date and machine compare equal, so their path order is not fixed by
-				// this comparer.
+				// Rows are ordered by date, then by the machine's position in McInfos, then by
+				// path index.
 				IndexInfos.Sort((GraphIndexInfo x, GraphIndexInfo y) => {
 					if (x.Date.Equals(y.Date)) {
 						int ix = McInfos.IndexOf(x.McInfo);
 						int iy = McInfos.IndexOf(y.McInfo);
-						return ix.CompareTo(iy);
+						if (ix != iy) {
+							return ix.CompareTo(iy);
+						}
+						return x.PathIndex.CompareTo(y.PathIndex);
 					} else {
 						return x.Date.CompareTo(y.Date);
 					}
@@ -422,6 +424,7 @@ namespace EvlaTix.KMV.Controls
 					graphScroll.Value = Math.Min(graphScroll.Value + largeChageValue, graphScroll.Maximum);
 				}
 				// Restores the original scroll position and visible range after measuring.
+				graphScroll.Value = preValue;
 				graph.YAxis.SetMinMax(preValue, preValue + largeChange);
 			}
 			return height;
