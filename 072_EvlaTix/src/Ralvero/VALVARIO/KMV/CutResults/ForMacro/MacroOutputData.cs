@@ -106,11 +106,14 @@ namespace EvlaTix.KMV.CutResults.ForMacro
                         })
                         .Default(() =>
                         {
-                            // Rows whose operation is not cut, rapid feed or ATC/APC are skipped,
-                            // and any counts still held in curr carry over into the next counted
-                            // run.
-                            curr.Transition(next);
-                            willContinue = true;
+                            // Rows whose operation is not cut, rapid feed or ATC/APC are skipped
+                            // when curr holds no counts; otherwise the tool-change and end checks
+                            // still run for the pending counts.
+                            if (curr.ProcessCount + curr.RapidFeedCount + curr.ATCCount == 0)
+                            {
+                                curr.Transition(next);
+                                willContinue = true;
+                            }
                         });
 
                     if (willContinue == true)
