@@ -93,6 +93,7 @@ namespace EvlaTix.KMV.DataAttributes
 			{
 				Program.Service.DeleteDataAttribute(SelectedAttributeInfo);
 				RefreshInfos();
+				SelectedAttributeInfo = null;
 				Draw();
 			});
 		}
