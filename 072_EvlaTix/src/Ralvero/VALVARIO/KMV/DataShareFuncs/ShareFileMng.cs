@@ -24,9 +24,9 @@ namespace EvlaTix.KMV.DataShareFuncs
             try
             {
                 var ext = System.IO.Path.GetExtension(filePath);
-                // The extension match is case-sensitive, so a file named with ".KOMV" falls
-                // through to the unsupported-extension message.
-                if (ext.Equals(".komv"))
+                // The ".komv" and ".koms" matches ignore case, so a file named with ".KOMV" is
+                // opened as well.
+                if (ext.Equals(".komv", StringComparison.OrdinalIgnoreCase))
                 {
                     // The file is first read with the cut-result config only to learn TargetType;
                     // each Open method then reads the same file again with its own config type.
@@ -50,7 +50,7 @@ namespace EvlaTix.KMV.DataShareFuncs
                         .Case(TargetFormType.PluginForm, () => OpenPlugin(shareConfig.PluginGuid, filePath))
                         .Exception();
                 }
-                else if (ext.Equals(".koms"))
+                else if (ext.Equals(".koms", StringComparison.OrdinalIgnoreCase))
                 {
                     OpenBbsKomsFile(filePath);
                 }
