@@ -109,13 +109,14 @@ namespace EvlaTix.KMV.DataSources
         [GraphDisplay(IsLineX = true, IsCircleGroup = true)]
         public string TorquePresenceStr => CommonColumns.ToTF(TorquePresence);                          //トルク有無
         [GridDisplay(IsDetail = false, Resource = 18, ColumnOrder = 20, IsDisplay = true, IsSortEnable = true)]
+        [GraphDisplay(IsPointX = true, IsPointY = true, IsLineY = true, IsCircleAggregate = true)]
         public int ProgramCount { get; set; }                                                             //NCプログラム数
         /// <summary>
-        /// ProgramNames is a string but carries the same Y and aggregate graph flags as the numeric
-        /// counts.
+        /// ProgramNames is a string and, like the comment names, is graphable as an X or pie
+        /// group.
         /// </summary>
         [GridDisplay(IsDetail = false, Resource = 57, ColumnOrder = 21, IsDisplay = true, IsSortEnable = true)]
-        [GraphDisplay(IsPointX = true, IsPointY = true, IsLineY = true, IsCircleAggregate = true)]
+        [GraphDisplay(IsLineX = true, IsCircleGroup = true)]
         public string ProgramNames { get; set; }                                                          //NCプログラム名
 
 
