@@ -53,6 +53,7 @@ namespace EvlaTix.KMV.Forms {
               // img(Bitmap) → MemoryStream(PNG)
               using(var ms = new MemoryStream()) {
                 img.Save(ms, ImageFormat.Png);
+                ms.Position = 0;
                 using(var pdf = new PdfDocument()) {
                   var pg = pdf.AddPage();
                   using(var xg = XGraphics.FromPdfPage(pg)) {
