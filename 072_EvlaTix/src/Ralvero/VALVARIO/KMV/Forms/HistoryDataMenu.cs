@@ -388,8 +388,7 @@ namespace EvlaTix.KMV.Forms
                 ProcessStart processStart = null;
                 var array = processStarts.ResultList;
                 // The loop relies on the search being sorted ascending by StartDate; if every
-                // start is before the change date nothing is chosen, even though the last start
-                // would contain it.
+                // start is before the change date the last start is chosen after the loop.
                 for (int i = 0; i < processStarts.Count; i++)
                 {
                     if (array[i].StartDate >= condition.Date)
@@ -400,6 +399,10 @@ namespace EvlaTix.KMV.Forms
                         processStart = array.ValueOrDefault(i - 1);
                         break;
                     }
+                }
+                if (null == processStart && array[processStarts.Count - 1].StartDate < condition.Date)
+                {
+                    processStart = array[processStarts.Count - 1];
                 }
                 if (null == processStart)
                 {
@@ -445,8 +448,8 @@ namespace EvlaTix.KMV.Forms
                     return;
                 }
 
-                // mc can be null here when the process end's machine is missing from AllMcs.
-                var mc = AllMcs.FirstOrDefault(x => x.McId == processEnd.McId);
+                // When the process end's machine is missing from AllMcs, McInfo is used instead.
+                var mc = AllMcs.FirstOrDefault(x => x.McId == processEnd.McId) ?? McInfo;
                 DisplayCutResult(mc, processEnd.StartDate);
             }
         }
@@ -817,11 +820,13 @@ namespace EvlaTix.KMV.Forms
                 Program.ThrowCancel();
             }
 
-            var form = new CraneInspectionResultForm(clm.Soruce);
-            // A non-OK close cancels, so the edited inspection is copied back into the row's
-            // source only when the user confirms.
-            form.ShowDialog().IfNotOkThenCancel();
-            clm.Soruce.CopyFrom(form.Insp);
+            using (var form = new CraneInspectionResultForm(clm.Soruce))
+            {
+                // A non-OK close cancels, so the edited inspection is copied back into the row's
+                // source only when the user confirms.
+                form.ShowDialog().IfNotOkThenCancel();
+                clm.Soruce.CopyFrom(form.Insp);
+            }
         }
 
         private void OutputCraneInspectionResultPdfFile()
