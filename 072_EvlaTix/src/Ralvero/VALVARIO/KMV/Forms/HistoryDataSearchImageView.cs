@@ -134,10 +134,9 @@ namespace EvlaTix.KMV.Forms {
 			}
 			// The views only ever hold clones, so disposing the previous set does not touch the
 			// displayed image.
-			JudgeImages.ClearAndDispose();
-			JudgeImages = dic;
-
 			this.InvokeIfRequired(() => {
+				JudgeImages.ClearAndDispose();
+				JudgeImages = dic;
 				var list = ImageJudgeFileTypeMixIn.GetAll().Where(x => x.ImageJudgeType() == columns.JudgeType).ToList();
 				cboJudgeType.Items.Set(list, x => x.Name());
 				cboJudgeType.SelectItem(GetSelectedFileType(columns.JudgeType));
@@ -146,6 +145,7 @@ namespace EvlaTix.KMV.Forms {
 		}
 		public void ResetImage() {
 			SelectedRow = null;
+			RefreshedRow = null;
 			JudgeImages.ClearAndDispose();
 			SetCaptireImage(null);
 			SetJudgeImage((Bitmap)null);
