@@ -225,6 +225,12 @@ namespace EvlaTix.KMV.LoadEqualizeFuncs
                 MCodes.RemoveAt(MCodes.LastIndex());
                 MCodes.RemoveAt(0);
             }
+
+            if (ModalF.Count > 2)
+            {
+                ModalF.RemoveAt(ModalF.LastIndex());
+                ModalF.RemoveAt(0);
+            }
         }
 
         public bool ValueEquals(int data1Index, int data2Index)
