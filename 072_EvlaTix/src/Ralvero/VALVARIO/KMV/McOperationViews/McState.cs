@@ -248,7 +248,9 @@ namespace EvlaTix.KMV.McOperationViews
 			MachineInfo = mcState.MachineInfo;
 			Image = mcState.Image;
 			No = mcState.No;
-			Update(mcState.McStateDetail, mcState.ElapsedTime);
+			if(mcState.McStateDetail != null) {
+				Update(mcState.McStateDetail, mcState.ElapsedTime);
+			}
 		}
 
 		/// <summary>
