@@ -106,12 +106,12 @@ namespace EvlaTix.KMV.Welder3D {
 			if(IsRunning) {
 				return false;
 			}
-			// Time is clamped, but the position sent below uses the unclamped argument.
+			// Time is clamped, and the position sent below uses the clamped value.
 			Time = time.ToBetween(TimeSpan.Zero, MaxTime);
 			//再生
 			if(Config.CommEnable) {
 				if(Skin.ExceptionResult(() => {
-						Bridavel.SendPosData(CutResultSeq.Mcs.Select(x => x.PathResult).ToList(), time);
+						Bridavel.SendPosData(CutResultSeq.Mcs.Select(x => x.PathResult).ToList(), Time);
 					}).Not()) {
 					Program.ShowErrMsgBoxAsync();
 					Config.CommEnable = false;
