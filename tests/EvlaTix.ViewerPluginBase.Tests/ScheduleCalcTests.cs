@@ -23,9 +23,10 @@ namespace EvlaTix.ViewerPluginBase.Tests
             public List<MachineInfo> GetTargetMcs() => SelectedMcs;
             public List<McStateDetail> CurrentMcState { get; } = new List<McStateDetail> { new McStateDetail { McId = "mc-1" } };
             public List<ProcessEnd> Ends { get; } = new List<ProcessEnd>();
+            public double StopMin { get; set; } = 5;
             public List<AggregateProcessStop> SearchAggregateProcessStop(SearchAggProcessStopArgs args) => new List<AggregateProcessStop>
             {
-                new AggregateProcessStop { McId = "mc-1", PrevMainPrgNo = "O0001", NextMainPrgNo = "O0001", StopTimeMedian = 5 },
+                new AggregateProcessStop { McId = "mc-1", PrevMainPrgNo = "O0001", NextMainPrgNo = "O0001", StopTimeMedian = StopMin },
                 new AggregateProcessStop { McId = "mc-1", PrevMainPrgNo = "", NextMainPrgNo = "O0001", StopTimeMedian = 120 },
             };
             public SearchResult<IProcessEnd> SearchDwhProcessEnd(IProcessEndSearchCondition condition, int limit, int offset)
@@ -57,6 +58,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // A stop of 5 minutes (the median of the stops between two processes) separates the slots
             Assert.All(slots.Skip(1).Zip(slots, (b, a) => (b.ProcessStart - a.ProcessEnd).TotalMinutes), x => Assert.Equal(5, x, 6));
             Assert.True(slots.Last().ProcessEnd > DateTime.Now.AddHours(2));
+        }
+
+        [Fact]
+        public void Ends_without_a_cycle_time_and_stops_of_no_length_give_no_slots_and_do_not_hang()
+        {
+            var screen = new Screen { StopMin = 0 };
+            screen.Ends.Add(End(DateTime.Now.AddMinutes(-30), "P-1", "OP10", 0));
+            var data = new ScheduleDbData(screen);
+            data.UpdateData(true);
+
+            var calc = System.Threading.Tasks.Task.Run(() => data.CalcSchedule("mc-1"));
+
+            Assert.True(calc.Wait(10000));
+            Assert.Empty(calc.Result);
         }
     }
 }

@@ -145,9 +145,14 @@ namespace EvlaTix.KMVL.CalcSchedules
 
             DateTime cStop = cBegin;
 
+            // A cycle that does not advance the timeline yields no schedule.
+            if(info.StopTime + info.ProcessTime <= 0)
+            {
+                return new List<ScheduleInfo>();
+            }
+
             // Steps back by whole cycles (stop plus process) until before the chart start, so
-            // generated slots stay in phase with the anchor. If both times are zero this loop
-            // never ends.
+            // generated slots stay in phase with the anchor.
             while(cStop > begin)
             {
                 cStop = cStop.AddMinutes(-info.StopTime);
