@@ -120,11 +120,16 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs.Seqs
             ShowMaxFeedWarning();
         }
 
+        private Font prgDgvFont;
+
         public void SetPgDgvFont()
         {
             // For example, a rate of 1.25 gives 15 pt.
-            dgvBasePrg.Font = new Font(ResString.FixFontName, 12 * ControlMixIn.ForcedFontSizeRate);
-            dgvSubPg.Font = new Font(ResString.FixFontName, 12 * ControlMixIn.ForcedFontSizeRate);
+            var oldFont = prgDgvFont;
+            prgDgvFont = new Font(ResString.FixFontName, 12 * ControlMixIn.ForcedFontSizeRate);
+            dgvBasePrg.Font = prgDgvFont;
+            dgvSubPg.Font = prgDgvFont;
+            oldFont?.Dispose();
         }
 
         protected override void DrawInner()
