@@ -80,8 +80,8 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
         public string LogStr()
         {
             return $"NonData={NonData} NonG01={NonG01} NonG01G73G81G83={NonG01G73G81G83} NonValidRpm={NonValidRpm} " +
-                $"HasNonXyzAxisInMachining={HasNonXyzAxisInMachining} HasNonXyzAxisInMachining={HasNonXyzAxisInMachining} HasNonXzAxisInLathe={HasNonXzAxisInLathe} " +
-                $"HasXAxisInLatheAndMPerMin={HasXAxisInLatheAndMPerMin}" +
+                $"Has2AxisInMachining={Has2AxisInMachining} HasNonXyzAxisInMachining={HasNonXyzAxisInMachining} HasNonXzAxisInLathe={HasNonXzAxisInLathe} " +
+                $"HasXAxisInLatheAndMPerMin={HasXAxisInLatheAndMPerMin} " +
                 $"HasCommandVariable={HasCommandVariable} VibrationFreqErr={VibrationFreqErr} HasToolCorrection={HasToolCorrection} " +
                 $"HasNotSupportFixedCycle={HasNotSupportFixedCycle} G73G81G83HasEmptyZR={G73G81G83HasEmptyZR} G73G81G83HasMultiBlock={G73G81G83HasMultiBlock} " +
                 $"NoValidSpan={NoValidSpan} FIsZero={FIsZero} SIsZero={SIsZero} XIsZero={XIsZero} OspT_NonSeqNoG1={OspT_NonSeqNoG1}";
