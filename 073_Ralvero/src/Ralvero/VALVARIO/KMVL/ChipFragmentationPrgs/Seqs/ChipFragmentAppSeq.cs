@@ -173,7 +173,7 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs.Seqs
         //------------------------------------------------------------------------------------------
 
         public override AutoTuneHistoryConfig AutoTuneHistoryConfig
-            => new AutoTuneHistoryConfig();
+            => Config.AutoTuneHistoryConfig;
 
         //------------------------------------------------------------------------------------------
 
