@@ -143,10 +143,13 @@ namespace GalleVio.Ai
 				ret.Add(x => x.ExcludeDelay);
 				ret.Add(x => x.SubFolderName, "");
 				ret.Add(x => x.ModelEvaluationValues, new List<double>());
-				// The default is taken from Status when the flow is built. Because Status is added
+				// The default is taken from Status when the flow reaches this key. Because Status is added
 				// earlier in the flow, an old record without this key gets 1 if it is already
 				// Completed and 0 otherwise.
-				ret.Add(x => x.CompletedCount, IsCompleted?1:0);
+				ret.AddAction(() =>
+				{
+					ret.Add(x => x.CompletedCount, IsCompleted?1:0);
+				});
 				ret.Add(x => x.LearningCount, 1);
 				ret.Add(x => x.ParamEvaluationValues, new List<double>());
 				ret.Add(x => x.RecreateDate);
