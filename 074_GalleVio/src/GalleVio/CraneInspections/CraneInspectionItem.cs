@@ -171,12 +171,12 @@ namespace GalleVio.CraneInspections
 				, "||5回、操作を行って直に止まること||"));
 
 			// 主集電装置
-			if (all)
-				items.Add(New("5C8D3C86-916C-43F1-B9DE-54622D9D86BD", null, "||構造||", "||コア.ピン等稼動部の摩耗||"
-					, "||摩耗なし||"));
-			// Kept in a variable because two items in this group both set it explicitly, one of
+			// Kept in a variable because several items in this group set it explicitly, one of
 			// them after an item that has a different sub-category.
 			string cl11 = "||主集電装置||";
+			if (all)
+				items.Add(New("5C8D3C86-916C-43F1-B9DE-54622D9D86BD", cl11, "||構造||", "||コア.ピン等稼動部の摩耗||"
+					, "||摩耗なし||"));
 			if (all)
 				items.Add(New("BC3AD83B-3039-444F-BB64-F77F55C089B1", cl11, "||コレクター||", "||ピン穴φの摩耗状態||"
 					, "||原寸φの30%以内||"));
