@@ -70,7 +70,7 @@ namespace GalleVio.FactoryComparison {
             var n = DateTime.Now;
             switch (this.AggregateType) {
                 case AggregateType.None: return default;
-                case AggregateType.Daily: return n;
+                case AggregateType.Daily: return n.Date;
                 case AggregateType.Weekly: return n.ToSunday();
                 case AggregateType.Monthly: return new DateTime(n.Year, n.Month, 1);
                 default: throw new ArgumentOutOfRangeException();
