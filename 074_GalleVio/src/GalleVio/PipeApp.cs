@@ -133,7 +133,11 @@ namespace GalleVio
             //デフォルトのフォントで高さを調べて設定
             int oldSize = 18;
             // Measures how tall "ABC" is in the forced font at size 9.
-            int preferredHeight = new System.Drawing.Font(ControlMixIn.ForcedFontName, 9).PreferredHeight("ABC");
+            int preferredHeight;
+            using (var measureFont = new System.Drawing.Font(ControlMixIn.ForcedFontName, 9))
+            {
+                preferredHeight = measureFont.PreferredHeight("ABC");
+            }
             // Scales the old 18-pixel height down by 0.8. For example, a preferred height of 20
             // gives 18/20*0.8 = 0.72.
             ControlMixIn.ForcedFontSizeRate = (oldSize / (float)preferredHeight * 0.8f).Round(2);
