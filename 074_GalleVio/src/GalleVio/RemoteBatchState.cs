@@ -71,9 +71,9 @@ namespace GalleVio {
             get {
                 // Once the batch is done, or has no items, the recorded EndDate is returned as is.
                 if (IsBusy == false) return EndDate;
-                // The estimate is the current time plus the average tact multiplied by ValueCount.
-                // For example, a 2 s tact with ValueCount 5 gives now + 10 s.
-                return DateTime.Now + TactTime.Multiply(ValueCount);
+                // The estimate is the current time plus the average tact multiplied by the remaining item count.
+                // For example, a 2 s tact with 5 items remaining gives now + 10 s.
+                return DateTime.Now + TactTime.Multiply(TotalCount - FinishCount);
             }
         }
     }
