@@ -120,11 +120,11 @@ namespace GalleVio
         /// <inheritdoc />
         public DriveInfo(System.IO.DriveInfo info)
         {
-            // TotalSize and TotalFreeSpace throw IOException when the drive is not ready, so this
-            // constructor fails for a drive such as an empty optical drive.
+            // TotalSize and TotalFreeSpace throw IOException when the drive is not ready, so they
+            // are read only for a ready drive and left at zero otherwise.
             this.IsReady = info.IsReady;
-            this.TotalByte = info.TotalSize;
-            this.FreeByte = info.TotalFreeSpace;
+            this.TotalByte = this.IsReady ? info.TotalSize : 0;
+            this.FreeByte = this.IsReady ? info.TotalFreeSpace : 0;
             this.DriveName = info.Name;
         }
 
