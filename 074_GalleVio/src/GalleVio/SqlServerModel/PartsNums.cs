@@ -249,7 +249,7 @@ namespace GalleVio.SqlServerModel
         {
             get
             {
-                return DataAttributeStr.Split(",".ToArray(), StringSplitOptions.RemoveEmptyEntries).Select(x=>x.ToInt()).ToList();
+                return DataAttributeStr?.Split(",".ToArray(), StringSplitOptions.RemoveEmptyEntries).Select(x=>x.ToInt()).ToList() ?? new List<int>();
             }
             set
             {
