@@ -64,6 +64,7 @@ namespace Ralvero.Valvario.KMC
                     // The 5-second wait is not checked, so a netsh that is still running is not
                     // treated as a failure.
                     process.WaitForExit(5000);
+                    if (process.HasExited && process.ExitCode != 0) throw new Exception($"netsh exited with code {process.ExitCode}");
                     process.Close();
                 })),
                 outputStr);
