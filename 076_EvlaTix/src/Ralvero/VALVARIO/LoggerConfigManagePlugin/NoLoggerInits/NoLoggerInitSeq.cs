@@ -218,7 +218,7 @@ namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
 				Program.ThrowException(ResStr(9));
 			}
 			// The existing machine strings are fetched once per import rather than once per row,
-			// and the list is not updated as rows are added.
+			// and each machine registered during the import is added to it.
 			var mcStrs = Program.Viewer.Service.GetMcInfos(true, false, false, false).ToList(x => x.McStr(","));
 			var res = new List<(MachineInfo mcInfo, bool ok, string err)>();
 			foreach (var mcInfo in mcInfos)
@@ -283,8 +283,7 @@ namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
 			}
 
 			// The duplicate check compares the comma-joined McStr of the row with those of
-			// machines already on the server, so two identical rows in one sheet both pass this
-			// check.
+			// machines already on the server and of machines added earlier in this import.
 			if (mcInfo.McStr(",").EqualsAny(mcStrs.ToArray()))
 			{
 				return (mcInfo, false, ResStr(16));
@@ -299,6 +298,7 @@ namespace EvlaTix.LoggerConfigManagePlugin.NoLoggerInits
 				// The machine is registered first; if this call throws, the config step is not
 				// attempted.
 				Program.Viewer.Service.AddMc(mcInfo.ToInfoKey());
+				mcStrs.Add(mcInfo.McStr(","));
 			}
 			catch
 			{
