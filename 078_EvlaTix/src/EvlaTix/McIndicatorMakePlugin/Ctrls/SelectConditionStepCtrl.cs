@@ -195,8 +195,8 @@ namespace EvlaTix.McIndicatorMakePlugin.Ctrls
             var mc = Seq.AccesableMcs.SelectItem(this, SearchConfig.McInfo);
             // A null result means nothing was picked, and nothing changes.
             if (mc == null) return;
-            // The grid and the single chosen run are cleared because they belong to the previous
-            // machine.
+            // The grid, the search result, the chosen subset and the single chosen run are cleared
+            // because they belong to the previous machine.
             ClearProcessList();
             SearchConfig.McInfo = mc;
             Seq.EditedConfig.McId = mc.McId;
@@ -206,6 +206,8 @@ namespace EvlaTix.McIndicatorMakePlugin.Ctrls
         private void ClearProcessList()
         {
             dgvProcessList.RowCount = 0;
+            SearchList = new();
+            SelectedProcessList = new();
             SelectedProcessStart = null;
             SetSelectedProcessStart(null);
         }
