@@ -133,7 +133,7 @@ namespace EvlaTix.McIndicatorMakePlugin.Ctrls
                         // alone; otherwise the whole TrendInfo must be equal.
                         int index = GraphItems.FindIndex(x => EditedConfig.TrendInfoIsDefault() ? x.TrendInfo.TrendType == EditedConfig.TrendType : x.TrendInfo.Equals(EditedConfig.TrendInfo));
                         // With no match (index -1) the first entry is selected.
-                        cboTargetData.SelectedIndex = Math.Max(index, 0);
+                        cboTargetData.SelectedIndex = GraphItems.Count == 0 ? -1 : Math.Max(index, 0);
                         
                         // データ計算範囲
                         bolCalcRange.Value = (EditedConfig.CalcRangeForProcessAll == CalcRangeForProcessAll.CalcInAll);
