@@ -121,6 +121,25 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void An_accident_recorded_at_a_time_of_day_is_shown_on_its_day_in_the_calendar()
+        {
+            // as the accident request records it: the time it was reported
+            File.AppendAllText(Path.Combine(DataDir, "mc_accidents.tsv"), "acc-009\tmc-001\tChuck jam\tJaw stuck\tChuck\t2026-12-15T14:30:00\tStarted\tB\tadmin@sample.example\t\t\t\t\tJPY\n");
+            List<string> day15 = null;
+            Play(OpenByMenu(), (Is<McMaintenanceHistoryPlanForm>(), f =>
+            {
+                Loaded(f);
+                Named<BoolBox>(f, "bbxDispleydData").Value = false;
+                var calendar = Named<DataGridView>(f, "dgvHistoryPlanCalendar");
+                WaitFor(() => calendar.Visible && calendar.ColumnCount == 31);
+                day15 = calendar.Rows.Cast<DataGridViewRow>().Select(x => x.Cells[14].Value?.ToString()).ToList();
+                f.Close();
+            }));
+
+            Assert.Contains("Chuck jam", day15);
+        }
+
+        [Fact]
         public void A_started_inspection_double_clicked_is_completed_stored_and_listed_completed()
         {
             string after = null;

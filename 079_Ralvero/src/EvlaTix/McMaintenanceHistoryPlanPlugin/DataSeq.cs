@@ -223,9 +223,9 @@ namespace EvlaTix.McMaintenanceHistoryPlanPlugin
 					if (CalendarData.TryGetValue(data.OccuredOrScheduledDate.ToFirstDayOfMonth(), out var maintenanceHistoyMonthCalendar).Not())
 					return;
 					
-					// The lookup matches the full date value against day keys, so only dates with
-					// no time-of-day part find a day; any other date is dropped from the calendar.
-					var displayDatas = maintenanceHistoyMonthCalendar.ValueOrDefault(data.OccuredOrScheduledDate);
+					// The lookup matches the date part against day keys, so any time-of-day part
+					// is ignored when finding the day.
+					var displayDatas = maintenanceHistoyMonthCalendar.ValueOrDefault(data.OccuredOrScheduledDate.Date);
 					if (displayDatas == null)
 					return;
 
