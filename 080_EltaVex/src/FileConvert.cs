@@ -628,7 +628,7 @@ namespace EltaVex
                     sw.WriteLine(addLIne);
                     foreach (PTXTData ptxt in PTXT)
                     {
-                        // Each row is the step number, 22 robot-one columns, then 76 fixed zeros
+                        // Each row is the step number, 22 robot-one columns, then 69 fixed zeros
                         // that fill the remaining named columns. If columns are added to the
                         // header, the zero count must change to match.
                         addLIne = ptxt.stepNo + tab
@@ -640,7 +640,11 @@ namespace EltaVex
                                 "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab +
                                 "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab +
                                 "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab +
-                                "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0";
+                                "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab +
+                                "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab +
+                                "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab +
+                                "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab +
+                                "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0" + tab + "0";
       
                         sw.WriteLine(addLIne);
                     }
