@@ -254,9 +254,9 @@ namespace RenreLor
                  // データの数を確保
                  JsonDefine.Tcount = rObject.data.count;
                  // Values per record; for example 60 values with count 10 give 6. Integer
-                 // division, so a count of 0 throws DivideByZeroException and any remainder is
-                 // dropped.
-                 JsonDefine.parCount = rObject.data.data.Count / JsonDefine.Tcount;
+                 // division, so any remainder is dropped; a count of 0 gives 0 and no
+                 // interpolated points are read.
+                 JsonDefine.parCount = JsonDefine.Tcount == 0 ? 0 : rObject.data.data.Count / JsonDefine.Tcount;
 
                  // 軸No(KEY)でソート
                 int[] hashKey, hashVal;
@@ -282,7 +282,7 @@ namespace RenreLor
                  {
                      // A record starts at offset + parCount * opCounter; with offset 2 and
                      // parCount 6 the starts are 2, 8, 14 and so on.
-                     if (counter2 == JsonDefine.offset + JsonDefine.parCount * opCounter)
+                     if (JsonDefine.Tcount > 0 && counter2 == JsonDefine.offset + JsonDefine.parCount * opCounter)
                      {
                          JsonData.Add(new LanmevelJSONData());
                          foreach (KeyValuePair<int, int> o in sortedAxisDef)

@@ -43,4 +43,14 @@ public class JSONParseTests
         Assert.Equal(21, points[1].axisDic[0]);
         Assert.Equal(31, points[3].axisDic[1]);
     }
+
+    [Fact]
+    public void GetAllPointReadsATeachingPointWithoutInterpolatedPoints()
+    {
+        var path = Path.GetTempFileName();
+        File.WriteAllText(path, @"[{""description"":""TP4"",""statevalues"":[{""dof"":2,""values"":[5.0,6.0]}],""data"":{""count"":0,""data"":[]},
+  ""groups"":[{""type"":""joint_values"",""offset"":0,""dof"":2,""joint_indices"":[0,1]}]}]");
+        var point = Assert.Single(new JSONParse().getAllPoint(path));
+        Assert.Equal((4, 6.0), (point.stepNo, point.axisDic[1]));
+    }
 }
