@@ -104,7 +104,7 @@ namespace EvlaTix.Parts3DDatabase.Forms
                 return;
 
             //既にあれば確認
-            if (Directory.GetDirectories(folder).Any(x => SelectedDlDataList.Any(y => y.FilePath.EqualsIgnoreCase(Path.GetFileName(x)))))
+            if (Directory.GetFiles(folder).Any(x => SelectedDlDataList.Any(y => Path.GetFileName(y.FilePath).EqualsIgnoreCase(Path.GetFileName(x)))))
                 if (MsgBox.Show(ResStr(5), ResStr(6), MsgBoxButtons.YesNo).IsNotOk())
                     return;
 
