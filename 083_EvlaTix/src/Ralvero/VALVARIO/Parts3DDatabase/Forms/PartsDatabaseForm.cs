@@ -607,16 +607,24 @@ namespace EvlaTix.Parts3DDatabase.Forms
                 frm.BarStyle = ProgressFormBarStyle.Marquee;
             });
 
-            if (!PreviewFileList.ContainsKey(SelectedFileName.Value))
+            try
             {
-                List<ServerFileReadData2> newData = Program.Viewer.Service.Download3DDataFiles(SelectedFileName.Value.PartsNum, new List<string>() { SelectedFileName.Value.FileName });
-                ServerFileReadData2 file = newData[0];
+                if (!PreviewFileList.ContainsKey(SelectedFileName.Value))
+                {
+                    List<ServerFileReadData2> newData = Program.Viewer.Service.Download3DDataFiles(SelectedFileName.Value.PartsNum, new List<string>() { SelectedFileName.Value.FileName });
+                    ServerFileReadData2 file = newData[0];
 
-                string tempPath = Parts3D.Temp3DFilePath(file.File.Extension).FullName;
+                    string tempPath = Parts3D.Temp3DFilePath(file.File.Extension).FullName;
 
-                Parts3DEntitySource src = Parts3DInfo.FileToEntitySource(file, tempPath);
+                    Parts3DEntitySource src = Parts3DInfo.FileToEntitySource(file, tempPath);
 
-                PreviewFileList.Add(SelectedFileName.Value, src);
+                    PreviewFileList.Add(SelectedFileName.Value, src);
+                }
+            }
+            catch
+            {
+                ProgressAsync?.Cancel();
+                throw;
             }
 
             Parts3DEntitySource source = PreviewFileList[SelectedFileName.Value];
