@@ -41,8 +41,9 @@ namespace EvlaTix.ProductionPlanPlugin
 					plans.Config.McId = refs.McId.Cell.GetValue("");
 					plans.Sum.Comment = refs.SumComment.Cell.GetValue("");
 					// The first day header is stored as an OLE Automation date number; an empty
-					// cell reads as 0.0, which yields a default date and aborts the import.
-					plans.Config.DateMin = DateTime.FromOADate(refs.DaySumDate.Cell.GetValue(0.0));
+					// cell reads as 0.0, which is mapped to a default date and aborts the import.
+					var firstDayOADate = refs.DaySumDate.Cell.GetValue(0.0);
+					plans.Config.DateMin = firstDayOADate == 0.0 ? default(DateTime) : DateTime.FromOADate(firstDayOADate);
 					if (plans.Config.DateMin.IsDefault())
 					{
 						Program.ThrowException(ResStr(2));
