@@ -100,6 +100,7 @@ namespace EvlaTix.RemoteCameraPlugin.AiAlarms
 			var key=Config.AreaRect.ToString();
 			if (key!=SmallImagesKey)
 			{
+				SmallImages.Values.ToList().ClearAndDispose();
 				SmallImages.Clear();
 				SmallImagesKey=key;
 			}
@@ -140,12 +141,13 @@ namespace EvlaTix.RemoteCameraPlugin.AiAlarms
 				}
 				// The larger side decides the factor: 800 gives 1, 1601 gives 4, 3201 gives 8.
 				var size=(image.Width, image.Height).Max();
+				var before=Config.SizeAttenuation;
 				Config.SizeAttenuation=size.Switch<int>()
 				.Case(x => x<=800,1)
 				.Case(x => x<=1600,2)
 				.Case(x => x<=3200,4)
 				.Default(8);
-				Program.AddLog(this.Method(),new { Before=Config.SizeAttenuation, After=size }.GetDump());
+				Program.AddLog(this.Method(),new { Before=before, After=Config.SizeAttenuation }.GetDump());
 			}
 		}
 		static string ResStr(int no)=> ViewerPlugin.ResStr.Get(nameof(AiAlarmEditSeq),no);
