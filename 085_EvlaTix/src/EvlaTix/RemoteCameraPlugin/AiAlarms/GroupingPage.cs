@@ -272,6 +272,8 @@ namespace EvlaTix.RemoteCameraPlugin.AiAlarms
             frame.Color = Color.Orange;
 
             form.ShowDialog();
+            form.Dispose();
+            image?.Dispose();
         }
 
         /// <summary>
