@@ -239,9 +239,9 @@ namespace EvlaTix.RemoteCameraPlugin.AiAlarms
 
             var photo = grid.Rows[e.RowIndex].TagOrDefault<Photo>().IfNullThenCancel();
 
-            var image = RefreshImage(photo.Id);
-
-            new ImageForm { Image = image }.ShowDialog();
+            using (var image = RefreshImage(photo.Id))
+            using (var form = new ImageForm { Image = image })
+                form.ShowDialog();
         }
         #endregion
 
