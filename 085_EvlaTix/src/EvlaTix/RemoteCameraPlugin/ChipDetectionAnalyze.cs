@@ -39,6 +39,7 @@ namespace EvlaTix.RemoteCameraPlugin {
         // Collections before and after free large native image buffers that each run allocates.
         GC.Collect();
         var seq = NewSeq(editSeq);
+        try {
         if(Program.Viewer.Config.DeveloperDebug) {
           // In developer debug mode the intermediate task results are kept for inspection.
           seq.CanDisposeWastedTasks = false;
@@ -62,7 +63,9 @@ namespace EvlaTix.RemoteCameraPlugin {
         editSeq.Config.BaseEdgeCounts = result.GetObjects<int>("Output.BaseEdgeCount#")
         .ToList(x => x.Value);
 
-        seq.Result.Dispose();
+        } finally {
+          seq.Result.Dispose();
+        }
         GC.Collect();
       });
     }
@@ -96,6 +99,7 @@ namespace EvlaTix.RemoteCameraPlugin {
       seq.Config.GetTask<IAResultCreateTaskConfig>("Input").Enabled = false;
       // A sequence whose config does not check out throws before anything runs.
       if(seq.Config.Check(out var message, seq.Result).Not()) {
+        seq.Result.Dispose();
         throw new Exception(message);
       }
       return seq;
