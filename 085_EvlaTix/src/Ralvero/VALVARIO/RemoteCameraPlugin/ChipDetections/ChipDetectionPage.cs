@@ -62,7 +62,7 @@ namespace EvlaTix.RemoteCameraPlugin.ChipDetections {
 			new EditorFlow<ChipDetectionEditSeq>(Seq)
 
 			.AddConfigToCtl(() => {
-				lblEdgeThreshold.Text = $"{Config.EdgeThreshold2}, {Config.EdgeThreshold1}";
+				lblEdgeThreshold.Text = $"{Config.EdgeThreshold1}, {Config.EdgeThreshold2}";
 				EdgeThresholdTrackBar.SetRange(Config.EdgeThresholdRange);
 				EdgeThresholdTrackBar.First.Value = Config.EdgeThreshold1;
 				EdgeThresholdTrackBar.Second.Value = Config.EdgeThreshold2;
