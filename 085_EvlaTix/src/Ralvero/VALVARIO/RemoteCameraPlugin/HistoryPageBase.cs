@@ -336,11 +336,12 @@ namespace EvlaTix.RemoteCameraPlugin
             var image = RefreshImage();
 
             // The base RefreshImage returns null, so the dialog shows no image unless a derived
-            // page overrides it.
-            new ImageForm
+            // page overrides it. The image is the sequence's cached one, so only the form is disposed.
+            using (var form = new ImageForm
             {
                 Image = image,
-            }.ShowDialog();
+            })
+                form.ShowDialog();
         }
         #endregion
 
