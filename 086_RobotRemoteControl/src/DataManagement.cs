@@ -182,12 +182,16 @@ namespace RobotRemoteControl
         {
             lock (RouteLockObject)
             {
-                // datanum must be within 0 to Count - 1 or ArgumentOutOfRangeException is thrown;
-                // no range check is done here.
+                // A datanum at or past Count means no more data; false is returned.
+                if (datanum >= RouteFileReadDatas.Count)
+                {
+                    routedata = null;
+                    return false;
+                }
                 routedata = RouteFileReadDatas[datanum];
             }
 
-            // Returns true on every path that does not throw.
+            // Returns true when data was found.
             return true;
         }
         #endregion メソッド
