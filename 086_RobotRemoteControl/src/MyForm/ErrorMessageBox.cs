@@ -56,6 +56,9 @@ namespace RobotRemoteControl.MyForm
         [DllImport("shell32.dll")]
         private static extern int SHGetStockIconInfo(uint siid, uint uFlags, ref SHSTOCKICONINFO sii);
 
+        [DllImport("user32.dll")]
+        private static extern bool DestroyIcon(nint hIcon);
+
         public ErrorMessageBox()
         {
             InitializeComponent();
@@ -63,7 +66,11 @@ namespace RobotRemoteControl.MyForm
 
         private void ErrorMessageBox_Shown(object sender, EventArgs e)
         {
-            Bitmap image = GetShieldIcon(false).ToBitmap();
+            Bitmap image;
+            using (Icon icon = GetShieldIcon(false))
+            {
+                image = icon.ToBitmap();
+            }
             pictureBoxErrorIcon.Image = image;
             ErrorMsgBoxCount++;
         }
@@ -85,7 +92,13 @@ namespace RobotRemoteControl.MyForm
             {
                 return SystemIcons.Error;   // no shell32 (Mono)
             }
-            return Icon.FromHandle(psii.hIcon);
+            Icon icon;
+            using (Icon stockIcon = Icon.FromHandle(psii.hIcon))
+            {
+                icon = (Icon)stockIcon.Clone();
+            }
+            DestroyIcon(psii.hIcon);
+            return icon;
         }
 
         private void buttonOK_Click(object sender, EventArgs e)
