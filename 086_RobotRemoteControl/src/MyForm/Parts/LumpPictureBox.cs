@@ -154,6 +154,7 @@ namespace RobotRemoteControl.MyForm.Parts
             GraphicsPath graphicsPath = new GraphicsPath();
             // Inset by one pixel inside the region so the fill edge is not cut off by the clip.
             graphicsPath.AddEllipse(1, 1, Size.Width - 1, Size.Height - 1);
+            _BodyPath?.Dispose();
             _BodyPath = graphicsPath;
         }
 
