@@ -239,6 +239,7 @@ namespace RobotRemoteControl.MyForm.Parts
                 if (_BezelWidth != value)
                 {
                     _BezelWidth = value;
+                    UpdateBodyPath();
                     Invalidate();
                 }
             }
@@ -549,6 +550,7 @@ namespace RobotRemoteControl.MyForm.Parts
                 pe.Graphics.Clip = r;
                 pe.Graphics.DrawImage(Image, destRect);
                 pe.Graphics.Clip = rr;
+                rr.Dispose();
             }
         }
 
@@ -634,19 +636,22 @@ namespace RobotRemoteControl.MyForm.Parts
         {
             // BezelBodyPathを更新
             GraphicsPath path = new GraphicsPath();
-            // When the bezel arcs cannot be built, the method returns early. Neither path is
-            // reassigned, and the body path becomes null only when the draw rectangle is empty.
+            // When the bezel arcs cannot be built, a plain rectangle is used instead, and the
+            // body path becomes null only when the draw rectangle is empty.
             RectangleF[] rects = GetBezelBodyArcRects();
             if (rects == null)
             {
                 RectangleF drawR = GetDrawRect();
                 if (drawR.IsEmpty)
                 {
+                    path.Dispose();
+                    if (_BodyPath != null) _BodyPath.Dispose();
                     _BodyPath = null;
                     return;
                 }
-                path.AddRectangle(drawR);
-                return;
+                path.AddRectangle(GetDrawBezelRect());
+                if (_BezelBodyPath != null) _BezelBodyPath.Dispose();
+                _BezelBodyPath = path;
             }
             else
             {
@@ -658,6 +663,7 @@ namespace RobotRemoteControl.MyForm.Parts
                     startAngle += sweepAngle;
                 }
                 path.CloseFigure();
+                if (_BezelBodyPath != null) _BezelBodyPath.Dispose();
                 _BezelBodyPath = path;
             }
 
@@ -666,6 +672,13 @@ namespace RobotRemoteControl.MyForm.Parts
             // The body uses the same ratios as the bezel but on the smaller rectangle inside the
             // bezel width.
             rects = GetBodyArtsRects();
+            if (rects == null)
+            {
+                RectangleF bodyR = GetDrawRect();
+                if (!bodyR.IsEmpty)
+                    path.AddRectangle(bodyR);
+                rects = new RectangleF[0];
+            }
             float stAngle = 180;
             float swAngle = 90f;
             for (int i = 0; i < rects.Length; i++)
@@ -674,6 +687,7 @@ namespace RobotRemoteControl.MyForm.Parts
                 stAngle += swAngle;
             }
             path.CloseFigure();
+            if (_BodyPath != null) _BodyPath.Dispose();
             _BodyPath = path;
 
             // TextRectangleを更新
@@ -868,14 +882,14 @@ namespace RobotRemoteControl.MyForm.Parts
                 // Whatever is left after the last break becomes the final line, even when empty.
                 sb.Append(nrunsb.ToString());
                 TextFormatFlags tf = ToTextFormatFlags(this.TextAlign);
-            TextRenderer.DrawText(graphics, sb.ToString(), this.Font, _TextRectangle, this.ForeColor, tf);
+            TextRenderer.DrawText(graphics, sb.ToString(), this.Font, _TextRectangle, _DrawingForeColor, tf);
             }
             else
             {
                 sb = new StringBuilder(this.Text);
                 // With the ellipsis option, alignment is always centred and TextAlign is ignored.
                 TextFormatFlags tf = TextFormatFlags.EndEllipsis | TextFormatFlags.HorizontalCenter | TextFormatFlags.ModifyString | TextFormatFlags.VerticalCenter;
-            TextRenderer.DrawText(graphics, sb.ToString(), this.Font, _TextRectangle, this.ForeColor, tf);
+            TextRenderer.DrawText(graphics, sb.ToString(), this.Font, _TextRectangle, _DrawingForeColor, tf);
             }
         }
 
@@ -920,11 +934,18 @@ namespace RobotRemoteControl.MyForm.Parts
 
         protected override void Dispose(bool disposing)
         {
-            // Only the designer container is disposed here. The cached paths and the region are
-            // left to the base class and the finaliser.
+            // The designer container and the cached paths are disposed here. The region is
+            // left to the base class.
             if (disposing && (components != null))
             {
                 components.Dispose();
+            }
+            if (disposing)
+            {
+                if (_BodyPath != null) _BodyPath.Dispose();
+                if (_BezelBodyPath != null) _BezelBodyPath.Dispose();
+                _BodyPath = null;
+                _BezelBodyPath = null;
             }
             base.Dispose(disposing);
         }
