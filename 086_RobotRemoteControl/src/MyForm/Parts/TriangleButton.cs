@@ -29,6 +29,9 @@ namespace RobotRemoteControl.MyForm.Parts
 
         private System.Drawing.Drawing2D.GraphicsPath _BezelBodyPath;
 
+        private Size _RegionSize = Size.Empty;
+        private Direction? _RegionDirection;
+
         private System.ComponentModel.IContainer components;
         #endregion Variables
         #region Properties
@@ -271,8 +274,8 @@ namespace RobotRemoteControl.MyForm.Parts
             pe.Graphics.SmoothingMode = System.Drawing.Drawing2D.SmoothingMode.HighQuality;
             pe.Graphics.PixelOffsetMode = System.Drawing.Drawing2D.PixelOffsetMode.HighQuality;
 
-            // The region and both paths are rebuilt on every paint. Direction, Pad and size
-            // changes therefore show up without any extra hook.
+            // Both paths are rebuilt on every paint, and the region whenever size or direction
+            // has changed. Direction, Pad and size changes therefore show up without any extra hook.
             UpdateRegion();
             UpdateBodyPath();
             UpdateBezelBodyPath();
@@ -309,6 +312,7 @@ namespace RobotRemoteControl.MyForm.Parts
 
         private void UpdateRegion()
         {
+            if (this.Region != null && _RegionSize == this.Size && _RegionDirection == _TriangleDirectionVal) return;
             using (System.Drawing.Drawing2D.GraphicsPath p = new System.Drawing.Drawing2D.GraphicsPath())
             {
                 Point Pt1 = new Point(0, 0), Pt2 = new Point(0, 0), Pt3 = new Point(0, 0);
@@ -343,6 +347,8 @@ namespace RobotRemoteControl.MyForm.Parts
                 // The region clips both painting and hit-testing to the triangle. Clicks in the
                 // cut-off corners of the bounding box do not reach the button.
                 this.Region = new Region(p);
+                _RegionSize = this.Size;
+                _RegionDirection = _TriangleDirectionVal;
             }
         }
         private void UpdateBezelBodyPath()
@@ -380,6 +386,7 @@ namespace RobotRemoteControl.MyForm.Parts
 
             p.AddPolygon(new Point[] { Pt1, Pt2, Pt3 });
 
+            _BezelBodyPath?.Dispose();
             _BezelBodyPath = p;
         }
 
@@ -420,6 +427,7 @@ namespace RobotRemoteControl.MyForm.Parts
 
             p.AddPolygon(new Point[] { Pt1, Pt2, Pt3 });
 
+            _BodyPath?.Dispose();
             _BodyPath = p;
         }
 
@@ -480,6 +488,11 @@ namespace RobotRemoteControl.MyForm.Parts
             if (disposing && (components != null))
             {
                 components.Dispose();
+            }
+            if (disposing)
+            {
+                _BodyPath?.Dispose();
+                _BezelBodyPath?.Dispose();
             }
             base.Dispose(disposing);
         }
