@@ -21,7 +21,8 @@ namespace RobotRemoteControl
                 //コマンドライン引数取得
                 var args = Environment.GetCommandLineArgs()
                                       .Select(arg => arg.Split('=')).Where(s => s.Length == 2)
-                                      .ToDictionary(v => v[0].ToLower(), v => v[1]);
+                                      .GroupBy(v => v[0].ToLower())
+                                      .ToDictionary(g => g.Key, g => g.Last()[1]);
                 if (args.ContainsKey("-lang"))
                 {
                     //言語指定 en, ja
@@ -73,8 +74,12 @@ namespace RobotRemoteControl
                 c.ReleaseMutex();
                 c.Close();
             }
-            catch (Exception)
+            catch (Exception ex)
             {
+                MessageBox.Show(ex.ToString(),
+                                "Error",
+                                MessageBoxButtons.OK,
+                                MessageBoxIcon.Error);
             }
         }
     }
