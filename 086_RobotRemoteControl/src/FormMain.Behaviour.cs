@@ -61,8 +61,8 @@ namespace RobotRemoteControl
 
         /// <summary>送信スレッドを起こすセマフォ (named "semaphore{ExecuteNum}", opened by SocketCommunication)</summary>
         public static Semaphore SemaphoreSendData;
-        /// <summary>The form's own handle of the send semaphore: the sending thread re-opens
-        /// SemaphoreSendData by name on each turn, which leaves that field null for a moment.</summary>
+        /// <summary>The form's own handle of the send semaphore: the sending thread opens
+        /// SemaphoreSendData by name only while that field is null.</summary>
         private static Semaphore ownSendSemaphore;
         #endregion
 

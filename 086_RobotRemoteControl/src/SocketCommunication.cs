@@ -181,7 +181,7 @@ namespace RobotRemoteControl
             {
                 try
                 {
-                    if (Semaphore.TryOpenExisting(string.Format("semaphore{0}", Common.ExecuteNum), out SemaphoreSendData))
+                    if ((SemaphoreSendData != null) || Semaphore.TryOpenExisting(string.Format("semaphore{0}", Common.ExecuteNum), out SemaphoreSendData))
                     {
                         SemaphoreSendData.WaitOne();
 
