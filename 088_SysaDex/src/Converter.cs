@@ -74,7 +74,7 @@ namespace SysaDex
 			//出力フォルダ情報
 			OutputFullpath               = Path.GetFullPath(Config.OutputFolder);
 			//プロジェクト名
-			ProjName                     = Path.GetFileName(OutputFullpath);
+			ProjName                     = Path.GetFileName(OutputFullpath.TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar));
 
             //ITL設定の読込
             ITLSettingInfo               = ITLSettingReader.ReadSetting(Config);
