@@ -27,6 +27,7 @@ namespace SysaDex
 
         public void WriteITLFile()
         {
+            System.IO.StreamWriter sw = null;
             try
             {
                 // Difference in degrees-or-units of PositionerAngle X or Y above this value forces
@@ -34,7 +35,6 @@ namespace SysaDex
                 // 10.6 does not.
                 double uvChangeThreshold = Config.UVChangeThreshold;
 
-                System.IO.StreamWriter sw = null;
 
                 System.Text.UTF8Encoding UTF8EncodingNoBOM = new System.Text.UTF8Encoding(false);
                 // Output is UTF-8 without a byte order mark, and an existing file is overwritten.
@@ -133,12 +133,19 @@ namespace SysaDex
                     }
                 }
 
-                // If an exception is thrown before this line the writer is not closed.
+                // If an exception is thrown before this line the writer is closed in the finally block.
                 sw.Close();
             }
             catch (Exception exception)
             {
                 throw;
+            }
+            finally
+            {
+                if (sw != null)
+                {
+                    sw.Close();
+                }
             }
         }
 	}
