@@ -24,15 +24,17 @@ namespace SysaDex
             List<string> lines = new List<string>();
             try
             {
-                var sr = new System.IO.StreamReader( path, System.Text.Encoding.GetEncoding( Consts.ModelFileEncoding ) );
-                while ( sr.Peek() > -1 )
+                using ( var sr = new System.IO.StreamReader( path, System.Text.Encoding.GetEncoding( Consts.ModelFileEncoding ) ) )
                 {
-                    var line = sr.ReadLine();
-                    // Trim returns a new string, so the line is stored with its whitespace.
-                    line.Trim();
-                    lines.Add( line );
+                    while ( sr.Peek() > -1 )
+                    {
+                        var line = sr.ReadLine();
+                        // Trim returns a new string, so the line is stored with its whitespace.
+                        line.Trim();
+                        lines.Add( line );
+                    }
+                    sr.Close();
                 }
-                sr.Close();
             }
             catch ( Exception )
             {
