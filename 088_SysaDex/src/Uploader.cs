@@ -125,7 +125,7 @@ namespace SysaDex
 
                 HttpWebRequest request = CreateHttpWebRequest(url);
                 request.Method = "PUT";
-                using (FileStream stream = new FileStream(localFolder + Path.DirectorySeparatorChar + fileName, FileMode.Open)) {
+                using (FileStream stream = new FileStream(localFolder + Path.DirectorySeparatorChar + fileName, FileMode.Open, FileAccess.Read)) {
                     // ContentLength must be set before GetRequestStream, otherwise the request
                     // cannot send the body with a known length.
                     request.ContentLength = stream.Length;
