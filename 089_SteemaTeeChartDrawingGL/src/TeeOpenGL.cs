@@ -109,8 +109,9 @@ namespace Steema.TeeChart.Drawing.GL
 						graphicsGL.BufferStyle = BufferStyle.AnyBitmap;
 					}
 					chart.Graphics3D = graphicsGL;
-					// This subscribes again on every activation while the same GraphicsGL is
-					// reused, so toggling Active repeatedly adds duplicate CanvasInit handlers.
+					// Any earlier subscription is removed first, so reusing the same GraphicsGL
+					// on repeated activations never adds duplicate CanvasInit handlers.
+					graphicsGL.Init-= new EventHandler(CanvasInit);
 					graphicsGL.Init+= new EventHandler(CanvasInit);
 					// Perspective projection is forced, since orthogonal mode is switched off
 					// whenever GL is active.
@@ -220,6 +221,8 @@ namespace Steema.TeeChart.Drawing.GL
 			this.chart = c;
 			if(chart == null)
 			{
+				if(graphicsGL != null)
+					graphicsGL.Init -= new EventHandler(CanvasInit);
 			    this.graphicsGL = null;
 				return;
 			}
@@ -360,7 +363,8 @@ namespace Steema.TeeChart.Drawing.GL
 					{
 						graphicsGL.FontOutlines = value;
 						graphicsGL.DeleteFonts();
-						((Control)this.Chart).Invalidate();
+						if(chart != null)
+							chart.Invalidate();
 					}
 				}
 			}
@@ -377,7 +381,7 @@ namespace Steema.TeeChart.Drawing.GL
 				{
 					graphicsGL.fontExtrusion = value;
 					graphicsGL.DeleteFonts();
-					((Control)this.Chart).Invalidate();
+					chart.Invalidate();
 				}
 			}
 		}
