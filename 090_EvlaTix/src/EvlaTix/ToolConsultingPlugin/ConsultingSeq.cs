@@ -805,10 +805,7 @@ namespace EvlaTix.ToolConsultingPlugin
 					FileId = fileInfo.Id 
 				});
 
-				Skin.ExceptionIgnore(() =>
-				{
-					file.WriteAllBytes(bytes);
-				});
+				file.WriteAllBytes(bytes);
 
 				Process.Start(file.FullName);
 			});
