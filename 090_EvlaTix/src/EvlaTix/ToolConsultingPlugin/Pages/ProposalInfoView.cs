@@ -261,7 +261,7 @@ namespace EvlaTix.ToolConsultingPlugin.Pages
             if (ShowSinglePageForm(x => new ProposalPage(x, Current))) return;
             // Rows 0–4 and 5–6 match the summary and file spans set up in Init, so any cell of a
             // span triggers its action.
-            if (e.ColumnIndex == 1 && e.RowIndex.IsBetween(0, 4)) MsgBox.Show(ProposalGrid[e].Value.ToString());
+            if (e.ColumnIndex == 1 && e.RowIndex.IsBetween(0, 4)) MsgBox.Show(ProposalGrid[e].Value?.ToString());
             if (e.ColumnIndex == 1 && e.RowIndex.IsBetween(5, 6)) Seq.OpenFile(Proposal.Files);
         }
 

@@ -220,7 +220,7 @@ namespace EvlaTix.ToolConsultingPlugin.Pages
             {
                 // The comment value sits in the first cell of the span, whichever spanned row was
                 // clicked.
-                MsgBox.Show(grid[e].GetSpanCells().FirstOrDefault()?.Value.ToString());
+                MsgBox.Show(grid[e].GetSpanCells().FirstOrDefault()?.Value?.ToString());
             }
 
             // ファイルを開く
