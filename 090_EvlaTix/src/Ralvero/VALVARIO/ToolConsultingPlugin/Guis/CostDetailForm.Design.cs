@@ -1611,7 +1611,7 @@ namespace EvlaTix.ToolConsultingPlugin.Guis
             this.label30.Name = "label30";
             this.label30.Size = new System.Drawing.Size(79, 13);
             this.label30.TabIndex = 45;
-            this.label30.Text = "[JPY/year]";
+            this.label30.Text = "[JPY/part]";
             this.label30.TextAlign = System.Drawing.ContentAlignment.MiddleLeft;
             this.pnlTotalToolCostPerWorkpice.SetVerticalDock(this.label30, Ralvero.Common.UI.LinerPanelVerticalDock.Center);
             // 
