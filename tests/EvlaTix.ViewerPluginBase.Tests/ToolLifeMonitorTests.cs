@@ -278,5 +278,15 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Empty(Server.Service.GetToolLifeResetList(new List<string> { "mc-001" }));
         }
 
+        [Fact]
+        public void Showing_the_tools_in_use_leaves_a_machine_of_no_known_state_empty_with_its_reason()
+        {
+            var states = Path.Combine(Server.DataDir, "mc_states.csv");
+            File.WriteAllLines(states, File.ReadAllLines(states).Where(x => !x.StartsWith("mc-002")));
+            var form = Show(() => new ViewerPlugin().GetMenuItems().Single().Action());
+            Ctl<Ralvero.Common.UI.BoolBox>(form, "bolDisplayTool").Value = false;
+            Assert.Empty(Lives(form)[1].Tools);
+            Assert.Contains(ViewerPlugin.ResStr.Get(nameof(MonitorForm), 49), Ctl<DataGridView>(form, "dgv").Rows[1].Cells.Cast<DataGridViewCell>().Select(x => x.Value));
+        }
     }
 }

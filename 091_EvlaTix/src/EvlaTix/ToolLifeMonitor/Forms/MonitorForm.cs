@@ -239,6 +239,7 @@ internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
     private void dgv_CellDoubleClick(object sender, DataGridViewCellEventArgs e) {
         // 国～工程を対象外に
         if (InfoColumns.Any(x => x.Index == e.ColumnIndex)) return;
+        if (e.RowIndex < 0) return;
         if (Seq.ToolLifeResetEnabled.Not()) return;
         var targetLife = dgv[e.ColumnIndex, e.RowIndex].TagOrDefault<ToolLife>();
         // Cleared cells have no tag, so blank cells open no menu.
@@ -363,7 +364,7 @@ internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
             foreach (var (key, value) in CurrentDgvData) {
                 work[key] = [];
                 var mcDetail = Seq.CurrentMcState.Find(x => x.McId == key.McInfo.McId);//キー指定なのでFirst/Singleの挙動違いは無視
-                var infos = GetProcessToolInfo(mcDetail);
+                var infos = mcDetail is null ? null : GetProcessToolInfo(mcDetail);
                 if (infos is not null) {
                     // Keeps only tools listed as used by the machine's current or last process.
                     work[key] = value.Where(x => infos.UsedToolsList.Contains(x.ToolNo)).ToList();
@@ -494,7 +495,8 @@ internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
     /// <summary>
     /// Colours a bar red when the value has reached the change threshold and yellow when it has
     /// reached the pre-change threshold. The change threshold is tested first, so it wins when both
-    /// match. Example: percent thresholds 10 and 30 give 25 → yellow and 8 → red.
+    /// match. Percent is the life used, so thresholds 80 and 70 give 75 → yellow and 93 → red; other
+    /// types are the life remaining, reached at or under the threshold.
     /// </summary>
     internal static Color LifeToColor(double life, LifeValueType type, ToolChangeValueType toolLifeType, GraphThreshold graphThreshold) {
         var th = graphThreshold.ChangeThreshold;
@@ -713,7 +715,7 @@ internal partial class MonitorForm : MdiChildFormBase, IDashboardApp {
                     cell.IsMultiLineText = true;
                     // Tools with a pending reset request for this machine get the reset text
                     // colour.
-                    if (resetTools.FirstOrDefault(x => x.ToolNo == lifeInfo.ToolNo) is not null) {
+                    if (resetTools.FirstOrDefault(x => x.PathNo == lifeInfo.PathNo && x.ToolNo == lifeInfo.ToolNo) is not null) {
                         cell.Style.SetForeColors(ResetColor);
                     }
                 }
