@@ -208,13 +208,12 @@ namespace EvlaTix.ToolLifeMonitor
             {
                 this.CurrentMcState = Program.Viewer.Service.GetMcStateDetailList(this.Config.SelectedMcs);
                 this.CurrentToolLifeList = Program.Viewer.Service.GetToolLifeList(this.Config.SelectedMcs);
-                // Trimming happens before the filter below, so machines over the limit are cut by
-                // LifePercent first and entries with a zero configured life can then shrink them
-                // further.
-                this.ResizeToolLifeList();
-
                 // Entries whose displayed configured life is zero or negative are not shown.
                 this.CurrentToolLifeList = this.CurrentToolLifeList.Where(x => x.DisplayConfigLifeValue > 0).ToList();
+
+                // Trimming happens after the filter above, so machines over the limit are cut by
+                // LifePercent among the shown entries only.
+                this.ResizeToolLifeList();
                 this.CurrentToolLifeResetList = Program.Viewer.Service.GetToolLifeResetList(this.Config.SelectedMcs);
 
                 // Runs after the state refresh above; machines not currently running a program
@@ -498,12 +497,12 @@ namespace EvlaTix.ToolLifeMonitor
 
                 if (form.IsTimeLimitEnabled)
                 {
-                    this.ToolLifeResetDisableWork = new AsyncWork();
-                    this.ToolLifeResetDisableWork.Start(() =>
+                    // The work is captured locally because the property can be cancelled and
+                    // set to null or replaced by another call before or while this thread runs.
+                    var work = new AsyncWork();
+                    this.ToolLifeResetDisableWork = work;
+                    work.Start(() =>
                     {
-                        // The work is captured locally because the property can be cancelled and
-                        // set to null by another call while this thread is still sleeping.
-                        var work = this.ToolLifeResetDisableWork;
                         Program.AddLog(MethodInfoLiteMixIn.Method(this, nameof(this.SetToolLifeResetEnabled)), "ToolLifeResetDisableWork START");
 
                         // Sleeps for ToolLifeResetEnabledMinutes (3 minutes) but wakes early when
