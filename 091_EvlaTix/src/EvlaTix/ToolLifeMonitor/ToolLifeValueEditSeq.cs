@@ -309,9 +309,9 @@ namespace EvlaTix.ToolLifeMonitor
 
             //ハイライトしたり
             var mc = GetMcInfo(toolLife);
-            // A cell is highlighted when any loaded reset request matches both its machine and
-            // tool number; path number is not compared.
-            if (ResetInfos.Where(x => x.McId == mc.McId).ToList().FirstOrDefault(x => x.ToolNo == toolLife.ToolNo) != null)
+            // A cell is highlighted when any loaded reset request matches its machine, path
+            // number and tool number.
+            if (ResetInfos.Where(x => x.McId == mc.McId).ToList().FirstOrDefault(x => x.ToolNo == toolLife.ToolNo && x.PathNo == toolLife.PathNo) != null)
             {
                 cell.Style.SetForeColors(MonitorForm.ResetColor);
             }
