@@ -75,7 +75,7 @@ namespace EvlaTix.WelderProductivityPlugin
             // The sort column is checked against the grid's display properties.
             SortColumn = columns.Select(x => x.DisplayProperty).ToList().ValidateValue(SortColumn);
 
-            var pickupMcs = McIds.ToList(mcId => mcs.FirstOrDefault(mc => mc.McId == mcId));
+            var pickupMcs = McIds.ToList(mcId => mcs.FirstOrDefault(mc => mc.McId == mcId)).Where(mc => mc != null).ToList();
             // If the selection spans two or more major types, an error is shown. Only the machines
             // of the first group in count order are kept.
             var differentMajorMcs = pickupMcs.GroupBy(x => x.MajorType).OrderBy(true, x => x.Count()).ToList(x => x.Key);
