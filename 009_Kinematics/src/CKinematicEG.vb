@@ -1086,7 +1086,7 @@ L300:
         Temp2 = Temp8 / Temp7
         If Math.Abs(Temp2) > 1.0 Then
             If Math.Abs(Temp2) < 1.0000873 Then
-                Temp2 = 1.0
+                Temp2 = Math.Sign(Temp2)
             Else
                 Exit Function
             End If
@@ -1139,7 +1139,7 @@ L300:
 
         Temp2 = CSng(Temp10 / (Math.Pow(Temp11, 2) + Math.Pow(Temp12, 2)))
         If Math.Abs(Temp2) > 1 And Math.Abs(Temp2) < 1.0000873 Then
-            Temp2 = 1.0!
+            Temp2 = Math.Sign(Temp2)
         End If
 
         Temp3 = CSng(Arccos(Temp2))

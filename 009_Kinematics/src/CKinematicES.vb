@@ -929,7 +929,7 @@ err000:
         th11 = B / A
         If (Math.Abs(th11) > 1.0) Then
             If (Math.Abs(th11) < 1.0000873) Then
-                th11 = 1.0
+                th11 = Math.Sign(th11)
             Else
                 GoTo err000
             End If
@@ -965,7 +965,7 @@ err000:
         k4 = (a2 * (m_Positf.fx * C1 - m_Positf.fy * S1 - m_Linf.jiku(L08)) - a1 * (m_Positf.fz - m_Linf.jiku(L01)))
         th11 = k4 / (a1 ^ 2 + a2 ^ 2)
         If (Math.Abs(th11) > 1.0) And (Math.Abs(th11) < 1.0000873) Then
-            th11 = 1.0
+            th11 = Math.Sign(th11)
         End If
         th3 = Arccos(th11)
         ' Arccos gives a single branch; the sign of k3 picks the sign of joint 2.
