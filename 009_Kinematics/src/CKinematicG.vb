@@ -1089,7 +1089,7 @@ Public Class CKinematicG
         If (1.0 < Math.Abs(d2)) Then
 
             If Math.Abs(d2) < 1.0000873 Then
-                d2 = 1.0
+                d2 = Math.Sign(d2)
             Else
                 Exit Function
             End If
@@ -1137,7 +1137,7 @@ Public Class CKinematicG
         d2 = CSng(v / (s3 ^ 2 + c3 ^ 2))
 
         If (1.0 < Math.Abs(d2) And Math.Abs(d2) < 1.0000873) Then
-            d2 = 1.0
+            d2 = Math.Sign(d2)
         End If
 
         rad5 = CSng(Utility.Arccos(d2))
