@@ -993,7 +993,7 @@ exitcbtop:
 
         If (Math.Abs(ai_sq) > 1.0#) Then
             If (Math.Abs(ai_sq) < 1.0000873) Then
-                ai_sq = 1.0#
+                ai_sq = CType(Math.Sign(ai_sq), Single)
             Else
                 GoTo exitcbtopx
             End If
@@ -1033,7 +1033,7 @@ exitcbtop:
         ai_sq = CType((cnn_Sin2 / (a_c ^ 2 + nj_a ^ 2)), Single)
 
         If ((Math.Abs(ai_sq) > 1.0#) And (Math.Abs(ai_sq) < 1.0000873)) Then
-            ai_sq = 1.0#
+            ai_sq = CType(Math.Sign(ai_sq), Single)
         End If
         tmp_th = CType(Utility.Arccos(ai_sq), Single)
 
