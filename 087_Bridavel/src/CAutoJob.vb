@@ -557,9 +557,9 @@ ERR_PROC:
         ' axes.
         If InstType = g_ITbl.mc_InstSrchSft Or InstType = g_ITbl.mc_InstMOVL Then
             ' サーチ用(座標系非表示)
-            OutputPosition(JobIndex, StepCnt, 0)
+            If Not OutputPosition(JobIndex, StepCnt, 0) Then GoTo ERR_PROC
         Else
-            OutputPosition(JobIndex, StepCnt, 1)
+            If Not OutputPosition(JobIndex, StepCnt, 1) Then GoTo ERR_PROC
         End If
         CreateMOV = True
         Exit Function
@@ -933,7 +933,7 @@ ERR_PROC:
         outstr = outstr + System.Convert.ToString(CInt(g_XmlIO.getPositionData(JobIndex, StepCnt, "SP")), 2).PadLeft(4, "0"c)
         PrintJobFile(outstr)
 
-        OutputPosition(JobIndex, StepCnt, 0)
+        If Not OutputPosition(JobIndex, StepCnt, 0) Then GoTo ERR_PROC
         CreateSEARCH = True
         Exit Function
         'エラー処理
@@ -1109,7 +1109,7 @@ ERR_PROC:
         outstr = outstr + System.Convert.ToString(CInt(g_XmlIO.getPositionData(JobIndex, StepCnt, "SP")), 2).PadLeft(4, "0"c)
         PrintJobFile(outstr)
 
-        OutputPosition(JobIndex, StepCnt, 0)
+        If Not OutputPosition(JobIndex, StepCnt, 0) Then GoTo ERR_PROC
         CreateSRSTICK = True
         Exit Function
         'エラー処理
@@ -1457,6 +1457,7 @@ ERR_PROC:
         ' m_OutFileNo.
         m_WeldFileNo = FreeFile
         FileOpen(m_WeldFileNo, JobFile, OpenMode.Output, OpenAccess.[Default], OpenShare.Default) '出力ファイルのオープン
+        On Error GoTo ERR_PROC
 
         '*** ヘッダー部の出力 ***
         If Not writeWeldHeader(JobIndex, StepCnt) Then
@@ -1488,7 +1489,7 @@ ERR_PROC:
         FileClose(m_WeldFileNo)
         Exit Function
 ERR_PROC:
-        FileClose()
+        FileClose(m_WeldFileNo)
         If (Err.Number <> 0) Then
             MsgBox(Err.Description, MsgBoxStyle.Critical)
             Call Err.Clear()
@@ -1505,7 +1506,6 @@ ERR_PROC:
         stout = STR_START_KEY & "1" 'この値は必ず　1
         PrintWeldFile(stout)
         stout = STR_U_W_KEY & STR_U_W_CNT.ToString
-        PrintWeldFile(stout)
         PrintWeldFile(stout)
         Dim stepTbl As CDBTable.tbl
         stepTbl = g_DbList.getAttrtbl(49)
@@ -1605,14 +1605,13 @@ ERR_PROC:
         '上溶接用のテンプレート固定
         'テンプレート読込んで作成（パス数があるし処理という手順で各パス毎に作成する
         'xmlでは指令ラベル（3001～3100のいずれか（ダブらないものを自動的に作成する)
-        If m_labelList.Count = 0 Then
-            Dim stepNum As Integer = g_XmlIO.GetTotalNumStepByIndex(0)
-            For ind0 = 0 To stepNum - 1
-                If g_XmlIO.GetInstID(0, ind0) = g_ITbl.mc_InstLabel Then
-                    m_labelList.Add(g_XmlIO.GetInstAttribute(0, ind0, "LabelNumber"))
-                End If
-            Next
-        End If
+        Dim stepNum As Integer = g_XmlIO.GetTotalNumStepByIndex(JobIndex)
+        For ind0 = 0 To stepNum - 1
+            If g_XmlIO.GetInstID(JobIndex, ind0) = g_ITbl.mc_InstLabel Then
+                lblid = CStr(g_XmlIO.GetInstAttribute(JobIndex, ind0, "LabelNumber"))
+                If Not m_labelList.Contains(lblid) Then m_labelList.Add(lblid)
+            End If
+        Next
 
         ' The first number in 3001..3100 not yet in the list is written and reserved, so later
         ' weld jobs from this instance get different labels. If all 100 are taken, no $LABEL line
@@ -1634,16 +1633,17 @@ ERR_PROC:
             ctlLine = "$REG" & (ind + 1) & "=" & jobcnt(ind)
             PrintWeldFile(ctlLine) 'レジスタ部は常に処理要に10パスのデータ必要）
         Next
-        ' Brings the angle into -180..180. For example, 200 becomes -160 and -190 becomes 170.
+        ' Brings the angle into -180 up to, but not including, 180. For example, 200 becomes -160
+        ' and -190 becomes 170.
         While AngleA < -180
             AngleA = AngleA + 360
         End While
-        While AngleA > 180
+        While AngleA >= 180
             AngleA = AngleA - 360
         End While
         ' The angle is split into eight 45-degree sectors: 0..45 is 0, 45..90 is 1, up to -45..0
-        ' which is 7. For example, 100 gives 2, -30 gives 7, and -160 gives 4. Exactly 180 matches
-        ' no branch and keeps rotInd at 0.
+        ' which is 7. For example, 100 gives 2, -30 gives 7, and -160 gives 4. Exactly 180 becomes
+        ' -180 above and so gives 4.
         If AngleA < -135 Then
             rotInd = 4
         ElseIf AngleA < -90 Then
@@ -1982,9 +1982,8 @@ ERR_PROC:
 
         linestr = linestr + "  "
         linestr = linestr + Utility.GetResStr("APstr20004") 'M+ '外部軸あり'
-        linestr = linestr + " " + Utility.GetResStr("APstr20005")
 
-        Select Case g_RobotAttribute(g_RobotGroup, ind).m_RobotType
+        Select Case g_RobotAttribute(g_RobotGroup, 0).m_RobotType
             Case 11 'XR05I
                 linestr = linestr + Utility.GetResStr("APstr20005")
 
@@ -2097,13 +2096,13 @@ ERR_PROC:
             strtmp = strtmp & " W " & strRes
             PrintLine(m_OutFileNo, strtmp)
             strRes = "-----------"
-            If g_StatAttribute(g_StatGroup, 0).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(3).ToString("0.00 ")), 11)
+            If g_StatAttribute(g_StatGroup, 3).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(3).ToString("0.00 ")), 11)
             strtmp = "                                     " & "J " & strRes
             strRes = "-----------"
-            If g_StatAttribute(g_StatGroup, 1).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(4).ToString("0.00 ")), 11)
+            If g_StatAttribute(g_StatGroup, 4).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(4).ToString("0.00 ")), 11)
             strtmp = strtmp & " K " & strRes
             strRes = "-----------"
-            If g_StatAttribute(g_StatGroup, 2).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(5).ToString("0.00 ")), 11)
+            If g_StatAttribute(g_StatGroup, 5).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(5).ToString("0.00 ")), 11)
             strtmp = strtmp & " L " & strRes
             PrintLine(m_OutFileNo, strtmp)
         End If
@@ -3223,7 +3222,7 @@ ERR_PROC:
             outstr = outstr + System.Convert.ToString(CInt(g_XmlIO.getPositionData(JobIndex, StepCnt, "SP")), 2).PadLeft(4, "0"c)
             PrintJobFile(outstr)
 
-            OutputPosition(JobIndex, StepCnt, 0)
+            If Not OutputPosition(JobIndex, StepCnt, 0) Then Return False
 
         Catch ex As Exception
             Return False
