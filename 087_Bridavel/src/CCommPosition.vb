@@ -60,6 +60,11 @@ Friend Class CCommPosition
         ' untouched and bOpen stays False.
         If g_RegData.RobotConnect(m_ControllerNo * 2) <> "True" Then Exit Sub
         m_MSComm = frmView.Instance.commRobot.Item(m_ControllerNo)
+        If g_CheckCollision Then
+            m_RecievSize = mc_RdataSize3
+        Else
+            m_RecievSize = mc_RdataSize2
+        End If
         With m_MSComm
             If .PortOpen Then .PortOpen = False
             ' The port number is taken from the fourth character on, so "COM3" gives 3.
@@ -78,22 +83,16 @@ Friend Class CCommPosition
             ''UPGRADE_WARNING: オブジェクト m_MSComm.OutBufferCount の既定プロパティが変更されました。
             .OutBufferCount = 0
             .PortOpen = True
-            .PortOpen = False
 
         End With
         ' Set only after every port call succeeded, because an error jumps straight to the
         ' handler.
         m_bOpen = True
-        If g_CheckCollision Then
-            m_RecievSize = mc_RdataSize3
-        Else
-            m_RecievSize = mc_RdataSize2
-        End If
 
 ' Also reached by falling through with no error, so the handler checks Err.Number first.
 OpenComm_EH:
         If Err.Number Then
-            If m_RecievSize <> mc_RdataSize3 Then frmMsgBox.Instance.Disp(My.Resources.str9106, MsgBoxStyle.Exclamation, "") '通信ポートがセットされていません
+            frmMsgBox.Instance.Disp(My.Resources.str9106, MsgBoxStyle.Exclamation, "") '通信ポートがセットされていません
             Err.Clear()
         End If
     End Sub
@@ -318,7 +317,7 @@ SendBitComm_EH:
         Else
             For i = 1 To Len(srcNum)
                 k = InStr("0123456789ABCDEFGHIJKLMNOPQRSTUVWXYZ", Mid(srcNum, i, 1)) - 1
-                If k < srcSS Then
+                If k >= 0 And k < srcSS Then
                     desnum = (desnum * srcSS) + k
                 Else
                     stfChNumeric = ""
