@@ -737,7 +737,7 @@ LABEL_EXIT:
         If UBound(s) <> mc_CR Then GoTo ERR2
 
         For i = 0 To 5
-            If Not IsNumeric(s(i + 2)) Then GoTo ERR2
+            If Not IsNumeric(s(i)) Then GoTo ERR2
 
             rPos(i) = CSng(s(i))
         Next i
