@@ -321,7 +321,10 @@ Partial Class CD3DFrame
             matWorldTmp = Matrix.Multiply(m_Matrix, matWorldOrig)
             dev.SetTransform(TransformType.World, matWorldTmp)
         ElseIf Transform = TransformOp.TRANSFORM_FROMUPDATEFRAME Then
-            dev.SetTransform(TransformType.World, m_MatConcat)
+            matWorldTmp = m_MatConcat
+            dev.SetTransform(TransformType.World, matWorldTmp)
+        Else
+            matWorldTmp = dev.GetTransform(TransformType.World)
         End If
 
         Dim Cen As Vector3
