@@ -411,14 +411,22 @@ E:
                 If (bUseMaterials) Then
                     If m_Materials(iMaterial).DiffuseColor.Alpha < 1.0# Then
                         dev.Material = m_Materials(iMaterial)
-                        dev.SetTexture(0, m_Textures(iMaterial))
+                        If (g_bDontDrawTextures) Then
+                            dev.SetTexture(0, Nothing)
+                        Else
+                            dev.SetTexture(0, m_Textures(iMaterial))
+                        End If
                         mesh.DrawSubset(CInt(iMaterial))
                     End If
                 Else
                     If bUseMaterialOverride Then
                         If m_MaterialOverride.DiffuseColor.Alpha < 1.0# Then
                             dev.Material = m_MaterialOverride
-                            dev.SetTexture(0, m_Textures(iMaterial))
+                            If (g_bDontDrawTextures) Then
+                                dev.SetTexture(0, Nothing)
+                            Else
+                                dev.SetTexture(0, m_Textures(iMaterial))
+                            End If
                             mesh.DrawSubset(CInt(iMaterial))
                         End If
                     End If
