@@ -597,6 +597,7 @@ readerr_Renamed:
             frmMsgBox.Instance.Disp(My.Resources.str9008 & vbCrLf & "Line# " & CStr(nLineCount), MsgBoxStyle.Critical, "")
             Err.Clear()
         End If
+        If sb IsNot Nothing Then sb.Close()
         sb = Nothing
 
     End Function
@@ -691,6 +692,8 @@ devideerr:
             frmMsgBox.Instance.Disp(My.Resources.str9009, MsgBoxStyle.Critical, "")
             Err.Clear()
         End If
+        If rb IsNot Nothing Then rb.Close()
+        If sb IsNot Nothing Then sb.Close()
         rb = Nothing
         sb = Nothing
     End Function
