@@ -375,6 +375,8 @@ Partial Friend Class CJobs
 			Call frmRecorder.Instance.SetPosition(indata(cnt), Inc, Exc)
 			If getRobotWorld2(Positi0, Inc, Exc, Positi) Then
 				outpos.Add(Positi)
+			Else
+				Return False
 			End If
 		Next
 
@@ -398,9 +400,12 @@ Partial Friend Class CJobs
 		' rewritten contents.
 		m_JobFileNo = FreeFile
 		FileOpen(m_JobFileNo, rbtFile, OpenMode.Binary, OpenAccess.ReadWrite)
-		renewChecksum()
-		If closeIdxFile() = False Then Return False
-		FileClose(m_JobFileNo)
+		Try
+			renewChecksum()
+			If closeIdxFile() = False Then Return False
+		Finally
+			FileClose(m_JobFileNo)
+		End Try
 		Return True
 	End Function
 
@@ -417,7 +422,11 @@ Partial Friend Class CJobs
 		ReDim m_rbt(0)
 		ReDim m_rbt(0).data(255)
 		Dim fFrom As System.IO.FileStream
-		fFrom = New System.IO.FileStream(rbtFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+		Try
+			fFrom = New System.IO.FileStream(rbtFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+		Catch exp As Exception
+			Return False
+		End Try
 		Try
 			fFrom.Read(m_Header, 0, 256)
 			' The data block length is the header Int32 at 0x40 minus the one at 0x3C, plus 1;
