@@ -393,6 +393,8 @@ Partial Friend Class CJobs
             ' As in the conversion above, robot is one past UBound when no part matched.
             If robot > UBound(g_PartsInfo) Then
                 frmMsgBox.Instance.Disp(My.Resources.str9031, MsgBoxStyle.Exclamation, "")
+                frmView.Instance.StartStopComm(True)
+                frmView.Instance.JobEdit = False
                 Exit Function
             End If
 
@@ -446,6 +448,9 @@ Partial Friend Class CJobs
             frmView.Instance.JobEdit = False
 
             ReadJobPosition = True
+        Else
+            frmView.Instance.StartStopComm(True)
+            frmView.Instance.JobEdit = False
         End If
     End Function
 
