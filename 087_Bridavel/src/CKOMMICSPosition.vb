@@ -47,6 +47,7 @@ Friend Class CKOMMICSPosition
         If KOMMICScomm Is Nothing = False Then
 
             KOMMICScomm.ConnectClose()
+            isAlive = False
 
         End If
 
@@ -319,8 +320,6 @@ Friend Class CKOMMICSPosition
 
                     End With
 
-                End If
-
                 st = 88
                 l = 8
                 For s = 0 To 2
@@ -333,16 +332,17 @@ Friend Class CKOMMICSPosition
 
                 For s = 0 To 5
                     If isSpecial(s) = 1 Then
-                        KaripositionerPosition(s) = GetLong(recieveString, st + l * s) / 100
-                        g_PositionerPosition(0, s) = KaripositionerPosition(s)
+                        KaripositionerPosition(s) = GetLong(recieveString, st0 + st + l * s) / 100
+                        g_PositionerPosition(KariNum(n) - 1, s) = KaripositionerPosition(s)
                     ElseIf isSpecial(s) = 0 Then
-                        KaripositionerPosition(s) = GetLong(recieveString, st + l * s) / 100
-                        g_PositionerPosition(0, s) = KaripositionerPosition(s)
+                        KaripositionerPosition(s) = GetLong(recieveString, st0 + st + l * s) / 100
+                        g_PositionerPosition(KariNum(n) - 1, s) = KaripositionerPosition(s)
                     ElseIf isSpecial(s) = 2 Then
-                        KaripositionerPosition(s) = GetLong(recieveString, st + l * s) / 100
-                        g_PositionerPosition(0, s) = KaripositionerPosition(s)
+                        KaripositionerPosition(s) = GetLong(recieveString, st0 + st + l * s) / 100
+                        g_PositionerPosition(KariNum(n) - 1, s) = KaripositionerPosition(s)
                     End If
                 Next
+                End If
             Next n
 
         Catch ex As Exception

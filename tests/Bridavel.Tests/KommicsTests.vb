@@ -65,4 +65,45 @@ Public Class KommicsTests
         Assert.InRange(check.z, z0 - 0.003, z0 + 0.003)
         Assert.InRange(g_RobotPosition(0, 1), 5.0F, 15.0F)
     End Sub
+
+    <Fact>
+    Public Sub SwitchedOffAndOnAgainTheReceiverTakesFramesAgain()
+        Dim kin As New CKinematicW()
+        Dim jiku As Double() = {0.5, 0.6, 0.7, 0.1, 0.1, 0, 0, 0.15, 0, 0, 0}
+        For i As Short = 0 To 10
+            kin.jiku(i) = jiku(i)
+        Next
+        For i As Short = 0 To 5
+            kin.min(i) = -360 : kin.max(i) = 360
+        Next
+        kin.slfchk(1) = 100
+        kin.angle(1) = 10 : kin.angle(4) = -60
+        Assert.True(kin.Cptob())
+        Dim pose As String = String.Join(" ", {kin.x * 1000, kin.y * 1000, kin.z * 1000, kin.a, kin.b, kin.c}.Select(Function(v) CDbl(v).ToString(Globalization.CultureInfo.InvariantCulture)))
+        kin.angle(1) = 0 : kin.angle(4) = 0
+        g_RobotPosition(0, 1) = 0
+        g_RobotKinematic(0, 0) = kin
+        If g_PartsInfo Is Nothing Then g_PartsInfo = New PartsInfo() {}
+
+        ' The settings switch KOM-MICS on, off and on again; the view's timer calls initKOMMICS after each.
+        g_KOMMICSPosition = New CKOMMICSPosition()
+        For Each flag As Boolean In {True, False, True}
+            g_KOMMICSflg = flag
+            g_KOMMICSPosition.initKOMMICS()
+            Thread.Sleep(500)
+        Next
+        Dim exe As String = Path.Combine(ControllerTests.RepoRoot(), "bin", "BridavelControllerSim", "BridavelControllerSim.exe")
+        Dim mono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
+        Dim sim As Process = Process.Start(New ProcessStartInfo(If(mono, "mono", exe), If(mono, """" & exe & """ ", "") & "kommics 50000 " & pose) With {.UseShellExecute = False, .RedirectStandardError = True})
+        Try
+            Dim until As DateTime = DateTime.Now.AddSeconds(15)
+            While g_RobotPosition(0, 1) = 0 AndAlso DateTime.Now < until
+                Thread.Sleep(50)
+            End While
+        Finally
+            If Not sim.HasExited Then sim.Kill()
+            g_KOMMICSPosition.close()
+        End Try
+        Assert.InRange(g_RobotPosition(0, 1), 5.0F, 15.0F)
+    End Sub
 End Class
