@@ -52,12 +52,17 @@ Class CKOMMICSrecieve
                     KOMMICSaccept()
                 End If
 
-                If (getHeadder(socketClient)) Then
-                    getDataSection(socketClient)
-                Else
+                Try
+                    If (getHeadder(socketClient)) Then
+                        getDataSection(socketClient)
+                    Else
 
+                        KOMMICSclose()
+                    End If
+                Catch ex As Exception
+                    If Not connectionFlag Then Throw
                     KOMMICSclose()
-                End If
+                End Try
 
             Loop
 
@@ -235,8 +240,12 @@ Class CKOMMICSrecieve
             Dim rNum As Integer = 0
             Dim bytes(3) As Byte
             Dim strWork As String = Nothing
+            Dim rTotal As Integer = 0
 
-            rNum = nStream.Read(bytes, 0, bytes.Length)
+            Do
+                rNum = nStream.Read(bytes, rTotal, bytes.Length - rTotal)
+                rTotal += rNum
+            Loop While rNum > 0 AndAlso rTotal < bytes.Length
 
             If rNum = 0 Then
                 Return False
@@ -273,8 +282,12 @@ Class CKOMMICSrecieve
             Dim rNum As Integer = 0
             Dim bytes(CInt(dataSize)) As Byte
             Dim strWork As String = Nothing
+            Dim rTotal As Integer = 0
 
-            rNum = nStream.Read(bytes, 0, bytes.Length)
+            Do
+                rNum = nStream.Read(bytes, rTotal, bytes.Length - rTotal)
+                rTotal += rNum
+            Loop While rNum > 0 AndAlso rTotal < bytes.Length
 
             If rNum = 0 Then
 
