@@ -1018,7 +1018,7 @@ ERR_999:
         F3EQ4 = F3EQ3 / F3EQ2
         If System.Math.Abs(F3EQ4) > 1 Then
             If System.Math.Abs(F3EQ4) < 1.0000873 Then
-                F3EQ4 = 1
+                F3EQ4 = System.Math.Sign(F3EQ4)
             Else
                 GoTo ERR_999
             End If
@@ -1053,8 +1053,12 @@ ERR_999:
         F2EQ4 = F2EQ2 * (m_Positf.fx * tmp4 + m_Positf.fy * tmp3 - m_Linf.jiku(L08)) _
               + F2EQ1 * (m_Positf.fz - m_Linf.jiku(L01))
         F2EQ = F2EQ4 / (F2EQ1 ^ 2 + F2EQ2 ^ 2)
-        If System.Math.Abs(F2EQ) > 1 And System.Math.Abs(F2EQ) < 1.0000873 Then
-            F2EQ = 1
+        If System.Math.Abs(F2EQ) > 1 Then
+            If System.Math.Abs(F2EQ) < 1.0000873 Then
+                F2EQ = System.Math.Sign(F2EQ)
+            Else
+                GoTo ERR_999
+            End If
         End If
         F2EQ = Arccos(F2EQ)
         If F2EQ3 >= 0 Then

@@ -588,7 +588,8 @@ Module mdlFunc
         '   返り値・・・0 ～ pi
         'パラメータ（入力） x : 実数
         If Math.Abs(x) >= 1 Then
-            ' Abs(x) = 1 のときは、Sqr(0) == 0 なので 0 を返す
+            ' Abs(x) = 1 のときは、Sqr(0) == 0 なので x = 1 なら 0、x = -1 なら pi を返す
+            If x < 0 Then Return Math.PI
             Return 0
         End If
         Arccos = Math.Atan(-x / Math.Sqrt(-x * x + 1)) + 2 * Math.Atan(1)
