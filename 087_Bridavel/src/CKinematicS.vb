@@ -932,7 +932,7 @@ Friend Class CKinematicS
         lratio = lnum / lden
         If (Math.Abs(lratio) > 1.0) Then
             If (Math.Abs(lratio) < 1.0000873) Then
-                lratio = 1
+                lratio = Math.Sign(lratio)
             Else
                 Return False
             End If
@@ -968,7 +968,7 @@ Friend Class CKinematicS
         lcross = lk2 * (m_Positf.fx * lc1 - m_Positf.fy * ls1 - m_Linf.jiku(L08)) - lk1 * (m_Positf.fz - m_Linf.jiku(L01))
         lratio = lcross / (Math.Pow(lk1, 2) + Math.Pow(lk2, 2))
         If (Math.Abs(lratio) > 1.0 And Math.Abs(lratio) < 1.0000873) Then
-            lratio = 1
+            lratio = Math.Sign(lratio)
         End If
         lth2 = Arccos(lratio)
         ' Arccos gives only one half-turn, so the dot product sign chooses the side.
