@@ -396,6 +396,12 @@ Friend Class CKinematicW
                 Else
                     Exit Function
                 End If
+            ElseIf fm_j2xp < -1 Then
+                If fm_j2xp > -1.0000873 Then
+                    a(L03) = CSng(3.1415926535897)
+                Else
+                    Exit Function
+                End If
             Else
                 a(L03) = CSng(mdlFunc.Arccos(fm_j2xp))
             End If
@@ -680,7 +686,7 @@ Friend Class CKinematicW
                 XORMP = XORNUM / RXYORG
                 If System.Math.Abs(XORMP) > 1.0 Then
                     If System.Math.Abs(XORMP) < 1.0000873 Then
-                        XORMP = 1.0
+                        XORMP = System.Math.Sign(XORMP)
                     Else
                         Exit Function
                     End If
@@ -716,7 +722,7 @@ Friend Class CKinematicW
                 XORMP = CSng(XYORG / (System.Math.Pow(FNTLX, 2.0) + System.Math.Pow(FNTLY, 2.0)))
 
                 If System.Math.Abs(XORMP) > 1.0 And _
-                   System.Math.Abs(XORMP) < 1.0000873 Then XORMP = 1.0
+                   System.Math.Abs(XORMP) < 1.0000873 Then XORMP = System.Math.Sign(XORMP)
                 XYORG = CSng(mdlFunc.Arccos(XORMP))
                 ' Arccos only gives 0..π; the sign of FNTLZORG picks the sign of J2.
                 If FNTLZORG >= 0 Then a(L02) = XYORG Else a(L02) = -XYORG
