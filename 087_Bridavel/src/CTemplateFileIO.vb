@@ -68,10 +68,10 @@ Public Class CTemplateFileIO
                     Dim strHokan As String = ""
                     strLine = sr.ReadLine()
 
-                    If inHonbun Then
+                    If inHonbun AndAlso Not searchString(strLine, Regex.Escape("/*end")) Then
                         tmpTemplate += strLine + vbCrLf
                     End If
-                    If searchString(strLine, "/*start") Then
+                    If searchString(strLine, Regex.Escape("/*start")) Then
                         m_fList.Add(New CListTemplate)
                         cnt += 1
                     ElseIf replaceString(strLine, "%number%", strHokan) Then
@@ -86,9 +86,9 @@ Public Class CTemplateFileIO
                         m_fList(cnt).hokan = strHokan
                     ElseIf replaceString(strLine, "%reverse%", strHokan) Then
                         m_fList(cnt).reverse = strHokan
-                    ElseIf searchString(strLine, "/*honbun") Then
+                    ElseIf searchString(strLine, Regex.Escape("/*honbun")) Then
                         inHonbun = True
-                    ElseIf searchString(strLine, "/*end") Then
+                    ElseIf searchString(strLine, Regex.Escape("/*end")) Then
                         inHonbun = False
                         m_fList(cnt).honbun = tmpTemplate
                         tmpTemplate = ""
