@@ -125,6 +125,7 @@ Friend Class CTurnGreenData
                         End If
                         turnGreenDisp.FilePath = file
                         turnGreenDisp.StartLineNo = lineNo
+                        turnGreenDisp.EndLineNo = -1
                         isInWeld = True
 
                     ElseIf isInWeld AndAlso checkEnd(preDataField(TurnGreenInportLine.WorkCode), dataField(TurnGreenInportLine.WorkCode), preDataField(TurnGreenInportLine.Count), dataField(TurnGreenInportLine.Count)) Then
@@ -152,14 +153,13 @@ Friend Class CTurnGreenData
                 End While
             End Using
 
-            ' A pass still open at the end of a file is closed there, but only after some earlier
-            ' pass has set EndLineNo to -1. Here the time uses Parse without TryParse, so an
-            ' unreadable time throws.
+            ' A pass still open at the end of a file is closed there. Here the time uses Parse
+            ' without TryParse, so an unreadable time throws.
             If (turnGreenDisp.EndLineNo = -1) And (turnGreenDisp.StartLineNo <> -1) Then
                 '終了
                 dataField = Split(preLine, ",")
                 turnGreenDisp.EndDate = DateTime.Parse(dataField(TurnGreenInportLine.ClockTime)).ToString("yyyy/MM/dd HH:mm")
-                turnGreenDisp.EndLineNo = lineNo - 1
+                turnGreenDisp.EndLineNo = lineNo
                 isInWeld = False
                 TurnGreenList.Add(turnGreenDisp)
             End If
@@ -417,8 +417,8 @@ Friend Class CTurnGreenData
                         If lineNumber >= turnGreenDisp.EndLineNo Then
                             ' The next-to-last entry is re-tagged from 81 to 82 and the last entry
                             ' is dropped. With two entries or fewer, nothing is re-tagged.
-                            If weldLineList.Count > 2 Then
-                                weldLineList(weldLineList.Count - 2) = weldLineList(weldLineList.Count - 2).Replace("81", "82")
+                            If weldLineList.Count > 2 AndAlso weldLineList(weldLineList.Count - 2).StartsWith("81,") Then
+                                weldLineList(weldLineList.Count - 2) = "82," & weldLineList(weldLineList.Count - 2).Substring(3)
                             End If
 
                             If weldLineList.Count > 1 Then
@@ -426,6 +426,10 @@ Friend Class CTurnGreenData
                             Else
                                 Console.WriteLine("データ１個")
                             End If
+                            For Each weldLine As String In weldLineList
+                                sw.WriteLine(weldLine)
+                            Next
+                            weldLineList.Clear()
                             Exit While
                         End If
 
@@ -444,8 +448,8 @@ Friend Class CTurnGreenData
                             isInTurn = False
                             isStarted = False
 
-                            If weldLineList.Count > 2 Then
-                                weldLineList(weldLineList.Count - 2) = weldLineList(weldLineList.Count - 2).Replace("81", "82")
+                            If weldLineList.Count > 2 AndAlso weldLineList(weldLineList.Count - 2).StartsWith("81,") Then
+                                weldLineList(weldLineList.Count - 2) = "82," & weldLineList(weldLineList.Count - 2).Substring(3)
                             End If
 
                             If weldLineList.Count > 1 Then
@@ -536,10 +540,8 @@ Friend Class CTurnGreenData
                             Dim pitch As Integer
                             pitch = CInt(v3.Length())
 
-                            ' The carried xyPitch is added to the new distance from the last
-                            ' emitted point. With readPitch 10, a row at distance 4 is skipped,
-                            ' and the next row at distance 7 gives 7+4=11 and is emitted.
-                            pitch = pitch + xyPitch
+                            ' The distance is measured from the last emitted point. With
+                            ' readPitch 10, rows closer than 10 to that point are skipped.
                             Dim keisan As Integer = Math.Abs(sum2 - sum1)
                             If pitch < readPitch Then
                                 xyPitch = pitch
