@@ -279,6 +279,7 @@ Module D3DUtil
             .Range = sinRange
             .Direction = dxVec3Direction
             .Enabled = True
+            .Update()
         End With
         ' Each call switches lighting on.
         g_d3dDev.RenderState.Lighting = True

@@ -48,6 +48,8 @@ namespace Microsoft.DirectX.Direct3D
         public Vector3 Position;
         public float Range;
         public bool Enabled;
+        /// <summary>Sends the changes to the device; here they already take effect on the next draw.</summary>
+        public void Update() { }
     }
 
     public class LightsCollection
