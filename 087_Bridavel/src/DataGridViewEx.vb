@@ -10,6 +10,9 @@ Public Class DataGridViewEx
    ' フォーマットを変更あり
    Public Overrides Function GetClipboardContent() As DataObject
       Dim defaultDataObj As DataObject = MyBase.GetClipboardContent()
+      If defaultDataObj Is Nothing Then
+         Return Nothing
+      End If
       Dim dataObj As New DataObject()
 
       ' テキスト
