@@ -216,6 +216,7 @@ ErrTrap:
 			MsgBox(Err.Description, MsgBoxStyle.Critical)
 			Err.Clear()
 		End If
+		FileClose(fnum)
 		JobFile = Nothing
 		Exit Function
 aa: 
