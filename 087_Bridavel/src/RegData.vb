@@ -1128,8 +1128,7 @@ Friend Class RegData
         Dim RetValue As Object
         Dim i As Integer
         Dim WriteFile As System.IO.StreamWriter = Nothing
-        ' Any error while opening or writing ends the routine without raising anything to the
-        ' caller.
+        ' Any error while opening or writing closes the file and is passed on to the caller.
         On Error GoTo ErrorLine
         WriteFile = New System.IO.StreamWriter(FilePath)
         '
@@ -1162,7 +1161,10 @@ Friend Class RegData
         WriteFile = Nothing
         Exit Sub
 ErrorLine:
+        Dim ex As Exception = Err.GetException()
+        If WriteFile IsNot Nothing Then WriteFile.Dispose()
         WriteFile = Nothing
+        Throw ex
     End Sub
     ''' <summary>
     ''' Reads key=value lines into the robot section without clearing it first. Keys in the file
@@ -1197,11 +1199,13 @@ ErrorLine:
         On Error GoTo ErrorLine
         WriteFile = New System.IO.StreamWriter(FilePath)
         RetValue = GetAllSettings(My.Application.Info.Title, m_robotSection)
-        For i = LBound(RetValue) To UBound(RetValue)
-            ' A value containing "=" is written as is, but ReadRobotReg will skip that line on
-            ' import.
-            WriteFile.WriteLine(RetValue(i, 0) & "=" & RetValue(i, 1))
-        Next
+        If IsNothing(RetValue) = False Then
+            For i = LBound(RetValue) To UBound(RetValue)
+                ' A value containing "=" is written as is, but ReadRobotReg will skip that line on
+                ' import.
+                WriteFile.WriteLine(RetValue(i, 0) & "=" & RetValue(i, 1))
+            Next
+        End If
         WriteFile.Close()
         WriteFile = Nothing
         Exit Sub
@@ -1258,9 +1262,11 @@ ErrorLine:
         On Error GoTo ErrorLine
         WriteFile = New System.IO.StreamWriter(FilePath)
         RetValue = GetAllSettings(My.Application.Info.Title, m_WorkSection)
-        For i = LBound(RetValue) To UBound(RetValue)
-            WriteFile.WriteLine(RetValue(i, 0) & "=" & RetValue(i, 1))
-        Next
+        If IsNothing(RetValue) = False Then
+            For i = LBound(RetValue) To UBound(RetValue)
+                WriteFile.WriteLine(RetValue(i, 0) & "=" & RetValue(i, 1))
+            Next
+        End If
         WriteFile.Close()
         WriteFile = Nothing
         Exit Sub
