@@ -54,6 +54,7 @@ Public Class TBL2
         Dim arr_Df() As String = Nothing
 
         g_Sqlite.ConnectionOpen()
+        Try
 
         ' If TBL2 already exists, nothing is created or inserted, so seed edits reach only new
         ' databases.
@@ -88,14 +89,16 @@ Public Class TBL2
             Next
 
         End If
+        Finally
         g_Sqlite.ConnectionClose()
+        End Try
     End Sub
 
     Public Function ValueComma() As String
 
-        ' The Double values are turned into text with the current culture, so on some systems
-        ' -72.5 becomes "-72,5". Every value is quoted, numbers included.
-        Return "'" & ID_Joint & "'" & "," & "'" & Japanese & "'" & "," & "'" & English & "'" & "," & "'" & Chinese & "'" & "," & "'" & DefaultLeg1 & "'" & "," & "'" & DefaultLeg2 & "'" & "," & "'" & DefaultGrooveDepth & "'" & "," & "'" & DefaultGrooveAngle & "'" & "," & "'" & DefaultRootGap & "'" & "," & "'" & DefaultTorchAngle & "'"
+        ' The Double values are turned into text with the invariant culture, so -72.5 stays
+        ' "-72.5" on every system. Every value is quoted, numbers included.
+        Return "'" & ID_Joint & "'" & "," & "'" & EscapeText(Japanese) & "'" & "," & "'" & EscapeText(English) & "'" & "," & "'" & EscapeText(Chinese) & "'" & "," & "'" & DefaultLeg1 & "'" & "," & "'" & DefaultLeg2 & "'" & "," & "'" & DefaultGrooveDepth & "'" & "," & "'" & DefaultGrooveAngle.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" & "," & "'" & DefaultRootGap & "'" & "," & "'" & DefaultTorchAngle.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'"
 
     End Function
 
@@ -109,8 +112,13 @@ Public Class TBL2
 
         ' This SET-style list includes ID_Joint, and its Doubles are formatted with the same
         ' culture rule as ValueComma.
-        Return "ID_Joint = '" & ID_Joint & "'" & ", " & "Japanese = '" & Japanese & "'" & ", " & "English = '" & English & "'" & ", " & "Chinese = '" & Chinese & "'" & ", " & "DefaultLeg1 = '" & DefaultLeg1 & "'" & ", " & "DefaultLeg2 = '" & DefaultLeg2 & "'" & ", " & "DefaultGrooveDepth = '" & DefaultGrooveDepth & "'" & ", " & "DefaultGrooveAngle = '" & DefaultGrooveAngle & "'" & ", " & "DefaultRootGap = '" & DefaultRootGap & "'" & ", " & "DefaultTorchAngle = '" & DefaultTorchAngle & "'"
+        Return "ID_Joint = '" & ID_Joint & "'" & ", " & "Japanese = '" & EscapeText(Japanese) & "'" & ", " & "English = '" & EscapeText(English) & "'" & ", " & "Chinese = '" & EscapeText(Chinese) & "'" & ", " & "DefaultLeg1 = '" & DefaultLeg1 & "'" & ", " & "DefaultLeg2 = '" & DefaultLeg2 & "'" & ", " & "DefaultGrooveDepth = '" & DefaultGrooveDepth & "'" & ", " & "DefaultGrooveAngle = '" & DefaultGrooveAngle.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" & ", " & "DefaultRootGap = '" & DefaultRootGap & "'" & ", " & "DefaultTorchAngle = '" & DefaultTorchAngle.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'"
 
+    End Function
+
+    Private Shared Function EscapeText(value As String) As String
+        If value Is Nothing Then Return value
+        Return value.Replace("'", "''")
     End Function
 
 End Class
