@@ -412,35 +412,35 @@ Public Class TBL4
         Return " " _
                & "PassNumber = '" & PassNumber & "'" _
                & ", " _
-               & "LineSftStart = '" & LineSftStart & "'" _
+               & "LineSftStart = '" & LineSftStart.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "LineSftEnd = '" & LineSftEnd & "'" _
+               & "LineSftEnd = '" & LineSftEnd.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "ToolSftX = '" & ToolSftX & "'" _
+               & "ToolSftX = '" & ToolSftX.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "ToolSftY = '" & ToolSftY & "'" _
+               & "ToolSftY = '" & ToolSftY.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "ToolSftZ = '" & ToolSftZ & "'" _
+               & "ToolSftZ = '" & ToolSftZ.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "ToolSftA = '" & ToolSftA & "'" _
+               & "ToolSftA = '" & ToolSftA.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "ToolSftB = '" & ToolSftB & "'" _
+               & "ToolSftB = '" & ToolSftB.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
                & "WeldA = '" & WeldA & "'" _
                & ", " _
-               & "WeldV = '" & WeldV & "'" _
+               & "WeldV = '" & WeldV.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
                & "WeldCpm = '" & WeldCpm & "'" _
                & ", " _
                & "WeldPowerNumber = '" & WeldPowerNumber & "'" _
                & ", " _
-               & "WeaveAmp = '" & WeaveAmp & "'" _
+               & "WeaveAmp = '" & WeaveAmp.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "WeaveFre = '" & WeaveFre & "'" _
+               & "WeaveFre = '" & WeaveFre.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "WeaveInc = '" & WeaveInc & "'" _
+               & "WeaveInc = '" & WeaveInc.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "WeaveRot = '" & WeaveRot & "'" _
+               & "WeaveRot = '" & WeaveRot.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
                & "ArcSensX = '" & ArcSensX & "'" _
                & ", " _
@@ -452,19 +452,19 @@ Public Class TBL4
                & ", " _
                & "WeldEndA = '" & WeldEndA & "'" _
                & ", " _
-               & "WeldEndV = '" & WeldEndV & "'" _
+               & "WeldEndV = '" & WeldEndV.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "WeldEnds = '" & WeldEnds & "'" _
+               & "WeldEnds = '" & WeldEnds.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "Timer = '" & Timer & "'" _
+               & "Timer = '" & Timer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
                & "StopFlag = '" & CInt(StopFlag) & "'" _
                & ", " _
-               & "Height = '" & Height & "'" _
+               & "Height = '" & Height.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "Width = '" & Width & "'" _
+               & "Width = '" & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
-               & "FeedRate = '" & FeedRate & "'" _
+               & "FeedRate = '" & FeedRate.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                & ", " _
                & "ID_Condition = '" & Replace(ID_Condition, "'", "''") & "'"
     End Function
@@ -539,35 +539,35 @@ Public Class TBL4
     Public Function ValueComma() As String
         Return "'" & PassNumber & "'" _
                             & "," _
-                            & "'" & LineSftStart & "'" _
+                            & "'" & LineSftStart.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & LineSftEnd & "'" _
+                            & "'" & LineSftEnd.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & ToolSftX & "'" _
+                            & "'" & ToolSftX.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & ToolSftY & "'" _
+                            & "'" & ToolSftY.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & ToolSftZ & "'" _
+                            & "'" & ToolSftZ.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & ToolSftA & "'" _
+                            & "'" & ToolSftA.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & ToolSftB & "'" _
+                            & "'" & ToolSftB.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
                             & "'" & WeldA & "'" _
                             & "," _
-                            & "'" & WeldV & "'" _
+                            & "'" & WeldV.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
                             & "'" & WeldCpm & "'" _
                             & "," _
                             & "'" & WeldPowerNumber & "'" _
                             & "," _
-                            & "'" & WeaveAmp & "'" _
+                            & "'" & WeaveAmp.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & WeaveFre & "'" _
+                            & "'" & WeaveFre.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & WeaveInc & "'" _
+                            & "'" & WeaveInc.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & WeaveRot & "'" _
+                            & "'" & WeaveRot.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
                             & "'" & ArcSensX & "'" _
                             & "," _
@@ -579,19 +579,19 @@ Public Class TBL4
                             & "," _
                             & "'" & WeldEndA & "'" _
                             & "," _
-                            & "'" & WeldEndV & "'" _
+                            & "'" & WeldEndV.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & WeldEnds & "'" _
+                            & "'" & WeldEnds.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & Timer & "'" _
+                            & "'" & Timer.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
                             & "'" & CInt(StopFlag) & "'" _
                             & "," _
-                            & "'" & Height & "'" _
+                            & "'" & Height.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & Width & "'" _
+                            & "'" & Width.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
-                            & "'" & FeedRate & "'" _
+                            & "'" & FeedRate.ToString(System.Globalization.CultureInfo.InvariantCulture) & "'" _
                             & "," _
                             & "'" & Replace(ID_Condition, "'", "''") & "'"
     End Function
