@@ -967,7 +967,7 @@ done:
         ' 逆運動学計算cosJ3⇒範囲外処理
         If (Math.Abs(cx1) > 1.0) Then
             If (Math.Abs(cx1) < 1.0000873) Then
-                cx1 = 1.0
+                cx1 = Math.Sign(cx1)
             Else
                 GoTo done
             End If
@@ -1006,7 +1006,7 @@ done:
 
         ' 逆運動学計算cosJ2⇒範囲外処理
         If (Math.Abs(cx1) > 1.0 And Math.Abs(cx1) < 1.0000873) Then
-            cx1 = 1.0
+            cx1 = Math.Sign(cx1)
         End If
 
         ss = Arccos(cx1)
