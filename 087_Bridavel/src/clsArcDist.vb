@@ -126,7 +126,7 @@ Public Class clsArcDist
         Ang_starttotr = Ang_starttofrst - Ang_end
 
         If Ang_starttotr < 0 Then                             'If roate angle value goes "-"
-            Ang_starttotr = Ang_trtoend + (2 * Math.PI)
+            Ang_starttotr = Ang_starttotr + (2 * Math.PI)
         End If
 
         ' Arc length is the radius times the sweep; the example gives 7.07 × π/2 ≈ 11.11 for each
