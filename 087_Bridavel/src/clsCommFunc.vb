@@ -13,11 +13,11 @@ Public Class clsCommFunc
 
         Dim start As Integer = label.IndexOf("[")
         If start < 0 Then
-            Return False
+            Return labelStr
         End If
         Dim [end] As Integer = label.IndexOf("]", start + 1)
         If [end] < 0 Then
-            Return False
+            Return labelStr
         End If
 
         If [end] <= start Then
