@@ -272,11 +272,11 @@ Public Class clsCrtConfig
         Dim c As Integer
         For i = 0 To path.Length - 1
             c = AscW(path.Substring(i))
-            If c >= 32 And c <= 126 Then
+            If c >= 32 And c <= 126 And c <> 92 Then
                 s += path.Substring(i, 1)
             Else
                 s += "\u"
-                s += c.ToString("X")
+                s += c.ToString("X4")
             End If
         Next i
 
