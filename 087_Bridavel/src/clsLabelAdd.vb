@@ -204,10 +204,10 @@ Public Class clsLabelAdd
             Return False
         End Try
         Try
-            SW = New System.IO.StreamWriter(outFile, True, System.Text.Encoding.GetEncoding("shift_jis"))
+            SW = New System.IO.StreamWriter(outFile, False, System.Text.Encoding.GetEncoding("shift_jis"))
         Catch ex As Exception
             SR.Close()
-            Dim Msg As String = FILE_ERR & vbCrLf & inFile
+            Dim Msg As String = FILE_ERR & vbCrLf & outFile
             MessageBox.Show(Msg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
