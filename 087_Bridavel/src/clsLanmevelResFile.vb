@@ -329,6 +329,9 @@ Public Class clsLanmevelResFile
             sR = New System.IO.StreamReader(Orgfile, System.Text.Encoding.GetEncoding("Shift_JIS"))
             sW = New System.IO.StreamWriter(Newfile, False, System.Text.Encoding.GetEncoding("Shift_JIS"))
         Catch ex As Exception
+            If sR IsNot Nothing Then
+                sR.Close()
+            End If
             Return False
         End Try
         Try
