@@ -244,7 +244,17 @@ Public Class clsRbtFile
 
         Dim buf() As Byte = New Byte(READ_LENG - 1) {}
 
-        Dim fs As New System.IO.FileStream(file, IO.FileMode.Open, IO.FileAccess.Read)
+        Dim fs As System.IO.FileStream
+        Try
+            fs = New System.IO.FileStream(file, IO.FileMode.Open, IO.FileAccess.Read)
+        Catch ex As Exception
+            MessageBox.Show(m_errFile(0) & vbCrLf & file, m_errFile(1), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            m_robotData = Nothing
+            m_mWeld = Nothing
+            m_xml = Nothing
+            RbtRead = False
+            Exit Function
+        End Try
         Try
             fs.Read(buf, 0, READ_LENG) 'ヘッダを読み込む
             ' MgrProc must run before CmdProc. It loads the header into m_robotData and the job
@@ -308,11 +318,12 @@ Public Class clsRbtFile
         Dim funcId As Integer
         Dim weldFlg As Boolean
         Dim funcFlg As Boolean
+        Dim bufLen As Integer
 
         fptr = 0
         ' The header was already consumed, so this first block starts the instruction data at file
         ' offset 256.
-        fs.Read(buf, 0, READ_LENG)
+        bufLen = fs.Read(buf, 0, READ_LENG)
 
         Do
             ' The buffer is cleared before each record so bytes left from a longer earlier record
@@ -322,8 +333,9 @@ Public Class clsRbtFile
             'ヘッダ読込
             For k As Integer = 0 To 4
                 'バッファ読込
-                If fptr >= READ_LENG Then
-                    fs.Read(buf, 0, READ_LENG)
+                If fptr >= bufLen Then
+                    bufLen = fs.Read(buf, 0, READ_LENG)
+                    If bufLen = 0 Then Throw New EndOfStreamException()
                     fptr = 0
                 End If
                 cmd(k) = buf(fptr)
@@ -339,8 +351,9 @@ Public Class clsRbtFile
             'データ部取得
             For k As Integer = 5 To itemMax - 1
                 'バッファ読込
-                If fptr >= READ_LENG Then
-                    fs.Read(buf, 0, READ_LENG)
+                If fptr >= bufLen Then
+                    bufLen = fs.Read(buf, 0, READ_LENG)
+                    If bufLen = 0 Then Throw New EndOfStreamException()
                     fptr = 0
                 End If
                 cmd(k) = buf(fptr)
@@ -365,7 +378,7 @@ Public Class clsRbtFile
 
             '   教示済の動作命令か           
             Dim cmdStp As Integer = clsRbtData.GetCntlData(cmd)
-            If cmdStp > 0 And (cmdStp & &H8000) = 0 Then
+            If cmdStp > 0 And (cmdStp And &H8000) = 0 Then
                 ShowMsg(m_errTeach(0), m_errTeach(1))
                 Return False
             End If
@@ -422,9 +435,9 @@ Public Class clsRbtFile
                     Case 2
                         ' 多層盛り終了？
                         If m_mWeld.GetWeld2 Then
-                            xmlOutWeld_M2()
+                            If Not xmlOutWeld_M2() Then Return False
                         Else
-                            xmlOutWeld() 'XMLデータ処理
+                            If Not xmlOutWeld() Then Return False 'XMLデータ処理
                         End If
                         funcFlg = False
                         Continue Do ' 終了なら -> do...loop 先頭に戻る。
@@ -587,6 +600,7 @@ Public Class clsRbtFile
 
         ' Characters three and four of the folder name are read as hex. For "BD1A", 0x1A is 26,
         ' which is at most 39, so the folder is used. "BD28" gives 40 and is skipped.
+        If sp(cnt - 1).Length < 4 Then Return False
         Dim num As String = sp(cnt - 1).Substring(2, 2)
 
         Dim val As Integer
@@ -667,12 +681,13 @@ Public Class clsRbtFile
     Private Function xmlOutWeld_M2() As Boolean
         ' 多層盛り溶接情報をxmlファイルに出力する 2個目
 
-        If Not ChkLayer_M2() Then Exit Function
+        If Not ChkLayer_M2() Then Return False
         Dim grp() As String = m_mWeld.GetWeldGrp
         Dim weldLst As List(Of String()) = m_mWeld.GetWeldList
         Dim tchData As List(Of clsWeldGrp.TEACH_DATA) = m_mWeld.GetTeachData
 
         m_xml.SetWeldGrp_M2(grp, weldLst, tchData)
+        Return True
 
     End Function
 
