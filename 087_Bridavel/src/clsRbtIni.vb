@@ -63,7 +63,7 @@ Public Class clsRbtIni
             If arry.Length < 2 Then
                 Continue For
             End If
-            For j As Integer = 0 To 2
+            For j As Integer = 0 To Math.Min(2, arry.Length - 1)
                 ' An empty field keeps the caller's value; a non-numeric one writes 0, because
                 ' TryParse sets wrk to 0 on failure.
                 If String.IsNullOrEmpty(arry(j)) Then
