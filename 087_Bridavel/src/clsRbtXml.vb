@@ -530,6 +530,8 @@ Public Class clsRbtXml
 
         m_JobElement.AppendChild(m_CmdElement)
 
+        Return True
+
     End Function
 
     Private Function SearchCmd(ByVal cmdNo As Integer, ByVal typeNo As Integer) As Integer
