@@ -253,7 +253,7 @@ Public Class clsRegCal
         If st = False Then Return st
 
         '操作情報取得レジスタNo1
-        If frmAutoJobWindow.Instance.p_Ireg(no1) = False Then Return st
+        If frmAutoJobWindow.Instance.p_Ireg(no1) = False Then Return False
 
         Try
             ' RobotSP is reset to 0 and the result is marked Ireg. Only the X, Y, Z, base and
@@ -318,12 +318,13 @@ Public Class clsRegCal
         If st = False Then Return st
 
         '操作情報取得レジスタNo1
-        If frmAutoJobWindow.Instance.p_Ireg(no1) = False Then Return st
+        If frmAutoJobWindow.Instance.p_Ireg(no1) = False Then Return False
+        If DivConst = 0 Then Return False
 
         Try
             RegOthers.RobotSP = 0
             ' VB's / operator divides as Double before the result is stored. For example, RobotX
-            ' 10 with a counter value of 4 gives 2.5. A counter value of 0 is not checked before
+            ' 10 with a counter value of 4 gives 2.5. A counter value of 0 returns False before
             ' this point.
             RegOthers.RobotX = RegX1.RobotX / DivConst
             RegOthers.RobotY = RegX1.RobotY / DivConst
