@@ -67,7 +67,7 @@ Partial Public Class clsRobotChk
     End Function
     Private Function ChkApp() As Boolean
         Dim ii, jj As Integer
-        Dim cnt() As Integer = {0, 0}
+        Dim cnt() As Integer = {0, 0, 0}
 
         For ii = 0 To UBound(AppFlg, 1)
             For jj = 0 To UBound(AppFlg, 2)
