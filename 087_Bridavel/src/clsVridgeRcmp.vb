@@ -161,6 +161,7 @@ Public Class clsVridgeRcmp
 		Dim AX As Integer
 		For AX = 0 To 1
 			If m_PosiIndex(AX) >= 0 Then
+				ctrlGrp = g_PartsInfo(m_PosiIndex(AX)).ctrlgrp - 1
 				With g_PartsInfo(m_PosiIndex(AX))
 					g_PositionerPosition(ctrlGrp, .axis - 10) = 0
 				End With
