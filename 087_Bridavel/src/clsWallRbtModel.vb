@@ -245,9 +245,9 @@ Public Class clsWallRbtModel
         sp(9) = 0
         sp(10) = 1
         sp(11) = 0
-        sp(12) = vtxMx.M41
-        sp(13) = vtxMx.M42
-        sp(14) = vtxMx.M43
+        sp(12) = vtxMx.M41 * 1000
+        sp(13) = vtxMx.M42 * 1000
+        sp(14) = vtxMx.M43 * 1000
         sp(15) = vtxMx.M44
 
         Dim strBuf As String = "55"
