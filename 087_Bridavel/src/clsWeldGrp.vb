@@ -246,7 +246,7 @@ Public Class clsWeldGrp
             Dim ret As Boolean
             ret = ChkCmd()
             If ret = False Then
-                Return CInt(ret)
+                Return LABEL_ERR
             End If
             ' The array itself is added, not a copy. ClearWeld ReDims a new array before the next
             ' pass, so records already in the list keep their values.
