@@ -250,7 +250,7 @@ Public Class clsWeldMovSeq_M2
         Dim tmp As MovFlow
         tmp = New MovFlow
 
-        For i = 0 To m_RevMov.Count - 1
+        For i = 0 To m_RevMov.Count - 2
             If m_RevMov(i).cmd = g_ITbl.EX_ARC3 Then
                 If m_RevMov(i + 1).cmd = g_ITbl.EX_ARC2 Then
                     tmp = m_RevMov(i)
@@ -778,6 +778,7 @@ Public Class clsWeldMovSeq_M2
         Mov33 = New MovFlow
         ' The groove lists stay Nothing unless SetGroove and SetRGroove ran.
         If IsNothing(GrvData) Then Exit Sub
+        If N1061 = -1 Then Exit Sub
 
         Call ClrStruct(Mov33)
         Mov33.cmd = g_ITbl.mc_InstSetCount
