@@ -282,6 +282,7 @@ Public Class clsWeldPos_M2
             w1.setFlg = False
             w1.sp = 0
             m_List.Add(w1)
+            m_setCnt = 0
             For i As Integer = 0 To listCnt - 1
                 If m_List(i).setFlg Then
                     m_setCnt = i + 1
