@@ -310,8 +310,7 @@ Public Class clsXmlProc
 
                 tmpStr = String.Format("{0,4} ", m_SelStep(i))
                 tmpStr = tmpStr & GetCmdName(m_ListPtxt(idx).funcNo, m_ListPtxt(idx).typName)
-                result = CheckRange(m_SelStep(i), limit)
-                If result = False Then
+                If CheckRange(m_SelStep(i), limit) = False Then
                     errStr.Add(tmpStr)
                 End If
                 wrStr = tmpStr
