@@ -189,6 +189,9 @@ Friend Class frmAlign2
 		
 		SaveModelFile_Exit: 
 		Cursor.Current = Cursors.Default
+        On Error GoTo -1
+        On Error Resume Next
+        If swf IsNot Nothing Then swf.Close()
         swf = Nothing
         Exit Function
     End Function
