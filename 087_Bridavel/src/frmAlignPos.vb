@@ -312,6 +312,7 @@ saveFile_Err:
 
 openFile_Err:
         ' ファイルクローズ
+        If sr IsNot Nothing Then sr.Close()
         sr = Nothing
         Exit Function
     End Function
