@@ -151,7 +151,7 @@ Friend Class frmAutoAlign
                 Next lp
                 ' 外部軸の表示をそのままコピーする 1999.12.06
                 For lp = 6 To 8
-                    If (g_RobotAttribute(g_RobotGroup, lp).existAxis) Then g_RobotPosition(g_RobotGroup, lp) = axisIdx(lp)
+                    If (g_RobotAttribute(g_RobotGroup, lp).existAxis) Then g_RobotPosition(g_RobotGroup, lp) = axisIdx(lp - 6)
                 Next lp
             End With
         End If
