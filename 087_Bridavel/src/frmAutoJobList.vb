@@ -224,7 +224,7 @@ Friend Class frmAutoJobList
             g_RegData.WindowPosLeft("frmAutoJobList") = CStr(Me.Left)
             g_RegData.WindowPosTop("frmAutoJobList") = CStr(Me.Top)
             g_RegData.IsEnableJTrachPos = g_RegData.IsEnableJTrachPos
-            g_RegData.IsEnableJMove = g_RegData.IsEnableJTrachPos
+            g_RegData.IsEnableJMove = g_RegData.IsEnableJMove
             g_RegData.JobsPath(5) = JobsFolder
         End If
 
@@ -375,11 +375,11 @@ Friend Class frmAutoJobList
         Dim bakSelArray() As Integer
 
 
-        ReDim bakSelArray(VSFlexGrid1.SelectedRows.Count)
+        ReDim bakSelArray(VSFlexGrid1.SelectedRows.Count - 1)
 
         If VSFlexGrid1.SelectedRows.Count Then
-            For i = 0 To VSFlexGrid1.SelectedRows.Count
-                bakSelArray(i) = VSFlexGrid1.SelectedRows(0).Index
+            For i = 0 To VSFlexGrid1.SelectedRows.Count - 1
+                bakSelArray(i) = VSFlexGrid1.SelectedRows(i).Index
             Next
         End If
 
@@ -424,9 +424,9 @@ Friend Class frmAutoJobList
             VSFlexGrid1.Rows.Item(stRow).Cells(8).Value = sType + "  " + m_JobInformation(stJbn).Axis
             VSFlexGrid1.Rows.Item(stRow).Cells(9).Value = m_JobInformation(stJbn).Update
             VSFlexGrid1.ClearSelection()
-            If UBound(bakSelArray) > 0 Then
+            If UBound(bakSelArray) >= 0 Then
                 For i = 0 To UBound(bakSelArray)
-                    If (VSFlexGrid1.Rows.Count - 1) > bakSelArray(i) Then
+                    If (VSFlexGrid1.Rows.Count - 1) >= bakSelArray(i) Then
                         VSFlexGrid1.Rows.Item(bakSelArray(i)).Selected = True
                     End If
                 Next
@@ -702,8 +702,8 @@ Friend Class frmAutoJobList
         Dim Index As Short = mnSubFile.GetIndex(eventSender)           'メニューのインデックスを得る
         Dim dlg As frmRbtXml
 
-        ' Index 12 opens its dialog without needing a working folder; every other item requires an
-        ' existing one. Indexes come from SetIndex, not from menu position.
+        ' Index 12 opens its dialog, and 1 (folder choice) and 11 (close) run, without a working folder;
+        ' every other item requires an existing one. Indexes come from SetIndex, not from menu position.
         If (Index = 12) Then
             dlg = New frmRbtXml()
             dlg.ShowDialog(Me)
@@ -711,7 +711,7 @@ Friend Class frmAutoJobList
             Exit Sub
         End If
 
-        If Not checkWorkingDir() Then
+        If Index <> 1 AndAlso Index <> 11 AndAlso Not checkWorkingDir() Then
             Exit Sub
         End If
 
@@ -1027,7 +1027,7 @@ Friend Class frmAutoJobList
     'フォルダ選択して自動作業用ジョブデータ読込
     '-------------------------------------------
     Private Sub menuAddOtherFile()
-        ' Any error in this sequence ends the method silently.
+        ' Any error in this sequence ends the method with a warning.
         On Error GoTo menuAddOtherFile_Err
         Dim strFile As String
         strFile = SelectFolder(My.Resources.ResourceManager.GetString("FA_AutoJobList_18"), Me.Handle.ToInt32, txtFolder.Text)
@@ -1043,6 +1043,8 @@ Friend Class frmAutoJobList
 menuAddOtherFile_Exit:
         Exit Sub
 menuAddOtherFile_Err:
+        MessageBox.Show(Err.Description, "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
+        frmAutoSelectJob.Close()
     End Sub
 
     Private Sub menuAddOtherJob()
@@ -1290,7 +1292,10 @@ menuAddOtherFile_Err:
             renewMenu()
 
         Catch ex As Exception
-            adir.Delete()
+            Try
+                adir.Delete()
+            Catch
+            End Try
             adir = Nothing
             MessageBox.Show(ex.Message, "moveSelFile", _
                 MessageBoxButtons.OK, _
@@ -1332,6 +1337,7 @@ menuAddOtherFile_Err:
             tmpXml.LoadXML(afile.FullName.ToString)
             data.JobNumber = tmpXml.GetJobNumberByIndex(0)
             data.JobName = tmpXml.GetJobNameByIndex(0)
+            data.Tool = tmpXml.GetToolNumByIndex(0)
 
             newData = userEditJobInfo(data, True)
             If Not newData Is Nothing Then
@@ -1462,7 +1468,10 @@ menuAddOtherFile_Err:
             adir.Create()
             ' moveSelFile deletes and recreates AutoProg\Macro, so files from an earlier run never
             ' reach the converter.
+            Dim bCopyFile As Boolean = m_bCopyFile
             moveSelFile("Copy", source)
+            m_bCopyFile = bCopyFile
+            renewMenu()
 
             Dim labelAdd As New clsLabelAdd
 
