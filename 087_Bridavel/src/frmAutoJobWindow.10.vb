@@ -99,17 +99,16 @@ Partial Friend Class frmAutoJobWindow
         Dim _angA As Single 'Start angle
         _angA = g_RobotKinematic(g_RobotGroup, 0).a
 
-        ' Brings the angle into -180..180 so the octant test below covers every input; 350 becomes
-        ' -10.
+        ' Brings the angle into -180 up to (not including) 180 so the octant test below covers every
+        ' input; 350 becomes -10 and 180 becomes -180.
         While _angA < -180
             _angA += 360
         End While
-        While _angA > 180
+        While _angA >= 180
             _angA -= 360
         End While
 
-        ' Buckets the start angle into eight 45 degree octants. An angle of exactly 180 matches no
-        ' branch and leaves k at its default 0. Example: -100 gives k = 5.
+        ' Buckets the start angle into eight 45 degree octants. Example: -100 gives k = 5.
         If _angA < -135 Then
             k = 4
         ElseIf _angA < -90 Then
@@ -440,7 +439,7 @@ Partial Friend Class frmAutoJobWindow
         fLengthLine(2) = (vUpLine1(2) - vUpLine1(1)).Length()
         fLengthLine(3) = (vUpLine1(3) - vUpLine1(2)).Length()
         fLengthLine(4) = (vUpLine1(4) - vUpLine1(3)).Length()
-        fLengthLine(5) = (vUpLine1(4) - vUpLine1(1)).Length()
+        fLengthLine(5) = (vUpLine1(4) - vUpLine1(0)).Length()
 
         fUpwardSpeed = fTBL(2)
         ' fTBL(2) is divided by 60 and multiplied by 10, so a table value of 600 gives 100.
@@ -449,6 +448,7 @@ Partial Friend Class frmAutoJobWindow
         If fUpwardSpeed = 0 Then
             Dim resString As String = My.Resources.ResourceManager.GetString("FA_AutoJobWindow_18")
             MessageBox.Show(resString, "preMoveWeldUp", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
+            m_MovPara.InstTypeID = -1
             Exit Sub
         End If
 
