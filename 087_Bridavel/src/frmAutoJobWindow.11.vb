@@ -190,6 +190,7 @@ Partial Friend Class frmAutoJobWindow
                             moveRatio = CInt(m_MovPara.addAng(0, 9) * correct_ratio)
                             NowAddRatio = m_MovPara.lAng(0, 9) - m_MovPara.lEndAng(9)
                             MaxAddRatio = moveRatio - NowAddRatio
+                            If moveRatio <= 0 Then moveRatio = 1
                             Retio = CSng(MaxAddRatio / moveRatio)
                         End If
                         If Retio < 0 Then Retio = 1
