@@ -586,6 +586,7 @@ Partial Friend Class frmAutoJobWindow
             .SetValue(CSng(WeldPx(15)), g_StatGroup, 5)
         End With
 
+        Return True
     End Function
 
 #End Region
