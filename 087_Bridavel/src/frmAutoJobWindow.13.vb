@@ -315,8 +315,11 @@ Partial Friend Class frmAutoJobWindow
 
             ' preLoopWeld sets -1 when the weld start position cannot be read.
             If m_MovPara.InstTypeID = -1 Then
+                Call stopMovingByTheError()
+                MessageBox.Show(Utility.GetResStr("APstr02037"), "MoveTimer", MessageBoxButtons.OK, _
+                                MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                 SetOpeEnable(True, 1)
-                flg = False
+                Exit Sub
             End If
 
             ' The limit check runs before addCount, so stopping at a limit does not advance the
@@ -358,7 +361,9 @@ Partial Friend Class frmAutoJobWindow
 
                     Else
 
-                        Select Case m_MovPara.weld.PXMovTyp(m_MovPara.weld.HokanIndex)
+                        Select Case If(m_MovPara.weld.pathNum > 0 AndAlso m_MovPara.weld.pathNum Mod 2 = 0, _
+                                       m_MovPara.weld.InvPXMovTyp(m_MovPara.weld.HokanIndex), _
+                                       m_MovPara.weld.PXMovTyp(m_MovPara.weld.HokanIndex))
 
                             Case "L"
 
