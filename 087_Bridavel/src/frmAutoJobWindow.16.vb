@@ -440,7 +440,7 @@ Partial Friend Class frmAutoJobWindow
         '///////////////////////////////////////////////////////////////////////////////////////////
 
 
-        secount = CInt(const_num + 0.99999)
+        secount = CInt(Int(const_num + 0.99999))
         ' A move with no axis change still gets one step.
         If (secount = 0) Then
             secount = 1

@@ -149,10 +149,9 @@ Partial Class frmAutoJobWindow
         If maxtime < 0.000001 Then
             m_MovPara.InstTypeID = 0
         End If
-        ' t counts steps at 200 per second. The Integer conversion rounds, so this is not a strict
-        ' ceiling: maxtime 0.5 gives 100.99999, which becomes 101, and maxtime 0.0123 gives
-        ' 3.45999, which becomes 3.
-        Dim t As Integer = maxtime * 200.0 + 0.99999
+        ' t counts steps at 200 per second, rounded up: maxtime 0.5 gives 100 and maxtime 0.0123
+        ' gives 3.
+        Dim t As Integer = Int(maxtime * 200.0 + 0.99999)
         If t = 0 Then
             t = 1
         End If

@@ -464,9 +464,9 @@ Partial Friend Class frmAutoJobWindow
 		MaxTimesDotM(0) = MaxTimes(0, 0)
 		MaxTimesDotM(1) = MaxTimes(1, 0)
 		For i = 0 To 1
-			' One count per 5 ms (200 per second). A 0.5 s segment gives CInt(100.99999) = 101
-			' counts. The minimum of 1 avoids dividing by zero below.
-			RetCount(i) = CInt(((MaxTimesDotM(i) * 200.0)) + 0.99999)
+			' One count per 5 ms (200 per second), rounded up: a 0.5 s segment gives 100 counts.
+			' The minimum of 1 avoids dividing by zero below.
+			RetCount(i) = CInt(Int(((MaxTimesDotM(i) * 200.0)) + 0.99999))
 			If RetCount(i) = 0 Then RetCount(i) = 1
 		Next i
 
