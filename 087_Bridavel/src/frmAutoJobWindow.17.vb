@@ -161,15 +161,18 @@ Partial Friend Class frmAutoJobWindow
 
         InstID = 0
         ErrDat = False
-        ' Stopping one before the last step keeps f + 1 valid; the last step is only checked as
-        ' the follower of an EX_ARC2, and jobs with fewer than two steps skip the check.
-        For f = 0 To g_XmlIO.GetTotalNumStepByIndex(baseJobNo) - 2 ''20080527
+        ' Every step is checked; an EX_ARC2 at the last step has no follower and is rejected.
+        For f = 0 To g_XmlIO.GetTotalNumStepByIndex(baseJobNo) - 1 ''20080527
             InstID = g_XmlIO.GetInstID(baseJobNo, f)
             ' Each EX_ARC2 must be directly followed by EX_ARC3 and each EX_ARC3 directly preceded
             ' by EX_ARC2; an EX_ARC3 at step 0 is always rejected.
             If InstID = g_ITbl.EX_ARC2 Then
-                nextID = g_XmlIO.GetInstID(baseJobNo, f + 1)
-                If nextID <> g_ITbl.EX_ARC3 Then ErrDat = True
+                If f + 1 >= g_XmlIO.GetTotalNumStepByIndex(baseJobNo) Then
+                    ErrDat = True
+                Else
+                    nextID = g_XmlIO.GetInstID(baseJobNo, f + 1)
+                    If nextID <> g_ITbl.EX_ARC3 Then ErrDat = True
+                End If
             End If
             If InstID = g_ITbl.EX_ARC3 Then
                 If f = 0 Then

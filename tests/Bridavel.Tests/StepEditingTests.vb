@@ -36,6 +36,8 @@ Public Class StepEditingTests
 
         Dim rows As New List(Of String)
         Dim failure As Exception = Nothing
+        Dim refusing As Boolean
+        Dim refused As New List(Of String)
         Dim done As Boolean
         StartTests.RunSta(Sub()
                               StartTests.StartBehindLicenceCheck(exeDir)
@@ -44,7 +46,12 @@ Public Class StepEditingTests
                               AddHandler watch.Tick, Sub()
                                                          For Each f As Form In Application.OpenForms
                                                              If f.Visible AndAlso (TypeOf f Is frmMsgBox OrElse f.GetType().Name.Contains("MessageBox")) Then
-                                                                 If failure Is Nothing Then failure = New Exception("message: " & f.Text & " " & CStr(If(f.GetType().GetField("msgbox_text", Flags), f.GetType().GetField("message", Flags))?.GetValue(f)) & " " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+                                                                 Dim msg As String = "message: " & f.Text & " " & CStr(If(f.GetType().GetField("msgbox_text", Flags), f.GetType().GetField("message", Flags))?.GetValue(f)) & " " & String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text))
+                                                                 If refusing Then
+                                                                     refused.Add(msg)
+                                                                 ElseIf failure Is Nothing Then
+                                                                     failure = New Exception(msg)
+                                                                 End If
                                                                  f.Close()
                                                                  Exit For
                                                              End If
@@ -110,6 +117,18 @@ Public Class StepEditingTests
                                                                rows.Add(String.Join("|", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value))))
                                                            Next
                                                            win._Btn6.PerformClick()    ' save
+
+                                                           ' An external-axis arc added as the last step, still without its end:
+                                                           ' the save is refused and the job on disk keeps its three steps.
+                                                           win.VSFlexGrid1.ClearSelection()
+                                                           win.VSFlexGrid1.Rows(2).Selected = True
+                                                           win._mnSubEdit_3.PerformClick()
+                                                           cmds = Field(Of ListBox)(frmStepInp.Instance, "lstCmd")
+                                                           cmds.SelectedIndex = cmds.Items.IndexOf(g_ITbl.GetInstName(g_ITbl.EX_ARC2))
+                                                           Field(Of Button)(frmStepInp.Instance, "_cmdOK").PerformClick()
+                                                           frmStepInp.Instance.Close()
+                                                           refusing = True
+                                                           win._Btn6.PerformClick()    ' save
                                                            win.Close()
                                                            list.Close()
                                                        Catch ex As Exception
@@ -129,6 +148,7 @@ Public Class StepEditingTests
         If failure IsNot Nothing Then Throw New Exception("the step editing failed", failure)
         Assert.True(done, "the job window was used")
         Assert.Equal(3, rows.Count)
+        Assert.Contains(refused, Function(m) m.Contains("EXARC2"))
         Assert.Contains("Speed 25", rows(0))
         Dim xml As New CXMLIO
         Assert.Equal(0, CInt(xml.LoadXML(Path.Combine(jobs, "job00007.xml"))))
