@@ -255,6 +255,8 @@ Partial Friend Class frmAutoJobWindow
             bRet = .CrtOrgPtxt(ptxtFile)
             If bRet = False Then
                 MessageBox.Show("ファイル作成異常です。" + vbCrLf + ptxtFile, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Me.Enabled = True
+                Me.WindowState = FormWindowState.Normal
                 Exit Sub
             End If
             With frmSelPoint.Instance
