@@ -503,14 +503,14 @@ Partial Friend Class frmAutoJobWindow
 
         ' With Enter the target is the step after the first selected row; otherwise it is that row
         ' itself. First selected row 4 gives step 5 with Enter and step 4 without.
-        If (isEnterKey = True) And (selectRow(0) <> VSFlexGrid1.Rows.Count) Then
+        If (isEnterKey = True) And (selectRow(0) <> VSFlexGrid1.Rows.Count - 1) Then
             m_StepNo = selectRow(0) + 1
         Else
             m_StepNo = selectRow(0)
         End If
 
         jobIndx = g_XmlIO.GetJobIndexByNumber(m_JobNumber)
-        If g_XmlIO.GetTotalNumStepByIndex(jobIndx) < m_StepNo - 1 Then Exit Sub
+        If g_XmlIO.GetTotalNumStepByIndex(jobIndx) <= m_StepNo Then Exit Sub
         InstNo = g_XmlIO.GetInstID(jobIndx, m_StepNo)
 
         Select Case InstNo
@@ -689,7 +689,7 @@ Partial Friend Class frmAutoJobWindow
             realTeachNo = m_MarktoStep(StepNo - 1)
             VSFlexGrid1.ClearSelection()
             'セレクト
-            If VSFlexGrid1.Rows.Count > realTeachNo - 2 Then 'ウルドラのリセット後(無割当)などで
+            If (realTeachNo >= 1) And (VSFlexGrid1.Rows.Count >= realTeachNo) Then 'ウルドラのリセット後(無割当)などで
                 VSFlexGrid1.Rows(realTeachNo - 1).Selected = True
                 VSFlexGrid1.CurrentCell = VSFlexGrid1.Rows(realTeachNo - 1).Cells(0)
                 If g_DispCtrl.m_Traject_M2 = True Then
