@@ -10,12 +10,12 @@ Partial Friend Class frmAutoJobWindow
     'パラメーター初期設定用変数定義
 
 #End Region
-    Private Function checkOperation(Optional ByVal lStepNo As Integer = 0) As Boolean
+    Private Function checkOperation(Optional ByVal lStepNo As Integer = -1) As Boolean
         Dim i As Integer
         Dim lstepIdx() As Integer
         Dim cntStep As Integer
 
-        If lStepNo = 0 Then
+        If lStepNo = -1 Then
             cntStep = GetSelectCount()
             lstepIdx = CType(GetSelectedNumbers().Clone(), Integer())
         Else
