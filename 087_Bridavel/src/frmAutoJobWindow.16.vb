@@ -469,7 +469,7 @@ Partial Friend Class frmAutoJobWindow
             ' increments or rounding can push it over. That pauses playback and sets InstTypeID to
             ' -1, but the function still returns True.
             dAngDiv = CSng(m_MovPara.addAng(0, secount - 1) * 200 / 100000)
-            If dAngDiv > g_RegData.MaxSpeed(secount) Then
+            If Math.Abs(dAngDiv) > g_RegData.MaxSpeed(secount) Then
 
                 MessageBox.Show(Utility.GetResStr("APstr02030"), "preMoveAxes", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                 m_bPause = True

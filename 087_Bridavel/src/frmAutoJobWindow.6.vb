@@ -58,9 +58,9 @@ Partial Class frmAutoJobWindow
             TempData(1, i) = newpos(i)
         Next
         If isEX = False Then
-            ' Without isEX, indices 6 to 17 of the target are copied from the start, so those
+            ' Without isEX, indices 7 to 17 of the target are copied from the start, so those
             ' entries do not move.
-            For i = 6 To 17
+            For i = 7 To 17
                 TempData(1, i) = TempData(0, i)
             Next
         End If
@@ -175,7 +175,7 @@ Partial Class frmAutoJobWindow
             ' is close to MaxSpeed times the speed ratio, so mainly a speed above 100 percent or a
             ' forced one-unit step fails here.
             Dim nowSpeed As Single = m_MovPara.addAng(0, i) * 200 / mc_Long
-            If nowSpeed > g_RegData.MaxSpeed(i) Then
+            If Abs(nowSpeed) > g_RegData.MaxSpeed(i) Then
                 MessageBox.Show(My.Resources.FA_AutoJobWindow_14 & vbCrLf & i & My.Resources.FA_AutoJobWindow_15, "preMoveAxes", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
                 m_bPause = True
                 m_MovPara.InstTypeID = -1
@@ -247,7 +247,7 @@ Partial Class frmAutoJobWindow
 
         ' The first sample is already delta steps in. Because delta grows with the path length, a
         ' path gives at most about 100 samples.
-        For AxisCount = 0 To MinLinearDistance / delta
+        For AxisCount = 1 To MinLinearDistance \ delta
             For i = 1 To 6
                 nowPos(i) = nowPos(i) + deltaAddPos(i) * delta
                 nowPosSingle(i) = nowPos(i) / mc_Long
@@ -264,8 +264,10 @@ Partial Class frmAutoJobWindow
                 '求正方向解
                 If Not .Cbtop(isPosGet) Then
                     ' If the solve fails, the other Cbtop mode is tried. If that also fails, the
-                    ' angles from the previous solve are used.
+                    ' check fails.
                     If Not .cbtop(Not isPosGet) Then
+                        MessageBox.Show(My.Resources.FA_AutoJobWindow_16 + vbCrLf + My.Resources.FA_AutoJobWindow_17, "preCheckSpeed", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
+                        Return False
                     End If
                 End If
             End With
