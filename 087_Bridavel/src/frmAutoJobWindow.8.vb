@@ -243,8 +243,7 @@ Partial Friend Class frmAutoJobWindow
 
 		' All three points must agree in bits 4 and 8 of their first field, or the arc is refused
 		' and playback halts with InstTypeID -1.
-		If (CurveDirection(0) And 1) <> (CurveDirection(1) And 1) Or (CurveDirection(1) And 1) <> (CurveDirection(2) And 1) Then
-		ElseIf (CurveDirection(0) And 4) <> (CurveDirection(1) And 4) Or (CurveDirection(1) And 4) <> (CurveDirection(2) And 4) Or ((CurveDirection(0) And 8) <> (CurveDirection(1) And 8) Or (CurveDirection(1) And 8) <> (CurveDirection(2) And 8)) Then
+		If (CurveDirection(0) And 4) <> (CurveDirection(1) And 4) Or (CurveDirection(1) And 4) <> (CurveDirection(2) And 4) Or ((CurveDirection(0) And 8) <> (CurveDirection(1) And 8) Or (CurveDirection(1) And 8) <> (CurveDirection(2) And 8)) Then
 			MessageBox.Show(Utility.GetResStr("APstr02031"), "preMoveWeldArc", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
 			m_MovPara.InstTypeID = -1
 			Return
