@@ -94,8 +94,11 @@ Partial Friend Class frmAutoWeldData
 
         m_OpeEnable = True
 
-        ' The motion type is read with the job and step numbers already held when Load starts. The
-        ' numbers picked up below are not used for this lookup.
+        If Not g_DispCtrl.m_Traject_M2 Then
+            m_JobNo = frmAutoJobList.Instance.g_JobNumber
+            m_StepNo = frmAutoJobWindow.Instance.GetStepNo
+        End If
+        ' The motion type is read after the job and step numbers have been picked up.
         m_Type = g_XmlIO.GetInstAttribute(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, g_DbList.USER_MOVETYPE.atr)
         If m_Type = "L" Then
             ' ReDim to TBLCNT gives TBLCNT + 1 slots (0 to TBLCNT), all emptied. For a type other
@@ -128,10 +131,6 @@ Partial Friend Class frmAutoWeldData
 
         Dim Sz As New Point
 
-        If Not g_DispCtrl.m_Traject_M2 Then
-            m_JobNo = frmAutoJobList.Instance.g_JobNumber
-            m_StepNo = frmAutoJobWindow.Instance.GetStepNo
-        End If
         ' This flag stays True while the grid and group boxes are built and filled. It is cleared
         ' only after RenewGrid.
         m_bRenewing = True
@@ -246,9 +245,8 @@ Partial Friend Class frmAutoWeldData
         renewMenu()
 
         Me.Show()
-        ' The stored position is reapplied on each activation. The stored values change only in
-        ' Load and on close, so a move made while the form is open is reset on the next
-        ' activation.
+        ' The stored position is reapplied on each activation. The stored values are updated in
+        ' Load, on deactivation and on close, so a move made while the form is open is kept.
         Me.Top = m_FormPosY '2003.12.20
         Me.Left = m_FormPosX
         m_bRenewing = False
@@ -258,6 +256,10 @@ Partial Friend Class frmAutoWeldData
 
     Private Sub frmAutoWeldData_Deactivate(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Deactivate
 
+        If Me.WindowState = FormWindowState.Normal Then
+            m_FormPosX = Me.Left
+            m_FormPosY = Me.Top
+        End If
         ' The size is saved into the same per-type pair that FormClosed uses.
         If m_Type = "L" Or m_Type = "C" Or m_Type = g_ITbl.mc_TYPE_M2 Then
             m_FormSizeX = Me.Width
