@@ -186,8 +186,9 @@ Partial Class frmAutoWeldData
         ' The column header row is not counted: 25 rows give 25 * 16 = 400. If m_Type matches no
         ' case, no rows are added and the height is 0.
         Grid1.Height = Grid1.RowCount * Grid1.RowTemplate.Height
-        ' The form is twice the grid in each direction, so 216 x 400 gives 432 x 800.
-        Me.Width = Grid1.Width * 2
+        ' The form width is the grid's left edge plus twice the grid width, and its height is twice
+        ' the grid height, so 216 x 400 at x = 350 gives 782 x 800.
+        Me.Width = Grid1.Left + Grid1.Width * 2
         Me.Height = Grid1.Height * 2
     End Sub
 #End Region
