@@ -90,7 +90,7 @@ Partial Friend Class frmAutoWeldData
     Private bf As Single
     Private Sub VSFlexGrid1_MouseMoveEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Grid1.MouseMove
 
-        If bf = 0 Then
+        If bf = 0 Or bf > Microsoft.VisualBasic.Timer Then
             bf = Microsoft.VisualBasic.Timer
         End If
 
@@ -125,6 +125,8 @@ Partial Friend Class frmAutoWeldData
                 ' Pasting runs through strRevision, so the copied value is clamped to this row's
                 ' limits and written to the job data.
                 flexCtl.CurrentCell.Value = strRevision(flexCtl.CurrentCell.RowIndex, flexCtl.CurrentCell.ColumnIndex, m_DataCopyBuf, True, b)
+                frmAutoJobList.Instance.g_bEditJob = True
+                frmAutoJobList.Instance.RenewWindowTitle()
             End If
         End If
     End Sub
@@ -263,7 +265,7 @@ Partial Friend Class frmAutoWeldData
         Dim WeldOrM2 As String
         Dim m2 As Boolean
 
-        WeldOrM2 = g_XmlIO.GetInstAttribute(0, m_StepNo, g_DbList.USER_MOVETYPE.atr)
+        WeldOrM2 = g_XmlIO.GetInstAttribute(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, g_DbList.USER_MOVETYPE.atr)
 
         nDelPathCnt = getSelectPathCount()
         lpn = DirectCast(Microsoft.VisualBasic.Compatibility.VB6.CopyArray(getSelectedPathNumbers()), Integer())

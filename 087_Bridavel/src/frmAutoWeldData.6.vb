@@ -20,7 +20,7 @@ Partial Friend Class frmAutoWeldData
         Dim check3 As Boolean = Nothing
         Dim arr As Object()
         ' The step's move type, which every move-type row in the file must equal.
-        Dim s_Moving As String = g_XmlIO.GetInstAttribute(0, m_StepNo, g_DbList.USER_MOVETYPE.atr)
+        Dim s_Moving As String = g_XmlIO.GetInstAttribute(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, g_DbList.USER_MOVETYPE.atr)
         Try
 
             Using reader As New StreamReader(loadPath, System.Text.Encoding.GetEncoding("Shift_JIS"))

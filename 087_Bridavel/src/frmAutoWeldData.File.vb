@@ -38,8 +38,8 @@ Partial Friend Class frmAutoWeldData
 
     ''' <summary>Writes step m_StepNo's weld conditions to path (see saveToWeldFile).</summary>
     Friend Sub WriteWeldFile(ByVal path As String)
-        Dim moveType As String = g_XmlIO.GetInstAttribute(0, m_StepNo, g_DbList.USER_MOVETYPE.atr)
-        Dim passes As Integer = g_XmlIO.GetWeldPathCount(0, m_StepNo, False)
+        Dim moveType As String = g_XmlIO.GetInstAttribute(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, g_DbList.USER_MOVETYPE.atr)
+        Dim passes As Integer = g_XmlIO.GetWeldPathCount(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, False)
         Dim heads As CDBTable.tbl() = {g_DbList.USER_MOVETYPE, g_DbList.USER_GAS, g_DbList.USER_WIRE_TYP, g_DbList.USER_WIRE_DIA,
             g_DbList.USER_WIRE_EX, g_DbList.USER_TORCHANGLE, g_DbList.USER_WELDMACHINE, g_DbList.USER_CREATOR, g_DbList.USER_COMMENT,
             g_DbList.USER_UPDATE, g_DbList.WELD_MARK, g_DbList.WELD_MARK_S, g_DbList.WELD_MARK_S_2, g_DbList.WELD_GROOVE,
@@ -63,13 +63,13 @@ Partial Friend Class frmAutoWeldData
             w.WriteLine("#Version,Version,5.3.15")
             w.WriteLine("<ATTRIBUTE>")
             For Each h In heads
-                w.WriteLine("#" & h.atr & "," & h.cpt & "," & g_XmlIO.GetInstAttribute(0, m_StepNo, h.atr))
+                w.WriteLine("#" & h.atr & "," & h.cpt & "," & g_XmlIO.GetInstAttribute(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, h.atr))
             Next
             w.WriteLine("<CONDITION>")
             For Each r In rows
                 Dim line As String = "#" & r(0) & "," & r(1)
                 For p As Integer = 0 To passes - 1
-                    line &= "," & g_XmlIO.getWeldAtrbyIndx(0, m_StepNo, p, r(0), False)
+                    line &= "," & g_XmlIO.getWeldAtrbyIndx(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, p, r(0), False)
                 Next
                 w.WriteLine(line)
             Next

@@ -44,14 +44,14 @@ Partial Class frmAutoWeldData
             Using objStrmReader As New System.IO.StreamReader(LoadPath, System.Text.Encoding.GetEncoding("Shift_JIS"))
 
                 'まず既存のデータを消して初期化
-                cnt = g_XmlIO.GetWeldPathCount(0, m_StepNo, False)   ''単一系統設定用
+                cnt = g_XmlIO.GetWeldPathCount(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, False)   ''単一系統設定用
 
                 ' Paths are cut from the last index down to 1, so each removal leaves the indices
                 ' still to be cut unchanged. Path 0 is always kept, and a count of 0 or 1 cuts
                 ' nothing. This runs before any line is read, so if a later line throws, these
                 ' paths stay cut.
                 For idx = cnt - 1 To 1 Step -1
-                    g_XmlIO.CutPath(0, m_StepNo, idx, False)    ''cnt - 1 で　＝＞　0 にすると1つ上のパスが消える　カットできなくなる(パスだけでアトリ無しのこる？)
+                    g_XmlIO.CutPath(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, idx, False)    ''cnt - 1 で　＝＞　0 にすると1つ上のパスが消える　カットできなくなる(パスだけでアトリ無しのこる？)
                 Next idx
 
                 ''loadファイルを読み込む　⇒　書き込み処理
@@ -108,10 +108,10 @@ Partial Class frmAutoWeldData
                         If VerUp Then
                             '書き込み処理
 
-                            g_XmlIO.SetInstAttribute(0, m_StepNo, OffiName, Weld(2))
+                            g_XmlIO.SetInstAttribute(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, OffiName, Weld(2))
                             OffiName = ""
                         ElseIf (VerUp = False) Then
-                            g_XmlIO.SetInstAttribute(0, m_StepNo, OffiName, Weld(1))
+                            g_XmlIO.SetInstAttribute(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, OffiName, Weld(1))
                             OffiName = ""
                         End If
                     End If
@@ -341,21 +341,21 @@ Partial Class frmAutoWeldData
                                 ' In the new format the per-index values start at column 2. For
                                 ' "#key,c1,150,160,170" Split gives 5 elements, so i runs from 0
                                 ' to 2 and writes 150, 160 and 170 at indices 0, 1 and 2.
-                                g_XmlIO.setWldAtrbyIndx(0, m_StepNo, i, Name, OffiName, Weld(2 + i), False)
+                                g_XmlIO.setWldAtrbyIndx(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, i, Name, OffiName, Weld(2 + i), False)
                             Next
                             '書き込み処理
                             For i = 0 To Weld.Length - 3
-                                g_XmlIO.setWldAtrbyIndx(0, m_StepNo, i, Name, OffiName, Weld(2 + i), False)
+                                g_XmlIO.setWldAtrbyIndx(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, i, Name, OffiName, Weld(2 + i), False)
                             Next
                         ElseIf (VerUp = False) Then
                             For i = 0 To Weld.Length - 2
                                 ' In the old format the per-index values start at column 1. For
                                 ' "caption,150,160" Split gives 3 elements, so i runs from 0 to 1
                                 ' and writes 150 and 160 at indices 0 and 1.
-                                g_XmlIO.setWldAtrbyIndx(0, m_StepNo, i, Name, OffiName, Weld(1 + i), False)
+                                g_XmlIO.setWldAtrbyIndx(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, i, Name, OffiName, Weld(1 + i), False)
                             Next
                             For i = 0 To Weld.Length - 2
-                                g_XmlIO.setWldAtrbyIndx(0, m_StepNo, i, Name, OffiName, Weld(1 + i), False)
+                                g_XmlIO.setWldAtrbyIndx(g_XmlIO.GetJobIndexByNumber(m_JobNo), m_StepNo, i, Name, OffiName, Weld(1 + i), False)
                             Next
                         End If
                     End If
