@@ -59,7 +59,7 @@ Partial Friend Class frmAutoWeldData
                     If Version Then
                         If arr(0) = ("#" & g_DbList.USER_MOVETYPE.atr) Then
                             ' A move-type row with too few fields throws here, and the catch
-                            ' returns False with no message.
+                            ' shows the error text and returns False.
                             mveStr = arr(2)
                             If s_Moving <> mveStr Then
                                 ' Frees the file before the modal message waits on the user.
@@ -121,7 +121,13 @@ Partial Friend Class frmAutoWeldData
 
         Catch ex As Exception
 
-            ' Any read or parse error rejects the file without a message.
+            ' Any read or parse error rejects the file and shows the error text.
+            MessageBox.Show(ex.Message, _
+                            "LoadCSV",
+                            MessageBoxButtons.OK,
+                            MessageBoxIcon.Exclamation,
+                            MessageBoxDefaultButton.Button1,
+                            MessageBoxOptions.DefaultDesktopOnly)
             Return False
         End Try
 
