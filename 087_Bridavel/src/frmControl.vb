@@ -103,8 +103,10 @@ Friend Class frmControl
 
         ' 環境
         Try
-		    If System.IO.File.Exists(g_TempFolder) Then
-			    System.IO.File.Delete(g_TempFolder & "\*.*")
+		    If System.IO.Directory.Exists(g_TempFolder) Then
+			    For Each tmpFile As String In System.IO.Directory.GetFiles(g_TempFolder)
+				    System.IO.File.Delete(tmpFile)
+			    Next
 		    Else
 			    System.IO.Directory.CreateDirectory(g_TempFolder)
 		    End If
@@ -212,9 +214,15 @@ Friend Class frmControl
         frmMake.Instance.Close()
         frmView.Instance.UnloadForm()
 
-	    If System.IO.File.Exists(g_TempFolder) Then
-		    System.IO.File.Delete(g_TempFolder & "\*.*")
-	    End If
+	    Try
+		    If System.IO.Directory.Exists(g_TempFolder) Then
+			    For Each tmpFile As String In System.IO.Directory.GetFiles(g_TempFolder)
+				    System.IO.File.Delete(tmpFile)
+			    Next
+		    End If
+	    Catch
+		    ' A temporary file still in use stays; the logout below still runs.
+	    End Try
 
 	    ' Hasp
 	    g_Hasp.Logout()
@@ -480,7 +488,7 @@ errCommonOpen:
     End Sub
 
 	'----- TextBox Enter -----
-    Private Sub txtData_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles _txtData_0.MouseDown, _txtData_1.MouseDown
+    Private Sub txtData_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles _txtData_0.Enter, _txtData_1.Enter
 		Dim Index As Short
 		
 		Index = 0
@@ -490,7 +498,7 @@ errCommonOpen:
             Index = 1
         End If
 		
-		' Records the text once at the first mouse click of an edit; Leave clears the flag for the
+		' Records the text once when focus enters the box; Leave clears the flag for the
 		' next edit.
 		If m_EditText(Index) = False Then
 			m_EditText(Index) = True

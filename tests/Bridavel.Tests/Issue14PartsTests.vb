@@ -118,6 +118,7 @@ Public Class Issue14PartsTests
                           "21," & String.Join(",", pos.Select(Function(p) p.X & "," & p.Y & "," & p.Z)) & vbCrLf &
                           "20," & String.Join(",", idx) & vbCrLf)
         Dim newFile As String = Nothing, count As String = Nothing, shown As String = Nothing
+        Dim written As Boolean, rows As String() = Nothing
         Dim parts As New List(Of String)
         Started(Sub()
                     Dim make As frmMake = frmMake.Instance
@@ -131,15 +132,17 @@ Public Class Issue14PartsTests
                     newFile = CStr(make.dg.Item(1, 0).Value)
                     count = CStr(make.dg.Item(5, 0).Value)
                     shown = g_ModelPath.dispWorkPath
+                    ' Read before the program's end empties its temporary folder.
+                    written = File.Exists(newFile)
+                    rows = File.ReadAllLines(shown)
                     For Each p In g_PartsInfo
                         parts.Add(p.objname)
                     Next
                 End Sub)
         Assert.NotEqual(workFile, newFile)
-        Assert.True(File.Exists(newFile), "the simplified file is written")
+        Assert.True(written, "the simplified file is written")
         Assert.InRange(CInt(count), 3, 169 - 1)
         ' The model the view read holds the part with the simplified shape.
-        Dim rows As String() = File.ReadAllLines(shown)
         Dim vtx As String = rows.First(Function(l) l.StartsWith("21,"))
         Assert.Equal(CInt(count) * 3, vtx.Split(","c).Length - 1)
         Assert.InRange(rows.First(Function(l) l.StartsWith("20,")).Split(","c).Length - 1, 3, 288 * 3 \ 2)
@@ -213,7 +216,7 @@ Public Class Issue14PartsTests
             End Using
         End Using
         Dim ids As New List(Of String), mounts As New List(Of String)
-        Dim clip As String = Nothing
+        Dim clip As String() = Nothing
         Started(Sub()
                     ShowModels(robotFile, workFile)
                     g_CommRobot = 0
@@ -242,13 +245,14 @@ Public Class Issue14PartsTests
                         ids.Add(CStr(make.dg.Item(6, r).Value))
                         mounts.Add(CStr(make.dg.Item(7, r).Value))
                     Next
-                    clip = Path.Combine(g_TempFolder, "KOMMICSFile.tmp")
+                    ' Read before the program's end empties its temporary folder.
+                    clip = File.ReadAllLines(Path.Combine(g_TempFolder, "KOMMICSFile.tmp").Replace("\", "/"))
                 End Sub)
         Assert.Equal({"PLATE", "Weld-KM1"}, ids)
         Assert.Equal({"0", "1"}, mounts)
         ' Samples 1, 3 and 5: first, middle and last point, in the part's coordinates; their
         ' distances are those of the tool positions.
-        Dim rows = File.ReadAllLines(clip.Replace("\", "/")).Where(Function(l) l.StartsWith("8")).Select(Function(l) l.Split(","c)).ToList()
+        Dim rows = clip.Where(Function(l) l.StartsWith("8")).Select(Function(l) l.Split(","c)).ToList()
         Assert.Equal({"80", "81", "82"}, rows.Select(Function(f) f(0)))
         Dim tool = Function(ang As Single()) As Vector3
                        Dim k As CKinematicW = Arm()
