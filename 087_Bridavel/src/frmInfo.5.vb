@@ -21,7 +21,7 @@ Partial Friend Class frmInfo
 		port = g_RegData.UDPLocalPort
 		If port <> "0" And IsNumeric(port) Then
 			Me.wskUDP.Close()
-			Me.wskUDP.Bind(CShort(port), "")
+			Me.wskUDP.Bind(CInt(port), "")
 		End If
 		
 		m_SelMenuSearch = -1

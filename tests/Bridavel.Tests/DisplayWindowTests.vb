@@ -118,6 +118,31 @@ Public Class DisplayWindowTests
     End Sub
 
     <Fact>
+    Public Sub TheInformationWindowOpensOnAHighUdpPort()
+        ' A free local UDP port above 32767, as the settings may name one.
+        Dim port As Integer = 0
+        While port <= 32767
+            Using u As New Net.Sockets.UdpClient(0)
+                port = CType(u.Client.LocalEndPoint, Net.IPEndPoint).Port
+            End Using
+        End While
+        Dim reg As New RegData With {.CommonSection = "COMMON"}
+        reg.UDPLocalPort = CStr(port)
+        Dim shown As Boolean
+        Try
+            WithView(Function()
+                         frmView.Instance._mnSubDisp_0.PerformClick()
+                         shown = frmInfo.Instance.Visible
+                         frmView.Instance._mnSubDisp_0.PerformClick()
+                         Return True
+                     End Function)
+        Finally
+            reg.UDPLocalPort = "0"
+        End Try
+        Assert.True(shown, "the information window is shown")
+    End Sub
+
+    <Fact>
     Public Sub TheSettingsAreSavedBesideTheRobotAndReadBackWithIt()
         Dim shown As Decimal
         WithView(Function()
