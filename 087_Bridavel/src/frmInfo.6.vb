@@ -237,6 +237,7 @@ Partial Friend Class frmInfo
         End If
 
         SetMenuCheck()
+        checkWireExt()
         If g_DispCtrl.m_View = True Then frmView.Instance.Activate()
     End Sub
 

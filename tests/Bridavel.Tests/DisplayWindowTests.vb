@@ -143,6 +143,21 @@ Public Class DisplayWindowTests
     End Sub
 
     <Fact>
+    Public Sub TheWireExtensionChosenAgainStaysChecked()
+        Dim checked As Boolean
+        WithView(Function()
+                     frmView.Instance._mnSubDisp_0.PerformClick()
+                     ' 5 mm chosen, then chosen again.
+                     frmInfo.Instance._mnSubWire_2.PerformClick()
+                     frmInfo.Instance._mnSubWire_2.PerformClick()
+                     checked = frmInfo.Instance._mnSubWire_2.Checked
+                     frmView.Instance._mnSubDisp_0.PerformClick()
+                     Return True
+                 End Function)
+        Assert.True(checked, "5 mm is checked")
+    End Sub
+
+    <Fact>
     Public Sub TheSettingsAreSavedBesideTheRobotAndReadBackWithIt()
         Dim shown As Decimal
         WithView(Function()
