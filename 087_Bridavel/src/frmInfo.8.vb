@@ -275,6 +275,8 @@ Partial Friend Class frmInfo
     End Sub
 
     Private Sub pos_reverse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pos_reverse.Click
+        Dim parsed As Double
+        If Not Double.TryParse(_txtCrdnt_15.Text, parsed) OrElse Not Double.TryParse(_txtCrdnt_16.Text, parsed) Then Exit Sub
         _txtCrdnt_15.Text = -Double.Parse(_txtCrdnt_15.Text)
         refreshCrdnt(15)
 
