@@ -273,6 +273,13 @@ Public Class frmInpSearch
             Exit Function
         End If
 
+        ' The width gaps are read before the existing type node is removed.
+        Dim gap(1) As Single
+        If ComboBox1.SelectedIndex >= 5 Then
+            gap(0) = CSng(TextBox2_4.Text)
+            gap(1) = CSng(TextBox2_5.Text)
+        End If
+
         ' Step position is read again here rather than trusting the values stored at load.
         frmStepInp.Instance.GetInfo(m_jobIndex, m_stepNo, m_newStep)
 
@@ -308,8 +315,8 @@ Public Class frmInpSearch
 
             ' Written after SetSearch has filled para, so these two gaps replace whatever it
             ' placed in slots 3 and 4.
-            para(3) = CSng(TextBox2_4.Text)
-            para(4) = CSng(TextBox2_5.Text)
+            para(3) = gap(0)
+            para(4) = gap(1)
 
             g_XmlIO.setSearchParam(m_jobIndex, m_stepNo, attributeName, pos, para)
 
