@@ -158,8 +158,8 @@ Friend Class frmLaser
                     setRobotInfo(sr)
                     'ロボット情報が読み込まれた
                     bTp = True
+                    Exit Do '工具情報取得完了
                 End If
-                Exit Do '工具情報取得完了
             End If
         Loop
         fp.Close()
