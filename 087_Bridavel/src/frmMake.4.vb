@@ -5,6 +5,8 @@ Imports System.Windows.Forms
 Partial Friend Class frmMake
     Inherits System.Windows.Forms.Form
 
+    Private m_PreCell As DataGridViewCell
+
     '=========================================
     '       セルの編集時（状態変更）
     '=========================================
@@ -156,6 +158,7 @@ Partial Friend Class frmMake
         ' Read-only cells leave m_PreData unchanged. dg_CellEndEdit and dg_CellValidated also
         ' return early for them.
         m_PreData = dg.Item(e.ColumnIndex, e.RowIndex).Value
+        m_PreCell = dg.Item(e.ColumnIndex, e.RowIndex)
     End Sub
 
     '=========================================
@@ -196,6 +199,7 @@ Partial Friend Class frmMake
 
         '読み取り専用
         If dg.Item(e.ColumnIndex, e.RowIndex).ReadOnly Then Exit Sub
+        If dg.Item(e.ColumnIndex, e.RowIndex) IsNot m_PreCell Then Exit Sub
         st = dg.Item(e.ColumnIndex, e.RowIndex).Value
         ' Empty or missing input restores the value from before the edit. So does a value that
         ' g_File.CheckEachData rejects for this column.
@@ -250,7 +254,7 @@ Partial Friend Class frmMake
                             x + 29, _
                             y + PADDING)
 
-        Dim sf As New StringFormat
+        Using sf As New StringFormat
         ' With right-to-left layout the number extends leftward from x+29, so numbers of different
         ' lengths stay right-aligned.
         sf.FormatFlags = StringFormatFlags.DirectionRightToLeft
@@ -260,6 +264,7 @@ Partial Friend Class frmMake
                 line.ToString(), _
                 dg.DefaultCellStyle.Font, _
                 sb, p, sf)
+        End Using
         End Using
     End Sub
 
@@ -384,12 +389,12 @@ Partial Friend Class frmMake
 
     Private Function GetStringWidth(ByVal str As String) As Integer
 
-        Dim g As Graphics = dg.CreateGraphics()
+        Using g As Graphics = dg.CreateGraphics(), sf As New StringFormat()
         Dim font As Font = dg.Font
-        Dim sf As New StringFormat()
         ' The layout width of 1000 makes long text wrap, so the result stays at or below 1000. The
         ' Single width is rounded to Integer.
         Return g.MeasureString(str, font, 1000, sf).Width
+        End Using
 
     End Function
 
