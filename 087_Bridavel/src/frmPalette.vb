@@ -130,6 +130,7 @@ Friend Class frmPalette
         Dim i As Integer
 
         m_strColor = ""
+        Me.KeyPreview = True
         cmdNoSel.Text = My.Resources.ResourceManager.GetString("str" & 1365)
 
         ' The loop bound is read once, so removing index 0 that many times empties the grid.
@@ -164,7 +165,7 @@ Friend Class frmPalette
 
         ' Item takes the column first, then the row. The values are in the byte order RGBtoABGR
         ' expects, with red in the low byte.
-        dg.Item(0, 0).Style.BackColor = Me.RGBtoABGR(1)
+        dg.Item(0, 0).Style.BackColor = Me.RGBtoABGR(16777215)
         dg.Item(0, 1).Style.BackColor = Me.RGBtoABGR(15198183)
         dg.Item(0, 2).Style.BackColor = Me.RGBtoABGR(13027014)
         dg.Item(0, 3).Style.BackColor = Me.RGBtoABGR(8684676)
