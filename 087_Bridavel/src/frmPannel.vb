@@ -87,7 +87,6 @@ Friend Class frmPannel
                 If g_CommRemote(iRobot).GetMode(Mode) Then
                     ' Servo on is sent only when the robot reports mode -1.
                     If Mode = -1 Then
-                        SetKeyColor(iRobot, 2)
                         If g_CommRemote(iRobot).SendMode(iType) Then
                             SetKeyColor(iRobot, 2)
                         End If
