@@ -766,6 +766,7 @@ Public Class frmRecorder
                 m_PosData(Cnt).itmname = InpName
             End If
         End If
+        dlg.Dispose()
         dlg = Nothing
         m_bEdit = False
         enableMenu()                'Display control
@@ -1155,6 +1156,7 @@ no_move:
             ' The window stays minimized while frmRobotLimit is open.
             Me.WindowState = FormWindowState.Minimized
             dlg.ShowDialog()
+            dlg.Dispose()
             Me.WindowState = FormWindowState.Normal
 
         End If
@@ -1508,9 +1510,11 @@ no_move:
 
         Dim f As New frmSetPitch
         If f.ShowDialog = Windows.Forms.DialogResult.Cancel Then
+            f.Dispose()
             Me.WindowState = FormWindowState.Normal
             Exit Sub
         End If
+        f.Dispose()
 
         Dim m_LanmevelCnv As New EltaVex.LanmevelCnv
         ' A nonzero return is treated as failure.

@@ -420,6 +420,7 @@ Partial Friend Class frmRecorder2
                     m_PosData(nIdx).itmname = frmp.InpName
                 End If
         End Select
+        frmp.Dispose()
         frmp = Nothing
         m_bEdit = False
         enableMenu()
