@@ -61,6 +61,7 @@ Public Class frmSelPoint
             MessageBox.Show("MUJIN用位置レコーダファイル異常です。" + vbCrLf + PtxtFile, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
             Me.Close()
+            Exit Sub
         End If
 
         Dim ResList As New List(Of String)
@@ -212,6 +213,8 @@ Public Class frmSelPoint
                 buff = Split(Trim(buff(0)), " ")
                 If Integer.TryParse(buff(0), StepNo) Then
                     StepList.Add(StepNo)
+                Else
+                    StepList.Add(Integer.MinValue)
                 End If
             Next
 
@@ -373,7 +376,7 @@ Public Class frmSelPoint
         Dim TeachPos As Integer = -1
         Dim i As Integer
 
-        For i = index To ListCount - 1
+        For i = index To ListCount
             If m_ResStep(i) >= 0 Then
                 TeachPos = m_ResStep(i)
                 Exit For
@@ -439,7 +442,7 @@ Public Class frmSelPoint
         For i = 0 To list.Count - 1
             ' Only lines inserted as interpolation points, marked by -1, get the command chosen
             ' with the radio buttons. Replaced teach lines keep their own command.
-            If stepList(i) >= 0 Then Continue For
+            If stepList(i) >= 0 OrElse stepList(i) = Integer.MinValue Then Continue For
             ChgCmd(sCmd, list(i))
         Next
 
@@ -608,9 +611,9 @@ Public Class frmSelPoint
         Dim val As Integer
 
         For i = 0 To PointList.Items.Count - 1
-            str1 = CStr(PointList.Items(i))
-            ' The whole item text must parse as an integer; items that do not are left as they
-            ' are. Teach points are values of 0 or more, and interpolation points are negative.
+            str1 = Split(Trim(CStr(PointList.Items(i))), " ")(0)
+            ' The first space-separated token must parse as an integer; items that do not are left
+            ' as they are. Teach points are values of 0 or more, and interpolation points are negative.
             If Integer.TryParse(str1, val) Then
                 If val >= 0 Then
                     PointList.SetItemChecked(i, True)
@@ -632,7 +635,7 @@ Public Class frmSelPoint
         Dim val As Integer
 
         For i = 0 To PointList.Items.Count - 1
-            str1 = CStr(PointList.Items(i))
+            str1 = Split(Trim(CStr(PointList.Items(i))), " ")(0)
             If Integer.TryParse(str1, val) Then
                 If val >= 0 Then
                     PointList.SetItemChecked(i, False)
@@ -654,7 +657,7 @@ Public Class frmSelPoint
         Dim val As Integer
 
         For i = 0 To PointList.Items.Count - 1
-            str1 = CStr(PointList.Items(i))
+            str1 = Split(Trim(CStr(PointList.Items(i))), " ")(0)
             If Integer.TryParse(str1, val) Then
                 If val < 0 Then
                     PointList.SetItemChecked(i, True)
@@ -676,7 +679,7 @@ Public Class frmSelPoint
         Dim val As Integer
 
         For i = 0 To PointList.Items.Count - 1
-            str1 = CStr(PointList.Items(i))
+            str1 = Split(Trim(CStr(PointList.Items(i))), " ")(0)
             If Integer.TryParse(str1, val) Then
                 If val < 0 Then
                     PointList.SetItemChecked(i, False)

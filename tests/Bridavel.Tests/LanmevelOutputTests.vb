@@ -119,4 +119,73 @@ Public Class LanmevelOutputTests
         Assert.Equal("60", project.Element("Robot").Elements("Axis").First().Attribute("speed").Value)
         Assert.Equal("Floor", project.Element("Work").Attribute("part").Value)
     End Sub
+
+    ''' <summary>A line of the position files: the step field (with its command in the job's file), then 91 columns.</summary>
+    Private Shared Function PtxtLine(ByVal head As String, ByVal x As Integer) As String
+        Return head & vbTab & "0" & vbTab & x & vbTab & "0" & vbTab & "500" & String.Concat(Enumerable.Repeat(vbTab & "0", 87))
+    End Function
+
+    <Fact>
+    Public Sub PathPointsChosenBeforeTheTeachPointGoIntoTheJobsFileBeforeIt()
+        Dim exeDir As String = Path.GetDirectoryName(GetType(CFile).Assembly.Location)
+        File.WriteAllText(Path.Combine(exeDir, "robot.csv"), "NAME,TYPE" & vbLf & "TESTROBOT,13,0,0,0,0,0,0,0,0,0,0,-170,170,-90,150,-80,190,-180,180,-130,130,-360,360," &
+                          "500,600,700,100,100,0,0,150,0,0,0,0,0,100,0,0,0,0" & vbLf)
+        Dim work As String = Path.Combine(Path.GetTempPath(), "bridavel-selpoint")
+        If Directory.Exists(work) Then Directory.Delete(work, True)
+        Directory.CreateDirectory(work)
+        Environment.SetEnvironmentVariable("TEMP", work)
+        Dim robotFile As String = Path.Combine(work, "Test.ROBO")
+        Dim workFile As String = Path.Combine(work, "Test.WORK")
+        File.WriteAllText(robotFile, StartTests.ModelFile("TestRobot", "BASE", "FF3060C0", -200, -200, 0, 400) & "'###RobotInfo###TESTROBOT,0,0,150,0,0,0,0" & vbCrLf)
+        File.WriteAllText(workFile, StartTests.ModelFile("TestWork", "PLATE", "FFC08030", 600, -300, 0, 600))
+        ' The job's position file holds its one teach point; the LANMEVEL path reaches it through two points.
+        Dim head As String = "#Axis" & vbTab & "1" & vbLf & "#Name" & vbTab & "RB1 SP" & vbLf
+        File.WriteAllText(Path.Combine(exeDir, "Lanmevel_Work.PTXT"), head & PtxtLine("1 MOVJ", 300) & vbLf)
+        File.WriteAllText(Path.Combine(exeDir, "Lanmevel_cnv.PTXT"), head & PtxtLine("-2", 100) & vbLf & PtxtLine("-3", 200) & vbLf & PtxtLine("1", 300) & vbLf)
+        Dim result As String = Path.Combine(exeDir, "Auto_Lanmevel.PTXT")
+        File.Delete(result)
+
+        Dim message As String = Nothing
+        Dim done As Boolean
+        StartTests.RunSta(Sub()
+                              StartTests.StartBehindLicenceCheck(exeDir)
+                              Dim watch As New System.Windows.Forms.Timer With {.Interval = 300}
+                              AddHandler watch.Tick, Sub()
+                                                         For Each f As Form In Application.OpenForms
+                                                             If f.Visible AndAlso f.GetType().Name.Contains("MessageBox") Then
+                                                                 message = CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)?.GetValue(f))
+                                                                 f.Close()
+                                                                 Exit For
+                                                             End If
+                                                         Next
+                                                     End Sub
+                              watch.Start()
+                              Dim act As New System.Windows.Forms.Timer With {.Interval = 3000}
+                              AddHandler act.Tick, Sub()
+                                                       act.Stop()
+                                                       ' Opened as the job window opens it after the conversion; the path points chosen, then OK.
+                                                       Dim sel As frmSelPoint = frmSelPoint.Instance
+                                                       sel.SetAutoPro = True
+                                                       sel.Show()
+                                                       For i As Integer = 0 To 100
+                                                           If sel.PointList.Items.Count > 0 Then Exit For
+                                                           Application.DoEvents()
+                                                           Thread.Sleep(20)
+                                                       Next
+                                                       sel.ButPointSet.PerformClick()
+                                                       sel.ButOK.PerformClick()
+                                                       frmView.Instance.Close()
+                                                       frmControl.Instance.Close()
+                                                       done = True
+                                                   End Sub
+                              act.Start()
+                              StartTests.DisplayModels(robotFile, workFile, Function() done, 60)
+                          End Sub)
+
+        Assert.True(done, "the point dialog was used")
+        Assert.Null(message)
+        ' The two path points, as linear moves, stand before the teach point, which keeps its command.
+        Dim rows As String() = File.ReadAllLines(result).Where(Function(l) Not l.StartsWith("#")).ToArray()
+        Assert.Equal({"$IN$ EXMOVL|100", "$IN$ EXMOVL|200", "1 MOVJ|300"}, rows.Select(Function(l) l.Split(vbTab(0))(0) & "|" & l.Split(vbTab(0))(2)).ToArray())
+    End Sub
 End Class
