@@ -352,11 +352,11 @@ Public Class frmSelect
             '画像存在チェック
             If (ImageNum = -1) Then
                 '画像が存在しないとき
-                'デフォルト画像を表示する
-                SetDefaultPicture(ID_Condition)
-
                 '画像を表示するTabを選択する(１）
                 _tab.SelectedIndex = 0
+
+                'デフォルト画像を表示する
+                SetDefaultPicture(ID_Condition)
 
                 'DGVを選択状態にする
                 _DGV.Select()
@@ -586,8 +586,8 @@ Public Class frmSelect
         Dim PictureNumber As Int32 = FindPictures(ID_Condition)
 
         If PictureNumber = -1 Then
-            SetDefaultPicture(ID_Condition)
             _tab.SelectedIndex = 0
+            SetDefaultPicture(ID_Condition)
             _DGV.Select()
         Else
             ShowPicture(ID_Condition, PictureNumber)
@@ -612,8 +612,8 @@ Public Class frmSelect
             If ans = Windows.Forms.DialogResult.Yes Then
                 'はいが押された時，レコードの削除を行う
                 DeleteDBRecord()
-                ' This reloads the whole of TBL3 regardless of the combo filters.
-                LoadDB()
+                ' This re-runs the current combo filter on TBL3.
+                GetCmbMatchRecord()
                 RefreshDGVFromDTBL()
             ElseIf ans = Windows.Forms.DialogResult.No Then
 
@@ -634,11 +634,11 @@ Public Class frmSelect
             Return Nothing
         Else
             '選択中の行のIDを取得
+            Dim IDs(_DGV.SelectedRows.Count - 1) As String
             For i As Int32 = 0 To _DGV.SelectedRows.Count - 1
-                ReDim Preserve GetSelectIDs(i)
-                GetSelectIDs(i) = _DGV.SelectedRows(i).Cells("ID_Condition").Value
+                IDs(i) = _DGV.SelectedRows(i).Cells("ID_Condition").Value
             Next
-            Return GetSelectIDs
+            Return IDs
         End If
 
     End Function
@@ -661,8 +661,7 @@ Public Class frmSelect
             g_Sqlite.DeleteRecord("TBL3", "ID_Condition", ToSqlText(ID_Condition(i)))
             g_Sqlite.DeleteRecord("TBL4", "ID_Condition", ToSqlText(ID_Condition(i)))
 
-            ' Photo files are matched by substring of the file name, not by the exact
-            ' "<ID>-<n>.jpeg" pattern.
+            ' Photo files are matched by the exact "<ID>-<n>.jpeg" pattern.
             DeletePhoto(ID_Condition(i))
         Next
 
@@ -879,6 +878,7 @@ Public Class frmSelect
         frmEditTBL2.Instance.ShowDialog()
 
         'TBL2の継手マスタが変更されるので，コンボボックスの再度更新が必要
+        CreateJointDictionary()
         Call InitialComboBox()
     End Sub
 #End Region
@@ -922,12 +922,22 @@ Public Class frmSelect
         '包含チェック
         For Each picFilaName As String In fileNames
             '対象のキーを含む場合.jpegファイルが存在する
-            If picFilaName.Contains(Key.ToString) Then
+            If IsPhotoFileOf(picFilaName, Key.ToString) Then
                 '対象ファイルを削除
                 File.Delete(g_PhotoPath & "\" & picFilaName)
             End If
         Next
     End Sub
+
+    ''' <summary>ファイル名が条件IDの写真(ID-n.jpeg)か判定する</summary>
+    Private Function IsPhotoFileOf(ByVal fileName As String, ByVal ID_Condition As String) As Boolean
+        For picNumber As Int32 = 1 To MAX_REGISTER_PICTURE
+            If String.Equals(fileName, ID_Condition & "-" & picNumber & ".jpeg", StringComparison.OrdinalIgnoreCase) Then
+                Return True
+            End If
+        Next
+        Return False
+    End Function
 
     ''' <summary>パネルラベルを変えるラベル</summary>
     ''' <remarks></remarks>
@@ -1000,13 +1010,16 @@ Public Class frmSelect
 
             '同じID_Conditionがあれば削除を行わない
             For Each Id As String In IDList
-                ' A file is kept when its name contains any ID_Condition as a substring. Every
-                ' other file in the folder, whatever its extension, is deleted. With no records in
-                ' TBL3, every file goes.
+                ' A file is kept when its name contains any ID_Condition as a substring, or when it
+                ' is a joint's default image. Every other file in the folder, whatever its
+                ' extension, is deleted.
                 If fileName.Contains(Id.ToString) Then
                     IDFind = True
                     Exit For
                 End If
+            Next
+            For Each jointId As Int32 In m_JointDictionary.Keys
+                If String.Equals(fileName, jointId & ".jpeg", StringComparison.OrdinalIgnoreCase) Then IDFind = True
             Next
             If IDFind = False Then
                 '対象ファイルを削除
