@@ -35,6 +35,11 @@ Friend Class frmSelectJobs
     Private kami As Short = 0 ''印刷データ数
     Private amari As Short = 0 ''余り数
     Private rownum As Short = 0 ''１ページに表示する行数
+    Private ReadOnly m_PrtFont As New System.Drawing.Font("MS UI Gothic", 9)
+
+    Private Sub frmSelectJobs_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
+        m_PrtFont.Dispose()
+    End Sub
 
     ''' <summary>
     ''' Dropping the shared reference makes the next Instance call build a fresh form.
@@ -488,6 +493,7 @@ Friend Class frmSelectJobs
     ''' carries over between uses.
     ''' </summary>
     Public Sub mnSubPopup_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _mnSubPopup_0.Click
+        If dg.Rows.Count = 0 Then Return
         Dim printDoc As New PrintDocument()
         AddHandler printDoc.PrintPage, AddressOf pd_PrintPage '印刷イベントハンドラを追加
         '印刷ダイアログの作成
@@ -512,10 +518,10 @@ Friend Class frmSelectJobs
             If rownum > dg.RowCount Then rownum = dg.RowCount
 
             If dg.Rows.Count > rownum Then '１ページに表示する行数より大きい場合
-                ' For example, 100 rows at 42 per page give kami = Int(2.38) + 1 = 3 pages, and
+                ' For example, 100 rows at 42 per page give kami = 3 pages, and
                 ' amari = 16 rows on the last page.
-                kami = Int(dg.Rows.Count / rownum) + 1 ''印刷データ数
-                amari = dg.Rows.Count Mod rownum ''余数
+                kami = Int((dg.Rows.Count - 1) / rownum) + 1 ''印刷データ数
+                amari = (dg.Rows.Count - 1) Mod rownum + 1 ''余数
             Else
                 kami = 1
                 amari = dg.Rows.Count
@@ -545,7 +551,7 @@ Friend Class frmSelectJobs
             '　　　　　　　　　　　　　　　　　|   ↑---------列幅----------》
             '　　　　　　　                       -----テーブル幅---------》
             ''ファイルパスを印刷します。
-            .DrawString(txtFolder.Text, New System.Drawing.Font("MS UI Gothic", 9), Brushes.Black, margin, top)
+            .DrawString(txtFolder.Text, m_PrtFont, Brushes.Black, margin, top)
             ' Only the folder path uses the fixed 50,50 position. The table is placed inside the
             ' printer margins.
             top = e.MarginBounds.Top
@@ -574,14 +580,14 @@ Friend Class frmSelectJobs
                 ' Header text is trimmed in the same way as cell text, so a long heading cannot
                 ' run into the next column.
                 For Rows = 0 To Size
-                    sizeF = .MeasureString(HeaderText, New System.Drawing.Font("MS UI Gothic", 9))
+                    sizeF = .MeasureString(HeaderText, m_PrtFont)
                     If sizeF.Width > dg.Columns(Cols).Width Then
                         HeaderText = HeaderText.Substring(0, HeaderText.Length - 1)
                     Else
                         Exit For
                     End If
                 Next
-                sizeF = .MeasureString(HeaderText, New System.Drawing.Font("MS UI Gothic", 9))
+                sizeF = .MeasureString(HeaderText, m_PrtFont)
                 ' Header padding mirrors the cell padding in OutPutData. The right-aligned column
                 ' indices must match in both places.
                 While sizeF.Width < dg.Columns(Cols).Width And HeaderText <> ""
@@ -592,12 +598,12 @@ Friend Class frmSelectJobs
                         Exit While
                     End If
 
-                    sizeF = .MeasureString(HeaderText, New System.Drawing.Font("MS UI Gothic", 9))
+                    sizeF = .MeasureString(HeaderText, m_PrtFont)
                     If sizeF.Width > dg.Columns(Cols).Width Then
                         HeaderText = HeaderText.Substring(1, HeaderText.Length - 1)
                     End If
                 End While
-                .DrawString(HeaderText, New System.Drawing.Font("MS UI Gothic", 9), Brushes.Black, margin, top)
+                .DrawString(HeaderText, m_PrtFont, Brushes.Black, margin, top)
                 margin += dg.Columns(Cols).Width
 
             Next
@@ -684,14 +690,14 @@ Friend Class frmSelectJobs
                     ' The text loses one trailing character at a time until it fits the column
                     ' width. The loop runs at most length + 1 times, so it always ends.
                     For Rows = 0 To size
-                        sizeF = .MeasureString(s_ItemText, New System.Drawing.Font("MS UI Gothic", 9))
+                        sizeF = .MeasureString(s_ItemText, m_PrtFont)
                         If sizeF.Width > dg.Columns(Column).Width Then
                             s_ItemText = s_ItemText.Substring(0, s_ItemText.Length - 1)
                         Else
                             Exit For
                         End If
                     Next
-                    sizeF = .MeasureString(s_ItemText, New System.Drawing.Font("MS UI Gothic", 9))
+                    sizeF = .MeasureString(s_ItemText, m_PrtFont)
                     ' Columns 0, 2, 3 and 4 are padded with leading spaces to imitate the right
                     ' alignment set in Load. Columns 1 and 5 stay left aligned. If a space
                     ' overshoots the width, the first character is dropped again.
@@ -703,13 +709,13 @@ Friend Class frmSelectJobs
                             Exit While
                         End If
 
-                        sizeF = .MeasureString(s_ItemText, New System.Drawing.Font("MS UI Gothic", 9))
+                        sizeF = .MeasureString(s_ItemText, m_PrtFont)
                         If sizeF.Width > dg.Columns(Column).Width Then
                             s_ItemText = s_ItemText.Substring(1, s_ItemText.Length - 1)
                         End If
                     End While
 
-                    .DrawString(s_ItemText, New System.Drawing.Font("MS UI Gothic", 9), Brushes.Black, margin, top)
+                    .DrawString(s_ItemText, m_PrtFont, Brushes.Black, margin, top)
                     margin += dg.Columns(Column).Width
                 Next
 
