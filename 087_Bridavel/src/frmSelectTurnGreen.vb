@@ -293,6 +293,8 @@ Friend Class frmSelectTurnGreen
             End If
         Catch ex As Exception
             Console.WriteLine(ex.Message & vbCrLf & ex.StackTrace)
+            dg.Rows.Clear()
+            Call Bridavel.frmMsgBox.Instance.Disp(ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "")
         Finally
             Me.Enabled = True
             Cursor.Current = Cursors.Default
