@@ -62,8 +62,8 @@ Public Class frmSetPitch
 
     ''' <summary>ピッチに数値以外の文字が入力されていたら、無効として扱う。</summary>
     Private Sub TextPitch_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextPitch.KeyPress
-        If e.KeyChar < "0"c OrElse e.KeyChar > "9"c Then
-            '0～9以外の時は、イベントをキャンセルする。
+        If e.KeyChar <> ControlChars.Back AndAlso (e.KeyChar < "0"c OrElse e.KeyChar > "9"c) Then
+            '0～9とBackspace以外の時は、イベントをキャンセルする。
             e.Handled = True
         End If
     End Sub
