@@ -293,6 +293,7 @@ Public Class frmSetPosi
         Dim ii As Integer
         Dim col, row As Integer
 
+        If String.IsNullOrEmpty(m_Copy) Then Exit Sub
         num = GridView.SelectedCells.Count
         For ii = 0 To num - 1
             col = GridView.SelectedCells(ii).ColumnIndex
@@ -310,6 +311,7 @@ Public Class frmSetPosi
         Dim currRow As Integer
         Dim currCol As Integer
 
+        If dgv.CurrentCell Is Nothing Then Exit Sub
         currRow = dgv.CurrentCell.RowIndex
         currCol = dgv.CurrentCell.ColumnIndex
         If m_Err Then
@@ -380,6 +382,8 @@ Public Class frmSetPosi
         Dim dat As clsJobs2.JobData = Nothing
         Dim i As Integer
 
+        Dim cAngle As Double
+        If Not Double.TryParse(txtAngleC.Text, cAngle) Then Exit Sub
         JobCount = m_JobPos.Count
         For i = 0 To JobCount - 1
             clsJob.GetList(m_JobPos(i), dat)
@@ -393,7 +397,7 @@ Public Class frmSetPosi
             clsJob.SetList(m_JobPos(i), dat)
         Next
         ' The C-angle offset is taken only on OK. Cancel leaves cAngleFlg as the caller set it.
-        m_CangleFix = txtAngleC.Text            ' 2017.09.25
+        m_CangleFix = cAngle            ' 2017.09.25
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
