@@ -538,7 +538,7 @@ Partial Friend Class frmSetting
 			
 		End If
 		
-		cmdOK.Enabled = True
+		If (bModify) Then cmdOK.Enabled = True
 		
 	End Sub
 	
