@@ -412,9 +412,13 @@ Partial Friend Class frmSetting
         cmdOK.Enabled = True
     End Sub
 
+    Private m_bRegDisplayed As Boolean
+
     Private Sub frmSetting_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        ' This runs on every repaint, so DisplayReg is called again each time the form is redrawn,
-        ' not only when it is first shown.
+        ' This runs on every repaint, but DisplayReg is called only on the first paint of this
+        ' form instance, so later redraws keep what the user has typed.
+        If m_bRegDisplayed Then Exit Sub
+        m_bRegDisplayed = True
         g_DispCtrl.m_Setting = True
         DisplayReg()
 
