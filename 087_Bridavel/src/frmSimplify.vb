@@ -236,8 +236,8 @@ Partial Friend Class frmSimplify
 
             '---短縮後の頂点数表示
             newFigureKind = 0
-            ' Starting at 1 leaves row 0 out of the total; cells that are not numeric are skipped.
-            For i = 1 To .dg.Rows.Count - 1
+            ' Every row is counted; cells that are not numeric are skipped.
+            For i = 0 To .dg.Rows.Count - 1
                 If IsNumeric(.dg.Item(5, i).Value) = True Then
                     newFigureKind = newFigureKind + CInt(.dg.Item(5, i).Value)
                 End If

@@ -117,7 +117,7 @@ Public Class Issue14PartsTests
         File.WriteAllText(workFile, "DomeWork" & vbCrLf & "0,PLATE,0,0,0,FFC08030,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
                           "21," & String.Join(",", pos.Select(Function(p) p.X & "," & p.Y & "," & p.Z)) & vbCrLf &
                           "20," & String.Join(",", idx) & vbCrLf)
-        Dim newFile As String = Nothing, count As String = Nothing, shown As String = Nothing
+        Dim newFile As String = Nothing, count As String = Nothing, shown As String = Nothing, total As String = Nothing
         Dim written As Boolean, rows As String() = Nothing
         Dim parts As New List(Of String)
         Started(Sub()
@@ -131,6 +131,7 @@ Public Class Issue14PartsTests
                     simplify.cmdSimplify(1).PerformClick()
                     newFile = CStr(make.dg.Item(1, 0).Value)
                     count = CStr(make.dg.Item(5, 0).Value)
+                    total = make.stbLayout.Items(1).Text
                     shown = g_ModelPath.dispWorkPath
                     ' Read before the program's end empties its temporary folder.
                     written = File.Exists(newFile)
@@ -139,6 +140,8 @@ Public Class Issue14PartsTests
                         parts.Add(p.objname)
                     Next
                 End Sub)
+        ' The status bar's vertex total counts the part's row, the first.
+        Assert.EndsWith(" " & count, total)
         Assert.NotEqual(workFile, newFile)
         Assert.True(written, "the simplified file is written")
         Assert.InRange(CInt(count), 3, 169 - 1)
