@@ -105,7 +105,7 @@ Partial Friend Class frmStatus
 
     Private Sub setFront()
         SetWindowPos(Me.Handle.ToInt32(), 0, _
-        CInt((VB6.PixelsToTwipsX(frmView.Instance.Width) - VB6.PixelsToTwipsX(Me.Width)) / VB6.TwipsPerPixelX()), _
+        CInt((VB6.PixelsToTwipsX(frmView.Instance.Left) + VB6.PixelsToTwipsX(frmView.Instance.Width) - VB6.PixelsToTwipsX(Me.Width)) / VB6.TwipsPerPixelX()), _
         CInt((VB6.PixelsToTwipsY(frmView.Instance.Top) + mc_TopOffset) / VB6.TwipsPerPixelY()), 0, 0, 65)
     End Sub
 
@@ -255,6 +255,9 @@ Partial Friend Class frmStatus
 			Next i
 
 		End With
+
+		pen.Dispose()
+		sb.Dispose()
 
 	End Sub
 

@@ -213,6 +213,24 @@ Public Class DisplayWindowTests
     End Sub
 
     <Fact>
+    Public Sub TheStatusWindowOpensAtTheViewsRightEdge()
+        Dim viewRight, statusRight As Integer
+        WithView(Function()
+                     frmView.Instance.WindowState = FormWindowState.Normal
+                     frmView.Instance.Left = 120     ' away from the screen's left edge
+                     frmView.Instance._mnSubDisp_4.PerformClick()
+                     Return frmStatus.Instance.Visible
+                 End Function,
+                 Function()
+                     viewRight = frmView.Instance.Right
+                     statusRight = frmStatus.Instance.Right
+                     frmStatus.Instance.Close()
+                     Return True
+                 End Function)
+        Assert.Equal(viewRight, statusRight)
+    End Sub
+
+    <Fact>
     Public Sub ThePendantsKeysActOnTheController()
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         l.Start()
