@@ -112,8 +112,8 @@ Friend Class frmTool
 				robotNo = robotNo + 1
 
 			ElseIf robotNo = pNo Then
-                ' Only the first line after the pNo-th "0," line is examined. The Exit Do below
-                ' ends the loop whichever branch ran.
+                ' Lines after the pNo-th "0," line are examined until the RobotInfo line, where
+                ' the Exit Do below ends the loop.
                 If VB.Left(s_wk, 3) = "55," Then
 					If bFind = False Then
 						bFind = True
@@ -136,13 +136,18 @@ Friend Class frmTool
                     s_wk = Mid(s_wk, Len(sTmp) + 1)
                     setRobotInfo(s_wk)
                     bRobot = True
+                    Exit Do
 
                 End If
-                Exit Do
             End If
         Loop
 
         sr.Close()
+
+        If bFind Then
+            m_AlignMatrix = matCnv
+        End If
+        m_bAlign = bFind
 
 		'ロボット情報は未選択状態とする
 		chkRobot.CheckState = System.Windows.Forms.CheckState.Unchecked
