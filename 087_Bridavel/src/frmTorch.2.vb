@@ -83,6 +83,7 @@ Partial Friend Class frmTorch
         If File.Exists(fPath) = False Then Exit Function
 
         fReader = New StreamReader(fPath)
+        Try
         sHead1 = "'###TorchInfo###"
         sHead2 = "'###RobotInfo###"
         sHead3 = "'###PartsHead###"
@@ -152,7 +153,9 @@ Partial Friend Class frmTorch
             ' Stops at the first part that supplied both headers; later parts are never read.
             If bFlag2 And bFlag1 Then Exit Do
         Loop
-        fReader.Close()
+        Finally
+            fReader.Close()
+        End Try
 
         ' Robot controls are locked after any read, even one that found nothing.
         Me.chkRobot.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -258,6 +261,7 @@ Partial Friend Class frmTorch
         End If
 
         fReader = New StreamReader(My.Application.Info.DirectoryPath & "\" & "torchlist.csv")
+        cboTorch.Items.Clear()
         Do While fReader.Peek <> -1
             sData = Trim(fReader.ReadLine)
             ' Reading stops at the first blank line, so rows after it are never listed.
@@ -392,8 +396,9 @@ Partial Friend Class frmTorch
 
         Exit Sub
 
-' Any error is dropped silently.
+' Any error is shown to the user.
 ErrorHandler:
+        Call frmMsgBox.Instance.Disp(Err.Description, MsgBoxStyle.Critical, "")
 
     End Sub
 
@@ -444,6 +449,7 @@ ErrorHandler:
 
                 AddHandler cboRobot.SelectedIndexChanged, AddressOf cboRobot_SelectedIndexChanged
 
+                fReader.Close()
                 Exit Sub
             End If
         End If
