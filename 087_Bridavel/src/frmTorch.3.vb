@@ -60,6 +60,7 @@ Partial Friend Class frmTorch
             ' Every part is cloned into the managed pool with position and normal only, so
             ' Direct3D can restore it after a device reset.
             .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+            m_mesh.Dispose()
             .dmatrix = Matrix.Translation(0, 0, xa / 2)
             .dmatrix = Matrix.Multiply(.dmatrix, m_mat1)
         End With
@@ -78,6 +79,7 @@ Partial Friend Class frmTorch
             ' where the straight section starts.
             m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, m_TorchShape.ntrds, m_TorchShape.nsrds, m_TorchShape.ntlen, 16, 1, Nothing)
             .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+            m_mesh.Dispose()
             .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + m_TorchShape.ntlen / 2) 'For elevation correct w/in 5 deg
             .dmatrix = Matrix.Multiply(.dmatrix, m_mat1)
         End With
@@ -131,6 +133,7 @@ cylind:
             .color = clrs(2)
             m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, m_TorchShape.nsrds, m_TorchShape.nsrds, m_TorchShape.nslen, 16, 1, Nothing)
             .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+            m_mesh.Dispose()
             .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + m_TorchShape.nslen / 2) 'elev cor w/in 5 deg
             .dmatrix = Matrix.Multiply(.dmatrix, m_mat1)
         End With
@@ -198,6 +201,7 @@ cylind:
                 xa = m_lngs(2) + 1.5
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, m_TorchShape.trds, m_TorchShape.trds, xa, 16, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + xa / 2) 'elev cor w/in 5 deg
                 .dmatrix = Matrix.Multiply(.dmatrix, m_mat1)
             End With
@@ -210,6 +214,7 @@ cylind:
                 If lc = 0 Then lc = 1
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, m_TorchShape.trds, m_TorchShape.trds, m_TorchShape.tbent, 16, lc, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + m_TorchShape.tbent / 2) 'elev cor w/in 5 deg
                 .dmatrix = Matrix.Multiply(.dmatrix, m_mat1)
             End With
@@ -221,6 +226,7 @@ cylind:
                 xa = m_lngs(3) + 1.5
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, m_TorchShape.trds, m_TorchShape.trds, xa, 16, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 ' The long leg runs back along -Z in the body frame and ends 20 short of the
                 ' origin, where the shroud starts.
                 .dmatrix = Matrix.Translation(0, 0, -xa / 2 - 20)
@@ -310,6 +316,7 @@ cylind:
             xa = m_lngs(0)
             m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, m_TorchShape.trds, m_TorchShape.trds, xa, 16, 1, Nothing)
             .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+            m_mesh.Dispose()
             .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + xa / 2) 'elev cor w/in 5 deg
             .dmatrix = Matrix.Multiply(.dmatrix, m_mat1)
         End With
@@ -371,6 +378,7 @@ body:   ' torch body
             tb = m_TorchShape.trds + 1.5
             m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, tb, tb, 20, 16, 1, Nothing)
             .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+            m_mesh.Dispose()
             ' The 20-long shroud is centred at -10, so it spans -20 to 0 in the body frame.
             .dmatrix = Matrix.Translation(0, 0, -10)
             .dmatrix = Matrix.Multiply(.dmatrix, m_mat2)
@@ -383,12 +391,14 @@ body:   ' torch body
             If m_TorchShape.bbox = True Then
                 m_mesh = Mesh.Box(D3DInit.g_d3dDev, m_TorchShape.bwd, m_TorchShape.bht, m_TorchShape.blen, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + m_TorchShape.blen / 2)
                 .dmatrix = Matrix.Multiply(.dmatrix, m_mat2) 'position
                 m_vCntr.Z = m_vCntr.Z + m_TorchShape.blen
             Else
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, m_TorchShape.bwd / 2, m_TorchShape.bwd / 2, m_TorchShape.blen, 16, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + m_TorchShape.blen / 2)
                 .dmatrix = Matrix.Multiply(.dmatrix, m_mat2) 'position
                 m_vCntr.Z = m_vCntr.Z + m_TorchShape.blen
@@ -408,6 +418,7 @@ body:   ' torch body
             End With
             m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, m_TorchShape.crds * 0.9, m_TorchShape.crds * 0.6, m_TorchShape.clen, 16, 1, Nothing)
             .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+            m_mesh.Dispose()
             .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + m_TorchShape.clen / 2)
             .dmatrix = Matrix.Multiply(.dmatrix, m_mat2) 'position
             m_vCntr.Z = m_vCntr.Z + m_TorchShape.clen
@@ -420,6 +431,7 @@ body:   ' torch body
                 .color = clrs(3)
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 45, 45, m_TorchShape.slen, 24, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 ' Spans z=3 down to 3-slen.
                 .dmatrix = Matrix.Translation(0, 0, -m_TorchShape.slen / 2 + 3) 'position
             End With
@@ -466,6 +478,7 @@ body:   ' torch body
                 xa = 18
                 m_mesh = Mesh.Box(D3DInit.g_d3dDev, m_TorchShape.clmp, m_TorchShape.clmp, xa, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(0, 0, 7.5 + m_TorchShape.spos)
                 .dmatrix = Matrix.Multiply(.dmatrix, m_mat2) 'position
             End With
@@ -483,11 +496,13 @@ body:   ' torch body
                     xa = m_TorchSHape.sint - m_TorchShape.bht / 2 + 8 + 3
                     m_mesh = Mesh.Box(D3DInit.g_d3dDev, 18, xa, 15, Nothing)
                     .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                    m_mesh.Dispose()
                     .dmatrix = Matrix.Translation(0, -xa / 2 - m_TorchShape.bht / 2, 7.5 + m_TorchSHape.spos) 'position
                 Else
                     xa = m_TorchSHape.sint + 8 + 3
                     m_mesh = Mesh.Box(D3DInit.g_d3dDev, 18, xa, 15, Nothing)
                     .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                    m_mesh.Dispose()
                     .dmatrix = Matrix.Translation(0, -xa / 2, 7.5 + m_TorchSHape.spos) 'position
                 End If
                 .dmatrix = Matrix.Multiply(.dmatrix, m_mat2) 'position
@@ -500,6 +515,7 @@ body:   ' torch body
                 xa = 28
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 8, 8, xa, 16, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 ' The 28-long cylinder is centred 12.5 up but the running Z advances 25, so it
                 ' overlaps 1.5 at each end.
                 .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + 12.5)
@@ -511,6 +527,7 @@ body:   ' torch body
                 .color = clrs(3)
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 19 / 2, 17, 5, 16, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + 2.5)
                 .dmatrix = Matrix.Multiply(.dmatrix, m_mat2) 'position
                 m_vCntr.Z = m_vCntr.Z + 5
@@ -521,6 +538,7 @@ body:   ' torch body
                 .color = clrs(3)
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 32, 32, m_TorchShape.slen, 24, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z + m_TorchShape.slen / 2)
                 .dmatrix = Matrix.Multiply(.dmatrix, m_mat2) 'position
                 m_vCntr.Z = m_vCntr.Z + m_TorchShape.slen
@@ -593,6 +611,7 @@ body:   ' torch body
                 .color = clrs(3)
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 32, 32, 14, 24, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(0, 0, -4)
             End With
             'cutter
@@ -604,6 +623,7 @@ body:   ' torch body
                 xa = Math.Abs(m_vec1.Y) + 32 + 3
                 m_mesh = Mesh.Box(D3DInit.g_d3dDev, 64, xa, 14, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 If m_vec1.Y < 0 Then xa = -(xa)
                 .dmatrix = Matrix.Translation(0, xa / 2, -4)
                 m_vCntr = New Vector3(0, 0, -11)
@@ -616,6 +636,7 @@ body:   ' torch body
                         .color = clrs(3)
                         m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 32, 32, xa, 24, 1, Nothing)
                         .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                        m_mesh.Dispose()
                         .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y + m_vec1.Y, m_vCntr.Z - xa / 2)
                     End With
                 End If
@@ -634,12 +655,12 @@ body:   ' torch body
                         .check = True
                         Select Case i
                             Case 0
-                                .st = New Vector3(xa, ya, -za)
+                                .st = New Vector3(xa, ya, m_vCntr.Z - za)
                             Case 1
-                                .st = New Vector3(-xa, ya, -za)
+                                .st = New Vector3(-xa, ya, m_vCntr.Z - za)
                         End Select
                         .en = .st
-                        .en.Z = 0
+                        .en.Z = m_vCntr.Z
                         .dmatrix = Matrix.Translation(0, 0, 0)
                     End With
                 Next i
@@ -710,6 +731,7 @@ touch:
                 xa = 14
                 m_mesh = Mesh.Box(D3DInit.g_d3dDev, 18, xa, 15, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 If (m_TorchShape.bbox = True) And (m_TorchShape.spos > 0) Then
                     .dmatrix = Matrix.Translation(0, -xa / 2 - m_TorchShape.bht / 2, 7.5 + m_TorchShape.spos)
                 Else
@@ -725,7 +747,10 @@ touch:
                 .disp = True
                 .color = clrs(3)
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 32, 32, m_TorchShape.slen, 24, 1, Nothing)
+                ' The touch-up-only path stored its own wrist here before the jump.
+                If .dxmesh IsNot Nothing Then .dxmesh.Dispose()
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(0, 0, -m_TorchShape.slen / 2 + 3)
                 ' Bottom of the wrist. The cone, cylinder and block stack further down from here.
                 m_vCntr = New Vector3(0, 0, -m_TorchShape.slen + 3)
@@ -735,6 +760,7 @@ touch:
                 .color = clrs(3)
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 19 / 2, 17, 5, 16, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z - 2.5)
                 m_vCntr.Z = m_vCntr.Z - 5
             End With
@@ -744,6 +770,7 @@ touch:
                 xa = 28
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 8, 8, xa, 16, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y, m_vCntr.Z - 12.5)
                 m_vCntr.Z = m_vCntr.Z - 25
             End With
@@ -753,6 +780,7 @@ touch:
                 xa = 34
                 m_mesh = Mesh.Box(D3DInit.g_d3dDev, 18, xa, 15, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.Translation(m_vCntr.X, m_vCntr.Y + xa / 2 - 8, m_vCntr.Z + 7.5)
                 ' A point 12 along the block from its centre (y=21 for the block centred at y=9),
                 ' giving the link end.
@@ -824,6 +852,7 @@ touch:
                 .color = clrs(3)
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 12, 12, 8, 16, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 ' Turned a quarter turn about Y so the bolt axis runs along X.
                 .dmatrix = Matrix.RotationY(1.5707964F)
                 m_mat3 = Matrix.Translation(m_vec1.X, m_vec1.Y, m_vec1.Z)
@@ -834,6 +863,7 @@ touch:
                 .color = clrs(3)
                 m_mesh = Mesh.Cylinder(D3DInit.g_d3dDev, 12, 12, 8, 16, 1, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 .dmatrix = Matrix.RotationY(1.5707964F)
                 m_mat3 = Matrix.Translation(m_vec2.X, m_vec2.Y, m_vec2.Z)
                 .dmatrix = Matrix.Multiply(.dmatrix, m_mat3)
@@ -848,6 +878,7 @@ touch:
                 xa = Vector3.Length(m_vec2)
                 m_mesh = Mesh.Box(D3DInit.g_d3dDev, 8, 24, xa, Nothing)
                 .dxmesh = m_mesh.Clone(Direct3D.MeshFlags.Managed, Direct3D.VertexFormats.Position Or Direct3D.VertexFormats.Normal, D3DInit.g_d3dDev)
+                m_mesh.Dispose()
                 ' The box is moved to span z from 0 to its length before it is rotated and moved
                 ' to m_vec1.
                 .dmatrix = Matrix.Translation(0, 0, xa / 2)
