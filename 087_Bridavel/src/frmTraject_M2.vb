@@ -428,6 +428,11 @@ Public Class frmTraject_M2
                 Handles GridView.EditingControlShowing
         m_Edit = True
 
+        ' The combo editing control is shared between cells and columns, so the command handler
+        ' is detached every time and attached again only where it is wanted below.
+        Dim ecb As DataGridViewComboBoxEditingControl = TryCast(e.Control, DataGridViewComboBoxEditingControl)
+        If ecb IsNot Nothing Then RemoveHandler ecb.SelectedIndexChanged, AddressOf GridViewCombCmd
+
         ' The weld column needs no handler; its combo list already limits the values.
         If GridView.CurrentCell.ColumnIndex = 2 Then Exit Sub
         If GridView.CurrentCell.ColumnIndex = 0 Then
