@@ -145,7 +145,7 @@ Partial Friend Class frmView
                             ' A header line resets the transform. Any other comment line goes to
                             ' the robot attribute and laser sensor tool parsers with the current
                             ' control group and torch index.
-                            If strData.Substring(0, nHead).Equals(strHead) Then
+                            If strData.StartsWith(strHead, StringComparison.Ordinal) Then
                                 mtx = Matrix.Identity
                             Else
                                 setRobotAttribute(ctrl, sh, strData)
@@ -255,10 +255,10 @@ Partial Friend Class frmView
                                                         ' The dominant axis sets both the sphere count
                                                         ' (whole pitches along that axis, remainder dropped)
                                                         ' and the step length.
-                                                        If (abs.X > abs.Y) AndAlso (abs.X > abs.Z) Then
+                                                        If (abs.X >= abs.Y) AndAlso (abs.X >= abs.Z) Then
                                                             shapeMaxCnt = CInt(Fix(abs.X / CWeldSetup.Instance.CreoSpherePitch))
                                                             pitch = (calcVec.X * (calcVec.X / abs.X))
-                                                        ElseIf (abs.Y > abs.X) AndAlso (abs.Y > abs.Z) Then
+                                                        ElseIf (abs.Y > abs.X) AndAlso (abs.Y >= abs.Z) Then
                                                             shapeMaxCnt = CInt(Fix(abs.Y / CWeldSetup.Instance.CreoSpherePitch))
                                                             pitch = (calcVec.Y * (calcVec.Y / abs.Y))
                                                         ElseIf (abs.Z > abs.X) AndAlso (abs.Z > abs.Y) Then
@@ -1153,6 +1153,9 @@ Partial Friend Class frmView
             frmMsgBox.Instance.Disp(My.Resources.str9008 & vbCrLf & "Line #" & Lcnt & ": " & strData, MsgBoxStyle.Critical, "")
         End Try
 
+        If S IsNot Nothing Then
+            S.Dispose()
+        End If
         S = Nothing
         sw.Stop()
         System.Console.WriteLine("initGeometry()完了 : {0}", sw.Elapsed)

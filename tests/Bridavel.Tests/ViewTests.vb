@@ -11,6 +11,9 @@ Imports Xunit
 ''' </summary>
 Public Class ViewTests
 
+    ''' <summary>Lines the next view's robot file carries after its name line.</summary>
+    Private Shared RobotComment As String = ""
+
     ''' <summary>
     ''' Starts behind the licence check, shows the two models in the view and, from inside the
     ''' view's own loop, runs steps one after another (each returns True when done) until all are.
@@ -23,7 +26,7 @@ Public Class ViewTests
         Environment.SetEnvironmentVariable("TEMP", work)
         Dim robotFile As String = Path.Combine(work, "View.ROBO")
         Dim workFile As String = Path.Combine(work, "View.WORK")
-        File.WriteAllText(robotFile, "ViewRobot" & vbCrLf & "0,BASE,0,0,0,FF3060C0,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
+        File.WriteAllText(robotFile, "ViewRobot" & vbCrLf & RobotComment & "0,BASE,0,0,0,FF3060C0,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
                           "1,-200,-200,0,200,-200,0,200,200,0,-200,200,0,-200,-200,400,200,-200,400,200,200,400,-200,200,400" & vbCrLf)
         File.WriteAllText(workFile, "ViewWork" & vbCrLf & "0,PLATE,0,0,0,FFC08030,1,0,0,0,0,0,0,0,0,0,0,0,0,0" & vbCrLf &
                           "1,600,-300,0,1200,-300,0,1200,300,0,600,300,0,600,-300,50,1200,-300,50,1200,300,50,600,300,50" & vbCrLf)
@@ -105,6 +108,24 @@ Public Class ViewTests
         ' As wide as the setting asks, and the scene (background and models) in it.
         Assert.Equal(width, size.Width)
         Assert.True(back > 0 AndAlso other > (back + other) \ 10, "scene in the image: " & back & " background, " & other & " other pixels")
+    End Sub
+
+    <Fact>
+    Public Sub AModelFileWithAShortCommentLineIsShown()
+        Dim names As New List(Of String)
+        ' A comment line shorter than the part head marker.
+        RobotComment = "'Base" & vbCrLf
+        Try
+            WithView(Function()
+                         For Each p In g_PartsInfo
+                             names.Add(p.objname)
+                         Next
+                         Return True
+                     End Function)
+        Finally
+            RobotComment = ""
+        End Try
+        Assert.Contains("ROBOT#1:BASE", names)
     End Sub
 
     <Fact>
