@@ -37,6 +37,7 @@ Partial Friend Class frmView
         End If
         pSD = New System.IO.StreamReader(My.Application.Info.DirectoryPath & "\" & "robot.csv")
         pSD.ReadLine()
+        bFileSet = True
         Do Until pSD.Peek() = -1
             sReadTmp = Split(pSD.ReadLine(), ",")
             If sReadTmp(0) = sTmp(0) Then
@@ -93,13 +94,13 @@ Partial Friend Class frmView
                         End With
                     Next j
                 End If
+                bFileSet = False
                 Exit Do
             End If
         Loop
 
-        ' The twin-torch step below runs only when the reader still has lines left. If no row
-        ' matched, or the matching row was the last line, the method returns here.
-        If pSD.Peek() = -1 Then bFileSet = True Else bFileSet = False
+        ' The twin-torch step below runs only when a matching row was found. If no row
+        ' matched, the method returns here.
 
         pSD.Close()
         pSD = Nothing

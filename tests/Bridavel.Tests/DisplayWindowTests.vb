@@ -15,6 +15,8 @@ Imports Xunit
 Public Class DisplayWindowTests
     Private Shared ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "bridavel-display")
     Private Shared ReadOnly RobotFile As String = Path.Combine(Work, "Disp.ROBO")
+    ''' <summary>Lines the next view's robot file carries after its arm.</summary>
+    Private Shared RobotLines As String = ""
 
     ''' <summary>
     ''' Starts behind the licence check with a welding robot (its kinematics from robot.csv) and a
@@ -31,7 +33,7 @@ Public Class DisplayWindowTests
         Dim workFile As String = Path.Combine(Work, "Disp.WORK")
         ' The robot: its base, its tool's line and an arm turning on its first axis (control group 1).
         File.WriteAllText(RobotFile, StartTests.ModelFile("TestRobot", "BASE", "FF3060C0", -200, -200, 0, 400) & "'###RobotInfo###TESTROBOT,0,0,150,0,0,0,0" & vbCrLf &
-                          "0,ARM,1,1,1,FFC03060,1,0,0,0,0,0,1,0,0,0,0,1,0,0" & vbCrLf & "1,0,-50,400,900,-50,400,900,50,400,0,50,400,0,-50,500,900,-50,500,900,50,500,0,50,500" & vbCrLf)
+                          "0,ARM,1,1,1,FFC03060,1,0,0,0,0,0,1,0,0,0,0,1,0,0" & vbCrLf & "1,0,-50,400,900,-50,400,900,50,400,0,50,400,0,-50,500,900,-50,500,900,50,500,0,50,500" & vbCrLf & RobotLines)
         File.WriteAllText(workFile, StartTests.ModelFile("TestWork", "PLATE", "FFC08030", 600, -300, 0, 600))
 
         Dim failure As Exception = Nothing
@@ -186,6 +188,25 @@ Public Class DisplayWindowTests
         reg.GridInterval = "500"
         Assert.Contains("GridInterval=250", File.ReadAllLines(Path.Combine(Work, "Disp.INI")))
         Assert.Equal(250D, shown)
+    End Sub
+
+    <Fact>
+    Public Sub TwinTorchesTakeTheirCombinedToolAngle()
+        Dim combined(1) As Single
+        ' Two torches on the arm, the second one's tool turned 90 degrees about a (the first one's is 0).
+        Dim torch As String = ",2,4,0,FFC0C0C0,1,0,0,0,0,0,1,900,0,450,0,0,-150,0" & vbCrLf
+        RobotLines = "0,TORCH1" & torch & "'###RobotInfo###TESTROBOT,0,0,150,0,0,90,0" & vbCrLf & "0,TORCH2" & torch
+        g_TorchInfo(0, 0, 1).toola = 0
+        g_TorchInfo(0, 1, 1).toola = 0
+        Try
+            WithView(Function()
+                         combined = {g_TorchInfo(0, 0, 1).toola, g_TorchInfo(0, 1, 1).toola}
+                         Return True
+                     End Function)
+        Finally
+            RobotLines = ""
+        End Try
+        Assert.Equal({45.0F, 45.0F}, combined)
     End Sub
 
     <Fact>
