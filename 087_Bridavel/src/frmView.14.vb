@@ -688,9 +688,9 @@ JL1:
         End If
         L = Vector3.Length(TCP)
         If IsNumeric(g_RegData.CableDiameter) Then
-            rds = CType(g_RegData.CableDiameter, Single)
+            rds = CType(g_RegData.CableDiameter, Single) / 2
         End If
-        ' Non-numeric text or a value below 1 becomes 1, then it is scaled by 1/1000.
+        ' Non-numeric text or a radius below 1 becomes 1, then it is scaled by 1/1000.
         If rds < 1 Then rds = 1
         rds = rds / 1000
 
