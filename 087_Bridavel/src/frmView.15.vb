@@ -261,7 +261,7 @@ Partial Friend Class frmView
             With m_MrkInfo(i)
                 ' Plain marks are switched mesh by mesh. Job marks are switched by frame, which
                 ' also hides their weld dots.
-                If typ = 0 And .stidx <= 1 AndAlso Not .mesh Is Nothing Then
+                If typ = 0 And .style <= 1 AndAlso Not .mesh Is Nothing Then
                     m_MrkInfo(i).mesh.Enabled = m_bDispMark
                 ElseIf typ = 1 And .style >= 10 Then
                     m_MrkInfo(i).rframe.Enabled = m_bDispJobPos
