@@ -487,6 +487,7 @@ Partial Friend Class frmView
 		' stack.
 		If m_bRenderLoop Then Exit Sub
 		m_bRenderLoop = True
+		Try
 		
 		While m_bRender
 			' While the device is not usable, keep pumping messages and skip the frame. The loop
@@ -570,7 +571,7 @@ Partial Friend Class frmView
 					m_Scene.UpdateFrames()
 					If (Not m_TCPFrame(g_CommRobot, g_TorchNo(g_CommRobot), 0) Is Nothing) Then
 						
-						vec1 = m_TCPFrame(0, g_TorchNo(g_CommRobot), 0).TransformCoord(New Vector3(0, 0, 0))
+						vec1 = m_TCPFrame(g_CommRobot, g_TorchNo(g_CommRobot), 0).TransformCoord(New Vector3(0, 0, 0))
 						vec1 = m_RobotBaseFrame(g_CommRobot).InverseTransformCoord(vec1)
 						' Scale by 1000 to go back to the units of the grid interval, which
 						' createGrid divides by 1000.
@@ -683,6 +684,7 @@ Partial Friend Class frmView
 					If Not (.InpName = "") Then
 						m_MrkInfo(m_MrkIndex).mesh.ObjectName = .InpName & m_MrkInfo(m_MrkIndex).mesh.ObjectName
 					End If
+					.Dispose()
 				End With
 				m_MarkText.inquiry = False
 			End If
@@ -720,9 +722,14 @@ Partial Friend Class frmView
 				End Using
 				g.Dispose()
 				g2.Dispose()
-				bmp.Save(m_ImagePath, System.Drawing.Imaging.ImageFormat.Bmp)
-				bmp.Dispose()
-				m_ImagePath = ""
+				Try
+					bmp.Save(m_ImagePath, System.Drawing.Imaging.ImageFormat.Bmp)
+				Catch ex As Exception
+					Err.Clear()
+				Finally
+					bmp.Dispose()
+					m_ImagePath = ""
+				End Try
 			End If
 			If m_DispStatus <> 2 Then
 				m_DispStatus = 2
@@ -760,7 +767,9 @@ Partial Friend Class frmView
 
 		End While
 		g_DispCtrl.m_View = False
-		m_bRenderLoop = False
+		Finally
+			m_bRenderLoop = False
+		End Try
 		
 	End Sub
 	Private Sub DoEvent()
