@@ -231,9 +231,9 @@ Partial Friend Class frmView
                 iCount(ai) = 0
             End If
 
-            ' The info and setting windows are disabled while search is on and enabled again when
-            ' it ends.
-            If g_SearchOn(ai) Then
+            ' The info and setting windows are disabled while search is on for either robot and
+            ' enabled again when it ends.
+            If g_SearchOn(0) Or g_SearchOn(1) Then
                 If g_DispCtrl.m_Info Then
                     If frmInfo.Instance.Enabled Then frmInfo.Instance.Enabled = False
                 End If
@@ -279,7 +279,7 @@ Partial Friend Class frmView
                 bl = False
                 If arc(ai) Then
                     ' In tandem both torches light; otherwise only the active torch does.
-                    If g_bTandem(g_CommRobot) Or (Not g_bTandem(g_CommRobot) And g_TorchNo(ai) = ist) Then bl = True
+                    If g_bTandem(ai) Or (Not g_bTandem(ai) And g_TorchNo(ai) = ist) Then bl = True
                 End If
                 ar = ar Or bl
                 If g_RegData.DisplayArcLight = "True" Then
