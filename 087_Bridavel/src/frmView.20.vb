@@ -116,6 +116,7 @@ Partial Friend Class frmView
         g_mrbt.disp = False
         g_mmrk.disp = False
         g_mbase.disp = False
+        g_mpick.disp = False
         ' On failure the info panel is not updated in this pass.
         If GetCursorPos(p) = 0 Then
             Return
@@ -221,7 +222,7 @@ Partial Friend Class frmView
                         End If
                     End With
                 Else
-
+                    If Me.ContextMenuStrip Is Nothing Then stbInfo.Items(0).Visible = False
                 End If
                 If g_mpick.disp Then
                     With g_mbase
