@@ -722,7 +722,7 @@ Partial Friend Class frmView
     'Winsockからのイベント受信
     Private Sub WinsockWeld_ConnectEvent(ByVal sender As Object, ByVal e As System.EventArgs) Handles WinsockWeld.ConnectEvent
         ' The control index selects which robot connection the flags and status refer to.
-        Dim Index As Short = Winsock.GetIndex(sender)
+        Dim Index As Short = WinsockWeld.GetIndex(sender)
 
         '''' カーソルを戻す
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -732,7 +732,7 @@ Partial Friend Class frmView
     End Sub
 
     Private Sub WinsockWeld_Error(ByVal sender As Object, ByVal e As AxMSWinsockLib.DMSWinsockControlEvents_ErrorEvent) Handles WinsockWeld.Error
-        Dim Index As Short = Winsock.GetIndex(sender)
+        Dim Index As Short = WinsockWeld.GetIndex(sender)
 
         ' Errors that arrive after a requested disconnect are ignored.
         If g_CommRemoteWeld(Index).bDisconnect = True Then Exit Sub
