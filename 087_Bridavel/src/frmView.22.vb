@@ -183,14 +183,13 @@ Partial Friend Class frmView
                             m_TeachMrkFrm.m_TeachMrkInfo(i).m_MarkFrame(j).Destroy()
                         End If
                     Next j
+                    If m_TeachMrkFrm.m_TeachMrkInfo(i).m_MarkLineVertexBuffer IsNot Nothing Then
+                        m_TeachMrkFrm.m_TeachMrkInfo(i).m_MarkLineVertexBuffer.Dispose()
+                    End If
                     cntDel += 1
                     For j = i To UBound(m_TeachMrkFrm.m_TeachMrkInfo) - 1
                         m_TeachMrkFrm.m_TeachMrkInfo(j) = m_TeachMrkFrm.m_TeachMrkInfo(j + 1)
                     Next j
-                End If
-
-                If m_TeachMrkFrm.m_TeachMrkInfo(i).m_MarkLineVertexBuffer IsNot Nothing Then
-                    m_TeachMrkFrm.m_TeachMrkInfo(i).m_MarkLineVertexBuffer.Dispose()
                 End If
             Next i
             ' A nonzero count converts to True, and the array shrinks by the number of removed
@@ -493,7 +492,7 @@ Continue_i:
                         GoTo Continue_j
                     End If
                     '色設定
-                    If m_TeachMrkFrm.m_TeachMrkInfo(i).IsSelPos(j) Then
+                    If m_TeachMrkFrm.m_TeachMrkInfo(i).IsSel And m_TeachMrkFrm.m_TeachMrkInfo(i).IsSelPos(j) Then
                         'マークを赤色に変更
                         Col = g_RegData.TeachMarkColor(2)
                         mrkcolor(0) = 0
@@ -509,7 +508,11 @@ Continue_i:
                             GoTo Continue_j
                         End If
                         'マークを白色に変更
-                        Col = g_RegData.TeachMarkColor(1)
+                        If m_TeachMrkFrm.m_TeachMrkInfo(i).IsSel Then
+                            Col = g_RegData.TeachMarkColor(1)
+                        Else
+                            Col = g_RegData.TeachMarkColor(0)
+                        End If
                         mrkcolor(0) = 0
                         mrkcolor(1) = Col
                         mrkcolor(2) = Col
@@ -609,10 +612,10 @@ Continue_j:
         Dim i As Long
 
         If m_XYZAxisFrame(g_CommRobot) IsNot Nothing Then
-            OrieCenter = m_XYZAxisFrame(g_CommRobot).TransformNormal(OrieCenter)
+            OrieCenter = m_XYZAxisFrame(g_CommRobot).TransformCoord(OrieCenter)
             OrieAxis = m_XYZAxisFrame(g_CommRobot).TransformNormal(OrieAxis)
             'BasePositionをReset
-            OrieCenter = m_MyFrame(0).InverseTransformNormal(OrieCenter)
+            OrieCenter = m_MyFrame(0).InverseTransformCoord(OrieCenter)
             OrieAxis = m_MyFrame(0).InverseTransformNormal(OrieAxis)
         End If
 

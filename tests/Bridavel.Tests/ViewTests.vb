@@ -189,4 +189,26 @@ Public Class ViewTests
                  End Function)
         Assert.True(played = 10 OrElse played = 20, "the robot is at a recorded position while playing (" & played & ")")
     End Sub
+
+    <Fact>
+    Public Sub AJobsSelectedTeachPointTakesTheUnselectedColourWhenAnotherJobIsSelected()
+        Dim shown, unselected As Microsoft.DirectX.Direct3D.ColorValue
+        WithView(Function()
+                     ' Two jobs of one teach point each, marked and drawn as the job window does.
+                     frmView.Instance.MarkTeachPosition(1, {True}, {New Microsoft.DirectX.Vector3(0.9, 0, 0.1)}, {New Microsoft.DirectX.Vector3(0, 0, 0)}, {False}, {1})
+                     frmView.Instance.MarkTeachPosition(2, {True}, {New Microsoft.DirectX.Vector3(1.0, 0, 0.1)}, {New Microsoft.DirectX.Vector3(0, 0, 0)}, {False}, {1})
+                     frmView.Instance.UpdateTeachPosition()
+                     ' The point of job 1 is selected, then job 2 is opened with none selected.
+                     frmView.Instance.SelectTeachPosition(1, {True})
+                     frmView.Instance.SelectTeachPosition(2, {False})
+                     Dim marks As Object = GetType(frmView).GetField("m_TeachMrkFrm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frmView.Instance)
+                     Dim job1 As Object = CType(marks.GetType().GetField("m_TeachMrkInfo").GetValue(marks), Array).GetValue(0)
+                     Dim frame As CD3DFrame = CType(job1.GetType().GetField("m_MarkFrame").GetValue(job1), CD3DFrame())(0)
+                     shown = frame.GetChildMesh(0).GetMaterial(0).DiffuseColor
+                     Dim col As Long = g_RegData.TeachMarkColor(0)
+                     unselected = LONGtoD3DCOLORVALUE(col)
+                     Return True
+                 End Function)
+        Assert.Equal({unselected.Red, unselected.Green, unselected.Blue}, {shown.Red, shown.Green, shown.Blue})
+    End Sub
 End Class
