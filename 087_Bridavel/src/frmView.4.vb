@@ -611,7 +611,7 @@ Partial Friend Class frmView
 
             If .myframe Is Nothing Then
                 fname = ""
-                .pos = New Vector3(0, 0, 0)
+                pos = New Vector3(0, 0, 0)
                 nml = New Vector3(0, 0, 0)
             Else
                 fname = .myframe.ObjectName
@@ -839,6 +839,7 @@ Partial Friend Class frmView
                         For ofs1 = -rng To rng Step sft
                             If baseIdx(2) >= 0 Then
                                 rv(1) = sv(1) + ofs1
+                                valid = True
                                 With g_PositionerAttribute(idxGrp, g_PartsInfo(baseIdx(2)).axis - 10)
                                     If .existAxis And .limitCheck Then
                                         Do While rv(1) < .min
@@ -918,7 +919,11 @@ Partial Friend Class frmView
             'ローカル座標系世界からシーン座標系世界に変換　（キネマティック用　床から天井を原点とした左手系）
             tcppos = m_MyFrame(baseIdx(0)).TransformCoord(tcppos)
             'シーン座標系世界からロボット座標系世界に変換
-            tcppos = m_RobotBaseFrame(g_CommRobot).InverseTransformCoord(tcppos)
+            If m_RobotBaseFrame(g_CommRobot) Is Nothing Then
+                tcppos = m_Scene.InverseTransformCoord(tcppos)
+            Else
+                tcppos = m_RobotBaseFrame(g_CommRobot).InverseTransformCoord(tcppos)
+            End If
 
             With g_CommRemote(g_CommRobot)
                 If .GetRobotPosition(False) = True Then
