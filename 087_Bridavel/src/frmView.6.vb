@@ -680,7 +680,7 @@ Partial Friend Class frmView
         ' Slot 1 of the TCP frame is read as the outcome of detectTouch. If it is enabled, the
         ' message is shown and False is returned.
         If m_TCPFrame(g_RobotGroup, g_TorchNo(g_RobotGroup), 1).Enabled Then
-            MsgBox(GetResStr("APstr30002"), MsgBoxStyle.Question + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "actSearch")
+            MsgBox(GetResStr("APstr30002"), MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, "actSearch")
         Else
             IsTouchWork = True
         End If
