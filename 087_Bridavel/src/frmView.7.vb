@@ -111,7 +111,7 @@ Partial Friend Class frmView
 
             ' On failure, g_RobotPosition is left unchanged and False is returned.
             If .cbtop(True) = False Then
-                MsgBox(GetResStr("APstr30000"), MsgBoxStyle.Critical Or MsgBoxStyle.Question, "actSearch")
+                MsgBox(GetResStr("APstr30000"), MsgBoxStyle.Critical, "actSearch")
                 Return False
             End If
 
@@ -261,7 +261,6 @@ Partial Friend Class frmView
                     Next
                     ' If no name matches, PartsNo ends past UBound and the check below leaves
                     ' bFind False.
-                    PartsNo += 1
                     bFind = False
                     If PartsNo <= UBound(g_PartsInfo) Then
                         Select Case g_PartsInfo(PartsNo).atr
