@@ -492,7 +492,7 @@ Partial Friend Class frmView
                 Else
                     j = 2
                 End If
-                If CDbl(g_RegData.KeySpeed(i)) > 50 Then
+                If CDbl(g_RegData.KeySpeed(j)) > 50 Then
                     ' KeySpeed 50 leaves the speed unchanged. 100 gives ×4 and 0 gives ×0. For i =
                     ' 3 the factor is read from KeySpeed(2), so the near-clip speed follows the
                     ' zoom setting.
