@@ -358,7 +358,7 @@ Partial Class frmView
         Me.mnSubLayer.SetIndex(Me._mnSubLayer_5, CType(5, Short))
         Me._mnSubLayer_5.Name = "_mnSubLayer_5"
         Me._mnSubLayer_5.Size = New System.Drawing.Size(108, 22)
-        Me._mnSubLayer_5.Text = "Layer4"
+        Me._mnSubLayer_5.Text = "Layer6"
         '
         '_timConnect_1
         '
@@ -393,6 +393,7 @@ Partial Class frmView
         '_Winsock_Weld_0
         '
         Me._Winsock_Weld_0.Enabled = True
+        Me.WinsockWeld.SetIndex(Me._Winsock_Weld_0, CType(0, Short))
         Me._Winsock_Weld_0.Location = New System.Drawing.Point(416, 341)
         Me._Winsock_Weld_0.Name = "_Winsock_Weld_0"
         Me._Winsock_Weld_0.OcxState = CType(resources.GetObject("_Winsock_Weld_0.OcxState"), System.Windows.Forms.AxHost.State)
@@ -402,6 +403,7 @@ Partial Class frmView
         '_Winsock_Weld_1
         '
         Me._Winsock_Weld_1.Enabled = True
+        Me.WinsockWeld.SetIndex(Me._Winsock_Weld_1, CType(1, Short))
         Me._Winsock_Weld_1.Location = New System.Drawing.Point(456, 341)
         Me._Winsock_Weld_1.Name = "_Winsock_Weld_1"
         Me._Winsock_Weld_1.OcxState = CType(resources.GetObject("_Winsock_Weld_1.OcxState"), System.Windows.Forms.AxHost.State)
