@@ -102,7 +102,7 @@ Public Class frmVridgeRCmp
         If m_Thread.IsAlive Then
             ' Averages the two counts over the weld count: 40 and 20 with 60 welds gives 30 / 60 *
             ' 100 = 50.
-            parcent = CInt(((Cnv + out) / 2) / m_WeldCnt * 100)
+            parcent = If(m_WeldCnt > 0, CInt(((Cnv + out) / 2) / m_WeldCnt * 100), 0)
             Label1.Text = parcent.ToString()
             ProgressBar1.Value = parcent
         Else
