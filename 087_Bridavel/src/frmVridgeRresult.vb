@@ -27,7 +27,7 @@ Public Class frmVridgeRresult
         LabelCnt.Text = str
 
         '成功パーセント表示
-        str = (Num / Devide * 100).ToString("0.0") + " %"
+        str = (If(Devide = 0, 0.0, Num / Devide) * 100).ToString("0.0") + " %"
         ' Shown to one decimal, e.g. 30 of 40 total weight gives 75.0 %.
         LabelPar.Text = str
 
