@@ -291,6 +291,7 @@ Module mdlGlobal
             m_AutoJobList = False
             m_AutoJobWindow = False
             m_AutoWeldData = False
+            m_AutoDataBase = False
             m_TeachAlign = False
             m_Control = False
             m_View = False
@@ -307,6 +308,7 @@ Module mdlGlobal
             m_Fitting = False
             m_SearchCorrect = False
             m_LanmevelPos = False
+            m_RecorderEdit = False
             m_Traject_M2 = False
         End Sub
     End Structure
