@@ -270,7 +270,7 @@ Module mdlFunc
             End
         End Try
 
-        If args.Length > 1 Then
+        If args.Length > 2 Then
             g_RegData.ModelPath(0) = args(1)
             g_RegData.ModelPath(1) = args(2)
         End If
@@ -611,7 +611,7 @@ Module mdlFunc
         '     アークコタンジェント x の値を求める
         '   返り値・・・(0, pi)
         'パラメータ（入力） x : 実数
-        Arccotan = Math.Atan(x) + 2 * Math.Atan(1)
+        Arccotan = -Math.Atan(x) + 2 * Math.Atan(1)
     End Function
     Function HSin(ByVal x As Double) As Double
         '     ハイパボリックサイン x の値を求める
@@ -942,6 +942,10 @@ Module mdlFunc
         Dim wkString As String = ""
         Dim wkString2 As String = ""
 
+        ' A negative value keeps only its nSize low bytes, so -1 in a Short field is FF FF.
+        If nSize < 4 Then
+            val = val And ((1 << (8 * nSize)) - 1)
+        End If
         wkString = Convert.ToString(val, 16)
         wkString = ConvertStringEndian(wkString)
 

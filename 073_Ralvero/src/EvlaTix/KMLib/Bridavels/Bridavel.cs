@@ -33,11 +33,11 @@ namespace EvlaTix.KMLib.Bridavels
 
         TcpClient Client;
 
-        /// <summary>Starts Bridavel with the robot (.ROBO) and work (.WORK) files; an empty path leaves that model out</summary>
+        /// <summary>Starts Bridavel as its shortcut does, -k and the robot (.ROBO) and work (.WORK) files; an empty path leaves that model out</summary>
         public void StartTchmmore(string mcFilePath, string partsFilePath)
         {
             if (IsDebug) return;
-            var process = new Process { StartInfo = new ProcessStartInfo(ExePath, "\"" + mcFilePath + "\" \"" + partsFilePath + "\"") { UseShellExecute = false } };
+            var process = new Process { StartInfo = new ProcessStartInfo(ExePath, "-k \"" + mcFilePath + "\" \"" + partsFilePath + "\"") { UseShellExecute = false } };
             ProcessStartingCommon(this, process);
             process.Start();
         }
