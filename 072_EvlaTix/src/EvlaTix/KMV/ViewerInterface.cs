@@ -19,12 +19,12 @@ using EvlaTix.KMLib.Work;
 using EvlaTix.KMLib.ShareConfigs;
 using EvlaTix.KMV.CutResultForms;
 using EvlaTix.KMV.DataSources;
-// using EvlaTix.KMV.DataSources.Plugin; (its screens come with a later issue)
+// using EvlaTix.KMV.DataSources.Plugin; (left out with its screens)
 using EvlaTix.KMV.Forms;
 using EvlaTix.KMV.HistoryDataSearches;
-// using EvlaTix.KMV.LoadResultForms; (its screens come with a later issue)
+// using EvlaTix.KMV.LoadResultForms; (left out with its screens)
 using EvlaTix.KMV.McInfoViews;
-// using EvlaTix.KMV.OperationRates; (its screens come with a later issue)
+// using EvlaTix.KMV.OperationRates; (left out with its screens)
 using EvlaTix.KMV.Remotes;
 using EvlaTix.KMVL;
 using EvlaTix.KMVL.ChipFragmentationPrgs;
@@ -515,7 +515,7 @@ namespace EvlaTix.KMV
         // The history searches HistoryDataSearchSeq runs are its message type kinds (its New throws for the others)
         public IDataSearchSeq NewDataSearchSeq(DataSearchType type) => type.Switch()
             .Case<IDataSearchSeq>(DataSearchType.McAssignNotInvolvedRate, () => new McInfoDataSearchSeq())
-            // Next issue: the load result searches come with their screen:
+            // The load result searches, left out with their screen (LoadResultDataSearchSeq is out of the build):
             // .Case(DataSearchType.EquipmentOperationRateDay,         () => LoadResultDataSearchSeq.New(type))
             // .Case(DataSearchType.EquipmentOperationRateWeek,        () => LoadResultDataSearchSeq.New(type))
             .Case<IDataSearchSeq>(x => x.EqualsAny(DataSearchType.MessageTypeAlarm, DataSearchType.MessageTypeProcessEnd, DataSearchType.MessageTypeProcessPause,

@@ -12,7 +12,7 @@ namespace EvlaTix.KMLib
 {
     /// <summary>
     /// Small helpers shared by the viewer and its plug-ins. (The picker dialogs SelectItems and the
-    /// grid helper DgvResize belong to the UI kit, issue 16, in the other half of this partial class.)
+    /// grid helper DgvResize belong to the UI kit, in the other half of this partial class.)
     /// </summary>
     public static partial class AnyClass
     {

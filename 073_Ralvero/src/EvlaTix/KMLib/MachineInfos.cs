@@ -26,7 +26,7 @@ namespace EvlaTix.KMLib
         /// <summary>The machines whose ids are given, in the list's order; unknown ids are skipped</summary>
         List<MachineInfo> GetItemsFromId(IEnumerable<string> mcIds);
         // SelectItems/SelectItemsAndSuccess/SelectItem (machine picker dialogs) come with the UI kit
-        // (EvlaTix.KMLib.Controls/Forms, issue 16) as extension methods.
+        // (EvlaTix.KMLib.Controls/Forms) as extension methods.
     }
 
     public class MachineInfos : List<MachineInfo>, IMachineInfos

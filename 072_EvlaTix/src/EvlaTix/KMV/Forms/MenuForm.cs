@@ -44,9 +44,9 @@ namespace EvlaTix.KMV.Forms
             new MenuItem(OperationRateForm.ResStr(37), () => Program.AddChildForm(new OperationRateForm()), null, 220, MenuCategory.Normal, OperationRateForm.ResStr(37), OperationRateForm.GetMenuId()),
             // The neck process search of the menu: its settings kept from one opening to the next
             new MenuItem(Program.ResStr.Get(nameof(NeckProcessSearchForm), 25), () => Program.MenuNeckProcessConfig.Show(true), Properties.Resources.BottleneckSearch, 230, MenuCategory.Normal, Program.ResStr.Get(nameof(NeckProcessSearchForm), 25), NeckProcessSearchForm.GetMenuId()),
-            // Issue 26: the machine information screen (all the user's machines)
+            // The machine information screen (all the user's machines)
             new MenuItem(McInfoViewForm.ResStr(1), () => Program.AddChildForm(new McInfoViewForm()), Properties.Resources.MachineryInfo, 240, MenuCategory.Normal, McInfoViewForm.ResStr(1), "McInfoView"),
-            // Issue 26: the operation tile view (WPF: Mono cannot load its form, McOperationViewForm)
+            // The operation tile view (WPF: Mono cannot load its form, McOperationViewForm)
             new MenuItem(Program.ResStr.Get("McOperationViewForm", 2), () => new McOperationViews.OperationViewSeq().Show(), null, 245, MenuCategory.Normal, Program.ResStr.Get("McOperationViewForm", 2), "RealtimeOperatingStatus"),
         }).Concat(Program.AdminFunctions.CreateMenuItems(Program.MainForm).Select(AsAdminFunction)).ToList();
 
