@@ -1,5 +1,5 @@
 // The high-speed sampling (FOCAS2 cnc_sdt*: channel setting, start, read, cancel, end) of FocasEx, moved here
-// from FocasEx.cs (Ralvero), FocasEx.4.cs (Ralvero) and FocasEx.7.cs (EvlaTix) as they stood.
+// from FocasEx.cs (Ralvero), FocasEx.AlarmAndHistoryTypes.cs and FocasEx.OperationHistory.cs as they stood.
 using EvlaTix.FanucLib;
 using EvlaTix.KML.Configs;
 using EvlaTix.KML.Machine;
