@@ -9,7 +9,7 @@ using Xunit;
 
 namespace EvlaTix.KMV.Tests
 {
-    /// <summary>The viewer's machine screens (issue 26) against the stand-in server</summary>
+    /// <summary>The viewer's machine screens against the stand-in server</summary>
     public class MachineScreensTests : IClassFixture<ServerFixture>
     {
         readonly ServerFixture Fx;

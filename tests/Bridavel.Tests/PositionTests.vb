@@ -7,13 +7,13 @@ Imports Bridavel
 Imports Xunit
 
 ''' <summary>
-''' Issue 15's jobs: the export of job positions (CJobs.readMData and writeJob on a job written by
+''' The export of job positions (CJobs.readMData and writeJob on a job written by
 ''' CJobs), the model editor's toolbar, and the serial position stream of the controller stand-in
 ''' (stubs/BridavelControllerSim, "serial") read by CCommPosition through the MSComm control.
 ''' </summary>
-Public Class Issue15JobsTests
+Public Class PositionTests
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-    Private Shared ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "bridavel-issue15")
+    Private Shared ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "bridavel-positions")
 
     Private Shared Function Invoke(ByVal job As CJobs, ByVal name As String, ParamArray args() As Object) As Object
         Return GetType(CJobs).GetMethod(name, Flags).Invoke(job, args)

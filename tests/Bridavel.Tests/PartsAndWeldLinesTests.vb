@@ -11,9 +11,9 @@ Imports Xunit
 ''' KOM-MICS cut-result import, and the weld-line imports of the job windows (trajectory XML,
 ''' selected parts), run behind the licence check as the program joins them.
 ''' </summary>
-Public Class Issue14PartsTests
+Public Class PartsAndWeldLinesTests
     Private Shared ReadOnly ExeDir As String = Path.GetDirectoryName(GetType(CFile).Assembly.Location)
-    Private Shared ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "bridavel-b14")
+    Private Shared ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "bridavel-parts")
 
     ''' <summary>
     ''' Starts behind the licence check on an STA thread and runs body there; a message box that
