@@ -108,7 +108,7 @@ namespace BridavelControllerSim
             var text = new List<byte>();
             byte b;
             while ((b = r.Byte()) != CR) text.Add(b);
-            byte term = r.Byte();
+            r.Byte();
             r.Bytes(2);
             string t = Encoding.ASCII.GetString(text.ToArray());
             Console.WriteLine("request " + t);

@@ -199,7 +199,7 @@ namespace MSXML2
             {
                 doc.LoadXml(bstrXML);
             }
-            catch (XmlException ex)
+            catch (XmlException)
             {
                 error = new IXMLDOMParseError(-1072896760);
                 return false;
