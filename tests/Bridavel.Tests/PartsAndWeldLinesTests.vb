@@ -263,7 +263,7 @@ Public Class PartsAndWeldLinesTests
                            k.angle(a) = ang(a)
                        Next
                        Assert.True(k.Cptob())
-                       Return New Vector3(CSng(k.x * 1000), CSng(k.y * 1000), CSng(k.z * 1000))
+                       Return New Vector3(k.x * 1000, k.y * 1000, k.z * 1000)
                    End Function
         Dim pt = Function(f As String()) New Vector3(Single.Parse(f(1)), Single.Parse(f(2)), Single.Parse(f(3)))
         For Each n In {1, 2}

@@ -110,7 +110,7 @@ namespace EvlaTix.KMV.Tests
             var prg = Field<CutPrgView>(form, "prgView");
             var code = (KMV.Controls.PrgCodeViewCtrl)prg.Controls[0];
             var inner = (PrgCodeViewCtrl)code.Controls[0];
-            Assert.Equal(4, ((DataGridView)inner.Controls.OfType<DataGridView>().Single()).Rows.Count);
+            Assert.Equal(4, inner.Controls.OfType<DataGridView>().Single().Rows.Count);
             prg.Select(Begin.AddMinutes(3));
             Assert.Equal("G01 X100.0 F500", inner.GetCode(Assert.Single(prg.GetSelectedSpans1())));
             var tools = (DataGridView)Field<CutToolView>(form, "toolView").Controls.Find("dgvSpan", true).Single();

@@ -42,7 +42,7 @@ namespace EvlaTix.KMV.Tests
 
             // what the item hands KMLib's writer once its save dialog has given the file
             var file = Path.Combine(Path.GetTempPath(), $"timechart-out-{Guid.NewGuid():N}.xlsx");
-            object Member(string name) => (object)typeof(TimeChartView).GetProperty(name, BindingFlags.NonPublic | BindingFlags.Instance)?.GetValue(form.View)
+            object Member(string name) => typeof(TimeChartView).GetProperty(name, BindingFlags.NonPublic | BindingFlags.Instance)?.GetValue(form.View)
                 ?? typeof(TimeChartView).GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(form.View);
             Assert.True(new ExcelOutPutSeq((List<GraphIndexInfo>)Member("VisibleInfos"), (Dictionary<string, KMLib.Operation.Operations>)Member("OperationsDic"),
                 (Dictionary<string, KMLib.Mc.McAlarms>)Member("InfoMcErrors")).OutPut(file));

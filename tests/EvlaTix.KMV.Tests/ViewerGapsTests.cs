@@ -28,7 +28,7 @@ namespace EvlaTix.KMV.Tests
         }
 
         static object Member(object target, string name) =>
-            (object)target.GetType().GetField(name, BindingFlags.Instance | BindingFlags.NonPublic)?.GetValue(target)
+            target.GetType().GetField(name, BindingFlags.Instance | BindingFlags.NonPublic)?.GetValue(target)
             ?? target.GetType().GetProperty(name, BindingFlags.Instance | BindingFlags.NonPublic).GetValue(target);
 
         [Fact]

@@ -75,7 +75,6 @@ namespace EvlaTix.ViewerPluginBase.Tests
                 data.Phase.Add((float)(frf.Phase * 180 / Math.PI));
                 data.Coherence.Add(1);
             }
-            var analysis = new GalleVio.SqlServerModel.VibrationAnalysisData();
             Directory.CreateDirectory(Path.Combine(dir, "vibration_analysis"));
             using var writer = new StringWriter();
             new System.Xml.Serialization.XmlSerializer(typeof(VibrationAnalysisMeasData)).Serialize(writer, data);

@@ -28,7 +28,7 @@ public class EnumAliasTests
                 Assert.Equal(KeyValueAttribute.GetDictionary(typeof(IndicatorTargetType).GetField(name))["Name"],
                     KeyValueAttribute.GetDictionary(value)["Name"]);
             }
-            Assert.Equal(3, KeyValueAttribute.GetDictionary((Enum)IndicatorTargetType.SINDRILLING)["Name"]);
+            Assert.Equal(3, KeyValueAttribute.GetDictionary(IndicatorTargetType.SINDRILLING)["Name"]);
         }
         finally
         {
