@@ -453,19 +453,19 @@ namespace EvlaTix.KML.Machine.Focas
             if (!IsConnect) return true;
             // A 244-byte buffer receives the path; trailing NULs are stripped after Shift-JIS
             // decoding.
-            byte[] pgName32_2 = new byte[244];
+            byte[] mainPathBytes = new byte[244];
 
             if (CanUseDll)
             {
-                if (!Retry(() => Focas1.cnc_pdf_rdmain(Hndl, pgName32_2), nameof(Focas1.cnc_pdf_rdmain))) return false;
+                if (!Retry(() => Focas1.cnc_pdf_rdmain(Hndl, mainPathBytes), nameof(Focas1.cnc_pdf_rdmain))) return false;
             }
             else
             {
                 var str = StringMixIn.FormatStr("//CNC_MEM/USER/RDMAINPATH1/O{0}", CurrentMainPgNo.ToString());
-                pgName32_2 = SJis.Encoding.GetBytes(str);
+                mainPathBytes = SJis.Encoding.GetBytes(str);
             }
 
-            var tmpStr = SJis.Encoding.GetString(pgName32_2).DeleteNullBack();
+            var tmpStr = SJis.Encoding.GetString(mainPathBytes).DeleteNullBack();
             pgDir = tmpStr;
             AddDetailLog($"{nameof(Focas1.cnc_pdf_rdmain)} length={pgDir.Length} PgName={pgDir}");
             return true;
@@ -478,8 +478,8 @@ namespace EvlaTix.KML.Machine.Focas
             count = int.MinValue;
             if (!IsConnect) return;
             // Parameter 6712 holds the total machined parts count as a two-word value.
-            if (!ReadCnc2WordParameter(6712, 0, out var count2, true)) Program.ThrowException();
-            count = count2;
+            if (!ReadCnc2WordParameter(6712, 0, out var partsCount, true)) Program.ThrowException();
+            count = partsCount;
         }
 
         /// <summary>工具グループ数の取得</summary>

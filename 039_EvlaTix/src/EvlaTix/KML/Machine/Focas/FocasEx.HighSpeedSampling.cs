@@ -90,11 +90,11 @@ namespace EvlaTix.KML.Machine.Focas
             // that many shorts are copied, so readCount must not exceed the 10000 shorts allocated
             // per channel.
             int readCount = Marshal.ReadInt32(samplingData[i].count);
-            var chadata2 = new short[readCount];
-            Marshal.Copy(samplingData[i].chadata, chadata2, 0, readCount);
+            var channelSamples = new short[readCount];
+            Marshal.Copy(samplingData[i].chadata, channelSamples, 0, readCount);
 
             var resultIntList = new System.Collections.Generic.List<int>();
-            foreach (var dataShort in chadata2) {
+            foreach (var dataShort in channelSamples) {
               var lastValue = HighSamplingLastValues[i];
               var offset = HighSamplingLastOffsets[i];
               var roundNow = (int)dataShort;
@@ -161,17 +161,17 @@ namespace EvlaTix.KML.Machine.Focas
       // Channels are reordered by the number key of HighSamplingChConfigs at the same index, so
       // the result comes out in ascending key order. SortedList.Add throws on a duplicate key, and
       // HighSamplingChConfigs must have at least as many entries as there are channels.
-      void SortResult(ReadResult readResult2) {
+      void SortResult(ReadResult readResult) {
         // A copy is taken before Clear, because the sorted list holds references to the same
         // per-channel lists that are then re-added.
-        var resultList = readResult2.ToList(); // アドレス（角括弧のインデックス）振り直し
+        var resultList = readResult.ToList(); // アドレス（角括弧のインデックス）振り直し
         var resultListSorted = new SortedList<int, System.Collections.Generic.List<float>>();
         for (int i = 0; i < resultList.Count; i++) {
-          var (num, detail) = HighSamplingChConfigs[i];
-          resultListSorted.Add(num, resultList[i]);
+          var (detailIndex, detail) = HighSamplingChConfigs[i];
+          resultListSorted.Add(detailIndex, resultList[i]);
         }
-        readResult2.Clear();
-        readResult2.AddRange(resultListSorted.Select(x => x.Value));
+        readResult.Clear();
+        readResult.AddRange(resultListSorted.Select(x => x.Value));
       }
       #endregion
     }
@@ -273,11 +273,11 @@ namespace EvlaTix.KML.Machine.Focas
 				};
 			}
 
-			Focas1.IDBSDTCHAN CreateChConfig(KOMMICS_LIB.AxisDetail item, int chNo2)
+			Focas1.IDBSDTCHAN CreateChConfig(KOMMICS_LIB.AxisDetail item, int channelNo)
 			{
 				return new Focas1.IDBSDTCHAN
 				{
-					chno = (sbyte) chNo2,
+					chno = (sbyte) channelNo,
 					type = (short) item.DataType,
 					shift = 0,
 					axis = ItemToAxisNo(item),

@@ -25,9 +25,9 @@ namespace EvlaTix.KML.Machine.Focas
                 return true;
             }
 
-            // num is in/out. It requests up to 10 alarms and is replaced by the number actually
+            // alarmCount is in/out. It requests up to 10 alarms and is replaced by the number actually
             // read, which bounds the loops below.
-            short num = 10;
+            short alarmCount = 10;
             var cncAlmDetails = new List<CncAlmDet>();
 
             // These CNC series are read with cnc_rdalmmsg2 and the others with cnc_rdalmmsg. Both
@@ -35,29 +35,29 @@ namespace EvlaTix.KML.Machine.Focas
             if (Info.CncType.EqualsAny(CncType.S0, CncType.PM, CncType.S30, CncType.S31, CncType.S32, CncType.S35) && CanUseDll)
             {
                 var cncAlmMsgs = new Focas1.ODBALMMSG2();
-                if (Retry(() => Focas1.cnc_rdalmmsg2(Hndl, almType, ref num, cncAlmMsgs), "GetCncAlmDetails").Not())
+                if (Retry(() => Focas1.cnc_rdalmmsg2(Hndl, almType, ref alarmCount, cncAlmMsgs), "GetCncAlmDetails").Not())
                 {
                     return false;
                 }
-                for (int i = 0; i < num; i++)
+                for (int i = 0; i < alarmCount; i++)
                 {
                     cncAlmDetails.Add(new CncAlmDet(cncAlmMsgs[i].alm_no, cncAlmMsgs[i].type, cncAlmMsgs[i].axis, cncAlmMsgs[i].msg_len, cncAlmMsgs[i].alm_msg.DeleteNullBack()));
                 }
-                AddDetailLog("cnc_rdalmmsg2 Type={0} No={1} ValuesCount={2}".FormatStr(almType, num, cncAlmDetails.Select(x => x.ToLogStr()).JoinStr(",")));
+                AddDetailLog("cnc_rdalmmsg2 Type={0} No={1} ValuesCount={2}".FormatStr(almType, alarmCount, cncAlmDetails.Select(x => x.ToLogStr()).JoinStr(",")));
 
             }
             else if (CanUseDll)
             {
                 var cncAlmMsgs = new Focas1.ODBALMMSG();
-                if (Retry(() => Focas1.cnc_rdalmmsg(Hndl, almType, ref num, cncAlmMsgs), "GetCncAlmDetails").Not())
+                if (Retry(() => Focas1.cnc_rdalmmsg(Hndl, almType, ref alarmCount, cncAlmMsgs), "GetCncAlmDetails").Not())
                 {
                     return false;
                 }
-                for (int i = 0; i < num; i++)
+                for (int i = 0; i < alarmCount; i++)
                 {
                     cncAlmDetails.Add(new CncAlmDet(cncAlmMsgs[i].alm_no, cncAlmMsgs[i].type, cncAlmMsgs[i].axis, cncAlmMsgs[i].msg_len, cncAlmMsgs[i].alm_msg.DeleteNullBack()));
                 }
-                AddDetailLog("cnc_rdalmmsg Type={0} No={1} ValuesCount={2}".FormatStr(almType, num, cncAlmDetails.Select(x => x.ToLogStr()).JoinStr(",")));
+                AddDetailLog("cnc_rdalmmsg Type={0} No={1} ValuesCount={2}".FormatStr(almType, alarmCount, cncAlmDetails.Select(x => x.ToLogStr()).JoinStr(",")));
             }
             else
             {

@@ -389,14 +389,14 @@ namespace EvlaTix.KML.Machine.Focas {
                 if (!ReadCncBitParameter(5201, 3, 0, out var type, false)) {
                     Program.ThrowException();
                 }
-                if (!ReadCncByteParameter(5381, 0, out var value2, false)) {
+                if (!ReadCncByteParameter(5381, 0, out var returnOverride, false)) {
                     Program.ThrowException();
                 }
 
                 Info.TapOverrideEnabled = enabled;
                 Info.TapOutOverride = value;
                 Info.TapOverrideType = type;
-                Info.TapReturnOverride = value2;
+                Info.TapReturnOverride = returnOverride;
                 // All four values are stored before the tap configuration is built from them.
                 SetTapInfoConfig();
 

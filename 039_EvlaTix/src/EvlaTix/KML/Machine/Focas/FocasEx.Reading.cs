@@ -537,16 +537,16 @@ namespace EvlaTix.KML.Machine.Focas {
 					return;
 				}
 
-				var result = this.ReadCncParameter3ForByte(982, -1, out var dummy, isDetailLog: true);
-				Program.AddLog($@"CheckAxisSystemParam3 ret={result} 982 {dummy.JoinStr(",")}", isShowSplashMessage:false);
+				var result = this.ReadCncParameter3ForByte(982, -1, out var systemBytes, isDetailLog: true);
+				Program.AddLog($@"CheckAxisSystemParam3 ret={result} 982 {systemBytes.JoinStr(",")}", isShowSplashMessage:false);
 				if (result) {
-					this.MainAxisSystemByteValues.AddRange(dummy);
+					this.MainAxisSystemByteValues.AddRange(systemBytes);
 				}
 
-				result = this.ReadCncParameter3ForByte(981, -1, out dummy, isDetailLog: true);
-				Program.AddLog($@"CheckAxisSystemParam3 ret={result} 981 {dummy.JoinStr(",")}", isShowSplashMessage: false);
+				result = this.ReadCncParameter3ForByte(981, -1, out systemBytes, isDetailLog: true);
+				Program.AddLog($@"CheckAxisSystemParam3 ret={result} 981 {systemBytes.JoinStr(",")}", isShowSplashMessage: false);
 				if (result) {
-					this.FeedAxisSystemByteValues.AddRange(dummy);
+					this.FeedAxisSystemByteValues.AddRange(systemBytes);
 				}
 
 				// Without the DLL, the axis system values read above are replaced by fixed debug

@@ -115,23 +115,23 @@ namespace EvlaTix.KML.Machine.Focas
             // DisableMainAxisOverride nor ModalGCode is set here.
             if (NowGCodes2Support) return GetNowGCodes2(out gCodes);
             gCodes = new List<double>();
-            List<double> result0;
+            List<double> modalGCodes;
             bool isIpChangeMode;
-            if (GetNowGCodes(out result0, out isIpChangeMode, false).Not())
+            if (GetNowGCodes(out modalGCodes, out isIpChangeMode, false).Not())
             {
                 return false;
             }
-            List<double> result;
+            List<double> oneShotGCodes;
             bool isInCornerChange;
-            if (GetNowGCodes(out result, out isInCornerChange, true).Not())
+            if (GetNowGCodes(out oneShotGCodes, out isInCornerChange, true).Not())
             {
                 return false;
             }
             // The two reads are merged without duplicates, but ModalGCode keeps only the first
             // read's codes.
-            gCodes = result0.Concat(result).Distinct().ToList();
+            gCodes = modalGCodes.Concat(oneShotGCodes).Distinct().ToList();
             DisableMainAxisOverride = isIpChangeMode | isInCornerChange;
-            ModalGCode = result0.ToList();
+            ModalGCode = modalGCodes.ToList();
             return true;
         }
 
@@ -448,21 +448,21 @@ namespace EvlaTix.KML.Machine.Focas
                 var config = Program.Logger.Config.Mc.PmcValueAlarm;
                 if (config.IsEnabled.Not()) return true;
 
-                var num = config.GetAlarmInfoList();
-                if (num.Any().Not()) return true;
+                var alarmInfos = config.GetAlarmInfoList();
+                if (alarmInfos.Any().Not()) return true;
 
                 if (IsConnect.Not()) return true;
 
                 // The configured alarm list is treated as sorted by address, so the first and last
                 // entries span the whole range read in one call. A list out of order gives a wrong
                 // or negative span.
-                var sAdr = num.FirstOrDefault().Item1;
-                var eAdr = num.LastOrDefault().Item1;
+                var sAdr = alarmInfos.FirstOrDefault().Item1;
+                var eAdr = alarmInfos.LastOrDefault().Item1;
                 // The span includes both ends: addresses 100 to 103 give 4 bytes.
                 var addrNum = (ushort)(eAdr - sAdr + 1);
                 // The length passed to pmc_rdpmcrng is the data bytes plus 8, for example 4 data
                 // bytes give 12.
-                var num2 = (ushort)(8 + addrNum);
+                var readLength = (ushort)(8 + addrNum);
                 byte[] values;
                 if (CanUseDll)
                 {
@@ -474,7 +474,7 @@ namespace EvlaTix.KML.Machine.Focas
                         Program.SetErr(string.Format("GetPmcValueAlmMsg addrNum={0} is over 256", addrNum));
                         return false;
                     }
-                    if (Retry(() => Focas1.pmc_rdpmcrng(Hndl, config.DeviceValue, 0, sAdr, eAdr, num2, buf), nameof(GetPmcValueAlmMsg)).Not())
+                    if (Retry(() => Focas1.pmc_rdpmcrng(Hndl, config.DeviceValue, 0, sAdr, eAdr, readLength, buf), nameof(GetPmcValueAlmMsg)).Not())
                     {
                         return false;
                     }
@@ -484,7 +484,7 @@ namespace EvlaTix.KML.Machine.Focas
                 {
                     values = new byte[addrNum];
                     var dbgAlmNo = Program.Logger.GetNcPathDebug(DataTargetPathNo).PmcValueAlarmNo;
-                    var results = num.Where(x => dbgAlmNo.Equals(x.Item2)).ToList();
+                    var results = alarmInfos.Where(x => dbgAlmNo.Equals(x.Item2)).ToList();
                     foreach (var alarm in results)
                     {
                         // In simulation only the alarms whose number matches the debug alarm
@@ -493,9 +493,9 @@ namespace EvlaTix.KML.Machine.Focas
                     }
                 }
                 var str = string.Format("GetPmcValueAlmMsg: pmc_rdpmcrng dev={0} start={1} end={2}, num={3}, value={4}",
-                                        config.DeviceValue, sAdr, eAdr, num2, values.ToHexStr());
+                                        config.DeviceValue, sAdr, eAdr, readLength, values.ToHexStr());
                 AddDetailLog(str);
-                foreach (var item in num)
+                foreach (var item in alarmInfos)
                 {
                     // Any nonzero byte at an alarm's address raises that alarm; the byte is not
                     // checked bit by bit.
