@@ -518,8 +518,7 @@ namespace EvlaTix.KML.Machine.Focas
         {
             // Only axes flagged as enabled are kept. Index entries for disabled axes are dropped.
             var validTypes = AxisEnableds.Where(x => x.Value).Select(x => x.Key).ToList();
-            var values = AxisIndexes.Where(x=> validTypes.Contains(x.Key)).ToDictionary(x => x.Key, x => x.Value);
-            return values;
+            return AxisIndexes.Where(x=> validTypes.Contains(x.Key)).ToDictionary(x => x.Key, x => x.Value);
         }
 
         internal byte[] GetDebugData(int prgNoStart, int prgNoEnd, short dataTypeNo)
@@ -764,7 +763,7 @@ namespace EvlaTix.KML.Machine.Focas
                     }
                     // A stored value of 0 falls back to 10 minutes. Otherwise the parameter is
                     // read as minutes, for example 30 gives 30 minutes.
-                    interval = value == 0 ? 10.Minute() : ((short)value).Minute();
+                    interval = value == 0 ? 10.Minute() : value.Minute();
                 }
                 else
                 {

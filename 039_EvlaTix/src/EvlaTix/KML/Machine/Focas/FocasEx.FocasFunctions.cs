@@ -465,8 +465,7 @@ namespace EvlaTix.KML.Machine.Focas
                 mainPathBytes = SJis.Encoding.GetBytes(str);
             }
 
-            var tmpStr = SJis.Encoding.GetString(mainPathBytes).DeleteNullBack();
-            pgDir = tmpStr;
+            pgDir = SJis.Encoding.GetString(mainPathBytes).DeleteNullBack();
             AddDetailLog($"{nameof(Focas1.cnc_pdf_rdmain)} length={pgDir.Length} PgName={pgDir}");
             return true;
         }

@@ -375,7 +375,7 @@ namespace EvlaTix.KML.Machine.Focas
 			// to at least 1 when the history is empty.
 			if (startNo <= 0) startNo = Math.Max((int) totalCount, 1);
 
-			foreach (var noPair in HistoryNoPairIter((int) startNo, totalCount, HistoryBufferNum, false, limit))
+			foreach (var noPair in HistoryNoPairIter(startNo, totalCount, HistoryBufferNum, false, limit))
 			{
 				foreach (var item in GetRdophistryAny(noPair, false))
 				{

@@ -420,7 +420,7 @@ namespace EvlaTix.KML.Machine.Focas
             // Only entries starting with "M" are kept. Every "M" is stripped before the number is
             // parsed, and the result goes through double into int.
             return types.Where(x => x.StartsWith("M")) //'M'で始まるコードだけにする
-                       .Select(x => ((string)x.Replace("M", "")).ToDbl().ToInt()) //str->dbl->intに変換する  デバッグコードの中に"M,--,--"等が入っている時がある
+                       .Select(x => x.Replace("M", "").ToDbl().ToInt()) //str->dbl->intに変換する  デバッグコードの中に"M,--,--"等が入っている時がある
                        .ToList();
         }
 
