@@ -117,10 +117,10 @@ namespace EvlaTix.KML.Machine.Focas
 				Items.Clear();
 				// The first row is a header; rows with fewer than two cells, such as blank lines,
 				// are skipped.
-				IEnumerable<List<string>> enumerable = from p in csv.Skip(1)
+				IEnumerable<List<string>> rows = from p in csv.Skip(1)
 					where p.Count > 1
 					select p;
-				foreach (List<string> item in enumerable)
+				foreach (List<string> item in rows)
 				{
 					// A row with two cells passes the filter but has no item[2], so it throws here
 					// and fails the whole read.
@@ -128,16 +128,16 @@ namespace EvlaTix.KML.Machine.Focas
 					{
 						Program.ThrowException(ResStr(3));
 					}
-					int key = item[0].ToInt();
-					int key2 = item[1].ToInt();
+					int type = item[0].ToInt();
+					int gData = item[1].ToInt();
 					double value = item[2].ToDbl();
-					if (!Items.ContainsKey(key))
+					if (!Items.ContainsKey(type))
 					{
-						Items.Add(key, new Dictionary<int, double>());
+						Items.Add(type, new Dictionary<int, double>());
 					}
 					// A repeated pair of keys overwrites the earlier value instead of failing. A
 					// bad row can leave the table partly filled.
-					Items[key][key2] = value;
+					Items[type][gData] = value;
 				}
 			});
 		}
