@@ -78,8 +78,8 @@ namespace EvlaTix.KML.Machine.Focas.MAPPSVS
             var ip = Encoding.ASCII.GetBytes(Config.MappsIpAddress);
 
             Array.Copy(ip, info.IpAddress, ip.Length);
-            info.PortNumber = 1391;
-            info.ConnectType = 7;
+            info.PortNumber = MappsVs.PortNumberMapps5;
+            info.ConnectType = MappsVs.ConnectTypeMapps5;
 
             return info;
         }
@@ -497,7 +497,7 @@ namespace EvlaTix.KML.Machine.Focas.MAPPSVS
         /// </summary>
         private static bool CheckErr(int apiRet, MappsVs.ErrInfo errInfo, string funcName)
         {
-            if (apiRet == 0)
+            if (apiRet == ErrCode.RDSNERROR_SUCCESS)
             {
                 FailedToConnectCounter = 0;
                 return true;
@@ -513,7 +513,7 @@ namespace EvlaTix.KML.Machine.Focas.MAPPSVS
             {
                 Program.SetErr($"MappsV {funcName} APIErr ApiRet[{apiRet}] ApiCode[{errInfo.ApiCode}],ApiRet[{errInfo.ApiRet}],MappsRet[{errInfo.MappsRet}],ComRet[{errInfo.ComRet}]");
                 // 通信用オブジェクトが作成できないエラー
-                if (apiRet == -8000000)
+                if (apiRet == ErrCode.RDSNERROR_FAILED_TO_CONNCET)
                 {
                     FailedToConnectCounter++;
                     Program.AddLog(Current.Method, $"FailedToConnectCounter = {FailedToConnectCounter}", false);
