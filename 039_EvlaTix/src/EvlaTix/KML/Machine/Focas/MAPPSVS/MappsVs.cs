@@ -144,11 +144,11 @@ namespace EvlaTix.KML.Machine.Focas.MAPPSVS
             /// 261 bytes, which is 256 plus 5, matches the size used in Init; both must change
             /// together.
             /// </summary>
-            [MarshalAs(UnmanagedType.ByValArray, SizeConst = (int)(256 + 5))]
+            [MarshalAs(UnmanagedType.ByValArray, SizeConst = 256 + 5)]
             public byte[] FileName;
             [MarshalAs(UnmanagedType.ByValArray, SizeConst = 16)]
             public byte[] FileSize;
-            [MarshalAs(UnmanagedType.ByValArray, SizeConst = (int)(4 * 6))]
+            [MarshalAs(UnmanagedType.ByValArray, SizeConst = 4 * 6)]
             public byte[] UpdateDate;
 
             /// <summary>
@@ -185,7 +185,7 @@ namespace EvlaTix.KML.Machine.Focas.MAPPSVS
         [StructLayout(LayoutKind.Sequential, Pack = 4)]
         public struct FileList
         {
-            [MarshalAs(UnmanagedType.ByValArray, SizeConst = (int)(256 + 5))]
+            [MarshalAs(UnmanagedType.ByValArray, SizeConst = 256 + 5)]
             public byte[] FileName;
 
             public void Init()
@@ -246,7 +246,7 @@ namespace EvlaTix.KML.Machine.Focas.MAPPSVS
         [StructLayout(LayoutKind.Sequential, Pack = 4)]
         public struct ResultInfo
         {
-            [MarshalAs(UnmanagedType.ByValArray, SizeConst = (int)(256 + 5))]
+            [MarshalAs(UnmanagedType.ByValArray, SizeConst = 256 + 5)]
             public byte[] Result;
 
             public void Init()
