@@ -161,19 +161,15 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       this.modelGraph.Legend.Visible = false;
       this.modelGraph.ShowPosLabel = true;
       this.modelGraph.Axes.Visible = true;
-      double minimum1 = 0.0;
-      this.modelGraph.XAxis.Minimum = minimum1;
-      double minimum2 = this.modelGraph.XAxis.Minimum;
-      Ralvero.Common.UI.AxisMixIn.SetLimitMin(this.modelGraph.XAxis, minimum2);
+      this.modelGraph.XAxis.Minimum = 0.0;
+      Ralvero.Common.UI.AxisMixIn.SetLimitMin(this.modelGraph.XAxis, this.modelGraph.XAxis.Minimum);
       this.modelGraph.YAxis.Visible = false;
       this.modelGraph.YAxis.Minimum = 0.0;
-      double num1 = 0.0;
-      Ralvero.Common.UI.AxisMixIn.SetLimitMin(this.modelGraph.YAxis, num1);
+      Ralvero.Common.UI.AxisMixIn.SetLimitMin(this.modelGraph.YAxis, 0.0);
       // Y range is fixed to 0..1 because the shapes use fractions of this range as bands rather
       // than real values.
       this.modelGraph.YAxis.Maximum = 1.0;
-      double num2 = 1.0;
-      Ralvero.Common.UI.AxisMixIn.SetLimitMax(this.modelGraph.YAxis, num2);
+      Ralvero.Common.UI.AxisMixIn.SetLimitMax(this.modelGraph.YAxis, 1.0);
       // Panning is limited to the vertical direction; horizontal movement comes only from the zoom
       // buttons and centring logic in DrawModelGraph.
       this.modelGraph.Panning.Allow = Steema.TeeChart.ScrollModes.Vertical;
@@ -316,7 +312,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       }
       // Visible span is the model duration divided by the zoom rate; e.g. a 600-second model at
       // zoom 4 shows 150 seconds, split evenly on both sides of centerPos.
-      double axisRange = (double) model.Duration / (double) this._zoomRate;
+      double axisRange = model.Duration / (double) this._zoomRate;
       this.modelGraph.XAxis.Minimum = centerPos - axisRange / 2.0;
       this.modelGraph.XAxis.Maximum = centerPos + axisRange / 2.0;
       Ralvero.Common.UI.AxisMixIn.AdjustLimit(this.modelGraph.XAxis);
@@ -344,8 +340,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
             "{0}".FormatStr((object) target.PrgNo),
             this.ResStr(5).FormatStr((object) target.BlockNo)
           }).JoinStr(" ").Trim();
-        string str2 = str1;
-        strList.Add(str2);
+        strList.Add(str1);
         // G-code line is added only for non-pause steps that have a G-code list, so an empty list
         // does not add a blank line.
         if (!target.IsPauseData && !target.GCodeListStr.IsNullOrEmpty())
@@ -384,8 +379,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       }
       else
       {
-        McProcessModelInfo tag = Steema.TeeChart.SeriesMixIn.TagOrDefault<McProcessModelInfo>(series);
-        nullable = tag;
+        nullable = Steema.TeeChart.SeriesMixIn.TagOrDefault<McProcessModelInfo>(series);
       }
       McProcessModelInfo mcProcessModelInfo = nullable;
       // An empty string means no tooltip when the pointer is not over a step shape.
@@ -432,13 +426,11 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       // Rows are sized to the pause count before filling, so stale rows from a previous process
       // are dropped.
       this.pauseDgv.RowCount = processPauses.Count;
-      foreach ((IProcessPause pause, int index) in processPauses.AndIndex<IProcessPause>())
+      foreach ((IProcessPause processPause, int index) in processPauses.AndIndex<IProcessPause>())
       {
-        IProcessPause processPause = pause;
-        int index1 = index;
-        ((DataGridViewEx) this.pauseDgv)[this.clmStartDate, index1].Value = (object) processPause.StartDate.ToYYYYMMDD_HHMMSS(false);
-        ((DataGridViewEx) this.pauseDgv)[this.clmPauseTime, index1].Value = (object) processPause.PauseTime.ToString("F1");
-        ((DataGridViewEx) this.pauseDgv)[this.clmWorkerLinkWorkingTime, index1].Value = (object) processPause.WorkerLinkWorkingTime.ToString("F1");
+        ((DataGridViewEx) this.pauseDgv)[this.clmStartDate, index].Value = (object) processPause.StartDate.ToYYYYMMDD_HHMMSS(false);
+        ((DataGridViewEx) this.pauseDgv)[this.clmPauseTime, index].Value = (object) processPause.PauseTime.ToString("F1");
+        ((DataGridViewEx) this.pauseDgv)[this.clmWorkerLinkWorkingTime, index].Value = (object) processPause.WorkerLinkWorkingTime.ToString("F1");
       }
       this.pauseDgv.AutoResizeRows(DataGridViewAutoSizeRowsMode.AllCells);
     }
