@@ -332,15 +332,15 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         Steema.TeeChart.Styles.Shape ptNo = this.modelGraph.AddShape(prevPos, 0.5, currPos, 0.8, Color.Transparent, Steema.TeeChart.Styles.ShapeStyles.Rectangle);
         ptNo.Tag = (object) target;
         List<string> strList = new List<string>();
-        string str1;
+        string firstLine;
         if (!target.IsPauseData)
-          str1 = target.ToolNo ?? "";
+          firstLine = target.ToolNo ?? "";
         else
-          str1 = ((IEnumerable<string>) new string[2]{
+          firstLine = ((IEnumerable<string>) new string[2]{
             "{0}".FormatStr((object) target.PrgNo),
             this.ResStr(5).FormatStr((object) target.BlockNo)
           }).JoinStr(" ").Trim();
-        strList.Add(str1);
+        strList.Add(firstLine);
         // G-code line is added only for non-pause steps that have a G-code list, so an empty list
         // does not add a blank line.
         if (!target.IsPauseData && !target.GCodeListStr.IsNullOrEmpty())
@@ -353,12 +353,12 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         // step, its target time with the pause type appended.
         Steema.TeeChart.Styles.Shape infoStr = this.modelGraph.AddShape(prevPos, 0.1, currPos, 0.5, Color.Transparent, Steema.TeeChart.Styles.ShapeStyles.Rectangle);
         infoStr.Tag = (object) target;
-        string str3 = target.IsPauseData ? " [" + GetPauseTypeStr(target) + "]" : "";
-        List<string> source = new List<string>();
+        string pauseTypeText = target.IsPauseData ? " [" + GetPauseTypeStr(target) + "]" : "";
+        List<string> infoLines = new List<string>();
         if (target.IsPauseData)
-          source.Add(this.ResStr(38).FormatStr((object) PauseFactorForOpeForecast.GetStr(target.PauseFactor)));
-        source.Add(this.ResStr(6).FormatStr((object) target.GetTargetTime()) + str3);
-        infoStr.Text = source.ToArray();
+          infoLines.Add(this.ResStr(38).FormatStr((object) PauseFactorForOpeForecast.GetStr(target.PauseFactor)));
+        infoLines.Add(this.ResStr(6).FormatStr((object) target.GetTargetTime()) + pauseTypeText);
+        infoStr.Text = infoLines.ToArray();
         infoStr.Font.Size = 10;
         infoStr.Font.Bold = true;
         infoStr.Pen.Color = Color.Transparent;
@@ -372,16 +372,16 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
     private string CreatePosStr(Point pt)
     {
       Steema.TeeChart.Styles.Series series = this.modelGraph.GetHitSeries(pt.X, pt.Y);
-      McProcessModelInfo nullable;
+      McProcessModelInfo hitModelInfo;
       if (series == null)
       {
-        nullable = (McProcessModelInfo) null;
+        hitModelInfo = (McProcessModelInfo) null;
       }
       else
       {
-        nullable = Steema.TeeChart.SeriesMixIn.TagOrDefault<McProcessModelInfo>(series);
+        hitModelInfo = Steema.TeeChart.SeriesMixIn.TagOrDefault<McProcessModelInfo>(series);
       }
-      McProcessModelInfo mcProcessModelInfo = nullable;
+      McProcessModelInfo mcProcessModelInfo = hitModelInfo;
       // An empty string means no tooltip when the pointer is not over a step shape.
       if (mcProcessModelInfo == null)
         return "";
@@ -409,13 +409,13 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       // any overflow so it stays inside the chart.
       if (point.X + size.Width > this.modelGraph.Width)
       {
-        int num = point.X + size.Width - this.modelGraph.Width;
-        point = new Point(point.X - num, point.Y);
+        int overflow = point.X + size.Width - this.modelGraph.Width;
+        point = new Point(point.X - overflow, point.Y);
       }
       if (point.Y + size.Height > this.modelGraph.Height)
       {
-        int num = point.Y + size.Height - this.modelGraph.Height;
-        point = new Point(point.X, point.Y - num);
+        int overflow = point.Y + size.Height - this.modelGraph.Height;
+        point = new Point(point.X, point.Y - overflow);
       }
       return point;
     }
