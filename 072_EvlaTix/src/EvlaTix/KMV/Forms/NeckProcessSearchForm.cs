@@ -193,7 +193,7 @@ namespace EvlaTix.KMV.Forms
 		{
 			try
 			{
-				List<KMLib.MachineInfo> list = EvlaTix.KMLib.MachineInfoMixIn.SelectItems<KMLib.MachineInfo>(this._dbMcList.Value, this, this.NeckProcessSearchConfig.TargetMc, false, 2147483647, true, null, false);
+				List<KMLib.MachineInfo> list = EvlaTix.KMLib.MachineInfoMixIn.SelectItems<KMLib.MachineInfo>(this._dbMcList.Value, this, this.NeckProcessSearchConfig.TargetMc, false, int.MaxValue, true, null, false);
 				// An empty selection keeps the previous machines. The label is refreshed in
 				// finally, even after an error.
 				if (list.Count > 0)
@@ -272,14 +272,11 @@ namespace EvlaTix.KMV.Forms
 					};
 				}
 				c.AddLog("no");
-				Lazy<List<GalleVio.SqlServerModel.PartsNums>> partsNumList = PartsNumList;
-				List<string> searchPartsNums = list;
-				partsNumAddForm.Init((partsNumList != null ? partsNumList.Value : null), searchPartsNums);
+				partsNumAddForm.Init((PartsNumList != null ? PartsNumList.Value : null), list);
 				c.AddLog("init");
 				if (!partsNumAddForm.ShowDialogAndDispose().IsCancel())
 				{
-					List<string> searchPartsNums2 = partsNumAddForm.GetSearchPartsNums();
-					this.NeckProcessSearchConfig.TargetPartsNo = searchPartsNums2.First<string>();
+					this.NeckProcessSearchConfig.TargetPartsNo = partsNumAddForm.GetSearchPartsNums().First<string>();
 					this.editor.Update(false);
 				}
 			});
@@ -299,8 +296,8 @@ namespace EvlaTix.KMV.Forms
 			foreach (string text in labels)
 			{
 				label.Text = text;
-				Size size2 = new Size(label.PreferredWidth, label.PreferredHeight);
-				if (size.Width < size2.Width + offset)
+				Size preferredSize = new Size(label.PreferredWidth, label.PreferredHeight);
+				if (size.Width < preferredSize.Width + offset)
 				{
 					size = new Size(label.PreferredWidth + offset, label.PreferredHeight);
 				}
@@ -323,7 +320,7 @@ namespace EvlaTix.KMV.Forms
 		{
 			if (err == 0.0)
 			{
-				err = 1e-19;
+				err = _err;
 			}
 			if (y > 0.0)
 			{
@@ -497,24 +494,23 @@ namespace EvlaTix.KMV.Forms
 			{
 				Ralvero.Common.Data.Skin.Progress(ResStr(3), delegate ()
 				{
-					List<double> list = (from x in this.GraphProcessNames
+					List<double> averages = (from x in this.GraphProcessNames
 										 select this.GraphDatas[x].Average).ToList<double>();
-					List<double> list2 = (from x in this.GraphProcessNames
+					List<double> upperErrors = (from x in this.GraphProcessNames
 										  select this.GraphDatas[x].Max - this.GraphDatas[x].Average).ToList<double>();
-					List<double> list3 = (from x in this.GraphProcessNames
+					List<double> lowerErrors = (from x in this.GraphProcessNames
 										  select this.GraphDatas[x].Min - this.GraphDatas[x].Average).ToList<double>();
-					Color b = Color.Black;
-					Color blend = Ralvero.Common.Data.UiMixIns.Blend(this.graph.GetStandardBarColor(0), b, 0.2);
-					ErrorBar errorBar = this.CreateErrorBarSeries<double, double>(xs, list, this.GraphProcessNames, blend);
+					Color blend = Ralvero.Common.Data.UiMixIns.Blend(this.graph.GetStandardBarColor(0), Color.Black, 0.2);
+					ErrorBar errorBar = this.CreateErrorBarSeries<double, double>(xs, averages, this.GraphProcessNames, blend);
 					((TChart)this.graph).Series.Add(errorBar);
-					errorBar.ErrorValues.Value = list2.ToArray();
+					errorBar.ErrorValues.Value = upperErrors.ToArray();
 					errorBar.ErrorStyle = ErrorStyles.Top;
 					errorBar.ErrorWidth = 24;
 					// The bar width follows the chart width: a 900 px chart gives 45 px bars.
 					errorBar.CustomBarWidth = this.graph.Width / 20;
 					this.Series = errorBar;
 					errorBar.Title = ResStr(4);
-					Error error = this.CreateErrorSeries(xs, list, list3, this.ErrorColor);
+					Error error = this.CreateErrorSeries(xs, averages, lowerErrors, this.ErrorColor);
 					((TChart)this.graph).Series.Add(error);
 					error.ErrorWidth = 24;
 					error.ErrorStyle = ErrorStyles.Bottom;
@@ -599,30 +595,29 @@ namespace EvlaTix.KMV.Forms
 		/// </summary>
 		private void GetGraphData(List<ProcessEnd> selectedEnds)
 		{
-			Dictionary<string, List<double>> dictionary = new Dictionary<string, List<double>>();
+			Dictionary<string, List<double>> cycleTimes = new Dictionary<string, List<double>>();
 			this.RefinedProcessEnds.Clear();
 			foreach (ProcessEnd processEnd in selectedEnds)
 			{
 				if (processEnd.CycleTime != null)
 				{
-					if (dictionary.ContainsKey(processEnd.ProcessName))
+					if (cycleTimes.ContainsKey(processEnd.ProcessName))
 					{
-						if (dictionary[processEnd.ProcessName].Count < 10)
+						if (cycleTimes[processEnd.ProcessName].Count < _calcNumMax)
 						{
-							dictionary[processEnd.ProcessName].Add(processEnd.CycleTime.Value);
+							cycleTimes[processEnd.ProcessName].Add(processEnd.CycleTime.Value);
 							this.RefinedProcessEnds.Add(processEnd);
 						}
 					}
 					else
 					{
-						dictionary[processEnd.ProcessName] = new List<double>();
-						dictionary[processEnd.ProcessName].Add(processEnd.CycleTime.Value);
+						cycleTimes[processEnd.ProcessName] = new List<double>();
+						cycleTimes[processEnd.ProcessName].Add(processEnd.CycleTime.Value);
 						this.RefinedProcessEnds.Add(processEnd);
 					}
 				}
 			}
-			Dictionary<string, NeckData> neckDatas = NeckProcessSearchForm.GetNeckDatas(dictionary);
-			this.GraphDatas = neckDatas;
+			this.GraphDatas = NeckProcessSearchForm.GetNeckDatas(cycleTimes);
 		}
 
 		/// <summary>
@@ -632,34 +627,34 @@ namespace EvlaTix.KMV.Forms
 		/// </summary>
 		private static Dictionary<string, NeckData> GetNeckDatas(Dictionary<string, List<double>> datas)
 		{
-			Dictionary<string, NeckData> dictionary = new Dictionary<string, NeckData>();
+			Dictionary<string, NeckData> neckDatas = new Dictionary<string, NeckData>();
 			foreach (KeyValuePair<string, List<double>> keyValuePair in datas)
 			{
 				if (!keyValuePair.Value.IsNullOrEmpty())
 				{
 					NeckData neckData = new NeckData();
-					double num = 0.0;
+					double sum = 0.0;
 					double max = double.MinValue;
 					double min = double.MaxValue;
-					foreach (double num2 in keyValuePair.Value)
+					foreach (double cycleTime in keyValuePair.Value)
 					{
-						num += num2;
-						if (num2 > max)
+						sum += cycleTime;
+						if (cycleTime > max)
 						{
-							max = num2;
+							max = cycleTime;
 						}
-						if (num2 < min)
+						if (cycleTime < min)
 						{
-							min = num2;
+							min = cycleTime;
 						}
 					}
 					neckData.Max = max;
 					neckData.Min = min;
-					neckData.Average = num / keyValuePair.Value.Count.ToDbl();
-					dictionary[keyValuePair.Key] = neckData;
+					neckData.Average = sum / keyValuePair.Value.Count.ToDbl();
+					neckDatas[keyValuePair.Key] = neckData;
 				}
 			}
-			return dictionary;
+			return neckDatas;
 		}
 
 		private void graph_ClickSeries(object sender, Series s, int valueIndex, MouseEventArgs e)
@@ -668,8 +663,7 @@ namespace EvlaTix.KMV.Forms
 			{
 				return;
 			}
-			string searchProcessName = this.GraphProcessNames[valueIndex];
-			this.PageChange(searchProcessName);
+			this.PageChange(this.GraphProcessNames[valueIndex]);
 		}
 
 		/// <summary>
@@ -794,8 +788,7 @@ namespace EvlaTix.KMV.Forms
 					// list.
 					if (this.FromMenu)
 					{
-						List<KMLib.MachineInfo> value = this._dbMcList.Value;
-						this.NeckProcessSearchConfig.ComplementTargetMc(value);
+						this.NeckProcessSearchConfig.ComplementTargetMc(this._dbMcList.Value);
 						c.AddLog("ComplementTargetMc");
 					}
 					this.FormInvoke(new Action(this.GraphInit));
@@ -876,8 +869,7 @@ namespace EvlaTix.KMV.Forms
 
 		private void Symbol_OnSymbolDraw(object sender, SymbolDrawEventArgs e)
 		{
-			Rectangle rect = e.Rect;
-			this.graph.Chart.Graphics3D.Rectangle(rect);
+			this.graph.Chart.Graphics3D.Rectangle(e.Rect);
 		}
 
 		private void UpdateProcessEnds()
@@ -902,16 +894,16 @@ namespace EvlaTix.KMV.Forms
 			// on this order to keep the newest samples.
 			this.ProcessEnds.Sort(delegate (ProcessEnd x, ProcessEnd y)
 			{
-				int num = 0;
+				int order = 0;
 				if (y.ProcessName != null && x.ProcessName != null)
 				{
-					num = -y.ProcessName.CompareTo(x.ProcessName);
+					order = -y.ProcessName.CompareTo(x.ProcessName);
 				}
-				if (num == 0)
+				if (order == 0)
 				{
-					num = y.StartDate.CompareTo(x.StartDate);
+					order = y.StartDate.CompareTo(x.StartDate);
 				}
-				return num;
+				return order;
 			});
 		}
 
