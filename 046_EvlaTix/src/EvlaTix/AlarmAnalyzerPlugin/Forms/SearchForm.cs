@@ -402,7 +402,7 @@ namespace EvlaTix.AlarmAnalyzerPlugin.Forms
         {
             // NaN and other invalid values draw an empty bar but show "-" as the cell value.
             // dgv_SortCompare depends on that exact string.
-            var cell = new DataGridViewHBarChartCell
+            return new DataGridViewHBarChartCell
             {
                 ChartValue = value.IsValue() ? value : 0,
                 BarStyle = Steema.TeeChart.Styles.BarStyles.Rectangle,
@@ -412,8 +412,6 @@ namespace EvlaTix.AlarmAnalyzerPlugin.Forms
                 XAxisMax = max,
                 XAxisMin = Math.Min(min, 0),
             };
-
-            return cell;
         }
 
 
@@ -533,7 +531,7 @@ namespace EvlaTix.AlarmAnalyzerPlugin.Forms
             }
             // Ties move on to the next column to the right, starting from the clicked column,
             // until some column differs or the columns run out.
-            var col = new System.Collections.Comparer(System.Globalization.CultureInfo.CurrentCulture);
+            var comparer = new System.Collections.Comparer(System.Globalization.CultureInfo.CurrentCulture);
             int result = 0;
             for (int i = e.Column.Index; i < dgv.ColumnCount; i++)
             {
@@ -557,7 +555,7 @@ namespace EvlaTix.AlarmAnalyzerPlugin.Forms
                 }
                 else
                 {
-                    result = col.Compare(val1, val2);
+                    result = comparer.Compare(val1, val2);
                 }
                 if (result != 0)
                 {
