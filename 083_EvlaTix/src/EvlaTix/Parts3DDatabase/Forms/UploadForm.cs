@@ -50,15 +50,15 @@ namespace EvlaTix.Parts3DDatabase.Forms
 			get
 			{
 				List<GalleVio.SqlServerModel.Parts3DData> result = new List<Parts3DData>();
-				foreach (var num in SelectedPartsNums)
+				foreach (var partsNum in SelectedPartsNums)
 				{
 					GalleVio.SqlServerModel.Parts3DData data = new Parts3DData()
 					{
 						FilePath = Path.GetFileName(UploadFile),
 						NumTag = FileTag,
-						PartsNum = num.PartsNum,
+						PartsNum = partsNum.PartsNum,
 						ProcessTag = SelectedProcessName,
-						DataAttId = num.DataAttributeList.FirstOrDefault(x=>DataAttributeInfo.IsNoneAttData(x).Not()),
+						DataAttId = partsNum.DataAttributeList.FirstOrDefault(x=>DataAttributeInfo.IsNoneAttData(x).Not()),
 					};
 					data.AddMachineTags(SelectedMcIds);
 					result.Add(data);
@@ -254,20 +254,20 @@ namespace EvlaTix.Parts3DDatabase.Forms
 			//3Dファイルが既に登録されている品番を取得
 			var alreadyUploadPartsNumList = new List<string>();
 			var alreadyUseFilePartsNumList = new List<string>();
-			foreach (var num in SelectedPartsNums)
+			foreach (var partsNum in SelectedPartsNums)
 			{
-				var data = Program.Viewer.Service.Get3DPartsDataListWithAttribute(num.PartsNum, num.DataAttributeList).Where(x => x.NumTag.Equals(FileTag)).ToList();
+				var data = Program.Viewer.Service.Get3DPartsDataListWithAttribute(partsNum.PartsNum, partsNum.DataAttributeList).Where(x => x.NumTag.Equals(FileTag)).ToList();
 				// Counts only existing records with the same tag; reaching the limit blocks a new
 				// upload unless in edit mode.
 				if (data.Count >= Parts3D.PartsNumLimit)
 				{
-					alreadyUploadPartsNumList.Add(num.PartsNum);
+					alreadyUploadPartsNumList.Add(partsNum.PartsNum);
 				}
 
 				//同じファイル名のデータは更新できるようにする
 				if (data.Any(x => x.FilePath.EqualsIgnoreCase(Path.GetFileName(UploadFile))))
 				{
-					alreadyUseFilePartsNumList.Add(num.PartsNum);
+					alreadyUseFilePartsNumList.Add(partsNum.PartsNum);
 				}
 			}
 
