@@ -209,8 +209,7 @@ namespace EvlaTix.VibrationStabilityLimitLine.LimitLines
             var sin2b = Math.Sin(2 * cutStartAngle);
 
 
-            var choice = limitLineParam.Choice;
-            switch (choice)
+            switch (limitLineParam.Choice)
             {
                 case 1:
                     a0[0, 0] = cos2p - 2 * Kr * cutEndAngle + Kr * sin2p
@@ -327,12 +326,11 @@ namespace EvlaTix.VibrationStabilityLimitLine.LimitLines
 
         internal static System.Numerics.Complex[,] Multiply2X2(this System.Numerics.Complex[,] matrix, System.Numerics.Complex scalar)
         {
-            var ret = new[,]
+            return new[,]
             {
                 {matrix[0,0] * scalar, matrix[0,1] * scalar},
                 {matrix[1,0] * scalar, matrix[1,1] * scalar}
             };
-            return ret;
         }
 
 
@@ -346,11 +344,9 @@ namespace EvlaTix.VibrationStabilityLimitLine.LimitLines
         /// <returns></returns>
         internal static TDst[,] Convert<TSrc, TDst>(this TSrc[,] matrix, Func<TSrc, TDst> convertFunc)
         {
-            var rowLen = matrix.GetLength(0);
-            var colLen = matrix.GetLength(1);
             // The result has the source's row and column lengths, and every cell is filled exactly
             // once via the index product.
-            var (rowCount, colCount) = (rowLen, colLen);
+            var (rowCount, colCount) = (matrix.GetLength(0), matrix.GetLength(1));
             var ret = new TDst[rowCount, colCount];
             rowCount.Times()
                 .Product(colCount.Times())
@@ -374,12 +370,11 @@ namespace EvlaTix.VibrationStabilityLimitLine.LimitLines
             // A singular matrix gives det = 0, and the complex division then yields infinite or
             // NaN entries rather than an exception.
             var invDet = (System.Numerics.Complex)1 / det;
-            var invA = new System.Numerics.Complex[,]
+            return new System.Numerics.Complex[,]
             {
                 { d * invDet, -b * invDet },
                 { -c * invDet, a * invDet }
             };
-            return invA;
         }
 
         /// <summary>
@@ -390,13 +385,11 @@ namespace EvlaTix.VibrationStabilityLimitLine.LimitLines
         /// <returns></returns>
         internal static System.Numerics.Complex[,] Dot2X2(this double[,] matrixA, System.Numerics.Complex[,] matrixB)
         {
-            var a0aConvert = matrixA.Convert();
-            return a0aConvert.Dot2X2(matrixB);
+            return matrixA.Convert().Dot2X2(matrixB);
         }
         internal static System.Numerics.Complex[,] Dot2X2(this  System.Numerics.Complex[,] matrixA, double[,] matrixB)
         {
-            var matrixBConvert = matrixB.Convert();
-            return matrixA.Dot2X2(matrixBConvert);
+            return matrixA.Dot2X2(matrixB.Convert());
         }
         /// <summary>
         /// 行列同士の掛け算
