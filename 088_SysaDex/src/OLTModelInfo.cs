@@ -261,8 +261,8 @@ namespace SysaDex
         public override void Set( OLTModelFile modelFile, int lineNo, string[] columns )
         {
             Indices.Clear();
-            int num = columns.Length - 1;
-            for ( int i = 0; i < num; i++ )
+            int indexCount = columns.Length - 1;
+            for ( int i = 0; i < indexCount; i++ )
             {
                 int index = int.Parse( columns[1 + i].Trim() );
                 Indices.Add( index );
@@ -270,12 +270,12 @@ namespace SysaDex
 
             //モデルファイルチェック
             bool isInvalid = true;
-            if ( num < 4 || Indices[num - 1] >= 0 )
+            if ( indexCount < 4 || Indices[indexCount - 1] >= 0 )
             {//最後は負になっているはず
                 isInvalid = false;
             }
             int startNegIndex = -1;
-            for ( int i = 0; i < num; i++ )
+            for ( int i = 0; i < indexCount; i++ )
             {
                 if ( Indices[i] < 0 )
                 {
@@ -358,8 +358,8 @@ namespace SysaDex
         /// </summary>
         public override void Append( OLTModelFile modelFile, int lineNo, string[] columns )
         {
-            int num = columns.Length - 1;
-            for ( int j = 0; j < num; j++ )
+            int indexCount = columns.Length - 1;
+            for ( int j = 0; j < indexCount; j++ )
             {
                 int index = int.Parse( columns[1 + j].Trim() );
                 if ( index >= 0 )
@@ -441,8 +441,7 @@ namespace SysaDex
         /// </summary>
         public override void Append( OLTModelFile modelFile, int lineNo, string[] columns )
         {
-            var mat = CreateMatrix( columns );
-            Matrix = Matrix4d.Mult( mat, Matrix );
+            Matrix = Matrix4d.Mult( CreateMatrix( columns ), Matrix );
         }
 
         /// <summary>
