@@ -611,14 +611,14 @@ namespace Ralvero.Common.Data {
 						return list;
 					}
 
-					var list1 = (IList)Activator.CreateInstance(tType);
+					var items = (IList)Activator.CreateInstance(tType);
 					// Text that is not wrapped in braces yields an empty list rather than an
 					// error.
 					if (str.StartsWith("{") == false) {
-						return list1;
+						return items;
 					}
 					if (str.EndsWith("}") == false) {
-						return list1;
+						return items;
 					}
 					// The outer braces are stripped before splitting on "|".
 					str = str.Mid(1, str.Length - 2);
@@ -627,9 +627,9 @@ namespace Ralvero.Common.Data {
 					Func<string, object> strConvFunc = (x) => convFunc(x.Replace("{VerticalLine}", "|"));
 					var strs = str.Split('|');
 					for (int i = 0; i < strs.Length; i++) {
-						list1.Add(strConvFunc(strs[i]));
+						items.Add(strConvFunc(strs[i]));
 					}
-					return list1;
+					return items;
 				};
 			} else if(tType == typeof(Bitmap) || tType == typeof(Image)) {
 				return (str) => {
