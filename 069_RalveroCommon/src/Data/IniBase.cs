@@ -311,7 +311,7 @@ namespace Ralvero.Common.Data {
 					// A List<byte> is written as bare hex with no braces. The reader tells it
 					// apart by the missing leading "{".
 					if (tType == typeof(List<byte>)) {
-						var bList = (List<byte>)(object)list;
+						var bList = (List<byte>)list;
 						for (int i = 0; i < bList.Count; i++) {
 							sb.Append(bList[i].ToHexStr());
 						}
@@ -376,7 +376,7 @@ namespace Ralvero.Common.Data {
 					var sb = new StringBuilder();
 
 					if (tType == typeof(byte[])) {
-						var bList = (byte[])(object)list;
+						var bList = (byte[])list;
 						for (int i = 0; i < bList.Length; i++) {
 							sb.Append(bList[i].ToHexStr());
 						}
@@ -640,7 +640,7 @@ namespace Ralvero.Common.Data {
 					}
 					using (var ms = new MemoryStream(bList.ToArray()))
 					using (var tmp = new Bitmap(ms)) {
-						return (Bitmap)new Bitmap(tmp);
+						return new Bitmap(tmp);
 					}
 				};
 			} else if(tType == typeof(FileInfo)) {
