@@ -1035,17 +1035,17 @@ namespace CcntCs
             Device = new string('0', 1);
             // Each builder gives the driver a 256-character buffer. The two are separate, so
             // DeviceName and Device never share storage.
-            System.Text.StringBuilder StrBuild1 = new System.Text.StringBuilder(256);
-            System.Text.StringBuilder StrBuild2 = new System.Text.StringBuilder(256);
-            // StrBuild1 receives the name that becomes DeviceName and StrBuild2 the one that
+            System.Text.StringBuilder DeviceNameBuild = new System.Text.StringBuilder(256);
+            System.Text.StringBuilder DeviceBuild = new System.Text.StringBuilder(256);
+            // DeviceNameBuild receives the name that becomes DeviceName and DeviceBuild the one that
             // becomes Device. Swapping the two arguments would swap the outputs.
-            int Ret = CntQueryDeviceName(Index, StrBuild1, StrBuild2);
+            int Ret = CntQueryDeviceName(Index, DeviceNameBuild, DeviceBuild);
             // Both strings are replaced together and only on success, so the caller never gets one
             // updated name paired with one placeholder.
             if (Ret == 0)
             {
-                DeviceName = StrBuild1.ToString();
-                Device = StrBuild2.ToString();
+                DeviceName = DeviceNameBuild.ToString();
+                Device = DeviceBuild.ToString();
             }
             return Ret;
         }
