@@ -1060,8 +1060,8 @@ Friend Class frmCapture
         Dim bRet As Boolean
         '   追跡中の直前のフレーム、現在のフレームのIndex
         Static Index(1) As Integer
-        Dim flag1, flag2, flag3 As Boolean
-        Dim flag4, flag5, bJobStart, bJobEnd As Boolean
+        Dim clockBeforeFirst, atFirstRecord, firstBeforeClock As Boolean
+        Dim clockPastSecond, atLastRecord, bJobStart, bJobEnd As Boolean
 
         '   返戻値の初期化
         bRet = False
@@ -1074,32 +1074,32 @@ Friend Class frmCapture
             m_PlayData(1) = m_PlayData(0)
         End If
 
-        flag1 = m_Clock < m_PlayData(0).clock
-        If flag1 Then
+        clockBeforeFirst = m_Clock < m_PlayData(0).clock
+        If clockBeforeFirst Then
             Do
                 m_PlayData(1) = m_PlayData(0)
                 Index(1) = Index(0)
                 ' Stops at record 1; both buffers then hold the first frame, and the equal-clock
                 ' branch below shows it unchanged.
-                flag2 = Index(0) - 1 < 1
-                If flag2 Then
+                atFirstRecord = Index(0) - 1 < 1
+                If atFirstRecord Then
                     Exit Do
                 End If
                 Index(0) = Index(0) - 1
                 FileGet(m_FileNo, m_PlayData(0), Index(0))
-                flag3 = m_PlayData(0).clock < m_Clock
-            Loop While flag3 = False
+                firstBeforeClock = m_PlayData(0).clock < m_Clock
+            Loop While firstBeforeClock = False
         Else
-            flag4 = m_PlayData(1).clock < m_Clock
-            If flag4 Then
+            clockPastSecond = m_PlayData(1).clock < m_Clock
+            If clockPastSecond Then
                 Dim fSum As Integer      '全フレーム数
                 ' Frame count, e.g. a 4,000-byte file of 200-byte records holds 20 frames.
                 fSum = LOF(m_FileNo) / Len(m_PlayData(0))
                 Do
                     m_PlayData(0) = m_PlayData(1)
                     Index(0) = Index(1)
-                    flag5 = Index(1) + 1 > fSum
-                    If flag5 Then
+                    atLastRecord = Index(1) + 1 > fSum
+                    If atLastRecord Then
                         Exit Do
                     End If
                     Index(1) = Index(1) + 1
@@ -1152,10 +1152,8 @@ Friend Class frmCapture
                 Next i
                 ' With skip-still checked, the clock jumps to the end of the still period in the
                 ' direction of play.
-                flag4 = mnSubPlay.Item(9).Checked
-                If flag4 Then
-                    flag5 = fwd
-                    If flag5 Then
+                If mnSubPlay.Item(9).Checked Then
+                    If fwd Then
                         m_Clock = JobEndTime
                     Else
                         m_Clock = m_PlayData(0).clock
