@@ -462,8 +462,8 @@ Public Class clsWeldMovSeq_M2
         Dim cnt As Integer
         cnt = m_StdMov.Count
 
-        Dim num As Integer
-        num = 200 ' 仮コンポーネントNoはじめ
+        Dim compNo As Integer
+        compNo = 200 ' 仮コンポーネントNoはじめ
 
         Dim grv As New Groove
         grv = New Groove
@@ -476,16 +476,16 @@ Public Class clsWeldMovSeq_M2
             End If
 
             grv.dist = SetGrDist(i)
-            num = num + 1
+            compNo = compNo + 1
             grv.stReg = m_StdMov(i).regNo '溶接開始位置レジスタ
             grv.stCount = m_StdMov(i).regNo
             grv.endReg = m_StdMov(i + 1).regNo '溶接終了位置レジスタ
             grv.endCount = m_StdMov(i + 1).regNo
-            grv.stComp = num
+            grv.stComp = compNo
             ' Components are numbered from 201 and shared by neighbours: the first groove gets
             ' 201/202, the second 202/203. Each end component is therefore the next groove's
             ' start.
-            grv.endComp = num + 1
+            grv.endComp = compNo + 1
             m_Groove.Add(grv)
         Next
 
@@ -689,9 +689,7 @@ Public Class clsWeldMovSeq_M2
         res(0) = frmAutoJobWindow.Instance.calPosWithBase(tmpPosName)
         res(1) = frmAutoJobWindow.Instance.calPosWithBase(tmpPosName2)
         '2016-08-08 Change End 5.4.0.2
-        Dim dist As Double = frmAutoJobWindow.Instance.calLength(res(0), res(1))
-
-        Return dist
+        Return frmAutoJobWindow.Instance.calLength(res(0), res(1))
 
     End Function
 
@@ -699,7 +697,6 @@ Public Class clsWeldMovSeq_M2
         Dim tmpPosName As String() = Nothing
         Dim tmpPosName2 As String() = Nothing
         Dim res(1) As Vector3
-        Dim dist As Double
 
         Dim gets(1) As Boolean
         Dim is_ireg(1) As Boolean
@@ -729,9 +726,7 @@ Public Class clsWeldMovSeq_M2
         res(1) = frmAutoJobWindow.Instance.calPosWithBase(tmpPosName2)
         '2016-08-08 Change End 5.4.0.2
 
-        dist = frmAutoJobWindow.Instance.calLength(res(0), res(1))
-
-        Return dist
+        Return frmAutoJobWindow.Instance.calLength(res(0), res(1))
     End Function
 
     Private Sub SetRGroove()
@@ -771,14 +766,14 @@ Public Class clsWeldMovSeq_M2
     Private Sub InsertGroove(ByVal GrvData As List(Of Groove), ByRef flowList As List(Of MovFlow))
         ' This needs a ToolShift entry added by SetCond. SetCond adds none when there is no weld
         ' point.
-        Dim N1061 As Integer = flowList.FindIndex(Function(x As MovFlow) x.cmd = g_ITbl.mc_ToolShift)
+        Dim insertIndex As Integer = flowList.FindIndex(Function(x As MovFlow) x.cmd = g_ITbl.mc_ToolShift)
         Dim N As Integer
-        Dim num As Integer
+        Dim grooveCount As Integer
         Dim Mov33 As MovFlow
         Mov33 = New MovFlow
         ' The groove lists stay Nothing unless SetGroove and SetRGroove ran.
         If IsNothing(GrvData) Then Exit Sub
-        If N1061 = -1 Then Exit Sub
+        If insertIndex = -1 Then Exit Sub
 
         Call ClrStruct(Mov33)
         Mov33.cmd = g_ITbl.mc_InstSetCount
@@ -786,60 +781,60 @@ Public Class clsWeldMovSeq_M2
         Mov33.regNo = 255
         ' Register 255 gets the base width scaled by 100; a width of 7 stores 700.
         Mov33.value = GetBaseW() * 100
-        ' Inserted at the ToolShift index. Each later insert at N1061 + 1 again lands just before
+        ' Inserted at the ToolShift index. Each later insert at insertIndex + 1 again lands just before
         ' ToolShift, so all count setup precedes it in groove order.
-        flowList.Insert(N1061, Mov33)
+        flowList.Insert(insertIndex, Mov33)
 
-        num = GrvData.Count
-        For N = 0 To num - 1
+        grooveCount = GrvData.Count
+        For N = 0 To grooveCount - 1
             Call ClrStruct(Mov33)
-            N1061 = N1061 + 1
+            insertIndex = insertIndex + 1
             Mov33.cmd = g_ITbl.mc_InstCountCal
             Mov33.type = 1
             Mov33.regNo = GrvData(N).stComp
             Mov33.Left1 = GrvData(N).stCount
             Mov33.Left2 = 255
-            flowList.Insert(N1061, Mov33)
+            flowList.Insert(insertIndex, Mov33)
         Next N
         Call ClrStruct(Mov33)
-        N1061 = N1061 + 1
+        insertIndex = insertIndex + 1
         Mov33.cmd = g_ITbl.mc_InstCountCal
         Mov33.type = 1
         ' This adds one more entry for the last groove's end component. With shared numbering it
         ' is the only component not already covered as a start.
-        Mov33.regNo = GrvData(num - 1).endComp
-        Mov33.Left1 = GrvData(num - 1).endCount
+        Mov33.regNo = GrvData(grooveCount - 1).endComp
+        Mov33.Left1 = GrvData(grooveCount - 1).endCount
         Mov33.Left2 = 255
-        flowList.Insert(N1061, Mov33)
+        flowList.Insert(insertIndex, Mov33)
         '幅設定
         Call ClrStruct(Mov33)
-        N1061 = N1061 + 1
+        insertIndex = insertIndex + 1
         Mov33.cmd = g_ITbl.mc_InstSetCount
         Mov33.type = 1
         Mov33.regNo = 254
         Mov33.width = True
-        flowList.Insert(N1061, Mov33)
-        For N = 0 To num - 1
+        flowList.Insert(insertIndex, Mov33)
+        For N = 0 To grooveCount - 1
             Call ClrStruct(Mov33)
-            N1061 = N1061 + 1
+            insertIndex = insertIndex + 1
             Mov33.cmd = g_ITbl.mc_InstCountCal
             Mov33.type = 0
             Mov33.regNo = GrvData(N).stComp
             Mov33.Left1 = GrvData(N).stComp
             Mov33.Left2 = 254
-            flowList.Insert(N1061, Mov33)
+            flowList.Insert(insertIndex, Mov33)
         Next N
         Call ClrStruct(Mov33)
-        N1061 = N1061 + 1
+        insertIndex = insertIndex + 1
         Mov33.cmd = g_ITbl.mc_InstCountCal
         Mov33.type = 0
-        Mov33.regNo = GrvData(num - 1).endComp
-        Mov33.Left1 = GrvData(num - 1).endComp
+        Mov33.regNo = GrvData(grooveCount - 1).endComp
+        Mov33.Left1 = GrvData(grooveCount - 1).endComp
         Mov33.Left2 = 254
-        flowList.Insert(N1061, Mov33)
+        flowList.Insert(insertIndex, Mov33)
 
         '隙間を考慮した動作
-        N1061 = (flowList.FindIndex(Function(x As MovFlow) x.cmd = g_ITbl.mc_CmdWeave)) + 1
+        insertIndex = (flowList.FindIndex(Function(x As MovFlow) x.cmd = g_ITbl.mc_CmdWeave)) + 1
 
         Call ClrStruct(Mov33)
         Mov33.cmd = g_ITbl.mc_CmdWeave
@@ -848,10 +843,10 @@ Public Class clsWeldMovSeq_M2
         Mov33.regNo = 254
         Mov33.Left1 = GrvData(0).stComp
         Mov33.Left2 = GrvData(0).endComp
-        flowList.Insert(N1061, Mov33)
-        For N = 1 To num - 1
-            N1061 = cmdSearch(N, flowList)
-            N1061 = N1061 + 1
+        flowList.Insert(insertIndex, Mov33)
+        For N = 1 To grooveCount - 1
+            insertIndex = cmdSearch(N, flowList)
+            insertIndex = insertIndex + 1
             Call ClrStruct(Mov33)
             Mov33.cmd = g_ITbl.mc_CmdWeave
             Mov33.type = 4
@@ -859,7 +854,7 @@ Public Class clsWeldMovSeq_M2
             Mov33.regNo = 254
             Mov33.Left1 = GrvData(N).stComp
             Mov33.Left2 = GrvData(N).endComp
-            flowList.Insert(N1061, Mov33)
+            flowList.Insert(insertIndex, Mov33)
         Next N
     End Sub
 
@@ -868,7 +863,6 @@ Public Class clsWeldMovSeq_M2
         Dim depth As Double
         Dim gap As Double
         Dim angle As Double
-        Dim w As Double
         '算出先レジスタ取得
 
         str = g_XmlIO.GetInstAttribute(m_JobIndex, m_Step, g_DbList.GAP_DEPTH.atr)
@@ -882,28 +876,26 @@ Public Class clsWeldMovSeq_M2
         angle = angle * Math.PI / 180
         ' The angle is read in degrees. Example: depth 10, angle 45, gap 2 gives 10 / 2 * 1 + 2 =
         ' 7.
-        w = depth / 2 * Math.Tan(angle) + gap
-
-        Return w
+        Return depth / 2 * Math.Tan(angle) + gap
     End Function
 
     Private Function cmdSearch(ByVal stNo As Integer, ByRef flowList As List(Of MovFlow)) As Integer
         Dim cnt As Integer = flowList.Count
         Dim i As Integer
-        Dim num As Integer
+        Dim motionCount As Integer
 
-        num = 0
+        motionCount = 0
         For i = 0 To cnt - 1
             If flowList(i).cmd <> g_ITbl.mc_InstEXMOVL And flowList(i).cmd <> g_ITbl.EX_ARC3 Then
                 Continue For
             End If
 
-            num = num + 1
+            motionCount = motionCount + 1
 
             ' Only EXMOVL and EX_ARC3 entries are counted, matching SetGroove, which skips
             ' EX_ARC2. The returned entry is the motion that starts groove stNo, or -1 if there is
             ' none.
-            If num = stNo + 1 Then
+            If motionCount = stNo + 1 Then
                 Return i
             End If
         Next
@@ -918,7 +910,7 @@ Public Class clsWeldMovSeq_M2
     ''' <param name="flowList"></param>
     ''' <remarks></remarks>
     Private Sub InsertToolAdj(ByRef flowList As List(Of MovFlow))
-        Dim num As Integer
+        Dim insertIndex As Integer
         Dim str As String
 
         '設定情報取得
@@ -942,7 +934,7 @@ Public Class clsWeldMovSeq_M2
         K1 = K1 * Math.PI / 180
 
         'dirの挿入位置
-        num = (flowList.FindIndex(Function(x As MovFlow) x.cmd = g_ITbl.mc_ToolShift)) + 1
+        insertIndex = (flowList.FindIndex(Function(x As MovFlow) x.cmd = g_ITbl.mc_ToolShift)) + 1
         'ToolAdjの算出
         Dim weld As New clsWeldMovSeq_M2.MovFlow
         Call ClrStruct(weld)
@@ -952,7 +944,7 @@ Public Class clsWeldMovSeq_M2
         weld.dir.X = CSng(Math.Cos(K1))
         weld.dir.Y = CSng(0)
         weld.dir.Z = CSng(Math.Sin(K1))
-        flowList.Insert(num, weld)
+        flowList.Insert(insertIndex, weld)
 
         ' ClrStruct leaves dir untouched, so this entry still carries the direction set above.
         Call ClrStruct(weld)
@@ -963,8 +955,8 @@ Public Class clsWeldMovSeq_M2
         weld.regNo = 253
         weld.Left1 = 255
         weld.Left2 = 254
-        num = num + 1
-        flowList.Insert(num, weld)
+        insertIndex = insertIndex + 1
+        flowList.Insert(insertIndex, weld)
 
     End Sub
 
