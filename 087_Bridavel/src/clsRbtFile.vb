@@ -601,11 +601,11 @@ Public Class clsRbtFile
         ' Characters three and four of the folder name are read as hex. For "BD1A", 0x1A is 26,
         ' which is at most 39, so the folder is used. "BD28" gives 40 and is skipped.
         If sp(cnt - 1).Length < 4 Then Return False
-        Dim num As String = sp(cnt - 1).Substring(2, 2)
+        Dim jobNoHex As String = sp(cnt - 1).Substring(2, 2)
 
         Dim val As Integer
         Try
-            val = Convert.ToInt32(num, 16)
+            val = Convert.ToInt32(jobNoHex, 16)
         Catch ex As Exception
             Return False
         End Try
