@@ -610,7 +610,7 @@ Partial Friend Class frmAutoJobWindow
         Dim iStepNo() As Integer
 
         Dim iSelStep As Integer
-        Dim flag As Boolean = False
+        Dim isSelected As Boolean = False
 
         iSelStep = GetSelectCount() - 1
         ReDim iStepNo(iSelStep)
@@ -619,11 +619,11 @@ Partial Friend Class frmAutoJobWindow
         ' does not run, so the {0} returned for an empty selection cannot match step 0.
         For i = 0 To iSelStep
             If iStepNo(i) = lStepNo Then
-                flag = True
+                isSelected = True
                 Exit For
             End If
         Next i
-        Return flag
+        Return isSelected
     End Function
 
     'すべて選択
@@ -792,7 +792,7 @@ Partial Friend Class frmAutoJobWindow
         Dim sTypeName As String
         sTypeName = g_XmlIO.GetInstTypeName(g_XmlIO.GetJobIndexByNumber(m_JobNumber), lStepNo)
 
-        Dim Flag As Short = CType(g_ITbl.m_SrchSft.getIndx(sTypeName), Short)
+        Dim typeNo As Short = CType(g_ITbl.m_SrchSft.getIndx(sTypeName), Short)
 
         With g_ITbl.m_SrchSft
             ' Each group of type names passes a different set of width values. Type names outside
@@ -805,14 +805,14 @@ Partial Friend Class frmAutoJobWindow
                 ' The search start position is read from fLength elements 7 to 9. The move routine
                 ' fills fLength and fWidth, and they are then written back to the step.
                 Dim Position As Vector3 = New Vector3(fLength(7), fLength(8), fLength(9))
-                clsInpComm.actMoveSearch(True, Flag, Position, fWidth(0), fWidth(1), _
+                clsInpComm.actMoveSearch(True, typeNo, Position, fWidth(0), fWidth(1), _
                               fWidth(2), fLength, fWidth)
                 g_XmlIO.setSearchParam(lJobIndx, lStepNo, sTypeName, fLength, fWidth)
             ElseIf sTypeName = .mc_TypeNameStick1 Or sTypeName = .mc_TypeNameStick2 Then
                 g_XmlIO.getSearchAllParam(lJobIndx, lStepNo, fLength, fWidth)
                 Dim Position As Vector3 = New Vector3(fLength(7), fLength(8), fLength(9))
 
-                clsInpComm.actMoveSearchStick(True, Flag, Position, fWidth(0), fWidth(1), _
+                clsInpComm.actMoveSearchStick(True, typeNo, Position, fWidth(0), fWidth(1), _
                                     fWidth(2), fWidth(3), fWidth(4), _
                                     fWidth(5), fWidth(6), _
                                     fLength, fWidth)
@@ -820,7 +820,7 @@ Partial Friend Class frmAutoJobWindow
             ElseIf sTypeName = .mc_TypeNameStick3 Or sTypeName = .mc_TypeNameStick4 Then
                 g_XmlIO.getSearchAllParam(lJobIndx, lStepNo, fLength, fWidth)
                 Dim Position As Vector3 = New Vector3(fLength(7), fLength(8), fLength(9))
-                clsInpComm.actMoveSearchStick2(True, Flag, Position, fWidth(0), fWidth(1), _
+                clsInpComm.actMoveSearchStick2(True, typeNo, Position, fWidth(0), fWidth(1), _
                                     fWidth(3), fWidth(5), _
                                     fLength, fWidth)
 
