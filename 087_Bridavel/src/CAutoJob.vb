@@ -1608,7 +1608,7 @@ ERR_PROC:
         Dim stepNum As Integer = g_XmlIO.GetTotalNumStepByIndex(JobIndex)
         For ind0 = 0 To stepNum - 1
             If g_XmlIO.GetInstID(JobIndex, ind0) = g_ITbl.mc_InstLabel Then
-                lblid = CStr(g_XmlIO.GetInstAttribute(JobIndex, ind0, "LabelNumber"))
+                lblid = g_XmlIO.GetInstAttribute(JobIndex, ind0, "LabelNumber")
                 If Not m_labelList.Contains(lblid) Then m_labelList.Add(lblid)
             End If
         Next
@@ -2058,15 +2058,15 @@ ERR_PROC:
         PrintLine(m_OutFileNo, strtmp)
 
         'XYZ座標データの書込み
-        strtmp = "                                     " & "X " & Right(Space(11) & CStr(rPos(0).ToString("0.000")), 11)
-        strtmp = strtmp & " Y " & Right(Space(11) & CStr(rPos(1).ToString("0.000")), 11)
-        strtmp = strtmp & " Z " & Right(Space(11) & CStr(rPos(2).ToString("0.000")), 11)
+        strtmp = "                                     " & "X " & Right(Space(11) & rPos(0).ToString("0.000"), 11)
+        strtmp = strtmp & " Y " & Right(Space(11) & rPos(1).ToString("0.000"), 11)
+        strtmp = strtmp & " Z " & Right(Space(11) & rPos(2).ToString("0.000"), 11)
         PrintLine(m_OutFileNo, strtmp)
 
         'ABC座標データの書込み
-        strtmp = "                                     " & "A " & Right(Space(11) & CStr(rPos(3).ToString("0.00 ")), 11)
-        strtmp = strtmp & " B " & Right(Space(11) & CStr(rPos(4).ToString("0.00 ")), 11)
-        strtmp = strtmp & " C " & Right(Space(11) & CStr(rPos(5).ToString("0.00 ")), 11)
+        strtmp = "                                     " & "A " & Right(Space(11) & rPos(3).ToString("0.00 "), 11)
+        strtmp = strtmp & " B " & Right(Space(11) & rPos(4).ToString("0.00 "), 11)
+        strtmp = strtmp & " C " & Right(Space(11) & rPos(5).ToString("0.00 "), 11)
         PrintLine(m_OutFileNo, strtmp)
 
         ' An axis not shown is written as eleven dashes, which keeps the R/S/T and U/V/W columns
@@ -2074,35 +2074,35 @@ ERR_PROC:
         If bExAxis Then   '外部軸データがある場合
             'BVの書込み
             strRes = "-----------"
-            If g_BaseAttribute(g_RobotGroup, 0).existAxisDisp Then strRes = Right(Space(11) & CStr(bpos(0).ToString("0.000")), 11)
+            If g_BaseAttribute(g_RobotGroup, 0).existAxisDisp Then strRes = Right(Space(11) & bpos(0).ToString("0.000"), 11)
             strtmp = "                                     " & "R " & strRes
             strRes = "-----------"
-            If g_BaseAttribute(g_RobotGroup, 1).existAxisDisp Then strRes = Right(Space(11) & CStr(bpos(1).ToString("0.000")), 11)
+            If g_BaseAttribute(g_RobotGroup, 1).existAxisDisp Then strRes = Right(Space(11) & bpos(1).ToString("0.000"), 11)
             strtmp = strtmp & " S " & strRes
             strRes = "-----------"
-            If g_BaseAttribute(g_RobotGroup, 2).existAxisDisp Then strRes = Right(Space(11) & CStr(bpos(2).ToString("0.000")), 11)
+            If g_BaseAttribute(g_RobotGroup, 2).existAxisDisp Then strRes = Right(Space(11) & bpos(2).ToString("0.000"), 11)
             strtmp = strtmp & " T " & strRes
             PrintLine(m_OutFileNo, strtmp)
 
             'SV　座標の書込み
             strRes = "-----------"
-            If g_StatAttribute(g_StatGroup, 0).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(0).ToString("0.00 ")), 11)
+            If g_StatAttribute(g_StatGroup, 0).existAxisDisp Then strRes = Right(Space(11) & spos(0).ToString("0.00 "), 11)
             strtmp = "                                     " & "U " & strRes
             strRes = "-----------"
-            If g_StatAttribute(g_StatGroup, 1).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(1).ToString("0.00 ")), 11)
+            If g_StatAttribute(g_StatGroup, 1).existAxisDisp Then strRes = Right(Space(11) & spos(1).ToString("0.00 "), 11)
             strtmp = strtmp & " V " & strRes
             strRes = "-----------"
-            If g_StatAttribute(g_StatGroup, 2).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(2).ToString("0.00 ")), 11)
+            If g_StatAttribute(g_StatGroup, 2).existAxisDisp Then strRes = Right(Space(11) & spos(2).ToString("0.00 "), 11)
             strtmp = strtmp & " W " & strRes
             PrintLine(m_OutFileNo, strtmp)
             strRes = "-----------"
-            If g_StatAttribute(g_StatGroup, 3).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(3).ToString("0.00 ")), 11)
+            If g_StatAttribute(g_StatGroup, 3).existAxisDisp Then strRes = Right(Space(11) & spos(3).ToString("0.00 "), 11)
             strtmp = "                                     " & "J " & strRes
             strRes = "-----------"
-            If g_StatAttribute(g_StatGroup, 4).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(4).ToString("0.00 ")), 11)
+            If g_StatAttribute(g_StatGroup, 4).existAxisDisp Then strRes = Right(Space(11) & spos(4).ToString("0.00 "), 11)
             strtmp = strtmp & " K " & strRes
             strRes = "-----------"
-            If g_StatAttribute(g_StatGroup, 5).existAxisDisp Then strRes = Right(Space(11) & CStr(spos(5).ToString("0.00 ")), 11)
+            If g_StatAttribute(g_StatGroup, 5).existAxisDisp Then strRes = Right(Space(11) & spos(5).ToString("0.00 "), 11)
             strtmp = strtmp & " L " & strRes
             PrintLine(m_OutFileNo, strtmp)
         End If
@@ -2207,7 +2207,7 @@ ERR_PROC:
             ' cosTheta here holds √(1 − c²), the sine of the angle. After the next line, sinTheta
             ' holds the angle itself, which is used as radians by RotationAxis and in the message.
             cosTheta = CSng(System.Math.Sqrt(1 - System.Math.Pow(sinTheta, 2)))
-            sinTheta = CSng(Atn2(cosTheta, sinTheta))
+            sinTheta = Atn2(cosTheta, sinTheta)
         End If
 
         mxt(1) = Matrix.RotationAxis(sv(2), sinTheta)  'z軸回転の行列作成
@@ -3620,7 +3620,6 @@ ERR_PROC:
         Dim typId As Integer
         Dim valstr As String
         Dim spval As Integer
-        Dim bRes As Boolean
         Dim strCalc As String
 
         typnam = g_XmlIO.GetInstTypeName(JobIndex, StepCnt)
@@ -3679,8 +3678,7 @@ ERR_PROC:
         PrintJobFile(outstr)
 
         ' 位置データの格納
-        bRes = OutputPosition(JobIndex, StepCnt, 1)
-        Return bRes
+        Return OutputPosition(JobIndex, StepCnt, 1)
 
     End Function
 
