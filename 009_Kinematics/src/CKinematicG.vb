@@ -865,7 +865,7 @@ Public Class CKinematicG
                 ' Candidates cover two turns either way from the computed joint 4, and the one
                 ' nearest the previous joint 4 wins. Example: previous 350 and computed -170
                 ' give 190 (160 away) over 550 (200 away) and -170 (520 away).
-                ta = CSng(Math.Abs(tc + 360 * (i) - CSng(m_JointiPre.ijoi(L04))))
+                ta = Math.Abs(tc + 360 * (i) - m_JointiPre.ijoi(L04))
                 If ta < tb Then
                     tb = ta
                     jointima.ijoi(L04) = tc + (360 * (i))
@@ -880,7 +880,7 @@ Public Class CKinematicG
 
             tb = &H2D0
             For i = -2 To 2
-                ta = CSng(Math.Abs(tc + 360 * (i) - CSng(m_JointiPre.ijoi(L04) + m_JointiPre.ijoi(L06))))
+                ta = Math.Abs(tc + 360 * (i) - CSng(m_JointiPre.ijoi(L04) + m_JointiPre.ijoi(L06)))
                 If ta < tb Then
                     tb = ta
                     jointima.ijoi(L06) = rad2 + 360 * (i)
