@@ -198,10 +198,10 @@ namespace Ralvero.Common.IA
 				AddResult(taskResult, outerSizes, "OuterSize");
 
 				var firstEdgeAngle = CalcAngle(config, firstPoints);
-				taskResult.Objects.Add("FirstEdgeAngle", (double)firstEdgeAngle);
+				taskResult.Objects.Add("FirstEdgeAngle", firstEdgeAngle);
 
 				var lastEdgeAngle = CalcAngle(config, lastPoints);
-				taskResult.Objects.Add("LastEdgeAngle", (double)lastEdgeAngle);
+				taskResult.Objects.Add("LastEdgeAngle", lastEdgeAngle);
 
 				// This is the mean of the two angles. Each angle is 0 when its point list is
 				// empty.

@@ -77,36 +77,36 @@ namespace Ralvero.Common.IA
 			// Every threshold tag defaults to -1, as do VolumeIncludedWidth, VolumeIncludedHeight
 			// and MaxCount, so a file missing these keys loads with -1 in each rather than a null
 			// tag; UsedTaskKeys relies on the tags being non-null.
-			this.AreaThresholdMin = ini.GetValue("AreaThresholdMin", new IADoubleTag((Double)(-1)));
-			this.AreaThresholdMax = ini.GetValue("AreaThresholdMax", new IADoubleTag((Double)(-1)));
-			this.LengthThresholdMin = ini.GetValue("LengthThresholdMin", new IADoubleTag((Double)(-1)));
-			this.LengthThresholdMax = ini.GetValue("LengthThresholdMax", new IADoubleTag((Double)(-1)));
-			this.DiagonalThresholdMin = ini.GetValue("DiagonalThresholdMin", new IADoubleTag((Double)(-1)));
-			this.DiagonalThresholdMax = ini.GetValue("DiagonalThresholdMax", new IADoubleTag((Double)(-1)));
-			this.WidthThresholdMin = ini.GetValue("WidthThresholdMin", new IADoubleTag((Double)(-1)));
-			this.WidthThresholdMax = ini.GetValue("WidthThresholdMax", new IADoubleTag((Double)(-1)));
-			this.HeightThresholdMin = ini.GetValue("HeightThresholdMin", new IADoubleTag((Double)(-1)));
-			this.HeightThresholdMax = ini.GetValue("HeightThresholdMax", new IADoubleTag((Double)(-1)));
+			this.AreaThresholdMin = ini.GetValue("AreaThresholdMin", new IADoubleTag(-1));
+			this.AreaThresholdMax = ini.GetValue("AreaThresholdMax", new IADoubleTag(-1));
+			this.LengthThresholdMin = ini.GetValue("LengthThresholdMin", new IADoubleTag(-1));
+			this.LengthThresholdMax = ini.GetValue("LengthThresholdMax", new IADoubleTag(-1));
+			this.DiagonalThresholdMin = ini.GetValue("DiagonalThresholdMin", new IADoubleTag(-1));
+			this.DiagonalThresholdMax = ini.GetValue("DiagonalThresholdMax", new IADoubleTag(-1));
+			this.WidthThresholdMin = ini.GetValue("WidthThresholdMin", new IADoubleTag(-1));
+			this.WidthThresholdMax = ini.GetValue("WidthThresholdMax", new IADoubleTag(-1));
+			this.HeightThresholdMin = ini.GetValue("HeightThresholdMin", new IADoubleTag(-1));
+			this.HeightThresholdMax = ini.GetValue("HeightThresholdMax", new IADoubleTag(-1));
 			this.RoundnessCalc = ini.GetValue("RoundnessCalc", false);
-			this.RoundnessThresholdMin = ini.GetValue("RoundnessThresholdMin", new IADoubleTag((Double)(-1)));
-			this.RoundnessThresholdMax = ini.GetValue("RoundnessThresholdMax", new IADoubleTag((Double)(-1)));
+			this.RoundnessThresholdMin = ini.GetValue("RoundnessThresholdMin", new IADoubleTag(-1));
+			this.RoundnessThresholdMax = ini.GetValue("RoundnessThresholdMax", new IADoubleTag(-1));
 			this.GravityCalc = ini.GetValue("GravityCalc", false);
 			this.MinEnclosingCircleCalc = ini.GetValue("MinEnclosingCircleCalc", false);
-			this.RectnessThresholdMin = ini.GetValue("RectnessThresholdMin", new IADoubleTag((Double)(-1)));
-			this.RectnessThresholdMax = ini.GetValue("RectnessThresholdMax", new IADoubleTag((Double)(-1)));
+			this.RectnessThresholdMin = ini.GetValue("RectnessThresholdMin", new IADoubleTag(-1));
+			this.RectnessThresholdMax = ini.GetValue("RectnessThresholdMax", new IADoubleTag(-1));
 			// The key is spelled "volumeCalc" with a lower-case v, unlike every other key here;
 			// WriteInner uses the same spelling, so the two must change together or saved settings
 			// stop loading.
 			this.VolumeCalc = ini.GetValue("volumeCalc", false);
-			this.VolumeThresholdMin = ini.GetValue("VolumeThresholdMin", new IADoubleTag((Double)(-1)));
-			this.VolumeThresholdMax = ini.GetValue("VolumeThresholdMax", new IADoubleTag((Double)(-1)));
+			this.VolumeThresholdMin = ini.GetValue("VolumeThresholdMin", new IADoubleTag(-1));
+			this.VolumeThresholdMax = ini.GetValue("VolumeThresholdMax", new IADoubleTag(-1));
 			this.VolumeIncludedWidth = ini.GetValue("VolumeIncludedWidth", new IAIntTag(-1));
 			this.VolumeIncludedHeight = ini.GetValue("VolumeIncludedHeight", new IAIntTag(-1));
 			this.MinRectCalc = ini.GetValue("MinRectCalc", false);
-			this.MinRectLongLengthThresholdMin = ini.GetValue("MinRectLongLengthThresholdMin", new IADoubleTag((Double)(-1)));
-			this.MinRectLongLengthThresholdMax = ini.GetValue("MinRectLongLengthThresholdMax", new IADoubleTag((Double)(-1)));
-			this.MinRectShortLengthThresholdMin = ini.GetValue("MinRectShortLengthThresholdMin", new IADoubleTag((Double)(-1)));
-			this.MinRectShortLengthThresholdMax = ini.GetValue("MinRectShortLengthThresholdMax", new IADoubleTag((Double)(-1)));
+			this.MinRectLongLengthThresholdMin = ini.GetValue("MinRectLongLengthThresholdMin", new IADoubleTag(-1));
+			this.MinRectLongLengthThresholdMax = ini.GetValue("MinRectLongLengthThresholdMax", new IADoubleTag(-1));
+			this.MinRectShortLengthThresholdMin = ini.GetValue("MinRectShortLengthThresholdMin", new IADoubleTag(-1));
+			this.MinRectShortLengthThresholdMax = ini.GetValue("MinRectShortLengthThresholdMax", new IADoubleTag(-1));
 			this.SortItem = ini.GetValue("SortItem", ContourSortItem.None);
 			// IsDescending defaults to true, unlike the other flags, which default to false.
 			this.IsDescending = ini.GetValue("IsDescending", true);

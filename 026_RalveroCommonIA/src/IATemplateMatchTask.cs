@@ -225,7 +225,7 @@ namespace Ralvero.Common.IA
 				// restores full scale. Adding the rotation padding and applying the inverse
 				// rotation gives the position in the rotated full-size image, which is where the
 				// crop is taken.
-				var center = (result.Center * (double)this.Config.PhaseOneDivisionValue + rotateItem.Item2.ToCvPoint()).Transform(matrix);
+				var center = (result.Center * this.Config.PhaseOneDivisionValue + rotateItem.Item2.ToCvPoint()).Transform(matrix);
 				var rect = new CvRect(center - ptnImg.Size.Center(), ptnImg.Size);
 				// Widens the crop by twice the division value on each side, so a phase-1 position
 				// error of up to one reduced pixel still leaves the full pattern inside the crop.

@@ -57,7 +57,7 @@ namespace Ralvero.Common.IA
                 {
                     // Reference equality finds the pooled instance; a storage not from the pool is
                     // cleared but never marked.
-                    if ((object)MemStorages[i] == (object)storage)
+                    if (MemStorages[i] == storage)
                     {
                         Uses[i] = false;
                     }
