@@ -107,9 +107,9 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       // are used.
       if (Program.IsDesignMode)
         return;
-      EvlaTix.KMLib.Controls.Gui.Init((Control) this);
-      Ralvero.Common.UI.ControlMixIn.ChangeFont((Control) this);
-      Ralvero.Common.UI.ControlMixIn.RefreshTabIndex((Control) this);
+      EvlaTix.KMLib.Controls.Gui.Init(this);
+      Ralvero.Common.UI.ControlMixIn.ChangeFont(this);
+      Ralvero.Common.UI.ControlMixIn.RefreshTabIndex(this);
       this.btnRefresh.Text = this.ResStr(7);
       this.mcSelectCtrl.Text = this.ResStr(8);
       this.btnUpdateModel.Text = this.ResStr(9);
@@ -155,7 +155,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       this.btnTimeReset.Text = this.ResStr(46);
       this.label4.Text = this.ResStr(47);
       this._seq = new ModelEditSeq();
-      this._seq.SeqChanged += (EventHandler) ((_, __) => this.Draw());
+      this._seq.SeqChanged += (_, __) => this.Draw();
       this.mcSelectCtrl.GetMcInfosFunc = new Func<List<EvlaTix.KMLib.MachineInfo>>(this._seq.GetMcInfosFunc);
       this.modelGraph.Walls.Back.Color = EvlaTix.KMLib.Controls.Gui.BackColor;
       this.modelGraph.Legend.Visible = false;
@@ -208,12 +208,12 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
     {
       // The form is disabled during initialisation so the user cannot act on half-loaded data;
       // Init runs under a progress display.
-      Ralvero.Common.Data.Skin.Progress(this.ResStr(3), (Ralvero.Common.Action) (() =>
+      Ralvero.Common.Data.Skin.Progress(this.ResStr(3), () =>
       {
         this.Enabled = false;
         this._seq.Init();
         this.Enabled = true;
-      }));
+      });
       this.editor.Update(false);
     }
 
@@ -228,22 +228,22 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
     {
       // Draw is raised from the sequence's SeqChanged event, which may fire off the UI thread, so
       // all control updates are marshalled onto it.
-      Ralvero.Common.UI.ControlMixIn.InvokeIfRequired((Control) this, (Ralvero.Common.Action) (() =>
+      Ralvero.Common.UI.ControlMixIn.InvokeIfRequired(this, () =>
       {
         ModelEditFormVM viewModel = this._seq.ViewModel;
-        this.lblProcess.Text = McProcessModelMixin.ToProcessKeyForModel((IProcessInfo) this._seq.Config.Process);
+        this.lblProcess.Text = McProcessModelMixin.ToProcessKeyForModel(this._seq.Config.Process);
         this.btnRefresh.Enabled = this._seq.Config.IsValid;
         this.lblMcName.Text = viewModel.MachineInfo.Name;
         this.lblPartsNum.Text = viewModel.ProcessModel.PartsNum;
         this.lblProcessName.Text = viewModel.ProcessModel.ProcessName;
         this.lblModelDate.Text = viewModel.ProcessModel.ProcessStartDate.ToYYMMDD_HHMM(false);
-        this.lblProcessDuration.Text = this.ResStr(4).FormatStr((object) viewModel.ProcessModel.Duration);
+        this.lblProcessDuration.Text = this.ResStr(4).FormatStr(viewModel.ProcessModel.Duration);
         this.lblMainPrg.Text = viewModel.ProcessModel.MainPrgNo;
         double totalMinutes = viewModel.ProcessModel.GetNextProcessingTime(viewModel.SelectedModelInfo).TotalMinutes;
         // Next processing time is shown only when it is more than one minute; otherwise a fixed
         // message is shown instead.
         if (totalMinutes > 1.0)
-          this.lblNextProcessingTime.Text = this.ResStr(27).FormatStr((object) McState.FormatMinutesStr(new double?(totalMinutes), 1));
+          this.lblNextProcessingTime.Text = this.ResStr(27).FormatStr(McState.FormatMinutesStr(new double?(totalMinutes), 1));
         else
           this.lblNextProcessingTime.Text = this.ResStr(37);
         OperationManualInfo manualInfo = viewModel.OperationManualInfo;
@@ -259,7 +259,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         bool selected = viewModel.SelectedModelInfo != null;
         // The frame editing controls are shown only while a step is selected; the branch below
         // reads SelectedModelInfo, which would be null otherwise.
-        this.PnlFrameInnerCtrls.ForEach((Action<Control>) (c => c.Visible = selected));
+        this.PnlFrameInnerCtrls.ForEach(c => c.Visible = selected);
         if (selected)
         {
           this.lblFrameInfo.Text = viewModel.SelectedModelInfoSummaryText;
@@ -271,7 +271,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         }
         this.DrawPauseDataGridView();
         this.DrawPauseHistogram();
-      }));
+      });
     }
 
     private int _zoomRate = 1;
@@ -301,7 +301,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         Ralvero.Common.UI.AxisMixIn.SetLimitMax(this.modelGraph.XAxis, model.Duration);
       }
       else if (isZoomRateChanged && this._seq.ViewModel.SelectedModelInfo != null)
-        centerPos = ((IEnumerable<McProcessModelInfo>) this._seq.ViewModel.ProcessModel).TakeWhile<McProcessModelInfo>((Func<McProcessModelInfo, bool>) (x => x != this._seq.ViewModel.SelectedModelInfo)).Sum<McProcessModelInfo>((Func<McProcessModelInfo, double>) (x => x.GetTargetTime())) + this._seq.ViewModel.SelectedModelInfo.GetTargetTime() / 2.0;
+        centerPos = this._seq.ViewModel.ProcessModel.TakeWhile<McProcessModelInfo>(x => x != this._seq.ViewModel.SelectedModelInfo).Sum<McProcessModelInfo>(x => x.GetTargetTime()) + this._seq.ViewModel.SelectedModelInfo.GetTargetTime() / 2.0;
       string GetPauseTypeStr(McProcessModelInfo info)
       {
         // A fixed duration greater than zero takes priority over the working-time flag when
@@ -312,7 +312,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       }
       // Visible span is the model duration divided by the zoom rate; e.g. a 600-second model at
       // zoom 4 shows 150 seconds, split evenly on both sides of centerPos.
-      double axisRange = model.Duration / (double) this._zoomRate;
+      double axisRange = model.Duration / this._zoomRate;
       this.modelGraph.XAxis.Minimum = centerPos - axisRange / 2.0;
       this.modelGraph.XAxis.Maximum = centerPos + axisRange / 2.0;
       Ralvero.Common.UI.AxisMixIn.AdjustLimit(this.modelGraph.XAxis);
@@ -326,25 +326,25 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         // Full-height coloured block for the step. Its Tag carries the step so hit-testing in
         // CreatePosStr can find it; the two text shapes below get the same Tag for the same
         // reason.
-        this.modelGraph.AddShape(prevPos, 0, currPos, 1, this.GetModelGraphColor(target), Steema.TeeChart.Styles.ShapeStyles.Rectangle).Tag = (object) target;
+        this.modelGraph.AddShape(prevPos, 0, currPos, 1, this.GetModelGraphColor(target), Steema.TeeChart.Styles.ShapeStyles.Rectangle).Tag = target;
         // Upper text band (Y 0.5 to 0.8) shows the tool number for machining steps, or the program
         // and block numbers for pause steps.
         Steema.TeeChart.Styles.Shape ptNo = this.modelGraph.AddShape(prevPos, 0.5, currPos, 0.8, Color.Transparent, Steema.TeeChart.Styles.ShapeStyles.Rectangle);
-        ptNo.Tag = (object) target;
+        ptNo.Tag = target;
         List<string> strList = new List<string>();
         string firstLine;
         if (!target.IsPauseData)
           firstLine = target.ToolNo ?? "";
         else
-          firstLine = ((IEnumerable<string>) new string[2]{
-            "{0}".FormatStr((object) target.PrgNo),
-            this.ResStr(5).FormatStr((object) target.BlockNo)
+          firstLine = (new string[2]{
+            "{0}".FormatStr(target.PrgNo),
+            this.ResStr(5).FormatStr(target.BlockNo)
           }).JoinStr(" ").Trim();
         strList.Add(firstLine);
         // G-code line is added only for non-pause steps that have a G-code list, so an empty list
         // does not add a blank line.
         if (!target.IsPauseData && !target.GCodeListStr.IsNullOrEmpty())
-          strList.Add(target.GCodeList.Select<double, string>((Func<double, string>) (x => string.Format("G{0:00.#}", (object) x))).JoinStr(","));
+          strList.Add(target.GCodeList.Select<double, string>(x => string.Format("G{0:00.#}", x)).JoinStr(","));
         ptNo.Text = strList.ToArray();
         ptNo.Font.Size = 9;
         ptNo.Pen.Color = Color.Transparent;
@@ -352,12 +352,12 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         // Lower text band (Y 0.1 to 0.5) shows the pause factor for pause steps and, for every
         // step, its target time with the pause type appended.
         Steema.TeeChart.Styles.Shape infoStr = this.modelGraph.AddShape(prevPos, 0.1, currPos, 0.5, Color.Transparent, Steema.TeeChart.Styles.ShapeStyles.Rectangle);
-        infoStr.Tag = (object) target;
+        infoStr.Tag = target;
         string pauseTypeText = target.IsPauseData ? " [" + GetPauseTypeStr(target) + "]" : "";
         List<string> infoLines = new List<string>();
         if (target.IsPauseData)
-          infoLines.Add(this.ResStr(38).FormatStr((object) PauseFactorForOpeForecast.GetStr(target.PauseFactor)));
-        infoLines.Add(this.ResStr(6).FormatStr((object) target.GetTargetTime()) + pauseTypeText);
+          infoLines.Add(this.ResStr(38).FormatStr(PauseFactorForOpeForecast.GetStr(target.PauseFactor)));
+        infoLines.Add(this.ResStr(6).FormatStr(target.GetTargetTime()) + pauseTypeText);
         infoStr.Text = infoLines.ToArray();
         infoStr.Font.Size = 10;
         infoStr.Font.Bold = true;
@@ -375,7 +375,7 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       McProcessModelInfo hitModelInfo;
       if (series == null)
       {
-        hitModelInfo = (McProcessModelInfo) null;
+        hitModelInfo = null;
       }
       else
       {
@@ -392,12 +392,12 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
         this.ResStr(30)
       };
       List<string> contentList = new List<string>() { mcProcessModelInfo.PrgNo };
-      contentList.Add("{0}".FormatStr((object) mcProcessModelInfo.BlockNo));
-      contentList.Add(this.ResStr(31).FormatStr((object) mcProcessModelInfo.GetTargetTime()));
+      contentList.Add("{0}".FormatStr(mcProcessModelInfo.BlockNo));
+      contentList.Add(this.ResStr(31).FormatStr(mcProcessModelInfo.GetTargetTime()));
       if (!mcProcessModelInfo.IsPauseData)
       {
         titleList.Add(this.ResStr(42));
-        contentList.Add(mcProcessModelInfo.GCodeList.Select<double, string>((Func<double, string>) (x => string.Format("G{0:00.#}", (object) x))).JoinStr(","));
+        contentList.Add(mcProcessModelInfo.GCodeList.Select<double, string>(x => string.Format("G{0:00.#}", x)).JoinStr(","));
       }
       return this.modelGraph.JoinPosInfo(titleList, contentList);
     }
@@ -428,9 +428,9 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       this.pauseDgv.RowCount = processPauses.Count;
       foreach ((IProcessPause processPause, int index) in processPauses.AndIndex<IProcessPause>())
       {
-        ((DataGridViewEx) this.pauseDgv)[this.clmStartDate, index].Value = (object) processPause.StartDate.ToYYYYMMDD_HHMMSS(false);
-        ((DataGridViewEx) this.pauseDgv)[this.clmPauseTime, index].Value = (object) processPause.PauseTime.ToString("F1");
-        ((DataGridViewEx) this.pauseDgv)[this.clmWorkerLinkWorkingTime, index].Value = (object) processPause.WorkerLinkWorkingTime.ToString("F1");
+        ((DataGridViewEx) this.pauseDgv)[this.clmStartDate, index].Value = processPause.StartDate.ToYYYYMMDD_HHMMSS(false);
+        ((DataGridViewEx) this.pauseDgv)[this.clmPauseTime, index].Value = processPause.PauseTime.ToString("F1");
+        ((DataGridViewEx) this.pauseDgv)[this.clmWorkerLinkWorkingTime, index].Value = processPause.WorkerLinkWorkingTime.ToString("F1");
       }
       this.pauseDgv.AutoResizeRows(DataGridViewAutoSizeRowsMode.AllCells);
     }
@@ -441,14 +441,14 @@ namespace EvlaTix.OperationForecastPlugin.McProcessModelEdit
       (List<string> titleList, List<int> dataList) = this._seq.ViewModel.CreatePauseHistogramData();
       if (titleList.Any<string>())
       {
-        Steema.TeeChart.Styles.Bar bar = this.histogram.AddBarSeries<int, int>((IList<int>) titleList.Indexes<string>().ToList<int>(), (IList<int>) dataList, (IList<string>) titleList, Color.FromArgb(27, 188, 155));
+        Steema.TeeChart.Styles.Bar bar = this.histogram.AddBarSeries<int, int>(titleList.Indexes<string>().ToList<int>(), dataList, titleList, Color.FromArgb(27, 188, 155));
         // 100% width with a fully transparent outline makes adjacent bars touch like a histogram.
         bar.BarWidthPercent = 100;
         bar.Pen.Transparency = 100;
-        this.histogram.XAxis.Maximum = (double) titleList.Count + 0.5;
+        this.histogram.XAxis.Maximum = titleList.Count + 0.5;
         // Y maximum is rounded up to the next multiple of 10 strictly above the largest count;
         // e.g. a maximum of 23 gives 30, and exactly 20 gives 30, not 20.
-        this.histogram.YAxis.Maximum = (double) (dataList.Max() + (10 - dataList.Max() % 10));
+        this.histogram.YAxis.Maximum = dataList.Max() + (10 - dataList.Max() % 10);
       }
       else
       {

@@ -191,9 +191,9 @@ namespace EvlaTix.OperationForecastPlugin.OperationForecast
             // Without MachineInfo the chart receives a default McIdInfo.
             if(_mcState?.MachineInfo != null)
             {
-                id.McId = ((MachineInfoKey)_mcState.MachineInfo).McId;
+                id.McId = _mcState.MachineInfo.McId;
                 id.SystemNo = 0;
-                id.Name = ((MachineInfoKey)_mcState.MachineInfo).Name;
+                id.Name = _mcState.MachineInfo.Name;
             }
             ctrlChart.Draw(_seq, id);
             ApplyItemVisible();
