@@ -51,7 +51,7 @@ namespace Ralvero.Common.Data
 		/// <returns>戻り値は、クローンの<see cref="DateTimeRange"/>インスタンス。</returns>
 		public DateTimeRange Clone()
 		{
-			return new DateTimeRange((IDateTimeRange)this);
+			return new DateTimeRange(this);
 		}
 
 		/// <summary>

@@ -41,7 +41,7 @@ namespace Ralvero.Common.Data
 
         public static List<T> Initialize<T>(this List<T> list, Func<int, T> valueOf, int count)
         {
-            ((IList<T>)list).Initialize(count, valueOf);
+            list.Initialize(count, valueOf);
             return list;
         }
 

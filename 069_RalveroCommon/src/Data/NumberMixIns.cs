@@ -10,7 +10,7 @@ namespace Ralvero.Common.Data
         public static T GetRandom<T>(this T min, T max) where T : struct, IComparable<T> => Utils.GetRandom(min, max);
         public static bool NotNullOrEmpty(this string value) => !string.IsNullOrEmpty(value);
         public static int Abs(this int value) => Math.Abs(value);
-        public static double? ToNullable(this double value) => double.IsNaN(value) ? (double?)null : value;
+        public static double? ToNullable(this double value) => double.IsNaN(value) ? null : value;
         public static bool AnyBitOn(this byte value, int bitMask) => (value & bitMask) != 0;
         public static TimeSpan Minute(this short value) => TimeSpan.FromMinutes(value);
 

@@ -246,7 +246,7 @@ namespace Ralvero.Common.Device
                     this.ResetIns();
                 };
                 Rectangle rect = this.dgv.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, true);
-                ((Form)frm).ShowDropDown(this.dgv, rect.Left, rect.Bottom);
+                frm.ShowDropDown(this.dgv, rect.Left, rect.Bottom);
             }
         }
 

@@ -120,11 +120,11 @@ namespace Ralvero.Common.Device
             // 指定したビットON/OFFする 
             if (on)
             {
-                buf = (byte)buf.SetBit((byte)(1 << bit));
+                buf = buf.SetBit((byte)(1 << bit));
             }
             else
             {
-                buf = (byte)buf.ResetBit((byte)(1 << bit));
+                buf = buf.ResetBit((byte)(1 << bit));
             }
 
             // デバイスを使用する

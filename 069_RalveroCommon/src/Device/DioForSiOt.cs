@@ -411,7 +411,7 @@ namespace Ralvero.Common.Device
 
 		private static bool IsInFlag(short bit)
 		{
-			return bit.ToInt().IsBetween((int)InFlagOffset, InFlagOffset + InFlagCount - 1);
+			return bit.ToInt().IsBetween(InFlagOffset, InFlagOffset + InFlagCount - 1);
 		}
 
 		public static string GetInName(short bit)
@@ -448,7 +448,7 @@ namespace Ralvero.Common.Device
 
 		private static bool IsOutEther(short bit)
 		{
-			return bit.ToInt().IsBetween((int)OutEtherOffset, OutEtherOffset + OutEtherCount - 1);
+			return bit.ToInt().IsBetween(OutEtherOffset, OutEtherOffset + OutEtherCount - 1);
 		}
 
 		public static string GetOutName(short bit)

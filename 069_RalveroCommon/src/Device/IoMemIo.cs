@@ -42,17 +42,17 @@ namespace Ralvero.Common.Device
         // list<be16> from uint
         public static List<byte> Be32From(UInt32 value)
         {
-            return BitConverter.GetBytes((UInt32)value).AsEnumerable().Reverse().ToList();
+            return BitConverter.GetBytes(value).AsEnumerable().Reverse().ToList();
         }
         public static List<byte> Be16From(UInt16 value)
         {
-            return BitConverter.GetBytes((UInt16)value).AsEnumerable().Reverse().ToList();
+            return BitConverter.GetBytes(value).AsEnumerable().Reverse().ToList();
         }
 
         // list<be16> from 1byte,(uint)2,4byte
         public static List<byte> BeFrom(this byte value)
         {
-            return new List<byte> { (byte)value };
+            return new List<byte> { value };
         }
         public static List<byte> BeFrom(this UInt16 value)
         {

@@ -173,23 +173,23 @@ namespace Ralvero.Common.UI
       if (ctl.InvokeRequired) {
         return (TResult)ctl.Invoke(method);
       } else {
-        return (TResult)method();
+        return method();
       }
     }
 
     public static IAsyncResult BeginInvoke(this Control ctl, Action method)
     {
-      return ctl.BeginInvoke(method as Delegate);
+      return ctl.BeginInvoke(method);
     }
 
     public static void Invoke(this Control ctl, Action method)
     {
-      ctl.Invoke(method as Delegate);
+      ctl.Invoke(method);
     }
 
     public static TResult Invoke<TResult>(this Control ctl, Func<TResult> method)
     {
-      return (TResult)ctl.Invoke(method as Delegate);
+      return (TResult)ctl.Invoke(method);
     }
 
     public static TResult InvokeAndCast<TResult>(this Control ctl, Func<TResult> method)
@@ -590,7 +590,7 @@ namespace Ralvero.Common.UI
 
     public static List<Control> ToList(this Control.ControlCollection items)
     {
-      return ((System.Collections.IEnumerable)items).Cast<Control>().ToList();
+      return items.Cast<Control>().ToList();
     }
 
     /// <summary>

@@ -17,7 +17,7 @@ namespace Ralvero.Common.UI
             {
                 // Gives the hosted WPF root a fixed automation name so UI automation tools can
                 // find it.
-                AutomationProperties.SetName((DependencyObject)((System.Windows.Interop.HwndSource)PresentationSource.FromVisual(Child)).RootVisual, "__ElementHost");
+                AutomationProperties.SetName(((System.Windows.Interop.HwndSource)PresentationSource.FromVisual(Child)).RootVisual, "__ElementHost");
             });
         }
     }

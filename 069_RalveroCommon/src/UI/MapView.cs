@@ -116,7 +116,7 @@ namespace Ralvero.Common.UI
             // Position and drag notifications search AllMarkers, so image markers are included.
             // The click and mouse-down handlers below search only _Markers, so image markers raise
             // no click events.
-            foreach (var marker in this.AllMarkers.Where(x => (object)x.InnerObject == innerMarker))
+            foreach (var marker in this.AllMarkers.Where(x => x.InnerObject == innerMarker))
             {
                 marker.OnPositionChanged(latitude, longitude);
             }
@@ -125,7 +125,7 @@ namespace Ralvero.Common.UI
         [EditorBrowsable(EditorBrowsableState.Never)]
         void IMapControlInteractable.OnMarkerClick(object innerMarker)
         {
-            foreach (var marker in this._Markers.Where(x => (object)x.InnerObject == innerMarker))
+            foreach (var marker in this._Markers.Where(x => x.InnerObject == innerMarker))
             {
                 this.MarkerClick?.Invoke(this, new MarkerClickEventArgs(marker));
             }
@@ -134,7 +134,7 @@ namespace Ralvero.Common.UI
         [EditorBrowsable(EditorBrowsableState.Never)]
         void IMapControlInteractable.OnMarkerDoubleClick(object innerMarker)
         {
-            foreach (var marker in this._Markers.Where(x => (object)x.InnerObject == innerMarker))
+            foreach (var marker in this._Markers.Where(x => x.InnerObject == innerMarker))
             {
                 this.MarkerDoubleClick?.Invoke(this, new MarkerClickEventArgs(marker));
             }
@@ -143,7 +143,7 @@ namespace Ralvero.Common.UI
         [EditorBrowsable(EditorBrowsableState.Never)]
         void IMapControlInteractable.OnMarkerMouseDown(object innerMarker, int button)
         {
-            foreach (var marker in this._Markers.Where(x => (object)x.InnerObject == innerMarker))
+            foreach (var marker in this._Markers.Where(x => x.InnerObject == innerMarker))
             {
                 this.MarkerMouseDown?.Invoke(this, new MarkerMouseEventArgs(marker, ValueToMouseButtons(button)));
             }
@@ -152,7 +152,7 @@ namespace Ralvero.Common.UI
         [EditorBrowsable(EditorBrowsableState.Never)]
         void IMapControlInteractable.OnMarkerDragStart(object innerMarker)
         {
-            foreach (var marker in this.AllMarkers.Where(x => (object)x.InnerObject == innerMarker))
+            foreach (var marker in this.AllMarkers.Where(x => x.InnerObject == innerMarker))
             {
                 marker.OnDragStart();
             }
@@ -161,7 +161,7 @@ namespace Ralvero.Common.UI
         [EditorBrowsable(EditorBrowsableState.Never)]
         void IMapControlInteractable.OnMarkerDragEnd(object innerMarker)
         {
-            foreach (var marker in this.AllMarkers.Where(x => (object)x.InnerObject == innerMarker))
+            foreach (var marker in this.AllMarkers.Where(x => x.InnerObject == innerMarker))
             {
                 marker.OnDragEnd();
             }
@@ -170,7 +170,7 @@ namespace Ralvero.Common.UI
         [EditorBrowsable(EditorBrowsableState.Never)]
         void IMapControlInteractable.OnButtonClick(object innerButton)
         {
-            foreach (var button in this._Buttons.Where(x => (object)x.InnerObject == innerButton))
+            foreach (var button in this._Buttons.Where(x => x.InnerObject == innerButton))
             {
                 button.Action();
             }

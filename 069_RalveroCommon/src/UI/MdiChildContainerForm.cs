@@ -103,7 +103,7 @@ namespace Ralvero.Common.UI
 
         /// <summary>MdiClientオブジェクト</summary>
         /// <remarks>MdiClientオブジェクト</remarks>
-        MdiClient MdiClient { get => ((Form)this).MdiClient(); }
+        MdiClient MdiClient { get => this.MdiClient(); }
 
 
         /// <summary>子フォームへのイベントは別でハンドルされているので

@@ -48,7 +48,7 @@ namespace Ralvero.Common.Wpf
             collection.Clear();
             foreach (Nameable<T> o in items)
             {
-                collection.Add((object)o);
+                collection.Add(o);
             }
         }
 

@@ -11,7 +11,7 @@ namespace Ralvero.Common.Wpf
         /// Inherits lets elements inside the label read the image set on the label.
         /// </summary>
         public static readonly DependencyProperty ImageProperty = DependencyProperty.RegisterAttached(
-            "Image", typeof(ImageSource), typeof(LabelMixIn), new FrameworkPropertyMetadata((ImageSource)null, FrameworkPropertyMetadataOptions.Inherits));
+            "Image", typeof(ImageSource), typeof(LabelMixIn), new FrameworkPropertyMetadata(null, FrameworkPropertyMetadataOptions.Inherits));
 
         public static void SetImage(DependencyObject element, ImageSource image) { element.SetValue(ImageProperty, image); }
         public static ImageSource GetImage(DependencyObject element) { return element.GetValue(ImageProperty) as ImageSource; }
