@@ -177,7 +177,7 @@ namespace EvlaTix.KMV
 				cols.Add(new ColumnInfo(CutResultTrendType.Main, res));
 				cols.Add(new ColumnInfo(CutResultTrendType.CuttingForceByToolStiffness.NameWithUnit(CutTorqueSrc.Hobbing_os, Program.Service.AccountLengthUnit), 
 					(args) => { var fr = args.PathResult.GetTrend(CutResultTrendType.CuttingForceByToolStiffness, args.Date);
-						return (fr.IsValue() ? (object)fr : null);
+						return (fr.IsValue() ? fr : null);
 					}));
 				cols.Add(new ColumnInfo(CutResultTrendType.ToolStiffness.NameWithUnit(CutTorqueSrc.Hobbing_os, Program.Service.AccountLengthUnit),
 					(args) => 
@@ -188,8 +188,8 @@ namespace EvlaTix.KMV
 						// unknown tool or for a zero count. This keeps the division below from
 						// dividing by zero.
 						var cutterCount = (Common.ObjectMixIn.EqualsAny(MtType, MtType.HobbingMc, MtType.MillingMc) ||
-							args.Tools.ContainsKey(args.ToolNo) == false || ((ToolBase)args.Tools[args.ToolNo]).CutterCount == 0) ? 
-								1 : ((ToolBase)args.Tools[args.ToolNo]).CutterCount;
+							args.Tools.ContainsKey(args.ToolNo) == false || args.Tools[args.ToolNo].CutterCount == 0) ? 
+								1 : args.Tools[args.ToolNo].CutterCount;
 						// A recorded stiffness trend is used when there is one. Otherwise it is
 						// derived as fr / fz / cutters, rounded to 3 places; for example 120 / 4 /
 						// 3 = 10.000. A non-value is written as 0.
@@ -200,7 +200,7 @@ namespace EvlaTix.KMV
 				cols.Add(new ColumnInfo(CutResultTrendType.CycleFeedrate, res));
 				cols.Add(new ColumnInfo(CutResultTrendType.CuttingForcePerTeeth.NameWithUnit(CutTorqueSrc.Hobbing_os, Program.Service.AccountLengthUnit),
 					(args) => { var v = args.PathResult.GetTrend(CutResultTrendType.CuttingForcePerTeeth, args.Date);
-						return (v.IsValue() ? (object)v : null);
+						return (v.IsValue() ? v : null);
 				}));
 				cols.Add(new ColumnInfo(CutResultTrendType.SpindleCurrent, res));
 				cols.Add(new ColumnInfo(CutResultTrendType.SpindleDriveVoltage, res));
@@ -250,7 +250,7 @@ namespace EvlaTix.KMV
 					// range the cell is left null.
 					cols.Add(new ColumnInfo(addAxisInfo.NameAndUnit, (args) => { var no = pathResult.DateToTrendIndex(args.Date).Round(0).ToInt();
 
-						return (pathResult.AddAxisTrends[i].ContainsIndex(no)) ? (object)pathResult.AddAxisTrends[i][no] : null;
+						return (pathResult.AddAxisTrends[i].ContainsIndex(no)) ? pathResult.AddAxisTrends[i][no] : null;
 					} ));
 				}
 				// Ten PMC address columns are always added so that the layout stays fixed. Slots
@@ -269,7 +269,7 @@ namespace EvlaTix.KMV
 						}
 						var no = pathResult.DateToTrendIndex(args.Date).Round(0).ToInt();
 
-						return pathResult.PmcAddressTrends[i].ContainsIndex(no) ? (object)pathResult.PmcAddressTrends[i][no] : null;
+						return pathResult.PmcAddressTrends[i].ContainsIndex(no) ? pathResult.PmcAddressTrends[i][no] : null;
 					} ));							
 				}
 				cols.Add(new ColumnInfo(CutResultTrendType.CommandAccuracyWaveformX, res));

@@ -70,7 +70,7 @@ namespace EvlaTix.KMV
                 return false;
             }
             MsgBox msgBox = new MsgBox();
-            msgBox.Message = StringMixIn.FormatStr(ResStr(26), (outPutMsgs as IList<string>).JoinStr("\n"));
+            msgBox.Message = StringMixIn.FormatStr(ResStr(26), outPutMsgs.JoinStr("\n"));
             msgBox.Title = ResStr(27);
             msgBox.MessageFont = new Font(ControlMixIn.ForcedFontName, 12);
             msgBox.Show();

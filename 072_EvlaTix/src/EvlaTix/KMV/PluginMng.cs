@@ -213,7 +213,6 @@ namespace EvlaTix.KMV
         public virtual void ShowWeb(string url, string title)
         {
             Program.MainForm?.BeginInvoke(
-                (System.Action)(
                     () =>
                     {
                         foreach (var plugin in Plugins)
@@ -221,7 +220,6 @@ namespace EvlaTix.KMV
                             plugin.ShowWeb(url, title);
                         }
                     }
-                    )
                 );
         }
 

@@ -34,7 +34,7 @@ namespace EvlaTix.KMV.AdminFuncs
             ExInfo.UsageHistorySupport = true;
 
             Config = Program.Service.GetEditAdmin();
-            ((IAdmin)SrcConfig).CopyAdminFrom(Config);
+            SrcConfig.CopyAdminFrom(Config);
 
             LoginInfo = Program.Service.GetLoginInfo();
 
@@ -84,7 +84,7 @@ namespace EvlaTix.KMV.AdminFuncs
 
         private void btnCancel_Click(object sender, EventArgs e)
         {
-            if (!((IAdmin)Config).EqualsAdmin(SrcConfig))
+            if (!Config.EqualsAdmin(SrcConfig))
             {
                 // Declining the prompt keeps the dialog open with the edits intact.
                 if (MsgBox.Show(ResStr(3), Program.Name, MsgBoxButtons.OkCancel).IsNotOk()) return;

@@ -232,7 +232,7 @@ namespace EvlaTix.KMV.Configs
 		{
 			// Out-of-range intervals are brought back into GraphUpdateSpanRange.
 			GraphUpdateSpan = GraphUpdateSpanRange.ValidateValue(GraphUpdateSpan);
-			((IPersonalInfo) this).TrimAllInfo();
+			this.TrimAllInfo();
 			// History is deduplicated, keeping first occurrences, then capped at the first 10
 			// entries.
 			UsageHistory.Initialize(UsageHistory.Distinct());

@@ -70,7 +70,7 @@ namespace EvlaTix.KMV.Controls
             this.blnIsCustomOccupancy.FalseText = ResStr(22);
             this.blnIsCustomOccupancy.TrueText = ResStr(23);
             this.label3.Text = ResStr(24);
-            ctmMenu.Font = new Font(ResStr(20), 12, FontStyle.Regular, GraphicsUnit.Point, ((byte)(128)));
+            ctmMenu.Font = new Font(ResStr(20), 12, FontStyle.Regular, GraphicsUnit.Point, 128);
 
             this.lblBarLabel.Visible = false;
             // Overrides the designer margin of 81.
@@ -789,7 +789,7 @@ namespace EvlaTix.KMV.Controls
             // The label shows only when the pointer is between the bar's left edge and that width.
             if (isOver.Not() && e.X <= sPosX + allChartWidth && sPosX <= e.X)
             {
-                lblBarLabel.Text = ((Steema.TeeChart.Styles.Series)this.graph.Series[0]).Labels[index];
+                lblBarLabel.Text = this.graph.Series[0].Labels[index];
                 visible = true;
             }
             else

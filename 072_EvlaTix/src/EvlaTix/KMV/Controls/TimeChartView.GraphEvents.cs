@@ -121,8 +121,8 @@ namespace EvlaTix.KMV.Controls {
 		private Panel MakeLine() {
 			var p = new Panel();
 			p.Size = new System.Drawing.Size(0, 0);
-			p.Anchor = ((System.Windows.Forms.AnchorStyles)(((System.Windows.Forms.AnchorStyles.Top | System.Windows.Forms.AnchorStyles.Left)
-			| System.Windows.Forms.AnchorStyles.Right)));
+			p.Anchor = ((System.Windows.Forms.AnchorStyles.Top | System.Windows.Forms.AnchorStyles.Left)
+			| System.Windows.Forms.AnchorStyles.Right);
 			p.BorderStyle = BorderStyle.FixedSingle;
 			return p;
 		}

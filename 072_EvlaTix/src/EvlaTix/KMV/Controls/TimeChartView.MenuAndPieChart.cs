@@ -67,11 +67,11 @@ namespace EvlaTix.KMV.Controls
             if (e.Button != MouseButtons.Left) return;                                                                      // 左クリックでない場合は処理しない
             // A press that moved 10 or more before release is a drag, not a click.
             if (subGraph.MouseLeftDownDistance >= 10d) return;                                                              // MouseDown以降にマウスが移動した場合は処理しない
-            if (((MachineInfoKey)SubGraphInfo.McInfo).MajorType.ResultSupport().Not()) { Toast.Show(this.ParentForm, ResStr(50), 3000); return; }         // 切削結果の未対応MCの場合はメッセージを表示して終了
+            if (SubGraphInfo.McInfo.MajorType.ResultSupport().Not()) { Toast.Show(this.ParentForm, ResStr(50), 3000); return; }         // 切削結果の未対応MCの場合はメッセージを表示して終了
             if (SubOperations.IsNullOrEmpty()) return;                                                                      // 稼働データリストが空の場合は終了
             var result = Result.Clone2();                                                                                   // 切削結果データはクローンから作成する（別スレッドでフィルタ処理をした際にクローン作成するときに競合させないように）
             result.Config.TargetMc = SubGraphInfo.McInfo;                                                                   // 切削結果から作成する時系列グラフは対象MC以外不要なので対象MCだけに絞る（ビューを閉じたときにデータ保存してしまうのを抑制）
-            Skin.ExceptionMsg(() => CutResultForms.CutResultMixin.Show(new CutResult(result) { TargetPathNo = SubGraphPathIndex }, SubOperations.First().CutBeginDate, ToolRelated.Tool.InvalidNo, ((MachineInfoKey)SubGraphInfo.McInfo).McId));
+            Skin.ExceptionMsg(() => CutResultForms.CutResultMixin.Show(new CutResult(result) { TargetPathNo = SubGraphPathIndex }, SubOperations.First().CutBeginDate, ToolRelated.Tool.InvalidNo, SubGraphInfo.McInfo.McId));
         }
 
         /// <summary>時系列グラフ画面のサイズ変更時の処理</summary>

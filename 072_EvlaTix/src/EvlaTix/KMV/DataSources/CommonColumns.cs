@@ -333,20 +333,20 @@ namespace EvlaTix.KMV.DataSources
 
         public static List<T> OrderBy<T>(this List<T> source, GraphItemInfo itemInfo) where T : ColumnsBase
         {
-            return Enumerable.OrderBy(source, x => (object)x.GetGraphValue(itemInfo)).ToList();
+            return Enumerable.OrderBy(source, x => x.GetGraphValue(itemInfo)).ToList();
         }
         public static List<IGrouping<string, T>> GroupBy<T>(this List<T> source, GraphItemInfo itemInfo) where T : ColumnsBase
         {
             // Groups by the value's string form, so values that print the same text share a group;
             // a null graph value throws here.
-            return Enumerable.GroupBy(source, x => ((object)x.GetGraphValue(itemInfo)).ToString()).ToList();
+            return Enumerable.GroupBy(source, x => x.GetGraphValue(itemInfo).ToString()).ToList();
         }
         public static double Sum<T>(this IGrouping<string, T> source, GraphItemInfo itemInfo) where T : ColumnsBase
         {
             // Text and date columns cannot be summed and give 0; any other value must unbox
             // exactly to double, otherwise the cast throws.
             if (itemInfo.Type == typeof(string) || itemInfo.Type == typeof(DateTime)) return 0d;
-            return Enumerable.Sum(source, x => (double)(object)x.GetGraphValue(itemInfo));
+            return Enumerable.Sum(source, x => (double)x.GetGraphValue(itemInfo));
         }
 
         public static string Dry { get; } = "DRY";

@@ -50,7 +50,7 @@ namespace EvlaTix.KMV.Forms
         private static AsyncWork CreateForImageJudge(HistoryDataSearchForm form)
         {
             AsyncWork work = new AsyncWork();
-            work.Start((Action)delegate
+            work.Start(delegate
             {
                 work.CancelableWhile(delegate
                 {
@@ -92,7 +92,7 @@ namespace EvlaTix.KMV.Forms
         private static AsyncWork CreateForPhoto(HistoryDataSearchForm form)
         {
             AsyncWork work = new AsyncWork();
-            work.Start((Action)delegate
+            work.Start(delegate
             {
                 work.CancelableWhile(delegate
                 {

@@ -118,7 +118,7 @@ namespace EvlaTix.KMV.Forms {
 		}
 		void RefreshJudgeImage(DataGridViewRow row) {
 			if (!(row?.DataBoundItem is ImageJudgeColumns columns)) {
-				SetJudgeImage((Bitmap)null);
+				SetJudgeImage(null);
 				return;
 			}
 			var args = new GetImageJudgeFilesArgs() {
@@ -148,7 +148,7 @@ namespace EvlaTix.KMV.Forms {
 			RefreshedRow = null;
 			JudgeImages.ClearAndDispose();
 			SetCaptireImage(null);
-			SetJudgeImage((Bitmap)null);
+			SetJudgeImage(null);
 		}
 		void SetCaptireImage(Bitmap img) => this.InvokeIfRequired(() => {
 			// The old image is disposed only after the new one is assigned.

@@ -101,7 +101,7 @@ namespace EvlaTix.KMV.Forms
         /// <summary>Opens the item of this menu id once the window's current work is done</summary>
         public void BeginShowByMenuId(string menuId)
         {
-            BeginInvoke((System.Action)(() =>
+            BeginInvoke(() =>
             {
                 try
                 {
@@ -111,7 +111,7 @@ namespace EvlaTix.KMV.Forms
                 {
                     Program.ShowErrMsgBox(ex);
                 }
-            }));
+            });
         }
 
         /// <summary>Lays the buttons out again from the items and the settings</summary>

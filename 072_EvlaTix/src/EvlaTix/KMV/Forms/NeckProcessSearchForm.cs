@@ -186,7 +186,7 @@ namespace EvlaTix.KMV.Forms
 				return;
 			}
 			int count = Math.Floor((double)(graph.Size.Width / labelSize)).ToInt();
-			graph.XAxis.Maximum = (double)count;
+			graph.XAxis.Maximum = count;
 		}
 
 		private void btnMcSelect_Click(object sender, EventArgs e)
@@ -289,7 +289,7 @@ namespace EvlaTix.KMV.Forms
 		{
 			System.Windows.Forms.Label label = new System.Windows.Forms.Label
 			{
-				Font = new Font(graph.XAxis.Labels.Font.Name, (float)graph.XAxis.Labels.Font.Size),
+				Font = new Font(graph.XAxis.Labels.Font.Name, graph.XAxis.Labels.Font.Size),
 				Text = ""
 			};
 			Size size = new Size(0, 0);
@@ -484,12 +484,12 @@ namespace EvlaTix.KMV.Forms
 			// would make a bar click filter the wrong process.
 			processNames.Sort();
 			this.GraphProcessNames = processNames;
-			List<double> xs = Ralvero.Common.Data.List.FromRange<double>(0.0, (double)(this.GraphProcessNames.Count - 1));
+			List<double> xs = Ralvero.Common.Data.List.FromRange<double>(0.0, this.GraphProcessNames.Count - 1);
 			if (xs.Count <= 0)
 			{
 				return;
 			}
-			((TChart)this.graph).Series.Clear(true);
+			this.graph.Series.Clear(true);
 			Ralvero.Common.Data.Skin.Log(ResStr(2), delegate ()
 			{
 				Ralvero.Common.Data.Skin.Progress(ResStr(3), delegate ()
@@ -502,7 +502,7 @@ namespace EvlaTix.KMV.Forms
 										  select this.GraphDatas[x].Min - this.GraphDatas[x].Average).ToList<double>();
 					Color blend = Ralvero.Common.Data.UiMixIns.Blend(this.graph.GetStandardBarColor(0), Color.Black, 0.2);
 					ErrorBar errorBar = this.CreateErrorBarSeries<double, double>(xs, averages, this.GraphProcessNames, blend);
-					((TChart)this.graph).Series.Add(errorBar);
+					this.graph.Series.Add(errorBar);
 					errorBar.ErrorValues.Value = upperErrors.ToArray();
 					errorBar.ErrorStyle = ErrorStyles.Top;
 					errorBar.ErrorWidth = 24;
@@ -511,11 +511,11 @@ namespace EvlaTix.KMV.Forms
 					this.Series = errorBar;
 					errorBar.Title = ResStr(4);
 					Error error = this.CreateErrorSeries(xs, averages, lowerErrors, this.ErrorColor);
-					((TChart)this.graph).Series.Add(error);
+					this.graph.Series.Add(error);
 					error.ErrorWidth = 24;
 					error.ErrorStyle = ErrorStyles.Bottom;
 					error.CustomBarWidth = this.graph.Width / 20;
-					if (((TChart)this.graph).Series.Count <= 0)
+					if (this.graph.Series.Count <= 0)
 					{
 						this.graph.AddDummySeries();
 					}
@@ -529,7 +529,7 @@ namespace EvlaTix.KMV.Forms
 					Ralvero.Common.UI.AxisMixIn.SetLimitMin(this.graph.XAxis, this.graph.XAxis.Minimum);
 					// The pan limit covers every bar even when fewer fit on screen. With 15
 					// processes and 6 visible, the limit is 15.
-					Ralvero.Common.UI.AxisMixIn.SetLimitMax(this.graph.XAxis, Math.Max((double)xs.Count, this.graph.XAxis.Maximum));
+					Ralvero.Common.UI.AxisMixIn.SetLimitMax(this.graph.XAxis, Math.Max(xs.Count, this.graph.XAxis.Maximum));
 					Ralvero.Common.UI.AxisMixIn.AdjustLimit(this.graph.XAxis);
 					// The Y range is topped by the largest maximum of any process, so no upper
 					// whisker is clipped.
@@ -673,8 +673,8 @@ namespace EvlaTix.KMV.Forms
 		private void GraphInit()
 		{
 			ErrorBar series = new ErrorBar();
-			((TChart)this.graph).Series.Add(series);
-			if (((TChart)this.graph).Series.Count == 0)
+			this.graph.Series.Add(series);
+			if (this.graph.Series.Count == 0)
 			{
 				this.graph.AddDummySeries();
 			}
@@ -696,14 +696,14 @@ namespace EvlaTix.KMV.Forms
 			this.graph.YAxis.MaximumOffset = 28;
 			this.graph.YAxis.Automatic = true;
 			KMLib.Controls.TChartExMixIn.SetParam(this.graph.Zoom);
-			((TChart)this.graph).Panel.MarginBottom = 0.0;
-			((TChart)this.graph).Panel.MarginLeft = 10.0;
-			((TChart)this.graph).Panel.MarginRight = 10.0;
+			this.graph.Panel.MarginBottom = 0.0;
+			this.graph.Panel.MarginLeft = 10.0;
+			this.graph.Panel.MarginRight = 10.0;
 			Ralvero.Common.UI.AxisMixIn.SetLimitMin(this.graph.YAxis, 0.0);
 			Ralvero.Common.UI.AxisMixIn.SetLimitMin(this.graph.Y2Axis, 0.0);
-			((TChart)this.graph).Panning.Allow = ScrollModes.Both;
-			((TChart)this.graph).Panning.MouseButton = MouseButtons.Right;
-			((TChart)this.graph).Legend.Visible = false;
+			this.graph.Panning.Allow = ScrollModes.Both;
+			this.graph.Panning.MouseButton = MouseButtons.Right;
+			this.graph.Legend.Visible = false;
 			this.graph.Refresh();
 		}
 

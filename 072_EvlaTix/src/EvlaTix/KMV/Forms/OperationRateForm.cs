@@ -513,21 +513,21 @@ namespace EvlaTix.KMV.Forms
             {
                 try
                 {
-                    Invoke((System.Action)(() =>
+                    Invoke(() =>
                     {
                         pnlMain.Enabled = false;
                         LoadConfig();
                         editor1.Update(false);
-                    }));
+                    });
                 }
                 finally
                 {
-                    Invoke((System.Action)(() =>
+                    Invoke(() =>
                     {
                         pnlMain.Enabled = true;
                         RefreshReport();
                         editor2.Update(false);
-                    }));
+                    });
                 }
             });
         }

@@ -108,7 +108,7 @@ namespace EvlaTix.KMV.Forms
 
         private void editor_Validate(object sender, EventArgs e)
         {
-            ((ConfigBase)Config).Validate();
+            Config.Validate();
         }
 
         /// <summary>
