@@ -66,7 +66,7 @@ namespace EvlaTix.KMLib
 
         /// <summary>The makers a machine of the kind may have: any maker for a kind with no logger</summary>
         public static List<MachineMaker> ValidMachineMakers(MachineMajorType type, IList<MachineMaker> makers) =>
-            type.LoggingSupport() ? ValidMachineMakers((MachineInfo)null, makers) : makers.ToList();
+            type.LoggingSupport() ? ValidMachineMakers(null, makers) : makers.ToList();
 
         /// <summary>The NC kinds of the machine's maker</summary>
         public static List<NcCategorizationInfo> NcCategorizationInfosByMaker(MachineInfo mc) =>

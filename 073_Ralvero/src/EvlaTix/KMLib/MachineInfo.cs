@@ -217,7 +217,7 @@ namespace EvlaTix.KMLib
                 flow.Add(x => x.InventoryNo, "");
                 flow.Add(x => x.DataPathNoEnabled, false);
                 flow.Add(x => x.DataPathNo, 0);
-                flow.AddSetGet(v => McTypeId = v < 0 ? (int?)null : v, () => McTypeId ?? -1, nameof(McTypeId), () => -1);
+                flow.AddSetGet(v => McTypeId = v < 0 ? null : v, () => McTypeId ?? -1, nameof(McTypeId), () => -1);
                 flow.Add(x => x.MachineMakerStaffName, "");
                 flow.Add(x => x.MachineMakerTell, "");
                 flow.Add(x => x.MachineMakerMail, "");

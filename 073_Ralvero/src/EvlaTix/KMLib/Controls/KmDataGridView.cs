@@ -144,7 +144,7 @@ namespace EvlaTix.KMLib.Controls
         }
 
         /// <summary>Lets the user pick the visible columns (a list of the column headers)</summary>
-        public bool SelectColumnVisible() => SelectColumnVisible((Action)null);
+        public bool SelectColumnVisible() => SelectColumnVisible(null);
 
         /// <summary>Lets the user pick the visible columns; afterwards the column autoResizeColIndex fills the rest of the width</summary>
         public bool SelectColumnVisible(int autoResizeColIndex) => SelectColumnVisible(() =>

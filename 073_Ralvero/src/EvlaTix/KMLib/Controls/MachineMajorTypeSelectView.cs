@@ -34,8 +34,8 @@ namespace EvlaTix.KMLib.Controls
         [DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
         public MachineMajorType? SelectedMajorType
         {
-            get => cboMajorType.SelectedItem is MachineMajorType type ? type : (MachineMajorType?)null;
-            set => cboMajorType.SelectedItem = value.HasValue ? (object)value.Value : "*";
+            get => cboMajorType.SelectedItem is MachineMajorType type ? type : null;
+            set => cboMajorType.SelectedItem = value.HasValue ? value.Value : "*";
         }
 
         public bool Match(MachineInfoKey mc) => MajorFilterEnabled.Not() || SelectedMajorType == null || mc.MajorType == SelectedMajorType;

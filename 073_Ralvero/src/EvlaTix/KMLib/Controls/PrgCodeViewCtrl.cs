@@ -139,7 +139,7 @@ namespace EvlaTix.KMLib.Controls
             // the spans may be copies (a stored config's): matched by their settings
             for (var i = 0; i < rowSpans.Count; i++)
             {
-                if (spans.Any(x => x.Equals((ConfigBase)rowSpans[i]))) dgv.Rows[i].Selected = true;
+                if (spans.Any(x => x.Equals(rowSpans[i]))) dgv.Rows[i].Selected = true;
             }
             SelectionChangedDisable = old;
         }

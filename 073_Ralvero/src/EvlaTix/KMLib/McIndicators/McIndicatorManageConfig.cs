@@ -50,7 +50,7 @@ namespace EvlaTix.KMLib.McIndicators
         public string TargetPrgRowNosStr => CodePrgSpans.Select(x => x.BlockNo).Distinct().JoinStr(",");
 
         /// <summary>True while no trend has been picked (a config saved with only its TrendType)</summary>
-        public bool TrendInfoIsDefault() => TrendInfo == null || TrendInfo.Equals((ConfigBase)new CutResultTrendInfo());
+        public bool TrendInfoIsDefault() => TrendInfo == null || TrendInfo.Equals(new CutResultTrendInfo());
 
         /// <summary>
         /// Brings a config saved by an older version up to this one: a trend named only by its

@@ -24,7 +24,7 @@ namespace EvlaTix.KMLib.TimeChartFuncs
         /// Machines with the same Name give the same sheet name, and EPPlus rejects duplicate sheet
         /// names in one workbook.
         /// </summary>
-        public override string SheetName => $"Operator_{((MachineInfoKey)McInfo).Name}";
+        public override string SheetName => $"Operator_{McInfo.Name}";
         public override List<string> HeaderStrs => new List<string>();
         public override bool CustomHeaderFuncEnabled => true;
 

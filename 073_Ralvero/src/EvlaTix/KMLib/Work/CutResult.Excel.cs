@@ -59,7 +59,7 @@ namespace EvlaTix.KMLib.Work
         public object GetTrendToObject(CutResultTrendType type, DateTime date, bool isAbnormalValue = false)
         {
             var v = GetTrend(new CutResultTrendInfo(type), date);
-            return double.IsNaN(v) ? null : (object)v;
+            return double.IsNaN(v) ? null : v;
         }
 
         /// <summary>The kind's value at date, NaN where the path recorded none</summary>

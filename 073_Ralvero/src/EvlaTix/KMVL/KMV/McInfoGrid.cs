@@ -110,7 +110,7 @@ namespace EvlaTix.KMV
         {
             var aggs = AggData.Where(x => x.McId == mcId && x.AggregateFrom.Year == month.Year && x.AggregateFrom.Month == month.Month).ToList();
             var span = aggs.Sum(x => (x.AggregateTo - x.AggregateFrom).TotalSeconds);
-            return span > 0 ? aggs.Sum(x => x.RunningTime) / span : (double?)null;
+            return span > 0 ? aggs.Sum(x => x.RunningTime) / span : null;
         }
 
         /// <summary>One row per machine; the rate columns of AggData's months after the machine information</summary>

@@ -97,7 +97,7 @@ public class AutoTuneHistoryTableCtrl : UserControl
     if (Program.IsDesignMode)
       return;
     this.ChangeFont();
-    Gui.Init((Control) this);
+    Gui.Init(this);
   }
 
   public void ResetColumns(ChipFragmentSeqBase seq)
@@ -106,7 +106,7 @@ public class AutoTuneHistoryTableCtrl : UserControl
     this.dgvAutoTuneHistory.AutoGenerateColumns = false;
     this.dgvAutoTuneHistory.Columns.Clear();
     this.Clms.Clear();
-    ((IEnumerable<GridDisplayInfo>) AutoTuneHistoryColumns.GetInfos()).ToList<GridDisplayInfo, DataGridViewTextBoxColumn>(x =>
+    AutoTuneHistoryColumns.GetInfos().ToList<GridDisplayInfo, DataGridViewTextBoxColumn>(x =>
     {
       DataGridViewTextBoxColumn gridViewTextBoxColumn = x.ToTextBoxColumn(this.dgvAutoTuneHistory);
       // Names equal the display property, so the visibility keys and the "StateStr" cell lookup
@@ -122,10 +122,10 @@ public class AutoTuneHistoryTableCtrl : UserControl
     }).ForEach(x =>
     {
       this.Clms.Add(x);
-      this.dgvAutoTuneHistory.Columns.Add((DataGridViewColumn) x);
+      this.dgvAutoTuneHistory.Columns.Add(x);
     });
     // This is a copy, so dialog edits touch the sequence's config only when saved on OK.
-    this.ClmVisibles = new Dictionary<string, bool>((IDictionary<string, bool>) seq.AutoTuneHistoryConfig.ClmVisibles);
+    this.ClmVisibles = new Dictionary<string, bool>(seq.AutoTuneHistoryConfig.ClmVisibles);
     this.ReflectClmVisibles();
     this.dgvAutoTuneHistory.Refresh();
   }
@@ -135,7 +135,7 @@ public class AutoTuneHistoryTableCtrl : UserControl
     this.Clms.ForEach(x =>
     {
       // A column name absent from the dictionary means visible.
-      x.Visible = ((IDictionary<string, bool>) this.ClmVisibles).ValueOrDefault<string, bool>(x.Name, true);
+      x.Visible = this.ClmVisibles.ValueOrDefault<string, bool>(x.Name, true);
     });
   }
 
@@ -159,7 +159,7 @@ public class AutoTuneHistoryTableCtrl : UserControl
   {
     SortableBindingList<AutoTuneHistoryColumns> ToDataSources(MachineInfo info, List<ChipFragAutoTuneProgressInfo> items)
     {
-      return new SortableBindingList<AutoTuneHistoryColumns>((IList<AutoTuneHistoryColumns>) items.ToList<ChipFragAutoTuneProgressInfo, AutoTuneHistoryColumns>(x =>
+      return new SortableBindingList<AutoTuneHistoryColumns>(items.ToList<ChipFragAutoTuneProgressInfo, AutoTuneHistoryColumns>(x =>
       {
         AutoTuneHistoryColumns historyColumns = AutoTuneHistoryColumns.Mapper.Clone(x);
         historyColumns.McInfo = info;
@@ -168,7 +168,7 @@ public class AutoTuneHistoryTableCtrl : UserControl
     }
 
     this.ReflectClmVisibles();
-    this.dgvAutoTuneHistory.DataSource = (object) ToDataSources(mc, histories);
+    this.dgvAutoTuneHistory.DataSource = ToDataSources(mc, histories);
     this.dgvAutoTuneHistory.AutoResizeRows(DataGridViewAutoSizeRowsMode.AllCells);
     this.dgvAutoTuneHistory.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells);
     // Caps auto-sized widths. For example, 240 becomes 150, while 90 stays 90.
@@ -183,9 +183,9 @@ public class AutoTuneHistoryTableCtrl : UserControl
     // Columns missing from the dictionary are shown by default. Writing true for every visible
     // column first makes the dialog show them as checked. Hidden columns are left as they are.
     this.Clms.Where<DataGridViewTextBoxColumn>(x => x.Visible).ToList<DataGridViewTextBoxColumn, string>(x => x.Name).ForEach(x => this.ClmVisibles[x] = true);
-    if (CommonColumnVisibleSelectForm.SelectAndReflectSettingsWithOk((IWin32Window) this, AutoTuneHistoryColumns.GetInfos(), this.ClmVisibles).Not())
+    if (CommonColumnVisibleSelectForm.SelectAndReflectSettingsWithOk(this, AutoTuneHistoryColumns.GetInfos(), this.ClmVisibles).Not())
       return;
-    seq.AutoTuneHistoryConfig.ClmVisibles = new Dictionary<string, bool>((IDictionary<string, bool>) this.ClmVisibles);
+    seq.AutoTuneHistoryConfig.ClmVisibles = new Dictionary<string, bool>(this.ClmVisibles);
     this.ReflectClmVisibles();
     this.dgvAutoTuneHistory.Refresh();
   }
