@@ -21,14 +21,14 @@ namespace EvlaTix.AbnormalDetectionAiPlugin {
         /// always has one entry per id, in the same order.
         /// </summary>
         public static List<MachineInfo> GetMcs(this MultiAutoLearningConfig config, MultiAutoLearningSeq seq) =>
-            config.McIds.ToList(mcId => seq.Mcs.FirstOrDefault(x => ((MachineInfoKey)x).McId == mcId, new MachineInfo()));
+            config.McIds.ToList(mcId => seq.Mcs.FirstOrDefault(x => x.McId == mcId, new MachineInfo()));
 
         /// <summary>
         /// Base checks run first, then trend items, program name and display name; the first
         /// failure throws.
         /// </summary>
         public static void ValidateAll(this MultiAutoLearningConfig config, MultiAutoLearningSeq seq) {
-            ((ConfigBase)config).Validate();
+            config.Validate();
             config.ValidateTrendInfos(seq);
             config.ValidateProgramName();
             config.ValidateDisplayName();

@@ -65,7 +65,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
       {
         // 通常の BeginInvoke はフォームに対してのみ可能です。
         // そのため、Formを親として実行されます。
-        Form.BeginInvoke( ( Action )( () =>
+        Form.BeginInvoke( () =>
         {
           // Machine selection, then the settings dialog, each followed by a redraw. If either
           // dialog is cancelled, the cancel ends the queued action, and the form stays open with
@@ -78,7 +78,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
           EditConfig( Form );
           Form.Draw();
 
-        } ) );
+        } );
       }
     }
 

@@ -83,7 +83,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin.Pages {
 					cboCalcResultIndex.Items.Set(calcResult.Indexes().ToList(), x => calcResult[x].LearningItem.TargetStartDateStr);
 					// This keeps CalcResultIndex among the current result indexes, since the
 					// result list can change between calculations.
-					CalcResultIndex = ((ICollection<int>)calcResult.Indexes().ToList()).ValidateValue(CalcResultIndex);
+					CalcResultIndex = calcResult.Indexes().ToList().ValidateValue(CalcResultIndex);
 				});
 				flow.Add(cboCalcResultIndex, _ => CalcResultIndex);
 				flow.AddConfigToCtl(() => {
