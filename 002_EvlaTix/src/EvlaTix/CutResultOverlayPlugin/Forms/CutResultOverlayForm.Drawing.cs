@@ -46,7 +46,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
             }
 
             // 拡張分の情報を追加
-            int index = (int)Math.Round(FirstSeries.XScreenToValue(pt.X).ToTimeSpanForTChart().TotalMilliseconds.Div(GetTrendInterval(NewResult)), 0).ToInt();  // トレンドインデックス
+            int index = Math.Round(FirstSeries.XScreenToValue(pt.X).ToTimeSpanForTChart().TotalMilliseconds.Div(GetTrendInterval(NewResult)), 0).ToInt();  // トレンドインデックス
             PathResult path = NewResult.PathResults[NewResult.TargetPathNo];
             // A position outside the sampled time list shows only the base graph info instead of
             // reading past the end.
@@ -230,7 +230,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
                         // counted from the chart time origin. Because of this, all runs start at
                         // the same X and overlay one another instead of sitting at their real
                         // dates.
-                        List<DateTime> dtList = values.Indexes().ToList().Select(x => ((double)x * GetTrendInterval(res))).ToList().Select(x => TimeSpan.FromMilliseconds(x).ToDateTimeForTChart()).ToList();  // TChart用切断日時情報
+                        List<DateTime> dtList = values.Indexes().ToList().Select(x => (x * GetTrendInterval(res))).ToList().Select(x => TimeSpan.FromMilliseconds(x).ToDateTimeForTChart()).ToList();  // TChart用切断日時情報
 
                         // グラフデータ格納
                         Color color = graph.GetStandardColor(i);
@@ -451,7 +451,7 @@ namespace EvlaTix.CutResultOverlayPlugin.Forms {
                 row.Cells[1].Value = proc.StartDate;
                 // An unset end date, meaning default(DateTime), is shown as an empty cell rather
                 // than as the minimum date.
-                row.Cells[2].Value = (proc.EndDate == default(DateTime) ? null : (object)proc.EndDate);
+                row.Cells[2].Value = (proc.EndDate == default(DateTime) ? null : proc.EndDate);
                 row.Cells[3].Value = proc.RunningTime;
             }
         }
