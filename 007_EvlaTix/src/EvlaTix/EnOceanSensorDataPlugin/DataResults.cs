@@ -92,7 +92,7 @@ namespace EvlaTix.EnOceanSensorDataPlugin
                         .Items[trendType].Name;
                     total.Items.Add(trendType, new DataResultItem(trendType, t, name));
                     average.Items.Add(trendType, new DataResultItem(trendType,
-                        t.ToList(x => x / (float)_results.Count), name));
+                        t.ToList(x => x / _results.Count), name));
                 }
             }
 
