@@ -83,7 +83,7 @@ namespace EvlaTix.EnOceanSensorInfoPlugin
                 // A year before 2000 counts as "never sent" and shows blank. The cast to object
                 // lets the conditional return either a string or a DateTime.
                 row.Cell(clmLastCommunicationDate).Value = result.SensorInfo.LastCommunicationDate.Year < 2000
-                    ? "" : (object)result.SensorInfo.LastCommunicationDate.ToLocalTime();
+                    ? "" : result.SensorInfo.LastCommunicationDate.ToLocalTime();
                 row.Cell(clmLastCommunicationDate).Style.Format = "yyyy/MM/dd HH:mm";
 
                 // A negative span means no value. The format is cleared so "0.0" is not applied to
@@ -102,7 +102,7 @@ namespace EvlaTix.EnOceanSensorInfoPlugin
                 row.Cell(clmNoReactionDay).Style.ForeColor = result.NoReactionSpanColor.BackToFore();
 
                 row.Cell(clmLastAccessDate).Value = result.McInfo.GetOperationWriteUtcDate().Year < 2000
-                    ? "" : (object)result.McInfo.GetOperationWriteUtcDate().ToLocalTime();
+                    ? "" : result.McInfo.GetOperationWriteUtcDate().ToLocalTime();
                 row.Cell(clmLastAccessDate).Style.Format = "yyyy/MM/dd HH:mm";
 
                 row.Cell(clmCountry).Value = result.McInfo.Country;
@@ -116,7 +116,7 @@ namespace EvlaTix.EnOceanSensorInfoPlugin
                 // resource text.
                 row.Cell(clmImageCount).Value = result.SensorInfo.ImageCount >= 1 ? ResStr(21).FormatStr(result.SensorInfo.ImageCount) : "";
                 // A negative battery level shows blank.
-                row.Cell(clmBatteryLevel).Value = result.SensorInfo.BatteryLevel >= 0 ?(object)result.SensorInfo.BatteryLevel:"";
+                row.Cell(clmBatteryLevel).Value = result.SensorInfo.BatteryLevel >= 0 ?result.SensorInfo.BatteryLevel:"";
 
             });
         }
