@@ -54,7 +54,7 @@ namespace EvlaTix.OperatingRateHistoryPlugin
 		{
 			return new AppDashboardSeq
 			{
-				GetAppConfig = ((Func<ConfigBase>)(() => Config))
+				GetAppConfig = () => Config
 			};
 		}
 

@@ -31,7 +31,7 @@ namespace EvlaTix.OperatingRateHistoryPlugin
 				case RateAggregateType.Year:
 					return ResStr(2);
 				default:
-					throw new System.ArgumentOutOfRangeException("type", (object)type, (string)null);
+					throw new System.ArgumentOutOfRangeException("type", type, null);
 			}
 		}
 
