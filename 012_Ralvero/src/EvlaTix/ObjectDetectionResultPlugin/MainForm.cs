@@ -109,7 +109,7 @@ namespace EvlaTix.ObjectDetectionResultPlugin
 				timeScrollBar.Minimum = 0.Day().ToDblForTChart();
 				timeScrollBar.Maximum = 1.Day().ToDblForTChart();
 				// The thumb covers the visible span. At zoom 4 it is a quarter day, 6 hours.
-				timeScrollBar.LargeChange = 1.Day().Divide((double)Seq.GraphZoomRate).ToDblForTChart();
+				timeScrollBar.LargeChange = 1.Day().Divide(Seq.GraphZoomRate).ToDblForTChart();
 				timeScrollBar.Value = Seq.BeginTime.ToDblForTChart();
 
 				var areaNames = new SortedDictionary<int, string>(Seq.ObjectConfig.GetAreaNames(false));
