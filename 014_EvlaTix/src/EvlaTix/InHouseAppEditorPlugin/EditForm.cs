@@ -72,7 +72,7 @@ namespace EvlaTix.InHouseAppEditorPlugin
                 // picImage.Image に AppInfo へのリンクを設定すると、キャッシュの対象となってしまう。
                 // Image をコピーして画像を表示すると、picImage.Image にリンクが設定されなくなるため、キャッシュの対象から外れる。
                 using (picImage.Image)
-                    picImage.Image = (System.Drawing.Image)AppInfo.Image;
+                    picImage.Image = AppInfo.Image;
             });
             _flow.Add(txtUrl, x => x.Url);
             _flow.Add(txtAppNameJp, x => x.AppNameJp);
