@@ -71,7 +71,7 @@ namespace EvlaTix.KaizenConsiderHistoryPlugin
             Skin.Progress(ResStr(1),()=>
             {
                 (Mcs, FullAccessMcIds) =
-                    (Program.Viewer.DbManager as IViewerDbManager)!.GetAllMcInfosAndFullAccessMcIds(true, false);
+                    Program.Viewer.DbManager!.GetAllMcInfosAndFullAccessMcIds(true, false);
             });
             // The shared config is validated before copying so this form starts from valid
             // settings.
