@@ -22,7 +22,7 @@ namespace EvlaTix.ScheduleRegistrationPlugin
             // Every CsvColumnType gets its default column up front, so the dictionary always has
             // one key for each type.
             CsvClmNos = new Dictionary<CsvColumnType, int>();
-            ((IDict)CsvClmNos).Initialize(CsvColumnTypeMixin.GetAll(), x => x.DefaultClmNo());
+            CsvClmNos.Initialize(CsvColumnTypeMixin.GetAll(), x => x.DefaultClmNo());
         }
 
         #region Private properties
