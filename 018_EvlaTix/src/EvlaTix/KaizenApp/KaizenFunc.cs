@@ -421,7 +421,7 @@ namespace EvlaTix.KaizenApp
         /// </summary>
         private int GetMedianIndex<T>(List<T> list)
         {
-            int medianIndex = (int)(list.Count / 2);
+            int medianIndex = list.Count / 2;
             if (list.ContainsIndex(medianIndex).Not()) { medianIndex = list.LastIndex(); }
             return medianIndex;
         }

@@ -13,7 +13,7 @@ namespace EvlaTix.KaizenApp {
         ret.AddWrite(() => {
           ret.Ini.SetValue(";StepTypeStr", StepType.ToString());
         });
-        ret.Add((Expression<System.Func<StepHistoryInfo, KaizenStepType>>)(x => x.StepType));
+        ret.Add(x => x.StepType);
         ret.AddChildConfig(Config, "KaizenStepConfig");
         return ret;
       }

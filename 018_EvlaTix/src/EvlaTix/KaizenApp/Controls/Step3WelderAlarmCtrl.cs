@@ -306,7 +306,7 @@ namespace EvlaTix.KaizenApp.Controls
                     var c = dgv[columns[job], rowNo];
                     // Near-zero values are shown blank by storing "" instead of the number, which
                     // is why sorting cannot assume every cell parses as a double.
-                    c.Value = v.Nearly0() ? "" : (object)v;
+                    c.Value = v.Nearly0() ? "" : v;
                     c.Style.Format = SelectFormat();
                     c.Style.Alignment = DataGridViewContentAlignment.MiddleRight;
                 }
