@@ -91,7 +91,7 @@ namespace EvlaTix.TransferRobotArmLinkPlugin
 
     private void editor_Validate(object sender, EventArgs e)
     {
-      ((ConfigBase)Seq.InterMcLinkEdit).Validate();
+      Seq.InterMcLinkEdit.Validate();
 
     }
     #endregion
