@@ -46,7 +46,7 @@ namespace EvlaTix.FactoriesComparisonPlugin
             {
                 var row = item.Key.CreateDispList(grpType, false).Cast<object>().ToList();
                 var rate = item.Value.GetRunningRate(condition.PowerOnOnly);
-                row.Add(rate.IsValue() ? (object)(rate * 100) : "");
+                row.Add(rate.IsValue() ? rate * 100 : "");
                 row.AddRange(opTypes.Select(x => item.Value.GetValue(x, item.Key.MajorType)).Select(x => x.IsValue() ? (object)(x / 3600) : ""));
                 rows.Add(row);
             }
