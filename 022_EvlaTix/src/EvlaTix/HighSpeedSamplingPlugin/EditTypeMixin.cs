@@ -20,7 +20,7 @@ namespace EvlaTix.HighSpeedSamplingPlugin
                 : type == EditType.PathSelect
                   ? new ProcessSelectPage(editSeq, false)
                   : type == EditType.SamplingSetting
-                    ? (KmNavigationPage)new SamplingSettingPage(editSeq, true)
+                    ? new SamplingSettingPage(editSeq, true)
                     : type == EditType.ThresholdSetting
                       ? new ThresholdSettingPage(editSeq, true)
                       : throw new NotSupportedException();

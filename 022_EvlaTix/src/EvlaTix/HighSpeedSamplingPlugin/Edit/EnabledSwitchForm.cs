@@ -98,7 +98,7 @@ namespace EvlaTix.HighSpeedSamplingPlugin.Edit
             this.editor.Update();
 
             (bool isOk, var tags) = HighSpeedSamplingPlugin.Menu.MenuSeq.CheckOtherMeasSetting(
-                    HighSpeedSamplingSetting.FromDetail(this.EditItem.Detail, (MachineInfoKey)this.McInfo), this.Seq.DbSettings);
+                    HighSpeedSamplingSetting.FromDetail(this.EditItem.Detail, this.McInfo), this.Seq.DbSettings);
             
             if (!isOk)
             {
