@@ -88,7 +88,7 @@ namespace EvlaTix.AndonPlugin.Controls
                     g.FillRectangle(dis.Add(new SolidBrush(System.Drawing.Color.Black.ChangeA(128))), rect);
 
                     // Forground
-                    color = GalleVio.AzureDb.ProductionPlan.GetProgressColor((double)Progress);
+                    color = GalleVio.AzureDb.ProductionPlan.GetProgressColor(Progress);
                     // Progress is already a multiple of ten, so on the 32 pixel bar 70 gives 32 *
                     // 70 / 100 = 22 pixels in integer division.
                     rect = new Rectangle(rect.X, rect.Y, rect.Width * Progress / 100, rect.Height);

@@ -68,7 +68,7 @@ namespace EvlaTix.AndonPlugin.Controls
             {
                 var day = rows.Where(x => x.AggregateFrom.Date == date).ToList();
                 var power = day.Sum(x => x.PowerOnTime);
-                return new KeyValuePair<DateTime, double?>(date, power > 0 ? day.Sum(x => x.RunningTime) / power : (double?)null);
+                return new KeyValuePair<DateTime, double?>(date, power > 0 ? day.Sum(x => x.RunningTime) / power : null);
             }).ToList();
         }
 
