@@ -167,7 +167,7 @@ namespace EvlaTix.VtDeviceLib {
         /// </summary>
         void ClearAdValues() {
             lock (this) {
-                AdValues.Resize((int)SamplingParam.SamplingChannels);
+                AdValues.Resize(SamplingParam.SamplingChannels);
                 foreach (int ch in AdValues.Keys.ToList()) {
                     AdValues[ch] = new();
                 }
