@@ -208,7 +208,7 @@ namespace EvlaTix.WelderAbnormalAndonPlugin.Controls
             valueList.Add(
                 useDate ?
                     valInfo.XValue.ToDateTimeForTChart().ToString("MM/dd") :
-                    (object)valInfo.XValue);
+                    valInfo.XValue);
 
             labelList.Add(ResStr(6));
             valueList.Add(valInfo.AbnormalLv.ValueName());
