@@ -282,7 +282,7 @@ namespace EvlaTix.CuttingToolCatalogPlugin
                 tool.ToolSubcategory = toolSubcategory?.No ?? ToolBase.DbItemDefault;
                 tool.ToolCategory = toolSubcategory?.ParentCategoryNo ?? ToolBase.DbItemDefault;
                 
-                ((ConfigBase)tool).Validate();
+                tool.Validate();
                 // BeginInvoke only posts the call, so AddTool returns without waiting for the form
                 // to close.
                 AddButton.BeginInvoke(new Action(() =>
