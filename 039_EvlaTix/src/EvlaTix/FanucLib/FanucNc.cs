@@ -476,7 +476,7 @@ namespace EvlaTix.FanucLib
                 : GetNcCategorizationInfos().FirstOrDefault(x => x.ControllerGuiCode != NcCategorizationInfo.CelosControllerGuiCode);
         }
 
-        public static FanucConfig Config => Program.Logger?.Config?.Fanuc as FanucConfig;
+        public static FanucConfig Config => Program.Logger?.Config?.Fanuc;
         private static EvlaTix.KML.Configs.McConfig McConfig => Program.Logger?.Config?.Mc;
 
         public override bool ToolManageFunctionEnabled => Config.ToolManageEnabled;

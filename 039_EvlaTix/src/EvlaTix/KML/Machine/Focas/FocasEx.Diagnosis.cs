@@ -301,7 +301,7 @@ namespace EvlaTix.KML.Machine.Focas
                 {
                     // validIndex maps each axis type to its position in the byte array.
                     // ValueOrDefault covers positions the controller did not return.
-                    values[key] = (int)result.ValueOrDefault(validIndex[key]);
+                    values[key] = result.ValueOrDefault(validIndex[key]);
                 }
             }
             AddLog("DiagnossData GetServoTemp Data=[" + values.Select(x => $"K={x.Key},V={x.Value}").JoinStr(",") + "] baseValue=" + result.JoinStr(","));
@@ -323,7 +323,7 @@ namespace EvlaTix.KML.Machine.Focas
             {
                 foreach (var key in values.Keys.ToList())
                 {
-                    values[key] = (int)result.ValueOrDefault(validIndex[key]);
+                    values[key] = result.ValueOrDefault(validIndex[key]);
                 }
             }
             AddLog("DiagnossData GetPulseTemp Data=[" + values.Select(x => $"K={x.Key},V={x.Value}").JoinStr(",") + "] baseValue=" + result.JoinStr(","));
@@ -413,7 +413,7 @@ namespace EvlaTix.KML.Machine.Focas
 
                 // The raw integer is scaled by its decimal-place count. For example, dgn_val 12345
                 // with dec_val 3 gives 12.345.
-                data = (double)dataObj.rdata.dgn_val / Math.Pow(10,dataObj.rdata.dec_val);
+                data = dataObj.rdata.dgn_val / Math.Pow(10,dataObj.rdata.dec_val);
 
                 ///取得値取扱用
                 AddDetailLog(string.Format("GetDiagnossDblData data No={0} axisNo={1} data.dgn_val={2} data.dec_val={3}",

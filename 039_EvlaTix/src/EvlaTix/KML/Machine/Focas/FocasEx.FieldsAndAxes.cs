@@ -143,7 +143,7 @@ namespace EvlaTix.KML.Machine.Focas
 
         public static FanucConfig Config
         {
-            get { return Program.Logger?.Config?.Fanuc as FanucConfig; }
+            get { return Program.Logger?.Config?.Fanuc; }
         }
 
         private bool PowerWarningShown { get; set; }
@@ -721,7 +721,7 @@ namespace EvlaTix.KML.Machine.Focas
             // BlockNum forces 1 on 3x controllers and 0 otherwise, SequenceNum forces 2, and Auto
             // keeps the type-based choice. Any other stored value throws rather than falling
             // through.
-            switch ((BlockNoProcessType)Program.Logger.Config.Mc.BlockProcessType)
+            switch (Program.Logger.Config.Mc.BlockProcessType)
             {
                 case BlockNoProcessType.BlockNum:
                     prgBlockProcess = Info.CncType.Is3x ? 1 : 0;

@@ -423,7 +423,7 @@ namespace EvlaTix.KML.Machine.Focas
             List<int> values = odbact2.data.ToList();
             // The list is padded or trimmed to ValidSpindleNum, so callers get one entry per
             // configured spindle.
-            values.Resize((int)Info.ValidSpindleNum);
+            values.Resize(Info.ValidSpindleNum);
             value = values;
 
             AddDetailLog("GetMainAxisRev values={1}".FormatStr(value, odbact2.data.JoinStr(",")));
@@ -457,7 +457,7 @@ namespace EvlaTix.KML.Machine.Focas
 
             var values = new List<int> { odbact.data };
             // cnc_acts returns a single value, so any further spindles come only from the resize.
-            values.Resize((int)Info.ValidSpindleNum);
+            values.Resize(Info.ValidSpindleNum);
             value = values;
 
             AddDetailLog("GetMainAxisRev values={1}".FormatStr(value, values.JoinStr(",")));

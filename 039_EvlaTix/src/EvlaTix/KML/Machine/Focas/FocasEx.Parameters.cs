@@ -37,7 +37,7 @@ namespace EvlaTix.KML.Machine.Focas {
             } else {
                 // The simulated value is cast to int, so debug mode yields 0 to 999999 in the
                 // full int held by ldata.
-                data.ldata = (int)Utils.GetRandom(0, 999999);
+                data.ldata = Utils.GetRandom(0, 999999);
             }
 
             // BitArray over one int gives all 32 bits for the log, lowest bit first.

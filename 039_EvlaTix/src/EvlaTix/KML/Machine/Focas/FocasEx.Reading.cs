@@ -208,7 +208,7 @@ namespace EvlaTix.KML.Machine.Focas {
 					// The data length passed is an 8-byte header plus the data size of the unit: 1
 					// byte for Byte, 2 for iByte, 4 for lByte and Float, 8 for Double. Only iByte
 					// and lByte pass an end address past the start.
-					if (this.Retry(() => Focas1.pmc_rdpmcrng(this.Hndl, adr.DeviceValue, (short)0, adr.Value, adr.Value, 8 + 1, f0), "GetValueDbl").Not()) {
+					if (this.Retry(() => Focas1.pmc_rdpmcrng(this.Hndl, adr.DeviceValue, 0, adr.Value, adr.Value, 8 + 1, f0), "GetValueDbl").Not()) {
 						return false;
 					}
 					value = f0.cdata[0];
@@ -218,7 +218,7 @@ namespace EvlaTix.KML.Machine.Focas {
 			else if(adr.Unit == McAdressUnit.iByte) {
 				Focas1.IODBPMC1 f1 = new Focas1.IODBPMC1();
 				if (this.CanUseDll) {
-					if (this.Retry(() => Focas1.pmc_rdpmcrng(this.Hndl, adr.DeviceValue, (short)1, adr.Value, (ushort)(adr.Value + 1), 8 + 2, f1), "GetValueDbl").Not()) {
+					if (this.Retry(() => Focas1.pmc_rdpmcrng(this.Hndl, adr.DeviceValue, 1, adr.Value, (ushort)(adr.Value + 1), 8 + 2, f1), "GetValueDbl").Not()) {
 						return false;
 					}
 					value = f1.idata[0];
@@ -227,7 +227,7 @@ namespace EvlaTix.KML.Machine.Focas {
 			else if(adr.Unit == McAdressUnit.lByte) {
 				Focas1.IODBPMC2 f2 = new Focas1.IODBPMC2();
 				if (this.CanUseDll) {
-					if (this.Retry(() => Focas1.pmc_rdpmcrng(this.Hndl, adr.DeviceValue, (short)2, adr.Value, (ushort)(adr.Value + 3), 8 + 4, f2), "GetValueDbl").Not()) {
+					if (this.Retry(() => Focas1.pmc_rdpmcrng(this.Hndl, adr.DeviceValue, 2, adr.Value, (ushort)(adr.Value + 3), 8 + 4, f2), "GetValueDbl").Not()) {
 						return false;
 					}
 					value = f2.ldata[0];
@@ -236,7 +236,7 @@ namespace EvlaTix.KML.Machine.Focas {
 			else if(adr.Unit == McAdressUnit.Float) {
 				Focas1.IODBPMC3 f2 = new Focas1.IODBPMC3();
 				if (this.CanUseDll) {
-					if (this.Retry(() => Focas1.pmc_rdpmcrng(this.Hndl, adr.DeviceValue, (short)4, adr.Value, adr.Value, 8 + 4, f2), "GetValueDbl").Not()) {
+					if (this.Retry(() => Focas1.pmc_rdpmcrng(this.Hndl, adr.DeviceValue, 4, adr.Value, adr.Value, 8 + 4, f2), "GetValueDbl").Not()) {
 						return false;
 					}
 					value = f2.fdata[0];
@@ -245,7 +245,7 @@ namespace EvlaTix.KML.Machine.Focas {
 			else if(adr.Unit == McAdressUnit.Double) {
 				Focas1.IODBPMC4 f2 = new Focas1.IODBPMC4();
 				if (this.CanUseDll) {
-					if (this.Retry(() => Focas1.pmc_rdpmcrng(this.Hndl, adr.DeviceValue, (short)5, adr.Value, adr.Value, 8 + 8, f2), "GetValueDbl").Not()) {
+					if (this.Retry(() => Focas1.pmc_rdpmcrng(this.Hndl, adr.DeviceValue, 5, adr.Value, adr.Value, 8 + 8, f2), "GetValueDbl").Not()) {
 						return false;
 					}
 					value = f2.dfdata[0];
@@ -303,7 +303,7 @@ namespace EvlaTix.KML.Machine.Focas {
 
 			Focas1.IODBPMC0 f0 = new Focas1.IODBPMC0();
 			var length = mcAddress.Unit.GetLength();
-			f0.type_a = (short)mcAddress.DeviceValue;
+			f0.type_a = mcAddress.DeviceValue;
 			f0.type_d = mcAddress.Unit.GetDataType();
 			f0.datano_s = (short)mcAddress.Value;
 			f0.datano_e = (short)mcAddress.Value;
@@ -496,7 +496,7 @@ namespace EvlaTix.KML.Machine.Focas {
 			}
 			this.ShowResistanceWarning();
 			if (Config.ToolManageEnabled) {
-				if (((MachineInfoKey)Program.Logger.Config.McInfo).MachineMakerIsJTEKT) {
+				if (Program.Logger.Config.McInfo.MachineMakerIsJTEKT) {
 					JtektToolMngFunc.CreateToolNoSetForJTEKT(LoggerToolNos);
 				} else {
 					var (enabled, groupCount) = this.ReadToolGroupCount();

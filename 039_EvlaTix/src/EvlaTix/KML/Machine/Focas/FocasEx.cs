@@ -606,7 +606,7 @@ namespace EvlaTix.KML.Machine.Focas
                             string name = work.d_f;
                             // Fields out of range make this constructor throw, and the catch below
                             // then returns false.
-                            DateTime time = new DateTime((int)work.year, (int)work.mon, (int)work.day, (int)work.hour, (int)work.min, (int)work.sec);
+                            DateTime time = new DateTime(work.year, work.mon, work.day, work.hour, work.min, work.sec);
                             fileList.Add((name, time));
                         }finally{
                             Marshal.FreeHGlobal(ptr);

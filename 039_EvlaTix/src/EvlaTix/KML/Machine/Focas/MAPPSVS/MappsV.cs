@@ -24,7 +24,7 @@ namespace EvlaTix.KML.Machine.Focas.MAPPSVS
     /// </summary>
     internal static class MappsV
     {
-        private static FanucConfig Config { get => Program.Logger.Config.Fanuc as FanucConfig; }
+        private static FanucConfig Config { get => Program.Logger.Config.Fanuc; }
         private static bool IsNewMultiSystemMc
         {
             get => Program.Logger.Config.Mc.IsMultiMc && Program.Logger.Config.Mc.NewMultiMcEnabled;
