@@ -369,9 +369,9 @@ namespace EvlaTix.ToolMakerShareAnalyze.Forms
 
 						// The combo box is filled through BeginInvoke so the work runs on the UI
 						// thread.
-						BeginInvoke((System.Action)(() => {
+						BeginInvoke(() => {
 							cboTargetUser.Items.Set(userlist, x => x.Name);
-						}));
+						});
 
 						// 設定取得
 						OtherEnabled = ViewerPlugin.Config.AppValues.Get(this, nameof(OtherEnabled), false);
