@@ -1301,7 +1301,7 @@ namespace EvlaTix.MachineToolsGroupingPlugin.Ctrls
         {
             cell.ReadOnly = readOnly;
             // Rows that are not aggregated show their state name instead of the value.
-            cell.Value = state.IsAggregated() ? (object)value : state.GetName();
+            cell.Value = state.IsAggregated() ? value : state.GetName();
 
             var foreColor = state == GroupingPartsNumDataState.Err
                 ? Color.Red
