@@ -259,17 +259,17 @@ namespace EvlaTix.StandardCuttingConditionPlugin.Forms {
             } else if (columnIndex == clmToolChipMaker.Index) { // "工具メーカー"
                 var manu = currentCC.ToolChipMaker;
                 ShowListSelect(ref manu, Infos.ToolManufacture, x => x.Id, x => x.GetName(ResString.Language));
-                ret = (int)manu;
+                ret = manu;
 
             } else if (columnIndex == clmCutterHeadMaker.Index) { // "カッターヘッド メーカー"
                 var manu = currentCC.CutterHeadMaker;
                 ShowListSelect(ref manu, Infos.ToolManufacture, x => x.Id, x => x.GetName(ResString.Language));
-                ret = (int)manu;
+                ret = manu;
 
             } else if (columnIndex == clmToolSubstrate.Index) { // "工具基質"
                 var substrate = currentCC.ToolSubstrate;
                 ShowListSelect(ref substrate, Infos.ToolSubstrates, x => x.No, x => x.GetName(ResString.Language));
-                ret = (int)substrate;
+                ret = substrate;
 
             } else if (columnIndex == clmCutterHeadType.Index) { // "カッターヘッドタイプ"
                 var toolHeadType = currentCC.CutterHeadTypeEnum;
