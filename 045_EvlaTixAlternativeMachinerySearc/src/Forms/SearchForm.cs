@@ -159,7 +159,7 @@ namespace EvlaTix.AlternativeMachinerySearch.Forms
 			editor.Update(false);
 
 			if (AutoDrawEnabled)
-				AsyncWork.StartNow(() => BeginInvoke((System.Action)(() => DrawDgv(true))));
+				AsyncWork.StartNow(() => BeginInvoke(() => DrawDgv(true)));
 		}
 
 		void CellClickAction(DataGridView dgv, DataGridViewCellMouseEventArgs e)
