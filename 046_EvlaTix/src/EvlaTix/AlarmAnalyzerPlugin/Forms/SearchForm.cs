@@ -407,7 +407,7 @@ namespace EvlaTix.AlarmAnalyzerPlugin.Forms
                 ChartValue = value.IsValue() ? value : 0,
                 BarStyle = Steema.TeeChart.Styles.BarStyles.Rectangle,
                 ChartColor = Color.Orange.Blend(Color.Black, 0.25),
-                Value = value.IsValue() ? (object)value : InvalidValueStr,
+                Value = value.IsValue() ? value : InvalidValueStr,
                 ChartRightMargin = 10,
                 XAxisMax = max,
                 XAxisMin = Math.Min(min, 0),
