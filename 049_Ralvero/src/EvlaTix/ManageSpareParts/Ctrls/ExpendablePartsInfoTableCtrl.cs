@@ -182,7 +182,7 @@ namespace EvlaTix.ManageSpareParts.Ctrls
         {
             // A null args means a non-cancelable draw. Cancellation is checked between steps, so a
             // canceled draw can leave the columns or data half updated.
-            var isCanceled = (Func<bool>)(() => args != null&&args.CancellationPending);
+            var isCanceled = () => args != null&&args.CancellationPending;
             // 列の表示非表示制御
             InfoClms.ForEach(x => x.Visible = Seq.ClmVisibles.ValueOrDefault(x.Name, true));
 
