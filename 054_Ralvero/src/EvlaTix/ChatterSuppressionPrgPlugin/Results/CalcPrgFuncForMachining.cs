@@ -49,7 +49,7 @@ namespace EvlaTix.ChatterSuppressionPrgPlugin.Results {
       var judge = dir ? (System.Func<double,double,bool>)AisBorMore : AisBorLess;
       var coef = dir ? 1.0d : -1.0d;
 
-      double calcActualTime = _config.Period / (double)_config.Points; //計算上の1ステップ進む時間。
+      double calcActualTime = _config.Period / _config.Points; //計算上の1ステップ進む時間。
       double calcTime = 0;
       var step = new StepData(0, _config.Start, _config.SpindleSpeed, _config.FeedRate);
       while(judge(_config.End, step.Pos) ) {
