@@ -80,15 +80,15 @@ namespace EvlaTix.McImproveMatrixPlugin
             {
                 // Numeric and text cases must stay in step with GetValueFromData: where that
                 // method returns 0, this one returns a resource text or "☓" instead.
-                case DgvValueType.LoadEqSum: return data.LoadEqualizeCount <= 0 ? (object)data.LoadEqualizePotentialSum : ResStr(1);
+                case DgvValueType.LoadEqSum: return data.LoadEqualizeCount <= 0 ? data.LoadEqualizePotentialSum : ResStr(1);
                 case DgvValueType.TapFastRewindSum:
                     return (!data.TapFastExtractionEnabled) ?
-                        (data.TapFastExtractionValueSum.NearlyEquals(-99999) ? "☓" : (object)data.TapFastExtractionValueSum) :
+                        (data.TapFastExtractionValueSum.NearlyEquals(-99999) ? "☓" : data.TapFastExtractionValueSum) :
                         ResStr(2);
-                case DgvValueType.LoadEqMed: return data.LoadEqualizeCount <= 0 ? (object)data.LoadEqualizePotentialMedian : ResStr(3);
+                case DgvValueType.LoadEqMed: return data.LoadEqualizeCount <= 0 ? data.LoadEqualizePotentialMedian : ResStr(3);
                 case DgvValueType.TapFastRewindMed:
                     return (!data.TapFastExtractionEnabled) ?
-                        (data.TapFastExtractionValueMedian.NearlyEquals(-99999) ? "☓" : (object)data.TapFastExtractionValueMedian) :
+                        (data.TapFastExtractionValueMedian.NearlyEquals(-99999) ? "☓" : data.TapFastExtractionValueMedian) :
                         ResStr(4);
                 case DgvValueType.ChipFragPrgCount:
                     // A negative count shows blank; a positive count shows a circle and zero shows
