@@ -545,7 +545,7 @@ namespace EvlaTix.NcProgramEditPlugin
             // On lathe-type tools the diameter is the mean absolute X, doubled when X is a radius.
             if (isLatch && this.Xs.Count > 0)
             {
-                dia = this.Xs.Select((Func<float, float>)Math.Abs).Average();
+                dia = this.Xs.Select(Math.Abs).Average();
                 if (this.XptIsRadius)
                 {
                     dia *= 2;
