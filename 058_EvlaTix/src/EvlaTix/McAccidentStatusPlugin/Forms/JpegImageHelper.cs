@@ -108,7 +108,7 @@ namespace EvlaTix.McAccidentStatusPlugin.Forms
 			if (jpgEncoder == null) ViewerPluginBase.Program.ThrowException("JPEG encoder not found.");
 
 			using var p = new EncoderParameters(1);
-			p.Param[0] = new EncoderParameter(Encoder.Quality, (long)quality);
+			p.Param[0] = new EncoderParameter(Encoder.Quality, quality);
 
 			var ms = new MemoryStream();
 			image.Save(ms, jpgEncoder, p);
