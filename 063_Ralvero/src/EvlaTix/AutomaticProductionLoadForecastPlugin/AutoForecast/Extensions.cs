@@ -12,27 +12,27 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
         {
             // Each empty filter field matches any machine. Non-empty fields must match exactly,
             // ignoring case. A machine passes only if every set field matches.
-            if ((state.Mc.IsNullOrWhiteSpace().Not()) && state.Mc.EqualsIgnoreCase(((MachineInfoKey)mc).Name).Not())
+            if ((state.Mc.IsNullOrWhiteSpace().Not()) && state.Mc.EqualsIgnoreCase(mc.Name).Not())
             {
                 return false;
             }
-            if ((state.LineName.IsNullOrWhiteSpace().Not()) && state.LineName.EqualsIgnoreCase(((MachineInfoKey)mc).LineName).Not())
+            if ((state.LineName.IsNullOrWhiteSpace().Not()) && state.LineName.EqualsIgnoreCase(mc.LineName).Not())
             {
                 return false;
             }
-            if ((state.Building.IsNullOrWhiteSpace().Not()) && state.Building.EqualsIgnoreCase(((MachineInfoKey)mc).Building).Not())
+            if ((state.Building.IsNullOrWhiteSpace().Not()) && state.Building.EqualsIgnoreCase(mc.Building).Not())
             {
                 return false;
             }
-            if ((state.Factory.IsNullOrWhiteSpace().Not()) && state.Factory.EqualsIgnoreCase(((MachineInfoKey)mc).Factory).Not())
+            if ((state.Factory.IsNullOrWhiteSpace().Not()) && state.Factory.EqualsIgnoreCase(mc.Factory).Not())
             {
                 return false;
             }
-            if ((state.Company.IsNullOrWhiteSpace().Not()) && state.Company.EqualsIgnoreCase(((MachineInfoKey)mc).Company).Not())
+            if ((state.Company.IsNullOrWhiteSpace().Not()) && state.Company.EqualsIgnoreCase(mc.Company).Not())
             {
                 return false;
             }
-            if ((state.Country.IsNullOrWhiteSpace().Not()) && state.Country.EqualsIgnoreCase(((MachineInfoKey)mc).Country).Not())
+            if ((state.Country.IsNullOrWhiteSpace().Not()) && state.Country.EqualsIgnoreCase(mc.Country).Not())
             {
                 return false;
             }
@@ -44,7 +44,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.AutoForecast
         public static bool IsUnknown(this KMLib.MachineInfo mc)
         {
             // Unknown machines are recognised by the placeholder McId, compared case-sensitively.
-            return ((MachineInfoKey)mc).McId == AppValue.UnknownStr;
+            return mc.McId == AppValue.UnknownStr;
         }
     }
 }

@@ -390,7 +390,7 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
             var indexCount = 0;
             foreach (var item in displayDateList)
             {
-                var column = isNumeric ? (DataGridViewTextBoxColumn) new DataGridViewNumericColumn() : new DataGridViewTextBoxColumn();
+                var column = isNumeric ? new DataGridViewNumericColumn() : new DataGridViewTextBoxColumn();
                 column.Name = $"clm{indexCount}{clmOptStr}";
                 column.HeaderText = item.ToYYYYMM(false);
                 column.Tag = item;
