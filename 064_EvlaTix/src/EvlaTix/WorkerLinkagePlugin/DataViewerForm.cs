@@ -353,11 +353,11 @@ namespace EvlaTix.WorkerLinkagePlugin
 		{
 			if (this.ShownFlag && this.InitDrawn.Not())
 			{
-				this.Invoke((System.Action)(() =>
+				this.Invoke(() =>
 				{
 					Program.AddLog(MethodInfoLiteMixIn.Method(this), "Init Draw");
 					this.InitDrawn = true;
-				}));
+				});
 				return;
 			}
 			// No scrolling is synced until Draw has run with graph drawing enabled.
@@ -413,11 +413,11 @@ namespace EvlaTix.WorkerLinkagePlugin
 			// handler returns.
 			Task.Factory.StartNew(() =>
 				{
-					this.Invoke((System.Action)(() =>
+					this.Invoke(() =>
 					{
 						this.Draw();
 						this.InitDrawn = true;
-					}));
+					});
 				});
 			this.ShownFlag = true;
 		}

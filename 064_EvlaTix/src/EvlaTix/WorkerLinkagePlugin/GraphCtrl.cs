@@ -341,7 +341,7 @@ namespace EvlaTix.WorkerLinkagePlugin
 
 			// Height scales with the Y range. A minimum of 58 gives 42/100 × 300 = 126 px. Ranges
 			// over 100 are capped at 300 px.
-			var hRateTem = (graph.YAxis.Maximum - graph.YAxis.Minimum) / ((double)BaseYRange);
+			var hRateTem = (graph.YAxis.Maximum - graph.YAxis.Minimum) / BaseYRange;
 			this.Height = Math.Min((int)(BaseCtrlSize * hRateTem), BaseCtrlSize);
 		}
 
@@ -494,7 +494,7 @@ namespace EvlaTix.WorkerLinkagePlugin
 		{
 			using (var fontFamily = new FontFamily(graph.YAxis.Labels.Font.Name))
 			using (var font = new Font(fontFamily,
-				(float) graph.YAxis.Labels.Font.Size))
+				graph.YAxis.Labels.Font.Size))
 			{
 				//余白10(Text)+10(Line)+余裕10
 				var mustWidth = LabelWidth - 30;

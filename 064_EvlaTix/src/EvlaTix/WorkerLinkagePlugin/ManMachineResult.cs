@@ -212,7 +212,7 @@ namespace EvlaTix.WorkerLinkagePlugin
 			AreaMcId = areaMcId;
 			AreaMcName = areaMcName;
 			AreaInfo = areaInfo;
-			McIsProcessing = areaMcType == null ? (bool?)null : areaMcType == ManMachineOperationType.Process;
+			McIsProcessing = areaMcType == null ? null : areaMcType == ManMachineOperationType.Process;
 		}
 
 		public bool Equals(ManMachineElementKey other)
