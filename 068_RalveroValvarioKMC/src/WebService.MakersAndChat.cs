@@ -200,7 +200,7 @@ namespace Ralvero.Valvario.KMC
 			// Both parts are copied into fresh args objects instead of being assigned. requestInfo
 			// is copied through its ConfigBase members only.
 			args.McInfo.CopyFrom(mcInfo);
-			((ConfigBase)args.RequestInfo).CopyFrom((ConfigBase)requestInfo);
+			args.RequestInfo.CopyFrom(requestInfo);
 			Execute(() => MainService.RequestKomMicsOption(loginKey, args));
 		}
 
