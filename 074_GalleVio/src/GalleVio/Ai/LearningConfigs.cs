@@ -137,7 +137,7 @@ namespace GalleVio.Ai
                 flow.AddList(() => CsvColNames, "CsvColName");
                 flow.Add(x => x.Division, 100);
                 flow.Add(x => x.ThinnedCount, 1);
-                flow.AddSetGet(v => ExcludeDelay = v == "" ? (bool?)null : v == "True", () => ExcludeDelay?.ToString() ?? "", "ExcludeDelay", () => "");
+                flow.AddSetGet(v => ExcludeDelay = v == "" ? null : v == "True", () => ExcludeDelay?.ToString() ?? "", "ExcludeDelay", () => "");
                 flow.Add(x => x.IncludeAllOperationType2, false);
                 flow.Add(x => x.LogNo, InvalidLogNo);
                 flow.Add(x => x.HighSamplingSettingId, "");

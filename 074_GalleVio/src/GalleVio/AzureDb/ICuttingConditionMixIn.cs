@@ -51,7 +51,7 @@ namespace GalleVio.AzureDb
         private static double? SumOrNull(IEnumerable<double?> values)
         {
             var list = values.Where(x => x.HasValue).ToList();
-            return list.Count == 0 ? (double?)null : list.Sum(x => x.Value);
+            return list.Count == 0 ? null : list.Sum(x => x.Value);
         }
     }
 }

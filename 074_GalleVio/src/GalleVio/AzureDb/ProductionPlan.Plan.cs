@@ -82,7 +82,7 @@ namespace GalleVio.AzureDb
         public string FinishMinuteStr => FinishMinute.ToString("0.#");
         public Color NgCountColor => NgCount > 0 ? Color.LightPink : Color.Empty;
         /// <summary>The finished (and corrected) count in percent of the planned one; none without a plan</summary>
-        public double? Progress => PlanCount == 0 ? (double?)null : CorrectedFinishCount * 100d / PlanCount;
+        public double? Progress => PlanCount == 0 ? null : CorrectedFinishCount * 100d / PlanCount;
         public Color ProgressColor => ProductionPlan.GetProgressColor(Progress ?? 0);
         /// <summary>The count still to make (negative when more were made)</summary>
         public int RemainingCount => PlanCount - CorrectedFinishCount;

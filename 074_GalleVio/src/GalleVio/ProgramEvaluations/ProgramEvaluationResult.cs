@@ -144,7 +144,7 @@ namespace GalleVio.ProgramEvaluations
                         Summary = new ProgramEvaluationText(ini.GetValue("SummaryEN", ""), ini.GetValue("SummaryJP", "")),
                         Keywords = ini.GetValue("Keywords", "").Split('\t').Where(x => x != "").Select(x => new ProgramEvaluationText(x, x)).ToList(),
                         Weight = ini.GetValue("Weight", 0d),
-                        Feature = feature < 0 ? (ProgramEvaluationFeature?)null : (ProgramEvaluationFeature)feature,
+                        Feature = feature < 0 ? null : (ProgramEvaluationFeature)feature,
                     });
                     Items.Add(new ProgramEvaluationResultItem { Score = ini.GetValue("Score", 0d), Detail = ini.GetValue("Detail", ""), Ratio = ini.GetValue("Ratio", 0d) });
                 });
