@@ -142,7 +142,7 @@ namespace EvlaTix.McMaintenanceHistoryPlanPlugin.Forms
             {
                 this.ctrlHistoryPlanTable.Visible = execelFormat;
                 this.ctrlHistoryPlanCalendar.Visible = !execelFormat;
-                this.VisibleCtrl = execelFormat ? (IHistoryPlanCtrl)this.ctrlHistoryPlanTable : this.ctrlHistoryPlanCalendar;
+                this.VisibleCtrl = execelFormat ? this.ctrlHistoryPlanTable : this.ctrlHistoryPlanCalendar;
 
                 // Column visibility applies to the table only.
                 this.btnColumnVisibleConfig.Visible = execelFormat;
