@@ -241,7 +241,7 @@ namespace EvlaTix.Parts3DDatabase.Forms
                     // Both counts are cast to double, because integer division would give 0.
                     // Example: 3 of 12 files gives 25.0. FilesCount is at least 1, as checked
                     // above.
-                    args.Value = (double)service.FinishedFilesCount / (double)service.FilesCount * 100.0;
+                    args.Value = (double)service.FinishedFilesCount / service.FilesCount * 100.0;
                     System.Threading.Thread.Sleep(100);
                 }
             });
@@ -260,7 +260,7 @@ namespace EvlaTix.Parts3DDatabase.Forms
                 return;
             }
 
-            Parts3DData data = ((DataGridViewRow)dgvDataList.SelectedRows[0]).TagOrDefault<Parts3DData>();
+            Parts3DData data = dgvDataList.SelectedRows[0].TagOrDefault<Parts3DData>();
 
             if (MsgBox.Show(ResStr(8).FormatStr(data.FilePath), ResStr(9), MsgBoxButtons.OKCancel).IsNotOk())
             {
@@ -307,7 +307,7 @@ namespace EvlaTix.Parts3DDatabase.Forms
                 return;
             }
 
-            Parts3DData editBaseData = (dgvDataList.SelectedRows[0] as DataGridViewRow).Tag as Parts3DData;
+            Parts3DData editBaseData = dgvDataList.SelectedRows[0].Tag as Parts3DData;
 
             UploadForm uploadForm = CreateUploadForm();
             uploadForm.IsEditMode = true;
@@ -487,7 +487,7 @@ namespace EvlaTix.Parts3DDatabase.Forms
                 return;
             }
 
-            Parts3DData data = ((DataGridViewRow)dgvDataList.SelectedRows[0]).TagOrDefault<Parts3DData>();
+            Parts3DData data = dgvDataList.SelectedRows[0].TagOrDefault<Parts3DData>();
 
             if (data == null)
             {
