@@ -85,7 +85,7 @@ namespace EvlaTix.ProductionPlanPlugin
 		public void Init(ProductionPlanSeq seq)
 		{
 			this.Seq = seq;
-			lblMcInfo.Text = ResStr(2) + ((MachineInfoKey)ProductionPlanSearchConfigMixIn.GetMc(Seq.Config, Seq)).ToDisplayString("/");
+			lblMcInfo.Text = ResStr(2) + ProductionPlanSearchConfigMixIn.GetMc(Seq.Config, Seq).ToDisplayString("/");
 			Draw();
 		}
 		private void ctl_CtlChange(object sender, EventArgs e)
