@@ -208,7 +208,7 @@ namespace EvlaTix.RemoteCameraPlugin
                         // The cast to object gives both branches of the conditional one type. A
                         // tool number equal to ToolHelper.InvalidNo shows as a blank cell, not as
                         // the number.
-                        row.Cell( clmToolNo ).Value = photo.ToolNo == ToolHelper.InvalidNo ? "" : (object)photo.ToolNo;
+                        row.Cell( clmToolNo ).Value = photo.ToolNo == ToolHelper.InvalidNo ? "" : photo.ToolNo;
                         row.Cell( clmWorkPartsName ).Value = photo.WorkPartsName;
                         row.Cell( clmWorkPartsNo ).Value = photo.WorkPartsNo;
                         row.Cell( clmWorkId ).Value = photo.WorkId;

@@ -153,7 +153,7 @@ namespace EvlaTix.RemoteCameraPlugin.AiAlarms
                         row.Cell(clmToolName).Value = photo.ToolName;
                         // The invalid tool number is shown as a blank cell. The cast gives both
                         // branches the type object.
-                        row.Cell(clmToolNo).Value = photo.ToolNo == ToolHelper.InvalidNo ? "" : (object)photo.ToolNo;
+                        row.Cell(clmToolNo).Value = photo.ToolNo == ToolHelper.InvalidNo ? "" : photo.ToolNo;
                         row.Cell(clmWorkPartsName).Value = photo.WorkPartsName;
                         row.Cell(clmWorkPartsNo).Value = photo.WorkPartsNo;
                         row.Cell(clmWorkId).Value = photo.WorkId;
