@@ -342,7 +342,7 @@ namespace RobotRemoteControl
             {
                 return;
             }
-            BeginInvoke((Action)(() => ShowMessage(msg)));
+            BeginInvoke(() => ShowMessage(msg));
         }
 
         /// <summary>Writes a line to the message display, newest at the bottom.</summary>

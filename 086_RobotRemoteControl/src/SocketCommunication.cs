@@ -132,7 +132,7 @@ namespace RobotRemoteControl
                     if (read > 0)
                     {
                         /*  受信バッファに収まらない場合は保存済みデータを破棄  */
-                        if ((ulong)pwLen + (ulong)read > (ulong)pbyBuf.Length)
+                        if (pwLen + (ulong)read > (ulong)pbyBuf.Length)
                         {
                             pwLen = 0;
                         }

@@ -90,8 +90,8 @@ namespace RobotRemoteControl.MyForm.Parts
             }
             else
             {
-                _Scale.Width = (float)base.Width / _OriginControlSize.Width;
-                _Scale.Height = (float)base.Height / _OriginControlSize.Height;
+                _Scale.Width = base.Width / _OriginControlSize.Width;
+                _Scale.Height = base.Height / _OriginControlSize.Height;
             }
             // Region and path are rebuilt on every resize so clipping and fill follow the new
             // size.

@@ -442,9 +442,9 @@ namespace RobotRemoteControl.MyForm.Parts
             int minValue = 0;
             int maxValue = 255;
 
-            int newR = Clamp((int)color.R + offsetR, minValue, maxValue);
-            int newG = Clamp((int)color.G + offsetG, minValue, maxValue);
-            int newB = Clamp((int)color.B + offsetB, minValue, maxValue);
+            int newR = Clamp(color.R + offsetR, minValue, maxValue);
+            int newG = Clamp(color.G + offsetG, minValue, maxValue);
+            int newB = Clamp(color.B + offsetB, minValue, maxValue);
 
             // Alpha is copied unchanged, so transparency is kept through the highlight and press
             // tints.
@@ -455,7 +455,7 @@ namespace RobotRemoteControl.MyForm.Parts
         {
             // This relies on CompareTo returning exactly -1 or 1. Int32 does that, but other
             // IComparable types may return any negative or positive value.
-            if (value.CompareTo(min) == (int)-1)
+            if (value.CompareTo(min) == -1)
             {
                 return min;
             }
