@@ -327,7 +327,7 @@ namespace SysaDex
                 // guarantees at least six axes, so GetAxis1FromJointList can index back six
                 // places.
                 OLTPart firstAxis = GetAxis1FromJointList(jointList);
-                int yobi1 = (int)firstAxis.PartInfo.RobotNo;
+                int yobi1 = firstAxis.PartInfo.RobotNo;
 
                 if ( yobi1 == tpFileRobotNo )
                 {// 処理対象となるロボットの軸のみ調べる。
@@ -376,7 +376,7 @@ namespace SysaDex
             foreach (List<OLTPart> jointList in jointLists)
             {
                 OLTPart firstAxis = GetAxis1FromJointList(jointList);
-                if ((int)firstAxis.PartInfo.RobotNo != targetRobotNo)
+                if (firstAxis.PartInfo.RobotNo != targetRobotNo)
                 {
                     continue;
                 }
