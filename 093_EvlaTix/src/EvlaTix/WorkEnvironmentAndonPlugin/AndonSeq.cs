@@ -111,7 +111,7 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin
                 Form.Draw(false);
             });
             menu.Items.Add(ResStr(3), null, (s, e) => Program.Viewer.ShowEnOceanSensorData(Mcs.First(x => x.McId == info.McId), DateOnly));
-            menu.Closed += (s, e) => menu.BeginInvoke((Action)menu.Dispose);
+            menu.Closed += (s, e) => menu.BeginInvoke(menu.Dispose);
             menu.Show(Cursor.Position);
         }
 

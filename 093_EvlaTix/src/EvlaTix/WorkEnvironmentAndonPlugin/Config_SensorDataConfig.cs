@@ -28,7 +28,7 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin
             }
             // Fixing the dictionary here means later code can index any trend type without a
             // ContainsKey check.
-            this.Graph = ((IDictionary<WbgtTrendType, GraphItemConfig>)items).AsFixed();
+            this.Graph = items.AsFixed();
 
             // Clear runs after Graph is filled so the per-graph defaults reach every entry.
             this.Clear();

@@ -135,7 +135,7 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin.Forms {
 		}
 
 		private void refreshTimer_Tick(object sender, EventArgs e) {
-			Skin.ExceptionLog((System.Action)(() => {
+			Skin.ExceptionLog(() => {
 				// Refresh is skipped unless this form is an active child and no modal dialog is
 				// open.
 				if (!Program.Viewer.ActiveMdiChildren.Contains(this)) return;
@@ -143,7 +143,7 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin.Forms {
 				if (this.OwnedForms.Any(x => x.Modal) == true) return;
 
 				Draw();
-			}));
+			});
 		}
 
 		private void btnSelect_Click(object sender, EventArgs e) {
@@ -158,10 +158,10 @@ namespace EvlaTix.WorkEnvironmentAndonPlugin.Forms {
 			=> ViewerPlugin.ResStr.Get(nameof(AndonForm), no);
 
 		private void TrackBarInit() {
-			trackBar.ScaledMinimum = (double)this.Config.WbgtSizeRange.Min;
-			trackBar.ScaledMaximum = (double)this.Config.WbgtSizeRange.Max;
-			trackBar.ScaledSmallChange = (double)this.Config.WbgtSizeRange.Step.Value;
-			trackBar.ScaledLargeChange = (double)this.Config.WbgtSizeRange.Step.Value;
+			trackBar.ScaledMinimum = this.Config.WbgtSizeRange.Min;
+			trackBar.ScaledMaximum = this.Config.WbgtSizeRange.Max;
+			trackBar.ScaledSmallChange = this.Config.WbgtSizeRange.Step.Value;
+			trackBar.ScaledLargeChange = this.Config.WbgtSizeRange.Step.Value;
 			trackBar.Value = Config.MarkSize;
 		}
 
