@@ -24,7 +24,7 @@ namespace Ralvero.Common.Wpf
         {
             // The cast is needed because Dispatcher.Invoke(Delegate) returns object on .NET
             // Framework 4.0.
-            return dispatcher.Invoke(method);
+            return (TResult)dispatcher.Invoke(method);
         }
         public static TResult Invoke<TResult>(this Dispatcher dispatcher, DispatcherPriority priority, Func<TResult> method)
         {

@@ -92,7 +92,7 @@ namespace EvlaTix.AbnormalDetectionAiPlugin
             {
                 // A negative MaxWidth shows as a blank cell. The cast to object gives both
                 // branches of the conditional one type.
-                row.Cell(colMaxWidth).Value = tag.MaxWidth >= 0 ? tag.MaxWidth : "";
+                row.Cell(colMaxWidth).Value = tag.MaxWidth >= 0 ? (object)tag.MaxWidth : "";
             });
         }
 

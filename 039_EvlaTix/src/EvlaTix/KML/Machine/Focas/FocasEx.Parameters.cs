@@ -35,8 +35,7 @@ namespace EvlaTix.KML.Machine.Focas {
                     return false;
                 }
             } else {
-                // The simulated value is cast to int, so debug mode yields 0 to 999999 in the
-                // full int held by ldata.
+                // Debug mode yields 0 to 999999 in the full int held by ldata.
                 data.ldata = Utils.GetRandom(0, 999999);
             }
 
