@@ -110,9 +110,9 @@ internal static partial class NativeMethods
 
     /// <summary>
     /// Maps the range -2π to +2π onto 0 to 65535. For example, 0 gives 32767.5, which truncates to
-    /// 32767. The parameter is unsigned, so negative angles cannot be passed in.
+    /// 32767. The angle is in radians and may be fractional or negative.
     /// </summary>
-    public static ushort EncodeAngle(ushort angle)
+    public static ushort EncodeAngle(double angle)
     {
         return (ushort)(((angle + 2.0 * 3.14159265) / (4.0 * 3.14159265) * 65535.0));
     }
