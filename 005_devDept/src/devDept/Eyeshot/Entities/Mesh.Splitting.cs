@@ -1078,8 +1078,8 @@ namespace devDept.Eyeshot.Entities
             vertexCount = neighbouringVertices.Length;
             sides  = new short[PointArray.Length];
 
-            // The bounding box diagonal sets the tolerance for on-plane vertices, so the box must
-            // exist first.
+            // A millionth of the bounding box diagonal is the tolerance for on-plane vertices, so
+            // the box must exist first.
             if (this.BoxMin == null || this.BoxMax == null)
                 this.Regen(0.1);
             double diagonal = this.BoxSize.Diagonal;
@@ -1096,7 +1096,7 @@ namespace devDept.Eyeshot.Entities
 
                 // Vertices within tolerance count as on the plane (side 0). They are never split,
                 // but they make the result Success.
-                if (Utility.AreEqual(dist, 0, diagonal))
+                if (Utility.AreEqual(dist, 0, diagonal * 1e-6))
                 {
                     sides[i] = 0;
                     touching = true;
