@@ -379,9 +379,9 @@ namespace devDept.Eyeshot.Entities
         {
             for (int p = 0; p < f.Parametric.Length; p++)
             {
-                // Returning here ends the whole face, so any later parametric surfaces of the same
-                // face are not visited.
-                if (!f.Parametric[p].IsClosedU && !f.Parametric[p].IsClosedV)
+                // A face whose first surface is open is left as it is. Once the first surface has
+                // replaced the face, every later surface, open or not, gets its own face below.
+                if (p == 0 && !f.Parametric[p].IsClosedU && !f.Parametric[p].IsClosedV)
                     return true;
 
                 int v0IndexInEdge = -1;
@@ -523,7 +523,7 @@ namespace devDept.Eyeshot.Entities
                     }
 
                     // senza nessun edge lungo normalmente come il resto delle edge in loop
-                    if (v0IndexInEdge == -1)
+                    if (p == 0 && v0IndexInEdge == -1)
                         return true;
 
                     // Reversed loops are stored with their oriented edges in reverse order, so the
