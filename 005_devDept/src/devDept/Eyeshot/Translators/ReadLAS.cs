@@ -963,8 +963,8 @@ namespace devDept.Eyeshot.Translators
 
         private byte clamp(ushort value)
         {
-            var bytes = BitConverter.GetBytes(value); //little endian check, accessing index 0 this way do the same as shifting left by 8 times
-            if (bytes[0] == 0)
+            var bytes = BitConverter.GetBytes(value); //little endian: index 1 is the high byte; a value above 255 is 16-bit and scales to its high byte, a smaller one is already 8-bit
+            if (bytes[1] != 0)
             {
                 return bytes[1];
             }
