@@ -89,12 +89,12 @@ namespace devDept.Eyeshot.Translators
 		{
 			// Pointers are halved to index the entity list, so pointer 7 maps to entities[3].
 			PointEntity pointEntity = (PointEntity) entities[centerPointer / 2];
-			LineEntity axis1 = (LineEntity) entities[axisPointer / 2];
 
 			// Only the parametrised form (typeFlag 1) produces a surface; any other flag returns
 			// null to the caller.
 			if (typeFlag == 1)
 			{
+				LineEntity axis1 = (LineEntity) entities[axisPointer / 2];
 				LineEntity axis2 = (LineEntity) entities[refDirectionPointer / 2];
 				return new SphericalSurf(pointEntity.GetPoint(), axis1.direction, axis2.direction, radius, number);
 			}
