@@ -507,7 +507,7 @@ namespace devDept.Eyeshot
                 if (si.Item is Entity)
                     selectionInfoItem = ((Entity)si.Item).GetInnerSelectionInfo(si.Parents);
                 else if (si.Item is Label)
-                    selectionInfoItem = ((Entity)si.Item).GetInnerSelectionInfo(si.Parents);
+                    selectionInfoItem = ((Label)si.Item).GetInnerSelectionInfo(si.Parents);
                 else
                     throw new EyeshotException("Unknown selectable type.");
 
