@@ -149,9 +149,8 @@ namespace Ralvero.Common.IA
 					imgRet.Zero();
 				}
 
-				// Segment coordinates are stored as "i.X1" through "i.Y2" only when CanCreateImg
-				// is set. With it off, the detected lines are found but nothing about them reaches
-				// the result.
+				// Segment coordinates are stored as "i.X1" through "i.Y2" whether or not
+				// CanCreateImg is set; the segments are drawn only when it is.
 				for (int i = 0; i < lines.Total; i++)
 				{
 					CvLineSegmentPoint? element = lines.GetSeqElem<CvLineSegmentPoint>(i);
@@ -159,11 +158,11 @@ namespace Ralvero.Common.IA
 					if (config.CanCreateImg)
 					{
 						imgRet.Line(element.Value.P1, element.Value.P2, CvColor.White, config.LineWidth, config.LineType);
-						taskResult.Objects.Add(i + ".X1", element.Value.P1.X);
-						taskResult.Objects.Add(i + ".Y1", element.Value.P1.Y);
-						taskResult.Objects.Add(i + ".X2", element.Value.P2.X);
-						taskResult.Objects.Add(i + ".Y2", element.Value.P2.Y);
 					}
+					taskResult.Objects.Add(i + ".X1", element.Value.P1.X);
+					taskResult.Objects.Add(i + ".Y1", element.Value.P1.Y);
+					taskResult.Objects.Add(i + ".X2", element.Value.P2.X);
+					taskResult.Objects.Add(i + ".Y2", element.Value.P2.Y);
 				}
 
 				if (config.CanCreateImg)
