@@ -135,6 +135,11 @@ namespace Ralvero.Common.IA {
             IAFilesWriteTaskConfig config = configBase as IAFilesWriteTaskConfig;
             string folder = GetObject(config.Folder);
             string extension = GetObject(config.Extension);
+            // A relative or blank folder is resolved against the configuration's folder, as the
+            // file read and write tasks resolve their paths.
+            if(!Path.IsPathRooted(folder)) {
+                folder = Path.Combine(this.IAConfig.Folder, folder);
+            }
             // The folder is created once before the parallel writes; CreateDirectory does nothing
             // when it already exists.
             Directory.CreateDirectory(folder);
