@@ -118,6 +118,54 @@ namespace Ralvero.Common.IA.Tests
             Assert.Equal(0, seq.Result.GetObject<int>("Otsu.Count"));
         }
 
+        /// <summary>The segments found with the debug image left off, its default</summary>
+        [Fact]
+        public void HoughGivesTheSegmentsWithoutItsImage()
+        {
+            var config = new IAConfig();
+            config.Tasks.Add(new IAGrayTaskConfig { Key = "Gray", SrcImgKey = "Input" });
+            config.Tasks.Add(new IABinaryTaskConfig { Key = "Bin", SrcImgKey = "Gray", Threshold = new IAIntTag(128) });
+            config.Tasks.Add(new IAHoughTaskConfig { Key = "Hough", SrcImgKey = "Bin" });
+
+            var seq = new IASeq(config, Input());
+            seq.Action();
+
+            var hough = seq.Result["Hough"].Objects;
+            Assert.True(hough.ContainsKey("0.X1"));
+            // each segment runs inside the rectangle or the disc
+            for (var i = 0; hough.ContainsKey(i + ".X1"); i++)
+                foreach (var end in new[] { "1", "2" })
+                    Assert.Contains(new[] { new Rectangle(20, 30, 40, 20), new Rectangle(120, 35, 31, 31) },
+                        r => r.Contains((int)hough[i + ".X" + end], (int)hough[i + ".Y" + end]));
+        }
+
+        /// <summary>The images saved with the folder left blank, as a new task has it: beside the settings file</summary>
+        [Fact]
+        public void FilesWriteWithABlankFolderSavesBesideTheSettings()
+        {
+            var dir = Path.Combine(Path.GetTempPath(), "ia-files-" + Guid.NewGuid().ToString("N"));
+            Directory.CreateDirectory(dir);
+            var db = Path.Combine(dir, "seq.db");
+            try
+            {
+                var written = new IAConfig();
+                written.Tasks.Add(new IAGrayTaskConfig { Key = "Gray", SrcImgKey = "Input" });
+                var files = new IAFilesWriteTaskConfig { Key = "Files", Extension = new IAStringTag("png") };
+                files.Item0.Key = "Gray";
+                written.Tasks.Add(files);
+                Assert.True(written.Write(db));
+                var config = new IAConfig();
+                Assert.True(config.Read(db));
+
+                var seq = new IASeq(config, Input());
+                seq.Action();
+
+                using (var saved = new Bitmap(Path.Combine(dir, "Gray.png")))
+                    Assert.Equal(new Size(200, 100), saved.Size);
+            }
+            finally { Directory.Delete(dir, true); }
+        }
+
         [Fact]
         public void TaskFedNoImageGivesItsError()
         {
