@@ -196,11 +196,12 @@ namespace Ralvero.Common.IA
       // gives 1.
       IplConvKernel kernel=Cv.CreateStructuringElementEx(elementCols,elementRows,(elementCols-1)/2,(elementRows-1)/2,elementShape);
       IplImage dstImg=Cv.CreateImage(srcImg.Size,srcImg.Depth,srcImg.ElemChannels);
-      // The source is also passed as the temp buffer, so the caller should expect srcImg to be
-      // usable as scratch space by MorphologyEx.
+      // MorphologyEx gets its own temp buffer (the gradient erodes into it), so srcImg, which may
+      // be another task's result, is left as it was.
+      IplImage tempImg=Cv.CreateImage(srcImg.Size,srcImg.Depth,srcImg.ElemChannels);
       try
       {
-        Cv.MorphologyEx(srcImg,dstImg,srcImg,kernel,operation,iteration);
+        Cv.MorphologyEx(srcImg,dstImg,tempImg,kernel,operation,iteration);
       }catch
       {
         dstImg.Dispose();
@@ -208,6 +209,7 @@ namespace Ralvero.Common.IA
       }finally
       {
         kernel.Dispose();
+        tempImg.Dispose();
       }
       return dstImg;
     }
