@@ -118,9 +118,9 @@ namespace Ralvero.Common.IA {
     static IAOcrResult Detect( SoftwareBitmap bmp, bool japaneseSupport ) {
       async Task<IAOcrResult> impl() {
         // Only two languages are chosen from; TryCreateFromLanguage returns null when the language
-        // is not installed on the machine.
+        // is not installed on the machine, and the task then fails naming that language.
         var pass = japaneseSupport ? "ja" : "en-US";
-        var ocr = OcrEngine.TryCreateFromLanguage( new Language( pass ) );   //OCRエンジン、インスタンス作成
+        var ocr = OcrEngine.TryCreateFromLanguage( new Language( pass ) ) ?? throw Exceptions.NotSupported( pass );   //OCRエンジン、インスタンス作成
         var result = await ocr.RecognizeAsync( bmp );         //OCR実行
         var ret = new IAOcrResult();
         ret.Text = result.Text;
