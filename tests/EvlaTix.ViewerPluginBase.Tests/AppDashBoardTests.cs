@@ -107,6 +107,23 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Cancelling_the_managers_delete_keeps_the_dashboard_and_its_favorite()
+        {
+            var dashboard = AddDashboard("Line 1", new Rectangle(0, 0, 2, 2), "http://127.0.0.1:1/");
+            var list = new AppListForm(new DashboardMngSeq());
+            opened.Add(list);
+            list.Show();
+            var tile = Find<DashboardAppCtrl>(list).Single();
+            typeof(DashboardAppCtrl).GetMethod("picIcon_Click", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(tile, new object[] { tile, EventArgs.Empty });
+
+            Play(() => Named<Button>(list, "btnDelete").PerformClick(),
+                (IsMessage, box => Find<Button>(box).First(x => x.Text == "Cancel").PerformClick()));
+
+            Assert.Equal(new[] { "Line 1" }, refreshedMenu.Select(x => x.Text));
+            Viewer.Verify(x => x.IMainForm.RemoveFavoriteApp(dashboard.DashboardId), Times.Never());
+        }
+
+        [Fact]
         public void A_share_file_reads_back_the_dashboard_and_one_already_registered_is_refused_with_its_message()
         {
             var dashboard = AddDashboard("Line 1", new Rectangle(4, 4, 2, 2), "http://127.0.0.1:1/");

@@ -263,10 +263,10 @@ public class DashboardMngSeq
         {
             this.Config.DeleteDashboardAppConfig(appConfig);
             Toast.Show(ResStr(6));
-        }
 
-        // お気に入りに登録されていたら削除する。
-        Program.Viewer.IMainForm.RemoveFavoriteApp(appConfig.DashboardId);
+            // お気に入りに登録されていたら削除する。
+            Program.Viewer.IMainForm.RemoveFavoriteApp(appConfig.DashboardId);
+        }
 
         this.OnChanged();
     }
