@@ -347,5 +347,29 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.True(open);
             Assert.Single(Service.SearchMcAccident2Infos(new GalleVio.ServiceArgses.SearchMcAccident2InfoArgs { McIds = { "mc-002" } }));
         }
+
+        [Fact]
+        public void Editing_a_rejected_breakdown_refuses_the_administrator_password_typed_in_other_letter_case()
+        {
+            string refused = null;
+            var readOnly = false;
+            Play(OpenByMenu(),
+                (Is<McAccident2MainForm>(), f => ClickInList(f, "btnEdit", "acc-002")),
+                (Is<McAccident2EditForm>(), f => Click(f, "btnRejected")),
+                (IsMessage, Confirm),
+                (f => f is McAccident2MainForm && Rows(f).Single(x => x.Info.Id == "acc-002").State != "Requested", f => ClickInList(f, "btnEdit", "acc-002")),
+                (Is<McAccident2EditForm>(), f => Click(f, "btnEdit")),
+                (f => f.GetType().Name == "InputBoxForm", f =>
+                {
+                    Find<TextBox>(f).First().Text = "admin_password_placeholder";
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }),
+                (IsMessage, f => { refused = MessageOf(f); Confirm(f); }),
+                (Is<McAccident2EditForm>(), f => { readOnly = Named<Panel>(f, "pnlReadOnlyBtns").Visible; f.Close(); }),
+                (Is<McAccident2MainForm>(), f => f.Close()));
+
+            Assert.Contains("The password is wrong.", refused);
+            Assert.True(readOnly);
+        }
     }
 }

@@ -206,8 +206,8 @@ namespace EvlaTix.McAccidentStatusPlugin
             {
                 return false;
             }
-            // Both sides are upper-cased, so the comparison ignores letter case.
-            if (text.ToUpper() == "ADMIN_PASSWORD_PLACEHOLDER".ToUpper())
+            // The password is compared as typed, letter case included.
+            if (text == "ADMIN_PASSWORD_PLACEHOLDER")
             {
                 return true;
             }
