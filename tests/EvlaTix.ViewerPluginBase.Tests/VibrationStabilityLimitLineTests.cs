@@ -211,5 +211,37 @@ namespace EvlaTix.ViewerPluginBase.Tests
             // Saved on the server: the stand-in's measurement and this one, of T1
             Assert.Equal(new[] { "T1", "T1" }, Service.SearchVibrationAnalysisData(ViewerPlugin.Config.SearchCondition).Select(x => x.ToolNo));
         }
+
+        [Fact]
+        public void Without_VtLogger_the_sensors_pages_Next_says_the_logger_is_not_connected_and_the_page_stays()
+        {
+            // A viewer folder without VtLogger\VtLogger.exe
+            Viewer.Setup(x => x.ExePath).Returns(DataDir);
+            ViewerPlugin.Config.SearchCondition.SelectedMcIdList = new List<string> { "mc-001" };
+            Viewer.Setup(x => x.AddChildForm(It.IsAny<Form>())).Callback<Form>(f => { f.ShowDialog(); f.Dispose(); });
+            string message = null;
+            var stays = false;
+            Play(OpenByMenu(), (Is<DataListForm>(), f => Click(f, "btnNewMeas")),
+                (OnPage<ToolSelectPage>(), f => Click(f, "btnSelectMc")),
+                (Is<KMLib.Forms.McSelectForm>(), f =>
+                {
+                    ((KMLib.Forms.McSelectForm)f).View.SetSelectedValues(MainSeq.GetMachineInfos().Where(x => x.McId == "mc-001"));
+                    Find<Button>(f).First(x => x.Text == "OK").PerformClick();
+                }),
+                (OnPage<ToolSelectPage>(p => Named<DataGridView>(p, "dgvTool").Rows.Count == 3), f =>
+                {
+                    Named<DataGridView>(f, "dgvTool").Rows[0].Selected = true;
+                    Click(f, "btnNext");
+                }),
+                (OnPage<DeviceSettingPage>(), f =>
+                {
+                    try { Click(f, "btnNext"); }
+                    catch (Exception ex) { message = ex.Message; }
+                    stays = OnPage<DeviceSettingPage>()(f);
+                    f.Close();
+                }));
+            Assert.Equal("The vibration logger is not connected.", message);
+            Assert.True(stays);
+        }
     }
 }

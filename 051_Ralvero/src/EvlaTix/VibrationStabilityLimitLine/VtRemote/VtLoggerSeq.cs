@@ -46,11 +46,18 @@ namespace EvlaTix.VibrationStabilityLimitLine.VtRemote
             //接続確認 接続完了するまでループで待つ
             Skin.Log(this.Method(nameof(Connect)), "ConnectedCheck", () =>
             {
-                // Blocks the caller, checking every 1 ms with no time limit, until the client
-                // connects.
-                while (RemoteServer.IsConnected.Not())
+                // Blocks the caller, checking every 1 ms, until the client connects or 10 s pass.
+                var stw = System.Diagnostics.Stopwatch.StartNew();
+                while (RemoteServer.IsConnected.Not() && stw.Elapsed < 10.Sec())
                     1.MSec().Sleep();
             });
+            // A client that never connected (no VtLogger.exe, or it did not start) fails the
+            // connect, and the server is dropped so that a later Connect starts again.
+            if (RemoteServer.IsConnected.Not())
+            {
+                Disconnect();
+                Program.ThrowException(ResStr(1));
+            }
         }
 
         /// <summary>
