@@ -52,9 +52,10 @@ namespace EvlaTix.VibrationStabilityLimitLine.VtRemote
                     1.MSec().Sleep();
             });
             // A client that never connected (no VtLogger.exe, or it did not start) fails the
-            // connect, and the server is dropped so that a later Connect starts again.
+            // connect, and the server is released and dropped so that a later Connect starts again.
             if (RemoteServer.IsConnected.Not())
             {
+                System.Runtime.Remoting.RemotingServices.Disconnect(RemoteServer);
                 Disconnect();
                 Program.ThrowException(ResStr(1));
             }
