@@ -2,8 +2,8 @@
 // which Mono cannot create. Compiled into LoggerAdminFuncs (part 067), since the embedded
 // NetFwTypeLib interfaces it implements cannot cross an assembly boundary.
 // The policy keeps its rules, one tab-separated line each, in firewall-rules.tsv in the stand-in
-// folder (StandInFolder.cs): Name, Direction, Action, Protocol, LocalPorts, RemoteAddresses,
-// ApplicationName, Enabled. Adding a rule appends it, as the firewall adds one more rule of the
+// folder (StandInFolder.cs): Name, Direction, Action, Protocol, LocalPorts, RemotePorts,
+// RemoteAddresses, ApplicationName, Enabled. Adding a rule appends it, as the firewall adds one more rule of the
 // same name.
 using System;
 using System.Collections;
@@ -30,6 +30,7 @@ namespace WindowsComStandIns {
         public string ApplicationName { get; set; }
         public int Protocol { get; set; }
         public string LocalPorts { get; set; }
+        public string RemotePorts { get; set; }
         public string RemoteAddresses { get; set; }
         public NET_FW_RULE_DIRECTION_ Direction { get; set; }
         public bool Enabled { get; set; }
@@ -46,7 +47,7 @@ namespace WindowsComStandIns {
 
         public void Add(INetFwRule rule) =>
             File.AppendAllLines(FilePath, new[] { string.Join("\t", rule.Name, rule.Direction, rule.Action, rule.Protocol,
-                rule.LocalPorts, rule.RemoteAddresses, rule.ApplicationName, rule.Enabled) });
+                rule.LocalPorts, rule.RemotePorts, rule.RemoteAddresses, rule.ApplicationName, rule.Enabled) });
 
         public IEnumerator GetEnumerator() =>
             (File.Exists(FilePath) ? File.ReadAllLines(FilePath) : new string[0]).Select(line => line.Split('\t')).Select(x => new FirewallRuleStandIn {
@@ -55,9 +56,10 @@ namespace WindowsComStandIns {
                 Action = (NET_FW_ACTION_)Enum.Parse(typeof(NET_FW_ACTION_), x[2]),
                 Protocol = int.Parse(x[3]),
                 LocalPorts = x[4],
-                RemoteAddresses = x[5],
-                ApplicationName = x[6],
-                Enabled = bool.Parse(x[7]),
+                RemotePorts = x[5],
+                RemoteAddresses = x[6],
+                ApplicationName = x[7],
+                Enabled = bool.Parse(x[8]),
             }).GetEnumerator();
     }
 }

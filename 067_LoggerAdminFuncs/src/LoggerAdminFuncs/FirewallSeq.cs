@@ -99,7 +99,7 @@ namespace LoggerAdminFuncs
             rule.Direction = NET_FW_RULE_DIRECTION_.NET_FW_RULE_DIR_OUT;
             rule.ApplicationName = exePath;
             rule.Protocol = isTcp ? 6 : 17;
-            rule.LocalPorts = "80,443,20-21"; //HTTP:80 / HTTPS:443 / FTP:20-21
+            rule.RemotePorts = "80,443,20-21"; //HTTP:80 / HTTPS:443 / FTP:20-21
             rule.Name = $"KOM-MICS {(isLogger ? "Logger" : "Viewer")} HTTPS,HTTP,FTP (" + (isTcp ? "TCP" : "UDP") + ")";
             policy.Rules.Add(rule);
         }

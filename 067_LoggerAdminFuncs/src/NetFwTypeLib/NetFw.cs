@@ -131,6 +131,20 @@ namespace NetFwTypeLib
         }
 
         /// <summary>
+        /// RemotePorts
+        /// </summary>
+        [DispId(7)]
+        new string RemotePorts
+        {
+            [MethodImpl(MethodImplOptions.InternalCall), DispId(7)]
+            [return: MarshalAs(UnmanagedType.BStr)]
+            get;
+            [MethodImpl(MethodImplOptions.InternalCall), DispId(7)]
+            [param: In, MarshalAs(UnmanagedType.BStr)]
+            set;
+        }
+
+        /// <summary>
         /// RemoteAddresses
         /// </summary>
         [DispId(9)]
@@ -216,6 +230,9 @@ namespace NetFwTypeLib
 
         [DispId(6)]
         string LocalPorts { [MethodImpl(MethodImplOptions.InternalCall), DispId(6)] [return: MarshalAs(UnmanagedType.BStr)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(6)] [param: In, MarshalAs(UnmanagedType.BStr)] set; }
+
+        [DispId(7)]
+        string RemotePorts { [MethodImpl(MethodImplOptions.InternalCall), DispId(7)] [return: MarshalAs(UnmanagedType.BStr)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(7)] [param: In, MarshalAs(UnmanagedType.BStr)] set; }
 
         [DispId(9)]
         string RemoteAddresses { [MethodImpl(MethodImplOptions.InternalCall), DispId(9)] [return: MarshalAs(UnmanagedType.BStr)] get; [MethodImpl(MethodImplOptions.InternalCall), DispId(9)] [param: In, MarshalAs(UnmanagedType.BStr)] set; }
