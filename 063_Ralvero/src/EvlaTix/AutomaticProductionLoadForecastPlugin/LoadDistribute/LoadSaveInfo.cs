@@ -40,13 +40,13 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin.LoadDistribute
         public bool EqualsInfo(ILoadDistributeConfig info, List<ScheduleEditedData> editedData)
         {
             // Compares edits as an unordered set: equal counts, and each own edit matches some
-            // edit in the other list.
+            // edit in the other list, in its cell and its Count.
             if(this.EqualsLoadConfig(info).Not())  return false;
             
             if(EditList.Count != editedData.Count) return false;
 
             // Duplicates are not counted, so lists such as [A, A, B] and [A, B, B] compare equal.
-            if(EditList.All(x => editedData.Any(x.EqualsEditedInfo)).Not()) return false;
+            if(EditList.All(x => editedData.Any(y => x.EqualsEditedInfo(y) && x.Count == y.Count)).Not()) return false;
 
             return true;
         }
