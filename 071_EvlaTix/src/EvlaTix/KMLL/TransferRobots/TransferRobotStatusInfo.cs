@@ -458,6 +458,7 @@ namespace EvlaTix.KMLL.TransferRobots
                 // The explicit case and the default return the same value. A zero code and an
                 // unknown code cannot be told apart from the result alone.
                 case 0: return RobotMissionExecStatus.Invalid;
+                case 1: return RobotMissionExecStatus.Accepting;
                 case 2: return RobotMissionExecStatus.MissionQueAndNotStart;
                 case 3: return RobotMissionExecStatus.Executing;
                 case 4: return RobotMissionExecStatus.PauseExec;

@@ -38,8 +38,8 @@ namespace EvlaTix.KMLL.TransferRobots
     /// <summary>The types of the robot's data items (ProcessDataList's second column)</summary>
     public enum TransferDataType { Unknown, Byte, Int16, Int32, UInt16, UInt32, Signed }
 
-    /// <summary>The state of the robot's mission (the controller's values 0, 2…6)</summary>
-    public enum RobotMissionExecStatus { Invalid, MissionQueAndNotStart, Executing, PauseExec, EndExec, Canceling }
+    /// <summary>The state of the robot's mission (the controller's values 0…6)</summary>
+    public enum RobotMissionExecStatus { Invalid, Accepting, MissionQueAndNotStart, Executing, PauseExec, EndExec, Canceling }
 
     /// <summary>What the robot does at a station</summary>
     public enum StationActionType { None, Wait, ExecPrg, Charge }
