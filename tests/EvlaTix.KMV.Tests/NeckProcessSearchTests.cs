@@ -52,5 +52,31 @@ namespace EvlaTix.KMV.Tests
             Assert.Equal(-30d, ((Error)graph.Series[1]).ErrorValues[1]);
             form.Close();
         }
+
+        [Fact]
+        public void A_double_click_on_a_row_of_a_machine_outside_the_machine_list_opens_nothing()
+        {
+            Fx.Start();
+            HistoryDataSearchTests.ShowMainForm();
+            // P-30 is made on mc-003 alone, a welder, which the form's machine list (machine tools) leaves out
+            Program.MenuNeckProcessConfig.TargetPartsNo = "P-30";
+            Program.MenuNeckProcessConfig.BeginDate = new DateTime(2026, 11, 1);
+            Program.MenuNeckProcessConfig.EndDate = new DateTime(2026, 12, 31);
+            new MenuForm().GetMenuItems().Single(x => x.MenuId == NeckProcessSearchForm.GetMenuId()).Action();
+            var form = Application.OpenForms.OfType<NeckProcessSearchForm>().Last();
+            var graph = Find<Ralvero.Common.UI.TChartEx>(form, "graph");
+            Pump(() => graph.Series.Count > 0 && form.Enabled);
+            var grid = Find<DataGridView>(form, "dgvCuttingCondition");
+            Assert.False(Find<CheckBox>(form, "chkNcSearch").Checked);
+            Find<Button>(form, "btnRefleshGraph").PerformClick();
+            Pump(() => grid.DataSource is List<ProcessEnd> rows && rows.Count > 0);
+            Assert.Equal("mc-003", ((List<ProcessEnd>)grid.DataSource).Single().McId);
+
+            typeof(DataGridView).GetMethod("OnCellMouseDoubleClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)
+                .Invoke(grid, new object[] { new DataGridViewCellMouseEventArgs(0, 0, 0, 0, new MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)) });
+
+            Assert.Empty(Application.OpenForms.OfType<CutResultForm>());
+            form.Close();
+        }
     }
 }

@@ -462,8 +462,12 @@ namespace EvlaTix.KMV.Forms
 			}
 			DateTime startDate = processEnd.StartDate;
 			string mcId = processEnd.McId;
-			// The record's machine must be in _dbMcList, or First throws.
-			KMLib.MachineInfo machineInfo = this._dbMcList.Value.First((KMLib.MachineInfo x) => x.McId == mcId);
+			// A record whose machine is not in _dbMcList (possible with the machine filter off) opens nothing.
+			KMLib.MachineInfo machineInfo = this._dbMcList.Value.FirstOrDefault((KMLib.MachineInfo x) => x.McId == mcId);
+			if (machineInfo == null)
+			{
+				return;
+			}
 			LoadResult loadResult = new LoadResult();
 			loadResult.Config.CopyFrom(Program.Config.LoadResultConfig);
 			loadResult.Config.TargetMc.CopyFrom(machineInfo);
