@@ -301,6 +301,25 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void A_quick_second_click_on_refresh_starts_nothing_while_the_first_runs()
+        {
+            string message = null;
+            Play(OpenByHook(), (IsPlanForm, Safe(f =>
+            {
+                Click(f, "btnRefresh");
+                Click(f, "btnRefresh");
+                WaitFor(() => Plans(f).Valid && !Busy(f) && Named<Button>(f, "btnSave").Enabled);
+                // the second click comes while the first one's run is on: it may neither meet the busy error nor start a
+                // second run beside the first (which finds the machine's plans locked by the first one's session)
+                message = Application.OpenForms.Cast<Form>().Where(IsMessage).Select(MessageOf).FirstOrDefault();
+                f.Close();
+            })));
+            Assert.Null(Failure);
+
+            Assert.Null(message);
+        }
+
+        [Fact]
         public void Refresh_without_a_machine_says_to_select_one()
         {
             string message = null;

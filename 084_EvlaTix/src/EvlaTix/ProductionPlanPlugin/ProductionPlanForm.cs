@@ -227,14 +227,14 @@ namespace EvlaTix.ProductionPlanPlugin
             // a time.
             if (IsBusy)
                 Program.ThrowException(Exceptions.Busy(), "");
+            // IsBusy is set here, before the task starts, so that no second click starts another
+            // run; drawing with it set disables the child controls for the run. The finally block
+            // clears it and redraws even if act throws, so the screen is not left locked.
+            IsBusy = true;
             Skin.Async(() => Skin.ExceptionMsg(() =>
             {
                 try
                 {
-                    // Setting IsBusy and drawing before act disables the child controls for the
-                    // run. The finally block clears it and redraws even if act throws, so the
-                    // screen is not left locked.
-                    IsBusy = true;
                     Draw();
                     act();
                 }
