@@ -657,7 +657,7 @@ Friend Class CAlign
 
         With frmAlign2.Instance
 
-            If .bSetMatrix(0) = False Or .bSetMatrix(1) = False Or .bSetMatrix(2) = False Then
+            If .bSetMatrix(0) = False Or .bSetMatrix(1) = False Or .bSetMatrix(2) = False Or .bSetMatrix(3) = False Then
                 frmMsgBox.Instance.Disp(My.Resources.str9406, MsgBoxStyle.Critical, "")
                 Exit Function
             End If
