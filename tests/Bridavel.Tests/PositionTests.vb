@@ -333,6 +333,57 @@ Public Class PositionTests
         Assert.Equal({0, -1000, 0, -9000, 0, 0}, got)
     End Sub
     <Fact>
+    Public Sub AFourPointAlignmentWithoutItsFourthMarkIsRefused()
+        ' A shift file saved with three marks taken and the four-point tab chosen: the fourth
+        ' source mark was never taken, its boxes stay 0; the four targets are 50 mm along X.
+        Dim shift As String = Path.Combine(View, "Three.SHFT")
+        Directory.CreateDirectory(View)
+        File.WriteAllLines(shift, {"100,100,0", "200,100,0", "100,100,100", "0,0,0", "150,100,0", "250,100,0", "150,100,100", "150,200,0", "0,0,0"}.
+                           Concat(Enumerable.Repeat("1,0,0,0,0,1,0,0,0,0,1,0,0,0,0,1", 4)).Concat({"1", "1", "1", "0", "4"}))
+        Dim desktop As String = Environment.GetEnvironmentVariable("XDG_DESKTOP_DIR")
+        ' Mono's file dialog takes a typed path only when it starts at a folder that is there.
+        Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", View)
+        Dim err As Exception = Nothing
+        Try
+            err = Assert.Throws(Of Exception)(Sub() InView(Function()
+                                                                Dim make As frmMake = frmMake.Instance
+                                                                make.dg.Rows(0).Selected = True
+                                                                make.mnAlign.PerformClick()
+                                                                make._mnSubAlign_1.PerformClick()   ' 位置合わせ
+                                                                Dim align As frmAlign2 = frmAlign2.Instance
+                                                                Application.DoEvents()
+                                                                ' The file dialog: the file's path typed as its name, then «Open».
+                                                                Dim dialog As New System.Windows.Forms.Timer With {.Interval = 300}
+                                                                AddHandler dialog.Tick, Sub()
+                                                                                            For Each f As Form In Application.OpenForms
+                                                                                                If f.GetType().Name <> "DialogForm" Then Continue For
+                                                                                                dialog.Stop()
+                                                                                                Dim all As New List(Of Control) From {f}
+                                                                                                For k As Integer = 0 To Integer.MaxValue
+                                                                                                    If k >= all.Count Then Exit For
+                                                                                                    all.AddRange(all(k).Controls.Cast(Of Control)())
+                                                                                                Next
+                                                                                                all.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = shift
+                                                                                                all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+                                                                                                Exit For
+                                                                                            Next
+                                                                                        End Sub
+                                                                dialog.Start()
+                                                                align._mnSubFile_1.PerformClick()   ' 読み込み
+                                                                dialog.Stop()
+                                                                Assert.Equal(3, align.tabAlign.SelectedIndex)
+                                                                Assert.True(align._cmdAlign_2.Enabled)
+                                                                align._cmdAlign_2.PerformClick()    ' 更新
+                                                                align.Close()
+                                                                Return True
+                                                            End Function))
+        Finally
+            Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", desktop)
+        End Try
+        ' The missing mark is told, and no residuals of a fit with it are asked about.
+        Assert.Contains(Global.Bridavel.My.Resources.str9406, err.InnerException.Message)
+    End Sub
+    <Fact>
     Public Sub TheSerialPositionStreamMovesTheRobotInTheViewUntilItIsStopped()
         Dim exe As String = Path.Combine(ControllerTests.RepoRoot(), "bin", "BridavelControllerSim", "BridavelControllerSim.exe")
         Dim mono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing
