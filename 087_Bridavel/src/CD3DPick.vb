@@ -101,12 +101,11 @@ Friend Class CD3DPick
     Public Sub Destroy()
         Dim i As Integer
 
-        ' Destroy is called on every stored mesh and frame across the whole array length, not only
-        ' the first m_count slots. Stored references are not just dropped.
+        ' Every stored mesh and frame reference is dropped across the whole array length, not only
+        ' the first m_count slots. They belong to the scene, so they are not destroyed here.
         If Not m_mesh Is Nothing Then
             For i = 0 To m_mesh.GetLength(0) - 1
                 If Not m_mesh(i) Is Nothing Then
-                    m_mesh(i).Destroy()
                     m_mesh(i) = Nothing
                 End If
             Next i
@@ -115,7 +114,6 @@ Friend Class CD3DPick
         If Not m_frame Is Nothing Then
             For i = 0 To m_frame.GetLength(0) - 1
                 If Not m_frame(i) Is Nothing Then
-                    m_frame(i).Destroy()
                     m_frame(i) = Nothing
                 End If
             Next i
