@@ -1509,7 +1509,7 @@ setWelAttr_Err:
             ' Item(0) is used every time because AddPath moves the first stored pass out of the
             ' entry, which brings the next one to the front.
             DelPathNode = nodes.item(lDelNo).childNodes.Item(0)
-            If lJobIndexNo = -1 Then lJobIndexNo = CInt(nodes.item(lDelNo).attributes.getNamedItem(mc_AtDelJob).text)
+            If lJobIndexNo = -1 Then lJobIndexNo = Me.GetJobIndexByNumber(CInt(nodes.item(lDelNo).attributes.getNamedItem(mc_AtDelJob).text))
             If lStepNo = 0 Then lStepNo = CInt(nodes.item(lDelNo).attributes.getNamedItem(mc_AtDelStep).text)
 
             ' The stored indices ascend and are pre-deletion positions, so reinserting the lowest
