@@ -1510,7 +1510,7 @@ setWelAttr_Err:
             ' entry, which brings the next one to the front.
             DelPathNode = nodes.item(lDelNo).childNodes.Item(0)
             If lJobIndexNo = -1 Then lJobIndexNo = Me.GetJobIndexByNumber(CInt(nodes.item(lDelNo).attributes.getNamedItem(mc_AtDelJob).text))
-            If lStepNo = 0 Then lStepNo = CInt(nodes.item(lDelNo).attributes.getNamedItem(mc_AtDelStep).text)
+            If lStepNo = -1 Then lStepNo = CInt(nodes.item(lDelNo).attributes.getNamedItem(mc_AtDelStep).text)
 
             ' The stored indices ascend and are pre-deletion positions, so reinserting the lowest
             ' first puts each pass back where it was. Example: passes 1 and 3 restored in that
