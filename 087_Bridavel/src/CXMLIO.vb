@@ -1706,11 +1706,12 @@ AddJob_err:
         ' Restoring in ascending index order with lDirection 0 puts each job back at its old
         ' index, because every lower one is already back in place.
         For lCount = 0 To DelJobNum - 1
-            aNode = DelJobtmp.item(lCount).childNodes.Item(0)
-            DelJobArray(lCount) = CInt(DelJobtmp.item(lCount).attributes.getNamedItem(mc_AtDelJob).text)
+            ' The list is live: each removal below brings the next entry to item 0.
+            aNode = DelJobtmp.item(0).childNodes.Item(0)
+            DelJobArray(lCount) = CInt(DelJobtmp.item(0).attributes.getNamedItem(mc_AtDelJob).text)
             'Restore at the original position
             Call AddJob(DelJobArray(lCount), 0, aNode)
-            m_domDel.documentElement.removeChild(DelJobtmp.item(lCount))
+            m_domDel.documentElement.removeChild(DelJobtmp.item(0))
         Next
 
         Return DelJobArray

@@ -162,4 +162,22 @@ Public Class StepEditingTests
         Assert.Equal("5", xml.GetTypeAttribute(0, 2, "IO", "Number"))
         Assert.Equal("OFF", xml.GetTypeAttribute(0, 2, "IO", "OnOff"))
     End Sub
+
+    <Fact>
+    Public Sub DeletedPassesAndJobsOfAJobAreRestoredByUndo()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "bridavel-undo.xml")
+        IO.File.WriteAllText(file, "<?xml version=""1.0""?><Root><Job JobName=""A"" JobNumber=""5""><Step><StdPass/></Step></Job>" &
+                             "<Job JobName=""B"" JobNumber=""9""><Step><StdPass/><StdPass/></Step></Job><Job JobName=""C"" JobNumber=""12""/></Root>")
+        Dim xml As New CXMLIO
+        Assert.Equal(0, CInt(xml.LoadXML(file)))
+        ' A pass of job 9 deleted, then put back by the undo with its default arguments.
+        xml.DeletePath(1, 0, {1}, 1)
+        Assert.Equal(1, xml.GetWeldPathCount(1, 0))
+        Assert.Equal({1}, xml.DeletePathCancel())
+        Assert.Equal(2, xml.GetWeldPathCount(1, 0))
+        ' Jobs 5 and 12 deleted together, then both put back in their places.
+        xml.DeleteJob({0, 2})
+        Assert.Equal({0, 2}, xml.DeleteJobCancel())
+        Assert.Equal({5, 9, 12}, {xml.GetJobNumberByIndex(0), xml.GetJobNumberByIndex(1), xml.GetJobNumberByIndex(2)})
+    End Sub
 End Class
