@@ -64,7 +64,7 @@ Friend Class frmCapture
     ''' This sign is multiplied into the speed in LoadData: -1 makes m_Clock decrease, 1 makes it
     ''' increase, and 0 stops playback on the next tick.
     ''' </summary>
-    Private m_PlayMode As Short                   '再生モード(-1:順再生,1:逆再生,0:停止)
+    Private m_PlayMode As Short                   '再生モード(1:順再生,-1:逆再生,0:停止)
     Private m_bFileExist As Boolean                '記録ファイルの有効性
     Private m_FilePath As String                   'ファイル名(パス付き）
     Private m_FileNo As Short                      'ファイル番号
@@ -782,7 +782,7 @@ Friend Class frmCapture
                 End If
             End If
             m_bPlay = True
-            m_PlayMode = -1
+            m_PlayMode = 1
             chkBtn.Item(3).Enabled = True
             chkBtn.Item(0).Enabled = False
             chkBtn.Item(1).Enabled = False
@@ -798,7 +798,7 @@ Friend Class frmCapture
                 End If
             End If
             m_bPlay = True
-            m_PlayMode = 1
+            m_PlayMode = -1
             chkBtn.Item(3).Enabled = True
             chkBtn.Item(0).Enabled = False
             chkBtn.Item(1).Enabled = True

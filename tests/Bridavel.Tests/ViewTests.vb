@@ -191,6 +191,51 @@ Public Class ViewTests
     End Sub
 
     <Fact>
+    Public Sub TheCapturesForwardButtonPlaysFromTheStartToTheEnd()
+        Dim ticks As Integer
+        Dim highest As Single = -1
+        WithView(Function()
+                     If Not frmCapture.Instance.Visible Then frmView.Instance._mnSubDisp_2.PerformClick()
+                     Return frmCapture.Instance.Visible
+                 End Function,
+                 Function()
+                     If Not g_DispCtrl.m_Capture Then Return False
+                     ' Recorded: the robot at 10, then at 20.
+                     g_CommRobot = 0
+                     g_RobotPosition(0, 0) = 10
+                     frmCapture.Instance.chkBtn(0).CheckState = CheckState.Checked
+                     Return frmCapture.Instance.Rec
+                 End Function,
+                 Function()
+                     ticks += 1
+                     If ticks < 3 Then Return False
+                     g_RobotPosition(0, 0) = 20
+                     Return True
+                 End Function,
+                 Function()
+                     ticks += 1
+                     If ticks < 7 Then Return False
+                     ' Stop, then the reverse button takes the recording back to its start.
+                     frmCapture.Instance.chkBtn(3).CheckState = CheckState.Checked
+                     frmCapture.Instance.chkBtn(2).CheckState = CheckState.Checked
+                     Return True
+                 End Function,
+                 Function()
+                     If frmCapture.Instance.Play Then Return False
+                     ' From the start, the forward button plays towards the robot's last position.
+                     g_RobotPosition(0, 0) = 0
+                     frmCapture.Instance.chkBtn(1).CheckState = CheckState.Checked
+                     Return True
+                 End Function,
+                 Function()
+                     highest = Math.Max(highest, g_RobotPosition(0, 0))
+                     If frmCapture.Instance.Play Then Return False
+                     Return True
+                 End Function)
+        Assert.True(Math.Abs(highest - 20) < 0.01, "forward play reaches the recording's end (" & highest & ")")
+    End Sub
+
+    <Fact>
     Public Sub AJobsSelectedTeachPointTakesTheUnselectedColourWhenAnotherJobIsSelected()
         Dim shown, unselected As Microsoft.DirectX.Direct3D.ColorValue
         WithView(Function()
