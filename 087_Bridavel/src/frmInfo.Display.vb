@@ -209,14 +209,15 @@ Partial Friend Class frmInfo
 		
 	End Sub
 	''' <summary>
-	''' Replies to any incoming datagram. The received text is read into str first, and the display
-	''' values are then appended to it. The reply is sent back through the same control.
+	''' Replies to any incoming datagram. The received text is read into str and dropped, so the reply
+	''' holds the display values only. The reply is sent back through the same control.
 	''' </summary>
 	Private Sub wskUDP_DataArrival(ByVal eventSender As System.Object, ByVal eventArgs As AxMSWinsockLib.DMSWinsockControlEvents_DataArrivalEvent) Handles wskUDP.DataArrival
 		Dim i As Short
 		Dim str As String = ""
 		
 		Call Me.wskUDP.GetData(str)
+		str = ""
 		
 		' The reply fields carry no names, so only their position identifies them. The order is 6
 		' mouse values, 12 cursor values, coordinates 0 to 5, then axes 6 to 14, which makes 33

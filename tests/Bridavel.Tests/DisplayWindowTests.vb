@@ -145,6 +145,41 @@ Public Class DisplayWindowTests
     End Sub
 
     <Fact>
+    Public Sub TheInformationWindowAnswersADatagramWithItsPositionFields()
+        Dim port As Integer
+        Using u As New Net.Sockets.UdpClient(0)
+            port = CType(u.Client.LocalEndPoint, Net.IPEndPoint).Port
+        End Using
+        Dim reg As New RegData With {.CommonSection = "COMMON"}
+        reg.UDPLocalPort = CStr(port)
+        Dim reply As String = Nothing, mouse As String = Nothing
+        Using client As New Net.Sockets.UdpClient(0)
+            Try
+                WithView(Function()
+                             frmView.Instance._mnSubDisp_0.PerformClick()
+                             If Not frmInfo.Instance.Visible Then Return False
+                             client.Send(Text.Encoding.ASCII.GetBytes("POS"), 3, "127.0.0.1", port)
+                             Return True
+                         End Function,
+                         Function()
+                             If client.Available = 0 Then Return False
+                             Dim from As New Net.IPEndPoint(Net.IPAddress.Any, 0)
+                             reply = Text.Encoding.Default.GetString(client.Receive(from))
+                             mouse = frmInfo.Instance.txtMouse(0).Text
+                             frmView.Instance._mnSubDisp_0.PerformClick()
+                             Return True
+                         End Function)
+            Finally
+                reg.UDPLocalPort = "0"
+            End Try
+        End Using
+        ' 6 mouse values, 12 cursor values, 6 coordinates and axes 6 to 14.
+        Dim fields() As String = reply.Split(","c)
+        Assert.Equal(33, fields.Length)
+        Assert.Equal(mouse, fields(0))
+    End Sub
+
+    <Fact>
     Public Sub TheWireExtensionChosenAgainStaysChecked()
         Dim checked As Boolean
         WithView(Function()
