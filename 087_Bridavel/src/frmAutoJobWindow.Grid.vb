@@ -85,9 +85,12 @@ Partial Friend Class frmAutoJobWindow
                     Case .mc_InstToolShift
                         Call frmInpToolShft.GetName(jobIndx, stepIndx, inststr)
                     Case .mc_InstSrchSft
-                        Call frmInpSearch.GetName(jobIndx, stepIndx, inststr)
-                    Case .mc_InstSrchSft
-                        Call frmInpSrchStick.GetName(jobIndx, stepIndx, inststr)
+                        ' A stick search shares the search ID; its type name tells it apart.
+                        If Not g_XmlIO.GetInstTypeName(jobIndx, stepIndx).StartsWith("Stick") Then
+                            Call frmInpSearch.GetName(jobIndx, stepIndx, inststr)
+                        Else
+                            Call frmInpSrchStick.GetName(jobIndx, stepIndx, inststr)
+                        End If
                     Case .mc_InstShiftCancel
                         Call frmInpShftCancel.GetName(jobIndx, stepIndx, inststr)
                     Case .mc_InstShiftSave

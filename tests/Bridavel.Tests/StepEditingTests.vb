@@ -35,6 +35,7 @@ Public Class StepEditingTests
         Directory.CreateDirectory(jobs)
 
         Dim rows As New List(Of String)
+        Dim stick As String = Nothing
         Dim failure As Exception = Nothing
         Dim refusing As Boolean
         Dim refused As New List(Of String)
@@ -130,6 +131,15 @@ Public Class StepEditingTests
                                                            refusing = True
                                                            win._Btn6.PerformClick()    ' save
                                                            win.Close()
+                                                           ' A job of the folder that holds a stick search, opened in the job window: its row names the stick setting.
+                                                           File.WriteAllText(Path.Combine(jobs, "job00008.xml"), "<?xml version=""1.0"" encoding=""Shift_JIS""?><Root Version=""1.0.0.0""><Job JobName=""STICKJOB"" JobNumber=""8"" World=""1"" Tool=""1"" AreaCheck=""0"" Axis=""M---------"" RbtType=""13"">" &
+                                                                             "<SrchSft Name="""" Method=""Para""><Stick3 Name="""" Speed=""10"" MaxDownDir=""50"" MaxCrossDir=""20"" Dtct=""5"" /></SrchSft></Job></Root>")
+                                                           list.RenewGrid()
+                                                           list.VSFlexGrid1.ClearSelection()
+                                                           list.VSFlexGrid1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = "8").Selected = True
+                                                           GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(list.VSFlexGrid1, {EventArgs.Empty})
+                                                           stick = CStr(frmAutoJobWindow.Instance.VSFlexGrid1.Rows(0).Cells(1).Value)
+                                                           frmAutoJobWindow.Instance.Close()
                                                            list.Close()
                                                        Catch ex As Exception
                                                            If failure Is Nothing Then failure = ex
@@ -149,6 +159,7 @@ Public Class StepEditingTests
         Assert.True(done, "the job window was used")
         Assert.Equal(3, rows.Count)
         Assert.Contains(refused, Function(m) m.Contains("EXARC2"))
+        Assert.Equal(Bridavel.My.Resources.ResourceManager.GetString("FA_StepInp_09"), stick)
         Assert.Contains("Speed 25", rows(0))
         Dim xml As New CXMLIO
         Assert.Equal(0, CInt(xml.LoadXML(Path.Combine(jobs, "job00007.xml"))))
