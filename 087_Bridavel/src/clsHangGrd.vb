@@ -152,15 +152,17 @@ Public Class clsHangGrd
             Next j
 
             Call SetRst(Ext, xyz_store)
-            ' On failure GetCFix leaves posi(0..5) unchanged. This path still sets posi(6..8)
-            ' and the flag.
-            Call GetCFix(xyz_store, abc, posi)
+            ' On failure GetCFix leaves posi(0..5) unchanged, and posi(6..8) and the flag stay
+            ' as they were too.
+            Dim cfixRtn As Boolean = (GetCFix(xyz_store, abc, posi) <> 0)
             sp = g_RobotKinematic(g_RobotGroup, 0).sp
-            posi(6) = m_Rst(0)
-            posi(7) = m_Rst(1)
-            posi(8) = m_Rst(2)
+            If cfixRtn Then
+                posi(6) = m_Rst(0)
+                posi(7) = m_Rst(1)
+                posi(8) = m_Rst(2)
 
-            m_RstFlg = True
+                m_RstFlg = True
+            End If
         End If
     End Sub
     '----------------------------------------------------------------------------

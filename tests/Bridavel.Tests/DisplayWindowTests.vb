@@ -145,6 +145,21 @@ Public Class DisplayWindowTests
     End Sub
 
     <Fact>
+    Public Sub AHangingGrinderPointOutOfReachLeavesThePoseAndItsAxesAsTheyWere()
+        Dim posi() As Double = {1, 2, 3, 4, 5, 6, 7, 8, 9}
+        WithView(Function()
+                     ' A point 100 m to the side of the robot, the first external axis selected.
+                     Dim p As New clsJobs2.JobData
+                     p.xyz.xd = 1000 : p.xyz.yd = 100000 : p.abc.zd = -1
+                     Dim sp As Byte
+                     clsHangGrd.Instance.initCnv()
+                     clsHangGrd.Instance.CnvHangGrd(p, &H100, sp, posi, New Double(2) {})
+                     Return True
+                 End Function)
+        Assert.Equal(New Double() {1, 2, 3, 4, 5, 6, 7, 8, 9}, posi)
+    End Sub
+
+    <Fact>
     Public Sub TheInformationWindowAnswersADatagramWithItsPositionFields()
         Dim port As Integer
         Using u As New Net.Sockets.UdpClient(0)
