@@ -510,7 +510,7 @@ namespace devDept.Eyeshot.Translators
 
                         if (publicHeaderBlock.PointDataFormat >= 6 && publicHeaderBlock.PointDataFormat <= 10)
                         {
-                            classificationOffset = 17;
+                            classificationOffset = 16;
                         }
 
                         var redPos = 0;
