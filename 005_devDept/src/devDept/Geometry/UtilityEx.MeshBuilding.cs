@@ -594,9 +594,8 @@ namespace devDept.Geometry
         /// </summary>
         internal static bool AreCurvesEquivalent(ICurve a, ICurve b)
         {
-            // The tolerance for point comparisons is the whole length of a, which makes these
-            // checks very loose.
-            double tolerance = a.Length();
+            // The tolerance for point comparisons is a millionth of the length of a.
+            double tolerance = a.Length() * 1E-06;
 
             if (a is Line && b is Line)
             {
