@@ -40,13 +40,12 @@ internal class ColorAssigner : ItemBase
         sources = new List<ItemReference>();
         foreach (int j in sourceIds)
         {
-            // An id that is not in the table is skipped. An item that is not an ItemReference is
-            // still added as null.
+            // An id that is not in the table, or whose item is not an ItemReference, is skipped.
             valore = FindById(j, itemTable);
             if (valore != null)
             {
                 ItemReference ee = valore as ItemReference;
-                sources.Add(ee);
+                if (ee != null) sources.Add(ee);
             }
         }
         // Only the first matching type in this chain receives the vector, so the order of the
@@ -253,11 +252,12 @@ internal class ColorAssigner : ItemBase
     }
 
     /// <summary>
-    /// Uses only sources[0], so an empty source list throws. Returns true even when no point was
-    /// found, and then the position and name are left unchanged.
+    /// Uses only sources[0]; an empty source list returns false. Returns true even when no point
+    /// was found, and then the position and name are left unchanged.
     /// </summary>
     private bool impostaPunto(ref double[] Posizione, ref string Argomento)
     {
+        if (sources.Count == 0) return false;
         ItemReference entity = sources[0];
         // The source is resolved again first, so that its cpn, cpo and cpp links reflect the
         // current item table.
