@@ -275,6 +275,7 @@ namespace EvlaTix.ToolConsultingPlugin.Pages
                 CellLineSupport = true,
                 ColumnAutoFitSupport = true,
             }.Write(grid, sheet, null);
+            offsetRow += grid.RowCount;
         }
 
         #region リソース
