@@ -485,5 +485,32 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal(new[] { 900.0, 500.0 }, bars.YValues.ToArray());
             Assert.Equal(new[] { "Stops: 2", "Average: 700.0 s", "Median: 700.0 s", "Total: 1400.0 s" }, det.GraphInfoTool.Text.Split('\n').Select(x => x.Trim()));
         }
+
+        /// <summary>The stop work time summary's image output is taken with the axis titles in the grid's corner cell</summary>
+        [Fact]
+        public void The_stop_work_time_summarys_image_shows_the_axis_titles_in_its_corner()
+        {
+            var seq = Seq();
+            seq.Config.CurrentMcIds.Add("mc-001");
+            seq.Config.StartMonth = seq.Config.EndMonth = new DateTime(2026, 11, 1);
+            seq.Config.SelectedGraphType = GraphDataType.WorkerWorkTime;
+            var step2B = Step<Step2BCtrl>(seq, KaizenStepType.Step2B);
+            seq.Config.SelectedGraphType = GraphDataType.ToleranceTime;
+            seq.Config.AllWorkTimeOpeType = ((WorkTimeOpeKey)Named<DataGridView>(step2B, "dgv").Rows[1].Tag).OperationType;
+            step2B.FindForm().Close();
+            seq.Config.WorkTimeStopGraph = StopGraphType.PreviousNext;
+            var step = Step<StopWorkTimeCtrl>(seq, KaizenStepType.StopWorkTimeSummry);
+            var dgv = Named<DataGridView>(step, "dgv");
+            object corner = null;
+            // the grid as the image is taken of it: the save dialog comes after the print-mode redraw
+            Play(step.OutputImage, (f => f.GetType().FullName.Contains("CommonDialog"), f =>
+            {
+                corner = dgv[0, 0].Value;
+                Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = Path.Combine(DataDir, "stops.png");
+                Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+            }));
+            Assert.Contains(Named<Label>(step, "lblHHeader").Text, corner as string ?? "");
+            Assert.True(File.Exists(Path.Combine(DataDir, "stops_Table.png")));
+        }
     }
 }

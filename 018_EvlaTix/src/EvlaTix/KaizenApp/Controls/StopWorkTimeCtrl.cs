@@ -184,12 +184,13 @@ namespace EvlaTix.KaizenApp.Controls
         }
         public override void OutputImage()
         {
-            DrawOutputHeader();
             try
             {
                 // Print mode uses white backgrounds and bars blended 25% toward white.
                 IsPrintMode = true;
                 Draw();
+                // Draw rebuilds the rows, so the corner titles are written after it.
+                DrawOutputHeader();
                 // Draw makes the grid visible again, so it is hidden once more while the
                 // print-mode image is taken.
                 dgv.Visible = false;
