@@ -85,14 +85,13 @@ namespace EvlaTix.AutomaticProductionLoadForecastPlugin
 			SpanStart = new DateTime(SpanStart.Year, SpanStart.Month, 1); // 日付は １日者であること
 			SpanEnd = new DateTime(SpanEnd.Year, SpanEnd.Month, 1); // 日付は１日ものであること
 
-			// A default date gets replaced by six months back from now; this value keeps the
-			// current day rather than the first.
+			// A default date gets replaced by the first of the month six months back from now.
 			if (SpanStart.IsDefault()) {
-				SpanStart = DateTime.Now.AddMonths(-6); // デフォルト値は-6ヶ月
+				SpanStart = DateTime.Now.AddMonths(-6).ToFirstDayOfMonth(); // デフォルト値は-6ヶ月
 			}
 
 			if (SpanEnd.IsDefault()) {
-				SpanEnd = DateTime.Now.AddMonths(6); // デフォルト値は+6ヶ月
+				SpanEnd = DateTime.Now.AddMonths(6).ToFirstDayOfMonth(); // デフォルト値は+6ヶ月
 			}
 
 			// After the defaults, the end is kept after the start. For example, with a start of
