@@ -34,7 +34,7 @@ namespace EvlaTix.ToolConsultingPlugin
 				}
 				modalFs.Add(pathResult.GetTrend(KMLib.Enums.CutResultTrendType.ActualModalFScale, date));
 				modalSs.Add(pathResult.GetTrend(KMLib.Enums.CutResultTrendType.ActualModalSScale, date));
-				modalSMPerMins.Add(pathResult.GetTrend(KMLib.Enums.CutResultTrendType.MachiningTime, date));
+				modalSMPerMins.Add(pathResult.GetTrend(KMLib.Enums.CutResultTrendType.ModalSMPerMin, date));
 				var cutterFeedRate = pathResult.GetTrend(KMLib.Enums.CutResultTrendType.ActualFeedRate, date);
 				var cutterCount = currentInfo.Tool.CutterCount;
 				cutterFeedRates.Add(cutterFeedRate.Div(cutterCount));
