@@ -19,6 +19,7 @@ namespace LoggerAdminFuncs
         static bool CheckErr(uint errNum) => errNum switch
         {
             0 => true,          //成功
+            1 => true,          //成功(再起動が必要)
             0x80041003 => false,//アクセス拒否
             _ => false          //その他
         };
