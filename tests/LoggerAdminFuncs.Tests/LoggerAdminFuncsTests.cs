@@ -32,7 +32,8 @@ public class LoggerAdminFuncsTests
         var rules = File.ReadAllLines(Path.Combine(dir, "firewall-rules.tsv")).Select(x => x.Split('\t')).ToList();
         Assert.Equal(2, rules.Count);
         Assert.EndsWith(" RDP,Windows Share,FTP (OUT)", rules[0][0]);
-        Assert.Equal(new[] { "NET_FW_RULE_DIR_OUT", "NET_FW_ACTION_ALLOW", "6", "20-21,445,3389", "",
+        // Outgoing remote desktop, share and FTP connections go to those ports on the other PC
+        Assert.Equal(new[] { "NET_FW_RULE_DIR_OUT", "NET_FW_ACTION_ALLOW", "6", "", "20-21,445,3389",
             "10.0.0.0-10.255.255.255,172.16.0.0-172.31.255.255,192.168.0.0-192.168.255.255", "", "True" }, rules[0].Skip(1));
         Assert.EndsWith(" Viewer HTTPS,HTTP,FTP (TCP)", rules[1][0]);
         // The outbound connections it allows go to the web and file servers' ports, from ports of its own

@@ -75,8 +75,8 @@ namespace LoggerAdminFuncs
             rule.Direction = isIn ? NET_FW_RULE_DIRECTION_.NET_FW_RULE_DIR_IN : NET_FW_RULE_DIRECTION_.NET_FW_RULE_DIR_OUT;
             rule.Protocol = 6; //TCP
             //FTP(20-21) Windowsファイル(445) RDP(3389) 
-            //テレワーク時に必要
-            rule.LocalPorts = "20-21,445,3389";
+            //テレワーク時に必要 (送信は接続先のポート)
+            if (isIn) rule.LocalPorts = "20-21,445,3389"; else rule.RemotePorts = "20-21,445,3389";
             rule.RemoteAddresses = "10.0.0.0-10.255.255.255,172.16.0.0-172.31.255.255,192.168.0.0-192.168.255.255";
 
             rule.Name = "KOM-MICS RDP,Windows Share,FTP (" + (isIn ? "IN" : "OUT") + ")";
