@@ -131,6 +131,21 @@ namespace Ralvero.Common.Tests
         }
 
         [Fact]
+        public void Tcp_line_receive_with_the_default_timeout_waits_for_a_late_reply()
+        {
+            Func<byte[], byte[]> lateAnswer = req => { Thread.Sleep(300); return SJis.Encoding.GetBytes("PONG\r\n"); };
+            using (var peer = new LoopbackPlc(s => LoopbackPlc.ReadExactly(s, 6), lateAnswer))
+            using (var tcp = new TcpClientEx())
+            {
+                Assert.True(tcp.Connect("127.0.0.1", peer.Port));
+                Assert.True(tcp.Send("PING"));
+                string text;
+                Assert.True(tcp.Recv(out text));
+                Assert.Equal("PONG", text);
+            }
+        }
+
+        [Fact]
         public void Mc_protocol_read_encodes_the_head_device_and_decodes_the_words_of_the_reply()
         {
             Func<Stream, byte[]> readRequest = s =>

@@ -319,10 +319,10 @@ namespace Ralvero.Common.Device {
                         }
 
                         // The timeout is checked only while no data is pending, so a steady stream
-                        // without a terminator never times out. A ReceiveTimeout of 0 times out as
-                        // soon as more than 0 ms pass with nothing to read.
+                        // without a terminator never times out. A ReceiveTimeout of 0 waits without
+                        // limit, as on the socket.
                         if (!isData) {
-                            if (watch.ElapsedMilliseconds > Client.ReceiveTimeout) {
+                            if (Client.ReceiveTimeout > 0 && watch.ElapsedMilliseconds > Client.ReceiveTimeout) {
                                 throw Exceptions.Timeout();
                             }
                             // Short sleep so the polling loop does not spin a core while waiting.
@@ -366,7 +366,7 @@ namespace Ralvero.Common.Device {
                         }
 
                         if (!isData) {
-                            if (watch.ElapsedMilliseconds > Client.ReceiveTimeout) {
+                            if (Client.ReceiveTimeout > 0 && watch.ElapsedMilliseconds > Client.ReceiveTimeout) {
                                 throw Exceptions.Timeout();
                             }
                             Thread.Sleep(1);
