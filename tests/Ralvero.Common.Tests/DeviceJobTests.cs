@@ -146,6 +146,30 @@ namespace Ralvero.Common.Tests
         }
 
         [Fact]
+        public void Udp_line_receive_with_the_default_timeout_waits_for_a_late_reply()
+        {
+            using (var peer = new UdpClient(new IPEndPoint(IPAddress.Loopback, 0)))
+            using (var udp = new UdpClientEx())
+            {
+                var answering = new Thread(() =>
+                {
+                    var from = new IPEndPoint(IPAddress.Any, 0);
+                    peer.Receive(ref from);
+                    Thread.Sleep(300);
+                    var reply = SJis.Encoding.GetBytes("PONG\r\n");
+                    peer.Send(reply, reply.Length, from);
+                }) { IsBackground = true };
+                answering.Start();
+                Assert.True(udp.Connect("127.0.0.1", ((IPEndPoint)peer.Client.LocalEndPoint).Port, 0));
+                Assert.True(udp.Send("PING"));
+                string text;
+                Assert.True(udp.Recv(out text));
+                Assert.Equal("PONG", text);
+                Assert.True(udp.Connected);
+            }
+        }
+
+        [Fact]
         public void Mc_protocol_read_encodes_the_head_device_and_decodes_the_words_of_the_reply()
         {
             Func<Stream, byte[]> readRequest = s =>

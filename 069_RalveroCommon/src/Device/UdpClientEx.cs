@@ -23,8 +23,8 @@ namespace Ralvero.Common.Device
             this.IsDebug = false;
             this.NewLine = "\r\n";
             this.ConnectedForDebug = false;
-            // A timeout of 0 applied in Connect means blocking socket calls wait forever, and a
-            // polling receive times out after only 0 ms with no data.
+            // A timeout of 0 applied in Connect means blocking socket calls and a polling receive
+            // wait forever.
             this.SendTimeout = 0;
             this.ReceiveTimeout = 0;
             this.SendBufferSize = 8192;
@@ -335,9 +335,9 @@ namespace Ralvero.Common.Device
                         {
                             if (!this.RecvBuffer.Any())
                             {
-                                // The limit is the socket's ReceiveTimeout in milliseconds. It
-                                // counts from the start of the call, not from the last byte.
-                                if (sw.ElapsedMilliseconds > Client.Client.ReceiveTimeout)
+                                // The limit is the socket's ReceiveTimeout in milliseconds (0: no
+                                // limit). It counts from the start of the call, not from the last byte.
+                                if (Client.Client.ReceiveTimeout > 0 && sw.ElapsedMilliseconds > Client.Client.ReceiveTimeout)
                                 {
                                     // After a timeout, Connected reports false until Close and
                                     // Connect reset the flag.
@@ -395,7 +395,7 @@ namespace Ralvero.Common.Device
                         {
                             if (!this.RecvBuffer.Any())
                             {
-                                if (sw.ElapsedMilliseconds > Client.Client.ReceiveTimeout)
+                                if (Client.Client.ReceiveTimeout > 0 && sw.ElapsedMilliseconds > Client.Client.ReceiveTimeout)
                                 {
                                     this.HasRecvTimeout = true;
                                     throw Exceptions.Timeout();
