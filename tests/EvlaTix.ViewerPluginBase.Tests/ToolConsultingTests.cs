@@ -221,12 +221,12 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal((ToolConsultingState.Requested, "tc-" + requested.Id), (requested.State, requested.ChatThreadId));
         }
 
-        /// <summary>The cut's cutting speed (ModalS in m/min, 120) beside its machining time (7) fills the process's V[m/min]</summary>
+        /// <summary>The cut's cutting speed (ModalS in m/min, 120) fills the process's V[m/min]</summary>
         [Fact]
         public void The_program_rows_cutting_speed_is_taken_from_the_cuts_cutting_speed()
         {
             var trend = Path.Combine(DataDir, "files", "CutResults", "mc-001", "20261102", "20261102_080000", "Path0.csv");
-            File.WriteAllLines(trend, File.ReadAllLines(trend).Where(x => x.Trim() != "").Select((x, i) => x + (i == 0 ? ",ModalSMPerMin,MachiningTime" : ",120,7")));
+            File.WriteAllLines(trend, File.ReadAllLines(trend).Where(x => x.Trim() != "").Select((x, i) => x + (i == 0 ? ",ModalSMPerMin" : ",120")));
             var (seq, _) = NewConsulting();
             Assert.Equal("120", seq.Info.Items.Single().Current.ProcessConfig.ModalSMPerMin);
         }

@@ -2413,11 +2413,10 @@ namespace EvlaTix.KMLib.Enums
         Temperature = 881,
         /// <summary>湿度[%] (the kind of the numbered HumidityN)</summary>
         Humidity = 882,
-        // The trends the tool consulting (090) sums up a process with: the actual F and S, the machining time, the
-        // actual feed rate and the cutting power
+        // The trends the tool consulting (090) sums up a process with: the actual F and S, the actual feed
+        // rate and the cutting power
         ActualModalFScale = 883,
         ActualModalSScale = 884,
-        MachiningTime = 885,
         ActualFeedRate = 886,
         SummaryCutPower = 887,
     }
