@@ -183,6 +183,36 @@ namespace EvlaTix.ViewerPluginBase.Tests
         }
 
         [Fact]
+        public void Machine_select_of_part_numbers_that_share_no_machine_says_so_and_offers_none()
+        {
+            var form = OpenFromMenu();
+            Select(form, "P-10");
+            var messages = new List<string>();
+            var pickerOpened = false;
+            PlayDialogs(() => Click(form, "btnUp"), dialog =>
+            {
+                var upload = (UploadForm)dialog;
+                // P-10 is made on no machine, P-50 on mc-001 and mc-002
+                upload.SelectedPartsNums = upload.AllNumList.Where(x => x.PartsNum == "P-10" || x.PartsNum == "P-50").ToList();
+                var picker = new Timer { Interval = 200 };
+                picker.Tick += (s, e) =>
+                {
+                    foreach (var f in Application.OpenForms.OfType<Form>().Where(x => x.Visible && x.Modal && x != upload && !(x is Ralvero.Common.UI.IMsgBoxForm)).ToList())
+                    {
+                        pickerOpened = true;
+                        f.DialogResult = DialogResult.Cancel;
+                    }
+                };
+                picker.Start();
+                try { messages.AddRange(PlayDialogs(() => Click(upload, "btnMcSelect"))); }
+                finally { picker.Stop(); }
+                upload.DialogResult = DialogResult.Cancel;
+            });
+            Assert.False(pickerOpened);
+            Assert.Contains(messages, x => x.Contains("The part numbers share no machine."));
+        }
+
+        [Fact]
         public void Download_writes_the_checked_files_into_the_chosen_folder()
         {
             var form = OpenFromMenu();

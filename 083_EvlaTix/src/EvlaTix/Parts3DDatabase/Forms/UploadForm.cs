@@ -131,7 +131,7 @@ namespace EvlaTix.Parts3DDatabase.Forms
 			// {B,C,D} leaves {B,C}.
 			foreach (var mcIdList in mcIdLists)
 			{
-				if (mcIds.Count <= 0)
+				if (mcIdList == mcIdLists[0])
 				{
 					mcIds.AddRange(mcIdList);
 				}
