@@ -410,6 +410,7 @@ namespace RobotRemoteControl
             LcdColorInfo.functionColor2 = chars.functionColor2;
             LcdColorInfo.underlineColor = chars.underlineColor;
             LcdColorInfo.reversalColor = chars.reversalColor;
+            LcdColorInfo.blinkColor = chars.blinkColor;
             LcdColorInfo.errorColor = chars.errorColor;
             DataManagement.LcdInfoSetting(LcdColorInfo.Clone());
             DrawLcd();

@@ -6,6 +6,7 @@ using System.Net.Sockets;
 using System.Text;
 using System.Threading;
 using System.Windows.Forms;
+using System.Drawing;
 using RobotRemoteControl;
 using RobotRemoteControl.Properties;
 using Xunit;
@@ -112,6 +113,60 @@ namespace RobotRemoteControl.Tests
             Assert.Null(FormMain.RouteCommand("EXMOVX,1,2,3,4,5,6"));
             Assert.Null(FormMain.RouteCommand("EXMOVL,1,2,3"));
         }
+
+        [Fact]
+        public void TheBlinkCursorSwatchShowsTheBlinkColourAndAPickedOneIsKeptAndSaved()
+        {
+            string config = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile;
+            string saved = System.IO.File.ReadAllText(config);
+            var form = new FormMain();
+            Color shown = Color.Empty;
+            // The colour dialog: the first colour square that differs from the shown colour, then OK
+            Color picked = Color.Empty;
+            var picker = new System.Windows.Forms.Timer { Interval = 200 };
+            picker.Tick += (s, e) =>
+            {
+                Form dialog = Application.OpenForms.OfType<Form>().FirstOrDefault(x => x.Visible && x.GetType().FullName.Contains("CommonDialog"));
+                if (dialog == null) return;
+                picker.Stop();
+                foreach (Control colour in All(dialog).Where(x => x.GetType().Name == "SmallColorControl"))
+                {
+                    typeof(Control).GetMethod("OnClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(colour, new object[] { EventArgs.Empty });
+                    picked = All(dialog).OfType<Panel>().Last().BackColor;
+                    if (picked.ToArgb() != shown.ToArgb()) break;
+                }
+                All(dialog).OfType<Button>().First(x => x.Text == "OK").PerformClick();
+            };
+            // The character colour screen: the blink cursor swatch is read, then clicked
+            var opener = new System.Windows.Forms.Timer { Interval = 200 };
+            opener.Tick += (s, e) =>
+            {
+                var colours = Application.OpenForms.OfType<RobotRemoteControl.MyForm.FormCharacterColorSetting>().FirstOrDefault(x => x.Visible);
+                if (colours == null) return;
+                opener.Stop();
+                Control swatch = colours.Controls.Find("PictureBoxBrinkCursorColorSetting", true).Single();
+                shown = swatch.BackColor;
+                picker.Start();
+                typeof(Control).GetMethod("OnClick", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(swatch, new object[] { EventArgs.Empty });
+                colours.Close();
+            };
+            opener.Start();
+            try
+            {
+                form.MainMenuStrip.Items.OfType<ToolStripMenuItem>().SelectMany(x => x.DropDownItems.OfType<ToolStripItem>()).Single(x => x.Name == "WordColorSettingToolStripMenuItem").PerformClick();
+
+                Assert.Equal(Color.FromArgb(255, 255, 0).ToArgb(), shown.ToArgb());
+                Assert.NotEqual(shown.ToArgb(), picked.ToArgb());
+                Assert.Equal(picked.ToArgb(), FormMain.LcdColorInfo.blinkColor.ToArgb());
+                Assert.Contains($"<add key=\"COL_BLINK\" value=\"{picked.R},{picked.G},{picked.B}\" />", System.IO.File.ReadAllText(config));
+            }
+            finally
+            {
+                System.IO.File.WriteAllText(config, saved);
+            }
+        }
+
+        private static IEnumerable<Control> All(Control c) => c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));
 
         [Fact]
         public void MissingOrOutOfRangeSettingsAreRefusedWithTheirMessage()

@@ -61,6 +61,7 @@ namespace RobotRemoteControl.MyForm
             PictureBoxFunctionSetting2.BackColor = LcdColorInfo.functionColor2;
             PictureBoxUnderLineCursorColorSetting.BackColor = LcdColorInfo.underlineColor;
             PictureBoxReverseCursorColorSetting.BackColor = LcdColorInfo.reversalColor;
+            PictureBoxBrinkCursorColorSetting.BackColor = LcdColorInfo.blinkColor;
             PictureBoxErrorShowingColorSetting.BackColor = LcdColorInfo.errorColor;
         }
 
@@ -84,6 +85,7 @@ namespace RobotRemoteControl.MyForm
                 FormCharacterColorSetting.LcdColorInfo.functionColor2 = PictureBoxFunctionSetting2.BackColor;
                 FormCharacterColorSetting.LcdColorInfo.underlineColor = PictureBoxUnderLineCursorColorSetting.BackColor;
                 FormCharacterColorSetting.LcdColorInfo.reversalColor = PictureBoxReverseCursorColorSetting.BackColor;
+                FormCharacterColorSetting.LcdColorInfo.blinkColor = PictureBoxBrinkCursorColorSetting.BackColor;
                 FormCharacterColorSetting.LcdColorInfo.errorColor = PictureBoxErrorShowingColorSetting.BackColor;
                 // Saving happens only when the executable's .config file exists. Otherwise the
                 // change lasts only for this run.
@@ -100,6 +102,7 @@ namespace RobotRemoteControl.MyForm
                     appSettings["COL_FUNCTION2"].Value = FormCharacterColorSetting.LcdColorInfo.functionColor2.R.ToString() + "," + FormCharacterColorSetting.LcdColorInfo.functionColor2.G.ToString() + "," + FormCharacterColorSetting.LcdColorInfo.functionColor2.B.ToString();
                     appSettings["COL_UNDERLINE"].Value = FormCharacterColorSetting.LcdColorInfo.underlineColor.R.ToString() + "," + FormCharacterColorSetting.LcdColorInfo.underlineColor.G.ToString() + "," + FormCharacterColorSetting.LcdColorInfo.underlineColor.B.ToString();
                     appSettings["COL_REVERSE"].Value = FormCharacterColorSetting.LcdColorInfo.reversalColor.R.ToString() + "," + FormCharacterColorSetting.LcdColorInfo.reversalColor.G.ToString() + "," + FormCharacterColorSetting.LcdColorInfo.reversalColor.B.ToString();
+                    appSettings["COL_BLINK"].Value = FormCharacterColorSetting.LcdColorInfo.blinkColor.R.ToString() + "," + FormCharacterColorSetting.LcdColorInfo.blinkColor.G.ToString() + "," + FormCharacterColorSetting.LcdColorInfo.blinkColor.B.ToString();
                     appSettings["COL_ERROR"].Value = FormCharacterColorSetting.LcdColorInfo.errorColor.R.ToString() + "," + FormCharacterColorSetting.LcdColorInfo.errorColor.G.ToString() + "," + FormCharacterColorSetting.LcdColorInfo.errorColor.B.ToString();
                     configuration.Save();
                 }
