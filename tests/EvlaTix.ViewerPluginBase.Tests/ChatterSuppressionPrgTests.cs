@@ -142,6 +142,19 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Contains("Pick the target blocks", message);
         }
 
+        /// <summary>Block 2 of the cut's program also turns the A axis: the check says that machining moves an axis other than X, Y and Z</summary>
+        [Fact]
+        public void A_machining_block_that_also_moves_the_a_axis_gives_its_message()
+        {
+            var prgFile = Path.Combine(DataDir, "files", "CutResults", "mc-001", "20260921", "20260921_090000", "Prg", "0_O5000.txt");
+            File.WriteAllText(prgFile, File.ReadAllText(prgFile).Replace("G01 X60. F600 S1000", "G01 X60. A30. F600 S1000"));
+            Viewer.Setup(x => x.Cache).Returns(new FileCache(Path.Combine(DataDir, "cache"), Service));
+            var seq = Opened(2);
+            string message = null;
+            Play(() => Assert.False(seq.CheckCondition(new List<PrgCondition> { Condition(seq, FeedUnitType.PerMin) })), (Is<ErrInfoFrm>(), f => { message = Named<System.Windows.Forms.RichTextBox>(f, "txtMsg").Text; f.Close(); }));
+            Assert.Contains("Machining moves axes other than X, Y and Z at a time.", message);
+        }
+
         /// <summary>The cut's M30 ran for 50 ms between two samples (100 ms apart): picked, it has no data, and the check says so</summary>
         [Fact]
         public void A_block_run_between_two_samples_gives_the_no_data_message()

@@ -175,7 +175,7 @@ public class PrgSpanCheckSeq
           // Any two of X, Y, Z in one machining block counts as a multi-axis move.
           prgSpanErrs.Has2AxisInMachining = pointVars1.Count(x => PointChars.Contains(x)) >= 2;
           prgSpanErrs.HasNonXyzAxisInMachining =
-            pointVars1.Where(x => PointChars.Contains(x)).Except(['X', 'Y', 'Z']).Any();
+            pointVars1.Where(x => "XYZABCUVW".Contains(x)).Except(['X', 'Y', 'Z']).Any();
         }
       }
       if (Seq.OutFormat.Equals(OutFormatType.PointPrg))
