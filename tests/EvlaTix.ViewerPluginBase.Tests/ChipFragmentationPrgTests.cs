@@ -142,6 +142,27 @@ namespace EvlaTix.ViewerPluginBase.Tests
             Assert.Equal("O9000(SEIKAISE CHIP FRAG MACRO)", File.ReadAllLines(Path.Combine(DocDir, "O9000.txt"))[1]);
         }
 
+        /// <summary>Block 2 of the cut's program also turns the A axis: the condition step's check says the block moves an axis other than X, Y or Z</summary>
+        [Fact]
+        public void A_machining_block_that_also_moves_the_a_axis_gives_its_message()
+        {
+            var prgFile = Path.Combine(DataDir, "files", "CutResults", "mc-001", "20261020", "20261020_080000", "Prg", "0_O4000.txt");
+            File.WriteAllText(prgFile, File.ReadAllText(prgFile).Replace("G01 X50. F200 S600", "G01 X50. A30. F200 S600"));
+            Viewer.Setup(x => x.Cache).Returns(new FileCache(Path.Combine(DataDir, "cache"), Service));
+            var seq = new ChipFragmentSeq(new ChipFragmentConfig()) { OpenConfig = new ChipFragmentCondition { McInfo = Mc(), ProcessBeginDate = Cut } };
+            var frame = Open(seq);
+            var format = Page<SelectOutFormatCtrl>(frame);
+            Named<RadioButton>(format, "rbCustomMacro").Checked = true;
+            format.GoForward();
+            var condStep = Page<SetConditionCtrl>(frame);
+            Named<EvlaTix.KMVL.Ctrls.PrgSpanSelectCtrl>(condStep, "spanSelect").SelectTargetSpan(seq.CurrentResult.TargetPathResult.PrgSpans[1]);
+            var cond = condStep.Condition;
+            (cond.MacroNo, cond.FeedUnit, cond.RotationType, cond.AmpMultiplier, cond.FreqRate, cond.PointsPerCycle) = ("9000", FeedUnitType.PerMin, RotationType.Rpm, 0.8, FreqRateType.V1_5, 7);
+            string message = null;
+            Play(() => Assert.False(seq.CheckCondition(new List<PrgCondition> { cond })), (Is<ErrInfoFrm>(), f => { message = Named<RichTextBox>(f, "txtMsg").Text; f.Close(); }));
+            Assert.Contains("The block moves an axis other than X, Y or Z.", message);
+        }
+
         [Fact]
         public void Next_on_the_machine_step_without_a_picked_process_gives_its_message()
         {

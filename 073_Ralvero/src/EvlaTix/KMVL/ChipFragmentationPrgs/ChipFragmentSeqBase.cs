@@ -281,7 +281,7 @@ namespace EvlaTix.KMVL.ChipFragmentationPrgs
                     // On machining centres, two or more X/Y/Z words in one block is flagged.
                     prgSpanErrs.Has2AxisInMachining = vchars.Count(x => PointChars.Contains(x)) >= 2;
                     prgSpanErrs.HasNonXyzAxisInMachining = vchars
-                    .Where(x => PointChars.Contains(x)).Except(new[] { 'X', 'Y', 'Z' }).Any();
+                    .Where(x => "XYZABCUVW".Contains(x)).Except(new[] { 'X', 'Y', 'Z' }).Any();
                 }
             }
             if (OutFormat.Equals(OutFormatType.PointPrg))
