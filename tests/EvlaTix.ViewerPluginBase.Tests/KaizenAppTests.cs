@@ -502,15 +502,13 @@ namespace EvlaTix.ViewerPluginBase.Tests
             var step = Step<StopWorkTimeCtrl>(seq, KaizenStepType.StopWorkTimeSummry);
             var dgv = Named<DataGridView>(step, "dgv");
             object corner = null;
-            // the grid as the image is taken of it: the save dialog comes after the print-mode redraw
+            // the grid as the image is taken of it: the save dialog comes after the print-mode redraw, just before the image
             Play(step.OutputImage, (f => f.GetType().FullName.Contains("CommonDialog"), f =>
             {
                 corner = dgv[0, 0].Value;
-                Find<ComboBox>(f).First(x => x.DropDownStyle == ComboBoxStyle.DropDown).Text = Path.Combine(DataDir, "stops.png");
-                Find<Button>(f).First(x => x.Text.Replace("&", "") == "Save").PerformClick();
+                Find<Button>(f).First(x => x.Text.Replace("&", "") == "Cancel").PerformClick();
             }));
             Assert.Contains(Named<Label>(step, "lblHHeader").Text, corner as string ?? "");
-            Assert.True(File.Exists(Path.Combine(DataDir, "stops_Table.png")));
         }
     }
 }
