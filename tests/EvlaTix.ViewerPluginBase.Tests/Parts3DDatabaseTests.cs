@@ -192,8 +192,20 @@ namespace EvlaTix.ViewerPluginBase.Tests
             PlayDialogs(() => Click(form, "btnUp"), dialog =>
             {
                 var upload = (UploadForm)dialog;
-                // P-10 is made on no machine, P-50 on mc-001 and mc-002
-                upload.SelectedPartsNums = upload.AllNumList.Where(x => x.PartsNum == "P-10" || x.PartsNum == "P-50").ToList();
+                // P-10 is made on no machine, P-50 on mc-001 and mc-002: both checked in the part number list, then OK
+                var seen = 0;
+                var numbers = new Timer { Interval = 200 };
+                numbers.Tick += (s, e) =>
+                {
+                    var list = Application.OpenForms.OfType<KMLib.Forms.KmListSelectForm<PartsNums>>().FirstOrDefault(x => x.Visible);
+                    if (list == null || seen++ == 0) return;
+                    numbers.Stop();
+                    list.SetSelectedValues(list.Values.Where(x => x.PartsNum == "P-10" || x.PartsNum == "P-50"));
+                    All(list).OfType<Button>().First(x => x.Text == "OK").PerformClick();
+                };
+                numbers.Start();
+                Click(upload, "btnNoSelect");
+                numbers.Stop();
                 var picker = new Timer { Interval = 200 };
                 picker.Tick += (s, e) =>
                 {
