@@ -1082,6 +1082,8 @@ Friend Class RegData
         Dim ReadFile As System.IO.StreamReader = Nothing
         Dim sLine As String
         Dim svalue As Object
+        ' A missing file leaves every section as it is.
+        If System.IO.File.Exists(FilePath) = False Then Exit Sub
         ' The dummy value makes sure the robot section exists before it is deleted.
         ' DeleteSetting raises an error when the section is absent, so without this write a
         ' first run, or a second import, would fail before reading anything.
@@ -1089,9 +1091,6 @@ Friend Class RegData
         ' Import replaces the robot section completely. The common and work sections are not
         ' cleared; file lines only overwrite or add keys in them.
         DeleteSetting(My.Application.Info.Title, m_robotSection)                        'Ç±ÇÃéñëOÇÃâΩÇÃîªíËÇ≈çÌèúÇµÇƒÇ¢Ç»Ç¢ÇÃÇ≈ç°ÇÕDammyÇóLëRÇ≈çÌèúÇµÇƒÇ©ÇÁìolW
-        ' If the file is missing, the robot section has already been emptied at this point.
-        ' Every robot property then reads its default.
-        If System.IO.File.Exists(FilePath) = False Then Exit Sub
         ReadFile = New System.IO.StreamReader(FilePath)
         ' Peek returns -1 at end of file. An empty file therefore adds nothing, but the robot
         ' section has still been cleared.
