@@ -2025,7 +2025,7 @@ DeleteStepcancel_err:
 
         '前回の記録を消す
         nodes = m_domCopy.documentElement.getElementsByTagName(mc_ElCopyStep)
-        For lCount = 0 To nodes.length - 1
+        For lCount = nodes.length - 1 To 0 Step -1
             m_domCopy.documentElement.removeChild(nodes.item(lCount))
         Next
 

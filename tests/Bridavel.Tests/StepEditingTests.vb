@@ -175,7 +175,7 @@ Public Class StepEditingTests
     End Sub
 
     <Fact>
-    Public Sub DeletedPassesAndJobsOfAJobAreRestoredByUndo()
+    Public Sub DeletedPassesAndJobsOfAJobAreRestoredByUndoAndTheStepClipboardCleared()
         Dim file As String = Path.Combine(Path.GetTempPath(), "bridavel-undo.xml")
         IO.File.WriteAllText(file, "<?xml version=""1.0""?><Root><Job JobName=""A"" JobNumber=""5""><Step><StdPass/></Step></Job>" &
                              "<Job JobName=""B"" JobNumber=""9""><Step><StdPass/><StdPass/></Step></Job><Job JobName=""C"" JobNumber=""12""/></Root>")
@@ -190,5 +190,10 @@ Public Class StepEditingTests
         xml.DeleteJob({0, 2})
         Assert.Equal({0, 2}, xml.DeleteJobCancel())
         Assert.Equal({5, 9, 12}, {xml.GetJobNumberByIndex(0), xml.GetJobNumberByIndex(1), xml.GetJobNumberByIndex(2)})
+        ' Steps copied twice, then the step clipboard cleared: nothing is left to paste.
+        xml.CopyStep(0, 0, 1)
+        xml.CopyStep(1, 0, 1)
+        xml.ClearCopiedStep()
+        Assert.False(xml.GetCopyStepEnable())
     End Sub
 End Class
