@@ -2221,11 +2221,12 @@ DeleteStepcancel_err:
         lCount = nodes.length    'save the number of path counter
 
         For path = 0 To nodes.length - 1
-            aNode = nodes.item(path).childNodes.item(0).cloneNode(True)
+            ' Entries run newest first, so they are taken from the oldest to keep the copied order.
+            aNode = nodes.item(lCount - 1 - path).childNodes.item(0).cloneNode(True)
             ' Once iPathNo + path reaches the pass count there is nothing left to overwrite, so
-            ' the clone is inserted instead.
+            ' the clone is added after the passes already pasted.
             If iPathNo + path >= Me.GetWeldPathCount(lJobIndex, lStepNo, ml2) Then
-                Call Me.AddPath(lJobIndex, lStepNo, iPathNo, aNode, ml2)
+                Call Me.AddPath(lJobIndex, lStepNo, CShort(iPathNo + path), aNode, ml2)
             Else
                 If (ml2 = False) Then
                     bNode = m_domJob.selectSingleNode(mc_ElRoot).childNodes.Item(lJobIndex).childNodes.Item(lStepNo)
@@ -2236,7 +2237,7 @@ DeleteStepcancel_err:
 
                 End If
 
-                ' Entry k, counting from the newest copy, replaces pass iPathNo + k.
+                ' Entry k, counting from the oldest copy, replaces pass iPathNo + k.
                 bNode.replaceChild(aNode, bNode.childNodes.Item(iPathNo + path))
             End If
         Next path

@@ -175,7 +175,7 @@ Public Class StepEditingTests
     End Sub
 
     <Fact>
-    Public Sub DeletedPassesAndJobsOfAJobAreRestoredByUndoAndTheStepClipboardCleared()
+    Public Sub DeletedPassesAndJobsOfAJobAreRestoredByUndoAndCopiedOnesClearedOrPastedInOrder()
         Dim file As String = Path.Combine(Path.GetTempPath(), "bridavel-undo.xml")
         IO.File.WriteAllText(file, "<?xml version=""1.0""?><Root><Job JobName=""A"" JobNumber=""5""><Step><StdPass/></Step></Job>" &
                              "<Job JobName=""B"" JobNumber=""9""><Step><StdPass/><StdPass/></Step></Job><Job JobName=""C"" JobNumber=""12""/></Root>")
@@ -195,5 +195,13 @@ Public Class StepEditingTests
         xml.CopyStep(1, 0, 1)
         xml.ClearCopiedStep()
         Assert.False(xml.GetCopyStepEnable())
+        ' Three passes copied and pasted over the second of three: the ones past the last pass follow in the copied order.
+        IO.File.WriteAllText(file, "<?xml version=""1.0""?><Root><Job JobName=""A"" JobNumber=""5""><Step><StdPass A=""1""/><StdPass A=""2""/><StdPass A=""3""/></Step></Job></Root>")
+        Assert.Equal(0, CInt(xml.LoadXML(file)))
+        For i As Short = 0 To 2
+            xml.CopyPath(0, 0, i)
+        Next
+        Assert.Equal(3, xml.PasteCopiedPath(0, 0, 1))
+        Assert.Equal({"1", "1", "2", "3"}, Enumerable.Range(0, 4).Select(Function(i) xml.getWeldAtrbyIndx(0, 0, i, "A")).ToArray())
     End Sub
 End Class
