@@ -203,9 +203,9 @@ Friend Class CXMLIO
                 m_domJob.selectSingleNode(mc_ElRoot).attributes.setNamedItem(m_domJob.createAttribute("Version"))
             End If
             m_domJob.selectSingleNode(mc_ElRoot).attributes.getNamedItem("Version").text = My.Application.Info.Version.ToString
-            ' firstChild is expected to be the xml declaration: checkReadedXML requires it on
-            ' load, and FileNew creates it.
-            m_domJob.replaceChild(pi, m_domJob.firstChild)
+            ' The new declaration replaces the document's own (FileNew creates one); a file read
+            ' without one (LoadXML gives -1, and its callers go on) gets it in front of Root.
+            If m_domJob.firstChild.baseName = "xml" Then m_domJob.replaceChild(pi, m_domJob.firstChild) Else m_domJob.insertBefore(pi, m_domJob.firstChild)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "SaveXML")
             Return -1
@@ -2334,7 +2334,7 @@ GetStr_Err:
         If srcDoc.childNodes.item(0).baseName <> "xml" Then
             rtnValue = -1
         End If
-        If srcDoc.childNodes.item(1).baseName <> mc_ElRoot Then
+        If srcDoc.childNodes.item(1) Is Nothing OrElse srcDoc.childNodes.item(1).baseName <> mc_ElRoot Then
             rtnValue = -1
         End If
 

@@ -140,6 +140,15 @@ Public Class StepEditingTests
                                                            GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(list.VSFlexGrid1, {EventArgs.Empty})
                                                            stick = CStr(frmAutoJobWindow.Instance.VSFlexGrid1.Rows(0).Cells(1).Value)
                                                            frmAutoJobWindow.Instance.Close()
+                                                           ' A job file without the xml declaration: listed, opened and saved with its job.
+                                                           File.WriteAllText(Path.Combine(jobs, "job00009.xml"), "<Root><Job JobName=""BAREJOB"" JobNumber=""9"" World=""1"" Tool=""1"" AreaCheck=""0"" Axis=""M---------"" RbtType=""13"" /></Root>")
+                                                           refusing = False
+                                                           list.RenewGrid()
+                                                           list.VSFlexGrid1.ClearSelection()
+                                                           list.VSFlexGrid1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = "9").Selected = True
+                                                           GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(list.VSFlexGrid1, {EventArgs.Empty})
+                                                           frmAutoJobWindow.Instance._Btn6.PerformClick()    ' save
+                                                           frmAutoJobWindow.Instance.Close()
                                                            list.Close()
                                                        Catch ex As Exception
                                                            If failure Is Nothing Then failure = ex
@@ -172,6 +181,8 @@ Public Class StepEditingTests
         Assert.Equal(g_ITbl.mc_InstOut, xml.GetInstID(0, 2))
         Assert.Equal("5", xml.GetTypeAttribute(0, 2, "IO", "Number"))
         Assert.Equal("OFF", xml.GetTypeAttribute(0, 2, "IO", "OnOff"))
+        Assert.Equal(0, CInt(xml.LoadXML(Path.Combine(jobs, "job00009.xml"))))
+        Assert.Equal("BAREJOB", xml.GetJobNameByIndex(0))
     End Sub
 
     <Fact>
