@@ -223,8 +223,8 @@ Friend Class CXMLIO
                 .close()
             End With
         Catch ex As Exception
-            ' Stream errors are cleared here, so the result below depends only on parseError.
-            Err.Clear()
+            MessageBox.Show(ex.Message, "SaveXML")
+            Return -1
         End Try
 
         If (m_domJob.parseError.errorCode = 0) Then

@@ -139,6 +139,10 @@ Public Class StepEditingTests
                                                            list.VSFlexGrid1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = "8").Selected = True
                                                            GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(list.VSFlexGrid1, {EventArgs.Empty})
                                                            stick = CStr(frmAutoJobWindow.Instance.VSFlexGrid1.Rows(0).Cells(1).Value)
+                                                           ' Its file replaced by a folder: the save cannot write it, and says so.
+                                                           File.Delete(Path.Combine(jobs, "job00008.xml"))
+                                                           Directory.CreateDirectory(Path.Combine(jobs, "job00008.xml"))
+                                                           frmAutoJobWindow.Instance._Btn6.PerformClick()    ' save
                                                            frmAutoJobWindow.Instance.Close()
                                                            ' A job file without the xml declaration: listed, opened and saved with its job.
                                                            File.WriteAllText(Path.Combine(jobs, "job00009.xml"), "<Root><Job JobName=""BAREJOB"" JobNumber=""9"" World=""1"" Tool=""1"" AreaCheck=""0"" Axis=""M---------"" RbtType=""13"" /></Root>")
@@ -168,6 +172,7 @@ Public Class StepEditingTests
         Assert.True(done, "the job window was used")
         Assert.Equal(3, rows.Count)
         Assert.Contains(refused, Function(m) m.Contains("EXARC2"))
+        Assert.Contains(refused, Function(m) m.Contains("SaveXML"))
         Assert.Equal(Bridavel.My.Resources.ResourceManager.GetString("FA_StepInp_09"), stick)
         Assert.Contains("Speed 25", rows(0))
         Dim xml As New CXMLIO
