@@ -893,7 +893,7 @@ Friend Class frmAutoJobList
 
     ''' <summary>
     ''' Starting at the selected row, this skips jobs with no steps and returns False when it runs
-    ''' past the last row. Grid row, g_XmlIO job index and step-editor row are assumed to line up.
+    ''' past the last row. Each row's job number (column 1) and step count (column 7) come from the row.
     ''' </summary>
     Public Function NextJob() As Boolean
         Dim jobNo As Integer
@@ -901,16 +901,16 @@ Friend Class frmAutoJobList
         jobNo = VSFlexGrid1.SelectedRows(0).Index
         ' The selection is cleared before the search, so a False result leaves nothing selected.
         VSFlexGrid1.ClearSelection()
-        Do While (g_XmlIO.GetTotalNumStepByIndex(jobNo) = 0)
+        Do While (VSFlexGrid1.Rows(jobNo).Cells(7).Value = 0)
             jobNo = jobNo + 1
             If jobNo > VSFlexGrid1.Rows.Count - 1 Then
                 Return False
             End If
         Loop
 
-        g_JobNumber = g_XmlIO.GetJobNumberByIndex(jobNo)
+        g_JobNumber = VSFlexGrid1.Rows(jobNo).Cells(1).Value
         frmAutoJobWindow.Instance.VSFlexGrid1.ClearSelection()
-        frmAutoJobWindow.Instance.VSFlexGrid1.Rows(jobNo).Selected = True
+        VSFlexGrid1.Rows(jobNo).Selected = True
         VSFlexGrid1.CurrentCell = VSFlexGrid1.Rows(jobNo).Cells(0)
 
         frmAutoJobWindow.Instance.CancelSelectTeachPosition()                           '選択されているためティーチ点の表示色更新

@@ -36,6 +36,7 @@ Public Class StepEditingTests
 
         Dim rows As New List(Of String)
         Dim stick As String = Nothing
+        Dim nextJob As Boolean
         Dim failure As Exception = Nothing
         Dim refusing As Boolean
         Dim refused As New List(Of String)
@@ -139,6 +140,8 @@ Public Class StepEditingTests
                                                            list.VSFlexGrid1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = "8").Selected = True
                                                            GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(list.VSFlexGrid1, {EventArgs.Empty})
                                                            stick = CStr(frmAutoJobWindow.Instance.VSFlexGrid1.Rows(0).Cells(1).Value)
+                                                           ' The next job with steps, searched from that job's row (the second), is that job.
+                                                           nextJob = list.NextJob() AndAlso list.g_JobNumber = 8 AndAlso list.VSFlexGrid1.SelectedRows(0).Index = 1
                                                            ' Its file replaced by a folder: the save cannot write it, and says so.
                                                            File.Delete(Path.Combine(jobs, "job00008.xml"))
                                                            Directory.CreateDirectory(Path.Combine(jobs, "job00008.xml"))
@@ -174,6 +177,7 @@ Public Class StepEditingTests
         Assert.Contains(refused, Function(m) m.Contains("EXARC2"))
         Assert.Contains(refused, Function(m) m.Contains("SaveXML"))
         Assert.Equal(Bridavel.My.Resources.ResourceManager.GetString("FA_StepInp_09"), stick)
+        Assert.True(nextJob, "the next job is the stick job on the second row")
         Assert.Contains("Speed 25", rows(0))
         Dim xml As New CXMLIO
         Assert.Equal(0, CInt(xml.LoadXML(Path.Combine(jobs, "job00007.xml"))))
