@@ -8,7 +8,8 @@ Imports Xunit
 ''' <summary>
 ''' Auto teaching step editing: a job of the job list opened in the job window, steps added through
 ''' its edit menu and the step input window (a linear move, then an output), the move's speed
-''' changed through its own dialog, the job saved and read back.
+''' changed through its own dialog, the job saved and read back; a weld step's passes copied and pasted
+''' in its weld data window.
 ''' </summary>
 Public Class StepEditingTests
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
@@ -37,6 +38,7 @@ Public Class StepEditingTests
         Dim rows As New List(Of String)
         Dim stick As String = Nothing
         Dim nextJob As Boolean
+        Dim pasted As String = Nothing
         Dim failure As Exception = Nothing
         Dim refusing As Boolean
         Dim refused As New List(Of String)
@@ -156,6 +158,29 @@ Public Class StepEditingTests
                                                            GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(list.VSFlexGrid1, {EventArgs.Empty})
                                                            frmAutoJobWindow.Instance._Btn6.PerformClick()    ' save
                                                            frmAutoJobWindow.Instance.Close()
+                                                           ' A weld step of three passes (currents 100, 200, 300), its weld data window opened by a double click on it.
+                                                           File.WriteAllText(Path.Combine(jobs, "job00010.xml"), "<?xml version=""1.0""?><Root><Job JobName=""WELDJOB"" JobNumber=""10"" World=""1"" Tool=""1"" AreaCheck=""0"" Axis=""M---------"" RbtType=""13"">" &
+                                                                             "<WeldGroup USER_MOVETYPE=""L"" USER_TEMPLATE_POINT=""2"" Px1=""1"" Px2=""2""><StdPass CUR=""100""/><StdPass CUR=""200""/><StdPass CUR=""300""/></WeldGroup></Job></Root>")
+                                                           list.RenewGrid()
+                                                           list.VSFlexGrid1.ClearSelection()
+                                                           list.VSFlexGrid1.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(1).Value) = "10").Selected = True
+                                                           GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(list.VSFlexGrid1, {EventArgs.Empty})
+                                                           GetType(Control).GetMethod("OnDoubleClick", Flags).Invoke(frmAutoJobWindow.Instance.VSFlexGrid1, {EventArgs.Empty})
+                                                           Dim data As frmAutoWeldData = frmAutoWeldData.Instance
+                                                           Assert.True(data.Visible, "the weld data window is shown")
+                                                           ' The three passes dragged over from the first (the current cell), copied; then the second clicked and the copy pasted over it.
+                                                           data.Grid1.CurrentCell = data.Grid1.Rows(7).Cells(0)
+                                                           For c As Integer = 0 To 2
+                                                               data.Grid1.Rows(7).Cells(c).Selected = True
+                                                           Next
+                                                           data._mnSubEdit_6.PerformClick()    ' copy
+                                                           data.Grid1.ClearSelection()
+                                                           data.Grid1.Rows(7).Cells(1).Selected = True
+                                                           data.Grid1.CurrentCell = data.Grid1.Rows(7).Cells(1)
+                                                           data._mnSubEdit_9.PerformClick()    ' paste
+                                                           pasted = String.Join(",", data.Grid1.Rows(7).Cells.Cast(Of DataGridViewCell)().Select(Function(c) CStr(c.Value)))
+                                                           refusing = True    ' the question to save the paste is closed unanswered
+                                                           frmAutoJobWindow.Instance.Close()
                                                            list.Close()
                                                        Catch ex As Exception
                                                            If failure Is Nothing Then failure = ex
@@ -192,10 +217,11 @@ Public Class StepEditingTests
         Assert.Equal("OFF", xml.GetTypeAttribute(0, 2, "IO", "OnOff"))
         Assert.Equal(0, CInt(xml.LoadXML(Path.Combine(jobs, "job00009.xml"))))
         Assert.Equal("BAREJOB", xml.GetJobNameByIndex(0))
+        Assert.Equal("100,100,200,300", pasted)
     End Sub
 
     <Fact>
-    Public Sub DeletedPassesAndJobsOfAJobAreRestoredByUndoAndCopiedOnesClearedOrPastedInOrder()
+    Public Sub DeletedPassesAndJobsOfAJobAreRestoredByUndoAndTheStepClipboardCleared()
         Dim file As String = Path.Combine(Path.GetTempPath(), "bridavel-undo.xml")
         IO.File.WriteAllText(file, "<?xml version=""1.0""?><Root><Job JobName=""A"" JobNumber=""5""><Step><StdPass/></Step></Job>" &
                              "<Job JobName=""B"" JobNumber=""9""><Step><StdPass/><StdPass/></Step></Job><Job JobName=""C"" JobNumber=""12""/></Root>")
@@ -215,13 +241,5 @@ Public Class StepEditingTests
         xml.CopyStep(1, 0, 1)
         xml.ClearCopiedStep()
         Assert.False(xml.GetCopyStepEnable())
-        ' Three passes copied and pasted over the second of three: the ones past the last pass follow in the copied order.
-        IO.File.WriteAllText(file, "<?xml version=""1.0""?><Root><Job JobName=""A"" JobNumber=""5""><Step><StdPass A=""1""/><StdPass A=""2""/><StdPass A=""3""/></Step></Job></Root>")
-        Assert.Equal(0, CInt(xml.LoadXML(file)))
-        For i As Short = 0 To 2
-            xml.CopyPath(0, 0, i)
-        Next
-        Assert.Equal(3, xml.PasteCopiedPath(0, 0, 1))
-        Assert.Equal({"1", "1", "2", "3"}, Enumerable.Range(0, 4).Select(Function(i) xml.getWeldAtrbyIndx(0, 0, i, "A")).ToArray())
     End Sub
 End Class
